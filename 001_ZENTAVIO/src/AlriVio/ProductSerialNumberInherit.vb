@@ -1,0 +1,39 @@
+Namespace AlriVio
+Public Class ProductSerialNumberInherit
+    Inherits ProductSerialNumber
+    Private _DetailNo As String
+    ''' <summary>
+    ''' Both quantities are Decimal, so fractions are kept. Neither setter looks at the other
+    ''' quantity or rejects negative values.
+    ''' </summary>
+    Private _QtyReturn As Decimal
+    Private _QtyInvoice As Decimal
+
+    Public Property QtyInvoice() As Decimal
+        Get
+            Return _QtyInvoice
+        End Get
+        Set(ByVal value As Decimal)
+            _QtyInvoice = value
+        End Set
+    End Property
+    Public Property QtyReturn() As Decimal
+        Get
+            Return _QtyReturn
+        End Get
+        Set(ByVal value As Decimal)
+            _QtyReturn = value
+        End Set
+    End Property
+
+    Public Property DetailNo() As String
+        Get
+            Return _DetailNo
+        End Get
+        Set(ByVal value As String)
+            _DetailNo = value
+        End Set
+    End Property
+
+End Class
+End Namespace

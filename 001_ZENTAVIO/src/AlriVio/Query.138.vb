@@ -1,0 +1,562 @@
+Imports IxroRel.AdoNetOOP
+Imports CalcEngine
+Imports System.Math
+Imports System.Web.Script.Serialization
+Imports System.Xml.Linq
+Imports ZENTAVIO.AlriVio.PrintLabel
+Imports Newtonsoft.Json
+
+
+Namespace AlriVio
+Partial Public Class Query
+    Inherits SQLFramework
+
+    ''' <summary>
+    ''' When set and not committing, every stock line's COGS is reversed regardless of UpdatedDet.
+    ''' </summary>
+    Property QuickCalc As Boolean
+
+#Region "Selection"
+#Region "Delete"
+
+#Region "POS"
+    ''' <summary>
+    ''' Returns True when every step is queued and, with IsCommit, committed. It returns False after
+    ''' rolling back and reporting an error. mResult collects the COGS reversal results, and
+    ''' OldObject receives the sale's XML before deletion. ServerSQL, when given, holds vouchers,
+    ''' free vouchers, voucher histories and point histories instead of this connection.
+    ''' </summary>
+    Public Function DeletePOSSales(ByVal EditedPOSSales As POSSales, ByVal UpdatedDet As List(Of POSSalesDetailInherit), ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, ByVal IsCommit As Boolean, Optional ByVal ServerSQL As Query = Nothing) As Boolean
+        Dim CurrentUser As User = Nothing
+        ' Authorization is checked only when committing, so a non-committing call performs no
+        ' check.
+        If IsCommit AndAlso Not CheckDeleteAuthorization(ModuleItemTypes.POSSales, CurrentUser) Then
+            Return False
+        End If
+
+        ' Tracks whether a Serializable transaction has been started on ServerSQL. It is begun
+        ' lazily by the first server step that needs it, so a deletion that touches no server data
+        ' never opens one. Every error path reads it to decide between server rollback and plain
+        ' close.
+        Dim SqlTransaction As Boolean = False
+
+        ' The server connection is opened before the local transaction begins. If it fails,
+        ' nothing local has started yet.
+        If ServerSQL IsNot Nothing Then
+            Try
+                ServerSQL.Open()
+            Catch ex As Exception
+                OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex.Message, ErrorInfo.ErrorType.Critical))
+                Return False
+            End Try
+        End If
+        Try
+            BeginTransaction()
+
+            ' The snapshot is taken inside the transaction and before any change is queued. The
+            ' delete log at the end therefore records the sale as it was.
+            OldObject = GetOldObjectXML(EditedPOSSales.SalesNo.ToString, EnumSource.POSSales)
+
+            ' Tables and multi-payments are read now because their rows are deleted further down.
+            Dim POSTable = SelectTable(Of POSTable)(DbColumns.SalesNo & "=" & EditedPOSSales.SalesNo)
+            Dim POSMultiPayment = SelectTable(Of POSMultiPayment)(DbColumns.SalesNo & "=" & EditedPOSSales.SalesNo)
+            ' Stock, serial-number and COGS returns happen only for POSSalesStatusNo 1. Vouchers,
+            ' tables, points and record deletion below apply to every status.
+            If EditedPOSSales.POSSalesStatusNo = 1 Then
+
+
+                Dim DetailPOSs = SelectTable(Of POSSalesDetail)(DbColumns.SalesNo & "=" & EditedPOSSales.SalesNo)
+                Dim POSSNs = SelectTable(Of POSSN)(DbColumns.SalesNo & "=" & EditedPOSSales.SalesNo)
+                'KembalikanStok
+                For Each i In DetailPOSs.Select(Function(x)
+                                                    Return New With {.VoucherNo = x.VoucherNo, .WarehouseNo = x.WarehouseNo, .ProductNo = x.ProductNo,
+                                                                     .TotalQty = x.TotalQty, .HargaBeli = x.HargaBeli, .SalesDetailNo = x.SalesDetailNo}
+                                                End Function).ToList
+                    i.TotalQty = RoundDecimal(i.TotalQty, 4)
+
+                    Dim LockQuery As String = ""
+                    ' The lock hint is applied only for UpdatePOSTypeNo 3, the one path below that
+                    ' also changes product quantity and COGS.
+                    If EditedPOSSales.UpdatePOSTypeNo = 3 Then
+                        LockQuery = _XLOCK
+                    End If
+
+                    ' A voucher on a detail line gets its TotalUsage reduced by one and IsUsed
+                    ' cleared. This goes on the server database when one is given, otherwise
+                    ' locally.
+                    If i.VoucherNo IsNot Nothing Then
+                        If ServerSQL IsNot Nothing Then
+                            Try
+                                If Not SqlTransaction Then
+                                    ServerSQL.BeginTransaction(IsolationLevel.Serializable)
+                                    SqlTransaction = True
+                                End If
+
+                                ServerSQL.AddIncrementUpdate(DbTable.Voucher, DbColumns.TotalUsage, DbColumns.VoucherNo, i.VoucherNo.Value, -1)
+                                ServerSQL.AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, i.VoucherNo.Value, False)
+
+                            Catch ex2 As Exception
+                                RollBack()
+                                If SqlTransaction Then
+                                    Try
+                                        ServerSQL.RollBack()
+                                        ServerSQL.Close()
+                                    Catch ex3 As Exception
+                                        ' If the server rollback itself throws, the local side is
+                                        ' already rolled back above, so only this error is
+                                        ' reported.
+                                        SqlTransaction = False
+                                        OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex3.Message, ErrorInfo.ErrorType.Critical))
+                                        Return False
+                                    End Try
+                                    SqlTransaction = False
+                                Else
+                                    ServerSQL.Close()
+                                End If
+                                OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex2.Message, ErrorInfo.ErrorType.Critical))
+                                Return False
+                            End Try
+                        Else
+                            AddIncrementUpdate(DbTable.Voucher, DbColumns.TotalUsage, DbColumns.VoucherNo, i.VoucherNo.Value, -1)
+                            AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, i.VoucherNo.Value, False)
+                        End If
+                    End If
+
+                    Dim Product = SelectObject(Of Product)(DbColumns.ProductNo, i.ProductNo, LockQuery)
+                    ' Details whose product no longer exists are skipped, so neither their stock
+                    ' nor their serial numbers are returned.
+                    If Product Is Nothing Then
+                        Continue For
+                    End If
+                    ' Only ProductTypeNo 1 carries stock. Type 2 returns warehouse quantity only,
+                    ' while type 3 also returns product quantity and reverses COGS.
+                    If Product.ProductTypeNo = 1 Then
+                        If EditedPOSSales.UpdatePOSTypeNo = 2 Then
+                            UpdateWarehouseItem(i.ProductNo, i.WarehouseNo, i.TotalQty)
+                        End If
+
+                        If EditedPOSSales.UpdatePOSTypeNo = 3 Then
+                            UpdateWarehouseItem(i.ProductNo, i.WarehouseNo, i.TotalQty)
+
+                            UpdateProductQty(i.ProductNo, i.TotalQty)
+
+                            ' The COGS reversal rule: when committing, every line is reversed.
+                            ' Without a commit, every line is reversed when QuickCalc is set.
+                            ' Otherwise only lines whose SalesDetailNo is missing from UpdatedDet
+                            ' are reversed, so lines kept in the edited sale keep their COGS
+                            ' entries. If UpdatedDet is Nothing, nothing is reversed.
+                            If IsCommit Then
+                                If Product.ProductTypeNo = 1 Then
+                                    If _COGSMethod = EnumCOGSMethod.AVG Then
+                                        ' The AVG method reverses through DeleteAvgCogs and FIFO
+                                        ' or LIFO through DeleteFifoCOGS. Any other _COGSMethod
+                                        ' reverses nothing.
+                                        DeleteAvgCogs(i.SalesDetailNo, mResult)
+                                    ElseIf _COGSMethod = EnumCOGSMethod.LIFO Or _COGSMethod = EnumCOGSMethod.FIFO Then
+                                        DeleteFifoCOGS(i.SalesDetailNo, mResult)
+                                    End If
+                                End If
+                            ElseIf Not IsCommit Then
+                                If Product.ProductTypeNo = 1 Then
+                                    If QuickCalc Then
+                                        If _COGSMethod = EnumCOGSMethod.AVG Then
+                                            DeleteAvgCogs(i.SalesDetailNo, mResult)
+                                        ElseIf _COGSMethod = EnumCOGSMethod.LIFO Or _COGSMethod = EnumCOGSMethod.FIFO Then
+                                            DeleteFifoCOGS(i.SalesDetailNo, mResult)
+                                        End If
+
+                                    Else
+                                        If UpdatedDet IsNot Nothing Then
+                                            Dim temp = UpdatedDet.Where(Function(x)
+                                                                            Return x.SalesDetailNo = i.SalesDetailNo
+                                                                        End Function).
+                                                                        Select(Function(x)
+                                                                                   Return x
+                                                                               End Function)
+                                            If temp.Count = 0 Then
+                                                If _COGSMethod = EnumCOGSMethod.AVG Then
+                                                    DeleteAvgCogs(i.SalesDetailNo, mResult)
+                                                ElseIf _COGSMethod = EnumCOGSMethod.LIFO Or _COGSMethod = EnumCOGSMethod.FIFO Then
+                                                    DeleteFifoCOGS(i.SalesDetailNo, mResult)
+                                                End If
+                                            End If
+                                        End If
+                                    End If
+                                End If
+                            End If
+                        End If
+
+                        ' Serial rows are matched to the detail by ProductNo and returned to that
+                        ' detail's warehouse.
+                        Dim SNs = (From a In POSSNs Where a.ProductNo = i.ProductNo).Select(Function(x)
+                                                                                                Return x
+                                                                                            End Function).ToList
+
+                        For Each s In SNs
+                            s.Qty = RoundDecimal(s.Qty, 4)
+
+                            If EditedPOSSales.UpdatePOSTypeNo = 2 Then
+                                UpdateProductSNWarehouse(s.ProductSerialNumberNo, i.WarehouseNo, s.Qty)
+                            End If
+
+                            If EditedPOSSales.UpdatePOSTypeNo = 3 Then
+                                UpdateProductSNWarehouse(s.ProductSerialNumberNo, i.WarehouseNo, s.Qty)
+                                ' Only type 3 also raises the serial number's own Qty.
+                                AddIncrementUpdate(DbTable.ProductSerialNumber, DbColumns.Qty, DbColumns.ProductSerialNumberNo, s.ProductSerialNumberNo, s.Qty)
+                            End If
+                        Next
+                    End If
+                Next
+            End If
+            ' VoucherNo must be set when PaymentMethodNo is 2. Reading Value on Nothing throws,
+            ' and the whole deletion rolls back.
+            If EditedPOSSales.PaymentMethodNo = 2 Then
+                If ServerSQL IsNot Nothing Then
+                    Try
+                        If Not SqlTransaction Then
+                            ServerSQL.BeginTransaction(IsolationLevel.Serializable)
+                            SqlTransaction = True
+                        End If
+
+                        ServerSQL.AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, EditedPOSSales.VoucherNo.Value, False)
+                    Catch ex2 As Exception
+                        RollBack()
+                        If SqlTransaction Then
+                            Try
+                                ServerSQL.RollBack()
+                                ServerSQL.Close()
+                            Catch ex3 As Exception
+                                SqlTransaction = False
+                                OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex3.Message, ErrorInfo.ErrorType.Critical))
+                                Return False
+                            End Try
+                            SqlTransaction = False
+                        Else
+                            ServerSQL.Close()
+                        End If
+                        OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex2.Message, ErrorInfo.ErrorType.Critical))
+                        Return False
+                    End Try
+                Else
+                    AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, EditedPOSSales.VoucherNo.Value, False)
+                End If
+
+            End If
+
+            ' The sale's own table and every table linked through POSTable are set back to
+            ' TableStatusNo 1.
+            If EditedPOSSales.TableNo IsNot Nothing Then
+                AddUpdateQuery(DbTable.Table, DbColumns.TableStatusNo, DbColumns.TableNo, EditedPOSSales.TableNo.Value, CByte(1))
+            End If
+
+            If POSTable IsNot Nothing Then
+                For Each p In POSTable
+                    AddUpdateQuery(DbTable.Table, DbColumns.TableStatusNo, DbColumns.TableNo, p.TableNo, CByte(1))
+                Next
+            End If
+
+            ' Each multi-payment line paid by voucher gets IsUsed cleared and TotalUsage reduced
+            ' by one. Its VoucherNo must be set.
+            If POSMultiPayment IsNot Nothing Then
+                For Each p In POSMultiPayment
+                    If p.PaymentMethodNo = 2 Then
+                        If ServerSQL IsNot Nothing Then
+                            Try
+                                If Not SqlTransaction Then
+                                    ServerSQL.BeginTransaction(IsolationLevel.Serializable)
+                                    SqlTransaction = True
+                                End If
+
+                                ServerSQL.AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, p.VoucherNo.Value, False)
+                                ServerSQL.AddIncrementUpdate(DbTable.Voucher, DbColumns.TotalUsage, DbColumns.VoucherNo, p.VoucherNo.Value, -1)
+                            Catch ex2 As Exception
+                                RollBack()
+                                If SqlTransaction Then
+                                    Try
+                                        ServerSQL.RollBack()
+                                        ServerSQL.Close()
+                                    Catch ex3 As Exception
+                                        SqlTransaction = False
+                                        OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex3.Message, ErrorInfo.ErrorType.Critical))
+                                        Return False
+                                    End Try
+                                    SqlTransaction = False
+                                Else
+                                    ServerSQL.Close()
+                                End If
+                                OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex2.Message, ErrorInfo.ErrorType.Critical))
+                                Return False
+                            End Try
+                        Else
+                            AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, p.VoucherNo.Value, False)
+                            AddIncrementUpdate(DbTable.Voucher, DbColumns.TotalUsage, DbColumns.VoucherNo, p.VoucherNo.Value, -1)
+                        End If
+                    End If
+                Next
+            End If
+
+            ' Starts empty so the loop below does nothing when no free vouchers were issued by
+            ' this sale. It is read before the FreeVoucher rows are deleted.
+            Dim FV As New List(Of FreeVoucher)
+            If ServerSQL IsNot Nothing Then
+                Try
+                    If Not SqlTransaction Then
+                        ServerSQL.BeginTransaction(IsolationLevel.Serializable)
+                        SqlTransaction = True
+                    End If
+
+                    FV = ServerSQL.SelectTable(Of FreeVoucher)(DbColumns.POSSalesNo, EditedPOSSales.SalesNo)
+                Catch ex2 As Exception
+                    RollBack()
+                    If SqlTransaction Then
+                        Try
+                            ServerSQL.RollBack()
+                            ServerSQL.Close()
+                        Catch ex3 As Exception
+                            SqlTransaction = False
+                            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex3.Message, ErrorInfo.ErrorType.Critical))
+                            Return False
+                        End Try
+                        SqlTransaction = False
+                    Else
+                        ServerSQL.Close()
+                    End If
+                    OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex2.Message, ErrorInfo.ErrorType.Critical))
+                    Return False
+                End Try
+            Else
+                FV = SelectTable(Of FreeVoucher)(DbColumns.POSSalesNo, EditedPOSSales.SalesNo)
+            End If
+
+            For fvAdd = 0 To FV.Count - 1
+                If ServerSQL IsNot Nothing Then
+                    Try
+                        If Not SqlTransaction Then
+                            ServerSQL.BeginTransaction(IsolationLevel.Serializable)
+                            SqlTransaction = True
+                        End If
+
+                        ' Each free voucher issued by this sale is marked as not taken again.
+                        ServerSQL.AddUpdateQuery(DbTable.Voucher, DbColumns.IsTaken, False, DbColumns.VoucherNo & "=" & FV(fvAdd).VoucherNo)
+                    Catch ex2 As Exception
+                        RollBack()
+                        If SqlTransaction Then
+                            Try
+                                ServerSQL.RollBack()
+                                ServerSQL.Close()
+                            Catch ex3 As Exception
+                                SqlTransaction = False
+                                OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex3.Message, ErrorInfo.ErrorType.Critical))
+                                Return False
+                            End Try
+                            SqlTransaction = False
+                        Else
+                            ServerSQL.Close()
+                        End If
+                        OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex2.Message, ErrorInfo.ErrorType.Critical))
+                        Return False
+                    End Try
+                Else
+                    AddUpdateQuery(DbTable.Voucher, DbColumns.IsTaken, False, DbColumns.VoucherNo & "=" & FV(fvAdd).VoucherNo)
+                End If
+            Next
+
+            ' Child records are queued for deletion before the sale itself, which is queued at
+            ' AddDeleteTransactionObject.
+            AddDeleteQuery(DbTable.POSTable, DbColumns.SalesNo, EditedPOSSales.SalesNo)
+
+            AddDeleteQuery(DbTable.POSSalesDetail, DbColumns.SalesNo, EditedPOSSales.SalesNo)
+
+            AddDeleteQuery(DbTable.POSMultiPayment, DbColumns.SalesNo, EditedPOSSales.SalesNo)
+
+            AddDeleteQuery(DbTable.POSSN, DbColumns.SalesNo, EditedPOSSales.SalesNo)
+
+            AddDeleteQuery(DbTable.POSSalesGuest, DbColumns.POSSalesNo, EditedPOSSales.SalesNo)
+
+            AddDeleteQuery(DbTable.POSCombinations, DbColumns.SalesNo, EditedPOSSales.SalesNo)
+
+            If ServerSQL IsNot Nothing Then
+                Try
+                    If Not SqlTransaction Then
+                        ServerSQL.BeginTransaction(IsolationLevel.Serializable)
+                        SqlTransaction = True
+                    End If
+
+                    ServerSQL.AddDeleteQuery(DbTable.FreeVoucher, DbColumns.POSSalesNo, EditedPOSSales.SalesNo)
+
+                    ' Histories are filtered by both RefNo and SourceNo, so histories from other
+                    ' sources that share the same number are kept.
+                    ServerSQL.AddDeleteQuery(DbTable.VoucherHistories, DbColumns.RefNo & "=" & EditedPOSSales.SalesNo & " AND " & DbColumns.SourceNo & "=" & EnumSource.POSSales)
+                Catch ex2 As Exception
+                    RollBack()
+                    If SqlTransaction Then
+                        Try
+                            ServerSQL.RollBack()
+                            ServerSQL.Close()
+                        Catch ex3 As Exception
+                            SqlTransaction = False
+                            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex3.Message, ErrorInfo.ErrorType.Critical))
+                            Return False
+                        End Try
+                        SqlTransaction = False
+                    Else
+                        ServerSQL.Close()
+                    End If
+                    OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex2.Message, ErrorInfo.ErrorType.Critical))
+                    Return False
+                End Try
+            Else
+                AddDeleteQuery(DbTable.FreeVoucher, DbColumns.POSSalesNo, EditedPOSSales.SalesNo)
+
+                AddDeleteQuery(DbTable.VoucherHistories, DbColumns.RefNo & "=" & EditedPOSSales.SalesNo & " AND " & DbColumns.SourceNo & "=" & EnumSource.POSSales)
+            End If
+
+            AddDeleteTransactionObject(EditedPOSSales)
+
+            ' Points spent on the sale are removed by their history number, and points calculated
+            ' for it by the sales number. The second argument differs between the two calls.
+            If EditedPOSSales.PaymentPoinHistoryNo IsNot Nothing Then
+                If ServerSQL IsNot Nothing Then
+                    Try
+                        If Not SqlTransaction Then
+                            ServerSQL.BeginTransaction(IsolationLevel.Serializable)
+                            SqlTransaction = True
+                        End If
+
+                        ServerSQL.DeletePoinHistory(EditedPOSSales.PaymentPoinHistoryNo, True)
+                    Catch ex2 As Exception
+                        RollBack()
+                        If SqlTransaction Then
+                            Try
+                                ServerSQL.RollBack()
+                                ServerSQL.Close()
+                            Catch ex3 As Exception
+                                SqlTransaction = False
+                                OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex3.Message, ErrorInfo.ErrorType.Critical))
+                                Return False
+                            End Try
+                            SqlTransaction = False
+                        Else
+                            ServerSQL.Close()
+                        End If
+                        OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex2.Message, ErrorInfo.ErrorType.Critical))
+                        Return False
+                    End Try
+                Else
+                    DeletePoinHistory(EditedPOSSales.PaymentPoinHistoryNo, True)
+                End If
+            End If
+
+            If EditedPOSSales.IsCalcPoint Then
+                If ServerSQL IsNot Nothing Then
+                    Try
+                        If Not SqlTransaction Then
+                            ServerSQL.BeginTransaction(IsolationLevel.Serializable)
+                            SqlTransaction = True
+                        End If
+
+                        ServerSQL.DeletePoinHistory(EditedPOSSales.SalesNo, False)
+                    Catch ex2 As Exception
+                        RollBack()
+                        If SqlTransaction Then
+                            Try
+                                ServerSQL.RollBack()
+                                ServerSQL.Close()
+                            Catch ex3 As Exception
+                                SqlTransaction = False
+                                OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex3.Message, ErrorInfo.ErrorType.Critical))
+                                Return False
+                            End Try
+                            SqlTransaction = False
+                        Else
+                            ServerSQL.Close()
+                        End If
+                        OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex2.Message, ErrorInfo.ErrorType.Critical))
+                        Return False
+                    End Try
+                Else
+                    DeletePoinHistory(EditedPOSSales.SalesNo, False)
+                End If
+
+            End If
+
+            ' Without IsCommit nothing here runs. There is no log, no Lottery delete and no
+            ' commit, and any server transaction begun above is left open along with both
+            ' connections.
+            If IsCommit Then
+                If EditedPOSSales.UpdatePOSTypeNo = 3 Then
+                    ' This clears every TempCOGS row, not only rows belonging to this sale.
+                    AddQuery("DELETE FROM " & DbTable.TempCOGS)
+                End If
+
+                AddDeleteQuery(DbTable.Lottery, DbColumns.POSSalesNo, EditedPOSSales.SalesNo)
+
+                InsertLog(EnumActionType.DELETE, EditedPOSSales.SalesNo.ToString, Nothing, EnumSource.POSSales, "POS Sales", Nothing, OldObject)
+
+                If ServerSQL IsNot Nothing Then
+                    Try
+                        ' The server transaction is committed and closed before the local Commit,
+                        ' and only if a server write or read actually began one.
+                        If SqlTransaction Then
+                            ServerSQL.Commit()
+                        End If
+                        ServerSQL.Close()
+
+                        Commit()
+                    Catch ex2 As Exception
+                        RollBack()
+                        If SqlTransaction Then
+                            Try
+                                ServerSQL.RollBack()
+                                ServerSQL.Close()
+                            Catch ex3 As Exception
+                                SqlTransaction = False
+                                OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex3.Message, ErrorInfo.ErrorType.Critical))
+                                Return False
+                            End Try
+                            SqlTransaction = False
+                        Else
+                            ServerSQL.Close()
+                        End If
+                        OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex2.Message, ErrorInfo.ErrorType.Critical))
+                        Return False
+                    End Try
+                Else
+                    Commit()
+                End If
+            Else
+
+            End If
+
+            Return True
+
+        Catch ex As Exception
+            If SqlTransaction Then
+                Try
+                    ServerSQL.RollBack()
+                    ServerSQL.Close()
+                Catch ex2 As Exception
+                    ' Even when the server rollback fails, the local transaction is rolled back
+                    ' before returning.
+                    SqlTransaction = False
+                    OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.DbConnectionErr, ex2.Message, ErrorInfo.ErrorType.Critical))
+                    RollBack()
+                    Return False
+                End Try
+                SqlTransaction = False
+            Else
+                If ServerSQL IsNot Nothing Then
+                    ServerSQL.Close()
+                End If
+            End If
+            RollBack()
+            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.POSCouldNotBeDeleted, ex.Message, ErrorInfo.ErrorType.Critical))
+            Return False
+        End Try
+
+    End Function
+#End Region
+#End Region
+#End Region
+End Class
+End Namespace

@@ -1,0 +1,230 @@
+Imports System.Data.SqlClient
+Imports IxroRel.AdoNetOOP
+Imports Microsoft.SqlServer.Management.Smo
+Imports ZENTAVIO.AlriVio.CoreSystem
+Imports System.Transactions
+Imports ZENTAVIO.AlriVio.NeracaLajurParameter
+
+Namespace AlriVio
+    Partial Public Class Query
+        Inherits SQLFramework
+
+#Region "SPT KoreksiFiskal"
+        Public Function CreateKoreksiFiskal(akun As List(Of Account)) As List(Of KoreksiFiskalInherit)
+            Dim listKoreksiFiskal As List(Of KoreksiFiskalInherit) = Nothing
+
+            ' Only code and name are copied into new objects, so edits to the result never touch
+            ' the input accounts. A Nothing list throws ArgumentNullException from LINQ.
+            listKoreksiFiskal = (From p In akun
+                                 Select New KoreksiFiskalInherit With {
+                                     .Akun = p.AccCode,
+                                     .NamaTransaksi = p.AccName
+                                     }).ToList
+
+            listKoreksiFiskal = listKoreksiFiskal.ToList
+
+            Return listKoreksiFiskal
+        End Function
+
+        ''' <summary>
+        ''' Copies only number and name. The result is new FixedAsset objects, so callers can change
+        ''' them without touching the input list.
+        ''' </summary>
+        Public Function CreateAktivaTetap(akun As List(Of FixedAsset)) As List(Of FixedAsset)
+            Dim listKoreksiFiskal As List(Of FixedAsset) = Nothing
+
+            listKoreksiFiskal = (From p In akun
+                                 Select New FixedAsset With {
+                                     .AktivaTetapNo = p.AktivaTetapNo,
+                                     .Nama = p.Nama
+                                     }).ToList
+
+            listKoreksiFiskal = listKoreksiFiskal.ToList
+
+            Return listKoreksiFiskal
+        End Function
+
+        Public Function EditKoreksiFiskal(akun As List(Of Account), SptNo As String) As List(Of KoreksiFiskalInherit)
+
+            Dim ListKoreksiFiskal As List(Of KoreksiFiskalInherit) = Nothing
+
+            ' Fetches only the rows already saved for this return. The join below tests against
+            ' these rows.
+            Dim SPTKoreksiFiskal As List(Of SPTKoreksiFiskal) = SelectTable(Of SPTKoreksiFiskal)(DbColumns.SPTNo, SptNo, "")
+
+            ' Left join, then keeps only accounts with no saved row. For example, 5 accounts with
+            ' 3 already saved under SptNo yield 2 entries.
+            ListKoreksiFiskal = akun.
+                                GroupJoin(SPTKoreksiFiskal, Function(y) y.AccCode, Function(o) o.Akun, Function(x, y) New With {Key .akun = x, Key .list = y}).
+                                SelectMany(Function(xy) xy.list.DefaultIfEmpty, Function(x, y) New With {Key .e1 = x.akun, Key .e2 = y}).
+                                Where(Function(SPTKA) SPTKA.e2 Is Nothing).
+                                Select(Function(p) New KoreksiFiskalInherit With {
+                                     .SPTNo = SptNo,
+                                     .Akun = p.e1.AccCode,
+                                     .NamaTransaksi = p.e1.AccName
+                                 }).ToList
+
+            ' Accounts with User set are added whether or not they are already saved for this
+            ' return.
+            Dim listKoreksiFiskalUser As List(Of KoreksiFiskalInherit) = (From p In akun
+                                                                          Where p.User IsNot Nothing
+                                                                          Select New KoreksiFiskalInherit With {
+                                                                              .SPTNo = SptNo,
+                                                                              .Akun = p.AccCode,
+                                                                              .NamaTransaksi = p.AccName
+                                                                              }).ToList
+
+            ' Union drops only items that KoreksiFiskalInherit's own equality treats as equal.
+            ListKoreksiFiskal = ListKoreksiFiskal.Union(listKoreksiFiskalUser).ToList
+
+            Return ListKoreksiFiskal
+        End Function
+
+
+        Public Function EditAktivaTetap(akun As List(Of FixedAsset), SptNo As String) As List(Of AktivaTetapInherit)
+
+            Dim ListAktivaTetap As List(Of AktivaTetapInherit) = Nothing
+
+            Dim SPTAktivaTetap As List(Of SPTAktivaTetap) = SelectTable(Of SPTAktivaTetap)(DbColumns.SPTNo, SptNo, "")
+
+            ' Left join with no filter keeps every asset. An asset matched by 2 saved rows yields
+            ' 2 entries, and an unmatched asset yields 1.
+            ListAktivaTetap = akun.
+                              GroupJoin(SPTAktivaTetap, Function(y) y.AktivaTetapNo, Function(o) o.AktivaTetap, Function(x, y) New With {Key .ft = x, Key .list = y}).
+                              SelectMany(Function(xy) xy.list.DefaultIfEmpty, Function(x, y) New AktivaTetapInherit With {
+                                   .AktivaTetapNo = x.ft.AktivaTetapNo,
+                                   .Nama = x.ft.Nama
+                               }).ToList
+
+            ' Assets with UserCreate set are added regardless of saved rows.
+            Dim listAktivaTetapUser As List(Of AktivaTetapInherit) = (From p In akun
+                                                                      Where p.UserCreate IsNot Nothing
+                                                                      Select New AktivaTetapInherit With {
+                                                                          .AktivaTetapNo = p.AktivaTetapNo,
+                                                                          .Nama = p.Nama
+                                                                              }).ToList
+
+            ListAktivaTetap = ListAktivaTetap.Union(listAktivaTetapUser).ToList
+
+            Return ListAktivaTetap
+        End Function
+
+#End Region
+
+#Region "Create Data SPT1771IPerhitunganPenghasilanNeto"
+        Public Function CreatePerhitunganPenghasilanNetoFiskalSPTTahunan(ByVal SPTNo As String) As List(Of SPT1771I)
+            Dim listOfBankAccount As List(Of SPT1771I) = Nothing
+
+            ' Loads the whole table, then filters by SPTNo in memory. An unknown SPTNo gives an
+            ' empty list, not Nothing.
+            Dim tmPerhitunganPenghasilanNeto As List(Of SPT1771I) = SelectTable(Of SPT1771I)()
+
+            listOfBankAccount = (From p In tmPerhitunganPenghasilanNeto
+                                 Where p.SPTNo = SPTNo
+                                 Select New SPT1771I With {
+                                     .No = p.No,
+                                     .Uraian = p.Uraian,
+                                     .Nilai = p.Nilai,
+                                     .SPTNo = p.SPTNo}).ToList
+
+            listOfBankAccount = listOfBankAccount.ToList
+            Return listOfBankAccount
+        End Function
+
+#End Region
+
+#Region "1771-II.Perincian Harga Pokok"
+        Public Function CreatePerincianHargaPokokSPTTAhunan(ByVal SPTNo As String) As List(Of SPT1771II)
+            Dim listOfBankAccount As List(Of SPT1771II) = Nothing
+
+            ' Same pattern: the full table is read and filtered in memory. Only the four projected
+            ' fields reach the caller.
+            Dim tmPerhitunganPenghasilanNeto As List(Of SPT1771II) = SelectTable(Of SPT1771II)()
+
+            listOfBankAccount = (From p In tmPerhitunganPenghasilanNeto
+                                 Where p.SPTNo = SPTNo
+                                 Select New SPT1771II With {
+                                     .No = p.No,
+                                     .Uraian = p.Uraian,
+                                     .Nilai = p.Nilai,
+                                     .SPTNo = p.SPTNo}).ToList
+
+            listOfBankAccount = listOfBankAccount.ToList
+            Return listOfBankAccount
+        End Function
+
+        Public Function CreateAkun1771II(ByVal SPTNo As String) As List(Of SPT1771IIAccount)
+            Dim listOfBankAccount As List(Of SPT1771IIAccount) = Nothing
+
+            ' Filtering happens after the full read, so cost grows with the whole table, not with
+            ' one return.
+            Dim tmPerhitunganPenghasilanNeto As List(Of SPT1771IIAccount) = SelectTable(Of SPT1771IIAccount)()
+
+            listOfBankAccount = (From p In tmPerhitunganPenghasilanNeto
+                                 Where p.SPTNo = SPTNo
+                                 Select New SPT1771IIAccount With {
+                                     .AccNo = p.AccNo,
+                                     .AccName = p.AccName,
+                                     .AccValue = p.AccValue,
+                                     .SPTNo = p.SPTNo}).ToList
+
+            listOfBankAccount = listOfBankAccount.ToList
+            Return listOfBankAccount
+        End Function
+
+        Public Function CreateAkun1771I(ByVal SPTNo As String) As List(Of SPT1771IAccount)
+            Dim listOfBankAccount As List(Of SPT1771IAccount) = Nothing
+
+            ' Same in-memory SPTNo filter as above. No match gives an empty list.
+            Dim tmPerhitunganPenghasilanNeto As List(Of SPT1771IAccount) = SelectTable(Of SPT1771IAccount)()
+
+            listOfBankAccount = (From p In tmPerhitunganPenghasilanNeto
+                                 Where p.SPTNo = SPTNo
+                                 Select New SPT1771IAccount With {
+                                     .AccNo = p.AccNo,
+                                     .AccName = p.AccName,
+                                     .AccValue = p.AccValue,
+                                     .SPTNo = p.SPTNo}).ToList
+
+            listOfBankAccount = listOfBankAccount.ToList
+            Return listOfBankAccount
+        End Function
+
+#End Region
+
+#Region "Role"
+        Public Function CreateRoleAllowedRole() As List(Of AllowedRoleInherit)
+            Dim listRole As List(Of AllowedRoleInherit) = Nothing
+
+            Using db As New ZentavioDataContext(_SQLCon)
+                Using scope As New TransactionScope(_ScopeOption, New TransactionOptions With {.IsolationLevel = _OtherIsoLevel})
+                    ' LINQ to SQL only accepts this before the first query runs, so it must stay
+                    ' ahead of the select. The context is read-only, so entities are not tracked.
+                    db.ObjectTrackingEnabled = False
+                    ' Binds the context to the class's shared transaction, so the read sees that
+                    ' transaction's uncommitted work.
+                    db.Transaction = _Transac
+                    db.CommandTimeout = _TimeOut
+
+                    ' Every role starts unchecked and sorted by name. Callers set IsChecked
+                    ' themselves.
+                    listRole = (From p In db.Roles
+                                Order By p.RoleName
+                                Select New AllowedRoleInherit With {
+                                    .AllowedRoleNo = p.RoleNo,
+                                    .RoleName = p.RoleName,
+                                    .IsChecked = False}).ToList
+
+                    ' Without Complete, disposing the scope rolls the transaction back, which
+                    ' would also abort a joined ambient transaction.
+                    scope.Complete()
+                End Using
+                db.Dispose()
+            End Using
+
+            Return listRole
+        End Function
+#End Region
+
+    End Class
+End Namespace

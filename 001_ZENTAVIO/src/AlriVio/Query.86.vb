@@ -1,0 +1,508 @@
+Imports System.Data.Common
+Imports System.Data.SqlClient
+Imports Newtonsoft.Json
+Imports IxroRel.AdoNetOOP
+Imports IxroRel.LinqSql
+Imports IxroRel.UtilityFramework
+
+Namespace AlriVio
+Partial Public Class Query
+    Inherits SQLFramework
+
+#Region "Transaction Order"
+
+    ''' <summary>
+    ''' Rebuilds cost records and journals for every transaction order dated on or after
+    ''' TransactionOrder.RefDate. With OnlyJournal set, cost records are left as they are and only
+    ''' each document's account history is deleted and recreated from stored values.
+    ''' </summary>
+    Public Function UpdateCOGSByTransactioNo(ByVal TransactionOrder As TransactionOrder, Optional OnlyJournal As Boolean = False) As Boolean
+        Dim Results As Boolean
+        If Not OnlyJournal Then
+            ' Cost records are cleared only when costs are recalculated. Which delete runs follows
+            ' _COGSMethod, and FIFO and LIFO share DeleteAllCOGSFifo.
+            If _COGSMethod = EnumCOGSMethod.AVG Then
+                DeleteAllCOGSAverage(TransactionOrder)
+            Else
+                DeleteAllCOGSFifo(TransactionOrder)
+            End If
+        End If
+        Using Conn As New BisDataContext(_SQLCon)
+            ' With tracking off, entities read here are not change-tracked. Every write goes
+            ' through AddUpdateTransactionObject, not SubmitChanges.
+            Conn.ObjectTrackingEnabled = False
+            ' Queries run inside the caller's transaction _Transac, on the same connection as that
+            ' transaction.
+            Conn.Transaction = _Transac
+            Conn.CommandTimeout = _TimeOut
+
+            ' The order is RefDate, then OrderNo. Average cost and FIFO/LIFO layers depend on
+            ' every earlier movement, so replaying in any other order gives different costs. Using
+            ' >= means all orders on the start date are replayed, not only those after it.
+            Dim TransOrders = (From p In Conn.TransactionOrders Where p.RefDate >= TransactionOrder.RefDate Order By p.RefDate, p.OrderNo).ToList
+            ' COGSNo is read once and then advanced locally after each created cost record, so
+            ' numbers stay unique only while this loop is the only writer.
+            Dim COGSNo As Long = GenerateCOGSNo()
+            Dim RefProcesses As New List(Of RefProcess)
+            For Each trans In TransOrders
+                ' This runs before the document is looked up. If the document no longer exists,
+                ' the Continue For in its Else branch leaves its account history deleted and
+                ' nothing recreated.
+                DeleteAccountHistory(trans.RefNo)
+                If trans.SourceNo = EnumSource.Purchase Then
+                    Dim dvv As Purchase = (From p In Conn.Purchases Where p.PurchaseNo = trans.RefNo).FirstOrDefault
+                    If dvv IsNot Nothing Then
+                        If OnlyJournal Then
+                            CreatePurchaseAccountHistory(dvv)
+                        Else
+                            Dim Supplier As Supplier = SelectObject(Of Supplier)(DbColumns.SupplierNo, dvv.SupplierNo, "")
+                            Dim TotalQuademex As Decimal = 0
+                            Dim totalExpenseApplyToSupplier As Decimal = 0
+                            Dim totalExpense As Decimal = 0
+                            Dim totalExpenseApplyToItem As Decimal = 0
+                            Dim totalExpenseNonInventory As Decimal = 0
+                            Dim Expenses = (From p In Conn.PurchaseExpenses Where p.PurchaseNo = dvv.PurchaseNo).ToList
+                            If (Expenses IsNot Nothing) AndAlso (Expenses.Count > 0) Then
+                                TotalQuademex = (From p In Expenses Where p.AccountNo = "1-11003" Select p.Amount).Sum()
+                                totalExpenseApplyToSupplier = (From p In Conn.PurchaseExpenses Where p.IsApplyToSupplier = True And p.IsApplyToItem = True).Sum(Function(p) p.Amount)
+                                totalExpense = (From p In Expenses Where p.TypeExpense = EnumTypeExpense.Expense Select p.Amount).Sum()
+                                totalExpenseApplyToItem = (From p In Expenses Select p.Amount).Sum()
+                                totalExpenseNonInventory = (From p In Expenses Where p.TypeExpense = EnumTypeExpense.NonInventory Select p.Amount).Sum()
+                            End If
+                            Dim dvw = (From p In Conn.PurchaseDetails Where p.PurchaseNo = trans.RefNo).ToList
+                            Dim totalLandedCostApplyToSupplier = dvw.Sum(Function(p) p.TotalLandedCostApplyToSupplier)
+                            ' Expenses are split equally across all detail lines, including lines
+                            ' skipped below as non-inventory. For example, 300 of expenses over 3
+                            ' lines gives 100 per line even if only 2 lines are inventory.
+                            Dim ExpensePerItem = (totalExpense + totalExpenseApplyToSupplier) / dvw.Count
+                            For Each it In dvw
+                                Dim Product = (From p In Conn.Products Where p.ProductNo = it.ProductNo).ToList.FirstOrDefault
+                                ' A missing or non-inventory product gets no cost record, and its
+                                ' detail row is not saved back.
+                                If Product Is Nothing OrElse Product.ProductTypeNo <> EnumProductTypeNo.Inventory Then Continue For
+                                ' Line cost in base currency is (line total + equal expense share
+                                ' - the discount value from GetDiscountValue) times the rate. For
+                                ' example, (1,000 + 100 - 50) * 2 = 2,100. Only the AVG branch
+                                ' uses it.
+                                Dim COGSPrice As Decimal = (it.Total + ExpensePerItem - GetDiscountValue(dvv.Discount, it.Total)) * dvv.CurrencyConvertion
+                                If _COGSMethod = EnumCOGSMethod.AVG Then
+                                    If Not (it.IsApplyToItem) Then
+                                        If totalExpenseNonInventory > 0 Then
+                                            Dim COGSAVG = CreateAVGCogs(COGSNo, it.TotalQty, RoundDecimal(COGSPrice, 4) +
+                                            RoundDecimal(((RoundDecimal(totalExpenseNonInventory, 4) / RoundDecimal(totalLandedCostApplyToSupplier, 4)) * RoundDecimal(it.TotalQty, 4)), 4), it.ProductNo, dvv.PurchaseDate, dvv.PurchaseNo, dvv.PurchaseID, it.PurchaseDetailNo, EnumSource.Purchase, Nothing, it.WarehouseNo, RefProcesses, Supplier.SupplierName, dvv.Description, dvv.CurrencyConvertion)
+                                            COGSNo += 1
+                                        Else
+                                            Dim COGSAVG = CreateAVGCogs(COGSNo, it.TotalQty, COGSPrice, it.ProductNo, dvv.PurchaseDate, dvv.PurchaseNo, dvv.PurchaseID, it.PurchaseDetailNo, EnumSource.Purchase, Nothing, it.WarehouseNo, RefProcesses, Supplier.SupplierName, dvv.Description, 1)
+                                            COGSNo += 1
+                                        End If
+                                    Else
+                                        If totalExpenseNonInventory > 0 Then
+                                            Dim COGSAVG = CreateAVGCogs(COGSNo, it.TotalQty, RoundDecimal(COGSPrice, 4) + RoundDecimal(it.TotalShippingCost, 4) +
+                           RoundDecimal(((RoundDecimal(totalExpenseNonInventory, 4) / RoundDecimal(it.TotalQty, 4)) * RoundDecimal(it.TotalQty, 4)), 4), it.ProductNo, dvv.PurchaseDate, dvv.PurchaseNo, dvv.PurchaseID, it.PurchaseDetailNo, EnumSource.Purchase, Nothing, it.WarehouseNo, RefProcesses, Supplier.SupplierName, dvv.Description, dvv.CurrencyConvertion)
+                                            COGSNo += 1
+                                        Else
+                                            Dim COGSAVG = CreateAVGCogs(COGSNo, it.TotalQty, RoundDecimal(COGSPrice, 4) + RoundDecimal(it.TotalShippingCost, 4), it.ProductNo, dvv.PurchaseDate, dvv.PurchaseNo, dvv.PurchaseID, it.PurchaseDetailNo, EnumSource.Purchase, Nothing, it.WarehouseNo, RefProcesses, Supplier.SupplierName, dvv.Description, dvv.CurrencyConvertion)
+                                            COGSNo += 1
+                                        End If
+                                    End If
+                                End If
+
+                                ' COGSPrice is not used on this path. The amount passed is the
+                                ' line total in document currency, with dvv.CurrencyConvertion
+                                ' passed as a separate argument.
+                                If (_COGSMethod = EnumCOGSMethod.FIFO) Or
+                           (_COGSMethod = EnumCOGSMethod.LIFO) Then
+                                    If Not (it.IsApplyToItem) Then
+                                        If totalExpenseNonInventory > 0 Then
+                                            ' As above, this adds the full
+                                            ' totalExpenseNonInventory to the line, whatever its
+                                            ' quantity.
+                                            CreateCOGSFifo(COGSNo, it.TotalQty, it.Total + (totalExpenseNonInventory / it.TotalQty * it.TotalQty), it.ProductNo, dvv.PurchaseDate, dvv.PurchaseNo, dvv.PurchaseID, it.PurchaseDetailNo, it.WarehouseNo, Nothing, EnumSource.Purchase, RefProcesses, Supplier.SupplierName, dvv.Description, dvv.CurrencyConvertion)
+                                        Else
+                                            CreateCOGSFifo(COGSNo, it.TotalQty, it.Total, it.ProductNo, dvv.PurchaseDate, dvv.PurchaseNo, dvv.PurchaseID, it.PurchaseDetailNo, it.WarehouseNo, Nothing, EnumSource.Purchase, RefProcesses, Supplier.SupplierName, dvv.Description, dvv.CurrencyConvertion)
+                                        End If
+                                    Else
+                                        If totalExpenseNonInventory > 0 Then
+                                            CreateCOGSFifo(COGSNo, it.TotalQty, it.Total + it.TotalShippingCost +
+                                        (totalExpenseNonInventory / totalLandedCostApplyToSupplier) * it.TotalQty, it.ProductNo, dvv.PurchaseDate, dvv.PurchaseNo, dvv.PurchaseID, it.PurchaseDetailNo, it.WarehouseNo, Nothing, EnumSource.Purchase, RefProcesses, Supplier.SupplierName, dvv.Description, dvv.CurrencyConvertion)
+                                        Else
+                                            CreateCOGSFifo(COGSNo, it.TotalQty, it.Total + it.TotalShippingCost, it.ProductNo, dvv.PurchaseDate, dvv.PurchaseNo, dvv.PurchaseID, it.PurchaseDetailNo, it.WarehouseNo, Nothing, EnumSource.Purchase, RefProcesses, Supplier.SupplierName, dvv.Description, dvv.CurrencyConvertion)
+                                        End If
+
+                                    End If
+                                End If
+                                ' The detail entities were read with tracking off, so changes
+                                ' reach the database only through this call.
+                                AddUpdateTransactionObject(it)
+                            Next
+                            ' The journal is built only after every detail line has been
+                            ' processed.
+                            CreatePurchaseAccountHistory(dvv)
+                        End If
+                    Else
+                        ' Bisa jadi dihapus
+                        Continue For
+                    End If
+                ElseIf trans.SourceNo = EnumSource.PurchaseReturn Then
+                    Dim dvv As PurchaseReturn = (From p In Conn.PurchaseReturns Where p.PurchaseReturnNo = trans.RefNo).FirstOrDefault
+                    If dvv IsNot Nothing Then
+                        If OnlyJournal Then
+                            CreatePurchaseReturnHistory(dvv, True, Nothing, 1)
+                        Else
+                            Dim Supplier = SelectObject(Of Supplier)(DbColumns.SupplierNo, dvv.SupplierNo, "")
+                            Dim dvw = (From p In Conn.PurchaseReturnDetails Where p.PurchaseReturnNo = trans.RefNo).ToList
+                            For Each it In dvw
+                                Dim Product = (From p In Conn.Products Where p.ProductNo = it.ProductNo).ToList.FirstOrDefault
+                                If Product Is Nothing OrElse Product.ProductTypeNo <> EnumProductTypeNo.Inventory Then Continue For
+                                ' A return line linked to a receipt detail gets COGSPrice 0 and no
+                                ' cost record.
+                                If Not String.IsNullOrWhiteSpace(it.ReceiptDetailNo) Then
+                                    it.COGSPrice = 0
+                                Else
+                                    If _COGSMethod = EnumCOGSMethod.AVG Then
+                                        ' Outgoing movements pass a negative quantity. Incoming
+                                        ' ones (purchase, sales return, positive adjustment,
+                                        ' material result, production result) pass it positive.
+                                        Dim COGSAVG = CreateAVGCogs(COGSNo, it.TotalQty * -1, it.Total, it.ProductNo, dvv.PurchaseReturnDate, dvv.PurchaseReturnNo, dvv.PurchaseReturnID, it.PurchaseReturnDetailNo, EnumSource.PurchaseReturn, Nothing, it.WarehouseNo, RefProcesses, Supplier.SupplierName, dvv.Description, 1)
+                                        it.COGSPrice = RoundDecimal(COGSAVG.COGS, 4)
+                                        COGSNo += 1
+                                    Else
+                                        If (_COGSMethod = EnumCOGSMethod.FIFO) Or
+                        (_COGSMethod = EnumCOGSMethod.LIFO) Then
+                                            CreateCOGSFifo(COGSNo, it.TotalQty * -1, it.Total, it.ProductNo, dvv.PurchaseReturnDate, dvv.PurchaseReturnNo, dvv.PurchaseReturnID, it.PurchaseReturnDetailNo, it.WarehouseNo, Nothing, EnumSource.PurchaseReturn, RefProcesses, Supplier.SupplierName, dvv.Description, 1)
+                                            COGSNo += 1
+                                        End If
+                                    End If
+                                End If
+                                AddUpdateTransactionObject(it)
+                            Next
+                            CreatePurchaseReturnHistory(dvv, True, Nothing, 1)
+                        End If
+                    Else
+                        ' Bisa jadi dihapus
+                        Continue For
+                    End If
+                ElseIf trans.SourceNo = EnumSource.Sales Then
+                    Dim dvv As Sales = (From p In Conn.Sales Where p.SalesNo = trans.RefNo).FirstOrDefault
+                    If dvv IsNot Nothing Then
+                        If OnlyJournal Then
+                            CreateSalesAccountHistory(dvv)
+                        Else
+                            ' This holds the whole Customer object. Its CustomerName is passed to
+                            ' the cost record.
+                            Dim CustomerName = SelectObject(Of Customer)(DbColumns.CustomerNo, dvv.CustomerNo, "")
+                            Dim dvw = (From p In Conn.SalesDetails Where p.SalesNo = trans.RefNo).ToList
+                            For Each it In dvw
+                                Dim Product = (From p In Conn.Products Where p.ProductNo = it.ProductNo).ToList.FirstOrDefault
+                                If Product Is Nothing OrElse Product.ProductTypeNo <> EnumProductTypeNo.Inventory Then Continue For
+                                If _COGSMethod = EnumCOGSMethod.AVG Then
+                                    ' The average cost from this record becomes the line's
+                                    ' COGSPrice, rounded to 4 places.
+                                    Dim COGSAVG = CreateAVGCogs(COGSNo, it.TotalQty * -1, it.Total, it.ProductNo, dvv.SalesDate, dvv.SalesNo, dvv.SalesID, it.SalesDetailNo, EnumSource.Sales, Nothing, it.WarehouseNo, RefProcesses, CustomerName.CustomerName, dvv.Description, dvv.CurrencyConvertion)
+                                    it.COGSPrice = RoundDecimal(COGSAVG.COGS, 4)
+                                    COGSNo += 1
+                                End If
+                                If (_COGSMethod = EnumCOGSMethod.FIFO) Or
+                           (_COGSMethod = EnumCOGSMethod.LIFO) Then
+                                    CreateCOGSFifo(COGSNo, it.TotalQty * -1, it.Total, it.ProductNo, dvv.SalesDate, dvv.SalesNo, dvv.SalesID, it.SalesDetailNo, it.WarehouseNo, Nothing, EnumSource.Sales, RefProcesses, CustomerName.CustomerName, dvv.Description, dvv.CurrencyConvertion)
+                                    COGSNo += 1
+                                End If
+                                AddUpdateTransactionObject(it)
+                            Next
+                            CreateSalesAccountHistory(dvv)
+                        End If
+                    Else
+                        ' Bisa jadi dihapus
+                        Continue For
+                    End If
+                ElseIf trans.SourceNo = EnumSource.SalesReturn Then
+                    Dim dvv As SalesReturn = (From p In Conn.SalesReturns Where p.SalesReturnNo = trans.RefNo).FirstOrDefault
+                    If dvv IsNot Nothing Then
+                        If OnlyJournal Then
+                            CreateSalesReturnHistory(dvv, False, Nothing, 1)
+                        Else
+                            ' The customer is read once per sales return and used for every line.
+                            Dim Customer = SelectObject(Of Customer)(DbColumns.CustomerNo, dvv.CustomerNo, "")
+                            Dim dvw = (From p In Conn.SalesReturnDetails Where p.SalesReturnNo = trans.RefNo).ToList
+                            For Each it In dvw
+                                Dim Product = (From p In Conn.Products Where p.ProductNo = it.ProductNo).ToList.FirstOrDefault
+                                If Product Is Nothing OrElse Product.ProductTypeNo <> EnumProductTypeNo.Inventory Then Continue For
+                                If _COGSMethod = EnumCOGSMethod.AVG Then
+                                    Dim COGSAVG = CreateAVGCogs(COGSNo, it.TotalQty, it.Total, it.ProductNo, dvv.SalesReturnDate, dvv.SalesReturnNo, dvv.SalesReturnID, it.SalesReturnDetailNo, EnumSource.SalesReturn, Nothing, it.WarehouseNo, RefProcesses, Customer.CustomerName, dvv.Description, 1)
+                                    it.COGSPrice = RoundDecimal(COGSAVG.COGS, 4)
+                                    COGSNo += 1
+                                End If
+                                If (_COGSMethod = EnumCOGSMethod.FIFO) Or
+                           (_COGSMethod = EnumCOGSMethod.LIFO) Then
+                                    Dim COGS = CreateCOGSFifo(COGSNo, it.TotalQty, it.Total, it.ProductNo, dvv.SalesReturnDate, dvv.SalesReturnNo, dvv.SalesReturnID, it.SalesReturnDetailNo, it.WarehouseNo, Nothing, EnumSource.SalesReturn, RefProcesses, Customer.CustomerName, dvv.Description, 1)
+                                    ' Under FIFO/LIFO the returned stock is priced at the
+                                    ' BasePrice of the record just created.
+                                    it.COGSPrice = RoundDecimal(COGS.BasePrice, 4)
+                                    COGSNo += 1
+                                End If
+                                AddUpdateTransactionObject(it)
+                            Next
+                            CreateSalesReturnHistory(dvv, False, Nothing, 1)
+                        End If
+                    Else
+                        ' Bisa jadi dihapus
+                        Continue For
+                    End If
+                ElseIf trans.SourceNo = EnumSource.AdjPlus Or trans.SourceNo = EnumSource.AdjMin Then
+                    Dim dvv As Adjustment = (From p In Conn.Adjustments Where p.AdjustmentNo = trans.RefNo).FirstOrDefault
+                    If dvv IsNot Nothing Then
+                        If OnlyJournal Then
+                            CreateAdjustmentAccountHistory(dvv)
+                        Else
+                            Dim dvw = (From p In Conn.AdjustmentDetails Where p.AdjustmentNo = trans.RefNo).ToList
+                            ' Adjustment lines carry no partner name, so Nothing is passed in its
+                            ' place.
+                            For Each it In dvw
+                                Dim Product = (From p In Conn.Products Where p.ProductNo = it.ProductNo).ToList.FirstOrDefault
+                                If Product Is Nothing OrElse Product.ProductTypeNo <> EnumProductTypeNo.Inventory Then Continue For
+                                If _COGSMethod = EnumCOGSMethod.AVG Then
+                                    ' The sign of the quantity and the source type both follow
+                                    ' dvv.IsPositive.
+                                    Dim COGSAVG = CreateAVGCogs(COGSNo, If(dvv.IsPositive, it.TotalQty, it.TotalQty * -1), it.Total, it.ProductNo, dvv.AdjustmentDate, dvv.AdjustmentNo, dvv.AdjustmentID, it.AdjustmentDetailNo, If(dvv.IsPositive, EnumSource.AdjPlus, EnumSource.AdjMin), Nothing, it.WarehouseNo, RefProcesses, Nothing, dvv.Description, 1)
+                                    ' Only negative adjustments are repriced at average cost.
+                                    ' Positive ones keep the price that was entered.
+                                    If Not dvv.IsPositive Then
+                                        it.Price = RoundDecimal(COGSAVG.COGS, 4)
+                                        ' For example, price 12.34567 rounds to 12.3457, and times
+                                        ' 3 gives a Total of 37.0371.
+                                        it.Total = RoundDecimal(RoundDecimal(it.Price, 4) * RoundDecimal(it.TotalQty, 4), 4)
+                                    End If
+                                    COGSNo += 1
+                                End If
+                                If (_COGSMethod = EnumCOGSMethod.FIFO) Or
+                           (_COGSMethod = EnumCOGSMethod.LIFO) Then
+                                    Dim COGS = CreateCOGSFifo(COGSNo, If(dvv.IsPositive, it.TotalQty, it.TotalQty * -1), it.Total, it.ProductNo, dvv.AdjustmentDate, dvv.AdjustmentNo, dvv.AdjustmentID, it.AdjustmentDetailNo, it.WarehouseNo, Nothing, If(dvv.IsPositive, EnumSource.AdjPlus, EnumSource.AdjMin), RefProcesses, Nothing, dvv.Description, 1)
+                                    ' For a negative adjustment, Total is read back as the sum of
+                                    ' TotalOut for this detail. It must stay after CreateCOGSFifo
+                                    ' so the rows just written are included.
+                                    If dvv.IsPositive Then it.Total = RoundDecimal(RoundDecimal(it.Price, 4) * RoundDecimal(it.TotalQty, 4), 4) Else it.Total = RoundDecimal(New Decimal(SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalOut, DbColumns.RefDetailNo, it.AdjustmentDetailNo)), 4)
+                                    COGSNo += 1
+                                End If
+                                AddUpdateTransactionObject(it)
+                            Next
+                            CreateAdjustmentAccountHistory(dvv)
+                        End If
+                    Else
+                        ' Bisa jadi dihapus
+                        Continue For
+                    End If
+                ElseIf trans.SourceNo = EnumSource.MaterialRelease Then
+                    Dim dvv As MaterialRelease = (From p In Conn.MaterialReleases Where p.MaterialReleaseNo = trans.RefNo).FirstOrDefault
+                    If dvv IsNot Nothing Then
+                        If OnlyJournal Then
+                            CreateMaterialReleaseAccountHistory(dvv, New List(Of MaterialResult))
+                        Else
+                            Dim dvw = (From p In Conn.MaterialReleaseDetails Where p.MaterialReleaseNo = trans.RefNo).ToList
+                            For Each it In dvw
+                                Dim Product = (From p In Conn.Products Where p.ProductNo = it.ProductNo).ToList.FirstOrDefault
+                                If Product Is Nothing OrElse Product.ProductTypeNo <> EnumProductTypeNo.Inventory Then Continue For
+                                If _COGSMethod = EnumCOGSMethod.AVG Then
+                                    ' Issues are passed with amount 0. Their value comes from the
+                                    ' average cost returned, not from the document.
+                                    Dim COGSAVG = CreateAVGCogs(COGSNo, it.TotalQty * -1, 0, it.ProductNo, dvv.ReleaseDate, dvv.MaterialReleaseNo, dvv.MaterialReleaseID, it.MaterialReleaseDetailNo, EnumSource.MaterialRelease, Nothing, it.WarehouseNo, RefProcesses, Nothing, dvv.Description, 1)
+                                    it.COGSPrice = RoundDecimal(COGSAVG.COGS, 4)
+                                    it.Total = RoundDecimal(RoundDecimal(it.COGSPrice, 4) * RoundDecimal(it.TotalQty, 4), 4)
+                                    COGSNo += 1
+                                End If
+                                If (_COGSMethod = EnumCOGSMethod.FIFO) Or
+                           (_COGSMethod = EnumCOGSMethod.LIFO) Then
+                                    CreateCOGSFifo(COGSNo, it.TotalQty * -1, 0, it.ProductNo, dvv.ReleaseDate, dvv.MaterialReleaseNo, dvv.MaterialReleaseID, it.MaterialReleaseDetailNo, it.WarehouseNo, Nothing, EnumSource.MaterialRelease, RefProcesses, Nothing, dvv.Description, 1)
+                                    COGSNo += 1
+                                    ' This read must follow CreateCOGSFifo so it sums the TotalOut
+                                    ' rows written for this detail.
+                                    it.Total = RoundDecimal(New Decimal(SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalOut, DbColumns.RefDetailNo, it.MaterialReleaseDetailNo)), 4)
+                                End If
+                                AddUpdateTransactionObject(it)
+                            Next
+                            CreateMaterialReleaseAccountHistory(dvv, New List(Of MaterialResult))
+                        End If
+                    Else
+                        ' Bisa jadi dihapus
+                        Continue For
+                    End If
+                ElseIf trans.SourceNo = EnumSource.MaterialResult Then
+                    Dim dvv As MaterialResult = (From p In Conn.MaterialResults Where p.MaterialResultNo = trans.RefNo).FirstOrDefault
+                    If dvv IsNot Nothing Then
+                        If OnlyJournal Then
+                            CreateMaterialResultAccountHistory(dvv, True)
+                        Else
+                            Dim dvw = (From p In Conn.MaterialResultDetails Where p.MaterialResultNo = trans.RefNo).ToList
+                            For Each it In dvw
+                                Dim Product = (From p In Conn.Products Where p.ProductNo = it.ProductNo).ToList.FirstOrDefault
+                                If Product Is Nothing OrElse Product.ProductTypeNo <> EnumProductTypeNo.Inventory Then Continue For
+                                If _COGSMethod = EnumCOGSMethod.AVG Then
+                                    Dim COGSAVG = CreateAVGCogs(COGSNo, it.TotalQty, it.Total, it.ProductNo, dvv.ResultDate, dvv.MaterialResultNo, dvv.MaterialResultID, it.MaterialResultDetailNo, EnumSource.MaterialResult, Nothing, it.WarehouseNo, RefProcesses, Nothing, dvv.Description, 1)
+                                    it.COGSPrice = RoundDecimal(COGSAVG.COGS, 4)
+                                    COGSNo += 1
+                                End If
+                                If (_COGSMethod = EnumCOGSMethod.FIFO) Or
+                           (_COGSMethod = EnumCOGSMethod.LIFO) Then
+                                    Dim COGS = CreateCOGSFifo(COGSNo, it.TotalQty, it.Total, it.ProductNo, dvv.ResultDate, dvv.MaterialResultNo, dvv.MaterialResultID, it.MaterialResultDetailNo, it.WarehouseNo, Nothing, EnumSource.MaterialResult, RefProcesses, Nothing, dvv.Description, 1)
+                                    ' Under FIFO/LIFO the receipt total is recalculated from the
+                                    ' BasePrice of the created record times quantity.
+                                    it.Total = RoundDecimal(RoundDecimal(COGS.BasePrice, 4) * RoundDecimal(it.TotalQty, 4), 4)
+                                    COGSNo += 1
+                                End If
+                                AddUpdateTransactionObject(it)
+                            Next
+                            CreateMaterialResultAccountHistory(dvv, True)
+                        End If
+                    Else
+                        ' Bisa jadi dihapus
+                        Continue For
+                    End If
+                ElseIf trans.SourceNo = EnumSource.Production Then
+                    Dim dvv As Production = (From p In Conn.Productions Where p.ProductionNo = trans.RefNo).FirstOrDefault
+                    If dvv IsNot Nothing Then
+                        ' Journal-only mode does nothing for productions.
+                        If OnlyJournal Then
+                        Else
+                            Dim dvw = (From p In Conn.ProductionDetails Where p.ProductionNo = trans.RefNo).ToList
+                            ' This is the running cost of all inventory materials consumed. It is
+                            ' saved as dvv.TotalProduction before the results are valued.
+                            Dim TotalMaterialCost = 0D
+                            For Each it In dvw
+                                Dim Product = (From p In Conn.Products Where p.ProductNo = it.ProductNo).ToList.FirstOrDefault
+                                If Product Is Nothing OrElse Product.ProductTypeNo <> EnumProductTypeNo.Inventory Then Continue For
+                                Dim Total As Decimal = 0
+                                If _COGSMethod = EnumCOGSMethod.AVG Then
+                                    Dim COGSAVG = CreateAVGCogs(COGSNo, it.TotalQty * -1, 0, it.ProductNo, dvv.ProductionDate, dvv.ProductionNo, dvv.ProductionID, it.ProductionDetailNo, EnumSource.Production, Nothing, it.WarehouseNo, RefProcesses, Nothing, dvv.Description, 1)
+                                    it.COGSPrice = RoundDecimal(COGSAVG.COGS, 4)
+                                    TotalMaterialCost += RoundDecimal(RoundDecimal(it.COGSPrice, 4) * RoundDecimal(it.TotalQty, 4), 4)
+                                    Total = RoundDecimal(RoundDecimal(it.COGSPrice, 4) * RoundDecimal(it.TotalQty, 4), 4)
+                                End If
+                                If (_COGSMethod = EnumCOGSMethod.FIFO) Or
+                           (_COGSMethod = EnumCOGSMethod.LIFO) Then
+                                    CreateCOGSFifo(COGSNo, it.TotalQty * -1, 0, it.ProductNo, dvv.ProductionDate, dvv.ProductionNo, dvv.ProductionID, it.ProductionDetailNo, it.WarehouseNo, Nothing, EnumSource.Production, RefProcesses, Nothing, dvv.Description, 1)
+                                    ' Under FIFO/LIFO the consumed value is the sum of TotalOut
+                                    ' written for this detail, so it must follow CreateCOGSFifo.
+                                    Total = New Decimal(SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalOut, DbColumns.RefDetailNo, it.ProductionDetailNo))
+                                    TotalMaterialCost += RoundDecimal(Total, 4)
+                                    COGSNo += 1
+                                End If
+                                AddUpdateTransactionObject(it)
+                            Next
+                            ' This overwrites TotalProduction with the recalculated material cost.
+                            ' The header is saved at the end of the production branch.
+                            dvv.TotalProduction = TotalMaterialCost
+
+                            Dim dvx = (From p In Conn.ProductionResults Where p.ProductionNo = trans.RefNo).ToList
+                            Dim totalproduct = ((dvv.TotalProduction + dvv.TotalExpense) - dvv.TotalOtherAccount)
+                            Dim totalWeight = (From p In dvx Select p.TotalQty).Sum()
+
+                            ' Result lines use SelectObject and not the data context, but they
+                            ' apply the same inventory-only filter.
+                            For Each it In dvx
+                                Dim Product As Product = SelectObject(Of Product)(DbColumns.ProductNo, it.ProductNo, "")
+                                If Product.ProductTypeNo <> EnumProductTypeNo.Inventory Then Continue For
+                                Dim ProductCalc As Decimal = it.TotalQty
+                                ' When the product has a Weight, its share is based on quantity
+                                ' times weight. For example, 10 units at weight 2.5 count as 25.
+                                If Product.Weight IsNot Nothing Then ProductCalc = it.TotalQty * Product.Weight
+                                totalproduct = 0
+                                ' Materials are matched to a result by bill of material first,
+                                ' then by work order detail, otherwise by IsApplyToItem.
+                                ' totalproduct and totalWeight are limited to that group.
+                                If (it.BillOfMaterialNo IsNot Nothing) AndAlso (it.BillOfMaterialNo.Trim <> "") Then
+                                    If _COGSMethod = EnumCOGSMethod.AVG Then
+                                        ' Under AVG the group's cost is the sum of the materials'
+                                        ' Total values.
+                                        totalproduct = (From p In dvw Where p.BillOfMaterialNo = it.BillOfMaterialNo).Sum(Function(p) p.Total)
+                                    ElseIf (_COGSMethod = EnumCOGSMethod.FIFO) Or
+                        (_COGSMethod = EnumCOGSMethod.LIFO) Then
+                                        Dim listDetail = (From p In dvw Where p.BillOfMaterialNo = it.BillOfMaterialNo).ToList
+                                        If listDetail.Count > 0 Then
+                                            ' Single quotes are doubled and a null detail number
+                                            ' becomes an empty string. The numbers are then joined
+                                            ' into " IN ('a','b')", which is appended to the
+                                            ' RefDetailNo column for SelectRecord.
+                                            Dim listString = (From p In listDetail Select If(p.ProductionDetailNo, "").Replace("'", "''"))
+                                            Dim strDetailNo = String.Join("','", listString.ToArray)
+                                            strDetailNo = " IN ('" + strDetailNo + "')"
+                                            totalproduct = New Decimal(SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalOut, DbColumns.RefDetailNo & strDetailNo))
+                                        End If
+                                    End If
+                                    ' totalWeight is reset to the group's summed result quantity,
+                                    ' so the shares within a group add up to the group cost.
+                                    totalWeight = (From p In dvx Where p.BillOfMaterialNo = it.BillOfMaterialNo).Sum(Function(p) p.TotalQty)
+                                ElseIf (it.WorkOrderDetailNo IsNot Nothing) AndAlso (it.WorkOrderDetailNo.Trim <> "") Then
+                                    If _COGSMethod = EnumCOGSMethod.AVG Then
+                                        ' The same applies to a work order group, matched by
+                                        ' WorkOrderDetailNo.
+                                        totalproduct = (From p In dvw Where p.WorkOrderDetailNo = it.WorkOrderDetailNo).Sum(Function(p) p.Total)
+                                    ElseIf (_COGSMethod = EnumCOGSMethod.FIFO) Or (_COGSMethod = EnumCOGSMethod.LIFO) Then
+                                        Dim listDetail = (From p In dvw Where p.WorkOrderDetailNo = it.WorkOrderDetailNo).ToList
+                                        If listDetail.Count > 0 Then
+                                            Dim listString = (From p In listDetail Select If(p.ProductionDetailNo, "").Replace("'", "''"))
+                                            Dim strDetailNo = String.Join("','", listString.ToArray)
+                                            strDetailNo = " IN ('" + strDetailNo + "')"
+                                            totalproduct = New Decimal(SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalOut, DbColumns.RefDetailNo & strDetailNo))
+                                        End If
+                                    End If
+                                    totalWeight = (From p In dvx Where p.WorkOrderDetailNo = it.WorkOrderDetailNo).Sum(Function(p) p.TotalQty)
+                                Else
+                                    If _COGSMethod = EnumCOGSMethod.AVG Then
+                                        ' With no bill of material or work order, every material
+                                        ' marked IsApplyToItem is shared among results marked the
+                                        ' same way.
+                                        totalproduct = (From p In dvw Where p.IsApplyToItem).Sum(Function(p) p.Total)
+                                    ElseIf (_COGSMethod = EnumCOGSMethod.FIFO) Or
+                        (_COGSMethod = EnumCOGSMethod.LIFO) Then
+                                        Dim listDetail = (From p In dvw Where p.IsApplyToItem).ToList
+                                        If listDetail.Count > 0 Then
+                                            Dim listString = (From p In listDetail Select If(p.ProductionDetailNo, "").Replace("'", "''"))
+                                            Dim strDetailNo = String.Join("','", listString.ToArray)
+                                            strDetailNo = " IN ('" + strDetailNo + "')"
+                                            totalproduct = New Decimal(SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalOut, DbColumns.RefDetailNo & strDetailNo))
+                                        End If
+                                    End If
+                                    totalWeight = (From p In dvx Where p.IsApplyToItem).Sum(Function(p) p.TotalQty)
+                                End If
+
+                                Dim COGSPrice = 0D
+                                If _COGSMethod = EnumCOGSMethod.AVG Then
+                                    ' The result's value is its share of the group's material
+                                    ' cost. For example, ProductCalc 25 over totalWeight 100 with
+                                    ' 4,000 of material gives 1,000.
+                                    Dim COGSAVG = CreateAVGCogs(COGSNo, it.TotalQty, RoundDecimal(((RoundDecimal(ProductCalc, 4) / RoundDecimal(totalWeight, 4)) * RoundDecimal(totalproduct, 4)), 4), it.ProductNo, dvv.ProductionDate, dvv.ProductionNo, dvv.ProductionID, it.ProductionResultNo, EnumSource.Production, Nothing, it.WarehouseNo, RefProcesses, Nothing, dvv.Description, 1)
+                                    it.COGSPrice = RoundDecimal(COGSAVG.COGS, 4)
+                                    COGSPrice = RoundDecimal(RoundDecimal(it.COGSPrice, 4) * RoundDecimal(it.TotalQty, 4), 4)
+                                    COGSNo += 1
+                                End If
+                                If (_COGSMethod = EnumCOGSMethod.FIFO) Or
+                           (_COGSMethod = EnumCOGSMethod.LIFO) Then
+                                    Dim CogsFifo = CreateCOGSFifo(COGSNo, it.TotalQty, (ProductCalc / totalWeight) * totalproduct, it.ProductNo, dvv.ProductionDate, dvv.ProductionNo, dvv.ProductionID, it.ProductionResultNo, it.WarehouseNo, Nothing, EnumSource.Production, RefProcesses, Nothing, dvv.Description, 1)
+                                    ' Under FIFO/LIFO the result's value is read back as the sum
+                                    ' of TotalIn for this result. It must follow CreateCOGSFifo.
+                                    COGSPrice = RoundDecimal(New Decimal(SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalIn, DbColumns.RefDetailNo, it.ProductionResultNo)), 4)
+                                    COGSNo += 1
+                                End If
+                                ' Together with the increment in each method branch, every
+                                ' production result advances COGSNo by two.
+                                COGSNo += 1
+                                AddUpdateTransactionObject(it)
+                            Next
+                            ' The header is saved only after all materials and results, so
+                            ' TotalProduction holds the recalculated material cost.
+                            AddUpdateTransactionObject(dvv)
+                        End If
+                    Else
+                        ' Bisa jadi dihapus
+                        Continue For
+                    End If
+                End If
+            Next
+            Conn.Dispose()
+        End Using
+        Return Results
+    End Function
+
+#End Region
+
+End Class
+End Namespace

@@ -1,0 +1,17 @@
+Public Module Extension
+
+    Public Function IsNullOrEmptyString(Str As String) As Boolean
+
+        Return String.IsNullOrEmpty(Str)
+
+    End Function
+
+
+    Public Function TimestampToDate(Timestamp As Long) As Date
+        ' The timestamp counts milliseconds from 1 January 1970; for example, 86400000 gives 2
+        ' January 1970, with Kind Unspecified.
+        Dim start As New Date(1970, 1, 1)
+        Return start.AddMilliseconds(Timestamp)
+    End Function
+
+End Module

@@ -1,0 +1,170 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class CustomerHistoryPointTabPage
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
+        Me.CountToolStripStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.FilterMultiTypeTextBox = New IxroRel.Control.MultiTypeTextBox()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.GridControl1 = New DevExpress.XtraGrid.GridControl()
+        Me.GridView1 = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.EditHistoryPointToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DeleteHistoryPointToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.StatusStrip1.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        CType(Me.GridControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.GridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ContextMenuStrip1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'StatusStrip1
+        '
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CountToolStripStatusLabel})
+        Me.StatusStrip1.Location = New System.Drawing.Point(0, 509)
+        Me.StatusStrip1.Name = "StatusStrip1"
+        Me.StatusStrip1.Size = New System.Drawing.Size(599, 22)
+        Me.StatusStrip1.TabIndex = 48
+        Me.StatusStrip1.Text = "StatusStrip1"
+        '
+        'CountToolStripStatusLabel
+        '
+        Me.CountToolStripStatusLabel.Name = "CountToolStripStatusLabel"
+        Me.CountToolStripStatusLabel.Size = New System.Drawing.Size(121, 17)
+        Me.CountToolStripStatusLabel.Text = "ToolStripStatusLabel1"
+        '
+        'FilterMultiTypeTextBox
+        '
+        Me.FilterMultiTypeTextBox.AcceptButton = Nothing
+        Me.FilterMultiTypeTextBox.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.FilterMultiTypeTextBox.BackColor = System.Drawing.SystemColors.Window
+        Me.FilterMultiTypeTextBox.CancelButton = Nothing
+        Me.FilterMultiTypeTextBox.CueFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FilterMultiTypeTextBox.CueForeColor = System.Drawing.SystemColors.GrayText
+        Me.FilterMultiTypeTextBox.CueText = "Quick Filter"
+        Me.FilterMultiTypeTextBox.Cursor = System.Windows.Forms.Cursors.IBeam
+        Me.FilterMultiTypeTextBox.DefaultValue = ""
+        Me.FilterMultiTypeTextBox.FillBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.FilterMultiTypeTextBox.FormatOnLostFocus = True
+        Me.FilterMultiTypeTextBox.FormatString = "#,###.###"
+        Me.FilterMultiTypeTextBox.Location = New System.Drawing.Point(0, 3)
+        Me.FilterMultiTypeTextBox.MessageBoxTitle = ""
+        Me.FilterMultiTypeTextBox.MustFill = False
+        Me.FilterMultiTypeTextBox.Name = "FilterMultiTypeTextBox"
+        Me.FilterMultiTypeTextBox.Reformat = True
+        Me.FilterMultiTypeTextBox.ShowErrorProvider = False
+        Me.FilterMultiTypeTextBox.Size = New System.Drawing.Size(599, 21)
+        Me.FilterMultiTypeTextBox.TabIndex = 45
+        Me.FilterMultiTypeTextBox.TextboxType = IxroRel.Control.MultiTypeTextBox.TextBoxSpecialField.None
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.GridControl1)
+        Me.Panel1.Controls.Add(Me.FilterMultiTypeTextBox)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(599, 531)
+        Me.Panel1.TabIndex = 55
+        '
+        'GridControl1
+        '
+        Me.GridControl1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GridControl1.Location = New System.Drawing.Point(0, 30)
+        Me.GridControl1.MainView = Me.GridView1
+        Me.GridControl1.Name = "GridControl1"
+        Me.GridControl1.Size = New System.Drawing.Size(599, 476)
+        Me.GridControl1.TabIndex = 132
+        Me.GridControl1.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.GridView1})
+        '
+        'GridView1
+        '
+        Me.GridView1.GridControl = Me.GridControl1
+        Me.GridView1.Name = "GridView1"
+        Me.GridView1.OptionsBehavior.Editable = False
+        Me.GridView1.OptionsLayout.Columns.StoreAllOptions = True
+        Me.GridView1.OptionsLayout.StoreAllOptions = True
+        Me.GridView1.OptionsLayout.StoreFormatRules = True
+        Me.GridView1.OptionsMenu.ShowConditionalFormattingItem = True
+        Me.GridView1.OptionsSelection.MultiSelect = True
+        Me.GridView1.OptionsView.ColumnAutoWidth = False
+        Me.GridView1.OptionsView.EnableAppearanceEvenRow = True
+        Me.GridView1.OptionsView.EnableAppearanceOddRow = True
+        Me.GridView1.OptionsView.ShowFooter = True
+        Me.GridView1.OptionsView.ShowGroupPanel = False
+        '
+        'ContextMenuStrip1
+        '
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EditHistoryPointToolStripMenuItem, Me.DeleteHistoryPointToolStripMenuItem})
+        Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
+        Me.ContextMenuStrip1.Size = New System.Drawing.Size(180, 48)
+        '
+        'EditHistoryPointToolStripMenuItem
+        '
+        Me.EditHistoryPointToolStripMenuItem.Name = "EditHistoryPointToolStripMenuItem"
+        Me.EditHistoryPointToolStripMenuItem.Size = New System.Drawing.Size(179, 22)
+        Me.EditHistoryPointToolStripMenuItem.Text = "Edit History Point"
+        '
+        'DeleteHistoryPointToolStripMenuItem
+        '
+        Me.DeleteHistoryPointToolStripMenuItem.Name = "DeleteHistoryPointToolStripMenuItem"
+        Me.DeleteHistoryPointToolStripMenuItem.Size = New System.Drawing.Size(179, 22)
+        Me.DeleteHistoryPointToolStripMenuItem.Text = "Delete History Point"
+        '
+        'CustomerHistoryPointTabPage
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(599, 531)
+        Me.Controls.Add(Me.StatusStrip1)
+        Me.Controls.Add(Me.Panel1)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "CustomerHistoryPointTabPage"
+        Me.Text = "Daftar History Point Pelanggan"
+        Me.StatusStrip1.ResumeLayout(False)
+        Me.StatusStrip1.PerformLayout()
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        CType(Me.GridControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.GridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ContextMenuStrip1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents CountToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents FilterMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents EditHistoryPointToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteHistoryPointToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GridControl1 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
+End Class

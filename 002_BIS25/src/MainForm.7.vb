@@ -1,0 +1,651 @@
+Imports DevExpress.XtraBars
+Imports System.Management
+Imports ZENTAVIO
+
+Partial Public Class MainForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    ''' <summary>
+    ''' Appends the fixed catalogue of 122 entries, numbered 1 to 122 in the order they are added.
+    ''' It never clears the list, so a second call on the same list adds every number again and each
+    ''' one then appears twice. On an empty list, the entry numbered n ends up at index n - 1, for
+    ''' example number 10 at index 9. Items already in the list shift that by their count.
+    ''' </summary>
+    Private Sub ListOtherModule()
+        Dim newData As OtherModule
+        ' A fresh object is created before every entry. Reusing newData without New would add the
+        ' same instance each time, and every entry would then show the last number and name
+        ' assigned.
+        newData = New OtherModule
+        ' Numbers are set by hand, run 1 to 122 without gaps or repeats, and rise in the order of
+        ' the Add calls. Adding a new entry at the end with 123 keeps that pattern. Inserting one
+        ' in the middle means renumbering everything after it.
+        newData.OtherModuleNo = 1
+        newData.OtherModuleName = "Rekonsiliasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 2
+        newData.OtherModuleName = "Buku Bank"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 3
+        newData.OtherModuleName = "Reminder"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 4
+        newData.OtherModuleName = "Tutuo Periode"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 5
+        newData.OtherModuleName = "Eksport POS"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 6
+        newData.OtherModuleName = "POS Supermarket"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 7
+        newData.OtherModuleName = "Check In Out"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 8
+        newData.OtherModuleName = "Validate Adjustment"
+        AllOtherModule.Add(newData)
+
+        ' The "Validate" entries are 8 to 18 here, plus 21 and 22 further down. They do not form
+        ' one contiguous range.
+        newData = New OtherModule
+        newData.OtherModuleNo = 9
+        newData.OtherModuleName = "Validate Purchase Requisition"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 10
+        newData.OtherModuleName = "Validate PO"
+        AllOtherModule.Add(newData)
+
+        ' Names are not unique: 9, 11 and 13 carry identical text. Only OtherModuleNo tells them
+        ' apart, and a lookup by name cannot.
+        newData = New OtherModule
+        newData.OtherModuleNo = 11
+        newData.OtherModuleName = "Validate Purchase Requisition"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 12
+        newData.OtherModuleName = "Validate Purchase"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 13
+        newData.OtherModuleName = "Validate Purchase Requisition"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 14
+        newData.OtherModuleName = "Validate Sales Quotation"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 15
+        newData.OtherModuleName = "Validate Sales Order"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 16
+        newData.OtherModuleName = "Validate DO"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 17
+        newData.OtherModuleName = "Validate Sales"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 18
+        newData.OtherModuleName = "Validate Sales Return"
+        AllOtherModule.Add(newData)
+
+        ' The "Kunci Tanggal" entries are scattered: 19, 20, 46 to 62, 66 to 68 and 70 to 73. A
+        ' check meant to cover all of them has to list these numbers rather than test a single
+        ' range.
+        newData = New OtherModule
+        newData.OtherModuleNo = 19
+        newData.OtherModuleName = "Kunci Tanggal Faktur Jual"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 20
+        newData.OtherModuleName = "Kunci Tanggal Pelunasan"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 21
+        newData.OtherModuleName = "Validate Shipping"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 22
+        newData.OtherModuleName = "Calidate Receiving"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 23
+        newData.OtherModuleName = "Izinkan Sinkron"
+        AllOtherModule.Add(newData)
+
+        ' 24 to 36 are one contiguous run of "Boleh Ubah ... Yang Sudah DiValidasi" entries.
+        newData = New OtherModule
+        newData.OtherModuleNo = 24
+        newData.OtherModuleName = "Boleh Ubah Adjustment Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 25
+        newData.OtherModuleName = "Boleh Ubah Permintaan Pembelian Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 26
+        newData.OtherModuleName = "Boleh Ubah PO Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 27
+        newData.OtherModuleName = "Boleh Ubah RI Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 28
+        newData.OtherModuleName = "Boleh Ubah Pembelian Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 29
+        newData.OtherModuleName = "Boleh Ubah Retur Beli Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 30
+        newData.OtherModuleName = "Boleh Ubah Penawaran Penjualan Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 31
+        newData.OtherModuleName = "Boleh Ubah Sales Order Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 32
+        newData.OtherModuleName = "Boleh Ubah DO Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 33
+        newData.OtherModuleName = "Boleh Ubah Penjualan Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 34
+        newData.OtherModuleName = "Boleh Ubah Retur Jual Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 35
+        newData.OtherModuleName = "Boleh Ubah Shipping Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 36
+        newData.OtherModuleName = "Boleh Ubah Receiving Yang Sudah DiValidasi"
+        AllOtherModule.Add(newData)
+
+        ' 37 to 44 are the "Browse Validate" entries. Their order differs from the "Validate"
+        ' entries (DO is 16 there but 44 here, after Sales), so no fixed offset maps one group
+        ' onto the other.
+        newData = New OtherModule
+        newData.OtherModuleNo = 37
+        newData.OtherModuleName = "Browse Validate Purchase Requistion"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 38
+        newData.OtherModuleName = "Browse Validate Purchase Order"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 39
+        newData.OtherModuleName = "Browse Validate Purchase"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 40
+        newData.OtherModuleName = "Browse Validate Sales Quotation"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 41
+        newData.OtherModuleName = "Browse Validate SO"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 42
+        newData.OtherModuleName = "Browse Validate Sales"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 43
+        newData.OtherModuleName = "Browse Validate RI"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 44
+        newData.OtherModuleName = "Browse Validate DO"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 45
+        newData.OtherModuleName = "Kunci Preview"
+        AllOtherModule.Add(newData)
+
+        ' This run of "Kunci Tanggal" entries continues unbroken from 46 to 62.
+        newData = New OtherModule
+        newData.OtherModuleNo = 46
+        newData.OtherModuleName = "Kunci Tanggal DP Pelanggan"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 47
+        newData.OtherModuleName = "Kunci Tanggal DP Supplier"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 48
+        newData.OtherModuleName = "Kunci Tanggal Penawaran Penjualan"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 49
+        newData.OtherModuleName = "Kunci Tanggal Permintaan Pembelian"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 50
+        newData.OtherModuleName = "Kunci Tanggal Penerimaan Barang"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 51
+        newData.OtherModuleName = "Kunci Tanggal DO"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 52
+        newData.OtherModuleName = "Kunci Tanggal Retur Pembelian"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 53
+        newData.OtherModuleName = "Kunci Tanggal Order Pembelian"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 54
+        newData.OtherModuleName = "Kunci Tanggal Pembelian"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 55
+        newData.OtherModuleName = "Kunci Tanggal Pengiriman"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 56
+        newData.OtherModuleName = "Kunci Tanggal Peneriamaan"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 57
+        newData.OtherModuleName = "Kunci Tanggal Order Penjualan"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 58
+        newData.OtherModuleName = "Kunci Tanggal Retur Penjualan"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 59
+        newData.OtherModuleName = "Kunci Tanggal Pembayaran"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 60
+        newData.OtherModuleName = "Kunci Tanggal Penyesuaian Barang"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 61
+        newData.OtherModuleName = "Kunci Tanggal Pembayaran Lainnya"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 62
+        newData.OtherModuleName = "Kunci Tanggal Penerimaan Lainnya"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 63
+        newData.OtherModuleName = "Sembunyikan Info Modal Di Faktur Jual"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 64
+        newData.OtherModuleName = "Pembayaran Cash"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 65
+        newData.OtherModuleName = "Pelunasan Cash"
+        AllOtherModule.Add(newData)
+
+        ' 66 to 68 continue the "Kunci Tanggal" entries after 63 to 65 interrupt them. 69 breaks
+        ' the run again before 70 to 73.
+        newData = New OtherModule
+        newData.OtherModuleNo = 66
+        newData.OtherModuleName = "Kunci Tanggal Material Release"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 67
+        newData.OtherModuleName = "Kunci Tanggal Material Result"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 68
+        newData.OtherModuleName = "Kunci Tanggal Work Order"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 69
+        newData.OtherModuleName = "Konsolidasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 70
+        newData.OtherModuleName = "Kunci Tanggal Jurnal"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 71
+        newData.OtherModuleName = "Kunci Tanggal Mutasi Barang Masuk"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 72
+        newData.OtherModuleName = "Kunci Tanggal Mutasi Barang Keluar"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 73
+        newData.OtherModuleName = "Kunci Tanggal Produksi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 74
+        newData.OtherModuleName = "Membership"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 75
+        newData.OtherModuleName = "Pengaturan Membership"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 76
+        newData.OtherModuleName = "POS Cafe"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 77
+        newData.OtherModuleName = "Kitchen Modul"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 78
+        newData.OtherModuleName = "Edit POS Retail"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 79
+        newData.OtherModuleName = "Otorisasi Plafon"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 80
+        newData.OtherModuleName = "Set On Clean Room To Available"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 81
+        newData.OtherModuleName = "Import POS"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 82
+        newData.OtherModuleName = "Set Void POS Sales"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 83
+        newData.OtherModuleName = "Set Price Level dan Diskon Pelanggan via Tipe Pelanggan"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 84
+        newData.OtherModuleName = "Boleh Respon"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 85
+        newData.OtherModuleName = "Boleh Close"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 86
+        newData.OtherModuleName = "Tidak Boleh Re-Print"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 87
+        newData.OtherModuleName = "Boleh Kirim SMS Ulang Tahon"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 88
+        newData.OtherModuleName = "Boleh Kirim SMS Sales Due Date"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 89
+        newData.OtherModuleName = "Boleh Kirim SMS Member Akan Expired"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 90
+        newData.OtherModuleName = "Tampilkan User Pada Salesman"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 91
+        newData.OtherModuleName = "Tampilkan User Pada Kolektor"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 92
+        newData.OtherModuleName = "Tampilkan User Pada Customer"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 93
+        newData.OtherModuleName = "Boleh Set Salesman Default Role"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 94
+        newData.OtherModuleName = "Boleh Set Kolektor Default Role"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 95
+        newData.OtherModuleName = "Boleh Set Customer Default Role"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 96
+        newData.OtherModuleName = "Allow Ganti Tanggal Ticket"
+        AllOtherModule.Add(newData)
+
+        ' 97 to 110 are the "Allow ... Service Work Order" entries. 98 and 99 share one name, so
+        ' as with 9, 11 and 13, only the number separates them. 122 also names Service Work Order
+        ' but sits apart at the end of the list, not inside this run.
+        newData = New OtherModule
+        newData.OtherModuleNo = 97
+        newData.OtherModuleName = "Allow Ganti Tanggal Service Work Order"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 98
+        newData.OtherModuleName = "Allow Service Work Order New"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 99
+        newData.OtherModuleName = "Allow Service Work Order New"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 100
+        newData.OtherModuleName = "Allow Service Work Order Waiting Customer Information"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 101
+        newData.OtherModuleName = "Allow Service Work Order Reject"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 102
+        newData.OtherModuleName = "Allow Service Work Order OnProgress"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 103
+        newData.OtherModuleName = "Allow Service Work Order Finish"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 104
+        newData.OtherModuleName = "Allow Service Work Order Calling"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 105
+        newData.OtherModuleName = "Allow Service Work Order Cancel"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 106
+        newData.OtherModuleName = "Allow Service Work Order Called"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 107
+        newData.OtherModuleName = "Allow Service Work Order Wasted"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 108
+        newData.OtherModuleName = "Allow Service Work Order Preparing"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 109
+        newData.OtherModuleName = "Allow Service Work Order Indent"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 110
+        newData.OtherModuleName = "Allow Service Work Order Status Setting"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 111
+        newData.OtherModuleName = "View User Attendances"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 112
+        newData.OtherModuleName = "View User Attendances Image"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 113
+        newData.OtherModuleName = "My Ticket"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 114
+        newData.OtherModuleName = "Allow Cancel Indent"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 115
+        newData.OtherModuleName = "Allow Close SO"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 116
+        newData.OtherModuleName = "Allow Close PO"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 117
+        newData.OtherModuleName = "Allow Copy GridView"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 118
+        newData.OtherModuleName = "SN Information"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 119
+        newData.OtherModuleName = "Disable Setup Kolom Customer"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 120
+        newData.OtherModuleName = "Disable Setup Kolom Product"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 121
+        newData.OtherModuleName = "Disable Setup Kolom Supplier"
+        AllOtherModule.Add(newData)
+
+        ' 122 is currently the highest number, so the next entry added takes 123.
+        newData = New OtherModule
+        newData.OtherModuleNo = 122
+        newData.OtherModuleName = "Menu Service Work Order Proses"
+        AllOtherModule.Add(newData)
+    End Sub
+
+End Class

@@ -1,0 +1,60 @@
+Partial Class POSSalesForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents DescriptionMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents CloseButton As System.Windows.Forms.Button
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents SalesDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents InfoLabel As System.Windows.Forms.Label
+    Friend WithEvents SupplierMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents RateMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents IsTaxableCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents DiscountMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents SubTotalMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents GrandTotalMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents TaxValueMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents PPNLabel As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents TaxMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents BrowseSupplierButton As System.Windows.Forms.Button
+    Friend WithEvents SplitButton2 As IxroRel.Control.SplitButton
+    Friend WithEvents PreviewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SavePrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NextButton As System.Windows.Forms.Button
+    Friend WithEvents FeeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents MethodePaymenComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents VDataGridView1 As IxroRel.Control.VDataGridView
+
+    Friend WithEvents UpdatePostMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents BankAccountMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label9 As Label
+    Friend WithEvents PaidAmountMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents ReturnMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents CardNoMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label8 As Label
+    Friend WithEvents VDataGridView2 As IxroRel.Control.VDataGridView
+    Friend WithEvents GuestNameTextBox As TextBox
+    Friend WithEvents Label18 As Label
+    Friend WithEvents Label17 As Label
+    Friend WithEvents Label16 As Label
+    Friend WithEvents Label15 As Label
+    Friend WithEvents RefMultiColumnComboBox1 As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents GuestContactTextBox As TextBox
+    Friend WithEvents GuestAddressTextBox As TextBox
+    Friend WithEvents PaymentMethodNoColumn As DataGridViewTextBoxColumn
+    Friend WithEvents PaymentMethodNameColumn As DataGridViewComboBoxColumn
+End Class

@@ -1,0 +1,548 @@
+Imports ZENTAVIO
+Imports ZENTAVIO.AlriVio
+Imports IxroRel.Control
+Imports System.IO
+
+Partial Public Class ProductForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+#Region "Controls"
+#End Region
+
+#Region "Private Variable"
+#End Region
+
+#Region "Public Methods"
+    Public Property Status As StatusForm
+
+#End Region
+
+#Region "Handles Method"
+    Private Sub BrowseSalesPriceButton_Click(sender As Object, e As EventArgs) Handles BrowseSalesPriceButton.Click
+        Dim f As New SalesPriceLevelForm
+        ' The level-1 price typed on this form is written into the list before the dialog opens,
+        ' so the dialog starts from the current text box value. An empty box counts as 0.
+        Dim SePrc = Me._SalesPrice.Where(Function(x) x.SalesPriceLevelID = BISGlobalModule.SalesPriceLevel1Text).Select(Function(x) x)
+        Dim ITE As SalesPriceLevel
+        Dim PE As Decimal
+        If SePrc.Count > 0 Then
+            If SalesPriceMultiTypeTextBox.Text.Trim = "" Then
+                SePrc.ToList()(0).SalesPrice = 0
+            Else
+                SePrc.ToList()(0).SalesPrice = SalesPriceMultiTypeTextBox.TextToDecimal
+            End If
+        Else
+            ITE = New SalesPriceLevel
+            If SalesPriceMultiTypeTextBox.Text.Trim = "" Then
+                ITE.SalesPrice = 0
+            Else
+                ITE.SalesPrice = SalesPriceMultiTypeTextBox.TextToDecimal
+            End If
+            ITE.SalesPriceLevelNo = 1
+            Me._SalesPrice.Add(ITE)
+        End If
+        f.SalesPriceLevelList = Me._SalesPrice
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            ' The list is queried again after OK. This picks up the dialog's edits only if the
+            ' dialog changed this same list object.
+            SePrc = Me._SalesPrice.Where(Function(x) x.SalesPriceLevelID = BISGlobalModule.SalesPriceLevel1Text).Select(Function(x) x)
+            If SePrc.Count > 0 Then
+                ITE = SePrc.ToList()(0)
+                ' A zero price is shown as a plain "0" rather than through DecimalFormat.
+                If ITE.SalesPrice = 0 Then
+                    SalesPriceMultiTypeTextBox.Text = "0"
+                Else
+                    PE = ITE.SalesPrice
+                    SalesPriceMultiTypeTextBox.Text = PE.ToString(GlobalModule.DecimalFormat)
+                End If
+            End If
+        End If
+        f.Dispose()
+        f = Nothing
+    End Sub
+
+    Private Sub BrowseUnitsButton_Click(sender As Object, e As EventArgs) Handles BrowseUnitsButton.Click
+        ' A master unit name is required before conversions can be edited. It is passed in upper
+        ' case.
+        If UnitNameMultiTypeTextBox.Text.Trim() = "" Then
+            MessageBox.ShowUnitNameWarning()
+            UnitNameMultiTypeTextBox.Focus()
+        Else
+            Dim f As New UnitLevelForm
+            f.UnitList = _UnitList
+            f.MasterUnit = UnitNameMultiTypeTextBox.Text.ToUpper
+            If f.ShowDialog = Windows.Forms.DialogResult.OK Then
+                ' The unit list is replaced only on OK. Cancel keeps the previous list.
+                _UnitList = f.UnitList
+            End If
+            f.Dispose()
+        End If
+    End Sub
+
+    Private Sub NextButton_Click(sender As Object, e As EventArgs) Handles NextButton.Click
+        Save(True)
+    End Sub
+
+    Private Sub ProductForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' Product lists are refreshed only when the form closes with OK. The product type picks
+        ' which list is refreshed.
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+            If _Types = ProductTypes.Inventory Then
+                BISGlobalFunction.RefreshInventoryProduct()
+            ElseIf _Types = ProductTypes.NonInventory Then
+                BISGlobalFunction.RefreshNonInventoryProduct()
+            ElseIf _Types = ProductTypes.Services Then
+                BISGlobalFunction.RefreshServiceProduct()
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' In Edit mode the lookup is skipped while the typed ID still matches the loaded product,
+    ''' compared trimmed and case-insensitively. This keeps a reload from overwriting unsaved edits.
+    ''' In View mode with a user log the shown data is kept and no lookup runs.
+    ''' </summary>
+    Private Sub FindData()
+        If _State = StatusForm.Edit Then
+            If _EditedObject.ProductID.ToUpper.Trim = ProductIDMultiTypeTextBox.Text.Trim.ToUpper Then
+                Exit Sub
+            End If
+        ElseIf _State = StatusForm.View Then
+            If Not _EditedUserLog Is Nothing Then
+                Exit Sub
+            End If
+        End If
+        ' If a product with this ID exists, the form switches to Edit and loads it. If none is
+        ' found, the form is left as it is.
+        Dim Obj = SQL.SelectObject(Of Product)(DbColumns.ProductID, ProductIDMultiTypeTextBox.Text, "")
+        If Not Obj Is Nothing Then
+            Status = StatusForm.Edit
+            _EditedObject = Obj
+            LoadData(Obj)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Both Enter and LostFocus call FindData, so one entry can trigger it twice. The Edit-mode ID
+    ''' check makes the second call exit early once the loaded ID matches.
+    ''' </summary>
+    Private Sub ProductIDMultiTypeTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ProductIDMultiTypeTextBox.KeyPress
+        If e.KeyChar = ChrW(Keys.Enter) Then
+            FindData()
+        End If
+    End Sub
+
+    Private Sub ProductIDMultiTypeTextBox_LostFocus(sender As Object, e As EventArgs) Handles ProductIDMultiTypeTextBox.LostFocus
+        FindData()
+    End Sub
+
+    Private Sub ProductIDMultiTypeTextBox_TextChanged(sender As Object, e As EventArgs) Handles ProductIDMultiTypeTextBox.TextChanged
+
+    End Sub
+
+    ''' <summary>
+    ''' Duration is shown only for massage items. Its visibility also drives MenitLabel through
+    ''' VisibleChanged.
+    ''' </summary>
+    Private Sub MassageRadioButton_CheckedChanged(sender As Object, e As EventArgs) Handles MassageRadioButton.CheckedChanged
+        DurationMultiTypeTextBox.Visible = MassageRadioButton.Checked
+    End Sub
+
+    Private Sub MassageRadioButton_EnabledChanged(sender As Object, e As EventArgs) Handles MassageRadioButton.EnabledChanged, KombinasiRadioButton.EnabledChanged
+
+    End Sub
+
+
+    Private Sub DurationMultiTypeTextBox_TextChanged(sender As Object, e As EventArgs) Handles DurationMultiTypeTextBox.TextChanged
+    End Sub
+
+    Private Sub DurationMultiTypeTextBox_VisibleChanged(sender As Object, e As EventArgs) Handles DurationMultiTypeTextBox.VisibleChanged
+        MenitLabel.Visible = DurationMultiTypeTextBox.Visible
+    End Sub
+
+    Private Sub AddCategoryButton_Click(sender As Object, e As EventArgs) Handles AddCategoryButton.Click
+        Dim BaseCategory = BISGlobalFunction.CreateNewCategoryDialog()
+        If Not BaseCategory Is Nothing Then
+            ' Only categories whose TotalChild is 0 are offered. Selecting the last item assumes
+            ' the rebinding places the new entry last.
+            Dim CategoryList = SQL.SelectTable(Of Category)(DbColumns.TotalChild, "0", "")
+            Binding.BindCategoryToComboBox(CategoryIDMultiColumnComboBox, CategoryList)
+            CategoryIDMultiColumnComboBox.SelectedIndex = CategoryIDMultiColumnComboBox.Items.Count - 1
+        End If
+    End Sub
+
+    Private Sub AddBrandButton_Click(sender As Object, e As EventArgs) Handles AddBrandButton.Click
+        If BISGlobalFunction.CreateNewBrandDialog() = System.Windows.Forms.DialogResult.OK Then
+            ' Selecting the last item assumes the new brand is appended at the end.
+            Binding.BindBrandToComboBox(BrandNoMultiColumnComboBox)
+            BrandNoMultiColumnComboBox.SelectedIndex = BrandNoMultiColumnComboBox.Items.Count - 1
+        End If
+    End Sub
+
+    Private Sub AddWarehouseButton_Click(sender As Object, e As EventArgs) Handles AddWarehouseButton.Click
+        If BISGlobalFunction.CreateNewWarehouseDialog() = System.Windows.Forms.DialogResult.OK Then
+            ' Selecting the last item assumes the new warehouse is appended at the end.
+            Binding.BindWarehouseToComboBox(WarehouseMultiColumnComboBox)
+            WarehouseMultiColumnComboBox.SelectedIndex = WarehouseMultiColumnComboBox.Items.Count - 1
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Opening balance = quantity × unit price, with an empty box read as 0. For example, 5 × 2.50
+    ''' gives 12.50 in DecimalFormat.
+    ''' </summary>
+    Private Sub CalcTotalOpening()
+        Dim totqty As Decimal = 0
+        Dim unitcost As Decimal = 0
+        If QtyMultiTypeTextBox.Text.Trim <> "" Then
+            totqty = QtyMultiTypeTextBox.TextToDecimal
+        End If
+        If OpeningUnitPriceMultiTypeTextBox.Text.Trim <> "" Then
+            unitcost = OpeningUnitPriceMultiTypeTextBox.TextToDecimal
+        End If
+        OpeningBalanceMultiTypeTextBox.Text = (totqty * unitcost).ToString(GlobalModule.DecimalFormat)
+    End Sub
+    Private Sub OpeningQtyMultiTypeTextBox_TextChanged(sender As Object, e As EventArgs) Handles OpeningQtyMultiTypeTextBox.TextChanged
+        CalcTotalOpening()
+    End Sub
+
+    Private Sub OpeningUnitPriceMultiTypeTextBox_TextChanged(sender As Object, e As EventArgs) Handles OpeningUnitPriceMultiTypeTextBox.TextChanged
+        CalcTotalOpening()
+    End Sub
+
+    Private Sub CaptureButton_Click(sender As Object, e As EventArgs) Handles CaptureButton.Click
+        Try
+            Dim Preview As New PreviewForm
+            If Preview.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImagePath = Preview.Path
+                ' The old image is detached before loading. ActualImage keeps the full-size
+                ' picture while the box shows a copy scaled to its size.
+                PictureBox1.Image = Nothing
+                ' Image.FromFile keeps the file open for as long as the image is alive.
+                ActualImage = Image.FromFile(ImagePath)
+                PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
+            End If
+            Preview.Dispose()
+        Catch ex As Exception
+            ' Any failure in preview or loading is shown as a message box and the current picture
+            ' is left as it was.
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A flat discount and a discount formula are mutually exclusive. Only one set of inputs is
+    ''' visible at a time.
+    ''' </summary>
+    Private Sub UseFormulaCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles UseFormulaCheckBox.CheckedChanged
+        If UseFormulaCheckBox.Checked Then
+            SalesDiscountMultiTypeTextBox.Visible = False
+            UseDefaultFormulaCheckBox.Visible = True
+            FormulaMultiTypeTextBox.Visible = True
+            FormulaEditorButton.Visible = True
+        Else
+            SalesDiscountMultiTypeTextBox.Visible = True
+            UseDefaultFormulaCheckBox.Visible = False
+            FormulaMultiTypeTextBox.Visible = False
+            FormulaEditorButton.Visible = False
+        End If
+    End Sub
+
+    Private Sub UseDefaultFormulaCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles UseDefaultFormulaCheckBox.CheckedChanged
+        ' The default formula disables editing of the custom formula, but the text itself is left
+        ' unchanged.
+        If UseDefaultFormulaCheckBox.Checked Then
+            FormulaMultiTypeTextBox.Enabled = False
+            FormulaEditorButton.Enabled = False
+        Else
+            FormulaMultiTypeTextBox.Enabled = True
+            FormulaEditorButton.Enabled = True
+        End If
+    End Sub
+
+    Private Sub FormulaEditorButton_Click(sender As Object, e As EventArgs) Handles FormulaEditorButton.Click
+        Dim f As New FormulaEditorForm
+        ' The editor is opened in discount-formula mode. Its result is trimmed before it is
+        ' stored.
+        f.FormulaType = FormulaEditorForm.FormulaTypes.Disc
+        f.RichTextBox1.Text = FormulaMultiTypeTextBox.Text
+        If f.ShowDialog = Windows.Forms.DialogResult.OK Then
+            FormulaMultiTypeTextBox.Text = f.RichTextBox1.Text.Trim
+        End If
+        f.Dispose()
+    End Sub
+
+    Private Sub ProductForm_Leave(sender As Object, e As EventArgs) Handles Me.Leave
+
+    End Sub
+
+    Private Sub BrowseParentButton_Click(sender As Object, e As EventArgs) Handles BrowseParentButton.Click
+        Dim f As New BrowseForm
+        ' The product type chooses which list is browsed, and parent products are included.
+        If _Types = ProductTypes.Inventory Then
+            f.BrowseType = BrowseForm.BrowseTypes.AllInventoryIncludeParent
+        ElseIf _Types = ProductTypes.NonInventory Then
+            f.BrowseType = BrowseForm.BrowseTypes.AllNonInventoryIncludeParent
+        ElseIf _Types = ProductTypes.Services Then
+            f.BrowseType = BrowseForm.BrowseTypes.AllJasaIncludeParent
+        End If
+
+        If f.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If Not f.SelectedObject Is Nothing Then
+                ' The parent combo is keyed by ProductNo, not ProductID.
+                ProductParentMultiColumnComboBox.SelectedValue = DirectCast(f.SelectedObject, Product).ProductNo
+            End If
+        End If
+    End Sub
+
+    Private Sub ListView1_KeyUp(sender As Object, e As KeyEventArgs) Handles ListView1.KeyUp
+        If e.KeyCode = Keys.Delete Then
+            If ListView1.SelectedItems.Count > 0 Then
+                Dim message As MsgBoxResult
+                ' Deletion needs a Yes answer. Only the ListView entries are removed.
+                message = MsgBox("Are you sure want to delete?", MsgBoxStyle.YesNo, GlobalModule.MessageboxTitle)
+                If message = MsgBoxResult.Yes Then
+                    For Each tu As ListViewItem In ListView1.SelectedItems
+                        ListView1.Items.RemoveAt(tu.Index)
+                    Next
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub AddToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddToolStripMenuItem.Click
+        Dim FileDialog As New OpenFileDialog()
+        Try
+            FileDialog.FileName = ""
+            FileDialog.Filter = "Image Files (*.jpg, *.png, *.jpeg)|*.jpg;*.png;*.jpeg|All Files (*.*)|*.*"
+            FileDialog.Multiselect = True
+            If FileDialog.ShowDialog() = DialogResult.OK Then
+                Dim allFiles() As String = FileDialog.FileNames
+                For Each file In allFiles
+                    Try
+                        Dim fi As New FileInfo(file)
+                        ' Image files are added to ImageList1 keyed by their full path. The
+                        ' ListView item uses that same key and keeps the path in Tag. Other files
+                        ' get an item with no picture.
+                        If IsImage(fi) Then
+                            ImageList1.Images.Add(file, Image.FromFile(file))
+                            Dim listItem = ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), file)
+                            listItem.Tag = file
+                        Else
+                            Dim listItem = ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), file)
+                            listItem.Tag = file
+                        End If
+                    Catch ex As Exception
+                    End Try
+
+                Next
+            End If
+        Finally
+            ' The dialog is disposed even if adding files throws.
+            If FileDialog IsNot Nothing Then
+                FileDialog.Dispose()
+            End If
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Matches .jpg, .png and .jpeg by extension only, case-insensitively.
+    ''' </summary>
+    Private Function IsImage(ByVal fi As FileInfo) As Boolean
+        If fi.Extension.ToUpper = ".JPG" Then
+            Return True
+        ElseIf fi.Extension.ToUpper = ".PNG" Then
+            Return True
+        ElseIf fi.Extension.ToUpper = ".JPEG" Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+
+#End Region
+
+#Region "Subs"
+    Private Sub RefreshAllTab()
+        ' Redraws every open, undisposed ProductForm, including this one, because they share the
+        ' same column setup.
+        Dim openform = My.Application.OpenForms.OfType(Of ProductForm)().Where(Function(x) Not x.IsDisposed).Select(Function(x) x)
+        If openform.Count > 0 Then
+            For Each f In openform.ToList()
+                f.RedrawDatagridview()
+            Next
+        End If
+    End Sub
+
+    Public Sub RedrawDatagridview()
+        If IsInitializing = False Then
+            SetStatusLoading()
+        End If
+        KolomLainPanel.Controls.Clear()
+        Dim source As List(Of ColumnReference),
+            gvv As ColumnReference
+        ' Builds one label and one editor for each user-defined column of this tab source, in
+        ' OrderNo order. The panel is cleared first, so repeated calls do not stack controls.
+        source = SQL.SelectTable(Of ColumnReference)(DbColumns.SourceNo & " = " & _TabSource & " Order By " & DbColumns.OrderNo)
+        If Not source Is Nothing Then
+            If source.Count > 0 Then
+                ' Only updated when at least one column exists. With no columns the previous count
+                ' stays.
+                _JumlahOrder = source.Count
+                Dim HeightPos As Integer = 0
+                Dim ValueRecord As List(Of ColumnReferencesValue) = Nothing
+                ' View mode reads values from the SalesObj snapshot instead of the database. A new
+                ' product has no _EditedObject, so its editors start empty.
+                If _State = StatusForm.View Then
+                    If Not SalesObj Is Nothing AndAlso SalesObj.Count > 0 Then
+                        ValueRecord = SalesObj.OfType(Of ColumnReferencesValue).ToList
+                    End If
+                Else
+                    If Not _EditedObject Is Nothing Then
+                        ' Single quotes in ProductNo are doubled before being placed in the SQL
+                        ' literal.
+                        ValueRecord = SQL.SelectTable(Of ColumnReferencesValue)(DbColumns.SourceNo & " = " & _TabSource & " AND " & DbColumns.RefNo & " = '" & Replace(_EditedObject.ProductNo, "'", "''") & "'")
+                    End If
+                End If
+                For Each gvv In source
+                    Dim label1 As New Label
+
+                    label1.Text = gvv.ColumnName
+                    Dim pos = 0
+                    label1.Location = New Point(pos, HeightPos)
+                    KolomLainPanel.Controls.Add(label1)
+
+                    Dim value As String = ""
+                    If Not ValueRecord Is Nothing Then
+                        Dim result = ValueRecord.Where(Function(x) x.CrID = gvv.CrID).Select(Function(x) x)
+                        If result.Count > 0 Then
+                            value = result.ToList()(0).Value
+                        End If
+                    End If
+
+                    If gvv.ColumnDataType = ColumnDataTypes.Text Then
+                        If gvv.InputTypeNo = ColumnInputTypes.Field Then
+                            Dim value1 As New MultiTypeTextBox
+                            value1.Location = New Point(pos + 100, HeightPos)
+                            value1.TextboxType = MultiTypeTextBox.TextBoxSpecialField.Text
+                            value1.Text = value
+                            ' The control name is OrderNo plus GlobalModule.ValueBox. Finding an
+                            ' editor by name therefore depends on OrderNo being distinct across
+                            ' columns.
+                            value1.Name = gvv.OrderNo & GlobalModule.ValueBox
+                            KolomLainPanel.Controls.Add(value1)
+                        ElseIf gvv.InputTypeNo = ColumnInputTypes.Combobox Then
+                            Dim value1 As New MultiColumnComboBox
+                            value1.Location = New Point(pos + 100, HeightPos)
+                            ' VB Split returns one empty element for an empty ComboValues, which
+                            ' gives the combo a single blank item.
+                            Dim values = Split(gvv.ComboValues, GlobalModule.Delimiter)
+                            If values.Count > 0 Then
+                                value1.Items.AddRange(values)
+                            End If
+                            value1.SelectedText = value
+                            value1.Name = gvv.OrderNo & GlobalModule.ValueBox
+                            KolomLainPanel.Controls.Add(value1)
+                        End If
+                    ElseIf gvv.ColumnDataType = ColumnDataTypes.Numerik Then
+                        If gvv.InputTypeNo = ColumnInputTypes.Field Then
+                            Dim value1 As New MultiTypeTextBox
+                            ' Numeric field columns use the UnSign text box type.
+                            value1.TextboxType = MultiTypeTextBox.TextBoxSpecialField.UnSign
+                            value1.Location = New Point(pos + 100, HeightPos)
+                            value1.Text = value
+                            value1.Name = gvv.OrderNo & GlobalModule.ValueBox
+                            KolomLainPanel.Controls.Add(value1)
+                        ElseIf gvv.InputTypeNo = ColumnInputTypes.Combobox Then
+                            Dim value1 As New MultiColumnComboBox
+                            value1.Location = New Point(pos + 100, HeightPos)
+                            Dim values = Split(gvv.ComboValues, GlobalModule.Delimiter)
+                            If values.Count > 0 Then
+                                value1.Items.AddRange(values)
+                            End If
+                            value1.SelectedText = value
+                            value1.Name = gvv.OrderNo & GlobalModule.ValueBox
+                            KolomLainPanel.Controls.Add(value1)
+                        End If
+                    ElseIf gvv.ColumnDataType = ColumnDataTypes.DateTime Then
+                        Dim value1 As New DateTimePicker
+                        ' An unchecked box means no stored date. DateTime.Parse uses the current
+                        ' culture and throws on text it cannot read. Only the date part is shown.
+                        value1.ShowCheckBox = True
+                        If Not value.Trim = "" Then
+                            value1.Checked = True
+                            Dim dt As New DateTime
+                            dt = DateTime.Parse(value)
+                            value1.Value = dt.Date
+                        Else
+                            value1.Checked = False
+                        End If
+                        value1.Location = New Point(pos + 100, HeightPos)
+                        value1.Name = gvv.OrderNo & GlobalModule.ValueBox
+                        KolomLainPanel.Controls.Add(value1)
+                    End If
+
+                    ' Each column takes a 40-pixel row. Labels sit at x 0 and editors at x 100,
+                    ' for example the third column at y 80.
+                    HeightPos += 40
+                Next
+            End If
+        End If
+        If IsInitializing = False Then
+            SetStatusReady()
+        End If
+    End Sub
+
+#End Region
+
+#Region "OpenForm"
+    Private Sub SetupButton_Click(sender As Object, e As EventArgs) Handles SetupButton.Click
+        Dim f As New SetupColumnForm
+        f.TabSource = _TabSource
+        ' A changed column setup is redrawn on every open product form.
+        If f.ShowDialog = Windows.Forms.DialogResult.OK Then
+            RefreshAllTab()
+        End If
+        f.Dispose()
+    End Sub
+
+    Private Sub SetKombinasiButton_Click(sender As Object, e As EventArgs) Handles SetKombinasiButton.Click
+        Dim f As New ProductCombinationForm
+        f.Objects = ProductCombinationDetailData
+        f.ProductCombination = ProductCOmbinationData
+        ' Both combination lists are replaced together, and only after OK with a non-null Objects.
+        If f.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If Not f.Objects Is Nothing Then
+                ProductCombinationDetailData = f.Objects
+                ProductCOmbinationData = f.ProductCombination
+            End If
+        End If
+        f.Dispose()
+    End Sub
+
+#End Region
+
+    ''' <summary>
+    ''' Combinations can be set only while the combination type is selected.
+    ''' </summary>
+    Private Sub KombinasiRadioButton_CheckedChanged(sender As Object, e As EventArgs) Handles KombinasiRadioButton.CheckedChanged
+        SetKombinasiButton.Enabled = KombinasiRadioButton.Checked
+    End Sub
+
+#Region "Get Calculation"
+
+#End Region
+
+    Private Sub GroupBox6_Enter(sender As Object, e As EventArgs) Handles KombinasiGroupBox.Enter
+
+    End Sub
+
+#Region "Dependencies Properties"
+
+#End Region
+
+#Region "Dependencies Property For Forms"
+
+#End Region
+
+End Class

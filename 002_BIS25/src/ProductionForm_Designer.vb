@@ -1,0 +1,4 @@
+Partial Class ProductionForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

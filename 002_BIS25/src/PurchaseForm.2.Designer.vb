@@ -1,0 +1,57 @@
+Partial Class PurchaseForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents CloseButton As System.Windows.Forms.Button
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents InfoLabel As System.Windows.Forms.Label
+    Friend WithEvents BrowsePOToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BrowseRIToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents BrowseDPToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PaidButton As System.Windows.Forms.Button
+    Friend WithEvents SplitButton2 As IxroRel.Control.SplitButton
+    Friend WithEvents PreviewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SavePrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NextButton As System.Windows.Forms.Button
+    Friend WithEvents GetClipboardButton As System.Windows.Forms.Button
+    Friend WithEvents DescriptionMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents ValidateCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TotalShippingCostMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents FreightMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents AddCustomerButton As System.Windows.Forms.Button
+    Friend WithEvents AddDPButton As System.Windows.Forms.Button
+    Friend WithEvents IsUpdateQtyShippedCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents DescriptionLabel As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents AddButton As System.Windows.Forms.Button
+    Friend WithEvents RealizeAccountMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents BarcodeMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents OtherAccountNoMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents OtherAccountLabel As System.Windows.Forms.Label
+    Friend WithEvents TotalExpenseMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents DPMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents VDataGridView1 As IxroRel.Control.VDataGridView
+    Friend WithEvents DetailNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ProductNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PurchaseOrderNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PurchaseOrderDetailNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents RINoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents RIDetailNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ProductIDColumn As IxroRel.Control.VDataGridViewTextboxButtonColumn
+    Friend WithEvents ProductNameColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents QtyColumn As IxroRel.Control.VDataGridViewMultiTypeTextBoxColumn
+    Friend WithEvents QtyReturnColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents UnitColumn As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents PriceColumn As IxroRel.Control.VDataGridViewMultiTypeTextBoxColumn
+    Friend WithEvents DiscountColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DiscountValueColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents IsTaxableColumn As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents TaxValueColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class

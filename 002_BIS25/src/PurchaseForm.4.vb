@@ -1,0 +1,434 @@
+Imports ZENTAVIO
+Imports ZENTAVIO.AlriVio
+Imports ZENTAVIO.AlriVio.Query
+Partial Public Class PurchaseForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Private Sub BrowsePOToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowsePOToolStripMenuItem.Click
+        If CType(SupplierMultiColumnComboBox, IxroRel.Control.VComboBox).SelectedValue Is Nothing Then
+            MessageBox.ShowSupplierWarning()
+            Return
+        End If
+
+        Dim frm As New MultiSelectForm
+        frm.WhereNo = CType(SupplierMultiColumnComboBox, IxroRel.Control.VComboBox).SelectedValue.ToString
+        frm.BrowseType = MultiSelectForm.BrowseTypes.PO
+        ' The current selection list is handed to the dialog before it opens.
+        frm.Source = _SelectedPO
+
+        If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+            ' The saved selection is replaced by what was checked in the dialog. Grid rows are
+            ' only added here.
+            _SelectedPO.Clear()
+            _SelectedPO.AddRange(frm.CheckedObjects.ToArray)
+            For POScanIdx = 0 To _SelectedPO.Count - 1
+                Dim PONo As String = _SelectedPO(POScanIdx)
+                Dim l As List(Of Object) = SQL.SelectLoadDetailUsingSP(Query.EnumSelectStoreProcedure.SelectExpandPurchaseOrderDetail, PONo, "")
+
+                Dim lpod = (From c In l.OfType(Of PurchaseOrderDetail)() Select c).ToList
+                ' Only lines still waiting for goods are kept, for example Qty 10 with QtyReceived
+                ' 4 leaves 6. Fully received lines get no grid row.
+                lpod = (From c In lpod Where c.Qty - c.QtyReceived > 0 Select c).ToList
+
+                ' Apostrophes in the order number are doubled, so the number stays a literal
+                ' inside the quoted WHERE text.
+                Dim dtpo = SQL.SelectInherit(215, " WHERE " & DbTable.PurchaseOrderDetailCombination & "." & DbColumns.PurchaseOrderNo & "='" & PONo.Replace("'", "''") & "'", False)
+                Dim lPurchaseOrderSN = (From c In l.OfType(Of ProductSerialNumberInherit)() Select c).ToList
+
+                Dim lp = (From c In l.OfType(Of Product)() Select c).ToList
+                Dim lpr = (From c In l.OfType(Of ProductUnit)() Select c).ToList
+                Dim lpd = (From c In l.OfType(Of ProductDetail)() Select c).ToList
+                For Each POD In lpod
+                    Dim RowIdx As Integer = VDataGridView1.Rows.Add
+                    Dim r As DataGridViewRow = VDataGridView1.Rows(RowIdx)
+                    Dim p = (From c In lp Where c.ProductID = POD.ProductID Select c).FirstOrDefault
+                    ' UpdateRow runs before the order values are written, so the quantity, price,
+                    ' unit and discount below are the ones left in the row.
+                    UpdateRow(RowIdx, p, lpr)
+                    ' The header is the first PurchaseOrder in the loaded list, so every row from
+                    ' this order carries the same ID and Tag.
+                    Dim po = (From c In l.OfType(Of PurchaseOrder)() Select c).FirstOrDefault
+                    If po IsNot Nothing Then
+                        r.Cells(IDColumn.Index).Value = po.PurchaseOrderID
+                        r.Cells(IDColumn.Index).Tag = po
+                    Else
+                    End If
+                    r.Cells(PurchaseOrderNoColumn.Index).Value = POD.PurchaseOrderNo
+                    r.Cells(PurchaseOrderDetailNoColumn.Index).Value = POD.PurchaseOrderDetailNo
+                    r.Cells(QtyColumn.Index).Value = POD.Qty - POD.QtyReceived
+                    r.Cells(PriceColumn.Index).Value = POD.Price
+                    r.Cells(UnitColumn.Index).Value = POD.UnitName
+                    r.Cells(DiscountColumn.Index).Value = POD.Discount
+                    r.Cells(IsTaxableColumn.Index).Value = POD.IsTaxable
+
+                    ' Control types 2 and 3 take their serials from the loaded serial list for
+                    ' this detail line. Type 6 takes its rows from the DataTable instead. Any
+                    ' other type leaves the serial cell Tag empty.
+                    If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+                        Dim lpoSN = (From c In lPurchaseOrderSN Where c.PurchaseOrderDetailNo = POD.PurchaseOrderDetailNo Select c).ToList
+                        r.Cells(SerialNumberColumn.Index).Tag = lpoSN
+                        If lpoSN IsNot Nothing Then
+                            AllRowSN.AddRange(lpoSN)
+                        End If
+                    ElseIf p.ProductControlTypeNo = 6 Then
+                        Dim rowdt = dtpo.Select(DbColumns.PurchaseOrderDetailNo & "='" & POD.PurchaseOrderDetailNo & "'")
+                        ' CopyToDataTable throws when given no rows, so the table is built only
+                        ' when a matching row exists.
+                        If rowdt.Length > 0 Then
+                            Dim dtrow = rowdt.CopyToDataTable
+                            r.Cells(SerialNumberColumn.Index).Tag = dtrow
+                        End If
+                        rowdt = Nothing
+                    End If
+
+                    ' The row total is worked out only after all of its cells have been filled.
+                    CalculateRow(r.Index)
+                Next
+
+                CalculateTotal()
+
+            Next
+
+        End If
+
+        frm.Dispose()
+    End Sub
+
+    Private Sub BrowseRIToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowseRIToolStripMenuItem.Click
+        If CType(SupplierMultiColumnComboBox, IxroRel.Control.VComboBox).SelectedValue Is Nothing Then
+            MessageBox.ShowSupplierWarning()
+            Return
+        End If
+
+        Dim frm As New MultiSelectForm
+        frm.WhereNo = CType(SupplierMultiColumnComboBox, IxroRel.Control.VComboBox).SelectedValue.ToString
+        frm.BrowseType = MultiSelectForm.BrowseTypes.ReceivedItems
+        frm.Source = _SelectedRI
+
+        If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+            _SelectedRI.Clear()
+            _SelectedRI.AddRange(frm.CheckedObjects.ToArray)
+
+            For RIScanIdx = 0 To _SelectedRI.Count - 1
+                Dim RINo As String = _SelectedRI(RIScanIdx)
+                Dim l As List(Of Object) = SQL.SelectLoadDetailUsingSP(Query.EnumSelectStoreProcedure.SelectExpandReceivedItemDetail, RINo, "")
+                Dim lrid = (From c In l.OfType(Of ReceivedItemDetail)() Select c).ToList
+                ' A receipt line is offered only while part of it is neither invoiced nor
+                ' returned.
+                lrid = (From c In lrid Where c.TotalQty - c.QtyInvoice - c.QtyReturn > 0 Select c).ToList()
+
+                Dim dtrow = SQL.SelectInherit(216, " WHERE " & DbTable.ReceivedItemDetailCombination & "." & DbColumns.ReceiptNo & "='" & RINo.Replace("'", "''") & "'", False)
+                Dim lDetaiP = (From c In l.OfType(Of PurchaseSN)() Select c).ToList()
+                Dim lPurchaseSN = (From c In l.OfType(Of ProductSerialNumberInherit)() Select c).ToList()
+                ' Serials are narrowed to this receipt before being matched per detail line below.
+                lPurchaseSN = (From c In lPurchaseSN Where c.ReceiptNo = RINo Select c).ToList
+                Dim lp = (From c In l.OfType(Of Product)() Select c).ToList
+                Dim lpr = (From c In l.OfType(Of ProductUnit)() Select c).ToList
+                Dim lpd = (From c In l.OfType(Of ProductDetail)() Select c).ToList
+                For Each POD In lrid
+
+                    Dim RowIdx As Integer = VDataGridView1.Rows.Add
+                    Dim r As DataGridViewRow = VDataGridView1.Rows(RowIdx)
+                    Dim p = (From c In lp Where c.ProductID = POD.ProductID Select c).FirstOrDefault
+                    UpdateRow(RowIdx, p, lpr)
+
+                    r.Cells(RINoColumn.Index).Value = POD.ReceiptNo
+                    r.Cells(RIDetailNoColumn.Index).Value = POD.ReceiptDetailNo
+
+                    ' The remaining quantity is held in the base unit and shown in the line's
+                    ' unit. For example, 30 received, 6 invoiced and 0 returned, with a
+                    ' ConvertionValue of 12, gives 2.
+                    r.Cells(QtyColumn.Index).Value = (POD.TotalQty - POD.QtyInvoice - POD.QtyReturn) / POD.ConvertionValue
+
+                    r.Cells(WarehouseColumn.Index).Value = POD.WarehouseNo
+                    r.Cells(UnitColumn.Index).Value = POD.UnitName
+
+                    ' Rows pulled from a receipt keep their warehouse, product and unit fixed, so
+                    ' they still match the receipt line they came from.
+                    r.Cells(WarehouseColumn.Index).ReadOnly = True
+                    r.Cells(ProductIDColumn.Index).ReadOnly = True
+                    r.Cells(UnitColumn.Index).ReadOnly = True
+
+                    Dim RI = (From c In l.OfType(Of ReceivedItem)() Select c).FirstOrDefault
+                    If RI IsNot Nothing Then
+                        r.Cells(IDColumn.Index).Value = RI.ReceiptID
+                        r.Cells(IDColumn.Index).Tag = RI
+                    Else
+                    End If
+                    If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+                        Dim lpoSN = (From c In lPurchaseSN Where c.ReceiptDetailNo = POD.ReceiptDetailNo Select c).ToList
+                        r.Cells(SerialNumberColumn.Index).Tag = lpoSN
+                        If lpoSN IsNot Nothing Then
+                            AllRowSN.AddRange(lpoSN)
+                        End If
+
+                    ElseIf p.ProductControlTypeNo = 6 Then
+                        Dim rowdt = dtrow.Select(DbColumns.ReceiptDetailNo & "='" & POD.ReceiptDetailNo & "'")
+                        If rowdt.Length > 0 Then
+                            Dim dt = rowdt.CopyToDataTable
+                            r.Cells(SerialNumberColumn.Index).Tag = dt
+
+                        End If
+                        rowdt = Nothing
+                    End If
+
+                    CalculateRow(r.Index)
+                Next
+                CalculateTotal()
+            Next
+        End If
+
+        frm.Dispose()
+
+    End Sub
+
+    ''' <summary>
+    ''' The search runs on Enter and again when focus leaves the box. The checks below skip
+    ''' reloading the invoice that is already open and leave a user-log view untouched.
+    ''' </summary>
+    Private Sub FindData()
+        If _State = StatusForm.Edit Then
+            ' The match ignores case and surrounding spaces.
+            If _EditedObject.PurchaseID.ToUpper.Trim = PurchaseNoMultiTypeTextBox.Text.Trim.ToUpper Then
+                Return
+            End If
+        ElseIf _State = StatusForm.View Then
+            If _EditedUserLog IsNot Nothing Then
+                Return
+            End If
+        End If
+
+        ' When no invoice has this number, the form is left as it is.
+        Dim obj = SQL.SelectObject(Of Purchase)(DbColumns.PurchaseID, PurchaseNoMultiTypeTextBox.Text, "")
+        If obj IsNot Nothing Then
+            ' The status is set before LoadData so the form is in Edit while the invoice is being
+            ' filled in.
+            Status = StatusForm.Edit
+            _EditedObject = obj
+            LoadData(obj)
+        Else
+
+        End If
+    End Sub
+    Private Sub AdjustmentNoMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PurchaseNoMultiTypeTextBox.KeyPress
+        If e.KeyChar = ChrW(13) Then
+            FindData()
+        End If
+    End Sub
+
+    Private Sub AdjustmentNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles PurchaseNoMultiTypeTextBox.LostFocus
+        FindData()
+
+    End Sub
+    Private Sub BrowseSupplierButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowseSupplierButton.Click
+        Dim frm As New BrowseForm
+        frm.BrowseType = BrowseForm.BrowseTypes.Supplier
+
+        If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+            ' The combo is rebound first so the chosen supplier is in its list before it is
+            ' selected.
+            Binding.RebindingSupplierComboBox(CType(frm.SelectedObject, Supplier), SupplierMultiColumnComboBox)
+            CType(SupplierMultiColumnComboBox, IxroRel.Control.VComboBox).SelectedValue = CType(frm.SelectedObject, Supplier).SupplierNo
+        End If
+        frm.Dispose()
+    End Sub
+    Private Sub BrowseDPToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowseDPToolStripMenuItem.Click
+        If CType(SupplierMultiColumnComboBox, IxroRel.Control.VComboBox).SelectedValue Is Nothing Then
+            MessageBox.ShowSupplierWarning()
+            Return
+        End If
+
+        Dim frm As New MultiSelectForm
+        frm.WhereNo = CType(SupplierMultiColumnComboBox, IxroRel.Control.VComboBox).SelectedValue.ToString
+        frm.BrowseType = MultiSelectForm.BrowseTypes.PurchaseDP
+        frm.Source = _SelectedDP
+
+        If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+            _SelectedDP.Clear()
+            _SelectedDP.AddRange(frm.CheckedObjects.ToArray)
+
+            For DPScanIdx = 0 To _SelectedDP.Count - 1
+                Dim DPNo As String = _SelectedDP(DPScanIdx)
+                ' A down payment number that no longer loads is skipped without a row.
+                Dim obj = SQL.SelectObject(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, DPNo, "")
+                If obj IsNot Nothing Then
+                    Dim RowIdx As Integer = DPVDataGridView.Rows.Add
+                    UpdateDPRow(RowIdx, obj)
+                End If
+            Next
+
+            CalculateTotal()
+        End If
+
+        frm.Dispose()
+    End Sub
+    ''' <summary>
+    ''' Adds up the used amount of every down-payment row except the new-row placeholder. An empty
+    ''' cell counts as zero.
+    ''' </summary>
+    Private Sub CalculateDP()
+
+        Dim Amount As Decimal = 0
+        If DPVDataGridView.Rows.Count > 0 Then
+
+            For Each r As DataGridViewRow In DPVDataGridView.Rows
+                If r.IsNewRow Then
+
+                Else
+                    Amount += CDec(r.Cells(DPUsedColumn.Index).Value)
+                End If
+            Next
+        End If
+        ' The sum is shown in DecimalFormat.
+        DPMultiTypeTextBox.Text = Amount.ToString(DecimalFormat)
+    End Sub
+    Private Sub FreightMultiTypeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TotalExpenseMultiTypeTextBox.TextChanged
+        ' Any change to the total expense text recalculates the invoice totals.
+        CalculateTotal()
+    End Sub
+
+    Private Sub DPVDataGridView_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DPVDataGridView.CellContentClick
+
+    End Sub
+
+    Private Sub DPVDataGridView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DPVDataGridView.CellEndEdit
+        If e.ColumnIndex = DPUsedColumn.Index Then
+            CalculateDP()
+        End If
+    End Sub
+
+    Private Sub DPVDataGridView_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DPVDataGridView.RowsAdded
+        ' Supplier visibility depends on the down-payment rows, so it is rechecked whenever rows
+        ' are added or removed.
+        SetSupplierVisibility()
+    End Sub
+    Private Sub DPVDataGridView_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles DPVDataGridView.RowsRemoved
+        SetSupplierVisibility()
+        CalculateTotal()
+    End Sub
+
+    Private Sub Panel1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel1.Paint
+
+    End Sub
+    Private Sub ExpenseVDataGridView_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles ExpenseVDataGridView.CellBeginEdit
+        If e.ColumnIndex = AccountIDColumn.Index Then
+            Exit Sub
+        ElseIf e.ColumnIndex = UnitColumn.Index Then
+
+        End If
+    End Sub
+    Private Sub ExpenseVDataGridView_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ExpenseVDataGridView.CellContentClick
+        If e.ColumnIndex = IsApplyToSupplierColumn.Index Then
+            'CommitEdit harus dipanggil agar data langsung di ambil dari grid, 
+            If ExpenseVDataGridView.CurrentRow Is Nothing Then
+                Exit Sub
+            End If
+            ' Committing here pushes the checkbox value to the cell at once instead of when the
+            ' cell is left.
+            ExpenseVDataGridView.CommitEdit(DataGridViewDataErrorContexts.Commit)
+
+        End If
+    End Sub
+    Private Sub UpdateExpenseRow(RowIdx As Integer, obj As Object)
+        Dim acc As Account = Nothing
+        If TypeOf obj Is DataRow Then
+            acc = SQL.ConvertToObject(Of Account)(CType(obj, DataRow))
+        ElseIf TypeOf obj Is DataRowView Then
+            acc = SQL.ConvertToObject(Of Account)(CType(obj, DataRowView).Row)
+        ElseIf TypeOf obj Is Account Then
+            acc = CType(obj, Account)
+        End If
+        If acc IsNot Nothing Then
+            Dim r As DataGridViewRow = ExpenseVDataGridView.Rows(RowIdx)
+            r.Cells(AccountNoColumn.Index).Value = acc.AccountNo
+            r.Cells(AccountIDColumn.Index).Value = acc.AccountID
+            r.Cells(AccountNoColumn.Index).Tag = acc
+            r.Cells(AccountNameColumn.Index).Value = acc.AccountName
+            ' A newly chosen account is charged to the supplier by default.
+            r.Cells(IsApplyToSupplierColumn.Index).Value = True
+        Else
+            ' An account that is not found clears the account cells but leaves the supplier flag
+            ' as it was.
+            Dim r As DataGridViewRow = ExpenseVDataGridView.Rows(RowIdx)
+            r.Cells(AccountNoColumn.Index).Value = Nothing
+            r.Cells(AccountIDColumn.Index).Value = Nothing
+            r.Cells(AccountNoColumn.Index).Tag = Nothing
+            r.Cells(AccountNameColumn.Index).Value = Nothing
+
+
+        End If
+    End Sub
+    Private Sub ExpenseVDataGridView_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles ExpenseVDataGridView.CellEndEdit
+        If e.ColumnIndex = AccountIDColumn.Index Then
+            ' An empty account cell leaves the row unchanged.
+            If ExpenseVDataGridView.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then
+                Return
+            End If
+            If ExpenseVDataGridView.CurrentRow.Cells(e.ColumnIndex).Value.ToString.Trim <> "" Then
+                ' The account ID is looked up in upper case.
+                Dim acc = SQL.SelectObject(Of Account)(DbColumns.AccountID, ExpenseVDataGridView.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
+                UpdateExpenseRow(e.RowIndex, acc)
+            End If
+
+        ElseIf e.ColumnIndex = ExpenseAmountColumn.Index Then
+            If ExpenseVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is Nothing Then
+                Return
+            End If
+            If IsNumeric(ExpenseVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
+                CalculateTotal()
+            Else
+                ' Text that is not a number is reset to "0".
+                ExpenseVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "0"
+            End If
+        ElseIf e.ColumnIndex = IsApplyToSupplierColumn.Index Then
+
+        End If
+    End Sub
+    Private Sub ExpenseVDataGridView_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ExpenseVDataGridView.CellValueChanged
+
+        If e.ColumnIndex = IsApplyToItemColumn.Index Then
+            ' Header cells report row -1 and have no value to read.
+            If e.RowIndex = -1 Then
+                Exit Sub
+            End If
+            Dim v As Boolean = CBool(ExpenseVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+
+            ' The supplier flag follows the item flag. Setting it raises this handler again for
+            ' the supplier column.
+            ExpenseVDataGridView.Rows(e.RowIndex).Cells(IsApplyToSupplierColumn.Index).Value = v
+        End If
+        If e.ColumnIndex = IsApplyToSupplierColumn.Index Then
+            If ExpenseVDataGridView.CurrentRow Is Nothing Then
+                Exit Sub
+            End If
+            If e.ColumnIndex < 0 Then
+                Exit Sub
+            End If
+
+            Dim v As Boolean = CBool(ExpenseVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+            ' Ticking the supplier flag also ticks the item flag only when it is clear. Clearing
+            ' the supplier flag never clears an item flag that is already set.
+            If Not CBool(ExpenseVDataGridView.Rows(e.RowIndex).Cells(IsApplyToItemColumn.Index).Value) Then
+                ExpenseVDataGridView.Rows(e.RowIndex).Cells(IsApplyToItemColumn.Index).Value = v
+            End If
+
+            CalculateTotal()
+
+        End If
+
+
+    End Sub
+
+    Private Sub ExpenseVDataGridView_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExpenseVDataGridView.CurrentCellDirtyStateChanged
+        ' Checkbox edits are committed as soon as they turn dirty, so CellValueChanged fires on
+        ' the click rather than when the cell loses focus.
+        If ExpenseVDataGridView.IsCurrentCellDirty Then
+            ExpenseVDataGridView.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        End If
+    End Sub
+    Private Sub ExpenseVDataGridView_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles ExpenseVDataGridView.RowsRemoved
+        ' Removing expense rows changes the expense total, so totals are recalculated.
+        CalculateTotal()
+    End Sub
+End Class

@@ -1,0 +1,56 @@
+Partial Class PurchaseOrderForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents PurchaseNoMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents CloseButton As System.Windows.Forms.Button
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents PurchaseDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents VDataGridView1 As IxroRel.Control.VDataGridView
+    Friend WithEvents SupplierMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents CurrencyMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents RateMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TermsMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents ExpectedDateDateDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents ShipViaMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents FOBMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents IsTaxableCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents DiscountMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents SubTotalMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents DiscountValueMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents GrandTotalMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents TaxValueMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents PPNLabel As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents TaxMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents ClosePOCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents FreightMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents ShipToMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents BrowseSupplierButton As System.Windows.Forms.Button
+    Friend WithEvents NextButton As System.Windows.Forms.Button
+    Friend WithEvents InfoLabel As System.Windows.Forms.Label
+    Friend WithEvents PreviewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitButton1 As IxroRel.Control.SplitButton
+    Friend WithEvents BrowsePQToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents AddButton As System.Windows.Forms.Button
+    Friend WithEvents BarcodeMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents SavePrintToolStripMenuItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents AddCustomerButton As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,413 @@
+Imports ZENTAVIO
+Imports ZENTAVIO.AlriVio
+Imports IxroRel
+Imports DevExpress.XtraReports.UI
+Partial Public Class PurchaseOrderForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    ''' <summary>
+    ''' Recomputes one line. The discount is taken from the unit price, so it applies per unit. For
+    ''' qty 3, price 10 and a unit discount of 2, the subtotal is 3 * (10 - 2) = 24, and at a 10%
+    ''' rate the tax is 2.4.
+    ''' </summary>
+    Private Sub CalculateRow(ByVal RowIndex As Integer)
+        'SubTotal From 
+        Dim CurrRow As DataGridViewRow = VDataGridView1.Rows(RowIndex)
+
+        Dim currDiscount As String = ""
+        Dim currPrice As Decimal = 0
+        Dim currQty As Decimal = 0
+        If Not CurrRow.Cells(DiscountColumn.Index).Value Is Nothing Then
+            currDiscount = CurrRow.Cells(DiscountColumn.Index).Value.ToString
+        End If
+        If Not CurrRow.Cells(PriceColumn.Index).Value Is Nothing Then
+            If CurrRow.Cells(PriceColumn.Index).Value.ToString <> "" Then
+                currPrice = CDec(CurrRow.Cells(PriceColumn.Index).Value)
+            End If
+        End If
+        If Not CurrRow.Cells(QtyColumn.Index).Value Is Nothing Then
+            If CurrRow.Cells(QtyColumn.Index).Value.ToString <> "" Then
+                currQty = CDec(CurrRow.Cells(QtyColumn.Index).Value)
+            End If
+        End If
+        Dim DiscountValue As Decimal = Query.GetDiscountValue(currDiscount, currPrice)
+        CurrRow.Cells(DiscountValueColumn.Index).Value = DiscountValue
+
+        Dim RowSubTotal As Decimal = currQty * (currPrice - DiscountValue)
+        CurrRow.Cells(SubTotalColumn.Index).Value = RowSubTotal
+
+
+        ' When the order is not taxable, the row's tax value cell is not touched here. The order
+        ' total ignores tax in that case anyway.
+        If IsTaxableCheckBox.Checked = True Then
+            Dim TaxValue As Decimal = 0
+            If TaxMultiTypeTextBox.Text.Trim <> "" Then
+                TaxValue = TaxMultiTypeTextBox.TextToDecimal
+            End If
+            If CBool(CurrRow.Cells(IsTaxableColumn.Index).Value) = True Then
+                CurrRow.Cells(TaxValueColumn.Index).Value = RowSubTotal * TaxValue / 100
+            Else
+                CurrRow.Cells(TaxValueColumn.Index).Value = 0
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The order discount is spread over each row before tax, so tax is charged on the discounted
+    ''' amount. With subtotal 100, discount 10%, all rows taxable at 10% and freight 5, tax is 9 and
+    ''' the grand total is 100 - 10 + 9 + 5 = 104.
+    ''' </summary>
+    Private Sub CalculateTotal()
+        Dim currSubTotal As Decimal = 0
+        Dim currTaxValue As Decimal = 0
+        Dim currTax As Decimal = 0
+        Dim currFreight As Decimal = 0
+        If TaxMultiTypeTextBox.Text.Trim <> "" Then
+            currTax = TaxMultiTypeTextBox.TextToDecimal
+        End If
+        If FreightMultiTypeTextBox.Text.Trim <> "" Then
+            currFreight = FreightMultiTypeTextBox.TextToDecimal
+        End If
+        If VDataGridView1.Rows.Count > 0 Then
+
+            For Each Row As DataGridViewRow In VDataGridView1.Rows
+                ' The placeholder row for new entries holds no data and is skipped.
+                If Row.IsNewRow = True Then Continue For
+                Dim RowSubTotal As Decimal = 0
+                Dim RowTaxValue As Decimal = 0
+                Dim RowTotalBeforeDisc As Decimal
+
+                If Not Row.Cells(SubTotalColumn.Index).Value Is Nothing Then
+                    If Row.Cells(SubTotalColumn.Index).Value.ToString.Trim <> "" Then
+                        RowSubTotal = CDec(Row.Cells(SubTotalColumn.Index).Value)
+                        currSubTotal += RowSubTotal
+                    End If
+                End If
+
+                'DiscountValue
+                RowTotalBeforeDisc = RowSubTotal - BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, RowSubTotal)
+
+                ' Only the row flag is tested here. The header checkbox is applied once below,
+                ' where the summed tax is dropped when it is unchecked.
+                If CBool(Row.Cells(IsTaxableColumn.Index).Value) = True Then
+                    RowTaxValue = RowTotalBeforeDisc * currTax / 100
+                Else
+                    RowTaxValue = 0
+                End If
+                currTaxValue += RowTaxValue
+            Next
+
+            'Calculate Total
+            SubTotalMultiTypeTextBox.Text = currSubTotal.ToString(DecimalFormat)
+
+            If IsTaxableCheckBox.Checked = True Then
+                ' Tax value is left blank only when no rate was typed. A typed rate that yields
+                ' zero still shows 0.
+                If currTaxValue = 0 And TaxMultiTypeTextBox.Text.Trim = "" Then
+                    TaxValueMultiTypeTextBox.Text = ""
+                    currTaxValue = 0
+                Else
+                    TaxValueMultiTypeTextBox.Text = currTaxValue.ToString(DecimalFormat)
+                End If
+            Else
+                TaxValueMultiTypeTextBox.Text = ""
+                currTaxValue = 0
+            End If
+
+            Dim TotalDiscountValue As Decimal = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, currSubTotal)
+            ' The discount value box is not overwritten while the user is typing in it, or its own
+            ' TextChanged would recompute the percentage from a half-typed number.
+            If Not DiscountValueMultiTypeTextBox.Focused Then DiscountValueMultiTypeTextBox.Text = TotalDiscountValue.ToString(DecimalFormat)
+            GrandTotalMultiTypeTextBox.Text = (currSubTotal - TotalDiscountValue + currTaxValue + currFreight).ToString(DecimalFormat)
+
+        Else
+            SubTotalMultiTypeTextBox.Text = currFreight.ToString(DecimalFormat)
+            GrandTotalMultiTypeTextBox.Text = currFreight.ToString(DecimalFormat)
+            If IsTaxableCheckBox.Checked = True Then
+                TaxValueMultiTypeTextBox.Text = currTaxValue.ToString(DecimalFormat)
+            Else
+                TaxValueMultiTypeTextBox.Text = ""
+            End If
+        End If
+    End Sub
+
+    Private Sub VDataGridView1_CellBeginEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles VDataGridView1.CellBeginEdit
+
+        If e.ColumnIndex = ProductIDColumn.Index Then
+            Return
+        ElseIf e.ColumnIndex = UnitColumn.Index Then
+
+        End If
+
+    End Sub
+
+    Private Sub VDataGridView1_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles VDataGridView1.EditingControlShowing
+        If TypeOf e.Control Is DataGridViewComboBoxEditingControl Then
+            Dim cb As DataGridViewComboBoxEditingControl = CType(e.Control, DataGridViewComboBoxEditingControl)
+            ' DropDown style lets users type a unit, with suggestions taken from the list items.
+            cb.DropDownStyle = ComboBoxStyle.DropDown
+            cb.DropDownStyle = ComboBoxStyle.DropDown
+            cb.AutoCompleteMode = AutoCompleteMode.Suggest
+            cb.AutoCompleteSource = AutoCompleteSource.ListItems
+        End If
+
+    End Sub
+
+    Private Sub VDataGridView1_ButtonClicked(ByVal sender As Object, ByVal e As IxroRel.Control.VDataGridViewButtonClickedEventArgs) Handles VDataGridView1.TextBoxButtonClicked
+        If e.ColumnIndex = ProductIDColumn.Index Then
+            Dim BrowseProduct As New BrowseForm With {.BrowseType = BrowseForm.BrowseTypes.AllProductExcludeGroup}
+            If BrowseProduct.ShowDialog = Windows.Forms.DialogResult.OK Then
+                ' The flag must be set before EndEdit, because EndEdit raises CellEndEdit, which
+                ' would otherwise look the product up again from the typed ID and overwrite the
+                ' row just chosen in the browser.
+                IsTextButtonClicked = True
+                VDataGridView1.EndEdit()
+                VDataGridView1.NotifyCurrentCellDirty(True)
+                UpdateRow(e.RowIndex, BrowseProduct.SelectedObject, Nothing, Nothing)
+                VDataGridView1.NotifyCurrentCellDirty(False)
+            End If
+            BrowseProduct.Dispose()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' In edit mode, a line with a received quantity above zero can never be deleted, whether or
+    ''' not confirmation is on. An empty or missing received quantity allows the delete.
+    ''' </summary>
+    Private Sub VDataGridView1_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles VDataGridView1.UserDeletingRow
+        If MySettings.ConfirmDeleteRow = True Then
+            If MessageBox.ShowUserDeletingRowWarning = vbNo Then
+                e.Cancel = True
+            Else
+                If _State = StatusForm.Edit Then
+                    If Not e.Row.Cells(QtyReceivedColumn.Index).Value Is Nothing Then
+                        If e.Row.Cells(QtyReceivedColumn.Index).Value.ToString.Trim <> "" Then
+                            If CDec(e.Row.Cells(QtyReceivedColumn.Index).Value) > 0 Then
+                                e.Cancel = True
+                            End If
+                        End If
+                    End If
+                End If
+            End If
+        Else
+            If _State = StatusForm.Edit Then
+                If Not e.Row.Cells(QtyReceivedColumn.Index).Value Is Nothing Then
+                    If e.Row.Cells(QtyReceivedColumn.Index).Value.ToString.Trim <> "" Then
+                        If CDec(e.Row.Cells(QtyReceivedColumn.Index).Value) > 0 Then
+                            e.Cancel = True
+                        End If
+                    End If
+                End If
+            End If
+
+        End If
+    End Sub
+
+    Private Sub VDataGridView1_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles VDataGridView1.CellEndEdit
+        If e.ColumnIndex = ProductIDColumn.Index Then
+            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then
+                Return
+            Else
+                If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.Trim = "" Then Return
+            End If
+            If IsTextButtonClicked = False Then
+                ' The typed ID is upper-cased before the lookup.
+                Dim ProductRow As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
+                ' Header group products cannot be order lines, so the row is cleared and removed.
+                ' RowsRemoved then refreshes the totals.
+                If ProductRow.ProductTypeNo <> ProductType.HeaderGroup Then
+                    VDataGridView1.NotifyCurrentCellDirty(True)
+                    UpdateRow(e.RowIndex, ProductRow, Nothing, Nothing)
+                    VDataGridView1.NotifyCurrentCellDirty(False)
+                Else
+                    VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value = Nothing
+                    VDataGridView1.Rows.Remove(VDataGridView1.CurrentRow)
+                End If
+            End If
+            ' This clears the browse flag after each product cell edit, so the next typed ID is
+            ' looked up again.
+            IsTextButtonClicked = False
+        ElseIf e.ColumnIndex = QtyColumn.Index Or e.ColumnIndex = PriceColumn.Index Or e.ColumnIndex = DiscountColumn.Index Or e.ColumnIndex = IsTaxableColumn.Index Then
+            CalculateRow(e.RowIndex)
+            CalculateTotal()
+        End If
+    End Sub
+
+    Private Sub VDataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles VDataGridView1.CellContentClick
+        If e.ColumnIndex = SerialNumberColumn.Index Then
+            ' The chosen Product is read from the ID cell's Tag. With no product picked, the click
+            ' is ignored.
+            Dim ProductRow As Product = CType(VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag, Product)
+            If ProductRow Is Nothing Then Exit Sub
+            If ProductRow.ProductControlTypeNo = ProductControlType.Combination Then
+                Dim frm As New CombinationForms With {.Product = ProductRow}
+
+                If Not VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag Is Nothing Then
+                    If TypeOf (VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag) Is DataTable Then
+                        frm.dt = CType(VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag, DataTable)
+                    End If
+                End If
+
+                If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    ' The combination entries stay in the button cell's Tag so they reopen on the
+                    ' next click. Their total replaces the typed quantity.
+                    VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag = frm.dt
+                    VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = frm.Total
+                    CalculateRow(e.RowIndex)
+                    CalculateTotal()
+                End If
+                frm.Dispose()
+
+            Else
+
+
+            End If
+        End If
+    End Sub
+
+    Private Sub SupplierMultiColumnComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SupplierMultiColumnComboBox.SelectedIndexChanged
+
+
+    End Sub
+
+    ''' <summary>
+    ''' Choosing a supplier fills in its currency, ship-to address and terms. The tax rate is loaded
+    ''' only when the order is taxable. A missing tax record gives a rate of 0, and a supplier
+    ''' without a tax clears both tax boxes.
+    ''' </summary>
+    Private Sub SupplierMultiColumnComboBox_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SupplierMultiColumnComboBox.SelectedValueChanged
+        If Not SupplierMultiColumnComboBox.SelectedValue Is Nothing Then
+            Dim SupplierRow As Supplier = CType(SupplierMultiColumnComboBox.SelectedItem, Supplier)
+            CurrencyMultiColumnComboBox.SelectedValue = SupplierRow.CurrencyNo
+            ShipToMultiTypeTextBox.Text = SupplierRow.Address
+            TermsMultiColumnComboBox.SelectedValue = SupplierRow.TermNo
+
+            If SupplierRow.TaxNo.HasValue = True Then
+                If IsTaxableCheckBox.Checked = True Then
+                    Dim TaxRow As Tax = SQL.SelectObject(Of Tax)(DbColumns.TaxNo, SupplierRow.TaxNo.Value, "")
+                    If Not TaxRow Is Nothing Then
+                        TaxMultiTypeTextBox.Text = TaxRow.TaxValue.ToString(DecimalFormat)
+                    Else
+                        TaxMultiTypeTextBox.Text = "0"
+                    End If
+                End If
+            Else
+                TaxValueMultiTypeTextBox.Text = ""
+                TaxMultiTypeTextBox.Text = ""
+            End If
+
+            TermsMultiColumnComboBox.SelectedValue = SupplierRow.TermNo
+            CalculateTotal()
+        Else
+            CurrencyMultiColumnComboBox.SelectedIndex = -1
+        End If
+    End Sub
+
+
+    Private Sub IsTaxableCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IsTaxableCheckBox.CheckedChanged
+        ' Row tax flags can be edited only while the order itself is taxable.
+        IsTaxableColumn.ReadOnly = Not IsTaxableCheckBox.Checked
+        If Not IsTaxableCheckBox.Checked Then
+            TaxValueMultiTypeTextBox.Text = ""
+
+            TaxMultiTypeTextBox.Text = ""
+        Else
+            ' The supplier handler is reused to reload the supplier's tax rate. It reads only the
+            ' combo box, so null arguments are fine.
+            SupplierMultiColumnComboBox_SelectedValueChanged(Nothing, Nothing)
+        End If
+        CalculateTotal()
+    End Sub
+
+    Private Sub DiscountMultiTypeTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DiscountMultiTypeTextBox.TextChanged
+        If Not DiscountValueMultiTypeTextBox.Focused Then
+            Dim currSubTotal As Decimal = 0
+            If SubTotalMultiTypeTextBox.Text.Trim <> "" Then currSubTotal = SubTotalMultiTypeTextBox.TextToDecimal
+            DiscountValueMultiTypeTextBox.Text = GetDiscountValue(DiscountMultiTypeTextBox, currSubTotal).ToString(DecimalFormat)
+            CalculateTotal()
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' This syncs the percentage in the other direction. The Focused checks in the two handlers
+    ''' stop them from feeding each other endlessly.
+    ''' </summary>
+    Private Sub DiscountValueMultiTypeTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DiscountValueMultiTypeTextBox.TextChanged
+        If Not DiscountMultiTypeTextBox.Focused Then
+            Dim currDiscountValue As Decimal = 0
+            Dim currSubTotal As Decimal = 0
+            If DiscountValueMultiTypeTextBox.Text.Trim <> "" Then currDiscountValue = DiscountValueMultiTypeTextBox.TextToDecimal
+            If SubTotalMultiTypeTextBox.Text.Trim <> "" Then currSubTotal = SubTotalMultiTypeTextBox.TextToDecimal
+
+            Dim Temp As Decimal = GetDiscountValue(DiscountMultiTypeTextBox, currSubTotal)
+            ' When the current percentage already produces this value, it is left alone so the
+            ' user's percentage text is not replaced by a rounded recalculation.
+            If Temp = currDiscountValue Then
+
+            Else
+                If currSubTotal = 0 Then
+                    DiscountMultiTypeTextBox.Text = ""
+                Else
+                    ' For example, a value of 15 on a subtotal of 200 gives 7.5 percent. A zero
+                    ' subtotal clears the percentage instead of dividing by zero.
+                    DiscountMultiTypeTextBox.Text = ((currDiscountValue / currSubTotal) * 100).ToString(DecimalFormat)
+                End If
+            End If
+            CalculateTotal()
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Both Enter and leaving the box call this. In edit mode, the same order ID is not reloaded,
+    ''' so unsaved edits survive. A view opened from a user log never searches. An unknown ID leaves
+    ''' the form unchanged.
+    ''' </summary>
+    Private Sub FindData()
+        If _State = StatusForm.Edit Then
+            If _EditedObject.PurchaseOrderID.ToUpper.Trim = PurchaseNoMultiTypeTextBox.Text.Trim.ToUpper Then Return
+        ElseIf _State = StatusForm.View Then
+            If Not _EditedUserLog Is Nothing Then Return
+        End If
+        Dim PurchaseRow As PurchaseOrder = SQL.SelectObject(Of PurchaseOrder)(DbColumns.PurchaseOrderID, PurchaseNoMultiTypeTextBox.Text, "")
+        If Not PurchaseRow Is Nothing Then
+            Status = StatusForm.Edit
+            _EditedObject = PurchaseRow
+            LoadData(PurchaseRow)
+        End If
+    End Sub
+
+    Private Sub PurchaseNoMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PurchaseNoMultiTypeTextBox.KeyPress
+        If e.KeyChar = Chr(Keys.Enter) Then
+            FindData()
+        End If
+    End Sub
+
+    Private Sub PurchaseNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles PurchaseNoMultiTypeTextBox.LostFocus
+        FindData()
+    End Sub
+
+    Private Sub FreightMultiTypeTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FreightMultiTypeTextBox.TextChanged
+        CalculateTotal()
+    End Sub
+
+    ''' <summary>
+    ''' Deleting a line changes every total, including the share of the order discount and the tax.
+    ''' </summary>
+    Private Sub VDataGridView1_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles VDataGridView1.RowsRemoved
+        CalculateTotal()
+    End Sub
+
+    Private Sub BrowseSupplierButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseSupplierButton.Click
+        Dim BrowseSupplier As New BrowseForm With {.BrowseType = BrowseForm.BrowseTypes.Supplier}
+        If BrowseSupplier.ShowDialog = Windows.Forms.DialogResult.OK Then
+            ' The supplier is rebound into the combo list first so that setting SelectedValue can
+            ' find it.
+            Binding.RebindingSupplierComboBox(CType(BrowseSupplier.SelectedObject, Supplier), SupplierMultiColumnComboBox)
+            SupplierMultiColumnComboBox.SelectedValue = CType(BrowseSupplier.SelectedObject, Supplier).SupplierNo
+        End If
+        BrowseSupplier.Dispose()
+    End Sub
+
+End Class

@@ -1,0 +1,291 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class SPTTahunanTabPage
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SPTTahunanTabPage))
+        Me.GridView1 = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.GridControl1 = New DevExpress.XtraGrid.GridControl()
+        Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.HistoryUbahToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AutoCreateToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.FilterMultiTypeTextBox = New IxroRel.Control.ToolStripTextBox()
+        Me.ToolStripLabel1 = New System.Windows.Forms.ToolStripLabel()
+        Me.ToolStripVLabel1 = New IxroRel.Control.ToolStripVLabel()
+        Me.HelpToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.ColumnVisibilityToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.toolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.SaveLayoutToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.PrintToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.SaveToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.toolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.RefreshToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.DeleteToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.EditToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.NewToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.SelectAllCheckbox = New IxroRel.Control.ToolStripCheckBox()
+        Me.VToolStrip1 = New IxroRel.Control.vToolStrip()
+        CType(Me.GridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.GridControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ContextMenuStrip1.SuspendLayout()
+        Me.VToolStrip1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'GridView1
+        '
+        Me.GridView1.GridControl = Me.GridControl1
+        Me.GridView1.Name = "GridView1"
+        Me.GridView1.OptionsBehavior.Editable = False
+        Me.GridView1.OptionsLayout.Columns.StoreAllOptions = True
+        Me.GridView1.OptionsLayout.StoreAllOptions = True
+        Me.GridView1.OptionsLayout.StoreFormatRules = True
+        Me.GridView1.OptionsMenu.ShowConditionalFormattingItem = True
+        Me.GridView1.OptionsSelection.MultiSelect = True
+        Me.GridView1.OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CheckBoxRowSelect
+        Me.GridView1.OptionsView.ColumnAutoWidth = False
+        Me.GridView1.OptionsView.EnableAppearanceEvenRow = True
+        Me.GridView1.OptionsView.EnableAppearanceOddRow = True
+        Me.GridView1.OptionsView.ShowFooter = True
+        Me.GridView1.OptionsView.ShowGroupPanel = False
+        '
+        'GridControl1
+        '
+        Me.GridControl1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GridControl1.Location = New System.Drawing.Point(0, 30)
+        Me.GridControl1.MainView = Me.GridView1
+        Me.GridControl1.Name = "GridControl1"
+        Me.GridControl1.Size = New System.Drawing.Size(693, 271)
+        Me.GridControl1.TabIndex = 229
+        Me.GridControl1.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.GridView1})
+        '
+        'ContextMenuStrip1
+        '
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HistoryUbahToolStripMenuItem})
+        Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
+        Me.ContextMenuStrip1.Size = New System.Drawing.Size(144, 26)
+        '
+        'HistoryUbahToolStripMenuItem
+        '
+        Me.HistoryUbahToolStripMenuItem.Name = "HistoryUbahToolStripMenuItem"
+        Me.HistoryUbahToolStripMenuItem.Size = New System.Drawing.Size(143, 22)
+        Me.HistoryUbahToolStripMenuItem.Text = "History Ubah"
+        '
+        'AutoCreateToolStripButton
+        '
+        Me.AutoCreateToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.AutoCreateToolStripButton.Image = CType(resources.GetObject("AutoCreateToolStripButton.Image"), System.Drawing.Image)
+        Me.AutoCreateToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.AutoCreateToolStripButton.Name = "AutoCreateToolStripButton"
+        Me.AutoCreateToolStripButton.Size = New System.Drawing.Size(23, 24)
+        Me.AutoCreateToolStripButton.Text = "Auto Create"
+        '
+        'FilterMultiTypeTextBox
+        '
+        Me.FilterMultiTypeTextBox.AcceptButton = Nothing
+        Me.FilterMultiTypeTextBox.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.None
+        Me.FilterMultiTypeTextBox.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.None
+        Me.FilterMultiTypeTextBox.AutoSize = False
+        Me.FilterMultiTypeTextBox.CancelButton = Nothing
+        Me.FilterMultiTypeTextBox.CueFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic)
+        Me.FilterMultiTypeTextBox.CueForeColor = System.Drawing.SystemColors.GrayText
+        Me.FilterMultiTypeTextBox.CueText = "Search Here"
+        Me.FilterMultiTypeTextBox.Name = "FilterMultiTypeTextBox"
+        Me.FilterMultiTypeTextBox.Size = New System.Drawing.Size(200, 20)
+        '
+        'ToolStripLabel1
+        '
+        Me.ToolStripLabel1.Name = "ToolStripLabel1"
+        Me.ToolStripLabel1.Size = New System.Drawing.Size(42, 24)
+        Me.ToolStripLabel1.Text = "Search"
+        '
+        'ToolStripVLabel1
+        '
+        Me.ToolStripVLabel1.Name = "ToolStripVLabel1"
+        Me.ToolStripVLabel1.Size = New System.Drawing.Size(91, 24)
+        Me.ToolStripVLabel1.Spring = True
+        '
+        'HelpToolStripButton
+        '
+        Me.HelpToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.HelpToolStripButton.Image = CType(resources.GetObject("HelpToolStripButton.Image"), System.Drawing.Image)
+        Me.HelpToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.HelpToolStripButton.Name = "HelpToolStripButton"
+        Me.HelpToolStripButton.Size = New System.Drawing.Size(23, 24)
+        Me.HelpToolStripButton.Text = "He&lp"
+        '
+        'ColumnVisibilityToolStripButton
+        '
+        Me.ColumnVisibilityToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.ColumnVisibilityToolStripButton.Image = CType(resources.GetObject("ColumnVisibilityToolStripButton.Image"), System.Drawing.Image)
+        Me.ColumnVisibilityToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ColumnVisibilityToolStripButton.Name = "ColumnVisibilityToolStripButton"
+        Me.ColumnVisibilityToolStripButton.Size = New System.Drawing.Size(23, 24)
+        Me.ColumnVisibilityToolStripButton.Text = "Column Visibility"
+        Me.ColumnVisibilityToolStripButton.Visible = False
+        '
+        'toolStripSeparator1
+        '
+        Me.toolStripSeparator1.Name = "toolStripSeparator1"
+        Me.toolStripSeparator1.Size = New System.Drawing.Size(6, 27)
+        Me.toolStripSeparator1.Visible = False
+        '
+        'SaveLayoutToolStripButton
+        '
+        Me.SaveLayoutToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.SaveLayoutToolStripButton.Image = CType(resources.GetObject("SaveLayoutToolStripButton.Image"), System.Drawing.Image)
+        Me.SaveLayoutToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.SaveLayoutToolStripButton.Name = "SaveLayoutToolStripButton"
+        Me.SaveLayoutToolStripButton.Size = New System.Drawing.Size(23, 24)
+        Me.SaveLayoutToolStripButton.Text = "Save Layout"
+        '
+        'PrintToolStripButton
+        '
+        Me.PrintToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.PrintToolStripButton.Image = CType(resources.GetObject("PrintToolStripButton.Image"), System.Drawing.Image)
+        Me.PrintToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.PrintToolStripButton.Name = "PrintToolStripButton"
+        Me.PrintToolStripButton.Size = New System.Drawing.Size(23, 24)
+        Me.PrintToolStripButton.Text = "&Print"
+        '
+        'SaveToolStripButton
+        '
+        Me.SaveToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.SaveToolStripButton.Image = CType(resources.GetObject("SaveToolStripButton.Image"), System.Drawing.Image)
+        Me.SaveToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.SaveToolStripButton.Name = "SaveToolStripButton"
+        Me.SaveToolStripButton.Size = New System.Drawing.Size(23, 24)
+        Me.SaveToolStripButton.Text = "&Save"
+        '
+        'toolStripSeparator
+        '
+        Me.toolStripSeparator.Name = "toolStripSeparator"
+        Me.toolStripSeparator.Size = New System.Drawing.Size(6, 27)
+        '
+        'RefreshToolStripButton
+        '
+        Me.RefreshToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.RefreshToolStripButton.Image = CType(resources.GetObject("RefreshToolStripButton.Image"), System.Drawing.Image)
+        Me.RefreshToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.RefreshToolStripButton.Name = "RefreshToolStripButton"
+        Me.RefreshToolStripButton.Size = New System.Drawing.Size(23, 24)
+        Me.RefreshToolStripButton.Text = "&Refresh"
+        '
+        'DeleteToolStripButton
+        '
+        Me.DeleteToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.DeleteToolStripButton.Image = CType(resources.GetObject("DeleteToolStripButton.Image"), System.Drawing.Image)
+        Me.DeleteToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.DeleteToolStripButton.Name = "DeleteToolStripButton"
+        Me.DeleteToolStripButton.Size = New System.Drawing.Size(23, 24)
+        Me.DeleteToolStripButton.Text = "&Delete"
+        '
+        'EditToolStripButton
+        '
+        Me.EditToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.EditToolStripButton.Image = CType(resources.GetObject("EditToolStripButton.Image"), System.Drawing.Image)
+        Me.EditToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.EditToolStripButton.Name = "EditToolStripButton"
+        Me.EditToolStripButton.Size = New System.Drawing.Size(23, 24)
+        Me.EditToolStripButton.Text = "&Edit"
+        '
+        'NewToolStripButton
+        '
+        Me.NewToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.NewToolStripButton.Image = CType(resources.GetObject("NewToolStripButton.Image"), System.Drawing.Image)
+        Me.NewToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.NewToolStripButton.Name = "NewToolStripButton"
+        Me.NewToolStripButton.Size = New System.Drawing.Size(23, 24)
+        Me.NewToolStripButton.Text = "&New"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 27)
+        '
+        'SelectAllCheckbox
+        '
+        Me.SelectAllCheckbox.AutoCheck = True
+        Me.SelectAllCheckbox.AutoSize = False
+        Me.SelectAllCheckbox.Checked = False
+        Me.SelectAllCheckbox.CheckedState = System.Windows.Forms.CheckState.Unchecked
+        Me.SelectAllCheckbox.FlatStyle = System.Windows.Forms.FlatStyle.Standard
+        Me.SelectAllCheckbox.Name = "SelectAllCheckbox"
+        Me.SelectAllCheckbox.Size = New System.Drawing.Size(80, 24)
+        Me.SelectAllCheckbox.Text = "Select All"
+        Me.SelectAllCheckbox.ThreeState = False
+        '
+        'VToolStrip1
+        '
+        Me.VToolStrip1.BackColor = System.Drawing.SystemColors.Window
+        Me.VToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.VToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SelectAllCheckbox, Me.ToolStripSeparator2, Me.NewToolStripButton, Me.EditToolStripButton, Me.DeleteToolStripButton, Me.RefreshToolStripButton, Me.toolStripSeparator, Me.SaveToolStripButton, Me.PrintToolStripButton, Me.SaveLayoutToolStripButton, Me.toolStripSeparator1, Me.ColumnVisibilityToolStripButton, Me.AutoCreateToolStripButton, Me.HelpToolStripButton, Me.ToolStripVLabel1, Me.ToolStripLabel1, Me.FilterMultiTypeTextBox})
+        Me.VToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.VToolStrip1.Name = "VToolStrip1"
+        Me.VToolStrip1.Size = New System.Drawing.Size(693, 27)
+        Me.VToolStrip1.TabIndex = 228
+        Me.VToolStrip1.Text = "VToolStrip1"
+        '
+        'SPTTahunanTabPage
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(693, 313)
+        Me.Controls.Add(Me.VToolStrip1)
+        Me.Controls.Add(Me.GridControl1)
+        Me.Name = "SPTTahunanTabPage"
+        Me.Text = "Daftar SPT Tahunan"
+        CType(Me.GridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.GridControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ContextMenuStrip1.ResumeLayout(False)
+        Me.VToolStrip1.ResumeLayout(False)
+        Me.VToolStrip1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents GridControl1 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents HistoryUbahToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AutoCreateToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents FilterMultiTypeTextBox As IxroRel.Control.ToolStripTextBox
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripVLabel1 As IxroRel.Control.ToolStripVLabel
+    Friend WithEvents HelpToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ColumnVisibilityToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveLayoutToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrintToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SaveToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RefreshToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DeleteToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents EditToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents NewToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SelectAllCheckbox As IxroRel.Control.ToolStripCheckBox
+    Friend WithEvents VToolStrip1 As IxroRel.Control.vToolStrip
+End Class

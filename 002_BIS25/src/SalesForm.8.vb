@@ -1,0 +1,396 @@
+Imports ZENTAVIO
+Imports ZENTAVIO.AlriVio
+Imports ZENTAVIO.AlriVio.Util
+Partial Public Class SalesForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+
+
+
+#Region "Load Data from Table to TextBox"
+
+    Private Function LoadDODetail(ByVal dets As DeliveryOrderDetail, ByVal dtcomb As DataTable, _
+                                  ByVal SNList As List(Of ProductSerialNumberInherit), _
+                                   ByVal ProductList As List(Of Product), ByVal productdet As List(Of ProductDetail), ByVal productunit As List(Of ProductUnit), ByVal DataPO As DeliveryOrder, ByVal IsParent As Boolean) As DataGridViewRow
+        ' The row is added before the product lookup, so a row is always returned, left blank when
+        ' the product is not in ProductList.
+        Dim rowindex As Integer = VDataGridView1.Rows.Add
+        Dim row As DataGridViewRow = VDataGridView1.Rows(rowindex)
+
+        Dim pro As Product = (From c In ProductList Where c.ProductID = dets.ProductID Select c).FirstOrDefault
+        If pro Is Nothing Then
+            Return row
+        End If
+
+        ' Visibility is applied only to child rows. Parent rows stay as loaded.
+        If Not IsParent Then
+            SetRowVisibility(pro, row)
+        End If
+
+        UpdateRow(rowindex, pro, ProductList, productdet, productunit, False)
+        row.Cells(RINoColumn.Index).Value = dets.DeliveryOrderNo
+        row.Cells(RIDetailNoColumn.Index).Value = dets.DeliveryOrderDetailNo
+        ' Only the quantity still open on the delivery order is invoiced. For example, 10
+        ' delivered, 4 already invoiced and 1 returned leaves 5.
+        row.Cells(QtyColumn.Index).Value = dets.TotalQty - dets.QtyInvoice - dets.QtyReturn
+        row.Cells(WarehouseColumn.Index).Value = dets.WarehouseNo
+        row.Cells(UnitColumn.Index).Value = dets.UnitName
+
+        row.Cells(WarehouseColumn.Index).ReadOnly = True
+        row.Cells(ProductIDColumn.Index).ReadOnly = True
+
+        If Not DataPO Is Nothing Then
+            row.Cells(IDColumn.Index).Value = DataPO.DeliveryOrderID
+            row.Cells(IDColumn.Index).Tag = DataPO
+        Else
+
+        End If
+
+        ' Runs once quantity, unit and warehouse are filled in, so the row total reflects the
+        ' delivery order values.
+        CalculateRow(row.Index, Nothing)
+
+        ' Control types 2 and 3 carry serial numbers per detail. They go into the cell Tag and are
+        ' also collected into AllRowSN across every loaded row.
+        If pro.ProductControlTypeNo = 3 Or pro.ProductControlTypeNo = 2 Then
+            Dim SerialNosList As List(Of ProductSerialNumberInherit) = SQL.SelectSerialNumberByDODetailNo(dets.DeliveryOrderDetailNo)
+            row.Cells(SerialNumberColumn.Index).Tag = SerialNosList
+
+            If Not SerialNosList Is Nothing Then
+                AllRowSN.AddRange(SerialNosList)
+            End If
+
+        ElseIf pro.ProductControlTypeNo = 5 Then
+        ElseIf pro.ProductControlTypeNo = 6 Then
+            ' Control type 6 keeps its combination rows, matched by detail number, as a DataTable
+            ' in the Tag. With no match the Tag stays empty.
+            Dim dr = dtcomb.Select(BISFramework.DbColumns.DeliveryOrderDetailNo & "='" & dets.DeliveryOrderDetailNo & "'")
+            If dr.Length > 0 Then
+                row.Cells(SerialNumberColumn.Index).Tag = dr.CopyToDataTable
+            End If
+            dr = Nothing
+        End If
+        Return row
+
+    End Function
+#End Region
+
+
+    Private Sub BrowseRIToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseRIToolStripMenuItem.Click
+        If CustomerMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowCustomerWarning()
+            Exit Sub
+        End If
+        Dim f As New MultiSelectForm
+        f.WhereNo = CustomerMultiColumnComboBox.SelectedValue.ToString
+        f.BrowseType = MultiSelectForm.BrowseTypes.DeliveryOrder
+        f.Source = _SelectedRI
+        If f.ShowDialog = Windows.Forms.DialogResult.OK Then
+            ' The dialog's checked list replaces the previous selection. Every checked delivery
+            ' order is then loaded and its rows appended.
+            _SelectedRI.Clear()
+            _SelectedRI.AddRange(f.CheckedObjects.ToArray)
+
+            For x As Integer = 0 To _SelectedRI.Count - 1
+                Dim invoiceno As String = _SelectedRI(x)
+                Dim objects As List(Of Object) = SQL.SelectLoadDetailUsingSP(Query.EnumSelectStoreProcedure.LoadDeliveryOrder, invoiceno, "")
+                Dim deliveryOrderDetail As List(Of DeliveryOrderDetail) = objects.OfType(Of DeliveryOrderDetail).ToList
+                ' Only details sharing the first detail's PropertyType are loaded from each
+                ' delivery order.
+                deliveryOrderDetail = (From c In deliveryOrderDetail Where c.PropertyType = deliveryOrderDetail(0).PropertyType).ToList
+                Dim parentList = (From c In deliveryOrderDetail Where c.IsParent = True Select c).ToList
+                ' Single quotes in the delivery order number are doubled so the number stays a
+                ' literal inside the WHERE clause.
+                Dim dtcomb As DataTable = SQL.SelectInherit(221, " WHERE " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.DeliveryOrderNo & "='" & Replace(invoiceno, "'", "''") & "'", False)
+                Dim SNList As List(Of ProductSerialNumberInherit) = objects.OfType(Of ProductSerialNumberInherit).ToList
+                Dim ProductList As List(Of Product) = objects.OfType(Of Product).ToList
+                Dim productunit As List(Of ProductUnit) = objects.OfType(Of ProductUnit).ToList
+                Dim productdetlist As List(Of ProductDetail) = objects.OfType(Of ProductDetail).ToList
+                Dim svo As DeliveryOrder = objects.OfType(Of DeliveryOrder).FirstOrDefault
+
+                For Each dets In parentList
+                    Dim parentrow As DataGridViewRow = LoadDODetail(dets, dtcomb, SNList, ProductList, productdetlist, productunit, svo, True)
+
+                    parentrow.Cells(WarehouseColumn.Index).ReadOnly = True
+                    parentrow.Cells(ProductIDColumn.Index).ReadOnly = True
+                    parentrow.Cells(UnitColumn.Index).ReadOnly = True
+
+                    ' Children are linked to their parent by DeliveryOrderDetailParent and are
+                    ' added right after it, keeping each group together in the grid.
+                    Dim ChildList As List(Of DeliveryOrderDetail) = (From c In deliveryOrderDetail Where c.DeliveryOrderDetailParent = dets.DeliveryOrderDetailNo Select c).ToList
+                    ' Only the parent product's details are passed to SetReadonly for its
+                    ' children.
+                    Dim productdet As List(Of ProductDetail) = (From c In productdetlist Where c.ProductID = dets.ProductID).ToList
+                    For Each chs In ChildList
+                        Dim ds As DeliveryOrderDetail = chs
+                        Dim row As DataGridViewRow = LoadDODetail(chs, dtcomb, SNList, ProductList, productdetlist, productunit, svo, False)
+                        SetReadonly(row, parentrow, productdet)
+
+                        ' Child rows carry no price, so only the parent row adds to the total.
+                        row.Cells(PriceColumn.Index).Value = 0
+                        row.Cells(SubTotalColumn.Index).Value = 0
+
+                        row.Cells(WarehouseColumn.Index).ReadOnly = True
+                        row.Cells(ProductIDColumn.Index).ReadOnly = True
+                        row.Cells(UnitColumn.Index).ReadOnly = True
+
+                    Next
+                Next
+
+
+            Next
+            ' Totals are computed once, after all selected delivery orders are loaded.
+            CalculateTotal()
+        End If
+        f.Dispose()
+    End Sub
+
+    Private Sub PurchaseNoMultiTypeTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalesNoMultiTypeTextBox.TextChanged
+
+    End Sub
+
+    Private Sub BrowseSupplierButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseSupplierButton.Click
+        Dim f As New BrowseForm
+        f.BrowseType = BrowseForm.BrowseTypes.Customer
+        If f.ShowDialog = Windows.Forms.DialogResult.OK Then
+            RebindingCustomerComboBox(CType(f.SelectedObject, Customer), CustomerMultiColumnComboBox)
+            CustomerMultiColumnComboBox.SelectedValue = CType(f.SelectedObject, Customer).CustomerNo
+        End If
+
+        f.Dispose()
+    End Sub
+
+    Private Sub BrowseDPToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseDPToolStripMenuItem.Click
+
+        If CustomerMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowCustomerWarning()
+            Exit Sub
+        End If
+
+        Dim f As New MultiSelectForm
+        f.WhereNo = CustomerMultiColumnComboBox.SelectedValue.ToString
+        f.BrowseType = MultiSelectForm.BrowseTypes.SalesDP
+        f.Source = _SelectedDP
+        If f.ShowDialog = Windows.Forms.DialogResult.OK Then
+            ' Same replace-then-append pattern as the delivery order browse. A down payment number
+            ' that returns no record is skipped without a row.
+            _SelectedDP.Clear()
+            _SelectedDP.AddRange(f.CheckedObjects.ToArray)
+
+            For x As Integer = 0 To _SelectedDP.Count - 1
+                Dim CNNo As String = _SelectedDP(x)
+                Dim DP As CustomerDownPayment = SQL.SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, CNNo, "")
+                If Not DP Is Nothing Then
+                    Dim rowindex As Integer = DPVDataGridView.Rows.Add
+                    UpdateDPRow(rowindex, DP)
+                End If
+            Next
+            CalculateTotal()
+        End If
+        f.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Recurring value is the sum of Hari times quantity, in whole numbers. For example, rows of 30
+    ''' days x 2 and 15 days x 1 give 75. A blank quantity counts as 0.
+    ''' </summary>
+    Private Sub CalculateRecurring()
+        Dim total As Integer = 0
+        ' With no rows the text box is not touched and keeps its last value.
+        If VDataGridView1.Rows.Count > 0 Then
+            For row As Integer = 0 To VDataGridView1.RowCount - 1
+                Dim dblQty As Integer = 0
+                If Not VDataGridView1.Item(QtyColumn.Index, row).Value Is Nothing AndAlso Not VDataGridView1.Item(QtyColumn.Index, row).Value.ToString.Trim = "" Then
+                    dblQty = CInt(VDataGridView1.Item(QtyColumn.Index, row).Value)
+                End If
+                total += CInt(VDataGridView1.Item(HariColumn.Name, row).Value) * dblQty
+            Next
+            RecurringValueMultiTypeTextBox.Text = total.ToString
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Sums the used amount of every down payment row except the new-row placeholder. An empty grid
+    ''' shows 0 in DecimalFormat.
+    ''' </summary>
+    Private Sub CalculateDP()
+        Dim total As Decimal = 0
+        If DPVDataGridView.Rows.Count > 0 Then
+            Dim row As DataGridViewRow
+            For Each row In DPVDataGridView.Rows
+                If row.IsNewRow Then
+                Else
+                    total += CDec(row.Cells(DPUsedColumn.Index).Value)
+                End If
+
+            Next
+        End If
+        DPMultiTypeTextBox.Text = total.ToString(DecimalFormat)
+    End Sub
+
+    Private Sub DPVDataGridView_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DPVDataGridView.CellContentClick
+
+    End Sub
+
+    Private Sub DPVDataGridView_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DPVDataGridView.CellEndEdit
+        If e.ColumnIndex = DPUsedColumn.Index Then CalculateDP()
+    End Sub
+
+    Private Sub DPVDataGridView_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DPVDataGridView.RowsAdded
+        SetCustomerVisibility()
+    End Sub
+
+    Private Sub DPVDataGridView_RowsRemoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles DPVDataGridView.RowsRemoved
+        SetCustomerVisibility()
+        ' Only removal changes the down payment sum, so only removal recalculates the total.
+        ' Adding rows just updates visibility.
+        CalculateTotal()
+    End Sub
+
+    Private Sub Panel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel1.Paint
+
+    End Sub
+
+    Private Sub RateMultiTypeTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RateMultiTypeTextBox.TextChanged
+
+    End Sub
+
+    Private Sub VDataGridView1_RowsRemoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles VDataGridView1.RowsRemoved
+
+        ' Removing an item row changes both the grand total and the recurring value.
+        CalculateTotal()
+        CalculateRecurring()
+
+    End Sub
+
+    Private Sub DPVDataGridView_UserDeletingRow(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DPVDataGridView.UserDeletingRow
+        If MySettings.ConfirmDeleteRow Then
+            If MessageBox.ShowUserDeletingRowWarning = MsgBoxResult.No Then
+                e.Cancel = True
+            Else
+                ' The deleted row's number is dropped from _SelectedDP so the next browse no
+                ' longer treats it as selected.
+                If Not DPVDataGridView.CurrentRow.Cells(DPNoColumn.Index).Value Is Nothing Then _SelectedDP.Remove(DPVDataGridView.CurrentRow.Cells(DPNoColumn.Index).Value.ToString)
+            End If
+        Else
+            ' Without the confirmation prompt the selection list is kept in step the same way.
+            If Not DPVDataGridView.CurrentRow Is Nothing Then
+                If Not DPVDataGridView.CurrentRow.Cells(DPNoColumn.Index).Value Is Nothing Then _SelectedDP.Remove(DPVDataGridView.CurrentRow.Cells(DPNoColumn.Index).Value.ToString)
+            End If
+        End If
+    End Sub
+
+    Private Sub FreightMultiTypeTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FreightMultiTypeTextBox.TextChanged
+        CalculateTotal()
+    End Sub
+
+    Private Sub BuatCicilanButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BuatCicilanButton.Click
+        If JumlahCicilanMultiTypeTextBox.Text.Trim = "" Then
+            MessageBox.ShowInstallmentWarning()
+            Exit Sub
+        End If
+
+        If JumlahCicilanMultiTypeTextBox.TextToDecimal <= 1 Then
+            MessageBox.ShowInstallmentWarning()
+            Exit Sub
+        End If
+
+        CicilanVDataGridView.Rows.Clear()
+        ' Split the grand total into equal monthly parts rounded to 2 decimals. A count of 1 or
+        ' less is rejected above.
+        Dim Per As Decimal = GrandTotalMultiTypeTextBox.TextToDecimal / JumlahCicilanMultiTypeTextBox.TextToDecimal
+        Dim count As Decimal = 0
+        For x As Integer = 1 To JumlahCicilanMultiTypeTextBox.TextToInteger
+            Dim IDRows As Integer = CicilanVDataGridView.Rows.Add
+            Dim row As DataGridViewRow = CicilanVDataGridView.Rows(IDRows)
+            ' Unchecked, the first installment falls due on the purchase date. Checked, every due
+            ' date moves one month later. AddMonths clamps to the month's last day, so Jan 31 plus
+            ' one month gives Feb 28 or 29.
+            If Not StartCheckBox.Checked Then
+                row.Cells(NoColumn.Index).Value = x
+                row.Cells(DueDateColumn.Index).Value = PurchaseDateTimePicker.Value.Date.AddMonths(x - 1)
+            Else
+                row.Cells(NoColumn.Index).Value = x
+                row.Cells(DueDateColumn.Index).Value = PurchaseDateTimePicker.Value.Date.AddMonths(x)
+            End If
+            count += Math.Round(Per, 2)
+            row.Cells(AmountColumn.Index).Value = Math.Round(Per, 2)
+            row.Cells(MustPayColumn.Index).Value = Math.Round(Per, 2)
+        Next
+        ' Rounding drift lands entirely on the first installment so the rows add up to the grand
+        ' total. For example, 100 over 3 gives 33.33 each, count 99.99, rem 0.01, so row 1 becomes
+        ' 33.34.
+        Dim [rem] As Decimal
+        Dim GrandTotal As Decimal = 0
+        If Not GrandTotalMultiTypeTextBox.Text.Trim = "" Then GrandTotal = GrandTotalMultiTypeTextBox.TextToDecimal
+        If Not count = GrandTotal Then
+            [rem] = GrandTotal - count
+            If CicilanVDataGridView.Rows.Count > 0 Then
+                Dim row As DataGridViewRow = CicilanVDataGridView.Rows(0)
+                row.Cells(AmountColumn.Index).Value = Math.Round(Per, 2) + [rem]
+                row.Cells(MustPayColumn.Index).Value = Math.Round(Per, 2) + [rem]
+            End If
+        End If
+    End Sub
+
+    Private Sub NextButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NextButton.Click
+
+        SaveAndPay(False, True, Nothing, InvoiceType.Sales)
+
+    End Sub
+
+    Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
+        SaveAndPay(False, False, False, InvoiceType.Sales)
+    End Sub
+
+    Private Sub PaidButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaidButton.Click
+        SaveAndPay(True, False, Nothing, InvoiceType.Sales)
+    End Sub
+
+
+    Private Sub PreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewToolStripMenuItem.Click
+        ' When SplitExpand is set and the menu item has sub-items, clicking the parent item prints
+        ' nothing. The sub-items handle it.
+        If SplitExpand Then
+            If PreviewToolStripMenuItem.DropDownItems Is Nothing OrElse PreviewToolStripMenuItem.DropDownItems.Count = 0 Then
+                Print(True, InvoiceType.Sales, Nothing, Nothing, Nothing)
+            End If
+        Else
+            Print(True, InvoiceType.Sales, Nothing, Nothing, Nothing)
+        End If
+    End Sub
+
+    Private Sub PrintToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click
+        Print(False, InvoiceType.Sales, Nothing, Nothing, Nothing)
+    End Sub
+
+    Private Sub SavePrintToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SavePrintToolStripMenuItem.Click
+        SaveAndPay(False, False, True, InvoiceType.Sales)
+    End Sub
+
+
+    Private Sub PreviewDOToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PreviewDOToolStripMenuItem.Click
+        If SplitExpand Then
+            If PreviewDOToolStripMenuItem.DropDownItems Is Nothing OrElse PreviewDOToolStripMenuItem.DropDownItems.Count = 0 Then
+                Print(True, InvoiceType.DeliveryOrder, Nothing, Nothing, Nothing)
+            End If
+        Else
+            Print(True, InvoiceType.DeliveryOrder, Nothing, Nothing, Nothing)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Matches the product number ignoring case and returns the first match, or Nothing when no row
+    ''' has it.
+    ''' </summary>
+    Private Function FindRow(ByVal pro As Product) As DataGridViewRow
+        For x As Integer = 0 To VDataGridView1.Rows.Count - 1
+            If VDataGridView1.Rows(x).Cells(ProductNoColumn.Index).Value.ToString.ToUpper = pro.ProductNo.ToUpper Then
+                Return VDataGridView1.Rows(x)
+            End If
+        Next
+        Return Nothing
+    End Function
+
+End Class

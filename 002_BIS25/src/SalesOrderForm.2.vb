@@ -1,0 +1,393 @@
+Imports DevExpress.XtraEditors.Filtering
+Imports ZENTAVIO
+Imports ZENTAVIO.AlriVio
+Imports IxroRel
+Imports IxroRel.Control
+Imports IxroRel.Tools
+Imports DevExpress.XtraEditors
+Imports IxroRel.AdoNetOOP
+Imports DevExpress.XtraEditors.Controls
+Imports DevExpress.XtraEditors.Repository
+
+
+Partial Public Class SalesOrderForm
+    Inherits XtraForm
+
+    Private Function LoadDetail(ByVal sd As SalesOrderDetail, ByVal dtcomb As DataTable, ByVal SNList As List(Of ProductSerialNumberInherit), ByVal ProductList As List(Of Product), ByVal ProductUnitlist As List(Of ProductUnit), ByVal ProductDetailList As List(Of ProductDetail), ByVal IsParent As Boolean) As DataGridViewRow
+        Dim p As Product
+        Dim row As DataGridViewRow
+        Dim i As Integer = VDataGridView1.Rows.Add()
+        row = VDataGridView1.Rows(i)
+        row.Tag = sd
+        ' A line that has already shipped stock cannot have its product changed.
+        If sd.QtyShipped > 0 Then row.Cells(ProductIDColumn.Index).ReadOnly = True
+        p = Nothing
+        ' Without a preloaded product list, each detail reads its product from the database one at
+        ' a time.
+        If ProductList Is Nothing Then
+            p = SQL.SelectObject(Of Product)(DbColumns.ProductNo, sd.ProductNo)
+        Else
+            p = (From x In ProductList Where x.Product_No = sd.ProductNo Select x).FirstOrDefault
+        End If
+        If Not IsParent Then SetRowVisibility(p, row)
+        ' The saved detail values below are written after UpdateRow, so the row shows the order's
+        ' stored figures rather than anything UpdateRow filled in. CalculateRow then runs on those
+        ' figures.
+        UpdateRow(i, p, ProductList, ProductUnitlist, ProductDetailList, False)
+        row.Cells(DetailNoColumn.Index).Value = sd.SalesOrderDetailNo
+        row.Cells(IsTaxableColumn.Index).Value = sd.IsTaxable
+        row.Cells(UnitColumn.Index).Value = sd.UnitName
+        row.Cells(ProductNameColumn.Index).Value = sd.ProductName
+        row.Cells(PriceColumn.Index).Value = sd.Price
+        row.Cells(DiscountColumn.Index).Value = sd.Discount
+        row.Cells(SubTotalColumn.Index).Value = sd.Total
+        row.Cells(DiscountValueColumn.Index).Value = sd.DiscountValue
+        row.Cells(QtyColumn.Index).Value = sd.Qty
+        row.Cells(QtyReceivedColumn.Index).Value = sd.QtyShipped
+        row.Cells(IsClosedColumn.Index).Value = sd.IsClosed
+        row.Cells(SalesQuotationNoColumn.Index).Value = sd.SalesQuotationNo
+        row.Cells(SalesQuotationDetailNoColumn.Index).Value = sd.SalesQuotationDetailNo
+        row.Cells(WarehouseColumn.Index).Value = sd.WarehouseNo
+        ' A missing PO quantity shows as 0 rather than an empty cell.
+        If sd.POQty IsNot Nothing Then row.Cells(POQtyColumn.Index).Value = sd.POQty Else row.Cells(POQtyColumn.Index).Value = 0
+        If sd.CancelIndentDate IsNot Nothing Then row.Cells(CancelDateColumn.Index).Value = sd.CancelIndentDate
+        If sd.QtyShipped > 0 Then row.Cells(ProductNoColumn.Index).ReadOnly = True
+        row.Cells(WeightColumn.Index).Value = sd.Weight
+        row.Cells(LengthColumn.Index).Value = sd.Length
+        row.Cells(WidthColumn.Index).Value = sd.Width
+        row.Cells(HeightColumn.Index).Value = sd.Height
+        CalculateRow(i)
+        ' Control types 2 and 3 keep serial numbers as a list matched on product, order and detail
+        ' number, and also collect them in AllRowSN. Type 6 keeps them as a DataTable.
+        If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+            Dim tmp As List(Of ProductSerialNumberInherit) = (From sn In SNList Where sn.Product_No = sd.ProductNo And sn.SONo = sd.SalesOrderNo And sn.SalesOrderDetailNo = sd.SalesOrderDetailNo Select sn).ToList
+
+            row.Cells(SerialNumberColumn.Index).Tag = tmp
+            If tmp IsNot Nothing Then AllRowSN.AddRange(tmp)
+        ElseIf p.ProductControlTypeNo = 6 Then
+            ' CopyToDataTable throws on an empty row array, so the tag is set only when this
+            ' detail has at least one matching row.
+            Dim dr() As DataRow = dtcomb.Select(DbColumns.SalesOrderDetailNo & "='" & sd.SalesOrderDetailNo & "'")
+            If dr.Length > 0 Then row.Cells(SerialNumberColumn.Index).Tag = dr.CopyToDataTable
+            dr = Nothing
+        End If
+        Return row
+    End Function
+    Private Sub WarehouseTransferForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        If Not IsInitializing Then SetStatusLoading()
+        SetbuttonBackColor()
+
+        SetFormIcon(Me)
+        Dim objs As List(Of Object) = SQL.SelectTable(Of Customer, Currency, Term, ShippingType, Shipment, Salesman, Warehouse)()
+        ValidateCheckBox.Visible = SQL.HasOtherModule(15)
+        ValidateCheckBox.Enabled = ValidateCheckBox.Visible
+
+        Dim IsView As Boolean = True
+        If SQL.HasOtherModule(45) Then
+            IsView = False
+        End If
+        ' Printing stays on unless module 45 is held, or the edited order has been validated while
+        ' module 125 is not held.
+        If EditedObject Is Nothing OrElse SQL.HasOtherModule(125) OrElse Not _EditedObject.HasValidate Then
+        Else
+            IsView = False
+        End If
+
+        PreviewToolStripMenuItem.Enabled = IsView
+        PrintToolStripMenuItem.Enabled = IsView
+        
+
+        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(57)
+        Binding.BindCustomerToComboBox(CustomerMultiColumnComboBox, objs.OfType(Of Customer).ToList)
+        Binding.BindCurrencyToComboBox(CurrencyMultiColumnComboBox, objs.OfType(Of Currency).ToList)
+        Binding.BindTermsToComboBox(TermsMultiColumnComboBox, objs.OfType(Of Term).ToList)
+        Binding.BindShippingTypeToComboBox(FOBMultiColumnComboBox, objs.OfType(Of ShippingType).ToList)
+        Binding.BindShipmentToComboBox(ShipViaMultiColumnComboBox, objs.OfType(Of Shipment).ToList)
+        Binding.BindSalesmanToComboBox(SalesManNoMultiColumnComboBox, objs.OfType(Of Salesman).ToList)
+        Binding.BindBranchToComboBox(BranchMultiColumnComboBox)
+        ' Only a new order defaults to the user's branch. An existing order keeps its own branch.
+        If _State = StatusForm.Add Then BranchMultiColumnComboBox.SelectedValue = SQL.LoginUser.BranchNo
+
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(135)
+
+
+        
+        WarehouseColumn.DisplayMember = DbColumns.WarehouseName
+        WarehouseColumn.ValueMember = DbColumns.WarehouseNo
+        WarehouseColumn.DataSource = objs.OfType(Of Warehouse).ToList
+
+        ' Columns are typed and formatted before LoadData fills the rows, so loaded values come in
+        ' as Decimal and Date with the set formats.
+        QtyColumn.ValueType = GetType(Decimal)
+        QtyColumn.DefaultCellStyle.Format = DecimalFormat
+
+        QtyReceivedColumn.ValueType = GetType(Decimal)
+        QtyReceivedColumn.DefaultCellStyle.Format = DecimalFormat
+
+        PriceColumn.ValueType = GetType(Decimal)
+        PriceColumn.DefaultCellStyle.Format = DecimalFormat
+        
+        SubTotalColumn.ValueType = GetType(Decimal)
+        SubTotalColumn.DefaultCellStyle.Format = DecimalFormat
+
+        POQtyColumn.ValueType = GetType(Decimal)
+        POQtyColumn.DefaultCellStyle.Format = DecimalFormat
+           
+        CancelDateColumn.ValueType = GetType(Date)
+        CancelDateColumn.DefaultCellStyle.Format = MySettings.DateFormat
+
+
+        WeightColumn.ValueType = GetType(Decimal)
+        WeightColumn.DefaultCellStyle.Format = DecimalFormat
+
+        LengthColumn.ValueType = GetType(Decimal)
+        LengthColumn.DefaultCellStyle.Format = DecimalFormat
+
+        WidthColumn.ValueType = GetType(Decimal)
+        WidthColumn.DefaultCellStyle.Format = DecimalFormat
+
+        HeightColumn.ValueType = GetType(Decimal)
+        HeightColumn.DefaultCellStyle.Format = DecimalFormat
+
+        TermsMultiColumnComboBox.SelectedIndex = 0
+        RateMultiTypeTextBox.Text = "1"
+
+        If _State = StatusForm.Edit Then
+            POQtyColumn.Visible = True
+            CancelDateColumn.Visible = True
+            If _EditedObject IsNot Nothing Then LoadData(_EditedObject)
+        ElseIf _State = StatusForm.View Then
+            If Not _EditedUserLog Is Nothing Then
+                If Not _EditedUserLog.OldObject Is Nothing Then
+                    ' View mode rebuilds the form from the logged old object and turns off saving.
+                    Dim obj As List(Of Object) = SQL.DeSerializeXMLToObjectFromSQL(_EditedUserLog.OldObject.ToString, ListType)
+                    LoadLogData(obj)
+                End If
+            End If
+            SaveButton.Enabled = False
+            NextButton.Enabled = SaveButton.Enabled
+            SplitButton2.Enabled = False
+
+        Else
+            ' Only a new order gets a generated number.
+            PurchaseNoMultiTypeTextBox.Text = SQL.GenerateID(Of SalesOrder)(DbColumns.SalesOrderID, PrimaryColumns.StrSalesOrderNo)
+        End If
+        ClosePOCheckBox.Visible = SQL.HasOtherModule(_allowCloseSOOtherModule)
+        ShowType = MySettings.ShowItemDetailType
+        DatagridviewShowColumn(ShowType)
+
+        AddPriviewFileName()
+        If Not IsInitializing Then SetStatusReady()
+    End Sub
+    Private Sub AddPriviewFileName()
+        Dim AllInv = SQL.AllInvoiceTemplate
+
+        If AllInv IsNot Nothing AndAlso AllInv.Count > 0 Then
+            Dim SOInv = (From inv In AllInv Where inv.FormNo = FormsCons.SO_Form Select inv).ToList
+            If SOInv IsNot Nothing AndAlso SOInv.Count > 0 Then
+                ' The template marked default is used, or the first one when none is marked.
+                DefaultSOInvoice = (From inv In SOInv Where inv.IsDefault = True Select inv).FirstOrDefault
+                If DefaultSOInvoice Is Nothing Then DefaultSOInvoice = SOInv(0)
+                ' The template submenu appears only when there is more than one choice. Each
+                ' item's Name carries the file name that the click handler passes to Print.
+                If SOInv.Count > 1 Then
+                    For Each inv In SOInv
+                        Dim Purchase = New ToolStripMenuItem(inv.ReportName, Nothing, AddressOf PreviewPurchaseFileNameClick)
+                        Purchase.Name = inv.FileName
+                        Purchase.BackColor = MainForm.ThemeColor
+                        PreviewToolStripMenuItem.DropDownItems.Add(Purchase)
+                    Next
+
+                End If
+
+            End If
+        End If
+    End Sub
+    Private Sub PreviewPurchaseFileNameClick(ByVal sender As Object, ByVal e As EventArgs)
+
+        Dim fname As ToolStripMenuItem = sender
+
+        Print(True, Nothing, fname.Name)
+    End Sub
+    Private Sub CategoryForm_StatusFormChanged(ByVal sender As System.Object, ByVal e As StatusForm) Handles Me.StatusFormChanged
+        If e = StatusForm.Add Then
+            Text = "SO [Baru]"
+        ElseIf e = StatusForm.View Then
+            Text = "SO [View]"
+        Else
+            Text = "SO [Ubah]"
+        End If
+
+    End Sub
+    Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+        DialogResult = DialogResult.Cancel
+        Me.Close()
+    End Sub
+    Private Function CheckCode(ByVal List As List(Of SalesOrder)) As Boolean
+        ' Returns True when this order number is already used in the selected branch.
+        Dim r = (From x In List Where x.SalesOrderNo = PurchaseNoMultiTypeTextBox.Text And x.BranchNo = BranchMultiColumnComboBox.SelectedValue Select x)
+        If r.Count > 0 Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+    Private Sub CalculateRow(ByVal RowIndex As Integer)
+        Dim row As DataGridViewRow = VDataGridView1.Rows(RowIndex)
+        Dim discp As String = ""
+        Dim price As Decimal = 0
+        Dim qty As Decimal = 0
+        If row.Cells(DiscountColumn.Index).Value IsNot Nothing Then
+            discp = row.Cells(DiscountColumn.Index).Value.ToString
+        End If
+        If row.Cells(PriceColumn.Index).Value IsNot Nothing Then
+            If row.Cells(PriceColumn.Index).Value.ToString <> "" Then
+                price = row.Cells(PriceColumn.Index).Value
+            End If
+        End If
+        If row.Cells(QtyColumn.Index).Value IsNot Nothing Then
+            If row.Cells(QtyColumn.Index).Value.ToString <> "" Then
+                qty = row.Cells(QtyColumn.Index).Value
+            End If
+        End If
+        ' The discount is worked out per unit from the price, e.g. price 100 with a 10% discount
+        ' gives 10, so qty 2 gives 2 * (100 - 10) = 180.
+        Dim discval As Decimal = Query.GetDiscountValue(discp, price)
+        row.Cells(DiscountValueColumn.Index).Value = discval
+        Dim subt As Decimal = qty * (price - discval)
+        ' Rows with no product in the tag keep the plain qty * net price subtotal.
+        If row.Cells(ProductIDColumn.Index).Tag IsNot Nothing Then
+            Dim p As Product = row.Cells(ProductIDColumn.Index).Tag
+            ' Method 2 multiplies by weight. An empty weight makes the subtotal 0, e.g. 180 at
+            ' weight 1.5 gives 270.
+            If p.SalesCalculationMethodNo = 2 Then
+                If row.Cells(WeightColumn.Index).Value IsNot Nothing AndAlso row.Cells(WeightColumn.Index).Value.ToString <> "" Then
+                    subt = subt * row.Cells(WeightColumn.Index).Value
+                Else
+                    subt = 0
+                End If
+            ElseIf p.SalesCalculationMethodNo = 3 Then
+                Dim l As Decimal = 0
+                Dim w As Decimal = 0
+                Dim h As Decimal = 0
+                If row.Cells(LengthColumn.Index).Value IsNot Nothing AndAlso row.Cells(LengthColumn.Index).Value.ToString <> "" Then
+                    l = row.Cells(LengthColumn.Index).Value
+                End If
+                If row.Cells(WidthColumn.Index).Value IsNot Nothing AndAlso row.Cells(WidthColumn.Index).Value.ToString <> "" Then
+                    w = row.Cells(WidthColumn.Index).Value
+                End If
+                If row.Cells(HeightColumn.Index).Value IsNot Nothing AndAlso row.Cells(HeightColumn.Index).Value.ToString.Trim <> "" Then
+                    h = row.Cells(HeightColumn.Index).Value
+                End If
+                subt = subt * l * w * h
+            ElseIf p.SalesCalculationMethodNo = 4 Then
+                Dim l As Decimal = 0
+                Dim w As Decimal = 0
+                Dim h As Decimal = 0
+                If row.Cells(LengthColumn.Index).Value IsNot Nothing AndAlso row.Cells(LengthColumn.Index).Value.ToString <> "" Then
+                    l = row.Cells(LengthColumn.Index).Value
+                End If
+                If row.Cells(WidthColumn.Index).Value IsNot Nothing AndAlso row.Cells(WidthColumn.Index).Value.ToString <> "" Then
+                    w = row.Cells(WidthColumn.Index).Value
+                End If
+                If row.Cells(HeightColumn.Index).Value IsNot Nothing AndAlso row.Cells(HeightColumn.Index).Value.ToString.Trim <> "" Then
+                    h = row.Cells(HeightColumn.Index).Value
+                End If
+                If row.Cells(WeightColumn.Index).Value IsNot Nothing AndAlso row.Cells(WeightColumn.Index).Value.ToString <> "" Then
+                    subt = subt * row.Cells(WeightColumn.Index).Value
+                Else
+                    subt = 0
+                End If
+                subt = subt * l * w * h
+            End If
+        End If
+        row.Cells(SubTotalColumn.Index).Value = subt
+        ' When the form is not taxable, the row's tax cell is left unchanged rather than cleared.
+        If IsTaxableCheckBox.Checked Then
+            Dim tax As Decimal = 0
+            If TaxMultiTypeTextBox.Text.Trim <> "" Then
+                tax = TaxMultiTypeTextBox.TextToDecimal
+            End If
+            If row.Cells(IsTaxableColumn.Index).Value Then
+                ' Tax is a percentage of the line subtotal, e.g. 180 at 10 gives 18.
+                row.Cells(TaxValueColumn.Index).Value = (subt * tax) / 100
+            Else
+                row.Cells(TaxValueColumn.Index).Value = 0
+            End If
+        End If
+
+    End Sub
+    Private Sub CalculateTotal()
+
+        Dim total As Decimal = 0
+        Dim total_tax As Decimal = 0
+        Dim taxp As Decimal = 0
+        Dim freight As Decimal = 0
+        If TaxMultiTypeTextBox.Text.Trim <> "" Then
+            taxp = TaxMultiTypeTextBox.TextToDecimal
+        End If
+        If FreightMultiTypeTextBox.Text.Trim <> "" Then
+            freight = FreightMultiTypeTextBox.TextToDecimal
+        End If
+        If VDataGridView1.Rows.Count > 0 Then
+
+            For Each row As DataGridViewRow In VDataGridView1.Rows
+                If row.IsNewRow Then Continue For
+                Dim subt As Decimal = 0
+                Dim tax As Decimal = 0
+                If row.Cells(SubTotalColumn.Index).Value IsNot Nothing Then
+                    If row.Cells(SubTotalColumn.Index).Value.ToString.Trim <> "" Then
+                        subt = row.Cells(SubTotalColumn.Index).Value
+                        total = total + subt
+                    End If
+                End If
+                ' The header discount is taken off each line before tax, so tax is charged on the
+                ' discounted amount. For example, 200 with 10% off at 10% tax gives 18.
+                Dim amount = subt - BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, subt)
+                If row.Cells(IsTaxableColumn.Index).Value Then
+                    tax = (amount * taxp) / 100
+                Else
+                    tax = 0
+                End If
+                total_tax = total_tax + tax
+
+            Next
+            SubTotalMultiTypeTextBox.Text = total.ToString(DecimalFormat)
+            If IsTaxableCheckBox.Checked Then
+                ' The tax box is blanked only when no tax arose and no rate was entered. A rate
+                ' that yields zero still shows 0.
+                If total_tax = 0 And TaxMultiTypeTextBox.Text.Trim = "" Then
+                    TaxValueMultiTypeTextBox.Text = ""
+                    total_tax = 0
+                Else
+                    TaxValueMultiTypeTextBox.Text = total_tax.ToString(DecimalFormat)
+                End If
+            Else
+                TaxValueMultiTypeTextBox.Text = ""
+                total_tax = 0
+            End If
+
+            Dim discval As Decimal = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, total)
+            ' The value is not overwritten while the user is typing in the discount value box.
+            If Not DiscountValueMultiTypeTextBox.Focused Then
+                DiscountValueMultiTypeTextBox.Text = discval.ToString(DecimalFormat)
+            End If
+            ' Grand total = subtotal - header discount + tax + freight, e.g. 200 - 20 + 18 + 5 =
+            ' 203.
+            GrandTotalMultiTypeTextBox.Text = (total - discval + total_tax + freight).ToString(DecimalFormat)
+        Else
+            ' With no rows, both subtotal and grand total show only the freight.
+            SubTotalMultiTypeTextBox.Text = freight.ToString(DecimalFormat)
+            GrandTotalMultiTypeTextBox.Text = freight.ToString(DecimalFormat)
+            If IsTaxableCheckBox.Checked Then
+                TaxValueMultiTypeTextBox.Text = total_tax.ToString(DecimalFormat)
+            Else
+                TaxValueMultiTypeTextBox.Text = ""
+            End If
+
+        End If
+
+    End Sub
+
+
+End Class

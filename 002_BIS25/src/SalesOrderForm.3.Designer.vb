@@ -1,0 +1,4 @@
+Partial Class SalesOrderForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class SalesReturnForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents AdjustmentNoMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents CloseButton As System.Windows.Forms.Button
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TransferDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents VDataGridView1 As IxroRel.Control.VDataGridView
+    Friend WithEvents InfoLabel As System.Windows.Forms.Label
+    Friend WithEvents IsTaxableCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents TaxMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents GrandTotalMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents TaxValueMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents PPNLabel As System.Windows.Forms.Label
+    Friend WithEvents SubTotalMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents BrowseDOToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BrowseSIToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitButton1 As IxroRel.Control.SplitButton
+    Friend WithEvents BrowseSupplierButton As System.Windows.Forms.Button
+    Friend WithEvents SupplierMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents RateMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents RealizeAccountMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents SalesDiscountMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents DiscountValueMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents DiscountMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents APAccountMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents SplitButton2 As IxroRel.Control.SplitButton
+    Friend WithEvents PreviewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SavePrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NextButton As System.Windows.Forms.Button
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents AddButton As System.Windows.Forms.Button
+    Friend WithEvents BarcodeMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents ValidateCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents DescriptionMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents InsertClipboardButton As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,4 @@
+Partial Class SettingForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

@@ -1,0 +1,528 @@
+Imports IxroRel.AdoNetOOP
+Imports System.Windows.Forms
+Imports ZENTAVIO.AlriVio
+Imports DevExpress.XtraReports.UI
+Imports BIS25.BISGlobalFunction
+Imports BIS25.MessageBox
+Imports IxroRel.Control
+
+Partial Public Class SupplierPaymentForm
+  Inherits DevExpress.XtraEditors.XtraForm
+
+
+  ''' <summary>
+  ''' Recomputes the owing, discount date and discount value of one invoice row from its purchase's
+  ''' payment term. It reads the Purchase from the tag on the invoice ID cell, so that tag must
+  ''' already be set. In edit mode the saved SupplierPaymentDetail in row.Tag changes the owing.
+  ''' </summary>
+  Private Sub CalculateTerm(ByVal RowIdx As Integer)
+    Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
+    Dim Purchase = CType(row.Cells(InvoiceIDColumn.Index).Tag, Purchase)
+    ' The term is looked up on every call, so recalculating the whole grid costs one lookup per
+    ' row.
+    Dim Term1 = SQL.SelectObject(Of Term)(DbColumns.TermNo, Purchase.TermNo, "")
+
+    If Term1.IsCOD Then
+      'Diskon sudah di berikan pada faktur ketika faktur di buat
+      row.Cells(DiscountDateColumn.Index).Value = Nothing
+      row.Cells(DiscountValueColumn.Index).Value = Nothing
+      If _State = StatusForm.Add Then
+        row.Cells(OwingColumn.Index).Value = Purchase.MustPay
+      Else
+        'penerimaan pembayaran ini adalah pelunasan seluruhnya
+        Dim TotalBayar As Decimal = 0
+        'Mengecek apakah ini pelunasan
+        If row.Cells(PaidAmountColumn.Index).Value IsNot Nothing Then
+          TotalBayar = CType(row.Cells(PaidAmountColumn.Index).Value, Decimal)
+        End If
+
+        ' The amount already in the paid cell is added back onto MustPay. Example: MustPay 0 and
+        ' paid 500 shows an owing of 500.
+        row.Cells(OwingColumn.Index).Value = Purchase.MustPay + TotalBayar
+      End If
+
+    Else
+      ' The due date is the purchase date plus PaidWithin days, with the time dropped. The
+      ' comparison below is strict, so paying on the due date still earns the discount. Example:
+      ' bought on the 10th with PaidWithin 14 gives a due date of the 24th; paying on the 24th
+      ' gets the discount and paying on the 25th does not.
+      Dim DueDate As Date = Purchase.PurchaseDate.AddDays(Term1.PaidWithin).Date
+      If PaymentDateTimePicker.Value.Date > DueDate.Date Then  ' ini berarti tidak dapat diskon lagi
+        'penerimaan pembayaran ini adalah pelunasan
+        If _State = StatusForm.Add Then
+          row.Cells(OwingColumn.Index).Value = Purchase.MustPay
+        Else
+          If TypeOf row.Tag Is SupplierPaymentDetail Then
+            Dim SPDetail = CType(row.Tag, SupplierPaymentDetail)
+            ' Past the discount date no discount applies, so the discount this saved payment took
+            ' is added back into the owing. Example: Amount 900, TermDiscountValue 100, MustPay 0
+            ' gives owing 1000.
+            row.Cells(OwingColumn.Index).Value = (SPDetail.Amount + SPDetail.TermDiscountValue) + Purchase.MustPay
+          Else
+            row.Cells(OwingColumn.Index).Value = Purchase.MustPay
+          End If
+        End If
+        row.Cells(DiscountDateColumn.Index).Value = Nothing
+        row.Cells(DiscountValueColumn.Index).Value = Nothing
+      Else
+        ' The discount is worked out from GrandTotal, not from the remaining MustPay.
+        Dim DiskonValue As Decimal = Query.GetDiscountValue(Term1.PaymentDiscount, Purchase.GrandTotal)
+
+        row.Cells(DiscountDateColumn.Index).Value = DueDate
+        row.Cells(DiscountValueColumn.Index).Value = DiskonValue
+
+        If _State = StatusForm.Add Then ' Tambah Pelunasan
+          Dim TotalBayar As Decimal = 0
+          row.Cells(OwingColumn.Index).Value = Purchase.MustPay
+          'Mengecek apakah ini pelunasan
+          If row.Cells(PaidAmountColumn.Index).Value IsNot Nothing Then
+            TotalBayar = CType(row.Cells(PaidAmountColumn.Index).Value, Decimal)
+          End If
+          ' The paid amount is capped at the owing, so after this step a paid cell never exceeds
+          ' the owing on this row.
+          If TotalBayar > CType(row.Cells(OwingColumn.Index).Value, Decimal) Then
+            row.Cells(PaidAmountColumn.Index).Value = row.Cells(OwingColumn.Index).Value
+          End If
+        Else 'Edit Pelunasan
+          If TypeOf row.Tag Is SupplierPaymentDetail Then
+            Dim SPDetail = CType(row.Tag, SupplierPaymentDetail)
+            ' Ditambahkan SPDetail.Amount karena di dalam ipdetail MUI tidak disimpan nilai SPDetail.Amount nya
+            row.Cells(OwingColumn.Index).Value = SPDetail.Amount + Purchase.MustPay + DiskonValue
+            Dim TotalBayar As Decimal = 0
+            'Mengecek apakah ini pelunasan
+            If row.Cells(PaidAmountColumn.Index).Value IsNot Nothing Then
+              TotalBayar = CType(row.Cells(PaidAmountColumn.Index).Value, Decimal)
+            End If
+            If TotalBayar > CType(row.Cells(OwingColumn.Index).Value, Decimal) Then
+              row.Cells(PaidAmountColumn.Index).Value = row.Cells(OwingColumn.Index).Value
+            End If
+          Else
+            Dim TotalBayar As Decimal = 0
+            row.Cells(OwingColumn.Index).Value = Purchase.MustPay + DiskonValue
+            'Mengecek apakah ini pelunasan
+            If row.Cells(PaidAmountColumn.Index).Value IsNot Nothing Then
+              TotalBayar = CType(row.Cells(PaidAmountColumn.Index).Value, Decimal)
+            End If
+            If TotalBayar > CType(row.Cells(OwingColumn.Index).Value, Decimal) Then
+              row.Cells(PaidAmountColumn.Index).Value = row.Cells(OwingColumn.Index).Value
+            End If
+          End If
+        End If
+      End If
+    End If
+
+  End Sub
+
+  Private Sub CalculateTerm()
+    For Each row As DataGridViewRow In VDataGridView1.Rows
+      ' The new-row placeholder carries no Purchase tag and is skipped.
+      If row.IsNewRow Then Continue For
+      CalculateTerm(row.Index)
+    Next
+  End Sub
+
+  ''' <summary>
+  ''' Fills an invoice row from a DataRow, a DataRowView or a Purchase. Any other value, including
+  ''' Nothing, clears the row. The clearing branch leaves the down payment and paid cells as they
+  ''' are.
+  ''' </summary>
+  Private Sub UpdateRow(ByVal RowIdx As Integer, ByVal obj As Object)
+    Dim Entity As Purchase = Nothing
+    If TypeOf obj Is DataRow Then
+      Entity = SQL.ConvertToObject(Of Purchase)(CType(obj, DataRow))
+    ElseIf TypeOf obj Is DataRowView Then
+      Entity = SQL.ConvertToObject(Of Purchase)(CType(obj, DataRowView).Row)
+    ElseIf TypeOf obj Is Purchase Then
+      Entity = CType(obj, Purchase)
+    End If
+    If Entity IsNot Nothing Then
+      Dim Row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
+      Row.Cells(InvoiceNoColumn.Index).Value = Entity.PurchaseNo
+      Row.Cells(InvoiceIDColumn.Index).Value = Entity.PurchaseID
+      ' CalculateTerm reads the Purchase back from this tag, so it has to be set before the call
+      ' below.
+      Row.Cells(InvoiceIDColumn.Index).Tag = Entity
+      ' Choosing an invoice resets the row's down payment to zero.
+      Row.Cells(DPColumn.Index).Value = 0
+      Row.Cells(InvoiceDateColumn.Index).Value = Entity.PurchaseDate
+      Row.Cells(DueDateColumn.Index).Value = Entity.DueDate
+      Row.Cells(AmountColumn.Index).Value = Entity.GrandTotal
+      Row.Cells(OwingColumn.Index).Value = Entity.MustPay
+
+      ' This runs last because it overwrites the owing just set from MustPay and may cap the paid
+      ' amount.
+      CalculateTerm(Row.Index)
+    Else
+      Dim Row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
+      Row.Cells(InvoiceNoColumn.Index).Value = Nothing
+      Row.Cells(InvoiceIDColumn.Index).Value = Nothing
+      Row.Cells(InvoiceIDColumn.Index).Tag = Nothing
+      Row.Cells(InvoiceDateColumn.Index).Value = Nothing
+      Row.Cells(DueDateColumn.Index).Value = Nothing
+      Row.Cells(AmountColumn.Index).Value = Nothing
+      Row.Cells(OwingColumn.Index).Value = Nothing
+      Row.Cells(DiscountDateColumn.Index).Value = Nothing
+      Row.Cells(DiscountValueColumn.Index).Value = Nothing
+    End If
+
+  End Sub
+
+  ''' <summary>
+  ''' Fills a purchase return row. The date and total are stored as formatted text, and Print turns
+  ''' them back into values with CDate and CDec. Both formats must therefore parse under the current
+  ''' culture.
+  ''' </summary>
+  Private Sub UpdateReturnRow(ByVal RowIdx As Integer, ByVal obj As Object)
+    Dim Entity As PurchaseReturn = Nothing
+    If TypeOf obj Is DataRow Then
+      Entity = SQL.ConvertToObject(Of PurchaseReturn)(CType(obj, DataRow))
+    ElseIf TypeOf obj Is DataRowView Then
+      Entity = SQL.ConvertToObject(Of PurchaseReturn)(CType(obj, DataRowView).Row)
+    ElseIf TypeOf obj Is PurchaseReturn Then
+      Entity = CType(obj, PurchaseReturn)
+    End If
+    If Entity IsNot Nothing Then
+      Dim Row = VDataGridView2.Rows(RowIdx)
+      Row.Cells(ReturnNoDataGridViewTextBoxColumn.Index).Value = Entity.PurchaseReturnNo
+      Row.Cells(ReturnIDVDataGridViewTextboxButtonColumn.Index).Value = Entity.PurchaseReturnID
+      Row.Cells(ReturnDateDataGridViewTextBoxColumn.Index).Value =
+        Entity.PurchaseReturnDate.ToString(MySettings.DateFormat)
+      Row.Cells(TotalReturnVDataGridViewMultiTypeTextBoxColumn.Index).Value =
+        Entity.TotalReturn.ToString(GlobalModule.DecimalFormat)
+
+    Else
+      Dim Row = VDataGridView2.Rows(RowIdx)
+      Row.Cells(ReturnNoDataGridViewTextBoxColumn.Index).Value = Nothing
+      Row.Cells(ReturnIDVDataGridViewTextboxButtonColumn.Index).Value = Nothing
+      Row.Cells(ReturnDateDataGridViewTextBoxColumn.Index).Value = Nothing
+      Row.Cells(TotalReturnVDataGridViewMultiTypeTextBoxColumn.Index).Value = Nothing
+    End If
+
+  End Sub
+
+  ''' <summary>
+  ''' Sums the paid amounts of ticked invoice rows only. Empty or blank paid cells add nothing.
+  ''' </summary>
+  Private Sub CalculateTotal()
+    CalculateDP()
+    Dim TotalPayment As Decimal = 0
+
+    If VDataGridView1.Rows.Count > 0 Then
+      For i As Integer = 0 To VDataGridView1.Rows.Count - 1
+        If VDataGridView1.Rows(i).IsNewRow Then Continue For
+        ' An unset check cell converts to False, so rows that were never ticked are left out of
+        ' the total.
+        If CType(VDataGridView1.Rows(i).Cells(CheckedColumn.Index).Value, Boolean) = False Then Continue For
+
+        Dim PayAmount As Decimal = 0, Owing As Decimal = 0
+
+        If VDataGridView1.Rows(i).Cells(PaidAmountColumn.Index).Value IsNot Nothing Then
+          If VDataGridView1.Rows(i).Cells(PaidAmountColumn.Index).Value.ToString.Trim <> "" Then
+            PayAmount = CDec(VDataGridView1.Rows(i).Cells(PaidAmountColumn.Index).Value)
+            TotalPayment += PayAmount
+          End If
+        End If
+
+      Next
+
+      Dim Rate As Decimal = 1
+
+      If RateMultiTypeTextBox.Text.Trim <> "" And RateMultiTypeTextBox.Text.Trim <> "0" Then
+        Rate = RateMultiTypeTextBox.TextToDecimal
+      End If
+
+      TotalPaymentMultiTypeTextBox.Text = TotalPayment.ToString(DecimalFormat)
+
+    Else
+      TotalPaymentMultiTypeTextBox.Text = "0"
+      If ChequeNoMultiTypeTextBox.Text.Trim <> "" Then
+        ChequeAmountMultiTypeTextBox.Text = "1"
+      Else
+        ChequeAmountMultiTypeTextBox.Text = ""
+      End If
+
+    End If
+
+  End Sub
+
+  Private Sub CloseButton_Click(sender As Object, e As EventArgs) Handles CloseButton.Click
+    DialogResult = System.Windows.Forms.DialogResult.Cancel
+    Close()
+  End Sub
+
+  ''' <summary>
+  ''' Builds the payment voucher. Ticked invoice rows come first, then every down payment row (these
+  ''' have no tick filter), then ticked return rows. The form totals are copied onto each row for
+  ''' the report.
+  ''' </summary>
+  Public Sub Print(isPreview As Boolean, Optional SupplierPayment As String = Nothing, Optional InvoiceFileName As String = Nothing)
+    Dim key As String
+    Dim InvoiceNo As String = ""
+
+    Dim X As Query.OtherModuleItemTypes = Query.OtherModuleItemTypes.Faktur_Penerimaan_Kas_Pelunasan_Supplier
+
+    Dim InvoiceArray As New List(Of PrintSupplierPaymentInvoice)
+    Dim Collection As IEnumerable(Of ReportForm)
+
+    If SupplierPayment IsNot Nothing Then
+      InvoiceNo = SupplierPayment
+    Else
+      If _EditedObject IsNot Nothing Then InvoiceNo = _EditedObject.SupplierPaymentNo
+    End If
+
+    ' Previewing is always allowed. Printing is refused once the payment has been printed before,
+    ' but only when the reprint module is set up for supplier payments.
+    If isPreview = False Then
+      If SQL.HasOtherModule(X, Query.ObjectTypes.SupplierPayment) Then
+        Dim SalesPayment = SQL.SelectObject(Of SupplierPayment)(DbColumns.SupplierPaymentNo, InvoiceNo, "")
+        If SalesPayment IsNot Nothing Then
+          If SalesPayment.TotalPrint > 0 Then
+            ShowDonotHaveReprintSalesAuthorize(SalesPayment.SupplierPaymentID)
+            Exit Sub
+          End If
+        End If
+      End If
+    End If
+
+
+    For Each row As DataGridViewRow In VDataGridView1.Rows
+      If row.IsNewRow Then Continue For
+      Dim Inv As New PrintSupplierPaymentInvoice
+
+      If CType(row.Cells(CheckedColumn.Index).Value, Boolean) = False Then Continue For
+
+      If row.Cells(DPColumn.Index).Value Is Nothing Then
+        Inv.DP = 0
+      Else
+        If row.Cells(DPColumn.Index).Value.ToString.Trim = "" Then
+          Inv.DP = CDec(0)
+        Else
+          Inv.DP = CDec(row.Cells(DPColumn.Index).Value)
+        End If
+      End If
+
+      If row.Cells(OwingColumn.Index).Value Is Nothing Then
+        Inv.Jumlah = 0
+      Else
+        If row.Cells(OwingColumn.Index).Value.ToString.Trim = "" Then
+          Inv.Jumlah = CDec(0)
+        Else
+          Inv.Jumlah = CDec(row.Cells(OwingColumn.Index).Value)
+        End If
+      End If
+      
+      Inv.SalesDate = CDate(row.Cells(InvoiceDateColumn.Index).Value)
+      Inv.Description = DescriptionMultiTypeTextBox.Text
+      Inv.SupplierName = SupplierMultiColumnComboBox.Text
+
+      If row.Cells(InvoiceIDColumn.Index).Value Is Nothing Then
+        Inv.SalesNo = ""
+      Else
+        If row.Cells(InvoiceIDColumn.Index).Value.ToString.Trim = "" Then
+          Inv.SalesNo = ""
+        Else
+          Inv.SalesNo = row.Cells(InvoiceIDColumn.Index).Value.ToString
+        End If
+      End If
+
+      If row.Cells(PaidAmountColumn.Index).Value Is Nothing Then
+        Inv.JumlahBayar = CDec(0)
+      Else
+        If row.Cells(PaidAmountColumn.Index).Value.ToString.Trim = "" Then
+          Inv.JumlahBayar = CDec(0)
+        Else
+          Inv.JumlahBayar = CDec(row.Cells(PaidAmountColumn.Index).Value)
+        End If
+      End If
+      
+      Inv.TotalReturn = TotalReturnMultiTypeTextBox.TextToDecimal
+      Inv.TotalDP = DPMultiTypeTextBox.TextToDecimal
+      Inv.TotalPaid = TotalPaymentMultiTypeTextBox.TextToDecimal
+      Inv.SupplierPaymentDate = PaymentDateTimePicker.Value
+      Inv.SupplierPaymentID = PaymentIDMultiTypeTextBox.Text
+      Inv.BankAccountName = BankAccountNoMultiColumnComboBox.Text
+      Inv.ChequeNo = ChequeNoMultiTypeTextBox.Text
+      Inv.ChequeAmount = ChequeAmountMultiTypeTextBox.TextToDecimal
+
+      If ChequeDateDateTimePicker.Checked = False Then
+        Inv.ChequeDate = ""
+      Else
+        Inv.ChequeDate = ChequeDateDateTimePicker.Value.ToString(MySettings.DateFormat)
+      End If
+      Inv.CurrencyConvertion = RateMultiTypeTextBox.TextToDecimal
+
+      If _EditedObject IsNot Nothing Then
+        Inv.TotalPrint = _EditedObject.TotalPrint
+      End If
+
+      InvoiceArray.Add(Inv)
+
+    Next
+    For Each row As DataGridViewRow In DPVDataGridView.Rows
+      If row.IsNewRow Then Continue For
+      Dim Inv As New PrintSupplierPaymentInvoice
+
+      If row.Cells(DPIDColumn.Index).Value Is Nothing Then
+        Inv.SalesNo = ""
+      Else
+        If row.Cells(DPIDColumn.Index).Value.ToString.Trim = "" Then
+          Inv.SalesNo = ""
+        Else
+          Inv.SalesNo = row.Cells(DPIDColumn.Index).Value.ToString
+        End If
+      End If
+      Inv.SalesDate = CDate(row.Cells(DPDateColumn.Index).Value)
+
+      If row.Cells(DPAmountColumn.Index).Value Is Nothing Then
+        Inv.Jumlah = CDec(0)
+      Else
+        If row.Cells(DPAmountColumn.Index).Value.ToString.Trim = "" Then
+          Inv.Jumlah = CDec(0)
+        Else
+          Inv.Jumlah = CDec(row.Cells(DPAmountColumn.Index).Value)
+        End If
+      End If
+
+      If row.Cells(DPUsedColumn.Index).Value Is Nothing Then
+        Inv.JumlahBayar = CDec(0)
+      Else
+        If row.Cells(DPUsedColumn.Index).Value.ToString.Trim = "" Then
+          Inv.JumlahBayar = CDec(0)
+        Else
+          ' A used down payment is negated so it lowers the amount paid on the voucher.
+          Inv.JumlahBayar = CDec(row.Cells(DPUsedColumn.Index).Value) * -1
+        End If
+      End If
+
+      Inv.TotalReturn = TotalReturnMultiTypeTextBox.TextToDecimal
+      Inv.TotalDP = DPMultiTypeTextBox.TextToDecimal
+      Inv.TotalPaid = TotalPaymentMultiTypeTextBox.TextToDecimal
+
+      InvoiceArray.Add(Inv)
+
+    Next
+
+    For Each row As DataGridViewRow In VDataGridView2.Rows
+      If row.IsNewRow Then Continue For
+      If CType(row.Cells(ReturnDataGridViewCheckBoxColumn.Index).Value, Boolean) = False Then Continue For
+      Dim Inv As New PrintSupplierPaymentInvoice
+
+      If row.Cells(ReturnIDVDataGridViewTextboxButtonColumn.Index).Value Is Nothing Then
+        Inv.SalesNo = ""
+      Else
+        If row.Cells(ReturnIDVDataGridViewTextboxButtonColumn.Index).Value.ToString.Trim = "" Then
+          Inv.SalesNo = ""
+        Else
+          Inv.SalesNo = row.Cells(ReturnIDVDataGridViewTextboxButtonColumn.Index).Value.ToString
+        End If
+      End If
+
+      Inv.SalesDate = CDate(row.Cells(ReturnDateDataGridViewTextBoxColumn.Index).Value)
+
+      If row.Cells(TotalReturnVDataGridViewMultiTypeTextBoxColumn.Index).Value Is Nothing Then
+        Inv.JumlahBayar = CDec(0)
+      Else
+        If row.Cells(TotalReturnVDataGridViewMultiTypeTextBoxColumn.Index).Value.ToString.Trim = "" Then
+          Inv.JumlahBayar = CDec(0)
+        Else
+          ' A return total is negated in the same way.
+          Inv.JumlahBayar = CDec(row.Cells(TotalReturnVDataGridViewMultiTypeTextBoxColumn.Index).Value) * -1
+        End If
+      End If
+
+      Inv.TotalReturn = TotalReturnMultiTypeTextBox.TextToDecimal
+      Inv.TotalDP = DPMultiTypeTextBox.TextToDecimal
+      Inv.TotalPaid = TotalPaymentMultiTypeTextBox.TextToDecimal
+
+      InvoiceArray.Add(Inv)
+
+    Next
+
+
+    Dim FileN As String = ""
+    ' A file name passed in overrides the default invoice layout. ".repx" is added only when it
+    ' appears nowhere in the name, ignoring case. Example: "Voucher" becomes
+    ' ReportFolder\Voucher.repx.
+    If DefaultSupplierPaymentInvoice IsNot Nothing Then FileN = DefaultSupplierPaymentInvoice.FileName
+    If InvoiceFileName IsNot Nothing Then FileN = InvoiceFileName
+    If InStr(FileN, ".repx", CompareMethod.Text) <= 0 Then
+      FileN += ".repx"
+    End If
+    FileN = MySettings.ReportFolder & "\" & FileN
+    If My.Computer.FileSystem.FileExists(FileN) = False Then
+      ShowReportNotFindWarning()
+      Exit Sub
+    End If
+
+    ' Open report forms are matched by their caption, which is the payment number or, for a new
+    ' payment, the ID text.
+    key = PaymentIDMultiTypeTextBox.Text
+    If _EditedObject IsNot Nothing Then key = _EditedObject.SupplierPaymentNo
+
+    Collection = (From form1 As ReportForm In My.Application.OpenForms.OfType(Of ReportForm)()
+                  Where form1.Text = key)
+    If Collection.Count > 0 Then
+      ' A preview of an already open report only brings that form forward and does not reload the
+      ' data built above.
+      If isPreview = True Then
+        Dim F1 As ReportForm = Collection.ToList(0)
+        MainForm.TabControl1.SelectForm(F1)
+      Else
+        Dim NewForm = New ReportForm
+
+        NewForm.InvoiceType = ReportForm.InvoiceTypes.SupplierPayment
+        NewForm.IsInvoice = True
+        NewForm.InvoiceNo = InvoiceNo
+        NewForm.ReportPath = FileN
+
+        Dim Report As New DevExpress.XtraReports.UI.XtraReport()
+        Report.LoadLayout(FileN)
+        Report.DataSource = InvoiceArray
+
+        NewForm.DocumentViewer1.DocumentSource = Report
+
+        If isPreview Then
+          ShowForm(NewForm, Nothing)
+          SelectForm(NewForm)
+        Else
+          ' A form made for printing is never shown and is disposed as soon as printing returns.
+          NewForm.PrintReport()
+          NewForm.Dispose()
+        End If
+      End If
+    Else
+      Dim NewForm = New ReportForm
+
+      NewForm.InvoiceType = ReportForm.InvoiceTypes.SupplierPayment
+      NewForm.IsInvoice = True
+      NewForm.InvoiceNo = InvoiceNo
+      NewForm.ReportPath = FileN
+
+      Dim Report As New DevExpress.XtraReports.UI.XtraReport()
+      Report.LoadLayout(FileN)
+      Report.DataSource = InvoiceArray
+
+      NewForm.DocumentViewer1.DocumentSource = Report
+
+      If isPreview Then
+        ShowForm(NewForm, Nothing)
+        SelectForm(NewForm)
+      Else
+        NewForm.PrintReport()
+        NewForm.Dispose()
+      End If
+    End If
+
+  End Sub
+
+  Private Sub BrowseSupplierButton_Click(sender As Object, e As EventArgs) Handles BrowseSupplierButton.Click
+    Dim form1 = New BrowseForm
+    form1.BrowseType = BrowseForm.BrowseTypes.Supplier
+    If form1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+      Binding.RebindingSupplierComboBox(CType(form1.SelectedObject, Supplier), SupplierMultiColumnComboBox)
+      SupplierMultiColumnComboBox.SelectedValue = CType(form1.SelectedObject, Supplier).SupplierNo
+    End If
+    ' The browse form is disposed whether or not a supplier was picked.
+    form1.Dispose()
+  End Sub
+End Class

@@ -1,0 +1,315 @@
+Imports ZENTAVIO
+
+Partial Public Class SyncForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    ''' <summary>
+    ''' Gives the form's buttons the main form's theme color. It must run after the buttons are
+    ''' created, or it raises NullReferenceException.
+    ''' </summary>
+    Private Sub SetButtonBackColor()
+        Me.OKButton.BackColor = MainForm.ThemeColor
+        Me.CloseButton.BackColor = MainForm.ThemeColor
+        Me.SelectDatabaseButton.BackColor = MainForm.ThemeColor
+        Me.BrowseMdfButton.BackColor = MainForm.ThemeColor
+    End Sub
+
+    ''' <summary>
+    ''' Builds the list of master tables offered for synchronization. Each No must equal the
+    ''' matching Case in GetSyncData, because that number is what selects the entity type to load.
+    ''' Changing a No here without changing that Case loads the wrong table.
+    ''' </summary>
+    Private Function SetMasterTable() As List(Of MasterTable)
+        Dim listTable As New List(Of MasterTable)
+
+        Dim masterCategory As New MasterTable()
+        ' Every entry starts unchecked, so the user must opt in to each table.
+        masterCategory.Checked = False
+        masterCategory.No = 1
+        ' TableName is the DbTable value for the table. TableAlias is only the label the user
+        ' sees.
+        masterCategory.TableName = BISFramework.DbTable.Category
+        masterCategory.TableAlias = "Kategori"
+        listTable.Add(masterCategory)
+
+        Dim masterShipment As New MasterTable()
+        masterShipment.Checked = False
+        masterShipment.No = 2
+        masterShipment.TableName = BISFramework.DbTable.Shipment
+        masterShipment.TableAlias = "Pengiriman"
+        listTable.Add(masterShipment)
+
+        Dim masterSupplierTypes As New MasterTable()
+        masterSupplierTypes.Checked = False
+        masterSupplierTypes.No = 3
+        masterSupplierTypes.TableName = BISFramework.DbTable.SupplierTypes
+        masterSupplierTypes.TableAlias = "Tipe Supplier"
+        listTable.Add(masterSupplierTypes)
+
+        Dim masterCustomerType As New MasterTable()
+        masterCustomerType.Checked = False
+        masterCustomerType.No = 4
+        masterCustomerType.TableName = BISFramework.DbTable.CustomerType
+        masterCustomerType.TableAlias = "Tipe Pelanggan"
+        listTable.Add(masterCustomerType)
+
+        Dim masterTerms As New MasterTable()
+        masterTerms.Checked = False
+        masterTerms.No = 5
+        masterTerms.TableName = BISFramework.DbTable.Terms
+        masterTerms.TableAlias = "Syarat Pembayaran"
+        listTable.Add(masterTerms)
+
+        Dim masterTax As New MasterTable()
+        masterTax.Checked = False
+        masterTax.No = 6
+        masterTax.TableName = BISFramework.DbTable.Tax
+        masterTax.TableAlias = "Pajak"
+        listTable.Add(masterTax)
+
+        Dim masterCurrency As New MasterTable()
+        masterCurrency.Checked = False
+        masterCurrency.No = 7
+        masterCurrency.TableName = BISFramework.DbTable.Currency
+        masterCurrency.TableAlias = "Mata Uang"
+        listTable.Add(masterCurrency)
+
+        Dim masterSalesTeam As New MasterTable()
+        masterSalesTeam.Checked = False
+        masterSalesTeam.No = 8
+        masterSalesTeam.TableName = BISFramework.DbTable.SalesTeam
+        masterSalesTeam.TableAlias = "Team"
+        listTable.Add(masterSalesTeam)
+
+        Dim masterRegion As New MasterTable()
+        masterRegion.Checked = False
+        masterRegion.No = 9
+        masterRegion.TableName = BISFramework.DbTable.Region
+        masterRegion.TableAlias = "Wilayah"
+        listTable.Add(masterRegion)
+
+        Dim masterBrand As New MasterTable()
+        masterBrand.Checked = False
+        masterBrand.No = 10
+        masterBrand.TableName = BISFramework.DbTable.Brand
+        masterBrand.TableAlias = "Merek"
+        listTable.Add(masterBrand)
+
+        Dim masterBranch As New MasterTable()
+        masterBranch.Checked = False
+        masterBranch.No = 11
+        masterBranch.TableName = BISFramework.DbTable.Branch
+        masterBranch.TableAlias = "Cabang"
+        listTable.Add(masterBranch)
+
+        Dim masterCity As New MasterTable()
+        masterCity.Checked = False
+        masterCity.No = 12
+        masterCity.TableName = BISFramework.DbTable.City
+        masterCity.TableAlias = "Kota"
+        listTable.Add(masterCity)
+
+        Dim masterProvince As New MasterTable()
+        masterProvince.Checked = False
+        masterProvince.No = 13
+        masterProvince.TableName = BISFramework.DbTable.Province
+        masterProvince.TableAlias = "Provinsi"
+        listTable.Add(masterProvince)
+
+        Dim masterCountry As New MasterTable()
+        masterCountry.Checked = False
+        masterCountry.No = 14
+        masterCountry.TableName = BISFramework.DbTable.Country
+        masterCountry.TableAlias = "Negara"
+        listTable.Add(masterCountry)
+
+        Dim masterAccount As New MasterTable()
+        masterAccount.Checked = False
+        masterAccount.No = 15
+        masterAccount.TableName = BISFramework.DbTable.Account
+        masterAccount.TableAlias = "Akun"
+        listTable.Add(masterAccount)
+
+        Dim masterCostCenter As New MasterTable()
+        masterCostCenter.Checked = False
+        masterCostCenter.No = 16
+        masterCostCenter.TableName = BISFramework.DbTable.CostCenter
+        masterCostCenter.TableAlias = "Cost Center"
+        listTable.Add(masterCostCenter)
+
+        Dim masterCustomer As New MasterTable()
+        masterCustomer.Checked = False
+        masterCustomer.No = 17
+        masterCustomer.TableName = BISFramework.DbTable.Customer
+        masterCustomer.TableAlias = "Pelanggan"
+        listTable.Add(masterCustomer)
+
+        Dim masterSupplier As New MasterTable()
+        masterSupplier.Checked = False
+        masterSupplier.No = 18
+        masterSupplier.TableName = BISFramework.DbTable.Supplier
+        masterSupplier.TableAlias = "Supplier"
+        listTable.Add(masterSupplier)
+
+        Dim masterSalesman As New MasterTable()
+        masterSalesman.Checked = False
+        masterSalesman.No = 19
+        masterSalesman.TableName = BISFramework.DbTable.Salesman
+        masterSalesman.TableAlias = "Salesman"
+        listTable.Add(masterSalesman)
+
+        Dim masterCollector As New MasterTable()
+        masterCollector.Checked = False
+        masterCollector.No = 20
+        masterCollector.TableName = BISFramework.DbTable.Collector
+        masterCollector.TableAlias = "Kolektor"
+        listTable.Add(masterCollector)
+
+        Dim masterProduct As New MasterTable()
+        masterProduct.Checked = False
+        masterProduct.No = 21
+        masterProduct.TableName = BISFramework.DbTable.Product
+        masterProduct.TableAlias = "Barang, Jasa & Produk Grup"
+        listTable.Add(masterProduct)
+
+        Dim masterWarehouse As New MasterTable()
+        masterWarehouse.Checked = False
+        masterWarehouse.No = 22
+        masterWarehouse.TableName = BISFramework.DbTable.Warehouse
+        masterWarehouse.TableAlias = "Gudang"
+        listTable.Add(masterWarehouse)
+
+        Dim masterProductionDepartment As New MasterTable()
+        masterProductionDepartment.Checked = False
+        masterProductionDepartment.No = 23
+        masterProductionDepartment.TableName = BISFramework.DbTable.ProductionDepartment
+        masterProductionDepartment.TableAlias = "Production Department"
+        listTable.Add(masterProductionDepartment)
+
+        Dim masterCustomerFinger As New MasterTable()
+        masterCustomerFinger.Checked = False
+        masterCustomerFinger.No = 24
+        masterCustomerFinger.TableName = BISFramework.DbTable.CustomerFinger
+        masterCustomerFinger.TableAlias = "Daftar Jari Pelanggan"
+        listTable.Add(masterCustomerFinger)
+
+        Dim masterBillOfMaterial As New MasterTable()
+        masterBillOfMaterial.Checked = False
+        masterBillOfMaterial.No = 25
+        masterBillOfMaterial.TableName = BISFramework.DbTable.BillOfMaterial
+        masterBillOfMaterial.TableAlias = "BOM"
+        listTable.Add(masterBillOfMaterial)
+
+        Dim masterPaymentMethods As New MasterTable()
+        masterPaymentMethods.Checked = False
+        masterPaymentMethods.No = 26
+        masterPaymentMethods.TableName = BISFramework.DbTable.PaymentMethods
+        ' A MasterTable is offered only if it is passed to listTable.Add. Whether GetSyncData has
+        ' a Case for its No does not matter for that.
+        masterPaymentMethods.TableAlias = "Metode Pembayaran"
+
+        Dim masterUser As New MasterTable()
+        masterUser.Checked = False
+        masterUser.No = 27
+        masterUser.TableName = BISFramework.DbTable.Users
+        masterUser.TableAlias = "User Dan Role"
+        listTable.Add(masterUser)
+
+        Dim masterAdvanceReport As New MasterTable()
+        masterAdvanceReport.Checked = False
+        masterAdvanceReport.No = 28
+        masterAdvanceReport.TableName = BISFramework.DbTable.AdvanceReport
+        masterAdvanceReport.TableAlias = "AdvanceReport"
+        listTable.Add(masterAdvanceReport)
+
+        Return listTable
+    End Function
+
+    ''' <summary>
+    ''' Loads every record of one master table, chosen by the No value from SetMasterTable, and
+    ''' returns the rows. Each Case loads one entity type with a Nothing filter, so the whole table
+    ''' comes back, except Case 27.
+    ''' </summary>
+    Private Function GetSyncData(ByVal Type As Integer) As IList
+        Dim listSync As IList
+        ' Any Type with no Case below falls through and returns Nothing, not an empty list, so
+        ' callers must check for Nothing. That includes values below 1, above 28, or a number
+        ' skipped in the Select Case.
+        listSync = Nothing
+        Select Case Type
+            Case 1
+                ' DirectCast throws InvalidCastException unless SQL's runtime type is SQLFramework
+                ' or a subclass of it. Every Case depends on that.
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Category)(Nothing)
+            Case 2
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Shipment)(Nothing)
+            Case 3
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of SupplierType)(Nothing)
+            Case 4
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of CustomerType)(Nothing)
+            Case 5
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Term)(Nothing)
+            Case 6
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Tax)(Nothing)
+            Case 7
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Currency)(Nothing)
+            Case 8
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of SalesTeam)(Nothing)
+            Case 9
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Region)(Nothing)
+            Case 10
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Brand)(Nothing)
+            Case 11
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Branch)(Nothing)
+            Case 12
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of City)(Nothing)
+            ' Select Case matches by value, not position, so listing 14 before 13 (and 20 before
+            ' 19) changes nothing.
+            Case 14
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Country)(Nothing)
+            Case 13
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Province)(Nothing)
+            Case 15
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Account)(Nothing)
+            Case 16
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of CostCenter)(Nothing)
+            Case 17
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Customer)(Nothing)
+            Case 18
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Supplier)(Nothing)
+            Case 20
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Collector)(Nothing)
+            Case 19
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Salesman)(Nothing)
+            Case 21
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Product)(Nothing)
+            Case 22
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Warehouse)(Nothing)
+            Case 23
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of ProductionDepartment)(Nothing)
+            Case 25
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of BillOfMaterial)(Nothing)
+            Case 26
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of PaymentMethod)(Nothing)
+            Case 27
+                ' Users and all role tables are one entry in the grid. The result mixes objects of
+                ' many entity types in a single list, so consumers cannot assume one element type.
+                Dim ListX As List(Of Object)
+                Dim ListY As List(Of Object)
+                Dim ListZ As List(Of Object)
+                ' These three calls pass an empty string as the argument, while the other Cases
+                ' pass Nothing.
+                ListX = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of User, Role, RoleAccount, RoleAccountAuthorization, RoleAccountType, RoleAccountVerification, RoleAdvanceReport, RoleBranch, RoleCategory)("")
+                ListY = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of RoleChat, RoleCustomer, RoleCustomerType, RoleCustomModule, RoleCustomReport, RoleKitchenCategory, RoleModule, RoleOtherModule, RoleOtherSetting, RoleProduct)("")
+                ListZ = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of RoleReminder, RoleReport, RoleReportCategory, RoleSMs, RoleSupplier, RoleSupplierType)("")
+                ' AddRange appends in place, so ListX ends up in the order User and the first role
+                ' tables, then ListY's tables, then ListZ's tables.
+                ListX.AddRange(ListY)
+                ListX.AddRange(ListZ)
+                listSync = ListX
+            Case 28
+                listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of AdvanceReport)(Nothing)
+        End Select
+        Return listSync
+    End Function
+End Class

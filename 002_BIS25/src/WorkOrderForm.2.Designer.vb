@@ -1,0 +1,57 @@
+Partial Class WorkOrderForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents WorkOrderNoMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents DescriptionMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents CloseButton As System.Windows.Forms.Button
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents StartDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents InfoLabel As System.Windows.Forms.Label
+    Friend WithEvents BrowsePOToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents NextButton As System.Windows.Forms.Button
+    Friend WithEvents PreviewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SavePrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExpectedDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents PersonInChargeMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents ProductionDepartmentMultiColumnComboBox As IxroRel.Control.MultiColumnComboBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents WorkOrderTitleMultiTypeTextBox As IxroRel.Control.MultiTypeTextBox
+    Friend WithEvents MaterialVDataGridView As IxroRel.Control.VDataGridView
+    Friend WithEvents ExpenseVDataGridView As IxroRel.Control.VDataGridView
+    Friend WithEvents AddProductionDepartmentButton As System.Windows.Forms.Button
+    Friend WithEvents GetBoMButton As System.Windows.Forms.Button
+    Friend WithEvents ResultVDataGridView As IxroRel.Control.VDataGridView
+    Friend WithEvents DetailNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ProductNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ProductIDColumn As IxroRel.Control.VDataGridViewTextboxButtonColumn
+    Friend WithEvents ProductNameColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents QtyColumn As IxroRel.Control.VDataGridViewMultiTypeTextBoxColumn
+    Friend WithEvents UnitColumn As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents StandardCostColumnST As IxroRel.Control.VDataGridViewMultiTypeTextBoxColumn
+    Friend WithEvents TotalCostColumnST As IxroRel.Control.VDataGridViewMultiTypeTextBoxColumn
+    Friend WithEvents WarehouseColumn As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents QtyTakenColumn As IxroRel.Control.VDataGridViewMultiTypeTextBoxColumn
+    Friend WithEvents ConvertionCostNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ConvertionCostIDColumn As IxroRel.Control.VDataGridViewTextboxButtonColumn
+    Friend WithEvents ConvertionCostNameColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents HourColumn As IxroRel.Control.VDataGridViewMultiTypeTextBoxColumn
+    Friend WithEvents CostColumn As IxroRel.Control.VDataGridViewMultiTypeTextBoxColumn
+    Friend WithEvents TotalCostColumn As IxroRel.Control.VDataGridViewMultiTypeTextBoxColumn
+    Friend WithEvents WoDetProductNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents WorkOrderTitleColumn As IxroRel.Control.VDataGridViewTextboxButtonColumn
+    Friend WithEvents WoDetProductIDColumn As IxroRel.Control.VDataGridViewTextboxButtonColumn
+    Friend WithEvents WoDetProductNameColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents WoDetQtyColumn As IxroRel.Control.VDataGridViewMultiTypeTextBoxColumn
+    Friend WithEvents WoDetUnitColumn As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents WoDetTotalCostColumnST As IxroRel.Control.VDataGridViewMultiTypeTextBoxColumn
+    Friend WithEvents WoDetWarehouseNoColumn As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents WoDetIsClosedColumn As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents MaterialListColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class

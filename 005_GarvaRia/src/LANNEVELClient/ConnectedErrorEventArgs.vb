@@ -1,0 +1,12 @@
+Namespace LANNEVELClient
+Public Class ConnectedErrorEventArgs
+
+    Public Property Exception As Exception
+
+    Public Sub New(e As Exception)
+        Exception = e
+    End Sub
+
+
+End Class
+End Namespace
