@@ -12,7 +12,7 @@ Module Module1
 
     Private Sub ReadCustomerID()
         Try
-            Dim path As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().CodeBase)
+            Dim path As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location)
             path = (New System.Uri(path)).LocalPath
             If My.Computer.FileSystem.FileExists(path & "\CustomerID.txt") Then
                 CustomerID = My.Computer.FileSystem.ReadAllText(path & "\CustomerID.txt")
