@@ -6,7 +6,7 @@ Imports ZENTAVIO.AlriVio.Utils
 Imports ZENTAVIO.AlriVio.Security
 Imports System.Data.SqlClient
 Partial Public Class CustomQuery
-    Inherits ZENTAVIO.DesktopQuery
+    Inherits DesktopQuery
 
     Public Sub New(Path As String)
         MyBase.New(Path)

@@ -7,6 +7,7 @@ Imports DevExpress.XtraRichEdit.Export.Html
 Partial Public Class HtmlRichTextbox
     Inherits System.Windows.Forms.UserControl
 
+    Private components As System.ComponentModel.IContainer
     Friend WithEvents HtmlRichEditControl As DevExpress.XtraRichEdit.RichEditControl
     Friend WithEvents BarManager1 As DevExpress.XtraBars.BarManager
     Friend WithEvents FontBar1 As DevExpress.XtraRichEdit.UI.FontBar
@@ -85,6 +86,14 @@ Partial Public Class HtmlRichTextbox
         End Get
         Set(value As Boolean)
             _ShowRibbon = value
+        End Set
+    End Property
+    Property MustFill() As Boolean
+        Get
+            Return _MustFill
+        End Get
+        Set(value As Boolean)
+            _MustFill = value
         End Set
     End Property
 End Class
