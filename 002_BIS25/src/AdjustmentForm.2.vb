@@ -4,7 +4,6 @@ Partial Class AdjustmentForm
     Inherits DevExpress.XtraEditors.XtraForm
 
     Public Property EditedUserLog As ZENTAVIO.UserLog
-    Public Property EditedObject As ZENTAVIO.Adjustment
 
     ''' <summary>
     ''' This applies the shared theme colour to every action button and sets the form's opacity from

@@ -180,19 +180,19 @@ Public Class CustomerDownPaymentTabPage
                     Next
                 End If
 
-                Dim NewListToBeDeleted As New List(Of Global.BIS.CustomerDownPayment)
+                Dim NewListToBeDeleted As New List(Of ZENTAVIO.CustomerDownPayment)
                 For Each obj In AllIDsToBeDeleted
                     If Not IsInitializing Then SetStatusLoading()
-                    Dim objdevice As Global.BIS.CustomerDownPayment = Nothing
+                    Dim objdevice As ZENTAVIO.CustomerDownPayment = Nothing
                     ' Depending on the data source, a row may be a DataRowView, a DataRow or a
                     ' CustomerDownPayment. Each is turned into a CustomerDownPayment before
                     ' deletion.
                     If TypeOf obj Is DataRowView Then
-                        objdevice = DataRowToObject(Of Global.BIS.CustomerDownPayment)(CType(obj, DataRowView).Row)
+                        objdevice = DataRowToObject(Of ZENTAVIO.CustomerDownPayment)(CType(obj, DataRowView).Row)
                     ElseIf TypeOf obj Is DataRow Then
-                        objdevice = DataRowToObject(Of Global.BIS.CustomerDownPayment)(CType(obj, DataRow))
+                        objdevice = DataRowToObject(Of ZENTAVIO.CustomerDownPayment)(CType(obj, DataRow))
                     Else
-                        objdevice = CType(obj, Global.BIS.CustomerDownPayment)
+                        objdevice = CType(obj, ZENTAVIO.CustomerDownPayment)
                     End If
                     NewListToBeDeleted.Add(objdevice)
                 Next
@@ -246,7 +246,7 @@ Public Class CustomerDownPaymentTabPage
     ''' Holds the last right-clicked row. All three history menu items act on it, and it keeps its
     ''' value across refreshes.
     ''' </summary>
-    Dim AccHis As Global.BIS.CustomerDownPayment = Nothing
+    Dim AccHis As ZENTAVIO.CustomerDownPayment = Nothing
 
     Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles HistoryToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
@@ -507,12 +507,12 @@ Public Class CustomerDownPaymentTabPage
             ' that gives a record.
             If TypeOf myobj Is DataRow Then
                 Dim GetSelectedDataRow = CType(myobj, DataRow)
-                AccHis = SQL.ConvertToObject(Of Global.BIS.CustomerDownPayment)(GetSelectedDataRow)
+                AccHis = SQL.ConvertToObject(Of ZENTAVIO.CustomerDownPayment)(GetSelectedDataRow)
             ElseIf TypeOf myobj Is DataRowView Then
                 Dim GetSelectedDataRow = CType(myobj, DataRowView)
-                AccHis = SQL.ConvertToObject(Of Global.BIS.CustomerDownPayment)(GetSelectedDataRow.Row)
+                AccHis = SQL.ConvertToObject(Of ZENTAVIO.CustomerDownPayment)(GetSelectedDataRow.Row)
             Else
-                AccHis = CType(myobj, Global.BIS.CustomerDownPayment)
+                AccHis = CType(myobj, ZENTAVIO.CustomerDownPayment)
             End If
             If AccHis IsNot Nothing Then
                 ContextMenuStrip1.Show(GridControl1, e.Location)
@@ -580,12 +580,12 @@ Public Class CustomerDownPaymentTabPage
             row = GridView1.GetRow(i)
             If TypeOf row Is DataRow Then
                 Dim selectedcustomer = CType(row, DataRow)
-                SelectedList.Add(SQL.ConvertToObject(Of Global.BIS.CustomerDownPayment)(selectedcustomer))
+                SelectedList.Add(SQL.ConvertToObject(Of ZENTAVIO.CustomerDownPayment)(selectedcustomer))
             ElseIf TypeOf row Is DataRowView Then
                 Dim selectedcustomer = CType(row, DataRowView)
-                SelectedList.Add(SQL.ConvertToObject(Of Global.BIS.CustomerDownPayment)(selectedcustomer.Row))
+                SelectedList.Add(SQL.ConvertToObject(Of ZENTAVIO.CustomerDownPayment)(selectedcustomer.Row))
             Else
-                SelectedList.Add(CType(row, Global.BIS.CustomerDownPayment))
+                SelectedList.Add(CType(row, ZENTAVIO.CustomerDownPayment))
             End If
         Next
 

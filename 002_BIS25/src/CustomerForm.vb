@@ -79,7 +79,6 @@ Partial Public Class CustomerForm
     Friend WithEvents SetupButton As System.Windows.Forms.Button
     Friend WithEvents KolomLainPanel As System.Windows.Forms.Panel
 
-    Private _IsDialog As Boolean = False
     Private ImagePath As String = ""
     Private prospectivecustomer As ZENTAVIO.ProspectiveCustomer = Nothing
     ''' <summary>

@@ -204,6 +204,5 @@ Partial Public Class CustomerPaymentForm
 
     End Sub
 
-    Public Property Status As StatusForm
 
 End Class

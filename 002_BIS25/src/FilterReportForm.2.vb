@@ -17,7 +17,7 @@ Partial Public Class FilterReportForm
     End Property
 
     Public Property Report() As ReportView
-    Public Property FileName() As String
+    Public Property FileName() As String = ""
 
     Private Sub SetButtonBackColor()
         CloseButton.BackColor = MainForm.ThemeColor

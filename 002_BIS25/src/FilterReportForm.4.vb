@@ -11,7 +11,6 @@ Partial Public Class FilterReportForm
     ''' Checked list of accounts or products. Its checked items become SelectedAccount and, for
     ''' product reports, the product list.
     ''' </summary>
-    Private Property ChkCombo As CheckedListBoxUserControl
 
     ''' <summary>
     ''' Validates the filter controls, builds the data for the chosen report number, then previews,

@@ -31,7 +31,6 @@ Partial Public Class FilterReportForm
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
 
     Private _PeriodType As ReportForm.EnumPeriodType = ReportForm.EnumPeriodType.FullDate
-    Private _FileName As String = ""
     Private frmResult As System.Windows.Forms.Form = Nothing
     ''' <summary>
     ''' As a field initializer this runs before the constructor body, so ChkCombo exists before

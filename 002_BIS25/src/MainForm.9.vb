@@ -10,12 +10,6 @@ Partial Public Class MainForm
 
 #Region "Threading"
 
-    ''' <summary>
-    ''' GetUpdateInfoThread is created in Load. ListenThread must already exist before Load checks
-    ''' it.
-    ''' </summary>
-    Private ListenThread, _
-            GetUpdateInfoThread As System.Threading.Thread
 #End Region
 
 

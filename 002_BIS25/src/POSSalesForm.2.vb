@@ -81,15 +81,4 @@ Partial Public Class POSSalesForm
         ' without it.
         QtyReturnColumn.Visible = False
     End Sub
-    Private Sub DiscountValueMultiTypeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DiscountValueMultiTypeTextBox.TextChanged
-
-    End Sub
-
-    Private Sub MethodePaymenComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SalesmanMultiColumnComboBox.SelectedIndexChanged
-
-    End Sub
-
-    Private Sub MultiColumnComboBox1_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SalesmanMultiColumnComboBox.SelectedValueChanged
-    End Sub
-
 End Class

@@ -13,7 +13,6 @@ Partial Public Class ProductForm
 #End Region
 
 #Region "Public Methods"
-    Public Property Status As StatusForm
 
 #End Region
 

@@ -6,12 +6,12 @@ Imports ZENTAVIO.AlriVio.Query
 Imports DevExpress.Utils.Menu
 
 Public Class QueryTabPage
-    Implements ZENTAVIO.AlriVio.Query.TabPageInterface
+    Implements TabPageInterface
     ''' <summary>
     ''' Refresh vGrid
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub RefreshData() Implements Query.TabPageInterface.RefreshData
+    Public Sub RefreshData() Implements TabPageInterface.RefreshData
         If Not GridControl1.IsHandleCreated Then Return
 
         Try
@@ -60,7 +60,7 @@ Public Class QueryTabPage
     ''' status Filtering (loading/ready) untuk Gridview
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub Filter() Implements Query.TabPageInterface.Filter
+    Public Sub Filter() Implements TabPageInterface.Filter
         If MySettings.RefreshWhenQuickFilter Then
             RefreshData()
         Else
@@ -72,7 +72,7 @@ Public Class QueryTabPage
     ''' Quickfilter untuk gridview
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub QuickFilter() Implements Query.TabPageInterface.QuickFilter
+    Public Sub QuickFilter() Implements TabPageInterface.QuickFilter
         MainForm.QuickFilter(GridView1, FilterMultiTypeTextBox.Text)
         SetInfo()
     End Sub
@@ -81,7 +81,7 @@ Public Class QueryTabPage
     ''' Set status Information jumlah datarow (Count: ...) untuk Gridview
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub SetInfo() Implements Query.TabPageInterface.SetInfo
+    Public Sub SetInfo() Implements TabPageInterface.SetInfo
         MainForm.InfoToolStripStatusLabel.Text = ""
         MainForm.CountToolStripStatusLabel.Text = "Count: " & GridView1.DataRowCount
     End Sub
@@ -90,7 +90,7 @@ Public Class QueryTabPage
     ''' Set backcolor dari Toolstrip
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub SetButtonBackColor() Implements Query.TabPageInterface.SetButtonBackColor
+    Public Sub SetButtonBackColor() Implements TabPageInterface.SetButtonBackColor
         VToolStrip1.BackColor = MainForm.ThemeColor
     End Sub
 
@@ -269,10 +269,10 @@ Public Class QueryTabPage
         RowcellRightClick(e)
     End Sub
 
-    Public Sub AddColumn(ByVal grid As GridView) Implements Query.TabPageInterface.AddColumn
+    Public Sub AddColumn(ByVal grid As GridView) Implements TabPageInterface.AddColumn
 
     End Sub
-    Public Function CreateDXMenuItem(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements Query.TabPageInterface.CreateDXMenuItem
+    Public Function CreateDXMenuItem(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItem
         Dim dxe As DevExpress.Utils.Menu.DXMenuItem = Nothing
 
         Select Case Caption
@@ -316,15 +316,15 @@ Public Class QueryTabPage
 
     End Sub
 
-    Public Sub CustomDrawCell(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.RowCellCustomDrawEventArgs) Implements Query.TabPageInterface.CustomDrawCell
+    Public Sub CustomDrawCell(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.RowCellCustomDrawEventArgs) Implements TabPageInterface.CustomDrawCell
 
     End Sub
 
-    Public Sub CustomSummaryCalculate(ByVal e As DevExpress.Data.CustomSummaryEventArgs) Implements Query.TabPageInterface.CustomSummaryCalculate
+    Public Sub CustomSummaryCalculate(ByVal e As DevExpress.Data.CustomSummaryEventArgs) Implements TabPageInterface.CustomSummaryCalculate
 
     End Sub
 
-    Public Sub DefaultHideColumn(ByVal grid As DevExpress.XtraGrid.Views.Grid.GridView) Implements Query.TabPageInterface.DefaultHideColumn
+    Public Sub DefaultHideColumn(ByVal grid As DevExpress.XtraGrid.Views.Grid.GridView) Implements TabPageInterface.DefaultHideColumn
 
     End Sub
 
@@ -343,14 +343,14 @@ Public Class QueryTabPage
     ''' <param name="Column"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function CreateDXMenuItemFormat(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements Query.TabPageInterface.CreateDXMenuItemFormat
+    Public Function CreateDXMenuItemFormat(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItemFormat
         Dim dxe As DXMenuItem = New DXMenuItem(Caption, New EventHandler(AddressOf FormatColumn))
         dxe.Tag = Column
 
         Return dxe
     End Function
 
-    Public Sub GridViewPopupMenuShowing(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.PopupMenuShowingEventArgs) Implements Query.TabPageInterface.GridViewPopupMenuShowing
+    Public Sub GridViewPopupMenuShowing(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.PopupMenuShowingEventArgs) Implements TabPageInterface.GridViewPopupMenuShowing
         If e.MenuType = GridMenuType.Column Then
             Dim columnMenu As DevExpress.XtraGrid.Menu.GridViewColumnMenu = CType(e.Menu, DevExpress.XtraGrid.Menu.GridViewColumnMenu)
             Dim col As DevExpress.XtraGrid.Columns.GridColumn = columnMenu.Column
@@ -376,11 +376,11 @@ Public Class QueryTabPage
             End If
         End If
     End Sub
-    Private Sub ChangeColumnTypeHeader(ByVal sender As Object, ByVal e As System.EventArgs) Implements Query.TabPageInterface.ChangeColumnTypeHeader
+    Private Sub ChangeColumnTypeHeader(ByVal sender As Object, ByVal e As System.EventArgs) Implements TabPageInterface.ChangeColumnTypeHeader
         ChangeColumnTypeFunc(GridView1, sender)
         RefreshData()
     End Sub
-    Private Sub RemoveUnboundColumn(ByVal sender As Object, ByVal e As System.EventArgs) Implements Query.TabPageInterface.RemoveUnboundColumn
+    Private Sub RemoveUnboundColumn(ByVal sender As Object, ByVal e As System.EventArgs) Implements TabPageInterface.RemoveUnboundColumn
         If TypeOf (sender) Is DXMenuItem Then
             Dim gridItem As DXMenuItem = CType(sender, DXMenuItem)
             Dim Column As DevExpress.XtraGrid.Columns.GridColumn = gridItem.Tag
@@ -389,18 +389,18 @@ Public Class QueryTabPage
             End If
         End If
     End Sub
-    Public Function CreateDXMenuItemRemoveField(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements Query.TabPageInterface.CreateDXMenuItemRemoveField
+    Public Function CreateDXMenuItemRemoveField(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItemRemoveField
         Dim dxe As DXMenuItem = New DXMenuItem(Caption, New EventHandler(AddressOf RemoveField))
         dxe.Tag = Column
 
         Return dxe
     End Function
-    Public Function CreateDXMenuItemAddColumn(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements Query.TabPageInterface.CreateDXMenuItemAddColumn
+    Public Function CreateDXMenuItemAddColumn(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItemAddColumn
         Dim dxe As DevExpress.Utils.Menu.DXMenuItem = New DXMenuItem(Caption, New EventHandler(AddressOf AddUnboundColumn))
         dxe.Tag = Column
         Return dxe
     End Function
-    Public Sub AddUnboundColumn(ByVal sender As Object, ByVal e As System.EventArgs) Implements Query.TabPageInterface.AddUnboundColumn
+    Public Sub AddUnboundColumn(ByVal sender As Object, ByVal e As System.EventArgs) Implements TabPageInterface.AddUnboundColumn
         If TypeOf (sender) Is DXMenuItem Then
             Dim gridItem As DXMenuItem = CType(sender, DXMenuItem)
             Dim Column As DevExpress.XtraGrid.Columns.GridColumn = gridItem.Tag
@@ -408,7 +408,7 @@ Public Class QueryTabPage
         End If
     End Sub
 
-    Public Sub FormatColumn(ByVal sender As Object, ByVal e As System.EventArgs) Implements Query.TabPageInterface.FormatColumn
+    Public Sub FormatColumn(ByVal sender As Object, ByVal e As System.EventArgs) Implements TabPageInterface.FormatColumn
         If TypeOf (sender) Is DXMenuItem Then
 
             Dim gridItem As DXMenuItem = CType(sender, DXMenuItem)
@@ -439,7 +439,7 @@ Public Class QueryTabPage
 
     End Sub
 
-    Public Sub RenameColumn(ByVal grid As DevExpress.XtraGrid.Views.Grid.GridView) Implements Query.TabPageInterface.RenameColumn
+    Public Sub RenameColumn(ByVal grid As DevExpress.XtraGrid.Views.Grid.GridView) Implements TabPageInterface.RenameColumn
 
     End Sub
 
@@ -449,7 +449,7 @@ Public Class QueryTabPage
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Public Sub RenameHeader(ByVal sender As Object, ByVal e As System.EventArgs) Implements Query.TabPageInterface.RenameHeader
+    Public Sub RenameHeader(ByVal sender As Object, ByVal e As System.EventArgs) Implements TabPageInterface.RenameHeader
         If TypeOf (sender) Is DXMenuItem Then
             Dim gridItem As DXMenuItem = CType(sender, DXMenuItem)
             Dim Column As DevExpress.XtraGrid.Columns.GridColumn = gridItem.Tag
@@ -466,7 +466,7 @@ Public Class QueryTabPage
     ''' </summary>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Public Sub RowCellDoubleClick(ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs) Implements Query.TabPageInterface.RowCellDoubleClick
+    Public Sub RowCellDoubleClick(ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs) Implements TabPageInterface.RowCellDoubleClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
 
             If e.Clicks = 2 Then
@@ -479,11 +479,11 @@ Public Class QueryTabPage
         End If
     End Sub
 
-    Public Sub RowcellRightClick(ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs) Implements Query.TabPageInterface.RowcellRightClick
+    Public Sub RowcellRightClick(ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs) Implements TabPageInterface.RowcellRightClick
 
     End Sub
 
-    Public Sub RowStyle(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellStyleEventArgs) Implements Query.TabPageInterface.RowStyle
+    Public Sub RowStyle(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellStyleEventArgs) Implements TabPageInterface.RowStyle
 
     End Sub
 

@@ -8,9 +8,7 @@ Imports IxroRel.AdoNetOOP
 Partial Public Class SalesForm
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Public Property dpdata As CustomerDownPayment
 
-    Public Property salesdetaildata As List(Of SalesDetail)
     Private Sub CustomerForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' The sales list is refreshed only when the form closes with OK, so a cancelled form does
         ' not reload it.
@@ -20,7 +18,6 @@ Partial Public Class SalesForm
 
     End Sub
 
-    Public Property EditedObject As Sales
     ''' <summary>
     ''' Resets the form for a new invoice. Several fields are reset twice, and the later assignment
     ''' is the one that takes effect. For example, the ship date ends at Now() rather than at the

@@ -5,7 +5,6 @@ Partial Public Class ServiceWorkOrderForm
     Inherits DevExpress.XtraEditors.XtraForm
 
 #Region "Property"
-    Public Property SelectedTicket As Ticket
 #End Region
 
 #Region "Methods"

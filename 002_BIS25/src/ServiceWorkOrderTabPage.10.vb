@@ -263,7 +263,7 @@ Partial Public Class ServiceWorkOrderTabPage
 
         End Get
     End Property
-    Public Sub Print() Implements TabPageInterface.Print
+    Public Overloads Sub Print() Implements TabPageInterface.Print
         ' Prints the grid of the last right-clicked tab, with multi-select taken from that view.
         BISGlobalFunction.Print(fastdatalistview1, fastdatalistview1.IsMultiSelect)
     End Sub
