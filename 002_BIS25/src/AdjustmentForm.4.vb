@@ -351,4 +351,195 @@ Partial Public Class AdjustmentForm
 
     Private Sub SplitButton2_Click(sender As Object, e As EventArgs) Handles SplitButton2.Click
     End Sub
+
+    ''' <summary>
+    ''' A number equal to the loaded adjustment, or a logged adjustment being viewed, loads nothing.
+    ''' Another number found in the database is loaded for editing; an unknown one leaves the form as
+    ''' it is.
+    ''' </summary>
+    Private Sub FindData()
+        If Status = StatusForm.Edit Then
+            If _EditedObject.AdjustmentID.ToUpper.Trim = AdjustmentNoMultiTypeTextBox.Text.Trim.ToUpper Then Return
+        ElseIf Status = StatusForm.View Then
+            If _EditedUserLog IsNot Nothing Then Return
+        End If
+        Dim adj As Adjustment = SQL.SelectObject(Of Adjustment)(DbColumns.AdjustmentID, AdjustmentNoMultiTypeTextBox.Text, "")
+        If adj IsNot Nothing Then
+            Status = StatusForm.Edit
+            _EditedObject = adj
+            LoadData(adj)
+        End If
+    End Sub
+
+    Private Sub AdjustmentNoMultiTypeTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles AdjustmentNoMultiTypeTextBox.KeyPress
+        If e.KeyChar = ChrW(13) Then
+            FindData()
+        End If
+    End Sub
+
+    Private Sub AdjustmentNoMultiTypeTextBox_LostFocus(sender As Object, e As EventArgs) Handles AdjustmentNoMultiTypeTextBox.LostFocus
+        FindData()
+    End Sub
+
+    ''' <summary>
+    ''' The created/edited line describes the loaded adjustment only, so it shows while the box holds
+    ''' that adjustment's number and hides once another number is typed.
+    ''' </summary>
+    Private Sub AdjustmentNoMultiTypeTextBox_TextChanged(sender As Object, e As EventArgs) Handles AdjustmentNoMultiTypeTextBox.TextChanged
+        InfoLabel.Visible = _EditedObject IsNot Nothing AndAlso InfoLabel.Text <> "" AndAlso
+            _EditedObject.AdjustmentID.Trim.ToUpper = AdjustmentNoMultiTypeTextBox.Text.Trim.ToUpper
+    End Sub
+
+    ''' <summary>
+    ''' A price is asked for only on value adjustments (positive ones, which Save checks), so the
+    ''' price column shows only while the box is ticked.
+    ''' </summary>
+    Private Sub IsPositiveCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles IsPositiveCheckBox.CheckedChanged
+        PriceColumn.Visible = IsPositiveCheckBox.Checked
+    End Sub
+
+    Private Sub NextButton_Click(sender As Object, e As EventArgs) Handles NextButton.Click
+        Save(True, False)
+    End Sub
+
+    Private Sub VDataGridView1_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles VDataGridView1.CellBeginEdit
+        If e.ColumnIndex = ProductIDColumn.Index Then
+            Return
+        ElseIf e.ColumnIndex = UnitColumn.Index Then
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The unit combo accepts typed text with suggestions taken from its list.
+    ''' </summary>
+    Private Sub VDataGridView1_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles VDataGridView1.EditingControlShowing
+        If TypeOf e.Control Is DataGridViewComboBoxEditingControl Then
+            Dim cd As DataGridViewComboBoxEditingControl = CType(e.Control, DataGridViewComboBoxEditingControl)
+            cd.DropDownStyle = ComboBoxStyle.DropDown
+            cd.AutoCompleteMode = AutoCompleteMode.Suggest
+            cd.AutoCompleteSource = AutoCompleteSource.ListItems
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The flag is set before EndEdit because EndEdit raises CellEndEdit, which then skips the typed
+    ''' text lookup that would overwrite the browsed product.
+    ''' </summary>
+    Private Sub VDataGridView1_ButtonClicked(sender As Object, e As IxroRel.Control.VDataGridViewButtonClickedEventArgs) Handles VDataGridView1.TextBoxButtonClicked
+        If e.ColumnIndex = ProductIDColumn.Index Then
+            Dim brow As New BrowseForm
+            brow.BrowseType = BrowseForm.BrowseTypes.AllProductIncludeGroup
+            If brow.ShowDialog = DialogResult.OK Then
+                IsTextButtonClicked = True
+                VDataGridView1.EndEdit()
+                VDataGridView1.NotifyCurrentCellDirty(True)
+                UpdateRow(e.RowIndex, brow.SelectedObject, True, Nothing, Nothing, Nothing)
+                VDataGridView1.NotifyCurrentCellDirty(False)
+            End If
+            brow.Dispose()
+        End If
+    End Sub
+
+    Private Sub VDataGridView1_UserDeletingRow(sender As Object, e As DataGridViewRowCancelEventArgs) Handles VDataGridView1.UserDeletingRow
+        If MySettings.ConfirmDeleteRow Then
+            If ShowUserDeletingRowWarning() = MsgBoxResult.No Then
+                e.Cancel = True
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Removes the direct children of the given row. The index moves on only when nothing was removed,
+    ''' because Remove shifts the following rows up.
+    ''' </summary>
+    Private Sub DeleteChildRow(ByVal parentrow As DataGridViewRow)
+        Dim j As Integer = 0
+        While j <= VDataGridView1.Rows.Count - 1
+            Dim row As DataGridViewRow = VDataGridView1.Rows(j)
+            If row IsNot parentrow AndAlso row.Cells(ParentColumn.Index).Value Is parentrow Then
+                VDataGridView1.Rows.Remove(row)
+            Else
+                j += 1
+            End If
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Each child's quantity becomes its ProductDetail quantity times the parent's quantity.
+    ''' </summary>
+    Private Sub UpdateChildRow(ByVal RowIdx As Integer)
+        Dim MainRow As DataGridViewRow = VDataGridView1.Rows(RowIdx)
+        For Each row As DataGridViewRow In VDataGridView1.Rows
+            If row Is MainRow Then Continue For
+            If row.Cells(ParentColumn.Index).Value Is MainRow AndAlso row.Cells(ProductDetailColumn.Index).Value IsNot Nothing Then
+                Dim detail As ProductDetail = CType(row.Cells(ProductDetailColumn.Index).Value, ProductDetail)
+                row.Cells(QtyColumn.Index).Value = detail.Qty * CDec(MainRow.Cells(QtyColumn.Index).Value)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A typed code is looked up upper-cased; an unknown code reaches UpdateRow as Nothing and clears
+    ''' the row. A changed quantity rescales the row's components.
+    ''' </summary>
+    Private Sub VDataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles VDataGridView1.CellEndEdit
+        If e.ColumnIndex = ProductIDColumn.Index Then
+            If VDataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is Nothing Then Return
+            If Not IsTextButtonClicked Then
+                Dim p As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
+                VDataGridView1.NotifyCurrentCellDirty(True)
+                UpdateRow(e.RowIndex, p, True, Nothing, Nothing, Nothing)
+                VDataGridView1.NotifyCurrentCellDirty(False)
+            End If
+            IsTextButtonClicked = False
+        ElseIf e.ColumnIndex = QtyColumn.Index Then
+            UpdateChildRow(e.RowIndex)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Type 6 opens the combination dialog, other non-1 control types the serial dialog; the row
+    ''' quantity then follows the choice.
+    ''' </summary>
+    Private Sub VDataGridView1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles VDataGridView1.CellContentClick
+        If e.RowIndex < 0 OrElse e.ColumnIndex <> SerialNumberColumn.Index Then Return
+        Dim row As DataGridViewRow = VDataGridView1.Rows(e.RowIndex)
+        Dim p As Product = CType(row.Cells(ProductIDColumn.Index).Tag, Product)
+        If p Is Nothing Then Return
+        If p.ProductControlTypeNo = 6 Then
+            Dim frm As New CombinationForms
+            frm.Product = p
+            If TypeOf row.Cells(SerialNumberColumn.Index).Tag Is DataTable Then frm.dt = row.Cells(SerialNumberColumn.Index).Tag
+            If frm.ShowDialog() = DialogResult.OK Then
+                row.Cells(SerialNumberColumn.Index).Tag = frm.dt
+                row.Cells(QtyColumn.Index).Value = frm.Total
+            End If
+            frm.Dispose()
+        ElseIf p.ProductControlTypeNo <> 1 Then
+            Dim frm As New SerialNumberForm
+            frm.Product = p
+            ' A negative adjustment takes serials out of stock; a positive one brings them in.
+            frm.IsIn = IsPositiveCheckBox.Checked
+            If row.Cells(SerialNumberColumn.Index).Tag IsNot Nothing AndAlso Not TypeOf row.Cells(SerialNumberColumn.Index).Tag Is DataTable Then
+                frm.RowSN = CType(row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit))
+            End If
+            ' The pool loses this row's serials before the dialog's choice is added back, so
+            ' AllRowSN holds each row's selection once.
+            Dim TotalSN As List(Of ProductSerialNumberInherit) = AllRowSN.ToList
+            If frm.RowSN IsNot Nothing Then
+                TotalSN = (From p1 In TotalSN
+                           Where Not (From k In frm.RowSN Select k.ProductSerialNumberID).Contains(p1.ProductSerialNumberID)
+                           Select p1).ToList
+            End If
+            frm.AllRowSN = AllRowSN
+            If frm.ShowDialog() = DialogResult.OK Then
+                row.Cells(SerialNumberColumn.Index).Tag = frm.RowSN
+                row.Cells(QtyColumn.Index).Value = frm.RowSN.Sum(Function(x) x.Qty)
+                TotalSN.AddRange(frm.RowSN)
+                AllRowSN = TotalSN
+            End If
+            frm.Dispose()
+        End If
+    End Sub
 End Class

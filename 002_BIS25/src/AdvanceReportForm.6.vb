@@ -379,6 +379,16 @@ Partial Public Class AdvanceReportForm
         ChartControl1.CrosshairEnabled = If(ShowChartPoinLabelCheckBox.Checked, DevExpress.Utils.DefaultBoolean.False, DevExpress.Utils.DefaultBoolean.True)
     End Sub
 
+    ''' <summary>
+    ''' The chart draws every series from its template, so the chosen type is set there. The axis
+    ''' formats belong to the XY diagram of bar, line and area types, and are applied again on it.
+    ''' </summary>
+    Private Sub ChartTypeMultiColumnComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ChartTypeMultiColumnComboBox.SelectedIndexChanged
+        If ChartTypeMultiColumnComboBox.SelectedIndex = -1 Then Return
+        ChartControl1.SeriesTemplate.ChangeView(CType(ChartTypeMultiColumnComboBox.SelectedItem, DevExpress.XtraCharts.ViewType))
+        If TypeOf ChartControl1.Diagram Is DevExpress.XtraCharts.XYDiagram Then FormatChartAxis(ChartControl1)
+    End Sub
+
     Private Sub ChartSeriesFromColumnCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles ChartSeriesFromColumnCheckBox.CheckedChanged
         PivotGridControl1.OptionsChartDataSource.ProvideDataByColumns = ChartSeriesFromColumnCheckBox.Checked
     End Sub
