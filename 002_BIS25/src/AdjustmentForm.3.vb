@@ -456,4 +456,279 @@ Partial Public Class AdjustmentForm
 
     End Sub
 
+    ''' <summary>
+    ''' Shows a saved adjustment. Save and Next follow the update right; the sign of a saved
+    ''' adjustment cannot change, so its check box is locked until ClearField.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As Adjustment)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Adjustment, ObjectTypes.TransactionOrder)
+        NextButton.Enabled = SaveButton.Enabled
+        LoadHeader(obj)
+
+        Dim adjNo As String = obj.AdjustmentNo.Replace("'", "''")
+        ' The statements run as one batch, in the order of SelectTable's type arguments.
+        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.AdjustmentDetail, DbColumns.AdjustmentNo, adjNo)
+        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.Product, DbColumns.ProductNo, DbTable.AdjustmentDetail, DbColumns.AdjustmentNo, adjNo)
+        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.ProductDetail, DbColumns.ProductNo, DbTable.AdjustmentDetail, DbColumns.AdjustmentNo, adjNo)
+        Dim str4 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.ProductUnit, DbColumns.ProductNo, DbTable.AdjustmentDetail, DbColumns.AdjustmentNo, adjNo)
+        Dim all As List(Of Object) = CType(SQL, AdoNetOOP.SQLFramework).SelectTable(Of AdjustmentDetail, Product, ProductDetail, ProductUnit)(str1 & str2 & str3 & str4)
+
+        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.AdjustmentDetailCombinationView, " WHERE " & DbColumns.AdjustmentNo & "='" & adjNo & "'", False)
+        LoadDetails(all.OfType(Of AdjustmentDetail).ToList, dtcomb, SQL.SelectSerialNumberByAdjustmentNo(obj.AdjustmentNo), SQL.SelectVoucherByAdjustmentNo(obj.AdjustmentNo),
+                    all.OfType(Of Product).ToList, all.OfType(Of ProductDetail).ToList, all.OfType(Of ProductUnit).ToList)
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot. Nothing is shown if it holds no Adjustment.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As Adjustment = Allobj.OfType(Of Adjustment).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        LoadHeader(obj)
+
+        Dim details As List(Of AdjustmentDetail) = Allobj.OfType(Of AdjustmentDetail).ToList
+        ' The snapshot's serial rows become the inherit objects LoadDetail reads, matched by detail.
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of AdjustmentSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.AdjustmentDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = p.AdjustmentNo,
+                                                                                                        .Qty = p.Qty}).ToList
+        Dim vouclist As List(Of VoucherInherit) = (From p In Allobj.OfType(Of AdjustmentDetailVoucher)()
+                                                   Select New VoucherInherit With {.DetailNo = p.AdjustmentDetailNo, .VoucherNo = p.VoucherNo}).ToList
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.AdjustmentDetailNo)
+        dtcomb.Columns.Add(DbColumns.AdjustmentNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In Allobj.OfType(Of AdjustmentDetailCombination)()
+            dtcomb.Rows.Add(c.AdjustmentDetailNo, c.AdjustmentNo, c.CombinationNo, c.Qty)
+        Next
+        LoadDetails(details, dtcomb, snlist, vouclist, Nothing, Nothing, Nothing)
+        IsPositiveCheckBox.Enabled = False
+    End Sub
+
+    Private Sub LoadHeader(ByVal obj As Adjustment)
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        AdjustmentNoMultiTypeTextBox.Text = obj.AdjustmentID
+        TransferDateTimePicker.Value = obj.AdjustmentDate
+        AdjusmentAccountNoMultiColumnComboBox.SelectedValue = obj.AdjustmentAccountNo
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+        IsPositiveCheckBox.Checked = obj.IsPositive
+        IsPositiveCheckBox.Enabled = False
+        ValidateCheckBox.Checked = obj.HasValidate
+    End Sub
+
+    ''' <summary>
+    ''' Top-level lines are loaded each with its components straight beneath it.
+    ''' </summary>
+    Private Sub LoadDetails(details As List(Of AdjustmentDetail), dtcomb As DataTable, snlist As List(Of ProductSerialNumberInherit), vouclist As List(Of VoucherInherit),
+                            productlist As List(Of Product), productdet As List(Of ProductDetail), productunit As List(Of ProductUnit))
+        VDataGridView1.Rows.Clear()
+        AllRowSN.Clear()
+        AllRowVoucher.Clear()
+        If snlist Is Nothing Then snlist = New List(Of ProductSerialNumberInherit)
+        If vouclist Is Nothing Then vouclist = New List(Of VoucherInherit)
+        For Each sd In details.Where(Function(d) d.ParentAdjustmentDetailNo Is Nothing)
+            Dim parentdetail As AdjustmentDetail = sd
+            Dim Parent As DataGridViewRow = LoadDetail(sd, True, dtcomb, snlist, vouclist, productlist, productdet, productunit)
+            Dim pd As List(Of ProductDetail) = If(productdet, SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & sd.ProductNo.Replace("'", "''") & "'", -1, "")).Where(Function(d) d.ProductNo = parentdetail.ProductNo).ToList
+            For Each child In details.Where(Function(d) d.ParentAdjustmentDetailNo = parentdetail.AdjustmentDetailNo)
+                SetReadonly(LoadDetail(child, False, dtcomb, snlist, vouclist, productlist, productdet, productunit), Parent, pd)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Fills a grid row from a product (an object, a DataRow or a DataRowView). A bundle (type 6)
+    ''' gets its components as locked child rows when AddDetail is set; Nothing clears the row.
+    ''' </summary>
+    Private Sub UpdateRow(ByVal RowIdx As Integer, ByVal obj As Object, ByVal AddDetail As Boolean,
+                          ByVal productlist As List(Of Product), ByVal productdet As List(Of ProductDetail), ByVal productunit As List(Of ProductUnit))
+        Dim p As Product = Nothing
+        If TypeOf obj Is DataRow Then
+            p = SQL.ConvertToObject(Of Product)(CType(obj, DataRow))
+        ElseIf TypeOf obj Is DataRowView Then
+            p = SQL.ConvertToObject(Of Product)(CType(obj, DataRowView).Row)
+        ElseIf TypeOf obj Is Product Then
+            p = CType(obj, Product)
+        End If
+
+        Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
+        Dim cellunit As DataGridViewComboBoxCell = row.Cells(UnitColumn.Index)
+        row.Cells(ParentColumn.Index).Value = Nothing
+        row.Cells(ProductDetailColumn.Index).Value = Nothing
+        row.Cells(SerialNumberColumn.Index).Tag = Nothing
+        row.Cells(ProductIDColumn.Index).Style.Alignment = DataGridViewContentAlignment.NotSet
+        If p Is Nothing Then
+            row.Cells(ProductNoColumn.Index).Value = Nothing
+            row.Cells(ProductIDColumn.Index).Value = Nothing
+            row.Cells(ProductIDColumn.Index).Tag = Nothing
+            row.Cells(ProductNameColumn.Index).Value = Nothing
+            cellunit.Value = Nothing
+            cellunit.DataSource = Nothing
+            Return
+        End If
+
+        ' Serial, voucher and combination quantities come from their dialogs.
+        row.Cells(QtyColumn.Index).ReadOnly = p.ProductControlTypeNo <> 1
+        If p.ProductTypeNo = 6 Then row.Cells(ProductIDColumn.Index).ReadOnly = True
+        row.Cells(ProductNoColumn.Index).Value = p.ProductNo
+        row.Cells(ProductIDColumn.Index).Value = p.ProductID
+        row.Cells(ProductIDColumn.Index).Tag = p
+        row.Cells(ProductNameColumn.Index).Value = p.ProductName
+
+        ' The product's own unit is offered first with conversion 1, ahead of its extra units.
+        If p.Unit Is Nothing Then p.Unit = ""
+        Dim units As List(Of ProductUnit)
+        If productunit Is Nothing Then
+            units = SQL.SelectProductUnitByProductNo(p.ProductNo, "")
+        Else
+            units = (From u In productunit Where u.ProductNo = p.ProductNo Select u).ToList
+        End If
+        units.Insert(0, New ProductUnit With {.ProductNo = p.ProductNo, .UnitName = If(p.Unit.Trim = "", Space(3), p.Unit), .ConvertionValue = 1})
+        cellunit.DisplayMember = DbColumns.UnitName
+        cellunit.ValueMember = DbColumns.UnitName
+        cellunit.DataSource = units
+        cellunit.Value = If(p.Unit.Trim = "", Nothing, p.Unit)
+        cellunit.ReadOnly = p.Unit.Trim = ""
+
+        If p.ProductTypeNo = 6 AndAlso AddDetail Then
+            Dim parts As List(Of ProductDetail)
+            If productdet Is Nothing Then
+                parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & p.ProductNo.Replace("'", "''") & "'", -1, "")
+            Else
+                parts = (From d In productdet Where d.ProductNo = p.ProductNo Select d).ToList
+            End If
+            For Each d In parts
+                Dim part As ProductDetail = d
+                Dim idx As Integer = VDataGridView1.Rows.Add
+                Dim child As Product
+                If productlist Is Nothing Then
+                    child = SQL.SelectObject(Of Product)(DbColumns.ProductNo, part.ItemNo, "")
+                Else
+                    child = productlist.FirstOrDefault(Function(b) b.ProductNo = part.ItemNo)
+                End If
+                UpdateRow(idx, child, True, productlist, productdet, productunit)
+                Dim drow As DataGridViewRow = VDataGridView1.Rows(idx)
+                drow.Cells(QtyColumn.Index).Value = part.Qty
+                SetReadonly(drow, row, parts)
+                drow.Cells(ProductDetailColumn.Index).Value = part
+            Next
+            ' The bundle starts at 1, so each component shows the quantity for one bundle until
+            ' UpdateChildRow rescales it.
+            row.Cells(QtyColumn.Index).Value = 1
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Checks and saves the form. A new adjustment takes a fresh number; an edited one is deleted
+    ''' and saved again in one posting. IsNext offers a new entry afterwards, IsPrint prints the saved
+    ''' adjustment.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If _State = StatusForm.View Or _State = StatusForm.None Then Exit Sub
+
+        If AdjustmentNoMultiTypeTextBox.Text.Trim = "" Then
+            ShowAdjustmentNoWarning()
+            AdjustmentNoMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If AdjusmentAccountNoMultiColumnComboBox.SelectedValue Is Nothing Then
+            ShowAccountWarning()
+            AdjusmentAccountNoMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim NewRI As New Adjustment
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.Adjustment, DbColumns.AdjustmentID, AdjustmentNoMultiTypeTextBox.Text) Then
+                If ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    AdjustmentNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.Adjustment, DbColumns.AdjustmentID, PrimaryColumns.StrAdjustmentNo)
+                Else
+                    AdjustmentNoMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            NewRI.AdjustmentNo = SQL.GenerateNo(DbTable.Adjustment, DbColumns.AdjustmentNo, PrimaryColumns.StrAdjustmentNo, 10)
+            NewRI.CreatedBy = SQL.LoginUser.UserName
+            NewRI.CreatedOn = Now
+        Else
+            Dim curobj As Adjustment = SQL.SelectObject(Of Adjustment)(DbColumns.AdjustmentNo, _EditedObject.AdjustmentNo, "")
+            If curobj Is Nothing Then
+                If ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                NewRI.AdjustmentNo = _EditedObject.AdjustmentNo
+                NewRI.CreatedBy = SQL.LoginUser.UserName
+                NewRI.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(curobj), Adjustment)
+                NewRI = curobj
+            End If
+            If _EditedObject.AdjustmentID.ToUpper <> AdjustmentNoMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.Adjustment, DbColumns.AdjustmentID, AdjustmentNoMultiTypeTextBox.Text) Then
+                ShowIDHasBeenUsed()
+                AdjustmentNoMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        NewRI.AdjustmentID = AdjustmentNoMultiTypeTextBox.Text
+        NewRI.AdjustmentDate = TransferDateTimePicker.Value
+        NewRI.AdjustmentAccountNo = AdjusmentAccountNoMultiColumnComboBox.SelectedValue.ToString
+        NewRI.Description = DescriptionMultiTypeTextBox.Text
+        NewRI.IsPositive = IsPositiveCheckBox.Checked
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then NewRI.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        If ValidateCheckBox.Visible AndAlso ValidateCheckBox.Checked <> NewRI.HasValidate Then
+            NewRI.HasValidate = ValidateCheckBox.Checked
+            NewRI.ValidateBy = SQL.LoginUser.UserName
+            NewRI.ValidateOn = Now
+        End If
+        NewRI.UpdateBy = SQL.LoginUser.UserName
+        NewRI.UpdateOn = Now
+
+        ' Parents are numbered first so their children can read the parent's detail number.
+        Dim details As New List(Of AdjustmentDetail)
+        Dim AllSN As New List(Of ProductSerialNumberInherit)
+        Dim AllVouc As New List(Of VoucherInherit)
+        Dim AllComb As New List(Of AdjustmentDetailCombination)
+        Dim i As Integer = 0
+        Dim rows As List(Of DataGridViewRow) = VDataGridView1.Rows.Cast(Of DataGridViewRow).ToList
+        If Not ConvertRowToObject(rows.Where(Function(r) r.Cells(ParentColumn.Index).Value Is Nothing).ToArray, NewRI, details, i, AllSN, AllVouc, AllComb) Then Exit Sub
+        If Not ConvertRowToObject(rows.Where(Function(r) r.Cells(ParentColumn.Index).Value IsNot Nothing).ToArray, NewRI, details, i, AllSN, AllVouc, AllComb) Then Exit Sub
+        If details.Count = 0 Then
+            ShowItemTransferDetailWarning()
+            Exit Sub
+        End If
+        NewRI.Total = details.Sum(Function(d) d.Qty * d.Price)
+
+        Dim refs As New List(Of RefProcess)
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SaveAdjustmentWithSP(NewRI, details, AllSN, AllVouc, refs, AllComb, oldxml, True)
+        Else
+            SQL.DeleteAdjustmentWithSP(New List(Of Adjustment) From {_EditedObject}, details, refs, oldxml, False)
+            result = SQL.SaveAdjustmentWithSP(NewRI, details, AllSN, AllVouc, refs, AllComb, oldxml, False)
+        End If
+
+        If Not result Then
+            ShowSaveFailed()
+            Exit Sub
+        End If
+        If IsPrint Then Print(False, NewRI.AdjustmentNo, Nothing)
+        If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+        Else
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
 End Class
