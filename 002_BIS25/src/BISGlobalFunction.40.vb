@@ -37,7 +37,7 @@ Partial Public Class BISGlobalFunction
                 ' LANNEVEL.Core.WindowsUI.TabPage, so every page added to that control must be of
                 ' that type.
                 Dim tabPages = From t In MainForm.TabControl1.TabPages
-                  Where DirectCast(t, Global.LANNEVEL.Core.WindowsUI.TabPage).Form Is selectForm
+                  Where DirectCast(t, TabPage).Form Is selectForm
                   Select t
                 ' A form hosted in a tab is brought forward by switching to its tab. A form
                 ' without a tab is a separate window and is shown and activated directly.
@@ -90,7 +90,7 @@ Partial Public Class BISGlobalFunction
             If forms.Count > 0 Then
                 Dim selectForm As JobTypeForm = forms.ToList(0)
                 Dim tabPages = From t In MainForm.TabControl1.TabPages
-                  Where DirectCast(t, Global.LANNEVEL.Core.WindowsUI.TabPage).Form Is selectForm
+                  Where DirectCast(t, TabPage).Form Is selectForm
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
@@ -137,7 +137,7 @@ Partial Public Class BISGlobalFunction
             If forms.Count > 0 Then
                 Dim selectForm As BrandForm = forms.ToList(0)
                 Dim tabPages = From t In MainForm.TabControl1.TabPages
-                  Where DirectCast(t, Global.LANNEVEL.Core.WindowsUI.TabPage).Form Is selectForm
+                  Where DirectCast(t, TabPage).Form Is selectForm
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
@@ -184,7 +184,7 @@ Partial Public Class BISGlobalFunction
             If forms.Count > 0 Then
                 Dim selectForm As TableReservationForm = forms.ToList(0)
                 Dim tabPages = From t In MainForm.TabControl1.TabPages
-                  Where DirectCast(t, Global.LANNEVEL.Core.WindowsUI.TabPage).Form Is selectForm
+                  Where DirectCast(t, TabPage).Form Is selectForm
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
@@ -231,7 +231,7 @@ Partial Public Class BISGlobalFunction
             If forms.Count > 0 Then
                 Dim selectForm As RoomReservationForm = forms.ToList(0)
                 Dim tabPages = From t In MainForm.TabControl1.TabPages
-                  Where DirectCast(t, Global.LANNEVEL.Core.WindowsUI.TabPage).Form Is selectForm
+                  Where DirectCast(t, TabPage).Form Is selectForm
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
@@ -278,7 +278,7 @@ Partial Public Class BISGlobalFunction
             If forms.Count > 0 Then
                 Dim selectForm As RequestInfoForm = forms.ToList(0)
                 Dim tabPages = From t In MainForm.TabControl1.TabPages
-                  Where DirectCast(t, Global.LANNEVEL.Core.WindowsUI.TabPage).Form Is selectForm
+                  Where DirectCast(t, TabPage).Form Is selectForm
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
@@ -325,7 +325,7 @@ Partial Public Class BISGlobalFunction
             If forms.Count > 0 Then
                 Dim selectForm As BudgetForm = forms.ToList(0)
                 Dim tabPages = From t In MainForm.TabControl1.TabPages
-                  Where DirectCast(t, Global.LANNEVEL.Core.WindowsUI.TabPage).Form Is selectForm
+                  Where DirectCast(t, TabPage).Form Is selectForm
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
@@ -384,7 +384,7 @@ Partial Public Class BISGlobalFunction
             If forms.Count > 0 Then
                 Dim selectForm As PointForm = forms.ToList(0)
                 Dim tabPages = From t In MainForm.TabControl1.TabPages
-                  Where DirectCast(t, Global.LANNEVEL.Core.WindowsUI.TabPage).Form Is selectForm
+                  Where DirectCast(t, TabPage).Form Is selectForm
                   Select t
                 ' As in the other editors, a PointForm inside a tab is reached through the tab,
                 ' and a free-standing one is shown directly.
@@ -436,7 +436,7 @@ Partial Public Class BISGlobalFunction
             If forms.Count > 0 Then
                 Dim selectForm As CategoryForm = forms.ToList(0)
                 Dim tabPages = From t In MainForm.TabControl1.TabPages
-                  Where DirectCast(t, Global.LANNEVEL.Core.WindowsUI.TabPage).Form Is selectForm
+                  Where DirectCast(t, TabPage).Form Is selectForm
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
@@ -483,7 +483,7 @@ Partial Public Class BISGlobalFunction
             If forms.Count > 0 Then
                 Dim selectForm As ConvertionCostForm = forms.ToList(0)
                 Dim tabPages = From t In MainForm.TabControl1.TabPages
-                  Where DirectCast(t, Global.LANNEVEL.Core.WindowsUI.TabPage).Form Is selectForm
+                  Where DirectCast(t, TabPage).Form Is selectForm
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
@@ -530,7 +530,7 @@ Partial Public Class BISGlobalFunction
             If forms.Count > 0 Then
                 Dim selectForm As ProductionDepartmentForm = forms.ToList(0)
                 Dim tabPages = From t In MainForm.TabControl1.TabPages
-                  Where DirectCast(t, Global.LANNEVEL.Core.WindowsUI.TabPage).Form Is selectForm
+                  Where DirectCast(t, TabPage).Form Is selectForm
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
