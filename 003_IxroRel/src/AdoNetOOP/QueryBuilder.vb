@@ -1079,7 +1079,7 @@ Partial Public Class QueryBuilder
                 End Using
 
             Case DatabaseTypes.MySQL
-                Dim Tables As DataTable = Fill(CommandType.Text, "Show Table STATUS FROM " & QuoteMySqlName(DatabaseName), Nothing)
+                Dim Tables As DataTable = ExecuteReader(CommandType.Text, "Show Table STATUS FROM " & QuoteMySqlName(DatabaseName), Nothing)
                 Dim TableName(Tables.Rows.Count - 1) As String
 
                 For i As Integer = 0 To Tables.Rows.Count - 1
@@ -1325,7 +1325,7 @@ Partial Public Class QueryBuilder
                 End Using
 
             Case DatabaseTypes.MySQL
-                Dim Columns As DataTable = Fill(CommandType.Text, "SHOW COLUMNS FROM " & QuoteMySqlName(TableName), Nothing)
+                Dim Columns As DataTable = ExecuteReader(CommandType.Text, "SHOW COLUMNS FROM " & QuoteMySqlName(TableName), Nothing)
                 Dim ColName(Columns.Rows.Count - 1) As String
 
                 For i As Integer = 0 To Columns.Rows.Count - 1
@@ -1423,7 +1423,7 @@ Partial Public Class QueryBuilder
             ' the .NET type without "System.", for example "Int32". A column counts as a key only
             ' if the loaded table's PrimaryKey lists it.
             Case DatabaseTypes.Access
-                Dim Columns As DataTable = Fill(CommandType.Text, "Select * from [" & tableName.Replace("]", "]]") & "]", Nothing)
+                Dim Columns As DataTable = ExecuteReader(CommandType.Text, "Select * from [" & tableName.Replace("]", "]]") & "]", Nothing)
                 Dim ColName(Columns.Columns.Count - 1) As ColumnProperties
 
                 For i As Integer = 0 To Columns.Columns.Count - 1
@@ -1458,7 +1458,7 @@ Partial Public Class QueryBuilder
                 Columns.Dispose()
                 Return ColName
             Case DatabaseTypes.FoxPro
-                Dim Columns As DataTable = Fill(CommandType.Text, "Select * from [" & tableName.Replace("]", "]]") & "]", Nothing)
+                Dim Columns As DataTable = ExecuteReader(CommandType.Text, "Select * from [" & tableName.Replace("]", "]]") & "]", Nothing)
                 Dim ColName(Columns.Columns.Count - 1) As ColumnProperties
 
                 For i As Integer = 0 To Columns.Columns.Count - 1
@@ -1499,7 +1499,7 @@ Partial Public Class QueryBuilder
             ' that word does not match. The type name keeps MySQL's full text, for example
             ' "varchar(50)".
             Case DatabaseTypes.MySQL
-                Dim Columns As DataTable = Fill(CommandType.Text, "SHOW COLUMNS from " & QuoteMySqlName(tableName), Nothing)
+                Dim Columns As DataTable = ExecuteReader(CommandType.Text, "SHOW COLUMNS from " & QuoteMySqlName(tableName), Nothing)
                 Dim ColName(Columns.Rows.Count - 1) As ColumnProperties
 
                 For i As Integer = 0 To Columns.Rows.Count - 1
@@ -1540,7 +1540,7 @@ Partial Public Class QueryBuilder
 
             ' Sheets carry no key information, so no column is flagged as a key here.
             Case DatabaseTypes.Excel
-                Dim Columns As DataTable = Fill(CommandType.Text, "Select * from [" & tableName.Replace("]", "]]") & "$]", Nothing)
+                Dim Columns As DataTable = ExecuteReader(CommandType.Text, "Select * from [" & tableName.Replace("]", "]]") & "$]", Nothing)
                 Dim ColName(Columns.Columns.Count - 1) As ColumnProperties
 
                 For i As Integer = 0 To Columns.Columns.Count - 1
@@ -1794,7 +1794,7 @@ Partial Public Class QueryBuilder
     Public Function SelectData() As DataTable
         Dim sql As String = SelectQuery()
 
-        Dim SelectTable As DataTable = Fill(CommandType.Text, sql, Nothing)
+        Dim SelectTable As DataTable = ExecuteReader(CommandType.Text, sql, Nothing)
         ' Naming the table after the source gives the plain table name in a DataSet or an XML
         ' export.
         SelectTable.TableName = _tableName
@@ -1805,7 +1805,7 @@ Partial Public Class QueryBuilder
     Public Function SelectData(ByVal UnSelectedColumn() As String) As DataTable
         Dim sql As String = SelectQuery(UnSelectedColumn)
 
-        Dim SelectTable As DataTable = Fill(CommandType.Text, sql, Nothing)
+        Dim SelectTable As DataTable = ExecuteReader(CommandType.Text, sql, Nothing)
         SelectTable.TableName = _tableName
         Return SelectTable
 
@@ -1814,7 +1814,7 @@ Partial Public Class QueryBuilder
     Public Function SelectData(ByVal tableName As String) As DataTable
         Dim sql As String = SelectQuery(tableName)
 
-        Dim SelectTable As DataTable = Fill(CommandType.Text, sql, Nothing)
+        Dim SelectTable As DataTable = ExecuteReader(CommandType.Text, sql, Nothing)
         SelectTable.TableName = tableName
         Return SelectTable
 
@@ -1823,7 +1823,7 @@ Partial Public Class QueryBuilder
     Public Function SelectData(ByVal tableName As String, ByVal UnSelectedColumn() As String) As DataTable
         Dim sql As String = SelectQuery(tableName, UnSelectedColumn)
 
-        Dim SelectTable As DataTable = Fill(CommandType.Text, sql, Nothing)
+        Dim SelectTable As DataTable = ExecuteReader(CommandType.Text, sql, Nothing)
         SelectTable.TableName = tableName
         Return SelectTable
 
@@ -1833,7 +1833,7 @@ Partial Public Class QueryBuilder
 
         Dim sql As String = SelectQuery(tableName, UnselectedColumn, WhereColumn)
 
-        Dim SelectTable As DataTable = Fill(CommandType.Text, sql, Nothing)
+        Dim SelectTable As DataTable = ExecuteReader(CommandType.Text, sql, Nothing)
         SelectTable.TableName = tableName
         Return SelectTable
 
@@ -1843,7 +1843,7 @@ Partial Public Class QueryBuilder
 
         Dim sql As String = SelectQuery(Me.TableName, UnselectedColumn, WhereColumn)
 
-        Dim SelectTable As DataTable = Fill(CommandType.Text, sql, Nothing)
+        Dim SelectTable As DataTable = ExecuteReader(CommandType.Text, sql, Nothing)
         SelectTable.TableName = Me.TableName
         Return SelectTable
 
@@ -1857,7 +1857,7 @@ Partial Public Class QueryBuilder
             SqlParams(i) = ConvertParam(StrCol(i), ParamValues(i))
         Next
 
-        Dim SelectTable As DataTable = Fill(CommandType.Text, Query, SqlParams)
+        Dim SelectTable As DataTable = ExecuteReader(CommandType.Text, Query, SqlParams)
         SelectTable.TableName = TableName
 
         SqlParams = Nothing

@@ -344,19 +344,19 @@ Public Class vCheckedListBox
         ' The check box is drawn last, on top of the item's left edge.
         CheckBoxRenderer.RenderMatchingApplicationState = True
         If Me.DesignMode Then
-            CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(e.Bounds.X, e.Bounds.Y), e.Bounds, "",
+            CheckBoxRenderer.DrawCheckBox(e.Graphics, New Drawing.Point(e.Bounds.X, e.Bounds.Y), e.Bounds, "",
             MyBase.Font, False, CheckBoxState.UncheckedNormal)
         ElseIf _ItemList.Count - 1 < e.Index Then
-            CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(e.Bounds.X, e.Bounds.Y), e.Bounds, "",
+            CheckBoxRenderer.DrawCheckBox(e.Graphics, New Drawing.Point(e.Bounds.X, e.Bounds.Y), e.Bounds, "",
             MyBase.Font, False, CheckBoxState.UncheckedNormal)
         ElseIf _ItemList(e.Index).CheckState = CheckState.Checked Then
-            CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(e.Bounds.X, e.Bounds.Y), e.Bounds, "",
+            CheckBoxRenderer.DrawCheckBox(e.Graphics, New Drawing.Point(e.Bounds.X, e.Bounds.Y), e.Bounds, "",
             MyBase.Font, False, CheckBoxState.CheckedNormal)
         ElseIf _ItemList(e.Index).CheckState = CheckState.Indeterminate Then
-            CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(e.Bounds.X, e.Bounds.Y), e.Bounds, "",
+            CheckBoxRenderer.DrawCheckBox(e.Graphics, New Drawing.Point(e.Bounds.X, e.Bounds.Y), e.Bounds, "",
             MyBase.Font, False, CheckBoxState.MixedNormal)
         Else
-            CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(e.Bounds.X, e.Bounds.Y), e.Bounds, "",
+            CheckBoxRenderer.DrawCheckBox(e.Graphics, New Drawing.Point(e.Bounds.X, e.Bounds.Y), e.Bounds, "",
             MyBase.Font, False, CheckBoxState.UncheckedNormal)
         End If
     End Sub

@@ -179,10 +179,10 @@ Public Module CollectionRenderProperties
             Case ExportToFormat.PDFtextSharpXML
                 CreateFilePDF(text, FileName)
                 Return
-            Case ExportToFormat.Wordx2007
+            Case ExportToFormat.Word2007
                 CreateWord2007(text, FileName)
                 Return
-            Case ExportToFormat.Excelx2007
+            Case ExportToFormat.Excel2007
                 CreateExcel2007(text, FileName)
                 Return
             Case Else
@@ -214,10 +214,10 @@ Public Module CollectionRenderProperties
             Case ExportToFormat.PDFtextSharpXML
                 CreateFilePDF(text, FileName)
                 Return
-            Case ExportToFormat.Wordx2007
+            Case ExportToFormat.Word2007
                 CreateWord2007(text, FileName)
                 Return
-            Case ExportToFormat.Excelx2007
+            Case ExportToFormat.Excel2007
                 CreateExcel2007(text, FileName)
                 Return
             Case Else

@@ -40,7 +40,7 @@ Public Class WebCam
     ''' <summary>
     ''' Control that is going to show the preview (eg Panel)
     ''' </summary>
-    Private _control As Control
+    Private _control As System.Windows.Forms.Control
 
 #End Region
 
@@ -50,11 +50,11 @@ Public Class WebCam
     ''' <summary>
     ''' Get/Set who will display preview (eg PictureBox)
     ''' </summary>
-    Public Property PreviewControl() As Control
+    Public Property PreviewControl() As System.Windows.Forms.Control
         Get
             Return _control
         End Get
-        Set(ByVal value As Control)
+        Set(ByVal value As System.Windows.Forms.Control)
             _control = value
         End Set
     End Property

@@ -651,6 +651,37 @@ Partial Public Class LinQQueryBuilder
 
         Return result
     End Function
+    ''' <summary>
+    ''' Runs a query on a new connection, closed on return, and loads the whole result into a
+    ''' DataTable named from the command text. For XML, PostgreSQL and Oracle nothing runs and the
+    ''' table is empty.
+    ''' </summary>
+    Public Shared Function Fill(ByVal cmdType As CommandType, ByVal cmdText As String, ByVal commandParameters() As System.Data.Common.DbParameter) As DataTable
+        Dim result As New DataTable(ParseTableName(cmdText))
+        Dim conn As DbConnection
+        Select Case DatabaseType
+            Case DatabaseTypes.SQLServer
+                conn = New SqlConnection(ConnectionString)
+            Case DatabaseTypes.FoxPro, DatabaseTypes.Excel, DatabaseTypes.Access
+                conn = New System.Data.OleDb.OleDbConnection(ConnectionString)
+            Case DatabaseTypes.Firebird
+                conn = New FirebirdSql.Data.FirebirdClient.FbConnection(ConnectionString)
+            Case DatabaseTypes.MySQL
+                conn = New MySql.Data.MySqlClient.MySqlConnection(ConnectionString)
+            Case Else
+                Return result
+        End Select
+        Using conn
+            Using cmd As DbCommand = conn.CreateCommand()
+                PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
+                Using reader = cmd.ExecuteReader()
+                    result.Load(reader)
+                End Using
+                cmd.Parameters.Clear()
+            End Using
+        End Using
+        Return result
+    End Function
     Public Shared Function GenerateDeleteStatement(ByVal Instance As Type) As String
         Return GenerateDeleteStatement(Instance, Nothing, False).Query
     End Function

@@ -173,8 +173,8 @@ Public Class Reflection
         If attribData.Count > 0 Then
             Dim el = attribData.ToList()(0)
             Try
-                If TypeOf ValueToSet Is Byte() AndAlso el.PropertyType Is GetType(Data.Linq.Binary) Then
-                    Dim _lbi As New Data.Linq.Binary(CType(ValueToSet, Byte()))
+                If TypeOf ValueToSet Is Byte() AndAlso el.PropertyType Is GetType(System.Data.Linq.Binary) Then
+                    Dim _lbi As New System.Data.Linq.Binary(CType(ValueToSet, Byte()))
                     el.SetValue(SelectedObject, _lbi)
                 ElseIf TypeOf ValueToSet Is Byte() AndAlso el.PropertyType Is GetType(Image) Then
                     Dim _ms As New IO.MemoryStream(CType(ValueToSet, Byte()))
