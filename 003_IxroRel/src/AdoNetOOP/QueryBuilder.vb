@@ -2606,16 +2606,16 @@ Partial Public Class QueryBuilder
         Dim SqlParams As New List(Of SqlClient.SqlParameter)
 
         For i As Integer = 0 To ColParam.Length - 1
-            If _DataSource(i) Is Nothing Then
+            If ParamDataSource(i) Is Nothing Then
                 Query = Query.Replace(ColParam(i), "NULL")
             Else
-                If IsDBNull(_DataSource(i)) Then
+                If IsDBNull(ParamDataSource(i)) Then
                     Query = Query.Replace(ColParam(i), "NULL")
                 Else
                     Dim Param As New SqlClient.SqlParameter
                     Param = New SqlClient.SqlParameter
                     Param.ParameterName = ColParam(i)
-                    Param.Value = _DataSource(i)
+                    Param.Value = ParamDataSource(i)
 
                     SqlParams.Add(Param)
                 End If
@@ -3064,16 +3064,16 @@ Partial Public Class QueryBuilder
         Dim SqlParams As New List(Of SqlClient.SqlParameter)
 
         For i As Integer = 0 To ColParam.Length - 1
-            If _DataSource(i) Is Nothing Then
+            If ParamDataSource(i) Is Nothing Then
                 Query = Query.Replace(ColParam(i), "NULL")
             Else
-                If IsDBNull(_DataSource(i)) Then
+                If IsDBNull(ParamDataSource(i)) Then
                     Query = Query.Replace(ColParam(i), "NULL")
                 Else
                     Dim Param As New SqlClient.SqlParameter
                     Param = New SqlClient.SqlParameter
                     Param.ParameterName = ColParam(i)
-                    Param.Value = _DataSource(i)
+                    Param.Value = ParamDataSource(i)
 
                     SqlParams.Add(Param)
                 End If
@@ -3237,16 +3237,16 @@ Partial Public Class QueryBuilder
         Dim SqlParams As New List(Of SqlClient.SqlParameter)
 
         For i As Integer = 0 To ColParam.Length - 1
-            If _DataSource(i) Is Nothing Then
+            If ParamDataSource(i) Is Nothing Then
                 Query = Query.Replace(ColParam(i), "NULL")
             Else
-                If IsDBNull(_DataSource(i)) Then
+                If IsDBNull(ParamDataSource(i)) Then
                     Query = Query.Replace(ColParam(i), "NULL")
                 Else
                     Dim Param As New SqlClient.SqlParameter
                     Param = New SqlClient.SqlParameter
                     Param.ParameterName = ColParam(i)
-                    Param.Value = _DataSource(i)
+                    Param.Value = ParamDataSource(i)
 
                     SqlParams.Add(Param)
                 End If
