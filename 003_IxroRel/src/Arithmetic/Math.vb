@@ -3,11 +3,11 @@ Public Class Math
 
     ''' <summary>
     ''' Returns the values of DiagramOne not found in DiagramTwo, then all of DiagramTwo. For
-    ''' example, {1,2,3} and {3,4} give {1,2,4,3}... see the note below on order.
+    ''' example, {1,2,3} and {3,4} give {1,2,3,4}.
     ''' </summary>
     Public Shared Function JoinDiagramVenn(DiagramOne As Integer(), DiagramTwo As Integer()) As Integer()
         Dim ResultArray As New List(Of Integer)
-        Dim IsMatch As Boolean = False
+        Dim IsMatch As Boolean = True
         For i As Integer = 0 To DiagramOne.Length - 1
             For j As Integer = 0 To DiagramTwo.Length - 1
                 If DiagramOne(i) <> DiagramTwo(j) Then
@@ -18,8 +18,9 @@ Public Class Math
                 End If
             Next
             If IsMatch Then ResultArray.Add(DiagramOne(i))
-            ' Reset the flag so each DiagramOne value starts unflagged before the next inner scan.
-            IsMatch = False
+            ' Reset the flag so each DiagramOne value counts as not found until the inner scan finds
+            ' it; with an empty DiagramTwo every value is kept.
+            IsMatch = True
         Next
         ' DiagramTwo is appended whole, so its own duplicates are kept and its values come last.
         ' For example, {1,2,3} and {3,4} give {1,2,3,4}.

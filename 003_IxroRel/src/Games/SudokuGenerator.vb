@@ -171,54 +171,54 @@ Namespace Games
 					If i <= 2 And j <= 11 Then
 						mini = 0
 						maxi = 2
-						If (j <= 3) Then
+						If (j <= 2) Then
 							minj = 0
-							maxj = 3
-						ElseIf (j <= 7) Then
-							minj = 4
-							maxj = 7
-						ElseIf (j <= 11) Then
-							minj = 8
-							maxj = 11
+							maxj = 2
+						ElseIf (j <= 5) Then
+							minj = 3
+							maxj = 5
+						ElseIf (j <= 8) Then
+							minj = 6
+							maxj = 8
 						End If
 					ElseIf i <= 5 And j <= 11 Then
 						mini = 3
 						maxi = 5
-						If (j <= 3) Then
+						If (j <= 2) Then
 							minj = 0
-							maxj = 3
-						ElseIf (j <= 7) Then
-							minj = 4
-							maxj = 7
-						ElseIf (j <= 11) Then
-							minj = 8
-							maxj = 11
+							maxj = 2
+						ElseIf (j <= 5) Then
+							minj = 3
+							maxj = 5
+						ElseIf (j <= 8) Then
+							minj = 6
+							maxj = 8
 						End If
 					ElseIf i <= 8 And j <= 11 Then
 						mini = 6
 						maxi = 8
-						If (j <= 3) Then
+						If (j <= 2) Then
 							minj = 0
-							maxj = 3
-						ElseIf (j <= 7) Then
-							minj = 4
-							maxj = 7
-						ElseIf (j <= 11) Then
-							minj = 8
-							maxj = 11
+							maxj = 2
+						ElseIf (j <= 5) Then
+							minj = 3
+							maxj = 5
+						ElseIf (j <= 8) Then
+							minj = 6
+							maxj = 8
 						End If
 					ElseIf i <= 11 And j <= 11 Then
 						mini = 9
 						maxi = 11
-						If (j <= 3) Then
+						If (j <= 2) Then
 							minj = 0
-							maxj = 3
-						ElseIf (j <= 7) Then
-							minj = 4
-							maxj = 7
-						ElseIf (j <= 11) Then
-							minj = 8
-							maxj = 11
+							maxj = 2
+						ElseIf (j <= 5) Then
+							minj = 3
+							maxj = 5
+						ElseIf (j <= 8) Then
+							minj = 6
+							maxj = 8
 						End If
 					End If
 			End Select
