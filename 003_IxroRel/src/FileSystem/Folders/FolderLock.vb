@@ -90,13 +90,14 @@ Namespace FileSystem.Folders
                 'This is the main part of the code. I get the drive Root name. Then I check to see if
                 'the directory parent is the root. If it is then I set the path string to the root 
                 'string and add the directory name to the file path. Then I rename the directory with
-                'the CLSID Locking extension.
+                'the CLSID Locking extension. The new path is taken before the move, because the
+                'move renames mDir itself.
                 If Not mDir.Root.Equals(mDir.Parent.FullName) Then
-                    mDir.MoveTo(mDir.Parent.FullName & "\\" & mDir.Name & Status)
                     Directory = mDir.Parent.FullName & "\\" & mDir.Name & Status
+                    mDir.MoveTo(Directory)
                 Else
-                    mDir.MoveTo(mDir.Parent.FullName & mDir.Name & Status)
                     Directory = mDir.Parent.FullName & mDir.Name & Status
+                    mDir.MoveTo(Directory)
                 End If
                 Return True
             Catch ex As Exception
