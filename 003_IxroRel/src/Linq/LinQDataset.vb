@@ -908,7 +908,7 @@ Public Class LinQDataset
         ' The table is found through the type's TableAttribute name.
         Dim dt As DataTable = ds.Tables(GetTableName(GetType(T)))
         lists = DataTableToObject(Of T)(dt)
-        Return lists.ToList
+        Return lists?.ToList()
     End Function
 
     Public Shared Function DataTableToObject(Of T As {Class, New})(ByVal dt As DataTable) As List(Of T)
