@@ -95,7 +95,7 @@ Namespace Extension
 		Public Shared Function CreateExporter(ByVal oLoop As Object, ByVal NameProp As String, ByVal DefaultID As String) As INode
 			Dim _cType As Type
 
-			Dim classname As String = "ST_Exporter.ST_Node`1"
+			Dim classname As String = "IxroRel.Extension.ST_Node`1"
 			Dim oType = Type.GetType(classname)
 			Dim targs(0) As Type
 			targs(0) = oLoop.GetType

@@ -47,7 +47,7 @@ Public Class ST_Node(Of T As Class)
         Return Name & "(" & UniqueID & ")"
     End Function
 
-    Public Sub AddProperty(ByVal Key As String)
+    Public Sub AddProperty(ByVal Key As String) Implements INode.AddProperty
 
         ' Dictionary.Add throws if Key is already present.
         Me.Properties.Add(Key, PropertyValue(Key))
@@ -149,7 +149,7 @@ Public Class ST_Node(Of T As Class)
 
         Return newhash
     End Function
-    Public Sub AddProperty1(ByVal Key As String) Implements INode.AddProperty
+    Public Sub AddProperty1(ByVal Key As String)
 
     End Sub
     ''' <summary>
