@@ -1,0 +1,124 @@
+Imports System.Globalization
+Imports System.Threading
+Imports System.Windows.Forms
+Imports IxroRel.Control
+Imports Xunit
+
+''' <summary>
+''' Controls on a shown form under Xvfb.
+''' </summary>
+Public Class ControlTests
+    Implements IDisposable
+
+    Private ReadOnly _form As New Form()
+    Private ReadOnly _culture As CultureInfo = Thread.CurrentThread.CurrentCulture
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+        _form.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _form.Close()
+        _form.Dispose()
+        Thread.CurrentThread.CurrentCulture = _culture
+    End Sub
+
+    ''' <summary>Types one character through the control's own key handling.</summary>
+    Private Class TypingBox
+        Inherits MultiTypeTextBox
+        Public Function Type(c As Char) As Boolean
+            Dim e As New KeyPressEventArgs(c)
+            OnKeyPress(e)
+            If Not e.Handled Then SelectedText = c
+            Return Not e.Handled
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub MultiTypeTextBoxFiltersAndFormats()
+        Dim box As New TypingBox With {.TextboxType = MultiTypeTextBox.TextBoxSpecialField.Currency, .FormatString = "#,##0.00", .Reformat = True}
+        _form.Controls.Add(box)
+        box.Text = "1234.5"
+        Assert.Equal("1,234.50", box.Text)
+        Assert.Equal(1234.5D, box.TextToDecimal)
+        Assert.Equal(1234, box.TextToInteger)
+
+        ' Typing happens with focus, when Reformat leaves the text alone.
+        box.Reformat = False
+        box.Text = ""
+        Assert.False(box.Type("a"c))
+        Assert.True(box.Type("-"c))
+        Assert.True(box.Type("1"c))
+        Assert.False(box.Type("-"c))
+        Assert.True(box.Type("."c))
+        Assert.False(box.Type("."c))
+        Assert.True(box.Type("5"c))
+        Assert.Equal("-1.5", box.Text)
+        Assert.Equal(0D, New MultiTypeTextBox With {.Text = "abc"}.TextToDecimal)
+
+        box.TextboxType = MultiTypeTextBox.TextBoxSpecialField.Password
+        Assert.True(box.UseSystemPasswordChar)
+        box.TextboxType = MultiTypeTextBox.TextBoxSpecialField.AutoAllCaps
+        Assert.False(box.UseSystemPasswordChar)
+        Assert.Equal(CharacterCasing.Upper, box.CharacterCasing)
+    End Sub
+
+    <Fact>
+    Public Sub TextboxChecksItsRules()
+        Dim box As New VTextbox With {.AllowTextEmpty = False, .CueText = "  name  "}
+        _form.Controls.Add(box)
+        Assert.Equal("name", box.CueText)
+        Assert.False(box.Validate())
+        Assert.Equal("Please Fill The Textbox", box.ErrorText)
+        box.Text = "Ann"
+        Assert.True(box.Validate())
+        Assert.Equal("", box.ErrorText)
+
+        Dim pair As New TextBoxButtonUserControl()
+        _form.Controls.Add(pair)
+        pair.Text = "12"
+        pair.TextBoxType = MultiTypeTextBox.TextBoxSpecialField.NumericOnly
+        Dim inner = pair.Controls.OfType(Of MultiTypeTextBox)().Single()
+        Assert.Equal("12", inner.Text)
+        Assert.Equal(MultiTypeTextBox.TextBoxSpecialField.NumericOnly, inner.TextboxType)
+    End Sub
+
+    Private Class KeyGrid
+        Inherits VDataGridView
+        Public Sub Press(key As Keys)
+            OnKeyUp(New KeyEventArgs(key))
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Editing a cell is left out: Mono's DataGridViewTextBoxCell swaps in its own text box, so the
+    ''' grid's own editing controls only run on Windows.
+    ''' </summary>
+    <Fact>
+    Public Sub GridNumbersRowsAndDeletesWithTheKey()
+        Dim grid As New KeyGrid With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .SelectionMode = DataGridViewSelectionMode.CellSelect}
+        grid.Columns.Add(New VDataGridViewMultiTypeTextBoxColumn With {.Name = "Amount"})
+        _form.Controls.Add(grid)
+        grid.Rows.Add(3)
+        Dim shown = grid.Rows(2).Cells(0).FormattedValue
+        Assert.Equal("3", grid.Rows(2).HeaderCell.Value)
+        grid.StartFromZero = True
+        shown = grid.Rows(2).Cells(0).FormattedValue
+        Assert.Equal("2", grid.Rows(2).HeaderCell.Value)
+
+        Dim asked = 0
+        AddHandler grid.UserDeletingRow, Sub(s, e)
+                                             asked += 1
+                                             e.Cancel = (asked = 1)
+                                         End Sub
+        grid.CurrentCell = grid.Rows(1).Cells(0)
+        grid.Press(Keys.Delete)
+        Assert.Equal(3, grid.Rows.Count)
+        grid.Press(Keys.Delete)
+        Assert.Equal(2, grid.Rows.Count)
+        grid.AllowUserToDeleteRows = False
+        grid.Press(Keys.Delete)
+        Assert.Equal(2, grid.Rows.Count)
+    End Sub
+End Class
