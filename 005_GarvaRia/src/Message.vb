@@ -97,6 +97,20 @@ Public Class Message
         SessionConnected = 16
         CreateGroup = 16
         DeleteGroupNo = 17
+        OneChat = 18
+        GroupChat = 19
+        PrivateChat = 20
+        SubGroupChat = 21
+        FileSend = 22
+        System = 23
+        FeedbackRequest = 24
+        LiveSupport = 25
+        LiveSupportText = 26
+        LiveSupportFile = 27
+        LiveSupportImage = 28
+        LiveSupportVoice = 29
+        GroupVoice = 30
+        VoiceChat = 31
     End Enum
 
 End Class

@@ -7,7 +7,7 @@ Imports System.Threading
 ''' <summary>
 ''' Namespace Class Client ini adalah class untuk membuat objek client yang di pakai. bekerja berdasarkan protokol komunikasi yang di buat sendiri
 ''' </summary>
-Namespace LANNEVELClient
+Namespace MPSClient
 Public Class Client
     Protected Tcp As TcpClient
     Protected TimerDelegate As TimerCallback = New TimerCallback(AddressOf Listening)
@@ -491,7 +491,7 @@ Public Class Client
                                 '' Do nothing
                             ElseIf _Message.Key = Message.EnumKey.Ping Then
                                 SendData("", Message.EnumKey.ReceivePing)
-                            ElseIf _Message.Key = Message.EnumKey.SessionConnected Then
+                            ElseIf _Message.Key = Message.EnumKey.SessionConnected AndAlso SessionID Is Nothing Then
                                 SessionID = CStr(_Message.MessageText)
                             End If
 

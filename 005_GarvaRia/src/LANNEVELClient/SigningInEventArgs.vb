@@ -1,4 +1,4 @@
-Namespace LANNEVELClient
+Namespace MPSClient
 Public Class SigningInEventArgs
     Public Sub New()
     End Sub

@@ -11,15 +11,15 @@ Namespace LANNEVELServer
 Public Class AppServerInherit
     Inherits AppServer(Of AppSessionInherit, StringRequestInherit)
 
-    Private DataListOfBuddy As List(Of Buddy)
+    Private DataListOfBuddy As New List(Of Buddy)
     Private ListOfGroup As List(Of Group)
     Private _UserData As DataTable
     Private _GroupData As DataTable
-    Private _MyPath As String
-    Private _XMLFile As String
-    Private _GroupXMLFile As String
+    Private _MyPath As String = My.Application.Info.DirectoryPath & "\"
+    Private _XMLFile As String = "UserData.xml"
+    Private _GroupXMLFile As String = "GroupData.xml"
 
-    Private Dataset As DataSet
+    Private Dataset As New DataSet
     Public Enum DatabaseType
         XML = 1
         SQlServer = 2
@@ -27,8 +27,12 @@ Public Class AppServerInherit
     End Enum
 
     Public Property DBType As DatabaseType
-    Private UserDataTableName As String
-    Private GroupDataName As String
+
+    Public Sub New()
+        MyBase.New(New ReceiveFilterFactoryInherit())
+    End Sub
+    Private UserDataTableName As String = "UserData"
+    Private GroupDataName As String = "GroupData"
     Public Sub ReadUserDataXML()
         _UserData = Dataset.Tables(UserDataTableName)
         _GroupData = Dataset.Tables(GroupDataName)
@@ -606,7 +610,7 @@ Public Class AppServerInherit
 
     End Sub
 
-    Private Milidetik As Integer
+    Private Milidetik As Integer = 30000
     Protected Overrides Sub OnSessionClosed(session As AppSessionInherit, reason As CloseReason)
         MyBase.OnSessionClosed(session, reason)
 
@@ -639,7 +643,7 @@ Public Class AppServerInherit
         Return MyBase.RegisterSession(sessionID, appSession)
     End Function
 
-    Private TimerDelegate As TimerCallback
+    Private TimerDelegate As New TimerCallback(AddressOf Pinging)
     Private TimerItem As System.Threading.Timer
     Public Overrides Sub [Stop]()
         Dim Reason As String = SetClosedReasonString(CloseReason.ServerShutdown)

@@ -39,6 +39,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("8080")> _
+        Public ReadOnly Property ServerPort() As Integer
+            Get
+                Return CType(Me("ServerPort"), Integer)
+            End Get
+        End Property
     End Class
 End Namespace
 
