@@ -1,0 +1,117 @@
+Imports System.IO
+Imports System.IO.Compression
+Imports System.Threading
+Imports GarvaRia
+Imports GarvaRia.MPSClient
+Imports Xunit
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Class ServerTests
+    Const Port As Integer = 8265
+
+    ''' <summary>Installs the server in a folder of its own, its port setting changed to the test port,
+    ''' and starts it as the README does.</summary>
+    Friend Shared Function StartServer(folder As String) As Process
+        Dim build = AppDomain.CurrentDomain.BaseDirectory
+        For Each name In {"GarvaRia.exe", "ValtaRa.dll", "SuperSocket.SocketBase.dll", "DevExpress.dll"}
+            File.Copy(Path.Combine(build, name), Path.Combine(folder, name), True)
+        Next
+        File.WriteAllText(Path.Combine(folder, "GarvaRia.exe.config"), File.ReadAllText(Path.Combine(build, "GarvaRia.exe.config")).Replace(">8080<", ">" & Port & "<"))
+        Dim info As New ProcessStartInfo("mono", "GarvaRia.exe") With {.WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardOutput = True}
+        info.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim server = Process.Start(info)
+        Assert.Equal("GarvaRia server listening on port " & Port, server.StandardOutput.ReadLine())
+        Return server
+    End Function
+
+    Friend Shared Function NewFolder() As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "garvaria-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    Friend Shared Function WaitFor(condition As Func(Of Boolean)) As Boolean
+        Dim until = DateTime.Now.AddSeconds(15)
+        Do Until condition()
+            If DateTime.Now > until Then Return False
+            Thread.Sleep(100)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>A client connected to the test server that keeps every message it receives.</summary>
+    Friend Shared Function Connect(received As List(Of Message)) As Client
+        Dim client As New Client("127.0.0.1", Port)
+        AddHandler client.AfterReceivingMessage, Sub(sender, e)
+                                                    Dim m = CType(sender, Client).Message
+                                                    If m IsNot Nothing Then SyncLock received : received.Add(m) : End SyncLock
+                                                End Sub
+        client.Connect()
+        Assert.True(client.Isconnected)
+        Return client
+    End Function
+
+    Friend Shared Function Has(received As List(Of Message), key As Message.EnumKey, from As String, text As String) As Boolean
+        SyncLock received
+            Return received.Any(Function(m) m.Key = key AndAlso m.FromUserName = from AndAlso Equals(m.MessageText, text))
+        End SyncLock
+    End Function
+
+    <Fact>
+    Public Sub TwoClientsSignInTalkMakeAGroupAndLeave()
+        Dim folder = NewFolder()
+        Dim server = StartServer(folder)
+        Try
+            Dim toAlice As New List(Of Message), toBob As New List(Of Message), toCarol As New List(Of Message)
+            Dim alice = Connect(toAlice), bob = Connect(toBob)
+            Assert.True(alice.SignIn("alice", "secret"))
+            Assert.True(bob.SignIn("bob", "secret"))
+            Assert.Equal("alice", alice.MyBuddy.UserName)
+            Assert.True(WaitFor(Function() alice.AllBuddy.Any(Function(b) b.UserName = "bob")))
+
+            ' The host checks the password while signing in (BIS25 signs in to its database first);
+            ' a refused sign-in sends nothing and the server lists no such user.
+            Dim carol = Connect(toCarol), failed = False
+            AddHandler carol.SigningInEventHandler, Sub(sender As Object, ByRef e As SigningInEventArgs) e.IsSucces = (CType(sender, Client).Password = "secret")
+            AddHandler carol.FailedSignInEventHnadler, Sub(sender, e) failed = True
+            Assert.False(carol.SignIn("carol", "wrong"))
+            Assert.True(failed)
+            Assert.False(carol.IsSignIn)
+
+            ' A whisper reaches its addressee only; a broadcast reaches every other session.
+            Assert.True(alice.SendDataToUser("hello bob", "bob"))
+            Assert.True(WaitFor(Function() Has(toBob, Message.EnumKey.Whisper, "alice", "hello bob")))
+            Assert.True(bob.SendData("hello all"))
+            Assert.True(WaitFor(Function() Has(toAlice, Message.EnumKey.BroadCast, "bob", "hello all")))
+            Assert.True(WaitFor(Function() Has(toCarol, Message.EnumKey.BroadCast, "bob", "hello all")))
+            Assert.False(Has(toCarol, Message.EnumKey.Whisper, "alice", "hello bob"))
+            Assert.DoesNotContain(alice.AllBuddy, Function(b) b.UserName = "carol")
+
+            ' A new group gets the next number and is kept for its owner.
+            alice.CreateGroup("Team")
+            Assert.True(WaitFor(Function() alice.MyGroup.Any(Function(g) g.GroupName = "Team" AndAlso g.GroupNo = 1)))
+            Assert.Equal("alice", alice.MyBuddy.UserName)
+
+            ' Leaving: the others are told, and the user leaves the server's list.
+            alice.SignOut()
+            Assert.False(alice.IsSignIn)
+            alice.Disconnect()
+            Assert.True(WaitFor(Function() toBob.Any(Function(m) m.Key = Message.EnumKey.SignOut) AndAlso Not bob.AllBuddy.Any(Function(b) b.UserName = "alice")))
+            bob.Disconnect()
+            carol.Disconnect()
+        Finally
+            server.Kill()
+        End Try
+
+        ' The users and the group are kept in the server's store beside it.
+        Using store = ZipFile.OpenRead(Path.Combine(folder, "UserData"))
+            Dim users = New StreamReader(store.GetEntry("UserData.xml").Open()).ReadToEnd()
+            Assert.Contains("<UserName>alice</UserName>", users)
+            Assert.Contains("<UserName>bob</UserName>", users)
+            Assert.DoesNotContain("carol", users)
+            Assert.Contains("<GroupName>Team</GroupName>", New StreamReader(store.GetEntry("GroupData.xml").Open()).ReadToEnd())
+        End Using
+    End Sub
+
+End Class
