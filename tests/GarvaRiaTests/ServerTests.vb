@@ -114,4 +114,37 @@ Public Class ServerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub RestartedServerKeepsStatusAndGroups()
+        Dim folder = NewFolder()
+        Dim server = StartServer(folder)
+        Dim received As New List(Of Message)
+        Try
+            Dim alice = Connect(received)
+            Assert.True(alice.SignIn("alice", "secret"))
+            alice.UpdateStatus("Busy")
+            alice.CreateGroup("Team")
+            Assert.True(WaitFor(Function() alice.MyGroup.Any(Function(g) g.GroupName = "Team")))
+            alice.UpdateGroupNo(New Group("alice") With {.GroupNo = 1, .GroupName = "Team"}, "bob")
+            Assert.True(WaitFor(Function() alice.MyGroup.Any(Function(g) g.FriendUserName = "bob" AndAlso g.GroupNo = 1)))
+            alice.Disconnect()
+        Finally
+            server.Kill()
+            server.WaitForExit()
+        End Try
+
+        server = StartServer(folder)
+        Try
+            Dim alice = Connect(received)
+            Assert.True(alice.SignIn("alice", "secret"))
+            Assert.Equal("Busy", alice.MyBuddy.Status)
+            Assert.Contains(alice.MyGroup, Function(g) g.FriendUserName = "bob" AndAlso g.GroupName = "Team")
+            alice.RemoveFromGroup("bob")
+            Assert.True(WaitFor(Function() Not alice.MyGroup.Any(Function(g) g.FriendUserName = "bob")))
+            alice.Disconnect()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
 End Class

@@ -1,0 +1,54 @@
+Imports System.IO
+Imports System.Runtime.Serialization.Formatters.Binary
+Imports GarvaRia
+Imports GarvaRia.LANNEVELServer
+Imports Xunit
+
+''' <summary>The server's receive filter: how it cuts the frames ("#", length, message) out of what it reads.</summary>
+Public Class FilterTests
+
+    Private Shared Function Frame(text As String) As Byte()
+        Dim body As New MemoryStream()
+        Call New BinaryFormatter().Serialize(body, New Message With {.MessageText = text, .Key = Message.EnumKey.BroadCast})
+        Return {CByte(AscW("#"c))}.Concat(BitConverter.GetBytes(CInt(body.Length))).Concat(body.ToArray()).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub JoinsASplitFrameAndSeparatesFramesReadTogether()
+        Dim filter As New ReceiverFilterInherit(), rest As Integer
+        Dim one = Frame("one"), two = Frame("two")
+
+        Assert.Null(filter.Filter(one, 0, 20, True, rest))
+        Assert.Equal(0, rest)
+        Assert.Equal(20, filter.LeftBufferSize)
+        Dim request = filter.Filter(one, 20, one.Length - 20, True, rest)
+        Assert.Equal("one", request.Message.MessageText)
+        Assert.Equal(0, rest)
+        Assert.Equal(0, filter.LeftBufferSize)
+
+        Dim both = two.Concat(one).ToArray()
+        Assert.Equal("two", filter.Filter(both, 0, both.Length, True, rest).Message.MessageText)
+        Assert.Equal(one.Length, rest)
+        Assert.Equal("one", filter.Filter(both, two.Length, rest, True, rest).Message.MessageText)
+        Assert.Equal(0, rest)
+    End Sub
+
+    <Fact>
+    Public Sub DropsBytesThatAreNoFrame()
+        Dim filter As New ReceiverFilterInherit(), rest As Integer
+        Dim noHeader = Text.Encoding.ASCII.GetBytes("no header in these bytes")
+        Assert.Null(filter.Filter(noHeader, 0, noHeader.Length, True, rest))
+        Assert.Equal(0, rest)
+        Assert.Equal(0, filter.LeftBufferSize)
+
+        Assert.Null(filter.Filter(New Byte() {35, 1, 0}, 0, 3, True, rest))
+        Assert.Equal(0, rest)
+
+        ' a frame of length 0 is skipped, and what follows it is read
+        Dim empty = New Byte() {35, 0, 0, 0, 0}.Concat(Frame("after")).ToArray()
+        Assert.Null(filter.Filter(empty, 0, empty.Length, True, rest))
+        Assert.Equal(empty.Length - 5, rest)
+        Assert.Equal("after", filter.Filter(empty, 5, rest, True, rest).Message.MessageText)
+    End Sub
+
+End Class
