@@ -3,6 +3,18 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# IxroRel's tests talk to a MariaDB server on 127.0.0.1: start it when it is not running, and make their database
+if ! mysqladmin ping --silent 2>/dev/null; then
+  (service mariadb start || (mysqld_safe > /dev/null 2>&1 &)) > /dev/null 2>&1
+  for i in $(seq 60); do mysqladmin ping --silent 2>/dev/null && break; sleep 1; done
+fi
+mysql -uroot <<'SQL'
+CREATE DATABASE IF NOT EXISTS ixrotest;
+CREATE USER IF NOT EXISTS 'ixro'@'127.0.0.1' IDENTIFIED BY 'ixro';
+CREATE USER IF NOT EXISTS 'ixro'@'localhost' IDENTIFIED BY 'ixro';
+GRANT ALL ON ixrotest.* TO 'ixro'@'127.0.0.1';
+GRANT ALL ON ixrotest.* TO 'ixro'@'localhost';
+SQL
 dotnet build Suite.slnx -c Debug -nologo -v:q
 runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 status=0
