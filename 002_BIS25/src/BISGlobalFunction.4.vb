@@ -296,6 +296,18 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
+    ''' The "remove column" item of the grid column menus: takes the column in the item's Tag out of
+    ''' its own view, as each tab's RemoveUnboundColumn does for its grid. An item without a column does
+    ''' nothing.
+    ''' </summary>
+    Public Shared Sub RemoveField(ByVal sender As Object, ByVal e As EventArgs)
+        If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
+            Dim column As DevExpress.XtraGrid.Columns.GridColumn = TryCast(CType(sender, DevExpress.Utils.Menu.DXMenuItem).Tag, DevExpress.XtraGrid.Columns.GridColumn)
+            If column IsNot Nothing AndAlso column.View IsNot Nothing Then column.View.Columns.Remove(column)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Any nonzero UnboundType counts as unbound, and a null column gives False.
     ''' </summary>
     Public Shared Function IsFieldUnboundExpression(ByVal field As DevExpress.XtraGrid.Columns.GridColumn) As Boolean
