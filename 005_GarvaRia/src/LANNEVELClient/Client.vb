@@ -395,7 +395,7 @@ Public Class Client
         If Isconnected() Then ''  Jika Server Terhubung Maka Berikan Perintah Untuk Mengirim
             Try
                 Dim NetStream As NetworkStream = Tcp.GetStream
-                _Message = New GarvaRia.Message
+                Dim _Message As New GarvaRia.Message
                 _Message.MessageText = data
                 _Message.FromUserName = Me.UserName
                 _Message.Key = Type
@@ -432,7 +432,7 @@ Public Class Client
             Try
                 Dim NetStream As NetworkStream = Tcp.GetStream
 
-                _Message = New GarvaRia.Message
+                Dim _Message As New GarvaRia.Message
                 _Message.MessageText = data
                 _Message.FromUserName = Me.UserName
                 _Message.SendTo = ToUser
