@@ -240,6 +240,63 @@ Namespace DevExpress.XtraReports.UI
         Public Property SortOrder As XRColumnSortOrder = XRColumnSortOrder.Ascending
     End Class
 
+    ''' <summary>A pivot grid printed in a report: its fields and options, over its own data
+    ''' source or else the report's.</summary>
+    Public Class XRPivotGrid
+        Inherits XRControl
+        Implements XtraPivotGrid.IPivotFieldsOwner
+        Private _fields As XtraPivotGrid.PivotGridFieldCollection
+        Public Sub New()
+            _fields = New XtraPivotGrid.PivotGridFieldCollection(Me)
+        End Sub
+        Public Property DataSource As Object
+        Private ReadOnly Property SourceOrReport As Object Implements XtraPivotGrid.IPivotFieldsOwner.DataSource
+            Get
+                If DataSource IsNot Nothing Then Return DataSource
+                Dim p = Parent
+                While p IsNot Nothing AndAlso Not TypeOf p Is XtraReport : p = p.Parent : End While
+                Return If(p Is Nothing, Nothing, CType(p, XtraReport).DataSource)
+            End Get
+        End Property
+        Public Property DataMember As String = "" Implements XtraPivotGrid.IPivotFieldsOwner.DataMember
+        Public ReadOnly Property Fields As XtraPivotGrid.PivotGridFieldCollection
+            Get
+                Return _fields
+            End Get
+        End Property
+        Public ReadOnly Property OptionsView As New XtraPivotGrid.PivotGridOptionsView
+        Public ReadOnly Property OptionsChartDataSource As New XtraPivotGrid.PivotGridOptionsChartDataSource
+        Public ReadOnly Property OptionsLayout As New XtraPivotGrid.PivotGridOptionsLayout
+        Public Sub RetrieveFields()
+            _fields.Retrieve(XtraPivotGrid.PivotArea.FilterArea, True)
+        End Sub
+        Public Sub RestoreLayoutFromStream(stream As Stream, options As DevExpress.Utils.OptionsLayoutBase)
+            _fields.FromXml(XElement.Load(stream), OptionsChartDataSource, OptionsLayout)
+        End Sub
+        Private Sub FieldsChanged() Implements XtraPivotGrid.IPivotFieldsOwner.FieldsChanged
+        End Sub
+    End Class
+
+    ''' <summary>A chart printed in a report: its settings and data source.</summary>
+    Public Class XRChart
+        Inherits XRControl
+        Private ReadOnly _settings As New XtraCharts.ChartSettings
+        Public Property DataSource As Object
+        Public ReadOnly Property Legend As XtraCharts.Legend
+            Get
+                Return _settings.Legend
+            End Get
+        End Property
+        Public ReadOnly Property PivotGridDataSourceOptions As XtraCharts.PivotGridDataSourceOptions
+            Get
+                Return _settings.PivotGridDataSourceOptions
+            End Get
+        End Property
+        Public Sub LoadFromStream(stream As Stream)
+            _settings.Load(stream)
+        End Sub
+    End Class
+
     Public MustInherit Class Band
         Inherits XRControl
         Public MustOverride ReadOnly Property Kind As BandKind
