@@ -103,22 +103,16 @@ Namespace DevExpress.XtraReports.UI
         Public Overridable Property Text As String = ""
         Public Property Visible As Boolean = True
         Public Property CanGrow As Boolean = True
-        Public Property CanShrink As Boolean
         Public Property LocationF As PointF
         Public Property SizeF As SizeF = New SizeF(100, 23)
         Public Property Font As Font = New Font("Times New Roman", 9.75F)
         Public Property ForeColor As Color = Color.Black
         Public Property BackColor As Color = Color.Transparent
-        Public Property BorderColor As Color = Color.Black
-        Public Property BorderWidth As Single = 1
         Public Property Borders As BorderSide = BorderSide.None
         Public Property TextAlignment As TextAlignment = TextAlignment.TopLeft
-        Public Property WordWrap As Boolean = True
         Public Property AnchorVertical As VerticalAnchorStyles
         Public Property OddStyleName As String
         Public Property EvenStyleName As String
-        Public Property StyleName As String
-        Public Property Tag As Object
         Public Property Parent As XRControl
         Public ReadOnly Property DataBindings As New XRBindingCollection
         Public ReadOnly Property Controls As XRControlCollection
@@ -174,11 +168,6 @@ Namespace DevExpress.XtraReports.UI
             Set(value As Integer)
                 HeightF = value
             End Set
-        End Property
-        Public ReadOnly Property BoundsF As RectangleF
-            Get
-                Return New RectangleF(LocationF, SizeF)
-            End Get
         End Property
 
         ''' <summary>The control of that name among this one's controls (and theirs, when deep).</summary>
@@ -391,12 +380,10 @@ Namespace DevExpress.XtraReports.UI
         Public Property DataMember As String = ""
         Public Property DataSourceSchema As String
         Public Property FilterString As String = ""
-        Public Property DisplayName As String
         Public Property Landscape As Boolean
         Public Property PaperKind As PaperKind = PaperKind.Letter
         Public Property Margins As New Margins(100, 100, 100, 100)
         Public Property HorizontalContentSplitting As HorizontalContentSplitting
-        Public ReadOnly Property Parameters As New Parameters.ParameterCollection
 
         ''' <summary>Page width in hundredths of an inch, from the paper kind and orientation.</summary>
         Public Property PageWidth As Integer
@@ -410,17 +397,6 @@ Namespace DevExpress.XtraReports.UI
             End Set
         End Property
         Private _pageWidth As Integer
-        Public Property PageHeight As Integer
-            Get
-                If _pageHeight > 0 Then Return _pageHeight
-                Dim s = PaperSize()
-                Return If(Landscape, s.Width, s.Height)
-            End Get
-            Set(value As Integer)
-                _pageHeight = value
-            End Set
-        End Property
-        Private _pageHeight As Integer
 
         Private Function PaperSize() As Size
             Select Case PaperKind
@@ -496,17 +472,12 @@ Namespace DevExpress.XtraReports.UI
         Public Sub ExportToText(path As String)
             File.WriteAllText(path, ToText(), Encoding.UTF8)
         End Sub
-        Public Sub CreateDocument()
-        End Sub
         ''' <summary>Prints the report's text on the default printer.</summary>
         Public Sub Print()
-            TextPrinting.Print(ToText(), DisplayName, Landscape)
+            TextPrinting.Print(ToText(), Name, Landscape)
         End Sub
         Public Sub ShowPreview()
-            TextPrinting.ShowPreview(ToText(), DisplayName, Landscape, False)
-        End Sub
-        Public Sub ShowPreviewDialog()
-            TextPrinting.ShowPreview(ToText(), DisplayName, Landscape, True)
+            TextPrinting.ShowPreview(ToText(), Name, Landscape, False)
         End Sub
 #End Region
 
@@ -516,9 +487,6 @@ Namespace DevExpress.XtraReports.UI
         End Sub
         Public Sub SaveLayout(path As String)
             SaveLayoutToXml(path)
-        End Sub
-        Public Sub SaveLayout(stream As Stream)
-            LayoutXml.FromReport(Me).Save(stream)
         End Sub
         Public Sub LoadLayoutFromXml(path As String)
             LoadLayout(path)
@@ -607,26 +575,5 @@ Namespace DevExpress.XtraReports.UI
             Return c
         End Function
     End Module
-
-End Namespace
-
-Namespace DevExpress.XtraReports.Parameters
-
-    Public Class Parameter
-        Public Property Name As String
-        Public Property Description As String
-        Public Property Value As Object
-        Public Property Type As Type = GetType(String)
-        Public Property Visible As Boolean = True
-    End Class
-
-    Public Class ParameterCollection
-        Inherits System.Collections.ObjectModel.Collection(Of Parameter)
-        Default Public Overloads ReadOnly Property Item(name As String) As Parameter
-            Get
-                Return Me.FirstOrDefault(Function(p) p.Name = name)
-            End Get
-        End Property
-    End Class
 
 End Namespace
