@@ -17,13 +17,6 @@ Namespace DevExpress.Utils
         Custom
     End Enum
 
-    Public Enum HorzAlignment
-        [Default]
-        Near
-        Center
-        Far
-    End Enum
-
     ''' <summary>How a value is shown: a format type and a .NET format string ("n2" or "{0:n2}").</summary>
     <TypeConverter(GetType(ExpandableObjectConverter))>
     Public Class FormatInfo
@@ -37,10 +30,6 @@ Namespace DevExpress.Utils
             Dim fmt = If(FormatString.Contains("{0"), FormatString, "{0:" & FormatString & "}")
             Return String.Format(If(Format, Globalization.CultureInfo.CurrentCulture), fmt, value)
         End Function
-
-        Public Sub Assign(info As FormatInfo)
-            FormatType = info.FormatType : FormatString = info.FormatString : Format = info.Format
-        End Sub
     End Class
 
     <TypeConverter(GetType(ExpandableObjectConverter))>
@@ -48,39 +37,13 @@ Namespace DevExpress.Utils
         Public Property UseBackColor As Boolean
         Public Property UseForeColor As Boolean
         Public Property UseFont As Boolean
-        Public Property UseTextOptions As Boolean
-        Public Property UseBorderColor As Boolean
-        Public Property UseImage As Boolean
     End Class
-
-    <TypeConverter(GetType(ExpandableObjectConverter))>
-    Public Class TextOptions
-        Public Property HAlignment As HorzAlignment
-        Public Property VAlignment As VertAlignment
-        Public Property WordWrap As WordWrap
-    End Class
-
-    Public Enum VertAlignment
-        [Default]
-        Top
-        Center
-        Bottom
-    End Enum
-
-    Public Enum WordWrap
-        [Default]
-        Wrap
-        NoWrap
-    End Enum
 
     ''' <summary>Colours and font of one part of a control; setting one turns on its Use flag.</summary>
     <TypeConverter(GetType(ExpandableObjectConverter))>
     Public Class AppearanceObject
         Private _backColor As Color = Color.Empty, _foreColor As Color = Color.Empty, _font As Font
         Public ReadOnly Property Options As New AppearanceOptions
-        Public ReadOnly Property TextOptions As New TextOptions
-        Public Property BackColor2 As Color
-        Public Property BorderColor As Color
 
         Public Property BackColor As Color
             Get
@@ -127,10 +90,6 @@ Namespace DevExpress.Utils.Menu
     Public Class DXMenuItem
         Public Property Caption As String
         Public Property Tag As Object
-        Public Property Enabled As Boolean = True
-        Public Property Visible As Boolean = True
-        Public Property BeginGroup As Boolean
-        Public Property Image As Image
         Public Event Click As EventHandler
 
         Public Sub New()
@@ -146,18 +105,13 @@ Namespace DevExpress.Utils.Menu
             If click IsNot Nothing Then AddHandler Me.Click, click
         End Sub
 
-        Public Sub New(caption As String, click As EventHandler, image As Image)
-            Me.New(caption, click)
-            Me.Image = image
-        End Sub
-
         ''' <summary>Runs the item's command as a user's click does.</summary>
         Public Overridable Sub OnClick()
             RaiseEvent Click(Me, EventArgs.Empty)
         End Sub
 
         Friend Overridable Function ToToolStripItem() As ToolStripItem
-            Dim t As New ToolStripMenuItem(Caption, Image) With {.Enabled = Enabled, .Visible = Visible, .Tag = Me}
+            Dim t As New ToolStripMenuItem(Caption) With {.Tag = Me}
             AddHandler t.Click, Sub() OnClick()
             Return t
         End Function
@@ -182,7 +136,6 @@ Namespace DevExpress.Utils.Menu
         Friend Overrides Function ToToolStripItem() As ToolStripItem
             Dim t = CType(MyBase.ToToolStripItem(), ToolStripMenuItem)
             For Each item In Items
-                If item.BeginGroup AndAlso t.DropDownItems.Count > 0 Then t.DropDownItems.Add(New ToolStripSeparator)
                 t.DropDownItems.Add(item.ToToolStripItem())
             Next
             Return t
@@ -204,7 +157,6 @@ Namespace DevExpress.Utils.Menu
         Public Function CreateContextMenuStrip() As ContextMenuStrip
             Dim strip As New ContextMenuStrip
             For Each item In Items
-                If item.BeginGroup AndAlso strip.Items.Count > 0 Then strip.Items.Add(New ToolStripSeparator)
                 strip.Items.Add(item.ToToolStripItem())
             Next
             Return strip

@@ -108,7 +108,7 @@ Namespace DevExpress.XtraBars
         Friend Overrides Function CreateToolStripItem() As ToolStripItem
             Dim c As New ToolStripTextBox With {.Text = If(_editValue, "").ToString(), .Tag = Me}
             If EditWidth > 0 Then c.Width = EditWidth
-            AddHandler c.TextChanged, Sub() EditValue = c.Text
+            AddHandler c.TextChanged, Sub() EditValue = If(c.Text = "", Nothing, c.Text)
             Return c
         End Function
     End Class

@@ -2,17 +2,14 @@
 ' the separator line, the record navigator, the date editor and the repository items that bars and grid
 ' columns hold, each on the nearest WinForms class. Written from how the suite's files call them.
 Imports System.ComponentModel
-Imports DevExpress.LookAndFeel
 Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Controls
 Imports DevExpress.XtraEditors.Repository
 
 Namespace DevExpress.XtraEditors
-    ''' <summary>The suite's base form: a plain Form that keeps its look-and-feel settings.</summary>
+    ''' <summary>The suite's base form: a plain Form (skins change nothing here).</summary>
     Public Class XtraForm
         Inherits Form
-        <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
-        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
     End Class
 
     ''' <summary>A horizontal line across the control's middle.</summary>
@@ -227,43 +224,6 @@ Namespace DevExpress.XtraEditors
         Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
-
-    ''' <summary>A text box that edits a date; EditValue holds the DateTime (or Nothing when empty).</summary>
-    Public Class DateEdit
-        Inherits DateTimePicker
-        Implements ISupportInitialize
-        Public ReadOnly Property Properties As New RepositoryItemDateEdit
-        Public Event EditValueChanged As EventHandler
-
-        Public Property EditValue As Object
-            Get
-                Return Value
-            End Get
-            Set(v As Object)
-                If v IsNot Nothing AndAlso Not IsDBNull(v) Then Value = CDate(v)
-            End Set
-        End Property
-
-        Public Property DateTime As Date
-            Get
-                Return Value
-            End Get
-            Set(v As Date)
-                Value = v
-            End Set
-        End Property
-
-        Protected Overrides Sub OnValueChanged(e As EventArgs)
-            MyBase.OnValueChanged(e)
-            RaiseEvent EditValueChanged(Me, e)
-        End Sub
-
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
-    End Class
 End Namespace
 
 Namespace DevExpress.XtraEditors.Controls
@@ -284,10 +244,6 @@ Namespace DevExpress.XtraEditors.Controls
     ''' <summary>A button inside an editor (the combo arrow, an ellipsis...).</summary>
     Public Class EditorButton
         Public Property Kind As ButtonPredefines
-        Public Property Caption As String = ""
-        Public Property Visible As Boolean = True
-        Public Property Enabled As Boolean = True
-        Public Property Tag As Object
 
         Public Sub New()
             Me.New(ButtonPredefines.Ellipsis)
@@ -318,24 +274,15 @@ Namespace DevExpress.XtraEditors.Repository
         Implements ISupportInitialize
         Public Property Name As String = ""
         Public Property AutoHeight As Boolean = True
-        Public Property [ReadOnly] As Boolean
-        Public Property NullText As String = ""
-        Public Property Tag As Object
-        Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property DisplayFormat As New FormatInfo
-        Public ReadOnly Property EditFormat As New FormatInfo
-        Public Event EditValueChanged As EventHandler
 
         ''' <summary>The text the editor shows for a value, after DisplayFormat.</summary>
         Public Overridable Function GetDisplayText(value As Object) As String
-            If value Is Nothing OrElse IsDBNull(value) Then Return NullText
             Return DisplayFormat.GetDisplayText(value)
         End Function
 
         Public Overridable Function CreateEditor() As Control
-            Dim t As New TextBox With {.ReadOnly = [ReadOnly]}
-            AddHandler t.TextChanged, Sub(s, e) RaiseEvent EditValueChanged(s, e)
-            Return t
+            Return New TextBox
         End Function
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -355,9 +302,31 @@ Namespace DevExpress.XtraEditors.Repository
         End Sub
     End Class
 
+    ''' <summary>The edit mask of a text editor; with UseMaskAsDisplayFormat it also shows the value.</summary>
+    Public Class MaskProperties
+        Public Property EditMask As String = ""
+        Public Property UseMaskAsDisplayFormat As Boolean
+    End Class
+
     Public Class RepositoryItemTextEdit
         Inherits RepositoryItem
-        Public Property MaxLength As Integer
+        Public ReadOnly Property Mask As New MaskProperties
+
+        Public Property EditMask As String
+            Get
+                Return Mask.EditMask
+            End Get
+            Set(value As String)
+                Mask.EditMask = value
+            End Set
+        End Property
+
+        Public Overrides Function GetDisplayText(value As Object) As String
+            If Mask.UseMaskAsDisplayFormat AndAlso Mask.EditMask <> "" AndAlso TypeOf value Is IFormattable Then
+                Return CType(value, IFormattable).ToString(Mask.EditMask, Globalization.CultureInfo.CurrentCulture)
+            End If
+            Return MyBase.GetDisplayText(value)
+        End Function
     End Class
 
     Public Class RepositoryItemButtonEdit
@@ -382,13 +351,11 @@ Namespace DevExpress.XtraEditors.Repository
         Public Sub New()
             DisplayFormat.FormatType = FormatType.DateTime
             DisplayFormat.FormatString = "d"
-            EditFormat.FormatType = FormatType.DateTime
-            EditFormat.FormatString = "d"
         End Sub
 
         Public Overrides Function CreateEditor() As Control
             Return New DateTimePicker With {.Format = DateTimePickerFormat.Custom,
-                .CustomFormat = Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern}
+                .CustomFormat = If(EditMask <> "", EditMask, Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern)}
         End Function
     End Class
 

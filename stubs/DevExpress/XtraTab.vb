@@ -48,15 +48,6 @@ Namespace DevExpress.XtraTab
             End Set
         End Property
 
-        Public Property SelectedTabPageIndex As Integer
-            Get
-                Return SelectedIndex
-            End Get
-            Set(value As Integer)
-                SelectedIndex = value
-            End Set
-        End Property
-
         Public Property HeaderLocation As TabHeaderLocation
             Get
                 Return CType(Alignment, TabHeaderLocation)
@@ -84,10 +75,10 @@ Namespace DevExpress.XtraTab
             RaiseEvent SelectedPageChanged(Me, New TabPageChangedEventArgs(prev, page))
         End Sub
 
-        Protected Overrides Sub OnControlAdded(e As ControlEventArgs)
-            MyBase.OnControlAdded(e)
-            ' The first page added becomes the selected one without a change of index.
-            If _prevPage Is Nothing AndAlso TabPages.Count = 1 Then _prevPage = SelectedTabPage
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            ' The first page is selected without a change of index being raised.
+            If _prevPage Is Nothing Then _prevPage = SelectedTabPage
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -101,6 +92,15 @@ Namespace DevExpress.XtraTab
     ''' where it stood.</summary>
     Public Class XtraTabPage
         Inherits TabPage
+
+        Public Property PageEnabled As Boolean
+            Get
+                Return Enabled
+            End Get
+            Set(value As Boolean)
+                Enabled = value
+            End Set
+        End Property
         Private _pageVisible As Boolean = True
         Private _owner As TabControl
         Private _index As Integer
