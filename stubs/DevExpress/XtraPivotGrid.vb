@@ -116,7 +116,8 @@ Namespace DevExpress.XtraPivotGrid
         End Sub
 
         Friend Function ByArea(area As PivotArea) As List(Of PivotGridField)
-            Return Me.Where(Function(f) f.Area = area AndAlso f.Visible).OrderBy(Function(f) f.AreaIndex).ToList()
+            ' A field with no index yet (-1) comes after the placed ones, in the order it was added.
+            Return Me.Where(Function(f) f.Area = area AndAlso f.Visible).OrderBy(Function(f) If(f.AreaIndex < 0, Integer.MaxValue, f.AreaIndex)).ToList()
         End Function
 
 #Region "Layout"
