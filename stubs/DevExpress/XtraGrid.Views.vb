@@ -1,0 +1,1277 @@
+' Stand-in for DevExpress.XtraGrid.Views (.Base, .Grid, .Grid.ViewInfo, .BandedGrid): the views that
+' hold a grid's rows. A view reads its grid control's DataSource as a list, keeps the row handles
+' (the rows left by the find filter, in sort order), the focused row, the selection and the
+' columns, answers the callers from the real rows and raises its events when they change.
+' Layouts are saved and restored as XML. Written from how the suite's files call it.
+Imports System.ComponentModel
+Imports System.Xml.Linq
+Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.Grid
+
+Namespace DevExpress.XtraGrid.Views.Base
+    Public Delegate Sub FocusedRowChangedEventHandler(sender As Object, e As FocusedRowChangedEventArgs)
+    Public Delegate Sub FocusedRowObjectChangedEventHandler(sender As Object, e As FocusedRowObjectChangedEventArgs)
+    Public Delegate Sub CellValueChangedEventHandler(sender As Object, e As CellValueChangedEventArgs)
+    Public Delegate Sub RowCellCustomDrawEventHandler(sender As Object, e As RowCellCustomDrawEventArgs)
+    Public Delegate Sub FocusedColumnChangedEventHandler(sender As Object, e As FocusedColumnChangedEventArgs)
+
+    ''' <summary>A view of a grid control: its name, its control and the plain control events.</summary>
+    Public MustInherit Class BaseView
+        Inherits Component
+        Implements ISupportInitialize
+
+        Private _grid As GridControl
+        Public Property Name As String = ""
+        Public Property Tag As Object
+
+        Public Event Click As EventHandler
+        Public Event DoubleClick As EventHandler
+        Public Event KeyDown As KeyEventHandler
+        Public Event KeyUp As KeyEventHandler
+        Public Event KeyPress As KeyPressEventHandler
+        Public Event MouseDown As MouseEventHandler
+
+        Public Property GridControl As GridControl
+            Get
+                Return _grid
+            End Get
+            Set(value As GridControl)
+                If _grid Is value Then Return
+                _grid = value
+                If value IsNot Nothing AndAlso Not value.ViewCollection.Contains(Me) Then value.ViewCollection.Add(Me)
+                BindToSource()
+            End Set
+        End Property
+
+        ''' <summary>The rows that the view shows, or Nothing before it has a source.</summary>
+        Friend MustOverride ReadOnly Property DataList As IList
+        Friend MustOverride Sub BindToSource()
+        Public MustOverride Sub RefreshData()
+
+        Public ReadOnly Property IsMainView As Boolean
+            Get
+                Return _grid IsNot Nothing AndAlso _grid.MainView Is Me
+            End Get
+        End Property
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            BindToSource()
+        End Sub
+
+        Friend Sub RaiseClick(e As EventArgs)
+            RaiseEvent Click(Me, e)
+        End Sub
+
+        Friend Sub RaiseDoubleClick(e As EventArgs)
+            RaiseEvent DoubleClick(Me, e)
+        End Sub
+
+        Friend Sub RaiseKeyDown(e As KeyEventArgs)
+            RaiseEvent KeyDown(Me, e)
+        End Sub
+
+        Friend Sub RaiseKeyUp(e As KeyEventArgs)
+            RaiseEvent KeyUp(Me, e)
+        End Sub
+
+        Friend Sub RaiseKeyPress(e As KeyPressEventArgs)
+            RaiseEvent KeyPress(Me, e)
+        End Sub
+
+        Friend Sub RaiseMouseDown(e As MouseEventArgs)
+            RaiseEvent MouseDown(Me, e)
+        End Sub
+
+        Public Sub SaveLayoutToXml(path As String)
+            SaveLayoutToXml(path, Nothing)
+        End Sub
+
+        Public Sub SaveLayoutToXml(path As String, options As Utils.OptionsLayoutBase)
+            LayoutToXml().Save(path)
+        End Sub
+
+        Public Sub SaveLayoutToStream(stream As IO.Stream)
+            SaveLayoutToStream(stream, Nothing)
+        End Sub
+
+        Public Sub SaveLayoutToStream(stream As IO.Stream, options As Utils.OptionsLayoutBase)
+            LayoutToXml().Save(stream)
+        End Sub
+
+        Public Sub RestoreLayoutFromXml(path As String)
+            RestoreLayoutFromXml(path, Nothing)
+        End Sub
+
+        Public Sub RestoreLayoutFromXml(path As String, options As Utils.OptionsLayoutBase)
+            LayoutFromXml(XDocument.Load(path))
+        End Sub
+
+        Public Sub RestoreLayoutFromStream(stream As IO.Stream)
+            RestoreLayoutFromStream(stream, Nothing)
+        End Sub
+
+        Public Sub RestoreLayoutFromStream(stream As IO.Stream, options As Utils.OptionsLayoutBase)
+            LayoutFromXml(XDocument.Load(stream))
+        End Sub
+
+        Friend MustOverride Function LayoutToXml() As XDocument
+        Friend MustOverride Sub LayoutFromXml(doc As XDocument)
+    End Class
+
+    ''' <summary>A view of rows and columns: row handles, cell values, focus, selection, sorting and
+    ''' the find filter.</summary>
+    Public MustInherit Class ColumnView
+        Inherits BaseView
+
+        Private _list As IList, _props As PropertyDescriptorCollection, _bindingList As IBindingList
+        ''' <summary>Row handle -> index of the row in the source list.</summary>
+        Private ReadOnly _rows As New List(Of Integer)
+        Private ReadOnly _selected As New List(Of Object)
+        Private ReadOnly _unbound As New Dictionary(Of Object, Dictionary(Of GridColumn, Object))
+        Private _focused As Integer = GridControl.InvalidRowHandle, _focusedColumn As GridColumn
+        Private _findText As String = "", _updates As Integer
+
+        Public ReadOnly Property Columns As GridColumnCollection
+        Public Property ActiveFilterString As String = ""
+        Public Property ActiveFilterEnabled As Boolean = True
+
+        Public Event FocusedRowChanged As FocusedRowChangedEventHandler
+        Public Event FocusedRowObjectChanged As FocusedRowObjectChangedEventHandler
+        Public Event FocusedColumnChanged As FocusedColumnChangedEventHandler
+        Public Event CellValueChanged As CellValueChangedEventHandler
+        Public Event SelectionChanged As EventHandler
+
+        Public Sub New()
+            Columns = New GridColumnCollection(Me)
+        End Sub
+
+        Friend Overrides ReadOnly Property DataList As IList
+            Get
+                Return _list
+            End Get
+        End Property
+
+        ''' <summary>The grid control's DataSource (and DataMember) read as a list.</summary>
+        Public ReadOnly Property DataSource As Object
+            Get
+                Return If(GridControl Is Nothing, Nothing, GridControl.DataSource)
+            End Get
+        End Property
+
+        Friend Overrides Sub BindToSource()
+            If _bindingList IsNot Nothing Then RemoveHandler _bindingList.ListChanged, AddressOf SourceListChanged
+            _list = Nothing : _props = Nothing : _bindingList = Nothing
+            _unbound.Clear() : _selected.Clear()
+            Dim ds = DataSource
+            If ds IsNot Nothing Then
+                Dim list = ListBindingHelper.GetList(ds, GridControl.DataMember)
+                If TypeOf list Is IList Then
+                    _list = DirectCast(list, IList)
+                ElseIf TypeOf list Is IEnumerable AndAlso Not TypeOf list Is String Then
+                    _list = New ArrayList(DirectCast(list, IEnumerable).Cast(Of Object).ToArray())
+                Else
+                    _list = New ArrayList From {list}
+                End If
+                _props = ListBindingHelper.GetListItemProperties(_list)
+                _bindingList = TryCast(_list, IBindingList)
+                If _bindingList IsNot Nothing Then AddHandler _bindingList.ListChanged, AddressOf SourceListChanged
+                If Columns.Count = 0 AndAlso AutoPopulate Then PopulateColumns()
+            End If
+            _focused = GridControl.InvalidRowHandle
+            RefreshData()
+        End Sub
+
+        Private Sub SourceListChanged(sender As Object, e As ListChangedEventArgs)
+            If e.ListChangedType = ListChangedType.ItemChanged AndAlso _updates = 0 Then
+                If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.Invalidate()
+            ElseIf e.ListChangedType = ListChangedType.PropertyDescriptorAdded OrElse e.ListChangedType = ListChangedType.PropertyDescriptorDeleted Then
+                _props = ListBindingHelper.GetListItemProperties(_list)
+                RefreshData()
+            Else
+                RefreshData()
+            End If
+        End Sub
+
+        Protected Friend MustOverride ReadOnly Property AutoPopulate As Boolean
+        Protected Friend MustOverride Function CanEdit(col As GridColumn) As Boolean
+
+        ''' <summary>Makes one column for each field of the source, in the source's order.</summary>
+        Public Sub PopulateColumns()
+            If _props Is Nothing AndAlso DataSource IsNot Nothing AndAlso _list Is Nothing Then BindToSource()
+            If _props Is Nothing Then Return
+            BeginUpdate()
+            Try
+                For Each p As PropertyDescriptor In _props
+                    If Columns(p.Name) Is Nothing Then
+                        Columns.Add(New GridColumn With {.FieldName = p.Name, .Name = "col" & p.Name, .Visible = p.IsBrowsable})
+                    End If
+                Next
+            Finally
+                EndUpdate()
+            End Try
+        End Sub
+
+        Friend Function FieldType(fieldName As String) As Type
+            Dim p = If(_props Is Nothing OrElse fieldName Is Nothing, Nothing, _props.Find(fieldName, True))
+            Return If(p Is Nothing, Nothing, p.PropertyType)
+        End Function
+
+        Public Sub BeginUpdate()
+            _updates += 1
+        End Sub
+
+        Public Sub EndUpdate()
+            _updates = Math.Max(0, _updates - 1)
+            If _updates = 0 Then RefreshData()
+        End Sub
+
+        Public Sub BeginDataUpdate()
+            BeginUpdate()
+        End Sub
+
+        Public Sub EndDataUpdate()
+            EndUpdate()
+        End Sub
+
+        Friend Sub ColumnsChanged()
+            If _updates = 0 AndAlso GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncColumns()
+        End Sub
+
+        ''' <summary>Builds the row handles again: the rows that pass the find filter, sorted by the
+        ''' sorted columns. The focused row and the selection follow their rows.</summary>
+        Public Overrides Sub RefreshData()
+            If _updates > 0 Then Return
+            Dim focusedRow = GetRow(_focused)
+            _rows.Clear()
+            If _list IsNot Nothing Then
+                Dim words = FindWords()
+                Dim shown = VisibleColumns.ToList()
+                For i = 0 To _list.Count - 1
+                    If words.Length = 0 OrElse RowMatches(i, words, shown) Then _rows.Add(i)
+                Next
+                Dim sorted = Columns.Where(Function(c) c.SortOrder <> Data.ColumnSortOrder.None).OrderBy(Function(c) c.SortIndex).ToList()
+                If sorted.Count > 0 Then
+                    Dim keys = _rows.ToDictionary(Function(i) i, Function(i) sorted.Select(Function(c) ValueAt(i, c)).ToArray())
+                    Dim order = _rows.ToList()
+                    order.Sort(Function(a, b)
+                                   For k = 0 To sorted.Count - 1
+                                       Dim r = CompareValues(keys(a)(k), keys(b)(k))
+                                       If sorted(k).SortOrder = Data.ColumnSortOrder.Descending Then r = -r
+                                       If r <> 0 Then Return r
+                                   Next
+                                   Return a.CompareTo(b)
+                               End Function)
+                    _rows.Clear() : _rows.AddRange(order)
+                End If
+            End If
+            _selected.RemoveAll(Function(o) Not _rows.Any(Function(i) _list(i) Is o))
+            Dim h = If(focusedRow Is Nothing, -1, RowHandleOf(focusedRow))
+            If h < 0 AndAlso _rows.Count > 0 Then h = 0
+            If h < 0 Then h = GridControl.InvalidRowHandle
+            If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncColumns()
+            If h <> _focused OrElse (h >= 0 AndAlso GetRow(h) IsNot focusedRow) Then FocusedRowHandle = h
+        End Sub
+
+        Private Shared Function CompareValues(a As Object, b As Object) As Integer
+            Dim an = a Is Nothing OrElse IsDBNull(a), bn = b Is Nothing OrElse IsDBNull(b)
+            If an OrElse bn Then Return If(an, 0, 1) - If(bn, 0, 1)
+            Try
+                Return Comparer.Default.Compare(a, b)
+            Catch ex As ArgumentException
+                Return String.Compare(a.ToString(), b.ToString(), StringComparison.CurrentCulture)
+            End Try
+        End Function
+
+        Private Function FindWords() As String()
+            Dim t = If(_findText, "").Trim()
+            If t.Length >= 2 AndAlso t.StartsWith("""") AndAlso t.EndsWith("""") Then
+                t = t.Substring(1, t.Length - 2)
+                Return If(t = "", New String() {}, {t})
+            End If
+            Return t.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+        End Function
+
+        Private Function RowMatches(index As Integer, words As String(), shown As List(Of GridColumn)) As Boolean
+            Dim texts = shown.Select(Function(c) c.FormatValue(ValueAt(index, c))).ToList()
+            Return words.All(Function(w) texts.Any(Function(s) s.IndexOf(w, StringComparison.CurrentCultureIgnoreCase) >= 0))
+        End Function
+
+        ''' <summary>The text of the find panel: rows whose shown text holds every word (or the
+        ''' quoted phrase) stay in the view.</summary>
+        Public Property FindFilterText As String
+            Get
+                Return _findText
+            End Get
+            Set(value As String)
+                _findText = If(value, "")
+                RefreshData()
+            End Set
+        End Property
+
+        Public Sub ApplyFindFilter(text As String)
+            FindFilterText = text
+        End Sub
+
+        ''' <summary>The value of a column in the row at a source index: the field for a bound
+        ''' column, the expression or the value kept for an unbound one.</summary>
+        Private Function ValueAt(index As Integer, col As GridColumn) As Object
+            If col Is Nothing OrElse _list Is Nothing OrElse index < 0 OrElse index >= _list.Count Then Return Nothing
+            Dim item = _list(index)
+            If col.UnboundType <> Data.UnboundColumnType.Bound Then
+                Dim values As Dictionary(Of GridColumn, Object) = Nothing
+                If _unbound.TryGetValue(item, values) AndAlso values.ContainsKey(col) Then Return values(col)
+                If Not String.IsNullOrEmpty(col.UnboundExpression) Then Return col.Evaluate(Function(f) FieldValue(item, f))
+                Return Nothing
+            End If
+            Return FieldValue(item, col.FieldName)
+        End Function
+
+        Private Function FieldValue(item As Object, fieldName As String) As Object
+            If item Is Nothing OrElse String.IsNullOrEmpty(fieldName) OrElse _props Is Nothing Then Return Nothing
+            Dim p = _props.Find(fieldName, True)
+            If p Is Nothing Then Return Nothing
+            Return p.GetValue(item)
+        End Function
+
+        Public ReadOnly Property RowCount As Integer
+            Get
+                Return _rows.Count
+            End Get
+        End Property
+
+        Public ReadOnly Property DataRowCount As Integer
+            Get
+                Return _rows.Count
+            End Get
+        End Property
+
+        Public Function IsValidRowHandle(rowHandle As Integer) As Boolean
+            Return rowHandle >= 0 AndAlso rowHandle < _rows.Count
+        End Function
+
+        ''' <summary>The view makes no group rows, so no handle is one.</summary>
+        Public Function IsGroupRow(rowHandle As Integer) As Boolean
+            Return False
+        End Function
+
+        Public Function IsDataRow(rowHandle As Integer) As Boolean
+            Return IsValidRowHandle(rowHandle)
+        End Function
+
+        Public Function GetRow(rowHandle As Integer) As Object
+            Return If(IsValidRowHandle(rowHandle), _list(_rows(rowHandle)), Nothing)
+        End Function
+
+        Public Function GetDataRow(rowHandle As Integer) As DataRow
+            Dim row = GetRow(rowHandle)
+            If TypeOf row Is DataRowView Then Return DirectCast(row, DataRowView).Row
+            Return TryCast(row, DataRow)
+        End Function
+
+        Public Function GetDataSourceRowIndex(rowHandle As Integer) As Integer
+            Return If(IsValidRowHandle(rowHandle), _rows(rowHandle), -1)
+        End Function
+
+        Public Function GetRowHandle(dataSourceIndex As Integer) As Integer
+            Dim h = _rows.IndexOf(dataSourceIndex)
+            Return If(h < 0, GridControl.InvalidRowHandle, h)
+        End Function
+
+        Private Function RowHandleOf(row As Object) As Integer
+            For h = 0 To _rows.Count - 1
+                If _list(_rows(h)) Is row Then Return h
+            Next
+            Return -1
+        End Function
+
+        Public Function GetFocusedRow() As Object
+            Return GetRow(_focused)
+        End Function
+
+        Public Function GetFocusedDataRow() As DataRow
+            Return GetDataRow(_focused)
+        End Function
+
+        Public Function GetRowCellValue(rowHandle As Integer, column As GridColumn) As Object
+            Return If(IsValidRowHandle(rowHandle), ValueAt(_rows(rowHandle), column), Nothing)
+        End Function
+
+        Public Function GetRowCellValue(rowHandle As Integer, fieldName As String) As Object
+            Dim col = Columns(fieldName)
+            If col IsNot Nothing Then Return GetRowCellValue(rowHandle, col)
+            Return If(IsValidRowHandle(rowHandle), FieldValue(_list(_rows(rowHandle)), fieldName), Nothing)
+        End Function
+
+        Public Function GetRowCellDisplayText(rowHandle As Integer, column As GridColumn) As String
+            Return If(column Is Nothing, "", column.FormatValue(GetRowCellValue(rowHandle, column)))
+        End Function
+
+        Public Function GetRowCellDisplayText(rowHandle As Integer, fieldName As String) As String
+            Dim col = Columns(fieldName)
+            If col IsNot Nothing Then Return GetRowCellDisplayText(rowHandle, col)
+            Dim v = GetRowCellValue(rowHandle, fieldName)
+            Return If(v Is Nothing OrElse IsDBNull(v), "", v.ToString())
+        End Function
+
+        Public Function GetFocusedRowCellValue(column As GridColumn) As Object
+            Return GetRowCellValue(_focused, column)
+        End Function
+
+        Public Function GetFocusedRowCellValue(fieldName As String) As Object
+            Return GetRowCellValue(_focused, fieldName)
+        End Function
+
+        Public Function GetFocusedRowCellDisplayText(column As GridColumn) As String
+            Return GetRowCellDisplayText(_focused, column)
+        End Function
+
+        Public Function GetFocusedRowCellDisplayText(fieldName As String) As String
+            Return GetRowCellDisplayText(_focused, fieldName)
+        End Function
+
+        ''' <summary>Writes a cell: the source field of a bound column (a DataRow's field directly),
+        ''' or the value kept for an unbound one; then CellValueChanged.</summary>
+        Public Sub SetRowCellValue(rowHandle As Integer, column As GridColumn, value As Object)
+            If column Is Nothing OrElse Not IsValidRowHandle(rowHandle) Then Return
+            Dim item = _list(_rows(rowHandle))
+            If column.UnboundType <> Data.UnboundColumnType.Bound Then
+                If Not _unbound.ContainsKey(item) Then _unbound(item) = New Dictionary(Of GridColumn, Object)
+                _unbound(item)(column) = value
+            Else
+                If value Is Nothing Then value = DBNull.Value
+                _updates += 1
+                Try
+                    If TypeOf item Is DataRowView Then
+                        DirectCast(item, DataRowView).Row(column.FieldName) = value
+                    Else
+                        Dim p = If(_props Is Nothing, Nothing, _props.Find(column.FieldName, True))
+                        If p Is Nothing Then Return
+                        p.SetValue(item, If(IsDBNull(value) AndAlso p.PropertyType IsNot GetType(Object), Nothing, value))
+                    End If
+                Finally
+                    _updates -= 1
+                End Try
+            End If
+            If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.InvalidateRow(rowHandle)
+            RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, column, GetRowCellValue(rowHandle, column)))
+        End Sub
+
+        Public Sub SetRowCellValue(rowHandle As Integer, fieldName As String, value As Object)
+            SetRowCellValue(rowHandle, Columns(fieldName), value)
+        End Sub
+
+        Public Sub SetFocusedRowCellValue(column As GridColumn, value As Object)
+            SetRowCellValue(_focused, column, value)
+        End Sub
+
+        Public Sub SetFocusedRowCellValue(fieldName As String, value As Object)
+            SetRowCellValue(_focused, fieldName, value)
+        End Sub
+
+        Public Sub DeleteRow(rowHandle As Integer)
+            If Not IsValidRowHandle(rowHandle) Then Return
+            Dim item = _list(_rows(rowHandle))
+            If TypeOf item Is DataRowView Then DirectCast(item, DataRowView).Delete() Else _list.RemoveAt(_rows(rowHandle))
+            If _bindingList Is Nothing Then RefreshData()
+        End Sub
+
+        Public Sub DeleteSelectedRows()
+            For Each row In GetSelectedRows().Select(Function(h) GetRow(h)).ToList()
+                DeleteRow(RowHandleOf(row))
+            Next
+        End Sub
+
+        ''' <summary>The focused row; moving it raises FocusedRowChanged and FocusedRowObjectChanged.
+        ''' Outside check-box selection the selection follows the focus.</summary>
+        Public Property FocusedRowHandle As Integer
+            Get
+                Return _focused
+            End Get
+            Set(value As Integer)
+                If _rows.Count = 0 Then
+                    value = GridControl.InvalidRowHandle
+                ElseIf value <> GridControl.InvalidRowHandle Then
+                    value = Math.Max(0, Math.Min(value, _rows.Count - 1))
+                End If
+                Dim prev = _focused
+                _focused = value
+                If Not KeepsSelectionOnFocus Then
+                    _selected.Clear()
+                    If IsValidRowHandle(value) Then _selected.Add(GetRow(value))
+                End If
+                If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncRows()
+                If prev <> value Then
+                    RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, value))
+                    RaiseEvent FocusedRowObjectChanged(Me, New FocusedRowObjectChangedEventArgs(value, GetRow(value)))
+                End If
+            End Set
+        End Property
+
+        Protected Friend MustOverride ReadOnly Property KeepsSelectionOnFocus As Boolean
+
+        Public Property FocusedColumn As GridColumn
+            Get
+                Return _focusedColumn
+            End Get
+            Set(value As GridColumn)
+                If _focusedColumn Is value Then Return
+                Dim prev = _focusedColumn
+                _focusedColumn = value
+                RaiseEvent FocusedColumnChanged(Me, New FocusedColumnChangedEventArgs(prev, value))
+            End Set
+        End Property
+
+        Friend Sub FocusCell(rowHandle As Integer, col As GridColumn)
+            If col IsNot Nothing Then FocusedColumn = col
+            If rowHandle <> _focused Then FocusedRowHandle = rowHandle
+        End Sub
+
+        Public Sub MoveFirst()
+            FocusedRowHandle = 0
+        End Sub
+
+        Public Sub MoveLast()
+            FocusedRowHandle = _rows.Count - 1
+        End Sub
+
+        Public Sub MoveNext()
+            FocusedRowHandle = _focused + 1
+        End Sub
+
+        Public Sub MovePrev()
+            FocusedRowHandle = _focused - 1
+        End Sub
+
+        Public ReadOnly Property SelectedRowsCount As Integer
+            Get
+                Return GetSelectedRows().Length
+            End Get
+        End Property
+
+        Public Function GetSelectedRows() As Integer()
+            Return Enumerable.Range(0, _rows.Count).Where(Function(h) IsRowSelected(h)).ToArray()
+        End Function
+
+        Public Function IsRowSelected(rowHandle As Integer) As Boolean
+            Return IsValidRowHandle(rowHandle) AndAlso _selected.Contains(GetRow(rowHandle))
+        End Function
+
+        Public Sub SelectRow(rowHandle As Integer)
+            If Not IsValidRowHandle(rowHandle) OrElse IsRowSelected(rowHandle) Then Return
+            If Not IsMultiSelect Then _selected.Clear()
+            _selected.Add(GetRow(rowHandle))
+            SelectionDone()
+        End Sub
+
+        Public Sub UnselectRow(rowHandle As Integer)
+            If Not IsRowSelected(rowHandle) Then Return
+            _selected.Remove(GetRow(rowHandle))
+            SelectionDone()
+        End Sub
+
+        Public Sub SelectAll()
+            If Not IsMultiSelect Then Return
+            _selected.Clear()
+            _selected.AddRange(_rows.Select(Function(i) _list(i)))
+            SelectionDone()
+        End Sub
+
+        Public Sub ClearSelection()
+            If _selected.Count = 0 Then Return
+            _selected.Clear()
+            SelectionDone()
+        End Sub
+
+        Public Sub SelectRange(startRowHandle As Integer, endRowHandle As Integer)
+            For h = Math.Min(startRowHandle, endRowHandle) To Math.Max(startRowHandle, endRowHandle)
+                If IsValidRowHandle(h) AndAlso Not IsRowSelected(h) Then _selected.Add(GetRow(h))
+            Next
+            SelectionDone()
+        End Sub
+
+        ''' <summary>The rows that the user selected in the control.</summary>
+        Friend Sub SetSelection(rowHandles As IEnumerable(Of Integer))
+            If KeepsSelectionOnFocus Then Return
+            Dim rows = rowHandles.Where(Function(h) IsValidRowHandle(h)).Select(Function(h) GetRow(h)).ToList()
+            If rows.Count = _selected.Count AndAlso rows.All(Function(r) _selected.Contains(r)) Then Return
+            _selected.Clear() : _selected.AddRange(rows)
+            SelectionDone()
+        End Sub
+
+        Private Sub SelectionDone()
+            If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncRows()
+            RaiseEvent SelectionChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Public MustOverride ReadOnly Property IsMultiSelect As Boolean
+
+        ''' <summary>The visible columns in their shown order.</summary>
+        Public ReadOnly Property VisibleColumns As GridColumnReadOnlyCollection
+            Get
+                Return New GridColumnReadOnlyCollection(Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleKey).ThenBy(Function(c) Columns.IndexOf(c)).ToList())
+            End Get
+        End Property
+
+        Public Sub SetColumnPosition(column As GridColumn, visibleIndex As Integer)
+            column.VisibleIndex = visibleIndex
+        End Sub
+
+        Public Overridable Sub BestFitColumns()
+            If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
+        End Sub
+
+        Public Sub RefreshRow(rowHandle As Integer)
+            If GridControl IsNot Nothing AndAlso IsMainView AndAlso IsValidRowHandle(rowHandle) Then GridControl.InvalidateRow(rowHandle)
+        End Sub
+
+        Public Function UpdateCurrentRow() As Boolean
+            If GridControl IsNot Nothing AndAlso IsMainView Then Return GridControl.EndEdit()
+            Return True
+        End Function
+
+        Public Sub CloseEditor()
+            If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.EndEdit()
+        End Sub
+
+        Public Sub ShowEditor()
+            If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.BeginEdit(True)
+        End Sub
+
+        Public Sub ClearSorting()
+            For Each c In Columns
+                c.SortOrder = Data.ColumnSortOrder.None
+            Next
+        End Sub
+
+        ''' <summary>A left click on a header sorts by that column alone, ascending, then descending.</summary>
+        Friend Sub SortByClick(col As GridColumn)
+            Dim order = If(col.SortOrder = Data.ColumnSortOrder.Ascending, Data.ColumnSortOrder.Descending, Data.ColumnSortOrder.Ascending)
+            BeginUpdate()
+            For Each c In Columns
+                If c IsNot col Then c.SortOrder = Data.ColumnSortOrder.None
+            Next
+            col.SortOrder = order
+            EndUpdate()
+        End Sub
+
+        Friend Overrides Function LayoutToXml() As XDocument
+            Dim root As New XElement("Layout", New XAttribute("FindFilterText", _findText))
+            For Each c In Columns
+                root.Add(New XElement("Column",
+                    New XAttribute("Name", If(c.Name, "")), New XAttribute("FieldName", If(c.FieldName, "")),
+                    New XAttribute("Caption", If(c.Caption, "")), New XAttribute("VisibleIndex", c.VisibleIndex),
+                    New XAttribute("Width", c.Width), New XAttribute("Fixed", c.Fixed.ToString()),
+                    New XAttribute("SortOrder", c.SortOrder.ToString()), New XAttribute("SortIndex", c.SortIndex),
+                    New XAttribute("UnboundType", c.UnboundType.ToString()), New XAttribute("UnboundExpression", If(c.UnboundExpression, "")),
+                    New XAttribute("FormatType", c.DisplayFormat.FormatType.ToString()), New XAttribute("FormatString", If(c.DisplayFormat.FormatString, ""))))
+            Next
+            Return New XDocument(root)
+        End Function
+
+        ''' <summary>Puts the saved columns back by Name; saved columns that the view lacks are added,
+        ''' and columns that the layout lacks are removed.</summary>
+        Friend Overrides Sub LayoutFromXml(doc As XDocument)
+            Dim saved = doc.Root.Elements("Column").ToList()
+            BeginUpdate()
+            Try
+                Dim names = saved.Select(Function(x) CStr(x.Attribute("Name"))).ToList()
+                If RemoveOldColumnsOnRestore Then
+                    For Each c In Columns.Where(Function(x) Not names.Contains(x.Name)).ToList()
+                        Columns.Remove(c)
+                    Next
+                End If
+                For Each c In Columns
+                    c.VisibleIndex = -1
+                Next
+                For Each x In saved.OrderBy(Function(e) CInt(e.Attribute("VisibleIndex")) < 0).ThenBy(Function(e) CInt(e.Attribute("VisibleIndex")))
+                    Dim c = Columns.ColumnByName(CStr(x.Attribute("Name")))
+                    If c Is Nothing Then
+                        If Not AddNewColumnsOnRestore Then Continue For
+                        c = New GridColumn With {.Name = CStr(x.Attribute("Name"))}
+                        Columns.Add(c)
+                    End If
+                    c.FieldName = CStr(x.Attribute("FieldName"))
+                    c.Caption = CStr(x.Attribute("Caption"))
+                    c.Width = CInt(x.Attribute("Width"))
+                    c.Fixed = CType([Enum].Parse(GetType(FixedStyle), CStr(x.Attribute("Fixed"))), FixedStyle)
+                    c.UnboundType = CType([Enum].Parse(GetType(Data.UnboundColumnType), CStr(x.Attribute("UnboundType"))), Data.UnboundColumnType)
+                    c.UnboundExpression = CStr(x.Attribute("UnboundExpression"))
+                    c.DisplayFormat.FormatType = CType([Enum].Parse(GetType(Utils.FormatType), CStr(x.Attribute("FormatType"))), Utils.FormatType)
+                    c.DisplayFormat.FormatString = CStr(x.Attribute("FormatString"))
+                    c.SortIndex = CInt(x.Attribute("SortIndex"))
+                    c.SortOrder = CType([Enum].Parse(GetType(Data.ColumnSortOrder), CStr(x.Attribute("SortOrder"))), Data.ColumnSortOrder)
+                    If CInt(x.Attribute("VisibleIndex")) >= 0 Then c.Visible = True
+                Next
+                _findText = If(CStr(doc.Root.Attribute("FindFilterText")), "")
+            Finally
+                EndUpdate()
+            End Try
+        End Sub
+
+        Protected Friend MustOverride ReadOnly Property RemoveOldColumnsOnRestore As Boolean
+        Protected Friend MustOverride ReadOnly Property AddNewColumnsOnRestore As Boolean
+    End Class
+
+    Public Class FocusedRowChangedEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property PrevFocusedRowHandle As Integer
+        Public ReadOnly Property FocusedRowHandle As Integer
+
+        Public Sub New(prevFocusedRowHandle As Integer, focusedRowHandle As Integer)
+            Me.PrevFocusedRowHandle = prevFocusedRowHandle : Me.FocusedRowHandle = focusedRowHandle
+        End Sub
+    End Class
+
+    Public Class FocusedRowObjectChangedEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Row As Object
+
+        Public Sub New(rowHandle As Integer, row As Object)
+            Me.RowHandle = rowHandle : Me.Row = row
+        End Sub
+    End Class
+
+    Public Class FocusedColumnChangedEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property PrevFocusedColumn As GridColumn
+        Public ReadOnly Property FocusedColumn As GridColumn
+
+        Public Sub New(prevFocusedColumn As GridColumn, focusedColumn As GridColumn)
+            Me.PrevFocusedColumn = prevFocusedColumn : Me.FocusedColumn = focusedColumn
+        End Sub
+    End Class
+
+    ''' <summary>A group row about to be drawn (the view makes no group rows, so none is raised).</summary>
+    Public Class RowObjectCustomDrawEventArgs
+        Inherits EventArgs
+        Public Property RowHandle As Integer
+        Public Property Handled As Boolean
+    End Class
+
+    ''' <summary>A cell of a group row about to be drawn (none is raised, as above).</summary>
+    Public Class RowGroupRowCellEventArgs
+        Inherits RowObjectCustomDrawEventArgs
+        Public Property Column As GridColumn
+    End Class
+
+    Public Class CellValueChangedEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Column As GridColumn
+        Public ReadOnly Property Value As Object
+
+        Public Sub New(rowHandle As Integer, column As GridColumn, value As Object)
+            Me.RowHandle = rowHandle : Me.Column = column : Me.Value = value
+        End Sub
+    End Class
+
+    ''' <summary>A cell about to be drawn: handlers may draw it (Handled) or change its text and colours.</summary>
+    Public Class RowCellCustomDrawEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property Graphics As Graphics
+        Public ReadOnly Property Bounds As Rectangle
+        Public ReadOnly Property Appearance As Utils.AppearanceObject
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Column As GridColumn
+        Public ReadOnly Property CellValue As Object
+        Public Property DisplayText As String
+        Public Property Handled As Boolean
+
+        Public Sub New(graphics As Graphics, bounds As Rectangle, appearance As Utils.AppearanceObject, rowHandle As Integer, column As GridColumn, cellValue As Object, displayText As String)
+            Me.Graphics = graphics : Me.Bounds = bounds : Me.Appearance = appearance
+            Me.RowHandle = rowHandle : Me.Column = column : Me.CellValue = cellValue : Me.DisplayText = displayText
+        End Sub
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraGrid.Views.Grid
+    Public Delegate Sub RowCellClickEventHandler(sender As Object, e As RowCellClickEventArgs)
+    Public Delegate Sub PopupMenuShowingEventHandler(sender As Object, e As PopupMenuShowingEventArgs)
+    Public Delegate Sub RowCellStyleEventHandler(sender As Object, e As RowCellStyleEventArgs)
+
+    Public Enum GridMultiSelectMode
+        RowSelect
+        CellSelect
+        CheckBoxRowSelect
+    End Enum
+
+    Public Enum GroupFooterShowMode
+        Hidden
+        VisibleIfExpanded
+        VisibleAlways
+    End Enum
+
+    Public Enum GridEditingMode
+        [Default]
+        Inplace
+        EditForm
+    End Enum
+
+    Public Enum GridMenuType
+        User
+        Column
+        Row
+        Group
+        Summary
+    End Enum
+
+    ''' <summary>The grid view: rows in a table, with its options, appearances and cell events.</summary>
+    Public Class GridView
+        Inherits Base.ColumnView
+
+        Public ReadOnly Property OptionsView As New GridOptionsView
+        Public ReadOnly Property OptionsBehavior As New GridOptionsBehavior
+        Public ReadOnly Property OptionsSelection As New GridOptionsSelection
+        Public ReadOnly Property OptionsMenu As New GridOptionsMenu
+        Public ReadOnly Property OptionsLayout As New GridOptionsLayout
+        Public ReadOnly Property OptionsDetail As New GridOptionsDetail
+        Public ReadOnly Property OptionsCustomization As New GridOptionsCustomization
+        Public ReadOnly Property OptionsFind As New GridOptionsFind
+        Public ReadOnly Property Appearance As New GridViewAppearances
+        Public ReadOnly Property AppearancePrint As New GridViewAppearances
+        ''' <summary>The image list that the view's columns and groups take images from.</summary>
+        Public Property Images As Object
+
+        Public Event RowCellClick As RowCellClickEventHandler
+        Public Event PopupMenuShowing As PopupMenuShowingEventHandler
+        Public Event CustomDrawCell As Base.RowCellCustomDrawEventHandler
+        Public Event RowCellStyle As RowCellStyleEventHandler
+        Public Event CustomSummaryCalculate As Data.CustomSummaryEventHandler
+
+        Public Sub New()
+            OptionsSelection.Owner = Me
+        End Sub
+
+        Protected Friend Overrides ReadOnly Property AutoPopulate As Boolean
+            Get
+                Return OptionsBehavior.AutoPopulateColumns
+            End Get
+        End Property
+
+        Protected Friend Overrides Function CanEdit(col As GridColumn) As Boolean
+            Return OptionsBehavior.Editable AndAlso Not OptionsBehavior.ReadOnly AndAlso col.OptionsColumn.AllowEdit AndAlso Not col.OptionsColumn.ReadOnly
+        End Function
+
+        Public Overrides ReadOnly Property IsMultiSelect As Boolean
+            Get
+                Return OptionsSelection.MultiSelect
+            End Get
+        End Property
+
+        Protected Friend Overrides ReadOnly Property KeepsSelectionOnFocus As Boolean
+            Get
+                Return OptionsSelection.MultiSelect AndAlso OptionsSelection.MultiSelectMode = GridMultiSelectMode.CheckBoxRowSelect
+            End Get
+        End Property
+
+        Protected Friend Overrides ReadOnly Property RemoveOldColumnsOnRestore As Boolean
+            Get
+                Return OptionsLayout.Columns.RemoveOldColumns
+            End Get
+        End Property
+
+        Protected Friend Overrides ReadOnly Property AddNewColumnsOnRestore As Boolean
+            Get
+                Return OptionsLayout.Columns.AddNewColumns
+            End Get
+        End Property
+
+        ''' <summary>No column groups the rows here: grouping is kept as column settings only.</summary>
+        Public ReadOnly Property GroupCount As Integer
+            Get
+                Return 0
+            End Get
+        End Property
+
+        Public ReadOnly Property GroupedColumns As GridColumnReadOnlyCollection
+            Get
+                Return New GridColumnReadOnlyCollection(Columns.Where(Function(c) c.GroupIndex >= 0).OrderBy(Function(c) c.GroupIndex).ToList())
+            End Get
+        End Property
+
+        Public Sub ClearGrouping()
+            For Each c In Columns
+                c.GroupIndex = -1
+            Next
+        End Sub
+
+        Public Sub ExpandAllGroups()
+        End Sub
+
+        Public Sub CollapseAllGroups()
+        End Sub
+
+        ''' <summary>The appearance of a row before RowCellStyle: Row, then OddRow/EvenRow where enabled.</summary>
+        Friend Function GetRowAppearance(rowHandle As Integer) As Utils.AppearanceObject
+            Dim a As New Utils.AppearanceObject
+            Dim parts As New List(Of Utils.AppearanceObject) From {Appearance.Row}
+            If OptionsView.EnableAppearanceEvenRow AndAlso rowHandle Mod 2 = 0 Then parts.Add(Appearance.EvenRow)
+            If OptionsView.EnableAppearanceOddRow AndAlso rowHandle Mod 2 = 1 Then parts.Add(Appearance.OddRow)
+            For Each p In parts
+                If p.Options.UseBackColor Then a.BackColor = p.BackColor
+                If p.Options.UseForeColor Then a.ForeColor = p.ForeColor
+                If p.Options.UseFont Then a.Font = p.Font
+            Next
+            Return a
+        End Function
+
+        Friend Sub RaiseRowCellClick(e As RowCellClickEventArgs)
+            RaiseEvent RowCellClick(Me, e)
+        End Sub
+
+        Friend Sub RaiseRowCellStyle(e As RowCellStyleEventArgs)
+            RaiseEvent RowCellStyle(Me, e)
+        End Sub
+
+        Friend ReadOnly Property HasCustomDrawCell As Boolean
+            Get
+                Return CustomDrawCellEvent IsNot Nothing
+            End Get
+        End Property
+
+        Friend Sub RaiseCustomDrawCell(e As Base.RowCellCustomDrawEventArgs)
+            RaiseEvent CustomDrawCell(Me, e)
+        End Sub
+
+        ''' <summary>Raises PopupMenuShowing with the menu of the header or row that was clicked,
+        ''' then shows what the handlers left in it.</summary>
+        Friend Sub ShowMenu(type As GridMenuType, column As GridColumn, pt As Point)
+            Dim menu As Menu.GridViewMenu = If(type = GridMenuType.Column, New Menu.GridViewColumnMenu(Me, column), New Menu.GridViewMenu(Me))
+            Dim hit As New ViewInfo.GridHitInfo With {.Column = column, .RowHandle = If(type = GridMenuType.Row, FocusedRowHandle, GridControl.InvalidRowHandle), .HitPoint = pt}
+            Dim e As New PopupMenuShowingEventArgs(type, menu, hit, pt)
+            RaiseEvent PopupMenuShowing(Me, e)
+            If e.Allow AndAlso e.Menu IsNot Nothing AndAlso GridControl IsNot Nothing Then e.Menu.ShowPopup(GridControl, pt)
+        End Sub
+
+        ''' <summary>A total summary of a column: Start, Calculate for each row, Finalize.</summary>
+        Friend Function CalculateCustomSummary(column As GridColumn) As Object
+            Dim e As New Data.CustomSummaryEventArgs(Data.CustomSummaryProcess.Start, GridControl.InvalidRowHandle, Nothing, Nothing, Nothing, Nothing)
+            RaiseEvent CustomSummaryCalculate(Me, e)
+            e.SummaryProcess = Data.CustomSummaryProcess.Calculate
+            For h = 0 To RowCount - 1
+                If e.TotalValueReady Then Exit For
+                e.RowHandle = h : e.FieldValue = GetRowCellValue(h, column) : e.Row = GetRow(h)
+                RaiseEvent CustomSummaryCalculate(Me, e)
+            Next
+            e.SummaryProcess = Data.CustomSummaryProcess.Finalize
+            RaiseEvent CustomSummaryCalculate(Me, e)
+            Return e.TotalValue
+        End Function
+
+        ''' <summary>Asks for the unbound expression of a column, showing the one it has.</summary>
+        Public Sub ShowUnboundExpressionEditor(column As GridColumn)
+            If column Is Nothing Then Return
+            Dim fields = If(DataList Is Nothing, "", String.Join(", ", ListBindingHelper.GetListItemProperties(DataList).Cast(Of PropertyDescriptor).Select(Function(p) "[" & p.Name & "]")))
+            Dim text = Interaction.InputBox(fields, column.GetCaption(), column.UnboundExpression)
+            If text <> "" Then column.UnboundExpression = text
+        End Sub
+
+        ''' <summary>The shown columns' captions, then one line a row of their texts.</summary>
+        Private Function ShownTable() As List(Of String())
+            Dim cols = VisibleColumns.ToList()
+            Dim table As New List(Of String()) From {cols.Select(Function(c) c.GetCaption()).ToArray()}
+            For h = 0 To RowCount - 1
+                Dim r = h
+                table.Add(cols.Select(Function(c) GetRowCellDisplayText(r, c)).ToArray())
+            Next
+            Return table
+        End Function
+
+        ''' <summary>Previews the shown rows as text, a tab between cells.</summary>
+        Public Sub ShowPrintPreview()
+            XtraPrinting.TextPrinting.ShowPreview(String.Join(vbCrLf, ShownTable().Select(Function(r) String.Join(vbTab, r))), Name, False, True)
+        End Sub
+
+        Public Sub ExportToCsv(path As String)
+            Dim t = ShownTable()
+            IO.File.WriteAllText(path, XtraPrinting.DataRows.Csv(t(0), t.Skip(1)), Text.Encoding.UTF8)
+        End Sub
+
+        Public Sub ExportToText(path As String)
+            IO.File.WriteAllLines(path, ShownTable().Select(Function(r) String.Join(vbTab, r)), Text.Encoding.UTF8)
+        End Sub
+
+        ' The stand-in writes no spreadsheet, PDF, HTML, MHT or RTF document: these write nothing.
+        Public Sub ExportToXls(path As String)
+        End Sub
+        Public Sub ExportToXlsx(path As String)
+        End Sub
+        Public Sub ExportToPdf(path As String)
+        End Sub
+        Public Sub ExportToHtml(path As String)
+        End Sub
+        Public Sub ExportToMht(path As String)
+        End Sub
+        Public Sub ExportToRtf(path As String)
+        End Sub
+
+        Public Function CalcHitInfo(pt As Point) As ViewInfo.GridHitInfo
+            Dim hit As New ViewInfo.GridHitInfo With {.HitPoint = pt, .RowHandle = GridControl.InvalidRowHandle}
+            If GridControl Is Nothing Then Return hit
+            Dim t = GridControl.HitTest(pt.X, pt.Y)
+            If t.ColumnIndex >= 0 Then hit.Column = TryCast(GridControl.Columns(t.ColumnIndex).Tag, GridColumn)
+            If t.RowIndex >= 0 Then hit.RowHandle = t.RowIndex
+            hit.InColumnPanel = t.Type = DataGridViewHitTestType.ColumnHeader
+            Return hit
+        End Function
+    End Class
+
+    Public Class RowCellClickEventArgs
+        Inherits MouseEventArgs
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Column As GridColumn
+        Public Property Handled As Boolean
+
+        Public Sub New(button As MouseButtons, clicks As Integer, x As Integer, y As Integer, delta As Integer, rowHandle As Integer, column As GridColumn)
+            MyBase.New(button, clicks, x, y, delta)
+            Me.RowHandle = rowHandle : Me.Column = column
+        End Sub
+    End Class
+
+    Public Class RowCellStyleEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Column As GridColumn
+        Public ReadOnly Property Appearance As Utils.AppearanceObject
+        Public ReadOnly Property CellValue As Object
+
+        Public Sub New(rowHandle As Integer, column As GridColumn, appearance As Utils.AppearanceObject, cellValue As Object)
+            Me.RowHandle = rowHandle : Me.Column = column : Me.Appearance = appearance : Me.CellValue = cellValue
+        End Sub
+    End Class
+
+    Public Class PopupMenuShowingEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property MenuType As GridMenuType
+        Public Property Menu As Menu.GridViewMenu
+        Public ReadOnly Property HitInfo As ViewInfo.GridHitInfo
+        Public ReadOnly Property Point As Point
+        Public Property Allow As Boolean = True
+
+        Public Sub New(menuType As GridMenuType, menu As Menu.GridViewMenu, hitInfo As ViewInfo.GridHitInfo, point As Point)
+            Me.MenuType = menuType : Me.Menu = menu : Me.HitInfo = hitInfo : Me.Point = point
+        End Sub
+    End Class
+
+    ' The option groups of a grid view: kept as set; those marked below change what the view does.
+    <TypeConverter(GetType(ExpandableObjectConverter))>
+    Public Class GridOptionsView
+        Public Property ShowGroupPanel As Boolean = True
+        Public Property ShowFooter As Boolean
+        Public Property ShowIndicator As Boolean = True
+        Public Property ShowAutoFilterRow As Boolean
+        Public Property ColumnAutoWidth As Boolean = True
+        Public Property EnableAppearanceEvenRow As Boolean
+        Public Property EnableAppearanceOddRow As Boolean
+        Public Property GroupFooterShowMode As GroupFooterShowMode = GroupFooterShowMode.VisibleIfExpanded
+        Public Property ShowGroupedColumns As Boolean
+        Public Property RowAutoHeight As Boolean
+    End Class
+
+    <TypeConverter(GetType(ExpandableObjectConverter))>
+    Public Class GridOptionsBehavior
+        ''' <summary>Whether cells can be edited in the control.</summary>
+        Public Property Editable As Boolean = True
+        Public Property [ReadOnly] As Boolean
+        ''' <summary>Whether a view without columns makes one for each field of a new source.</summary>
+        Public Property AutoPopulateColumns As Boolean = True
+        Public Property EditingMode As GridEditingMode
+        Public Property AllowIncrementalSearch As Boolean
+    End Class
+
+    <TypeConverter(GetType(ExpandableObjectConverter))>
+    Public Class GridOptionsSelection
+        Private _multiSelect As Boolean, _mode As GridMultiSelectMode
+        Friend Owner As GridView
+        Public Property ShowCheckBoxSelectorInGroupRow As Utils.DefaultBoolean = Utils.DefaultBoolean.Default
+        Public Property EnableAppearanceFocusedRow As Boolean = True
+
+        ''' <summary>Whether more than one row can be selected.</summary>
+        Public Property MultiSelect As Boolean
+            Get
+                Return _multiSelect
+            End Get
+            Set(value As Boolean)
+                _multiSelect = value
+                Changed()
+            End Set
+        End Property
+
+        ''' <summary>With CheckBoxRowSelect a column of check boxes selects the rows, apart from the focus.</summary>
+        Public Property MultiSelectMode As GridMultiSelectMode
+            Get
+                Return _mode
+            End Get
+            Set(value As GridMultiSelectMode)
+                _mode = value
+                Changed()
+            End Set
+        End Property
+
+        Private Sub Changed()
+            If Owner IsNot Nothing AndAlso Owner.GridControl IsNot Nothing AndAlso Owner.IsMainView Then
+                Owner.GridControl.MultiSelect = _multiSelect
+                Owner.GridControl.SyncColumns()
+            End If
+        End Sub
+    End Class
+
+    <TypeConverter(GetType(ExpandableObjectConverter))>
+    Public Class GridOptionsMenu
+        Public Property EnableColumnMenu As Boolean = True
+        Public Property EnableFooterMenu As Boolean = True
+        Public Property ShowConditionalFormattingItem As Boolean
+    End Class
+
+    <TypeConverter(GetType(ExpandableObjectConverter))>
+    Public Class GridOptionsLayout
+        Inherits Utils.OptionsLayoutBase
+        Public ReadOnly Property Columns As New OptionsColumnLayout
+        Public Property StoreAllOptions As Boolean
+        Public Property StoreAppearance As Boolean
+        Public Property StoreFormatRules As Boolean
+        Public Property StoreDataSettings As Boolean = True
+        Public Property StoreVisualOptions As Boolean = True
+    End Class
+
+    ''' <summary>On a layout restore: whether columns that the layout lacks go, and whether columns
+    ''' that only the layout has are added.</summary>
+    <TypeConverter(GetType(ExpandableObjectConverter))>
+    Public Class OptionsColumnLayout
+        Public Property RemoveOldColumns As Boolean = True
+        Public Property AddNewColumns As Boolean = True
+        Public Property StoreAllOptions As Boolean
+        Public Property StoreAppearance As Boolean
+        Public Property StoreLayout As Boolean = True
+    End Class
+
+    <TypeConverter(GetType(ExpandableObjectConverter))>
+    Public Class GridOptionsDetail
+        Public Property AllowExpandEmptyDetails As Boolean
+        Public Property EnableMasterViewMode As Boolean = True
+        Public Property ShowDetailTabs As Boolean = True
+    End Class
+
+    <TypeConverter(GetType(ExpandableObjectConverter))>
+    Public Class GridOptionsCustomization
+        Public Property AllowSort As Boolean = True
+        Public Property AllowFilter As Boolean = True
+        Public Property AllowGroup As Boolean = True
+        Public Property AllowColumnMoving As Boolean = True
+    End Class
+
+    <TypeConverter(GetType(ExpandableObjectConverter))>
+    Public Class GridOptionsFind
+        Public Property AlwaysVisible As Boolean
+        Public Property ShowCloseButton As Boolean = True
+    End Class
+
+    ''' <summary>The appearances of a grid view's parts.</summary>
+    <TypeConverter(GetType(ExpandableObjectConverter))>
+    Public Class GridViewAppearances
+        Public ReadOnly Property Row As New Utils.AppearanceObject
+        Public ReadOnly Property OddRow As New Utils.AppearanceObject
+        Public ReadOnly Property EvenRow As New Utils.AppearanceObject
+        Public ReadOnly Property FocusedRow As New Utils.AppearanceObject
+        Public ReadOnly Property SelectedRow As New Utils.AppearanceObject
+        Public ReadOnly Property HeaderPanel As New Utils.AppearanceObject
+        Public ReadOnly Property FooterPanel As New Utils.AppearanceObject
+        Public ReadOnly Property GroupRow As New Utils.AppearanceObject
+        Public ReadOnly Property GroupPanel As New Utils.AppearanceObject
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
+    ''' <summary>What lies at a point of the grid: the row and the column.</summary>
+    Public Class GridHitInfo
+        Public Property HitPoint As Point
+        Public Property RowHandle As Integer
+        Public Property Column As GridColumn
+        Public Property InColumnPanel As Boolean
+
+        Public ReadOnly Property InRow As Boolean
+            Get
+                Return RowHandle >= 0
+            End Get
+        End Property
+
+        Public ReadOnly Property InRowCell As Boolean
+            Get
+                Return RowHandle >= 0 AndAlso Column IsNot Nothing
+            End Get
+        End Property
+
+        Public ReadOnly Property InColumn As Boolean
+            Get
+                Return InColumnPanel AndAlso Column IsNot Nothing
+            End Get
+        End Property
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraGrid.Views.BandedGrid
+    ''' <summary>A grid view whose column headers sit under bands.</summary>
+    Public Class BandedGridView
+        Inherits Grid.GridView
+        Public ReadOnly Property Bands As New GridBandCollection
+    End Class
+
+    Public Class AdvBandedGridView
+        Inherits BandedGridView
+
+        ''' <summary>Places a column in a row of its band, at a place in that row.</summary>
+        Public Overloads Sub SetColumnPosition(column As BandedGridColumn, rowIndex As Integer, colIndex As Integer)
+            column.RowIndex = rowIndex : column.ColIndex = colIndex
+            ColumnsChanged()
+        End Sub
+    End Class
+
+    Public Class BandedGridColumn
+        Inherits GridColumn
+        Public Property RowIndex As Integer
+        Public Property ColIndex As Integer
+        ''' <summary>Whether the cell stretches down through the band's rows below it.</summary>
+        Public Property AutoFillDown As Boolean
+    End Class
+
+    ''' <summary>A band: a caption over a group of columns.</summary>
+    Public Class GridBand
+        Inherits Component
+        Public Property Name As String = ""
+        Public Property Caption As String = ""
+        Public Property VisibleIndex As Integer
+        Public Property Visible As Boolean = True
+        Public Property Width As Integer
+        Public ReadOnly Property Columns As New List(Of BandedGridColumn)
+        Public ReadOnly Property Children As New GridBandCollection
+    End Class
+
+    Public Class GridBandCollection
+        Inherits ObjectModel.Collection(Of GridBand)
+
+        Default Public Overloads ReadOnly Property Item(name As String) As GridBand
+            Get
+                Return Me.FirstOrDefault(Function(b) b.Name = name)
+            End Get
+        End Property
+
+        Public Shadows Function Add(band As GridBand) As GridBand
+            MyBase.Add(band)
+            Return band
+        End Function
+
+        Public Function AddBand(caption As String) As GridBand
+            Return Add(New GridBand With {.Caption = caption, .VisibleIndex = Count})
+        End Function
+
+        Public Sub AddRange(bands As GridBand())
+            For Each b In bands
+                Add(b)
+            Next
+        End Sub
+    End Class
+End Namespace
