@@ -191,6 +191,12 @@ Namespace DevExpress.XtraPrinting.Preview
             Text = If(doc Is Nothing, "", doc.ToText().Replace(vbLf, vbCrLf).Replace(vbCr & vbCrLf, vbCrLf))
         End Sub
 
+        ''' <summary>Reads the document's text again, after its data has changed.</summary>
+        Public Overrides Sub Refresh()
+            RefreshText()
+            MyBase.Refresh()
+        End Sub
+
         Protected Overrides Sub OnVisibleChanged(e As EventArgs)
             If Visible Then RefreshText()
             MyBase.OnVisibleChanged(e)
