@@ -94,25 +94,34 @@ Namespace DevExpress.XtraPivotGrid
         Protected Overrides Sub InsertItem(index As Integer, item As PivotGridField)
             item.Owner = Me
             MyBase.InsertItem(index, item)
-            Grid.FieldsChanged()
+            Changed()
         End Sub
         Protected Overrides Sub RemoveItem(index As Integer)
             MyBase.RemoveItem(index)
-            Grid.FieldsChanged()
+            Changed()
         End Sub
         Protected Overrides Sub ClearItems()
             MyBase.ClearItems()
-            Grid.FieldsChanged()
+            Changed()
+        End Sub
+
+        ' While a whole set of fields is put in, the grid is told once, at the end.
+        Private _batch As Boolean
+        Private Sub Changed()
+            If Not _batch Then Grid.FieldsChanged()
         End Sub
 
         ''' <summary>A field for each column of the source, in the given area.</summary>
         Friend Sub Retrieve(area As PivotArea, visible As Boolean)
+            _batch = True
             Clear()
             Dim i = 0
             For Each f In DataRows.Fields(Grid.DataSource, Grid.DataMember)
                 Add(New PivotGridField(f.Key, area) With {.Name = "field" & f.Key, .Visible = visible, .AreaIndex = i})
                 i += 1
             Next
+            _batch = False
+            Grid.FieldsChanged()
         End Sub
 
         Friend Function ByArea(area As PivotArea) As List(Of PivotGridField)
@@ -135,37 +144,44 @@ Namespace DevExpress.XtraPivotGrid
         ''' <summary>Applies a saved layout: fields it names are updated or added; fields it lacks stay
         ''' when new columns are kept.</summary>
         Friend Sub FromXml(root As XElement, options As PivotGridOptionsChartDataSource, layout As PivotGridOptionsLayout)
-            Dim o = root.Element("OptionsChartDataSource")
-            If o IsNot Nothing Then
-                options.SelectionOnly = CBool(o.Attribute("SelectionOnly"))
-                options.ProvideDataByColumns = CBool(o.Attribute("ProvideDataByColumns"))
-                options.ProvideRowGrandTotals = CBool(o.Attribute("ProvideRowGrandTotals"))
-                options.ProvideColumnGrandTotals = CBool(o.Attribute("ProvideColumnGrandTotals"))
-            End If
-            Dim named As New List(Of PivotGridField)
-            For Each e In root.Elements("Field")
-                Dim name = CStr(e.Attribute("Name")), fieldName = CStr(e.Attribute("FieldName"))
-                Dim f = Me.FirstOrDefault(Function(x) x.Name = name AndAlso name <> "")
-                If f Is Nothing Then f = Me.FirstOrDefault(Function(x) x.FieldName = fieldName AndAlso Not named.Contains(x))
-                If f Is Nothing Then
-                    If layout.Columns.RemoveOldColumns AndAlso Not DataRows.Fields(Grid.DataSource, Grid.DataMember).Any(Function(p) p.Key = fieldName) _
-                        AndAlso CStr(e.Attribute("UnboundType")) = DevExpress.Data.UnboundColumnType.Bound.ToString() Then Continue For
-                    f = New PivotGridField
-                    Add(f)
+            _batch = True
+            Try
+                Dim o = root.Element("OptionsChartDataSource")
+                If o IsNot Nothing Then
+                    options.SelectionOnly = CBool(o.Attribute("SelectionOnly"))
+                    options.ProvideDataByColumns = CBool(o.Attribute("ProvideDataByColumns"))
+                    options.ProvideRowGrandTotals = CBool(o.Attribute("ProvideRowGrandTotals"))
+                    options.ProvideColumnGrandTotals = CBool(o.Attribute("ProvideColumnGrandTotals"))
                 End If
-                f.Name = name : f.FieldName = fieldName : f.Caption = CStr(e.Attribute("Caption"))
-                f.Area = CType([Enum].Parse(GetType(PivotArea), CStr(e.Attribute("Area"))), PivotArea)
-                f.AreaIndex = CInt(e.Attribute("AreaIndex")) : f.Visible = CBool(e.Attribute("Visible")) : f.Width = CInt(e.Attribute("Width"))
-                f.UnboundType = CType([Enum].Parse(GetType(DevExpress.Data.UnboundColumnType), CStr(e.Attribute("UnboundType"))), DevExpress.Data.UnboundColumnType)
-                f.UnboundExpression = CStr(e.Attribute("UnboundExpression"))
-                f.CellFormat.FormatString = CStr(e.Attribute("CellFormat")) : f.ValueFormat.FormatString = CStr(e.Attribute("ValueFormat"))
-                f.CellFormat.FormatType = CType([Enum].Parse(GetType(FormatType), CStr(e.Attribute("FormatType"))), FormatType)
-                named.Add(f)
-            Next
-            If Not layout.Columns.AddNewColumns Then
-                For Each f In Me.Except(named).ToList() : Remove(f) : Next
-            End If
-            Grid.FieldsChanged()
+                Dim named As New List(Of PivotGridField)
+                Dim known = DataRows.Fields(Grid.DataSource, Grid.DataMember)
+                For Each e In root.Elements("Field")
+                    Dim name = CStr(e.Attribute("Name")), fieldName = CStr(e.Attribute("FieldName"))
+                    Dim f = Me.FirstOrDefault(Function(x) x.Name = name AndAlso name <> "")
+                    If f Is Nothing Then f = Me.FirstOrDefault(Function(x) x.FieldName = fieldName AndAlso Not named.Contains(x))
+                    If f Is Nothing Then
+                        ' A bound field the data no longer has is dropped when old columns are removed.
+                        If layout.Columns.RemoveOldColumns AndAlso known.Count > 0 AndAlso Not known.Any(Function(p) p.Key = fieldName) _
+                                AndAlso CStr(e.Attribute("UnboundType")) = DevExpress.Data.UnboundColumnType.Bound.ToString() Then Continue For
+                        f = New PivotGridField
+                        Add(f)
+                    End If
+                    f.Name = name : f.FieldName = fieldName : f.Caption = CStr(e.Attribute("Caption"))
+                    f.Area = CType([Enum].Parse(GetType(PivotArea), CStr(e.Attribute("Area"))), PivotArea)
+                    f.AreaIndex = CInt(e.Attribute("AreaIndex")) : f.Visible = CBool(e.Attribute("Visible")) : f.Width = CInt(e.Attribute("Width"))
+                    f.UnboundType = CType([Enum].Parse(GetType(DevExpress.Data.UnboundColumnType), CStr(e.Attribute("UnboundType"))), DevExpress.Data.UnboundColumnType)
+                    f.UnboundExpression = CStr(e.Attribute("UnboundExpression"))
+                    f.CellFormat.FormatString = CStr(e.Attribute("CellFormat")) : f.ValueFormat.FormatString = CStr(e.Attribute("ValueFormat"))
+                    f.CellFormat.FormatType = CType([Enum].Parse(GetType(FormatType), CStr(e.Attribute("FormatType"))), FormatType)
+                    named.Add(f)
+                Next
+                If Not layout.Columns.AddNewColumns Then
+                    For Each f In Me.Except(named).ToList() : Remove(f) : Next
+                End If
+            Finally
+                _batch = False
+                Grid.FieldsChanged()
+            End Try
         End Sub
 #End Region
     End Class
