@@ -3,7 +3,8 @@
 ' data member, filter, page settings, bands and their controls with their bindings. It renders
 ' nothing of its own: its plain form is the text of its header and footer labels with one line a
 ' data row (the fields the detail band binds, or every column when it binds none), and CSV of the
-' same rows. A layout is saved and loaded as this stand-in's own XML of bands and controls.
+' same rows. A layout is saved and loaded as this stand-in's own XML of bands and controls. The
+' report designer's controller keeps the report opened in it and shows nothing.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 Imports System.Drawing
@@ -575,5 +576,19 @@ Namespace DevExpress.XtraReports.UI
             Return c
         End Function
     End Module
+
+End Namespace
+
+Namespace DevExpress.XtraReports.UserDesigner
+
+    ''' <summary>The report designer's controller. The designer is not rebuilt: opening a report
+    ''' keeps it, to be read back, and shows nothing.</summary>
+    Public Class XRDesignMdiController
+        Inherits Component
+        Public ReadOnly Property Report As UI.XtraReport
+        Public Sub OpenReport(report As UI.XtraReport)
+            _Report = report
+        End Sub
+    End Class
 
 End Namespace
