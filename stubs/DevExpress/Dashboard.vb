@@ -44,7 +44,6 @@ Namespace DevExpress.DashboardCommon
     End Enum
 
     Public Class DashboardObjectDataSource
-        Public Property Name As String = ""
         Public Property DataSource As Object
     End Class
 
@@ -57,9 +56,8 @@ Namespace DevExpress.DashboardCommon
         End Sub
         Public Property DataMember As String
         Public Property DateTimeGroupInterval As DateTimeGroupInterval
-        Public Property Name As String
         Public Overrides Function ToString() As String
-            Return If(Name, DataMember)
+            Return DataMember
         End Function
     End Class
 
@@ -203,7 +201,6 @@ Namespace DevExpress.DashboardCommon
         Public ReadOnly Property DataSources As New Collection(Of DashboardObjectDataSource)
         Public ReadOnly Property Items As New DashboardItemCollection
         Public Property LayoutRoot As DashboardLayoutGroup
-        Public Property Title As String = ""
 
         ''' <summary>The items in layout order, then any item the layout leaves out.</summary>
         Friend Function ItemsInLayoutOrder() As List(Of DashboardItem)

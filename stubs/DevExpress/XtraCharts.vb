@@ -99,12 +99,6 @@ Namespace DevExpress.XtraCharts
     End Class
 
     Public Class Series
-        Public Sub New()
-        End Sub
-        Public Sub New(name As String, view As ViewType)
-            Me.Name = name : Me.View = view
-        End Sub
-        Public Property Name As String = ""
         Public Property View As ViewType = ViewType.Bar
         Public Property LabelsVisibility As DefaultBoolean = DefaultBoolean.Default
         Public Sub ChangeView(view As ViewType)

@@ -56,10 +56,8 @@ Namespace DevExpress.XtraPivotGrid
         Public Property AreaIndex As Integer = -1
         Public Property Visible As Boolean = True
         Public Property Width As Integer = 100
-        Public Property Tag As Object
         Public Property UnboundType As DevExpress.Data.UnboundColumnType = DevExpress.Data.UnboundColumnType.Bound
         Public Property UnboundExpression As String = ""
-        Public Property UnboundFieldName As String = ""
         Public ReadOnly Property Options As New PivotGridFieldOptions
         Public ReadOnly Property CellFormat As New FormatInfo
         Public ReadOnly Property ValueFormat As New FormatInfo
@@ -213,7 +211,6 @@ Namespace DevExpress.XtraPivotGrid
         Public Property ShowColumnHeaders As Boolean = True
         Public Property ShowFilterHeaders As Boolean = True
         Public Property ShowDataHeaders As Boolean = True
-        Public Property ShowRowHeaders As Boolean = True
     End Class
 
     Public Class PivotGridOptionsSelection

@@ -202,9 +202,7 @@ Namespace DevExpress.XtraRichEdit.API.Native
     ''' <summary>Page size in documents (1/300 inch), Letter until set.</summary>
     Public Class SectionPage
         Public Property Width As Single = 2550
-        Public Property Height As Single = 3300
         Public Property PaperKind As PaperKind = PaperKind.Letter
-        Public Property Landscape As Boolean
     End Class
 
     Public Class Section
