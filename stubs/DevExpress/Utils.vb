@@ -14,7 +14,6 @@ Namespace DevExpress.Utils
         None
         Numeric
         DateTime
-        Custom
     End Enum
 
     ''' <summary>How a value is shown: a format type and a .NET format string ("n2" or "{0:n2}").</summary>
@@ -92,12 +91,7 @@ Namespace DevExpress.Utils.Menu
         Public Property Tag As Object
         Public Event Click As EventHandler
 
-        Public Sub New()
-            Me.New("")
-        End Sub
-
-        Public Sub New(caption As String)
-            Me.Caption = caption
+        Protected Sub New()
         End Sub
 
         Public Sub New(caption As String, click As EventHandler)
@@ -126,13 +120,6 @@ Namespace DevExpress.Utils.Menu
         Inherits DXMenuItem
         Public ReadOnly Property Items As New DXMenuItemCollection
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(caption As String)
-            MyBase.New(caption)
-        End Sub
-
         Friend Overrides Function ToToolStripItem() As ToolStripItem
             Dim t = CType(MyBase.ToToolStripItem(), ToolStripMenuItem)
             For Each item In Items
@@ -146,14 +133,7 @@ Namespace DevExpress.Utils.Menu
     Public Class DXPopupMenu
         Inherits DXSubMenuItem
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(caption As String)
-            MyBase.New(caption)
-        End Sub
-
-        ''' <summary>Builds the strip of the visible items; Show puts it on the screen.</summary>
+        ''' <summary>Builds the strip of the items; ShowPopup puts it on the screen.</summary>
         Public Function CreateContextMenuStrip() As ContextMenuStrip
             Dim strip As New ContextMenuStrip
             For Each item In Items

@@ -1,6 +1,6 @@
-' Stand-in for DevExpress.XtraEditors (and .Controls, .Repository, .DXErrorProvider): the skinned form,
-' the separator line, the record navigator, the date editor and the repository items that bars and grid
-' columns hold, each on the nearest WinForms class. Written from how the suite's files call them.
+' Stand-in for DevExpress.XtraEditors (and .Controls, .Repository): the skinned form, the separator
+' line, the record navigator and the repository items (editor settings) that bars and grid columns hold,
+' each on the nearest WinForms class. Written from how the suite's files call them.
 Imports System.ComponentModel
 Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Controls
@@ -54,10 +54,8 @@ Namespace DevExpress.XtraEditors
         Last
         Append
         Remove
-        Edit
         EndEdit
         CancelEdit
-        Custom
     End Enum
 
     Public Enum NavigatorButtonsTextLocation
@@ -136,7 +134,7 @@ Namespace DevExpress.XtraEditors
         Inherits Panel
         Implements ISupportInitialize
         Private ReadOnly _source As New BindingSource
-        Private ReadOnly _label As New Label With {.AutoSize = True, .Dock = DockStyle.Left, .TextAlign = ContentAlignment.MiddleLeft}
+        Private ReadOnly _label As New Label With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleLeft}
         Public ReadOnly Property Buttons As New NavigatorButtons
         Public Property TextLocation As NavigatorButtonsTextLocation = NavigatorButtonsTextLocation.Center
         Private _textStringFormat As String = "Record {0} of {1}"
@@ -144,9 +142,11 @@ Namespace DevExpress.XtraEditors
         Public Event ButtonClick As NavigatorButtonClickEventHandler
 
         Public Sub New()
+            ' Docking runs from the last control added, so the buttons go in from the right and
+            ' the text fills what is left after them.
+            Controls.Add(_label)
             For i = Buttons.All.Count - 1 To 0 Step -1
                 Dim b = Buttons.All(i)
-                If i = 6 Then Controls.Add(_label)
                 Controls.Add(b.Control)
                 AddHandler b.Control.Click, Sub() DoClick(b)
             Next
@@ -190,7 +190,7 @@ Namespace DevExpress.XtraEditors
         End Property
 
         ''' <summary>What a click of the button does: raises ButtonClick, then moves unless handled.</summary>
-        Public Sub DoClick(button As NavigatorButton)
+        Private Sub DoClick(button As NavigatorButton)
             Dim e As New NavigatorButtonClickEventArgs(button)
             RaiseEvent ButtonClick(Me, e)
             If e.Handled OrElse _source.DataSource Is Nothing Then Return
@@ -231,23 +231,11 @@ Namespace DevExpress.XtraEditors.Controls
         Glyph
         Ellipsis
         Combo
-        DropDown
-        Close
-        Delete
-        OK
-        Plus
-        Minus
-        Search
-        Clear
     End Enum
 
     ''' <summary>A button inside an editor (the combo arrow, an ellipsis...).</summary>
     Public Class EditorButton
         Public Property Kind As ButtonPredefines
-
-        Public Sub New()
-            Me.New(ButtonPredefines.Ellipsis)
-        End Sub
 
         Public Sub New(kind As ButtonPredefines)
             Me.Kind = kind

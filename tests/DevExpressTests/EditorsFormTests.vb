@@ -39,6 +39,10 @@ Public Class EditorsFormTests
         End Sub
     End Class
 
+    Private Shared Sub Click(navigator As DataNavigator, button As NavigatorButton)
+        navigator.Controls.OfType(Of Button).Single(Function(b) b.Tag Is button).PerformClick()
+    End Sub
+
     Private Shared Sub WithForm(test As Action(Of TestForm))
         Using f As New TestForm
             f.Show()
@@ -73,16 +77,16 @@ Public Class EditorsFormTests
                      AddHandler f.Navigator.PositionChanged, Sub() moves += 1
                      f.Navigator.DataSource = New List(Of String) From {"a", "b", "c"}
                      moves = 0
-                     f.Navigator.DoClick(f.Navigator.Buttons.Next)
-                     f.Navigator.DoClick(f.Navigator.Buttons.Last)
+                     Click(f.Navigator, f.Navigator.Buttons.Next)
+                     Click(f.Navigator, f.Navigator.Buttons.Last)
                      Assert.Equal(2, f.Navigator.Position)
                      Assert.Equal(2, moves)
                      Assert.Contains("Data ke 3 dari 3", f.Navigator.Controls.OfType(Of Label).Single().Text)
 
                      AddHandler f.Navigator.ButtonClick, Sub(s, e) e.Handled = (e.Button.ButtonType = NavigatorButtonType.First)
-                     f.Navigator.DoClick(f.Navigator.Buttons.First)
+                     Click(f.Navigator, f.Navigator.Buttons.First)
                      Assert.Equal(2, f.Navigator.Position)
-                     f.Navigator.DoClick(f.Navigator.Buttons.Prev)
+                     Click(f.Navigator, f.Navigator.Buttons.Prev)
                      Assert.Equal(1, f.Navigator.Position)
                  End Sub)
     End Sub
@@ -128,16 +132,16 @@ Public Class EditorsFormTests
         WithForm(Sub(f)
                      Dim clicked As Object = Nothing
                      Dim menu As New DXPopupMenu
-                     Dim sub1 As New DXSubMenuItem("Columns")
+                     Dim columns As New DXPopupMenu With {.Caption = "Columns"}
                      Dim rename As New DXMenuItem("Rename", Sub(s, e) clicked = s) With {.Tag = "Price"}
-                     sub1.Items.Add(rename)
-                     menu.Items.Add(New DXMenuItem("Freeze"))
-                     menu.Items.Add(sub1)
+                     columns.Items.Add(rename)
+                     menu.Items.Add(New DXMenuItem("Freeze", Nothing))
+                     menu.Items.Add(columns)
                      Dim strip = menu.CreateContextMenuStrip()
                      strip.Show(f, New Point(5, 5))
-                     Dim columns = CType(strip.Items(1), ToolStripMenuItem)
-                     Assert.Equal("Columns", columns.Text)
-                     columns.DropDownItems(0).PerformClick()
+                     Dim shown = CType(strip.Items(1), ToolStripMenuItem)
+                     Assert.Equal("Columns", shown.Text)
+                     shown.DropDownItems(0).PerformClick()
                      Assert.Same(rename, clicked)
                      Assert.Equal("Price", CType(clicked, DXMenuItem).Tag)
                      strip.Close()
