@@ -1,6 +1,7 @@
 ' Stand-in for DevExpress.XtraPrinting (border, alignment and page-splitting settings, and the
 ' document viewer). Printing here is plain: a document is printed or previewed as its text, in
-' lines, through System.Drawing.Printing; the viewer shows that text, read-only.
+' lines, through System.Drawing.Printing; the viewer shows that text, read-only. The rows of a data
+' source, as the report and the pivot grid read them, are read here too.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Drawing.Printing
