@@ -108,13 +108,19 @@ Public Class EditorsFormTests
     End Sub
 
     <Fact>
-    Public Sub WaitFormShowsOverItsParentAndCloses()
+    Public Sub MainFormsWaitFormShowsOnceAndCloses()
         WithForm(Sub(f)
-                     Dim splash As New SplashScreenManager(f, GetType(DevExpress.XtraWaitForm.WaitForm), True, True)
+                     ' as MainForm builds and drives it
+                     Dim splash As New SplashScreenManager(f, GetType(WaitForm1), True, True)
+                     splash.ShowWaitForm()
                      splash.ShowWaitForm()
                      Assert.True(splash.IsSplashFormVisible)
+                     Dim shown = Application.OpenForms.OfType(Of WaitForm1).Single()
+                     shown.SetCaption("Loading")
+                     Assert.Equal("Loading", shown.Controls.Find("progressPanel1", True).OfType(Of DevExpress.XtraWaitForm.ProgressPanel).Single().Caption)
                      splash.CloseWaitForm()
                      Assert.False(splash.IsSplashFormVisible)
+                     Assert.Empty(Application.OpenForms.OfType(Of WaitForm1))
                  End Sub)
     End Sub
 
