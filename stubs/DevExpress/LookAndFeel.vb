@@ -2,16 +2,15 @@
 ' name, the list of registered skins and the switches that turn skinning of forms on. Nothing is
 ' painted differently; each call changes only the setting it names. Written from the suite's callers.
 Namespace DevExpress.LookAndFeel
-    ''' <summary>The look-and-feel settings of one control, or the application's (Default).</summary>
+    ''' <summary>The application's look and feel (Default): the chosen skin's name.</summary>
     Public Class UserLookAndFeel
         Private _skinName As String = ""
         Public Shared ReadOnly Property [Default] As New UserLookAndFeel
-        Public Property UseDefaultLookAndFeel As Boolean = True
         Public Event StyleChanged As EventHandler
 
         Public Property SkinName As String
             Get
-                Return If(UseDefaultLookAndFeel AndAlso Me IsNot [Default], [Default].SkinName, _skinName)
+                Return _skinName
             End Get
             Set(value As String)
                 If value = _skinName Then Return

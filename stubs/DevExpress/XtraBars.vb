@@ -39,8 +39,6 @@ Namespace DevExpress.XtraBars
         Public Property Caption As String = ""
         Public Property Id As Integer
         Public Property Name As String = ""
-        Public Property Enabled As Boolean = True
-        Public Property Tag As Object
         Public Event ItemClick As ItemClickEventHandler
 
         Public Overridable Sub PerformClick()
@@ -52,7 +50,7 @@ Namespace DevExpress.XtraBars
         End Sub
 
         Friend Overridable Function CreateToolStripItem() As ToolStripItem
-            Dim t As New ToolStripButton(If(Caption = "", Name, Caption)) With {.Enabled = Enabled, .Tag = Me}
+            Dim t As New ToolStripButton(If(Caption = "", Name, Caption)) With {.Tag = Me}
             AddHandler t.Click, Sub() PerformClick()
             Return t
         End Function
@@ -62,53 +60,36 @@ Namespace DevExpress.XtraBars
         Inherits BarItem
     End Class
 
-    ''' <summary>An item that toggles; each click flips Checked.</summary>
+    ''' <summary>An item that toggles; each click flips Checked, and its button shows the state.</summary>
     Public Class BarCheckItem
         Inherits BarItem
-        Private _checked As Boolean
         Public Property CheckBoxVisibility As CheckBoxVisibility
-        Public Event CheckedChanged As ItemClickEventHandler
-
         Public Property Checked As Boolean
-            Get
-                Return _checked
-            End Get
-            Set(value As Boolean)
-                If value = _checked Then Return
-                _checked = value
-                RaiseEvent CheckedChanged(Me, New ItemClickEventArgs(Me))
-            End Set
-        End Property
 
         Protected Overrides Sub OnClick()
             Checked = Not Checked
             MyBase.OnClick()
         End Sub
+
+        Friend Overrides Function CreateToolStripItem() As ToolStripItem
+            Dim t = CType(MyBase.CreateToolStripItem(), ToolStripButton)
+            t.CheckOnClick = True
+            t.Checked = Checked
+            Return t
+        End Function
     End Class
 
     ''' <summary>An item that holds an editor (Edit) and its value.</summary>
     Public Class BarEditItem
         Inherits BarItem
-        Private _editValue As Object
         Public Property Edit As RepositoryItem
         Public Property EditWidth As Integer
-        Public Event EditValueChanged As EventHandler
-
         Public Property EditValue As Object
-            Get
-                Return _editValue
-            End Get
-            Set(value As Object)
-                If Equals(value, _editValue) Then Return
-                _editValue = value
-                RaiseEvent EditValueChanged(Me, EventArgs.Empty)
-            End Set
-        End Property
 
         Friend Overrides Function CreateToolStripItem() As ToolStripItem
-            Dim c As New ToolStripTextBox With {.Text = If(_editValue, "").ToString(), .Tag = Me}
+            Dim c As New ToolStripTextBox With {.Text = If(EditValue, "").ToString(), .Tag = Me}
             If EditWidth > 0 Then c.Width = EditWidth
-            AddHandler c.TextChanged, Sub() EditValue = If(c.Text = "", Nothing, c.Text)
+            AddHandler c.TextChanged, Sub() EditValue = c.Text
             Return c
         End Function
     End Class
@@ -130,15 +111,9 @@ Namespace DevExpress.XtraBars
     ''' <summary>One link from a bar (or sub item) to an item.</summary>
     Public Class LinkPersistInfo
         Public ReadOnly Property Item As BarItem
-        Public Property BeginGroup As Boolean
 
         Public Sub New(item As BarItem)
             Me.Item = item
-        End Sub
-
-        Public Sub New(item As BarItem, beginGroup As Boolean)
-            Me.Item = item
-            Me.BeginGroup = beginGroup
         End Sub
     End Class
 
@@ -162,12 +137,9 @@ Namespace DevExpress.XtraBars
     <ToolboxItem(False)>
     Public Class Bar
         Inherits Component
-        Public Property BarName As String = ""
-        Public Property Text As String = ""
         Public Property DockStyle As BarDockStyle = BarDockStyle.Top
         Public Property DockRow As Integer
         Public Property DockCol As Integer
-        Public Property Visible As Boolean = True
         Public ReadOnly Property OptionsBar As New BarOptions
         Public ReadOnly Property LinksPersistInfo As New LinksInfo
 
@@ -175,7 +147,6 @@ Namespace DevExpress.XtraBars
         Public Function CreateToolStrip() As ToolStrip
             Dim strip As New ToolStrip With {.Tag = Me, .Dock = Windows.Forms.DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
             For Each link In LinksPersistInfo
-                If link.BeginGroup AndAlso strip.Items.Count > 0 Then strip.Items.Add(New ToolStripSeparator)
                 strip.Items.Add(link.Item.CreateToolStripItem())
             Next
             Return strip
@@ -216,7 +187,7 @@ Namespace DevExpress.XtraBars
         Inherits System.Collections.ObjectModel.Collection(Of BarDockControl)
     End Class
 
-    ''' <summary>Holds the bars, items and repository items of a form; on EndInit each visible bar
+    ''' <summary>Holds the bars, items and repository items of a form; on EndInit each bar
     ''' docked at the top appears as a ToolStrip in the first dock control that is docked at the top.</summary>
     Public Class BarManager
         Inherits Component
@@ -246,7 +217,7 @@ Namespace DevExpress.XtraBars
             Dim top = DockControls.FirstOrDefault(Function(d) d.Dock = Windows.Forms.DockStyle.Top)
             If top Is Nothing Then Return
             ' Controls docked later sit above earlier ones, so the bars go in from the last row up.
-            For Each bar In Bars.Where(Function(b) b.Visible AndAlso b.DockStyle = BarDockStyle.Top).OrderByDescending(Function(b) b.DockRow)
+            For Each bar In Bars.Where(Function(b) b.DockStyle = BarDockStyle.Top).OrderByDescending(Function(b) b.DockRow)
                 top.Controls.Add(bar.CreateToolStrip())
             Next
         End Sub
@@ -254,14 +225,7 @@ Namespace DevExpress.XtraBars
 End Namespace
 
 Namespace DevExpress.XtraBars.Ribbon
-    Public Class GalleryItem
-        Public Property Caption As String = ""
-        Public Property Tag As Object
-    End Class
-
     Public Class GalleryItemGroup
-        Public Property Caption As String = ""
-        Public ReadOnly Property Items As New List(Of GalleryItem)
     End Class
 
     Public Class GalleryItemGroupCollection

@@ -11,7 +11,7 @@ Namespace DevExpress.XtraWaitForm
         Private ReadOnly _caption As New Label With {.Dock = DockStyle.Top, .AutoSize = False, .Height = 20}
         Private ReadOnly _description As New Label With {.Dock = DockStyle.Top, .AutoSize = False, .Height = 16}
         Private ReadOnly _bar As New ProgressBar With {.Dock = DockStyle.Left, .Width = 40, .Style = ProgressBarStyle.Marquee}
-        Public Shadows ReadOnly Property Appearance As New AppearanceObject
+        Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property AppearanceCaption As New AppearanceObject
         Public ReadOnly Property AppearanceDescription As New AppearanceObject
         Public Property AutoHeight As Boolean

@@ -35,8 +35,8 @@ Namespace DevExpress.XtraTab
         Inherits TabControl
         Implements ISupportInitialize
         Private _prevPage As XtraTabPage
-        Private _headerOrientation As TabOrientation
         Public Shadows ReadOnly Property Appearance As New AppearanceObject
+        Public Property HeaderOrientation As TabOrientation
         Public Event SelectedPageChanged As TabPageChangedEventHandler
 
         Public Property SelectedTabPage As XtraTabPage
@@ -54,15 +54,6 @@ Namespace DevExpress.XtraTab
             End Get
             Set(value As TabHeaderLocation)
                 Alignment = CType(value, TabAlignment)
-            End Set
-        End Property
-
-        Public Property HeaderOrientation As TabOrientation
-            Get
-                Return _headerOrientation
-            End Get
-            Set(value As TabOrientation)
-                _headerOrientation = value
             End Set
         End Property
 
@@ -92,6 +83,9 @@ Namespace DevExpress.XtraTab
     ''' where it stood.</summary>
     Public Class XtraTabPage
         Inherits TabPage
+        Private _pageVisible As Boolean = True
+        Private _owner As TabControl
+        Private _index As Integer
 
         Public Property PageEnabled As Boolean
             Get
@@ -101,9 +95,6 @@ Namespace DevExpress.XtraTab
                 Enabled = value
             End Set
         End Property
-        Private _pageVisible As Boolean = True
-        Private _owner As TabControl
-        Private _index As Integer
 
         <DefaultValue(True)>
         Public Property PageVisible As Boolean

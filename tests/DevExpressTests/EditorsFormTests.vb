@@ -95,15 +95,14 @@ Public Class EditorsFormTests
     Public Sub BarItemsShowOnTheDockedStripAndKeepWhatTheUserSets()
         WithForm(Sub(f)
                      Dim strip = f.TopDock.Controls.OfType(Of ToolStrip).Single()
-                     Dim checks = 0, edits = 0
-                     AddHandler f.Bold.CheckedChanged, Sub() checks += 1
-                     AddHandler f.FontSize.EditValueChanged, Sub() edits += 1
+                     Dim clicks = 0
+                     AddHandler f.Bold.ItemClick, Sub(s, e) If e.Item Is f.Bold Then clicks += 1
                      strip.Items(0).PerformClick()
                      Assert.True(f.Bold.Checked)
-                     Assert.Equal(1, checks)
+                     Assert.True(CType(strip.Items(0), ToolStripButton).Checked)
+                     Assert.Equal(1, clicks)
                      strip.Items(1).Text = "14"
                      Assert.Equal("14", f.FontSize.EditValue)
-                     Assert.Equal(1, edits)
                  End Sub)
     End Sub
 
