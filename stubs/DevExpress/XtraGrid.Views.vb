@@ -129,7 +129,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Private _list As IList, _props As PropertyDescriptorCollection, _bindingList As IBindingList
         ''' <summary>Row handle -> index of the row in the source list.</summary>
         Private ReadOnly _rows As New List(Of Integer)
-        Private ReadOnly _selected As New List(Of Object)
+        Private ReadOnly _selected As New HashSet(Of Object)(New SameObject)
         Private ReadOnly _unbound As New Dictionary(Of Object, Dictionary(Of GridColumn, Object))
         Private _focused As Integer = GridControl.InvalidRowHandle, _focusedColumn As GridColumn
         Private _findText As String = "", _updates As Integer
@@ -267,7 +267,8 @@ Namespace DevExpress.XtraGrid.Views.Base
                     _rows.Clear() : _rows.AddRange(order)
                 End If
             End If
-            _selected.RemoveAll(Function(o) Not _rows.Any(Function(i) _list(i) Is o))
+            Dim present As New HashSet(Of Object)(_rows.Select(Function(i) _list(i)), New SameObject)
+            _selected.RemoveWhere(Function(o) Not present.Contains(o))
             Dim h = If(focusedRow Is Nothing, -1, RowHandleOf(focusedRow))
             If h < 0 AndAlso _rows.Count > 0 Then h = 0
             If h < 0 Then h = GridControl.InvalidRowHandle
@@ -396,11 +397,12 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         Public Function GetRowCellValue(rowHandle As Integer, column As GridColumn) As Object
+            If column Is SelectorColumn Then Return IsRowSelected(rowHandle)
             Return If(IsValidRowHandle(rowHandle), ValueAt(_rows(rowHandle), column), Nothing)
         End Function
 
         Public Function GetRowCellValue(rowHandle As Integer, fieldName As String) As Object
-            Dim col = Columns(fieldName)
+            Dim col = If(fieldName = SelectorColumn.FieldName, SelectorColumn, Columns(fieldName))
             If col IsNot Nothing Then Return GetRowCellValue(rowHandle, col)
             Return If(IsValidRowHandle(rowHandle), FieldValue(_list(_rows(rowHandle)), fieldName), Nothing)
         End Function
@@ -491,30 +493,44 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Return _focused
             End Get
             Set(value As Integer)
-                If _rows.Count = 0 Then
-                    value = GridControl.InvalidRowHandle
-                ElseIf value <> GridControl.InvalidRowHandle Then
-                    value = Math.Max(0, Math.Min(value, _rows.Count - 1))
-                End If
-                Dim prev = _focused
-                _focused = value
+                MoveFocus(value, True)
+            End Set
+        End Property
+
+        ''' <summary>Moves the focus; set by code, the control shows it and (outside check-box
+        ''' selection) the selection becomes the focused row. The user's moves in the control keep
+        ''' the control's own selection.</summary>
+        Private Sub MoveFocus(value As Integer, byCode As Boolean)
+            If _rows.Count = 0 Then
+                value = GridControl.InvalidRowHandle
+            ElseIf value <> GridControl.InvalidRowHandle Then
+                value = Math.Max(0, Math.Min(value, _rows.Count - 1))
+            End If
+            Dim prev = _focused
+            _focused = value
+            If byCode Then
                 If Not KeepsSelectionOnFocus Then
                     _selected.Clear()
                     If IsValidRowHandle(value) Then _selected.Add(GetRow(value))
                 End If
                 If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncRows()
-                If prev <> value Then
-                    RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, value))
-                    RaiseEvent FocusedRowObjectChanged(Me, New FocusedRowObjectChangedEventArgs(value, GetRow(value)))
-                End If
-            End Set
-        End Property
+            End If
+            If prev <> value Then
+                RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, value))
+                RaiseEvent FocusedRowObjectChanged(Me, New FocusedRowObjectChangedEventArgs(value, GetRow(value)))
+            End If
+        End Sub
 
         Protected Friend MustOverride ReadOnly Property KeepsSelectionOnFocus As Boolean
 
+        ''' <summary>The column of check boxes that selects rows in check-box selection; it is not
+        ''' one of Columns, and its cells hold whether the row is selected.</summary>
+        Friend ReadOnly SelectorColumn As New GridColumn With {.FieldName = "DX$CheckboxSelectorColumn", .Name = "DX$CheckboxSelectorColumn"}
+
+        ''' <summary>The focused column: the one the user last moved to, else the first visible one.</summary>
         Public Property FocusedColumn As GridColumn
             Get
-                Return _focusedColumn
+                Return If(_focusedColumn, VisibleColumns.FirstOrDefault())
             End Get
             Set(value As GridColumn)
                 If _focusedColumn Is value Then Return
@@ -526,7 +542,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Friend Sub FocusCell(rowHandle As Integer, col As GridColumn)
             If col IsNot Nothing Then FocusedColumn = col
-            If rowHandle <> _focused Then FocusedRowHandle = rowHandle
+            If rowHandle <> _focused Then MoveFocus(rowHandle, False)
         End Sub
 
         Public Sub MoveFirst()
@@ -575,7 +591,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Sub SelectAll()
             If Not IsMultiSelect Then Return
             _selected.Clear()
-            _selected.AddRange(_rows.Select(Function(i) _list(i)))
+            _selected.UnionWith(_rows.Select(Function(i) _list(i)))
             SelectionDone()
         End Sub
 
@@ -596,8 +612,8 @@ Namespace DevExpress.XtraGrid.Views.Base
         Friend Sub SetSelection(rowHandles As IEnumerable(Of Integer))
             If KeepsSelectionOnFocus Then Return
             Dim rows = rowHandles.Where(Function(h) IsValidRowHandle(h)).Select(Function(h) GetRow(h)).ToList()
-            If rows.Count = _selected.Count AndAlso rows.All(Function(r) _selected.Contains(r)) Then Return
-            _selected.Clear() : _selected.AddRange(rows)
+            If _selected.SetEquals(rows) Then Return
+            _selected.Clear() : _selected.UnionWith(rows)
             SelectionDone()
         End Sub
 
@@ -713,6 +729,19 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Protected Friend MustOverride ReadOnly Property RemoveOldColumnsOnRestore As Boolean
         Protected Friend MustOverride ReadOnly Property AddNewColumnsOnRestore As Boolean
+    End Class
+
+    ''' <summary>Compares rows as the same object, whatever their Equals says.</summary>
+    Friend Class SameObject
+        Implements IEqualityComparer(Of Object)
+
+        Public Overloads Function Equals(x As Object, y As Object) As Boolean Implements IEqualityComparer(Of Object).Equals
+            Return x Is y
+        End Function
+
+        Public Overloads Function GetHashCode(obj As Object) As Integer Implements IEqualityComparer(Of Object).GetHashCode
+            Return Runtime.CompilerServices.RuntimeHelpers.GetHashCode(obj)
+        End Function
     End Class
 
     Public Class FocusedRowChangedEventArgs
@@ -1114,7 +1143,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Private Sub Changed()
             If Owner IsNot Nothing AndAlso Owner.GridControl IsNot Nothing AndAlso Owner.IsMainView Then
-                Owner.GridControl.MultiSelect = _multiSelect
                 Owner.GridControl.SyncColumns()
             End If
         End Sub

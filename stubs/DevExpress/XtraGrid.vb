@@ -134,10 +134,14 @@ Namespace DevExpress.XtraGrid
             Dim v = View
             Syncing = True
             Try
+                ClearRows()
                 MyBase.Columns.Clear()
                 If v IsNot Nothing Then
                     Dim gv = TryCast(v, GridView)
-                    If gv IsNot Nothing AndAlso gv.OptionsSelection.MultiSelect AndAlso gv.OptionsSelection.MultiSelectMode = GridMultiSelectMode.CheckBoxRowSelect Then
+                    If gv IsNot Nothing Then AutoSizeColumnsMode = If(gv.OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
+                    MultiSelect = v.IsMultiSelect
+                    If v.KeepsSelectionOnFocus Then
+                        _selectorColumn.Tag = v.SelectorColumn
                         MyBase.Columns.Add(_selectorColumn)
                     End If
                     Dim shown = v.VisibleColumns.OrderBy(Function(c) If(c.Fixed = FixedStyle.Left, 0, If(c.Fixed = FixedStyle.Right, 2, 1))).ToList()
@@ -172,8 +176,9 @@ Namespace DevExpress.XtraGrid
             Syncing = True
             Try
                 Dim count = If(v Is Nothing OrElse MyBase.Columns.Count = 0, 0, v.RowCount)
+                If count < RowCount Then ClearSelection()
                 If RowCount <> count Then
-                    If count = 0 Then Rows.Clear() Else RowCount = count
+                    If count = 0 Then ClearRows() Else RowCount = count
                 End If
                 If v IsNot Nothing AndAlso count > 0 Then
                     Dim h = v.FocusedRowHandle
@@ -186,15 +191,33 @@ Namespace DevExpress.XtraGrid
                             End Try
                         End If
                     End If
-                    For i = 0 To count - 1
-                        Dim s = v.IsRowSelected(i)
-                        If Rows(i).Selected <> s Then Rows(i).Selected = s
+                    For Each r In SelectedRows.Cast(Of DataGridViewRow).ToList()
+                        If Not v.IsRowSelected(r.Index) Then r.Selected = False
+                    Next
+                    For Each h In v.GetSelectedRows()
+                        If Not Rows(h).Selected Then Rows(h).Selected = True
                     Next
                 End If
                 Invalidate()
             Finally
                 Syncing = False
             End Try
+        End Sub
+
+        ''' <summary>Drops the shown rows, unselecting them first (Mono's control fails to drop
+        ''' selected rows).</summary>
+        Private Sub ClearRows()
+            ClearSelection()
+            CurrentCell = Nothing
+            Rows.Clear()
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then
+                Syncing = True
+                ClearRows()
+            End If
+            MyBase.Dispose(disposing)
         End Sub
 
         Private Function FirstShownColumn() As Integer
@@ -259,7 +282,21 @@ Namespace DevExpress.XtraGrid
             MyBase.OnSelectionChanged(e)
             Dim v = View
             If Syncing OrElse v Is Nothing Then Return
+            ' In check-box selection only the check boxes select; the rows show that selection again.
+            If v.KeepsSelectionOnFocus Then
+                SyncRows()
+                Return
+            End If
             v.SetSelection(SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Index))
+        End Sub
+
+        ''' <summary>A right click focuses the row under the mouse, as a left click does.</summary>
+        Protected Overrides Sub OnCellMouseDown(e As DataGridViewCellMouseEventArgs)
+            MyBase.OnCellMouseDown(e)
+            Dim v = View
+            If v IsNot Nothing AndAlso e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.RowIndex < v.RowCount Then
+                v.FocusCell(e.RowIndex, ColumnAt(e.ColumnIndex))
+            End If
         End Sub
 
         Protected Overrides Sub OnCellMouseClick(e As DataGridViewCellMouseEventArgs)
@@ -272,26 +309,26 @@ Namespace DevExpress.XtraGrid
             CellMouse(e, 2)
         End Sub
 
-        ''' <summary>A click on a cell goes to RowCellClick; a right click on a header or a row opens
-        ''' the view's menu; a left click on a header sorts by that column.</summary>
+        ''' <summary>A click on a cell goes to RowCellClick, at the mouse's place on the control; a
+        ''' right click on a row then opens the view's row menu.</summary>
         Private Sub CellMouse(e As DataGridViewCellMouseEventArgs, clicks As Integer)
             Dim gv = TryCast(View, GridView)
-            If gv Is Nothing OrElse e.ColumnIndex < 0 Then Return
+            If gv Is Nothing OrElse e.ColumnIndex < 0 OrElse e.RowIndex < 0 OrElse e.RowIndex >= gv.RowCount Then Return
+            Dim pt = PointToClient(MousePosition)
+            gv.RaiseRowCellClick(New RowCellClickEventArgs(e.Button, clicks, pt.X, pt.Y, e.Delta, e.RowIndex, ColumnAt(e.ColumnIndex)))
+            If e.Button = MouseButtons.Right AndAlso clicks = 1 Then gv.ShowMenu(GridMenuType.Row, ColumnAt(e.ColumnIndex), pt)
+        End Sub
+
+        ''' <summary>A right click on a header opens the column menu; a left click sorts by the column.</summary>
+        Protected Overrides Sub OnColumnHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+            MyBase.OnColumnHeaderMouseClick(e)
+            Dim gv = TryCast(View, GridView)
             Dim col = ColumnAt(e.ColumnIndex)
-            Dim cell = GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False)
-            Dim pt As New Point(cell.X + e.X, cell.Y + e.Y)
-            If e.RowIndex < 0 Then
-                If col Is Nothing Then Return
-                If e.Button = MouseButtons.Right Then
-                    gv.ShowMenu(GridMenuType.Column, col, pt)
-                ElseIf e.Button = MouseButtons.Left AndAlso clicks = 1 AndAlso col.OptionsColumn.AllowSort <> Utils.DefaultBoolean.False Then
-                    gv.SortByClick(col)
-                End If
-                Return
-            End If
-            If e.RowIndex < gv.RowCount Then
-                gv.RaiseRowCellClick(New RowCellClickEventArgs(e.Button, clicks, pt.X, pt.Y, e.Delta, e.RowIndex, col))
-                If e.Button = MouseButtons.Right AndAlso clicks = 1 Then gv.ShowMenu(GridMenuType.Row, col, pt)
+            If gv Is Nothing OrElse col Is Nothing OrElse col Is gv.SelectorColumn Then Return
+            If e.Button = MouseButtons.Right Then
+                gv.ShowMenu(GridMenuType.Column, col, PointToClient(MousePosition))
+            ElseIf e.Button = MouseButtons.Left AndAlso gv.OptionsCustomization.AllowSort AndAlso col.OptionsColumn.AllowSort <> Utils.DefaultBoolean.False Then
+                gv.SortByClick(col)
             End If
         End Sub
 
@@ -305,19 +342,20 @@ Namespace DevExpress.XtraGrid
             If View IsNot Nothing Then View.RaiseClick(e)
         End Sub
 
+        ' The view's key handlers come first, on the focused row; a key they handle goes no further.
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
-            MyBase.OnKeyDown(e)
             If View IsNot Nothing Then View.RaiseKeyDown(e)
+            If Not e.Handled Then MyBase.OnKeyDown(e)
         End Sub
 
         Protected Overrides Sub OnKeyUp(e As KeyEventArgs)
-            MyBase.OnKeyUp(e)
             If View IsNot Nothing Then View.RaiseKeyUp(e)
+            If Not e.Handled Then MyBase.OnKeyUp(e)
         End Sub
 
         Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
-            MyBase.OnKeyPress(e)
             If View IsNot Nothing Then View.RaiseKeyPress(e)
+            If Not e.Handled Then MyBase.OnKeyPress(e)
         End Sub
 
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)

@@ -120,8 +120,12 @@ Public Class GridTests
                      v.FocusedRowHandle = 1
                      Assert.Equal({0, 2}, v.GetSelectedRows())
                      Assert.True(f.Grid.Rows(2).Selected)
-                     ' the check box column comes first and shows the selection
+                     ' the check box column comes first and shows the selection; the user's moves keep it
                      Assert.Equal(True, f.Grid.Rows(0).Cells(0).Value)
+                     Assert.Equal(True, v.GetRowCellValue(2, "DX$CheckboxSelectorColumn"))
+                     f.Grid.CurrentCell = f.Grid.Rows(3).Cells(1)
+                     Assert.Equal(3, v.FocusedRowHandle)
+                     Assert.Equal({0, 2}, v.GetSelectedRows())
                      v.UnselectRow(0)
                      Assert.Equal(1, v.SelectedRowsCount)
                  End Sub)
