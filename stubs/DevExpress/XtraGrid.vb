@@ -19,7 +19,7 @@ Namespace DevExpress.XtraGrid
         Private _dataSource As Object, _dataMember As String = "", _mainView As BaseView
         ''' <summary>True while the control copies the view's state, so that copy is not sent back.</summary>
         Friend Syncing As Boolean
-        Private ReadOnly _selectorColumn As New DataGridViewCheckBoxColumn With {.HeaderText = "", .Width = 24, .SortMode = DataGridViewColumnSortMode.NotSortable}
+        Private ReadOnly _selectorColumn As New DataGridViewCheckBoxColumn With {.HeaderText = "", .Width = 24, .SortMode = DataGridViewColumnSortMode.NotSortable, .AutoSizeMode = DataGridViewAutoSizeColumnMode.None}
 
         Public ReadOnly Property ViewCollection As New ViewCollectionList(Me)
         Public ReadOnly Property LevelTree As New GridLevelNode
@@ -397,12 +397,12 @@ Namespace DevExpress.XtraGrid
                 e.Handled = True
             ElseIf text IsNot Nothing AndAlso (args.DisplayText <> text OrElse a.Options.UseBackColor OrElse a.Options.UseForeColor OrElse a.Options.UseFont) Then
                 Dim selected = (e.State And DataGridViewElementStates.Selected) <> 0
-                If a.Options.UseBackColor Then e.CellStyle.BackColor = a.BackColor
-                If a.Options.UseForeColor Then e.CellStyle.ForeColor = a.ForeColor
-                If a.Options.UseFont Then e.CellStyle.Font = a.Font
-                e.PaintBackground(e.ClipBounds, selected)
-                TextRenderer.DrawText(e.Graphics, args.DisplayText, e.CellStyle.Font, e.CellBounds,
-                                      If(selected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor),
+                Using back As New SolidBrush(If(selected, e.CellStyle.SelectionBackColor, If(a.Options.UseBackColor, a.BackColor, e.CellStyle.BackColor)))
+                    e.Graphics.FillRectangle(back, e.CellBounds)
+                End Using
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.Border)
+                TextRenderer.DrawText(e.Graphics, args.DisplayText, If(a.Options.UseFont, a.Font, e.CellStyle.Font), e.CellBounds,
+                                      If(selected, e.CellStyle.SelectionForeColor, If(a.Options.UseForeColor, a.ForeColor, e.CellStyle.ForeColor)),
                                       TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.EndEllipsis)
                 e.Handled = True
             End If
