@@ -35,6 +35,7 @@ Namespace DevExpress.XtraTab
         Inherits TabControl
         Implements ISupportInitialize
         Private _prevPage As XtraTabPage
+        Private _pendingPage As XtraTabPage
         Public Shadows ReadOnly Property Appearance As New AppearanceObject
         Public Property HeaderOrientation As TabOrientation
         Public Event SelectedPageChanged As TabPageChangedEventHandler
@@ -44,7 +45,12 @@ Namespace DevExpress.XtraTab
                 Return TryCast(SelectedTab, XtraTabPage)
             End Get
             Set(value As XtraTabPage)
-                If value IsNot Nothing Then SelectedTab = value
+                ' Designer files select the page before they add the pages; it is selected once added.
+                If value Is Nothing OrElse TabPages.Contains(value) Then
+                    If value IsNot Nothing Then SelectedTab = value
+                Else
+                    _pendingPage = value
+                End If
             End Set
         End Property
 
@@ -64,6 +70,14 @@ Namespace DevExpress.XtraTab
             Dim prev = _prevPage
             _prevPage = page
             RaiseEvent SelectedPageChanged(Me, New TabPageChangedEventArgs(prev, page))
+        End Sub
+
+        Protected Overrides Sub OnControlAdded(e As ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            If e.Control Is _pendingPage Then
+                _pendingPage = Nothing
+                SelectedTab = CType(e.Control, TabPage)
+            End If
         End Sub
 
         Protected Overrides Sub OnHandleCreated(e As EventArgs)

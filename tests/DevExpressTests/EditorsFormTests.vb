@@ -23,8 +23,10 @@ Public Class EditorsFormTests
         Public ReadOnly FontSize As New BarEditItem With {.Caption = "Size", .Edit = New RepositoryItemTextEdit}
 
         Public Sub New()
+            ' as Designer files do: the selected page is named before the pages are added
+            Tabs.SelectedTabPage = Page3
             Tabs.TabPages.AddRange(New XtraTabPage() {Page1, Page2, Page3})
-            Page1.Controls.Add(Navigator)
+            Controls.Add(Navigator)
             Controls.Add(Tabs)
             ' as a Designer file builds a bar manager
             Bars.BeginInit()
@@ -54,12 +56,13 @@ Public Class EditorsFormTests
     <Fact>
     Public Sub TabSelectionRaisesPageChangedAndHiddenPageReturnsToItsPlace()
         WithForm(Sub(f)
+                     Assert.Same(f.Page3, f.Tabs.SelectedTabPage)
                      Dim changes As New List(Of TabPageChangedEventArgs)
                      AddHandler f.Tabs.SelectedPageChanged, Sub(s, e) changes.Add(e)
                      f.Tabs.SelectedTabPage = f.Page2
                      Assert.Same(f.Page2, f.Tabs.SelectedTabPage)
                      Assert.Single(changes)
-                     Assert.Same(f.Page1, changes(0).PrevPage)
+                     Assert.Same(f.Page3, changes(0).PrevPage)
                      Assert.Same(f.Page2, changes(0).Page)
 
                      f.Page2.PageVisible = False
