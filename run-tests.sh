@@ -18,9 +18,9 @@ SQL
 dotnet build Suite.slnx -c Debug -nologo -v:q
 runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 status=0
-# every test project tests/NAME/NAME.vbproj builds tests/NAME/bin/Debug/NAME.dll
+# every test project of the solution, tests/NAME/NAME.vbproj, builds tests/NAME/bin/Debug/NAME.dll
 tests=()
-for p in tests/*/*.vbproj; do n=$(basename "$p" .vbproj); tests+=("tests/$n/bin/Debug/$n.dll"); done
+for n in $(grep -o 'tests/[^/]*/[^/"]*\.vbproj' Suite.slnx | xargs -n1 basename | sed 's/\.vbproj$//'); do tests+=("tests/$n/bin/Debug/$n.dll"); done
 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "${tests[@]}" -noshadow -xml TestResults.xml || status=$?
 python3 - <<'PY'
 import xml.etree.ElementTree as ET
