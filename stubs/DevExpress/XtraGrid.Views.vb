@@ -131,7 +131,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Private ReadOnly _rows As New List(Of Integer)
         Private ReadOnly _selected As New HashSet(Of Object)(New SameObject)
         Private ReadOnly _unbound As New Dictionary(Of Object, Dictionary(Of GridColumn, Object))
-        Private _focused As Integer = GridControl.InvalidRowHandle, _focusedColumn As GridColumn
+        Private _focused As Integer = GridControl.InvalidRowHandle, _focusedColumn As GridColumn, _focusedRow As Object
         Private _findText As String = "", _updates As Integer
 
         Public ReadOnly Property Columns As GridColumnCollection
@@ -244,7 +244,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         ''' sorted columns. The focused row and the selection follow their rows.</summary>
         Public Overrides Sub RefreshData()
             If _updates > 0 Then Return
-            Dim focusedRow = GetRow(_focused)
+            Dim focusedRow = _focusedRow
             _rows.Clear()
             If _list IsNot Nothing Then
                 Dim words = FindWords()
@@ -273,7 +273,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             If h < 0 AndAlso _rows.Count > 0 Then h = 0
             If h < 0 Then h = GridControl.InvalidRowHandle
             If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncColumns()
-            If h <> _focused OrElse (h >= 0 AndAlso GetRow(h) IsNot focusedRow) Then FocusedRowHandle = h
+            If h <> _focused OrElse GetRow(h) IsNot focusedRow Then FocusedRowHandle = h
         End Sub
 
         Private Shared Function CompareValues(a As Object, b As Object) As Integer
@@ -506,8 +506,9 @@ Namespace DevExpress.XtraGrid.Views.Base
             ElseIf value <> GridControl.InvalidRowHandle Then
                 value = Math.Max(0, Math.Min(value, _rows.Count - 1))
             End If
-            Dim prev = _focused
+            Dim prev = _focused, prevRow = _focusedRow
             _focused = value
+            _focusedRow = GetRow(value)
             If byCode Then
                 If Not KeepsSelectionOnFocus Then
                     _selected.Clear()
@@ -515,10 +516,8 @@ Namespace DevExpress.XtraGrid.Views.Base
                 End If
                 If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncRows()
             End If
-            If prev <> value Then
-                RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, value))
-                RaiseEvent FocusedRowObjectChanged(Me, New FocusedRowObjectChangedEventArgs(value, GetRow(value)))
-            End If
+            If prev <> value Then RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, value))
+            If prev <> value OrElse prevRow IsNot _focusedRow Then RaiseEvent FocusedRowObjectChanged(Me, New FocusedRowObjectChangedEventArgs(value, _focusedRow))
         End Sub
 
         Protected Friend MustOverride ReadOnly Property KeepsSelectionOnFocus As Boolean
