@@ -121,4 +121,26 @@ Public Class ControlTests
         grid.Press(Keys.Delete)
         Assert.Equal(2, grid.Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub SplitButtonClicksTheChosenItem()
+        Dim preview As New ToolStripMenuItem("Preview"), print As New ToolStripMenuItem("Print")
+        Dim clicked As String = Nothing
+        AddHandler preview.Click, Sub() clicked = "Preview"
+        AddHandler print.Click, Sub() clicked = "Print"
+        Dim button As New SplitButton With {.PerformItemClickWhenButtonClick = True}
+        button.Items.AddRange({preview, print})
+        _form.Controls.Add(button)
+        Assert.Equal(-1, button.SelectedIndex)
+        button.SelectedIndex = 1
+        Assert.Same(print, button.SelectedItems)
+        Assert.Equal("Print", button.Text)
+        button.PerformClick()
+        Assert.Equal("Print", clicked)
+        button.PerformItemClickWhenButtonClick = False
+        button.SelectedItems = preview
+        clicked = Nothing
+        button.PerformClick()
+        Assert.Null(clicked)
+    End Sub
 End Class
