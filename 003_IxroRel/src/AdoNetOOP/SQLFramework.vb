@@ -2823,6 +2823,29 @@ skip:
             Return i
         End With
     End Function
+
+    ''' <summary>
+    ''' Sets several columns of the rows that match: ColumnNames(i) takes Values(i).
+    ''' </summary>
+    Public Function AddUpdateQuery(ByVal TableName As String, ByVal ColumnNames() As String, ByVal WhereColumn As String, ByVal WhereValue As Object, ByVal ParamArray Values() As Object) As Integer
+        Dim sets As New List(Of String)
+        Dim param As New List(Of SqlParameter)
+        For i As Integer = 0 To ColumnNames.Length - 1
+            sets.Add(ColumnNames(i) & "=@Value" & i)
+            param.Add(New SqlClient.SqlParameter("@Value" & i, Values(i)))
+        Next
+        param.Add(New SqlClient.SqlParameter("@WhereValue", WhereValue))
+        Dim str As String = "UPDATE " & TableName & " SET " & String.Join(",", sets) & " WHERE " & WhereColumn & "=@WhereValue"
+        With _SQLCmd
+            .CommandText = str
+            .CommandType = CommandType.Text
+            .Parameters.Clear()
+            .Parameters.AddRange(param.ToArray())
+            Dim i As Integer = .ExecuteNonQuery
+            .Parameters.Clear()
+            Return i
+        End With
+    End Function
 #End Region
 
 #Region "Data to Model"
