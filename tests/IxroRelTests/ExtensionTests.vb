@@ -75,3 +75,32 @@ Public Class ExtensionTests
         Assert.Equal("v", copy("k"))
     End Sub
 End Class
+
+Public Class ExportTests
+
+    Public Class Row
+        Public Property Name As String
+        Public Property Qty As Integer
+    End Class
+
+    <Fact>
+    Public Sub ExportsACollectionThroughItsTemplates()
+        CollectionRenderProperties.PathFiles = AppDomain.CurrentDomain.BaseDirectory
+        Dim rows As New List(Of Row) From {New Row With {.Name = "Bolt", .Qty = 7}, Nothing, New Row With {.Name = "Nut & <Bolt>", .Qty = 3}}
+        Dim csv = Path.Combine(Path.GetTempPath(), "ixro-" & Guid.NewGuid().ToString("N") & ".csv")
+        CollectionRenderProperties.ExportTo(Of Row)(rows, ExportToFormat.CSV, csv)
+        Assert.Equal("Name,Qty|Bolt,7|Nut & <Bolt>,3", File.ReadAllText(csv).Trim().Replace(vbCrLf, "|").Replace(vbLf, "|"))
+
+        Dim xlsx = Path.ChangeExtension(csv, ".xlsx")
+        CollectionRenderProperties.ExportTo(Of Row)(rows, ExportToFormat.Excel2007, xlsx)
+        Using book = DocumentFormat.OpenXml.Packaging.SpreadsheetDocument.Open(xlsx, False)
+            Dim sheet = book.WorkbookPart.WorksheetParts.Single().Worksheet
+            Assert.Equal({"Name", "Qty", "Bolt", "7", "Nut & <Bolt>", "3"}, sheet.Descendants(Of DocumentFormat.OpenXml.Spreadsheet.Text)().Select(Function(t) t.Text).ToArray())
+        End Using
+
+        ' A format with no template fails before any file is written.
+        Dim html = Path.ChangeExtension(csv, ".html")
+        Assert.Throws(Of ArgumentException)(Sub() CollectionRenderProperties.ExportTo(Of Row)(rows, ExportToFormat.HTML, html))
+        Assert.False(File.Exists(html))
+    End Sub
+End Class
