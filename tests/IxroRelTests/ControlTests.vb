@@ -91,10 +91,6 @@ Public Class ControlTests
         End Sub
     End Class
 
-    ''' <summary>
-    ''' Editing a cell is left out: Mono's DataGridViewTextBoxCell swaps in its own text box, so the
-    ''' grid's own editing controls only run on Windows.
-    ''' </summary>
     <Fact>
     Public Sub GridNumbersRowsAndDeletesWithTheKey()
         Dim grid As New KeyGrid With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .SelectionMode = DataGridViewSelectionMode.CellSelect}
@@ -142,5 +138,39 @@ Public Class ControlTests
         clicked = Nothing
         button.PerformClick()
         Assert.Null(clicked)
+    End Sub
+
+    <Fact>
+    Public Sub GridCellsEditThroughTheirControls()
+        Dim grid As New VDataGridView With {.Dock = DockStyle.Fill}
+        Dim amount As New VDataGridViewMultiTypeTextBoxColumn With {.Name = "Amount", .TextboxType = MultiTypeTextBox.TextBoxSpecialField.Decimal}
+        amount.DefaultCellStyle.Format = "N2"
+        Dim lookup As New VDataGridViewTextboxButtonColumn With {.Name = "Code", .ButtonText = "?", .MaxLength = 5}
+        grid.Columns.AddRange(amount, lookup)
+        _form.Controls.Add(grid)
+        grid.Rows.Add()
+
+        grid.CurrentCell = grid.Rows(0).Cells(0)
+        Assert.True(grid.BeginEdit(True))
+        Dim editor = Assert.IsType(Of VDataGridViewMultiTypeTextBoxEditingControl)(grid.EditingControl)
+        Assert.Equal(MultiTypeTextBox.TextBoxSpecialField.Decimal, editor.TextboxType)
+        editor.Text = "1234.5"
+        Assert.True(grid.EndEdit())
+        Assert.Equal("1,234.50", grid.Rows(0).Cells(0).Value)
+
+        Dim clicked As VDataGridViewButtonClickedEventArgs = Nothing
+        AddHandler grid.TextBoxButtonClicked, Sub(s, e) clicked = e
+        grid.CurrentCell = grid.Rows(0).Cells(1)
+        Assert.True(grid.BeginEdit(True))
+        Dim pair = Assert.IsType(Of VDataGridViewTextBoxButtonEditingControl)(grid.EditingControl)
+        Dim button = pair.Controls.OfType(Of Button)().Single()
+        Assert.Equal("?", button.Text)
+        Assert.Equal(5, pair.MaxLength)
+        button.PerformClick()
+        Assert.Equal(1, clicked.ColumnIndex)
+        Assert.Equal(0, clicked.RowIndex)
+        pair.Text = "AB1"
+        Assert.True(grid.EndEdit())
+        Assert.Equal("AB1", grid.Rows(0).Cells(1).Value)
     End Sub
 End Class

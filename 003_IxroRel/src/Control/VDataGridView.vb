@@ -24,6 +24,12 @@ Public Class VDataGridView
         RaiseEvent TextBoxButtonClicked(Me, e)
     End Sub
 
+    ''' <summary>
+    ''' Under Mono, DataGridViewTextBoxCell.InitializeEditingControl puts its own text box in place of
+    ''' the cell's editing control, so the text-box based cells of this library leave that call out there.
+    ''' </summary>
+    Friend Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+
     Private _RowNumber As Boolean = True
     Private _RowNumberStartFromZero As Boolean = False
 

@@ -14,7 +14,7 @@ Public Class VDataGridViewDateTimePickerCell
     Public Overrides Sub InitializeEditingControl _
       (rowIndex As Integer, initialFormattedValue As Object, dataGridViewCellStyle As DataGridViewCellStyle)
 
-        MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+        If Not VDataGridView.OnMono Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
 
         Dim dtpControl As VDataGridViewDateTimePickerEditingControl = CType(DataGridView.EditingControl, VDataGridViewDateTimePickerEditingControl)
         Dim col As VDataGridViewDateTimePickerColumn = CType(DataGridView.Columns(ColumnIndex), VDataGridViewDateTimePickerColumn)

@@ -10,7 +10,7 @@ Public Class VDataGridViewMultiTypeTextBoxCell : Inherits DataGridViewTextBoxCel
        
     End Sub
     Public Overrides Sub InitializeEditingControl(rowIndex As Integer, initialFormattedValue As Object, dataGridViewCellStyle As DataGridViewCellStyle)
-        MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+        If Not VDataGridView.OnMono Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
 
 
         Dim dtpControl As VDataGridViewMultiTypeTextBoxEditingControl = CType(DataGridView.EditingControl, VDataGridViewMultiTypeTextBoxEditingControl)

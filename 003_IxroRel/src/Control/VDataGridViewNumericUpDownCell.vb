@@ -61,7 +61,7 @@ Public Class VDataGridViewNumericUpDownCell
     End Property
 
     Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
-        MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+        If Not VDataGridView.OnMono Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
         Dim ctl As VDataGridViewNumericUpDownEditingControl = CType(DataGridView.EditingControl, VDataGridViewNumericUpDownEditingControl)
         ctl.Maximum = Me.Maximum
         ctl.Minimum = Me.Minimum

@@ -12,7 +12,7 @@ Public Class VDataGridViewTextBoxButtonCell
 
     Public Overrides Sub InitializeEditingControl(rowIndex As Integer, initialFormattedValue As Object, dataGridViewCellStyle As DataGridViewCellStyle)
 
-        MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+        If Not VDataGridView.OnMono Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
 
         Dim dtpControl As VDataGridViewTextBoxButtonEditingControl = CType(DataGridView.EditingControl, VDataGridViewTextBoxButtonEditingControl)
         ' Fills the cell bounds, so the text box and button share the cell.

@@ -12,7 +12,7 @@ Public Class VDataGridViewTrackBarCell
     Public Overrides Sub InitializeEditingControl _
        (rowIndex As Integer, initialFormattedValue As Object, dataGridViewCellStyle As DataGridViewCellStyle)
 
-        MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+        If Not VDataGridView.OnMono Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
 
         Dim dtpControl As VDataGridViewTrackBarEditingControl = CType(DataGridView.EditingControl, VDataGridViewTrackBarEditingControl)
         ' An empty cell opens the slider at 0. The slider throws if the stored value is outside
