@@ -18,10 +18,11 @@ SQL
 dotnet build Suite.slnx -c Debug -nologo -v:q
 runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 status=0
+rm -f TestResults.xml
 # every test project of the solution, tests/NAME/NAME.vbproj, builds tests/NAME/bin/Debug/NAME.dll
 tests=()
 for n in $(grep -o 'tests/[^/]*/[^/"]*\.vbproj' Suite.slnx | xargs -n1 basename | sed 's/\.vbproj$//'); do tests+=("tests/$n/bin/Debug/$n.dll"); done
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "${tests[@]}" -noshadow -xml TestResults.xml || status=$?
+xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "${tests[@]}" -noshadow -parallel none -xml TestResults.xml || status=$?
 python3 - <<'PY'
 import xml.etree.ElementTree as ET
 asm = ET.parse("TestResults.xml").getroot().findall("assembly")
