@@ -49,6 +49,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property CreateNewDatabase() As String
+            Get
+                Return ResourceManager.GetString("CreateNewDatabase", resourceCulture)
+            End Get
+        End Property
+
         Friend ReadOnly Property CreateSPScript() As String
             Get
                 Return ResourceManager.GetString("CreateSPScript", resourceCulture)

@@ -1,0 +1,138 @@
+Imports System.IO
+Imports System.Text.RegularExpressions
+Imports System.Xml.Linq
+Imports Microsoft.SqlServer.TransactSql.ScriptDom
+Imports Xunit
+
+''' <summary>
+''' BIS25's database scripts, as My.Resources serves them (Resources.resx naming the .sql files), parsed with the T-SQL
+''' parser and held against what the code names.
+''' </summary>
+Public Class ScriptsTests
+    Private Shared ReadOnly ResourceFolder As String = Path.Combine(Mappings.Root, "002_BIS25", "src", "My", "Resources")
+
+    ''' <summary>The string resources of Resources.resx: name to the text of the file it names.</summary>
+    Private Shared Function Scripts() As Dictionary(Of String, String)
+        Dim result As New Dictionary(Of String, String)
+        For Each item In XDocument.Load(Path.Combine(ResourceFolder, "Resources.resx")).Root.Elements("data")
+            Dim value = item.Element("value").Value.Split(";"c)
+            If CStr(item.Attribute("type")) Like "System.Resources.ResXFileRef,*" AndAlso value(1).StartsWith("System.String,") Then
+                result(item.Attribute("name").Value) = File.ReadAllText(Path.Combine(ResourceFolder, value(0)))
+            End If
+        Next
+        Return result
+    End Function
+
+    Private Shared Function Parse(name As String, sql As String) As TSqlScript
+        Dim errors As IList(Of ParseError) = Nothing
+        Dim script = CType(New TSql160Parser(True).Parse(New StringReader(sql), errors), TSqlScript)
+        Assert.True(errors.Count = 0, name & ": " & String.Join("; ", errors.Select(Function(e) $"line {e.Line}: {e.Message}")))
+        Return script
+    End Function
+
+    Private Class Collector
+        Inherits TSqlFragmentVisitor
+        Public ReadOnly Fragments As New List(Of TSqlFragment)
+        Public Overloads Overrides Sub Visit(fragment As TSqlFragment)
+            Fragments.Add(fragment)
+        End Sub
+    End Class
+
+    Private Shared Function All(Of T As TSqlFragment)(fragment As TSqlFragment) As List(Of T)
+        Dim c As New Collector
+        fragment.Accept(c)
+        Return c.Fragments.OfType(Of T).ToList
+    End Function
+
+    <Fact>
+    Public Sub EveryScriptMyResourcesDeclaresParses()
+        Dim declared = Regex.Matches(File.ReadAllText(Path.Combine(ResourceFolder, "Resources.Designer.vb")), "Property (\w+)\(\) As String").
+            Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList
+        Dim served = Scripts()
+        Assert.NotEmpty(declared)
+        Assert.Equal(declared.OrderBy(Function(n) n), served.Keys.OrderBy(Function(n) n))
+        For Each script In served
+            Dim tree = Parse(script.Key, script.Value)
+            ' All but the two run through SMO (CreateDBForm and DatabaseForm) go to SqlCommand, which knows no GO.
+            If script.Key <> "CreateTableScript" AndAlso script.Key <> "CreateSPScript" Then
+                Assert.True(tree.Batches.Count = 1, script.Key & " must be one batch")
+            End If
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CreateTableScriptHoldsEveryMappedTableWithItsColumnsKeysAndIdentities()
+        Dim created = All(Of CreateTableStatement)(Parse("CreateTableScript", Scripts()("CreateTableScript"))).
+            ToDictionary(Function(t) t.SchemaObjectName.BaseIdentifier.Value, StringComparer.OrdinalIgnoreCase)
+        Dim mapped = Mappings.Tables()
+        Assert.NotEmpty(mapped)
+        For Each table In mapped
+            Assert.True(created.ContainsKey(table.Key), "no table " & table.Key)
+            Dim definition = created(table.Key).Definition
+            Dim columns = definition.ColumnDefinitions.ToDictionary(Function(c) c.ColumnIdentifier.Value, StringComparer.OrdinalIgnoreCase)
+            Dim key = definition.TableConstraints.OfType(Of UniqueConstraintDefinition).Where(Function(c) c.IsPrimaryKey).
+                SelectMany(Function(c) c.Columns.Select(Function(k) k.Column.MultiPartIdentifier.Identifiers.Last.Value)).ToList
+            For Each column In table.Value
+                Assert.True(columns.ContainsKey(column.Name), $"no column {table.Key}.{column.Name}")
+                Assert.True(column.IsPrimaryKey = key.Contains(column.Name, StringComparer.OrdinalIgnoreCase), $"primary key {table.Key}.{column.Name}")
+                If column.IsDbGenerated Then Assert.True(columns(column.Name).IdentityOptions IsNot Nothing, $"identity {table.Key}.{column.Name}")
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CreateSPScriptHoldsEveryCalledProcedureWithTheParametersItsCallersPass()
+        Dim created = All(Of ProcedureStatementBody)(Parse("CreateSPScript", Scripts()("CreateSPScript"))).
+            ToDictionary(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value.Trim(), StringComparer.OrdinalIgnoreCase)
+        Dim called = Mappings.Procedures()
+        Assert.Contains("SPLogin", called.Keys)
+        Assert.Contains("SaveAdjustmentWithSP", called.Keys)
+        For Each procedure In called
+            Assert.True(created.ContainsKey(procedure.Key), "no procedure " & procedure.Key)
+            Dim declared = created(procedure.Key).Parameters.Select(Function(p) p.VariableName.Value).ToList
+            For Each parameter In procedure.Value
+                Assert.True(declared.Contains(parameter, StringComparer.OrdinalIgnoreCase), $"{procedure.Key} lacks {parameter}")
+            Next
+        Next
+    End Sub
+
+    ''' <summary>The callers put names and paths in place of these marks as text before they run the script.</summary>
+    <Theory>
+    <InlineData("CreateDBScript", "@dbname=Shop|@path=C:\Data\Shop", "Shop", "C:\Data\Shop.mdf|C:\Data\Shop_log.ldf")>
+    <InlineData("AttachScript", "@dbname=Shop|@mdfpath=C:\Data\Shop.mdf|@ldfpath=C:\Data\Shop_log.ldf", "Shop", "C:\Data\Shop.mdf|C:\Data\Shop_log.ldf")>
+    <InlineData("DropDatabase", "@dbname=Shop", "Shop", "Shop")>
+    <InlineData("CreateNewDatabase", "@path=C:\Data\tmpShop", "", "C:\Data\tmpShop")>
+    Public Sub DatabaseScriptsTakeTheNamesTheirCallersPutIn(resource As String, marks As String, database As String, literals As String)
+        Dim sql = Scripts()(resource)
+        For Each mark In marks.Split("|"c)
+            Dim pair = mark.Split("="c)
+            Assert.Contains(pair(0), sql)
+            sql = sql.Replace(pair(0), pair(1))
+        Next
+        Dim tree = Parse(resource, sql)
+        If database <> "" Then
+            Dim names = All(Of CreateDatabaseStatement)(tree).Select(Function(s) s.DatabaseName.Value).
+                Concat(All(Of DropDatabaseStatement)(tree).SelectMany(Function(s) s.Databases.Select(Function(d) d.Value)))
+            Assert.Equal({database}, names.Distinct())
+        End If
+        Dim strings = All(Of StringLiteral)(tree).Select(Function(s) s.Value).ToList
+        For Each literal In literals.Split("|"c)
+            Assert.Contains(literal, strings)
+        Next
+        If resource = "AttachScript" Then Assert.Equal(AttachMode.Attach, All(Of CreateDatabaseStatement)(tree).Single.AttachMode)
+    End Sub
+
+    <Fact>
+    Public Sub LicenceValidateReadsOnlyTheParametersItsCallersPass()
+        Dim tree = Parse("LicenceValidate", Scripts()("LicenceValidate"))
+        Dim passed = Regex.Matches(File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "CreateDBForm.vb")), "New SqlParameter\(""(@\w+)""").
+            Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList
+        Dim declared = All(Of DeclareVariableElement)(tree).Select(Function(d) d.VariableName.Value).ToList
+        Dim used = All(Of VariableReference)(tree).Select(Function(v) v.Name).Distinct.ToList
+        Assert.Contains("@License", passed)
+        Assert.Contains("@License", used)
+        For Each name In used
+            Assert.True(passed.Contains(name, StringComparer.OrdinalIgnoreCase) Xor declared.Contains(name, StringComparer.OrdinalIgnoreCase), name & " is neither passed nor declared once")
+        Next
+    End Sub
+End Class
