@@ -34,11 +34,11 @@ Public Class Mappings
 
     Private Const Attr As String = "<\s*(?:Global\.)?(?:System\.Data\.Linq\.Mapping\.)?"
     Private Shared ReadOnly TableRe As New Regex(Attr & "Table(?:Attribute)?\s*\((?<args>[^)]*)\)", RegexOptions.IgnoreCase)
-    Private Shared ReadOnly ClassRe As New Regex("^[ \t]*(?:<[^\r\n]*>[ \t]*)?(?:(?:Partial|Public|Friend|Private|Protected|MustInherit|NotInheritable)\s+)*(?<kw>Class|Structure)\s+\[?\w+", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
+    Private Shared ReadOnly ClassRe As New Regex("^[ \t]*(?:<[^\r\n]*>[ \t]*)?(?:(?:Partial|Public|Friend|Private|Protected|MustInherit|NotInheritable)\s+)*(?<kw>Class|Structure)\s+\[?(?<cls>\w+)", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
     Private Shared ReadOnly ColumnRe As New Regex(Attr & "Column(?:Attribute)?\s*\((?<args>(?:[^()""]|""[^""]*""|\([^)]*\))*)\)\s*>(?:\s*_?\s*<[^>]*>)*\s*_?\s*[^\r\n]*?\bProperty\s+\[?(?<prop>\w+)", RegexOptions.IgnoreCase)
 
-    ''' <summary>Table name (without dbo.) to its mapped columns.</summary>
-    Public Shared Function Tables() As Dictionary(Of String, List(Of MappedColumn))
+    ''' <summary>Table name (without dbo.) to its mapped columns; classes, when given, gets each mapped class's table.</summary>
+    Public Shared Function Tables(Optional classes As Dictionary(Of String, String) = Nothing) As Dictionary(Of String, List(Of MappedColumn))
         Dim result As New Dictionary(Of String, List(Of MappedColumn))(StringComparer.OrdinalIgnoreCase)
         For Each file In SourceFiles("001_ZENTAVIO")
             Dim text = IO.File.ReadAllText(file)
@@ -57,6 +57,7 @@ Public Class Mappings
                         current = Nothing
                         If pendingTable IsNot Nothing Then
                             Dim name = pendingTable.Split("."c).Last()
+                            If classes IsNot Nothing Then classes(mark.Item3.Groups("cls").Value) = name
                             If Not result.TryGetValue(name, current) Then
                                 current = New List(Of MappedColumn)
                                 result(name) = current
@@ -80,19 +81,21 @@ Public Class Mappings
     ''' <summary>
     ''' Procedure name to the parameters its callers pass: the FunctionAttribute methods of ZENTAVIO (ParameterAttribute
     ''' name or argument name) and every name called with CommandType.StoredProcedure in any part (system procedures sp_*
-    ''' aside), with the SqlParameter names set up in the calling method before the call.
+    ''' aside), with the SqlParameter names set up in the calling method before the call; methods, when given, gets each
+    ''' FunctionAttribute method's procedure.
     ''' </summary>
-    Public Shared Function Procedures() As Dictionary(Of String, HashSet(Of String))
+    Public Shared Function Procedures(Optional methods As Dictionary(Of String, String) = Nothing) As Dictionary(Of String, HashSet(Of String))
         Dim result As New Dictionary(Of String, HashSet(Of String))(StringComparer.OrdinalIgnoreCase)
         Dim add = Sub(name As String, parameter As String)
                       name = name.Trim().Split("."c).Last()
                       If Not result.ContainsKey(name) Then result(name) = New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
                       If parameter IsNot Nothing Then result(name).Add(parameter)
                   End Sub
-        Dim functionRe As New Regex(Attr & "Function(?:Attribute)?\s*\(\s*Name\s*:=\s*""(?<name>[^""]+)""\s*\)\s*>(?:\s*_?\s*<[^>]*>)*\s*_?\s*Public\s+Function\s+\w+\((?<args>[^\r\n]*)\)\s+As", RegexOptions.IgnoreCase)
+        Dim functionRe As New Regex(Attr & "Function(?:Attribute)?\s*\(\s*Name\s*:=\s*""(?<name>[^""]+)""\s*\)\s*>(?:\s*_?\s*<[^>]*>)*\s*_?\s*Public\s+Function\s+(?<method>\w+)\((?<args>[^\r\n]*)\)\s+As", RegexOptions.IgnoreCase)
         For Each file In SourceFiles("001_ZENTAVIO")
             For Each m As Match In functionRe.Matches(IO.File.ReadAllText(file))
                 add(m.Groups("name").Value, Nothing)
+                If methods IsNot Nothing Then methods(m.Groups("method").Value) = m.Groups("name").Value.Trim().Split("."c).Last()
                 For Each p As Match In Regex.Matches(m.Groups("args").Value, "(?:ParameterAttribute\((?:Name:=""(?<pname>\w+)"")?[^)]*\)>\s*)?ByVal\s+(?<arg>\w+)")
                     add(m.Groups("name").Value, "@" & If(p.Groups("pname").Success, p.Groups("pname").Value, p.Groups("arg").Value))
                 Next
@@ -129,6 +132,9 @@ Public Class Mappings
                         Next
                     End If
                     windowStart = m.Index
+                Next
+                For Each m As Match In Regex.Matches(text, """exec\s+(\w+)""", RegexOptions.IgnoreCase)
+                    If Not m.Groups(1).Value.StartsWith("sp_", StringComparison.OrdinalIgnoreCase) Then add(m.Groups(1).Value, Nothing)
                 Next
             Next
         Next

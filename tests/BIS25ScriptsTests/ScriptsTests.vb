@@ -96,6 +96,29 @@ Public Class ScriptsTests
         Next
     End Sub
 
+    ''' <summary>Query.SelectLoadDetailUsingSP reads each FunctionAttribute procedure's result sets in turn as entity types.</summary>
+    <Fact>
+    Public Sub LoadProceduresReturnTheResultSetsTheirCallerReadsInItsOrder()
+        Dim procedures = All(Of ProcedureStatementBody)(Parse("CreateSPScript", Scripts()("CreateSPScript"))).
+            ToDictionary(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value.Trim(), StringComparer.OrdinalIgnoreCase)
+        Dim methods As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        Dim classes As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        Mappings.Procedures(methods)
+        Mappings.Tables(classes)
+        Dim reader = File.ReadAllText(Path.Combine(Mappings.Root, "001_ZENTAVIO", "src", "AlriVio", "Query.4.vb"))
+        Dim branches = Regex.Matches(reader, "DC\.(\w+MultiResult)\(").Cast(Of Match).ToList
+        Assert.NotEmpty(branches)
+        For i = 0 To branches.Count - 1
+            Dim upTo = If(i + 1 < branches.Count, branches(i + 1).Index, reader.Length)
+            Dim read = Regex.Matches(reader.Substring(branches(i).Index, upTo - branches(i).Index), "GetResult\(Of \[?(\w+)\]?\)").
+                Cast(Of Match).Select(Function(m) classes(m.Groups(1).Value)).ToList
+            Dim procedure = procedures(methods(branches(i).Groups(1).Value))
+            Dim selected = All(Of SelectStatement)(procedure).
+                Select(Function(q) CType(CType(q.QueryExpression, QuerySpecification).FromClause.TableReferences.Single, NamedTableReference).SchemaObject.BaseIdentifier.Value).ToList
+            Assert.Equal(read, selected, StringComparer.OrdinalIgnoreCase)
+        Next
+    End Sub
+
     ''' <summary>The callers put names and paths in place of these marks as text before they run the script.</summary>
     <Theory>
     <InlineData("CreateDBScript", "@dbname=Shop|@path=C:\Data\Shop", "Shop", "C:\Data\Shop.mdf|C:\Data\Shop_log.ldf")>

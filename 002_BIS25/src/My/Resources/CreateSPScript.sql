@@ -2734,6 +2734,14 @@ BEGIN
 END
 GO
 
+CREATE OR ALTER PROCEDURE [dbo].[ProductChecked]
+AS
+BEGIN
+    SET NOCOUNT ON;
+    SELECT CAST(0 AS Bit) AS [IsChecked], [ProductID], [ProductNo], [ProductName] FROM [dbo].[Products];
+END
+GO
+
 CREATE OR ALTER PROCEDURE [dbo].[SaveAdjustmentWithSP]
     @AdjNo Char(10) = NULL,
     @QuickCalc Bit = NULL
@@ -2970,7 +2978,6 @@ END
 GO
 
 CREATE OR ALTER PROCEDURE [dbo].[RecalcTempCOGS]
-
 AS
 BEGIN
     SET NOCOUNT ON;
