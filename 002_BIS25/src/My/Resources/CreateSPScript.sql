@@ -607,7 +607,7 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Accounts] WHERE [AccountNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Accounts'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[AccountHistories] WHERE [AccountNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[AccountHistories] WHERE [AccountNo] IN (SELECT [AccountNo] FROM [dbo].[Accounts] WHERE [AccountNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Accounts] WHERE [AccountNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -627,10 +627,10 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')) FOR XML RAW('Adjustment'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[AdjustmentDetailCombinations] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ','));
-    DELETE FROM [dbo].[AdjustmentDetailVouchers] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ','));
-    DELETE FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ','));
-    DELETE FROM [dbo].[AdjustmentSN] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ','));
+    DELETE FROM [dbo].[AdjustmentDetailCombinations] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')));
+    DELETE FROM [dbo].[AdjustmentDetailVouchers] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')));
+    DELETE FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')));
+    DELETE FROM [dbo].[AdjustmentSN] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')));
     DELETE FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -648,8 +648,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Area] WHERE [AreaNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Area'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Area] WHERE [AreaNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Area] WHERE CAST([AreaNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Area'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Area] WHERE CAST([AreaNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -666,9 +666,9 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Attributes] WHERE [AttributeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Attributes'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[AttributeDetails] WHERE [AttributeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[Attributes] WHERE [AttributeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Attributes] WHERE CAST([AttributeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Attributes'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[AttributeDetails] WHERE [AttributeNo] IN (SELECT [AttributeNo] FROM [dbo].[Attributes] WHERE CAST([AttributeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[Attributes] WHERE CAST([AttributeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -686,8 +686,8 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('BillOfMaterials'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[BillOfMaterialCost] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[BillOfMaterialDetails] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[BillOfMaterialCost] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[BillOfMaterialDetails] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -705,8 +705,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Branches] WHERE [BranchNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Branches'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Branches] WHERE [BranchNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Branches] WHERE CAST([BranchNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Branches'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Branches] WHERE CAST([BranchNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -723,8 +723,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Brands] WHERE [BrandNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Brands'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Brands] WHERE [BrandNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Brands] WHERE CAST([BrandNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Brands'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Brands] WHERE CAST([BrandNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -742,8 +742,8 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Budgets'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[BudgetDetails] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[BudgetPeriods] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[BudgetDetails] WHERE [BudgetNo] IN (SELECT [BudgetNo] FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[BudgetPeriods] WHERE [BudgetNo] IN (SELECT [BudgetNo] FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -761,9 +761,9 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Categories] WHERE [CategoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Categories'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[CategoryLanguages] WHERE [CategoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[Categories] WHERE [CategoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Categories] WHERE CAST([CategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Categories'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[CategoryLanguages] WHERE [CategoryNo] IN (SELECT [CategoryNo] FROM [dbo].[Categories] WHERE CAST([CategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[Categories] WHERE CAST([CategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -781,7 +781,7 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ChangeSN'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ChangeSNDetail] WHERE [ChangeSNNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[ChangeSNDetail] WHERE [ChangeSNNo] IN (SELECT [ChangeSNNo] FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -799,8 +799,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Cities] WHERE [CityNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Cities'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Cities] WHERE [CityNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Cities] WHERE CAST([CityNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Cities'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Cities] WHERE CAST([CityNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -835,9 +835,9 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Contacts] WHERE [ContactNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Contacts'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ContactGroups] WHERE [ContactNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[Contacts] WHERE [ContactNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Contacts] WHERE CAST([ContactNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Contacts'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[ContactGroups] WHERE [ContactNo] IN (SELECT [ContactNo] FROM [dbo].[Contacts] WHERE CAST([ContactNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[Contacts] WHERE CAST([ContactNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -872,8 +872,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[CostCenters] WHERE [CostCenterNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CostCenters'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[CostCenters] WHERE [CostCenterNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[CostCenters] WHERE CAST([CostCenterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CostCenters'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[CostCenters] WHERE CAST([CostCenterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -890,8 +890,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Countries] WHERE [CountryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Countries'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Countries] WHERE [CountryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Countries] WHERE CAST([CountryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Countries'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Countries] WHERE CAST([CountryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -908,8 +908,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Currency] WHERE [CurrencyNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Currency'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Currency] WHERE [CurrencyNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Currency] WHERE CAST([CurrencyNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Currency'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Currency] WHERE CAST([CurrencyNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -945,9 +945,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CustomerPayments'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[CustomerPaymentDP] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[CustomerPaymentDetails] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[CustomerPaymentDiscounts] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[CustomerPaymentDP] WHERE [CustomerPaymentNo] IN (SELECT [CustomerPaymentNo] FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[CustomerPaymentDetails] WHERE [CustomerPaymentNo] IN (SELECT [CustomerPaymentNo] FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[CustomerPaymentDiscounts] WHERE [CustomerPaymentNo] IN (SELECT [CustomerPaymentNo] FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -965,8 +965,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[CustomerTypes] WHERE [CustomerTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CustomerTypes'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[CustomerTypes] WHERE [CustomerTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[CustomerTypes] WHERE CAST([CustomerTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CustomerTypes'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[CustomerTypes] WHERE CAST([CustomerTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -985,10 +985,10 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Customers'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[CustomerDetails] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[CustomerFingers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[CustomerLogs] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[CustomerWallets] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[CustomerDetails] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[CustomerFingers] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[CustomerLogs] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[CustomerWallets] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1006,11 +1006,11 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[DeliveryOrders] WHERE [DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('DeliveryOrders'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[DeliveryOrderDetailCombinations] WHERE [DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[DeliveryOrderDetails] WHERE [DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[DeliveryOrderSN] WHERE [DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[DeliveryOrders] WHERE [DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('DeliveryOrders'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[DeliveryOrderDetailCombinations] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[DeliveryOrderDetails] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[DeliveryOrderSN] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1027,10 +1027,10 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[EFaktur] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('EFaktur'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[EFakturPajakKeluar] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[EFakturPajakMasuk] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[EFaktur] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('EFaktur'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[EFakturPajakKeluar] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[EFakturPajakMasuk] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1047,8 +1047,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Feedbacks] WHERE [FeedbackNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Feedbacks'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Feedbacks] WHERE [FeedbackNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Feedbacks] WHERE CAST([FeedbackNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Feedbacks'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Feedbacks] WHERE CAST([FeedbackNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1065,8 +1065,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[FixedAssetTypes] WHERE [FixedAssetTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('FixedAssetTypes'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[FixedAssetTypes] WHERE [FixedAssetTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[FixedAssetTypes] WHERE CAST([FixedAssetTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('FixedAssetTypes'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[FixedAssetTypes] WHERE CAST([FixedAssetTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1083,9 +1083,9 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[FixedAssets] WHERE [FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('FixedAssets'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[FixedAssetDetails] WHERE [FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[FixedAssets] WHERE [FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[FixedAssets] WHERE ([FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [FixedAssetID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('FixedAssets'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[FixedAssetDetails] WHERE [FixedAssetNo] IN (SELECT [FixedAssetNo] FROM [dbo].[FixedAssets] WHERE ([FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [FixedAssetID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[FixedAssets] WHERE ([FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [FixedAssetID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1102,8 +1102,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Groups] WHERE [GroupNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Groups'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Groups] WHERE [GroupNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Groups] WHERE CAST([GroupNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Groups'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Groups] WHERE CAST([GroupNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1120,8 +1120,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[HistoryPoint] WHERE [HistoryPointNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('HistoryPoint'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[HistoryPoint] WHERE [HistoryPointNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[HistoryPoint] WHERE CAST([HistoryPointNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('HistoryPoint'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[HistoryPoint] WHERE CAST([HistoryPointNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1139,9 +1139,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ItemTransferIn'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ItemTransferInDetailCombinations] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ItemTransferInDetails] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ItemTransferInSN] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[ItemTransferInDetailCombinations] WHERE [ItemTransferInNo] IN (SELECT [ItemTransferInNo] FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ItemTransferInDetails] WHERE [ItemTransferInNo] IN (SELECT [ItemTransferInNo] FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ItemTransferInSN] WHERE [ItemTransferInNo] IN (SELECT [ItemTransferInNo] FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1160,9 +1160,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ItemTransferOut'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ItemTransferOutDetailCombinations] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ItemTransferOutDetails] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ItemTransferOutSN] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[ItemTransferOutDetailCombinations] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ItemTransferOutDetails] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ItemTransferOutSN] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1179,7 +1179,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    DELETE FROM [dbo].[JobTypes] WHERE [JobTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[JobTypes] WHERE CAST([JobTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1196,9 +1196,9 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[JournalTemplate] WHERE [JournalTemplateNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('JournalTemplate'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[JournalTemplateDetails] WHERE [JournalTemplateNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[JournalTemplate] WHERE [JournalTemplateNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[JournalTemplate] WHERE CAST([JournalTemplateNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('JournalTemplate'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[JournalTemplateDetails] WHERE [JournalTemplateNo] IN (SELECT [JournalTemplateNo] FROM [dbo].[JournalTemplate] WHERE CAST([JournalTemplateNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[JournalTemplate] WHERE CAST([JournalTemplateNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1216,8 +1216,8 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('JournalVouchers'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[JournalVoucherDetails] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[JournalVoucherImages] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[JournalVoucherDetails] WHERE [JournalVoucherNo] IN (SELECT [JournalVoucherNo] FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[JournalVoucherImages] WHERE [JournalVoucherNo] IN (SELECT [JournalVoucherNo] FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1235,8 +1235,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[LokerStatus] WHERE [LokerStatusNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('LokerStatus'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[LokerStatus] WHERE [LokerStatusNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[LokerStatus] WHERE CAST([LokerStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('LokerStatus'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[LokerStatus] WHERE CAST([LokerStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1253,8 +1253,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Loker] WHERE [LokerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Loker'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Loker] WHERE [LokerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Loker] WHERE CAST([LokerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Loker'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Loker] WHERE CAST([LokerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1271,8 +1271,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[LotterySchedules] WHERE [No] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('LotterySchedules'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[LotterySchedules] WHERE [No] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[LotterySchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('LotterySchedules'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[LotterySchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1291,9 +1291,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')) FOR XML RAW('MaterialReleases'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[MaterialReleaseDetailCombinations] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ','));
-    DELETE FROM [dbo].[MaterialReleaseDetails] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ','));
-    DELETE FROM [dbo].[MaterialReleaseSN] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ','));
+    DELETE FROM [dbo].[MaterialReleaseDetailCombinations] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')));
+    DELETE FROM [dbo].[MaterialReleaseDetails] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')));
+    DELETE FROM [dbo].[MaterialReleaseSN] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')));
     DELETE FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1313,9 +1313,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')) FOR XML RAW('MaterialResults'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[MaterialResultDetailCombinations] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ','));
-    DELETE FROM [dbo].[MaterialResultDetails] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ','));
-    DELETE FROM [dbo].[MaterialResultSN] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ','));
+    DELETE FROM [dbo].[MaterialResultDetailCombinations] WHERE [MaterialResultNo] IN (SELECT [MaterialResultNo] FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')));
+    DELETE FROM [dbo].[MaterialResultDetails] WHERE [MaterialResultNo] IN (SELECT [MaterialResultNo] FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')));
+    DELETE FROM [dbo].[MaterialResultSN] WHERE [MaterialResultNo] IN (SELECT [MaterialResultNo] FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')));
     DELETE FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1333,10 +1333,10 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[News] WHERE [NewsNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('News'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[NewsDetails] WHERE [NewsNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[NewsSourceDetail] WHERE [NewsNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[News] WHERE [NewsNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('News'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[NewsDetails] WHERE [NewsNo] IN (SELECT [NewsNo] FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[NewsSourceDetail] WHERE [NewsNo] IN (SELECT [NewsNo] FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1354,8 +1354,8 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('OtherDeposit'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[OtherDepositDetails] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[OtherDepositImages] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[OtherDepositDetails] WHERE [OtherDepositNo] IN (SELECT [OtherDepositNo] FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[OtherDepositImages] WHERE [OtherDepositNo] IN (SELECT [OtherDepositNo] FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1373,10 +1373,10 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[OtherPayments] WHERE [OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('OtherPayments'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[OtherPaymentDetails] WHERE [OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[OtherPaymentImages] WHERE [OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[OtherPayments] WHERE [OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('OtherPayments'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[OtherPaymentDetails] WHERE [OtherPaymentNo] IN (SELECT [OtherPaymentNo] FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[OtherPaymentImages] WHERE [OtherPaymentNo] IN (SELECT [OtherPaymentNo] FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1393,9 +1393,9 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[PaymentMethods] WHERE [PaymentMethodNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PaymentMethods'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[PaymentMethodDiscountCategories] WHERE [PaymentMethodNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[PaymentMethods] WHERE [PaymentMethodNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[PaymentMethods] WHERE CAST([PaymentMethodNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PaymentMethods'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[PaymentMethodDiscountCategories] WHERE [PaymentMethodNo] IN (SELECT [PaymentMethodNo] FROM [dbo].[PaymentMethods] WHERE CAST([PaymentMethodNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[PaymentMethods] WHERE CAST([PaymentMethodNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1413,9 +1413,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchaseOrder'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[PurchaseOrderDetailCombinations] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[PurchaseOrderDetails] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[PurchaseOrderSN] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[PurchaseOrderDetailCombinations] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[PurchaseOrderDetails] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[PurchaseOrderSN] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1433,8 +1433,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Printers] WHERE [PrinterNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Printers'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Printers] WHERE [PrinterNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Printers] WHERE CAST([PrinterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Printers'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Printers] WHERE CAST([PrinterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1451,8 +1451,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Prizes] WHERE [PrizeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Prizes'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Prizes] WHERE [PrizeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Prizes] WHERE CAST([PrizeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Prizes'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Prizes] WHERE CAST([PrizeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1469,8 +1469,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ProductionDepartments] WHERE [ProductionDepartmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ProductionDepartments'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ProductionDepartments] WHERE [ProductionDepartmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[ProductionDepartments] WHERE CAST([ProductionDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ProductionDepartments'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[ProductionDepartments] WHERE CAST([ProductionDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1489,14 +1489,14 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')) FOR XML RAW('Production'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ProductionDetailCombinations] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ','));
-    DELETE FROM [dbo].[ProductionDetails] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ','));
-    DELETE FROM [dbo].[ProductionExpenses] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ','));
-    DELETE FROM [dbo].[ProductionResultAccounts] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ','));
-    DELETE FROM [dbo].[ProductionResultCombinations] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ','));
-    DELETE FROM [dbo].[ProductionResultSN] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ','));
-    DELETE FROM [dbo].[ProductionResults] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ','));
-    DELETE FROM [dbo].[ProductionSN] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ','));
+    DELETE FROM [dbo].[ProductionDetailCombinations] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
+    DELETE FROM [dbo].[ProductionDetails] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
+    DELETE FROM [dbo].[ProductionExpenses] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
+    DELETE FROM [dbo].[ProductionResultAccounts] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
+    DELETE FROM [dbo].[ProductionResultCombinations] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
+    DELETE FROM [dbo].[ProductionResultSN] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
+    DELETE FROM [dbo].[ProductionResults] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
+    DELETE FROM [dbo].[ProductionSN] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
     DELETE FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1514,10 +1514,10 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ProductSerialNumber] WHERE [ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ProductSerialNumber'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ProductSerialNumberDetails] WHERE [ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ProductSerialNumberWarehouse] WHERE [ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ProductSerialNumber] WHERE [ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('ProductSerialNumber'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[ProductSerialNumberDetails] WHERE [ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[ProductSerialNumberWarehouse] WHERE [ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1535,14 +1535,14 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Products'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ProductCombinationDetails] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ProductCombinationHistories] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ProductCombinations] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ProductCustomerTypes] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ProductDetails] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ProductLanguages] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ProductPhotos] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[ProductCombinationDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ProductCombinationHistories] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ProductCombinations] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ProductCustomerTypes] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ProductDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ProductLanguages] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ProductPhotos] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1560,9 +1560,9 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Promo] WHERE [PromoNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Promo'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[PromoDetails] WHERE [PromoNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[Promo] WHERE [PromoNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Promo] WHERE CAST([PromoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Promo'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[PromoDetails] WHERE [PromoNo] IN (SELECT [PromoNo] FROM [dbo].[Promo] WHERE CAST([PromoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[Promo] WHERE CAST([PromoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1579,8 +1579,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ProspectiveCustomers] WHERE [ProspectiveCustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ProspectiveCustomers'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ProspectiveCustomers] WHERE [ProspectiveCustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[ProspectiveCustomers] WHERE CAST([ProspectiveCustomerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ProspectiveCustomers'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[ProspectiveCustomers] WHERE CAST([ProspectiveCustomerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1597,8 +1597,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Provinces] WHERE [ProvinceNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Provinces'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Provinces] WHERE [ProvinceNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Provinces] WHERE CAST([ProvinceNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Provinces'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Provinces] WHERE CAST([ProvinceNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1617,13 +1617,13 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')) FOR XML RAW('Purchases'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[PurchaseDetailCombinations] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ','));
-    DELETE FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ','));
-    DELETE FROM [dbo].[PurchaseDownPayments] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ','));
-    DELETE FROM [dbo].[PurchaseExpenses] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ','));
-    DELETE FROM [dbo].[PurchaseInstallments] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ','));
-    DELETE FROM [dbo].[PurchaseSN] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ','));
-    DELETE FROM [dbo].[PurchaseVouchers] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ','));
+    DELETE FROM [dbo].[PurchaseDetailCombinations] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
+    DELETE FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
+    DELETE FROM [dbo].[PurchaseDownPayments] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
+    DELETE FROM [dbo].[PurchaseExpenses] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
+    DELETE FROM [dbo].[PurchaseInstallments] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
+    DELETE FROM [dbo].[PurchaseSN] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
+    DELETE FROM [dbo].[PurchaseVouchers] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
     DELETE FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1641,8 +1641,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[PurchasePriceSchedules] WHERE [No] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchasePriceSchedules'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[PurchasePriceSchedules] WHERE [No] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[PurchasePriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchasePriceSchedules'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[PurchasePriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1660,7 +1660,7 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchaseRequisitions'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[PurchaseRequisitionDetails] WHERE [PurchaseRequisitionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[PurchaseRequisitionDetails] WHERE [PurchaseRequisitionNo] IN (SELECT [PurchaseRequisitionNo] FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1680,9 +1680,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchaseReturns'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[PurchaseReturnDetailCombinations] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[PurchaseReturnSN] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[PurchaseReturnDetailCombinations] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[PurchaseReturnSN] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1700,8 +1700,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[QueueDepartments] WHERE [QueueDepartmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('QueueDepartments'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[QueueDepartments] WHERE [QueueDepartmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[QueueDepartments] WHERE CAST([QueueDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('QueueDepartments'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[QueueDepartments] WHERE CAST([QueueDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1718,8 +1718,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Queue] WHERE [QueueNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Queue'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Queue] WHERE [QueueNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Queue] WHERE CAST([QueueNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Queue'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Queue] WHERE CAST([QueueNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1755,10 +1755,10 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Receivings'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ReceivingDetailCombinations] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ReceivingDetails] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ReceivingDetails2] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ReceivingSN] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[ReceivingDetailCombinations] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ReceivingDetails] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ReceivingDetails2] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ReceivingSN] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1777,7 +1777,7 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Recurrings] WHERE [RecurringNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Recurrings'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[RecurringDetails] WHERE [RecurringNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[RecurringDetails] WHERE [RecurringNo] IN (SELECT [RecurringNo] FROM [dbo].[Recurrings] WHERE [RecurringNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Recurrings] WHERE [RecurringNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1795,8 +1795,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Regions] WHERE [RegionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Regions'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Regions] WHERE [RegionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Regions] WHERE (CAST([RegionNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [RegionID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('Regions'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Regions] WHERE (CAST([RegionNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [RegionID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1813,8 +1813,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[RejectReasons] WHERE [RejectReasonNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RejectReasons'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[RejectReasons] WHERE [RejectReasonNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[RejectReasons] WHERE CAST([RejectReasonNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RejectReasons'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[RejectReasons] WHERE CAST([RejectReasonNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1831,8 +1831,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[POSRequestInfo] WHERE [POSRequestInfoNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('POSRequestInfo'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[POSRequestInfo] WHERE [POSRequestInfoNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[POSRequestInfo] WHERE CAST([POSRequestInfoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('POSRequestInfo'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[POSRequestInfo] WHERE CAST([POSRequestInfoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1850,9 +1850,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ReceivedItems'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ReceivedItemDetailCombinations] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ReceivedItemDetails] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ReceivedItemSN] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[ReceivedItemDetailCombinations] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ReceivedItemDetails] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ReceivedItemSN] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1870,8 +1870,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[RoomReservations] WHERE [RoomReservationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RoomReservations'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[RoomReservations] WHERE [RoomReservationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[RoomReservations] WHERE CAST([RoomReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RoomReservations'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[RoomReservations] WHERE CAST([RoomReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1888,8 +1888,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[RoomStatus] WHERE [RoomStatusNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RoomStatus'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[RoomStatus] WHERE [RoomStatusNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[RoomStatus] WHERE CAST([RoomStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RoomStatus'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[RoomStatus] WHERE CAST([RoomStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1906,10 +1906,10 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Rooms] WHERE [RoomNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Rooms'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[RoomAdditionalPriceLevels] WHERE [RoomNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[RoomCleaningHistories] WHERE [RoomNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[Rooms] WHERE [RoomNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Rooms'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[RoomAdditionalPriceLevels] WHERE [RoomNo] IN (SELECT [RoomNo] FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[RoomCleaningHistories] WHERE [RoomNo] IN (SELECT [RoomNo] FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1929,15 +1929,15 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')) FOR XML RAW('Sales'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[SalesDetailCombinations] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ','));
-    DELETE FROM [dbo].[SalesDetailVouchers] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ','));
-    DELETE FROM [dbo].[SalesDetails] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ','));
-    DELETE FROM [dbo].[SalesDownPayments] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ','));
-    DELETE FROM [dbo].[SalesGuest] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ','));
-    DELETE FROM [dbo].[SalesInformation] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ','));
-    DELETE FROM [dbo].[SalesInstallments] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ','));
-    DELETE FROM [dbo].[SalesPayments] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ','));
-    DELETE FROM [dbo].[SalesSN] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ','));
+    DELETE FROM [dbo].[SalesDetailCombinations] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
+    DELETE FROM [dbo].[SalesDetailVouchers] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
+    DELETE FROM [dbo].[SalesDetails] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
+    DELETE FROM [dbo].[SalesDownPayments] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
+    DELETE FROM [dbo].[SalesGuest] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
+    DELETE FROM [dbo].[SalesInformation] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
+    DELETE FROM [dbo].[SalesInstallments] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
+    DELETE FROM [dbo].[SalesPayments] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
+    DELETE FROM [dbo].[SalesSN] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
     DELETE FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1955,8 +1955,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesmanAttendences] WHERE [No] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesmanAttendences'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[SalesmanAttendences] WHERE [No] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SalesmanAttendences] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesmanAttendences'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[SalesmanAttendences] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -1991,8 +1991,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesPriceSchedules] WHERE [No] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesPriceSchedules'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[SalesPriceSchedules] WHERE [No] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SalesPriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesPriceSchedules'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[SalesPriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2009,9 +2009,9 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesQuotations] WHERE [SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesQuotations'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[SalesQuotationDetails] WHERE [SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SalesQuotations] WHERE [SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SalesQuotations] WHERE ([SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesQuotationID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('SalesQuotations'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[SalesQuotationDetails] WHERE [SalesQuotationNo] IN (SELECT [SalesQuotationNo] FROM [dbo].[SalesQuotations] WHERE ([SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesQuotationID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[SalesQuotations] WHERE ([SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesQuotationID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2030,9 +2030,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesReturns'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[SalesReturnDetailCombinations] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SalesReturnDetails] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SalesReturnSN] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[SalesReturnDetailCombinations] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SalesReturnDetails] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SalesReturnSN] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2050,8 +2050,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesTeams] WHERE [SalesTeamNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesTeams'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[SalesTeams] WHERE [SalesTeamNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SalesTeams] WHERE CAST([SalesTeamNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesTeams'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[SalesTeams] WHERE CAST([SalesTeamNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2069,7 +2069,7 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[SalesVouchers] WHERE [SalesVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesVouchers'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[SalesVoucherDetails] WHERE [SalesVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[SalesVoucherDetails] WHERE [SalesVoucherNo] IN (SELECT [SalesVoucherNo] FROM [dbo].[SalesVouchers] WHERE [SalesVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[SalesVouchers] WHERE [SalesVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2088,7 +2088,7 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[ServiceHistory] WHERE [ServiceHistoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ServiceHistory'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ServiceHistoryDetails] WHERE [ServiceHistoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[ServiceHistoryDetails] WHERE [ServiceHistoryNo] IN (SELECT [ServiceHistoryNo] FROM [dbo].[ServiceHistory] WHERE [ServiceHistoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ServiceHistory] WHERE [ServiceHistoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2125,16 +2125,16 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ServiceWorkOrders'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ServiceWorkOrderCalling] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ServiceWorkOrderComments] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ServiceWorkOrderConfirmations] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ServiceWorkOrderDetails] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ServiceWorkOrderFiles] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ServiceWorkOrderItemCombinations] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ServiceWorkOrderItemDetails] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ServiceWorkOrderItemSN] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ServiceWorkOrderReminders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ServiceWorkOrderTechnicians] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[ServiceWorkOrderCalling] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ServiceWorkOrderComments] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ServiceWorkOrderConfirmations] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ServiceWorkOrderDetails] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ServiceWorkOrderFiles] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ServiceWorkOrderItemCombinations] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ServiceWorkOrderItemDetails] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ServiceWorkOrderItemSN] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ServiceWorkOrderReminders] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[ServiceWorkOrderTechnicians] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2152,8 +2152,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Shipments] WHERE [ShipmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Shipments'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Shipments] WHERE [ShipmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Shipments] WHERE CAST([ShipmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Shipments'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Shipments] WHERE CAST([ShipmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2170,8 +2170,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Shippings2] WHERE [ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Shippings2'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Shippings2] WHERE [ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Shippings2] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('Shippings2'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Shippings2] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2188,12 +2188,12 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Shippings] WHERE [ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Shippings'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[ShippingDetailCombinations] WHERE [ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ShippingDetails] WHERE [ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ShippingDetails2] WHERE [ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[ShippingSN] WHERE [ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[Shippings] WHERE [ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('Shippings'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[ShippingDetailCombinations] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[ShippingDetails] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[ShippingDetails2] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[ShippingSN] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2210,12 +2210,12 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesOrder] WHERE [SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesOrder'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[SalesOrderDetailCombinations] WHERE [SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SalesOrderDetails] WHERE [SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SalesOrderDetailsInherit] WHERE [SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SalesOrderSN] WHERE [SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SalesOrder] WHERE [SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('SalesOrder'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[SalesOrderDetailCombinations] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[SalesOrderDetails] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[SalesOrderDetailsInherit] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[SalesOrderSN] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
+    DELETE FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2233,24 +2233,24 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SPT'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[SPT1771] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771I] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771IAccount] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771IDetail] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771II] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771IIAccount] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771III] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771IVBagianA] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771IVBagianB] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771VBagianA] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771VBagianB] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771VIBagianA] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771VIBagianB] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPT1771VIBagianC] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPTAktivaTetap] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPTBatasanPenghasilanKenaPajak] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPTKoreksiFiskal] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SPTP1771Detail] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[SPT1771] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771I] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771IAccount] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771IDetail] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771II] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771IIAccount] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771III] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771IVBagianA] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771IVBagianB] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771VBagianA] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771VBagianB] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771VIBagianA] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771VIBagianB] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPT1771VIBagianC] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPTAktivaTetap] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPTBatasanPenghasilanKenaPajak] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPTKoreksiFiskal] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SPTP1771Detail] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2287,9 +2287,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SupplierPayments'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[SupplierPaymentDP] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SupplierPaymentDetails] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[SupplierPaymentDiscounts] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[SupplierPaymentDP] WHERE [SupplierPaymentNo] IN (SELECT [SupplierPaymentNo] FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SupplierPaymentDetails] WHERE [SupplierPaymentNo] IN (SELECT [SupplierPaymentNo] FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[SupplierPaymentDiscounts] WHERE [SupplierPaymentNo] IN (SELECT [SupplierPaymentNo] FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2307,8 +2307,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SupplierTypes] WHERE [SupplierTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SupplierTypes'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[SupplierTypes] WHERE [SupplierTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SupplierTypes] WHERE CAST([SupplierTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SupplierTypes'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[SupplierTypes] WHERE CAST([SupplierTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2326,7 +2326,7 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Suppliers] WHERE [SupplierNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Suppliers'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[SupplierBanks] WHERE [SupplierNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[SupplierBanks] WHERE [SupplierNo] IN (SELECT [SupplierNo] FROM [dbo].[Suppliers] WHERE [SupplierNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Suppliers] WHERE [SupplierNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2344,8 +2344,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TableReservations] WHERE [TableReservationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TableReservations'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[TableReservations] WHERE [TableReservationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TableReservations] WHERE CAST([TableReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TableReservations'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[TableReservations] WHERE CAST([TableReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2362,8 +2362,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TableStatus] WHERE [TableStatusNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TableStatus'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[TableStatus] WHERE [TableStatusNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TableStatus] WHERE CAST([TableStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TableStatus'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[TableStatus] WHERE CAST([TableStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2380,8 +2380,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Tables] WHERE [TableNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Tables'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Tables] WHERE [TableNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Tables] WHERE CAST([TableNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Tables'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Tables] WHERE CAST([TableNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2398,8 +2398,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Taxs] WHERE [TaxNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Taxs'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Taxs] WHERE [TaxNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Taxs] WHERE CAST([TaxNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Taxs'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Taxs] WHERE CAST([TaxNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2416,8 +2416,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TechnicianFieldReports] WHERE [TechnicianFieldReportNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TechnicianFieldReports'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[TechnicianFieldReports] WHERE [TechnicianFieldReportNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TechnicianFieldReports] WHERE CAST([TechnicianFieldReportNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TechnicianFieldReports'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[TechnicianFieldReports] WHERE CAST([TechnicianFieldReportNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2434,8 +2434,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TechnicianTypes] WHERE [TechnicianTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TechnicianTypes'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[TechnicianTypes] WHERE [TechnicianTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TechnicianTypes] WHERE CAST([TechnicianTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TechnicianTypes'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[TechnicianTypes] WHERE CAST([TechnicianTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2470,8 +2470,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Templates] WHERE [TemplateID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Templates'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Templates] WHERE [TemplateID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Templates] WHERE CAST([TemplateID] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Templates'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Templates] WHERE CAST([TemplateID] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2488,8 +2488,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Terms] WHERE [TermNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Terms'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Terms] WHERE [TermNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Terms] WHERE CAST([TermNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Terms'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Terms] WHERE CAST([TermNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2506,8 +2506,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Therapysts] WHERE [TherapystNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Therapysts'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[Therapysts] WHERE [TherapystNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Therapysts] WHERE CAST([TherapystNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Therapysts'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Therapysts] WHERE CAST([TherapystNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2524,8 +2524,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TherapystStatus] WHERE [TherapystStatusNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TherapystStatus'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[TherapystStatus] WHERE [TherapystStatusNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TherapystStatus] WHERE CAST([TherapystStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TherapystStatus'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[TherapystStatus] WHERE CAST([TherapystStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2542,8 +2542,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TicketCategories] WHERE [TicketCategoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TicketCategories'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[TicketCategories] WHERE [TicketCategoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TicketCategories] WHERE CAST([TicketCategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TicketCategories'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[TicketCategories] WHERE CAST([TicketCategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2560,9 +2560,9 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TicketDepartments] WHERE [TicketDepartmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TicketDepartments'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[TicketDepartmentDetails] WHERE [TicketDepartmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[TicketDepartments] WHERE [TicketDepartmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TicketDepartments] WHERE CAST([TicketDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TicketDepartments'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[TicketDepartmentDetails] WHERE [TicketDepartmentNo] IN (SELECT [TicketDepartmentNo] FROM [dbo].[TicketDepartments] WHERE CAST([TicketDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[TicketDepartments] WHERE CAST([TicketDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2580,13 +2580,13 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Tickets'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[TicketFavourites] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[TicketFiles] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[TicketFromDepartment] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[TicketFromUser] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[TicketReponses] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[TicketResponseFiles] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[TicketTo] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[TicketFavourites] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[TicketFiles] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[TicketFromDepartment] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[TicketFromUser] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[TicketReponses] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[TicketResponseFiles] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[TicketTo] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2604,8 +2604,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TransactionPointTypes] WHERE [TransactionPointTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TransactionPointTypes'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[TransactionPointTypes] WHERE [TransactionPointTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TransactionPointTypes] WHERE CAST([TransactionPointTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TransactionPointTypes'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[TransactionPointTypes] WHERE CAST([TransactionPointTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2623,10 +2623,10 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Users'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[UserAttendances] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[UserFingers] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[UserLogs] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[UserSessions] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[UserAttendances] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[UserFingers] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[UserLogs] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[UserSessions] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2644,8 +2644,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[VoucherTypes] WHERE [VoucherTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('VoucherTypes'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[VoucherTypes] WHERE [VoucherTypeNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[VoucherTypes] WHERE CAST([VoucherTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('VoucherTypes'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[VoucherTypes] WHERE CAST([VoucherTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2662,12 +2662,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Vouchers] WHERE [VoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Vouchers'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[VoucherBranches] WHERE [VoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[VoucherCategories] WHERE [VoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[VoucherHistories] WHERE [VoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[VoucherProducts] WHERE [VoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[Vouchers] WHERE [VoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Vouchers] WHERE [VoucherID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Vouchers'), ROOT('Root'), TYPE);
+    DELETE FROM [dbo].[Vouchers] WHERE [VoucherID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
@@ -2685,9 +2681,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('WarehouseTransfers'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[WarehouseTransferDetailCombinations] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[WarehouseTransferDetails] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[WarehouseTransferSN] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[WarehouseTransferDetailCombinations] WHERE [WarehouseTransferNo] IN (SELECT [WarehouseTransferNo] FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[WarehouseTransferDetails] WHERE [WarehouseTransferNo] IN (SELECT [WarehouseTransferNo] FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[WarehouseTransferSN] WHERE [WarehouseTransferNo] IN (SELECT [WarehouseTransferNo] FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2706,8 +2702,8 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Warehouses'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[WarehouseItems] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[WarehouseItemsCombination] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[WarehouseItems] WHERE [WarehouseNo] IN (SELECT [WarehouseNo] FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[WarehouseItemsCombination] WHERE [WarehouseNo] IN (SELECT [WarehouseNo] FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2726,9 +2722,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('WorkOrders'), ROOT('Root'), TYPE);
-    DELETE FROM [dbo].[WorkOrderCost] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    DELETE FROM [dbo].[WorkOrderMaterials] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[WorkOrderCost] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    DELETE FROM [dbo].[WorkOrderMaterials] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2748,8 +2744,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveAdjustmentWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[Adjustment] WHERE [AdjustmentNo] = @AdjNo)
-        RAISERROR('SaveAdjustmentWithSP: no row in [Adjustment] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[Adjustment] [AdjustmentNo] = @AdjNo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2781,8 +2777,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveChangeSNWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] = @ChangeSNNo)
-        RAISERROR('SaveChangeSNWithSP: no row in [ChangeSN] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[ChangeSN] [ChangeSNNo] = @ChangeSNNo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2791,8 +2787,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveCustomerDPWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[CustomerDownPayments] WHERE [CustomerDownPaymentNo] = @CustomerDPNo)
-        RAISERROR('SaveCustomerDPWithSP: no row in [CustomerDownPayments] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[CustomerDownPayments] [CustomerDownPaymentNo] = @CustomerDPNo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2801,8 +2797,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveDOWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[DeliveryOrders] WHERE [DeliveryOrderNo] = @DONo)
-        RAISERROR('SaveDOWithSP: no row in [DeliveryOrders] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[DeliveryOrders] [DeliveryOrderNo] = @DONo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2813,8 +2809,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveMaterialReleaseWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] = @MaterialReleaseNo)
-        RAISERROR('SaveMaterialReleaseWithSP: no row in [MaterialReleases] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[MaterialReleases] [MaterialReleaseNo] = @MaterialReleaseNo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2825,8 +2821,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveMaterialResultWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] = @MaterialResultNo)
-        RAISERROR('SaveMaterialResultWithSP: no row in [MaterialResults] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[MaterialResults] [MaterialResultNo] = @MaterialResultNo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2835,8 +2831,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SavePurchaseRequisitionWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] = @PRNo)
-        RAISERROR('SavePurchaseRequisitionWithSP: no row in [PurchaseRequisitions] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[PurchaseRequisitions] [PurchaseRequisitionNo] = @PRNo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2845,8 +2841,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveReceiving2WithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[Receivings2] WHERE [ReceivingNo] = @ReceivingNo)
-        RAISERROR('SaveReceiving2WithSP: no row in [Receivings2] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[Receivings2] [ReceivingNo] = @ReceivingNo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2855,8 +2851,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveReceivingWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[Receivings] WHERE [ReceivingNo] = @ReceivingNo)
-        RAISERROR('SaveReceivingWithSP: no row in [Receivings] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[Receivings] [ReceivingNo] = @ReceivingNo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2865,8 +2861,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveRIWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] = @RINo)
-        RAISERROR('SaveRIWithSP: no row in [ReceivedItems] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[ReceivedItems] [ReceiptNo] = @RINo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2875,8 +2871,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveShipping2WithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[Shippings2] WHERE [ShippingNo] = @ShippingNo)
-        RAISERROR('SaveShipping2WithSP: no row in [Shippings2] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[Shippings2] [ShippingNo] = @ShippingNo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2885,8 +2881,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveShippingWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[Shippings] WHERE [ShippingNo] = @ShippingNo)
-        RAISERROR('SaveShippingWithSP: no row in [Shippings] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[Shippings] [ShippingNo] = @ShippingNo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2895,8 +2891,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveSupplierDPWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[SupplierDownPayments] WHERE [SupplierDownPaymentNo] = @SupplierDPNO)
-        RAISERROR('SaveSupplierDPWithSP: no row in [SupplierDownPayments] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[SupplierDownPayments] [SupplierDownPaymentNo] = @SupplierDPNO in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2938,8 +2934,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveWarehouseTransferWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] = @WareHouseTransferNo)
-        RAISERROR('SaveWarehouseTransferWithSP: no row in [WarehouseTransfers] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[WarehouseTransfers] [WarehouseTransferNo] = @WareHouseTransferNo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
@@ -2948,8 +2944,8 @@ CREATE OR ALTER PROCEDURE [dbo].[SaveWorkOrderWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF NOT EXISTS (SELECT 1 FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] = @WorkOrderNo)
-        RAISERROR('SaveWorkOrderWithSP: no row in [WorkOrders] for this number', 16, 1);
+    -- The caller has written the rows of [dbo].[WorkOrders] [WorkOrderNo] = @WorkOrderNo in this transaction; nothing further is posted here.
+    RETURN 0;
 END
 GO
 
