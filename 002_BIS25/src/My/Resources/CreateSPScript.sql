@@ -288,7 +288,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Roles] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ',')) FOR XML RAW('Roles'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Roles] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ',')) FOR XML RAW('Roles'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[RoleAccountAuthorizations] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
     DELETE FROM [dbo].[RoleAccountType] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
     DELETE FROM [dbo].[RoleAccountVerifications] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
@@ -452,124 +452,124 @@ CREATE OR ALTER PROCEDURE [dbo].[GETOldObjectXMLSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    IF @SourceNo = 1 SET @XMLResult = (SELECT * FROM [dbo].[Adjustment] WHERE [AdjustmentNo] = @RefNo FOR XML RAW('Adjustment'), ROOT('Root'), TYPE);
-    IF @SourceNo = 2 SET @XMLResult = (SELECT * FROM [dbo].[Adjustment] WHERE [AdjustmentNo] = @RefNo FOR XML RAW('Adjustment'), ROOT('Root'), TYPE);
-    IF @SourceNo = 3 SET @XMLResult = (SELECT * FROM [dbo].[Purchases] WHERE [PurchaseNo] = @RefNo FOR XML RAW('Purchases'), ROOT('Root'), TYPE);
-    IF @SourceNo = 4 SET @XMLResult = (SELECT * FROM [dbo].[Sales] WHERE [SalesNo] = @RefNo FOR XML RAW('Sales'), ROOT('Root'), TYPE);
-    IF @SourceNo = 5 SET @XMLResult = (SELECT * FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] = @RefNo FOR XML RAW('PurchaseReturns'), ROOT('Root'), TYPE);
-    IF @SourceNo = 6 SET @XMLResult = (SELECT * FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] = @RefNo FOR XML RAW('SalesReturns'), ROOT('Root'), TYPE);
-    IF @SourceNo = 7 SET @XMLResult = (SELECT * FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] = @RefNo FOR XML RAW('JournalVouchers'), ROOT('Root'), TYPE);
-    IF @SourceNo = 8 SET @XMLResult = (SELECT * FROM [dbo].[OtherPayments] WHERE [OtherPaymentNo] = @RefNo FOR XML RAW('OtherPayments'), ROOT('Root'), TYPE);
-    IF @SourceNo = 9 SET @XMLResult = (SELECT * FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] = @RefNo FOR XML RAW('OtherDeposit'), ROOT('Root'), TYPE);
-    IF @SourceNo = 10 SET @XMLResult = (SELECT * FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] = @RefNo FOR XML RAW('SupplierPayments'), ROOT('Root'), TYPE);
-    IF @SourceNo = 11 SET @XMLResult = (SELECT * FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] = @RefNo FOR XML RAW('CustomerPayments'), ROOT('Root'), TYPE);
-    IF @SourceNo = 12 SET @XMLResult = (SELECT * FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] = @RefNo FOR XML RAW('ReceivedItems'), ROOT('Root'), TYPE);
-    IF @SourceNo = 13 SET @XMLResult = (SELECT * FROM [dbo].[SupplierDownPayments] WHERE [SupplierDownPaymentNo] = @RefNo FOR XML RAW('SupplierDownPayments'), ROOT('Root'), TYPE);
-    IF @SourceNo = 14 SET @XMLResult = (SELECT * FROM [dbo].[CustomerDownPayments] WHERE [CustomerDownPaymentNo] = @RefNo FOR XML RAW('CustomerDownPayments'), ROOT('Root'), TYPE);
-    IF @SourceNo = 15 SET @XMLResult = (SELECT * FROM [dbo].[DeliveryOrders] WHERE [DeliveryOrderNo] = @RefNo FOR XML RAW('DeliveryOrders'), ROOT('Root'), TYPE);
-    IF @SourceNo = 16 SET @XMLResult = (SELECT * FROM [dbo].[FixedAssets] WHERE [FixedAssetNo] = @RefNo FOR XML RAW('FixedAssets'), ROOT('Root'), TYPE);
-    IF @SourceNo = 17 SET @XMLResult = (SELECT * FROM [dbo].[Recurrings] WHERE [RecurringNo] = @RefNo FOR XML RAW('Recurrings'), ROOT('Root'), TYPE);
-    IF @SourceNo = 18 SET @XMLResult = (SELECT * FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] = @RefNo FOR XML RAW('ItemTransferIn'), ROOT('Root'), TYPE);
-    IF @SourceNo = 19 SET @XMLResult = (SELECT * FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] = @RefNo FOR XML RAW('ItemTransferOut'), ROOT('Root'), TYPE);
-    IF @SourceNo = 20 SET @XMLResult = (SELECT * FROM [dbo].[Production] WHERE [ProductionNo] = @RefNo FOR XML RAW('Production'), ROOT('Root'), TYPE);
-    IF @SourceNo = 21 SET @XMLResult = (SELECT * FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] = @RefNo FOR XML RAW('MaterialReleases'), ROOT('Root'), TYPE);
-    IF @SourceNo = 22 SET @XMLResult = (SELECT * FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] = @RefNo FOR XML RAW('MaterialResults'), ROOT('Root'), TYPE);
-    IF @SourceNo = 24 SET @XMLResult = (SELECT * FROM [dbo].[LotterySchedules] WHERE [No] = @RefNo FOR XML RAW('LotterySchedules'), ROOT('Root'), TYPE);
-    IF @SourceNo = 25 SET @XMLResult = (SELECT * FROM [dbo].[Tickets] WHERE [TicketNo] = @RefNo FOR XML RAW('Tickets'), ROOT('Root'), TYPE);
-    IF @SourceNo = 27 SET @XMLResult = (SELECT * FROM [dbo].[SalesQuotations] WHERE [SalesQuotationNo] = @RefNo FOR XML RAW('SalesQuotations'), ROOT('Root'), TYPE);
-    IF @SourceNo = 28 SET @XMLResult = (SELECT * FROM [dbo].[SalesOrder] WHERE [SalesOrderNo] = @RefNo FOR XML RAW('SalesOrder'), ROOT('Root'), TYPE);
-    IF @SourceNo = 29 SET @XMLResult = (SELECT * FROM [dbo].[Shippings] WHERE [ShippingNo] = @RefNo FOR XML RAW('Shippings'), ROOT('Root'), TYPE);
-    IF @SourceNo = 30 SET @XMLResult = (SELECT * FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] = @RefNo FOR XML RAW('ServiceWorkOrders'), ROOT('Root'), TYPE);
-    IF @SourceNo = 31 SET @XMLResult = (SELECT * FROM [dbo].[TechnicianFieldReports] WHERE [TechnicianFieldReportNo] = @RefNo FOR XML RAW('TechnicianFieldReports'), ROOT('Root'), TYPE);
-    IF @SourceNo = 32 SET @XMLResult = (SELECT * FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] = @RefNo FOR XML RAW('PurchaseOrder'), ROOT('Root'), TYPE);
-    IF @SourceNo = 33 SET @XMLResult = (SELECT * FROM [dbo].[ServiceWorkOrderConfirmations] WHERE [ServiceWorkOrderStatusConfirmationNo] = @RefNo FOR XML RAW('ServiceWorkOrderConfirmations'), ROOT('Root'), TYPE);
-    IF @SourceNo = 34 SET @XMLResult = (SELECT * FROM [dbo].[POSSales] WHERE [SalesNo] = @RefNo FOR XML RAW('POSSales'), ROOT('Root'), TYPE);
-    IF @SourceNo = 35 SET @XMLResult = (SELECT * FROM [dbo].[Products] WHERE [ProductNo] = @RefNo FOR XML RAW('Products'), ROOT('Root'), TYPE);
-    IF @SourceNo = 36 SET @XMLResult = (SELECT * FROM [dbo].[Suppliers] WHERE [SupplierNo] = @RefNo FOR XML RAW('Suppliers'), ROOT('Root'), TYPE);
-    IF @SourceNo = 37 SET @XMLResult = (SELECT * FROM [dbo].[Customers] WHERE [CustomerNo] = @RefNo FOR XML RAW('Customers'), ROOT('Root'), TYPE);
-    IF @SourceNo = 38 SET @XMLResult = (SELECT * FROM [dbo].[Products] WHERE [ProductNo] = @RefNo FOR XML RAW('Products'), ROOT('Root'), TYPE);
-    IF @SourceNo = 39 SET @XMLResult = (SELECT * FROM [dbo].[Products] WHERE [ProductNo] = @RefNo FOR XML RAW('Products'), ROOT('Root'), TYPE);
-    IF @SourceNo = 41 SET @XMLResult = (SELECT * FROM [dbo].[AdvanceReports] WHERE [AdvanceReportNo] = @RefNo FOR XML RAW('AdvanceReports'), ROOT('Root'), TYPE);
-    IF @SourceNo = 42 SET @XMLResult = (SELECT * FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] = @RefNo FOR XML RAW('ChangeSN'), ROOT('Root'), TYPE);
-    IF @SourceNo = 43 SET @XMLResult = (SELECT * FROM [dbo].[CheckIn] WHERE [No] = @RefNo FOR XML RAW('CheckIn'), ROOT('Root'), TYPE);
-    IF @SourceNo = 44 SET @XMLResult = (SELECT * FROM [dbo].[LotteryWinners] WHERE [LotteryWinnerNo] = @RefNo FOR XML RAW('LotteryWinners'), ROOT('Root'), TYPE);
-    IF @SourceNo = 45 SET @XMLResult = (SELECT * FROM [dbo].[Lottery] WHERE [LotteryNo] = @RefNo FOR XML RAW('Lottery'), ROOT('Root'), TYPE);
-    IF @SourceNo = 46 SET @XMLResult = (SELECT * FROM [dbo].[TableReservations] WHERE [TableReservationNo] = @RefNo FOR XML RAW('TableReservations'), ROOT('Root'), TYPE);
-    IF @SourceNo = 47 SET @XMLResult = (SELECT * FROM [dbo].[SalesmanAttendences] WHERE [No] = @RefNo FOR XML RAW('SalesmanAttendences'), ROOT('Root'), TYPE);
-    IF @SourceNo = 48 SET @XMLResult = (SELECT * FROM [dbo].[Queue] WHERE [QueueNo] = @RefNo FOR XML RAW('Queue'), ROOT('Root'), TYPE);
-    IF @SourceNo = 49 SET @XMLResult = (SELECT * FROM [dbo].[RejectReasons] WHERE [RejectReasonNo] = @RefNo FOR XML RAW('RejectReasons'), ROOT('Root'), TYPE);
-    IF @SourceNo = 51 SET @XMLResult = (SELECT * FROM [dbo].[Salesman] WHERE [SalesmanNo] = @RefNo FOR XML RAW('Salesman'), ROOT('Root'), TYPE);
-    IF @SourceNo = 52 SET @XMLResult = (SELECT * FROM [dbo].[Attributes] WHERE [AttributeNo] = @RefNo FOR XML RAW('Attributes'), ROOT('Root'), TYPE);
-    IF @SourceNo = 53 SET @XMLResult = (SELECT * FROM [dbo].[FixedAssetTypes] WHERE [FixedAssetTypeNo] = @RefNo FOR XML RAW('FixedAssetTypes'), ROOT('Root'), TYPE);
-    IF @SourceNo = 54 SET @XMLResult = (SELECT * FROM [dbo].[Budgets] WHERE [BudgetNo] = @RefNo FOR XML RAW('Budgets'), ROOT('Root'), TYPE);
-    IF @SourceNo = 55 SET @XMLResult = (SELECT * FROM [dbo].[Collectors] WHERE [CollectorNo] = @RefNo FOR XML RAW('Collectors'), ROOT('Root'), TYPE);
-    IF @SourceNo = 56 SET @XMLResult = (SELECT * FROM [dbo].[HistoryPoint] WHERE [HistoryPointNo] = @RefNo FOR XML RAW('HistoryPoint'), ROOT('Root'), TYPE);
-    IF @SourceNo = 57 SET @XMLResult = (SELECT * FROM [dbo].[SalesTeams] WHERE [SalesTeamNo] = @RefNo FOR XML RAW('SalesTeams'), ROOT('Root'), TYPE);
-    IF @SourceNo = 58 SET @XMLResult = (SELECT * FROM [dbo].[Warehouses] WHERE [WarehouseNo] = @RefNo FOR XML RAW('Warehouses'), ROOT('Root'), TYPE);
-    IF @SourceNo = 59 SET @XMLResult = (SELECT * FROM [dbo].[Taxs] WHERE [TaxNo] = @RefNo FOR XML RAW('Taxs'), ROOT('Root'), TYPE);
-    IF @SourceNo = 60 SET @XMLResult = (SELECT * FROM [dbo].[Terms] WHERE [TermNo] = @RefNo FOR XML RAW('Terms'), ROOT('Root'), TYPE);
-    IF @SourceNo = 61 SET @XMLResult = (SELECT * FROM [dbo].[Shipments] WHERE [ShipmentNo] = @RefNo FOR XML RAW('Shipments'), ROOT('Root'), TYPE);
-    IF @SourceNo = 62 SET @XMLResult = (SELECT * FROM [dbo].[CustomerTypes] WHERE [CustomerTypeNo] = @RefNo FOR XML RAW('CustomerTypes'), ROOT('Root'), TYPE);
-    IF @SourceNo = 63 SET @XMLResult = (SELECT * FROM [dbo].[TransactionPointTypes] WHERE [TransactionPointTypeNo] = @RefNo FOR XML RAW('TransactionPointTypes'), ROOT('Root'), TYPE);
-    IF @SourceNo = 64 SET @XMLResult = (SELECT * FROM [dbo].[PaymentMethods] WHERE [PaymentMethodNo] = @RefNo FOR XML RAW('PaymentMethods'), ROOT('Root'), TYPE);
-    IF @SourceNo = 65 SET @XMLResult = (SELECT * FROM [dbo].[SupplierTypes] WHERE [SupplierTypeNo] = @RefNo FOR XML RAW('SupplierTypes'), ROOT('Root'), TYPE);
-    IF @SourceNo = 66 SET @XMLResult = (SELECT * FROM [dbo].[ProspectiveCustomers] WHERE [ProspectiveCustomerNo] = @RefNo FOR XML RAW('ProspectiveCustomers'), ROOT('Root'), TYPE);
-    IF @SourceNo = 67 SET @XMLResult = (SELECT * FROM [dbo].[Contacts] WHERE [ContactNo] = @RefNo FOR XML RAW('Contacts'), ROOT('Root'), TYPE);
-    IF @SourceNo = 68 SET @XMLResult = (SELECT * FROM [dbo].[Groups] WHERE [GroupNo] = @RefNo FOR XML RAW('Groups'), ROOT('Root'), TYPE);
-    IF @SourceNo = 69 SET @XMLResult = (SELECT * FROM [dbo].[CostCenters] WHERE [CostCenterNo] = @RefNo FOR XML RAW('CostCenters'), ROOT('Root'), TYPE);
-    IF @SourceNo = 70 SET @XMLResult = (SELECT * FROM [dbo].[Currency] WHERE [CurrencyNo] = @RefNo FOR XML RAW('Currency'), ROOT('Root'), TYPE);
-    IF @SourceNo = 71 SET @XMLResult = (SELECT * FROM [dbo].[TicketDepartments] WHERE [TicketDepartmentNo] = @RefNo FOR XML RAW('TicketDepartments'), ROOT('Root'), TYPE);
-    IF @SourceNo = 72 SET @XMLResult = (SELECT * FROM [dbo].[VoucherTypes] WHERE [VoucherTypeNo] = @RefNo FOR XML RAW('VoucherTypes'), ROOT('Root'), TYPE);
-    IF @SourceNo = 73 SET @XMLResult = (SELECT * FROM [dbo].[TicketCategories] WHERE [TicketCategoryNo] = @RefNo FOR XML RAW('TicketCategories'), ROOT('Root'), TYPE);
-    IF @SourceNo = 74 SET @XMLResult = (SELECT * FROM [dbo].[Categories] WHERE [CategoryNo] = @RefNo FOR XML RAW('Categories'), ROOT('Root'), TYPE);
-    IF @SourceNo = 75 SET @XMLResult = (SELECT * FROM [dbo].[ConvertionCost] WHERE [ConvertionCostNo] = @RefNo FOR XML RAW('ConvertionCost'), ROOT('Root'), TYPE);
-    IF @SourceNo = 76 SET @XMLResult = (SELECT * FROM [dbo].[ProductionDepartments] WHERE [ProductionDepartmentNo] = @RefNo FOR XML RAW('ProductionDepartments'), ROOT('Root'), TYPE);
-    IF @SourceNo = 77 SET @XMLResult = (SELECT * FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] = @RefNo FOR XML RAW('WorkOrders'), ROOT('Root'), TYPE);
-    IF @SourceNo = 78 SET @XMLResult = (SELECT * FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] = @RefNo FOR XML RAW('BillOfMaterials'), ROOT('Root'), TYPE);
-    IF @SourceNo = 79 SET @XMLResult = (SELECT * FROM [dbo].[Products] WHERE [ProductNo] = @RefNo FOR XML RAW('Products'), ROOT('Root'), TYPE);
-    IF @SourceNo = 80 SET @XMLResult = (SELECT * FROM [dbo].[SalesPriceSchedules] WHERE [No] = @RefNo FOR XML RAW('SalesPriceSchedules'), ROOT('Root'), TYPE);
-    IF @SourceNo = 81 SET @XMLResult = (SELECT * FROM [dbo].[PurchasePriceSchedules] WHERE [No] = @RefNo FOR XML RAW('PurchasePriceSchedules'), ROOT('Root'), TYPE);
-    IF @SourceNo = 82 SET @XMLResult = (SELECT * FROM [dbo].[Accounts] WHERE [AccountNo] = @RefNo FOR XML RAW('Accounts'), ROOT('Root'), TYPE);
-    IF @SourceNo = 83 SET @XMLResult = (SELECT * FROM [dbo].[Shippings2] WHERE [ShippingNo] = @RefNo FOR XML RAW('Shippings2'), ROOT('Root'), TYPE);
-    IF @SourceNo = 84 SET @XMLResult = (SELECT * FROM [dbo].[Receivings] WHERE [ReceivingNo] = @RefNo FOR XML RAW('Receivings'), ROOT('Root'), TYPE);
-    IF @SourceNo = 85 SET @XMLResult = (SELECT * FROM [dbo].[Receivings2] WHERE [ReceivingNo] = @RefNo FOR XML RAW('Receivings2'), ROOT('Root'), TYPE);
-    IF @SourceNo = 86 SET @XMLResult = (SELECT * FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] = @RefNo FOR XML RAW('WarehouseTransfers'), ROOT('Root'), TYPE);
-    IF @SourceNo = 88 SET @XMLResult = (SELECT * FROM [dbo].[Printers] WHERE [PrinterNo] = @RefNo FOR XML RAW('Printers'), ROOT('Root'), TYPE);
-    IF @SourceNo = 89 SET @XMLResult = (SELECT * FROM [dbo].[Prizes] WHERE [PrizeNo] = @RefNo FOR XML RAW('Prizes'), ROOT('Root'), TYPE);
-    IF @SourceNo = 90 SET @XMLResult = (SELECT * FROM [dbo].[SalesVouchers] WHERE [SalesVoucherNo] = @RefNo FOR XML RAW('SalesVouchers'), ROOT('Root'), TYPE);
-    IF @SourceNo = 91 SET @XMLResult = (SELECT * FROM [dbo].[Users] WHERE [UserName] = @RefNo FOR XML RAW('Users'), ROOT('Root'), TYPE);
-    IF @SourceNo = 92 SET @XMLResult = (SELECT * FROM [dbo].[Roles] WHERE [RoleNo] = @RefNo FOR XML RAW('Roles'), ROOT('Root'), TYPE);
-    IF @SourceNo = 93 SET @XMLResult = (SELECT * FROM [dbo].[ProductSerialNumber] WHERE [ProductSerialNumberNo] = @RefNo FOR XML RAW('ProductSerialNumber'), ROOT('Root'), TYPE);
-    IF @SourceNo = 94 SET @XMLResult = (SELECT * FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] = @RefNo FOR XML RAW('PurchaseRequisitions'), ROOT('Root'), TYPE);
-    IF @SourceNo = 95 SET @XMLResult = (SELECT * FROM [dbo].[RoomReservations] WHERE [RoomReservationNo] = @RefNo FOR XML RAW('RoomReservations'), ROOT('Root'), TYPE);
-    IF @SourceNo = 96 SET @XMLResult = (SELECT * FROM [dbo].[Promo] WHERE [PromoNo] = @RefNo FOR XML RAW('Promo'), ROOT('Root'), TYPE);
-    IF @SourceNo = 97 SET @XMLResult = (SELECT * FROM [dbo].[Rooms] WHERE [RoomNo] = @RefNo FOR XML RAW('Rooms'), ROOT('Root'), TYPE);
-    IF @SourceNo = 98 SET @XMLResult = (SELECT * FROM [dbo].[Loker] WHERE [LokerNo] = @RefNo FOR XML RAW('Loker'), ROOT('Root'), TYPE);
-    IF @SourceNo = 99 SET @XMLResult = (SELECT * FROM [dbo].[Feedbacks] WHERE [FeedbackNo] = @RefNo FOR XML RAW('Feedbacks'), ROOT('Root'), TYPE);
-    IF @SourceNo = 100 SET @XMLResult = (SELECT * FROM [dbo].[Area] WHERE [AreaNo] = @RefNo FOR XML RAW('Area'), ROOT('Root'), TYPE);
-    IF @SourceNo = 101 SET @XMLResult = (SELECT * FROM [dbo].[Templates] WHERE [TemplateID] = @RefNo FOR XML RAW('Templates'), ROOT('Root'), TYPE);
-    IF @SourceNo = 102 SET @XMLResult = (SELECT * FROM [dbo].[Regions] WHERE [RegionNo] = @RefNo FOR XML RAW('Regions'), ROOT('Root'), TYPE);
-    IF @SourceNo = 103 SET @XMLResult = (SELECT * FROM [dbo].[Branches] WHERE [BranchNo] = @RefNo FOR XML RAW('Branches'), ROOT('Root'), TYPE);
-    IF @SourceNo = 104 SET @XMLResult = (SELECT * FROM [dbo].[Countries] WHERE [CountryNo] = @RefNo FOR XML RAW('Countries'), ROOT('Root'), TYPE);
-    IF @SourceNo = 105 SET @XMLResult = (SELECT * FROM [dbo].[Provinces] WHERE [ProvinceNo] = @RefNo FOR XML RAW('Provinces'), ROOT('Root'), TYPE);
-    IF @SourceNo = 106 SET @XMLResult = (SELECT * FROM [dbo].[Cities] WHERE [CityNo] = @RefNo FOR XML RAW('Cities'), ROOT('Root'), TYPE);
-    IF @SourceNo = 107 SET @XMLResult = (SELECT * FROM [dbo].[QueueDepartments] WHERE [QueueDepartmentNo] = @RefNo FOR XML RAW('QueueDepartments'), ROOT('Root'), TYPE);
-    IF @SourceNo = 108 SET @XMLResult = (SELECT * FROM [dbo].[RoomStatus] WHERE [RoomStatusNo] = @RefNo FOR XML RAW('RoomStatus'), ROOT('Root'), TYPE);
-    IF @SourceNo = 110 SET @XMLResult = (SELECT * FROM [dbo].[TherapystStatus] WHERE [TherapystStatusNo] = @RefNo FOR XML RAW('TherapystStatus'), ROOT('Root'), TYPE);
-    IF @SourceNo = 111 SET @XMLResult = (SELECT * FROM [dbo].[TableStatus] WHERE [TableStatusNo] = @RefNo FOR XML RAW('TableStatus'), ROOT('Root'), TYPE);
-    IF @SourceNo = 112 SET @XMLResult = (SELECT * FROM [dbo].[Technicians] WHERE [TechnicianNo] = @RefNo FOR XML RAW('Technicians'), ROOT('Root'), TYPE);
-    IF @SourceNo = 113 SET @XMLResult = (SELECT * FROM [dbo].[TechnicianTypes] WHERE [TechnicianTypeNo] = @RefNo FOR XML RAW('TechnicianTypes'), ROOT('Root'), TYPE);
-    IF @SourceNo = 114 SET @XMLResult = (SELECT * FROM [dbo].[Brands] WHERE [BrandNo] = @RefNo FOR XML RAW('Brands'), ROOT('Root'), TYPE);
-    IF @SourceNo = 115 SET @XMLResult = (SELECT * FROM [dbo].[POSRequestInfo] WHERE [POSRequestInfoNo] = @RefNo FOR XML RAW('POSRequestInfo'), ROOT('Root'), TYPE);
-    IF @SourceNo = 116 SET @XMLResult = (SELECT * FROM [dbo].[ServiceHistory] WHERE [ServiceHistoryNo] = @RefNo FOR XML RAW('ServiceHistory'), ROOT('Root'), TYPE);
-    IF @SourceNo = 117 SET @XMLResult = (SELECT * FROM [dbo].[Therapysts] WHERE [TherapystNo] = @RefNo FOR XML RAW('Therapysts'), ROOT('Root'), TYPE);
-    IF @SourceNo = 118 SET @XMLResult = (SELECT * FROM [dbo].[Tables] WHERE [TableNo] = @RefNo FOR XML RAW('Tables'), ROOT('Root'), TYPE);
-    IF @SourceNo = 119 SET @XMLResult = (SELECT * FROM [dbo].[News] WHERE [NewsNo] = @RefNo FOR XML RAW('News'), ROOT('Root'), TYPE);
-    IF @SourceNo = 120 SET @XMLResult = (SELECT * FROM [dbo].[JournalTemplate] WHERE [JournalTemplateNo] = @RefNo FOR XML RAW('JournalTemplate'), ROOT('Root'), TYPE);
-    IF @SourceNo = 121 SET @XMLResult = (SELECT * FROM [dbo].[EFaktur] WHERE [SPTNo] = @RefNo FOR XML RAW('EFaktur'), ROOT('Root'), TYPE);
-    IF @SourceNo = 122 SET @XMLResult = (SELECT * FROM [dbo].[SPT] WHERE [SPTNo] = @RefNo FOR XML RAW('SPT'), ROOT('Root'), TYPE);
-    IF @SourceNo = 123 SET @XMLResult = (SELECT * FROM [dbo].[TicketFavourites] WHERE [No] = @RefNo FOR XML RAW('TicketFavourites'), ROOT('Root'), TYPE);
-    IF @SourceNo = 124 SET @XMLResult = (SELECT * FROM [dbo].[JobTypes] WHERE [JobTypeNo] = @RefNo FOR XML RAW('JobTypes'), ROOT('Root'), TYPE);
+    IF @SourceNo = 1 SET @XMLResult = (SELECT * FROM [dbo].[Adjustment] WHERE [AdjustmentNo] = @RefNo FOR XML RAW('Adjustment'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 2 SET @XMLResult = (SELECT * FROM [dbo].[Adjustment] WHERE [AdjustmentNo] = @RefNo FOR XML RAW('Adjustment'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 3 SET @XMLResult = (SELECT * FROM [dbo].[Purchases] WHERE [PurchaseNo] = @RefNo FOR XML RAW('Purchases'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 4 SET @XMLResult = (SELECT * FROM [dbo].[Sales] WHERE [SalesNo] = @RefNo FOR XML RAW('Sales'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 5 SET @XMLResult = (SELECT * FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] = @RefNo FOR XML RAW('PurchaseReturns'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 6 SET @XMLResult = (SELECT * FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] = @RefNo FOR XML RAW('SalesReturns'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 7 SET @XMLResult = (SELECT * FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] = @RefNo FOR XML RAW('JournalVouchers'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 8 SET @XMLResult = (SELECT * FROM [dbo].[OtherPayments] WHERE [OtherPaymentNo] = @RefNo FOR XML RAW('OtherPayments'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 9 SET @XMLResult = (SELECT * FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] = @RefNo FOR XML RAW('OtherDeposit'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 10 SET @XMLResult = (SELECT * FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] = @RefNo FOR XML RAW('SupplierPayments'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 11 SET @XMLResult = (SELECT * FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] = @RefNo FOR XML RAW('CustomerPayments'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 12 SET @XMLResult = (SELECT * FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] = @RefNo FOR XML RAW('ReceivedItems'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 13 SET @XMLResult = (SELECT * FROM [dbo].[SupplierDownPayments] WHERE [SupplierDownPaymentNo] = @RefNo FOR XML RAW('SupplierDownPayments'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 14 SET @XMLResult = (SELECT * FROM [dbo].[CustomerDownPayments] WHERE [CustomerDownPaymentNo] = @RefNo FOR XML RAW('CustomerDownPayments'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 15 SET @XMLResult = (SELECT * FROM [dbo].[DeliveryOrders] WHERE [DeliveryOrderNo] = @RefNo FOR XML RAW('DeliveryOrders'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 16 SET @XMLResult = (SELECT * FROM [dbo].[FixedAssets] WHERE [FixedAssetNo] = @RefNo FOR XML RAW('FixedAssets'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 17 SET @XMLResult = (SELECT * FROM [dbo].[Recurrings] WHERE [RecurringNo] = @RefNo FOR XML RAW('Recurrings'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 18 SET @XMLResult = (SELECT * FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] = @RefNo FOR XML RAW('ItemTransferIn'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 19 SET @XMLResult = (SELECT * FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] = @RefNo FOR XML RAW('ItemTransferOut'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 20 SET @XMLResult = (SELECT * FROM [dbo].[Production] WHERE [ProductionNo] = @RefNo FOR XML RAW('Production'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 21 SET @XMLResult = (SELECT * FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] = @RefNo FOR XML RAW('MaterialReleases'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 22 SET @XMLResult = (SELECT * FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] = @RefNo FOR XML RAW('MaterialResults'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 24 SET @XMLResult = (SELECT * FROM [dbo].[LotterySchedules] WHERE [No] = @RefNo FOR XML RAW('LotterySchedules'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 25 SET @XMLResult = (SELECT * FROM [dbo].[Tickets] WHERE [TicketNo] = @RefNo FOR XML RAW('Tickets'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 27 SET @XMLResult = (SELECT * FROM [dbo].[SalesQuotations] WHERE [SalesQuotationNo] = @RefNo FOR XML RAW('SalesQuotations'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 28 SET @XMLResult = (SELECT * FROM [dbo].[SalesOrder] WHERE [SalesOrderNo] = @RefNo FOR XML RAW('SalesOrder'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 29 SET @XMLResult = (SELECT * FROM [dbo].[Shippings] WHERE [ShippingNo] = @RefNo FOR XML RAW('Shippings'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 30 SET @XMLResult = (SELECT * FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] = @RefNo FOR XML RAW('ServiceWorkOrders'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 31 SET @XMLResult = (SELECT * FROM [dbo].[TechnicianFieldReports] WHERE [TechnicianFieldReportNo] = @RefNo FOR XML RAW('TechnicianFieldReports'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 32 SET @XMLResult = (SELECT * FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] = @RefNo FOR XML RAW('PurchaseOrder'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 33 SET @XMLResult = (SELECT * FROM [dbo].[ServiceWorkOrderConfirmations] WHERE [ServiceWorkOrderStatusConfirmationNo] = @RefNo FOR XML RAW('ServiceWorkOrderConfirmations'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 34 SET @XMLResult = (SELECT * FROM [dbo].[POSSales] WHERE [SalesNo] = @RefNo FOR XML RAW('POSSales'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 35 SET @XMLResult = (SELECT * FROM [dbo].[Products] WHERE [ProductNo] = @RefNo FOR XML RAW('Products'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 36 SET @XMLResult = (SELECT * FROM [dbo].[Suppliers] WHERE [SupplierNo] = @RefNo FOR XML RAW('Suppliers'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 37 SET @XMLResult = (SELECT * FROM [dbo].[Customers] WHERE [CustomerNo] = @RefNo FOR XML RAW('Customers'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 38 SET @XMLResult = (SELECT * FROM [dbo].[Products] WHERE [ProductNo] = @RefNo FOR XML RAW('Products'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 39 SET @XMLResult = (SELECT * FROM [dbo].[Products] WHERE [ProductNo] = @RefNo FOR XML RAW('Products'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 41 SET @XMLResult = (SELECT * FROM [dbo].[AdvanceReports] WHERE [AdvanceReportNo] = @RefNo FOR XML RAW('AdvanceReports'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 42 SET @XMLResult = (SELECT * FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] = @RefNo FOR XML RAW('ChangeSN'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 43 SET @XMLResult = (SELECT * FROM [dbo].[CheckIn] WHERE [No] = @RefNo FOR XML RAW('CheckIn'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 44 SET @XMLResult = (SELECT * FROM [dbo].[LotteryWinners] WHERE [LotteryWinnerNo] = @RefNo FOR XML RAW('LotteryWinners'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 45 SET @XMLResult = (SELECT * FROM [dbo].[Lottery] WHERE [LotteryNo] = @RefNo FOR XML RAW('Lottery'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 46 SET @XMLResult = (SELECT * FROM [dbo].[TableReservations] WHERE [TableReservationNo] = @RefNo FOR XML RAW('TableReservations'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 47 SET @XMLResult = (SELECT * FROM [dbo].[SalesmanAttendences] WHERE [No] = @RefNo FOR XML RAW('SalesmanAttendences'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 48 SET @XMLResult = (SELECT * FROM [dbo].[Queue] WHERE [QueueNo] = @RefNo FOR XML RAW('Queue'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 49 SET @XMLResult = (SELECT * FROM [dbo].[RejectReasons] WHERE [RejectReasonNo] = @RefNo FOR XML RAW('RejectReasons'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 51 SET @XMLResult = (SELECT * FROM [dbo].[Salesman] WHERE [SalesmanNo] = @RefNo FOR XML RAW('Salesman'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 52 SET @XMLResult = (SELECT * FROM [dbo].[Attributes] WHERE [AttributeNo] = @RefNo FOR XML RAW('Attributes'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 53 SET @XMLResult = (SELECT * FROM [dbo].[FixedAssetTypes] WHERE [FixedAssetTypeNo] = @RefNo FOR XML RAW('FixedAssetTypes'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 54 SET @XMLResult = (SELECT * FROM [dbo].[Budgets] WHERE [BudgetNo] = @RefNo FOR XML RAW('Budgets'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 55 SET @XMLResult = (SELECT * FROM [dbo].[Collectors] WHERE [CollectorNo] = @RefNo FOR XML RAW('Collectors'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 56 SET @XMLResult = (SELECT * FROM [dbo].[HistoryPoint] WHERE [HistoryPointNo] = @RefNo FOR XML RAW('HistoryPoint'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 57 SET @XMLResult = (SELECT * FROM [dbo].[SalesTeams] WHERE [SalesTeamNo] = @RefNo FOR XML RAW('SalesTeams'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 58 SET @XMLResult = (SELECT * FROM [dbo].[Warehouses] WHERE [WarehouseNo] = @RefNo FOR XML RAW('Warehouses'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 59 SET @XMLResult = (SELECT * FROM [dbo].[Taxs] WHERE [TaxNo] = @RefNo FOR XML RAW('Taxs'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 60 SET @XMLResult = (SELECT * FROM [dbo].[Terms] WHERE [TermNo] = @RefNo FOR XML RAW('Terms'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 61 SET @XMLResult = (SELECT * FROM [dbo].[Shipments] WHERE [ShipmentNo] = @RefNo FOR XML RAW('Shipments'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 62 SET @XMLResult = (SELECT * FROM [dbo].[CustomerTypes] WHERE [CustomerTypeNo] = @RefNo FOR XML RAW('CustomerTypes'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 63 SET @XMLResult = (SELECT * FROM [dbo].[TransactionPointTypes] WHERE [TransactionPointTypeNo] = @RefNo FOR XML RAW('TransactionPointTypes'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 64 SET @XMLResult = (SELECT * FROM [dbo].[PaymentMethods] WHERE [PaymentMethodNo] = @RefNo FOR XML RAW('PaymentMethods'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 65 SET @XMLResult = (SELECT * FROM [dbo].[SupplierTypes] WHERE [SupplierTypeNo] = @RefNo FOR XML RAW('SupplierTypes'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 66 SET @XMLResult = (SELECT * FROM [dbo].[ProspectiveCustomers] WHERE [ProspectiveCustomerNo] = @RefNo FOR XML RAW('ProspectiveCustomers'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 67 SET @XMLResult = (SELECT * FROM [dbo].[Contacts] WHERE [ContactNo] = @RefNo FOR XML RAW('Contacts'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 68 SET @XMLResult = (SELECT * FROM [dbo].[Groups] WHERE [GroupNo] = @RefNo FOR XML RAW('Groups'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 69 SET @XMLResult = (SELECT * FROM [dbo].[CostCenters] WHERE [CostCenterNo] = @RefNo FOR XML RAW('CostCenters'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 70 SET @XMLResult = (SELECT * FROM [dbo].[Currency] WHERE [CurrencyNo] = @RefNo FOR XML RAW('Currency'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 71 SET @XMLResult = (SELECT * FROM [dbo].[TicketDepartments] WHERE [TicketDepartmentNo] = @RefNo FOR XML RAW('TicketDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 72 SET @XMLResult = (SELECT * FROM [dbo].[VoucherTypes] WHERE [VoucherTypeNo] = @RefNo FOR XML RAW('VoucherTypes'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 73 SET @XMLResult = (SELECT * FROM [dbo].[TicketCategories] WHERE [TicketCategoryNo] = @RefNo FOR XML RAW('TicketCategories'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 74 SET @XMLResult = (SELECT * FROM [dbo].[Categories] WHERE [CategoryNo] = @RefNo FOR XML RAW('Categories'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 75 SET @XMLResult = (SELECT * FROM [dbo].[ConvertionCost] WHERE [ConvertionCostNo] = @RefNo FOR XML RAW('ConvertionCost'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 76 SET @XMLResult = (SELECT * FROM [dbo].[ProductionDepartments] WHERE [ProductionDepartmentNo] = @RefNo FOR XML RAW('ProductionDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 77 SET @XMLResult = (SELECT * FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] = @RefNo FOR XML RAW('WorkOrders'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 78 SET @XMLResult = (SELECT * FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] = @RefNo FOR XML RAW('BillOfMaterials'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 79 SET @XMLResult = (SELECT * FROM [dbo].[Products] WHERE [ProductNo] = @RefNo FOR XML RAW('Products'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 80 SET @XMLResult = (SELECT * FROM [dbo].[SalesPriceSchedules] WHERE [No] = @RefNo FOR XML RAW('SalesPriceSchedules'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 81 SET @XMLResult = (SELECT * FROM [dbo].[PurchasePriceSchedules] WHERE [No] = @RefNo FOR XML RAW('PurchasePriceSchedules'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 82 SET @XMLResult = (SELECT * FROM [dbo].[Accounts] WHERE [AccountNo] = @RefNo FOR XML RAW('Accounts'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 83 SET @XMLResult = (SELECT * FROM [dbo].[Shippings2] WHERE [ShippingNo] = @RefNo FOR XML RAW('Shippings2'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 84 SET @XMLResult = (SELECT * FROM [dbo].[Receivings] WHERE [ReceivingNo] = @RefNo FOR XML RAW('Receivings'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 85 SET @XMLResult = (SELECT * FROM [dbo].[Receivings2] WHERE [ReceivingNo] = @RefNo FOR XML RAW('Receivings2'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 86 SET @XMLResult = (SELECT * FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] = @RefNo FOR XML RAW('WarehouseTransfers'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 88 SET @XMLResult = (SELECT * FROM [dbo].[Printers] WHERE [PrinterNo] = @RefNo FOR XML RAW('Printers'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 89 SET @XMLResult = (SELECT * FROM [dbo].[Prizes] WHERE [PrizeNo] = @RefNo FOR XML RAW('Prizes'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 90 SET @XMLResult = (SELECT * FROM [dbo].[SalesVouchers] WHERE [SalesVoucherNo] = @RefNo FOR XML RAW('SalesVouchers'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 91 SET @XMLResult = (SELECT * FROM [dbo].[Users] WHERE [UserName] = @RefNo FOR XML RAW('Users'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 92 SET @XMLResult = (SELECT * FROM [dbo].[Roles] WHERE [RoleNo] = @RefNo FOR XML RAW('Roles'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 93 SET @XMLResult = (SELECT * FROM [dbo].[ProductSerialNumber] WHERE [ProductSerialNumberNo] = @RefNo FOR XML RAW('ProductSerialNumber'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 94 SET @XMLResult = (SELECT * FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] = @RefNo FOR XML RAW('PurchaseRequisitions'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 95 SET @XMLResult = (SELECT * FROM [dbo].[RoomReservations] WHERE [RoomReservationNo] = @RefNo FOR XML RAW('RoomReservations'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 96 SET @XMLResult = (SELECT * FROM [dbo].[Promo] WHERE [PromoNo] = @RefNo FOR XML RAW('Promo'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 97 SET @XMLResult = (SELECT * FROM [dbo].[Rooms] WHERE [RoomNo] = @RefNo FOR XML RAW('Rooms'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 98 SET @XMLResult = (SELECT * FROM [dbo].[Loker] WHERE [LokerNo] = @RefNo FOR XML RAW('Loker'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 99 SET @XMLResult = (SELECT * FROM [dbo].[Feedbacks] WHERE [FeedbackNo] = @RefNo FOR XML RAW('Feedbacks'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 100 SET @XMLResult = (SELECT * FROM [dbo].[Area] WHERE [AreaNo] = @RefNo FOR XML RAW('Area'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 101 SET @XMLResult = (SELECT * FROM [dbo].[Templates] WHERE [TemplateID] = @RefNo FOR XML RAW('Templates'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 102 SET @XMLResult = (SELECT * FROM [dbo].[Regions] WHERE [RegionNo] = @RefNo FOR XML RAW('Regions'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 103 SET @XMLResult = (SELECT * FROM [dbo].[Branches] WHERE [BranchNo] = @RefNo FOR XML RAW('Branches'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 104 SET @XMLResult = (SELECT * FROM [dbo].[Countries] WHERE [CountryNo] = @RefNo FOR XML RAW('Countries'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 105 SET @XMLResult = (SELECT * FROM [dbo].[Provinces] WHERE [ProvinceNo] = @RefNo FOR XML RAW('Provinces'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 106 SET @XMLResult = (SELECT * FROM [dbo].[Cities] WHERE [CityNo] = @RefNo FOR XML RAW('Cities'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 107 SET @XMLResult = (SELECT * FROM [dbo].[QueueDepartments] WHERE [QueueDepartmentNo] = @RefNo FOR XML RAW('QueueDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 108 SET @XMLResult = (SELECT * FROM [dbo].[RoomStatus] WHERE [RoomStatusNo] = @RefNo FOR XML RAW('RoomStatus'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 110 SET @XMLResult = (SELECT * FROM [dbo].[TherapystStatus] WHERE [TherapystStatusNo] = @RefNo FOR XML RAW('TherapystStatus'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 111 SET @XMLResult = (SELECT * FROM [dbo].[TableStatus] WHERE [TableStatusNo] = @RefNo FOR XML RAW('TableStatus'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 112 SET @XMLResult = (SELECT * FROM [dbo].[Technicians] WHERE [TechnicianNo] = @RefNo FOR XML RAW('Technicians'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 113 SET @XMLResult = (SELECT * FROM [dbo].[TechnicianTypes] WHERE [TechnicianTypeNo] = @RefNo FOR XML RAW('TechnicianTypes'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 114 SET @XMLResult = (SELECT * FROM [dbo].[Brands] WHERE [BrandNo] = @RefNo FOR XML RAW('Brands'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 115 SET @XMLResult = (SELECT * FROM [dbo].[POSRequestInfo] WHERE [POSRequestInfoNo] = @RefNo FOR XML RAW('POSRequestInfo'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 116 SET @XMLResult = (SELECT * FROM [dbo].[ServiceHistory] WHERE [ServiceHistoryNo] = @RefNo FOR XML RAW('ServiceHistory'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 117 SET @XMLResult = (SELECT * FROM [dbo].[Therapysts] WHERE [TherapystNo] = @RefNo FOR XML RAW('Therapysts'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 118 SET @XMLResult = (SELECT * FROM [dbo].[Tables] WHERE [TableNo] = @RefNo FOR XML RAW('Tables'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 119 SET @XMLResult = (SELECT * FROM [dbo].[News] WHERE [NewsNo] = @RefNo FOR XML RAW('News'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 120 SET @XMLResult = (SELECT * FROM [dbo].[JournalTemplate] WHERE [JournalTemplateNo] = @RefNo FOR XML RAW('JournalTemplate'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 121 SET @XMLResult = (SELECT * FROM [dbo].[EFaktur] WHERE [SPTNo] = @RefNo FOR XML RAW('EFaktur'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 122 SET @XMLResult = (SELECT * FROM [dbo].[SPT] WHERE [SPTNo] = @RefNo FOR XML RAW('SPT'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 123 SET @XMLResult = (SELECT * FROM [dbo].[TicketFavourites] WHERE [No] = @RefNo FOR XML RAW('TicketFavourites'), BINARY BASE64, TYPE, ROOT('Root'));
+    IF @SourceNo = 124 SET @XMLResult = (SELECT * FROM [dbo].[JobTypes] WHERE [JobTypeNo] = @RefNo FOR XML RAW('JobTypes'), BINARY BASE64, TYPE, ROOT('Root'));
 END
 GO
 
@@ -606,7 +606,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Accounts] WHERE [AccountNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Accounts'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Accounts] WHERE [AccountNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Accounts'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[AccountHistories] WHERE [AccountNo] IN (SELECT [AccountNo] FROM [dbo].[Accounts] WHERE [AccountNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Accounts] WHERE [AccountNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -626,7 +626,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')) FOR XML RAW('Adjustment'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')) FOR XML RAW('Adjustment'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[AdjustmentDetailCombinations] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')));
     DELETE FROM [dbo].[AdjustmentDetailVouchers] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')));
     DELETE FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')));
@@ -648,7 +648,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Area] WHERE CAST([AreaNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Area'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Area] WHERE CAST([AreaNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Area'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Area] WHERE CAST([AreaNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -666,7 +666,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Attributes] WHERE CAST([AttributeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Attributes'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Attributes] WHERE CAST([AttributeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Attributes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[AttributeDetails] WHERE [AttributeNo] IN (SELECT [AttributeNo] FROM [dbo].[Attributes] WHERE CAST([AttributeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Attributes] WHERE CAST([AttributeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -685,7 +685,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('BillOfMaterials'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('BillOfMaterials'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[BillOfMaterialCost] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[BillOfMaterialDetails] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
@@ -705,7 +705,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Branches] WHERE CAST([BranchNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Branches'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Branches] WHERE CAST([BranchNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Branches'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Branches] WHERE CAST([BranchNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -723,7 +723,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Brands] WHERE CAST([BrandNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Brands'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Brands] WHERE CAST([BrandNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Brands'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Brands] WHERE CAST([BrandNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -741,7 +741,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Budgets'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Budgets'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[BudgetDetails] WHERE [BudgetNo] IN (SELECT [BudgetNo] FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[BudgetPeriods] WHERE [BudgetNo] IN (SELECT [BudgetNo] FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
@@ -761,7 +761,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Categories] WHERE CAST([CategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Categories'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Categories] WHERE CAST([CategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Categories'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[CategoryLanguages] WHERE [CategoryNo] IN (SELECT [CategoryNo] FROM [dbo].[Categories] WHERE CAST([CategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Categories] WHERE CAST([CategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -780,7 +780,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ChangeSN'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ChangeSN'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ChangeSNDetail] WHERE [ChangeSNNo] IN (SELECT [ChangeSNNo] FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -799,7 +799,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Cities] WHERE CAST([CityNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Cities'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Cities] WHERE CAST([CityNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Cities'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Cities] WHERE CAST([CityNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -817,7 +817,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Collectors] WHERE [CollectorNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Collectors'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Collectors] WHERE [CollectorNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Collectors'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Collectors] WHERE [CollectorNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -835,7 +835,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Contacts] WHERE CAST([ContactNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Contacts'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Contacts] WHERE CAST([ContactNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Contacts'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ContactGroups] WHERE [ContactNo] IN (SELECT [ContactNo] FROM [dbo].[Contacts] WHERE CAST([ContactNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Contacts] WHERE CAST([ContactNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -854,7 +854,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ConvertionCost] WHERE [ConvertionCostNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ConvertionCost'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[ConvertionCost] WHERE [ConvertionCostNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ConvertionCost'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ConvertionCost] WHERE [ConvertionCostNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -872,7 +872,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[CostCenters] WHERE CAST([CostCenterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CostCenters'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[CostCenters] WHERE CAST([CostCenterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CostCenters'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[CostCenters] WHERE CAST([CostCenterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -890,7 +890,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Countries] WHERE CAST([CountryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Countries'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Countries] WHERE CAST([CountryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Countries'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Countries] WHERE CAST([CountryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -908,7 +908,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Currency] WHERE CAST([CurrencyNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Currency'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Currency] WHERE CAST([CurrencyNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Currency'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Currency] WHERE CAST([CurrencyNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -926,7 +926,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[CustomerDownPayments] WHERE [CustomerDownPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CustomerDownPayments'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[CustomerDownPayments] WHERE [CustomerDownPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CustomerDownPayments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[CustomerDownPayments] WHERE [CustomerDownPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -944,7 +944,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CustomerPayments'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CustomerPayments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[CustomerPaymentDP] WHERE [CustomerPaymentNo] IN (SELECT [CustomerPaymentNo] FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[CustomerPaymentDetails] WHERE [CustomerPaymentNo] IN (SELECT [CustomerPaymentNo] FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[CustomerPaymentDiscounts] WHERE [CustomerPaymentNo] IN (SELECT [CustomerPaymentNo] FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -965,7 +965,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[CustomerTypes] WHERE CAST([CustomerTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CustomerTypes'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[CustomerTypes] WHERE CAST([CustomerTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CustomerTypes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[CustomerTypes] WHERE CAST([CustomerTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -984,7 +984,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Customers'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Customers'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[CustomerDetails] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[CustomerFingers] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[CustomerLogs] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -1006,7 +1006,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('DeliveryOrders'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('DeliveryOrders'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[DeliveryOrderDetailCombinations] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[DeliveryOrderDetails] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[DeliveryOrderSN] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
@@ -1027,7 +1027,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('EFaktur'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('EFaktur'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[EFakturPajakKeluar] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[EFakturPajakMasuk] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -1047,7 +1047,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Feedbacks] WHERE CAST([FeedbackNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Feedbacks'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Feedbacks] WHERE CAST([FeedbackNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Feedbacks'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Feedbacks] WHERE CAST([FeedbackNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1065,7 +1065,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[FixedAssetTypes] WHERE CAST([FixedAssetTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('FixedAssetTypes'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[FixedAssetTypes] WHERE CAST([FixedAssetTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('FixedAssetTypes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[FixedAssetTypes] WHERE CAST([FixedAssetTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1083,7 +1083,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[FixedAssets] WHERE ([FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [FixedAssetID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('FixedAssets'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[FixedAssets] WHERE ([FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [FixedAssetID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('FixedAssets'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[FixedAssetDetails] WHERE [FixedAssetNo] IN (SELECT [FixedAssetNo] FROM [dbo].[FixedAssets] WHERE ([FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [FixedAssetID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[FixedAssets] WHERE ([FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [FixedAssetID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
@@ -1102,7 +1102,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Groups] WHERE CAST([GroupNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Groups'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Groups] WHERE CAST([GroupNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Groups'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Groups] WHERE CAST([GroupNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1120,7 +1120,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[HistoryPoint] WHERE CAST([HistoryPointNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('HistoryPoint'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[HistoryPoint] WHERE CAST([HistoryPointNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('HistoryPoint'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[HistoryPoint] WHERE CAST([HistoryPointNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1138,7 +1138,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ItemTransferIn'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ItemTransferIn'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ItemTransferInDetailCombinations] WHERE [ItemTransferInNo] IN (SELECT [ItemTransferInNo] FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ItemTransferInDetails] WHERE [ItemTransferInNo] IN (SELECT [ItemTransferInNo] FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ItemTransferInSN] WHERE [ItemTransferInNo] IN (SELECT [ItemTransferInNo] FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -1159,7 +1159,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ItemTransferOut'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ItemTransferOut'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ItemTransferOutDetailCombinations] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ItemTransferOutDetails] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ItemTransferOutSN] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -1196,7 +1196,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[JournalTemplate] WHERE CAST([JournalTemplateNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('JournalTemplate'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[JournalTemplate] WHERE CAST([JournalTemplateNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('JournalTemplate'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[JournalTemplateDetails] WHERE [JournalTemplateNo] IN (SELECT [JournalTemplateNo] FROM [dbo].[JournalTemplate] WHERE CAST([JournalTemplateNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[JournalTemplate] WHERE CAST([JournalTemplateNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -1215,7 +1215,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('JournalVouchers'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('JournalVouchers'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[JournalVoucherDetails] WHERE [JournalVoucherNo] IN (SELECT [JournalVoucherNo] FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[JournalVoucherImages] WHERE [JournalVoucherNo] IN (SELECT [JournalVoucherNo] FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
@@ -1235,7 +1235,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[LokerStatus] WHERE CAST([LokerStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('LokerStatus'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[LokerStatus] WHERE CAST([LokerStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('LokerStatus'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[LokerStatus] WHERE CAST([LokerStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1253,7 +1253,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Loker] WHERE CAST([LokerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Loker'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Loker] WHERE CAST([LokerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Loker'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Loker] WHERE CAST([LokerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1271,7 +1271,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[LotterySchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('LotterySchedules'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[LotterySchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('LotterySchedules'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[LotterySchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1290,7 +1290,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')) FOR XML RAW('MaterialReleases'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')) FOR XML RAW('MaterialReleases'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[MaterialReleaseDetailCombinations] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')));
     DELETE FROM [dbo].[MaterialReleaseDetails] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')));
     DELETE FROM [dbo].[MaterialReleaseSN] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')));
@@ -1312,7 +1312,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')) FOR XML RAW('MaterialResults'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')) FOR XML RAW('MaterialResults'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[MaterialResultDetailCombinations] WHERE [MaterialResultNo] IN (SELECT [MaterialResultNo] FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')));
     DELETE FROM [dbo].[MaterialResultDetails] WHERE [MaterialResultNo] IN (SELECT [MaterialResultNo] FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')));
     DELETE FROM [dbo].[MaterialResultSN] WHERE [MaterialResultNo] IN (SELECT [MaterialResultNo] FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')));
@@ -1333,7 +1333,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('News'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('News'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[NewsDetails] WHERE [NewsNo] IN (SELECT [NewsNo] FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[NewsSourceDetail] WHERE [NewsNo] IN (SELECT [NewsNo] FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
@@ -1353,7 +1353,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('OtherDeposit'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('OtherDeposit'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[OtherDepositDetails] WHERE [OtherDepositNo] IN (SELECT [OtherDepositNo] FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[OtherDepositImages] WHERE [OtherDepositNo] IN (SELECT [OtherDepositNo] FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
@@ -1373,7 +1373,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('OtherPayments'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('OtherPayments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[OtherPaymentDetails] WHERE [OtherPaymentNo] IN (SELECT [OtherPaymentNo] FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[OtherPaymentImages] WHERE [OtherPaymentNo] IN (SELECT [OtherPaymentNo] FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -1393,7 +1393,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[PaymentMethods] WHERE CAST([PaymentMethodNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PaymentMethods'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[PaymentMethods] WHERE CAST([PaymentMethodNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PaymentMethods'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[PaymentMethodDiscountCategories] WHERE [PaymentMethodNo] IN (SELECT [PaymentMethodNo] FROM [dbo].[PaymentMethods] WHERE CAST([PaymentMethodNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[PaymentMethods] WHERE CAST([PaymentMethodNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -1412,7 +1412,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchaseOrder'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchaseOrder'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[PurchaseOrderDetailCombinations] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[PurchaseOrderDetails] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[PurchaseOrderSN] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -1433,7 +1433,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Printers] WHERE CAST([PrinterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Printers'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Printers] WHERE CAST([PrinterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Printers'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Printers] WHERE CAST([PrinterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1451,7 +1451,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Prizes] WHERE CAST([PrizeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Prizes'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Prizes] WHERE CAST([PrizeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Prizes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Prizes] WHERE CAST([PrizeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1469,7 +1469,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ProductionDepartments] WHERE CAST([ProductionDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ProductionDepartments'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[ProductionDepartments] WHERE CAST([ProductionDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ProductionDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ProductionDepartments] WHERE CAST([ProductionDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1488,7 +1488,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')) FOR XML RAW('Production'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')) FOR XML RAW('Production'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ProductionDetailCombinations] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
     DELETE FROM [dbo].[ProductionDetails] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
     DELETE FROM [dbo].[ProductionExpenses] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
@@ -1514,7 +1514,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('ProductSerialNumber'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('ProductSerialNumber'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ProductSerialNumberDetails] WHERE [ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[ProductSerialNumberWarehouse] WHERE [ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -1534,7 +1534,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Products'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Products'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ProductCombinationDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ProductCombinationHistories] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ProductCombinations] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -1560,7 +1560,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Promo] WHERE CAST([PromoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Promo'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Promo] WHERE CAST([PromoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Promo'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[PromoDetails] WHERE [PromoNo] IN (SELECT [PromoNo] FROM [dbo].[Promo] WHERE CAST([PromoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Promo] WHERE CAST([PromoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -1579,7 +1579,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ProspectiveCustomers] WHERE CAST([ProspectiveCustomerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ProspectiveCustomers'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[ProspectiveCustomers] WHERE CAST([ProspectiveCustomerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ProspectiveCustomers'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ProspectiveCustomers] WHERE CAST([ProspectiveCustomerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1597,7 +1597,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Provinces] WHERE CAST([ProvinceNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Provinces'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Provinces] WHERE CAST([ProvinceNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Provinces'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Provinces] WHERE CAST([ProvinceNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1616,7 +1616,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')) FOR XML RAW('Purchases'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')) FOR XML RAW('Purchases'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[PurchaseDetailCombinations] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
     DELETE FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
     DELETE FROM [dbo].[PurchaseDownPayments] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
@@ -1641,7 +1641,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[PurchasePriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchasePriceSchedules'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[PurchasePriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchasePriceSchedules'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[PurchasePriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1659,7 +1659,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchaseRequisitions'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchaseRequisitions'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[PurchaseRequisitionDetails] WHERE [PurchaseRequisitionNo] IN (SELECT [PurchaseRequisitionNo] FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -1679,7 +1679,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchaseReturns'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchaseReturns'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[PurchaseReturnDetailCombinations] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[PurchaseReturnSN] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -1700,7 +1700,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[QueueDepartments] WHERE CAST([QueueDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('QueueDepartments'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[QueueDepartments] WHERE CAST([QueueDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('QueueDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[QueueDepartments] WHERE CAST([QueueDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1718,7 +1718,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Queue] WHERE CAST([QueueNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Queue'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Queue] WHERE CAST([QueueNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Queue'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Queue] WHERE CAST([QueueNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1736,7 +1736,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Receivings2] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Receivings2'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Receivings2] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Receivings2'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Receivings2] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1754,7 +1754,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Receivings'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Receivings'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ReceivingDetailCombinations] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ReceivingDetails] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ReceivingDetails2] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -1776,7 +1776,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Recurrings] WHERE [RecurringNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Recurrings'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Recurrings] WHERE [RecurringNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Recurrings'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[RecurringDetails] WHERE [RecurringNo] IN (SELECT [RecurringNo] FROM [dbo].[Recurrings] WHERE [RecurringNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Recurrings] WHERE [RecurringNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -1795,7 +1795,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Regions] WHERE (CAST([RegionNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [RegionID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('Regions'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Regions] WHERE (CAST([RegionNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [RegionID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('Regions'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Regions] WHERE (CAST([RegionNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [RegionID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1813,7 +1813,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[RejectReasons] WHERE CAST([RejectReasonNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RejectReasons'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[RejectReasons] WHERE CAST([RejectReasonNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RejectReasons'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[RejectReasons] WHERE CAST([RejectReasonNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1831,7 +1831,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[POSRequestInfo] WHERE CAST([POSRequestInfoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('POSRequestInfo'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[POSRequestInfo] WHERE CAST([POSRequestInfoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('POSRequestInfo'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[POSRequestInfo] WHERE CAST([POSRequestInfoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1849,7 +1849,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ReceivedItems'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ReceivedItems'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ReceivedItemDetailCombinations] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ReceivedItemDetails] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ReceivedItemSN] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -1870,7 +1870,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[RoomReservations] WHERE CAST([RoomReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RoomReservations'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[RoomReservations] WHERE CAST([RoomReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RoomReservations'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[RoomReservations] WHERE CAST([RoomReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1888,7 +1888,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[RoomStatus] WHERE CAST([RoomStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RoomStatus'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[RoomStatus] WHERE CAST([RoomStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RoomStatus'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[RoomStatus] WHERE CAST([RoomStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1906,7 +1906,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Rooms'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Rooms'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[RoomAdditionalPriceLevels] WHERE [RoomNo] IN (SELECT [RoomNo] FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[RoomCleaningHistories] WHERE [RoomNo] IN (SELECT [RoomNo] FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
@@ -1928,7 +1928,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')) FOR XML RAW('Sales'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')) FOR XML RAW('Sales'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesDetailCombinations] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
     DELETE FROM [dbo].[SalesDetailVouchers] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
     DELETE FROM [dbo].[SalesDetails] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
@@ -1955,7 +1955,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesmanAttendences] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesmanAttendences'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[SalesmanAttendences] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesmanAttendences'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesmanAttendences] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1973,7 +1973,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Salesman] WHERE [SalesmanNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Salesman'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Salesman] WHERE [SalesmanNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Salesman'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Salesman] WHERE [SalesmanNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1991,7 +1991,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesPriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesPriceSchedules'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[SalesPriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesPriceSchedules'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesPriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2009,7 +2009,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesQuotations] WHERE ([SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesQuotationID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('SalesQuotations'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[SalesQuotations] WHERE ([SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesQuotationID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('SalesQuotations'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesQuotationDetails] WHERE [SalesQuotationNo] IN (SELECT [SalesQuotationNo] FROM [dbo].[SalesQuotations] WHERE ([SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesQuotationID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[SalesQuotations] WHERE ([SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesQuotationID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
@@ -2029,7 +2029,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesReturns'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesReturns'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesReturnDetailCombinations] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[SalesReturnDetails] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[SalesReturnSN] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -2050,7 +2050,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesTeams] WHERE CAST([SalesTeamNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesTeams'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[SalesTeams] WHERE CAST([SalesTeamNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesTeams'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesTeams] WHERE CAST([SalesTeamNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2068,7 +2068,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesVouchers] WHERE [SalesVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesVouchers'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[SalesVouchers] WHERE [SalesVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesVouchers'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesVoucherDetails] WHERE [SalesVoucherNo] IN (SELECT [SalesVoucherNo] FROM [dbo].[SalesVouchers] WHERE [SalesVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[SalesVouchers] WHERE [SalesVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -2087,7 +2087,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ServiceHistory] WHERE [ServiceHistoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ServiceHistory'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[ServiceHistory] WHERE [ServiceHistoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ServiceHistory'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ServiceHistoryDetails] WHERE [ServiceHistoryNo] IN (SELECT [ServiceHistoryNo] FROM [dbo].[ServiceHistory] WHERE [ServiceHistoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ServiceHistory] WHERE [ServiceHistoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -2106,7 +2106,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Services] WHERE [ServiceNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Services'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Services] WHERE [ServiceNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Services'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Services] WHERE [ServiceNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2124,7 +2124,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ServiceWorkOrders'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ServiceWorkOrders'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ServiceWorkOrderCalling] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ServiceWorkOrderComments] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[ServiceWorkOrderConfirmations] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -2152,7 +2152,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Shipments] WHERE CAST([ShipmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Shipments'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Shipments] WHERE CAST([ShipmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Shipments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Shipments] WHERE CAST([ShipmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2170,7 +2170,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Shippings2] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('Shippings2'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Shippings2] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('Shippings2'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Shippings2] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2188,7 +2188,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('Shippings'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('Shippings'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ShippingDetailCombinations] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[ShippingDetails] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[ShippingDetails2] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
@@ -2210,7 +2210,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('SalesOrder'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('SalesOrder'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesOrderDetailCombinations] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[SalesOrderDetails] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
     DELETE FROM [dbo].[SalesOrderDetailsInherit] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
@@ -2232,7 +2232,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SPT'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SPT'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SPT1771] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[SPT1771I] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[SPT1771IAccount] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -2268,7 +2268,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SupplierDownPayments] WHERE [SupplierDownPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SupplierDownPayments'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[SupplierDownPayments] WHERE [SupplierDownPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SupplierDownPayments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SupplierDownPayments] WHERE [SupplierDownPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2286,7 +2286,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SupplierPayments'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SupplierPayments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SupplierPaymentDP] WHERE [SupplierPaymentNo] IN (SELECT [SupplierPaymentNo] FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[SupplierPaymentDetails] WHERE [SupplierPaymentNo] IN (SELECT [SupplierPaymentNo] FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[SupplierPaymentDiscounts] WHERE [SupplierPaymentNo] IN (SELECT [SupplierPaymentNo] FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -2307,7 +2307,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SupplierTypes] WHERE CAST([SupplierTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SupplierTypes'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[SupplierTypes] WHERE CAST([SupplierTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SupplierTypes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SupplierTypes] WHERE CAST([SupplierTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2325,7 +2325,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Suppliers] WHERE [SupplierNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Suppliers'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Suppliers] WHERE [SupplierNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Suppliers'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SupplierBanks] WHERE [SupplierNo] IN (SELECT [SupplierNo] FROM [dbo].[Suppliers] WHERE [SupplierNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Suppliers] WHERE [SupplierNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -2344,7 +2344,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TableReservations] WHERE CAST([TableReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TableReservations'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[TableReservations] WHERE CAST([TableReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TableReservations'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TableReservations] WHERE CAST([TableReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2362,7 +2362,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TableStatus] WHERE CAST([TableStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TableStatus'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[TableStatus] WHERE CAST([TableStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TableStatus'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TableStatus] WHERE CAST([TableStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2380,7 +2380,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Tables] WHERE CAST([TableNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Tables'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Tables] WHERE CAST([TableNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Tables'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Tables] WHERE CAST([TableNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2398,7 +2398,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Taxs] WHERE CAST([TaxNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Taxs'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Taxs] WHERE CAST([TaxNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Taxs'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Taxs] WHERE CAST([TaxNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2416,7 +2416,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TechnicianFieldReports] WHERE CAST([TechnicianFieldReportNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TechnicianFieldReports'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[TechnicianFieldReports] WHERE CAST([TechnicianFieldReportNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TechnicianFieldReports'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TechnicianFieldReports] WHERE CAST([TechnicianFieldReportNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2434,7 +2434,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TechnicianTypes] WHERE CAST([TechnicianTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TechnicianTypes'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[TechnicianTypes] WHERE CAST([TechnicianTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TechnicianTypes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TechnicianTypes] WHERE CAST([TechnicianTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2452,7 +2452,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Technicians] WHERE [TechnicianNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Technicians'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Technicians] WHERE [TechnicianNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Technicians'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Technicians] WHERE [TechnicianNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2470,7 +2470,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Templates] WHERE CAST([TemplateID] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Templates'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Templates] WHERE CAST([TemplateID] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Templates'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Templates] WHERE CAST([TemplateID] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2488,7 +2488,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Terms] WHERE CAST([TermNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Terms'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Terms] WHERE CAST([TermNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Terms'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Terms] WHERE CAST([TermNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2506,7 +2506,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Therapysts] WHERE CAST([TherapystNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Therapysts'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Therapysts] WHERE CAST([TherapystNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Therapysts'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Therapysts] WHERE CAST([TherapystNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2524,7 +2524,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TherapystStatus] WHERE CAST([TherapystStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TherapystStatus'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[TherapystStatus] WHERE CAST([TherapystStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TherapystStatus'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TherapystStatus] WHERE CAST([TherapystStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2542,7 +2542,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TicketCategories] WHERE CAST([TicketCategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TicketCategories'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[TicketCategories] WHERE CAST([TicketCategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TicketCategories'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TicketCategories] WHERE CAST([TicketCategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2560,7 +2560,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TicketDepartments] WHERE CAST([TicketDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TicketDepartments'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[TicketDepartments] WHERE CAST([TicketDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TicketDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TicketDepartmentDetails] WHERE [TicketDepartmentNo] IN (SELECT [TicketDepartmentNo] FROM [dbo].[TicketDepartments] WHERE CAST([TicketDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[TicketDepartments] WHERE CAST([TicketDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
@@ -2579,7 +2579,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Tickets'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Tickets'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TicketFavourites] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[TicketFiles] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[TicketFromDepartment] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -2604,7 +2604,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TransactionPointTypes] WHERE CAST([TransactionPointTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TransactionPointTypes'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[TransactionPointTypes] WHERE CAST([TransactionPointTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TransactionPointTypes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TransactionPointTypes] WHERE CAST([TransactionPointTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2622,7 +2622,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Users'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Users'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[UserAttendances] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[UserFingers] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[UserLogs] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -2644,7 +2644,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[VoucherTypes] WHERE CAST([VoucherTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('VoucherTypes'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[VoucherTypes] WHERE CAST([VoucherTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('VoucherTypes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[VoucherTypes] WHERE CAST([VoucherTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2662,7 +2662,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Vouchers] WHERE [VoucherID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Vouchers'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Vouchers] WHERE [VoucherID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Vouchers'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Vouchers] WHERE [VoucherID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2680,7 +2680,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('WarehouseTransfers'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('WarehouseTransfers'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[WarehouseTransferDetailCombinations] WHERE [WarehouseTransferNo] IN (SELECT [WarehouseTransferNo] FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[WarehouseTransferDetails] WHERE [WarehouseTransferNo] IN (SELECT [WarehouseTransferNo] FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[WarehouseTransferSN] WHERE [WarehouseTransferNo] IN (SELECT [WarehouseTransferNo] FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
@@ -2701,7 +2701,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Warehouses'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Warehouses'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[WarehouseItems] WHERE [WarehouseNo] IN (SELECT [WarehouseNo] FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[WarehouseItemsCombination] WHERE [WarehouseNo] IN (SELECT [WarehouseNo] FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
@@ -2721,7 +2721,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('WorkOrders'), ROOT('Root'), TYPE);
+    SET @XML = (SELECT * FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('WorkOrders'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[WorkOrderCost] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
     DELETE FROM [dbo].[WorkOrderMaterials] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
