@@ -1,8 +1,11 @@
 -- Stored procedures that the code calls: the LINQ to SQL FunctionAttribute mappings of 001_ZENTAVIO (BisDataContext),
 -- result sets in the order Query.SelectLoadDetailUsingSP reads them, and every name called with CommandType.StoredProcedure
--- (DBStoreProcedure), parameters as the callers pass them. CREATE OR ALTER lets the sync runs apply it to an existing database.
+-- (DBStoreProcedure), parameters as the callers pass them. Each procedure is dropped
+-- first when it stands, so the sync runs can apply the script to an existing database; SQL Server 2008 syntax.
 
-CREATE OR ALTER PROCEDURE [dbo].[CalculateAvgCOGS]
+IF OBJECT_ID(N'[dbo].[CalculateAvgCOGS]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[CalculateAvgCOGS];
+GO
+CREATE PROCEDURE [dbo].[CalculateAvgCOGS]
     @CurrentCOGSNo BigInt = NULL,
     @DeletedCOGSNo BigInt = NULL,
     @Kurs Decimal(18,5) = NULL
@@ -53,7 +56,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[CalculateMaterialResult]
+IF OBJECT_ID(N'[dbo].[CalculateMaterialResult]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[CalculateMaterialResult];
+GO
+CREATE PROCEDURE [dbo].[CalculateMaterialResult]
     @MRWorkOrderDetailNo Char(15) = NULL
 AS
 BEGIN
@@ -67,7 +72,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteAdjustmentWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteAdjustmentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteAdjustmentWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteAdjustmentWithSP]
     @AdjNo Char(10) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -83,7 +90,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteBillOfMaterialWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteBillOfMaterialWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteBillOfMaterialWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteBillOfMaterialWithSP]
     @BillOfMaterialNo Char(10) = NULL
 AS
 BEGIN
@@ -94,7 +103,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteChangeSNWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteChangeSNWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteChangeSNWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteChangeSNWithSP]
     @ChangeSNNo Char(10) = NULL
 AS
 BEGIN
@@ -104,7 +115,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteCustomerDPWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteCustomerDPWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteCustomerDPWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteCustomerDPWithSP]
     @CustomerDPNo Char(10) = NULL
 AS
 BEGIN
@@ -113,7 +126,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteCustomerPaymentWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteCustomerPaymentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteCustomerPaymentWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteCustomerPaymentWithSP]
     @CustomerPaymentNo Char(10) = NULL
 AS
 BEGIN
@@ -125,7 +140,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteDOWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteDOWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteDOWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteDOWithSP]
     @DONo Char(10) = NULL
 AS
 BEGIN
@@ -137,7 +154,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteMaterialReleaseWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteMaterialReleaseWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteMaterialReleaseWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteMaterialReleaseWithSP]
     @MaterialReleaseNo Char(10) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -152,7 +171,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteMaterialResultWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteMaterialResultWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteMaterialResultWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteMaterialResultWithSP]
     @MaterialResultNo Char(10) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -167,7 +188,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeletePOWithSP]
+IF OBJECT_ID(N'[dbo].[DeletePOWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeletePOWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeletePOWithSP]
     @PONo Char(10) = NULL
 AS
 BEGIN
@@ -179,7 +202,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteProductionWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteProductionWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteProductionWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteProductionWithSP]
     @ProductionNo Char(10) = NULL,
     @QuickCalc Bit = NULL,
     @Iscommit Bit = NULL,
@@ -199,7 +224,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeletePurchaseRequisitionWithSP]
+IF OBJECT_ID(N'[dbo].[DeletePurchaseRequisitionWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeletePurchaseRequisitionWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeletePurchaseRequisitionWithSP]
     @PRNo Char(10) = NULL
 AS
 BEGIN
@@ -209,7 +236,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeletePurchaseReturnWithSP]
+IF OBJECT_ID(N'[dbo].[DeletePurchaseReturnWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeletePurchaseReturnWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeletePurchaseReturnWithSP]
     @PurchaseReturnNo Char(10) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -224,7 +253,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeletePurchaseWithSP]
+IF OBJECT_ID(N'[dbo].[DeletePurchaseWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeletePurchaseWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeletePurchaseWithSP]
     @PurchaseNo Char(10) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -243,7 +274,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteReceiving2WithSP]
+IF OBJECT_ID(N'[dbo].[DeleteReceiving2WithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteReceiving2WithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteReceiving2WithSP]
     @ReceivingNo Char(10) = NULL
 AS
 BEGIN
@@ -252,7 +285,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteReceivingWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteReceivingWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteReceivingWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteReceivingWithSP]
     @ReceivingNo Char(10) = NULL
 AS
 BEGIN
@@ -265,7 +300,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteRIWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteRIWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteRIWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteRIWithSP]
     @RINo Char(10) = NULL
 AS
 BEGIN
@@ -277,7 +314,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteRoleWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteRoleWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteRoleWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteRoleWithSP]
     @ListRoleNo VarChar(MAX) = NULL,
     @IsCommit Bit = NULL,
     @UserName VarChar(100) = NULL,
@@ -288,37 +327,39 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Roles] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ',')) FOR XML RAW('Roles'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[RoleAccountAuthorizations] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleAccountType] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleAccountVerifications] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleAccounts] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleAdvanceReports] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleBranches] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleCategory] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleChat] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleCustomModules] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleCustomOtherModules] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleCustomReports] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleCustomerTypes] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleCustomers] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleKitchenCategories] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleModules] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleOtherModules] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleOtherSettings] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleProducts] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleReminders] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleReportCategories] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleReports] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleSMS] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleSupplierTypes] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[RoleSuppliers] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
-    DELETE FROM [dbo].[Roles] WHERE [RoleNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListRoleNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Roles] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0 FOR XML RAW('Roles'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[RoleAccountAuthorizations] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleAccountType] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleAccountVerifications] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleAccounts] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleAdvanceReports] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleBranches] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleCategory] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleChat] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleCustomModules] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleCustomOtherModules] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleCustomReports] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleCustomerTypes] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleCustomers] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleKitchenCategories] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleModules] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleOtherModules] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleOtherSettings] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleProducts] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleReminders] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleReportCategories] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleReports] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleSMS] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleSupplierTypes] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[RoleSuppliers] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
+    DELETE FROM [dbo].[Roles] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteSalesQuoatationWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteSalesQuoatationWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteSalesQuoatationWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteSalesQuoatationWithSP]
     @SalesQuotationNo Char(10) = NULL
 AS
 BEGIN
@@ -328,7 +369,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteSalesReturnWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteSalesReturnWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteSalesReturnWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteSalesReturnWithSP]
     @SalesReturnNo Char(10) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -343,7 +386,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteSalesWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteSalesWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteSalesWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteSalesWithSP]
     @SalesNo Char(10) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -365,7 +410,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteShipping2WithSP]
+IF OBJECT_ID(N'[dbo].[DeleteShipping2WithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteShipping2WithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteShipping2WithSP]
     @ShippingNo Char(10) = NULL
 AS
 BEGIN
@@ -374,7 +421,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteShippingWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteShippingWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteShippingWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteShippingWithSP]
     @ShippingNo Char(10) = NULL
 AS
 BEGIN
@@ -387,7 +436,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteSOWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteSOWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteSOWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteSOWithSP]
     @SalesOrderNo Char(10) = NULL
 AS
 BEGIN
@@ -400,7 +451,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteSupplierDPWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteSupplierDPWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteSupplierDPWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteSupplierDPWithSP]
     @SupplierDPNO Char(10) = NULL
 AS
 BEGIN
@@ -409,7 +462,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteSupplierPaymentWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteSupplierPaymentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteSupplierPaymentWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteSupplierPaymentWithSP]
     @SupplierPaymentNo Char(10) = NULL
 AS
 BEGIN
@@ -421,7 +476,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteWarehouseTransferWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteWarehouseTransferWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteWarehouseTransferWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteWarehouseTransferWithSP]
     @WareHouseTransferNo Char(10) = NULL
 AS
 BEGIN
@@ -433,7 +490,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[DeleteWorkOrderWithSP]
+IF OBJECT_ID(N'[dbo].[DeleteWorkOrderWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[DeleteWorkOrderWithSP];
+GO
+CREATE PROCEDURE [dbo].[DeleteWorkOrderWithSP]
     @WorkOrderNo Char(10) = NULL
 AS
 BEGIN
@@ -445,7 +504,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[GETOldObjectXMLSP]
+IF OBJECT_ID(N'[dbo].[GETOldObjectXMLSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[GETOldObjectXMLSP];
+GO
+CREATE PROCEDURE [dbo].[GETOldObjectXMLSP]
     @RefNo VarChar(100) = NULL,
     @SourceNo TinyInt = NULL,
     @XMLResult Xml = NULL OUTPUT
@@ -573,7 +634,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[InsertUserLog]
+IF OBJECT_ID(N'[dbo].[InsertUserLog]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[InsertUserLog];
+GO
+CREATE PROCEDURE [dbo].[InsertUserLog]
     @ActionNo Int = NULL,
     @UserName VarChar(50) = NULL,
     @RefNo VarChar(50) = NULL,
@@ -594,7 +657,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteAccountWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteAccountWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteAccountWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteAccountWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -606,14 +671,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Accounts] WHERE [AccountNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Accounts'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[AccountHistories] WHERE [AccountNo] IN (SELECT [AccountNo] FROM [dbo].[Accounts] WHERE [AccountNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Accounts] WHERE [AccountNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Accounts] WHERE CHARINDEX(',' + RTRIM(CAST([AccountNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Accounts'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[AccountHistories] WHERE [AccountNo] IN (SELECT [AccountNo] FROM [dbo].[Accounts] WHERE CHARINDEX(',' + RTRIM(CAST([AccountNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Accounts] WHERE CHARINDEX(',' + RTRIM(CAST([AccountNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteAdjustment]
+IF OBJECT_ID(N'[dbo].[MultiDeleteAdjustment]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteAdjustment];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteAdjustment]
     @AdjNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -626,17 +693,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')) FOR XML RAW('Adjustment'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[AdjustmentDetailCombinations] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')));
-    DELETE FROM [dbo].[AdjustmentDetailVouchers] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')));
-    DELETE FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')));
-    DELETE FROM [dbo].[AdjustmentSN] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ',')));
-    DELETE FROM [dbo].[Adjustment] WHERE [AdjustmentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@AdjNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Adjustment] WHERE CHARINDEX(',' + RTRIM(CAST([AdjustmentNo] AS VarChar(100))) + ',', ',' + @AdjNo + ',') > 0 FOR XML RAW('Adjustment'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[AdjustmentDetailCombinations] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE CHARINDEX(',' + RTRIM(CAST([AdjustmentNo] AS VarChar(100))) + ',', ',' + @AdjNo + ',') > 0);
+    DELETE FROM [dbo].[AdjustmentDetailVouchers] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE CHARINDEX(',' + RTRIM(CAST([AdjustmentNo] AS VarChar(100))) + ',', ',' + @AdjNo + ',') > 0);
+    DELETE FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE CHARINDEX(',' + RTRIM(CAST([AdjustmentNo] AS VarChar(100))) + ',', ',' + @AdjNo + ',') > 0);
+    DELETE FROM [dbo].[AdjustmentSN] WHERE [AdjustmentNo] IN (SELECT [AdjustmentNo] FROM [dbo].[Adjustment] WHERE CHARINDEX(',' + RTRIM(CAST([AdjustmentNo] AS VarChar(100))) + ',', ',' + @AdjNo + ',') > 0);
+    DELETE FROM [dbo].[Adjustment] WHERE CHARINDEX(',' + RTRIM(CAST([AdjustmentNo] AS VarChar(100))) + ',', ',' + @AdjNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteAreaWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteAreaWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteAreaWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteAreaWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -648,13 +717,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Area] WHERE CAST([AreaNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Area'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Area] WHERE CAST([AreaNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Area] WHERE CHARINDEX(',' + RTRIM(CAST([AreaNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Area'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Area] WHERE CHARINDEX(',' + RTRIM(CAST([AreaNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteAttributeWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteAttributeWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteAttributeWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteAttributeWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -666,14 +737,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Attributes] WHERE CAST([AttributeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Attributes'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[AttributeDetails] WHERE [AttributeNo] IN (SELECT [AttributeNo] FROM [dbo].[Attributes] WHERE CAST([AttributeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Attributes] WHERE CAST([AttributeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Attributes] WHERE CHARINDEX(',' + RTRIM(CAST([AttributeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Attributes'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[AttributeDetails] WHERE [AttributeNo] IN (SELECT [AttributeNo] FROM [dbo].[Attributes] WHERE CHARINDEX(',' + RTRIM(CAST([AttributeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Attributes] WHERE CHARINDEX(',' + RTRIM(CAST([AttributeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteBillOfMaterialWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteBillOfMaterialWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteBillOfMaterialWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteBillOfMaterialWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -685,15 +758,17 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('BillOfMaterials'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[BillOfMaterialCost] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[BillOfMaterialDetails] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[BillOfMaterials] WHERE CHARINDEX(',' + RTRIM(CAST([BillOfMaterialNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('BillOfMaterials'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[BillOfMaterialCost] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[BillOfMaterials] WHERE CHARINDEX(',' + RTRIM(CAST([BillOfMaterialNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[BillOfMaterialDetails] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[BillOfMaterials] WHERE CHARINDEX(',' + RTRIM(CAST([BillOfMaterialNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[BillOfMaterials] WHERE CHARINDEX(',' + RTRIM(CAST([BillOfMaterialNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteBranchWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteBranchWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteBranchWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteBranchWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -705,13 +780,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Branches] WHERE CAST([BranchNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Branches'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Branches] WHERE CAST([BranchNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Branches] WHERE CHARINDEX(',' + RTRIM(CAST([BranchNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Branches'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Branches] WHERE CHARINDEX(',' + RTRIM(CAST([BranchNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteBrandWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteBrandWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteBrandWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteBrandWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -723,13 +800,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Brands] WHERE CAST([BrandNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Brands'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Brands] WHERE CAST([BrandNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Brands] WHERE CHARINDEX(',' + RTRIM(CAST([BrandNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Brands'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Brands] WHERE CHARINDEX(',' + RTRIM(CAST([BrandNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteBudgetWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteBudgetWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteBudgetWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteBudgetWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -741,15 +820,17 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Budgets'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[BudgetDetails] WHERE [BudgetNo] IN (SELECT [BudgetNo] FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[BudgetPeriods] WHERE [BudgetNo] IN (SELECT [BudgetNo] FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Budgets] WHERE [BudgetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Budgets] WHERE CHARINDEX(',' + RTRIM(CAST([BudgetNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Budgets'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[BudgetDetails] WHERE [BudgetNo] IN (SELECT [BudgetNo] FROM [dbo].[Budgets] WHERE CHARINDEX(',' + RTRIM(CAST([BudgetNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[BudgetPeriods] WHERE [BudgetNo] IN (SELECT [BudgetNo] FROM [dbo].[Budgets] WHERE CHARINDEX(',' + RTRIM(CAST([BudgetNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Budgets] WHERE CHARINDEX(',' + RTRIM(CAST([BudgetNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteCategoryWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteCategoryWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteCategoryWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteCategoryWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -761,14 +842,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Categories] WHERE CAST([CategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Categories'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[CategoryLanguages] WHERE [CategoryNo] IN (SELECT [CategoryNo] FROM [dbo].[Categories] WHERE CAST([CategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Categories] WHERE CAST([CategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Categories] WHERE CHARINDEX(',' + RTRIM(CAST([CategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Categories'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[CategoryLanguages] WHERE [CategoryNo] IN (SELECT [CategoryNo] FROM [dbo].[Categories] WHERE CHARINDEX(',' + RTRIM(CAST([CategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Categories] WHERE CHARINDEX(',' + RTRIM(CAST([CategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteChangeSNWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteChangeSNWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteChangeSNWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteChangeSNWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -780,14 +863,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ChangeSN'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ChangeSNDetail] WHERE [ChangeSNNo] IN (SELECT [ChangeSNNo] FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[ChangeSN] WHERE CHARINDEX(',' + RTRIM(CAST([ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ChangeSN'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ChangeSNDetail] WHERE [ChangeSNNo] IN (SELECT [ChangeSNNo] FROM [dbo].[ChangeSN] WHERE CHARINDEX(',' + RTRIM(CAST([ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ChangeSN] WHERE CHARINDEX(',' + RTRIM(CAST([ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteCityWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteCityWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteCityWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteCityWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -799,13 +884,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Cities] WHERE CAST([CityNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Cities'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Cities] WHERE CAST([CityNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Cities] WHERE CHARINDEX(',' + RTRIM(CAST([CityNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Cities'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Cities] WHERE CHARINDEX(',' + RTRIM(CAST([CityNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteCollectorWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteCollectorWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteCollectorWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteCollectorWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -817,13 +904,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Collectors] WHERE [CollectorNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Collectors'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Collectors] WHERE [CollectorNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Collectors] WHERE CHARINDEX(',' + RTRIM(CAST([CollectorNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Collectors'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Collectors] WHERE CHARINDEX(',' + RTRIM(CAST([CollectorNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteContactWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteContactWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteContactWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteContactWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -835,14 +924,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Contacts] WHERE CAST([ContactNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Contacts'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ContactGroups] WHERE [ContactNo] IN (SELECT [ContactNo] FROM [dbo].[Contacts] WHERE CAST([ContactNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Contacts] WHERE CAST([ContactNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Contacts] WHERE CHARINDEX(',' + RTRIM(CAST([ContactNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Contacts'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ContactGroups] WHERE [ContactNo] IN (SELECT [ContactNo] FROM [dbo].[Contacts] WHERE CHARINDEX(',' + RTRIM(CAST([ContactNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Contacts] WHERE CHARINDEX(',' + RTRIM(CAST([ContactNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteConvertionCostWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteConvertionCostWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteConvertionCostWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteConvertionCostWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -854,13 +945,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ConvertionCost] WHERE [ConvertionCostNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ConvertionCost'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ConvertionCost] WHERE [ConvertionCostNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[ConvertionCost] WHERE CHARINDEX(',' + RTRIM(CAST([ConvertionCostNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ConvertionCost'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ConvertionCost] WHERE CHARINDEX(',' + RTRIM(CAST([ConvertionCostNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteCostCenterWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteCostCenterWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteCostCenterWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteCostCenterWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -872,13 +965,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[CostCenters] WHERE CAST([CostCenterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CostCenters'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[CostCenters] WHERE CAST([CostCenterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[CostCenters] WHERE CHARINDEX(',' + RTRIM(CAST([CostCenterNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('CostCenters'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[CostCenters] WHERE CHARINDEX(',' + RTRIM(CAST([CostCenterNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteCountryWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteCountryWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteCountryWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteCountryWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -890,13 +985,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Countries] WHERE CAST([CountryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Countries'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Countries] WHERE CAST([CountryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Countries] WHERE CHARINDEX(',' + RTRIM(CAST([CountryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Countries'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Countries] WHERE CHARINDEX(',' + RTRIM(CAST([CountryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteCurrencyWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteCurrencyWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteCurrencyWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteCurrencyWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -908,13 +1005,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Currency] WHERE CAST([CurrencyNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Currency'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Currency] WHERE CAST([CurrencyNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Currency] WHERE CHARINDEX(',' + RTRIM(CAST([CurrencyNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Currency'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Currency] WHERE CHARINDEX(',' + RTRIM(CAST([CurrencyNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteCustomerDPWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteCustomerDPWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteCustomerDPWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteCustomerDPWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -926,13 +1025,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[CustomerDownPayments] WHERE [CustomerDownPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CustomerDownPayments'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[CustomerDownPayments] WHERE [CustomerDownPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[CustomerDownPayments] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerDownPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('CustomerDownPayments'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[CustomerDownPayments] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerDownPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteCustomerPaymentWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteCustomerPaymentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteCustomerPaymentWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteCustomerPaymentWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -944,16 +1045,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CustomerPayments'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[CustomerPaymentDP] WHERE [CustomerPaymentNo] IN (SELECT [CustomerPaymentNo] FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[CustomerPaymentDetails] WHERE [CustomerPaymentNo] IN (SELECT [CustomerPaymentNo] FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[CustomerPaymentDiscounts] WHERE [CustomerPaymentNo] IN (SELECT [CustomerPaymentNo] FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[CustomerPayments] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('CustomerPayments'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[CustomerPaymentDP] WHERE [CustomerPaymentNo] IN (SELECT [CustomerPaymentNo] FROM [dbo].[CustomerPayments] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[CustomerPaymentDetails] WHERE [CustomerPaymentNo] IN (SELECT [CustomerPaymentNo] FROM [dbo].[CustomerPayments] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[CustomerPaymentDiscounts] WHERE [CustomerPaymentNo] IN (SELECT [CustomerPaymentNo] FROM [dbo].[CustomerPayments] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[CustomerPayments] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteCustomerTypeWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteCustomerTypeWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteCustomerTypeWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteCustomerTypeWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -965,13 +1068,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[CustomerTypes] WHERE CAST([CustomerTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('CustomerTypes'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[CustomerTypes] WHERE CAST([CustomerTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[CustomerTypes] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('CustomerTypes'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[CustomerTypes] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteCustomerWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteCustomerWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteCustomerWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteCustomerWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -984,17 +1089,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Customers'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[CustomerDetails] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[CustomerFingers] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[CustomerLogs] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[CustomerWallets] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Customers] WHERE [CustomerNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Customers'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[CustomerDetails] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[CustomerFingers] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[CustomerLogs] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[CustomerWallets] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteDOWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteDOWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteDOWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteDOWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1006,16 +1113,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('DeliveryOrders'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[DeliveryOrderDetailCombinations] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[DeliveryOrderDetails] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[DeliveryOrderSN] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[DeliveryOrders] WHERE ([DeliveryOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [DeliveryOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    SET @XML = (SELECT * FROM [dbo].[DeliveryOrders] WHERE (CHARINDEX(',' + RTRIM(CAST([DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('DeliveryOrders'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[DeliveryOrderDetailCombinations] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE (CHARINDEX(',' + RTRIM(CAST([DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[DeliveryOrderDetails] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE (CHARINDEX(',' + RTRIM(CAST([DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[DeliveryOrderSN] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE (CHARINDEX(',' + RTRIM(CAST([DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[DeliveryOrders] WHERE (CHARINDEX(',' + RTRIM(CAST([DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteEFakturWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteEFakturWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteEFakturWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteEFakturWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1027,15 +1136,17 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('EFaktur'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[EFakturPajakKeluar] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[EFakturPajakMasuk] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[EFaktur] WHERE ([SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SPTID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    SET @XML = (SELECT * FROM [dbo].[EFaktur] WHERE (CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SPTID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('EFaktur'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[EFakturPajakKeluar] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[EFaktur] WHERE (CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SPTID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[EFakturPajakMasuk] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[EFaktur] WHERE (CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SPTID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[EFaktur] WHERE (CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SPTID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteFeedbackWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteFeedbackWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteFeedbackWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteFeedbackWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1047,13 +1158,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Feedbacks] WHERE CAST([FeedbackNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Feedbacks'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Feedbacks] WHERE CAST([FeedbackNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Feedbacks] WHERE CHARINDEX(',' + RTRIM(CAST([FeedbackNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Feedbacks'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Feedbacks] WHERE CHARINDEX(',' + RTRIM(CAST([FeedbackNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteFixedAssetTypeWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteFixedAssetTypeWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteFixedAssetTypeWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteFixedAssetTypeWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1065,13 +1178,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[FixedAssetTypes] WHERE CAST([FixedAssetTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('FixedAssetTypes'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[FixedAssetTypes] WHERE CAST([FixedAssetTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[FixedAssetTypes] WHERE CHARINDEX(',' + RTRIM(CAST([FixedAssetTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('FixedAssetTypes'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[FixedAssetTypes] WHERE CHARINDEX(',' + RTRIM(CAST([FixedAssetTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteFixedAssetWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteFixedAssetWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteFixedAssetWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteFixedAssetWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1083,14 +1198,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[FixedAssets] WHERE ([FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [FixedAssetID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('FixedAssets'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[FixedAssetDetails] WHERE [FixedAssetNo] IN (SELECT [FixedAssetNo] FROM [dbo].[FixedAssets] WHERE ([FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [FixedAssetID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[FixedAssets] WHERE ([FixedAssetNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [FixedAssetID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    SET @XML = (SELECT * FROM [dbo].[FixedAssets] WHERE (CHARINDEX(',' + RTRIM(CAST([FixedAssetNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([FixedAssetID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('FixedAssets'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[FixedAssetDetails] WHERE [FixedAssetNo] IN (SELECT [FixedAssetNo] FROM [dbo].[FixedAssets] WHERE (CHARINDEX(',' + RTRIM(CAST([FixedAssetNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([FixedAssetID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[FixedAssets] WHERE (CHARINDEX(',' + RTRIM(CAST([FixedAssetNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([FixedAssetID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteGroupWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteGroupWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteGroupWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteGroupWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1102,13 +1219,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Groups] WHERE CAST([GroupNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Groups'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Groups] WHERE CAST([GroupNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Groups] WHERE CHARINDEX(',' + RTRIM(CAST([GroupNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Groups'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Groups] WHERE CHARINDEX(',' + RTRIM(CAST([GroupNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteHistoryPointWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteHistoryPointWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteHistoryPointWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteHistoryPointWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1120,13 +1239,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[HistoryPoint] WHERE CAST([HistoryPointNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('HistoryPoint'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[HistoryPoint] WHERE CAST([HistoryPointNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[HistoryPoint] WHERE CHARINDEX(',' + RTRIM(CAST([HistoryPointNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('HistoryPoint'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[HistoryPoint] WHERE CHARINDEX(',' + RTRIM(CAST([HistoryPointNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteItemTransferInWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteItemTransferInWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteItemTransferInWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteItemTransferInWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1138,16 +1259,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ItemTransferIn'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ItemTransferInDetailCombinations] WHERE [ItemTransferInNo] IN (SELECT [ItemTransferInNo] FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ItemTransferInDetails] WHERE [ItemTransferInNo] IN (SELECT [ItemTransferInNo] FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ItemTransferInSN] WHERE [ItemTransferInNo] IN (SELECT [ItemTransferInNo] FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ItemTransferIn] WHERE [ItemTransferInNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[ItemTransferIn] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferInNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ItemTransferIn'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ItemTransferInDetailCombinations] WHERE [ItemTransferInNo] IN (SELECT [ItemTransferInNo] FROM [dbo].[ItemTransferIn] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferInNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ItemTransferInDetails] WHERE [ItemTransferInNo] IN (SELECT [ItemTransferInNo] FROM [dbo].[ItemTransferIn] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferInNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ItemTransferInSN] WHERE [ItemTransferInNo] IN (SELECT [ItemTransferInNo] FROM [dbo].[ItemTransferIn] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferInNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ItemTransferIn] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferInNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteItemTransferOutWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteItemTransferOutWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteItemTransferOutWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteItemTransferOutWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1159,16 +1282,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ItemTransferOut'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ItemTransferOutDetailCombinations] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ItemTransferOutDetails] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ItemTransferOutSN] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ItemTransferOut] WHERE [ItemTransferOutNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[ItemTransferOut] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferOutNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ItemTransferOut'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ItemTransferOutDetailCombinations] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferOutNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ItemTransferOutDetails] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferOutNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ItemTransferOutSN] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferOutNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ItemTransferOut] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferOutNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteJobTypeWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteJobTypeWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteJobTypeWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteJobTypeWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1179,31 +1304,14 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    DELETE FROM [dbo].[JobTypes] WHERE CAST([JobTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    DELETE FROM [dbo].[JobTypes] WHERE CHARINDEX(',' + RTRIM(CAST([JobTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteJournalTemplateWithSP]
-    @ListNo VarChar(MAX) = NULL,
-    @QuickCalc Bit = NULL,
-    @IsCommit Bit = NULL,
-    @UserName VarChar(100) = NULL,
-    @ErrorText VarChar(MAX) = NULL OUTPUT,
-    @XML Xml = NULL OUTPUT,
-    @SuccessCount Int = NULL OUTPUT
-AS
-BEGIN
-    SET NOCOUNT ON;
-    SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[JournalTemplate] WHERE CAST([JournalTemplateNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('JournalTemplate'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[JournalTemplateDetails] WHERE [JournalTemplateNo] IN (SELECT [JournalTemplateNo] FROM [dbo].[JournalTemplate] WHERE CAST([JournalTemplateNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[JournalTemplate] WHERE CAST([JournalTemplateNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
-    SET @SuccessCount = @@ROWCOUNT;
-END
+IF OBJECT_ID(N'[dbo].[MultiDeleteJournalTemplateWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteJournalTemplateWithSP];
 GO
-
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteJournalVoucherWithSP]
+CREATE PROCEDURE [dbo].[MultiDeleteJournalTemplateWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1215,15 +1323,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('JournalVouchers'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[JournalVoucherDetails] WHERE [JournalVoucherNo] IN (SELECT [JournalVoucherNo] FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[JournalVoucherImages] WHERE [JournalVoucherNo] IN (SELECT [JournalVoucherNo] FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[JournalVouchers] WHERE [JournalVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[JournalTemplate] WHERE CHARINDEX(',' + RTRIM(CAST([JournalTemplateNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('JournalTemplate'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[JournalTemplateDetails] WHERE [JournalTemplateNo] IN (SELECT [JournalTemplateNo] FROM [dbo].[JournalTemplate] WHERE CHARINDEX(',' + RTRIM(CAST([JournalTemplateNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[JournalTemplate] WHERE CHARINDEX(',' + RTRIM(CAST([JournalTemplateNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteLokerStatusWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteJournalVoucherWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteJournalVoucherWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteJournalVoucherWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1235,13 +1344,17 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[LokerStatus] WHERE CAST([LokerStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('LokerStatus'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[LokerStatus] WHERE CAST([LokerStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[JournalVouchers] WHERE CHARINDEX(',' + RTRIM(CAST([JournalVoucherNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('JournalVouchers'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[JournalVoucherDetails] WHERE [JournalVoucherNo] IN (SELECT [JournalVoucherNo] FROM [dbo].[JournalVouchers] WHERE CHARINDEX(',' + RTRIM(CAST([JournalVoucherNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[JournalVoucherImages] WHERE [JournalVoucherNo] IN (SELECT [JournalVoucherNo] FROM [dbo].[JournalVouchers] WHERE CHARINDEX(',' + RTRIM(CAST([JournalVoucherNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[JournalVouchers] WHERE CHARINDEX(',' + RTRIM(CAST([JournalVoucherNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteLokerWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteLokerStatusWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteLokerStatusWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteLokerStatusWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1253,13 +1366,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Loker] WHERE CAST([LokerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Loker'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Loker] WHERE CAST([LokerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[LokerStatus] WHERE CHARINDEX(',' + RTRIM(CAST([LokerStatusNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('LokerStatus'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[LokerStatus] WHERE CHARINDEX(',' + RTRIM(CAST([LokerStatusNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteLotteryScheduleWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteLokerWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteLokerWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteLokerWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1271,13 +1386,35 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[LotterySchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('LotterySchedules'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[LotterySchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Loker] WHERE CHARINDEX(',' + RTRIM(CAST([LokerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Loker'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Loker] WHERE CHARINDEX(',' + RTRIM(CAST([LokerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteMaterialRelease]
+IF OBJECT_ID(N'[dbo].[MultiDeleteLotteryScheduleWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteLotteryScheduleWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteLotteryScheduleWithSP]
+    @ListNo VarChar(MAX) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL,
+    @UserName VarChar(100) = NULL,
+    @ErrorText VarChar(MAX) = NULL OUTPUT,
+    @XML Xml = NULL OUTPUT,
+    @SuccessCount Int = NULL OUTPUT
+AS
+BEGIN
+    SET NOCOUNT ON;
+    SET @ErrorText = '';
+    SET @XML = (SELECT * FROM [dbo].[LotterySchedules] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('LotterySchedules'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[LotterySchedules] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
+    SET @SuccessCount = @@ROWCOUNT;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[MultiDeleteMaterialRelease]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteMaterialRelease];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteMaterialRelease]
     @MaterialReleaseNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1290,16 +1427,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')) FOR XML RAW('MaterialReleases'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[MaterialReleaseDetailCombinations] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')));
-    DELETE FROM [dbo].[MaterialReleaseDetails] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')));
-    DELETE FROM [dbo].[MaterialReleaseSN] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ',')));
-    DELETE FROM [dbo].[MaterialReleases] WHERE [MaterialReleaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialReleaseNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[MaterialReleases] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialReleaseNo] AS VarChar(100))) + ',', ',' + @MaterialReleaseNo + ',') > 0 FOR XML RAW('MaterialReleases'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[MaterialReleaseDetailCombinations] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialReleaseNo] AS VarChar(100))) + ',', ',' + @MaterialReleaseNo + ',') > 0);
+    DELETE FROM [dbo].[MaterialReleaseDetails] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialReleaseNo] AS VarChar(100))) + ',', ',' + @MaterialReleaseNo + ',') > 0);
+    DELETE FROM [dbo].[MaterialReleaseSN] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialReleaseNo] AS VarChar(100))) + ',', ',' + @MaterialReleaseNo + ',') > 0);
+    DELETE FROM [dbo].[MaterialReleases] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialReleaseNo] AS VarChar(100))) + ',', ',' + @MaterialReleaseNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteMaterialResult]
+IF OBJECT_ID(N'[dbo].[MultiDeleteMaterialResult]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteMaterialResult];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteMaterialResult]
     @MaterialResultNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1312,16 +1451,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')) FOR XML RAW('MaterialResults'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[MaterialResultDetailCombinations] WHERE [MaterialResultNo] IN (SELECT [MaterialResultNo] FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')));
-    DELETE FROM [dbo].[MaterialResultDetails] WHERE [MaterialResultNo] IN (SELECT [MaterialResultNo] FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')));
-    DELETE FROM [dbo].[MaterialResultSN] WHERE [MaterialResultNo] IN (SELECT [MaterialResultNo] FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ',')));
-    DELETE FROM [dbo].[MaterialResults] WHERE [MaterialResultNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@MaterialResultNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[MaterialResults] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialResultNo] AS VarChar(100))) + ',', ',' + @MaterialResultNo + ',') > 0 FOR XML RAW('MaterialResults'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[MaterialResultDetailCombinations] WHERE [MaterialResultNo] IN (SELECT [MaterialResultNo] FROM [dbo].[MaterialResults] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialResultNo] AS VarChar(100))) + ',', ',' + @MaterialResultNo + ',') > 0);
+    DELETE FROM [dbo].[MaterialResultDetails] WHERE [MaterialResultNo] IN (SELECT [MaterialResultNo] FROM [dbo].[MaterialResults] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialResultNo] AS VarChar(100))) + ',', ',' + @MaterialResultNo + ',') > 0);
+    DELETE FROM [dbo].[MaterialResultSN] WHERE [MaterialResultNo] IN (SELECT [MaterialResultNo] FROM [dbo].[MaterialResults] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialResultNo] AS VarChar(100))) + ',', ',' + @MaterialResultNo + ',') > 0);
+    DELETE FROM [dbo].[MaterialResults] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialResultNo] AS VarChar(100))) + ',', ',' + @MaterialResultNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteNewsWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteNewsWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteNewsWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteNewsWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1333,15 +1474,17 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('News'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[NewsDetails] WHERE [NewsNo] IN (SELECT [NewsNo] FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[NewsSourceDetail] WHERE [NewsNo] IN (SELECT [NewsNo] FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[News] WHERE CAST([NewsNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[News] WHERE CHARINDEX(',' + RTRIM(CAST([NewsNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('News'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[NewsDetails] WHERE [NewsNo] IN (SELECT [NewsNo] FROM [dbo].[News] WHERE CHARINDEX(',' + RTRIM(CAST([NewsNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[NewsSourceDetail] WHERE [NewsNo] IN (SELECT [NewsNo] FROM [dbo].[News] WHERE CHARINDEX(',' + RTRIM(CAST([NewsNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[News] WHERE CHARINDEX(',' + RTRIM(CAST([NewsNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteOtherDepositWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteOtherDepositWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteOtherDepositWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteOtherDepositWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1353,15 +1496,17 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('OtherDeposit'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[OtherDepositDetails] WHERE [OtherDepositNo] IN (SELECT [OtherDepositNo] FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[OtherDepositImages] WHERE [OtherDepositNo] IN (SELECT [OtherDepositNo] FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[OtherDeposit] WHERE [OtherDepositNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[OtherDeposit] WHERE CHARINDEX(',' + RTRIM(CAST([OtherDepositNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('OtherDeposit'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[OtherDepositDetails] WHERE [OtherDepositNo] IN (SELECT [OtherDepositNo] FROM [dbo].[OtherDeposit] WHERE CHARINDEX(',' + RTRIM(CAST([OtherDepositNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[OtherDepositImages] WHERE [OtherDepositNo] IN (SELECT [OtherDepositNo] FROM [dbo].[OtherDeposit] WHERE CHARINDEX(',' + RTRIM(CAST([OtherDepositNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[OtherDeposit] WHERE CHARINDEX(',' + RTRIM(CAST([OtherDepositNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteOtherPaymentWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteOtherPaymentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteOtherPaymentWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteOtherPaymentWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1373,15 +1518,17 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('OtherPayments'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[OtherPaymentDetails] WHERE [OtherPaymentNo] IN (SELECT [OtherPaymentNo] FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[OtherPaymentImages] WHERE [OtherPaymentNo] IN (SELECT [OtherPaymentNo] FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[OtherPayments] WHERE ([OtherPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [OtherPaymentID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    SET @XML = (SELECT * FROM [dbo].[OtherPayments] WHERE (CHARINDEX(',' + RTRIM(CAST([OtherPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([OtherPaymentID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('OtherPayments'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[OtherPaymentDetails] WHERE [OtherPaymentNo] IN (SELECT [OtherPaymentNo] FROM [dbo].[OtherPayments] WHERE (CHARINDEX(',' + RTRIM(CAST([OtherPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([OtherPaymentID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[OtherPaymentImages] WHERE [OtherPaymentNo] IN (SELECT [OtherPaymentNo] FROM [dbo].[OtherPayments] WHERE (CHARINDEX(',' + RTRIM(CAST([OtherPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([OtherPaymentID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[OtherPayments] WHERE (CHARINDEX(',' + RTRIM(CAST([OtherPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([OtherPaymentID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeletePaymentMethodeWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeletePaymentMethodeWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeletePaymentMethodeWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeletePaymentMethodeWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1393,14 +1540,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[PaymentMethods] WHERE CAST([PaymentMethodNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PaymentMethods'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[PaymentMethodDiscountCategories] WHERE [PaymentMethodNo] IN (SELECT [PaymentMethodNo] FROM [dbo].[PaymentMethods] WHERE CAST([PaymentMethodNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[PaymentMethods] WHERE CAST([PaymentMethodNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[PaymentMethods] WHERE CHARINDEX(',' + RTRIM(CAST([PaymentMethodNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('PaymentMethods'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[PaymentMethodDiscountCategories] WHERE [PaymentMethodNo] IN (SELECT [PaymentMethodNo] FROM [dbo].[PaymentMethods] WHERE CHARINDEX(',' + RTRIM(CAST([PaymentMethodNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[PaymentMethods] WHERE CHARINDEX(',' + RTRIM(CAST([PaymentMethodNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeletePOWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeletePOWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeletePOWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeletePOWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1412,16 +1561,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchaseOrder'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[PurchaseOrderDetailCombinations] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[PurchaseOrderDetails] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[PurchaseOrderSN] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[PurchaseOrder] WHERE [PurchaseOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[PurchaseOrder] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('PurchaseOrder'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[PurchaseOrderDetailCombinations] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseOrderDetails] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseOrderSN] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseOrder] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeletePrinterWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeletePrinterWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeletePrinterWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeletePrinterWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1433,13 +1584,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Printers] WHERE CAST([PrinterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Printers'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Printers] WHERE CAST([PrinterNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Printers] WHERE CHARINDEX(',' + RTRIM(CAST([PrinterNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Printers'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Printers] WHERE CHARINDEX(',' + RTRIM(CAST([PrinterNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeletePrizeWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeletePrizeWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeletePrizeWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeletePrizeWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1451,13 +1604,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Prizes] WHERE CAST([PrizeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Prizes'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Prizes] WHERE CAST([PrizeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Prizes] WHERE CHARINDEX(',' + RTRIM(CAST([PrizeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Prizes'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Prizes] WHERE CHARINDEX(',' + RTRIM(CAST([PrizeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteProductiomDepartmentWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteProductiomDepartmentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteProductiomDepartmentWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteProductiomDepartmentWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1469,13 +1624,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ProductionDepartments] WHERE CAST([ProductionDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ProductionDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ProductionDepartments] WHERE CAST([ProductionDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[ProductionDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ProductionDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ProductionDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteProduction]
+IF OBJECT_ID(N'[dbo].[MultiDeleteProduction]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteProduction];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteProduction]
     @ProductionNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @Iscommit Bit = NULL,
@@ -1488,21 +1645,23 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')) FOR XML RAW('Production'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ProductionDetailCombinations] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
-    DELETE FROM [dbo].[ProductionDetails] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
-    DELETE FROM [dbo].[ProductionExpenses] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
-    DELETE FROM [dbo].[ProductionResultAccounts] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
-    DELETE FROM [dbo].[ProductionResultCombinations] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
-    DELETE FROM [dbo].[ProductionResultSN] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
-    DELETE FROM [dbo].[ProductionResults] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
-    DELETE FROM [dbo].[ProductionSN] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ',')));
-    DELETE FROM [dbo].[Production] WHERE [ProductionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ProductionNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Production] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionNo] AS VarChar(100))) + ',', ',' + @ProductionNo + ',') > 0 FOR XML RAW('Production'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ProductionDetailCombinations] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionNo] AS VarChar(100))) + ',', ',' + @ProductionNo + ',') > 0);
+    DELETE FROM [dbo].[ProductionDetails] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionNo] AS VarChar(100))) + ',', ',' + @ProductionNo + ',') > 0);
+    DELETE FROM [dbo].[ProductionExpenses] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionNo] AS VarChar(100))) + ',', ',' + @ProductionNo + ',') > 0);
+    DELETE FROM [dbo].[ProductionResultAccounts] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionNo] AS VarChar(100))) + ',', ',' + @ProductionNo + ',') > 0);
+    DELETE FROM [dbo].[ProductionResultCombinations] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionNo] AS VarChar(100))) + ',', ',' + @ProductionNo + ',') > 0);
+    DELETE FROM [dbo].[ProductionResultSN] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionNo] AS VarChar(100))) + ',', ',' + @ProductionNo + ',') > 0);
+    DELETE FROM [dbo].[ProductionResults] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionNo] AS VarChar(100))) + ',', ',' + @ProductionNo + ',') > 0);
+    DELETE FROM [dbo].[ProductionSN] WHERE [ProductionNo] IN (SELECT [ProductionNo] FROM [dbo].[Production] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionNo] AS VarChar(100))) + ',', ',' + @ProductionNo + ',') > 0);
+    DELETE FROM [dbo].[Production] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionNo] AS VarChar(100))) + ',', ',' + @ProductionNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteProductSerialNumberWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteProductSerialNumberWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteProductSerialNumberWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteProductSerialNumberWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1514,15 +1673,17 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('ProductSerialNumber'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ProductSerialNumberDetails] WHERE [ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[ProductSerialNumberWarehouse] WHERE [ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[ProductSerialNumber] WHERE ([ProductSerialNumberNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ProductSerialNumberID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    SET @XML = (SELECT * FROM [dbo].[ProductSerialNumber] WHERE (CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('ProductSerialNumber'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ProductSerialNumberDetails] WHERE [ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ProductSerialNumber] WHERE (CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[ProductSerialNumberWarehouse] WHERE [ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ProductSerialNumber] WHERE (CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[ProductSerialNumber] WHERE (CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteProductWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteProductWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteProductWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteProductWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1534,21 +1695,23 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Products'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ProductCombinationDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ProductCombinationHistories] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ProductCombinations] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ProductCustomerTypes] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ProductDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ProductLanguages] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ProductPhotos] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Products'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ProductCombinationDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ProductCombinationHistories] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ProductCombinations] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ProductCustomerTypes] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ProductDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ProductLanguages] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ProductPhotos] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeletePromoWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeletePromoWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeletePromoWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeletePromoWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1560,14 +1723,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Promo] WHERE CAST([PromoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Promo'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[PromoDetails] WHERE [PromoNo] IN (SELECT [PromoNo] FROM [dbo].[Promo] WHERE CAST([PromoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Promo] WHERE CAST([PromoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Promo] WHERE CHARINDEX(',' + RTRIM(CAST([PromoNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Promo'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[PromoDetails] WHERE [PromoNo] IN (SELECT [PromoNo] FROM [dbo].[Promo] WHERE CHARINDEX(',' + RTRIM(CAST([PromoNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Promo] WHERE CHARINDEX(',' + RTRIM(CAST([PromoNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteProspectiveCustomerWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteProspectiveCustomerWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteProspectiveCustomerWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteProspectiveCustomerWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1579,13 +1744,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ProspectiveCustomers] WHERE CAST([ProspectiveCustomerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ProspectiveCustomers'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ProspectiveCustomers] WHERE CAST([ProspectiveCustomerNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[ProspectiveCustomers] WHERE CHARINDEX(',' + RTRIM(CAST([ProspectiveCustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ProspectiveCustomers'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ProspectiveCustomers] WHERE CHARINDEX(',' + RTRIM(CAST([ProspectiveCustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteProvinceWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteProvinceWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteProvinceWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteProvinceWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1597,13 +1764,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Provinces] WHERE CAST([ProvinceNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Provinces'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Provinces] WHERE CAST([ProvinceNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Provinces] WHERE CHARINDEX(',' + RTRIM(CAST([ProvinceNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Provinces'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Provinces] WHERE CHARINDEX(',' + RTRIM(CAST([ProvinceNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeletePurchase]
+IF OBJECT_ID(N'[dbo].[MultiDeletePurchase]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeletePurchase];
+GO
+CREATE PROCEDURE [dbo].[MultiDeletePurchase]
     @PurchaseNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1616,20 +1785,22 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')) FOR XML RAW('Purchases'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[PurchaseDetailCombinations] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
-    DELETE FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
-    DELETE FROM [dbo].[PurchaseDownPayments] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
-    DELETE FROM [dbo].[PurchaseExpenses] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
-    DELETE FROM [dbo].[PurchaseInstallments] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
-    DELETE FROM [dbo].[PurchaseSN] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
-    DELETE FROM [dbo].[PurchaseVouchers] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ',')));
-    DELETE FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@PurchaseNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0 FOR XML RAW('Purchases'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[PurchaseDetailCombinations] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseDownPayments] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseExpenses] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseInstallments] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseSN] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseVouchers] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0);
+    DELETE FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeletePurchasePriceScheduleWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeletePurchasePriceScheduleWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeletePurchasePriceScheduleWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeletePurchasePriceScheduleWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1641,13 +1812,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[PurchasePriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchasePriceSchedules'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[PurchasePriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[PurchasePriceSchedules] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('PurchasePriceSchedules'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[PurchasePriceSchedules] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeletePurchaseRequisitionWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeletePurchaseRequisitionWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeletePurchaseRequisitionWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeletePurchaseRequisitionWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1659,14 +1832,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchaseRequisitions'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[PurchaseRequisitionDetails] WHERE [PurchaseRequisitionNo] IN (SELECT [PurchaseRequisitionNo] FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[PurchaseRequisitions] WHERE [PurchaseRequisitionNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[PurchaseRequisitions] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseRequisitionNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('PurchaseRequisitions'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[PurchaseRequisitionDetails] WHERE [PurchaseRequisitionNo] IN (SELECT [PurchaseRequisitionNo] FROM [dbo].[PurchaseRequisitions] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseRequisitionNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseRequisitions] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseRequisitionNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeletePurchaseReturnWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeletePurchaseReturnWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeletePurchaseReturnWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeletePurchaseReturnWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1679,16 +1854,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('PurchaseReturns'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[PurchaseReturnDetailCombinations] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[PurchaseReturnSN] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('PurchaseReturns'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[PurchaseReturnDetailCombinations] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseReturnSN] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteQueueDepartmentWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteQueueDepartmentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteQueueDepartmentWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteQueueDepartmentWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1700,13 +1877,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[QueueDepartments] WHERE CAST([QueueDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('QueueDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[QueueDepartments] WHERE CAST([QueueDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[QueueDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([QueueDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('QueueDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[QueueDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([QueueDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteQueueWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteQueueWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteQueueWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteQueueWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1718,13 +1897,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Queue] WHERE CAST([QueueNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Queue'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Queue] WHERE CAST([QueueNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Queue] WHERE CHARINDEX(',' + RTRIM(CAST([QueueNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Queue'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Queue] WHERE CHARINDEX(',' + RTRIM(CAST([QueueNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteReceiving2WithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteReceiving2WithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteReceiving2WithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteReceiving2WithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1736,13 +1917,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Receivings2] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Receivings2'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Receivings2] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Receivings2] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Receivings2'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Receivings2] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteReceivingWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteReceivingWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteReceivingWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteReceivingWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1754,17 +1937,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Receivings'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ReceivingDetailCombinations] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ReceivingDetails] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ReceivingDetails2] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ReceivingSN] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Receivings] WHERE [ReceivingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Receivings'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ReceivingDetailCombinations] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ReceivingDetails] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ReceivingDetails2] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ReceivingSN] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteRecurringWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteRecurringWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteRecurringWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteRecurringWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1776,14 +1961,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Recurrings] WHERE [RecurringNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Recurrings'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[RecurringDetails] WHERE [RecurringNo] IN (SELECT [RecurringNo] FROM [dbo].[Recurrings] WHERE [RecurringNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Recurrings] WHERE [RecurringNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Recurrings] WHERE CHARINDEX(',' + RTRIM(CAST([RecurringNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Recurrings'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[RecurringDetails] WHERE [RecurringNo] IN (SELECT [RecurringNo] FROM [dbo].[Recurrings] WHERE CHARINDEX(',' + RTRIM(CAST([RecurringNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Recurrings] WHERE CHARINDEX(',' + RTRIM(CAST([RecurringNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteRegionWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteRegionWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteRegionWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteRegionWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1795,13 +1982,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Regions] WHERE (CAST([RegionNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [RegionID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('Regions'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Regions] WHERE (CAST([RegionNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [RegionID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    SET @XML = (SELECT * FROM [dbo].[Regions] WHERE (CHARINDEX(',' + RTRIM(CAST([RegionNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([RegionID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('Regions'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Regions] WHERE (CHARINDEX(',' + RTRIM(CAST([RegionNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([RegionID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteRejectReasonWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteRejectReasonWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteRejectReasonWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteRejectReasonWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1813,13 +2002,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[RejectReasons] WHERE CAST([RejectReasonNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RejectReasons'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[RejectReasons] WHERE CAST([RejectReasonNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[RejectReasons] WHERE CHARINDEX(',' + RTRIM(CAST([RejectReasonNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('RejectReasons'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[RejectReasons] WHERE CHARINDEX(',' + RTRIM(CAST([RejectReasonNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteRequestInfoWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteRequestInfoWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteRequestInfoWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteRequestInfoWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1831,13 +2022,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[POSRequestInfo] WHERE CAST([POSRequestInfoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('POSRequestInfo'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[POSRequestInfo] WHERE CAST([POSRequestInfoNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[POSRequestInfo] WHERE CHARINDEX(',' + RTRIM(CAST([POSRequestInfoNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('POSRequestInfo'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[POSRequestInfo] WHERE CHARINDEX(',' + RTRIM(CAST([POSRequestInfoNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteRIWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteRIWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteRIWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteRIWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1849,16 +2042,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ReceivedItems'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ReceivedItemDetailCombinations] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ReceivedItemDetails] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ReceivedItemSN] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ReceivedItems] WHERE [ReceiptNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[ReceivedItems] WHERE CHARINDEX(',' + RTRIM(CAST([ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ReceivedItems'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ReceivedItemDetailCombinations] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE CHARINDEX(',' + RTRIM(CAST([ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ReceivedItemDetails] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE CHARINDEX(',' + RTRIM(CAST([ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ReceivedItemSN] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE CHARINDEX(',' + RTRIM(CAST([ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ReceivedItems] WHERE CHARINDEX(',' + RTRIM(CAST([ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteRoomReservationWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteRoomReservationWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteRoomReservationWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteRoomReservationWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1870,13 +2065,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[RoomReservations] WHERE CAST([RoomReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RoomReservations'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[RoomReservations] WHERE CAST([RoomReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[RoomReservations] WHERE CHARINDEX(',' + RTRIM(CAST([RoomReservationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('RoomReservations'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[RoomReservations] WHERE CHARINDEX(',' + RTRIM(CAST([RoomReservationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteRoomStatusWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteRoomStatusWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteRoomStatusWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteRoomStatusWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1888,13 +2085,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[RoomStatus] WHERE CAST([RoomStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('RoomStatus'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[RoomStatus] WHERE CAST([RoomStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[RoomStatus] WHERE CHARINDEX(',' + RTRIM(CAST([RoomStatusNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('RoomStatus'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[RoomStatus] WHERE CHARINDEX(',' + RTRIM(CAST([RoomStatusNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteRoomWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteRoomWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteRoomWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteRoomWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1906,15 +2105,17 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Rooms'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[RoomAdditionalPriceLevels] WHERE [RoomNo] IN (SELECT [RoomNo] FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[RoomCleaningHistories] WHERE [RoomNo] IN (SELECT [RoomNo] FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Rooms] WHERE CAST([RoomNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Rooms] WHERE CHARINDEX(',' + RTRIM(CAST([RoomNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Rooms'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[RoomAdditionalPriceLevels] WHERE [RoomNo] IN (SELECT [RoomNo] FROM [dbo].[Rooms] WHERE CHARINDEX(',' + RTRIM(CAST([RoomNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[RoomCleaningHistories] WHERE [RoomNo] IN (SELECT [RoomNo] FROM [dbo].[Rooms] WHERE CHARINDEX(',' + RTRIM(CAST([RoomNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Rooms] WHERE CHARINDEX(',' + RTRIM(CAST([RoomNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSales]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSales]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSales];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSales]
     @SalesNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1928,22 +2129,24 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')) FOR XML RAW('Sales'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SalesDetailCombinations] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
-    DELETE FROM [dbo].[SalesDetailVouchers] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
-    DELETE FROM [dbo].[SalesDetails] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
-    DELETE FROM [dbo].[SalesDownPayments] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
-    DELETE FROM [dbo].[SalesGuest] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
-    DELETE FROM [dbo].[SalesInformation] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
-    DELETE FROM [dbo].[SalesInstallments] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
-    DELETE FROM [dbo].[SalesPayments] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
-    DELETE FROM [dbo].[SalesSN] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ',')));
-    DELETE FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@SalesNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0 FOR XML RAW('Sales'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SalesDetailCombinations] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0);
+    DELETE FROM [dbo].[SalesDetailVouchers] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0);
+    DELETE FROM [dbo].[SalesDetails] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0);
+    DELETE FROM [dbo].[SalesDownPayments] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0);
+    DELETE FROM [dbo].[SalesGuest] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0);
+    DELETE FROM [dbo].[SalesInformation] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0);
+    DELETE FROM [dbo].[SalesInstallments] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0);
+    DELETE FROM [dbo].[SalesPayments] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0);
+    DELETE FROM [dbo].[SalesSN] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0);
+    DELETE FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSalesmanAttendanceWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSalesmanAttendanceWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSalesmanAttendanceWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSalesmanAttendanceWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1955,13 +2158,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesmanAttendences] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesmanAttendences'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SalesmanAttendences] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SalesmanAttendences] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SalesmanAttendences'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SalesmanAttendences] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSalesmanWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSalesmanWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSalesmanWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSalesmanWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1973,13 +2178,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Salesman] WHERE [SalesmanNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Salesman'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Salesman] WHERE [SalesmanNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Salesman] WHERE CHARINDEX(',' + RTRIM(CAST([SalesmanNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Salesman'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Salesman] WHERE CHARINDEX(',' + RTRIM(CAST([SalesmanNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSalesPriceScheduleWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSalesPriceScheduleWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSalesPriceScheduleWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSalesPriceScheduleWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -1991,13 +2198,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesPriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesPriceSchedules'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SalesPriceSchedules] WHERE CAST([No] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SalesPriceSchedules] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SalesPriceSchedules'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SalesPriceSchedules] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSalesQuotationWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSalesQuotationWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSalesQuotationWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSalesQuotationWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2009,14 +2218,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesQuotations] WHERE ([SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesQuotationID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('SalesQuotations'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SalesQuotationDetails] WHERE [SalesQuotationNo] IN (SELECT [SalesQuotationNo] FROM [dbo].[SalesQuotations] WHERE ([SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesQuotationID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[SalesQuotations] WHERE ([SalesQuotationNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesQuotationID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    SET @XML = (SELECT * FROM [dbo].[SalesQuotations] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesQuotationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesQuotationID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('SalesQuotations'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SalesQuotationDetails] WHERE [SalesQuotationNo] IN (SELECT [SalesQuotationNo] FROM [dbo].[SalesQuotations] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesQuotationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesQuotationID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[SalesQuotations] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesQuotationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesQuotationID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSalesReturnWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSalesReturnWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSalesReturnWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSalesReturnWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2029,16 +2240,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesReturns'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SalesReturnDetailCombinations] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SalesReturnDetails] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SalesReturnSN] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SalesReturns'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SalesReturnDetailCombinations] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SalesReturnDetails] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SalesReturnSN] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSalesTeamWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSalesTeamWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSalesTeamWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSalesTeamWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2050,13 +2263,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesTeams] WHERE CAST([SalesTeamNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesTeams'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SalesTeams] WHERE CAST([SalesTeamNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SalesTeams] WHERE CHARINDEX(',' + RTRIM(CAST([SalesTeamNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SalesTeams'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SalesTeams] WHERE CHARINDEX(',' + RTRIM(CAST([SalesTeamNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSalesVoucherWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSalesVoucherWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSalesVoucherWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSalesVoucherWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2068,14 +2283,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesVouchers] WHERE [SalesVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SalesVouchers'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SalesVoucherDetails] WHERE [SalesVoucherNo] IN (SELECT [SalesVoucherNo] FROM [dbo].[SalesVouchers] WHERE [SalesVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SalesVouchers] WHERE [SalesVoucherNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SalesVouchers] WHERE CHARINDEX(',' + RTRIM(CAST([SalesVoucherNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SalesVouchers'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SalesVoucherDetails] WHERE [SalesVoucherNo] IN (SELECT [SalesVoucherNo] FROM [dbo].[SalesVouchers] WHERE CHARINDEX(',' + RTRIM(CAST([SalesVoucherNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SalesVouchers] WHERE CHARINDEX(',' + RTRIM(CAST([SalesVoucherNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteServiceHistoryWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteServiceHistoryWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteServiceHistoryWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteServiceHistoryWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2087,14 +2304,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ServiceHistory] WHERE [ServiceHistoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ServiceHistory'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ServiceHistoryDetails] WHERE [ServiceHistoryNo] IN (SELECT [ServiceHistoryNo] FROM [dbo].[ServiceHistory] WHERE [ServiceHistoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ServiceHistory] WHERE [ServiceHistoryNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[ServiceHistory] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceHistoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ServiceHistory'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ServiceHistoryDetails] WHERE [ServiceHistoryNo] IN (SELECT [ServiceHistoryNo] FROM [dbo].[ServiceHistory] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceHistoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ServiceHistory] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceHistoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteServiceWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteServiceWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteServiceWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteServiceWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2106,13 +2325,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Services] WHERE [ServiceNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Services'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Services] WHERE [ServiceNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Services] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Services'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Services] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteServiceWorkOrderWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteServiceWorkOrderWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteServiceWorkOrderWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteServiceWorkOrderWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2124,23 +2345,25 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('ServiceWorkOrders'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ServiceWorkOrderCalling] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ServiceWorkOrderComments] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ServiceWorkOrderConfirmations] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ServiceWorkOrderDetails] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ServiceWorkOrderFiles] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ServiceWorkOrderItemCombinations] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ServiceWorkOrderItemDetails] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ServiceWorkOrderItemSN] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ServiceWorkOrderReminders] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ServiceWorkOrderTechnicians] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ServiceWorkOrders'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ServiceWorkOrderCalling] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ServiceWorkOrderComments] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ServiceWorkOrderConfirmations] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ServiceWorkOrderDetails] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ServiceWorkOrderFiles] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ServiceWorkOrderItemCombinations] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ServiceWorkOrderItemDetails] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ServiceWorkOrderItemSN] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ServiceWorkOrderReminders] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ServiceWorkOrderTechnicians] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteShipmentWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteShipmentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteShipmentWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteShipmentWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2152,13 +2375,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Shipments] WHERE CAST([ShipmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Shipments'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Shipments] WHERE CAST([ShipmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Shipments] WHERE CHARINDEX(',' + RTRIM(CAST([ShipmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Shipments'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Shipments] WHERE CHARINDEX(',' + RTRIM(CAST([ShipmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteShipping2WithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteShipping2WithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteShipping2WithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteShipping2WithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2170,13 +2395,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Shippings2] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('Shippings2'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Shippings2] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    SET @XML = (SELECT * FROM [dbo].[Shippings2] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('Shippings2'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Shippings2] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteShippingWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteShippingWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteShippingWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteShippingWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2188,17 +2415,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('Shippings'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ShippingDetailCombinations] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[ShippingDetails] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[ShippingDetails2] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[ShippingSN] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[Shippings] WHERE ([ShippingNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [ShippingID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    SET @XML = (SELECT * FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('Shippings'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ShippingDetailCombinations] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[ShippingDetails] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[ShippingDetails2] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[ShippingSN] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSOWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSOWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSOWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSOWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2210,17 +2439,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))) FOR XML RAW('SalesOrder'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SalesOrderDetailCombinations] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[SalesOrderDetails] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[SalesOrderDetailsInherit] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[SalesOrderSN] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','))));
-    DELETE FROM [dbo].[SalesOrder] WHERE ([SalesOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) OR [SalesOrderID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
+    SET @XML = (SELECT * FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('SalesOrder'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SalesOrderDetailCombinations] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[SalesOrderDetails] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[SalesOrderDetailsInherit] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[SalesOrderSN] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSPTTahunanWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSPTTahunanWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSPTTahunanWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSPTTahunanWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2232,31 +2463,33 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SPT'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SPT1771] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771I] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771IAccount] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771IDetail] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771II] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771IIAccount] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771III] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771IVBagianA] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771IVBagianB] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771VBagianA] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771VBagianB] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771VIBagianA] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771VIBagianB] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT1771VIBagianC] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPTAktivaTetap] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPTBatasanPenghasilanKenaPajak] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPTKoreksiFiskal] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPTP1771Detail] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SPT] WHERE [SPTNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SPT'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SPT1771] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771I] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771IAccount] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771IDetail] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771II] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771IIAccount] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771III] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771IVBagianA] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771IVBagianB] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771VBagianA] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771VBagianB] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771VIBagianA] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771VIBagianB] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT1771VIBagianC] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPTAktivaTetap] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPTBatasanPenghasilanKenaPajak] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPTKoreksiFiskal] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPTP1771Detail] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSupplierDPWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSupplierDPWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSupplierDPWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSupplierDPWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2268,13 +2501,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SupplierDownPayments] WHERE [SupplierDownPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SupplierDownPayments'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SupplierDownPayments] WHERE [SupplierDownPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SupplierDownPayments] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierDownPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SupplierDownPayments'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SupplierDownPayments] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierDownPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSupplierPaymentWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSupplierPaymentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSupplierPaymentWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSupplierPaymentWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2286,16 +2521,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SupplierPayments'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SupplierPaymentDP] WHERE [SupplierPaymentNo] IN (SELECT [SupplierPaymentNo] FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SupplierPaymentDetails] WHERE [SupplierPaymentNo] IN (SELECT [SupplierPaymentNo] FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SupplierPaymentDiscounts] WHERE [SupplierPaymentNo] IN (SELECT [SupplierPaymentNo] FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SupplierPayments] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SupplierPayments'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SupplierPaymentDP] WHERE [SupplierPaymentNo] IN (SELECT [SupplierPaymentNo] FROM [dbo].[SupplierPayments] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SupplierPaymentDetails] WHERE [SupplierPaymentNo] IN (SELECT [SupplierPaymentNo] FROM [dbo].[SupplierPayments] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SupplierPaymentDiscounts] WHERE [SupplierPaymentNo] IN (SELECT [SupplierPaymentNo] FROM [dbo].[SupplierPayments] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SupplierPayments] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSupplierTypeWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSupplierTypeWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSupplierTypeWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSupplierTypeWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2307,13 +2544,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[SupplierTypes] WHERE CAST([SupplierTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('SupplierTypes'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SupplierTypes] WHERE CAST([SupplierTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[SupplierTypes] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SupplierTypes'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SupplierTypes] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteSupplierWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteSupplierWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteSupplierWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteSupplierWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2325,14 +2564,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Suppliers] WHERE [SupplierNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Suppliers'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SupplierBanks] WHERE [SupplierNo] IN (SELECT [SupplierNo] FROM [dbo].[Suppliers] WHERE [SupplierNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Suppliers] WHERE [SupplierNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Suppliers] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Suppliers'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SupplierBanks] WHERE [SupplierNo] IN (SELECT [SupplierNo] FROM [dbo].[Suppliers] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Suppliers] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTableReservationWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTableReservationWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTableReservationWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTableReservationWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2344,13 +2585,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TableReservations] WHERE CAST([TableReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TableReservations'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[TableReservations] WHERE CAST([TableReservationNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TableReservations] WHERE CHARINDEX(',' + RTRIM(CAST([TableReservationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('TableReservations'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[TableReservations] WHERE CHARINDEX(',' + RTRIM(CAST([TableReservationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTableStatusWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTableStatusWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTableStatusWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTableStatusWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2362,13 +2605,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TableStatus] WHERE CAST([TableStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TableStatus'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[TableStatus] WHERE CAST([TableStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TableStatus] WHERE CHARINDEX(',' + RTRIM(CAST([TableStatusNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('TableStatus'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[TableStatus] WHERE CHARINDEX(',' + RTRIM(CAST([TableStatusNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTableWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTableWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTableWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTableWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2380,13 +2625,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Tables] WHERE CAST([TableNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Tables'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Tables] WHERE CAST([TableNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Tables] WHERE CHARINDEX(',' + RTRIM(CAST([TableNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Tables'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Tables] WHERE CHARINDEX(',' + RTRIM(CAST([TableNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTaxWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTaxWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTaxWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTaxWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2398,13 +2645,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Taxs] WHERE CAST([TaxNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Taxs'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Taxs] WHERE CAST([TaxNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Taxs] WHERE CHARINDEX(',' + RTRIM(CAST([TaxNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Taxs'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Taxs] WHERE CHARINDEX(',' + RTRIM(CAST([TaxNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTechnicianFieldReportWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTechnicianFieldReportWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTechnicianFieldReportWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTechnicianFieldReportWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2416,13 +2665,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TechnicianFieldReports] WHERE CAST([TechnicianFieldReportNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TechnicianFieldReports'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[TechnicianFieldReports] WHERE CAST([TechnicianFieldReportNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TechnicianFieldReports] WHERE CHARINDEX(',' + RTRIM(CAST([TechnicianFieldReportNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('TechnicianFieldReports'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[TechnicianFieldReports] WHERE CHARINDEX(',' + RTRIM(CAST([TechnicianFieldReportNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTechnicianTypeWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTechnicianTypeWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTechnicianTypeWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTechnicianTypeWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2434,13 +2685,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TechnicianTypes] WHERE CAST([TechnicianTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TechnicianTypes'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[TechnicianTypes] WHERE CAST([TechnicianTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TechnicianTypes] WHERE CHARINDEX(',' + RTRIM(CAST([TechnicianTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('TechnicianTypes'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[TechnicianTypes] WHERE CHARINDEX(',' + RTRIM(CAST([TechnicianTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTechnicianWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTechnicianWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTechnicianWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTechnicianWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2452,13 +2705,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Technicians] WHERE [TechnicianNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Technicians'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Technicians] WHERE [TechnicianNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Technicians] WHERE CHARINDEX(',' + RTRIM(CAST([TechnicianNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Technicians'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Technicians] WHERE CHARINDEX(',' + RTRIM(CAST([TechnicianNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTemplateWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTemplateWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTemplateWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTemplateWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2470,13 +2725,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Templates] WHERE CAST([TemplateID] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Templates'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Templates] WHERE CAST([TemplateID] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Templates] WHERE CHARINDEX(',' + RTRIM(CAST([TemplateID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Templates'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Templates] WHERE CHARINDEX(',' + RTRIM(CAST([TemplateID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTermWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTermWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTermWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTermWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2488,13 +2745,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Terms] WHERE CAST([TermNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Terms'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Terms] WHERE CAST([TermNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Terms] WHERE CHARINDEX(',' + RTRIM(CAST([TermNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Terms'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Terms] WHERE CHARINDEX(',' + RTRIM(CAST([TermNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTherapistWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTherapistWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTherapistWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTherapistWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2506,13 +2765,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Therapysts] WHERE CAST([TherapystNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Therapysts'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Therapysts] WHERE CAST([TherapystNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Therapysts] WHERE CHARINDEX(',' + RTRIM(CAST([TherapystNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Therapysts'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Therapysts] WHERE CHARINDEX(',' + RTRIM(CAST([TherapystNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTherapystStatusWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTherapystStatusWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTherapystStatusWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTherapystStatusWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2524,13 +2785,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TherapystStatus] WHERE CAST([TherapystStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TherapystStatus'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[TherapystStatus] WHERE CAST([TherapystStatusNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TherapystStatus] WHERE CHARINDEX(',' + RTRIM(CAST([TherapystStatusNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('TherapystStatus'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[TherapystStatus] WHERE CHARINDEX(',' + RTRIM(CAST([TherapystStatusNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTicketCategoryWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTicketCategoryWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTicketCategoryWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTicketCategoryWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2542,13 +2805,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TicketCategories] WHERE CAST([TicketCategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TicketCategories'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[TicketCategories] WHERE CAST([TicketCategoryNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TicketCategories] WHERE CHARINDEX(',' + RTRIM(CAST([TicketCategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('TicketCategories'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[TicketCategories] WHERE CHARINDEX(',' + RTRIM(CAST([TicketCategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTicketDepartmentWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTicketDepartmentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTicketDepartmentWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTicketDepartmentWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2560,14 +2825,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TicketDepartments] WHERE CAST([TicketDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TicketDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[TicketDepartmentDetails] WHERE [TicketDepartmentNo] IN (SELECT [TicketDepartmentNo] FROM [dbo].[TicketDepartments] WHERE CAST([TicketDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[TicketDepartments] WHERE CAST([TicketDepartmentNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TicketDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([TicketDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('TicketDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[TicketDepartmentDetails] WHERE [TicketDepartmentNo] IN (SELECT [TicketDepartmentNo] FROM [dbo].[TicketDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([TicketDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[TicketDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([TicketDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTicketWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTicketWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTicketWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTicketWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2579,20 +2846,22 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Tickets'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[TicketFavourites] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[TicketFiles] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[TicketFromDepartment] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[TicketFromUser] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[TicketReponses] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[TicketResponseFiles] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[TicketTo] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Tickets] WHERE [TicketNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Tickets'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[TicketFavourites] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[TicketFiles] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[TicketFromDepartment] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[TicketFromUser] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[TicketReponses] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[TicketResponseFiles] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[TicketTo] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteTransactionPointTypeWihtSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteTransactionPointTypeWihtSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteTransactionPointTypeWihtSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteTransactionPointTypeWihtSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2604,13 +2873,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[TransactionPointTypes] WHERE CAST([TransactionPointTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('TransactionPointTypes'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[TransactionPointTypes] WHERE CAST([TransactionPointTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[TransactionPointTypes] WHERE CHARINDEX(',' + RTRIM(CAST([TransactionPointTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('TransactionPointTypes'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[TransactionPointTypes] WHERE CHARINDEX(',' + RTRIM(CAST([TransactionPointTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteUserWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteUserWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteUserWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteUserWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2622,17 +2893,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Users'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[UserAttendances] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[UserFingers] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[UserLogs] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[UserSessions] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Users] WHERE [UserName] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Users'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[UserAttendances] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[UserFingers] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[UserLogs] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[UserSessions] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteVoucherTypeWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteVoucherTypeWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteVoucherTypeWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteVoucherTypeWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2644,13 +2917,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[VoucherTypes] WHERE CAST([VoucherTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('VoucherTypes'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[VoucherTypes] WHERE CAST([VoucherTypeNo] AS VarChar(100)) IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[VoucherTypes] WHERE CHARINDEX(',' + RTRIM(CAST([VoucherTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('VoucherTypes'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[VoucherTypes] WHERE CHARINDEX(',' + RTRIM(CAST([VoucherTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteVoucherWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteVoucherWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteVoucherWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteVoucherWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2662,13 +2937,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Vouchers] WHERE [VoucherID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Vouchers'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[Vouchers] WHERE [VoucherID] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Vouchers] WHERE CHARINDEX(',' + RTRIM(CAST([VoucherID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Vouchers'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[Vouchers] WHERE CHARINDEX(',' + RTRIM(CAST([VoucherID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteWarehouseTransferWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteWarehouseTransferWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteWarehouseTransferWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteWarehouseTransferWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2680,16 +2957,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('WarehouseTransfers'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[WarehouseTransferDetailCombinations] WHERE [WarehouseTransferNo] IN (SELECT [WarehouseTransferNo] FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[WarehouseTransferDetails] WHERE [WarehouseTransferNo] IN (SELECT [WarehouseTransferNo] FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[WarehouseTransferSN] WHERE [WarehouseTransferNo] IN (SELECT [WarehouseTransferNo] FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[WarehouseTransfers] WHERE [WarehouseTransferNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[WarehouseTransfers] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseTransferNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('WarehouseTransfers'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[WarehouseTransferDetailCombinations] WHERE [WarehouseTransferNo] IN (SELECT [WarehouseTransferNo] FROM [dbo].[WarehouseTransfers] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseTransferNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[WarehouseTransferDetails] WHERE [WarehouseTransferNo] IN (SELECT [WarehouseTransferNo] FROM [dbo].[WarehouseTransfers] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseTransferNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[WarehouseTransferSN] WHERE [WarehouseTransferNo] IN (SELECT [WarehouseTransferNo] FROM [dbo].[WarehouseTransfers] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseTransferNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[WarehouseTransfers] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseTransferNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteWarehouseWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteWarehouseWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteWarehouseWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteWarehouseWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2701,15 +2980,17 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('Warehouses'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[WarehouseItems] WHERE [WarehouseNo] IN (SELECT [WarehouseNo] FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[WarehouseItemsCombination] WHERE [WarehouseNo] IN (SELECT [WarehouseNo] FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[Warehouses] WHERE [WarehouseNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[Warehouses] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Warehouses'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[WarehouseItems] WHERE [WarehouseNo] IN (SELECT [WarehouseNo] FROM [dbo].[Warehouses] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[WarehouseItemsCombination] WHERE [WarehouseNo] IN (SELECT [WarehouseNo] FROM [dbo].[Warehouses] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[Warehouses] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[MultiDeleteWorkOrderWithSP]
+IF OBJECT_ID(N'[dbo].[MultiDeleteWorkOrderWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[MultiDeleteWorkOrderWithSP];
+GO
+CREATE PROCEDURE [dbo].[MultiDeleteWorkOrderWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
@@ -2721,16 +3002,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
-    SET @XML = (SELECT * FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')) FOR XML RAW('WorkOrders'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[WorkOrderCost] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[WorkOrderMaterials] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ',')));
-    DELETE FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT LTRIM(RTRIM(value)) FROM STRING_SPLIT(@ListNo, ','));
+    SET @XML = (SELECT * FROM [dbo].[WorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([WorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('WorkOrders'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[WorkOrderCost] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([WorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([WorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[WorkOrderMaterials] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([WorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[WorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([WorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[ProductChecked]
+IF OBJECT_ID(N'[dbo].[ProductChecked]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[ProductChecked];
+GO
+CREATE PROCEDURE [dbo].[ProductChecked]
 AS
 BEGIN
     SET NOCOUNT ON;
@@ -2738,7 +3021,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveAdjustmentWithSP]
+IF OBJECT_ID(N'[dbo].[SaveAdjustmentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveAdjustmentWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveAdjustmentWithSP]
     @AdjNo Char(10) = NULL,
     @QuickCalc Bit = NULL
 AS
@@ -2749,7 +3034,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveAdvanceReportWithSP]
+IF OBJECT_ID(N'[dbo].[SaveAdvanceReportWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveAdvanceReportWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveAdvanceReportWithSP]
     @No Int = NULL,
     @Name VarChar(100) = NULL,
     @XML Xml = NULL,
@@ -2771,7 +3058,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveChangeSNWithSP]
+IF OBJECT_ID(N'[dbo].[SaveChangeSNWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveChangeSNWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveChangeSNWithSP]
     @ChangeSNNo Char(10) = NULL,
     @IsChangeDate Bit = NULL
 AS
@@ -2782,7 +3071,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveCustomerDPWithSP]
+IF OBJECT_ID(N'[dbo].[SaveCustomerDPWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveCustomerDPWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveCustomerDPWithSP]
     @CustomerDPNo Char(10) = NULL
 AS
 BEGIN
@@ -2792,7 +3083,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveDOWithSP]
+IF OBJECT_ID(N'[dbo].[SaveDOWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveDOWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveDOWithSP]
     @DONo Char(10) = NULL
 AS
 BEGIN
@@ -2802,7 +3095,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveMaterialReleaseWithSP]
+IF OBJECT_ID(N'[dbo].[SaveMaterialReleaseWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveMaterialReleaseWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveMaterialReleaseWithSP]
     @MaterialReleaseNo Char(10) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL
@@ -2814,7 +3109,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveMaterialResultWithSP]
+IF OBJECT_ID(N'[dbo].[SaveMaterialResultWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveMaterialResultWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveMaterialResultWithSP]
     @MaterialResultNo Char(10) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL
@@ -2826,7 +3123,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SavePurchaseRequisitionWithSP]
+IF OBJECT_ID(N'[dbo].[SavePurchaseRequisitionWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePurchaseRequisitionWithSP];
+GO
+CREATE PROCEDURE [dbo].[SavePurchaseRequisitionWithSP]
     @PRNo Char(10) = NULL
 AS
 BEGIN
@@ -2836,7 +3135,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveReceiving2WithSP]
+IF OBJECT_ID(N'[dbo].[SaveReceiving2WithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveReceiving2WithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveReceiving2WithSP]
     @ReceivingNo Char(10) = NULL
 AS
 BEGIN
@@ -2846,7 +3147,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveReceivingWithSP]
+IF OBJECT_ID(N'[dbo].[SaveReceivingWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveReceivingWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveReceivingWithSP]
     @ReceivingNo Char(10) = NULL
 AS
 BEGIN
@@ -2856,7 +3159,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveRIWithSP]
+IF OBJECT_ID(N'[dbo].[SaveRIWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveRIWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveRIWithSP]
     @RINo Char(10) = NULL
 AS
 BEGIN
@@ -2866,7 +3171,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveShipping2WithSP]
+IF OBJECT_ID(N'[dbo].[SaveShipping2WithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveShipping2WithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveShipping2WithSP]
     @ShippingNo Char(10) = NULL
 AS
 BEGIN
@@ -2876,7 +3183,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveShippingWithSP]
+IF OBJECT_ID(N'[dbo].[SaveShippingWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveShippingWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveShippingWithSP]
     @ShippingNo Char(10) = NULL
 AS
 BEGIN
@@ -2886,7 +3195,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveSupplierDPWithSP]
+IF OBJECT_ID(N'[dbo].[SaveSupplierDPWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveSupplierDPWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveSupplierDPWithSP]
     @SupplierDPNO Char(10) = NULL
 AS
 BEGIN
@@ -2896,7 +3207,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveUserWithSP]
+IF OBJECT_ID(N'[dbo].[SaveUserWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveUserWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveUserWithSP]
     @UserName VarChar(100) = NULL,
     @Password VarChar(200) = NULL,
     @RoleNo Int = NULL,
@@ -2929,7 +3242,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveWarehouseTransferWithSP]
+IF OBJECT_ID(N'[dbo].[SaveWarehouseTransferWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveWarehouseTransferWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveWarehouseTransferWithSP]
     @WareHouseTransferNo Char(10) = NULL
 AS
 BEGIN
@@ -2939,7 +3254,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SaveWorkOrderWithSP]
+IF OBJECT_ID(N'[dbo].[SaveWorkOrderWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveWorkOrderWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveWorkOrderWithSP]
     @WorkOrderNo Char(10) = NULL
 AS
 BEGIN
@@ -2949,7 +3266,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[UpdateUserDesktop]
+IF OBJECT_ID(N'[dbo].[UpdateUserDesktop]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[UpdateUserDesktop];
+GO
+CREATE PROCEDURE [dbo].[UpdateUserDesktop]
     @UserName VarChar(100) = NULL,
     @Password VarChar(200) = NULL,
     @RoleNo Int = NULL,
@@ -2973,7 +3292,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[RecalcTempCOGS]
+IF OBJECT_ID(N'[dbo].[RecalcTempCOGS]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[RecalcTempCOGS];
+GO
+CREATE PROCEDURE [dbo].[RecalcTempCOGS]
 AS
 BEGIN
     SET NOCOUNT ON;
@@ -2992,7 +3313,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadAdjustment]
+IF OBJECT_ID(N'[dbo].[SPLoadAdjustment]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadAdjustment];
+GO
+CREATE PROCEDURE [dbo].[SPLoadAdjustment]
     @AdjustmentNo Char(10) = NULL
 AS
 BEGIN
@@ -3007,7 +3330,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadBOM]
+IF OBJECT_ID(N'[dbo].[SPLoadBOM]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadBOM];
+GO
+CREATE PROCEDURE [dbo].[SPLoadBOM]
     @BOMNo Char(10) = NULL
 AS
 BEGIN
@@ -3021,7 +3346,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadCutomerPayment]
+IF OBJECT_ID(N'[dbo].[SPLoadCutomerPayment]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadCutomerPayment];
+GO
+CREATE PROCEDURE [dbo].[SPLoadCutomerPayment]
     @CustomerPaymentNo Char(10) = NULL
 AS
 BEGIN
@@ -3037,7 +3364,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadDeliveryOrder]
+IF OBJECT_ID(N'[dbo].[SPLoadDeliveryOrder]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadDeliveryOrder];
+GO
+CREATE PROCEDURE [dbo].[SPLoadDeliveryOrder]
     @DeliveryOrderNo Char(10) = NULL
 AS
 BEGIN
@@ -3051,7 +3380,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadMaterialRelease]
+IF OBJECT_ID(N'[dbo].[SPLoadMaterialRelease]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadMaterialRelease];
+GO
+CREATE PROCEDURE [dbo].[SPLoadMaterialRelease]
     @MaterialReleaseNo Char(10) = NULL
 AS
 BEGIN
@@ -3065,7 +3396,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadMaterialResult]
+IF OBJECT_ID(N'[dbo].[SPLoadMaterialResult]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadMaterialResult];
+GO
+CREATE PROCEDURE [dbo].[SPLoadMaterialResult]
     @MaterialResultNo Char(10) = NULL
 AS
 BEGIN
@@ -3079,7 +3412,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadPOSSales]
+IF OBJECT_ID(N'[dbo].[SPLoadPOSSales]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadPOSSales];
+GO
+CREATE PROCEDURE [dbo].[SPLoadPOSSales]
     @PossalesNo BigInt = NULL
 AS
 BEGIN
@@ -3095,7 +3430,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadProduction]
+IF OBJECT_ID(N'[dbo].[SPLoadProduction]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadProduction];
+GO
+CREATE PROCEDURE [dbo].[SPLoadProduction]
     @ProductionNo Char(10) = NULL
 AS
 BEGIN
@@ -3117,7 +3454,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadPurchase]
+IF OBJECT_ID(N'[dbo].[SPLoadPurchase]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadPurchase];
+GO
+CREATE PROCEDURE [dbo].[SPLoadPurchase]
     @PurchaseNo Char(10) = NULL
 AS
 BEGIN
@@ -3138,7 +3477,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadPurchaseOrder]
+IF OBJECT_ID(N'[dbo].[SPLoadPurchaseOrder]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadPurchaseOrder];
+GO
+CREATE PROCEDURE [dbo].[SPLoadPurchaseOrder]
     @PurchaseOrderNo Char(10) = NULL
 AS
 BEGIN
@@ -3152,7 +3493,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadPurchaseRequisition]
+IF OBJECT_ID(N'[dbo].[SPLoadPurchaseRequisition]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadPurchaseRequisition];
+GO
+CREATE PROCEDURE [dbo].[SPLoadPurchaseRequisition]
     @PurchaseRequisitionNo Char(10) = NULL
 AS
 BEGIN
@@ -3165,7 +3508,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadPurchaseReturn]
+IF OBJECT_ID(N'[dbo].[SPLoadPurchaseReturn]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadPurchaseReturn];
+GO
+CREATE PROCEDURE [dbo].[SPLoadPurchaseReturn]
     @PurchaseReturnNo Char(10) = NULL
 AS
 BEGIN
@@ -3180,7 +3525,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadReceivedItems]
+IF OBJECT_ID(N'[dbo].[SPLoadReceivedItems]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadReceivedItems];
+GO
+CREATE PROCEDURE [dbo].[SPLoadReceivedItems]
     @ReceiptNo Char(10) = NULL
 AS
 BEGIN
@@ -3195,7 +3542,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadReceiving2]
+IF OBJECT_ID(N'[dbo].[SPLoadReceiving2]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadReceiving2];
+GO
+CREATE PROCEDURE [dbo].[SPLoadReceiving2]
     @ReceivingNo Char(10) = NULL
 AS
 BEGIN
@@ -3209,7 +3558,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadSales]
+IF OBJECT_ID(N'[dbo].[SPLoadSales]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadSales];
+GO
+CREATE PROCEDURE [dbo].[SPLoadSales]
     @SalesNo Char(10) = NULL
 AS
 BEGIN
@@ -3229,7 +3580,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadSalesOrder]
+IF OBJECT_ID(N'[dbo].[SPLoadSalesOrder]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadSalesOrder];
+GO
+CREATE PROCEDURE [dbo].[SPLoadSalesOrder]
     @SalesOrderNo Char(10) = NULL
 AS
 BEGIN
@@ -3243,7 +3596,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadSalesQuotation]
+IF OBJECT_ID(N'[dbo].[SPLoadSalesQuotation]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadSalesQuotation];
+GO
+CREATE PROCEDURE [dbo].[SPLoadSalesQuotation]
     @SalesQuotationNo Char(10) = NULL
 AS
 BEGIN
@@ -3256,7 +3611,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadSalesReturn]
+IF OBJECT_ID(N'[dbo].[SPLoadSalesReturn]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadSalesReturn];
+GO
+CREATE PROCEDURE [dbo].[SPLoadSalesReturn]
     @SalesReturnNo Char(10) = NULL
 AS
 BEGIN
@@ -3270,7 +3627,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadServiceWorkOrder]
+IF OBJECT_ID(N'[dbo].[SPLoadServiceWorkOrder]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadServiceWorkOrder];
+GO
+CREATE PROCEDURE [dbo].[SPLoadServiceWorkOrder]
     @ServiceWorkOrderNo Char(10) = NULL
 AS
 BEGIN
@@ -3285,7 +3644,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadShipping2]
+IF OBJECT_ID(N'[dbo].[SPLoadShipping2]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadShipping2];
+GO
+CREATE PROCEDURE [dbo].[SPLoadShipping2]
     @ShippingNo Char(10) = NULL
 AS
 BEGIN
@@ -3299,7 +3660,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadSupplierPayment]
+IF OBJECT_ID(N'[dbo].[SPLoadSupplierPayment]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadSupplierPayment];
+GO
+CREATE PROCEDURE [dbo].[SPLoadSupplierPayment]
     @SupplierPaymentNo Char(10) = NULL
 AS
 BEGIN
@@ -3314,7 +3677,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLoadWorkOrder]
+IF OBJECT_ID(N'[dbo].[SPLoadWorkOrder]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLoadWorkOrder];
+GO
+CREATE PROCEDURE [dbo].[SPLoadWorkOrder]
     @WorkOrderNo Char(10) = NULL
 AS
 BEGIN
@@ -3331,7 +3696,9 @@ BEGIN
 END
 GO
 
-CREATE OR ALTER PROCEDURE [dbo].[SPLogin]
+IF OBJECT_ID(N'[dbo].[SPLogin]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SPLogin];
+GO
+CREATE PROCEDURE [dbo].[SPLogin]
     @Username VarChar(100) = NULL,
     @Password VarChar(200) = NULL
 AS
