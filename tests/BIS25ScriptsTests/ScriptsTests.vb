@@ -97,6 +97,34 @@ Public Class ScriptsTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub ScriptsWriteAndReadOnlyTablesAndColumnsTheTableScriptCreates()
+        Dim served = Scripts()
+        Dim created = All(Of CreateTableStatement)(Parse("CreateTableScript", served("CreateTableScript"))).ToDictionary(
+            Function(t) t.SchemaObjectName.BaseIdentifier.Value, Function(t) t.Definition.ColumnDefinitions.Select(Function(c) c.ColumnIdentifier.Value).ToList, StringComparer.OrdinalIgnoreCase)
+        Dim name = Function(t As NamedTableReference) t.SchemaObject.BaseIdentifier.Value
+        Dim column = Function(c As ColumnReferenceExpression) c.MultiPartIdentifier.Identifiers.Last.Value
+        For Each script In {"CreateSPScript", "MasterDefault", "LicenceValidate"}
+            Dim tree = Parse(script, served(script))
+            Dim cteNames = All(Of CommonTableExpression)(tree).Select(Function(c) c.ExpressionName.Value).ToList
+            For Each table In All(Of NamedTableReference)(tree).Where(Function(t) Not cteNames.Contains(name(t)))
+                Assert.True(created.ContainsKey(name(table)), $"{script}: no table {name(table)}")
+            Next
+            For Each insert In All(Of InsertSpecification)(tree)
+                Dim target = name(CType(insert.Target, NamedTableReference))
+                For Each c In insert.Columns
+                    Assert.True(created(target).Contains(column(c), StringComparer.OrdinalIgnoreCase), $"{script}: no column {target}.{column(c)}")
+                Next
+            Next
+            For Each update In All(Of UpdateSpecification)(tree)
+                Dim target = name(CType(update.Target, NamedTableReference))
+                For Each c In update.SetClauses.OfType(Of AssignmentSetClause)
+                    Assert.True(created(target).Contains(column(c.Column), StringComparer.OrdinalIgnoreCase), $"{script}: no column {target}.{column(c.Column)}")
+                Next
+            Next
+        Next
+    End Sub
+
     ''' <summary>Query.SelectLoadDetailUsingSP reads each FunctionAttribute procedure's result sets in turn as entity types.</summary>
     <Fact>
     Public Sub LoadProceduresReturnTheResultSetsTheirCallerReadsInItsOrder()
