@@ -3,6 +3,6 @@
 DECLARE @FilePath nvarchar(4000) = N'@path';
 DECLARE @Name sysname = RIGHT(@FilePath, CHARINDEX(N'\', REVERSE(@FilePath) + N'\') - 1);
 DECLARE @Sql nvarchar(max) = N'CREATE DATABASE ' + QUOTENAME(@Name)
-    + N' ON PRIMARY (NAME = ' + QUOTENAME(@Name, '''') + N', FILENAME = ' + QUOTENAME(@FilePath + N'.mdf', '''') + N')'
-    + N' LOG ON (NAME = ' + QUOTENAME(@Name + N'_log', '''') + N', FILENAME = ' + QUOTENAME(@FilePath + N'_log.ldf', '''') + N')';
+    + N' ON PRIMARY (NAME = N''' + REPLACE(@Name, N'''', N'''''') + N''', FILENAME = N''' + REPLACE(@FilePath, N'''', N'''''') + N'.mdf'')'
+    + N' LOG ON (NAME = N''' + REPLACE(@Name, N'''', N'''''') + N'_log'', FILENAME = N''' + REPLACE(@FilePath, N'''', N'''''') + N'_log.ldf'')';
 EXEC sys.sp_executesql @Sql;
