@@ -3326,7 +3326,7 @@ BEGIN
     SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] = @AdjustmentNo);
     SELECT * FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] = @AdjustmentNo;
     SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] = @AdjustmentNo);
-    SELECT * FROM [dbo].[VoucherInheritView] WHERE 1 = 0;
+    SELECT * FROM [dbo].[VoucherInheritView] WHERE [DetailNo] IN (SELECT [DetailNo] FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] = @AdjustmentNo));
 END
 GO
 
@@ -3338,8 +3338,8 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SELECT * FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] = @BOMNo;
-    SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] = @BOMNo);
-    SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] = @BOMNo);
+    SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] = @BOMNo UNION SELECT [ProductNo] FROM [dbo].[BillOfMaterialDetails] WHERE [BillOfMaterialNo] = @BOMNo);
+    SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] = @BOMNo UNION SELECT [ProductNo] FROM [dbo].[BillOfMaterialDetails] WHERE [BillOfMaterialNo] = @BOMNo);
     SELECT * FROM [dbo].[ConvertionCost] WHERE [ConvertionCostNo] IN (SELECT [ConvertionCostNo] FROM [dbo].[BillOfMaterialCost] WHERE [BillOfMaterialNo] = @BOMNo);
     SELECT * FROM [dbo].[BillOfMaterialCost] WHERE [BillOfMaterialNo] = @BOMNo;
     SELECT * FROM [dbo].[BillOfMaterialDetails] WHERE [BillOfMaterialNo] = @BOMNo;
@@ -3356,7 +3356,7 @@ BEGIN
     SELECT * FROM [dbo].[CustomerPayments] WHERE [CustomerPaymentNo] = @CustomerPaymentNo;
     SELECT * FROM [dbo].[CustomerDownPayments] WHERE [CustomerDownPaymentNo] IN (SELECT [CustomerDownPaymentNo] FROM [dbo].[CustomerPaymentDP] WHERE [CustomerPaymentNo] = @CustomerPaymentNo);
     SELECT * FROM [dbo].[SalesInstallments] WHERE [SalesInstallmentNo] IN (SELECT [SalesInstallmentNo] FROM [dbo].[CustomerPaymentDetails] WHERE [CustomerPaymentNo] = @CustomerPaymentNo);
-    SELECT * FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[CustomerPaymentDetails] WHERE [CustomerPaymentNo] = @CustomerPaymentNo);
+    SELECT * FROM [dbo].[Sales] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[CustomerPaymentDetails] WHERE [CustomerPaymentNo] = @CustomerPaymentNo UNION SELECT [SalesNo] FROM [dbo].[CustomerPaymentDP] WHERE [CustomerPaymentNo] = @CustomerPaymentNo UNION SELECT [SalesNo] FROM [dbo].[CustomerPaymentDiscounts] WHERE [CustomerPaymentNo] = @CustomerPaymentNo);
     SELECT * FROM [dbo].[SalesReturns] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[CustomerPaymentDetails] WHERE [CustomerPaymentNo] = @CustomerPaymentNo);
     SELECT * FROM [dbo].[CustomerPaymentDetails] WHERE [CustomerPaymentNo] = @CustomerPaymentNo;
     SELECT * FROM [dbo].[CustomerPaymentDP] WHERE [CustomerPaymentNo] = @CustomerPaymentNo;
@@ -3420,7 +3420,7 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SELECT * FROM [dbo].[POSSales] WHERE [SalesNo] = @PossalesNo;
-    SELECT * FROM [dbo].[POSSalesGuest] WHERE 1 = 0;
+    SELECT * FROM [dbo].[POSSalesGuest] WHERE [POSSalesNo] = @PossalesNo;
     SELECT * FROM [dbo].[POSMultiPayments] WHERE [SalesNo] = @PossalesNo;
     SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[POSSalesDetails] WHERE [SalesNo] = @PossalesNo);
     SELECT * FROM [dbo].[ProductDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[POSSalesDetails] WHERE [SalesNo] = @PossalesNo);
@@ -3438,19 +3438,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SELECT * FROM [dbo].[Production] WHERE [ProductionNo] = @ProductionNo;
-    SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo);
-    SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo);
-    SELECT * FROM [dbo].[ProductDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo);
+    SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [ProductNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo);
+    SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [ProductNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo);
+    SELECT * FROM [dbo].[ProductDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [ProductNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo);
     SELECT * FROM [dbo].[ProductionExpenses] WHERE [ProductionNo] = @ProductionNo;
-    SELECT * FROM [dbo].[Accounts] WHERE [AccountNo] IN (SELECT [AccountNo] FROM [dbo].[ProductionExpenses] WHERE [ProductionNo] = @ProductionNo);
+    SELECT * FROM [dbo].[Accounts] WHERE [AccountNo] IN (SELECT [AccountNo] FROM [dbo].[ProductionExpenses] WHERE [ProductionNo] = @ProductionNo UNION SELECT [AccountNo] FROM [dbo].[ProductionResultAccounts] WHERE [ProductionNo] = @ProductionNo);
     SELECT * FROM [dbo].[ProductionResultAccounts] WHERE [ProductionNo] = @ProductionNo;
     SELECT * FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo;
     SELECT * FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo;
     SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [ProductNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo);
     SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [ProductNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo);
-    SELECT * FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo);
-    SELECT * FROM [dbo].[WorkOrders] WHERE 1 = 0;
-    SELECT * FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderDetailNo] IN (SELECT [WorkOrderDetailNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo);
+    SELECT * FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [BillOfMaterialNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo);
+    SELECT * FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderDetailNo] IN (SELECT [WorkOrderDetailNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [WorkOrderDetailNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo));
+    SELECT * FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderDetailNo] IN (SELECT [WorkOrderDetailNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [WorkOrderDetailNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo);
 END
 GO
 
@@ -3467,7 +3467,7 @@ BEGIN
     SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] = @PurchaseNo);
     SELECT * FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] = @PurchaseNo;
     SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] = @PurchaseNo);
-    SELECT * FROM [dbo].[VoucherInheritView] WHERE 1 = 0;
+    SELECT * FROM [dbo].[VoucherInheritView] WHERE [DetailNo] IN (SELECT [DetailNo] FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] = @PurchaseNo));
     SELECT * FROM [dbo].[PurchaseDownPayments] WHERE [PurchaseNo] = @PurchaseNo;
     SELECT * FROM [dbo].[PurchaseInstallments] WHERE [PurchaseNo] = @PurchaseNo;
     SELECT * FROM [dbo].[SupplierDownPayments] WHERE [SupplierDownPaymentNo] IN (SELECT [SupplierDownPaymentNo] FROM [dbo].[PurchaseDownPayments] WHERE [PurchaseNo] = @PurchaseNo);
@@ -3521,7 +3521,7 @@ BEGIN
     SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] = @PurchaseReturnNo);
     SELECT * FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] = @PurchaseReturnNo;
     SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] = @PurchaseReturnNo);
-    SELECT * FROM [dbo].[VoucherInheritView] WHERE 1 = 0;
+    SELECT * FROM [dbo].[VoucherInheritView] WHERE [DetailNo] IN (SELECT [DetailNo] FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] = @PurchaseReturnNo));
 END
 GO
 
@@ -3538,7 +3538,7 @@ BEGIN
     SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ReceivedItemDetails] WHERE [ReceiptNo] = @ReceiptNo);
     SELECT * FROM [dbo].[ReceivedItemDetails] WHERE [ReceiptNo] = @ReceiptNo;
     SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ReceivedItemDetails] WHERE [ReceiptNo] = @ReceiptNo);
-    SELECT * FROM [dbo].[PurchaseSN] WHERE 1 = 0;
+    SELECT * FROM [dbo].[PurchaseSN] WHERE [ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ReceivedItemDetails] WHERE [ReceiptNo] = @ReceiptNo));
 END
 GO
 
@@ -3571,7 +3571,7 @@ BEGIN
     SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[SalesDetails] WHERE [SalesNo] = @SalesNo);
     SELECT * FROM [dbo].[SalesDetails] WHERE [SalesNo] = @SalesNo;
     SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[SalesDetails] WHERE [SalesNo] = @SalesNo);
-    SELECT * FROM [dbo].[VoucherInheritView] WHERE 1 = 0;
+    SELECT * FROM [dbo].[VoucherInheritView] WHERE [DetailNo] IN (SELECT [DetailNo] FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[SalesDetails] WHERE [SalesNo] = @SalesNo));
     SELECT * FROM [dbo].[SalesDownPayments] WHERE [SalesNo] = @SalesNo;
     SELECT * FROM [dbo].[SalesInstallments] WHERE [SalesNo] = @SalesNo;
     SELECT * FROM [dbo].[CustomerDownPayments] WHERE [CustomerDownPaymentNo] IN (SELECT [CustomerDownPaymentNo] FROM [dbo].[SalesDownPayments] WHERE [SalesNo] = @SalesNo);
@@ -3635,9 +3635,9 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SELECT * FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo;
-    SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo);
-    SELECT * FROM [dbo].[ProductDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo);
-    SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo);
+    SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo UNION SELECT [ProductNo] FROM [dbo].[ServiceWorkOrderDetails] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo UNION SELECT [ProductNo] FROM [dbo].[ServiceWorkOrderItemDetails] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo);
+    SELECT * FROM [dbo].[ProductDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo UNION SELECT [ProductNo] FROM [dbo].[ServiceWorkOrderDetails] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo UNION SELECT [ProductNo] FROM [dbo].[ServiceWorkOrderItemDetails] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo);
+    SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo UNION SELECT [ProductNo] FROM [dbo].[ServiceWorkOrderDetails] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo UNION SELECT [ProductNo] FROM [dbo].[ServiceWorkOrderItemDetails] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo);
     SELECT * FROM [dbo].[ServiceWorkOrderDetails] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo;
     SELECT * FROM [dbo].[ServiceWorkOrderItemDetails] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo;
     SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ServiceWorkOrders] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo UNION SELECT [ProductNo] FROM [dbo].[ServiceWorkOrderDetails] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo UNION SELECT [ProductNo] FROM [dbo].[ServiceWorkOrderItemDetails] WHERE [ServiceWorkOrderNo] = @ServiceWorkOrderNo);
@@ -3669,7 +3669,7 @@ BEGIN
     SET NOCOUNT ON;
     SELECT * FROM [dbo].[SupplierPayments] WHERE [SupplierPaymentNo] = @SupplierPaymentNo;
     SELECT * FROM [dbo].[SupplierDownPayments] WHERE [SupplierDownPaymentNo] IN (SELECT [SupplierDownPaymentNo] FROM [dbo].[SupplierPaymentDP] WHERE [SupplierPaymentNo] = @SupplierPaymentNo);
-    SELECT * FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[SupplierPaymentDetails] WHERE [SupplierPaymentNo] = @SupplierPaymentNo);
+    SELECT * FROM [dbo].[Purchases] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[SupplierPaymentDetails] WHERE [SupplierPaymentNo] = @SupplierPaymentNo UNION SELECT [PurchaseNo] FROM [dbo].[SupplierPaymentDP] WHERE [SupplierPaymentNo] = @SupplierPaymentNo UNION SELECT [PurchaseNo] FROM [dbo].[SupplierPaymentDiscounts] WHERE [SupplierPaymentNo] = @SupplierPaymentNo);
     SELECT * FROM [dbo].[PurchaseReturns] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[SupplierPaymentDetails] WHERE [SupplierPaymentNo] = @SupplierPaymentNo);
     SELECT * FROM [dbo].[SupplierPaymentDetails] WHERE [SupplierPaymentNo] = @SupplierPaymentNo;
     SELECT * FROM [dbo].[SupplierPaymentDP] WHERE [SupplierPaymentNo] = @SupplierPaymentNo;
@@ -3685,11 +3685,11 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SELECT * FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] = @WorkOrderNo;
-    SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] = @WorkOrderNo);
-    SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] = @WorkOrderNo);
+    SELECT * FROM [dbo].[Products] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] = @WorkOrderNo UNION SELECT [ProductNo] FROM [dbo].[WorkOrderMaterials] WHERE [WorkOrderNo] = @WorkOrderNo);
+    SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] = @WorkOrderNo UNION SELECT [ProductNo] FROM [dbo].[WorkOrderMaterials] WHERE [WorkOrderNo] = @WorkOrderNo);
     SELECT * FROM [dbo].[ConvertionCost] WHERE [ConvertionCostNo] IN (SELECT [ConvertionCostNo] FROM [dbo].[WorkOrderCost] WHERE [WorkOrderNo] = @WorkOrderNo);
     SELECT * FROM [dbo].[BillOfMaterialDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] = @WorkOrderNo UNION SELECT [ProductNo] FROM [dbo].[WorkOrderMaterials] WHERE [WorkOrderNo] = @WorkOrderNo);
-    SELECT * FROM [dbo].[BillOfMaterialCost] WHERE 1 = 0;
+    SELECT * FROM [dbo].[BillOfMaterialCost] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[BillOfMaterialDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] = @WorkOrderNo UNION SELECT [ProductNo] FROM [dbo].[WorkOrderMaterials] WHERE [WorkOrderNo] = @WorkOrderNo));
     SELECT * FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] = @WorkOrderNo;
     SELECT * FROM [dbo].[WorkOrderCost] WHERE [WorkOrderNo] = @WorkOrderNo;
     SELECT * FROM [dbo].[WorkOrderMaterials] WHERE [WorkOrderNo] = @WorkOrderNo;
