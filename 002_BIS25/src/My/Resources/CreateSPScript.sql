@@ -281,6 +281,7 @@ CREATE PROCEDURE [dbo].[DeleteReceiving2WithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
+    DELETE FROM [dbo].[ReceivingDetails2] WHERE [ReceivingNo] = @ReceivingNo;
     DELETE FROM [dbo].[Receivings2] WHERE [ReceivingNo] = @ReceivingNo;
 END
 GO
@@ -294,7 +295,6 @@ BEGIN
     SET NOCOUNT ON;
     DELETE FROM [dbo].[ReceivingDetailCombinations] WHERE [ReceivingNo] = @ReceivingNo;
     DELETE FROM [dbo].[ReceivingDetails] WHERE [ReceivingNo] = @ReceivingNo;
-    DELETE FROM [dbo].[ReceivingDetails2] WHERE [ReceivingNo] = @ReceivingNo;
     DELETE FROM [dbo].[ReceivingSN] WHERE [ReceivingNo] = @ReceivingNo;
     DELETE FROM [dbo].[Receivings] WHERE [ReceivingNo] = @ReceivingNo;
 END
@@ -417,6 +417,7 @@ CREATE PROCEDURE [dbo].[DeleteShipping2WithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
+    DELETE FROM [dbo].[ShippingDetails2] WHERE [ShippingNo] = @ShippingNo;
     DELETE FROM [dbo].[Shippings2] WHERE [ShippingNo] = @ShippingNo;
 END
 GO
@@ -430,7 +431,6 @@ BEGIN
     SET NOCOUNT ON;
     DELETE FROM [dbo].[ShippingDetailCombinations] WHERE [ShippingNo] = @ShippingNo;
     DELETE FROM [dbo].[ShippingDetails] WHERE [ShippingNo] = @ShippingNo;
-    DELETE FROM [dbo].[ShippingDetails2] WHERE [ShippingNo] = @ShippingNo;
     DELETE FROM [dbo].[ShippingSN] WHERE [ShippingNo] = @ShippingNo;
     DELETE FROM [dbo].[Shippings] WHERE [ShippingNo] = @ShippingNo;
 END
@@ -1918,6 +1918,7 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Receivings2] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Receivings2'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ReceivingDetails2] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings2] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[Receivings2] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1940,7 +1941,6 @@ BEGIN
     SET @XML = (SELECT * FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Receivings'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ReceivingDetailCombinations] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ReceivingDetails] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[ReceivingDetails2] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ReceivingSN] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -2396,6 +2396,7 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Shippings2] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('Shippings2'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[ShippingDetails2] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings2] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[Shippings2] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2418,7 +2419,6 @@ BEGIN
     SET @XML = (SELECT * FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('Shippings'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ShippingDetailCombinations] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[ShippingDetails] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
-    DELETE FROM [dbo].[ShippingDetails2] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[ShippingSN] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
@@ -2464,7 +2464,6 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SPT'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[SPT1771] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[SPT1771I] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[SPT1771IAccount] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[SPT1771IDetail] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
