@@ -489,7 +489,7 @@ Partial Public Class DeliveryOrderForm
             ' and GetDiscountValue(DataPO.Discount, 20) is then subtracted. A ConvertionValue of
             ' zero throws DivideByZeroException.
             FinalPrice = (det.Price - det.DiscountValue) / det.ConvertionValue
-            FinalPrice = FinalPrice - (GetDiscountValue(DataPO.Discount, FinalPrice))
+            FinalPrice = FinalPrice - (Query.GetDiscountValue(DataPO.Discount, FinalPrice))
             row.Cells(PriceColumn.Index).Value = FinalPrice
             row.Cells(POIDColumn.Index).Value = DataPO.SalesOrderID
         Else

@@ -610,7 +610,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub DataTableToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataTableToolStripMenuItem.Click
-        DataTable()
+        BISGlobalFunction.DataTable()
     End Sub
 
     Private Sub TransferInBaruToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TransferInBaruToolStripMenuItem1.Click

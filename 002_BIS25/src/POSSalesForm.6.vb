@@ -25,7 +25,7 @@ Partial Public Class POSSalesForm
             ' The percentage is rewritten only when the amount it currently implies differs from
             ' the typed amount; if they already agree, the percentage text is left as the user
             ' entered it.
-            DvG = GetDiscountValue(DiscountMultiTypeTextBox, StL)
+            DvG = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, StL)
             If DvG <> DvL Then
                 ' With a zero or blank subtotal there is no ratio to take, and decimal division by
                 ' zero would throw, so the percentage is cleared instead.

@@ -164,7 +164,7 @@ Partial Public Class PurchaseForm
                 ' The header discount comes off each row before tax, so tax is on the discounted
                 ' amount. If GetDiscountValue gives 27 for a row subtotal of 270, tax at 10 is
                 ' (270 - 27) * 10 / 100 = 24.3.
-                MyRowSubTotalDiscount = MyRowSubTotal - GetDiscountValue(DiscountMultiTypeTextBox, MyRowSubTotal)
+                MyRowSubTotalDiscount = MyRowSubTotal - BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, MyRowSubTotal)
                 If CType(MyRow.Cells(IsTaxableColumn.Index).Value, Boolean) = True Then
                     MyRowTaxValue = (MyRowSubTotalDiscount * TaxPercent) / 100
                 Else
@@ -188,7 +188,7 @@ Partial Public Class PurchaseForm
                 TaxValueMultiTypeTextBox.Text = ""
                 GrandTotal = 0
             End If
-            GrandTotalDisc = GetDiscountValue(DiscountMultiTypeTextBox, TotalDisc)
+            GrandTotalDisc = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, TotalDisc)
             ' The discount amount is not rewritten while the user is typing in it; otherwise this
             ' box and the discount box would keep overwriting each other through their TextChanged
             ' handlers.
@@ -462,7 +462,7 @@ Partial Public Class PurchaseForm
             If SubTotalMultiTypeTextBox.Text.Trim <> "" Then
                 SubTotal = SubTotalMultiTypeTextBox.TextToDecimal
             End If
-            DiscountValueMultiTypeTextBox.Text = GetDiscountValue(DiscountMultiTypeTextBox, SubTotal).ToString(DecimalFormat)
+            DiscountValueMultiTypeTextBox.Text = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, SubTotal).ToString(DecimalFormat)
             CalculateTotal()
         End If
     End Sub
@@ -480,7 +480,7 @@ Partial Public Class PurchaseForm
             End If
             ' DiscountPercent holds the amount the current discount text gives on this subtotal,
             ' not a percentage.
-            DiscountPercent = GetDiscountValue(DiscountMultiTypeTextBox, SubTotal)
+            DiscountPercent = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, SubTotal)
             ' The discount is only rewritten when the amounts differ, e.g. an amount of 27 on a
             ' subtotal of 270 gives 27 / 270 * 100 = 10.
             If DiscountPercent <> DiscountValue Then

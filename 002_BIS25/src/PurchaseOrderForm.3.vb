@@ -323,7 +323,7 @@ Partial Public Class PurchaseOrderForm
         If Not DiscountValueMultiTypeTextBox.Focused Then
             Dim currSubTotal As Decimal = 0
             If SubTotalMultiTypeTextBox.Text.Trim <> "" Then currSubTotal = SubTotalMultiTypeTextBox.TextToDecimal
-            DiscountValueMultiTypeTextBox.Text = GetDiscountValue(DiscountMultiTypeTextBox, currSubTotal).ToString(DecimalFormat)
+            DiscountValueMultiTypeTextBox.Text = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, currSubTotal).ToString(DecimalFormat)
             CalculateTotal()
         End If
 
@@ -340,7 +340,7 @@ Partial Public Class PurchaseOrderForm
             If DiscountValueMultiTypeTextBox.Text.Trim <> "" Then currDiscountValue = DiscountValueMultiTypeTextBox.TextToDecimal
             If SubTotalMultiTypeTextBox.Text.Trim <> "" Then currSubTotal = SubTotalMultiTypeTextBox.TextToDecimal
 
-            Dim Temp As Decimal = GetDiscountValue(DiscountMultiTypeTextBox, currSubTotal)
+            Dim Temp As Decimal = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, currSubTotal)
             ' When the current percentage already produces this value, it is left alone so the
             ' user's percentage text is not replaced by a rounded recalculation.
             If Temp = currDiscountValue Then

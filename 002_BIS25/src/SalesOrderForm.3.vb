@@ -307,7 +307,7 @@ Partial Public Class SalesOrderForm
             If SubTotalMultiTypeTextBox.Text.Trim <> "" Then
                 SubTotal = SubTotalMultiTypeTextBox.TextToDecimal
             End If
-            DiscountValueMultiTypeTextBox.Text = GetDiscountValue(DiscountMultiTypeTextBox, SubTotal).ToString(DecimalFormat)
+            DiscountValueMultiTypeTextBox.Text = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, SubTotal).ToString(DecimalFormat)
             CalculateTotal()
         End If
     End Sub
@@ -323,7 +323,7 @@ Partial Public Class SalesOrderForm
 
                 SubTotal = SubTotalMultiTypeTextBox.TextToDecimal
             End If
-            Dim s As Decimal = GetDiscountValue(DiscountMultiTypeTextBox, SubTotal)
+            Dim s As Decimal = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, SubTotal)
 
             ' When the amount already matches the percentage, the percentage is not rewritten.
             ' This ends the chain of the two TextChanged handlers updating each other when neither
