@@ -448,7 +448,7 @@ Public Class AdjustmentTabPage
     End Sub
 
     Public Function CreateDXMenuItemRemoveField(ByVal Caption As String, ByVal Column As GridColumn) As DXMenuItem Implements TabPageInterface.CreateDXMenuItemRemoveField
-        Dim menuI As New DXMenuItem(Caption, AddressOf Me.RemoveField)
+        Dim menuI As New DXMenuItem(Caption, AddressOf RemoveField)
         menuI.Tag = Column
         Return menuI
     End Function

@@ -455,7 +455,7 @@ Public Class CustomerTabPage
         End If
     End Sub
     Public Function CreateDXMenuItemRemoveField(Caption As String, Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItemRemoveField
-        Dim menu As New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf Me.RemoveField))
+        Dim menu As New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf RemoveField))
         menu.Tag = Column
         Return menu
     End Function

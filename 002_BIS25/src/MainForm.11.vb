@@ -220,7 +220,7 @@ Partial Public Class MainForm
         Dim form As New SyncMasterDefaultForm
         form.SyncType = SyncMasterDefaultForm.EnumSyncType.MasterDefault
         If form.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Me.MessageBox.ShowSyncSuccess()
+            MessageBox.ShowSyncSuccess()
 
         End If
         form.Dispose()
@@ -232,7 +232,7 @@ Partial Public Class MainForm
         ' credentials.
         Dim apiid As String = "", userkey As String = "", passkey As String = ""
         If SQL.ValidSMSAPISetting(apiid, userkey, passkey) = False Then
-            Me.MessageBox.SMSAPISettingNotValid()
+            MessageBox.SMSAPISettingNotValid()
             Exit Sub
         End If
 
@@ -294,7 +294,7 @@ Partial Public Class MainForm
 
         Dim apiid As String = "", userkey As String = "", passkey As String = ""
         If SQL.ValidSMSAPISetting(apiid, userkey, passkey) = False Then
-            Me.MessageBox.SMSAPISettingNotValid()
+            MessageBox.SMSAPISettingNotValid()
             Exit Sub
         End If
 
@@ -406,7 +406,7 @@ Partial Public Class MainForm
 
         Dim apiid As String = "", userkey As String = "", passkey As String = ""
         If SQL.ValidSMSAPISetting(apiid, userkey, passkey) = False Then
-            Me.MessageBox.SMSAPISettingNotValid()
+            MessageBox.SMSAPISettingNotValid()
             Exit Sub
         End If
 

@@ -406,7 +406,7 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
     End Sub
 
     Public Function CreateDXMenuItemRemoveField(Caption As String, Column As GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItemRemoveField
-        Dim item As New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf Me.RemoveField))
+        Dim item As New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf RemoveField))
         item.Tag = Column
         Return item
     End Function

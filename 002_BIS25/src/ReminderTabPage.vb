@@ -229,7 +229,7 @@ Public Class ReminderTabPage
     End Sub
 
     Public Function CreateDXMenuItemRemoveField(Caption As String, Column As GridColumn) As DXMenuItem Implements TabPageInterface.CreateDXMenuItemRemoveField
-        CreateDXMenuItemRemoveField = New DXMenuItem(Caption, AddressOf Me.RemoveField)
+        CreateDXMenuItemRemoveField = New DXMenuItem(Caption, AddressOf RemoveField)
         CreateDXMenuItemRemoveField.Tag = Column
     End Function
 

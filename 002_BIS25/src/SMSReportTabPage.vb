@@ -221,7 +221,7 @@ Public Class SMSReportTabPage
         End If
     End Sub
     Function CreateDXMenuItemRemoveField(Caption As String, Column As GridColumn) As DXMenuItem Implements TabPageInterface.CreateDXMenuItemRemoveField
-        Dim MenuItem As New DXMenuItem(Caption, AddressOf Me.RemoveField)
+        Dim MenuItem As New DXMenuItem(Caption, AddressOf RemoveField)
         MenuItem.Tag = Column
         Return MenuItem
     End Function
