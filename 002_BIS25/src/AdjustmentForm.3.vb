@@ -509,10 +509,11 @@ Partial Public Class AdjustmentForm
     End Sub
 
     Private Sub LoadHeader(ByVal obj As Adjustment)
+        ' The number goes in first: its TextChanged would hide a created/edited line shown before it.
+        AdjustmentNoMultiTypeTextBox.Text = obj.AdjustmentID
         InfoLabel.Visible = True
         InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
         InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
-        AdjustmentNoMultiTypeTextBox.Text = obj.AdjustmentID
         TransferDateTimePicker.Value = obj.AdjustmentDate
         AdjusmentAccountNoMultiColumnComboBox.SelectedValue = obj.AdjustmentAccountNo
         DescriptionMultiTypeTextBox.Text = obj.Description
