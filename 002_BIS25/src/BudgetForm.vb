@@ -107,6 +107,34 @@ Public Class BudgetForm
 
     End Sub
 
+    ''' <summary>
+    ''' Shows a budget as the audit log stored it: the Budget, its BudgetDetail rows and their
+    ''' BudgetPeriod lists come from the snapshot, the account names from the accounts as they are now.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As Budget = Allobj.OfType(Of Budget).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        BudgetNoMultiTypeTextBox.Text = obj.BudgetID
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        If obj.BranchNo IsNot Nothing Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo
+
+        Dim periods As List(Of BudgetPeriod) = Allobj.OfType(Of BudgetPeriod).ToList
+        VDataGridView1.Rows.Clear()
+        For Each detailObj In Allobj.OfType(Of BudgetDetail)()
+            Dim detailNo As String = detailObj.BudgetDetailNo
+            Dim currentrow As DataGridViewRow = VDataGridView1.Rows(VDataGridView1.Rows.Add())
+            currentrow.Cells(AkunNoColumn.Index).Value = detailObj.AccountNo
+            Dim accountObj As Account = SQL.SelectObject(Of Account)(DbColumns.AccountNo, detailObj.AccountNo, "")
+            If accountObj IsNot Nothing Then
+                currentrow.Cells(AkunIDColumn.Index).Value = accountObj.AccountID
+                currentrow.Cells(AccountNameColumn.Index).Value = accountObj.AccountName
+            End If
+            currentrow.Cells(YearColumn.Index).Value = detailObj.Year
+            currentrow.Cells(BudgetPeriodColumn.Index).Tag = periods.Where(Function(p) p.BudgetDetailNo = detailNo).ToList
+        Next
+    End Sub
+
     Private Sub BrandForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         SetbuttonBackColor()
         SetFormIcon(Me)
