@@ -962,4 +962,175 @@ Public Class ItemTransferOutForm
     End Sub
 
 
+    ''' <summary>
+    ''' Shows a saved transfer, with the received quantities, for editing by users with the update
+    ''' right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As ItemTransferOut)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.ItemTransferOut, ObjectTypes.TransactionOrder)
+        NextButton.Enabled = SaveButton.Enabled
+        LoadHeader(obj)
+        Dim details As List(Of ItemTransferOutDetail) = SQL.SelectItemTransferOutDetailByItemTransferOutNo(obj.ItemTransferOutNo, True)
+        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.ItemTransferOutDetailCombinationView, " WHERE " & DbColumns.ItemTransferOutNo & "='" & obj.ItemTransferOutNo.Replace("'", "''") & "'", False)
+        LoadDetails(details, dtcomb, SQL.SelectSerialNumberByItemTransferOutNo(obj.ItemTransferOutNo))
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot. Nothing is shown if it holds no ItemTransferOut.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As ItemTransferOut = Allobj.OfType(Of ItemTransferOut).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        LoadHeader(obj)
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.ItemTransferOutDetailNo)
+        dtcomb.Columns.Add(DbColumns.ItemTransferOutNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In Allobj.OfType(Of ItemTransferOutDetailCombination)()
+            dtcomb.Rows.Add(c.ItemTransferOutDetailNo, c.ItemTransferOutNo, c.CombinationNo, c.Qty)
+        Next
+        ' The snapshot's serial rows become the inherit objects LoadDetail reads, matched by detail.
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of ItemTransferOutSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.ItemTransferOutDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = obj.ItemTransferOutNo}).ToList
+        LoadDetails(Allobj.OfType(Of ItemTransferOutDetail).ToList, dtcomb, snlist)
+    End Sub
+
+    Private Sub LoadHeader(ByVal obj As ItemTransferOut)
+        TransferNoMultiTypeTextBox.Text = obj.ItemTransferOutID
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        TransferDateTimePicker.Value = obj.ItemTransferDate
+        FromWarehouseMultiColumnComboBox.SelectedValue = obj.FromWarehouseNo
+        ToWarehouseMultiColumnComboBox.SelectedValue = obj.ToWarehouseNo
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+        QtyReceiveColumn.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' Top-level lines are loaded each with its components straight beneath it.
+    ''' </summary>
+    Private Sub LoadDetails(details As List(Of ItemTransferOutDetail), dtcomb As DataTable, snlist As List(Of ProductSerialNumberInherit))
+        VDataGridView1.Rows.Clear()
+        AllRowSN.Clear()
+        If details Is Nothing Then Return
+        If snlist Is Nothing Then snlist = New List(Of ProductSerialNumberInherit)
+        For Each sd In details.Where(Function(d) d.ParentItemTransferOutDetailNo Is Nothing)
+            Dim parentdetail As ItemTransferOutDetail = sd
+            Dim Parent As DataGridViewRow = LoadDetail(sd, True, dtcomb, snlist, Nothing, Nothing)
+            Dim pd As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & sd.ProductNo.Replace("'", "''") & "'", -1, "")
+            For Each child In details.Where(Function(d) d.ParentItemTransferOutDetailNo = parentdetail.ItemTransferOutDetailNo)
+                SetReadonly(LoadDetail(child, False, dtcomb, snlist, Nothing, Nothing), Parent, pd)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Checks and saves the transfer. A new one takes a fresh number; an edited one is deleted and
+    ''' saved again in one posting. IsNext offers a new entry afterwards, IsPrint prints the saved
+    ''' transfer.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If _State = StatusForm.View OrElse _State = StatusForm.None Then Exit Sub
+        If FromWarehouseMultiColumnComboBox.SelectedValue Is Nothing Then
+            ShowWarehouseFromWarning()
+            FromWarehouseMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+        If ToWarehouseMultiColumnComboBox.SelectedValue Is Nothing Then
+            ShowWarehouseToWarning()
+            ToWarehouseMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+        If ToWarehouseMultiColumnComboBox.SelectedValue.ToString.ToUpper = FromWarehouseMultiColumnComboBox.SelectedValue.ToString.ToUpper Then
+            ShowWarehouseTransferCantSameWarning()
+            FromWarehouseMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim NewTO As New ItemTransferOut
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.ItemTransferOut, DbColumns.ItemTransferOutID, TransferNoMultiTypeTextBox.Text) Then
+                If ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    TransferNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.ItemTransferOut, DbColumns.ItemTransferOutID, PrimaryColumns.StrItemTransferOutNo)
+                Else
+                    TransferNoMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            NewTO.ItemTransferOutNo = SQL.GenerateNo(DbTable.ItemTransferOut, DbColumns.ItemTransferOutNo, PrimaryColumns.StrItemTransferOutNo, 10)
+            NewTO.CreatedBy = SQL.LoginUser.UserName
+            NewTO.CreatedOn = Now
+        Else
+            Dim curobj As ItemTransferOut = SQL.SelectObject(Of ItemTransferOut)(DbColumns.ItemTransferOutNo, _EditedObject.ItemTransferOutNo, "")
+            If curobj Is Nothing Then
+                If ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                NewTO.ItemTransferOutNo = _EditedObject.ItemTransferOutNo
+                NewTO.CreatedBy = SQL.LoginUser.UserName
+                NewTO.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(curobj), ItemTransferOut)
+                NewTO = curobj
+            End If
+            If _EditedObject.ItemTransferOutID.ToUpper <> TransferNoMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.ItemTransferOut, DbColumns.ItemTransferOutID, TransferNoMultiTypeTextBox.Text) Then
+                ShowIDHasBeenUsed()
+                TransferNoMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        NewTO.ItemTransferOutID = TransferNoMultiTypeTextBox.Text
+        NewTO.ItemTransferDate = TransferDateTimePicker.Value
+        NewTO.FromWarehouseNo = FromWarehouseMultiColumnComboBox.SelectedValue.ToString
+        NewTO.ToWarehouseNo = ToWarehouseMultiColumnComboBox.SelectedValue.ToString
+        NewTO.Description = DescriptionMultiTypeTextBox.Text
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then NewTO.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        NewTO.UpdateBy = SQL.LoginUser.UserName
+        NewTO.UpdateOn = Now
+
+        ' Parents are numbered first so their children can read the parent's detail number.
+        Dim details As New List(Of ItemTransferOutDetail)
+        Dim AllSN As New List(Of ProductSerialNumberInherit)
+        Dim AllComb As New List(Of ItemTransferOutDetailCombination)
+        Dim i As Integer = 0
+        Dim rows As List(Of DataGridViewRow) = VDataGridView1.Rows.Cast(Of DataGridViewRow).ToList
+        If Not ConvertRowToObject(rows.Where(Function(r) r.Cells(ParentColumn.Index).Value Is Nothing).ToArray, NewTO, details, i, AllSN, AllComb) Then Exit Sub
+        If Not ConvertRowToObject(rows.Where(Function(r) r.Cells(ParentColumn.Index).Value IsNot Nothing).ToArray, NewTO, details, i, AllSN, AllComb) Then Exit Sub
+        If details.Count = 0 Then
+            ShowItemTransferDetailWarning()
+            Exit Sub
+        End If
+
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SaveItemTransferOut(NewTO, details, AllSN, AllComb, oldxml, True)
+        Else
+            SQL.DeleteItemTransferOutWithSP(New List(Of ItemTransferOut) From {_EditedObject}, oldxml, False)
+            result = SQL.SaveItemTransferOut(NewTO, details, AllSN, AllComb, oldxml, False)
+        End If
+
+        If Not result Then
+            ShowSaveFailed()
+            Exit Sub
+        End If
+        If IsPrint Then Print(False, NewTO.ItemTransferOutNo, Nothing)
+        If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+        Else
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
 End Class
