@@ -995,7 +995,8 @@ Public Class ItemTransferOutForm
         Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of ItemTransferOutSN)()
                                                              Select New ProductSerialNumberInherit With {.DetailNo = p.ItemTransferOutDetailNo,
                                                                                                         .ProductSerialNumberNo = p.ProductSerialNumberNo,
-                                                                                                        .RefNo = obj.ItemTransferOutNo}).ToList
+                                                                                                        .RefNo = obj.ItemTransferOutNo,
+                                                                                                        .Qty = p.Qty}).ToList
         LoadDetails(Allobj.OfType(Of ItemTransferOutDetail).ToList, dtcomb, snlist)
     End Sub
 
