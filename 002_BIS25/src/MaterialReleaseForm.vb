@@ -991,4 +991,183 @@ Public Class MaterialReleaseForm
     End Sub
 
 
+    ''' <summary>
+    ''' Shows a saved release for editing by users with the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As MaterialRelease)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.MaterialRelease, ObjectTypes.TransactionOrder)
+        NextButton.Enabled = SaveButton.Enabled
+        LoadHeader(obj)
+        Dim details As List(Of MaterialReleaseDetail) = SQL.SelectTable(Of MaterialReleaseDetail)(DbColumns.MaterialReleaseNo, obj.MaterialReleaseNo, "")
+        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.MaterialReleaseDetailCombinationView, " WHERE " & DbColumns.MaterialReleaseNo & "='" & obj.MaterialReleaseNo.Replace("'", "''") & "'", False)
+        LoadDetails(details, SQL.SelectSerialNumberByMaterialReleaseNo(obj.MaterialReleaseNo), dtcomb)
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot. Nothing is shown if it holds no MaterialRelease.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As MaterialRelease = Allobj.OfType(Of MaterialRelease).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        LoadHeader(obj)
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of MaterialReleaseSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.MaterialReleaseDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = obj.MaterialReleaseNo}).ToList
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.MaterialReleaseDetailNo)
+        dtcomb.Columns.Add(DbColumns.MaterialReleaseNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In Allobj.OfType(Of MaterialReleaseDetailCombination)()
+            dtcomb.Rows.Add(c.MaterialReleaseDetailNo, c.MaterialReleaseNo, c.CombinationNo, c.Qty)
+        Next
+        LoadDetails(Allobj.OfType(Of MaterialReleaseDetail).ToList, snlist, dtcomb)
+    End Sub
+
+    ''' <summary>
+    ''' The work order goes in before the lines, because each line offers that order's details.
+    ''' </summary>
+    Private Sub LoadHeader(ByVal obj As MaterialRelease)
+        ReleaseNoMultiTypeTextBox.Text = obj.MaterialReleaseID
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        MaterialReleaseTitleMultiTypeTextBox.Text = obj.MaterialReleaseTitle
+        ReleaseDateTimePicker.Value = obj.ReleaseDate
+        WorkOrderMultiColumnComboBox.SelectedValue = obj.WorkOrderNo
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+    End Sub
+
+    Private Sub LoadDetails(details As List(Of MaterialReleaseDetail), snlist As List(Of ProductSerialNumberInherit), dtcomb As DataTable)
+        VDataGridView1.Rows.Clear()
+        If details Is Nothing Then Return
+        If snlist Is Nothing Then snlist = New List(Of ProductSerialNumberInherit)
+        For Each d In details
+            Dim detail As MaterialReleaseDetail = d
+            Dim idx As Integer = VDataGridView1.Rows.Add()
+            UpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, detail.ProductNo, ""), False, Nothing, Nothing)
+            With VDataGridView1.Rows(idx)
+                .Cells(DetailNoColumn.Index).Value = detail.MaterialReleaseDetailNo
+                .Cells(QtyColumn.Index).Value = detail.Qty
+                .Cells(UnitColumn.Index).Value = detail.UnitName
+                .Cells(WarehouseColumn.Index).Value = detail.WarehouseNo
+                .Cells(WeightColumn.Index).Value = detail.Weight
+                .Cells(WODetailTitleColumn.Index).Value = detail.WorkOrderDetailNo
+                .Cells(DescriptionColumn.Index).Tag = detail.Description
+                Dim p As Product = TryCast(.Cells(ProductIDColumn.Index).Tag, Product)
+                If p Is Nothing Then Continue For
+                If p.ProductControlTypeNo = 6 Then
+                    Dim combos As DataRow() = dtcomb.Select(DbColumns.MaterialReleaseDetailNo & "='" & detail.MaterialReleaseDetailNo.Replace("'", "''") & "'")
+                    If combos.Length > 0 Then .Cells(SerialNumberColumn.Index).Tag = combos.CopyToDataTable
+                ElseIf p.ProductControlTypeNo <> 1 Then
+                    .Cells(SerialNumberColumn.Index).Tag = snlist.Where(Function(sn) sn.DetailNo = detail.MaterialReleaseDetailNo).ToList
+                End If
+            End With
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Checks and saves the release. A new one takes a fresh number; an edited one is deleted and
+    ''' saved again in one posting. IsNext offers a new entry afterwards, IsPrint prints the saved
+    ''' release.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If _state = StatusForm.View OrElse _state = StatusForm.None Then Exit Sub
+        If ReleaseNoMultiTypeTextBox.Text.Trim = "" Then
+            ShowMaterialReleaseIDWarning()
+            ReleaseNoMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If MaterialReleaseTitleMultiTypeTextBox.Text.Trim = "" Then
+            ShowMaterialReleaseTitleWarning()
+            MaterialReleaseTitleMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If WorkOrderMultiColumnComboBox.SelectedValue Is Nothing Then
+            ShowWorkOrderWarning()
+            WorkOrderMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim NewRelease As New MaterialRelease
+        If _state = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.MaterialRelease, DbColumns.MaterialReleaseID, ReleaseNoMultiTypeTextBox.Text) Then
+                If ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    ReleaseNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.MaterialRelease, DbColumns.MaterialReleaseID, PrimaryColumns.StrMaterialRelease)
+                Else
+                    ReleaseNoMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            NewRelease.MaterialReleaseNo = SQL.GenerateNo(DbTable.MaterialRelease, DbColumns.MaterialReleaseNo, PrimaryColumns.StrMaterialRelease, 10)
+            NewRelease.CreatedBy = SQL.LoginUser.UserName
+            NewRelease.CreatedOn = Now
+        Else
+            Dim curobj As MaterialRelease = SQL.SelectObject(Of MaterialRelease)(DbColumns.MaterialReleaseNo, EditedObject.MaterialReleaseNo, "")
+            If curobj Is Nothing Then
+                If ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                NewRelease.MaterialReleaseNo = EditedObject.MaterialReleaseNo
+                NewRelease.CreatedBy = SQL.LoginUser.UserName
+                NewRelease.CreatedOn = Now
+            Else
+                EditedObject = CType(IxroRel.Objects.Reflection.Clone(curobj), MaterialRelease)
+                NewRelease = curobj
+            End If
+            If EditedObject.MaterialReleaseID.ToUpper <> ReleaseNoMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.MaterialRelease, DbColumns.MaterialReleaseID, ReleaseNoMultiTypeTextBox.Text) Then
+                ShowIDHasBeenUsed()
+                ReleaseNoMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        NewRelease.MaterialReleaseID = ReleaseNoMultiTypeTextBox.Text
+        NewRelease.MaterialReleaseTitle = MaterialReleaseTitleMultiTypeTextBox.Text
+        NewRelease.ReleaseDate = ReleaseDateTimePicker.Value
+        NewRelease.WorkOrderNo = WorkOrderMultiColumnComboBox.SelectedValue.ToString
+        NewRelease.Description = DescriptionMultiTypeTextBox.Text
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then NewRelease.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        NewRelease.UpdateBy = SQL.LoginUser.UserName
+        NewRelease.UpdateOn = Now
+
+        Dim details As New List(Of MaterialReleaseDetail)
+        Dim AllSN As New List(Of ProductSerialNumberInherit)
+        Dim AllComb As New List(Of MaterialReleaseDetailCombination)
+        Dim i As Integer = 0
+        If Not ConvertRowToObject(VDataGridView1.Rows.Cast(Of DataGridViewRow).ToArray, NewRelease, details, i, AllSN, AllComb) Then Exit Sub
+        If details.Count = 0 Then
+            ShowMaterialReleaseDetailWarning()
+            Exit Sub
+        End If
+
+        Dim refs As New List(Of RefProcess)
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _state = StatusForm.Add Then
+            result = SQL.SaveMaterialReleaseWithSP(NewRelease, details, AllSN, AllComb, refs, oldxml, True)
+        Else
+            SQL.DeleteMaterialReleaseWithSP(New List(Of MaterialRelease) From {EditedObject}, details, Nothing, refs, oldxml, False)
+            result = SQL.SaveMaterialReleaseWithSP(NewRelease, details, AllSN, AllComb, refs, oldxml, False)
+        End If
+
+        If Not result Then
+            ShowSaveFailed()
+            Exit Sub
+        End If
+        If IsPrint Then Print(False, NewRelease.MaterialReleaseNo, Nothing)
+        If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            EditedObject = Nothing
+            ClearField()
+        Else
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
 End Class
