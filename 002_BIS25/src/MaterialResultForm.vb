@@ -1001,4 +1001,80 @@ Public Class MaterialResultForm
     ''' Set by AddPriviewFileName; stays Nothing when no MaterialResult template exists.
     ''' </summary>
     Private DefaultSOInvoice As InvoiceTemplate = Nothing
+    ''' <summary>
+    ''' Shows a saved result for editing by users with the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As MaterialResult)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.MaterialResult, ObjectTypes.TransactionOrder)
+        NextButton.Enabled = SaveButton.Enabled
+        LoadHeader(obj)
+        Dim details As List(Of MaterialResultDetail) = SQL.SelectTable(Of MaterialResultDetail)(DbColumns.MaterialResultNo, obj.MaterialResultNo, "")
+        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.MaterialResultDetailCombinationView, " WHERE " & DbColumns.MaterialResultNo & "='" & obj.MaterialResultNo.Replace("'", "''") & "'", False)
+        LoadDetails(details, SQL.SelectSerialNumberByMaterialResultNo(obj.MaterialResultNo), dtcomb)
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot. Nothing is shown if it holds no MaterialResult.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As MaterialResult = Allobj.OfType(Of MaterialResult).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        LoadHeader(obj)
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of MaterialResultSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.MaterialResultDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = obj.MaterialResultNo,
+                                                                                                        .Qty = p.Qty}).ToList
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.MaterialResultDetailNo)
+        dtcomb.Columns.Add(DbColumns.MaterialResultNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In Allobj.OfType(Of MaterialResultDetailCombination)()
+            dtcomb.Rows.Add(c.MaterialResultDetailNo, c.MaterialResultNo, c.CombinationNo, c.Qty)
+        Next
+        LoadDetails(Allobj.OfType(Of MaterialResultDetail).ToList, snlist, dtcomb)
+    End Sub
+
+    ''' <summary>
+    ''' The work order goes in before the lines, because each line offers that order's details.
+    ''' </summary>
+    Private Sub LoadHeader(ByVal obj As MaterialResult)
+        ResultNoMultiTypeTextBox.Text = obj.MaterialResultID
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        ResultTitleMultiTypeTextBox.Text = obj.MaterialResultTitle
+        ResultDateTimePicker.Value = obj.ResultDate
+        WorkOrderMultiColumnComboBox.SelectedValue = obj.WorkOrderNo
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+    End Sub
+
+    Private Sub LoadDetails(details As List(Of MaterialResultDetail), snlist As List(Of ProductSerialNumberInherit), dtcomb As DataTable)
+        VDataGridView1.Rows.Clear()
+        If details Is Nothing Then Return
+        If snlist Is Nothing Then snlist = New List(Of ProductSerialNumberInherit)
+        For Each d In details
+            Dim detail As MaterialResultDetail = d
+            Dim idx As Integer = VDataGridView1.Rows.Add()
+            UpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, detail.ProductNo, ""), False, Nothing, Nothing)
+            With VDataGridView1.Rows(idx)
+                .Cells(QtyColumn.Index).Value = detail.Qty
+                .Cells(UnitColumn.Index).Value = detail.UnitName
+                .Cells(PortionColumn.Index).Value = detail.Portion
+                .Cells(WarehouseColumn.Index).Value = detail.WarehouseNo
+                .Cells(WoDetailTitleColumn.Index).Value = detail.WorkOrderDetailNo
+                Dim p As Product = TryCast(.Cells(ProductIDColumn.Index).Tag, Product)
+                If p Is Nothing Then Continue For
+                If p.ProductControlTypeNo = 6 Then
+                    Dim combos As DataRow() = dtcomb.Select(DbColumns.MaterialResultDetailNo & "='" & detail.MaterialResultDetailNo.Replace("'", "''") & "'")
+                    If combos.Length > 0 Then .Cells(SerialNumberColumn.Index).Tag = combos.CopyToDataTable
+                ElseIf p.ProductControlTypeNo <> 1 Then
+                    .Cells(SerialNumberColumn.Index).Tag = snlist.Where(Function(sn) sn.DetailNo = detail.MaterialResultDetailNo).ToList
+                End If
+            End With
+        Next
+    End Sub
 End Class
