@@ -207,6 +207,27 @@ Public Class SalesmanAttendencesForm
 
     End Sub
 
+    ''' <summary>
+    ''' Shows a visit as the audit log stored it: the fields as LoadData shows them, then the logged
+    ''' product lines in place of the current ones.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing Then Exit Sub
+        Dim obj As SalesmanAttendence = Allobj.OfType(Of SalesmanAttendence).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        LoadData(obj)
+        VDataGridView1.Rows.Clear()
+        For Each item In Allobj.OfType(Of SalesmanAttendenceProduct)()
+            Dim pro As Product = SQL.SelectObject(Of Product)(DbColumns.ProductNo, item.ProductNo, "")
+            If pro Is Nothing Then Continue For
+            Dim row As DataGridViewRow = VDataGridView1.Rows(VDataGridView1.Rows.Add)
+            row.Cells(ProductNoColumn.Index).Value = pro.ProductNo
+            row.Cells(ProductIDColumn.Index).Value = pro.ProductID
+            row.Cells(ProductNameColumn.Index).Value = pro.ProductName
+            row.Cells(RemarksColumn.Index).Value = item.Remarks
+        Next
+    End Sub
+
     Private Sub CategoryForm_StatusFormChanged(ByVal sender As Object, e As StatusForm) Handles Me.StatusFormChanged
         If e = StatusForm.Add Then
             Text = "Salesman Attendences [Baru]"
