@@ -11,10 +11,6 @@ Namespace AlriVio
 Partial Public Class Query
     Inherits SQLFramework
 
-    ''' <summary>
-    ''' When set and not committing, every stock line's COGS is reversed regardless of UpdatedDet.
-    ''' </summary>
-    Property QuickCalc As Boolean
 
 #Region "Selection"
 #Region "Delete"

@@ -265,12 +265,6 @@ Partial Public Class Query
         End Try
     End Function
 
-    Public Enum DatabaseVersionComparerType
-        Same
-        HigherThanApp
-        LowerThanApp
-    End Enum
-
     Public Function CompareDatabaseWithApp(DbVersion As String, AppVersion As String) As DatabaseVersionComparerType
         Dim appNumber, dbNumber As Integer
         Dim versionApp As String() = AppVersion.Split(CChar("."))

@@ -12,14 +12,6 @@ Imports System.Math
 Namespace AlriVio
     Partial Public Class Query
         Inherits IxroRel.AdoNetOOP.SQLFramework
-        Public Property COGSMethode() As EnumCOGSMethod
-            Get
-                Return _COGSMethod
-            End Get
-            Set(value As EnumCOGSMethod)
-                _COGSMethod = value
-            End Set
-        End Property
         Public Function CreateLaporanRekapStock(fromdate As Date, Todate As Date, Product As List(Of Product)) As DataTable
             Dim StrqryWhereProduk As String = ""
 

@@ -13,7 +13,7 @@ Partial Public Class Query
     ''' Commit is not called here, and no success or no-data messages are raised. Only the
     ''' procedure's own error text is still reported.
     ''' </summary>
-    Public Function DeleteRIWithSP(ByVal EditedRI As List(Of ZENTAVIO.AlriVio.ReceivedItem), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
+    Public Function DeleteRIWithSP(ByVal EditedRI As List(Of ZENTAVIO.ReceivedItem), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
             Dim LoginAs As User = Nothing
             ' A denied check returns False before any transaction is begun, and OldObject keeps
@@ -102,7 +102,7 @@ Partial Public Class Query
     ''' Same flow as DeleteRIWithSP, for Receiving records, using the Receiving delete right and the
     ''' MultiDeleteReceivingWithSP procedure.
     ''' </summary>
-    Public Function DeleteReceivingWithSP(ByVal EditedReceiving As List(Of ZENTAVIO.AlriVio.Receiving), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
+    Public Function DeleteReceivingWithSP(ByVal EditedReceiving As List(Of ZENTAVIO.Receiving), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
             Dim LoginAs As User = Nothing
             If IsCommit Then
@@ -171,7 +171,7 @@ Partial Public Class Query
     ''' Same flow as DeleteReceivingWithSP, for Receivings2 records. It checks the same Receiving
     ''' delete right but calls MultiDeleteReceiving2WithSP.
     ''' </summary>
-    Public Function DeleteReceiving2WithSP(ByVal EditedReceiving As List(Of ZENTAVIO.AlriVio.Receivings2), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
+    Public Function DeleteReceiving2WithSP(ByVal EditedReceiving As List(Of ZENTAVIO.Receivings2), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
             Dim LoginAs As User = Nothing
             If IsCommit Then
@@ -241,8 +241,8 @@ Partial Public Class Query
     ''' procedure. mResult is never read or assigned in this method. Commit, messaging and the False
     ''' result on failure follow DeleteRIWithSP.
     ''' </summary>
-    Public Function DeletePurchaseReturnWithSP(ByVal EditedPR As List(Of ZENTAVIO.AlriVio.PurchaseReturn), _
-                                               ByVal UpdatedDet As List(Of ZENTAVIO.AlriVio.PurchaseReturnDetail), _
+    Public Function DeletePurchaseReturnWithSP(ByVal EditedPR As List(Of ZENTAVIO.PurchaseReturn), _
+                                               ByVal UpdatedDet As List(Of ZENTAVIO.PurchaseReturnDetail), _
                                                ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
             Dim LoginAs As User = Nothing

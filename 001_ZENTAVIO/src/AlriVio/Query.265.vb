@@ -19,7 +19,7 @@ Partial Public Class Query
     ''' Sends all taxes to uspfn_ProcessTaxXML as one XML document, with root "Taxes" and one "Tax"
     ''' element per item, and returns the success output parameter as a Boolean.
     ''' </summary>
-    Public Function SaveTaxList(TaxList As List(Of ZENTAVIO.AlriVio.Tax)) As Boolean
+    Public Function SaveTaxList(TaxList As List(Of ZENTAVIO.Tax)) As Boolean
         Up("SaveTaxList", TaxList)
 
         ' Items go out in ascending TaxNo order. OrderBy is stable, so items with equal numbers
@@ -54,7 +54,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for currencies sent to uspfn_ProcessCurrencyXML.
     ''' </summary>
-    Public Function SaveCurrencyList(CurrencyList As List(Of ZENTAVIO.AlriVio.Currency)) As Boolean
+    Public Function SaveCurrencyList(CurrencyList As List(Of ZENTAVIO.Currency)) As Boolean
         Up("SaveCurrencyList", CurrencyList)
 
         ' Items are sorted by CurrencyNo, and ties keep their input order.
@@ -82,7 +82,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for sales teams sent to uspfn_ProcessSalesTeamXML.
     ''' </summary>
-    Public Function SaveSalesTeamList(SalesTeamList As List(Of ZENTAVIO.AlriVio.SalesTeam)) As Boolean
+    Public Function SaveSalesTeamList(SalesTeamList As List(Of ZENTAVIO.SalesTeam)) As Boolean
         Up("SaveSalesTeamList", SalesTeamList)
 
         ' Items are sorted by SalesTeamNo before serialising.
@@ -109,7 +109,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for regions sent to uspfn_ProcessRegionXML.
     ''' </summary>
-    Public Function SaveRegionList(RegionList As List(Of ZENTAVIO.AlriVio.Region)) As Boolean
+    Public Function SaveRegionList(RegionList As List(Of ZENTAVIO.Region)) As Boolean
         Up("SaveRegionList", RegionList)
 
         ' Items are sorted by RegionNo before serialising.
@@ -136,7 +136,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for brands sent to uspfn_ProcessBrandXML.
     ''' </summary>
-    Public Function SaveBrandList(BrandList As List(Of ZENTAVIO.AlriVio.Brand)) As Boolean
+    Public Function SaveBrandList(BrandList As List(Of ZENTAVIO.Brand)) As Boolean
         Up("SaveBrandList", BrandList)
 
         ' Items are sorted by BrandNo before serialising.
@@ -162,7 +162,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for branches sent to uspfn_ProcessBranchXML.
     ''' </summary>
-    Public Function SaveBranchList(BranchList As List(Of ZENTAVIO.AlriVio.Branch)) As Boolean
+    Public Function SaveBranchList(BranchList As List(Of ZENTAVIO.Branch)) As Boolean
         Up("SaveBranchList", BranchList)
 
         ' Items are sorted by BranchNo before serialising.
@@ -189,7 +189,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for cities sent to uspfn_ProcessCityXML.
     ''' </summary>
-    Public Function SaveCityList(CityList As List(Of ZENTAVIO.AlriVio.City)) As Boolean
+    Public Function SaveCityList(CityList As List(Of ZENTAVIO.City)) As Boolean
         Up("SaveCityList", CityList)
 
         ' Items are sorted by CityNo before serialising.
@@ -215,7 +215,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for other payments sent to uspfn_ProcessOtherPaymentXML.
     ''' </summary>
-    Public Function SaveOtherPaymentList(OtherPaymentList As List(Of ZENTAVIO.AlriVio.OtherPayment)) As Boolean
+    Public Function SaveOtherPaymentList(OtherPaymentList As List(Of ZENTAVIO.OtherPayment)) As Boolean
         Up("SaveOtherPaymentList", OtherPaymentList)
 
         ' Items are sorted by OtherPaymentNo before serialising.
@@ -242,7 +242,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for other deposits sent to uspfn_ProcessOtherDepositXML.
     ''' </summary>
-    Public Function SaveOtherDepositList(OtherDepositList As List(Of ZENTAVIO.AlriVio.OtherDeposit)) As Boolean
+    Public Function SaveOtherDepositList(OtherDepositList As List(Of ZENTAVIO.OtherDeposit)) As Boolean
         Up("SaveOtherDepositList", OtherDepositList)
 
         ' Items are sorted by OtherDepositNo before serialising.
@@ -269,7 +269,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for journal vouchers sent to uspfn_ProcessJournalVoucherXML.
     ''' </summary>
-    Public Function SaveJournalVoucherList(JournalVoucherList As List(Of ZENTAVIO.AlriVio.JournalVoucher)) As Boolean
+    Public Function SaveJournalVoucherList(JournalVoucherList As List(Of ZENTAVIO.JournalVoucher)) As Boolean
         Up("SaveJournalVoucherList", JournalVoucherList)
 
         ' Items are sorted by JournalVoucherNo before serialising.
@@ -295,7 +295,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for budgets sent to uspfn_ProcessBudgetXML.
     ''' </summary>
-    Public Function SaveBudgetList(BudgetList As List(Of ZENTAVIO.AlriVio.Budget)) As Boolean
+    Public Function SaveBudgetList(BudgetList As List(Of ZENTAVIO.Budget)) As Boolean
         Up("SaveBudgetList", BudgetList)
 
         ' Items are sorted by BudgetNo before serialising.
@@ -321,7 +321,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for provinces sent to uspfn_ProcessProvinceXML.
     ''' </summary>
-    Public Function SaveProvinceList(ProvinceList As List(Of ZENTAVIO.AlriVio.Province)) As Boolean
+    Public Function SaveProvinceList(ProvinceList As List(Of ZENTAVIO.Province)) As Boolean
         Up("SaveProvinceList", ProvinceList)
 
         ' Items are sorted by ProvinceNo before serialising.
@@ -347,7 +347,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for countries sent to uspfn_ProcessCountryXML.
     ''' </summary>
-    Public Function SaveCountryList(CountryList As List(Of ZENTAVIO.AlriVio.Country)) As Boolean
+    Public Function SaveCountryList(CountryList As List(Of ZENTAVIO.Country)) As Boolean
         Up("SaveCountryList", CountryList)
 
         ' Items are sorted by CountryNo before serialising.
@@ -373,7 +373,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for journal templates sent to uspfn_ProcessJournalTemplateXML.
     ''' </summary>
-    Public Function SaveJournalTemplateList(JournalTemplateList As List(Of ZENTAVIO.AlriVio.JournalTemplate)) As Boolean
+    Public Function SaveJournalTemplateList(JournalTemplateList As List(Of ZENTAVIO.JournalTemplate)) As Boolean
         Up("SaveJournalTemplateList", JournalTemplateList)
 
         ' Items are sorted by JournalTemplateNo before serialising.
@@ -400,7 +400,7 @@ Partial Public Class Query
     ''' Same steps as SaveTaxList, for product serial numbers sent to
     ''' uspfn_ProcessProductSerialNumberXML.
     ''' </summary>
-    Public Function SaveProductSerialNumberList(ProductSerialNumberList As List(Of ZENTAVIO.AlriVio.ProductSerialNumber)) As Boolean
+    Public Function SaveProductSerialNumberList(ProductSerialNumberList As List(Of ZENTAVIO.ProductSerialNumber)) As Boolean
         Up("SaveProductSerialNumberList", ProductSerialNumberList)
 
         ' Items are sorted by ProductSerialNumberNo before serialising.
@@ -428,7 +428,7 @@ Partial Public Class Query
     ''' Same steps as SaveTaxList, for sales price schedules sent to
     ''' uspfn_ProcessSalesPriceScheduleXML.
     ''' </summary>
-    Public Function SaveSalesPriceScheduleList(SalesPriceScheduleList As List(Of ZENTAVIO.AlriVio.SalesPriceSchedule)) As Boolean
+    Public Function SaveSalesPriceScheduleList(SalesPriceScheduleList As List(Of ZENTAVIO.SalesPriceSchedule)) As Boolean
         Up("SaveSalesPriceScheduleList", SalesPriceScheduleList)
 
         ' Unlike the other lists, the sort key here is the property named No, so renaming it means
@@ -456,7 +456,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for promos sent to uspfn_ProcessPromoXML.
     ''' </summary>
-    Public Function SavePromoList(PromoList As List(Of ZENTAVIO.AlriVio.Promo)) As Boolean
+    Public Function SavePromoList(PromoList As List(Of ZENTAVIO.Promo)) As Boolean
         Up("SavePromoList", PromoList)
 
         ' Items are sorted by PromoNo before serialising.
@@ -483,7 +483,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same steps as SaveTaxList, for payment methods sent to uspfn_ProcessPaymentMethodXML.
     ''' </summary>
-    Public Function SavePaymentMethodList(PaymentMethodList As List(Of ZENTAVIO.AlriVio.PaymentMethod)) As Boolean
+    Public Function SavePaymentMethodList(PaymentMethodList As List(Of ZENTAVIO.PaymentMethod)) As Boolean
         Up("SavePaymentMethodList", PaymentMethodList)
 
         ' Items are sorted by PaymentMethodNo before serialising.

@@ -12,7 +12,6 @@ Partial Public Class Query
 
 #Region "Properties"
 
-    Public Property LoginUser As User
 
 #End Region
 

@@ -192,7 +192,7 @@ Partial Public Class Query
             ' for the current row before the formula is evaluated. Registration happens only once,
             ' on the first row.
             If Not Me.CalcEngine.Functions.ContainsKey(FormulaFunctionName.ItemParentCategoryIn.Replace("()", "")) Then
-                Me.CalcEngine.RegisterFunction(FormulaFunctionName.ItemParentCategoryIn.Replace("()", ""), 0, 10, AddressOf iai.Evaluate)
+                Me.CalcEngine.RegisterFunction(FormulaFunctionName.ItemParentCategoryIn.Replace("()", ""), 0, 10, AddressOf iai.ItemParentCategoryIn)
             End If
 
             ' Uses the profit of the first COGS row for this sales number. If there is none,
@@ -389,7 +389,7 @@ Partial Public Class Query
                             iai.ProductCategoryNo = ds.Rows(i)(DbColumns.CategoryNo)
                         End If
 
-                        engineOR.RegisterFunction(FormulaFunctionName.ItemParentCategoryIn.Replace("()", ""), 0, 10, AddressOf iai.Evaluate)
+                        engineOR.RegisterFunction(FormulaFunctionName.ItemParentCategoryIn.Replace("()", ""), 0, 10, AddressOf iai.ItemParentCategoryIn)
 
                         Dim drTmpArrayOR As DataRow() = dsLabaRugi.Select(DbColumns.SalesNo & "='" & ds.Rows(i)(DbColumns.SalesNo).ToString & "'")
                         If drTmpArrayOR.Length > 0 Then

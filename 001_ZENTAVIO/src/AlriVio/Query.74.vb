@@ -8,8 +8,6 @@ Imports Newtonsoft.Json
 Namespace AlriVio
     Partial Public Class Query
         Inherits SQLFramework
-        Property UserName As String
-        Public Property Recalculate As Boolean
         ''' <summary>
         ''' Maps a setting identifier to the name it is stored under. Callers get back exact text,
         ''' so every string here must match the stored name character for character.

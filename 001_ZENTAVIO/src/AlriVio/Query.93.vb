@@ -20,7 +20,7 @@ Partial Public Class Query
     ''' qualifies. RefDate orders the layers, and OrderNo breaks ties between layers of the same
     ''' date.
     ''' </summary>
-    Private Function GetFirstFifo(ProductNo As String, Optional CurrentDate As Date? = Nothing) As ZENTAVIO.AlriVio.COGSFIFO
+    Private Function GetFirstFifo(ProductNo As String, Optional CurrentDate As Date? = Nothing) As ZENTAVIO.COGSFIFO
         Dim fifo As COGSFIFO = Nothing
         Using dbx As New BisDataContext(_SQLCon)
             Using Scope As New TransactionScope(_ScopeOption, New TransactionOptions With {.IsolationLevel = _OtherIsoLevel})
@@ -63,7 +63,7 @@ Partial Public Class Query
     ''' sort descending, so the highest OrderNo wins among layers of the latest date. Returns
     ''' Nothing when no layer qualifies.
     ''' </summary>
-    Public Function GetLastInFifo(ProductNo As String, Optional CurrentDate As Date? = Nothing) As ZENTAVIO.AlriVio.COGSFIFO
+    Public Function GetLastInFifo(ProductNo As String, Optional CurrentDate As Date? = Nothing) As ZENTAVIO.COGSFIFO
         Dim fifo As COGSFIFO = Nothing
         Using dbx As New BisDataContext(_SQLCon)
             Using Scope As New TransactionScope(_ScopeOption, New TransactionOptions With {.IsolationLevel = _OtherIsoLevel})
@@ -99,7 +99,7 @@ Partial Public Class Query
     ''' Returns the earliest received layer whatever its QtyLeft, unlike GetFirstFifo, which skips
     ''' used-up layers.
     ''' </summary>
-    Private Function GetFirstInFifo(ProductNo As String, Optional CurrentDate As Date? = Nothing) As ZENTAVIO.AlriVio.COGSFIFO
+    Private Function GetFirstInFifo(ProductNo As String, Optional CurrentDate As Date? = Nothing) As ZENTAVIO.COGSFIFO
         Dim fifo As COGSFIFO = Nothing
         Using dbx As New BisDataContext(_SQLCon)
             Using Scope As New TransactionScope(_ScopeOption, New TransactionOptions With {.IsolationLevel = _OtherIsoLevel})

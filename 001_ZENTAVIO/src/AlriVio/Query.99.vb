@@ -228,7 +228,7 @@ Namespace AlriVio
         ''' the sale was already exported. Notification errors are reported but still return True,
         ''' because the void is already saved by then.
         ''' </summary>
-        Public Function SetPOSSalesToVoid(POSSales As ZENTAVIO.AlriVio.POSSales, Remarks As String, Optional Async As Boolean = True) As Boolean
+        Public Function SetPOSSalesToVoid(POSSales As ZENTAVIO.POSSales, Remarks As String, Optional Async As Boolean = True) As Boolean
             ' Reloads the sale by its number, so the saved record comes from the database rather
             ' than the passed object. Only SalesNo is read from the argument.
             Dim s = SelectObject(Of POSSales)(DbColumns.SalesNo, POSSales.SalesNo)

@@ -65,7 +65,7 @@ Partial Public Class Query
         End Using
         Return li
     End Function
-    Public Function CreateKomisiSalesmanReport(Salesman As List(Of ZENTAVIO.AlriVio.Salesman)) As DataTable
+    Public Function CreateKomisiSalesmanReport(Salesman As List(Of ZENTAVIO.Salesman)) As DataTable
         Dim param = ""
         Dim parameters As New List(Of DbParameter)
         If Salesman.Count > 0 Then
