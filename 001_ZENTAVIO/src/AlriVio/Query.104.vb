@@ -1,6 +1,6 @@
 Imports System.Data
 Imports ZENTAVIO.IxroRel
-Imports ZENTAVIO.IxroRel.AdoNetOOP
+Imports IxroRel.AdoNetOOP
 Imports System.Transactions
 Imports ZENTAVIO.AlriVio
 Imports System.Linq.Expressions

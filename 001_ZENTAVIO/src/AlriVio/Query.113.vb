@@ -2,10 +2,9 @@ Imports System.Transactions
 Imports ZENTAVIO.CalcEngine
 Imports ZENTAVIO.IxroRel.Windows.Forms
 Imports System.Web
-Imports IxroRel = ZENTAVIO.IxroRel
 Imports PelsanixLogger = ZENTAVIO.IxroRel.Logger
 Imports PelsanixCrypt = ZENTAVIO.IxroRel.Crypt
-Imports ZENTAVIO.IxroRel.AdoNetOOP
+Imports IxroRel.AdoNetOOP
 Imports ZENTAVIO.AlriVio
 
 
