@@ -9,6 +9,21 @@ Public Class ProductSerialNumberInherit
     Private _QtyReturn As Decimal
     Private _QtyInvoice As Decimal
 
+    Public Sub New()
+    End Sub
+
+    ''' <summary>
+    ''' Copies a row of the stored procedures' serial-number result set.
+    ''' </summary>
+    Public Sub New(ByVal View As ProductSerialNumberInheritView)
+        DetailNo = View.DetailNo
+        ProductNo = View.ProductNo
+        ProductSerialNumberID = View.ProductSerialNumberID
+        ProductSerialNumberNo = View.ProductSerialNumberNo
+        Qty = View.Qty
+        RefNo = View.RefNo
+    End Sub
+
     Public Property QtyInvoice() As Decimal
         Get
             Return _QtyInvoice

@@ -493,7 +493,7 @@ Partial Public Class Query
                             Next
                         End If
                         BulkInsertObject(oArray)
-                    Case TempQuery.QueryTypes.QueryText
+                    Case TempQuery.QueryTypes.Query
                         AddQuery(item.ObjectType.ToString(), Nothing)
                 End Select
             Next

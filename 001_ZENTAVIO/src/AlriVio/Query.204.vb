@@ -18,7 +18,7 @@ Partial Public Class Query
         Dim listPrintAccountPerMonth((DateDiff(DateInterval.Month, Startdate, EndDate) + 1) * (2 + listBranch.Count) - 1) As List(Of PrintAccount)
         Dim listIndex As Integer = 0
 
-        For month = 0 To listMonth.Length - 1
+        For month As Integer = 0 To listMonth.Length - 1
             listMonth(month) = MonthName(DateAdd(DateInterval.Month, month, Startdate).Month, True) & DateAdd(DateInterval.Month, month, Startdate).Year
             datatable.Columns.Add(listMonth(month) & " Anggaran")
             listPrintAccountPerMonth(listIndex) = CreateNeracaSaldoAnggaran(DateSerial(DateAdd(DateInterval.Month, month, Startdate).Year, DateAdd(DateInterval.Month, month, Startdate).Month, 1), DateSerial(DateAdd(DateInterval.Month, month + 1, Startdate).Year, DateAdd(DateInterval.Month, month + 1, Startdate).Month, 0), True)
@@ -58,7 +58,7 @@ Partial Public Class Query
                 Dim drow As DataRow = datatable.NewRow
                 drow(DbColumns.Keterangan) = "→" & listPrintAccount(listAccount).Akun
                 listIndex = 0
-                For month = 0 To listMonth.Length - 1
+                For month As Integer = 0 To listMonth.Length - 1
                     If Not listPrintAccountPerMonth(listIndex)(listAccount) Is Nothing Then
                         drow(listMonth(month) & " Anggaran") = listPrintAccountPerMonth(listIndex)(listAccount).Value
                     Else
@@ -184,7 +184,7 @@ Partial Public Class Query
         Dim listPrintAccountPerMonth((DateDiff(DateInterval.Month, Startdate, EndDate) + 1) * (2 + listBranch.Count) - 1) As List(Of PrintAccount)
         Dim listIndex As Integer = 0
 
-        For month = 0 To listMonth.Length - 1
+        For month As Integer = 0 To listMonth.Length - 1
             'Get Nama Bulan & Tahun
             listMonth(month) = MonthName(DateAdd(DateInterval.Month, month, Startdate).Month, True) & DateAdd(DateInterval.Month, month, Startdate).Year
 
@@ -242,7 +242,7 @@ Partial Public Class Query
                 Dim drow As DataRow = datatable.NewRow
                 drow(DbColumns.Keterangan) = "→" & listPrintAccount(listAccount).Akun
                 listIndex = 0
-                For month = 0 To listMonth.Length - 1
+                For month As Integer = 0 To listMonth.Length - 1
                     Dim AnggaranAmount As Decimal
                     Dim PusatAmount As Decimal
                     Dim SumOfCabang As Decimal

@@ -8,7 +8,7 @@ Partial Public Class Query
 
     Function SelectSNBySalesDetailNo(ByVal SalesNo As String) As List(Of ProductSerialNumberInherit)
         Dim output As List(Of ProductSerialNumberInherit) = Nothing
-        Using db As New Global.ZENTAVIO.AlriVio.BisDataContext(_SQLCon)
+        Using db As New Global.ZENTAVIO.BisDataContext(_SQLCon)
             Using scope As New Transactions.TransactionScope(_ScopeOption, New TransactionOptions With {.IsolationLevel = _OtherIsoLevel})
                 db.ObjectTrackingEnabled = False
                 db.Transaction = _Transac

@@ -133,7 +133,7 @@ Namespace AlriVio
         ''' Required joins an ambient transaction if one exists and otherwise starts a new one.
         ''' </summary>
         Protected _ScopeOption As TransactionScopeOption = TransactionScopeOption.Required
-        Private _UserSource As EnumUserSourceNo = EnumUserSourceNo.EnumUserSourceNo_ALL
+        Private _UserSource As EnumUserSourceNo
         ''' <summary>
         ''' Serializable is the strictest isolation level. It holds range locks until commit, so it
         ''' blocks concurrent writers longer.
