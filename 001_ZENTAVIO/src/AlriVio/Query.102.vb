@@ -134,17 +134,17 @@ Partial Public Class Query
     ''' </summary>
     Private Sub UpdateCombinationQty(CombinationNo As Long, _
                                      ProductNo As String, _
-                                     Qty As Decimal, _
-                                     QtyPO As Decimal, _
-                                     QtySO As Decimal, _
-                                     QtyRI As Decimal, _
-                                     QtyDO As Decimal, _
-                                     QtyTransfer As Decimal, _
-                                     QtyShipped As Decimal, _
-                                     QtyReceived As Decimal, _
-                                     WarehouseNo As String, _
-                                     LastPurchasePrice As Nullable(Of Decimal), _
-                                     LastSalesPrice As Nullable(Of Decimal))
+                                     Optional Qty As Decimal = 0, _
+                                     Optional QtyPO As Decimal = 0, _
+                                     Optional QtySO As Decimal = 0, _
+                                     Optional QtyRI As Decimal = 0, _
+                                     Optional QtyDO As Decimal = 0, _
+                                     Optional QtyTransfer As Decimal = 0, _
+                                     Optional QtyShipped As Decimal = 0, _
+                                     Optional QtyReceived As Decimal = 0, _
+                                     Optional WarehouseNo As String = Nothing, _
+                                     Optional LastPurchasePrice As Nullable(Of Decimal) = Nothing, _
+                                     Optional LastSalesPrice As Nullable(Of Decimal) = Nothing)
         'combination
         Dim SqlUpdate = "UPDATE {0} SET {1}={1}+{2},{3}={3}+{4},{5}={5}+{6},{7}={7}+{8},{9}={9}+{10},{11}={11}+{12},{13}={13}+{14},{15}={15}+{16} "
         Dim SqlCriteria As String

@@ -25,14 +25,14 @@ Namespace AlriVio
                 ' These checks run only when IsCommit is True, and they read the caller's object,
                 ' not the locked reload below.
                 If EditedDP.ReconciledDate IsNot Nothing Then
-                    OnErrorOccured(Me, New IxroRel.BaseClass.ErrorInfo(1, "DP " + EditedDP.CustomerDownPaymentID + " tidak bisa dihapus karena sudah di rekonsiliasi", IxroRel.BaseClass.ErrorInfo.ErrorType.Critical))
+                    OnErrorOccured(Me, New ErrorInfo(1, "DP " + EditedDP.CustomerDownPaymentID + " tidak bisa dihapus karena sudah di rekonsiliasi", ErrorInfo.ErrorType.Critical))
                     Return False
                 Else
                     If EditedDP.IsChequeVoid = False Then
                         ' A DP counts as used once DPLeft differs from TotalDP. A voided cheque DP
                         ' skips this rule.
                         If EditedDP.DPLeft <> EditedDP.TotalDP Then
-                            OnErrorOccured(Me, New IxroRel.BaseClass.ErrorInfo(1, "DP " + EditedDP.CustomerDownPaymentID + " tidak bisa dihapus karena sudah digunakan", IxroRel.BaseClass.ErrorInfo.ErrorType.Critical))
+                            OnErrorOccured(Me, New ErrorInfo(1, "DP " + EditedDP.CustomerDownPaymentID + " tidak bisa dihapus karena sudah digunakan", ErrorInfo.ErrorType.Critical))
                             Return False
                         End If
                     End If
@@ -195,7 +195,7 @@ Namespace AlriVio
 
                     If PassQtyMinus(Product, DODetail.TotalQty) = False Then
                         RollBack()
-                        OnErrorOccured(Me, New ErrorInfo(1, "DO " & NewDO.DeliveryOrderID & " tidak bisa disimpan karena stok sudah 0", IxroRel.BaseClass.ErrorInfo.ErrorType.Critical))
+                        OnErrorOccured(Me, New ErrorInfo(1, "DO " & NewDO.DeliveryOrderID & " tidak bisa disimpan karena stok sudah 0", ErrorInfo.ErrorType.Critical))
                         Return False
                     End If
 
@@ -267,7 +267,7 @@ Namespace AlriVio
                                 NewDOSN.ProductSerialNumberNo = OldSN.ProductSerialNumberNo
                                 If PassQtyMinus(OldSN, NewDOSN.Qty) = False Then
                                     RollBack()
-                                    OnErrorOccured(Me, New ErrorInfo(1, "DO " & NewDO.DeliveryOrderID & " tidak bisa disimpan karena stok sudah 0", IxroRel.BaseClass.ErrorInfo.ErrorType.Critical))
+                                    OnErrorOccured(Me, New ErrorInfo(1, "DO " & NewDO.DeliveryOrderID & " tidak bisa disimpan karena stok sudah 0", ErrorInfo.ErrorType.Critical))
                                     Return False
                                 End If
                             Else
@@ -299,7 +299,7 @@ Namespace AlriVio
                             TempComb.DeliveryOrderNo = NewDO.DeliveryOrderNo
                             If PassQtyMinus(TempComb.CombinationNo, TempComb.Qty) = False Then
                                 RollBack()
-                                OnErrorOccured(Me, New ErrorInfo(1, "DO " & NewDO.DeliveryOrderID & " tidak bisa disimpan karena stok sudah 0", IxroRel.BaseClass.ErrorInfo.ErrorType.Critical))
+                                OnErrorOccured(Me, New ErrorInfo(1, "DO " & NewDO.DeliveryOrderID & " tidak bisa disimpan karena stok sudah 0", ErrorInfo.ErrorType.Critical))
                                 Return False
                             End If
 

@@ -32,7 +32,7 @@ Namespace AlriVio
             ' The opening position is read as of the day before fromdate, so stock moved on
             ' fromdate itself counts inside the period.
             Dim ZeroDate As Date = fromdate.Date.AddDays(-1)
-            Dim WhereDate1 As String = "'" + ZeroDate.Date.ToString(InternationalDateFormat) + "'"
+            Dim WhereDate1 As String = "'" + ZeroDate.Date.ToString(MySettings.InternationalDateFormat) + "'"
             Dim Qry As String
             Qry = ""
             If COGSMethode = EnumCOGSMethod.AVG Then
@@ -47,7 +47,7 @@ Namespace AlriVio
             End If
             ' Both ends of the range are inclusive by date, and the period rows are ordered
             ' ascending by RefDate, then OrderNo.
-            Dim Temp As String = " Where " & DbTable.Product & "." & DbColumns.ProductNo & StrqryWhereProduk & " AND " & DbColumns.RefDate & " >= '" & fromdate.Date.ToString(InternationalDateFormat) & "' AND " & DbColumns.RefDate & " <= '" & Todate.Date.ToString(InternationalDateFormat) & "' Order By " & DbColumns.RefDate & "," & DbColumns.OrderNo
+            Dim Temp As String = " Where " & DbTable.Product & "." & DbColumns.ProductNo & StrqryWhereProduk & " AND " & DbColumns.RefDate & " >= '" & fromdate.Date.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & " <= '" & Todate.Date.ToString(MySettings.InternationalDateFormat) & "' Order By " & DbColumns.RefDate & "," & DbColumns.OrderNo
             Qry = Qry & Temp
             Dim Dt As New DataTable
             Dt = Me.Fill(CommandType.Text, Qry, Nothing, True)
@@ -58,7 +58,7 @@ Namespace AlriVio
             Dim WhereRefDate As String = "@where1"
 
             Dim ZeroDate As Date = fromdate.Date.AddDays(-1)
-            Dim WhereDate1 As String = "'" + ZeroDate.Date.ToString(InternationalDateFormat) + "'"
+            Dim WhereDate1 As String = "'" + ZeroDate.Date.ToString(MySettings.InternationalDateFormat) + "'"
             Dim Qry As String
             Qry = ""
             If COGSMethode = EnumCOGSMethod.AVG Then
@@ -71,7 +71,7 @@ Namespace AlriVio
             Dim Temp As String
 
             Temp = Where
-            Temp = PutAndOrWhere(Temp, DbColumns.RefDate & " >= '" & fromdate.Date.ToString(InternationalDateFormat) & "' AND " & DbColumns.RefDate & " <= '" & Todate.Date.ToString(InternationalDateFormat) & "' Order By " & DbColumns.RefDate & "," & DbColumns.OrderNo)
+            Temp = PutAndOrWhere(Temp, DbColumns.RefDate & " >= '" & fromdate.Date.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & " <= '" & Todate.Date.ToString(MySettings.InternationalDateFormat) & "' Order By " & DbColumns.RefDate & "," & DbColumns.OrderNo)
             Qry = Qry & Temp
             Dim Dt As New DataTable
             Dt = Me.Fill(CommandType.Text, Qry, Nothing, True)

@@ -62,7 +62,7 @@ Partial Public Class Query
 
         If FromDate.HasValue Then
 
-            WhereString = Me.PutAndOrWhere(WhereString, DbColumns.DeliveryDate & ">='" & FromDate.Value.ToString(My.Settings.InternationalDateFormat) & "' AND " & DbColumns.DeliveryDate & "<='" & Todate.Value.ToString(My.Settings.InternationalDateFormat) & "'")
+            WhereString = Me.PutAndOrWhere(WhereString, DbColumns.DeliveryDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.DeliveryDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
 
         Else
             WhereString = WhereString
@@ -92,7 +92,7 @@ Partial Public Class Query
         Dim where As String = " WHERE " & DbTable.DeliveryOrder & "." & DbColumns.CustomerNo & Customerss
         If FromDate.HasValue Then
 
-            where &= " AND " & DbColumns.DeliveryDate & ">='" & FromDate.Value.ToString(My.Settings.InternationalDateFormat) & "' AND " & DbColumns.DeliveryDate & "<='" & Todate.Value.ToString(My.Settings.InternationalDateFormat) & "'"
+            where &= " AND " & DbColumns.DeliveryDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.DeliveryDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
 
         Else
             where = where
@@ -155,7 +155,7 @@ Partial Public Class Query
 
         If FromDate.HasValue Then
 
-            WhereString = Me.PutAndOrWhere(WhereString, DbColumns.DeliveryDate & ">='" & FromDate.Value.ToString(My.Settings.InternationalDateFormat) & "' AND " & DbColumns.DeliveryDate & "<='" & Todate.Value.ToString(My.Settings.InternationalDateFormat) & "'")
+            WhereString = Me.PutAndOrWhere(WhereString, DbColumns.DeliveryDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.DeliveryDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
 
         Else
             WhereString = WhereString
@@ -192,7 +192,7 @@ Partial Public Class Query
 
         If FromDate.HasValue Then
 
-            whereString = Me.PutAndOrWhere(whereString, DbColumns.ReceivedDate & ">='" & FromDate.Value.ToString(My.Settings.InternationalDateFormat) & "' AND " & DbColumns.ReceivedDate & "<='" & Todate.Value.ToString(My.Settings.InternationalDateFormat) & "'")
+            whereString = Me.PutAndOrWhere(whereString, DbColumns.ReceivedDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ReceivedDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
         Else
             whereString = whereString
         End If
@@ -215,7 +215,7 @@ Partial Public Class Query
         Dim where As String = " WHERE " & DbTable.ReceivedItem & "." & DbColumns.SupplierNo & Customerss
         If FromDate.HasValue Then
 
-            where &= " AND " & DbColumns.ReceivedDate & ">='" & FromDate.Value.ToString(My.Settings.InternationalDateFormat) & "' AND " & DbColumns.ReceivedDate & "<='" & Todate.Value.ToString(My.Settings.InternationalDateFormat) & "'"
+            where &= " AND " & DbColumns.ReceivedDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ReceivedDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
 
         Else
             where = where
@@ -263,7 +263,7 @@ Partial Public Class Query
         End If
         If FromDate.HasValue Then
 
-            WhereString = Me.PutAndOrWhere(WhereString, DbColumns.ReceivedDate & ">='" & FromDate.Value.ToString(My.Settings.InternationalDateFormat) & "' AND " & DbColumns.ReceivedDate & "<='" & Todate.Value.ToString(My.Settings.InternationalDateFormat) & "'")
+            WhereString = Me.PutAndOrWhere(WhereString, DbColumns.ReceivedDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ReceivedDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
         Else
             WhereString = WhereString
         End If
@@ -316,7 +316,7 @@ Partial Public Class Query
         End If
         If FromDate.HasValue Then
 
-            WhereString = Me.PutAndOrWhere(WhereString, DbColumns.ReceivedDate & ">='" & FromDate.Value.ToString(My.Settings.InternationalDateFormat) & "' AND " & DbColumns.ReceivedDate & "<='" & Todate.Value.ToString(My.Settings.InternationalDateFormat) & "'")
+            WhereString = Me.PutAndOrWhere(WhereString, DbColumns.ReceivedDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ReceivedDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
 
         Else
             WhereString = WhereString
@@ -342,7 +342,7 @@ Partial Public Class Query
         Dim where As String = " WHERE " & DbTable.ReceivedItem & "." & DbColumns.SupplierNo & Customerss
         If FromDate.HasValue Then
 
-            where &= " AND " & DbColumns.ReceivedDate & ">='" & FromDate.Value.ToString(My.Settings.InternationalDateFormat) & "' AND " & DbColumns.ReceivedDate & "<='" & Todate.Value.ToString(My.Settings.InternationalDateFormat) & "'"
+            where &= " AND " & DbColumns.ReceivedDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ReceivedDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
 
         Else
             where = where
@@ -358,7 +358,7 @@ Partial Public Class Query
 
         If FromDate.HasValue Then
 
-            where = " where cast(" & DbColumns.FeedBackDate & " as date) >='" & FromDate.Value.ToString(My.Settings.InternationalDateFormat) & "'" & " AND cast(" & DbColumns.FeedBackDate & " as date) <='" & Todate.Value.ToString(My.Settings.InternationalDateFormat) & "'"
+            where = " where cast(" & DbColumns.FeedBackDate & " as date) >='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "'" & " AND cast(" & DbColumns.FeedBackDate & " as date) <='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
 
         Else
             where = where
@@ -383,7 +383,7 @@ Partial Public Class Query
         Dim where As String = " WHERE " & DbTable.CustomerPayment & "." & DbColumns.CustomerNo & Customerss
         If FromDate.HasValue Then
 
-            where &= " AND " & DbColumns.CustomerPaymentDate & ">='" & FromDate.Value.ToString(My.Settings.InternationalDateFormat) & "' AND " & DbColumns.CustomerPaymentDate & "<='" & Todate.Value.ToString(My.Settings.InternationalDateFormat) & "'"
+            where &= " AND " & DbColumns.CustomerPaymentDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.CustomerPaymentDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
 
         Else
             where = where
@@ -408,7 +408,7 @@ Partial Public Class Query
         Dim where As String = " WHERE " & DbTable.OtherPayments & "." & DbColumns.AccountNo & Customerss
         If FromDate.HasValue Then
 
-            where &= " AND " & DbColumns.PaymentDate & ">='" & FromDate.Value.ToString(My.Settings.InternationalDateFormat) & "' AND " & DbColumns.PaymentDate & "<='" & Todate.Value.ToString(My.Settings.InternationalDateFormat) & "'"
+            where &= " AND " & DbColumns.PaymentDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.PaymentDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
 
         Else
             where = where

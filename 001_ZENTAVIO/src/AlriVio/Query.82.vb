@@ -97,11 +97,11 @@ Partial Public Class Query
         Return False
     End Function
     Private Function CreateAccountHistory(ByVal AccountNo As String, ByVal RefNo As String, ByVal RefID As String, ByVal RefDate As DateTime, _
-                                          ByRef idx As Integer, ByVal OtherNo As String, ByVal ChequeNo As String, _
-                                          ByVal ChequeDate As Nullable(Of DateTime), ByVal ReconciledDate As Nullable(Of DateTime), _
-                                          ByVal Source As EnumSource, ByVal CostCenter As Nullable(Of Integer), ByRef JVDetailNo As String, _
-                                          ByVal Description As String, ByVal Debit As Decimal, ByVal Credit As Decimal, ByVal Rate As Decimal, _
-                                          ByVal AllAccHis As List(Of AccountHistory), Optional ByVal RefDetailNo As String = Nothing, Optional ByVal BranchNo As Integer? = Nothing) As Boolean
+                                          ByRef idx As Integer, Optional ByVal OtherNo As String = Nothing, Optional ByVal ChequeNo As String = Nothing, _
+                                          Optional ByVal ChequeDate As Nullable(Of DateTime) = Nothing, Optional ByVal ReconciledDate As Nullable(Of DateTime) = Nothing, _
+                                          Optional ByVal Source As EnumSource = Nothing, Optional ByVal CostCenter As Nullable(Of Integer) = Nothing, Optional ByRef JVDetailNo As String = Nothing, _
+                                          Optional ByVal Description As String = Nothing, Optional ByVal Debit As Decimal = 0, Optional ByVal Credit As Decimal = 0, Optional ByVal Rate As Decimal = 0, _
+                                          Optional ByVal AllAccHis As List(Of AccountHistory) = Nothing, Optional ByVal RefDetailNo As String = Nothing, Optional ByVal BranchNo As Integer? = Nothing) As Boolean
         Credit = RoundDecimal(Credit, 4)
         Debit = RoundDecimal(Debit, 4)
         If AccountNo Is Nothing OrElse AccountNo.Trim = "" Then
@@ -222,7 +222,7 @@ Partial Public Class Query
         End If
         Return status
     End Function
-    Private Sub RecalculatePurchase(PurchaseNo As String, DPInput As Decimal)
+    Private Sub RecalculatePurchase(PurchaseNo As String, Optional DPInput As Decimal = 0)
         Dim pur = SelectObject(Of Purchase)(DbColumns.PurchaseNo, PurchaseNo, _XLOCK)
         Dim TotalAmount = New Decimal(SelectRecord("SUM", DbTable.SupplierPaymentDetail, String.Concat(DbColumns.Amount, "+", DbColumns.TotalDP, "+", DbColumns.TermDiscountValue), DbColumns.PurchaseNo, pur.PurchaseNo))
         TotalAmount = RoundDecimal(TotalAmount, 4)
@@ -233,7 +233,7 @@ Partial Public Class Query
         AddUpdateTransactionObject(pur)
         CreatePurchaseAccountHistory(pur)
     End Sub
-    Private Sub RecalculateSales(SalesNo As String, DPInput As Decimal)
+    Private Sub RecalculateSales(SalesNo As String, Optional DPInput As Decimal = 0)
         Dim sales = SelectObject(Of Sales)(DbColumns.SalesNo, SalesNo, _XLOCK)
         DPInput = RoundDecimal(DPInput, 4)
         sales.PaidAmount = RoundDecimal(sales.PaidAmount, 4)

@@ -12,7 +12,7 @@ Namespace AlriVio
         ''' expected as a positive amount. A negative Qty flips every delta. A Source with no
         ''' matching branch changes nothing.
         ''' </summary>
-        Private Function UpdateMasterQty(ByVal OldWarehouse As String, ByVal NewWarehouseNo As String, ByVal ProductNo As String, ByVal Qty As Decimal, Source As EnumSource, IsUpdateQtyShipped As Boolean, LastPurchasePrice As Nullable(Of Decimal), LastSalesPrice As Nullable(Of Decimal)) As Boolean
+        Private Function UpdateMasterQty(ByVal OldWarehouse As String, ByVal NewWarehouseNo As String, ByVal ProductNo As String, ByVal Qty As Decimal, Source As EnumSource, Optional IsUpdateQtyShipped As Boolean = False, Optional LastPurchasePrice As Nullable(Of Decimal) = Nothing, Optional LastSalesPrice As Nullable(Of Decimal) = Nothing) As Boolean
             ' Qty and both prices are rounded to 4 places once, up front, so every warehouse and
             ' product call below receives the identical value and the rows stay in step.
             Qty = RoundDecimal(Qty, 4)
@@ -366,7 +366,7 @@ Namespace AlriVio
         ''' serial item's warehouse row and to its own totals, keyed by ProductSNNo. The branches it
         ''' covers are not identical to the master version; see the notes below.
         ''' </summary>
-        Private Function UpdateChildQty(ByVal OldWarehouse As String, ByVal NewWarehouseNo As String, ByVal ProductSNNo As String, ByVal Qty As Decimal, Source As EnumSource, IsUpdateQtyShipped As Boolean, LastPurchasePrice As Nullable(Of Decimal), LastSalesPrice As Nullable(Of Decimal)) As Boolean
+        Private Function UpdateChildQty(ByVal OldWarehouse As String, ByVal NewWarehouseNo As String, ByVal ProductSNNo As String, ByVal Qty As Decimal, Source As EnumSource, Optional IsUpdateQtyShipped As Boolean = False, Optional LastPurchasePrice As Nullable(Of Decimal) = Nothing, Optional LastSalesPrice As Nullable(Of Decimal) = Nothing) As Boolean
             ' Rounded to 4 places before any call, so the warehouse row and the serial totals get
             ' the same amount.
             Qty = RoundDecimal(Qty, 4)

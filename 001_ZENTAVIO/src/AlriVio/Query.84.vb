@@ -16,10 +16,10 @@ Namespace AlriVio
 
 #Region "Main Function"
 
-        Public Function UpdateWarehouseItem(ProductNo As String, WarehouseNo As String, Qty As Decimal, QtyRI As Decimal,
-                                            QtyDO As Decimal, QtyTrf As Decimal,
-                                            QtyShipped As Decimal, QtyReceived As Decimal,
-                                            QtyPO As Decimal, QtySO As Decimal) As Integer
+        Public Function UpdateWarehouseItem(ProductNo As String, WarehouseNo As String, Optional Qty As Decimal = 0, Optional QtyRI As Decimal = 0,
+                                            Optional QtyDO As Decimal = 0, Optional QtyTrf As Decimal = 0,
+                                            Optional QtyShipped As Decimal = 0, Optional QtyReceived As Decimal = 0,
+                                            Optional QtyPO As Decimal = 0, Optional QtySO As Decimal = 0) As Integer
             Dim wh As WarehouseItem
 
             ' An existing row for this product and warehouse is updated in place. Otherwise a new
@@ -87,7 +87,7 @@ Namespace AlriVio
             Return ret
 
         End Function
-        Public Function UpdateProductQty(ProductNo As String, Qty As Decimal, QtyRI As Decimal, QtyDO As Decimal, QtyTrf As Decimal, QtyReceived As Decimal, QtyShipped As Decimal, QtySO As Decimal, QtyPO As Decimal, LastPurchase As Nullable(Of Decimal), LastSales As Nullable(Of Decimal)) As Integer
+        Public Function UpdateProductQty(ProductNo As String, Optional Qty As Decimal = 0, Optional QtyRI As Decimal = 0, Optional QtyDO As Decimal = 0, Optional QtyTrf As Decimal = 0, Optional QtyReceived As Decimal = 0, Optional QtyShipped As Decimal = 0, Optional QtySO As Decimal = 0, Optional QtyPO As Decimal = 0, Optional LastPurchase As Nullable(Of Decimal) = Nothing, Optional LastSales As Nullable(Of Decimal) = Nothing) As Integer
 
             ' The last four placeholders are spelled @ColumnNama on purpose.
             ' Replace("@ColumnName1", ...) runs first and would also rewrite the front of an
@@ -139,7 +139,7 @@ Namespace AlriVio
             Return ret
 
         End Function
-        Private Function UpdateSNQty(ProductSerialNo As String, Qty As Decimal, QtyRI As Decimal, QtyDO As Decimal, QtyTrf As Decimal, QtyReceived As Decimal, QtyShipped As Decimal, QtyPO As Decimal, QtySO As Decimal, LastPurchase As Nullable(Of Decimal), LastSales As Nullable(Of Decimal)) As Integer
+        Private Function UpdateSNQty(ProductSerialNo As String, Optional Qty As Decimal = 0, Optional QtyRI As Decimal = 0, Optional QtyDO As Decimal = 0, Optional QtyTrf As Decimal = 0, Optional QtyReceived As Decimal = 0, Optional QtyShipped As Decimal = 0, Optional QtyPO As Decimal = 0, Optional QtySO As Decimal = 0, Optional LastPurchase As Nullable(Of Decimal) = Nothing, Optional LastSales As Nullable(Of Decimal) = Nothing) As Integer
 
             ' @ColumnNama10 keeps Replace("@ColumnName1", ...) from matching it, as in
             ' UpdateProductQty. Keep that spelling if more placeholders are added.
@@ -260,7 +260,7 @@ Namespace AlriVio
         ''' This is the serial-number version of UpdateWarehouseItem. It updates the serial number's
         ''' warehouse row with the deltas, or inserts one when it is missing.
         ''' </summary>
-        Public Function UpdateProductSNWarehouse(ProductSN As String, WarehouseNo As String, Qty As Decimal, QtyRI As Decimal, QtyDO As Decimal, QtyTrf As Decimal, QtyShipped As Decimal, QtyReceived As Decimal, QtyPO As Decimal, QtySO As Decimal) As Integer
+        Public Function UpdateProductSNWarehouse(ProductSN As String, WarehouseNo As String, Optional Qty As Decimal = 0, Optional QtyRI As Decimal = 0, Optional QtyDO As Decimal = 0, Optional QtyTrf As Decimal = 0, Optional QtyShipped As Decimal = 0, Optional QtyReceived As Decimal = 0, Optional QtyPO As Decimal = 0, Optional QtySO As Decimal = 0) As Integer
             Dim whsn As ProductSerialNumberWarehouse = SelectTable(Of ProductSerialNumberWarehouse)(DbColumns.ProductSerialNumberNo, DbColumns.WarehouseNo, ProductSN, WarehouseNo, "")
 
             Dim ret As Integer
