@@ -331,7 +331,7 @@ Partial Public Class Query
             If IsCommit Then
                 InsertLog(Query.EnumActionType.Created, NewrejectReason.RejectReasonNo.ToString, Nothing, Query.EnumSource.RejectReason, "Reject Reason", Nothing, OldObject)
             Else
-                InsertLog(Query.EnumActionType.Updated, NewrejectReason.RejectReasonNo.ToString, Nothing, Query.EnumSource.RejectReason, "Reject Reason", Nothing, OldObject)
+                InsertLog(Query.EnumActionType.Update, NewrejectReason.RejectReasonNo.ToString, Nothing, Query.EnumSource.RejectReason, "Reject Reason", Nothing, OldObject)
             End If
 
             Commit()
@@ -402,7 +402,7 @@ Partial Public Class Query
             If IsCommit Then
                 InsertLog(Query.EnumActionType.Created, SalesmanAttendance.No.ToString, Nothing, Query.EnumSource.SalesmanAttendence, "SalesmanAttendance", Nothing, OldObject)
             Else
-                InsertLog(Query.EnumActionType.Updated, SalesmanAttendance.No.ToString, Nothing, Query.EnumSource.SalesmanAttendence, "SalesmanAttendance", Nothing, OldObject)
+                InsertLog(Query.EnumActionType.Update, SalesmanAttendance.No.ToString, Nothing, Query.EnumSource.SalesmanAttendence, "SalesmanAttendance", Nothing, OldObject)
             End If
 
             Commit()

@@ -120,9 +120,9 @@ Partial Public Class Query : Inherits SQLFramework
             ' the log entry is an Add or an Edit.
             If IsCommit Then
                 BeginTransaction(_TransactionIsoLevel)
-                InsertLog(EnumActionType.Add, NewTerm.TermNo.ToString, Nothing, EnumSource.Term, "Syarat Pembayaran", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, NewTerm.TermNo.ToString, Nothing, EnumSource.Term, "Syarat Pembayaran", Nothing, OldObject)
             Else
-                InsertLog(EnumActionType.Edit, NewTerm.TermNo.ToString, Nothing, EnumSource.Term, "Syarat Pembayaran", Nothing, OldObject)
+                InsertLog(EnumActionType.Update, NewTerm.TermNo.ToString, Nothing, EnumSource.Term, "Syarat Pembayaran", Nothing, OldObject)
             End If
             AddInsertTransactionObject(NewTerm)
             Commit()
@@ -184,9 +184,9 @@ Partial Public Class Query : Inherits SQLFramework
         Try
             If IsCommit Then
                 BeginTransaction(_TransactionIsoLevel)
-                InsertLog(EnumActionType.Add, NewShipment.ShipmentNo.ToString, Nothing, EnumSource.Shipment, "Pengiriman", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, NewShipment.ShipmentNo.ToString, Nothing, EnumSource.Shipment, "Pengiriman", Nothing, OldObject)
             Else
-                InsertLog(EnumActionType.Edit, NewShipment.ShipmentNo.ToString, Nothing, EnumSource.Shipment, "Pengiriman", Nothing, OldObject)
+                InsertLog(EnumActionType.Update, NewShipment.ShipmentNo.ToString, Nothing, EnumSource.Shipment, "Pengiriman", Nothing, OldObject)
             End If
             AddInsertTransactionObject(NewShipment)
             Commit()
@@ -238,7 +238,7 @@ Partial Public Class Query : Inherits SQLFramework
         Try
             If IsCommit Then
                 BeginTransaction(_TransactionIsoLevel)
-                InsertLog(EnumActionType.Add, NewCustomerType.CustomerTypeNo.ToString, Nothing, EnumSource.CustomerType, "Tipe Pelanggan", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, NewCustomerType.CustomerTypeNo.ToString, Nothing, EnumSource.CustomerType, "Tipe Pelanggan", Nothing, OldObject)
             Else
                 ' Changes are pushed down to every customer of this type only on the Edit path,
                 ' and only for the parts the caller flagged. They are queued before the customer
@@ -262,7 +262,7 @@ Partial Public Class Query : Inherits SQLFramework
                     End If
                 End If
                 If UpdateTaxCalcType Then AddUpdateQuery(DbTable.Customer, DbColumns.TaxCalcTypeNo, DbColumns.CustomerTypeNo, NewCustomerType.CustomerTypeNo, NewCustomerType.TaxCalcTypeNo)
-                InsertLog(EnumActionType.Edit, NewCustomerType.CustomerTypeNo.ToString, Nothing, EnumSource.CustomerType, "Tipe Pelanggan", Nothing, OldObject)
+                InsertLog(EnumActionType.Update, NewCustomerType.CustomerTypeNo.ToString, Nothing, EnumSource.CustomerType, "Tipe Pelanggan", Nothing, OldObject)
             End If
             AddInsertTransactionObject(NewCustomerType)
             Commit()
@@ -334,9 +334,9 @@ Partial Public Class Query : Inherits SQLFramework
         Try
             If IsCommit Then
                 BeginTransaction(_TransactionIsoLevel)
-                InsertLog(EnumActionType.Add, NewMethode.PaymentMethodNo.ToString, Nothing, EnumSource.PaymentMethode, "Payment Methode", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, NewMethode.PaymentMethodNo.ToString, Nothing, EnumSource.PaymentMethode, "Payment Methode", Nothing, OldObject)
             Else
-                InsertLog(EnumActionType.Edit, NewMethode.PaymentMethodNo.ToString, Nothing, EnumSource.PaymentMethode, "Payment Methode", Nothing, OldObject)
+                InsertLog(EnumActionType.Update, NewMethode.PaymentMethodNo.ToString, Nothing, EnumSource.PaymentMethode, "Payment Methode", Nothing, OldObject)
             End If
             AddInsertTransactionObject(NewMethode)
             ' A Nothing list saves the method alone, without any categories.

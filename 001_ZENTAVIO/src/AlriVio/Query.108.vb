@@ -29,9 +29,9 @@ Partial Public Class Query
                 BeginTransaction(_TransactionIsoLevel)
                 ' The log row is written before the record is queued, so a failure in either rolls
                 ' back both.
-                InsertLog(EnumActionType.Edit, NewGroup.GroupNo.ToString(), Nothing, EnumSource.Group, "Group", Nothing, OldObject)
+                InsertLog(EnumActionType.Update, NewGroup.GroupNo.ToString(), Nothing, EnumSource.Group, "Group", Nothing, OldObject)
             Else
-                InsertLog(EnumActionType.Create, NewGroup.GroupNo.ToString(), Nothing, EnumSource.Group, "Group", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, NewGroup.GroupNo.ToString(), Nothing, EnumSource.Group, "Group", Nothing, OldObject)
             End If
 
             AddInsertTransactionObject(NewGroup)
@@ -108,9 +108,9 @@ Partial Public Class Query
 
             If IsCommit Then
                 BeginTransaction(_TransactionIsoLevel)
-                InsertLog(EnumActionType.Edit, NewCostCenter.CostCenterNo.ToString(), Nothing, EnumSource.CostCenter, "Cost Center", Nothing, OldObject)
+                InsertLog(EnumActionType.Update, NewCostCenter.CostCenterNo.ToString(), Nothing, EnumSource.CostCenter, "Cost Center", Nothing, OldObject)
             Else
-                InsertLog(EnumActionType.Create, NewCostCenter.CostCenterNo.ToString(), Nothing, EnumSource.CostCenter, "Cost Center", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, NewCostCenter.CostCenterNo.ToString(), Nothing, EnumSource.CostCenter, "Cost Center", Nothing, OldObject)
             End If
 
             AddInsertTransactionObject(NewCostCenter)
@@ -174,9 +174,9 @@ Partial Public Class Query
 
             If IsCommit Then
                 BeginTransaction(_TransactionIsoLevel)
-                InsertLog(EnumActionType.Edit, NewCurrency.CurrencyNo.ToString(), Nothing, EnumSource.Currency, "Mata Uang", Nothing, OldObject)
+                InsertLog(EnumActionType.Update, NewCurrency.CurrencyNo.ToString(), Nothing, EnumSource.Currency, "Mata Uang", Nothing, OldObject)
             Else
-                InsertLog(EnumActionType.Create, NewCurrency.CurrencyNo.ToString(), Nothing, EnumSource.Currency, "Mata Uang", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, NewCurrency.CurrencyNo.ToString(), Nothing, EnumSource.Currency, "Mata Uang", Nothing, OldObject)
             End If
 
             AddInsertTransactionObject(NewCurrency)
@@ -291,9 +291,9 @@ Partial Public Class Query
         Try
             If IsCommit Then
                 BeginTransaction(_TransactionIsoLevel)
-                InsertLog(EnumActionType.Edit, NewDepartment.TicketDepartmentNo.ToString(), Nothing, EnumSource.TicketDepartment, "Ticket Department", Nothing, OldObject)
+                InsertLog(EnumActionType.Update, NewDepartment.TicketDepartmentNo.ToString(), Nothing, EnumSource.TicketDepartment, "Ticket Department", Nothing, OldObject)
             Else
-                InsertLog(EnumActionType.Create, NewDepartment.TicketDepartmentNo.ToString(), Nothing, EnumSource.TicketDepartment, "Ticket Department", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, NewDepartment.TicketDepartmentNo.ToString(), Nothing, EnumSource.TicketDepartment, "Ticket Department", Nothing, OldObject)
             End If
 
             AddInsertTransactionObject(NewDepartment)
@@ -359,9 +359,9 @@ Partial Public Class Query
 
             If IsCommit Then
                 BeginTransaction(_TransactionIsoLevel)
-                InsertLog(EnumActionType.Edit, NewVouchertype.VoucherTypeNo.ToString(), Nothing, EnumSource.VoucherType, "Voucher Type", Nothing, OldObject)
+                InsertLog(EnumActionType.Update, NewVouchertype.VoucherTypeNo.ToString(), Nothing, EnumSource.VoucherType, "Voucher Type", Nothing, OldObject)
             Else
-                InsertLog(EnumActionType.Create, NewVouchertype.VoucherTypeNo.ToString(), Nothing, EnumSource.VoucherType, "Voucher Type", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, NewVouchertype.VoucherTypeNo.ToString(), Nothing, EnumSource.VoucherType, "Voucher Type", Nothing, OldObject)
             End If
 
             AddInsertTransactionObject(NewVouchertype)
@@ -422,9 +422,9 @@ Partial Public Class Query
 
             If IsCommit Then
                 BeginTransaction(_TransactionIsoLevel)
-                InsertLog(EnumActionType.Edit, NewCategory.TicketCategoryNo.ToString(), Nothing, EnumSource.TicketCategory, "Ticket Kategori", Nothing, OldObject)
+                InsertLog(EnumActionType.Update, NewCategory.TicketCategoryNo.ToString(), Nothing, EnumSource.TicketCategory, "Ticket Kategori", Nothing, OldObject)
             Else
-                InsertLog(EnumActionType.Create, NewCategory.TicketCategoryNo.ToString(), Nothing, EnumSource.TicketCategory, "Ticket Kategori", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, NewCategory.TicketCategoryNo.ToString(), Nothing, EnumSource.TicketCategory, "Ticket Kategori", Nothing, OldObject)
             End If
 
             AddInsertTransactionObject(NewCategory)

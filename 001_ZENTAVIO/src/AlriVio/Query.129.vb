@@ -43,7 +43,7 @@ Partial Public Class Query
                 BeginTransaction(_TransactionIsoLevel)
                 InsertLog(EnumActionType.Insert, NewRole.RoleNo.ToString, Nothing, EnumSource.Role, "Roles", Nothing, OldObject)
             Else
-                InsertLog(EnumActionType.Edit, NewRole.RoleNo.ToString, Nothing, EnumSource.Role, "Roles", Nothing, OldObject)
+                InsertLog(EnumActionType.Update, NewRole.RoleNo.ToString, Nothing, EnumSource.Role, "Roles", Nothing, OldObject)
             End If
 
             AddInsertTransactionObject(NewRole)

@@ -26,7 +26,7 @@ Partial Class Query
                 Me.BeginTransaction(_TransactionIsoLevel)
                 InsertLog(EnumActionType.Update, NewPromo.PromoNo.ToString(), Nothing, EnumSource.Promo, "Promo", Nothing, OldObject)
             Else
-                InsertLog(EnumActionType.Add, NewPromo.PromoNo.ToString(), Nothing, EnumSource.Promo, "Promo", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, NewPromo.PromoNo.ToString(), Nothing, EnumSource.Promo, "Promo", Nothing, OldObject)
 
             End If
             Me.AddInsertTransactionObject(NewPromo)

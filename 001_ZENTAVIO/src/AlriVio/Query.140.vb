@@ -277,7 +277,7 @@ Partial Public Class Query
             If IsCommit Then
                 BeginTransaction(_TransactionIsoLevel)
                 ' Insert ke Log
-                InsertLog(EnumActionType.Add, NewRoom.RoomNo.ToString(), Nothing, EnumSource.Room, "Rooms", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, NewRoom.RoomNo.ToString(), Nothing, EnumSource.Room, "Rooms", Nothing, OldObject)
                 'End Insert ke Log
             Else
                 ' Insert ke Log

@@ -36,7 +36,7 @@ Partial Public Class Query
 				where = " IN ('" & where & "')"
 				' The same IN list is tested on both the detail and the result product number, so
 				' a row matches when either side holds one of the chosen products.
-				andor = PutAndOrWhere(where:=andor, field:="(" & DbTable.ProductionDetail & "." & DbColumns.ProductNo & where & " OR " & DbTable.ProductionResult & "." & DbColumns.ProductNo & where & ")")
+				andor = PutAndOrWhere(FirstQuery:=andor, Query:="(" & DbTable.ProductionDetail & "." & DbColumns.ProductNo & where & " OR " & DbTable.ProductionResult & "." & DbColumns.ProductNo & where & ")")
 			Else
 
 			End If
@@ -47,7 +47,7 @@ Partial Public Class Query
                 Dim a As IEnumerable(Of String) = Production.Select(Function(x) Replace(x.No, "'", "''"))
                 where = String.Join("','", a.ToArray)
                 where = " IN ('" & where & "')"
-                andor = PutAndOrWhere(where:=andor, field:=DbTable.Production & "." & DbColumns.ProductionNo & where)
+                andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbTable.Production & "." & DbColumns.ProductionNo & where)
             End If
         End If
         If Not ProductID.Trim = "" Then
@@ -72,17 +72,17 @@ Partial Public Class Query
             ' expose the product table under both names.
             ProductIDfields = "(" & DbTable.Product & "." & DbColumns.ProductID & " LIKE '" & ProductID & "' OR " & DbTable.Product & "_1." & DbColumns.ProductID & " LIKE '" & ProductID & "' )"
 
-            andor = PutAndOrWhere(where:=andor, field:=ProductIDfields)
+            andor = PutAndOrWhere(FirstQuery:=andor, Query:=ProductIDfields)
         End If
 
         ' ToDate is read only when FromDate is set, so callers must supply both together. Both
         ' bounds are inclusive and compare whole dates.
         If FromDate IsNot Nothing Then
-			andor = PutAndOrWhere(where:=andor, field:=DbColumns.ProductionDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.ProductionDate & " as date)")
+			andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbColumns.ProductionDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.ProductionDate & " as date)")
 		End If
 		' A NULL combination Qty still passes, so rows without a positive combination quantity are
 		' kept only when that quantity is missing.
-		andor = PutAndOrWhere(where:=andor, field:=" ( " & DbTable.ProductionResultCombination & "." & DbColumns.Qty & " > 0 OR " & DbTable.ProductionResultCombination & "." & DbColumns.Qty & " IS NULL ) ")
+		andor = PutAndOrWhere(FirstQuery:=andor, Query:=" ( " & DbTable.ProductionResultCombination & "." & DbColumns.Qty & " > 0 OR " & DbTable.ProductionResultCombination & "." & DbColumns.Qty & " IS NULL ) ")
         Dim d As Nullable(Of Integer)
         ' d is passed unassigned, so it holds Nothing at this call.
         joincombination = CrossJoinCompanyProfile(243, "", d)
@@ -107,7 +107,7 @@ Partial Public Class Query
 				Dim a As IEnumerable(Of String) = Product.Select(Function(x) Replace(x.No, "'", "''"))
 				where = String.Join("','", a.ToArray)
 				where = " IN ('" & where & "')"
-				andor = PutAndOrWhere(where:=andor, field:="(" & DbTable.ProductionDetail & "." & DbColumns.ProductNo & where & " OR " & DbTable.ProductionResult & "." & DbColumns.ProductNo & where & ")")
+				andor = PutAndOrWhere(FirstQuery:=andor, Query:="(" & DbTable.ProductionDetail & "." & DbColumns.ProductNo & where & " OR " & DbTable.ProductionResult & "." & DbColumns.ProductNo & where & ")")
 			Else
 
 			End If
@@ -118,7 +118,7 @@ Partial Public Class Query
                 Dim a As IEnumerable(Of String) = Production.Select(Function(x) Replace(x.No, "'", "''"))
                 where = String.Join("','", a.ToArray)
                 where = " IN ('" & where & "')"
-                andor = PutAndOrWhere(where:=andor, field:=DbTable.Production & "." & DbColumns.ProductionNo & where)
+                andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbTable.Production & "." & DbColumns.ProductionNo & where)
             End If
         End If
         If Not ProductID.Trim = "" Then
@@ -136,15 +136,15 @@ Partial Public Class Query
             ProductID = Replace(ProductID, "'", "''")
             ProductIDfields = "(" & DbTable.Product & "." & DbColumns.ProductID & " LIKE '" & ProductID & "' OR " & DbTable.Product & "_1." & DbColumns.ProductID & " LIKE '" & ProductID & "' )"
 
-            andor = PutAndOrWhere(where:=andor, field:=ProductIDfields)
+            andor = PutAndOrWhere(FirstQuery:=andor, Query:=ProductIDfields)
         End If
 
         If FromDate IsNot Nothing Then
-			andor = PutAndOrWhere(where:=andor, field:=DbColumns.ProductionDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.ProductionDate & " as date)")
+			andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbColumns.ProductionDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.ProductionDate & " as date)")
 		End If
 		' Keeps a row when a serial number is present on either the production side or the result
 		' side.
-		andor = PutAndOrWhere(where:=andor, field:=" ( " & DbTable.ProductionSN & "." & DbColumns.ProductSerialNumberNo & " IS NOT NULL OR " & DbTable.ProductionResultSN & "." & DbColumns.ProductSerialNumberNo & " IS NOT NULL )")
+		andor = PutAndOrWhere(FirstQuery:=andor, Query:=" ( " & DbTable.ProductionSN & "." & DbColumns.ProductSerialNumberNo & " IS NOT NULL OR " & DbTable.ProductionResultSN & "." & DbColumns.ProductSerialNumberNo & " IS NOT NULL )")
 
         Dim d As Nullable(Of Integer)
         SQLCOMMAND = CrossJoinCompanyProfile(244, andor, d)
@@ -460,14 +460,14 @@ Partial Public Class Query
                 Dim a As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.No, "'", "''"))
                 where = String.Join("','", a.ToArray)
                 where = " IN ('" & where & "')"
-                andor = PutAndOrWhere(where:=andor, field:=DbTable.PurchaseOrder & "." & DbColumns.SupplierNo & where)
+                andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbTable.PurchaseOrder & "." & DbColumns.SupplierNo & where)
             Else
 
             End If
         End If
 
         If FromDate IsNot Nothing Then
-            andor = PutAndOrWhere(where:=andor, field:=DbColumns.OrderDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>=" & DbColumns.OrderDate)
+            andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbColumns.OrderDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>=" & DbColumns.OrderDate)
         Else
 
             andor = andor
@@ -478,9 +478,9 @@ Partial Public Class Query
             If isclosed.Value = True Then
                 ' The Boolean is mapped to the literals 1 and 0 for comparison with the IsClosed
                 ' column.
-                andor = PutAndOrWhere(where:=andor, field:=DbTable.PurchaseOrder & "." & DbColumns.IsClosed & "= 1")
+                andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbTable.PurchaseOrder & "." & DbColumns.IsClosed & "= 1")
             Else
-                andor = PutAndOrWhere(where:=andor, field:=DbTable.PurchaseOrder & "." & DbColumns.IsClosed & "= 0")
+                andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbTable.PurchaseOrder & "." & DbColumns.IsClosed & "= 0")
             End If
         End If
 

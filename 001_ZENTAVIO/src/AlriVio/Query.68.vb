@@ -142,7 +142,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "1000"
             Acc.AccountName = "Kas Dan Bank"
-            Acc.AccountTypeNo = EnumAccountType.CashAndBank
+            Acc.AccountTypeNo = EnumAccountType.KasBank
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ' Each sub-account takes its ParentAccountNo from the account most recently assigned
@@ -157,7 +157,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "1000.01"
             Acc.AccountName = "Kas Kecil"
-            Acc.AccountTypeNo = EnumAccountType.CashAndBank
+            Acc.AccountTypeNo = EnumAccountType.KasBank
             Acc.ParentAccountNo = ParentAccount.AccountNo
             ' Counts this child on the parent so that TotalChild matches the rows seeded beneath
             ' it.
@@ -170,7 +170,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "1000.02"
             Acc.AccountName = "Kas Besar"
-            Acc.AccountTypeNo = EnumAccountType.CashAndBank
+            Acc.AccountTypeNo = EnumAccountType.KasBank
             Acc.ParentAccountNo = ParentAccount.AccountNo
             ParentAccount.TotalChild = ParentAccount.TotalChild + 1
             AddInsertTransactionObject(Acc)
@@ -181,7 +181,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "1000.03"
             Acc.AccountName = "Bank"
-            Acc.AccountTypeNo = EnumAccountType.CashAndBank
+            Acc.AccountTypeNo = EnumAccountType.KasBank
             Acc.ParentAccountNo = ParentAccount.AccountNo
             ParentAccount.TotalChild = ParentAccount.TotalChild + 1
             AddInsertTransactionObject(Acc)
@@ -194,7 +194,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "1100"
             Acc.AccountName = "Piutang"
-            Acc.AccountTypeNo = EnumAccountType.Receivable
+            Acc.AccountTypeNo = EnumAccountType.AkunPiutang
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -206,7 +206,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "1100.02"
             Acc.AccountName = "Uang Muka Pembelian"
-            Acc.AccountTypeNo = EnumAccountType.CashAndBank
+            Acc.AccountTypeNo = EnumAccountType.KasBank
             Acc.ParentAccountNo = ParentAccount.AccountNo
             ParentAccount.TotalChild = ParentAccount.TotalChild + 1
             AddInsertTransactionObject(Acc)
@@ -218,7 +218,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "110302"
             Acc.AccountName = "Account Receivedable"
-            Acc.AccountTypeNo = EnumAccountType.Receivable
+            Acc.AccountTypeNo = EnumAccountType.AkunPiutang
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -229,7 +229,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "110402"
             Acc.AccountName = "Advance Purchase IDR"
-            Acc.AccountTypeNo = EnumAccountType.Receivable
+            Acc.AccountTypeNo = EnumAccountType.AkunPiutang
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -275,7 +275,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "2000"
             Acc.AccountName = "Hutang"
-            Acc.AccountTypeNo = EnumAccountType.Payable
+            Acc.AccountTypeNo = EnumAccountType.AkunHutang
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -287,7 +287,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "2000.02"
             Acc.AccountName = "Uang Muka Penjualan"
-            Acc.AccountTypeNo = EnumAccountType.Payable
+            Acc.AccountTypeNo = EnumAccountType.AkunHutang
             Acc.ParentAccountNo = ParentAccount.AccountNo
             ParentAccount.TotalChild = ParentAccount.TotalChild + 1
             AddInsertTransactionObject(Acc)
@@ -311,7 +311,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "210102"
             Acc.AccountName = "Account Payable"
-            Acc.AccountTypeNo = EnumAccountType.Payable
+            Acc.AccountTypeNo = EnumAccountType.AkunHutang
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -322,7 +322,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "210202"
             Acc.AccountName = "Advance Sales"
-            Acc.AccountTypeNo = EnumAccountType.Payable
+            Acc.AccountTypeNo = EnumAccountType.AkunHutang
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -334,7 +334,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "4000"
             Acc.AccountName = "Pendapatan"
-            Acc.AccountTypeNo = EnumAccountType.Profit
+            Acc.AccountTypeNo = EnumAccountType.Pendapatan
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -346,7 +346,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "4000.01"
             Acc.AccountName = "Penjualan"
-            Acc.AccountTypeNo = EnumAccountType.Profit
+            Acc.AccountTypeNo = EnumAccountType.Pendapatan
             Acc.ParentAccountNo = ParentAccount.AccountNo
             ParentAccount.TotalChild = ParentAccount.TotalChild + 1
             AddInsertTransactionObject(Acc)
@@ -359,7 +359,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "4000.03"
             Acc.AccountName = "Retur Penjualan"
-            Acc.AccountTypeNo = EnumAccountType.Profit
+            Acc.AccountTypeNo = EnumAccountType.Pendapatan
             Acc.ParentAccountNo = ParentAccount.AccountNo
             ParentAccount.TotalChild = ParentAccount.TotalChild + 1
             AddInsertTransactionObject(Acc)
@@ -371,7 +371,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "4000.04"
             Acc.AccountName = "Potongan Penjualan"
-            Acc.AccountTypeNo = EnumAccountType.Profit
+            Acc.AccountTypeNo = EnumAccountType.Pendapatan
             Acc.ParentAccountNo = ParentAccount.AccountNo
             ParentAccount.TotalChild = ParentAccount.TotalChild + 1
             AddInsertTransactionObject(Acc)
@@ -383,7 +383,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "410104"
             Acc.AccountName = "Sales Term Disc"
-            Acc.AccountTypeNo = EnumAccountType.Profit
+            Acc.AccountTypeNo = EnumAccountType.Pendapatan
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -407,7 +407,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "6000"
             Acc.AccountName = "Biaya Pemasaran Umum Dan ADM"
-            Acc.AccountTypeNo = EnumAccountType.Expense
+            Acc.AccountTypeNo = EnumAccountType.Beban
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -420,7 +420,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "6100"
             Acc.AccountName = "Biaya Pemasaran"
-            Acc.AccountTypeNo = EnumAccountType.Expense
+            Acc.AccountTypeNo = EnumAccountType.Beban
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -431,7 +431,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "6101"
             Acc.AccountName = "Biaya Iklan"
-            Acc.AccountTypeNo = EnumAccountType.Expense
+            Acc.AccountTypeNo = EnumAccountType.Beban
             Acc.ParentAccountNo = ParentAccount.AccountNo
             ParentAccount.TotalChild = ParentAccount.TotalChild + 1
             AddInsertTransactionObject(Acc)
@@ -443,7 +443,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "6102"
             Acc.AccountName = "Biaya Komisi"
-            Acc.AccountTypeNo = EnumAccountType.Expense
+            Acc.AccountTypeNo = EnumAccountType.Beban
             Acc.ParentAccountNo = ParentAccount.AccountNo
             ParentAccount.TotalChild = ParentAccount.TotalChild + 1
             AddInsertTransactionObject(Acc)
@@ -456,7 +456,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "910002"
             Acc.AccountName = "Realize Gain Or Loss"
-            Acc.AccountTypeNo = EnumAccountType.Expense
+            Acc.AccountTypeNo = EnumAccountType.Beban
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc

@@ -282,7 +282,7 @@ Partial Public Class Query
 					_LogUser.Description = "Login from " & ClientIP
 				Case EnumActionType.Logout
 					_LogUser.Description = "Logout from " & ClientIP
-				Case EnumActionType.Add
+				Case EnumActionType.Insert
 					If ID Is Nothing = False Then
 						_LogUser.Description = "Insert " & ModuleName & " dengan No " & Value & " dan ID " & ID
 					ElseIf Value Is Nothing = False Then

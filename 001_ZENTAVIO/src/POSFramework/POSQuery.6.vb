@@ -234,7 +234,7 @@ Partial Public Class POSQuery
             ' opened here.
             If IsCommit Then
                 BeginTransaction()
-                InsertLog(EnumActionType.Add, CurrentQueue.CurrentQueueNo.ToString, Nothing, EnumSource.CurrentQueue, "Current Queue", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, CurrentQueue.CurrentQueueNo.ToString, Nothing, EnumSource.CurrentQueue, "Current Queue", Nothing, OldObject)
             Else
                 InsertLog(EnumActionType.AddToCart, CurrentQueue.CurrentQueueNo.ToString, Nothing, EnumSource.CurrentQueue, "Current Queue", Nothing, OldObject)
             End If
@@ -254,7 +254,7 @@ Partial Public Class POSQuery
         Try
             If IsCommit Then
                 BeginTransaction()
-                InsertLog(EnumActionType.Add, Queue.QueueNo.ToString, Nothing, EnumSource.Queue, "Antrian", Nothing, OldObject)
+                InsertLog(EnumActionType.Insert, Queue.QueueNo.ToString, Nothing, EnumSource.Queue, "Antrian", Nothing, OldObject)
             Else
                 InsertLog(EnumActionType.AddToCart, Queue.QueueNo.ToString, Nothing, EnumSource.Queue, "Antrian", Nothing, OldObject)
             End If
