@@ -227,13 +227,13 @@ Partial Public Class Query
                 ' A reply marks the ticket Replied and replaces the recipient rows wholesale. The
                 ' destination type follows which lists are non-empty. If both are empty, the old
                 ' rows are still deleted and the destination is left unchanged.
-                AddUpdateQuery(Query.DbTable.Ticket, Query.DbColumns.TicketStatusNo, Query.DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketStatus.Replied)
+                AddUpdateQuery(DbTable.Ticket, DbColumns.TicketStatusNo, DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketStatus.Replied)
                 'delete to user/department
-                AddDeleteQuery(Query.DbTable.TicketTo, Query.DbColumns.TicketNo, ticketinfo.TicketNo)
-                AddDeleteQuery(Query.DbTable.TicketDepartmentto, Query.DbColumns.TicketNo, ticketinfo.TicketNo)
+                AddDeleteQuery(DbTable.TicketTo, DbColumns.TicketNo, ticketinfo.TicketNo)
+                AddDeleteQuery(DbTable.TicketDepartmentto, DbColumns.TicketNo, ticketinfo.TicketNo)
                 'insert to user/department
                 If touser.Count > 0 And todepartment.Count > 0 Then
-                    AddUpdateQuery(Query.DbTable.Ticket, Query.DbColumns.TicketDestinationNo, Query.DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketDestinationNo.Both)
+                    AddUpdateQuery(DbTable.Ticket, DbColumns.TicketDestinationNo, DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketDestinationNo.Both)
                     For Each du In touser
                         AddInsertTransactionObject(du)
                     Next
@@ -241,13 +241,13 @@ Partial Public Class Query
                         AddInsertTransactionObject(dd)
                     Next
                 ElseIf touser.Count > 0 Then
-                    AddUpdateQuery(Query.DbTable.Ticket, Query.DbColumns.TicketDestinationNo, Query.DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketDestinationNo.User)
+                    AddUpdateQuery(DbTable.Ticket, DbColumns.TicketDestinationNo, DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketDestinationNo.User)
                     For Each du In touser
                         AddInsertTransactionObject(du)
                     Next
 
                 ElseIf todepartment.Count > 0 Then
-                    AddUpdateQuery(Query.DbTable.Ticket, Query.DbColumns.TicketDestinationNo, Query.DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketDestinationNo.Department)
+                    AddUpdateQuery(DbTable.Ticket, DbColumns.TicketDestinationNo, DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketDestinationNo.Department)
                     For Each dd In todepartment
                         AddInsertTransactionObject(dd)
                     Next
@@ -255,12 +255,12 @@ Partial Public Class Query
             Else
                 ' A non-reply response marks the ticket Respon and replaces the sender rows in the
                 ' same delete-then-insert way.
-                AddUpdateQuery(Query.DbTable.Ticket, Query.DbColumns.TicketStatusNo, Query.DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketStatus.Respon)
-                AddDeleteQuery(Query.DbTable.TicketFromDepartment, Query.DbColumns.TicketNo, ticketinfo.TicketNo)
-                AddDeleteQuery(Query.DbTable.TicketFromUser, Query.DbColumns.TicketNo, ticketinfo.TicketNo)
+                AddUpdateQuery(DbTable.Ticket, DbColumns.TicketStatusNo, DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketStatus.Respon)
+                AddDeleteQuery(DbTable.TicketFromDepartment, DbColumns.TicketNo, ticketinfo.TicketNo)
+                AddDeleteQuery(DbTable.TicketFromUser, DbColumns.TicketNo, ticketinfo.TicketNo)
                 'insert to user/department
                 If fromuser.Count > 0 And fromdepartment.Count > 0 Then
-                    AddUpdateQuery(Query.DbTable.Ticket, Query.DbColumns.TicketFromNo, Query.DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketDestinationNo.Both)
+                    AddUpdateQuery(DbTable.Ticket, DbColumns.TicketFromNo, DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketDestinationNo.Both)
                     For Each du In fromuser
                         AddInsertTransactionObject(du)
                     Next
@@ -268,13 +268,13 @@ Partial Public Class Query
                         AddInsertTransactionObject(dd)
                     Next
                 ElseIf fromuser.Count > 0 Then
-                    AddUpdateQuery(Query.DbTable.Ticket, Query.DbColumns.TicketFromNo, Query.DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketDestinationNo.User)
+                    AddUpdateQuery(DbTable.Ticket, DbColumns.TicketFromNo, DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketDestinationNo.User)
                     For Each du In fromuser
                         AddInsertTransactionObject(du)
                     Next
 
                 ElseIf fromdepartment.Count > 0 Then
-                    AddUpdateQuery(Query.DbTable.Ticket, Query.DbColumns.TicketFromNo, Query.DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketDestinationNo.Department)
+                    AddUpdateQuery(DbTable.Ticket, DbColumns.TicketFromNo, DbColumns.TicketNo, ticketinfo.TicketNo, Query.EnumTicketDestinationNo.Department)
                     For Each dd In fromdepartment
                         AddInsertTransactionObject(dd)
                     Next

@@ -18,55 +18,55 @@ Namespace AlriVio
                     Return "COGSMethod"
                 Case EnumSettings.IsPerpetual
                     Return "IsPerpetual"
-                Case EnumSettings.Recalculate
+                Case EnumSettings.Recalc
                     Return "Recalculate"
-                Case EnumSettings.POSCustomer
+                Case EnumSettings.DefaultPOSCustomer
                     Return "Default POS Customer"
-                Case EnumSettings.POSWarehouse
+                Case EnumSettings.DefaultPOSWarehouse
                     Return "Default POS Warehouse"
                 Case EnumSettings.PointFormula
                     Return "Point Formula"
                 Case EnumSettings.IncomeTax
                     Return "IncomeTax"
-                Case EnumSettings.InventoryAccount
+                Case EnumSettings.AkunPersediaan
                     Return "Akun Persediaan"
-                Case EnumSettings.SalesAccount
+                Case EnumSettings.AkunPenjualan
                     Return "Akun Penjualan"
-                Case EnumSettings.ReturSaleAccount
+                Case EnumSettings.AkunReturPenjualan
                     Return "Akun Retur Penjualan"
-                Case EnumSettings.DiscSaleAccount
+                Case EnumSettings.AkunDiskonPenjualan
                     Return "Akun Diskon Penjualan"
-                Case EnumSettings.DeliveredGoodsAccount
+                Case EnumSettings.AkunBarangTerkirim
                     Return "Akun Barang Terkirim"
-                Case EnumSettings.COGSAccount
+                Case EnumSettings.AkunHPP
                     Return "Akun HPP"
-                Case EnumSettings.OtherCogsAccount
+                Case EnumSettings.AkunReturPembelian
                     Return "Akun Retur Pembelian"
-                Case EnumSettings.ExpenseAccount
+                Case EnumSettings.AkunBeban
                     Return "Akun Beban"
-                Case EnumSettings.UnbilledReceiptAccount
+                Case EnumSettings.AkunBelumTertagih
                     Return "Akun Belum Tertagih"
-                Case EnumSettings.DPSaleAccount
+                Case EnumSettings.AkunDPJual
                     Return "Akun DP Jual"
-                Case EnumSettings.ARAccount
+                Case EnumSettings.AkunAR
                     Return "Akun AR"
-                Case EnumSettings.DiscPaymentAccount
+                Case EnumSettings.AkunDiscPembayara
                     Return "Akun Disc Pembayaran"
-                Case EnumSettings.ReturAccount
+                Case EnumSettings.AkunReturJual
                     Return "Akun Retur Jual"
-                Case EnumSettings.DiffKurs
+                Case EnumSettings.AkunSelisihKurs
                     Return "Akun Selisih Kurs"
-                Case EnumSettings.DPPuchaseAccount
+                Case EnumSettings.AkunDPBeli
                     Return "Akun DP Beli"
-                Case EnumSettings.ReturPuchaseAcount
+                Case EnumSettings.AkunReturBeli
                     Return "Akun Retur Beli"
-                Case EnumSettings.DiscPurchaseAccount
+                Case EnumSettings.AkunDiscPembelian
                     Return "Akun Disc Pembelian"
-                Case EnumSettings.DiscFineAccount
+                Case EnumSettings.AkunDenda
                     Return "Akun Denda"
-                Case EnumSettings.DiscFineSaleAccount
+                Case EnumSettings.AkunDiscDenda
                     Return "Akun Disc Denda"
-                Case EnumSettings.APAccount
+                Case EnumSettings.AkunAP
                     Return "Akun AP"
                 Case EnumSettings.Tax
                     Return "Tax"
@@ -74,11 +74,11 @@ Namespace AlriVio
                     Return "Service Tax"
                 Case EnumSettings.DeliveryCost
                     Return "Delivery Cost"
-                Case EnumSettings.DeliveryCostAccount
+                Case EnumSettings.DeliveryAccount
                     Return "Akun Ongkos Kirim"
                 Case EnumSettings.POSType
                     Return "POS Type"
-                Case EnumSettings.ManufacturingAccount
+                Case EnumSettings.ProductioNAccount
                     Return "Akun Biaya Produksi"
                 Case EnumSettings.POSHeader
                     Return "POS Header"
@@ -88,33 +88,33 @@ Namespace AlriVio
                     Return "Delivery Cost Tax"
                 Case EnumSettings.ChatServerIPAddress
                     Return "Chat Server IP"
-                Case EnumSettings.DefltItemReceiptPriority
+                Case EnumSettings.PriorityPurchase
                     Return "Prioritas Pembelian"
-                Case EnumSettings.IsNegativeQtyAllowed
+                Case EnumSettings.AllowQtyMinus
                     Return "Qty boleh minus"
                 Case EnumSettings.SalesNoFormat
                     Return "Format No Penjualan"
-                Case EnumSettings.ReturSaleNoFormat
+                Case EnumSettings.SalesReturnNoFormat
                     Return "Format No Retur Jual"
                 Case EnumSettings.SalesQuotationNoFormat
                     Return "Format No Sales Quotation"
                 Case EnumSettings.SalesOrderNoFormat
                     Return "Format No Sales Order"
-                Case EnumSettings.DeliveryNoFormat
+                Case EnumSettings.DeliveryOrderNoFormat
                     Return "Format No Delivery Order"
-                Case EnumSettings.ShipmentNoFormat
+                Case EnumSettings.ShippingNoFormat
                     Return "Format No Shipping"
-                Case EnumSettings.PaymentNoFormat
+                Case EnumSettings.CustomerPaymentNoFormat
                     Return "Format No Pelunasan"
-                Case EnumSettings.DPSalesNoFormat
+                Case EnumSettings.CustomerDownPaymentNoFormat
                     Return "Format No DP Penjualan"
-                Case EnumSettings.BirthDaySMSTemplate
+                Case EnumSettings.BirthDaySMS
                     Return "Birthday SMS Template"
                 Case EnumSettings.SalesDueDateSMS
                     Return "Sales Due Date SMS"
                 Case EnumSettings.MemberExpiredSMS
                     Return "Member Expired SMS"
-                Case EnumSettings.DefaultSalesmanCommision
+                Case EnumSettings.DefaultSalesmanCommissionORFormula
                     Return "Default Selasman Commision ORFormula"
                 Case EnumSettings.SetAsDefaultCollectorRole
                     Return "Set As Default Collector Role"
@@ -122,21 +122,21 @@ Namespace AlriVio
                     Return "Set As Default Customer Role"
                 Case EnumSettings.SetAsDefaultSalesmanRole
                     Return "Set As Default Salesman Role"
-                Case EnumSettings.TicketingNoFormat
+                Case EnumSettings.TicketNoFormat
                     Return "Ticket No Format"
-                Case EnumSettings.ServiceWorkOrderNoFormat
+                Case EnumSettings.ServiceWorkOrderFormat
                     Return "Service Work Order No Format"
-                Case EnumSettings.TicketingEmailTemplate
+                Case EnumSettings.TicketEmail
                     Return "Ticket Email Template"
-                Case EnumSettings.ServiceWorkOrderEmailTemplate
+                Case EnumSettings.ServiceWorkOrderEmail
                     Return "Service Work Order Email Template"
-                Case EnumSettings.ServiceWorkOrderEmailFromTicketTemplate
+                Case EnumSettings.ServiceWorkOrderEmailFromTicket
                     Return "Service Work Order Email From Ticket Template"
-                Case EnumSettings.TicketingTitle
+                Case EnumSettings.TicketTitle
                     Return "Ticket Title"
-                Case EnumSettings.ServiceWorkOrderTitle
+                Case EnumSettings.SWOTitle
                     Return "Service Work Order Title"
-                Case EnumSettings.ServiceWorkOrderTitleFromTicket
+                Case EnumSettings.SWOFromTicketTitle
                     ' The leading space is part of the returned name. Trimming it would change the
                     ' name returned for this setting.
                     Return " Service Work Order From Ticket Title"
@@ -161,7 +161,7 @@ Namespace AlriVio
                     Return "Jenis Server Member"
                 Case EnumSettings.SkipCheckOnline
                     Return "Skip Check Online"
-                Case EnumSettings.ModPoin
+                Case EnumSettings.ModPoint
                     Return "Mod Poin"
                 Case EnumSettings.ServerMemberOnline
                     Return "Server Member Online"
@@ -175,9 +175,9 @@ Namespace AlriVio
                     Return "Diskon Member Valid For"
                 Case EnumSettings.ServiceChargeIsIncludeTax
                     Return "Service Charge Is Include Tax"
-                Case EnumSettings.ServiceChargeCalculateType
+                Case EnumSettings.ServiceChargeCalcType
                     Return "Service Charge Calculate Type"
-                Case EnumSettings.PB1CalculateType
+                Case EnumSettings.TaxChargeCalcType
                     Return "PB1 Calculate Type"
                 Case EnumSettings.ImageUrl
                     Return "Image URL"
@@ -185,11 +185,11 @@ Namespace AlriVio
                     Return "Chat Server Port"
                 Case EnumSettings.LoadPictureOnline
                     Return "Load Picture Online"
-                Case EnumSettings.SavePictureOnline
+                Case EnumSettings.SavePictureURL
                     Return "Save Picture Online"
                 Case EnumSettings.PictureCompressionPercent
                     Return "Picture CompressionPercent"
-                Case EnumSettings.TermOfPaymentStockAccount
+                Case EnumSettings.QtyMinusAccountNo
                     Return "Akun Stok Terhutang"
                 Case EnumSettings.SMSAPI
                     Return "SMS API"
@@ -201,17 +201,17 @@ Namespace AlriVio
                     Return "QRCode Format"
                 Case EnumSettings.DashBoard
                     Return "DashBoard"
-                Case EnumSettings.SMSSaleTemplate
+                Case EnumSettings.TemplateSMSPenjualanHarian
                     Return "Template SMS Penjualan Harian"
-                Case EnumSettings.TicketResponSubjekTemplate
+                Case EnumSettings.TicketReponseTemplate
                     Return "Ticket Reponse Template"
-                Case EnumSettings.TicketResponSubjek
+                Case EnumSettings.TicketReponseSubject
                     Return "Ticket Reponse Subject"
-                Case EnumSettings.TicketResponSMS
+                Case EnumSettings.TicketSMSTemplate
                     Return "Ticket SMS Template"
                 Case EnumSettings.ForgetPasswordSubject
                     Return "Forget Password Email"
-                Case EnumSettings.ForgetPasswordMessage
+                Case EnumSettings.ForgetPasswordEmail
                     Return "Forget Password Subject"
                 Case EnumSettings.ForgetPasswordSMS
                     Return "Forget Password SMS"

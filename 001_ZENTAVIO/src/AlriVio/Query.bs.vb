@@ -1037,6 +1037,76 @@ Partial Public Class Query
         TicketSelfTicket = 261
         TicketSelfTicketCount = 262
         LabaRugiBranchQuery = 263
+        ' Named by their callers; numbered after the members above.
+        AccLedger
+        AdjustmentDetailCombination
+        DeliveryAdjustmentInApproval
+        DeliveryAdjustmentOutApproval
+        DeliveryCancelApproval
+        DeliveryMutationInApproval
+        DeliveryMutationOutApproval
+        DeliveryOrderApproval
+        DeliveryOrderDetailCombination
+        DeliveryOutApproval
+        DeliveryPeminjamanApproval
+        DeliveryPeminjamanReturApproval
+        DeliveryReturApproval
+        FINCustomerStatementOfAccount
+        FinanceConfirmation
+        FinancePayableInheritTicket
+        FinanceReceivableInheritSO
+        FinanceReceivableInheritTicket
+        INJOUROrderPosting
+        INJournalPosting
+        MaterialReleaseDetailCombination
+        MaterialResultDetailCombination
+        POSCombinations
+        POSCustomerCombinations
+        POSMOP
+        POSReportDetails
+        POSSerialCombinations
+        ProductCombinations
+        ProductionDetailCombination
+        ProductionResultCombination
+        ProductionSerialCombinations
+        Promotion
+        Prozess
+        ProzessDetail
+        PurchaseBalance
+        PurchaseOrderApproval
+        PurchaseOrderDetailCombination
+        PurchaseRequestApproval
+        PurchaseReturnDetailCombination
+        REPORT_SALES
+        REPORT_SALESREVENUE
+        ReceiveAdjustmentInApproval
+        ReceiveAdjustmentOutApproval
+        ReceiveItemApproval
+        ReceiveItemCancelApproval
+        ReceiveMutationInApproval
+        ReceiveMutationOutApproval
+        ReceivePeminjamanApproval
+        ReceivePeminjamanReturApproval
+        ReceiveReturApproval
+        ReceiveWorkOrder
+        ReceivedItemDetailCombination
+        SalesApproval
+        SalesInvoiceApproval
+        SalesOrderApproval
+        SalesOrderDetailCombination
+        SalesReturnDetailCombination
+        SingleDoc
+        StatementPurchaseOrderDetail
+        StatusAddedRemoved
+        Stock
+        StockNo
+        SubBalance
+        SubtotalAcc
+        UnknownLanguage
+        WOBalance
+        WarehouseCombinations
+        WarehouseReportDetails
+        WarehouseSubtitution
     End Enum
 
     Public Enum DeliveryCostType As Byte
