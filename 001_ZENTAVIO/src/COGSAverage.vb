@@ -394,4 +394,11 @@ Public Class COGSAverage
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' A shallow copy, so the running average can keep the previous row's values.
+    ''' </summary>
+    Public Function Clone() As COGSAverage
+        Return CType(Me.MemberwiseClone(), COGSAverage)
+    End Function
+
 End Class

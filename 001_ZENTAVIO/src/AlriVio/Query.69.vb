@@ -20,7 +20,7 @@ Partial Public Class Query
             ' The SMS credentials are checked first, so nothing is looked up when they are not
             ' configured.
             If ValidSMSAPISetting(APIString, UserName, Password) = False Then
-                OnErrorOccured(Me, New ErrorInfo(ErrorNumber:=MessageError.UserError, ErrorMessage:="SMS API Not Valid ", ErrorType:=ErrorInfo.ErrorType.Critical))
+                OnErrorOccured(Me, New ErrorInfo(ErrorNumber:=MessageError.UserError, ErrorDescription:="SMS API Not Valid ", ErrorType:=ErrorInfo.ErrorType.Critical))
                 Return False
             End If
             Dim LDBUser As List(Of User)
@@ -142,14 +142,14 @@ Partial Public Class Query
                 ' The missing-number error is raised only when no number was found. When a number
                 ' existed but SendSMS returned False, no error is raised here.
                 If Hp Is Nothing OrElse Hp.Trim() = "" Then
-                    OnErrorOccured(Me, New ErrorInfo(ErrorNumber:=MessageError.UserError, ErrorMessage:="User Tidak Memiliki No HP", ErrorType:=ErrorInfo.ErrorType.Critical))
+                    OnErrorOccured(Me, New ErrorInfo(ErrorNumber:=MessageError.UserError, ErrorDescription:="User Tidak Memiliki No HP", ErrorType:=ErrorInfo.ErrorType.Critical))
                 End If
                 Return False
             End If
         Catch ex As Exception
             ' Any exception, including one from a Nothing _AllSettings, is reported as a critical
             ' error and turns into False instead of propagating.
-            OnErrorOccured(Me, New ErrorInfo(ErrorNumber:=MessageError.UserError, ErrorMessage:=ex.Message, ErrorType:=ErrorInfo.ErrorType.Critical))
+            OnErrorOccured(Me, New ErrorInfo(ErrorNumber:=MessageError.UserError, ErrorDescription:=ex.Message, ErrorType:=ErrorInfo.ErrorType.Critical))
             Return False
         End Try
     End Function
@@ -208,7 +208,7 @@ Partial Public Class Query
     ''' </summary>
     Private Sub SmtpComplete(sender As Object, e As AsyncCompletedEventArgs)
         If Not e.Error Is Nothing Then
-            OnErrorOccured(Me, New ErrorInfo(ErrorNumber:=MessageError.UserError, ErrorMessage:=e.Error.Message, ErrorType:=ErrorInfo.ErrorType.Critical))
+            OnErrorOccured(Me, New ErrorInfo(ErrorNumber:=MessageError.UserError, ErrorDescription:=e.Error.Message, ErrorType:=ErrorInfo.ErrorType.Critical))
         End If
     End Sub
     Public Sub SendMail(ByVal HostName As String, ByVal Port As Integer, ByVal UserName As String, ByVal Password As String, ByVal SSL As Boolean, ByVal ToAddress As List(Of String), ByVal CCAddress As List(Of String), ByVal BCCAddress As List(Of String), ByVal Subject As String, ByVal Body As String, ByVal Attachment As List(Of Attachment), ByVal Html As Boolean, ByVal Async As Boolean)

@@ -98,7 +98,7 @@ Partial Public Class Query
 
 					End If
 
-					If .SourceNo = EnumSource.Adjustment Then
+					If .SourceNo = EnumSource.AdjMin Then
 						If Not _UseStoreProcedure Then
 							AddUpdateQuery(DbTable.AdjustmentDetail, {DbColumns.Price, DbColumns.Total},
 									 DbColumns.AdjustmentDetailNo, .RefDetailNo, {.COGS, RoundDecimal(.COGS * .QtyOut, 4)})
@@ -156,7 +156,7 @@ Partial Public Class Query
 						End If
 
 
-					ElseIf .SourceNo = EnumSource.InTransfer Then
+					ElseIf .SourceNo = EnumSource.ItemTransferOut Then
 
 						If Not _UseStoreProcedure Then
 							AddUpdateQuery(DbTable.ItemTransferOutDetail, {DbColumns.COGSPrice},
@@ -234,7 +234,7 @@ Partial Public Class Query
 	''' <param name="Remarks">Keterangan Log session</param>
 	''' <returns></returns>
 	Public Function InsertUserSession(ByVal Remarks As String) As Boolean
-		Dim userSession As New Security.UserSession
+		Dim userSession As New UserSession
 		userSession.Description = Remarks
 		userSession.UserSessionNo = GenerateNo(DbTable.UserSessions, DbColumns.userSessionNo)
 		userSession.LoginDate = GetServerDateTime()
@@ -308,13 +308,13 @@ Partial Public Class Query
 					End If
 				Case EnumActionType.UbahSetting
 					_LogUser.Description = "Ubah Setting Aplikasi"
-				Case EnumActionType.ChangePassword
+				Case EnumActionType.UbahPassword
 					_LogUser.Description = "Ubah Password User Name " & ID
 				Case EnumActionType.StockOpname
 				Case EnumActionType.LoginFailed
 					_LogUser.UserName = "SYSTEM"
 					_LogUser.Description = "Login Failed from " & ClientIP
-				Case EnumActionType.HapusUserLog
+				Case EnumActionType.DeleteUserLog
 					_LogUser.Description = "Hapus User Log User Name  " & ID
 				Case EnumActionType.ResendPassword
 					_LogUser.Description = "Resend Password UserName  " & Value
@@ -453,6 +453,19 @@ Partial Public Class Query
 		Return Email
 	End Function
 
+
+	''' <summary>
+	''' Queues one UPDATE per column: ColumnNames(i) is set to Values(i) (or to Values itself when
+	''' it is a single value) on the rows where WhereColumn equals WhereValue.
+	''' </summary>
+	Public Overloads Function AddUpdateQuery(ByVal TableName As String, ByVal ColumnNames() As String, ByVal WhereColumn As String, ByVal WhereValue As Object, ByVal Values As Object) As Integer
+		Dim Result As Integer = 0
+		For i As Integer = 0 To ColumnNames.Length - 1
+			Dim Value As Object = If(TypeOf Values Is Array, CType(Values, Array).GetValue(i), Values)
+			Result = AddUpdateQuery(TableName, ColumnNames(i), WhereColumn, WhereValue, Value)
+		Next
+		Return Result
+	End Function
 
 End Class
 

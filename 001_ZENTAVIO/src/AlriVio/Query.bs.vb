@@ -606,6 +606,7 @@ Partial Public Class Query
         LoginFailed = 9
         DeleteUserLog = 10
         ResendPassword = 11
+        StockOpname = 12
     End Enum
 
     ''' <summary>
