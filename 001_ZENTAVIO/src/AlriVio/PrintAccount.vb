@@ -226,5 +226,17 @@ Public Class PrintAccount
     End Property
 
 
+    ''' <summary>
+    ''' A copy of this line that takes every property value of Source: the report layout line is
+    ''' filled with the figures of the matching account line.
+    ''' </summary>
+    Public Function CloneProperties(ByVal Source As PrintAccount) As PrintAccount
+        Dim Copy As PrintAccount = CType(Me.MemberwiseClone(), PrintAccount)
+        For Each p In GetType(PrintAccount).GetProperties()
+            If p.CanRead AndAlso p.CanWrite Then p.SetValue(Copy, p.GetValue(Source, Nothing), Nothing)
+        Next
+        Return Copy
+    End Function
+
 End Class
 End Namespace

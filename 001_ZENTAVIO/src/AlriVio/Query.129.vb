@@ -127,7 +127,7 @@ Partial Public Class Query
             Return True
         Catch ex As Exception
             RollBack()
-            RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.SaveFailed, ex.Message, ErrorInfo.ErrorType.Critical))
+            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.SaveFailed, ex.Message, ErrorInfo.ErrorType.Critical))
         End Try
     End Function
 
@@ -143,7 +143,7 @@ Partial Public Class Query
             Dim c As Double = 0
             c = SelectRecord("COUNT", DbTable.Users & _NOLOCK, DbColumns.RoleNo, DbColumns.RoleNo, EditedRole.RoleNo)
             If c > 0 Then
-                RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Role " & EditedRole.RoleName & " tidak bisa dihapus karena terdapat di menu User", ErrorInfo.ErrorType.Critical))
+                OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Role " & EditedRole.RoleName & " tidak bisa dihapus karena terdapat di menu User", ErrorInfo.ErrorType.Critical))
                 Return False
             End If
             If Not CheckDeleteAuthorization(ModuleItemTypes.Roles, VerifiedUser) Then
@@ -190,7 +190,7 @@ Partial Public Class Query
             Return True
         Catch ex As Exception
             RollBack()
-            RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DeleteFailed, ex.Message, ErrorInfo.ErrorType.Critical))
+            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DeleteFailed, ex.Message, ErrorInfo.ErrorType.Critical))
         End Try
     End Function
     ''' <summary>
@@ -219,16 +219,16 @@ Partial Public Class Query
 
 
             ListParam = New List(Of DbParameter)
-            aParam = New Data.SqlClient.SqlParameter("@ListRoleNo", ListRootNoText)
+            aParam = New System.Data.SqlClient.SqlParameter("@ListRoleNo", ListRootNoText)
             ListParam.Add(aParam)
-            aParam = New Data.SqlClient.SqlParameter("@IsCommit", IsCommit)
+            aParam = New System.Data.SqlClient.SqlParameter("@IsCommit", IsCommit)
             ListParam.Add(aParam)
             ' Without a logged-in user, an empty name is sent.
             Dim loginUserName As String = If(LoginUser IsNot Nothing, LoginUser.UserName, "")
-            aParam = New Data.SqlClient.SqlParameter("@UserName", loginUserName)
+            aParam = New System.Data.SqlClient.SqlParameter("@UserName", loginUserName)
             ListParam.Add(aParam)
             ' Size -1 makes this a VarChar(max) output.
-            aParam = New Data.SqlClient.SqlParameter(_ErrorParamText, SqlDbType.VarChar, -1)
+            aParam = New System.Data.SqlClient.SqlParameter(_ErrorParamText, SqlDbType.VarChar, -1)
             aParam.Direction = ParameterDirection.Output
             ListParam.Add(aParam)
             aParam = New SqlParameter(XMLParameter, SqlDbType.Xml)
@@ -259,25 +259,25 @@ Partial Public Class Query
                 Commit()
             End If
             If errorText IsNot Nothing AndAlso errorText.Trim <> "" Then
-                RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, errorText, ErrorInfo.ErrorType.Critical))
+                OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, errorText, ErrorInfo.ErrorType.Critical))
             End If
             ' result is the success count from the procedure. When it is above 0, the message
             ' shows the count, for example "5" followed by _SuccessDeleteMsg. Messages are raised
             ' only when IsCommit is True.
             If result > 0 Then
                 If IsCommit Then
-                    RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, result & _SuccessDeleteMsg, ErrorInfo.ErrorType.Information))
+                    OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, result & _SuccessDeleteMsg, ErrorInfo.ErrorType.Information))
                 End If
                 Return True
             Else
                 If IsCommit Then
-                    RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, _NoDataDeletedMsg, ErrorInfo.ErrorType.Critical))
+                    OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, _NoDataDeletedMsg, ErrorInfo.ErrorType.Critical))
                 End If
                 Return False
             End If
         Catch ex As Exception
             RollBack()
-            RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DeleteFailed, ex.Message, ErrorInfo.ErrorType.Critical))
+            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DeleteFailed, ex.Message, ErrorInfo.ErrorType.Critical))
         End Try
     End Function
 #End Region
@@ -417,7 +417,7 @@ Partial Public Class Query
 
             If ItemPrice > CalculateLossPrice Then
                 OverLossMarginArgs = New OverLossMarginEventArgs(Pro)
-                RaiseEvent OnOverLossMargin(Me, OverLossMarginArgs)
+                OnOverLossMargin(Me, OverLossMarginArgs)
                 ' Only a Yes answer accepts the price; every other result returns False.
                 If OverLossMarginArgs.Result = OverLossMarginEventArgs.WarningResult.Yes Then
                     CheckOverLossResult = True
@@ -446,9 +446,9 @@ Partial Public Class Query
         deleteAuthType = CanDelete(modul, ObjectTypes.DefaultSystem)
         If deleteAuthType = AuthorizeType.Authorize Then
             Dim DeleteAuth As New DeleteAuthorizeEventArgs(modul)
-            RaiseEvent OnDeleteAuthorizeNeeded(Me, DeleteAuth)
+            OnDeleteAuthorizeNeeded(Me, DeleteAuth)
             If DeleteAuth.VerifiedUser Is Nothing Then
-                RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Delete Forbidden", ErrorInfo.ErrorType.Critical))
+                OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Delete Forbidden", ErrorInfo.ErrorType.Critical))
                 Return False
             Else
                 CheckUser = Nothing
@@ -460,11 +460,11 @@ Partial Public Class Query
                     CheckUser = AuthList(0)
                 End If
                 If CheckUser Is Nothing Then
-                    RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Delete Forbidden", ErrorInfo.ErrorType.Critical))
+                    OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Delete Forbidden", ErrorInfo.ErrorType.Critical))
                     Return False
                 Else
                     If CheckUser.IsSuspended Then
-                        RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Delete Forbidden", ErrorInfo.ErrorType.Critical))
+                        OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Delete Forbidden", ErrorInfo.ErrorType.Critical))
                         Return False
                     End If
                     ' The approver's own role needs a RoleModule row for this module whose
@@ -480,18 +480,18 @@ Partial Public Class Query
                             Me.InsertLog(EnumActionType.Authorize, "", "", Nothing, "", CheckUser, Nothing)
                             Return True
                         Else
-                            RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Delete Forbidden", ErrorInfo.ErrorType.Critical))
+                            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Delete Forbidden", ErrorInfo.ErrorType.Critical))
                             Return False
                         End If
                     Else
-                        RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Delete Forbidden", ErrorInfo.ErrorType.Critical))
+                        OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Delete Forbidden", ErrorInfo.ErrorType.Critical))
                         Return False
                     End If
                 End If
 
             End If
         ElseIf deleteAuthType = AuthorizeType.Forbidden Then
-            RaiseEvent OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Delete Forbidden", ErrorInfo.ErrorType.Critical))
+            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Code.DatabaseError, "Delete Forbidden", ErrorInfo.ErrorType.Critical))
             Return False
         Else
             Return True

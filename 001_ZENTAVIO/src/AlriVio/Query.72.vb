@@ -26,7 +26,7 @@ Partial Public Class Query : Inherits SQLFramework
 
         End If
 
-        Dim dtCustomerPayment As DataTable = SelectInherit(ZENTAVIO.Selects.SelectCustomerPaymentData, sSQL, False)
+        Dim dtCustomerPayment As DataTable = SelectInherit(EnumSelectInheritType.SelectCustomerPaymentData, sSQL, False)
 
 
         Dim CustomerPaymentNo As String = ""
@@ -70,7 +70,7 @@ Partial Public Class Query : Inherits SQLFramework
         ' otherwise.
         If dtCustomerPayment.Rows.Count > 0 Then
             Dim Conditon As String = ""
-            Dim XmlQuery As String = GetXMLQuery(ZENTAVIO.XMLHelper.XMLQuery.SelectCustomerPaymentDP, False, Nothing)
+            Dim XmlQuery As String = GetXMLQuery(EnumSelectInheritType.SelectCustomerPaymentDP, False, Nothing)
             ' Only DP rows of the payments loaded above that actually used some DP (DPUsed > 0)
             ' are counted.
             Conditon = " where " & DbTable.CustomerPaymentDP & "." & DbColumns.CustomerPaymentNo & " IN ('" & CustomerPaymentNo & "') " &
@@ -149,7 +149,7 @@ Partial Public Class Query : Inherits SQLFramework
     ''' passes. The stock quantity is rounded to 4 decimals and written back onto the product.
     ''' </summary>
     Private Function PassQtyMinus(ByVal pro As Product, ByVal Qty As Decimal) As Boolean
-        If pro.ProductControlTypeNo = EnumProductControlType.Batch OrElse pro.ProductControlTypeNo = EnumProductControlType.FullSerialNumber OrElse pro.ProductControlTypeNo = EnumProductControlType.NoControl OrElse pro.ProductControlTypeNo = EnumProductControlType.AutoFullSerialNumber Then
+        If pro.ProductControlTypeNo = EnumProductControlType.ExpControl OrElse pro.ProductControlTypeNo = EnumProductControlType.SNControl OrElse pro.ProductControlTypeNo = EnumProductControlType.NoControl OrElse pro.ProductControlTypeNo = EnumProductControlType.SNControl Then
             pro.Qty = RoundDecimal(pro.Qty, 4)
             If Not _AllowQtyMinus Then
                 ' Both sides are rounded to 4 decimals, so stock 5.00004 against a request of 5
@@ -325,7 +325,7 @@ Partial Public Class Query : Inherits SQLFramework
             Return False
         ElseIf Type = ObjectTypes.Customized Then
             Dim _Module = From row In _AllCustomModule
-                          Where row.CustomModuleNo = ModuleNo
+                          Where row.ModuleNo = ModuleNo
                           Select row
 
             If _Module.Count = 0 Then
@@ -333,7 +333,7 @@ Partial Public Class Query : Inherits SQLFramework
             End If
 
             Dim rolemodu = (From row In _LoginRoleCustomModule
-                           Where row.CustomModuleNo = ModuleNo
+                           Where row.ModuleNo = ModuleNo
                            Select row).ToList
 
 
@@ -353,7 +353,7 @@ Partial Public Class Query : Inherits SQLFramework
     Public Function HasOtherModule(ModuleNo As Integer, Optional Type As ObjectTypes = ObjectTypes.DefaultSystem) As Boolean
         If Type = ObjectTypes.Customized Then
             Dim _Module = From row In _AllCustomOtherModule
-                          Where row.CustomOtherModuleNo = ModuleNo
+                          Where row.OtherModuleNo = ModuleNo
                           Select row
 
             If _Module.Count = 0 Then
@@ -361,7 +361,7 @@ Partial Public Class Query : Inherits SQLFramework
             End If
 
             Dim rolemodu = (From row In _LoginRoleCustomOtherModule
-                           Where row.CustomOtherModuleNo = ModuleNo
+                           Where row.OtherModuleNo = ModuleNo
                            Select row).ToList
 
 
@@ -420,7 +420,7 @@ Partial Public Class Query : Inherits SQLFramework
             Return False
         ElseIf Type = ObjectTypes.Customized Then
             Dim _Module = From row In _AllCustomModule
-                          Where row.CustomModuleNo = ModuleNo
+                          Where row.ModuleNo = ModuleNo
                           Select row
 
             If _Module.Count = 0 Then
@@ -428,7 +428,7 @@ Partial Public Class Query : Inherits SQLFramework
             End If
 
             Dim rolemodu = (From row In _LoginRoleCustomModule
-                           Where row.CustomModuleNo = ModuleNo
+                           Where row.ModuleNo = ModuleNo
                            Select row).ToList
 
             If rolemodu.Count > 0 Then
@@ -467,7 +467,7 @@ Partial Public Class Query : Inherits SQLFramework
         ElseIf Type = ObjectTypes.Customized Then
 
             Dim _Module = From row In _AllCustomModule
-                          Where row.CustomModuleNo = ModuleNo
+                          Where row.ModuleNo = ModuleNo
                           Select row
 
             If _Module.Count = 0 Then
@@ -475,7 +475,7 @@ Partial Public Class Query : Inherits SQLFramework
             End If
 
             Dim rolemodu = (From row In _LoginRoleCustomModule
-                           Where row.CustomModuleNo = ModuleNo
+                           Where row.ModuleNo = ModuleNo
                            Select row).ToList
 
 
@@ -517,7 +517,7 @@ Partial Public Class Query : Inherits SQLFramework
             Return AuthorizeType.Forbidden
         ElseIf Type = ObjectTypes.Customized Then
             Dim _Module = From row In _AllCustomModule
-                          Where row.CustomModuleNo = ModuleNo
+                          Where row.ModuleNo = ModuleNo
                           Select row
 
             If _Module.Count = 0 Then
@@ -525,7 +525,7 @@ Partial Public Class Query : Inherits SQLFramework
             End If
 
             Dim rolemodu = (From row In _LoginRoleCustomModule
-                           Where row.CustomModuleNo = ModuleNo
+                           Where row.ModuleNo = ModuleNo
                            Select row).ToList
 
 
@@ -564,7 +564,7 @@ Partial Public Class Query : Inherits SQLFramework
             Return False
         ElseIf Type = ObjectTypes.Customized Then
             Dim _Module = From row In _AllCustomModule
-                          Where row.CustomModuleNo = ModuleNo
+                          Where row.ModuleNo = ModuleNo
                           Select row
 
             If _Module.Count = 0 Then
@@ -572,7 +572,7 @@ Partial Public Class Query : Inherits SQLFramework
             End If
 
             Dim rolemodu = (From row In _LoginRoleCustomModule
-                           Where row.CustomModuleNo = ModuleNo
+                           Where row.ModuleNo = ModuleNo
                            Select row).ToList
 
 

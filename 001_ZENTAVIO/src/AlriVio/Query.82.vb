@@ -62,7 +62,7 @@ Partial Public Class Query
                         OnErrorOccured(Me, New ErrorInfo(38, "Autorisasi gagal", ErrorInfo.ErrorType.Critical))
                         Return False
                     End If
-                    InsertLog(EnumActionType.Authorize, accountno, Nothing, EnumSource.Selling, "Account", usr, Nothing)
+                    InsertLog(EnumActionType.Authorize, accountno, Nothing, EnumSource.Sales, "Account", usr, Nothing)
                     Dim accAuth = SelectTable(Of RoleAccountAuthorization)(DbColumns.RoleNo, DbColumns.AccountNo, usr.RoleNo, accountno, "")
                     If Not accAuth Is Nothing Then
                         If accAuth.MaxAmount = 0 And accAuth.MinAmount = 0 Then

@@ -1108,6 +1108,9 @@ Partial Public Class Query
         WarehouseCombinations
         WarehouseReportDetails
         WarehouseSubtitution
+        ' Named by their callers; numbered after the members above.
+        SelectCustomerPaymentDP
+        SelectCustomerPaymentData
     End Enum
 
     Public Enum DeliveryCostType As Byte
