@@ -20,7 +20,7 @@ Namespace AlriVio
         ''' </summary>
         Public Sub New(ErrorNo As Integer,
                        Errors As String,
-                       tipe As ErrorType)
+                       Optional tipe As ErrorType = ErrorType.Critical)
 
             _ErrorNo = ErrorNo
             _Error = Errors

@@ -481,10 +481,10 @@ Partial Public Class Query
     ''' </summary>
     Public Function ProductInQuery(Optional wherein As String = "") As String
         Dim Ret As String = wherein
-        If LoginRole.FilterProductMethodNo = Query.EnumFilterProductMethod.ProductIn Then
+        If LoginRole.FilterProductMethodNo = Query.EnumFilterMethods.FilterByDetails Then
             If Not Ret = "" Then Ret &= " AND "
             If Not ProductIn.Trim = "" Then Ret &= ProductIn Else Ret &= DbTable.Product & "." & DbColumns.ProductNo & " = ''"
-        ElseIf LoginRole.FilterProductMethodNo = Query.EnumFilterProductMethod.CategoryIn Then
+        ElseIf LoginRole.FilterProductMethodNo = Query.EnumFilterMethods.FilterByCategory Then
             If Not Ret = "" Then Ret &= " AND "
             If Not CategoryIn.Trim = "" Then Ret &= CategoryIn Else Ret &= DbTable.Product & "." & DbColumns.CategoryNo & " = ''"
 
@@ -501,11 +501,11 @@ Partial Public Class Query
     Public Function ReplaceAccountInForBinding(ByVal Tipe As Byte) As List(Of Account)
         Dim LsResult As New List(Of Account)
         Dim Criteria As String = ""
-        If Tipe = Account.EnumAccountType.Kas_Bank Then
+        If Tipe = EnumAccountType.KasBank Then
             LsResult = SelectTable(Of Account)(ReplaceAccountIn(DbColumns.TotalChild & "=0"), -1, "")
-        ElseIf Tipe = Account.EnumAccountType.All Then
-            LsResult = SelectTable(Of Account)(Nothing)
-        ElseIf Tipe = Account.EnumAccountType.AccountReceivable Then
+        ElseIf Tipe = EnumAccountType.All Then
+            LsResult = SelectTable(Of Account)()
+        ElseIf Tipe = EnumAccountType.AkunPiutang Then
             Criteria = ReplaceAccountIn(DbColumns.TotalChild & "=0")
             LsResult = SelectTable(Of Account)(Criteria, -1, "")
         Else
@@ -514,5 +514,33 @@ Partial Public Class Query
 
         Return LsResult
     End Function
+    ''' <summary>
+    ''' Sends one SMS through the gateway named by the SMS API setting (or the API given): the user
+    ''' name, password, phone number and text are posted to that address as a form. Returns True
+    ''' when the gateway accepts it; otherwise Status holds the reason and, with ShowError, the
+    ''' error is raised through ErrorOccured.
+    ''' </summary>
+    Public Function SendSMS(ByVal PhoneNo As String, ByVal Message As String, ByVal ShowError As Boolean,
+                            Optional ByVal API As String = Nothing, Optional ByVal UserName As String = Nothing,
+                            Optional ByVal Password As String = Nothing, Optional ByRef Status As String = Nothing) As Boolean
+        If String.IsNullOrEmpty(API) AndAlso Not ValidSMSAPISetting(API, UserName, Password) Then
+            Status = "SMS API Not Valid "
+        ElseIf PhoneNo Is Nothing OrElse PhoneNo.Trim = "" Then
+            Status = "User Tidak Memiliki No HP"
+        Else
+            Try
+                Using Client As New System.Net.WebClient()
+                    Client.UploadValues(API, New System.Collections.Specialized.NameValueCollection From {
+                                        {"username", UserName}, {"password", Password}, {"to", PhoneNo.Trim}, {"message", Message}})
+                End Using
+                Return True
+            Catch ex As Exception
+                Status = ex.Message
+            End Try
+        End If
+        If ShowError Then OnErrorOccured(Me, New ErrorInfo(MessageError.UserError, Status, ErrorInfo.ErrorType.Critical))
+        Return False
+    End Function
+
 End Class
 End Namespace

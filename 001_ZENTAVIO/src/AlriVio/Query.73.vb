@@ -144,7 +144,7 @@ Partial Public Class Query
         End If
 
         'Default Form Show All Branch 
-        If _LoginRole.FilterSalesMethodNo = FilterSalesMethod.Branch Then
+        If _LoginRole.FilterSalesMethodNo = EnumFilterSalesMethod.Branch Then
             If _LoginBranch.Count > 0 Then
                 Dim AllBranchStr As String = ""
                 Dim AllBranch As IEnumerable(Of String) = From TempStr As RoleBranch In _LoginBranch Select TempStr.BranchNo
@@ -159,7 +159,7 @@ Partial Public Class Query
 
         ' Journal vouchers, other deposits and other payments share one branch list. For branches
         ' 1 and 3 each filter becomes " <table>.BranchNo In (1,3)".
-        If _LoginRole.FilterJVMethodNo = FilterJVMethod.Branch Then
+        If _LoginRole.FilterJVMethodNo = EnumFilterJVMethod.Branch Then
             Dim AllBranchStr As String = ""
             Dim AllBranch As IEnumerable(Of String) = From TempStr As RoleBranch In _LoginBranch Select TempStr.BranchNo
             AllBranchStr = String.Join(",", AllBranch.ToArray)
@@ -212,7 +212,7 @@ Partial Public Class Query
 
         If LoginRoleKitchenCategory.Count > 0 Then
             Dim AllKitchenCategoryNoStr As String = ""
-            Dim AllKitchenCategoryNo As IEnumerable(Of String) = From TempStr As RoleKitchenCategory In LoginRoleKitchenCategory Select TempStr.KitchenCategoryNo
+            Dim AllKitchenCategoryNo As IEnumerable(Of String) = From TempStr As RoleKitchenCategory In LoginRoleKitchenCategory Select TempStr.CategoryNo
             AllKitchenCategoryNoStr = String.Join(",", AllKitchenCategoryNo.ToArray)
             ' The kitchen category numbers are matched against the product's CategoryNo column,
             ' and unlike the category filter there is no IS NULL branch here.

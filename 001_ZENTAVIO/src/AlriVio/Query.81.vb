@@ -95,7 +95,7 @@ Partial Public Class Query
                     ' share one cost table.
                     If _COGSMethod = EnumCOGSMethod.AVG Then
                         Dim _lastPrice = (From p In _db.COGSAverages
-                                          Where p.ProductNo = Product.ProductNo And p.RefNo <> ExNo And p.SourceNo = EnumInventorySource.Invoice
+                                          Where p.ProductNo = Product.ProductNo And p.RefNo <> ExNo And p.SourceNo = EnumSource.Sales
                                           Order By p.RefDate Descending, p.OrderNo Descending
                                           Take 1 Select p.SellPrice).ToList
                         If Not _lastPrice Is Nothing Then
@@ -105,7 +105,7 @@ Partial Public Class Query
                         End If
                     ElseIf _COGSMethod = EnumCOGSMethod.LIFO Or _COGSMethod = EnumCOGSMethod.FIFO Then
                         Dim _lastPrice = (From p In _db.COGSFIFOs
-                                        Where p.ProductNo = Product.ProductNo And p.RefNo <> ExNo And p.SourceNo = EnumInventorySource.Invoice
+                                        Where p.ProductNo = Product.ProductNo And p.RefNo <> ExNo And p.SourceNo = EnumSource.Sales
                                         Order By p.RefDate Descending, p.OrderNo Descending
                                         Take 1 Select p.SellPrice).ToList
                         If Not _lastPrice Is Nothing Then
@@ -118,7 +118,7 @@ Partial Public Class Query
                     ' Other product types take the price from past sales. Sales on the same date
                     ' have no set order.
                     Dim _lastPrice = (From p In _db.SalesDetails
-                                Group Join q In _db.Sales On p.SalesNo Equals q.SalesNo Into grp
+                                Group Join q In _db.Sales On p.SalesNo Equals q.SalesNo Into grp = Group
                                 From a In grp
                                 Where p.ProductNo = Product.ProductNo And p.SalesNo <> ExNo
                                 Order By a.SalesDate Descending
