@@ -265,12 +265,6 @@ Partial Public Class Query
         End Try
     End Function
 
-    Public Enum DatabaseVersionComparerType
-        Same
-        HigherThanApp
-        LowerThanApp
-    End Enum
-
     Public Function CompareDatabaseWithApp(DbVersion As String, AppVersion As String) As DatabaseVersionComparerType
         Dim appNumber, dbNumber As Integer
         Dim versionApp As String() = AppVersion.Split(CChar("."))
@@ -499,7 +493,7 @@ Partial Public Class Query
                             Next
                         End If
                         BulkInsertObject(oArray)
-                    Case TempQuery.QueryTypes.QueryText
+                    Case TempQuery.QueryTypes.Query
                         AddQuery(item.ObjectType.ToString(), Nothing)
                 End Select
             Next
