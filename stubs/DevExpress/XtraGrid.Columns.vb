@@ -102,11 +102,15 @@ Namespace DevExpress.XtraGrid.Columns
         Public Property AllowSummaryMenu As Boolean = True
         Public ReadOnly Property DisplayFormat As New FormatInfo
         Public ReadOnly Property GroupFormat As New FormatInfo
-        Public ReadOnly Property AppearanceCell As New AppearanceObject
-        Public ReadOnly Property AppearanceHeader As New AppearanceObject
         Public ReadOnly Property OptionsColumn As New OptionsColumn
         Public ReadOnly Property OptionsEditForm As New OptionsColumnEditForm
         Public ReadOnly Property OptionsFilter As New OptionsColumnFilter
+        ''' <summary>The totals of the column that the view's footer shows.</summary>
+        Public ReadOnly Property Summary As GridColumnSummaryItemCollection
+
+        Public Sub New()
+            Summary = New GridColumnSummaryItemCollection(Me)
+        End Sub
 
         ''' <summary>The view that holds the column, or Nothing before it is added.</summary>
         Public ReadOnly Property View As ColumnView
@@ -121,6 +125,10 @@ Namespace DevExpress.XtraGrid.Columns
 
         Private Sub Changed()
             If _view IsNot Nothing Then _view.ColumnsChanged()
+        End Sub
+
+        Friend Sub SummaryChanged()
+            Changed()
         End Sub
 
         Public Property FieldName As String
@@ -145,7 +153,7 @@ Namespace DevExpress.XtraGrid.Columns
         End Property
 
         ''' <summary>The header text: the caption, or the field name split at its capitals.</summary>
-        Public Function GetCaption() As String
+        Friend Function GetCaption() As String
             If _caption <> "" Then Return _caption
             Return Text.RegularExpressions.Regex.Replace(_fieldName, "(?<=[a-z0-9])(?=[A-Z])", " ")
         End Function
@@ -233,12 +241,6 @@ Namespace DevExpress.XtraGrid.Columns
                 End If
                 Changed()
             End Set
-        End Property
-
-        Public ReadOnly Property AbsoluteIndex As Integer
-            Get
-                Return If(_view Is Nothing, -1, _view.Columns.IndexOf(Me))
-            End Get
         End Property
 
         Public Property UnboundType As Data.UnboundColumnType
@@ -412,7 +414,7 @@ Namespace DevExpress.XtraGrid.Columns
             Return Me.FirstOrDefault(Function(c) String.Equals(c.FieldName, fieldName, StringComparison.OrdinalIgnoreCase))
         End Function
 
-        Public Function ColumnByName(name As String) As GridColumn
+        Friend Function ColumnByName(name As String) As GridColumn
             Return Me.FirstOrDefault(Function(c) c.Name = name)
         End Function
 
@@ -426,24 +428,6 @@ Namespace DevExpress.XtraGrid.Columns
                 _view.EndUpdate()
             End Try
         End Sub
-
-        ''' <summary>Adds a visible column for a field.</summary>
-        Public Function AddVisible(fieldName As String) As GridColumn
-            Return AddVisible(fieldName, "")
-        End Function
-
-        Public Function AddVisible(fieldName As String, caption As String) As GridColumn
-            Dim c As New GridColumn With {.FieldName = fieldName, .Caption = caption, .Name = "col" & fieldName}
-            Add(c)
-            c.Visible = True
-            Return c
-        End Function
-
-        Public Function AddField(fieldName As String) As GridColumn
-            Dim c As New GridColumn With {.FieldName = fieldName, .Name = "col" & fieldName}
-            Add(c)
-            Return c
-        End Function
 
         Protected Overrides Sub InsertItem(index As Integer, item As GridColumn)
             If item.View IsNot Nothing AndAlso item.View IsNot _view Then item.View.Columns.Remove(item)
@@ -475,6 +459,60 @@ Namespace DevExpress.XtraGrid.Columns
 
         Public Sub New(columns As IList(Of GridColumn))
             MyBase.New(columns)
+        End Sub
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraGrid
+    ''' <summary>A total of a column: its kind, the field it is worked out from and its display
+    ''' format ("SUM = {0:n2}").</summary>
+    Public Class GridColumnSummaryItem
+        Public Property SummaryType As Data.SummaryItemType
+        Public Property FieldName As String = ""
+        Public Property DisplayFormat As String = ""
+        Friend Column As Columns.GridColumn
+
+        ''' <summary>The total over the rows that the column's view shows.</summary>
+        Friend Function Calculate() As Object
+            Dim v = If(Column Is Nothing, Nothing, Column.View)
+            If v Is Nothing Then Return Nothing
+            Dim values = Enumerable.Range(0, v.RowCount).Select(Function(h) v.GetRowCellValue(h, FieldName)).Where(Function(x) x IsNot Nothing AndAlso Not IsDBNull(x)).ToList()
+            Select Case SummaryType
+                Case Data.SummaryItemType.Count : Return v.RowCount
+                Case Data.SummaryItemType.Sum : Return values.Sum(Function(x) Convert.ToDecimal(x))
+                Case Data.SummaryItemType.Average : Return If(values.Count = 0, Nothing, CObj(values.Average(Function(x) Convert.ToDecimal(x))))
+                Case Data.SummaryItemType.Min : Return If(values.Count = 0, Nothing, values.Min())
+                Case Data.SummaryItemType.Max : Return If(values.Count = 0, Nothing, values.Max())
+            End Select
+            Return Nothing
+        End Function
+
+        Friend Function GetDisplayText() As String
+            Dim value = Calculate()
+            If value Is Nothing Then Return ""
+            If DisplayFormat.Contains("{0") Then Return String.Format(DisplayFormat, value)
+            Return If(DisplayFormat = "", value.ToString(), value.ToString(DisplayFormat))
+        End Function
+    End Class
+
+    Public Class GridColumnSummaryItemCollection
+        Inherits ObjectModel.Collection(Of GridColumnSummaryItem)
+        Private ReadOnly _column As Columns.GridColumn
+
+        Friend Sub New(column As Columns.GridColumn)
+            _column = column
+        End Sub
+
+        Public Overloads Function Add(summaryType As Data.SummaryItemType, fieldName As String, displayFormat As String) As GridColumnSummaryItem
+            Dim item As New GridColumnSummaryItem With {.SummaryType = summaryType, .FieldName = fieldName, .DisplayFormat = displayFormat}
+            Add(item)
+            Return item
+        End Function
+
+        Protected Overrides Sub InsertItem(index As Integer, item As GridColumnSummaryItem)
+            item.Column = _column
+            MyBase.InsertItem(index, item)
+            _column.SummaryChanged()
         End Sub
     End Class
 End Namespace

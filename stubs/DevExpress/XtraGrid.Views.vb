@@ -136,12 +136,12 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public ReadOnly Property Columns As GridColumnCollection
         Public Property ActiveFilterString As String = ""
-        Public Property ActiveFilterEnabled As Boolean = True
 
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
         Public Event FocusedRowObjectChanged As FocusedRowObjectChangedEventHandler
         Public Event FocusedColumnChanged As FocusedColumnChangedEventHandler
         Public Event CellValueChanged As CellValueChangedEventHandler
+        Public Event CellValueChanging As CellValueChangedEventHandler
         Public Event SelectionChanged As EventHandler
 
         Public Sub New()
@@ -186,7 +186,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Sub SourceListChanged(sender As Object, e As ListChangedEventArgs)
             If e.ListChangedType = ListChangedType.ItemChanged AndAlso _updates = 0 Then
-                If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.Invalidate()
+                If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.CellChanged(e.NewIndex)
             ElseIf e.ListChangedType = ListChangedType.PropertyDescriptorAdded OrElse e.ListChangedType = ListChangedType.PropertyDescriptorDeleted Then
                 _props = ListBindingHelper.GetListItemProperties(_list)
                 RefreshData()
@@ -226,14 +226,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Sub EndUpdate()
             _updates = Math.Max(0, _updates - 1)
             If _updates = 0 Then RefreshData()
-        End Sub
-
-        Public Sub BeginDataUpdate()
-            BeginUpdate()
-        End Sub
-
-        Public Sub EndDataUpdate()
-            EndUpdate()
         End Sub
 
         Friend Sub ColumnsChanged()
@@ -312,10 +304,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Set
         End Property
 
-        Public Sub ApplyFindFilter(text As String)
-            FindFilterText = text
-        End Sub
-
         ''' <summary>The value of a column in the row at a source index: the field for a bound
         ''' column, the expression or the value kept for an unbound one.</summary>
         Private Function ValueAt(index As Integer, col As GridColumn) As Object
@@ -358,10 +346,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return False
         End Function
 
-        Public Function IsDataRow(rowHandle As Integer) As Boolean
-            Return IsValidRowHandle(rowHandle)
-        End Function
-
         Public Function GetRow(rowHandle As Integer) As Object
             Return If(IsValidRowHandle(rowHandle), _list(_rows(rowHandle)), Nothing)
         End Function
@@ -370,15 +354,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim row = GetRow(rowHandle)
             If TypeOf row Is DataRowView Then Return DirectCast(row, DataRowView).Row
             Return TryCast(row, DataRow)
-        End Function
-
-        Public Function GetDataSourceRowIndex(rowHandle As Integer) As Integer
-            Return If(IsValidRowHandle(rowHandle), _rows(rowHandle), -1)
-        End Function
-
-        Public Function GetRowHandle(dataSourceIndex As Integer) As Integer
-            Dim h = _rows.IndexOf(dataSourceIndex)
-            Return If(h < 0, GridControl.InvalidRowHandle, h)
         End Function
 
         Private Function RowHandleOf(row As Object) As Integer
@@ -390,10 +365,6 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Function GetFocusedRow() As Object
             Return GetRow(_focused)
-        End Function
-
-        Public Function GetFocusedDataRow() As DataRow
-            Return GetDataRow(_focused)
         End Function
 
         Public Function GetRowCellValue(rowHandle As Integer, column As GridColumn) As Object
@@ -411,31 +382,16 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return If(column Is Nothing, "", column.FormatValue(GetRowCellValue(rowHandle, column)))
         End Function
 
-        Public Function GetRowCellDisplayText(rowHandle As Integer, fieldName As String) As String
-            Dim col = Columns(fieldName)
-            If col IsNot Nothing Then Return GetRowCellDisplayText(rowHandle, col)
-            Dim v = GetRowCellValue(rowHandle, fieldName)
-            Return If(v Is Nothing OrElse IsDBNull(v), "", v.ToString())
-        End Function
-
-        Public Function GetFocusedRowCellValue(column As GridColumn) As Object
-            Return GetRowCellValue(_focused, column)
-        End Function
-
         Public Function GetFocusedRowCellValue(fieldName As String) As Object
             Return GetRowCellValue(_focused, fieldName)
         End Function
 
-        Public Function GetFocusedRowCellDisplayText(column As GridColumn) As String
-            Return GetRowCellDisplayText(_focused, column)
-        End Function
-
-        Public Function GetFocusedRowCellDisplayText(fieldName As String) As String
-            Return GetRowCellDisplayText(_focused, fieldName)
-        End Function
-
         ''' <summary>Writes a cell: the source field of a bound column (a DataRow's field directly),
         ''' or the value kept for an unbound one; then CellValueChanged.</summary>
+        Friend Sub RaiseCellValueChanging(e As CellValueChangedEventArgs)
+            RaiseEvent CellValueChanging(Me, e)
+        End Sub
+
         Public Sub SetRowCellValue(rowHandle As Integer, column As GridColumn, value As Object)
             If column Is Nothing OrElse Not IsValidRowHandle(rowHandle) Then Return
             Dim item = _list(_rows(rowHandle))
@@ -457,33 +413,8 @@ Namespace DevExpress.XtraGrid.Views.Base
                     _updates -= 1
                 End Try
             End If
-            If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.InvalidateRow(rowHandle)
+            If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.CellChanged(rowHandle)
             RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, column, GetRowCellValue(rowHandle, column)))
-        End Sub
-
-        Public Sub SetRowCellValue(rowHandle As Integer, fieldName As String, value As Object)
-            SetRowCellValue(rowHandle, Columns(fieldName), value)
-        End Sub
-
-        Public Sub SetFocusedRowCellValue(column As GridColumn, value As Object)
-            SetRowCellValue(_focused, column, value)
-        End Sub
-
-        Public Sub SetFocusedRowCellValue(fieldName As String, value As Object)
-            SetRowCellValue(_focused, fieldName, value)
-        End Sub
-
-        Public Sub DeleteRow(rowHandle As Integer)
-            If Not IsValidRowHandle(rowHandle) Then Return
-            Dim item = _list(_rows(rowHandle))
-            If TypeOf item Is DataRowView Then DirectCast(item, DataRowView).Delete() Else _list.RemoveAt(_rows(rowHandle))
-            If _bindingList Is Nothing Then RefreshData()
-        End Sub
-
-        Public Sub DeleteSelectedRows()
-            For Each row In GetSelectedRows().Select(Function(h) GetRow(h)).ToList()
-                DeleteRow(RowHandleOf(row))
-            Next
         End Sub
 
         ''' <summary>The focused row; moving it raises FocusedRowChanged and FocusedRowObjectChanged.
@@ -497,9 +428,8 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Set
         End Property
 
-        ''' <summary>Moves the focus; set by code, the control shows it and (outside check-box
-        ''' selection) the selection becomes the focused row. The user's moves in the control keep
-        ''' the control's own selection.</summary>
+        ''' <summary>Moves the focus; outside check-box selection (and a Ctrl or Shift click) the
+        ''' selection becomes the focused row. Set by code, the control moves to it.</summary>
         Private Sub MoveFocus(value As Integer, byCode As Boolean)
             If _rows.Count = 0 Then
                 value = GridControl.InvalidRowHandle
@@ -509,18 +439,21 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim prev = _focused, prevRow = _focusedRow
             _focused = value
             _focusedRow = GetRow(value)
-            If byCode Then
-                If Not KeepsSelectionOnFocus Then
-                    _selected.Clear()
-                    If IsValidRowHandle(value) Then _selected.Add(GetRow(value))
-                End If
-                If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncRows()
+            If Not KeepsSelectionOnFocus AndAlso Not KeepSelectionOnNextFocus Then
+                _selected.Clear()
+                If IsValidRowHandle(value) Then _selected.Add(GetRow(value))
+            End If
+            KeepSelectionOnNextFocus = False
+            If GridControl IsNot Nothing AndAlso IsMainView Then
+                If byCode Then GridControl.SyncRows() Else GridControl.Invalidate()
             End If
             If prev <> value Then RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, value))
             If prev <> value OrElse prevRow IsNot _focusedRow Then RaiseEvent FocusedRowObjectChanged(Me, New FocusedRowObjectChangedEventArgs(value, _focusedRow))
         End Sub
 
         Protected Friend MustOverride ReadOnly Property KeepsSelectionOnFocus As Boolean
+        ''' <summary>Set for a Ctrl or Shift click, whose selection the focus move then keeps.</summary>
+        Friend KeepSelectionOnNextFocus As Boolean
 
         ''' <summary>The column of check boxes that selects rows in check-box selection; it is not
         ''' one of Columns, and its cells hold whether the row is selected.</summary>
@@ -542,22 +475,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Friend Sub FocusCell(rowHandle As Integer, col As GridColumn)
             If col IsNot Nothing Then FocusedColumn = col
             If rowHandle <> _focused Then MoveFocus(rowHandle, False)
-        End Sub
-
-        Public Sub MoveFirst()
-            FocusedRowHandle = 0
-        End Sub
-
-        Public Sub MoveLast()
-            FocusedRowHandle = _rows.Count - 1
-        End Sub
-
-        Public Sub MoveNext()
-            FocusedRowHandle = _focused + 1
-        End Sub
-
-        Public Sub MovePrev()
-            FocusedRowHandle = _focused - 1
         End Sub
 
         Public ReadOnly Property SelectedRowsCount As Integer
@@ -600,22 +517,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             SelectionDone()
         End Sub
 
-        Public Sub SelectRange(startRowHandle As Integer, endRowHandle As Integer)
-            For h = Math.Min(startRowHandle, endRowHandle) To Math.Max(startRowHandle, endRowHandle)
-                If IsValidRowHandle(h) AndAlso Not IsRowSelected(h) Then _selected.Add(GetRow(h))
-            Next
-            SelectionDone()
-        End Sub
-
-        ''' <summary>The rows that the user selected in the control.</summary>
-        Friend Sub SetSelection(rowHandles As IEnumerable(Of Integer))
-            If KeepsSelectionOnFocus Then Return
-            Dim rows = rowHandles.Where(Function(h) IsValidRowHandle(h)).Select(Function(h) GetRow(h)).ToList()
-            If _selected.SetEquals(rows) Then Return
-            _selected.Clear() : _selected.UnionWith(rows)
-            SelectionDone()
-        End Sub
-
         Private Sub SelectionDone()
             If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncRows()
             RaiseEvent SelectionChanged(Me, EventArgs.Empty)
@@ -646,20 +547,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             If GridControl IsNot Nothing AndAlso IsMainView Then Return GridControl.EndEdit()
             Return True
         End Function
-
-        Public Sub CloseEditor()
-            If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.EndEdit()
-        End Sub
-
-        Public Sub ShowEditor()
-            If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.BeginEdit(True)
-        End Sub
-
-        Public Sub ClearSorting()
-            For Each c In Columns
-                c.SortOrder = Data.ColumnSortOrder.None
-            Next
-        End Sub
 
         ''' <summary>A left click on a header sorts by that column alone, ascending, then descending.</summary>
         Friend Sub SortByClick(col As GridColumn)
@@ -805,13 +692,12 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public ReadOnly Property Appearance As Utils.AppearanceObject
         Public ReadOnly Property RowHandle As Integer
         Public ReadOnly Property Column As GridColumn
-        Public ReadOnly Property CellValue As Object
         Public Property DisplayText As String
         Public Property Handled As Boolean
 
-        Public Sub New(graphics As Graphics, bounds As Rectangle, appearance As Utils.AppearanceObject, rowHandle As Integer, column As GridColumn, cellValue As Object, displayText As String)
+        Public Sub New(graphics As Graphics, bounds As Rectangle, appearance As Utils.AppearanceObject, rowHandle As Integer, column As GridColumn, displayText As String)
             Me.Graphics = graphics : Me.Bounds = bounds : Me.Appearance = appearance
-            Me.RowHandle = rowHandle : Me.Column = column : Me.CellValue = cellValue : Me.DisplayText = displayText
+            Me.RowHandle = rowHandle : Me.Column = column : Me.DisplayText = displayText
         End Sub
     End Class
 End Namespace
@@ -857,8 +743,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property OptionsMenu As New GridOptionsMenu
         Public ReadOnly Property OptionsLayout As New GridOptionsLayout
         Public ReadOnly Property OptionsDetail As New GridOptionsDetail
-        Public ReadOnly Property OptionsCustomization As New GridOptionsCustomization
-        Public ReadOnly Property OptionsFind As New GridOptionsFind
         Public ReadOnly Property Appearance As New GridViewAppearances
         Public ReadOnly Property AppearancePrint As New GridViewAppearances
         ''' <summary>The image list that the view's columns and groups take images from.</summary>
@@ -868,10 +752,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Event PopupMenuShowing As PopupMenuShowingEventHandler
         Public Event CustomDrawCell As Base.RowCellCustomDrawEventHandler
         Public Event RowCellStyle As RowCellStyleEventHandler
-        Public Event CustomSummaryCalculate As Data.CustomSummaryEventHandler
 
         Public Sub New()
             OptionsSelection.Owner = Me
+            OptionsBehavior.Owner = Me
         End Sub
 
         Protected Friend Overrides ReadOnly Property AutoPopulate As Boolean
@@ -881,7 +765,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Property
 
         Protected Friend Overrides Function CanEdit(col As GridColumn) As Boolean
-            Return OptionsBehavior.Editable AndAlso Not OptionsBehavior.ReadOnly AndAlso col.OptionsColumn.AllowEdit AndAlso Not col.OptionsColumn.ReadOnly
+            Return OptionsBehavior.Editable AndAlso col.OptionsColumn.AllowEdit AndAlso Not col.OptionsColumn.ReadOnly
         End Function
 
         Public Overrides ReadOnly Property IsMultiSelect As Boolean
@@ -930,9 +814,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Sub ExpandAllGroups()
         End Sub
 
-        Public Sub CollapseAllGroups()
-        End Sub
-
         ''' <summary>The appearance of a row before RowCellStyle: Row, then OddRow/EvenRow where enabled.</summary>
         Friend Function GetRowAppearance(rowHandle As Integer) As Utils.AppearanceObject
             Dim a As New Utils.AppearanceObject
@@ -968,27 +849,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
         ''' <summary>Raises PopupMenuShowing with the menu of the header or row that was clicked,
         ''' then shows what the handlers left in it.</summary>
         Friend Sub ShowMenu(type As GridMenuType, column As GridColumn, pt As Point)
+            If type = GridMenuType.Column AndAlso Not OptionsMenu.EnableColumnMenu Then Return
             Dim menu As Menu.GridViewMenu = If(type = GridMenuType.Column, New Menu.GridViewColumnMenu(Me, column), New Menu.GridViewMenu(Me))
-            Dim hit As New ViewInfo.GridHitInfo With {.Column = column, .RowHandle = If(type = GridMenuType.Row, FocusedRowHandle, GridControl.InvalidRowHandle), .HitPoint = pt}
-            Dim e As New PopupMenuShowingEventArgs(type, menu, hit, pt)
+            Dim e As New PopupMenuShowingEventArgs(type, menu, pt)
             RaiseEvent PopupMenuShowing(Me, e)
             If e.Allow AndAlso e.Menu IsNot Nothing AndAlso GridControl IsNot Nothing Then e.Menu.ShowPopup(GridControl, pt)
         End Sub
-
-        ''' <summary>A total summary of a column: Start, Calculate for each row, Finalize.</summary>
-        Friend Function CalculateCustomSummary(column As GridColumn) As Object
-            Dim e As New Data.CustomSummaryEventArgs(Data.CustomSummaryProcess.Start, GridControl.InvalidRowHandle, Nothing, Nothing, Nothing, Nothing)
-            RaiseEvent CustomSummaryCalculate(Me, e)
-            e.SummaryProcess = Data.CustomSummaryProcess.Calculate
-            For h = 0 To RowCount - 1
-                If e.TotalValueReady Then Exit For
-                e.RowHandle = h : e.FieldValue = GetRowCellValue(h, column) : e.Row = GetRow(h)
-                RaiseEvent CustomSummaryCalculate(Me, e)
-            Next
-            e.SummaryProcess = Data.CustomSummaryProcess.Finalize
-            RaiseEvent CustomSummaryCalculate(Me, e)
-            Return e.TotalValue
-        End Function
 
         ''' <summary>Asks for the unbound expression of a column, showing the one it has.</summary>
         Public Sub ShowUnboundExpressionEditor(column As GridColumn)
@@ -1037,15 +903,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Sub ExportToRtf(path As String)
         End Sub
 
-        Public Function CalcHitInfo(pt As Point) As ViewInfo.GridHitInfo
-            Dim hit As New ViewInfo.GridHitInfo With {.HitPoint = pt, .RowHandle = GridControl.InvalidRowHandle}
-            If GridControl Is Nothing Then Return hit
-            Dim t = GridControl.HitTest(pt.X, pt.Y)
-            If t.ColumnIndex >= 0 Then hit.Column = TryCast(GridControl.Columns(t.ColumnIndex).Tag, GridColumn)
-            If t.RowIndex >= 0 Then hit.RowHandle = t.RowIndex
-            hit.InColumnPanel = t.Type = DataGridViewHitTestType.ColumnHeader
-            Return hit
-        End Function
     End Class
 
     Public Class RowCellClickEventArgs
@@ -1065,10 +922,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property RowHandle As Integer
         Public ReadOnly Property Column As GridColumn
         Public ReadOnly Property Appearance As Utils.AppearanceObject
-        Public ReadOnly Property CellValue As Object
 
-        Public Sub New(rowHandle As Integer, column As GridColumn, appearance As Utils.AppearanceObject, cellValue As Object)
-            Me.RowHandle = rowHandle : Me.Column = column : Me.Appearance = appearance : Me.CellValue = cellValue
+        Public Sub New(rowHandle As Integer, column As GridColumn, appearance As Utils.AppearanceObject)
+            Me.RowHandle = rowHandle : Me.Column = column : Me.Appearance = appearance
         End Sub
     End Class
 
@@ -1076,12 +932,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Inherits EventArgs
         Public ReadOnly Property MenuType As GridMenuType
         Public Property Menu As Menu.GridViewMenu
-        Public ReadOnly Property HitInfo As ViewInfo.GridHitInfo
         Public ReadOnly Property Point As Point
         Public Property Allow As Boolean = True
 
-        Public Sub New(menuType As GridMenuType, menu As Menu.GridViewMenu, hitInfo As ViewInfo.GridHitInfo, point As Point)
-            Me.MenuType = menuType : Me.Menu = menu : Me.HitInfo = hitInfo : Me.Point = point
+        Public Sub New(menuType As GridMenuType, menu As Menu.GridViewMenu, point As Point)
+            Me.MenuType = menuType : Me.Menu = menu : Me.Point = point
         End Sub
     End Class
 
@@ -1090,25 +945,31 @@ Namespace DevExpress.XtraGrid.Views.Grid
     Public Class GridOptionsView
         Public Property ShowGroupPanel As Boolean = True
         Public Property ShowFooter As Boolean
-        Public Property ShowIndicator As Boolean = True
-        Public Property ShowAutoFilterRow As Boolean
         Public Property ColumnAutoWidth As Boolean = True
         Public Property EnableAppearanceEvenRow As Boolean
         Public Property EnableAppearanceOddRow As Boolean
         Public Property GroupFooterShowMode As GroupFooterShowMode = GroupFooterShowMode.VisibleIfExpanded
-        Public Property ShowGroupedColumns As Boolean
-        Public Property RowAutoHeight As Boolean
     End Class
 
     <TypeConverter(GetType(ExpandableObjectConverter))>
     Public Class GridOptionsBehavior
-        ''' <summary>Whether cells can be edited in the control.</summary>
-        Public Property Editable As Boolean = True
-        Public Property [ReadOnly] As Boolean
+        Private _editable As Boolean = True
+        Friend Owner As GridView
+
+        ''' <summary>Whether cells can be edited in the control; a change shows at once.</summary>
+        Public Property Editable As Boolean
+            Get
+                Return _editable
+            End Get
+            Set(value As Boolean)
+                _editable = value
+                If Owner IsNot Nothing AndAlso Owner.GridControl IsNot Nothing AndAlso Owner.IsMainView Then Owner.GridControl.SyncReadOnly()
+            End Set
+        End Property
+
         ''' <summary>Whether a view without columns makes one for each field of a new source.</summary>
         Public Property AutoPopulateColumns As Boolean = True
         Public Property EditingMode As GridEditingMode
-        Public Property AllowIncrementalSearch As Boolean
     End Class
 
     <TypeConverter(GetType(ExpandableObjectConverter))>
@@ -1116,7 +977,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private _multiSelect As Boolean, _mode As GridMultiSelectMode
         Friend Owner As GridView
         Public Property ShowCheckBoxSelectorInGroupRow As Utils.DefaultBoolean = Utils.DefaultBoolean.Default
-        Public Property EnableAppearanceFocusedRow As Boolean = True
 
         ''' <summary>Whether more than one row can be selected.</summary>
         Public Property MultiSelect As Boolean
@@ -1150,7 +1010,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
     <TypeConverter(GetType(ExpandableObjectConverter))>
     Public Class GridOptionsMenu
         Public Property EnableColumnMenu As Boolean = True
-        Public Property EnableFooterMenu As Boolean = True
         Public Property ShowConditionalFormattingItem As Boolean
     End Class
 
@@ -1159,10 +1018,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Inherits Utils.OptionsLayoutBase
         Public ReadOnly Property Columns As New OptionsColumnLayout
         Public Property StoreAllOptions As Boolean
-        Public Property StoreAppearance As Boolean
         Public Property StoreFormatRules As Boolean
-        Public Property StoreDataSettings As Boolean = True
-        Public Property StoreVisualOptions As Boolean = True
     End Class
 
     ''' <summary>On a layout restore: whether columns that the layout lacks go, and whether columns
@@ -1172,29 +1028,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property RemoveOldColumns As Boolean = True
         Public Property AddNewColumns As Boolean = True
         Public Property StoreAllOptions As Boolean
-        Public Property StoreAppearance As Boolean
-        Public Property StoreLayout As Boolean = True
     End Class
 
     <TypeConverter(GetType(ExpandableObjectConverter))>
     Public Class GridOptionsDetail
         Public Property AllowExpandEmptyDetails As Boolean
-        Public Property EnableMasterViewMode As Boolean = True
-        Public Property ShowDetailTabs As Boolean = True
-    End Class
-
-    <TypeConverter(GetType(ExpandableObjectConverter))>
-    Public Class GridOptionsCustomization
-        Public Property AllowSort As Boolean = True
-        Public Property AllowFilter As Boolean = True
-        Public Property AllowGroup As Boolean = True
-        Public Property AllowColumnMoving As Boolean = True
-    End Class
-
-    <TypeConverter(GetType(ExpandableObjectConverter))>
-    Public Class GridOptionsFind
-        Public Property AlwaysVisible As Boolean
-        Public Property ShowCloseButton As Boolean = True
     End Class
 
     ''' <summary>The appearances of a grid view's parts.</summary>
@@ -1203,40 +1041,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property Row As New Utils.AppearanceObject
         Public ReadOnly Property OddRow As New Utils.AppearanceObject
         Public ReadOnly Property EvenRow As New Utils.AppearanceObject
-        Public ReadOnly Property FocusedRow As New Utils.AppearanceObject
         Public ReadOnly Property SelectedRow As New Utils.AppearanceObject
-        Public ReadOnly Property HeaderPanel As New Utils.AppearanceObject
-        Public ReadOnly Property FooterPanel As New Utils.AppearanceObject
-        Public ReadOnly Property GroupRow As New Utils.AppearanceObject
-        Public ReadOnly Property GroupPanel As New Utils.AppearanceObject
-    End Class
-End Namespace
-
-Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
-    ''' <summary>What lies at a point of the grid: the row and the column.</summary>
-    Public Class GridHitInfo
-        Public Property HitPoint As Point
-        Public Property RowHandle As Integer
-        Public Property Column As GridColumn
-        Public Property InColumnPanel As Boolean
-
-        Public ReadOnly Property InRow As Boolean
-            Get
-                Return RowHandle >= 0
-            End Get
-        End Property
-
-        Public ReadOnly Property InRowCell As Boolean
-            Get
-                Return RowHandle >= 0 AndAlso Column IsNot Nothing
-            End Get
-        End Property
-
-        Public ReadOnly Property InColumn As Boolean
-            Get
-                Return InColumnPanel AndAlso Column IsNot Nothing
-            End Get
-        End Property
     End Class
 End Namespace
 
@@ -1271,10 +1076,7 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         Public Property Name As String = ""
         Public Property Caption As String = ""
         Public Property VisibleIndex As Integer
-        Public Property Visible As Boolean = True
-        Public Property Width As Integer
         Public ReadOnly Property Columns As New List(Of BandedGridColumn)
-        Public ReadOnly Property Children As New GridBandCollection
     End Class
 
     Public Class GridBandCollection

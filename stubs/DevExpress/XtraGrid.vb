@@ -19,11 +19,10 @@ Namespace DevExpress.XtraGrid
         Private _dataSource As Object, _dataMember As String = "", _mainView As BaseView
         ''' <summary>True while the control copies the view's state, so that copy is not sent back.</summary>
         Friend Syncing As Boolean
-        Private ReadOnly _selectorColumn As New DataGridViewCheckBoxColumn With {.HeaderText = "", .Width = 24, .SortMode = DataGridViewColumnSortMode.NotSortable, .AutoSizeMode = DataGridViewAutoSizeColumnMode.None}
+        Private ReadOnly _selectorColumn As New DataGridViewCheckBoxColumn With {.HeaderText = "", .Width = 24, .SortMode = DataGridViewColumnSortMode.NotSortable, .AutoSizeMode = DataGridViewAutoSizeColumnMode.None, .ReadOnly = True}
 
         Public ReadOnly Property ViewCollection As New ViewCollectionList(Me)
         Public ReadOnly Property LevelTree As New GridLevelNode
-        Public Property UseEmbeddedNavigator As Boolean
 
         Public Sub New()
             VirtualMode = True
@@ -32,7 +31,10 @@ Namespace DevExpress.XtraGrid
             AllowUserToDeleteRows = False
             AllowUserToResizeRows = False
             RowHeadersVisible = False
-            SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            ' The view keeps the selection and the cells are coloured from it; the control's own
+            ' selection is one cell, drawn like its row.
+            SelectionMode = DataGridViewSelectionMode.CellSelect
+            MultiSelect = False
             BackgroundColor = SystemColors.Window
         End Sub
 
@@ -74,18 +76,6 @@ Namespace DevExpress.XtraGrid
             End Set
         End Property
 
-        Public ReadOnly Property FocusedView As BaseView
-            Get
-                Return _mainView
-            End Get
-        End Property
-
-        Public ReadOnly Property DefaultView As BaseView
-            Get
-                Return _mainView
-            End Get
-        End Property
-
         ''' <summary>Puts the control into a split container at its place; the container is returned.</summary>
         Public Function CreateSplitContainer() As GridSplitContainer
             Dim container As New GridSplitContainer With {.Bounds = Bounds, .Dock = Dock, .Anchor = Anchor, .Grid = Me}
@@ -102,19 +92,6 @@ Namespace DevExpress.XtraGrid
 
         Public Sub RefreshDataSource()
             If _mainView IsNot Nothing Then _mainView.RefreshData()
-        End Sub
-
-        Public Sub ForceInitialize()
-            If _mainView IsNot Nothing AndAlso _mainView.DataList Is Nothing Then _mainView.BindToSource()
-        End Sub
-
-        Public Sub BeginUpdate()
-            SuspendLayout()
-        End Sub
-
-        Public Sub EndUpdate()
-            ResumeLayout()
-            RefreshDataSource()
         End Sub
 
         Private ReadOnly Property View As ColumnView
@@ -139,7 +116,6 @@ Namespace DevExpress.XtraGrid
                 If v IsNot Nothing Then
                     Dim gv = TryCast(v, GridView)
                     If gv IsNot Nothing Then AutoSizeColumnsMode = If(gv.OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
-                    MultiSelect = v.IsMultiSelect
                     If v.KeepsSelectionOnFocus Then
                         _selectorColumn.Tag = v.SelectorColumn
                         MyBase.Columns.Add(_selectorColumn)
@@ -155,14 +131,13 @@ Namespace DevExpress.XtraGrid
                         c.SortMode = DataGridViewColumnSortMode.Programmatic
                         If col.SortOrder = Data.ColumnSortOrder.Ascending Then c.HeaderCell.SortGlyphDirection = SortOrder.Ascending
                         If col.SortOrder = Data.ColumnSortOrder.Descending Then c.HeaderCell.SortGlyphDirection = SortOrder.Descending
-                        c.ReadOnly = Not v.CanEdit(col)
-                        ApplyStyle(col.AppearanceCell, c.DefaultCellStyle)
-                        MyBase.Columns.Add(c)
+                                MyBase.Columns.Add(c)
                     Next
                     For Each c As DataGridViewColumn In MyBase.Columns
                         Dim col = TryCast(c.Tag, GridColumn)
                         If c Is _selectorColumn OrElse (col IsNot Nothing AndAlso col.Fixed = FixedStyle.Left) Then c.Frozen = True
                     Next
+                    SyncReadOnly()
                 End If
             Finally
                 Syncing = False
@@ -175,10 +150,17 @@ Namespace DevExpress.XtraGrid
             Dim v = View
             Syncing = True
             Try
+                _totals.Clear()
                 Dim count = If(v Is Nothing OrElse MyBase.Columns.Count = 0, 0, v.RowCount)
-                If count < RowCount Then ClearSelection()
-                If RowCount <> count Then
-                    If count = 0 Then ClearRows() Else RowCount = count
+                Dim shown = If(HasFooter, count + 1, count)
+                If RowCount <> shown Then
+                    If shown = 0 Then ClearRows() Else RowCount = shown
+                End If
+                If shown > count Then
+                    Dim footer = Rows(count)
+                    footer.ReadOnly = True
+                    footer.DefaultCellStyle.BackColor = SystemColors.Control
+                    footer.DefaultCellStyle.Font = New Font(Font, FontStyle.Bold)
                 End If
                 If v IsNot Nothing AndAlso count > 0 Then
                     Dim h = v.FocusedRowHandle
@@ -191,12 +173,6 @@ Namespace DevExpress.XtraGrid
                             End Try
                         End If
                     End If
-                    For Each r In SelectedRows.Cast(Of DataGridViewRow).ToList()
-                        If Not v.IsRowSelected(r.Index) Then r.Selected = False
-                    Next
-                    For Each h In v.GetSelectedRows()
-                        If Not Rows(h).Selected Then Rows(h).Selected = True
-                    Next
                 End If
                 Invalidate()
             Finally
@@ -204,20 +180,8 @@ Namespace DevExpress.XtraGrid
             End Try
         End Sub
 
-        ''' <summary>Drops the shown rows, unselecting them first (Mono's control fails to drop
-        ''' selected rows).</summary>
         Private Sub ClearRows()
-            ClearSelection()
-            CurrentCell = Nothing
             Rows.Clear()
-        End Sub
-
-        Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing Then
-                Syncing = True
-                ClearRows()
-            End If
-            MyBase.Dispose(disposing)
         End Sub
 
         Private Function FirstShownColumn() As Integer
@@ -230,7 +194,14 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnCellValueNeeded(e As DataGridViewCellValueEventArgs)
             MyBase.OnCellValueNeeded(e)
             Dim v = View
-            If v Is Nothing OrElse e.RowIndex >= v.RowCount Then Return
+            If v Is Nothing Then Return
+            If e.RowIndex >= v.RowCount Then
+                Dim total = ColumnAt(e.ColumnIndex)
+                If total Is Nothing OrElse total Is v.SelectorColumn Then Return
+                If Not _totals.ContainsKey(total) Then _totals(total) = String.Join("  ", total.Summary.Select(Function(s) s.GetDisplayText()))
+                e.Value = _totals(total)
+                Return
+            End If
             If MyBase.Columns(e.ColumnIndex) Is _selectorColumn Then
                 e.Value = v.IsRowSelected(e.RowIndex)
                 Return
@@ -248,13 +219,8 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnCellValuePushed(e As DataGridViewCellValueEventArgs)
             MyBase.OnCellValuePushed(e)
             Dim v = View
-            If v Is Nothing Then Return
-            If MyBase.Columns(e.ColumnIndex) Is _selectorColumn Then
-                If CBool(e.Value) Then v.SelectRow(e.RowIndex) Else v.UnselectRow(e.RowIndex)
-                Return
-            End If
             Dim col = ColumnAt(e.ColumnIndex)
-            If col Is Nothing Then Return
+            If v Is Nothing OrElse col Is Nothing OrElse col Is v.SelectorColumn Then Return
             Dim value As Object = e.Value
             Dim t = col.ColumnType
             If value Is Nothing OrElse (TypeOf value Is String AndAlso CStr(value) = "" AndAlso t IsNot GetType(String)) Then
@@ -265,38 +231,95 @@ Namespace DevExpress.XtraGrid
             v.SetRowCellValue(e.RowIndex, col, value)
         End Sub
 
+        ''' <summary>Typing in a cell's editor raises CellValueChanging with the text typed so far.</summary>
+        Protected Overrides Sub OnEditingControlShowing(e As DataGridViewEditingControlShowingEventArgs)
+            MyBase.OnEditingControlShowing(e)
+            If _editor IsNot Nothing Then RemoveHandler _editor.TextChanged, AddressOf EditorTextChanged
+            _editor = e.Control
+            AddHandler _editor.TextChanged, AddressOf EditorTextChanged
+        End Sub
+
+        Private _editor As Control
+
+        Private Sub EditorTextChanged(sender As Object, e As EventArgs)
+            If sender Is EditingControl AndAlso CurrentCell IsNot Nothing Then RaiseChanging(CType(sender, Control).Text)
+        End Sub
+
+        Private Sub RaiseChanging(value As Object)
+            Dim v = View
+            Dim col = ColumnAt(CurrentCell.ColumnIndex)
+            If v IsNot Nothing AndAlso col IsNot Nothing AndAlso col IsNot v.SelectorColumn AndAlso CurrentCell.RowIndex < v.RowCount Then
+                v.RaiseCellValueChanging(New CellValueChangedEventArgs(CurrentCell.RowIndex, col, value))
+            End If
+        End Sub
+
+        ''' <summary>A check box cell raises CellValueChanging and commits at once, as a click on it does.</summary>
         Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)
             MyBase.OnCurrentCellDirtyStateChanged(e)
-            ' A check box cell commits at once, as a click on it does.
-            If IsCurrentCellDirty AndAlso TypeOf CurrentCell Is DataGridViewCheckBoxCell Then CommitEdit(DataGridViewDataErrorContexts.Commit)
+            If Not IsCurrentCellDirty OrElse Not TypeOf CurrentCell Is DataGridViewCheckBoxCell Then Return
+            RaiseChanging(CurrentCell.EditedFormattedValue)
+            If IsCurrentCellDirty Then CommitEdit(DataGridViewDataErrorContexts.Commit)
         End Sub
+
+        ''' <summary>Makes the shown columns editable as the view and its columns allow.</summary>
+        Friend Sub SyncReadOnly()
+            Dim v = View
+            If v Is Nothing Then Return
+            For Each c As DataGridViewColumn In MyBase.Columns
+                Dim col = TryCast(c.Tag, GridColumn)
+                If col IsNot Nothing AndAlso col IsNot v.SelectorColumn Then c.ReadOnly = Not v.CanEdit(col)
+            Next
+        End Sub
+
+        ''' <summary>A cell of a row changed: the row and the footer's totals are drawn again.</summary>
+        Friend Sub CellChanged(rowHandle As Integer)
+            _totals.Clear()
+            If rowHandle >= 0 AndAlso rowHandle < RowCount Then InvalidateRow(rowHandle)
+            If HasFooter Then InvalidateRow(RowCount - 1)
+        End Sub
+
+        ''' <summary>The footer is one more row after the view's rows, holding the columns' totals,
+        ''' when the view shows its footer and a shown column has a total.</summary>
+        Private ReadOnly Property HasFooter As Boolean
+            Get
+                Dim gv = TryCast(View, GridView)
+                Return gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter AndAlso MyBase.Columns.Cast(Of DataGridViewColumn).Any(Function(c) TypeOf c.Tag Is GridColumn AndAlso CType(c.Tag, GridColumn).Summary.Count > 0)
+            End Get
+        End Property
+
+        Private ReadOnly _totals As New Dictionary(Of GridColumn, String)
 
         Protected Overrides Sub OnCurrentCellChanged(e As EventArgs)
             MyBase.OnCurrentCellChanged(e)
             Dim v = View
-            If Syncing OrElse v Is Nothing OrElse CurrentCell Is Nothing Then Return
+            If Syncing OrElse v Is Nothing OrElse CurrentCell Is Nothing OrElse CurrentCell.RowIndex >= v.RowCount Then Return
             v.FocusCell(CurrentCell.RowIndex, ColumnAt(CurrentCell.ColumnIndex))
         End Sub
 
-        Protected Overrides Sub OnSelectionChanged(e As EventArgs)
-            MyBase.OnSelectionChanged(e)
-            Dim v = View
-            If Syncing OrElse v Is Nothing Then Return
-            ' In check-box selection only the check boxes select; the rows show that selection again.
-            If v.KeepsSelectionOnFocus Then
-                SyncRows()
-                Return
-            End If
-            v.SetSelection(SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Index))
-        End Sub
-
-        ''' <summary>A right click focuses the row under the mouse, as a left click does.</summary>
+        ''' <summary>A mouse press on a row: Ctrl adds or removes the row, Shift selects up to it
+        ''' (multi-select), a click on the check box column checks or unchecks it; a right click
+        ''' focuses the row as a left click does.</summary>
         Protected Overrides Sub OnCellMouseDown(e As DataGridViewCellMouseEventArgs)
-            MyBase.OnCellMouseDown(e)
             Dim v = View
-            If v IsNot Nothing AndAlso e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.RowIndex < v.RowCount Then
-                v.FocusCell(e.RowIndex, ColumnAt(e.ColumnIndex))
+            If v IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso e.RowIndex < v.RowCount Then
+                Dim row = e.RowIndex
+                If e.Button = MouseButtons.Left AndAlso e.ColumnIndex >= 0 AndAlso MyBase.Columns(e.ColumnIndex) Is _selectorColumn Then
+                    If v.IsRowSelected(row) Then v.UnselectRow(row) Else v.SelectRow(row)
+                ElseIf v.IsMultiSelect AndAlso Not v.KeepsSelectionOnFocus AndAlso (ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0 Then
+                    v.KeepSelectionOnNextFocus = True
+                    If (ModifierKeys And Keys.Shift) <> 0 AndAlso v.FocusedRowHandle >= 0 Then
+                        For h = Math.Min(row, v.FocusedRowHandle) To Math.Max(row, v.FocusedRowHandle)
+                            v.SelectRow(h)
+                        Next
+                    ElseIf v.IsRowSelected(row) Then
+                        v.UnselectRow(row)
+                    Else
+                        v.SelectRow(row)
+                    End If
+                End If
+                If e.Button = MouseButtons.Right Then v.FocusCell(row, ColumnAt(e.ColumnIndex))
             End If
+            MyBase.OnCellMouseDown(e)
         End Sub
 
         Protected Overrides Sub OnCellMouseClick(e As DataGridViewCellMouseEventArgs)
@@ -327,7 +350,7 @@ Namespace DevExpress.XtraGrid
             If gv Is Nothing OrElse col Is Nothing OrElse col Is gv.SelectorColumn Then Return
             If e.Button = MouseButtons.Right Then
                 gv.ShowMenu(GridMenuType.Column, col, PointToClient(MousePosition))
-            ElseIf e.Button = MouseButtons.Left AndAlso gv.OptionsCustomization.AllowSort AndAlso col.OptionsColumn.AllowSort <> Utils.DefaultBoolean.False Then
+            ElseIf e.Button = MouseButtons.Left AndAlso col.OptionsColumn.AllowSort <> Utils.DefaultBoolean.False Then
                 gv.SortByClick(col)
             End If
         End Sub
@@ -376,8 +399,14 @@ Namespace DevExpress.XtraGrid
             If gv Is Nothing OrElse e.RowIndex < 0 OrElse e.RowIndex >= gv.RowCount Then Return
             Dim col = ColumnAt(e.ColumnIndex)
             Dim a = gv.GetRowAppearance(e.RowIndex)
-            gv.RaiseRowCellStyle(New RowCellStyleEventArgs(e.RowIndex, col, a, If(col Is Nothing, Nothing, gv.GetRowCellValue(e.RowIndex, col))))
+            gv.RaiseRowCellStyle(New RowCellStyleEventArgs(e.RowIndex, col, a))
             ApplyStyle(a, e.CellStyle)
+            If gv.IsRowSelected(e.RowIndex) Then
+                e.CellStyle.BackColor = SystemColors.Highlight
+                e.CellStyle.ForeColor = SystemColors.HighlightText
+            End If
+            e.CellStyle.SelectionBackColor = e.CellStyle.BackColor
+            e.CellStyle.SelectionForeColor = e.CellStyle.ForeColor
         End Sub
 
         ''' <summary>CustomDrawCell handlers may draw the cell themselves (Handled), or change its
@@ -385,18 +414,23 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
             MyBase.OnCellPainting(e)
             Dim gv = TryCast(View, GridView)
+            If gv IsNot Nothing AndAlso e.RowIndex >= gv.RowCount AndAlso e.ColumnIndex >= 0 AndAlso MyBase.Columns(e.ColumnIndex) Is _selectorColumn Then
+                e.PaintBackground(e.ClipBounds, False)
+                e.Handled = True
+                Return
+            End If
             Dim col = ColumnAt(e.ColumnIndex)
             If e.Handled OrElse gv Is Nothing OrElse col Is Nothing OrElse e.RowIndex < 0 OrElse e.RowIndex >= gv.RowCount OrElse Not gv.HasCustomDrawCell Then Return
             Dim a As New Utils.AppearanceObject
             a.BackColor = e.CellStyle.BackColor : a.ForeColor = e.CellStyle.ForeColor : a.Font = e.CellStyle.Font
             a.Options.UseBackColor = False : a.Options.UseForeColor = False : a.Options.UseFont = False
             Dim text = If(TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn, Nothing, gv.GetRowCellDisplayText(e.RowIndex, col))
-            Dim args As New RowCellCustomDrawEventArgs(e.Graphics, e.CellBounds, a, e.RowIndex, col, gv.GetRowCellValue(e.RowIndex, col), text)
+            Dim args As New RowCellCustomDrawEventArgs(e.Graphics, e.CellBounds, a, e.RowIndex, col, text)
             gv.RaiseCustomDrawCell(args)
             If args.Handled Then
                 e.Handled = True
             ElseIf text IsNot Nothing AndAlso (args.DisplayText <> text OrElse a.Options.UseBackColor OrElse a.Options.UseForeColor OrElse a.Options.UseFont) Then
-                Dim selected = (e.State And DataGridViewElementStates.Selected) <> 0
+                Dim selected = gv.IsRowSelected(e.RowIndex)
                 Using back As New SolidBrush(If(selected, e.CellStyle.SelectionBackColor, If(a.Options.UseBackColor, a.BackColor, e.CellStyle.BackColor)))
                     e.Graphics.FillRectangle(back, e.CellBounds)
                 End Using
@@ -458,7 +492,6 @@ Namespace DevExpress.XtraGrid
     ''' <summary>A level of a master-detail grid: the relation name and the view that shows it.</summary>
     Public Class GridLevelNode
         Public Property RelationName As String
-        Public Property LevelTemplate As BaseView
         Public ReadOnly Property Nodes As New GridLevelNodeCollection
     End Class
 

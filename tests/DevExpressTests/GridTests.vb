@@ -57,9 +57,10 @@ Public Class GridTests
                      Assert.Equal(4, f.Grid.RowCount)
                      Assert.Equal("Bag", f.Grid.Rows(2).Cells(0).Value)
 
-                     Dim focus As New List(Of FocusedRowChangedEventArgs), changed As New List(Of CellValueChangedEventArgs)
+                     Dim focus As New List(Of FocusedRowChangedEventArgs), changed As New List(Of CellValueChangedEventArgs), changing As New List(Of Object)
                      AddHandler v.FocusedRowChanged, Sub(s, e) focus.Add(e)
                      AddHandler v.CellValueChanged, Sub(s, e) changed.Add(e)
+                     AddHandler v.CellValueChanging, Sub(s, e) changing.Add(e.Value)
                      v.FocusedRowHandle = 2
                      Assert.Equal(2, f.Grid.CurrentCell.RowIndex)
                      Assert.Same(f.Table.Rows(2), CType(v.GetFocusedRow(), DataRowView).Row)
@@ -71,11 +72,13 @@ Public Class GridTests
                      Assert.Equal(3, focus(1).FocusedRowHandle)
                      f.Grid.BeginEdit(True)
                      f.Grid.EditingControl.Text = "7"
+                     Assert.Equal("7", changing.Last())
+                     Assert.Empty(changed)
                      Assert.True(f.Grid.EndEdit())
                      Assert.Equal(7, f.Table.Rows(3)("Qty"))
                      Assert.Equal("Qty", changed.Single().Column.FieldName)
 
-                     v.SetRowCellValue(1, "Qty", 9)
+                     v.SetRowCellValue(1, v.Columns("Qty"), 9)
                      Assert.Equal(9, f.Table.Rows(1)("Qty"))
                      Assert.Equal(9, changed(1).Value)
 
@@ -119,7 +122,6 @@ Public Class GridTests
                      v.SelectRow(0) : v.SelectRow(2)
                      v.FocusedRowHandle = 1
                      Assert.Equal({0, 2}, v.GetSelectedRows())
-                     Assert.True(f.Grid.Rows(2).Selected)
                      ' the check box column comes first and shows the selection; the user's moves keep it
                      Assert.Equal(True, f.Grid.Rows(0).Cells(0).Value)
                      Assert.Equal(True, v.GetRowCellValue(2, "DX$CheckboxSelectorColumn"))
@@ -157,6 +159,27 @@ Public Class GridTests
                      End Using
                      Assert.Equal({"Total_Custom", "Name", "Price"}, v.VisibleColumns.Select(Function(c) c.FieldName).ToArray())
                      Assert.Equal(12D, v.GetRowCellValue(1, "Total_Custom"))
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FooterTotalFollowsTheRowsAndEditableSwitchesAtOnce()
+        WithGrid(Sub(f)
+                     Dim v = f.View
+                     v.OptionsView.ShowFooter = True
+                     v.Columns("Qty").Summary.Add(DevExpress.Data.SummaryItemType.Sum, "Qty", "SUM = {0}")
+                     Assert.Equal(5, f.Grid.RowCount)
+                     Assert.Equal("SUM = 11", f.Grid.Rows(4).Cells(1).Value)
+                     v.SetRowCellValue(0, v.Columns("Qty"), 10)
+                     Assert.Equal("SUM = 18", f.Grid.Rows(4).Cells(1).Value)
+                     v.FindFilterText = "Bag"
+                     Assert.Equal("SUM = 5", f.Grid.Rows(1).Cells(1).Value)
+                     Assert.Equal(1, v.DataRowCount)
+
+                     v.OptionsBehavior.Editable = False
+                     Assert.True(f.Grid.Columns(1).ReadOnly)
+                     v.OptionsBehavior.Editable = True
+                     Assert.False(f.Grid.Columns(1).ReadOnly)
                  End Sub)
     End Sub
 End Class
