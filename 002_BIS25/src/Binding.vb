@@ -368,9 +368,9 @@ Public Class Binding
         ' SupplierIn and SupplierTypeIn are bare conditions, so " AND " is put in front to join
         ' them after IsSuspended=0. Any other filter method adds nothing, and every non-suspended
         ' supplier is listed.
-        If SQL.LoginRole.FilterSupplierMethodNo = ZENTAVIO.AlriVio.Objects.FilterSupplierMethod.InUserSupplier Then
+        If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
             WhereSupplier = " AND " & SQL.SupplierIn
-        ElseIf SQL.LoginRole.FilterSupplierMethodNo = ZENTAVIO.AlriVio.Objects.FilterSupplierMethod.InUserSupplierType Then
+        ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
             WhereSupplier = " AND " & SQL.SupplierTypeIn
         End If
         If SupplierNo <> "" Then
@@ -405,11 +405,11 @@ Public Class Binding
 
             Dim ListSupplier As List(Of Supplier) = Nothing
 
-            If SQL.LoginRole.FilterSupplierMethodNo = ZENTAVIO.AlriVio.Objects.FilterSupplierMethod.InUserSupplier Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 ' The role filter is applied in memory against SQL.LoginRoleSupplier, together
                 ' with IsSuspended = 0.
                 ListSupplier = (From p In Supplier Where p.IsSuspended = 0 AndAlso (From r As RoleSupplier In SQL.LoginRoleSupplier Select r.SupplierNo).Contains(p.SupplierNo) Select p).ToList
-            ElseIf SQL.LoginRole.FilterSupplierMethodNo = ZENTAVIO.AlriVio.Objects.FilterSupplierMethod.InUserSupplierType Then
+            ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 ListSupplier = (From p In Supplier Where p.IsSuspended = 0 AndAlso (From r As RoleSupplierType In SQL.LoginRoleSupplierType Select r.SupplierTypeNo).Contains(p.SupplierTypeNo) Select p).ToList
             Else 'tanpa pembatasan 
                 ListSupplier = New List(Of Supplier)
@@ -427,9 +427,9 @@ Public Class Binding
         Else
             ' Reassigning the Supplier parameter changes only the local variable. ToList builds a
             ' new list, so the caller's list is left as passed.
-            If SQL.LoginRole.FilterSupplierMethodNo = ZENTAVIO.AlriVio.Objects.FilterSupplierMethod.InUserSupplier Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Supplier = (From p In Supplier Where p.IsSuspended = 0 AndAlso (From r As RoleSupplier In SQL.LoginRoleSupplier Select r.SupplierNo).Contains(p.SupplierNo) Select p).ToList
-            ElseIf SQL.LoginRole.FilterSupplierMethodNo = ZENTAVIO.AlriVio.Objects.FilterSupplierMethod.InUserSupplierType Then
+            ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Supplier = (From p In Supplier Where p.IsSuspended = 0 AndAlso (From r As RoleSupplierType In SQL.LoginRoleSupplierType Select r.SupplierTypeNo).Contains(p.SupplierTypeNo) Select p).ToList
             Else
                 Supplier = (From p In Supplier Where p.IsSuspended = 0 Select p).ToList
@@ -449,7 +449,7 @@ Public Class Binding
             Dim WhereSupplierType As String = ""
             ' Here SupplierTypeIn is the whole WHERE text, so no " AND " is added. Without the
             ' type filter, empty text is passed.
-            If SQL.LoginRole.FilterSupplierMethodNo = ZENTAVIO.AlriVio.Objects.FilterSupplierMethod.InUserSupplierType Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 WhereSupplierType = SQL.SupplierTypeIn
             End If
             cb.DataSource = SQL.SelectTable(Of SupplierType)(WhereSupplierType)
@@ -457,7 +457,7 @@ Public Class Binding
         Else
             ' A supplied list is still narrowed by the role's supplier types; under any other
             ' filter method it is bound as given.
-            If SQL.LoginRole.FilterSupplierMethodNo = ZENTAVIO.AlriVio.Objects.FilterSupplierMethod.InUserSupplierType Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 cb.DataSource = (From p In SupplierList Where (From q As RoleSupplierType In SQL.LoginRoleSupplierType Select q.SupplierTypeNo).Contains(p.SupplierTypeNo) Select p).ToList
             Else
                 cb.DataSource = SupplierList
@@ -599,9 +599,9 @@ Public Class Binding
         If ProNo <> "" Then
             Dim ListProduct As List(Of Product) = Nothing
 
-            If SQL.LoginRole.FilterProductMethodNo = ZENTAVIO.AlriVio.Objects.FilterProductMethod.InUserProduct Then
+            If SQL.LoginRole.FilterProductMethodNo = EnumFilterMethods.FilterByDetails Then
                 ListProduct = (From p In ProductList Where p.IsSuspended = 0 AndAlso p.TotalChild = 0 AndAlso (From r As RoleProduct In SQL.LoginRoleProduct Select r.ProductNo).Contains(p.ProductNo) Select p).ToList
-            ElseIf SQL.LoginRole.FilterProductMethodNo = ZENTAVIO.AlriVio.Objects.FilterProductMethod.InUserCategory Then
+            ElseIf SQL.LoginRole.FilterProductMethodNo = EnumFilterMethods.FilterByCategory Then
                 ListProduct = (From p In ProductList Where p.IsSuspended = 0 AndAlso p.TotalChild = 0 AndAlso Not p.CategoryNo Is Nothing AndAlso (From r As RoleCategory In SQL.LoginRoleCategory Select r.CategoryNo).Contains(p.CategoryNo) Select p).ToList
             Else 'tanpa pembatasan 
                 ListProduct = New List(Of Product)
@@ -644,11 +644,11 @@ Public Class Binding
 
         ' Under the category filter, products with no CategoryNo are dropped. Other filter methods
         ' leave the list as it is.
-        If FilterProduk = ZENTAVIO.AlriVio.Objects.FilterProductMethod.InUserProduct Then
+        If FilterProduk = EnumFilterMethods.FilterByDetails Then
             'Filter produk yang bisa di lihat oleh user
             Productlist = (From p In Productlist Where (From r As RoleProduct In SQL.LoginRoleProduct Select r.ProductNo).Contains(p.ProductNo) Select p).ToList
 
-        ElseIf FilterProduk = ZENTAVIO.AlriVio.Objects.FilterProductMethod.InUserCategory Then
+        ElseIf FilterProduk = EnumFilterMethods.FilterByCategory Then
             'Berdasarkan Category
 
             Productlist = (From p In Productlist Where Not p.CategoryNo Is Nothing AndAlso (From r As RoleCategory In SQL.LoginRoleCategory Select r.CategoryNo).Contains(p.CategoryNo) Select p).ToList
@@ -688,9 +688,9 @@ Public Class Binding
 
         ' Only leaf, non-suspended products of the given ProductTypeNo are kept, further narrowed
         ' by the role's filter method.
-        If SQL.LoginRole.FilterProductMethodNo = ZENTAVIO.AlriVio.Objects.FilterProductMethod.InUserProduct Then
+        If SQL.LoginRole.FilterProductMethodNo = EnumFilterMethods.FilterByDetails Then
             cb.DataSource = (From p In productlist Where p.IsSuspended = 0 AndAlso p.TotalChild = 0 AndAlso p.ProductTypeNo = Type AndAlso (From r As RoleProduct In SQL.LoginRoleProduct Select r.ProductNo).Contains(p.ProductNo) Select p).ToList
-        ElseIf SQL.LoginRole.FilterProductMethodNo = ZENTAVIO.AlriVio.Objects.FilterProductMethod.InUserCategory Then
+        ElseIf SQL.LoginRole.FilterProductMethodNo = EnumFilterMethods.FilterByCategory Then
             cb.DataSource = (From p In productlist Where p.IsSuspended = 0 AndAlso p.TotalChild = 0 AndAlso p.ProductTypeNo = Type AndAlso Not p.CategoryNo Is Nothing AndAlso (From r As RoleCategory In SQL.LoginRoleCategory Select r.CategoryNo).Contains(p.CategoryNo) Select p).ToList
         Else
             cb.DataSource = (From p In productlist Where p.IsSuspended = 0 AndAlso p.TotalChild = 0 AndAlso p.ProductTypeNo = Type Select p).ToList
@@ -729,9 +729,9 @@ Public Class Binding
         Dim WhereCustomer As String = ""
         ' This is the same rule as for suppliers: the role's customer filter is a bare condition
         ' joined with " AND " after IsSuspended=0.
-        If SQL.LoginRole.FilterCustomerMethodNo = ZENTAVIO.AlriVio.Objects.FilterCustomerMethod.InUserCustomer Then
+        If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
             WhereCustomer = " AND " & SQL.CustomerIn
-        ElseIf SQL.LoginRole.FilterCustomerMethodNo = ZENTAVIO.AlriVio.Objects.FilterCustomerMethod.InUserCustomerType Then
+        ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
             WhereCustomer = " AND " & SQL.CustomerTypeIn
         End If
         If CustomerNo <> "" Then
@@ -762,9 +762,9 @@ Public Class Binding
         If CustNo <> "" Then
             Dim ListCustomer As List(Of Customer) = Nothing
 
-            If SQL.LoginRole.FilterCustomerMethodNo = ZENTAVIO.AlriVio.Objects.FilterCustomerMethod.InUserCustomer Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 ListCustomer = (From p In CustomerList Where p.IsSuspended = 0 AndAlso (From r As RoleCustomer In SQL.LoginRoleCustomer Select r.CustomerNo).Contains(p.CustomerNo) Select p).ToList
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = ZENTAVIO.AlriVio.Objects.FilterCustomerMethod.InUserCustomerType Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 ListCustomer = (From p In CustomerList Where p.IsSuspended = 0 AndAlso (From r As RoleCustomerType In SQL.LoginRoleCustomerType Select r.CustomerTypeNo).Contains(p.CustomerTypeNo) Select p).ToList
             Else 'tanpa pembatasan 
                 ListCustomer = New List(Of Customer)
@@ -782,9 +782,9 @@ Public Class Binding
         Else
             ' Reassigning CustomerList changes only the local variable; the caller's list stays as
             ' passed.
-            If SQL.LoginRole.FilterCustomerMethodNo = ZENTAVIO.AlriVio.Objects.FilterCustomerMethod.InUserCustomer Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 CustomerList = (From p In CustomerList Where p.IsSuspended = 0 AndAlso (From r As RoleCustomer In SQL.LoginRoleCustomer Select r.CustomerNo).Contains(p.CustomerNo) Select p).ToList
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = ZENTAVIO.AlriVio.Objects.FilterCustomerMethod.InUserCustomerType Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 CustomerList = (From p In CustomerList Where p.IsSuspended = 0 AndAlso (From r As RoleCustomerType In SQL.LoginRoleCustomerType Select r.CustomerTypeNo).Contains(p.CustomerTypeNo) Select p).ToList
             Else
                 CustomerList = (From p In CustomerList Where p.IsSuspended = 0 Select p).ToList
@@ -989,14 +989,14 @@ Public Class Binding
             Dim WhereCustomerType As String = ""
             ' Here CustomerTypeIn is the whole WHERE text, so no " AND " is added. Without the
             ' type filter, empty text is passed.
-            If SQL.LoginRole.FilterCustomerMethodNo = ZENTAVIO.AlriVio.Objects.FilterCustomerMethod.InUserCustomerType Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 WhereCustomerType = SQL.CustomerTypeIn
             End If
             cb.DataSource = SQL.SelectTable(Of CustomerType)(WhereCustomerType)
         Else
             ' A supplied list is narrowed by the role's customer types only under that filter
             ' method.
-            If SQL.LoginRole.FilterCustomerMethodNo = ZENTAVIO.AlriVio.Objects.FilterCustomerMethod.InUserCustomerType Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 cb.DataSource = (From p In CustomerType Where (From q As RoleCustomerType In SQL.LoginRoleCustomerType Select q.CustomerTypeNo).Contains(p.CustomerTypeNo) Select p).ToList
             Else
                 cb.DataSource = CustomerType

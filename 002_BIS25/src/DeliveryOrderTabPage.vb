@@ -17,9 +17,9 @@ Public Class DeliveryOrderTabPage
         Dim filter = ""
         ' Only the InList and InTypeOfCustomerList methods restrict customers. Any other method
         ' leaves the filter empty, so every customer's orders are listed.
-        If SQL.LoginRole.FilterCustomerMethodNo = ZENTAVIO.AlriVio.FilterCustomerMethod.InList Then
+        If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
             filter = " WHERE " & SQL.CustomerIn
-        ElseIf SQL.LoginRole.FilterCustomerMethodNo = ZENTAVIO.AlriVio.FilterCustomerMethod.InTypeOfCustomerList Then
+        ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
             filter = " WHERE " & SQL.CustomerTypeIn
         End If
 

@@ -391,7 +391,7 @@ Partial Public Class FilterReportForm
                 ' GlobalModule.SQL.CustomerTypeIn. Otherwise the empty condition declared above is
                 ' passed on unchanged. The Retur_Per_Pelanggan branch repeats this check, so keep
                 ' the two in step.
-                If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = CInt(FilterCustomerMethod.CustomerTypeIn) Then
+                If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = CInt(EnumFilterMethods.FilterByCategory) Then
                     condSelect = GlobalModule.SQL.CustomerTypeIn
                 End If
 
@@ -442,7 +442,7 @@ Partial Public Class FilterReportForm
                 ' This is the same role check as in the Penjualan_Per_Produk branch. The two must
                 ' give the same list for the same login role.
                 Dim condSelect = ""
-                If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = CInt(FilterCustomerMethod.CustomerTypeIn) Then
+                If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = CInt(EnumFilterMethods.FilterByCategory) Then
                     condSelect = GlobalModule.SQL.CustomerTypeIn
                 End If
                 chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of CustomerType)(condSelect, -1, "")

@@ -29,9 +29,9 @@ Public Class HistoryPointTabPage
             ' Stays empty for every filter method other than the two below, so those roles load
             ' all records unfiltered.
             Dim WhereCustomer As String = ""
-            If (GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = FilterCustomerMethod.FilterCustomerByIDChild) Then
+            If (GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails) Then
                 WhereCustomer = " WHERE " & GlobalModule.SQL.CustomerIn
-            ElseIf (GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = FilterCustomerMethod.FilterCustomerByTypeOfUser) Then
+            ElseIf (GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory) Then
                 WhereCustomer = " WHERE " & GlobalModule.SQL.CustomerTypeIn
             End If
             GridControl1.DataSource = GlobalModule.SQL.SelectInherit(DbDataTypeDefinition.HistoryPoint, WhereCustomer, False)

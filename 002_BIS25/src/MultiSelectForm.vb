@@ -128,9 +128,9 @@ Public Class MultiSelectForm
             If SQL.HasOtherModule(38, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             ' The role's supplier filter adds a list restriction or a type restriction. Any other
             ' method adds nothing.
-            If SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.SupplierIn
-            ElseIf SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
             Dim ds As DataTable = SQL.SelectInherit(15, Where, False)
@@ -138,9 +138,9 @@ Public Class MultiSelectForm
         ElseIf _Types = BrowseTypes.PI Then
             Dim Where As String = " WHERE " & DbTable.Purchase & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "'"
             If SQL.HasOtherModule(39, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            If SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.SupplierIn
-            ElseIf SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
             Dim ds As DataTable = SQL.SelectInherit(7, Where, False)
@@ -149,9 +149,9 @@ Public Class MultiSelectForm
             ' Unlike the Purchase branch, this one also requires IsUpdateQtyReceived=0 and never
             ' adds the Hasvalidate condition.
             Dim Where As String = " WHERE " & DbTable.Purchase & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "' AND " & DbColumns.IsFullReceived & "=0 AND " & DbColumns.IsUpdateQtyReceived & "=0"
-            If SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.SupplierIn
-            ElseIf SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
             Dim ds As DataTable = SQL.SelectInherit(7, Where, False)
@@ -160,9 +160,9 @@ Public Class MultiSelectForm
             ' There is no supplier condition here, so rows from every supplier are listed and only
             ' the role filter narrows them.
             Dim Where As String = " WHERE " & DbColumns.IsFullReceived & "=0 AND " & DbColumns.IsUpdateQtyReceived & "=0"
-            If SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.SupplierIn
-            ElseIf SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
             Dim ds As DataTable = SQL.SelectInherit(7, Where, False)
@@ -171,9 +171,9 @@ Public Class MultiSelectForm
             ' Only SOs in the Approved or PartialReceived status are offered.
             Dim Where As String = " WHERE " & DbTable.SalesOrder & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "' AND " & DbColumns.SOStatusNo & " IN (" & SOStatus.Approved.ToString & "," & SOStatus.PartialReceived.ToString & ")"
             If SQL.HasOtherModule(41, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            If SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
 
@@ -181,9 +181,9 @@ Public Class MultiSelectForm
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.ReceivedItems Then
             Dim Where As String = " WHERE " & DbTable.ReceivedItem & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "' AND " & DbColumns.IsClosed & "=0"
-            If SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.SupplierIn
-            ElseIf SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
 
@@ -193,9 +193,9 @@ Public Class MultiSelectForm
         ElseIf _Types = BrowseTypes.SI Then
             Dim Where As String = " WHERE " & DbTable.Sales & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "'"
             If SQL.HasOtherModule(42, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            If SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
             Dim ds As DataTable = SQL.SelectInherit(8, Where, False)
@@ -204,9 +204,9 @@ Public Class MultiSelectForm
             ' This is the shipping counterpart of PurchaseInReceiving: not fully shipped,
             ' IsUpdateQtyShipped=0, and no Hasvalidate condition.
             Dim Where As String = " WHERE " & DbTable.Sales & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "' AND " & DbColumns.IsFullShipped & "=0 AND " & DbColumns.IsUpdateQtyShipped & "=0"
-            If SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
             Dim ds As DataTable = SQL.SelectInherit(8, Where, False)
@@ -215,9 +215,9 @@ Public Class MultiSelectForm
             ' There is no customer condition, so only the role filter limits which customers
             ' appear.
             Dim Where As String = " WHERE " & DbColumns.IsFullShipped & "=0 AND " & DbColumns.IsUpdateQtyShipped & "=0"
-            If SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
             Dim ds As DataTable = SQL.SelectInherit(8, Where, False)
@@ -225,9 +225,9 @@ Public Class MultiSelectForm
         ElseIf _Types = BrowseTypes.DeliveryOrder Then
             Dim Where As String = " WHERE " & DbTable.DeliveryOrder & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "' AND " & DbColumns.IsClosed & "=0"
             If SQL.HasOtherModule(44, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            If SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
             Dim ds As DataTable = SQL.SelectInherit(20, Where, False)
@@ -236,18 +236,18 @@ Public Class MultiSelectForm
             ' A down payment is listed only while some amount is left (DPLeft>0) and its cheque is
             ' not void.
             Dim Where As String = " WHERE " & DbTable.SupplierDownPayment & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "' AND " & DbColumns.DPLeft & ">0 AND " & DbColumns.IsChequeVoid & "=0"
-            If SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.SupplierIn
-            ElseIf SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
             Dim ds As DataTable = SQL.SelectInherit(17, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SalesDP Then
             Dim Where As String = " WHERE " & DbTable.CustomerDownPayment & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "' AND " & DbColumns.DPLeft & ">0 AND " & DbColumns.IsChequeVoid & "=0"
-            If SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
             Dim ds As DataTable = SQL.SelectInherit(18, Where, False)
@@ -263,9 +263,9 @@ Public Class MultiSelectForm
         ElseIf _Types = BrowseTypes.SQ Then
             Dim Where As String = " WHERE " & DbTable.SalesQuotation & "." & DbColumns.QuoteStatusNo & " IN(" & SalesQuotationstatus.Approved & "," & SalesQuotationstatus.SOCreated & ") AND " & DbTable.SalesQuotation & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "'"
 
-            If SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
             If SQL.HasOtherModule(40, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
@@ -280,9 +280,9 @@ Public Class MultiSelectForm
             ' The Sales branch excludes fully shipped rows but, unlike SalesInShipping, does not
             ' check IsUpdateQtyShipped.
             Dim Where As String = " WHERE " & DbTable.Sales & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "' AND " & DbColumns.IsFullShipped & "=0"
-            If SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
             If SQL.HasOtherModule(42, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
@@ -291,9 +291,9 @@ Public Class MultiSelectForm
         ElseIf _Types = BrowseTypes.Purchase Then
             Dim Where As String = " WHERE " & DbTable.Purchase & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "' AND " & DbColumns.IsFullReceived & "=0"
 
-            If SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.SupplierIn
-            ElseIf SQL.LoginRole.FilterSupplierMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
             If SQL.HasOtherModule(39, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
@@ -314,9 +314,9 @@ Public Class MultiSelectForm
             ' partially received SO passes, subject to the role filter.
             Dim Where As String = " WHERE " & DbColumns.SOStatusNo & " IN (" & SOStatus.Approved.ToString & "," & SOStatus.PartialReceived.ToString & ") "
             If SQL.HasOtherModule(41, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            If SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.List Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = FilterSearchMethods.Type Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
 

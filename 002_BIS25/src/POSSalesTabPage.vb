@@ -31,9 +31,9 @@ Public Class POSSalesTabPage
             ' The customer restriction comes from the login role. Only the CustomerIn and
             ' CustomerTypeIn methods add a clause; any other method leaves where empty, so the
             ' date range becomes the only condition.
-            If SQL.LoginRole.FilterCustomerMethodNo = LoginRole.FilterCustomerMethod.CustomerIn Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 where = " where " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = LoginRole.FilterCustomerMethod.CustomerTypeIn Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 where = " where " & SQL.CustomerTypeIn
             End If
             If DateCheckBox.Checked = True Then

@@ -237,9 +237,9 @@ Partial Public Class SalesForm
 
         Dim tt = SQL.SelectObject(Of Sales)(DbColumns.SalesID, SalesNoMultiTypeTextBox.Text, "")
         If tt IsNot Nothing Then
-            ' With the OWN_ONLY filter, only invoices created by the logged-in user open. The name
+            ' With the CreatedBy filter, only invoices created by the logged-in user open. The name
             ' match ignores case.
-            If SQL.LoginRole.FilterSalesMethodNo = EnumFilterMethod.OWN_ONLY Then
+            If SQL.LoginRole.FilterSalesMethodNo = EnumFilterSalesMethod.CreatedBy Then
                 If tt.CreatedBy.ToUpper = SQL.LoginUser.UserName.ToUpper Then
                     Status = StatusForm.Edit
                     _EditedObject = tt
