@@ -543,7 +543,7 @@ Public Class ReceivingForm
             Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
             ' Qty can only be typed for Bebas products. For the others it is set from the sum of
             ' the chosen serial numbers' Qty in CellContentClick.
-            If pr.ProductControlTypeNo <> BISFramework.ProductControlTypes.Bebas Then
+            If pr.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 row.Cells(QtyColumn.Index).ReadOnly = True
             Else
                 row.Cells(QtyColumn.Index).ReadOnly = False
@@ -664,7 +664,7 @@ Public Class ReceivingForm
         If e.ColumnIndex = SerialNumberColumn.Index Then
             Dim prd As Product = VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag
             If prd Is Nothing Then Exit Sub
-            If prd.ProductControlTypeNo <> ProductControlTypes.Bebas Then
+            If prd.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 Dim idsn As New SerialNumberForm
                 idsn.Product = prd
                 idsn.IsIn = False
