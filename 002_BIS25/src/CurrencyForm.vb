@@ -60,24 +60,24 @@ Public Class CurrencyForm
 
         ' Lists are bound before any SelectedValue is assigned below, because a value can only be
         ' selected once the list holds it. Only the AR combo is limited to asset accounts.
-        BindAccountToComboBox(DPAccountNoMultiColumnComboBox, MasterDataType.All)
+        BindAccountToComboBox(DPAccountNoMultiColumnComboBox, EnumAccountType.All)
 
-        BindAccountToComboBox(SalesReturnAccountMultiColumnComboBox, MasterDataType.All)
-        BindAccountToComboBox(ForeignExchangeAccountMultiColumnComboBox, MasterDataType.All)
+        BindAccountToComboBox(SalesReturnAccountMultiColumnComboBox, EnumAccountType.All)
+        BindAccountToComboBox(ForeignExchangeAccountMultiColumnComboBox, EnumAccountType.All)
 
-        BindAccountToComboBox(SalesDiscountMultiColumnComboBox, MasterDataType.All)
-        BindAccountToComboBox(PaymentMultiColumnComboBox, MasterDataType.All)
+        BindAccountToComboBox(SalesDiscountMultiColumnComboBox, EnumAccountType.All)
+        BindAccountToComboBox(PaymentMultiColumnComboBox, EnumAccountType.All)
 
-        BindAccountToComboBox(ARAccountMultiColumnComboBox, MasterDataType.Asset)
+        BindAccountToComboBox(ARAccountMultiColumnComboBox, EnumAccountType.AkunPiutang)
 
-        BindAccountToComboBox(FineAccountMultiColumnComboBox, MasterDataType.All)
-        BindAccountToComboBox(FineDiscountAccountMultiColumnComboBox, MasterDataType.All)
+        BindAccountToComboBox(FineAccountMultiColumnComboBox, EnumAccountType.All)
+        BindAccountToComboBox(FineDiscountAccountMultiColumnComboBox, EnumAccountType.All)
 
-        BindAccountToComboBox(PurchaseAccountMultiColumnComboBox, MasterDataType.All)
-        BindAccountToComboBox(PurchaseReturnAccountMultiColumnComboBox, MasterDataType.All)
-        BindAccountToComboBox(PurchaseDiscountAccountMultiColumnComboBox, MasterDataType.All)
+        BindAccountToComboBox(PurchaseAccountMultiColumnComboBox, EnumAccountType.All)
+        BindAccountToComboBox(PurchaseReturnAccountMultiColumnComboBox, EnumAccountType.All)
+        BindAccountToComboBox(PurchaseDiscountAccountMultiColumnComboBox, EnumAccountType.All)
 
-        BindAccountToComboBox(PurchaseDPMultiColumnComboBox, MasterDataType.All)
+        BindAccountToComboBox(PurchaseDPMultiColumnComboBox, EnumAccountType.All)
 
         ' Editing is allowed only when CanUpdate grants it. Account numbers that are Nothing are
         ' skipped, leaving the combo as binding left it.

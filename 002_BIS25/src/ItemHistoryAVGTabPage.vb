@@ -264,23 +264,23 @@ Partial Public Class ItemHistoryAVGTabPage
     ''' </summary>
     Private Sub EdiItemHistory(ite As BISFramework.ItemHistory)
         Select Case ite.SourceNo
-            Case ItemSourceType.Purchase
+            Case EnumSource.Purchase
                 EditPurchaseForm(SQL.SelectObject(Of Purchase)(DbColumns.PurchaseNo, ite.RefNo, ""))
-            Case ItemSourceType.PurchaseReturn
+            Case EnumSource.PurchaseReturn
                 EditPurchaseReturnForm(SQL.SelectObject(Of PurchaseReturn)(DbColumns.PurchaseReturnNo, ite.RefNo, ""))
-            Case ItemSourceType.ProductionResult
+            Case EnumSource.Production
                 EditProductionForm(SQL.SelectObject(Of Production)(DbColumns.ProductionNo, ite.RefNo, ""))
-            Case ItemSourceType.Sales
+            Case EnumSource.Sales
                 EditSalesForm(SQL.SelectObject(Of Sales)(DbColumns.SalesNo, ite.RefNo, ""))
-            Case ItemSourceType.SalesReturn
+            Case EnumSource.SalesReturn
                 EditSalesReturnForm(SQL.SelectObject(Of SalesReturn)(DbColumns.SalesReturnNo, ite.RefNo, ""))
-            Case ItemSourceType.PurchaseAdjustment
+            Case EnumSource.AdjPlus
                 EditAdjustmentForm(SQL.SelectObject(Of Adjustment)(DbColumns.AdjustmentNo, ite.RefNo, ""))
-            Case ItemSourceType.SalesAdjustment
+            Case EnumSource.AdjMin
                 EditAdjustmentForm(SQL.SelectObject(Of Adjustment)(DbColumns.AdjustmentNo, ite.RefNo, ""))
-            Case ItemSourceType.MaterialRelease
+            Case EnumSource.MaterialRelease
                 EditMaterialRelease(SQL.SelectObject(Of MaterialRelease)(DbColumns.MaterialReleaseNo, ite.RefNo, ""))
-            Case ItemSourceType.MaterialResult
+            Case EnumSource.MaterialResult
                 EditMaterialResult(SQL.SelectObject(Of MaterialResult)(DbColumns.MaterialResultNo, ite.RefNo, ""))
         End Select
     End Sub
@@ -581,7 +581,7 @@ Partial Public Class ItemHistoryAVGTabPage
                     End If
                     ' Beginning-balance rows have no purchase price to show, so their BasePrice
                     ' cell is left blank.
-                    If p.SourceNo = ItemSourceType.BegginingBalance Then
+                    If p.SourceNo = EnumSource.OpeningBalance Then
                         If e.Column.FieldName = BISFramework.DbColumns.BasePrice Then
                             e.DisplayText = ""
                         End If
