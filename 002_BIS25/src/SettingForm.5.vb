@@ -713,7 +713,7 @@ Partial Public Class SettingForm
         SWOProsesListBox.DisplayMember = DbColumns.ReportName
         TicketInvoiceListBox.DisplayMember = DbColumns.ReportName
 
-        ' Every list below is filtered by TransactionType, so a template appears only in the list
+        ' Every list below is filtered by InvoiceTemplateTypeNo, so a template appears only in the list
         ' boxes tied to its type. When this list is Nothing or empty, all list boxes stay empty.
         Dim invoices As List(Of InvoiceTemplate) = SQL.AllInvoiceTemplate
 
@@ -723,7 +723,7 @@ Partial Public Class SettingForm
             ' This query-and-fill step repeats for each transaction type below. Types without
             ' templates leave their list box empty.
             Dim salesInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                Where s.TransactionType = InvoiceTransactionType.SalesInvoice
+                                                                Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Sales
                                                                 Select s).ToList
 
 
@@ -733,7 +733,7 @@ Partial Public Class SettingForm
 
 
             Dim purchaseInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                   Where s.TransactionType = InvoiceTransactionType.PurchaseInvoice
+                                                                   Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Purchase
                                                                    Select s).ToList
 
 
@@ -743,7 +743,7 @@ Partial Public Class SettingForm
 
 
             Dim salesReturnInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                      Where s.TransactionType = InvoiceTransactionType.SalesReturnInvoice
+                                                                      Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesReturn
                                                                       Select s).ToList
 
 
@@ -753,7 +753,7 @@ Partial Public Class SettingForm
 
 
             Dim purchaseReturnInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                         Where s.TransactionType = InvoiceTransactionType.PurchaseReturnInvoice
+                                                                         Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.PurchaseReturn
                                                                          Select s).ToList
 
 
@@ -763,7 +763,7 @@ Partial Public Class SettingForm
 
 
             Dim salesProductionList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                   Where s.TransactionType = InvoiceTransactionType.WorkOrder
+                                                                   Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Production
                                                                    Select s).ToList
 
 
@@ -773,7 +773,7 @@ Partial Public Class SettingForm
 
 
             Dim salesSWOInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                   Where s.TransactionType = InvoiceTransactionType.ServiceWorkOrder
+                                                                   Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ServiceWorkOrder
                                                                    Select s).ToList
 
 
@@ -783,7 +783,7 @@ Partial Public Class SettingForm
 
 
             Dim salesDOInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                  Where s.TransactionType = InvoiceTransactionType.DeliveryOrderInvoice
+                                                                  Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesDO
                                                                   Select s).ToList
 
 
@@ -792,7 +792,7 @@ Partial Public Class SettingForm
             End If
 
             Dim fakturPajakInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                      Where s.TransactionType = InvoiceTransactionType.PajakKeluaran
+                                                                      Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.FakturPajak
                                                                       Select s).ToList
 
 
@@ -801,7 +801,7 @@ Partial Public Class SettingForm
             End If
 
             Dim customerDPInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                    Where s.TransactionType = InvoiceTransactionType.CustomerDP
+                                                                    Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.CustomerDP
                                                                     Select s).ToList
 
 
@@ -810,7 +810,7 @@ Partial Public Class SettingForm
             End If
 
             Dim salesQuotationInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                        Where s.TransactionType = InvoiceTransactionType.Quotation
+                                                                        Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesQuotation
                                                                         Select s).ToList
 
 
@@ -820,7 +820,7 @@ Partial Public Class SettingForm
 
 
             Dim salesOrderInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                     Where s.TransactionType = InvoiceTransactionType.SalesOrder
+                                                                     Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesOrder
                                                                      Select s).ToList
 
 
@@ -829,7 +829,7 @@ Partial Public Class SettingForm
             End If
 
             Dim DOInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                             Where s.TransactionType = InvoiceTransactionType.DeliveryOrder
+                                                             Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.DeliveryOrder
                                                              Select s).ToList
 
 
@@ -838,7 +838,7 @@ Partial Public Class SettingForm
             End If
 
             Dim shippingInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                   Where s.TransactionType = InvoiceTransactionType.Shipping
+                                                                   Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Shipping
                                                                    Select s).ToList
 
 
@@ -847,7 +847,7 @@ Partial Public Class SettingForm
             End If
 
             Dim customerPaymentInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                         Where s.TransactionType = InvoiceTransactionType.CustomerPayment
+                                                                         Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.CustomerPayment
                                                                          Select s).ToList
 
 
@@ -856,7 +856,7 @@ Partial Public Class SettingForm
             End If
 
             Dim customerPaymentInstallmentInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                                     Where s.TransactionType = InvoiceTransactionType.CustomerPaymentInstallment
+                                                                                     Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.InstallmentCustomerPayment
                                                                                      Select s).ToList
 
             If customerPaymentInstallmentInvoiceList IsNot Nothing AndAlso customerPaymentInstallmentInvoiceList.Count > 0 Then
@@ -864,7 +864,7 @@ Partial Public Class SettingForm
             End If
 
             Dim supplierDPInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                    Where s.TransactionType = InvoiceTransactionType.SupplierDP
+                                                                    Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SupplierDP
                                                                     Select s).ToList
 
             If supplierDPInvoiceList IsNot Nothing AndAlso supplierDPInvoiceList.Count > 0 Then
@@ -873,7 +873,7 @@ Partial Public Class SettingForm
 
 
             Dim purchaseRequistionInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                             Where s.TransactionType = InvoiceTransactionType.PurchaseRequisition
+                                                                             Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.PurchaseRequisition
                                                                              Select s).ToList
 
 
@@ -882,7 +882,7 @@ Partial Public Class SettingForm
             End If
 
             Dim POInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                             Where s.TransactionType = InvoiceTransactionType.PurchaseOrder
+                                                             Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.PurchaseOrder
                                                              Select s).ToList
 
             If POInvoiceList IsNot Nothing AndAlso POInvoiceList.Count > 0 Then
@@ -891,7 +891,7 @@ Partial Public Class SettingForm
 
 
             Dim RIInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                             Where s.TransactionType = InvoiceTransactionType.ItemReceivedInvoice
+                                                             Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ReceivedItem
                                                              Select s).ToList
 
             If RIInvoiceList IsNot Nothing AndAlso RIInvoiceList.Count > 0 Then
@@ -899,7 +899,7 @@ Partial Public Class SettingForm
             End If
 
             Dim receivingInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                    Where s.TransactionType = InvoiceTransactionType.ReceivingReport
+                                                                    Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Receiving
                                                                     Select s).ToList
 
 
@@ -908,7 +908,7 @@ Partial Public Class SettingForm
             End If
 
             Dim supplierPaymentInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                         Where s.TransactionType = InvoiceTransactionType.SupplierPayment
+                                                                         Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SupplierPayment
                                                                          Select s).ToList
 
 
@@ -917,7 +917,7 @@ Partial Public Class SettingForm
             End If
 
             Dim otherDepositInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                       Where s.TransactionType = InvoiceTransactionType.OtherDeposit
+                                                                       Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.OtherDeposit
                                                                        Select s).ToList
 
 
@@ -926,7 +926,7 @@ Partial Public Class SettingForm
             End If
 
             Dim otherPaymentInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                       Where s.TransactionType = InvoiceTransactionType.OtherPayment
+                                                                       Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.OtherPayment
                                                                        Select s).ToList
 
 
@@ -935,7 +935,7 @@ Partial Public Class SettingForm
             End If
 
             Dim journalInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                  Where s.TransactionType = InvoiceTransactionType.JournalVoucher
+                                                                  Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Journal
                                                                   Select s).ToList
 
 
@@ -944,7 +944,7 @@ Partial Public Class SettingForm
             End If
 
             Dim itemTransferInInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                  Where s.TransactionType = InvoiceTransactionType.ItemTransferIN
+                                                                  Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ItemTransferIn
                                                                   Select s).ToList
 
 
@@ -953,7 +953,7 @@ Partial Public Class SettingForm
             End If
 
             Dim itemTransferOutInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                  Where s.TransactionType = InvoiceTransactionType.ItemTransferOut
+                                                                  Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ItemTransferOut
                                                                   Select s).ToList
 
 
@@ -962,7 +962,7 @@ Partial Public Class SettingForm
             End If
 
             Dim adjustmentInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                          Where s.TransactionType = InvoiceTransactionType.Adjustment
+                                                                          Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Adjustment
                                                                           Select s).ToList
 
 
@@ -971,7 +971,7 @@ Partial Public Class SettingForm
             End If
 
             Dim bomInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                              Where s.TransactionType = InvoiceTransactionType.BillOfMaterial
+                                                              Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.BillOfMaterial
                                                               Select s).ToList
 
             If bomInvoiceList IsNot Nothing AndAlso bomInvoiceList.Count > 0 Then
@@ -979,7 +979,7 @@ Partial Public Class SettingForm
             End If
 
             Dim woInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                             Where s.TransactionType = InvoiceTransactionType.WorkOrder
+                                                             Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.WorkOrder
                                                              Select s).ToList
 
             If woInvoiceList IsNot Nothing AndAlso woInvoiceList.Count > 0 Then
@@ -987,7 +987,7 @@ Partial Public Class SettingForm
             End If
 
             Dim WOFormulaInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                             Where s.TransactionType = InvoiceTransactionType.FormulaProduk
+                                                             Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.WorkOrderFormula
                                                              Select s).ToList
 
             If WOFormulaInvoiceList IsNot Nothing AndAlso WOFormulaInvoiceList.Count > 0 Then
@@ -995,7 +995,7 @@ Partial Public Class SettingForm
             End If
 
             Dim woMaterialInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                     Where s.TransactionType = InvoiceTransactionType.MaterialUsage
+                                                                     Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.WorkOrderMaterial
                                                                      Select s).ToList
 
             If woMaterialInvoiceList IsNot Nothing AndAlso woMaterialInvoiceList.Count > 0 Then
@@ -1003,7 +1003,7 @@ Partial Public Class SettingForm
             End If
 
             Dim mrInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                             Where s.TransactionType = InvoiceTransactionType.MaterialRelease
+                                                             Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.MaterialRelease
                                                              Select s).ToList
 
             If mrInvoiceList IsNot Nothing AndAlso mrInvoiceList.Count > 0 Then
@@ -1011,7 +1011,7 @@ Partial Public Class SettingForm
             End If
 
             Dim materialResultInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                         Where s.TransactionType = InvoiceTransactionType.MaterialResult
+                                                                         Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.MaterialResult
                                                                          Select s).ToList
 
             If materialResultInvoiceList IsNot Nothing AndAlso materialResultInvoiceList.Count > 0 Then
@@ -1019,7 +1019,7 @@ Partial Public Class SettingForm
             End If
 
             Dim salesProsesSWOInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                         Where s.TransactionType = InvoiceTransactionType.ProsesServiceWorkOrder
+                                                                         Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SWOItemOut
                                                                          Select s).ToList
 
             If salesProsesSWOInvoiceList IsNot Nothing AndAlso salesProsesSWOInvoiceList.Count > 0 Then
@@ -1027,7 +1027,7 @@ Partial Public Class SettingForm
             End If
 
             Dim ticketInvoiceList As List(Of InvoiceTemplate) = (From s In invoices
-                                                                         Where s.TransactionType = InvoiceTransactionType.Ticket
+                                                                         Where s.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Ticket
                                                                          Select s).ToList
 
             If ticketInvoiceList IsNot Nothing AndAlso ticketInvoiceList.Count > 0 Then
