@@ -247,15 +247,15 @@ End Sub
         Exit Sub
     End If
 
-    ' Only open OtherDepositForm instances whose Status is New_Or_Edit count as candidates for
+    ' Only open OtherDepositForm instances whose Status is Add count as candidates for
     ' reuse. Forms in any other status are ignored, and a new form is created when none match.
-    Dim q = From frm In Application.OpenForms.OfType(Of OtherDepositForm) Where frm.Status = CustomBISTabPage.StatusForm.New_Or_Edit Select frm
+    Dim q = From frm In Application.OpenForms.OfType(Of OtherDepositForm) Where frm.Status = OtherDepositForm.StatusForm.Add Select frm
     If q.Count > 0 Then
         ' When this setting is on, a second blank entry form opens even though one is already in
         ' progress. When it is off, the existing form gets the focus instead.
         If MySettings.AllowShowMultipleNewForm Then
             Dim frm As New OtherDepositForm
-            frm.Status = CustomBISTabPage.StatusForm.Add
+            frm.Status = OtherDepositForm.StatusForm.Add
             ShowForm(frm, Nothing)
             SelectForm(frm)
         Else
@@ -276,7 +276,7 @@ End Sub
     Else
         Dim frm As New OtherDepositForm
         ' A brand-new entry form starts in Add status.
-        frm.Status = CustomBISTabPage.StatusForm.Add
+        frm.Status = OtherDepositForm.StatusForm.Add
         ShowForm(frm, Nothing)
         SelectForm(frm)
     End If
@@ -300,11 +300,11 @@ End Sub
         Exit Sub
     End If
 
-    Dim q = From frm In Application.OpenForms.OfType(Of OtherPaymentForm) Where frm.Status = CustomBISTabPage.StatusForm.New_Or_Edit Select frm
+    Dim q = From frm In Application.OpenForms.OfType(Of OtherPaymentForm) Where frm.Status = OtherPaymentForm.StatusForm.Add Select frm
     If q.Count > 0 Then
         If MySettings.AllowShowMultipleNewForm Then
             Dim frm As New OtherPaymentForm
-            frm.Status = CustomBISTabPage.StatusForm.Add
+            frm.Status = OtherPaymentForm.StatusForm.Add
             ShowForm(frm, Nothing)
             SelectForm(frm)
         Else
@@ -320,7 +320,7 @@ End Sub
         End If
     Else
         Dim frm As New OtherPaymentForm
-        frm.Status = CustomBISTabPage.StatusForm.Add
+        frm.Status = OtherPaymentForm.StatusForm.Add
         ShowForm(frm, Nothing)
         SelectForm(frm)
     End If
@@ -345,11 +345,11 @@ End Sub
         Exit Sub
     End If
 
-    Dim q = From frm In Application.OpenForms.OfType(Of FixedAssetForm) Where frm.Status = CustomBISTabPage.StatusForm.New_Or_Edit Select frm
+    Dim q = From frm In Application.OpenForms.OfType(Of FixedAssetForm) Where frm.Status = FixedAssetForm.StatusForm.Add Select frm
     If q.Count > 0 Then
         If MySettings.AllowShowMultipleNewForm Then
             Dim frm As New FixedAssetForm
-            frm.Status = CustomBISTabPage.StatusForm.Add
+            frm.Status = FixedAssetForm.StatusForm.Add
             ShowForm(frm, Nothing)
             SelectForm(frm)
         Else
@@ -365,7 +365,7 @@ End Sub
         End If
     Else
         Dim frm As New FixedAssetForm
-        frm.Status = CustomBISTabPage.StatusForm.Add
+        frm.Status = FixedAssetForm.StatusForm.Add
         ShowForm(frm, Nothing)
         SelectForm(frm)
     End If
@@ -425,7 +425,7 @@ End Sub
         ' A fresh form is created on every call. Already open down payment forms are not
         ' considered.
         Dim frm As New CustomerDownPaymentForm
-        frm.Status = CustomBISTabPage.StatusForm.Add
+        frm.Status = CustomerDownPaymentForm.StatusForm.Add
         frm.SelectedSupplier = SelectedCustomer
         ' The form is shown modally with ShowDialog, not added through ShowForm, so it is never
         ' reused and never counted as an open tab.
@@ -458,11 +458,11 @@ End Sub
         Exit Sub
     End If
 
-    Dim q = From frm In Application.OpenForms.OfType(Of CustomerDownPaymentForm) Where frm.Status = CustomBISTabPage.StatusForm.New_Or_Edit Select frm
+    Dim q = From frm In Application.OpenForms.OfType(Of CustomerDownPaymentForm) Where frm.Status = CustomerDownPaymentForm.StatusForm.Add Select frm
     If q.Count > 0 Then
         If MySettings.AllowShowMultipleNewForm Then
             Dim frm As New CustomerDownPaymentForm
-            frm.Status = CustomBISTabPage.StatusForm.Add
+            frm.Status = CustomerDownPaymentForm.StatusForm.Add
             ShowForm(frm, Nothing)
             SelectForm(frm)
         Else
@@ -478,7 +478,7 @@ End Sub
         End If
     Else
         Dim frm As New CustomerDownPaymentForm
-        frm.Status = CustomBISTabPage.StatusForm.Add
+        frm.Status = CustomerDownPaymentForm.StatusForm.Add
         ShowForm(frm, Nothing)
         SelectForm(frm)
     End If
@@ -535,7 +535,7 @@ End Sub
             Return Nothing
         End If
         Dim frm As New SupplierDownPaymentForm
-        frm.Status = CustomBISTabPage.StatusForm.Add
+        frm.Status = SupplierDownPaymentForm.StatusForm.Add
         frm.SelectedSupplier = SelectedSupplier
         frm.IsDialog = True
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -565,11 +565,11 @@ End Sub
             Exit Sub
         End If
 
-        Dim q = From frm In Application.OpenForms.OfType(Of SupplierDownPaymentForm) Where frm.Status = CustomBISTabPage.StatusForm.New_Or_Edit Select frm
+        Dim q = From frm In Application.OpenForms.OfType(Of SupplierDownPaymentForm) Where frm.Status = SupplierDownPaymentForm.StatusForm.Add Select frm
         If q.Count > 0 Then
             If MySettings.AllowShowMultipleNewForm Then
                 Dim frm As New SupplierDownPaymentForm
-                frm.Status = CustomBISTabPage.StatusForm.Add
+                frm.Status = SupplierDownPaymentForm.StatusForm.Add
                 ShowForm(frm, Nothing)
                 SelectForm(frm)
             Else
@@ -585,7 +585,7 @@ End Sub
             End If
         Else
             Dim frm As New SupplierDownPaymentForm
-            frm.Status = CustomBISTabPage.StatusForm.Add
+            frm.Status = SupplierDownPaymentForm.StatusForm.Add
             ShowForm(frm, Nothing)
             SelectForm(frm)
         End If

@@ -44,7 +44,7 @@ Partial Public Class BISGlobalFunction
             ' Only AreaForms in Add state are counted. A form already open on an existing area
             ' never stops a new one from opening and is never reused for it.
             Dim print = From f As AreaForm In My.Application.OpenForms.OfType(Of AreaForm).Where(
-                    Function(f) f.Status = StatusForm.Add)
+                    Function(f) f.Status = AreaForm.StatusForm.Add)
 
             If print.Count > 0 Then
 				' With this setting on, another blank form opens even when one already exists, so
@@ -107,7 +107,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim print = From f As JournalTemplateForm In My.Application.OpenForms.OfType(Of JournalTemplateForm).Where(
-                    Function(f) f.Status = StatusForm.Add)
+                    Function(f) f.Status = JournalTemplateForm.StatusForm.Add)
 
             If print.Count > 0 Then
                 If MySettings.AllowShowMultipleNewForm Then
@@ -157,7 +157,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim print = From f As ChangeSNForm In My.Application.OpenForms.OfType(Of ChangeSNForm).Where(
-                    Function(f) f.Status = StatusForm.Add)
+                    Function(f) f.Status = ChangeSNForm.StatusForm.Add)
 
             If print.Count > 0 Then
                 If MySettings.AllowShowMultipleNewForm Then
@@ -207,7 +207,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim print = From f As LokerForm In My.Application.OpenForms.OfType(Of LokerForm).Where(
-                    Function(f) f.Status = StatusForm.Add)
+                    Function(f) f.Status = LokerForm.StatusForm.Add)
 
             If print.Count > 0 Then
                 If MySettings.AllowShowMultipleNewForm Then
@@ -257,7 +257,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim print = From f As FeedbackForm In My.Application.OpenForms.OfType(Of FeedbackForm).Where(
-                    Function(f) f.Status = StatusForm.Add)
+                    Function(f) f.Status = FeedbackForm.StatusForm.Add)
 
             If print.Count > 0 Then
                 If MySettings.AllowShowMultipleNewForm Then
@@ -307,7 +307,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim print = From f As eFakturForm In My.Application.OpenForms.OfType(Of eFakturForm).Where(
-                    Function(f) f.Status = StatusForm.Add)
+                    Function(f) f.Status = eFakturForm.StatusForm.Add)
 
             If print.Count > 0 Then
                 If MySettings.AllowShowMultipleNewForm Then
@@ -444,7 +444,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim print = From f As SalesVoucherForm In My.Application.OpenForms.OfType(Of SalesVoucherForm).Where(
-                    Function(f) f.Status = StatusForm.Add)
+                    Function(f) f.Status = SalesVoucherForm.StatusForm.Add)
 
             If print.Count > 0 Then
                 If MySettings.AllowShowMultipleNewForm Then
@@ -494,7 +494,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim print = From f As TherapystForm In My.Application.OpenForms.OfType(Of TherapystForm).Where(
-                    Function(f) f.Status = StatusForm.Add)
+                    Function(f) f.Status = TherapystForm.StatusForm.Add)
 
             If print.Count > 0 Then
                 If MySettings.AllowShowMultipleNewForm Then
@@ -544,7 +544,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim print = From f As TableForm In My.Application.OpenForms.OfType(Of TableForm).Where(
-                    Function(f) f.Status = StatusForm.Add)
+                    Function(f) f.Status = TableForm.StatusForm.Add)
 
             If print.Count > 0 Then
                 If MySettings.AllowShowMultipleNewForm Then
