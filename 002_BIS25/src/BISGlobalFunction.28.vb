@@ -35,11 +35,11 @@ Partial Public Class BISGlobalFunction
         ' =====================================================
 
         Dim openedWindow = My.Application.OpenForms.OfType(Of PromoForm) _
-            .Where(Function(f) f.GetID() = "0") _
+            .Where(Function(f) f.Status = PromoForm.StatusForm.Add) _
             .Select(Function(f) f)
 
         ' openedWindow is a deferred query over the open forms. Count runs it here, and ToList
-        ' runs it again below. A form whose GetID returns "0" counts as a blank entry window, and
+        ' runs it again below. A form in Add status counts as a blank entry window, and
         ' only PromoForm instances are looked at.
         If openedWindow.Count > 0 Then
             ' With this setting on, a new blank form opens even though one already exists, so
@@ -110,7 +110,7 @@ Partial Public Class BISGlobalFunction
         ' =====================================================
 
         Dim openedWindow = My.Application.OpenForms.OfType(Of POSSalesForm) _
-            .Where(Function(f) f.GetID() = "0") _
+            .Where(Function(f) f.Status = POSSalesForm.StatusForm.Add) _
             .Select(Function(f) f)
 
         If openedWindow.Count > 0 Then
@@ -173,7 +173,7 @@ Partial Public Class BISGlobalFunction
         ' =====================================================
 
         Dim openedWindow = My.Application.OpenForms.OfType(Of TransactionPointTypeForm) _
-            .Where(Function(f) f.GetID() = "0") _
+            .Where(Function(f) f.Status = TransactionPointTypeForm.StatusForm.Add) _
             .Select(Function(f) f)
 
         If openedWindow.Count > 0 Then
@@ -234,7 +234,7 @@ Partial Public Class BISGlobalFunction
         ' =====================================================
 
         Dim openedWindow = My.Application.OpenForms.OfType(Of VoucherForm) _
-            .Where(Function(f) f.GetID() = "0") _
+            .Where(Function(f) f.Status = VoucherForm.StatusForm.Add) _
             .Select(Function(f) f)
 
         ' Only VoucherForm is searched here, so an open blank FastVoucherForm does not count as a
@@ -296,7 +296,7 @@ Partial Public Class BISGlobalFunction
         ' =====================================================
 
         Dim openedWindow = My.Application.OpenForms.OfType(Of PrizeForm) _
-            .Where(Function(f) f.GetID() = "0") _
+            .Where(Function(f) f.Status = PrizeForm.StatusForm.Add) _
             .Select(Function(f) f)
 
         If openedWindow.Count > 0 Then
@@ -356,7 +356,7 @@ Partial Public Class BISGlobalFunction
         ' =====================================================
 
         Dim openedWindow = My.Application.OpenForms.OfType(Of PrinterForm) _
-            .Where(Function(f) f.GetID() = "0") _
+            .Where(Function(f) f.Status = PrinterForm.StatusForm.Add) _
             .Select(Function(f) f)
 
         If openedWindow.Count > 0 Then
@@ -416,7 +416,7 @@ Partial Public Class BISGlobalFunction
         ' =====================================================
 
         Dim openedWindow = My.Application.OpenForms.OfType(Of LotteryScheduleForm) _
-            .Where(Function(f) f.GetID() = "0") _
+            .Where(Function(f) f.Status = LotteryScheduleForm.StatusForm.Add) _
             .Select(Function(f) f)
 
         If openedWindow.Count > 0 Then
@@ -476,7 +476,7 @@ Partial Public Class BISGlobalFunction
         ' =====================================================
 
         Dim openedWindow = My.Application.OpenForms.OfType(Of PointForm) _
-            .Where(Function(f) f.GetID() = "0") _
+            .Where(Function(f) f.Status = PointForm.StatusForm.Add) _
             .Select(Function(f) f)
 
         If openedWindow.Count > 0 Then
@@ -537,7 +537,7 @@ Partial Public Class BISGlobalFunction
         ' =====================================================
 
         Dim openedWindow = My.Application.OpenForms.OfType(Of ServicesForm) _
-            .Where(Function(f) f.GetID() = "0") _
+            .Where(Function(f) f.Status = ServicesForm.StatusForm.Add) _
             .Select(Function(f) f)
 
         If openedWindow.Count > 0 Then
@@ -596,7 +596,7 @@ Partial Public Class BISGlobalFunction
         ' =====================================================
 
         Dim openedWindow = My.Application.OpenForms.OfType(Of FastVoucherForm) _
-            .Where(Function(f) f.GetID() = "0") _
+            .Where(Function(f) f.Status = FastVoucherForm.StatusForm.Add) _
             .Select(Function(f) f)
 
         ' Only FastVoucherForm is searched, so a blank VoucherForm that is already open does not
@@ -660,7 +660,7 @@ Partial Public Class BISGlobalFunction
         ' =====================================================
 
         Dim openedWindow = My.Application.OpenForms.OfType(Of UserForm) _
-            .Where(Function(f) f.GetID() = "0") _
+            .Where(Function(f) f.Status = UserForm.StatusForm.Add) _
             .Select(Function(f) f)
 
         If openedWindow.Count > 0 Then

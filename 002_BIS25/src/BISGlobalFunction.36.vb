@@ -34,7 +34,7 @@ Partial Public Class BISGlobalFunction
             ' Only VoucherTypeForm windows that already hold an edited object are matched, so a
             ' window without one is never reused. Matching is by ID alone.
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of VoucherTypeForm)() _
-                                   Where DirectCast(mform, VoucherTypeForm).mst_EditedObject IsNot Nothing AndAlso DirectCast(mform, VoucherTypeForm).mst_EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, VoucherTypeForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, VoucherTypeForm).EditedObject.ID = entity.ID _
                                    Select DirectCast(mform, VoucherTypeForm)
             ' The query is deferred, so Count and each ToList enumerate OpenForms again. The first
             ' match is the window that gets brought forward.
@@ -45,7 +45,7 @@ Partial Public Class BISGlobalFunction
                     ' The form counts as hosted in a tab when any tab's CaptionName equals its
                     ' TabCaption. A tab with the same caption belonging to another form also
                     ' satisfies this check.
-                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .TabCaption _
+                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .Text _
                                    Select p
                     If tabpages.Count > 0 Then
                         MainForm.TabControl1.SelectForm(openedform.ToList()(0))
@@ -88,11 +88,11 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of TicketDepartmentForm)() _
-                                   Where DirectCast(mform, TicketDepartmentForm).mst_EditedObject IsNot Nothing AndAlso DirectCast(mform, TicketDepartmentForm).mst_EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, TicketDepartmentForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, TicketDepartmentForm).EditedObject.ID = entity.ID _
                                    Select DirectCast(mform, TicketDepartmentForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
-                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .TabCaption _
+                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .Text _
                                    Select p
                     If tabpages.Count > 0 Then
                         MainForm.TabControl1.SelectForm(openedform.ToList()(0))
@@ -129,11 +129,11 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of TicketForm)() _
-                                   Where DirectCast(mform, TicketForm).mst_EditedObject IsNot Nothing AndAlso DirectCast(mform, TicketForm).mst_EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, TicketForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, TicketForm).EditedObject.ID = entity.ID _
                                    Select DirectCast(mform, TicketForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
-                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .TabCaption _
+                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .Text _
                                    Select p
                     If tabpages.Count > 0 Then
                         MainForm.TabControl1.SelectForm(openedform.ToList()(0))
@@ -170,11 +170,11 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of ProductSerialNumberForm)() _
-                                   Where DirectCast(mform, ProductSerialNumberForm).mst_EditedObject IsNot Nothing AndAlso DirectCast(mform, ProductSerialNumberForm).mst_EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, ProductSerialNumberForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, ProductSerialNumberForm).EditedObject.ID = entity.ID _
                                    Select DirectCast(mform, ProductSerialNumberForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
-                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .TabCaption _
+                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .Text _
                                    Select p
                     If tabpages.Count > 0 Then
                         MainForm.TabControl1.SelectForm(openedform.ToList()(0))
@@ -212,11 +212,11 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of AdvanceReportForm)() _
-                                   Where DirectCast(mform, AdvanceReportForm).mst_EditedObject IsNot Nothing AndAlso DirectCast(mform, AdvanceReportForm).mst_EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, AdvanceReportForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, AdvanceReportForm).EditedObject.ID = entity.ID _
                                    Select DirectCast(mform, AdvanceReportForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
-                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .TabCaption _
+                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .Text _
                                    Select p
                     If tabpages.Count > 0 Then
                         ' Only the tab control's SelectForm is called in this branch. The shared
@@ -266,11 +266,11 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of AccountForm)() _
-                                   Where DirectCast(mform, AccountForm).mst_EditedObject IsNot Nothing AndAlso DirectCast(mform, AccountForm).mst_EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, AccountForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, AccountForm).EditedObject.ID = entity.ID _
                                    Select DirectCast(mform, AccountForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
-                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .TabCaption _
+                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .Text _
                                    Select p
                     If tabpages.Count > 0 Then
                         MainForm.TabControl1.SelectForm(openedform.ToList()(0))
@@ -307,11 +307,11 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of SalesVoucherForm)() _
-                                   Where DirectCast(mform, SalesVoucherForm).mst_EditedObject IsNot Nothing AndAlso DirectCast(mform, SalesVoucherForm).mst_EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, SalesVoucherForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, SalesVoucherForm).EditedObject.ID = entity.ID _
                                    Select DirectCast(mform, SalesVoucherForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
-                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .TabCaption _
+                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .Text _
                                    Select p
                     If tabpages.Count > 0 Then
                         MainForm.TabControl1.SelectForm(openedform.ToList()(0))
@@ -348,11 +348,11 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of SalesForm)() _
-                                   Where DirectCast(mform, SalesForm).mst_EditedObject IsNot Nothing AndAlso DirectCast(mform, SalesForm).mst_EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, SalesForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, SalesForm).EditedObject.ID = entity.ID _
                                    Select DirectCast(mform, SalesForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
-                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .TabCaption _
+                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .Text _
                                    Select p
                     If tabpages.Count > 0 Then
                         MainForm.TabControl1.SelectForm(openedform.ToList()(0))
@@ -389,11 +389,11 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of VoucherForm)() _
-                                   Where DirectCast(mform, VoucherForm).mst_EditedObject IsNot Nothing AndAlso DirectCast(mform, VoucherForm).mst_EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, VoucherForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, VoucherForm).EditedObject.ID = entity.ID _
                                    Select DirectCast(mform, VoucherForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
-                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .TabCaption _
+                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .Text _
                                    Select p
                     If tabpages.Count > 0 Then
                         MainForm.TabControl1.SelectForm(openedform.ToList()(0))
@@ -430,11 +430,11 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of PrizeForm)() _
-                                   Where DirectCast(mform, PrizeForm).mst_EditedObject IsNot Nothing AndAlso DirectCast(mform, PrizeForm).mst_EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, PrizeForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, PrizeForm).EditedObject.ID = entity.ID _
                                    Select DirectCast(mform, PrizeForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
-                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .TabCaption _
+                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .Text _
                                    Select p
                     If tabpages.Count > 0 Then
                         MainForm.TabControl1.SelectForm(openedform.ToList()(0))
@@ -471,11 +471,11 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of LotteryScheduleForm)() _
-                                   Where DirectCast(mform, LotteryScheduleForm).mst_EditedObject IsNot Nothing AndAlso DirectCast(mform, LotteryScheduleForm).mst_EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, LotteryScheduleForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, LotteryScheduleForm).EditedObject.ID = entity.ID _
                                    Select DirectCast(mform, LotteryScheduleForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
-                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .TabCaption _
+                    Dim tabpages = From p In MainForm.TabControl1.TabPages Where CType(p, CTabPage).CaptionName = .Text _
                                    Select p
                     If tabpages.Count > 0 Then
                         MainForm.TabControl1.SelectForm(openedform.ToList()(0))

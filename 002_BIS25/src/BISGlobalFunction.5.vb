@@ -23,10 +23,10 @@ Partial Public Class BISGlobalFunction
                 ' forward.
                 Dim myEditForm = TryCast(myform.ToList(0), OtherDepositForm)
                 ' Every tab page must implement ITabStripPage. For a page that doesn't, TryCast
-                ' gives Nothing and reading TabSource throws. A tab matches the form only when it
-                ' holds the same TabSource reference.
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
-                ' The form can be open while no tab page holds its TabSource. In that case it is
+                ' gives Nothing and reading Form throws. A tab matches the form only when it
+                ' hosts this very form.
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
+                ' The form can be open while no tab page hosts it. In that case it is
                 ' shown and focused directly rather than through the tab strip.
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
@@ -61,7 +61,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), SupplierPaymentForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
@@ -87,7 +87,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), CustomerPaymentForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
@@ -113,7 +113,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), ReceivedItemsForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
@@ -138,7 +138,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), SupplierDownPaymentForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
@@ -163,7 +163,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), CustomerDownPaymentForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
@@ -188,7 +188,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), DeliveryOrderForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
@@ -213,7 +213,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), RecurringForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
@@ -238,7 +238,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), ItemTransferInForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
@@ -263,7 +263,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), ItemTransferOutForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
@@ -288,7 +288,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), ProductionForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
@@ -313,7 +313,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), MaterialReleaseForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
@@ -338,7 +338,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), MaterialResultForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
@@ -363,7 +363,7 @@ Partial Public Class BISGlobalFunction
         If obj IsNot Nothing Then
             If myform.Count > 0 Then
                 Dim myEditForm = TryCast(myform.ToList(0), LotteryScheduleForm)
-                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).TabSource Is myEditForm.TabSource Select c
+                Dim findpage = From c In MainForm.TabControl1.TabPages Where TryCast(c, ITabStripPage).Form Is myEditForm Select c
                 If findpage.Count > 0 Then
                     MainForm.TabControl1.SelectForm(myEditForm)
                     BISGlobalFunction.SelectForm(myEditForm)
