@@ -476,9 +476,9 @@ Partial Public Class AdvanceReportForm
     ''' </summary>
     Private Sub Export()
         If IsPivotCheckBox.Checked Then
-            Save(PivotGridControl1, True)
+            BISGlobalFunction.Save(PivotGridControl1, True)
         Else
-            Save(GridView1, True)
+            BISGlobalFunction.Save(GridView1, True)
         End If
     End Sub
 
