@@ -280,7 +280,7 @@ Public Class NewsForm
         End If
 
         Dim UserList = SQL.SelectTable(Of User)(Nothing)
-        For Each Data In UserList
+        For Each Data As User In UserList
             Dim p = Data
             Dim i = VDataGridView2.Rows.Add()
             With VDataGridView2.Rows.Item(i)

@@ -219,7 +219,7 @@ Public Class SalesReturnTabPage
             Dim listSalesReturn As New List(Of SalesReturn)
             ' Grid rows may be DataRowView, DataRow or already SalesReturn objects, depending on
             ' the data source. Each one is turned into a SalesReturn before the delete.
-            For Each data In listSelectedData
+            For Each data As Object In listSelectedData
                 SetStatusLoading()
                 Dim obj As SalesReturn = Nothing
                 If TypeOf data Is DataRowView Then
