@@ -43,7 +43,7 @@ Partial Public Class BISGlobalFunction
                 ' without a tab is a separate window and is shown and activated directly.
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
-                    SelectForm(selectForm)
+                    BISGlobalFunction.SelectForm(selectForm)
                 Else
                     ' Show makes the window visible again if it was hidden, and Select then gives
                     ' it focus.
@@ -94,7 +94,7 @@ Partial Public Class BISGlobalFunction
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
-                    SelectForm(selectForm)
+                    BISGlobalFunction.SelectForm(selectForm)
                 Else
                     selectForm.Show()
                     selectForm.Select()
@@ -141,7 +141,7 @@ Partial Public Class BISGlobalFunction
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
-                    SelectForm(selectForm)
+                    BISGlobalFunction.SelectForm(selectForm)
                 Else
                     selectForm.Show()
                     selectForm.Select()
@@ -188,7 +188,7 @@ Partial Public Class BISGlobalFunction
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
-                    SelectForm(selectForm)
+                    BISGlobalFunction.SelectForm(selectForm)
                 Else
                     selectForm.Show()
                     selectForm.Select()
@@ -235,7 +235,7 @@ Partial Public Class BISGlobalFunction
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
-                    SelectForm(selectForm)
+                    BISGlobalFunction.SelectForm(selectForm)
                 Else
                     selectForm.Show()
                     selectForm.Select()
@@ -282,7 +282,7 @@ Partial Public Class BISGlobalFunction
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
-                    SelectForm(selectForm)
+                    BISGlobalFunction.SelectForm(selectForm)
                 Else
                     selectForm.Show()
                     selectForm.Select()
@@ -329,7 +329,7 @@ Partial Public Class BISGlobalFunction
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
-                    SelectForm(selectForm)
+                    BISGlobalFunction.SelectForm(selectForm)
                 Else
                     selectForm.Show()
                     selectForm.Select()
@@ -390,7 +390,7 @@ Partial Public Class BISGlobalFunction
                 ' and a free-standing one is shown directly.
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
-                    SelectForm(selectForm)
+                    BISGlobalFunction.SelectForm(selectForm)
                 Else
                     selectForm.Show()
                     selectForm.Select()
@@ -440,7 +440,7 @@ Partial Public Class BISGlobalFunction
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
-                    SelectForm(selectForm)
+                    BISGlobalFunction.SelectForm(selectForm)
                 Else
                     selectForm.Show()
                     selectForm.Select()
@@ -487,7 +487,7 @@ Partial Public Class BISGlobalFunction
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
-                    SelectForm(selectForm)
+                    BISGlobalFunction.SelectForm(selectForm)
                 Else
                     selectForm.Show()
                     selectForm.Select()
@@ -534,7 +534,7 @@ Partial Public Class BISGlobalFunction
                   Select t
                 If tabPages.Count > 0 Then
                     MainForm.TabControl1.SelectForm(selectForm)
-                    SelectForm(selectForm)
+                    BISGlobalFunction.SelectForm(selectForm)
                 Else
                     selectForm.Show()
                     selectForm.Select()
