@@ -103,7 +103,7 @@ Public Class CostCenterForm
 
         ' Edit needs _EditedObject set before Load. Next follows Save's permission.
         If _State = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(ObjectMenu.CostCenter, BISFramework.Query.ObjectTypes.DBFunction)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.CostCenter, BISFramework.Query.ObjectTypes.DBFunction)
             NextButton.Enabled = SaveButton.Enabled
 
             CostCenterNameMultiTypeTextBox.Text = _EditedObject.CostCenterName

@@ -60,7 +60,7 @@ Public Class FixedAssetTypeForm
         SetbuttonBackColor()
         SetFormIcon(Me)
         If _state = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(ObjectMenu.FixedAssetType, Query.ObjectTypes.Menu)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.FixedAssetType, Query.ObjectTypes.Menu)
             NextButton.Enabled = SaveButton.Enabled
             CategoryNameMultiTypeTextBox.Text = _EditedObject.FixedAssetTypeName
         ElseIf _state = StatusForm.View Then

@@ -79,7 +79,7 @@ Public Class JobTypeForm
 
         ' In Edit, both save buttons follow the user's update right on the JobType table.
         If _state = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(ObjectList.JobType, Query.ObjectTypes.TableOrView)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.JobType, Query.ObjectTypes.TableOrView)
             NextButton.Enabled = SaveButton.Enabled
             JobTypeNameMultiTypeTextBox.Text = _EditedObject.JobTypeName
         ElseIf _state = StatusForm.View Then

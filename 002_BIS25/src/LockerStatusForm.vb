@@ -85,7 +85,7 @@ Public Class LockerStatusForm
         SetbuttonBackColor()
 
         If _State = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(ObjectList.LockerStatusForm, BISFramework.Query.ObjectTypes.Menu)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.LockerStatus, BISFramework.Query.ObjectTypes.Menu)
             NextButton.Enabled = SaveButton.Enabled
             DepartmentNameMultiTypeTextBox.Text = _EditedObject.LokerStatusName
             ColorLabel.BackColor = Color.FromArgb(_EditedObject.Red, _EditedObject.Green, _EditedObject.Blue)

@@ -132,7 +132,7 @@ Public Class PromoForm
     Private Sub LoadObject(obj As Promo)
         ' Saving is allowed only when the login can update Promo masters. Next always follows
         ' Save.
-        SaveButton.Enabled = SQL.CanUpdate(ObjectList.Promo, Query.ObjectTypes.Master)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Promo, Query.ObjectTypes.Master)
         NextButton.Enabled = SaveButton.Enabled
 
         InfoLabel.Visible = True
@@ -147,7 +147,7 @@ Public Class PromoForm
 
         ' The query is filtered only by PromoNo, and each returned row becomes one grid line.
         Dim whereClause As String = " WHERE " & DbTable.Promo & "." & DbColumns.PromoNo & "=" & obj.PromoNo
-        Dim dtPromo As DataTable = SQL.SelectInherit(ObjectList.Promo, whereClause, False)
+        Dim dtPromo As DataTable = SQL.SelectInherit(ModuleItemTypes.Promo, whereClause, False)
 
         VDataGridView1.Rows.Clear()
         For i = 0 To dtPromo.Rows.Count - 1

@@ -117,7 +117,7 @@ Public Class TherapystStatusForm
         SetbuttonBackColor()
         If _State = StatusForm.Edit Then
 
-            SaveButton.Enabled = SQL.CanUpdate(ObjectMenu.TherapystStatusMenu, BISFramework.Query.ObjectTypes.Menu)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.TherapystStatus, BISFramework.Query.ObjectTypes.Menu)
             NextButton.Enabled = SaveButton.Enabled
             DepartmentNameMultiTypeTextBox.Text = _EditedObject.TherapystStatusName
             ColorLabel.BackColor = Color.FromArgb(_EditedObject.Red, _EditedObject.Green, _EditedObject.Blue)

@@ -89,7 +89,7 @@ Public Class TicketDepartmentForm
         If _state = StatusForm.Edit Then
 
 
-            SaveButton.Enabled = SQL.CanUpdate(ObjectMenu.TicketDepartment, ObjectTypes.Form)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.TicketDepartment, ObjectTypes.Form)
             NextButton.Enabled = SaveButton.Enabled
             CategoryNameMultiTypeTextBox.Text = _EditedObject.TicketDepartmentName
             Dim ListUser As List(Of User) = SQL.SelectTable(Of User)(Nothing)
