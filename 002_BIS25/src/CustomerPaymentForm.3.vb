@@ -22,15 +22,15 @@ Partial Public Class CustomerPaymentForm
         Dim lst = SQL.SelectTable(Of Customer, Collector, Account)()
         Binding.BindCustomerToComboBox(Me.SupplierMultiColumnComboBox, lst.OfType(Of Customer).ToList, If(_EditedObject Is Nothing, "", _EditedObject.CustomerNo))
         Binding.BindCollectorToComboBox(Me.CollectorNoMultiColumnComboBox, lst.OfType(Of Collector).ToList)
-        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, lst.OfType(Of Account).ToList, Enums.AccountType.Bank)
-        Binding.BindAccountToComboBox(RealizeMultiColumnComboBox, lst.OfType(Of Account).ToList, Enums.AccountType.Realize)
+        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, lst.OfType(Of Account).ToList, EnumAccountType.KasBank)
+        Binding.BindAccountToComboBox(RealizeMultiColumnComboBox, lst.OfType(Of Account).ToList, EnumAccountType.AllWithNoParent)
 
         ' The discount, fine and fine-discount account lists all draw on Realize-type accounts.
-        Binding.BindAccountToComboBox(DiscountAccountMultiColumnComboBox, lst.OfType(Of Account).ToList, Enums.AccountType.Realize)
+        Binding.BindAccountToComboBox(DiscountAccountMultiColumnComboBox, lst.OfType(Of Account).ToList, EnumAccountType.AllWithNoParent)
 
-        Binding.BindAccountToComboBox(FineAccountMultiColumnComboBox, lst.OfType(Of Account).ToList, Enums.AccountType.Realize)
+        Binding.BindAccountToComboBox(FineAccountMultiColumnComboBox, lst.OfType(Of Account).ToList, EnumAccountType.AllWithNoParent)
 
-        Binding.BindAccountToComboBox(FineDiscAccountMultiColumnComboBox, lst.OfType(Of Account).ToList, Enums.AccountType.Realize)
+        Binding.BindAccountToComboBox(FineDiscAccountMultiColumnComboBox, lst.OfType(Of Account).ToList, EnumAccountType.AllWithNoParent)
 
         Binding.BindBranchToComboBox(Me.BranchMultiColumnComboBox)
         ' New payments start at the login user's branch. Edit and View keep the branch of the
@@ -103,7 +103,7 @@ Partial Public Class CustomerPaymentForm
     Private Sub AddPriviewFileName()
         Dim lst = SQL.AllInvoiceTemplate
         If lst IsNot Nothing AndAlso lst.Count > 0 Then
-            Dim _lst = lst.Where(Function(i) i.TemplateType = CInt(Enums.InvoiceTemplateName.CustomerPayment)).ToList
+            Dim _lst = lst.Where(Function(i) i.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.CustomerPayment).ToList
             If _lst IsNot Nothing AndAlso _lst.Count > 0 Then
                 ' A template marked IsDefault is used first. If none is marked, the first template
                 ' of this type becomes the default.
@@ -122,7 +122,7 @@ Partial Public Class CustomerPaymentForm
                     Next
                 End If
             End If
-            _lst = lst.Where(Function(i) i.TemplateType = CInt(Enums.InvoiceTemplateName.CustomerPaymentInstallment)).ToList
+            _lst = lst.Where(Function(i) i.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.InstallmentCustomerPayment).ToList
             If _lst IsNot Nothing AndAlso _lst.Count > 0 Then
                 DefaultInstallmentInvoice = _lst.Where(Function(i) i.IsDefault).FirstOrDefault
                 If DefaultInstallmentInvoice Is Nothing Then DefaultInstallmentInvoice = _lst(0)

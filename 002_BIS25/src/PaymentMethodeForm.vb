@@ -82,10 +82,10 @@ Public Class PaymentMethodeForm
         End If
         GlobalModule.SetFormIcon(Me)
         SetbuttonBackColor()
-        Binding.BindAccountToComboBox(AccountBankMultiColumnComboBox, AccountCategories.BankCash)
-        Binding.BindAccountToComboBox(FeeAccountMultiColumnComboBox, AccountCategories.BankCash)
-        Binding.BindAccountToComboBox(DiscountAccountMultiColumnComboBox, AccountCategories.BankCash)
-        Binding.BindAccountToComboBox(IncomeAccountMultiColumnComboBox, AccountCategories.BankCash)
+        Binding.BindAccountToComboBox(AccountBankMultiColumnComboBox, EnumAccountType.KasBank)
+        Binding.BindAccountToComboBox(FeeAccountMultiColumnComboBox, EnumAccountType.KasBank)
+        Binding.BindAccountToComboBox(DiscountAccountMultiColumnComboBox, EnumAccountType.KasBank)
+        Binding.BindAccountToComboBox(IncomeAccountMultiColumnComboBox, EnumAccountType.KasBank)
         Label6.Visible = HasdiscountCheckBox.Checked
         Label7.Visible = HasdiscountCheckBox.Checked
         Label5.Visible = HasdiscountCheckBox.Checked

@@ -115,9 +115,9 @@ Partial Public Class SupplierPaymentForm
         Dim lsupplier = SQL.SelectTable(Of Supplier, Account)("")
         Binding.BindSupplierToComboBox(SupplierMultiColumnComboBox, lsupplier.OfType(Of Supplier).ToList)
 
-        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, lsupplier.OfType(Of Account).ToList, AccountLevel.BankCash)
-        Binding.BindAccountToComboBox(RealizeMultiColumnComboBox, lsupplier.OfType(Of Account).ToList, AccountLevel.DetailAccount)
-        Binding.BindAccountToComboBox(DiscountAccountMultiColumnComboBox, lsupplier.OfType(Of Account).ToList, AccountLevel.DetailAccount)
+        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, lsupplier.OfType(Of Account).ToList, EnumAccountType.KasBank)
+        Binding.BindAccountToComboBox(RealizeMultiColumnComboBox, lsupplier.OfType(Of Account).ToList, EnumAccountType.AllWithNoParent)
+        Binding.BindAccountToComboBox(DiscountAccountMultiColumnComboBox, lsupplier.OfType(Of Account).ToList, EnumAccountType.AllWithNoParent)
 
         Binding.BindBranchToComboBox(BranchMultiColumnComboBox)
         ' The login user's branch is only a default for new payments. In edit mode the branch
