@@ -293,10 +293,10 @@ Partial Public Class ImportForm
                         objProduct.SMSID = ""
                         objProduct.DefaultUnit = ""
                         objProduct.DefaultUnit = objProduct.Unit
-                        objProduct.ProductTypeNo = ProductTypes.Inventory    'Persediaan
+                        objProduct.ProductTypeNo = ProductForm.ProductTypes.Inventory    'Persediaan
                         objProduct.UpdateBy = SQL.LoginUser.UserName
                         objProduct.UpdateOn = objProduct.CreatedOn
-                        objProduct.ProductTypeNo = ProductTypes.Inventory
+                        objProduct.ProductTypeNo = ProductForm.ProductTypes.Inventory
                         objProduct.CommissionValue = 0
                         objProduct.CategoryNo = Nothing
                         objProduct.PercentageCommission = 0

@@ -79,7 +79,7 @@ Public Class MaterialReleaseForm
                 Produk = obj
             End If
 
-            If Produk IsNot Nothing AndAlso Produk.ProductTypeNo = ProductTypes.Service Then
+            If Produk IsNot Nothing AndAlso Produk.ProductTypeNo = ProductForm.ProductTypes.Services Then
                 Produk = Nothing
             End If
         End If
@@ -264,7 +264,7 @@ Public Class MaterialReleaseForm
                 If .Cells(ProductIDColumn.Index).Tag IsNot Nothing Then
                     Dim p As Product = .Cells(ProductIDColumn.Index).Tag
 
-                    If p.ProductTypeNo = ProductTypes.Stock Then
+                    If p.ProductTypeNo = ProductForm.ProductTypes.Inventory Then
                         If WarehouseNoCol.Value Is Nothing Then
                             ShowSelectWarehouseWarning()
                             Return False

@@ -419,8 +419,8 @@ Partial Public Class ProductForm
                         End If
                     End If
 
-                    If gvv.ColumnDataType = ColumnDataTypes.Text Then
-                        If gvv.InputTypeNo = ColumnInputTypes.Field Then
+                    If gvv.ColumnDataType = Query.ColumnDataType.Varchar Then
+                        If gvv.InputTypeNo = EnumInputType.TextBox Then
                             Dim value1 As New MultiTypeTextBox
                             value1.Location = New Point(pos + 100, HeightPos)
                             value1.TextboxType = MultiTypeTextBox.TextBoxSpecialField.Text
@@ -430,7 +430,7 @@ Partial Public Class ProductForm
                             ' columns.
                             value1.Name = gvv.OrderNo & GlobalModule.ValueBox
                             KolomLainPanel.Controls.Add(value1)
-                        ElseIf gvv.InputTypeNo = ColumnInputTypes.Combobox Then
+                        ElseIf gvv.InputTypeNo = EnumInputType.ComboBox Then
                             Dim value1 As New MultiColumnComboBox
                             value1.Location = New Point(pos + 100, HeightPos)
                             ' VB Split returns one empty element for an empty ComboValues, which
@@ -443,8 +443,8 @@ Partial Public Class ProductForm
                             value1.Name = gvv.OrderNo & GlobalModule.ValueBox
                             KolomLainPanel.Controls.Add(value1)
                         End If
-                    ElseIf gvv.ColumnDataType = ColumnDataTypes.Numerik Then
-                        If gvv.InputTypeNo = ColumnInputTypes.Field Then
+                    ElseIf gvv.ColumnDataType = Query.ColumnDataType.Numeric Then
+                        If gvv.InputTypeNo = EnumInputType.TextBox Then
                             Dim value1 As New MultiTypeTextBox
                             ' Numeric field columns use the UnSign text box type.
                             value1.TextboxType = MultiTypeTextBox.TextBoxSpecialField.UnSign
@@ -452,7 +452,7 @@ Partial Public Class ProductForm
                             value1.Text = value
                             value1.Name = gvv.OrderNo & GlobalModule.ValueBox
                             KolomLainPanel.Controls.Add(value1)
-                        ElseIf gvv.InputTypeNo = ColumnInputTypes.Combobox Then
+                        ElseIf gvv.InputTypeNo = EnumInputType.ComboBox Then
                             Dim value1 As New MultiColumnComboBox
                             value1.Location = New Point(pos + 100, HeightPos)
                             Dim values = Split(gvv.ComboValues, GlobalModule.Delimiter)
@@ -463,7 +463,7 @@ Partial Public Class ProductForm
                             value1.Name = gvv.OrderNo & GlobalModule.ValueBox
                             KolomLainPanel.Controls.Add(value1)
                         End If
-                    ElseIf gvv.ColumnDataType = ColumnDataTypes.DateTime Then
+                    ElseIf gvv.ColumnDataType = Query.ColumnDataType.Dates Then
                         Dim value1 As New DateTimePicker
                         ' An unchecked box means no stored date. DateTime.Parse uses the current
                         ' culture and throws on text it cannot read. Only the date part is shown.
