@@ -148,18 +148,18 @@ Partial Public Class PurchaseOrderForm
     SetFormIcon(Me)
 
     ' The validate checkbox is shown and enabled only with the POValidation module.
-    ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModules.POValidation, ZENTAVIO.AlriVio.Query.ObjectTypes.OtherModule)
+    ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidatePurchaseOrder, ZENTAVIO.AlriVio.Query.ObjectTypes.OtherModule)
     ValidateCheckBox.Enabled = ValidateCheckBox.Visible
     ' Printing and preview stay enabled unless the LockingPurchaseOrder module is granted. They
     ' are also disabled for an order that has been validated, but only when
     ' LockingValidatedPurchaseOrder is not granted.
     Dim b As Boolean = True
-    If SQL.HasOtherModule(OtherModules.LockingPurchaseOrder, ZENTAVIO.AlriVio.Query.ObjectTypes.OtherModule) Then
+    If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ZENTAVIO.AlriVio.Query.ObjectTypes.OtherModule) Then
       b = False
     End If
 
     If EditedObject IsNot Nothing Then
-      If SQL.HasOtherModule(OtherModules.LockingValidatedPurchaseOrder, ZENTAVIO.AlriVio.Query.ObjectTypes.OtherModule) = False Then
+      If SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi, ZENTAVIO.AlriVio.Query.ObjectTypes.OtherModule) = False Then
         If _EditedObject.HasValidate = True Then
           b = False
         End If
@@ -170,7 +170,7 @@ Partial Public Class PurchaseOrderForm
     PrintToolStripMenuItem.Enabled = b
 
     ' The date picker is editable only when the EditInvoiceDate module is absent.
-    PurchaseDateTimePicker.Enabled = SQL.HasOtherModule(OtherModules.EditInvoiceDate, ZENTAVIO.AlriVio.Query.ObjectTypes.OtherModule) = False
+    PurchaseDateTimePicker.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.LockPurchaseOrderDate, ZENTAVIO.AlriVio.Query.ObjectTypes.OtherModule) = False
 
     ' One call loads all six tables into a single mixed list, and OfType splits it per combo box.
     ' A type with no rows yields an empty list rather than Nothing.
@@ -191,7 +191,7 @@ Partial Public Class PurchaseOrderForm
     
     ' The branch can be changed only with the ChangeBranch module. Otherwise it stays at the
     ' loaded or defaulted value.
-    BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModules.ChangeBranch, ZENTAVIO.AlriVio.Query.ObjectTypes.OtherModule)
+    BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInPurchaseOrder, ZENTAVIO.AlriVio.Query.ObjectTypes.OtherModule)
     ' Display and value members are set before DataSource, so the column binds once with both
     ' already known.
     WarehouseColumn.DisplayMember = DbColumns.WarehouseName
