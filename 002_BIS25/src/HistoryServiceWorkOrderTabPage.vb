@@ -67,7 +67,7 @@ Public Class HistoryServiceWorkOrderTabPage
                 If DateCheckBox.Checked Then
                     where &= " AND " & DbColumns.ServiceWorkOrderDate & ">='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.ServiceWorkOrderDate & "<='" & ToDateTimePicker.Value.ToString("yyyy-MM-dd") & "'"
                 End If
-                GridControl1.DataSource = GlobalModule.SQL.SelectInherit(MenuType.ServiceWorkOrderHistory, where, False)
+                GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.ServiceWorkOrderHistoryView, where, False)
             ElseIf _type = HistoryType.Ticket Then
                 ' With no Ticket set, the grid keeps its previous data source, and the quick
                 ' filter and count still run.
@@ -75,7 +75,7 @@ Public Class HistoryServiceWorkOrderTabPage
                     where = " WHERE " & DbColumns.TicketNo & "='" & Replace(_Ticket.TicketNo, "'", "''") & "'"
                     where &= " ORDER BY " & DbColumns.TicketNo & "," & DbColumns.CreatedOn
 
-                    GridControl1.DataSource = GlobalModule.SQL.SelectInherit(MenuType.TicketHistory, where, False)
+                    GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.TicketHistoryView, where, False)
                 End If
             ElseIf _type = HistoryType.ServiceWorkOrder Then
                 ' With no work order set, the grid keeps its previous data source.
@@ -83,7 +83,7 @@ Public Class HistoryServiceWorkOrderTabPage
                     where = " WHERE " & DbColumns.ServiceWorkOrderNo & "='" & Replace(_SWO.ServiceWorkOrderNo, "'", "''") & "'"
                     where &= " ORDER BY " & DbColumns.ServiceWorkOrderNo & "," & DbColumns.CreatedOn
 
-                    GridControl1.DataSource = GlobalModule.SQL.SelectInherit(MenuType.ServiceWorkOrderApproval, where, False)
+                    GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.ServiceWorkOrderConfirmationInherit, where, False)
                 End If
             End If
             ' The text filter is reapplied after every reload so new rows are filtered and the

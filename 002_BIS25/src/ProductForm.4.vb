@@ -160,7 +160,7 @@ Partial Public Class ProductForm
         POSOrderStatusNoMultiColumnComboBox.SelectedIndex = 0
         ' The warehouse button is shown only when the warehouse module is licensed. The non-stock
         ' branch hides it again.
-        AddWarehouseButton.Enabled = SQL.HasModule(ModuleList.Warehouse, ObjectTypes.Program)
+        AddWarehouseButton.Enabled = SQL.HasModule(ModuleItemTypes.Gudang, ObjectTypes.Program)
         AddWarehouseButton.Visible = AddWarehouseButton.Enabled
         CreateColumn(GridView1)
 

@@ -98,8 +98,8 @@ Partial Public Class ProductionForm
             SetStatusLoading()
         End If
 
-        ProductionDateTimePicker.Enabled = Not SQL.HasOtherModule(ModuleID.ProductionChangeReportDate, ObjectTypes.Form)
-        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(ModuleID.ProductionPreview, ObjectTypes.Form)
+        ProductionDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockProductionDate, ObjectTypes.Form)
+        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ObjectTypes.Form)
         ' Print always follows Preview's enabled state, so both depend on the same module check.
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         ExpenseXtraTabPage.PageVisible = False
@@ -120,7 +120,7 @@ Partial Public Class ProductionForm
             BranchMultiColumnComboBox.SelectedValue = SQL.LoginUser.BranchNo
         End If
 
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(ModuleID.ChangeBranch, ObjectTypes.Form)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInProduction, ObjectTypes.Form)
 
         WarehouseColumn.DisplayMember = DbColumns.WarehouseName
         WarehouseColumn.ValueMember = DbColumns.WarehouseNo
@@ -184,7 +184,7 @@ Partial Public Class ProductionForm
         Dim c = If(allInvoiceTemplate IsNot Nothing AndAlso allInvoiceTemplate.Count > 0, 1, 0)
         If c Then
             Dim listSalesInvoiceTemplate As List(Of InvoiceTemplate) = (From invoice As InvoiceTemplate In allInvoiceTemplate
-                                          Where invoice.ModuleNo = ModuleID.ProductionPreview
+                                          Where invoice.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Production
                                           Select invoice).ToList
 
             Dim d = If(listSalesInvoiceTemplate IsNot Nothing AndAlso listSalesInvoiceTemplate.Count > 0, 1, 0)

@@ -371,14 +371,14 @@ Partial Public Class WorkOrderForm
 
         SetbuttonBackColor()
         GlobalModule.SetFormIcon(Me)
-        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(ApplicationModuleNo.PurchaseOrder, ObjectTypes.Permission)
+        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ObjectTypes.Permission)
         ' Print and the slip menu items follow the same flag as preview.
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         WOToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         WOFToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         MaterialSlipToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
 
-        StartDateTimePicker.Enabled = Not SQL.HasOtherModule(ApplicationModuleNo.WorkOrderBackDate, ObjectTypes.Permission)
+        StartDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockWODate, ObjectTypes.Permission)
 
         ' One query returns both departments and warehouses, split by type with OfType.
         Dim ProductionDeptList As List(Of Object) = SQL.SelectTable(Of ProductionDepartment, Warehouse)("")
@@ -390,7 +390,7 @@ Partial Public Class WorkOrderForm
             ' loaded branch.
             Me.BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
         End If
-        Me.BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(ApplicationModuleNo.DataBranch, ObjectTypes.Permission)
+        Me.BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInWorkOrder, ObjectTypes.Permission)
 
         Me.WarehouseColumn.DisplayMember = DbColumns.WarehouseName
         Me.WarehouseColumn.ValueMember = DbColumns.WarehouseNo
