@@ -181,7 +181,7 @@ NextItem:
         Dim AllInvoiceTemplate = SQL.AllInvoiceTemplate
         If Not AllInvoiceTemplate Is Nothing AndAlso AllInvoiceTemplate.Count > 0 Then
             Dim SalesReturnInvoiceList = (From itm In AllInvoiceTemplate
-                                          Where itm.Value = InvoiceTypes.SalesReturnInvoice
+                                          Where itm.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesReturn
                                           Select itm).ToList()
             If Not SalesReturnInvoiceList Is Nothing AndAlso SalesReturnInvoiceList.Count > 0 Then
                 ' The template marked IsDefault is used, or the first sales return template when

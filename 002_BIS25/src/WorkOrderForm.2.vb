@@ -44,7 +44,7 @@ Partial Public Class WorkOrderForm
     Private Sub AddPriviewFileName()
         Dim SaleInvoice = GlobalModule.SQL.AllInvoiceTemplate
         If (SaleInvoice Is Nothing OrElse SaleInvoice.Count <= 0) Then Exit Sub
-        Dim WOColection = SaleInvoice.Where(Function(i) i.ReportType = InvoiceTypes.WorkOrder).Select(Function(i) i).ToList()
+        Dim WOColection = SaleInvoice.Where(Function(i) i.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.WorkOrder).Select(Function(i) i).ToList()
         'menambahkan preview filename
         If (WOColection IsNot Nothing AndAlso WOColection.Count > 0) Then
             ' The template marked IsDefault wins. Otherwise the first one in the list is used.
@@ -65,7 +65,7 @@ Partial Public Class WorkOrderForm
         End If
 
         'Menambahkan Prview Formula
-        WOColection = SaleInvoice.Where(Function(i) i.ReportType = InvoiceTypes.WorkOrderFormula).Select(Function(i) i).ToList()
+        WOColection = SaleInvoice.Where(Function(i) i.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.WorkOrderFormula).Select(Function(i) i).ToList()
         'menambahkan preview filename
         If (WOColection IsNot Nothing AndAlso WOColection.Count > 0) Then
             DefaultWOFormulaInvoice = WOColection.Where(Function(g) g.IsDefault = True).Select(Function(g) g).FirstOrDefault
@@ -82,7 +82,7 @@ Partial Public Class WorkOrderForm
 
 
         'Menambahkan Material Slip
-        WOColection = SaleInvoice.Where(Function(i) i.ReportType = InvoiceTypes.WorkOrderMaterial).Select(Function(i) i).ToList()
+        WOColection = SaleInvoice.Where(Function(i) i.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.WorkOrderMaterial).Select(Function(i) i).ToList()
         'menambahkan preview filename
         If (WOColection IsNot Nothing AndAlso WOColection.Count > 0) Then
             DefaultWOMaterialInvoice = WOColection.Where(Function(g) g.IsDefault = True).Select(Function(g) g).FirstOrDefault
