@@ -77,7 +77,7 @@ Namespace DevExpress.XtraGrid.Columns
         Private _view As ColumnView, _visibleKey As Double = -1, _width As Integer = 75
         Private _fieldName As String = "", _caption As String = "", _expression As String = ""
         Private _sortOrder As Data.ColumnSortOrder, _fixed As FixedStyle, _unboundType As Data.UnboundColumnType
-        Private _scratch As DataTable
+        Private _scratch As DataTable, _groupIndex As Integer = -1
 
         Public Property Name As String = ""
         Public Property Tag As Object
@@ -89,7 +89,6 @@ Namespace DevExpress.XtraGrid.Columns
         Public Property FieldNameSortGroup As String = ""
         Public Property FilterInfo As Object
         Public Property FilterMode As ColumnFilterMode
-        Public Property GroupIndex As Integer = -1
         Public Property GroupInterval As ColumnGroupInterval
         Public Property ImageAlignment As StringAlignment
         Public Property ImageIndex As Integer = -1
@@ -193,6 +192,17 @@ Namespace DevExpress.XtraGrid.Columns
                 ElseIf value = Data.ColumnSortOrder.None Then
                     SortIndex = -1
                 End If
+                If _view IsNot Nothing Then _view.RefreshData()
+            End Set
+        End Property
+
+        ''' <summary>The place of the column among the columns that group the rows, or -1.</summary>
+        Public Property GroupIndex As Integer
+            Get
+                Return _groupIndex
+            End Get
+            Set(value As Integer)
+                _groupIndex = value
                 If _view IsNot Nothing Then _view.RefreshData()
             End Set
         End Property

@@ -167,6 +167,8 @@ Namespace DevExpress.XtraGrid.Views.Base
             _unbound.Clear() : _selected.Clear()
             Dim ds = DataSource
             If ds IsNot Nothing Then
+                ' A data set without a member shows its first table.
+                If TypeOf ds Is DataSet AndAlso GridControl.DataMember = "" AndAlso CType(ds, DataSet).Tables.Count > 0 Then ds = CType(ds, DataSet).Tables(0)
                 Dim list = ListBindingHelper.GetList(ds, GridControl.DataMember)
                 If TypeOf list Is IList Then
                     _list = DirectCast(list, IList)
@@ -244,7 +246,9 @@ Namespace DevExpress.XtraGrid.Views.Base
                 For i = 0 To _list.Count - 1
                     If words.Length = 0 OrElse RowMatches(i, words, shown) Then _rows.Add(i)
                 Next
-                Dim sorted = Columns.Where(Function(c) c.SortOrder <> Data.ColumnSortOrder.None).OrderBy(Function(c) c.SortIndex).ToList()
+                ' Grouped columns sort first, so the rows of a group stand together.
+                Dim grouped = Columns.Where(Function(c) c.GroupIndex >= 0).OrderBy(Function(c) c.GroupIndex)
+                Dim sorted = grouped.Concat(Columns.Where(Function(c) c.SortOrder <> Data.ColumnSortOrder.None AndAlso c.GroupIndex < 0).OrderBy(Function(c) c.SortIndex)).ToList()
                 If sorted.Count > 0 Then
                     Dim keys = _rows.ToDictionary(Function(i) i, Function(i) sorted.Select(Function(c) ValueAt(i, c)).ToArray())
                     Dim order = _rows.ToList()
@@ -566,7 +570,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                     New XAttribute("Name", If(c.Name, "")), New XAttribute("FieldName", If(c.FieldName, "")),
                     New XAttribute("Caption", If(c.Caption, "")), New XAttribute("VisibleIndex", c.VisibleIndex),
                     New XAttribute("Width", c.Width), New XAttribute("Fixed", c.Fixed.ToString()),
-                    New XAttribute("SortOrder", c.SortOrder.ToString()), New XAttribute("SortIndex", c.SortIndex),
+                    New XAttribute("SortOrder", c.SortOrder.ToString()), New XAttribute("SortIndex", c.SortIndex), New XAttribute("GroupIndex", c.GroupIndex),
                     New XAttribute("UnboundType", c.UnboundType.ToString()), New XAttribute("UnboundExpression", If(c.UnboundExpression, "")),
                     New XAttribute("FormatType", c.DisplayFormat.FormatType.ToString()), New XAttribute("FormatString", If(c.DisplayFormat.FormatString, ""))))
             Next
@@ -574,12 +578,15 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         ''' <summary>Puts the saved columns back by Name; saved columns that the view lacks are added,
-        ''' and columns that the layout lacks are removed.</summary>
+        ''' and columns that the layout lacks are removed. A document that is not such a layout is
+        ''' left unread, and a missing setting keeps the column's own.</summary>
         Friend Overrides Sub LayoutFromXml(doc As XDocument)
+            If doc.Root Is Nothing OrElse doc.Root.Name <> "Layout" Then Return
             Dim saved = doc.Root.Elements("Column").ToList()
+            Dim read = Function(x As XElement, name As String, [default] As String) If(CStr(x.Attribute(name)), [default])
             BeginUpdate()
             Try
-                Dim names = saved.Select(Function(x) CStr(x.Attribute("Name"))).ToList()
+                Dim names = saved.Select(Function(x) read(x, "Name", "")).ToList()
                 If RemoveOldColumnsOnRestore Then
                     For Each c In Columns.Where(Function(x) Not names.Contains(x.Name)).ToList()
                         Columns.Remove(c)
@@ -588,26 +595,27 @@ Namespace DevExpress.XtraGrid.Views.Base
                 For Each c In Columns
                     c.VisibleIndex = -1
                 Next
-                For Each x In saved.OrderBy(Function(e) CInt(e.Attribute("VisibleIndex")) < 0).ThenBy(Function(e) CInt(e.Attribute("VisibleIndex")))
-                    Dim c = Columns.ColumnByName(CStr(x.Attribute("Name")))
+                For Each x In saved.OrderBy(Function(e) CInt(read(e, "VisibleIndex", "-1")) < 0).ThenBy(Function(e) CInt(read(e, "VisibleIndex", "-1")))
+                    Dim c = Columns.ColumnByName(read(x, "Name", ""))
                     If c Is Nothing Then
                         If Not AddNewColumnsOnRestore Then Continue For
-                        c = New GridColumn With {.Name = CStr(x.Attribute("Name"))}
+                        c = New GridColumn With {.Name = read(x, "Name", "")}
                         Columns.Add(c)
                     End If
-                    c.FieldName = CStr(x.Attribute("FieldName"))
-                    c.Caption = CStr(x.Attribute("Caption"))
-                    c.Width = CInt(x.Attribute("Width"))
-                    c.Fixed = CType([Enum].Parse(GetType(FixedStyle), CStr(x.Attribute("Fixed"))), FixedStyle)
-                    c.UnboundType = CType([Enum].Parse(GetType(Data.UnboundColumnType), CStr(x.Attribute("UnboundType"))), Data.UnboundColumnType)
-                    c.UnboundExpression = CStr(x.Attribute("UnboundExpression"))
-                    c.DisplayFormat.FormatType = CType([Enum].Parse(GetType(Utils.FormatType), CStr(x.Attribute("FormatType"))), Utils.FormatType)
-                    c.DisplayFormat.FormatString = CStr(x.Attribute("FormatString"))
-                    c.SortIndex = CInt(x.Attribute("SortIndex"))
-                    c.SortOrder = CType([Enum].Parse(GetType(Data.ColumnSortOrder), CStr(x.Attribute("SortOrder"))), Data.ColumnSortOrder)
-                    If CInt(x.Attribute("VisibleIndex")) >= 0 Then c.Visible = True
+                    c.FieldName = read(x, "FieldName", c.FieldName)
+                    c.Caption = read(x, "Caption", c.Caption)
+                    c.Width = CInt(read(x, "Width", CStr(c.Width)))
+                    c.Fixed = CType([Enum].Parse(GetType(FixedStyle), read(x, "Fixed", c.Fixed.ToString())), FixedStyle)
+                    c.UnboundType = CType([Enum].Parse(GetType(Data.UnboundColumnType), read(x, "UnboundType", c.UnboundType.ToString())), Data.UnboundColumnType)
+                    c.UnboundExpression = read(x, "UnboundExpression", c.UnboundExpression)
+                    c.DisplayFormat.FormatType = CType([Enum].Parse(GetType(Utils.FormatType), read(x, "FormatType", c.DisplayFormat.FormatType.ToString())), Utils.FormatType)
+                    c.DisplayFormat.FormatString = read(x, "FormatString", c.DisplayFormat.FormatString)
+                    c.SortIndex = CInt(read(x, "SortIndex", CStr(c.SortIndex)))
+                    c.GroupIndex = CInt(read(x, "GroupIndex", CStr(c.GroupIndex)))
+                    c.SortOrder = CType([Enum].Parse(GetType(Data.ColumnSortOrder), read(x, "SortOrder", c.SortOrder.ToString())), Data.ColumnSortOrder)
+                    If CInt(read(x, "VisibleIndex", "-1")) >= 0 Then c.Visible = True
                 Next
-                _findText = If(CStr(doc.Root.Attribute("FindFilterText")), "")
+                _findText = read(doc.Root, "FindFilterText", "")
             Finally
                 EndUpdate()
             End Try
@@ -792,10 +800,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End Get
         End Property
 
-        ''' <summary>No column groups the rows here: grouping is kept as column settings only.</summary>
+        ''' <summary>The columns that group the rows. The view shows no group rows: the rows of a group
+        ''' are sorted together.</summary>
         Public ReadOnly Property GroupCount As Integer
             Get
-                Return 0
+                Return GroupedColumns.Count
             End Get
         End Property
 
@@ -806,9 +815,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Property
 
         Public Sub ClearGrouping()
+            BeginUpdate()
             For Each c In Columns
                 c.GroupIndex = -1
             Next
+            EndUpdate()
         End Sub
 
         Public Sub ExpandAllGroups()
