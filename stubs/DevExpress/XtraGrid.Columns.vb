@@ -192,7 +192,7 @@ Namespace DevExpress.XtraGrid.Columns
                 ElseIf value = Data.ColumnSortOrder.None Then
                     SortIndex = -1
                 End If
-                If _view IsNot Nothing Then _view.RefreshData()
+                If _view IsNot Nothing Then _view.SortChanged()
             End Set
         End Property
 
@@ -203,7 +203,7 @@ Namespace DevExpress.XtraGrid.Columns
             End Get
             Set(value As Integer)
                 _groupIndex = value
-                If _view IsNot Nothing Then _view.RefreshData()
+                If _view IsNot Nothing Then _view.SortChanged()
             End Set
         End Property
 

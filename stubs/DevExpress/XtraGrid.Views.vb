@@ -132,7 +132,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Private ReadOnly _selected As New HashSet(Of Object)(New SameObject)
         Private ReadOnly _unbound As New Dictionary(Of Object, Dictionary(Of GridColumn, Object))
         Private _focused As Integer = GridControl.InvalidRowHandle, _focusedColumn As GridColumn, _focusedRow As Object
-        Private _findText As String = "", _updates As Integer
+        Private _findText As String = "", _updates As Integer, _columnsChanged As Boolean = True
 
         Public ReadOnly Property Columns As GridColumnCollection
         Public Property ActiveFilterString As String = ""
@@ -183,6 +183,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 If Columns.Count = 0 AndAlso AutoPopulate Then PopulateColumns()
             End If
             _focused = GridControl.InvalidRowHandle
+            _columnsChanged = True
             RefreshData()
         End Sub
 
@@ -230,8 +231,19 @@ Namespace DevExpress.XtraGrid.Views.Base
             If _updates = 0 Then RefreshData()
         End Sub
 
+        ''' <summary>The columns changed: the control shows them again, now or at the end of the update.</summary>
         Friend Sub ColumnsChanged()
-            If _updates = 0 AndAlso GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncColumns()
+            _columnsChanged = True
+            If _updates = 0 AndAlso GridControl IsNot Nothing AndAlso IsMainView Then
+                _columnsChanged = False
+                GridControl.SyncColumns()
+            End If
+        End Sub
+
+        ''' <summary>A column's sorting or grouping changed: the rows are ordered again under new headers.</summary>
+        Friend Sub SortChanged()
+            _columnsChanged = True
+            RefreshData()
         End Sub
 
         ''' <summary>Builds the row handles again: the rows that pass the find filter, sorted by the
@@ -268,7 +280,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim h = If(focusedRow Is Nothing, -1, RowHandleOf(focusedRow))
             If h < 0 AndAlso _rows.Count > 0 Then h = 0
             If h < 0 Then h = GridControl.InvalidRowHandle
-            If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncColumns()
+            If GridControl IsNot Nothing AndAlso IsMainView Then
+                If _columnsChanged Then GridControl.SyncColumns() Else GridControl.SyncRows()
+                _columnsChanged = False
+            End If
             If h <> _focused OrElse GetRow(h) IsNot focusedRow Then FocusedRowHandle = h
         End Sub
 

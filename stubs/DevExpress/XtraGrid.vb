@@ -111,7 +111,7 @@ Namespace DevExpress.XtraGrid
             Dim v = View
             Syncing = True
             Try
-                ClearRows()
+                Rows.Clear()
                 MyBase.Columns.Clear()
                 If v IsNot Nothing Then
                     Dim gv = TryCast(v, GridView)
@@ -131,7 +131,7 @@ Namespace DevExpress.XtraGrid
                         c.SortMode = DataGridViewColumnSortMode.Programmatic
                         If col.SortOrder = Data.ColumnSortOrder.Ascending Then c.HeaderCell.SortGlyphDirection = SortOrder.Ascending
                         If col.SortOrder = Data.ColumnSortOrder.Descending Then c.HeaderCell.SortGlyphDirection = SortOrder.Descending
-                                MyBase.Columns.Add(c)
+                        MyBase.Columns.Add(c)
                     Next
                     For Each c As DataGridViewColumn In MyBase.Columns
                         Dim col = TryCast(c.Tag, GridColumn)
@@ -154,7 +154,7 @@ Namespace DevExpress.XtraGrid
                 Dim count = If(v Is Nothing OrElse MyBase.Columns.Count = 0, 0, v.RowCount)
                 Dim shown = If(HasFooter, count + 1, count)
                 If RowCount <> shown Then
-                    If shown = 0 Then ClearRows() Else RowCount = shown
+                    If shown = 0 Then Rows.Clear() Else RowCount = shown
                 End If
                 If shown > count Then
                     Dim footer = Rows(count)
@@ -178,10 +178,6 @@ Namespace DevExpress.XtraGrid
             Finally
                 Syncing = False
             End Try
-        End Sub
-
-        Private Sub ClearRows()
-            Rows.Clear()
         End Sub
 
         Private Function FirstShownColumn() As Integer
