@@ -230,9 +230,18 @@ Namespace DevExpress.XtraGrid
         ''' <summary>Typing in a cell's editor raises CellValueChanging with the text typed so far.</summary>
         Protected Overrides Sub OnEditingControlShowing(e As DataGridViewEditingControlShowingEventArgs)
             MyBase.OnEditingControlShowing(e)
-            If _editor IsNot Nothing Then RemoveHandler _editor.TextChanged, AddressOf EditorTextChanged
+            If _editor IsNot Nothing Then
+                RemoveHandler _editor.TextChanged, AddressOf EditorTextChanged
+                RemoveHandler _editor.KeyDown, AddressOf EditorKeyDown
+            End If
             _editor = e.Control
             AddHandler _editor.TextChanged, AddressOf EditorTextChanged
+            AddHandler _editor.KeyDown, AddressOf EditorKeyDown
+        End Sub
+
+        ''' <summary>Enter in a cell's editor puts the value into the row.</summary>
+        Private Sub EditorKeyDown(sender As Object, e As KeyEventArgs)
+            If e.KeyCode = Keys.Enter AndAlso IsCurrentCellInEditMode Then e.Handled = EndEdit()
         End Sub
 
         Private _editor As Control
