@@ -1,4 +1,4 @@
-' Stand-in for DevExpress.XtraGrid.Views (.Base, .Grid, .Grid.ViewInfo, .BandedGrid): the views that
+' Stand-in for DevExpress.XtraGrid.Views (.Base, .Grid, .BandedGrid): the views that
 ' hold a grid's rows. A view reads its grid control's DataSource as a list, keeps the row handles
 ' (the rows left by the find filter, in sort order), the focused row, the selection and the
 ' columns, answers the callers from the real rows and raises its events when they change.
@@ -22,14 +22,10 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private _grid As GridControl
         Public Property Name As String = ""
-        Public Property Tag As Object
 
-        Public Event Click As EventHandler
         Public Event DoubleClick As EventHandler
         Public Event KeyDown As KeyEventHandler
         Public Event KeyUp As KeyEventHandler
-        Public Event KeyPress As KeyPressEventHandler
-        Public Event MouseDown As MouseEventHandler
 
         Public Property GridControl As GridControl
             Get
@@ -48,7 +44,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Friend MustOverride Sub BindToSource()
         Public MustOverride Sub RefreshData()
 
-        Public ReadOnly Property IsMainView As Boolean
+        Friend ReadOnly Property IsMainView As Boolean
             Get
                 Return _grid IsNot Nothing AndAlso _grid.MainView Is Me
             End Get
@@ -59,10 +55,6 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             BindToSource()
-        End Sub
-
-        Friend Sub RaiseClick(e As EventArgs)
-            RaiseEvent Click(Me, e)
         End Sub
 
         Friend Sub RaiseDoubleClick(e As EventArgs)
@@ -77,27 +69,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             RaiseEvent KeyUp(Me, e)
         End Sub
 
-        Friend Sub RaiseKeyPress(e As KeyPressEventArgs)
-            RaiseEvent KeyPress(Me, e)
-        End Sub
-
-        Friend Sub RaiseMouseDown(e As MouseEventArgs)
-            RaiseEvent MouseDown(Me, e)
-        End Sub
-
         Public Sub SaveLayoutToXml(path As String)
-            SaveLayoutToXml(path, Nothing)
-        End Sub
-
-        Public Sub SaveLayoutToXml(path As String, options As Utils.OptionsLayoutBase)
             LayoutToXml().Save(path)
         End Sub
 
         Public Sub SaveLayoutToStream(stream As IO.Stream)
-            SaveLayoutToStream(stream, Nothing)
-        End Sub
-
-        Public Sub SaveLayoutToStream(stream As IO.Stream, options As Utils.OptionsLayoutBase)
             LayoutToXml().Save(stream)
         End Sub
 
@@ -142,7 +118,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Event FocusedColumnChanged As FocusedColumnChangedEventHandler
         Public Event CellValueChanged As CellValueChangedEventHandler
         Public Event CellValueChanging As CellValueChangedEventHandler
-        Public Event SelectionChanged As EventHandler
 
         Public Sub New()
             Columns = New GridColumnCollection(Me)
@@ -222,11 +197,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return If(p Is Nothing, Nothing, p.PropertyType)
         End Function
 
-        Public Sub BeginUpdate()
+        Friend Sub BeginUpdate()
             _updates += 1
         End Sub
 
-        Public Sub EndUpdate()
+        Friend Sub EndUpdate()
             _updates = Math.Max(0, _updates - 1)
             If _updates = 0 Then RefreshData()
         End Sub
@@ -356,7 +331,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
-        Public Function IsValidRowHandle(rowHandle As Integer) As Boolean
+        Friend Function IsValidRowHandle(rowHandle As Integer) As Boolean
             Return rowHandle >= 0 AndAlso rowHandle < _rows.Count
         End Function
 
@@ -397,7 +372,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return If(IsValidRowHandle(rowHandle), FieldValue(_list(_rows(rowHandle)), fieldName), Nothing)
         End Function
 
-        Public Function GetRowCellDisplayText(rowHandle As Integer, column As GridColumn) As String
+        Friend Function GetRowCellDisplayText(rowHandle As Integer, column As GridColumn) As String
             Return If(column Is Nothing, "", column.FormatValue(GetRowCellValue(rowHandle, column)))
         End Function
 
@@ -405,12 +380,12 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return GetRowCellValue(_focused, fieldName)
         End Function
 
-        ''' <summary>Writes a cell: the source field of a bound column (a DataRow's field directly),
-        ''' or the value kept for an unbound one; then CellValueChanged.</summary>
         Friend Sub RaiseCellValueChanging(e As CellValueChangedEventArgs)
             RaiseEvent CellValueChanging(Me, e)
         End Sub
 
+        ''' <summary>Writes a cell: the source field of a bound column (a DataRow's field directly),
+        ''' or the value kept for an unbound one; then CellValueChanged.</summary>
         Public Sub SetRowCellValue(rowHandle As Integer, column As GridColumn, value As Object)
             If column Is Nothing OrElse Not IsValidRowHandle(rowHandle) Then Return
             Dim item = _list(_rows(rowHandle))
@@ -538,7 +513,6 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Sub SelectionDone()
             If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncRows()
-            RaiseEvent SelectionChanged(Me, EventArgs.Empty)
         End Sub
 
         Public MustOverride ReadOnly Property IsMultiSelect As Boolean
@@ -549,10 +523,6 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Return New GridColumnReadOnlyCollection(Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleKey).ThenBy(Function(c) Columns.IndexOf(c)).ToList())
             End Get
         End Property
-
-        Public Sub SetColumnPosition(column As GridColumn, visibleIndex As Integer)
-            column.VisibleIndex = visibleIndex
-        End Sub
 
         Public Overridable Sub BestFitColumns()
             If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
@@ -686,14 +656,11 @@ Namespace DevExpress.XtraGrid.Views.Base
     ''' <summary>A group row about to be drawn (the view makes no group rows, so none is raised).</summary>
     Public Class RowObjectCustomDrawEventArgs
         Inherits EventArgs
-        Public Property RowHandle As Integer
-        Public Property Handled As Boolean
     End Class
 
     ''' <summary>A cell of a group row about to be drawn (none is raised, as above).</summary>
     Public Class RowGroupRowCellEventArgs
         Inherits RowObjectCustomDrawEventArgs
-        Public Property Column As GridColumn
     End Class
 
     Public Class CellValueChangedEventArgs
@@ -935,7 +902,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Inherits MouseEventArgs
         Public ReadOnly Property RowHandle As Integer
         Public ReadOnly Property Column As GridColumn
-        Public Property Handled As Boolean
 
         Public Sub New(button As MouseButtons, clicks As Integer, x As Integer, y As Integer, delta As Integer, rowHandle As Integer, column As GridColumn)
             MyBase.New(button, clicks, x, y, delta)
@@ -1067,7 +1033,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property Row As New Utils.AppearanceObject
         Public ReadOnly Property OddRow As New Utils.AppearanceObject
         Public ReadOnly Property EvenRow As New Utils.AppearanceObject
-        Public ReadOnly Property SelectedRow As New Utils.AppearanceObject
     End Class
 End Namespace
 
@@ -1082,7 +1047,7 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         Inherits BandedGridView
 
         ''' <summary>Places a column in a row of its band, at a place in that row.</summary>
-        Public Overloads Sub SetColumnPosition(column As BandedGridColumn, rowIndex As Integer, colIndex As Integer)
+        Public Sub SetColumnPosition(column As BandedGridColumn, rowIndex As Integer, colIndex As Integer)
             column.RowIndex = rowIndex : column.ColIndex = colIndex
             ColumnsChanged()
         End Sub

@@ -365,11 +365,6 @@ Namespace DevExpress.XtraGrid
             If View IsNot Nothing Then View.RaiseDoubleClick(e)
         End Sub
 
-        Protected Overrides Sub OnClick(e As EventArgs)
-            MyBase.OnClick(e)
-            If View IsNot Nothing Then View.RaiseClick(e)
-        End Sub
-
         ' The view's key handlers come first, on the focused row; a key they handle goes no further.
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             If View IsNot Nothing Then View.RaiseKeyDown(e)
@@ -379,16 +374,6 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnKeyUp(e As KeyEventArgs)
             If View IsNot Nothing Then View.RaiseKeyUp(e)
             If Not e.Handled Then MyBase.OnKeyUp(e)
-        End Sub
-
-        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
-            If View IsNot Nothing Then View.RaiseKeyPress(e)
-            If Not e.Handled Then MyBase.OnKeyPress(e)
-        End Sub
-
-        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
-            MyBase.OnMouseDown(e)
-            If View IsNot Nothing Then View.RaiseMouseDown(e)
         End Sub
 
         Protected Overrides Sub OnColumnWidthChanged(e As DataGridViewColumnEventArgs)
