@@ -123,7 +123,13 @@ Namespace DevExpress.XtraGrid
                     Dim shown = v.VisibleColumns.OrderBy(Function(c) If(c.Fixed = FixedStyle.Left, 0, If(c.Fixed = FixedStyle.Right, 2, 1))).ToList()
                     For Each col In shown
                         Dim c As DataGridViewColumn
-                        If col.ColumnType Is GetType(Boolean) Then c = New DataGridViewCheckBoxColumn Else c = New DataGridViewTextBoxColumn
+                        If col.ColumnType Is GetType(Boolean) Then
+                            c = New DataGridViewCheckBoxColumn
+                        ElseIf col.ColumnType Is GetType(Byte()) OrElse GetType(Image).IsAssignableFrom(col.ColumnType) Then
+                            c = New DataGridViewImageColumn With {.ImageLayout = DataGridViewImageCellLayout.Zoom}
+                        Else
+                            c = New DataGridViewTextBoxColumn
+                        End If
                         c.HeaderText = col.GetCaption()
                         c.Name = col.Name
                         If col.Width > 0 Then c.Width = col.Width
@@ -207,10 +213,27 @@ Namespace DevExpress.XtraGrid
             If TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
                 Dim value = v.GetRowCellValue(e.RowIndex, col)
                 e.Value = If(IsDBNull(value), Nothing, value)
+            ElseIf TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewImageColumn Then
+                e.Value = ToImage(v.GetRowCellValue(e.RowIndex, col))
             Else
                 e.Value = v.GetRowCellDisplayText(e.RowIndex, col)
             End If
         End Sub
+
+        ''' <summary>An image cell shows an image, or the picture that the bytes hold, else nothing
+        ''' (a blank image, which Mono's control draws as nothing).</summary>
+        Private Shared Function ToImage(value As Object) As Image
+            If TypeOf value Is Image Then Return CType(value, Image)
+            Dim bytes = TryCast(value, Byte())
+            If bytes Is Nothing OrElse bytes.Length = 0 Then Return NoImage
+            Try
+                Return Image.FromStream(New IO.MemoryStream(bytes))
+            Catch ex As ArgumentException
+                Return NoImage
+            End Try
+        End Function
+
+        Private Shared ReadOnly NoImage As New Bitmap(1, 1)
 
         Protected Overrides Sub OnCellValuePushed(e As DataGridViewCellValueEventArgs)
             MyBase.OnCellValuePushed(e)
@@ -414,7 +437,7 @@ Namespace DevExpress.XtraGrid
             Dim a As New Utils.AppearanceObject
             a.BackColor = e.CellStyle.BackColor : a.ForeColor = e.CellStyle.ForeColor : a.Font = e.CellStyle.Font
             a.Options.UseBackColor = False : a.Options.UseForeColor = False : a.Options.UseFont = False
-            Dim text = If(TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn, Nothing, gv.GetRowCellDisplayText(e.RowIndex, col))
+            Dim text = If(TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewTextBoxColumn, gv.GetRowCellDisplayText(e.RowIndex, col), Nothing)
             Dim args As New RowCellCustomDrawEventArgs(e.Graphics, e.CellBounds, a, e.RowIndex, col, text)
             gv.RaiseCustomDrawCell(args)
             If args.Handled Then
