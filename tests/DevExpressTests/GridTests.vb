@@ -7,6 +7,9 @@ Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.Grid
 Imports Xunit
 
+' WinForms windows of several test classes on parallel threads crash Mono: the classes run one by one.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class GridTests
     Private Class GridForm
         Inherits Form
