@@ -10,12 +10,6 @@ Partial Public Class MainForm
 
 #Region "Threading"
 
-    ''' <summary>
-    ''' GetUpdateInfoThread is created in Load. ListenThread must already exist before Load checks
-    ''' it.
-    ''' </summary>
-    Private ListenThread, _
-            GetUpdateInfoThread As System.Threading.Thread
 #End Region
 
 
@@ -616,7 +610,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub DataTableToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataTableToolStripMenuItem.Click
-        DataTable()
+        BISGlobalFunction.DataTable()
     End Sub
 
     Private Sub TransferInBaruToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TransferInBaruToolStripMenuItem1.Click

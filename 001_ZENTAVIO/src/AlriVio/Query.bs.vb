@@ -606,6 +606,7 @@ Partial Public Class Query
         LoginFailed = 9
         DeleteUserLog = 10
         ResendPassword = 11
+        StockOpname = 12
     End Enum
 
     ''' <summary>
@@ -1037,6 +1038,79 @@ Partial Public Class Query
         TicketSelfTicket = 261
         TicketSelfTicketCount = 262
         LabaRugiBranchQuery = 263
+        ' Named by their callers; numbered after the members above.
+        AccLedger
+        AdjustmentDetailCombination
+        DeliveryAdjustmentInApproval
+        DeliveryAdjustmentOutApproval
+        DeliveryCancelApproval
+        DeliveryMutationInApproval
+        DeliveryMutationOutApproval
+        DeliveryOrderApproval
+        DeliveryOrderDetailCombination
+        DeliveryOutApproval
+        DeliveryPeminjamanApproval
+        DeliveryPeminjamanReturApproval
+        DeliveryReturApproval
+        FINCustomerStatementOfAccount
+        FinanceConfirmation
+        FinancePayableInheritTicket
+        FinanceReceivableInheritSO
+        FinanceReceivableInheritTicket
+        INJOUROrderPosting
+        INJournalPosting
+        MaterialReleaseDetailCombination
+        MaterialResultDetailCombination
+        POSCombinations
+        POSCustomerCombinations
+        POSMOP
+        POSReportDetails
+        POSSerialCombinations
+        ProductCombinations
+        ProductionDetailCombination
+        ProductionResultCombination
+        ProductionSerialCombinations
+        Promotion
+        Prozess
+        ProzessDetail
+        PurchaseBalance
+        PurchaseOrderApproval
+        PurchaseOrderDetailCombination
+        PurchaseRequestApproval
+        PurchaseReturnDetailCombination
+        REPORT_SALES
+        REPORT_SALESREVENUE
+        ReceiveAdjustmentInApproval
+        ReceiveAdjustmentOutApproval
+        ReceiveItemApproval
+        ReceiveItemCancelApproval
+        ReceiveMutationInApproval
+        ReceiveMutationOutApproval
+        ReceivePeminjamanApproval
+        ReceivePeminjamanReturApproval
+        ReceiveReturApproval
+        ReceiveWorkOrder
+        ReceivedItemDetailCombination
+        SalesApproval
+        SalesInvoiceApproval
+        SalesOrderApproval
+        SalesOrderDetailCombination
+        SalesReturnDetailCombination
+        SingleDoc
+        StatementPurchaseOrderDetail
+        StatusAddedRemoved
+        Stock
+        StockNo
+        SubBalance
+        SubtotalAcc
+        UnknownLanguage
+        WOBalance
+        WarehouseCombinations
+        WarehouseReportDetails
+        WarehouseSubtitution
+        ' Named by their callers; numbered after the members above.
+        SelectCustomerPaymentDP
+        SelectCustomerPaymentData
     End Enum
 
     Public Enum DeliveryCostType As Byte
