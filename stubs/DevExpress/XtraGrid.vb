@@ -281,12 +281,13 @@ Namespace DevExpress.XtraGrid
             End If
         End Sub
 
-        ''' <summary>A check box cell raises CellValueChanging and commits at once, as a click on it does.</summary>
-        Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)
-            MyBase.OnCurrentCellDirtyStateChanged(e)
-            If Not IsCurrentCellDirty OrElse Not TypeOf CurrentCell Is DataGridViewCheckBoxCell Then Return
+        ''' <summary>A click on a check box cell raises CellValueChanging and puts the value into the
+        ''' row at once (Mono's control tells of no change until the cell is left).</summary>
+        Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
+            MyBase.OnCellContentClick(e)
+            If CurrentCell Is Nothing OrElse Not TypeOf CurrentCell Is DataGridViewCheckBoxCell OrElse Not IsCurrentCellInEditMode Then Return
             RaiseChanging(CurrentCell.EditedFormattedValue)
-            If IsCurrentCellDirty Then CommitEdit(DataGridViewDataErrorContexts.Commit)
+            If IsCurrentCellInEditMode Then EndEdit()
         End Sub
 
         ''' <summary>Makes the shown columns editable as the view and its columns allow.</summary>
