@@ -111,7 +111,7 @@ Namespace DevExpress.XtraGrid
             Dim v = View
             Syncing = True
             Try
-                ClearRows()
+                Rows.Clear()
                 MyBase.Columns.Clear()
                 If v IsNot Nothing Then
                     Dim gv = TryCast(v, GridView)
@@ -123,7 +123,13 @@ Namespace DevExpress.XtraGrid
                     Dim shown = v.VisibleColumns.OrderBy(Function(c) If(c.Fixed = FixedStyle.Left, 0, If(c.Fixed = FixedStyle.Right, 2, 1))).ToList()
                     For Each col In shown
                         Dim c As DataGridViewColumn
-                        If col.ColumnType Is GetType(Boolean) Then c = New DataGridViewCheckBoxColumn Else c = New DataGridViewTextBoxColumn
+                        If col.ColumnType Is GetType(Boolean) Then
+                            c = New DataGridViewCheckBoxColumn
+                        ElseIf col.ColumnType Is GetType(Byte()) OrElse GetType(Image).IsAssignableFrom(col.ColumnType) Then
+                            c = New DataGridViewImageColumn With {.ImageLayout = DataGridViewImageCellLayout.Zoom}
+                        Else
+                            c = New DataGridViewTextBoxColumn
+                        End If
                         c.HeaderText = col.GetCaption()
                         c.Name = col.Name
                         If col.Width > 0 Then c.Width = col.Width
@@ -131,7 +137,7 @@ Namespace DevExpress.XtraGrid
                         c.SortMode = DataGridViewColumnSortMode.Programmatic
                         If col.SortOrder = Data.ColumnSortOrder.Ascending Then c.HeaderCell.SortGlyphDirection = SortOrder.Ascending
                         If col.SortOrder = Data.ColumnSortOrder.Descending Then c.HeaderCell.SortGlyphDirection = SortOrder.Descending
-                                MyBase.Columns.Add(c)
+                        MyBase.Columns.Add(c)
                     Next
                     For Each c As DataGridViewColumn In MyBase.Columns
                         Dim col = TryCast(c.Tag, GridColumn)
@@ -154,7 +160,7 @@ Namespace DevExpress.XtraGrid
                 Dim count = If(v Is Nothing OrElse MyBase.Columns.Count = 0, 0, v.RowCount)
                 Dim shown = If(HasFooter, count + 1, count)
                 If RowCount <> shown Then
-                    If shown = 0 Then ClearRows() Else RowCount = shown
+                    If shown = 0 Then Rows.Clear() Else RowCount = shown
                 End If
                 If shown > count Then
                     Dim footer = Rows(count)
@@ -178,10 +184,6 @@ Namespace DevExpress.XtraGrid
             Finally
                 Syncing = False
             End Try
-        End Sub
-
-        Private Sub ClearRows()
-            Rows.Clear()
         End Sub
 
         Private Function FirstShownColumn() As Integer
@@ -211,10 +213,27 @@ Namespace DevExpress.XtraGrid
             If TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
                 Dim value = v.GetRowCellValue(e.RowIndex, col)
                 e.Value = If(IsDBNull(value), Nothing, value)
+            ElseIf TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewImageColumn Then
+                e.Value = ToImage(v.GetRowCellValue(e.RowIndex, col))
             Else
                 e.Value = v.GetRowCellDisplayText(e.RowIndex, col)
             End If
         End Sub
+
+        ''' <summary>An image cell shows an image, or the picture that the bytes hold, else nothing
+        ''' (a blank image, which Mono's control draws as nothing).</summary>
+        Private Shared Function ToImage(value As Object) As Image
+            If TypeOf value Is Image Then Return CType(value, Image)
+            Dim bytes = TryCast(value, Byte())
+            If bytes Is Nothing OrElse bytes.Length = 0 Then Return NoImage
+            Try
+                Return Image.FromStream(New IO.MemoryStream(bytes))
+            Catch ex As ArgumentException
+                Return NoImage
+            End Try
+        End Function
+
+        Private Shared ReadOnly NoImage As New Bitmap(1, 1)
 
         Protected Overrides Sub OnCellValuePushed(e As DataGridViewCellValueEventArgs)
             MyBase.OnCellValuePushed(e)
@@ -234,9 +253,18 @@ Namespace DevExpress.XtraGrid
         ''' <summary>Typing in a cell's editor raises CellValueChanging with the text typed so far.</summary>
         Protected Overrides Sub OnEditingControlShowing(e As DataGridViewEditingControlShowingEventArgs)
             MyBase.OnEditingControlShowing(e)
-            If _editor IsNot Nothing Then RemoveHandler _editor.TextChanged, AddressOf EditorTextChanged
+            If _editor IsNot Nothing Then
+                RemoveHandler _editor.TextChanged, AddressOf EditorTextChanged
+                RemoveHandler _editor.KeyDown, AddressOf EditorKeyDown
+            End If
             _editor = e.Control
             AddHandler _editor.TextChanged, AddressOf EditorTextChanged
+            AddHandler _editor.KeyDown, AddressOf EditorKeyDown
+        End Sub
+
+        ''' <summary>Enter in a cell's editor puts the value into the row.</summary>
+        Private Sub EditorKeyDown(sender As Object, e As KeyEventArgs)
+            If e.KeyCode = Keys.Enter AndAlso IsCurrentCellInEditMode Then e.Handled = EndEdit()
         End Sub
 
         Private _editor As Control
@@ -253,12 +281,13 @@ Namespace DevExpress.XtraGrid
             End If
         End Sub
 
-        ''' <summary>A check box cell raises CellValueChanging and commits at once, as a click on it does.</summary>
-        Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)
-            MyBase.OnCurrentCellDirtyStateChanged(e)
-            If Not IsCurrentCellDirty OrElse Not TypeOf CurrentCell Is DataGridViewCheckBoxCell Then Return
+        ''' <summary>A click on a check box cell raises CellValueChanging and puts the value into the
+        ''' row at once (Mono's control tells of no change until the cell is left).</summary>
+        Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
+            MyBase.OnCellContentClick(e)
+            If CurrentCell Is Nothing OrElse Not TypeOf CurrentCell Is DataGridViewCheckBoxCell OrElse Not IsCurrentCellInEditMode Then Return
             RaiseChanging(CurrentCell.EditedFormattedValue)
-            If IsCurrentCellDirty Then CommitEdit(DataGridViewDataErrorContexts.Commit)
+            If IsCurrentCellInEditMode Then EndEdit()
         End Sub
 
         ''' <summary>Makes the shown columns editable as the view and its columns allow.</summary>
@@ -360,11 +389,6 @@ Namespace DevExpress.XtraGrid
             If View IsNot Nothing Then View.RaiseDoubleClick(e)
         End Sub
 
-        Protected Overrides Sub OnClick(e As EventArgs)
-            MyBase.OnClick(e)
-            If View IsNot Nothing Then View.RaiseClick(e)
-        End Sub
-
         ' The view's key handlers come first, on the focused row; a key they handle goes no further.
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             If View IsNot Nothing Then View.RaiseKeyDown(e)
@@ -374,16 +398,6 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnKeyUp(e As KeyEventArgs)
             If View IsNot Nothing Then View.RaiseKeyUp(e)
             If Not e.Handled Then MyBase.OnKeyUp(e)
-        End Sub
-
-        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
-            If View IsNot Nothing Then View.RaiseKeyPress(e)
-            If Not e.Handled Then MyBase.OnKeyPress(e)
-        End Sub
-
-        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
-            MyBase.OnMouseDown(e)
-            If View IsNot Nothing Then View.RaiseMouseDown(e)
         End Sub
 
         Protected Overrides Sub OnColumnWidthChanged(e As DataGridViewColumnEventArgs)
@@ -424,7 +438,7 @@ Namespace DevExpress.XtraGrid
             Dim a As New Utils.AppearanceObject
             a.BackColor = e.CellStyle.BackColor : a.ForeColor = e.CellStyle.ForeColor : a.Font = e.CellStyle.Font
             a.Options.UseBackColor = False : a.Options.UseForeColor = False : a.Options.UseFont = False
-            Dim text = If(TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn, Nothing, gv.GetRowCellDisplayText(e.RowIndex, col))
+            Dim text = If(TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewTextBoxColumn, gv.GetRowCellDisplayText(e.RowIndex, col), Nothing)
             Dim args As New RowCellCustomDrawEventArgs(e.Graphics, e.CellBounds, a, e.RowIndex, col, text)
             gv.RaiseCustomDrawCell(args)
             If args.Handled Then
