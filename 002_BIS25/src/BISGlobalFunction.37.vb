@@ -46,10 +46,10 @@ Partial Public Class BISGlobalFunction
         ' opened.
         If posSalesForm IsNot Nothing Then
 
-            ' Open editors are matched on PosSales_ID, not on the object reference. An entity
+            ' Open editors are matched on the entity key, not on the object reference. An entity
             ' converted fresh from a grid row is a different instance from the one an open editor
             ' holds, yet it still finds that editor.
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of POSSalesForm)() Where p.EditedObject.PosSales_ID = posSalesForm.PosSales_ID Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of POSSalesForm)() Where p.EditedObject.SalesNo = posSalesForm.SalesNo Select p
             If tForm.Count > 0 Then
                 ' If several open editors share the ID, only the first one found is brought
                 ' forward.
@@ -72,7 +72,7 @@ Partial Public Class BISGlobalFunction
                 Dim posSalesForm1 As New POSSalesForm
                 ' Status and EditedObject are both set before ShowForm, so the editor already
                 ' holds the record and the Edit state when it is displayed.
-                posSalesForm1.Status = POSSalesForm.StatusForm.Edit
+                posSalesForm1.Status = BIS25.POSSalesForm.StatusForm.Edit
                 posSalesForm1.EditedObject = posSalesForm
                 ShowForm(posSalesForm1, Nothing)
                 SelectForm(posSalesForm1)
@@ -85,7 +85,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' Opens the purchase editor for a BIS.Purchase, a DataRowView or a DataRow, or brings forward
-    ''' the one already open. Open editors are matched on Purchase_ID. Other argument types open
+    ''' the one already open. Open editors are matched on the entity key. Other argument types open
     ''' nothing.
     ''' </summary>
     Public Shared Sub EditPurchaseForm(ByVal dr As Object)
@@ -102,9 +102,9 @@ Partial Public Class BISGlobalFunction
 
         If purchaseForm IsNot Nothing Then
 
-            ' Matching on Purchase_ID finds an open editor even when the entity here is a new copy
+            ' Matching on the entity key finds an open editor even when the entity here is a new copy
             ' made from a row.
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of PurchaseForm)() Where p.EditedObject.Purchase_ID = purchaseForm.Purchase_ID Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of PurchaseForm)() Where p.EditedObject.PurchaseNo = purchaseForm.PurchaseNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As PurchaseForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -117,7 +117,7 @@ Partial Public Class BISGlobalFunction
                 End If
             Else
                 Dim purchaseForm1 As New PurchaseForm
-                purchaseForm1.Status = PurchaseForm.StatusForm.Edit
+                purchaseForm1.Status = BIS25.PurchaseForm.StatusForm.Edit
                 purchaseForm1.EditedObject = purchaseForm
                 ShowForm(purchaseForm1, Nothing)
                 SelectForm(purchaseForm1)
@@ -129,7 +129,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' Opens the purchase return editor for a BIS.PurchaseReturn, a DataRowView or a DataRow, or
-    ''' brings forward the open one with the same PurchaseReturn_ID. Other argument types open
+    ''' brings forward the open one with the same entity key. Other argument types open
     ''' nothing.
     ''' </summary>
     Public Shared Sub EditPurchaseReturnForm(ByVal dr As Object)
@@ -146,7 +146,7 @@ Partial Public Class BISGlobalFunction
 
         If purchaseReturnForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of PurchaseReturnForm)() Where p.EditedObject.PurchaseReturn_ID = purchaseReturnForm.PurchaseReturn_ID Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of PurchaseReturnForm)() Where p.EditedObject.PurchaseReturnNo = purchaseReturnForm.PurchaseReturnNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As PurchaseReturnForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -159,7 +159,7 @@ Partial Public Class BISGlobalFunction
                 End If
             Else
                 Dim purchaseReturnForm1 As New PurchaseReturnForm
-                purchaseReturnForm1.Status = PurchaseReturnForm.StatusForm.Edit
+                purchaseReturnForm1.Status = BIS25.PurchaseReturnForm.StatusForm.Edit
                 purchaseReturnForm1.EditedObject = purchaseReturnForm
                 ShowForm(purchaseReturnForm1, Nothing)
                 SelectForm(purchaseReturnForm1)
@@ -170,7 +170,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' Opens the sales return editor for a BIS.SalesReturn, a DataRowView or a DataRow, or brings
-    ''' forward the open one with the same SalesReturn_ID. Other argument types open nothing.
+    ''' forward the open one with the same entity key. Other argument types open nothing.
     ''' </summary>
     Public Shared Sub EditSalesReturnForm(ByVal dr As Object)
         GlobalModule.SetStatusLoading()
@@ -186,7 +186,7 @@ Partial Public Class BISGlobalFunction
 
         If salesReturnForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of SalesReturnForm)() Where p.EditedObject.SalesReturn_ID = salesReturnForm.SalesReturn_ID Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of SalesReturnForm)() Where p.EditedObject.SalesReturnNo = salesReturnForm.SalesReturnNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As SalesReturnForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -199,7 +199,7 @@ Partial Public Class BISGlobalFunction
                 End If
             Else
                 Dim salesReturnForm1 As New SalesReturnForm
-                salesReturnForm1.Status = SalesReturnForm.StatusForm.Edit
+                salesReturnForm1.Status = BIS25.SalesReturnForm.StatusForm.Edit
                 salesReturnForm1.EditedObject = salesReturnForm
                 ShowForm(salesReturnForm1, Nothing)
                 SelectForm(salesReturnForm1)
@@ -212,7 +212,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' Opens the delivery order editor for a BIS.DeliveryOrder, a DataRowView or a DataRow, or
-    ''' brings forward the open one with the same DeliveryOrder_ID. Other argument types open
+    ''' brings forward the open one with the same entity key. Other argument types open
     ''' nothing.
     ''' </summary>
     Public Shared Sub EditDeliveryOrderForm(ByVal dr As Object)
@@ -228,7 +228,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         If deliveryOrderForm IsNot Nothing Then
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of DeliveryOrderForm)() Where p.EditedObject.DeliveryOrder_ID = deliveryOrderForm.DeliveryOrder_ID Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of DeliveryOrderForm)() Where p.EditedObject.DeliveryOrderNo = deliveryOrderForm.DeliveryOrderNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As DeliveryOrderForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -241,7 +241,7 @@ Partial Public Class BISGlobalFunction
                 End If
             Else
                 Dim deliveryOrderForm1 As New DeliveryOrderForm
-                deliveryOrderForm1.Status = DeliveryOrderForm.StatusForm.Edit
+                deliveryOrderForm1.Status = BIS25.DeliveryOrderForm.StatusForm.Edit
                 deliveryOrderForm1.EditedObject = deliveryOrderForm
                 ShowForm(deliveryOrderForm1, Nothing)
                 SelectForm(deliveryOrderForm1)
@@ -252,7 +252,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' Opens the purchase requisition editor for a BIS.PurchaseRequisition, a DataRowView or a
-    ''' DataRow, or brings forward the open one with the same PurchaseRequisition_ID. Other argument
+    ''' DataRow, or brings forward the open one with the same entity key. Other argument
     ''' types open nothing.
     ''' </summary>
     Public Shared Sub EditPurchaseRequisitionForm(ByVal dr As Object)
@@ -269,7 +269,7 @@ Partial Public Class BISGlobalFunction
 
         If purchaseRequisitionForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of PurchaseRequisitionForm)() Where p.EditedObject.PurchaseRequisition_ID = purchaseRequisitionForm.PurchaseRequisition_ID Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of PurchaseRequisitionForm)() Where p.EditedObject.PurchaseRequisitionNo = purchaseRequisitionForm.PurchaseRequisitionNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As PurchaseRequisitionForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -282,7 +282,7 @@ Partial Public Class BISGlobalFunction
                 End If
             Else
                 Dim purchaseRequisitionForm1 As New PurchaseRequisitionForm
-                purchaseRequisitionForm1.Status = PurchaseRequisitionForm.StatusForm.Edit
+                purchaseRequisitionForm1.Status = BIS25.PurchaseRequisitionForm.StatusForm.Edit
                 purchaseRequisitionForm1.EditedObject = purchaseRequisitionForm
                 ShowForm(purchaseRequisitionForm1, Nothing)
                 SelectForm(purchaseRequisitionForm1)
@@ -294,7 +294,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' Opens the sales order editor for a BIS.SalesOrder, a DataRowView or a DataRow, or brings
-    ''' forward the open one with the same SalesOrder_ID. Other argument types open nothing.
+    ''' forward the open one with the same entity key. Other argument types open nothing.
     ''' </summary>
     Public Shared Sub EditSalesOrderForm(ByVal dr As Object)
         GlobalModule.SetStatusLoading()
@@ -310,7 +310,7 @@ Partial Public Class BISGlobalFunction
 
         If salesOrderForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of SalesOrderForm)() Where p.EditedObject.SalesOrder_ID = salesOrderForm.SalesOrder_ID Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of SalesOrderForm)() Where p.EditedObject.SalesOrderNo = salesOrderForm.SalesOrderNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As SalesOrderForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -323,7 +323,7 @@ Partial Public Class BISGlobalFunction
                 End If
             Else
                 Dim salesOrderForm1 As New SalesOrderForm
-                salesOrderForm1.Status = SalesOrderForm.StatusForm.Edit
+                salesOrderForm1.Status = BIS25.SalesOrderForm.StatusForm.Edit
                 salesOrderForm1.EditedObject = salesOrderForm
                 ShowForm(salesOrderForm1, Nothing)
                 SelectForm(salesOrderForm1)
@@ -335,7 +335,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' Opens the sales quotation editor for a BIS.SalesQuotation, a DataRowView or a DataRow, or
-    ''' brings forward the open one with the same SalesQuotation_ID. Other argument types open
+    ''' brings forward the open one with the same entity key. Other argument types open
     ''' nothing.
     ''' </summary>
     Public Shared Sub EditSalesQuotationForm(ByVal dr As Object)
@@ -352,7 +352,7 @@ Partial Public Class BISGlobalFunction
 
         If salesQuotationForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of SalesQuotationForm)() Where p.EditedObject.SalesQuotation_ID = salesQuotationForm.SalesQuotation_ID Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of SalesQuotationForm)() Where p.EditedObject.SalesQuotationNo = salesQuotationForm.SalesQuotationNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As SalesQuotationForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -365,7 +365,7 @@ Partial Public Class BISGlobalFunction
                 End If
             Else
                 Dim salesQuotationForm1 As New SalesQuotationForm
-                salesQuotationForm1.Status = SalesQuotationForm.StatusForm.Edit
+                salesQuotationForm1.Status = BIS25.SalesQuotationForm.StatusForm.Edit
                 salesQuotationForm1.EditedObject = salesQuotationForm
                 ShowForm(salesQuotationForm1, Nothing)
                 SelectForm(salesQuotationForm1)
@@ -377,7 +377,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' Opens the BillofMaterialForm editor for a BIS.BillOfMaterial, a DataRowView or a DataRow, or
-    ''' brings forward the open one with the same BillOfMaterial_ID. Other argument types open
+    ''' brings forward the open one with the same entity key. Other argument types open
     ''' nothing.
     ''' </summary>
     Public Shared Sub EditBillofMaterial(ByVal dr As Object)
@@ -394,7 +394,7 @@ Partial Public Class BISGlobalFunction
 
         If billOfMaterialForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of BillofMaterialForm)() Where p.EditedObject.BillOfMaterial_ID = billOfMaterialForm.BillOfMaterial_ID Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of BillofMaterialForm)() Where p.EditedObject.BillOfMaterialNo = billOfMaterialForm.BillOfMaterialNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As BillofMaterialForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -407,7 +407,7 @@ Partial Public Class BISGlobalFunction
                 End If
             Else
                 Dim billOfMaterialForm1 As New BillofMaterialForm()
-                billOfMaterialForm1.Status = BillofMaterialForm.StatusForm.Edit
+                billOfMaterialForm1.Status = BIS25.BillofMaterialForm.StatusForm.Edit
                 billOfMaterialForm1.EditedObject = billOfMaterialForm
                 ShowForm(billOfMaterialForm1, Nothing)
                 SelectForm(billOfMaterialForm1)
@@ -418,7 +418,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' Opens the material release editor for a BIS.MaterialRelease, a DataRowView or a DataRow, or
-    ''' brings forward the open one with the same MaterialRelease_ID. Other argument types open
+    ''' brings forward the open one with the same entity key. Other argument types open
     ''' nothing.
     ''' </summary>
     Public Shared Sub EditMaterialRelease(ByVal dr As Object)
@@ -435,7 +435,7 @@ Partial Public Class BISGlobalFunction
 
         If materialReleaseForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of MaterialReleaseForm)() Where p.EditedObject.MaterialRelease_ID = materialReleaseForm.MaterialRelease_ID Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of MaterialReleaseForm)() Where p.EditedObject.MaterialReleaseNo = materialReleaseForm.MaterialReleaseNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As MaterialReleaseForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -448,7 +448,7 @@ Partial Public Class BISGlobalFunction
                 End If
             Else
                 Dim materialReleaseForm1 As New MaterialReleaseForm()
-                materialReleaseForm1.Status = MaterialReleaseForm.StatusForm.Edit
+                materialReleaseForm1.Status = BIS25.MaterialReleaseForm.StatusForm.Edit
                 materialReleaseForm1.EditedObject = materialReleaseForm
                 ShowForm(materialReleaseForm1, Nothing)
                 SelectForm(materialReleaseForm1)
@@ -459,7 +459,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' Opens the material result editor for a BIS.MaterialResult, a DataRowView or a DataRow, or
-    ''' brings forward the open one with the same MaterialResult_ID. Other argument types open
+    ''' brings forward the open one with the same entity key. Other argument types open
     ''' nothing.
     ''' </summary>
     Public Shared Sub EditMaterialResult(ByVal dr As Object)
@@ -478,7 +478,7 @@ Partial Public Class BISGlobalFunction
 
             ' Only forms of type MaterialResultForm are searched, so an editor of another document
             ' type with the same numeric ID is never matched.
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of MaterialResultForm)() Where p.EditedObject.MaterialResult_ID = materialResultForm.MaterialResult_ID Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of MaterialResultForm)() Where p.EditedObject.MaterialResultNo = materialResultForm.MaterialResultNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As MaterialResultForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -491,7 +491,7 @@ Partial Public Class BISGlobalFunction
                 End If
             Else
                 Dim materialResultForm1 As New MaterialResultForm()
-                materialResultForm1.Status = MaterialResultForm.StatusForm.Edit
+                materialResultForm1.Status = BIS25.MaterialResultForm.StatusForm.Edit
                 materialResultForm1.EditedObject = materialResultForm
                 ShowForm(materialResultForm1, Nothing)
                 SelectForm(materialResultForm1)
