@@ -185,9 +185,9 @@ Partial Public Class BISGlobalFunction
 
 					' When several add screens are open, only the first one found is reused.
 					Dim childForm As CityForm = findForm.ToList()(0)
-					' Checks whether the existing form's ParentTabPage is still one of the main
+					' Checks whether the existing form is still hosted by one of the main
 					' tab control's pages.
-					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage) Is childForm.ParentTabPage).AsEnumerable()
+					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage).Form Is childForm).AsEnumerable()
 					' If the page is still there, that tab is brought forward. Otherwise the form
 					' is shown and selected as a window of its own.
 					If findTab.Count > 0 Then
@@ -237,7 +237,7 @@ Partial Public Class BISGlobalFunction
 				Else
 
 					Dim childForm As QueueDepartmentForm = findForm.ToList()(0)
-					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage) Is childForm.ParentTabPage).AsEnumerable()
+					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage).Form Is childForm).AsEnumerable()
 					If findTab.Count > 0 Then
 						BIS25.MainForm.TabControl1.SelectForm(childForm)
 						SelectForm(childForm)
@@ -283,7 +283,7 @@ Partial Public Class BISGlobalFunction
 				Else
 
 					Dim childForm As TableStatusForm = findForm.ToList()(0)
-					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage) Is childForm.ParentTabPage).AsEnumerable()
+					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage).Form Is childForm).AsEnumerable()
 					If findTab.Count > 0 Then
 						BIS25.MainForm.TabControl1.SelectForm(childForm)
 						SelectForm(childForm)
@@ -328,7 +328,7 @@ Partial Public Class BISGlobalFunction
 				Else
 
 					Dim childForm As CountryForm = findForm.ToList()(0)
-					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage) Is childForm.ParentTabPage).AsEnumerable()
+					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage).Form Is childForm).AsEnumerable()
 					If findTab.Count > 0 Then
 						BIS25.MainForm.TabControl1.SelectForm(childForm)
 						SelectForm(childForm)
@@ -374,7 +374,7 @@ Partial Public Class BISGlobalFunction
 				Else
 
 					Dim childForm As ProvinceForm = findForm.ToList()(0)
-					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage) Is childForm.ParentTabPage).AsEnumerable()
+					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage).Form Is childForm).AsEnumerable()
 					If findTab.Count > 0 Then
 						BIS25.MainForm.TabControl1.SelectForm(childForm)
 						SelectForm(childForm)
@@ -422,7 +422,7 @@ Partial Public Class BISGlobalFunction
 				Else
 
 					Dim childForm As BranchForm = findForm.ToList()(0)
-					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage) Is childForm.ParentTabPage).AsEnumerable()
+					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage).Form Is childForm).AsEnumerable()
 					If findTab.Count > 0 Then
 						BIS25.MainForm.TabControl1.SelectForm(childForm)
 						SelectForm(childForm)
@@ -467,7 +467,7 @@ Partial Public Class BISGlobalFunction
 				Else
 
 					Dim childForm As RoomStatusForm = findForm.ToList()(0)
-					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage) Is childForm.ParentTabPage).AsEnumerable()
+					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage).Form Is childForm).AsEnumerable()
 					If findTab.Count > 0 Then
 						BIS25.MainForm.TabControl1.SelectForm(childForm)
 						SelectForm(childForm)
@@ -513,7 +513,7 @@ Partial Public Class BISGlobalFunction
 				Else
 
 					Dim childForm As TherapystStatusForm = findForm.ToList()(0)
-					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage) Is childForm.ParentTabPage).AsEnumerable()
+					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage).Form Is childForm).AsEnumerable()
 					If findTab.Count > 0 Then
 						BIS25.MainForm.TabControl1.SelectForm(childForm)
 						SelectForm(childForm)
@@ -559,7 +559,7 @@ Partial Public Class BISGlobalFunction
 				Else
 
 					Dim childForm As LockerStatusForm = findForm.ToList()(0)
-					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage) Is childForm.ParentTabPage).AsEnumerable()
+					Dim findTab = (From TabPageActive In BIS25.MainForm.TabControl1.TabPages.OfType(Of Object)() Where CType(TabPageActive, TabPage).Form Is childForm).AsEnumerable()
 					If findTab.Count > 0 Then
 						BIS25.MainForm.TabControl1.SelectForm(childForm)
 						SelectForm(childForm)

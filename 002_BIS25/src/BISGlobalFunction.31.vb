@@ -23,7 +23,7 @@ Partial Public Class BISGlobalFunction
             ' and see the live list at that moment. Forms still loading are skipped so a
             ' half-built form is never handed back to the user.
             Dim ListOpen = From form In My.Application.OpenForms.OfType(Of ServiceHistoryForm)()
-                Where form.Status = ServiceHistoryForm.StatusForm.Insert AndAlso Not form.IsFormLoading
+                Where form.Status = ServiceHistoryForm.StatusForm.Add AndAlso Not form.IsInitializing
                 Select form
 
             If ListOpen.Count > 0 Then
@@ -188,7 +188,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim ListOpen = From form In My.Application.OpenForms.OfType(Of SalesmanForm)()
-                Where form.Status = SalesmanForm.StatusForm.Insert AndAlso Not form.IsFormLoading
+                Where form.Status = SalesmanForm.StatusForm.Add AndAlso Not form.IsInitializing
                 Select form
 
             If ListOpen.Count > 0 Then
@@ -235,7 +235,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim ListOpen = From form In My.Application.OpenForms.OfType(Of TechnicianForm)()
-                Where form.Status = TechnicianForm.StatusForm.Insert AndAlso Not form.IsFormLoading
+                Where form.Status = TechnicianForm.StatusForm.Add AndAlso Not form.IsInitializing
                 Select form
 
             If ListOpen.Count > 0 Then
@@ -277,7 +277,7 @@ Partial Public Class BISGlobalFunction
         ' The search is by form type only, so any idle new-entry work order form qualifies for
         ' reuse whatever ticket it already holds.
         Dim ListOpen = From form In My.Application.OpenForms.OfType(Of ServiceWorkOrderForm)()
-            Where form.Status = ServiceWorkOrderForm.StatusForm.Insert AndAlso Not form.IsFormLoading
+            Where form.Status = ServiceWorkOrderForm.StatusForm.Add AndAlso Not form.IsInitializing
             Select form
 
         If ListOpen.Count > 0 Then
@@ -364,7 +364,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim ListOpen = From form In My.Application.OpenForms.OfType(Of CollectorForm)()
-                Where form.Status = CollectorForm.StatusForm.Insert AndAlso Not form.IsFormLoading
+                Where form.Status = CollectorForm.StatusForm.Add AndAlso Not form.IsInitializing
                 Select form
 
             If ListOpen.Count > 0 Then
@@ -465,7 +465,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim ListOpen = From form In My.Application.OpenForms.OfType(Of WarehouseForm)()
-                Where form.Status = WarehouseForm.StatusForm.Insert AndAlso Not form.IsFormLoading
+                Where form.Status = WarehouseForm.StatusForm.Add AndAlso Not form.IsInitializing
                 Select form
 
             If ListOpen.Count > 0 Then
@@ -511,7 +511,7 @@ Partial Public Class BISGlobalFunction
             MessageBox.ShowNoAccess()
         Else
             Dim ListOpen = From form In My.Application.OpenForms.OfType(Of RoomForm)()
-                Where form.Status = RoomForm.StatusForm.Insert AndAlso Not form.IsFormLoading
+                Where form.Status = RoomForm.StatusForm.Add AndAlso Not form.IsInitializing
                 Select form
 
             If ListOpen.Count > 0 Then
