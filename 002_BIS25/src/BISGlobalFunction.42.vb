@@ -41,7 +41,7 @@ Partial Public Class BISGlobalFunction
         If custToEdit IsNot Nothing Then
             ' At most one editor per CustomerNo: an open form for the same number is reused rather
             ' than a second one being created.
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of CustomerForm)() Where frm.Customer.CustomerNo = custToEdit.CustomerNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of CustomerForm)() Where frm.EditedObject.CustomerNo = custToEdit.CustomerNo Select frm
             ' The query is deferred, so Count here and ToList below each enumerate OpenForms
             ' again.
             If xforms.Count > 0 Then
@@ -89,7 +89,7 @@ Partial Public Class BISGlobalFunction
             custToEdit = SQL.ConvertToObject(Of ProspectiveCustomer)(CType(dr, DataRow))
         End If
         If custToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of ProspectiveCustomerForm)() Where frm.ProspectiveCustomer.ProspectiveCustomerNo = custToEdit.ProspectiveCustomerNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of ProspectiveCustomerForm)() Where frm.EditedObject.ProspectiveCustomerNo = custToEdit.ProspectiveCustomerNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
@@ -112,7 +112,7 @@ Partial Public Class BISGlobalFunction
         SetStatusReady()
     End Sub
     ''' <summary>
-    ''' Same pattern as EditCustomerForm, keyed on SalesmanAttendenceNo.
+    ''' Same pattern as EditCustomerForm, keyed on the attendance No.
     ''' </summary>
     Public Shared Sub EditSalesmanAttendencesForm(dr As Object)
         Dim SalesmanAttToEdit As SalesmanAttendence = Nothing
@@ -125,7 +125,7 @@ Partial Public Class BISGlobalFunction
             SalesmanAttToEdit = SQL.ConvertToObject(Of SalesmanAttendence)(CType(dr, DataRow))
         End If
         If SalesmanAttToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of SalesmanAttendencesForm)() Where frm.SalesmanAttendence.SalesmanAttendenceNo = SalesmanAttToEdit.SalesmanAttendenceNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of SalesmanAttendencesForm)() Where frm.EditedObject.No = SalesmanAttToEdit.No Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
@@ -161,7 +161,7 @@ Partial Public Class BISGlobalFunction
             lokerToEdit = SQL.ConvertToObject(Of Loker)(CType(dr, DataRow))
         End If
         If lokerToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of LokerForm)() Where frm.Loker.LokerNo = lokerToEdit.LokerNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of LokerForm)() Where frm.EditedObject.LokerNo = lokerToEdit.LokerNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
@@ -184,7 +184,7 @@ Partial Public Class BISGlobalFunction
         SetStatusReady()
     End Sub
     ''' <summary>
-    ''' Same pattern as EditCustomerForm, keyed on eFakturNo. The argument is tested against
+    ''' Same pattern as EditCustomerForm, keyed on SPTNo. The argument is tested against
     ''' EFaktur, while the open editors are of type eFakturForm.
     ''' </summary>
     Public Shared Sub EditEFakturForm(dr As Object)
@@ -198,7 +198,7 @@ Partial Public Class BISGlobalFunction
             efakturToEdit = SQL.ConvertToObject(Of EFaktur)(CType(dr, DataRow))
         End If
         If efakturToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of eFakturForm)() Where frm.eFaktur.eFakturNo = efakturToEdit.eFakturNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of eFakturForm)() Where frm.EditedObject.SPTNo = efakturToEdit.SPTNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
@@ -235,7 +235,7 @@ Partial Public Class BISGlobalFunction
             FeedbackToEdit = SQL.ConvertToObject(Of Feedback)(CType(dr, DataRow))
         End If
         If FeedbackToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of FeedbackForm)() Where frm.Feedback.FeedbackNo = FeedbackToEdit.FeedbackNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of FeedbackForm)() Where frm.EditedObject.FeedbackNo = FeedbackToEdit.FeedbackNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
@@ -272,7 +272,7 @@ Partial Public Class BISGlobalFunction
             RecurringToEdit = SQL.ConvertToObject(Of Recurring)(CType(dr, DataRow))
         End If
         If RecurringToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of RecurringForm)() Where frm.Recurring.RecurringNo = RecurringToEdit.RecurringNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of RecurringForm)() Where frm.EditedObject.RecurringNo = RecurringToEdit.RecurringNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
@@ -309,7 +309,7 @@ Partial Public Class BISGlobalFunction
             CustomerTypeToEdit = SQL.ConvertToObject(Of CustomerType)(CType(dr, DataRow))
         End If
         If CustomerTypeToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of CustomerTypeForm)() Where frm.CustomerType.CustomerTypeNo = CustomerTypeToEdit.CustomerTypeNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of CustomerTypeForm)() Where frm.EditedObject.CustomerTypeNo = CustomerTypeToEdit.CustomerTypeNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
@@ -349,7 +349,7 @@ Partial Public Class BISGlobalFunction
         If PaymentMethodeToEdit IsNot Nothing Then
             ' The argument is a PaymentMethod, but the form type searched for is
             ' PaymentMethodeForm.
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of PaymentMethodeForm)() Where frm.PaymentMethode.PaymentMethodeNo = PaymentMethodeToEdit.PaymentMethodNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of PaymentMethodeForm)() Where frm.EditedObject.PaymentMethodNo = PaymentMethodeToEdit.PaymentMethodNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
@@ -389,7 +389,7 @@ Partial Public Class BISGlobalFunction
         If ProductToEdit IsNot Nothing Then
             ' An open product form is reused whatever its FormType, since only ProductNo is
             ' compared.
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of ProductForm)() Where frm.Product.ProductNo = ProductToEdit.ProductNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of ProductForm)() Where frm.EditedObject.ProductNo = ProductToEdit.ProductNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
@@ -447,7 +447,7 @@ Partial Public Class BISGlobalFunction
             SupplierPaymentToEdit = SQL.ConvertToObject(Of SupplierPayment)(CType(dr, DataRow))
         End If
         If SupplierPaymentToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of SupplierPaymentForm)() Where frm.SupplierPayment.SupplierPaymentNo = SupplierPaymentToEdit.SupplierPaymentNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of SupplierPaymentForm)() Where frm.EditedObject.SupplierPaymentNo = SupplierPaymentToEdit.SupplierPaymentNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
