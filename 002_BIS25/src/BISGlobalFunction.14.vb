@@ -227,7 +227,7 @@ Partial Public Class BISGlobalFunction
         If Not m Is Nothing Then
             ' An open edit form matches only by record ID. Forms with no EditedObject are skipped.
             ' If several match, only the first is reused.
-            Dim forms1 = My.Application.OpenForms.OfType(Of CityForm).Where(Function(frm As CityForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.CityID = m.CityID).Select(Function(frm) frm)
+            Dim forms1 = My.Application.OpenForms.OfType(Of CityForm).Where(Function(frm As CityForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.CityNo = m.CityNo).Select(Function(frm) frm)
             If forms1.Count > 0 Then
                 Dim frmX = forms1.ToList()(0)
                 ' The open form is matched to a main tab page by caption, not by reference. A page
@@ -266,7 +266,7 @@ Partial Public Class BISGlobalFunction
             m = SQL.ConvertToObject(Of ZENTAVIO.QueueDepartment)(dr)
         End If
         If Not m Is Nothing Then
-            Dim forms1 = My.Application.OpenForms.OfType(Of QueueDepartmentForm).Where(Function(frm As QueueDepartmentForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.DepartmentID = m.DepartmentID).Select(Function(frm) frm)
+            Dim forms1 = My.Application.OpenForms.OfType(Of QueueDepartmentForm).Where(Function(frm As QueueDepartmentForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.QueueDepartmentNo = m.QueueDepartmentNo).Select(Function(frm) frm)
             If forms1.Count > 0 Then
                 Dim frmX = forms1.ToList()(0)
                 Dim canselect = MainForm.TabControl1.TabPages.Cast(Of Object)().Where(Function(id) id.Tag IsNot Nothing AndAlso id.Text = frmX.Text).Select(Function(id) id)
@@ -296,7 +296,7 @@ Partial Public Class BISGlobalFunction
             m = SQL.ConvertToObject(Of ZENTAVIO.Country)(dr)
         End If
         If Not m Is Nothing Then
-            Dim forms1 = My.Application.OpenForms.OfType(Of CountryForm).Where(Function(frm As CountryForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.CountryID = m.CountryID).Select(Function(frm) frm)
+            Dim forms1 = My.Application.OpenForms.OfType(Of CountryForm).Where(Function(frm As CountryForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.CountryNo = m.CountryNo).Select(Function(frm) frm)
             If forms1.Count > 0 Then
                 Dim frmX = forms1.ToList()(0)
                 Dim canselect = MainForm.TabControl1.TabPages.Cast(Of Object)().Where(Function(id) id.Tag IsNot Nothing AndAlso id.Text = frmX.Text).Select(Function(id) id)
@@ -326,7 +326,7 @@ Partial Public Class BISGlobalFunction
             m = SQL.ConvertToObject(Of ZENTAVIO.Province)(dr)
         End If
         If Not m Is Nothing Then
-            Dim forms1 = My.Application.OpenForms.OfType(Of ProvinceForm).Where(Function(frm As ProvinceForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.ProvinceID = m.ProvinceID).Select(Function(frm) frm)
+            Dim forms1 = My.Application.OpenForms.OfType(Of ProvinceForm).Where(Function(frm As ProvinceForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.ProvinceNo = m.ProvinceNo).Select(Function(frm) frm)
             If forms1.Count > 0 Then
                 Dim frmX = forms1.ToList()(0)
                 Dim canselect = MainForm.TabControl1.TabPages.Cast(Of Object)().Where(Function(id) id.Tag IsNot Nothing AndAlso id.Text = frmX.Text).Select(Function(id) id)
@@ -356,7 +356,7 @@ Partial Public Class BISGlobalFunction
             m = SQL.ConvertToObject(Of ZENTAVIO.Attribute)(dr)
         End If
         If Not m Is Nothing Then
-            Dim forms1 = My.Application.OpenForms.OfType(Of AttributeForm).Where(Function(frm As AttributeForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.AttributeID = m.AttributeID).Select(Function(frm) frm)
+            Dim forms1 = My.Application.OpenForms.OfType(Of AttributeForm).Where(Function(frm As AttributeForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.AttributeNo = m.AttributeNo).Select(Function(frm) frm)
             If forms1.Count > 0 Then
                 Dim frmX = forms1.ToList()(0)
                 Dim canselect = MainForm.TabControl1.TabPages.Cast(Of Object)().Where(Function(id) id.Tag IsNot Nothing AndAlso id.Text = frmX.Text).Select(Function(id) id)
@@ -386,7 +386,7 @@ Partial Public Class BISGlobalFunction
             m = SQL.ConvertToObject(Of ZENTAVIO.Branch)(dr)
         End If
         If Not m Is Nothing Then
-            Dim forms1 = My.Application.OpenForms.OfType(Of BranchForm).Where(Function(frm As BranchForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.BranchID = m.BranchID).Select(Function(frm) frm)
+            Dim forms1 = My.Application.OpenForms.OfType(Of BranchForm).Where(Function(frm As BranchForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.BranchNo = m.BranchNo).Select(Function(frm) frm)
             If forms1.Count > 0 Then
                 Dim frmX = forms1.ToList()(0)
                 Dim canselect = MainForm.TabControl1.TabPages.Cast(Of Object)().Where(Function(id) id.Tag IsNot Nothing AndAlso id.Text = frmX.Text).Select(Function(id) id)
@@ -416,7 +416,7 @@ Partial Public Class BISGlobalFunction
             m = SQL.ConvertToObject(Of ZENTAVIO.RoomStatus)(dr)
         End If
         If Not m Is Nothing Then
-            Dim forms1 = My.Application.OpenForms.OfType(Of RoomStatusForm).Where(Function(frm As RoomStatusForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.RoomStatusID = m.RoomStatusID).Select(Function(frm) frm)
+            Dim forms1 = My.Application.OpenForms.OfType(Of RoomStatusForm).Where(Function(frm As RoomStatusForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.RoomStatusNo = m.RoomStatusNo).Select(Function(frm) frm)
             If forms1.Count > 0 Then
                 Dim frmX = forms1.ToList()(0)
                 Dim canselect = MainForm.TabControl1.TabPages.Cast(Of Object)().Where(Function(id) id.Tag IsNot Nothing AndAlso id.Text = frmX.Text).Select(Function(id) id)
@@ -446,7 +446,7 @@ Partial Public Class BISGlobalFunction
             m = SQL.ConvertToObject(Of ZENTAVIO.TherapystStatus)(dr)
         End If
         If Not m Is Nothing Then
-            Dim forms1 = My.Application.OpenForms.OfType(Of TherapystStatusForm).Where(Function(frm As TherapystStatusForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.TherapystStatusID = m.TherapystStatusID).Select(Function(frm) frm)
+            Dim forms1 = My.Application.OpenForms.OfType(Of TherapystStatusForm).Where(Function(frm As TherapystStatusForm) frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.TherapystStatusNo = m.TherapystStatusNo).Select(Function(frm) frm)
             If forms1.Count > 0 Then
                 Dim frmX = forms1.ToList()(0)
                 Dim canselect = MainForm.TabControl1.TabPages.Cast(Of Object)().Where(Function(id) id.Tag IsNot Nothing AndAlso id.Text = frmX.Text).Select(Function(id) id)

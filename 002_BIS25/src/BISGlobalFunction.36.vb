@@ -34,7 +34,7 @@ Partial Public Class BISGlobalFunction
             ' Only VoucherTypeForm windows that already hold an edited object are matched, so a
             ' window without one is never reused. Matching is by ID alone.
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of VoucherTypeForm)() _
-                                   Where DirectCast(mform, VoucherTypeForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, VoucherTypeForm).EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, VoucherTypeForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, VoucherTypeForm).EditedObject.VoucherTypeNo = entity.VoucherTypeNo _
                                    Select DirectCast(mform, VoucherTypeForm)
             ' The query is deferred, so Count and each ToList enumerate OpenForms again. The first
             ' match is the window that gets brought forward.
@@ -88,7 +88,7 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of TicketDepartmentForm)() _
-                                   Where DirectCast(mform, TicketDepartmentForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, TicketDepartmentForm).EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, TicketDepartmentForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, TicketDepartmentForm).EditedObject.TicketDepartmentNo = entity.TicketDepartmentNo _
                                    Select DirectCast(mform, TicketDepartmentForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
@@ -129,7 +129,7 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of TicketForm)() _
-                                   Where DirectCast(mform, TicketForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, TicketForm).EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, TicketForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, TicketForm).EditedObject.TicketNo = entity.TicketNo _
                                    Select DirectCast(mform, TicketForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
@@ -170,7 +170,7 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of ProductSerialNumberForm)() _
-                                   Where DirectCast(mform, ProductSerialNumberForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, ProductSerialNumberForm).EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, ProductSerialNumberForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, ProductSerialNumberForm).EditedObject.ProductSerialNumberNo = entity.ProductSerialNumberNo _
                                    Select DirectCast(mform, ProductSerialNumberForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
@@ -212,7 +212,7 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of AdvanceReportForm)() _
-                                   Where DirectCast(mform, AdvanceReportForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, AdvanceReportForm).EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, AdvanceReportForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, AdvanceReportForm).EditedObject.AdvanceReportNo = entity.AdvanceReportNo _
                                    Select DirectCast(mform, AdvanceReportForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
@@ -266,7 +266,7 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of AccountForm)() _
-                                   Where DirectCast(mform, AccountForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, AccountForm).EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, AccountForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, AccountForm).EditedObject.AccountNo = entity.AccountNo _
                                    Select DirectCast(mform, AccountForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
@@ -307,7 +307,7 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of SalesVoucherForm)() _
-                                   Where DirectCast(mform, SalesVoucherForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, SalesVoucherForm).EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, SalesVoucherForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, SalesVoucherForm).EditedObject.SalesVoucherNo = entity.SalesVoucherNo _
                                    Select DirectCast(mform, SalesVoucherForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
@@ -348,7 +348,7 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of SalesForm)() _
-                                   Where DirectCast(mform, SalesForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, SalesForm).EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, SalesForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, SalesForm).EditedObject.SalesNo = entity.SalesNo _
                                    Select DirectCast(mform, SalesForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
@@ -389,7 +389,7 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of VoucherForm)() _
-                                   Where DirectCast(mform, VoucherForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, VoucherForm).EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, VoucherForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, VoucherForm).EditedObject.VoucherNo = entity.VoucherNo _
                                    Select DirectCast(mform, VoucherForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
@@ -430,7 +430,7 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of PrizeForm)() _
-                                   Where DirectCast(mform, PrizeForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, PrizeForm).EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, PrizeForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, PrizeForm).EditedObject.PrizeNo = entity.PrizeNo _
                                    Select DirectCast(mform, PrizeForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)
@@ -471,7 +471,7 @@ Partial Public Class BISGlobalFunction
         End If
         If entity IsNot Nothing Then
             Dim openedform = From mform In My.Application.OpenForms.OfType(Of LotteryScheduleForm)() _
-                                   Where DirectCast(mform, LotteryScheduleForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, LotteryScheduleForm).EditedObject.ID = entity.ID _
+                                   Where DirectCast(mform, LotteryScheduleForm).EditedObject IsNot Nothing AndAlso DirectCast(mform, LotteryScheduleForm).EditedObject.No = entity.No _
                                    Select DirectCast(mform, LotteryScheduleForm)
             If openedform.Count > 0 Then
                 With openedform.ToList()(0)

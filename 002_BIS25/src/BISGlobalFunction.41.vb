@@ -42,10 +42,10 @@ Partial Public Class BISGlobalFunction
         ' Item stays Nothing when the input type is not one of the three accepted ones, and then
         ' only the status calls run.
         If Not item Is Nothing Then
-            ' A form counts as a duplicate only when both forms hold the same Code. Code must
-            ' therefore identify a template on its own: two templates sharing a Code would share
-            ' one edit form. Forms with no EditedObject are skipped before Code is read.
-            Dim listForm = From form As BIS25.TemplateForm In My.Application.OpenForms.OfType(Of BIS25.TemplateForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.Code = item.Code Select form
+            ' A form counts as a duplicate only when both forms hold the same key. The key must
+            ' therefore identify a template on its own: two templates sharing a key would share
+            ' one edit form. Forms with no EditedObject are skipped before the key is read.
+            Dim listForm = From form As BIS25.TemplateForm In My.Application.OpenForms.OfType(Of BIS25.TemplateForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.TemplateID = item.TemplateID Select form
             If listForm.Count > 0 Then
 
                 ' If several forms match, the first one in OpenForms order is used.
@@ -84,7 +84,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' Same flow as EditTemplateForm, for BIS.Product. Matching uses Product.Code and
+    ''' Same flow as EditTemplateForm, for BIS.Product. Matching uses Product's key and
     ''' ProductDetailForm instances.
     ''' </summary>
     Public Shared Sub EditProductDetailForm(ByVal dr As Object)
@@ -101,8 +101,8 @@ Partial Public Class BISGlobalFunction
         End If
 
         If Not item Is Nothing Then
-            ' Code must be unique per product for this duplicate check to find the right form.
-            Dim listForm = From form As BIS25.ProductDetailForm In My.Application.OpenForms.OfType(Of BIS25.ProductDetailForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.Code = item.Code Select form
+            ' The key must be unique per product for this duplicate check to find the right form.
+            Dim listForm = From form As BIS25.ProductDetailForm In My.Application.OpenForms.OfType(Of BIS25.ProductDetailForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.ProductNo = item.ProductNo Select form
             If listForm.Count > 0 Then
 
                 Dim editedForm = listForm.ToList()(0)
@@ -130,7 +130,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' Same flow as EditTemplateForm, for BIS.Service. Matching uses Service.Code and ServicesForm
+    ''' Same flow as EditTemplateForm, for BIS.Service. Matching uses Service's key and ServicesForm
     ''' instances.
     ''' </summary>
     Public Shared Sub EditServicesForm(ByVal dr As Object)
@@ -147,7 +147,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         If Not item Is Nothing Then
-            Dim listForm = From form As BIS25.ServicesForm In My.Application.OpenForms.OfType(Of BIS25.ServicesForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.Code = item.Code Select form
+            Dim listForm = From form As BIS25.ServicesForm In My.Application.OpenForms.OfType(Of BIS25.ServicesForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.ServiceNo = item.ServiceNo Select form
             If listForm.Count > 0 Then
 
                 Dim editedForm = listForm.ToList()(0)
@@ -175,7 +175,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' Same flow as EditTemplateForm, for BIS.ServiceHistory. Matching uses ServiceHistory.Code and
+    ''' Same flow as EditTemplateForm, for BIS.ServiceHistory. Matching uses ServiceHistory's key and
     ''' ServiceHistoryForm instances.
     ''' </summary>
     Public Shared Sub EditServiceHistoryForm(ByVal dr As Object)
@@ -192,9 +192,9 @@ Partial Public Class BISGlobalFunction
         End If
 
         If Not item Is Nothing Then
-            ' Two history entries with the same Code would reuse one form, so Code must differ per
+            ' Two history entries with the same key would reuse one form, so the key must differ per
             ' entry.
-            Dim listForm = From form As BIS25.ServiceHistoryForm In My.Application.OpenForms.OfType(Of BIS25.ServiceHistoryForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.Code = item.Code Select form
+            Dim listForm = From form As BIS25.ServiceHistoryForm In My.Application.OpenForms.OfType(Of BIS25.ServiceHistoryForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.ServiceHistoryNo = item.ServiceHistoryNo Select form
             If listForm.Count > 0 Then
 
                 Dim editedForm = listForm.ToList()(0)
@@ -222,7 +222,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' Same flow as EditTemplateForm, for BIS.Table. Matching uses Table.Code and TableForm
+    ''' Same flow as EditTemplateForm, for BIS.Table. Matching uses Table's key and TableForm
     ''' instances.
     ''' </summary>
     Public Shared Sub EditTableForm(ByVal dr As Object)
@@ -239,7 +239,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         If Not item Is Nothing Then
-            Dim listForm = From form As BIS25.TableForm In My.Application.OpenForms.OfType(Of BIS25.TableForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.Code = item.Code Select form
+            Dim listForm = From form As BIS25.TableForm In My.Application.OpenForms.OfType(Of BIS25.TableForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.TableNo = item.TableNo Select form
             If listForm.Count > 0 Then
 
                 Dim editedForm = listForm.ToList()(0)
@@ -267,7 +267,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' Same flow as EditTemplateForm, for BIS.TableStatus. Matching uses TableStatus.Code and
+    ''' Same flow as EditTemplateForm, for BIS.TableStatus. Matching uses TableStatus's key and
     ''' TableStatusForm instances.
     ''' </summary>
     Public Shared Sub EditTableStatusForm(ByVal dr As Object)
@@ -284,7 +284,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         If Not item Is Nothing Then
-            Dim listForm = From form As BIS25.TableStatusForm In My.Application.OpenForms.OfType(Of BIS25.TableStatusForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.Code = item.Code Select form
+            Dim listForm = From form As BIS25.TableStatusForm In My.Application.OpenForms.OfType(Of BIS25.TableStatusForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.TableStatusNo = item.TableStatusNo Select form
             If listForm.Count > 0 Then
 
                 Dim editedForm = listForm.ToList()(0)
@@ -312,7 +312,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' Same flow as EditTemplateForm, for BIS.Promo. Matching uses Promo.Code and PromoForm
+    ''' Same flow as EditTemplateForm, for BIS.Promo. Matching uses Promo's key and PromoForm
     ''' instances.
     ''' </summary>
     Public Shared Sub EditPromoForm(ByVal dr As Object)
@@ -329,7 +329,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         If Not item Is Nothing Then
-            Dim listForm = From form As BIS25.PromoForm In My.Application.OpenForms.OfType(Of BIS25.PromoForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.Code = item.Code Select form
+            Dim listForm = From form As BIS25.PromoForm In My.Application.OpenForms.OfType(Of BIS25.PromoForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.PromoNo = item.PromoNo Select form
             If listForm.Count > 0 Then
 
                 Dim editedForm = listForm.ToList()(0)
@@ -357,7 +357,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' Same flow as EditTemplateForm, for BIS.User. Matching uses User.Code and UserForm instances.
+    ''' Same flow as EditTemplateForm, for BIS.User. Matching uses User's key and UserForm instances.
     ''' </summary>
     Public Shared Sub EditUserForm(ByVal dr As Object)
         SetStatusLoading()
@@ -373,7 +373,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         If Not item Is Nothing Then
-            Dim listForm = From form As BIS25.UserForm In My.Application.OpenForms.OfType(Of BIS25.UserForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.Code = item.Code Select form
+            Dim listForm = From form As BIS25.UserForm In My.Application.OpenForms.OfType(Of BIS25.UserForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.UserName = item.UserName Select form
             If listForm.Count > 0 Then
 
                 Dim editedForm = listForm.ToList()(0)
@@ -401,7 +401,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' Same flow as EditTemplateForm, for BIS.Role. Matching uses Role.Code and RoleForm instances.
+    ''' Same flow as EditTemplateForm, for BIS.Role. Matching uses Role's key and RoleForm instances.
     ''' </summary>
     Public Shared Sub EditRoleForm(ByVal dr As Object)
         SetStatusLoading()
@@ -417,7 +417,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         If Not item Is Nothing Then
-            Dim listForm = From form As BIS25.RoleForm In My.Application.OpenForms.OfType(Of BIS25.RoleForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.Code = item.Code Select form
+            Dim listForm = From form As BIS25.RoleForm In My.Application.OpenForms.OfType(Of BIS25.RoleForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.RoleNo = item.RoleNo Select form
             If listForm.Count > 0 Then
 
                 Dim editedForm = listForm.ToList()(0)
@@ -445,7 +445,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' Same flow as EditTemplateForm, for BIS.FixedAssetType. Matching uses FixedAssetType.Code and
+    ''' Same flow as EditTemplateForm, for BIS.FixedAssetType. Matching uses FixedAssetType's key and
     ''' FixedAssetTypeForm instances.
     ''' </summary>
     Public Shared Sub EditFixedAssetTypeForm(ByVal dr As Object)
@@ -462,7 +462,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         If Not item Is Nothing Then
-            Dim listForm = From form As BIS25.FixedAssetTypeForm In My.Application.OpenForms.OfType(Of BIS25.FixedAssetTypeForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.Code = item.Code Select form
+            Dim listForm = From form As BIS25.FixedAssetTypeForm In My.Application.OpenForms.OfType(Of BIS25.FixedAssetTypeForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.FixedAssetTypeNo = item.FixedAssetTypeNo Select form
             If listForm.Count > 0 Then
 
                 Dim editedForm = listForm.ToList()(0)
@@ -490,7 +490,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' Same flow as EditTemplateForm, for BIS.Currency. Matching uses Currency.Code and
+    ''' Same flow as EditTemplateForm, for BIS.Currency. Matching uses Currency's key and
     ''' CurrencyForm instances.
     ''' </summary>
     Public Shared Sub EditCurrencyForm(ByVal dr As Object)
@@ -509,7 +509,7 @@ Partial Public Class BISGlobalFunction
         If Not item Is Nothing Then
             ' Only forms of the same form class are searched. An open CurrencyForm never matches a
             ' record of another type, even when the Code values are equal.
-            Dim listForm = From form As BIS25.CurrencyForm In My.Application.OpenForms.OfType(Of BIS25.CurrencyForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.Code = item.Code Select form
+            Dim listForm = From form As BIS25.CurrencyForm In My.Application.OpenForms.OfType(Of BIS25.CurrencyForm) Where form.EditedObject IsNot Nothing AndAlso form.EditedObject.CurrencyNo = item.CurrencyNo Select form
             If listForm.Count > 0 Then
 
                 Dim editedForm = listForm.ToList()(0)

@@ -34,7 +34,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of CustomerPaymentForm)()
             Where _
                 (f.Status = CustomerPaymentForm.StatusForm.Edit OrElse f.Status = CustomerPaymentForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.CustomerPayment).ID = o.ID
+                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.CustomerPayment).CustomerPaymentNo = o.CustomerPaymentNo
             Select f
 
             If forms.Count > 0 Then
@@ -92,7 +92,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of SalesmanForm)()
             Where _
                 (f.Status = SalesmanForm.StatusForm.Edit OrElse f.Status = SalesmanForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.Salesman).ID = o.ID
+                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.Salesman).SalesmanNo = o.SalesmanNo
             Select f
 
             If forms.Count > 0 Then
@@ -138,7 +138,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of TechnicianForm)()
             Where _
                 (f.Status = TechnicianForm.StatusForm.Edit OrElse f.Status = TechnicianForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.Technician).ID = o.ID
+                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.Technician).TechnicianNo = o.TechnicianNo
             Select f
 
             If forms.Count > 0 Then
@@ -184,7 +184,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of CustomerDownPaymentForm)()
             Where _
                 (f.Status = CustomerDownPaymentForm.StatusForm.Edit OrElse f.Status = CustomerDownPaymentForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.CustomerDownPayment).ID = o.ID
+                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.CustomerDownPayment).CustomerDownPaymentNo = o.CustomerDownPaymentNo
             Select f
 
             If forms.Count > 0 Then
@@ -231,7 +231,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of SupplierDownPaymentForm)()
             Where _
                 (f.Status = SupplierDownPaymentForm.StatusForm.Edit OrElse f.Status = SupplierDownPaymentForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.SupplierDownPayment).ID = o.ID
+                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.SupplierDownPayment).SupplierDownPaymentNo = o.SupplierDownPaymentNo
             Select f
 
             If forms.Count > 0 Then
@@ -276,7 +276,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of OtherPaymentForm)()
             Where _
                 (f.Status = OtherPaymentForm.StatusForm.Edit OrElse f.Status = OtherPaymentForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.OtherPayment).ID = o.ID
+                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.OtherPayment).OtherPaymentNo = o.OtherPaymentNo
             Select f
 
             If forms.Count > 0 Then
@@ -322,7 +322,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of FixedAssetForm)()
             Where _
                 (f.Status = FixedAssetForm.StatusForm.Edit OrElse f.Status = FixedAssetForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.FixedAsset).ID = o.ID
+                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.FixedAsset).FixedAssetNo = o.FixedAssetNo
             Select f
 
             If forms.Count > 0 Then
@@ -367,7 +367,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of OtherDepositForm)()
             Where _
                 (f.Status = OtherDepositForm.StatusForm.Edit OrElse f.Status = OtherDepositForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.OtherDeposit).ID = o.ID
+                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.OtherDeposit).OtherDepositNo = o.OtherDepositNo
             Select f
 
             If forms.Count > 0 Then
@@ -414,7 +414,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of JournalVoucherForm)()
             Where _
                 (f.Status = JournalVoucherForm.StatusForm.Edit OrElse f.Status = JournalVoucherForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.JournalVoucher).ID = o.ID
+                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.JournalVoucher).JournalVoucherNo = o.JournalVoucherNo
             Select f
 
             If forms.Count > 0 Then
@@ -459,7 +459,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of CollectorForm)()
             Where _
                 (f.Status = CollectorForm.StatusForm.Edit OrElse f.Status = CollectorForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.Collector).ID = o.ID
+                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.Collector).CollectorNo = o.CollectorNo
             Select f
 
             If forms.Count > 0 Then
@@ -504,7 +504,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of ShipmentForm)()
             Where _
                 (f.Status = ShipmentForm.StatusForm.Edit OrElse f.Status = ShipmentForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.Shipment).ID = o.ID
+                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.Shipment).ShipmentNo = o.ShipmentNo
             Select f
 
             If forms.Count > 0 Then

@@ -12,7 +12,7 @@ Partial Public Class BISGlobalFunction
 #Region "Browse Form"
     ''' <summary>
     ''' Opens a supplier for editing in its own tab, or brings forward an open edit form for the
-    ''' same GUID. dr may be a BIS.Supplier, a DataRowView or a DataRow. For Nothing or any other
+    ''' same key. dr may be a BIS.Supplier, a DataRowView or a DataRow. For Nothing or any other
     ''' type, SuppObj stays Nothing and only the status bar changes.
     ''' </summary>
     Public Shared Sub EditSupplierForm(ByVal dr As Object)
@@ -28,10 +28,10 @@ Partial Public Class BISGlobalFunction
             SuppObj = CType(GlobalModule.SQL, SQLFramework).ConvertToObject(Of ZENTAVIO.Supplier)(CType(dr, DataRow))
         End If
         If Not SuppObj Is Nothing Then
-            ' Only forms in Edit status whose EditedObject has the same GUID count as an open copy
+            ' Only forms in Edit status whose EditedObject has the same key count as an open copy
             ' of this record, so a form in any other status is never reused. The query is
             ' deferred, so Count and ToList below each run it again.
-            Dim activeFrm = (From frm As SupplierForm In My.Application.OpenForms.OfType(Of SupplierForm)() Where CType(frm, SupplierForm).Status = SupplierForm.StatusForm.Edit AndAlso CType(frm, SupplierForm).EditedObject.GUID = SuppObj.GUID Select frm)
+            Dim activeFrm = (From frm As SupplierForm In My.Application.OpenForms.OfType(Of SupplierForm)() Where CType(frm, SupplierForm).Status = SupplierForm.StatusForm.Edit AndAlso CType(frm, SupplierForm).EditedObject.SupplierNo = SuppObj.SupplierNo Select frm)
             If activeFrm.Count > 0 Then
                 ' If more than one edit form matches, only the first one found is brought forward.
                 Dim frmSupp As SupplierForm = activeFrm.ToList(0)
@@ -49,7 +49,7 @@ Partial Public Class BISGlobalFunction
                 End If
             Else
                 Dim frmSupp As New SupplierForm
-                ' Status and EditedObject are set before ShowForm and match the Edit/GUID test
+                ' Status and EditedObject are set before ShowForm and match the Edit/key test
                 ' above, so a second call for the same record finds this form instead of opening
                 ' another.
                 frmSupp.Status = SupplierForm.StatusForm.Edit
@@ -64,7 +64,7 @@ Partial Public Class BISGlobalFunction
     End Sub
     ''' <summary>
     ''' Same flow as EditSupplierForm for an annual tax return: accepts a BIS.SPT, DataRowView or
-    ''' DataRow, and reuses an open SPTTahunanForm in Edit status with the same GUID.
+    ''' DataRow, and reuses an open SPTTahunanForm in Edit status with the same key.
     ''' </summary>
     Public Shared Sub EditSptTahunan(ByVal dr As Object)
         GlobalModule.SetStatusLoading()
@@ -77,7 +77,7 @@ Partial Public Class BISGlobalFunction
             ToObj = CType(GlobalModule.SQL, SQLFramework).ConvertToObject(Of ZENTAVIO.SPT)(CType(dr, DataRow))
         End If
         If Not ToObj Is Nothing Then
-            Dim activeFrm = (From frm As SPTTahunanForm In My.Application.OpenForms.OfType(Of SPTTahunanForm)() Where CType(frm, SPTTahunanForm).Status = SPTTahunanForm.StatusForm.Edit AndAlso CType(frm, SPTTahunanForm).EditedObject.GUID = ToObj.GUID Select frm)
+            Dim activeFrm = (From frm As SPTTahunanForm In My.Application.OpenForms.OfType(Of SPTTahunanForm)() Where CType(frm, SPTTahunanForm).Status = SPTTahunanForm.StatusForm.Edit AndAlso CType(frm, SPTTahunanForm).EditedObject.SPTNo = ToObj.SPTNo Select frm)
             If activeFrm.Count > 0 Then
                 Dim frmSpt As SPTTahunanForm = activeFrm.ToList(0)
 
@@ -113,7 +113,7 @@ Partial Public Class BISGlobalFunction
             SuppObj = CType(GlobalModule.SQL, SQLFramework).ConvertToObject(Of ZENTAVIO.SupplierType)(CType(dr, DataRow))
         End If
         If Not SuppObj Is Nothing Then
-            Dim activeFrm = (From frm As SupplierTypeForm In My.Application.OpenForms.OfType(Of SupplierTypeForm)() Where CType(frm, SupplierTypeForm).Status = SupplierTypeForm.StatusForm.Edit AndAlso CType(frm, SupplierTypeForm).EditedObject.GUID = SuppObj.GUID Select frm)
+            Dim activeFrm = (From frm As SupplierTypeForm In My.Application.OpenForms.OfType(Of SupplierTypeForm)() Where CType(frm, SupplierTypeForm).Status = SupplierTypeForm.StatusForm.Edit AndAlso CType(frm, SupplierTypeForm).EditedObject.SupplierTypeNo = SuppObj.SupplierTypeNo Select frm)
             If activeFrm.Count > 0 Then
                 Dim frmSuppType As SupplierTypeForm = activeFrm.ToList(0)
 
@@ -149,7 +149,7 @@ Partial Public Class BISGlobalFunction
             BrgObj = CType(GlobalModule.SQL, SQLFramework).ConvertToObject(Of ZENTAVIO.Tax)(CType(dr, DataRow))
         End If
         If Not BrgObj Is Nothing Then
-            Dim activeFrm = (From frm As TaxForm In My.Application.OpenForms.OfType(Of TaxForm)() Where CType(frm, TaxForm).Status = TaxForm.StatusForm.Edit AndAlso CType(frm, TaxForm).EditedObject.GUID = BrgObj.GUID Select frm)
+            Dim activeFrm = (From frm As TaxForm In My.Application.OpenForms.OfType(Of TaxForm)() Where CType(frm, TaxForm).Status = TaxForm.StatusForm.Edit AndAlso CType(frm, TaxForm).EditedObject.TaxNo = BrgObj.TaxNo Select frm)
             If activeFrm.Count > 0 Then
                 Dim frm As TaxForm = activeFrm.ToList(0)
 
@@ -185,7 +185,7 @@ Partial Public Class BISGlobalFunction
             BrgObj = CType(GlobalModule.SQL, SQLFramework).ConvertToObject(Of ZENTAVIO.Term)(CType(dr, DataRow))
         End If
         If Not BrgObj Is Nothing Then
-            Dim activeFrm = (From frm As TermsForm In My.Application.OpenForms.OfType(Of TermsForm)() Where CType(frm, TermsForm).Status = TermsForm.StatusForm.Edit AndAlso CType(frm, TermsForm).EditedObject.GUID = BrgObj.GUID Select frm)
+            Dim activeFrm = (From frm As TermsForm In My.Application.OpenForms.OfType(Of TermsForm)() Where CType(frm, TermsForm).Status = TermsForm.StatusForm.Edit AndAlso CType(frm, TermsForm).EditedObject.TermNo = BrgObj.TermNo Select frm)
             If activeFrm.Count > 0 Then
                 Dim frm As TermsForm = activeFrm.ToList(0)
 
@@ -221,7 +221,7 @@ Partial Public Class BISGlobalFunction
             BrgObj = CType(GlobalModule.SQL, SQLFramework).ConvertToObject(Of ZENTAVIO.Warehouse)(CType(dr, DataRow))
         End If
         If Not BrgObj Is Nothing Then
-            Dim activeFrm = (From frm As WarehouseForm In My.Application.OpenForms.OfType(Of WarehouseForm)() Where CType(frm, WarehouseForm).Status = WarehouseForm.StatusForm.Edit AndAlso CType(frm, WarehouseForm).EditedObject.GUID = BrgObj.GUID Select frm)
+            Dim activeFrm = (From frm As WarehouseForm In My.Application.OpenForms.OfType(Of WarehouseForm)() Where CType(frm, WarehouseForm).Status = WarehouseForm.StatusForm.Edit AndAlso CType(frm, WarehouseForm).EditedObject.WarehouseNo = BrgObj.WarehouseNo Select frm)
             If activeFrm.Count > 0 Then
                 Dim frm As WarehouseForm = activeFrm.ToList(0)
 
@@ -257,7 +257,7 @@ Partial Public Class BISGlobalFunction
             BrgObj = CType(GlobalModule.SQL, SQLFramework).ConvertToObject(Of ZENTAVIO.SalesTeam)(CType(dr, DataRow))
         End If
         If Not BrgObj Is Nothing Then
-            Dim activeFrm = (From frm As SalesTeamForm In My.Application.OpenForms.OfType(Of SalesTeamForm)() Where CType(frm, SalesTeamForm).Status = SalesTeamForm.StatusForm.Edit AndAlso CType(frm, SalesTeamForm).EditedObject.GUID = BrgObj.GUID Select frm)
+            Dim activeFrm = (From frm As SalesTeamForm In My.Application.OpenForms.OfType(Of SalesTeamForm)() Where CType(frm, SalesTeamForm).Status = SalesTeamForm.StatusForm.Edit AndAlso CType(frm, SalesTeamForm).EditedObject.SalesTeamNo = BrgObj.SalesTeamNo Select frm)
             If activeFrm.Count > 0 Then
                 Dim frm As SalesTeamForm = activeFrm.ToList(0)
 
@@ -293,7 +293,7 @@ Partial Public Class BISGlobalFunction
             BrgObj = CType(GlobalModule.SQL, SQLFramework).ConvertToObject(Of ZENTAVIO.TransactionPointType)(CType(dr, DataRow))
         End If
         If Not BrgObj Is Nothing Then
-            Dim activeFrm = (From frm As TransactionPointTypeForm In My.Application.OpenForms.OfType(Of TransactionPointTypeForm)() Where CType(frm, TransactionPointTypeForm).Status = TransactionPointTypeForm.StatusForm.Edit AndAlso CType(frm, TransactionPointTypeForm).EditedObject.GUID = BrgObj.GUID Select frm)
+            Dim activeFrm = (From frm As TransactionPointTypeForm In My.Application.OpenForms.OfType(Of TransactionPointTypeForm)() Where CType(frm, TransactionPointTypeForm).Status = TransactionPointTypeForm.StatusForm.Edit AndAlso CType(frm, TransactionPointTypeForm).EditedObject.TransactionPointTypeNo = BrgObj.TransactionPointTypeNo Select frm)
             If activeFrm.Count > 0 Then
                 Dim frm As TransactionPointTypeForm = activeFrm.ToList(0)
 
@@ -329,7 +329,7 @@ Partial Public Class BISGlobalFunction
             BrgObj = CType(GlobalModule.SQL, SQLFramework).ConvertToObject(Of ZENTAVIO.Therapyst)(CType(dr, DataRow))
         End If
         If Not BrgObj Is Nothing Then
-            Dim activeFrm = (From frm As TherapystForm In My.Application.OpenForms.OfType(Of TherapystForm)() Where CType(frm, TherapystForm).Status = TherapystForm.StatusForm.Edit AndAlso CType(frm, TherapystForm).EditedObject.GUID = BrgObj.GUID Select frm)
+            Dim activeFrm = (From frm As TherapystForm In My.Application.OpenForms.OfType(Of TherapystForm)() Where CType(frm, TherapystForm).Status = TherapystForm.StatusForm.Edit AndAlso CType(frm, TherapystForm).EditedObject.TherapystNo = BrgObj.TherapystNo Select frm)
             If activeFrm.Count > 0 Then
                 Dim frm As TherapystForm = activeFrm.ToList(0)
 
@@ -366,7 +366,7 @@ Partial Public Class BISGlobalFunction
             BrgObj = CType(GlobalModule.SQL, SQLFramework).ConvertToObject(Of ZENTAVIO.ServiceWorkOrder)(CType(dr, DataRow))
         End If
         If Not BrgObj Is Nothing Then
-            Dim activeFrm = (From frm As ServiceWorkOrderForm In My.Application.OpenForms.OfType(Of ServiceWorkOrderForm)() Where CType(frm, ServiceWorkOrderForm).Status = ServiceWorkOrderForm.StatusForm.Edit AndAlso CType(frm, ServiceWorkOrderForm).EditedObject.GUID = BrgObj.GUID Select frm)
+            Dim activeFrm = (From frm As ServiceWorkOrderForm In My.Application.OpenForms.OfType(Of ServiceWorkOrderForm)() Where CType(frm, ServiceWorkOrderForm).Status = ServiceWorkOrderForm.StatusForm.Edit AndAlso CType(frm, ServiceWorkOrderForm).EditedObject.ServiceWorkOrderNo = BrgObj.ServiceWorkOrderNo Select frm)
             If activeFrm.Count > 0 Then
                 Dim frm As ServiceWorkOrderForm = activeFrm.ToList(0)
 
@@ -390,13 +390,13 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' Opens the user log page for one user, or brings forward an open page for the same user GUID.
+    ''' Opens the user log page for one user, or brings forward an open page for the same user name.
     ''' </summary>
     Public Shared Sub ShowUserLogHistory(ByVal Usr As ZENTAVIO.User)
         GlobalModule.SetStatusLoading()
         ' Users is checked first because the all-users page from ShowAllUserLogHistory does not
         ' assign it. Usr is dereferenced for each open page that has Users set.
-        Dim activeFrm = (From frm As ProductPurchaseHistoryTabPage In My.Application.OpenForms.OfType(Of ProductPurchaseHistoryTabPage)() Where CType(frm, ProductPurchaseHistoryTabPage).Users IsNot Nothing AndAlso CType(frm, ProductPurchaseHistoryTabPage).Users.Guid = Usr.GUID)
+        Dim activeFrm = (From frm As ProductPurchaseHistoryTabPage In My.Application.OpenForms.OfType(Of ProductPurchaseHistoryTabPage)() Where CType(frm, ProductPurchaseHistoryTabPage).Users IsNot Nothing AndAlso CType(frm, ProductPurchaseHistoryTabPage).Users.UserName = Usr.UserName)
         If activeFrm.Count > 0 Then
             Dim frm As ProductPurchaseHistoryTabPage = activeFrm.ToList(0)
             ' Unlike the edit methods, this has no separate-window branch; the page is always
