@@ -325,30 +325,38 @@ Namespace DevExpress.XtraGrid
             v.FocusCell(CurrentCell.RowIndex, ColumnAt(CurrentCell.ColumnIndex))
         End Sub
 
-        ''' <summary>A mouse press on a row: Ctrl adds or removes the row, Shift selects up to it
-        ''' (multi-select), a click on the check box column checks or unchecks it; a right click
-        ''' focuses the row as a left click does.</summary>
-        Protected Overrides Sub OnCellMouseDown(e As DataGridViewCellMouseEventArgs)
+        ''' <summary>A mouse press on a row focuses it (a right press too). In multi-select, Ctrl adds
+        ''' or removes the row and Shift selects the rows from the focused one to it; a press on the
+        ''' check box column checks or unchecks the row.</summary>
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             Dim v = View
-            If v IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso e.RowIndex < v.RowCount Then
-                Dim row = e.RowIndex
-                If e.Button = MouseButtons.Left AndAlso e.ColumnIndex >= 0 AndAlso MyBase.Columns(e.ColumnIndex) Is _selectorColumn Then
-                    If v.IsRowSelected(row) Then v.UnselectRow(row) Else v.SelectRow(row)
-                ElseIf v.IsMultiSelect AndAlso Not v.KeepsSelectionOnFocus AndAlso (ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0 Then
-                    v.KeepSelectionOnNextFocus = True
-                    If (ModifierKeys And Keys.Shift) <> 0 AndAlso v.FocusedRowHandle >= 0 Then
-                        For h = Math.Min(row, v.FocusedRowHandle) To Math.Max(row, v.FocusedRowHandle)
-                            v.SelectRow(h)
-                        Next
-                    ElseIf v.IsRowSelected(row) Then
-                        v.UnselectRow(row)
-                    Else
-                        v.SelectRow(row)
-                    End If
-                End If
-                If e.Button = MouseButtons.Right Then v.FocusCell(row, ColumnAt(e.ColumnIndex))
+            Dim hit = HitTest(e.X, e.Y)
+            Dim row = hit.RowIndex
+            If v Is Nothing OrElse hit.Type <> DataGridViewHitTestType.Cell OrElse row < 0 OrElse row >= v.RowCount Then
+                MyBase.OnMouseDown(e)
+                Return
             End If
-            MyBase.OnCellMouseDown(e)
+            Dim toggle = False, range = False, anchor = v.FocusedRowHandle
+            If e.Button = MouseButtons.Left Then
+                If MyBase.Columns(hit.ColumnIndex) Is _selectorColumn Then
+                    toggle = True
+                ElseIf v.IsMultiSelect AndAlso Not v.KeepsSelectionOnFocus Then
+                    range = (ModifierKeys And Keys.Shift) <> 0 AndAlso anchor >= 0
+                    toggle = Not range AndAlso (ModifierKeys And Keys.Control) <> 0
+                    v.KeepSelectionOnNextFocus = toggle OrElse range
+                End If
+            End If
+            MyBase.OnMouseDown(e)
+            v.KeepSelectionOnNextFocus = False
+            If range Then
+                v.ClearSelection()
+                For h = Math.Min(row, anchor) To Math.Max(row, anchor)
+                    v.SelectRow(h)
+                Next
+            ElseIf toggle Then
+                If v.IsRowSelected(row) Then v.UnselectRow(row) Else v.SelectRow(row)
+            End If
+            If e.Button = MouseButtons.Right Then v.FocusCell(row, ColumnAt(hit.ColumnIndex))
         End Sub
 
         Protected Overrides Sub OnCellMouseClick(e As DataGridViewCellMouseEventArgs)
@@ -389,10 +397,18 @@ Namespace DevExpress.XtraGrid
             If View IsNot Nothing Then View.RaiseDoubleClick(e)
         End Sub
 
-        ' The view's key handlers come first, on the focused row; a key they handle goes no further.
+        ''' <summary>The view's key handlers come first, on the focused row; a key they handle goes no
+        ''' further. Space on the check box column checks or unchecks the row.</summary>
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
-            If View IsNot Nothing Then View.RaiseKeyDown(e)
-            If Not e.Handled Then MyBase.OnKeyDown(e)
+            Dim v = View
+            If v IsNot Nothing Then v.RaiseKeyDown(e)
+            If e.Handled Then Return
+            If v IsNot Nothing AndAlso e.KeyCode = Keys.Space AndAlso CurrentCell IsNot Nothing AndAlso MyBase.Columns(CurrentCell.ColumnIndex) Is _selectorColumn Then
+                If v.IsRowSelected(CurrentCell.RowIndex) Then v.UnselectRow(CurrentCell.RowIndex) Else v.SelectRow(CurrentCell.RowIndex)
+                e.Handled = True
+                Return
+            End If
+            MyBase.OnKeyDown(e)
         End Sub
 
         Protected Overrides Sub OnKeyUp(e As KeyEventArgs)
