@@ -166,7 +166,8 @@ Namespace DevExpress.XtraGrid
                     Dim footer = Rows(count)
                     footer.ReadOnly = True
                     footer.DefaultCellStyle.BackColor = SystemColors.Control
-                    footer.DefaultCellStyle.Font = New Font(Font, FontStyle.Bold)
+                    If _footerFont Is Nothing OrElse _footerFont.FontFamily.Name <> Font.FontFamily.Name OrElse _footerFont.Size <> Font.Size Then _footerFont = New Font(Font, FontStyle.Bold)
+                    footer.DefaultCellStyle.Font = _footerFont
                 End If
                 If v IsNot Nothing AndAlso count > 0 Then
                     Dim h = v.FocusedRowHandle
@@ -245,7 +246,12 @@ Namespace DevExpress.XtraGrid
             If value Is Nothing OrElse (TypeOf value Is String AndAlso CStr(value) = "" AndAlso t IsNot GetType(String)) Then
                 value = DBNull.Value
             ElseIf t IsNot Nothing AndAlso t IsNot GetType(Object) AndAlso Not t.IsInstanceOfType(value) Then
-                value = Convert.ChangeType(value, If(Nullable.GetUnderlyingType(t), t))
+                ' A text that does not read as the column's type is refused and the old value stays.
+                Try
+                    value = Convert.ChangeType(value, If(Nullable.GetUnderlyingType(t), t))
+                Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                    Return
+                End Try
             End If
             v.SetRowCellValue(e.RowIndex, col, value)
         End Sub
@@ -317,6 +323,7 @@ Namespace DevExpress.XtraGrid
         End Property
 
         Private ReadOnly _totals As New Dictionary(Of GridColumn, String)
+        Private _footerFont As Font
 
         Protected Overrides Sub OnCurrentCellChanged(e As EventArgs)
             MyBase.OnCurrentCellChanged(e)
@@ -356,7 +363,10 @@ Namespace DevExpress.XtraGrid
             ElseIf toggle Then
                 If v.IsRowSelected(row) Then v.UnselectRow(row) Else v.SelectRow(row)
             End If
-            If e.Button = MouseButtons.Right Then v.FocusCell(row, ColumnAt(hit.ColumnIndex))
+            If e.Button = MouseButtons.Right Then
+                If ColumnAt(hit.ColumnIndex) IsNot Nothing Then v.FocusedColumn = ColumnAt(hit.ColumnIndex)
+                v.FocusedRowHandle = row
+            End If
         End Sub
 
         Protected Overrides Sub OnCellMouseClick(e As DataGridViewCellMouseEventArgs)
