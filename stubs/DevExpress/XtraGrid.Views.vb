@@ -164,7 +164,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Sub SourceListChanged(sender As Object, e As ListChangedEventArgs)
             If e.ListChangedType = ListChangedType.ItemChanged AndAlso _updates = 0 Then
-                If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.CellChanged(e.NewIndex)
+                If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.CellChanged(_rows.IndexOf(e.NewIndex))
             ElseIf e.ListChangedType = ListChangedType.PropertyDescriptorAdded OrElse e.ListChangedType = ListChangedType.PropertyDescriptorDeleted Then
                 _props = ListBindingHelper.GetListItemProperties(_list)
                 RefreshData()
