@@ -11,9 +11,19 @@ Imports Xunit
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class GridTests
+    ''' <summary>The grid control, with the mouse clicks its window would get.</summary>
+    Private Class ClickedGrid
+        Inherits GridControl
+
+        Public Sub ClickCell(row As Integer, column As Integer, button As MouseButtons, clicks As Integer)
+            Dim e As New DataGridViewCellMouseEventArgs(column, row, 2, 2, New MouseEventArgs(button, clicks, 0, 0, 0))
+            If clicks = 1 Then OnCellMouseClick(e) Else OnCellMouseDoubleClick(e)
+        End Sub
+    End Class
+
     Private Class GridForm
         Inherits Form
-        Public ReadOnly Grid As New GridControl With {.Dock = DockStyle.Fill}
+        Public ReadOnly Grid As New ClickedGrid With {.Dock = DockStyle.Fill}
         Public ReadOnly View As New GridView
         Public ReadOnly Table As New DataTable
 
@@ -59,6 +69,13 @@ Public Class GridTests
                      Assert.Same(f.Table.Rows(2), v.GetDataRow(2))
                      Assert.Equal(4, f.Grid.RowCount)
                      Assert.Equal("Bag", f.Grid.Rows(2).Cells(0).Value)
+
+                     Dim clicks As New List(Of RowCellClickEventArgs)
+                     AddHandler v.RowCellClick, Sub(s, e) clicks.Add(e)
+                     f.Grid.ClickCell(1, 2, MouseButtons.Left, 2)
+                     Assert.Equal(1, clicks.Single().RowHandle)
+                     Assert.Equal(2, clicks.Single().Clicks)
+                     Assert.Equal("Price", clicks.Single().Column.FieldName)
 
                      Dim focus As New List(Of FocusedRowChangedEventArgs), changed As New List(Of CellValueChangedEventArgs), changing As New List(Of Object)
                      AddHandler v.FocusedRowChanged, Sub(s, e) focus.Add(e)
