@@ -1,5 +1,5 @@
 ' A grid control with a grid view over a DataTable, built as the suite's Designer files build it and
-' shown on a form: rows and cells read back through the view, focus, edits and their events, the
+' shown on a form: rows and cells read back through the view, focus, clicks, edits and their events, the
 ' find filter, sorting, selection, column order and layouts.
 Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Columns
