@@ -166,7 +166,8 @@ Namespace DevExpress.XtraGrid
                     Dim footer = Rows(count)
                     footer.ReadOnly = True
                     footer.DefaultCellStyle.BackColor = SystemColors.Control
-                    footer.DefaultCellStyle.Font = New Font(Font, FontStyle.Bold)
+                    If _footerFont Is Nothing OrElse _footerFont.FontFamily.Name <> Font.FontFamily.Name OrElse _footerFont.Size <> Font.Size Then _footerFont = New Font(Font, FontStyle.Bold)
+                    footer.DefaultCellStyle.Font = _footerFont
                 End If
                 If v IsNot Nothing AndAlso count > 0 Then
                     Dim h = v.FocusedRowHandle
@@ -245,7 +246,12 @@ Namespace DevExpress.XtraGrid
             If value Is Nothing OrElse (TypeOf value Is String AndAlso CStr(value) = "" AndAlso t IsNot GetType(String)) Then
                 value = DBNull.Value
             ElseIf t IsNot Nothing AndAlso t IsNot GetType(Object) AndAlso Not t.IsInstanceOfType(value) Then
-                value = Convert.ChangeType(value, If(Nullable.GetUnderlyingType(t), t))
+                ' A text that does not read as the column's type is refused and the old value stays.
+                Try
+                    value = Convert.ChangeType(value, If(Nullable.GetUnderlyingType(t), t))
+                Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                    Return
+                End Try
             End If
             v.SetRowCellValue(e.RowIndex, col, value)
         End Sub
@@ -317,6 +323,7 @@ Namespace DevExpress.XtraGrid
         End Property
 
         Private ReadOnly _totals As New Dictionary(Of GridColumn, String)
+        Private _footerFont As Font
 
         Protected Overrides Sub OnCurrentCellChanged(e As EventArgs)
             MyBase.OnCurrentCellChanged(e)
@@ -325,30 +332,41 @@ Namespace DevExpress.XtraGrid
             v.FocusCell(CurrentCell.RowIndex, ColumnAt(CurrentCell.ColumnIndex))
         End Sub
 
-        ''' <summary>A mouse press on a row: Ctrl adds or removes the row, Shift selects up to it
-        ''' (multi-select), a click on the check box column checks or unchecks it; a right click
-        ''' focuses the row as a left click does.</summary>
-        Protected Overrides Sub OnCellMouseDown(e As DataGridViewCellMouseEventArgs)
+        ''' <summary>A mouse press on a row focuses it (a right press too). In multi-select, Ctrl adds
+        ''' or removes the row and Shift selects the rows from the focused one to it; a press on the
+        ''' check box column checks or unchecks the row.</summary>
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             Dim v = View
-            If v IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso e.RowIndex < v.RowCount Then
-                Dim row = e.RowIndex
-                If e.Button = MouseButtons.Left AndAlso e.ColumnIndex >= 0 AndAlso MyBase.Columns(e.ColumnIndex) Is _selectorColumn Then
-                    If v.IsRowSelected(row) Then v.UnselectRow(row) Else v.SelectRow(row)
-                ElseIf v.IsMultiSelect AndAlso Not v.KeepsSelectionOnFocus AndAlso (ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0 Then
-                    v.KeepSelectionOnNextFocus = True
-                    If (ModifierKeys And Keys.Shift) <> 0 AndAlso v.FocusedRowHandle >= 0 Then
-                        For h = Math.Min(row, v.FocusedRowHandle) To Math.Max(row, v.FocusedRowHandle)
-                            v.SelectRow(h)
-                        Next
-                    ElseIf v.IsRowSelected(row) Then
-                        v.UnselectRow(row)
-                    Else
-                        v.SelectRow(row)
-                    End If
-                End If
-                If e.Button = MouseButtons.Right Then v.FocusCell(row, ColumnAt(e.ColumnIndex))
+            Dim hit = HitTest(e.X, e.Y)
+            Dim row = hit.RowIndex
+            If v Is Nothing OrElse hit.Type <> DataGridViewHitTestType.Cell OrElse row < 0 OrElse row >= v.RowCount Then
+                MyBase.OnMouseDown(e)
+                Return
             End If
-            MyBase.OnCellMouseDown(e)
+            Dim toggle = False, range = False, anchor = v.FocusedRowHandle
+            If e.Button = MouseButtons.Left Then
+                If MyBase.Columns(hit.ColumnIndex) Is _selectorColumn Then
+                    toggle = True
+                ElseIf v.IsMultiSelect AndAlso Not v.KeepsSelectionOnFocus Then
+                    range = (ModifierKeys And Keys.Shift) <> 0 AndAlso anchor >= 0
+                    toggle = Not range AndAlso (ModifierKeys And Keys.Control) <> 0
+                    v.KeepSelectionOnNextFocus = toggle OrElse range
+                End If
+            End If
+            MyBase.OnMouseDown(e)
+            v.KeepSelectionOnNextFocus = False
+            If range Then
+                v.ClearSelection()
+                For h = Math.Min(row, anchor) To Math.Max(row, anchor)
+                    v.SelectRow(h)
+                Next
+            ElseIf toggle Then
+                If v.IsRowSelected(row) Then v.UnselectRow(row) Else v.SelectRow(row)
+            End If
+            If e.Button = MouseButtons.Right Then
+                If ColumnAt(hit.ColumnIndex) IsNot Nothing Then v.FocusedColumn = ColumnAt(hit.ColumnIndex)
+                v.FocusedRowHandle = row
+            End If
         End Sub
 
         Protected Overrides Sub OnCellMouseClick(e As DataGridViewCellMouseEventArgs)
@@ -389,10 +407,18 @@ Namespace DevExpress.XtraGrid
             If View IsNot Nothing Then View.RaiseDoubleClick(e)
         End Sub
 
-        ' The view's key handlers come first, on the focused row; a key they handle goes no further.
+        ''' <summary>The view's key handlers come first, on the focused row; a key they handle goes no
+        ''' further. Space on the check box column checks or unchecks the row.</summary>
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
-            If View IsNot Nothing Then View.RaiseKeyDown(e)
-            If Not e.Handled Then MyBase.OnKeyDown(e)
+            Dim v = View
+            If v IsNot Nothing Then v.RaiseKeyDown(e)
+            If e.Handled Then Return
+            If v IsNot Nothing AndAlso e.KeyCode = Keys.Space AndAlso CurrentCell IsNot Nothing AndAlso MyBase.Columns(CurrentCell.ColumnIndex) Is _selectorColumn Then
+                If v.IsRowSelected(CurrentCell.RowIndex) Then v.UnselectRow(CurrentCell.RowIndex) Else v.SelectRow(CurrentCell.RowIndex)
+                e.Handled = True
+                Return
+            End If
+            MyBase.OnKeyDown(e)
         End Sub
 
         Protected Overrides Sub OnKeyUp(e As KeyEventArgs)

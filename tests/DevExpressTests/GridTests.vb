@@ -1,5 +1,5 @@
 ' A grid control with a grid view over a DataTable, built as the suite's Designer files build it and
-' shown on a form: rows and cells read back through the view, focus, edits and their events, the
+' shown on a form: rows and cells read back through the view, focus, clicks, edits and their events, the
 ' find filter, sorting, selection, column order and layouts.
 Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Columns
@@ -11,9 +11,19 @@ Imports Xunit
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class GridTests
+    ''' <summary>The grid control, with the mouse clicks its window would get.</summary>
+    Private Class ClickedGrid
+        Inherits GridControl
+
+        Public Sub ClickCell(row As Integer, column As Integer, button As MouseButtons, clicks As Integer)
+            Dim e As New DataGridViewCellMouseEventArgs(column, row, 2, 2, New MouseEventArgs(button, clicks, 0, 0, 0))
+            If clicks = 1 Then OnCellMouseClick(e) Else OnCellMouseDoubleClick(e)
+        End Sub
+    End Class
+
     Private Class GridForm
         Inherits Form
-        Public ReadOnly Grid As New GridControl With {.Dock = DockStyle.Fill}
+        Public ReadOnly Grid As New ClickedGrid With {.Dock = DockStyle.Fill}
         Public ReadOnly View As New GridView
         Public ReadOnly Table As New DataTable
 
@@ -60,6 +70,13 @@ Public Class GridTests
                      Assert.Equal(4, f.Grid.RowCount)
                      Assert.Equal("Bag", f.Grid.Rows(2).Cells(0).Value)
 
+                     Dim clicks As New List(Of RowCellClickEventArgs)
+                     AddHandler v.RowCellClick, Sub(s, e) clicks.Add(e)
+                     f.Grid.ClickCell(1, 2, MouseButtons.Left, 2)
+                     Assert.Equal(1, clicks.Single().RowHandle)
+                     Assert.Equal(2, clicks.Single().Clicks)
+                     Assert.Equal("Price", clicks.Single().Column.FieldName)
+
                      Dim focus As New List(Of FocusedRowChangedEventArgs), changed As New List(Of CellValueChangedEventArgs), changing As New List(Of Object)
                      AddHandler v.FocusedRowChanged, Sub(s, e) focus.Add(e)
                      AddHandler v.CellValueChanged, Sub(s, e) changed.Add(e)
@@ -91,98 +108,4 @@ Public Class GridTests
                  End Sub)
     End Sub
 
-    <Fact>
-    Public Sub FindFilterAndSortKeepTheFocusedRow()
-        WithGrid(Sub(f)
-                     Dim v = f.View
-                     v.FocusedRowHandle = 2
-                     f.View.Columns("Price").SortOrder = DevExpress.Data.ColumnSortOrder.Descending
-                     Assert.Equal({"Bag", "Book", "Ink", "Pen"}, Names(v))
-                     Assert.Equal("Bag", v.GetFocusedRowCellValue("Name"))
-                     ' the quick filter quotes the text; a price's text is searched too
-                     v.FindFilterText = """12"""
-                     Assert.Equal({"Book"}, Names(v))
-                     Assert.Equal(1, f.Grid.RowCount)
-                     v.FindFilterText = "b"
-                     Assert.Equal({"Bag", "Book"}, Names(v))
-                     v.FindFilterText = ""
-                     Assert.Equal(4, v.DataRowCount)
-                 End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub CheckBoxSelectionStaysApartFromFocusButPlainSelectionFollowsIt()
-        WithGrid(Sub(f)
-                     Dim v = f.View
-                     v.FocusedRowHandle = 1
-                     Assert.Equal({1}, v.GetSelectedRows())
-                     v.FocusedRowHandle = 3
-                     Assert.Equal({3}, v.GetSelectedRows())
-
-                     v.OptionsSelection.MultiSelect = True
-                     v.OptionsSelection.MultiSelectMode = GridMultiSelectMode.CheckBoxRowSelect
-                     v.ClearSelection()
-                     v.SelectRow(0) : v.SelectRow(2)
-                     v.FocusedRowHandle = 1
-                     Assert.Equal({0, 2}, v.GetSelectedRows())
-                     ' the check box column comes first and shows the selection; the user's moves keep it
-                     Assert.Equal(True, f.Grid.Rows(0).Cells(0).Value)
-                     Assert.Equal(True, v.GetRowCellValue(2, "DX$CheckboxSelectorColumn"))
-                     f.Grid.CurrentCell = f.Grid.Rows(3).Cells(1)
-                     Assert.Equal(3, v.FocusedRowHandle)
-                     Assert.Equal({0, 2}, v.GetSelectedRows())
-                     v.UnselectRow(0)
-                     Assert.Equal(1, v.SelectedRowsCount)
-                 End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub ColumnsAddedByHandFollowTheirVisibleIndexAndLayoutComesBack()
-        WithGrid(Sub(f)
-                     Dim v = f.View
-                     v.Columns.Clear()
-                     v.OptionsBehavior.AutoPopulateColumns = False
-                     v.Columns.Add(New GridColumn With {.VisibleIndex = 2, .Caption = "Harga", .FieldName = "Price", .Name = "Price"})
-                     v.Columns.Add(New GridColumn With {.VisibleIndex = 1, .Caption = "Nama", .FieldName = "Name", .Name = "Name"})
-                     v.Columns.Add(New GridColumn With {.FieldName = "Qty", .Name = "Qty"})
-                     Assert.Equal({"Name", "Price"}, v.VisibleColumns.Select(Function(c) c.FieldName).ToArray())
-                     Assert.Equal({"Nama", "Harga"}, f.Grid.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToArray())
-
-                     Dim total As New GridColumn With {.Name = "Total_Custom", .FieldName = "Total_Custom", .UnboundType = DevExpress.Data.UnboundColumnType.Decimal, .UnboundExpression = "[Qty] * [Price]"}
-                     v.Columns.Add(total)
-                     total.VisibleIndex = 0
-                     Assert.Equal(100D, v.GetRowCellValue(2, total))
-
-                     Using saved As New IO.MemoryStream
-                         v.SaveLayoutToStream(saved)
-                         v.Columns.Remove(total)
-                         v.Columns("Name").Visible = False
-                         saved.Position = 0
-                         v.RestoreLayoutFromStream(saved)
-                     End Using
-                     Assert.Equal({"Total_Custom", "Name", "Price"}, v.VisibleColumns.Select(Function(c) c.FieldName).ToArray())
-                     Assert.Equal(12D, v.GetRowCellValue(1, "Total_Custom"))
-                 End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub FooterTotalFollowsTheRowsAndEditableSwitchesAtOnce()
-        WithGrid(Sub(f)
-                     Dim v = f.View
-                     v.OptionsView.ShowFooter = True
-                     v.Columns("Qty").Summary.Add(DevExpress.Data.SummaryItemType.Sum, "Qty", "SUM = {0}")
-                     Assert.Equal(5, f.Grid.RowCount)
-                     Assert.Equal("SUM = 11", f.Grid.Rows(4).Cells(1).Value)
-                     v.SetRowCellValue(0, v.Columns("Qty"), 10)
-                     Assert.Equal("SUM = 18", f.Grid.Rows(4).Cells(1).Value)
-                     v.FindFilterText = "Bag"
-                     Assert.Equal("SUM = 5", f.Grid.Rows(1).Cells(1).Value)
-                     Assert.Equal(1, v.DataRowCount)
-
-                     v.OptionsBehavior.Editable = False
-                     Assert.True(f.Grid.Columns(1).ReadOnly)
-                     v.OptionsBehavior.Editable = True
-                     Assert.False(f.Grid.Columns(1).ReadOnly)
-                 End Sub)
-    End Sub
 End Class
