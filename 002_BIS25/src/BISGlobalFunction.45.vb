@@ -256,7 +256,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' The screen reloaded is ProductDetailTabPage. ProductTabPage lists are handled separately by
-    ''' the three routines filtered by productType.
+    ''' the three routines filtered by FormType.
     ''' </summary>
     Public Shared Sub RefreshProductGroup()
         Dim forms As IEnumerable(Of ProductDetailTabPage) = My.Application.OpenForms.OfType(Of ProductDetailTabPage)()
@@ -371,14 +371,14 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' Unlike most routines here, this one reloads every matching screen, not just the first. Only
-    ''' ProductTabPage instances whose productType is Inventory qualify. NonInventory and Service
+    ''' ProductTabPage instances whose FormType is Inventory qualify. NonInventory and Service
     ''' screens are left to their own routines.
     ''' </summary>
     Public Shared Sub RefreshInventoryProduct()
         ' forms is a deferred query, so Count and each ToList call walk OpenForms and rerun the
         ' Where filter from scratch. Example: with two Inventory screens and one Service screen
         ' open, Count returns 2 and the loop refreshes indexes 0 and 1.
-        Dim forms As IEnumerable(Of ProductTabPage) = My.Application.OpenForms.OfType(Of ProductTabPage)().Where(Function(x) x.productType = ProductTabPage.ProductType.Inventory)
+        Dim forms As IEnumerable(Of ProductTabPage) = My.Application.OpenForms.OfType(Of ProductTabPage)().Where(Function(x) x.FormType = ProductTabPage.ProductTypes.Inventory)
         Dim obj As ProductTabPage
         If forms.Count = 0 Then
         Else
@@ -400,7 +400,7 @@ Partial Public Class BISGlobalFunction
     ''' screens. The loop rules there apply here too.
     ''' </summary>
     Public Shared Sub RefreshNonInventoryProduct()
-        Dim forms As IEnumerable(Of ProductTabPage) = My.Application.OpenForms.OfType(Of ProductTabPage)().Where(Function(x) x.productType = ProductTabPage.ProductType.NonInventory)
+        Dim forms As IEnumerable(Of ProductTabPage) = My.Application.OpenForms.OfType(Of ProductTabPage)().Where(Function(x) x.FormType = ProductTabPage.ProductTypes.NonInventory)
         Dim obj As ProductTabPage
         If forms.Count = 0 Then
         Else
@@ -417,7 +417,7 @@ Partial Public Class BISGlobalFunction
     ''' This uses the same all-instances loop, limited to Service screens.
     ''' </summary>
     Public Shared Sub RefreshServiceProduct()
-        Dim forms As IEnumerable(Of ProductTabPage) = My.Application.OpenForms.OfType(Of ProductTabPage)().Where(Function(x) x.productType = ProductTabPage.ProductType.Service)
+        Dim forms As IEnumerable(Of ProductTabPage) = My.Application.OpenForms.OfType(Of ProductTabPage)().Where(Function(x) x.FormType = ProductTabPage.ProductTypes.Services)
         Dim obj As ProductTabPage
         If forms.Count = 0 Then
         Else
