@@ -111,7 +111,7 @@ Public Class ItemTransferOutForm
     Private Sub AddPriviewFileName()
 #Region "Count Sales Invoice"
         If SQL.AllInvoiceTemplate IsNot Nothing AndAlso SQL.AllInvoiceTemplate.Count > 0 Then
-            Dim AllItemTransferOutInvoice As List(Of InvoiceTemplate) = (From p In SQL.AllInvoiceTemplate Where p.InvoiceTemplateTypeNo = InvoiceTemplateTypes.ItemTransferOut Select p).ToList
+            Dim AllItemTransferOutInvoice As List(Of InvoiceTemplate) = (From p In SQL.AllInvoiceTemplate Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ItemTransferOut Select p).ToList
             If AllItemTransferOutInvoice IsNot Nothing AndAlso AllItemTransferOutInvoice.Count > 0 Then
                 ' A template marked IsDefault wins; otherwise the first ItemTransferOut template
                 ' is used. Because the default is never Nothing here, the submenu is added only

@@ -446,7 +446,7 @@ Public Class MaterialReleaseForm
     Private Sub AddPriviewFileName()
         Dim AI = SQL.AllInvoiceTemplate
         If AI IsNot Nothing AndAlso AI.Count > 0 Then
-            Dim LPSalesOrder = (From p In AI Where p.InvoiceTemplateTypeNo = InvoiceTemplateTypeNos.MaterialRelease Select p).ToList
+            Dim LPSalesOrder = (From p In AI Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.MaterialRelease Select p).ToList
             If LPSalesOrder IsNot Nothing AndAlso LPSalesOrder.Count > 0 Then
                 DefaultSOInvoice = (From p In LPSalesOrder Where p.IsDefault = True Select p).FirstOrDefault
 

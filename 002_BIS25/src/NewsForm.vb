@@ -296,7 +296,7 @@ Public Class NewsForm
                 End If
             End With
         Next
-        For Each Data In userSourceSource
+        For Each Data As ZENTAVIO.UserSource In userSourceSource
             Dim p = Data
             Dim i = SourceVDataGridView.Rows.Add()
             With SourceVDataGridView.Rows.Item(i)

@@ -268,7 +268,7 @@ Partial Public Class PurchaseForm
     Private Sub AddPriviewFileName()
         Dim billTemplate = SQL.AllInvoiceTemplate
         If billTemplate IsNot Nothing AndAlso billTemplate.Count > 0 Then
-            Dim purchaseInvoiceList = billTemplate.Where(Function(row) row.TemplateType = InvoiceTemplateType.PurchaseInvoice).Select(Function(row) row).ToList
+            Dim purchaseInvoiceList = billTemplate.Where(Function(row) row.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Purchase).Select(Function(row) row).ToList
             If purchaseInvoiceList IsNot Nothing AndAlso purchaseInvoiceList.Count > 0 Then
                 ' The template flagged as default is used first. If none is flagged, the first
                 ' purchase template is used.

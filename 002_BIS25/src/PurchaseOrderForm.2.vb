@@ -249,7 +249,7 @@ Partial Public Class PurchaseOrderForm
     ' when none is marked. A submenu is built only when there is more than one to choose from.
     If L IsNot Nothing AndAlso L.Count > 0 Then
       Dim AllPurchaseOrder As List(Of InvoiceTemplate) = (From t1 As InvoiceTemplate In L
-                               Where t1.DocType = DocType.PurchaseOrder Select t1).ToList
+                               Where t1.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.PurchaseOrder Select t1).ToList
       If AllPurchaseOrder IsNot Nothing AndAlso AllPurchaseOrder.Count > 0 Then
         DefaultPOInvoice = (From ReportTemplate As InvoiceTemplate In AllPurchaseOrder
                                     Where ReportTemplate.IsDefault Select ReportTemplate).FirstOrDefault

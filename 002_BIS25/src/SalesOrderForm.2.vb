@@ -183,7 +183,7 @@ Partial Public Class SalesOrderForm
         Dim AllInv = SQL.AllInvoiceTemplate
 
         If AllInv IsNot Nothing AndAlso AllInv.Count > 0 Then
-            Dim SOInv = (From inv In AllInv Where inv.FormNo = FormsCons.SO_Form Select inv).ToList
+            Dim SOInv = (From inv In AllInv Where inv.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesOrder Select inv).ToList
             If SOInv IsNot Nothing AndAlso SOInv.Count > 0 Then
                 ' The template marked default is used, or the first one when none is marked.
                 DefaultSOInvoice = (From inv In SOInv Where inv.IsDefault = True Select inv).FirstOrDefault

@@ -165,7 +165,7 @@ Partial Public Class SalesQuotationForm
         If BranchLocation IsNot Nothing AndAlso BranchLocation.Count > 0 Then
             Dim BranchLocationFilter As List(Of InvoiceTemplate) = _
                     (From branch In BranchLocation
-                     Where branch.ReportType = ReportTypes.SQInvoice
+                     Where branch.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesQuotation
                      Select branch).ToList
 
             If BranchLocationFilter IsNot Nothing AndAlso BranchLocationFilter.Count > 0 Then

@@ -498,15 +498,15 @@ Partial Public Class ServiceWorkOrderForm
         If ListInvoiceTemplate IsNot Nothing AndAlso ListInvoiceTemplate.Count > 0 Then
 
             Dim ListPurchaseTemplate As List(Of InvoiceTemplate) = (From p In ListInvoiceTemplate
-                                                                    Where p.ModuleNo = ModuleName.ServiceWorkOrder
+                                                                    Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ServiceWorkOrder
                                                                     Select p).ToList
 
             If ListPurchaseTemplate IsNot Nothing AndAlso ListPurchaseTemplate.Count > 0 Then
 
-                ' The default layout is the first active template for this module, or else the
+                ' The default layout is the first default template for this module, or else the
                 ' first template for this module.
                 DefaultSWOInvoice = (From p In ListPurchaseTemplate
-                                                          Where p.Status = True
+                                                          Where p.IsDefault = True
                                                           Select p).FirstOrDefault
                 If DefaultSWOInvoice Is Nothing Then DefaultSWOInvoice = ListPurchaseTemplate(0)
                 ' Layout entries are added to the preview dropdown only when the module has more
