@@ -267,7 +267,7 @@ Public Class BrowseForm2
         ElseIf _Types = BrowseTypes.ProductResult Then
             Dim WhereClause As String
             ' Keeps inventory-part products whose inventory part type is Product or Material.
-            WhereClause = " AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & EnumProductTypeNo.InventoryPart &
+            WhereClause = " AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & EnumProductType.Inventory &
                 " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & " In (" & EnumInventoryTypeNo.Product & "," & EnumInventoryTypeNo.Material & ")"
             ' The " AND " conditions are built first and then prefixed with WHERE and the
             ' IsSuspended test, so the clause reads: where not suspended AND type AND part type.
