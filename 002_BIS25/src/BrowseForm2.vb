@@ -159,27 +159,27 @@ Public Class BrowseForm2
         If _Types = BrowseTypes.AllInventoryItems Then
             Dim WhereinWarehouse As String = ""
             WhereinWarehouse = GlobalModule.SQL.ProductInQuery(WhereinWarehouse)
-            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.Inventory, , WhereinWarehouse)
+            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.Inventory, False, WhereinWarehouse)
         ElseIf _Types = BrowseTypes.AllInventoryFinishedOrWIPMaterial Then
             Dim WhereinWarehouse As String = ""
             WhereinWarehouse = GlobalModule.SQL.ProductInQuery(WhereinWarehouse)
-            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.ProductMaterial, , WhereinWarehouse)
+            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.ProductMaterial, False, WhereinWarehouse)
         ElseIf _Types = BrowseTypes.AllProductExcludeGroup Then
             Dim WhereinWarehouse As String = ""
             WhereinWarehouse = GlobalModule.SQL.ProductInQuery(WhereinWarehouse)
-            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.AllProductExcludeGroup, , WhereinWarehouse)
+            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.AllProductExcludeGroup, False, WhereinWarehouse)
         ElseIf _Types = BrowseTypes.AllProductIncludeGroup Then
             Dim WhereinWarehouse As String = ""
             WhereinWarehouse = GlobalModule.SQL.ProductInQuery(WhereinWarehouse)
-            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.AllProductIncludeGroup, , WhereinWarehouse)
+            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.AllProductIncludeGroup, False, WhereinWarehouse)
         ElseIf _Types = BrowseTypes.Products Then
             Dim WhereinWarehouse As String = ""
             WhereinWarehouse = GlobalModule.SQL.ProductInQuery(WhereinWarehouse)
-            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.Product, , WhereinWarehouse)
+            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.Product, False, WhereinWarehouse)
         ElseIf _Types = BrowseTypes.ProductWithActiveDays Then
             Dim WhereinWarehouse As String = ""
             WhereinWarehouse = GlobalModule.SQL.ProductInQuery(WhereinWarehouse)
-            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.ProductWithActiveDays, , WhereinWarehouse)
+            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.ProductWithActiveDays, False, WhereinWarehouse)
         ElseIf _Types = BrowseTypes.SerialNumber Then
             GridControl1.DataSource = GlobalModule.SQL.SelectInherit(InhType.SelectProductSerialNumber)
         ElseIf _Types = BrowseTypes.Collector Then
@@ -263,7 +263,7 @@ Public Class BrowseForm2
         ElseIf _Types = BrowseTypes.ProductRelease Then
             Dim WhereinWarehouse As String = ""
             WhereinWarehouse = GlobalModule.SQL.ProductInQuery(WhereinWarehouse)
-            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.ProductToRelease, , WhereinWarehouse)
+            GridControl1.DataSource = GlobalModule.SQL.SelectProduct(EnumProductType.ProductToRelease, False, WhereinWarehouse)
         ElseIf _Types = BrowseTypes.ProductResult Then
             Dim WhereClause As String
             ' Keeps inventory-part products whose inventory part type is Product or Material.
