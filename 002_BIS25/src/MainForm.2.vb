@@ -36,8 +36,8 @@ Partial Public Class MainForm
 #End Region
 #Region "var Manager and Listen"
     Dim Milidetik As Integer = 250
-    Private AllModules As List(Of BIS.[Module]) = New List(Of BIS.[Module])
-    Private AllOtherModule As List(Of BIS.OtherModule) = New List(Of BIS.OtherModule)
+    Private AllModules As List(Of ZENTAVIO.[Module]) = New List(Of ZENTAVIO.[Module])
+    Private AllOtherModule As List(Of ZENTAVIO.OtherModule) = New List(Of ZENTAVIO.OtherModule)
     Private WithEvents Notifier As New TaskBarNotifier
 #End Region
 
