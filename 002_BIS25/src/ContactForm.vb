@@ -261,7 +261,7 @@ Public Class ContactForm
 
         If _state = StatusForm.Edit Then
             ' Saving is enabled only if the user may update contacts.
-            SaveButton.Enabled = SQL.CanUpdate(ObjectName.Contact, ObjectTypes.Table)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Contact, ObjectTypes.Table)
             NextButton.Enabled = SaveButton.Enabled
             ContactNameNameMultiTypeTextBox.Text = _EditedObject.ContactName
             TeleponMultiTypeTextBox.Text = _EditedObject.PhoneNumber

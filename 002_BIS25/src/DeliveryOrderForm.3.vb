@@ -283,7 +283,7 @@ Partial Public Class DeliveryOrderForm
                 Dim ThisProduct As ZENTAVIO.Product = thisrow.Cells(ProductIDColumn.Index).Tag
                 ' Only Barang products need a warehouse. For other types WarehouseNo is left as
                 ' Nothing.
-                If ThisProduct.ProductTypeNo = ItemType.Barang Then
+                If ThisProduct.ProductTypeNo = EnumProductType.Inventory Then
 
                     If Warehouse.Value Is Nothing Then
                         MessageBox.ShowSelectWarehouseWarning()

@@ -115,7 +115,7 @@ Public Class FixedAssetForm
             BranchMultiColumnComboBox.SelectedValue = SQL.LoginUser.BranchNo
         End If
 
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(PrivilegeModuleUser.DefaultBranch, ZENTAVIO.AlriVio.Query.ObjectTypes.PrivilegeModuleUser)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInFixedAsset, ZENTAVIO.AlriVio.Query.ObjectTypes.PrivilegeModuleUser)
         AmountColumn.ValueType = GetType(Decimal)
         AmountColumn.DefaultCellStyle.Format = DecimalFormat
         DueDateColumn.Format = (MySettings.DateFormat)
@@ -173,7 +173,7 @@ Public Class FixedAssetForm
 
     Private Sub LoadObject(ByVal obj As FixedAsset)
         ' Saving is allowed only with update rights on this module.
-        SaveButton.Enabled = SQL.CanUpdate(PrivilegeModuleUser.FixedAsset, ZENTAVIO.AlriVio.Query.ObjectTypes.PrivilegeModuleUser)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Asset, ZENTAVIO.AlriVio.Query.ObjectTypes.PrivilegeModuleUser)
         NextButton.Enabled = SaveButton.Enabled
 
         'LoadUserData

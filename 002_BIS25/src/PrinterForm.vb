@@ -104,7 +104,7 @@ Public Class PrinterForm
 
         If Me._state = StatusForm.Edit Then
             If Not Me._EditedObject Is Nothing Then
-                SaveButton.Enabled = SQL.CanUpdate(MenuBindings.Printer, ObjectTypes.Master)
+                SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Printer, ObjectTypes.Master)
                 NextButton.Enabled = SaveButton.Enabled
                 ' Reload from the database so the form shows stored values rather than the
                 ' caller's copy.

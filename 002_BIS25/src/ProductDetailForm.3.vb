@@ -10,7 +10,7 @@ Partial Public Class ProductDetailForm
     Private Sub LoadData(ByVal obj As Product)
         ' Rights are applied before the null check, so the buttons reflect the user's permission
         ' even when no product is given.
-        SaveButton.Enabled = SQL.CanUpdate(MenuParam.Menu_Product, ObjectTypes.Menu)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.ProductDetail, ObjectTypes.Menu)
         NextButton.Enabled = SaveButton.Enabled
 
         If obj Is Nothing Then

@@ -17,9 +17,9 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
         If GridControl1.IsHandleCreated Then
             If Not IsInitializing Then SetStatusLoading()
             Dim Criteria As String = ""
-            If GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = FilterSupplier.Method.SupplierNo Then
+            If GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Criteria = " where " & GlobalModule.SQL.SupplierIn
-            ElseIf GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = FilterSupplier.Method.SupplierTypeNo Then
+            ElseIf GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Criteria = " where " & GlobalModule.SQL.SupplierTypeIn
             End If
             If DateCheckBox.Checked Then

@@ -105,7 +105,7 @@ Public Class ReceivingForm
         SetFormIcon(Me)
 
         'Disable Time Edit
-        ShippingDateTimePicker.Enabled = Not SQL.HasOtherModule(ModulTypes.PhysicalInventory, Query.ObjectTypes.Form)
+        ShippingDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockReceivingDate, Query.ObjectTypes.Form)
 
         ' Passes the edited receiving's SupplierNo, or an empty string when nothing is being
         ' edited.
@@ -147,7 +147,7 @@ Public Class ReceivingForm
 
     Private Sub LoadData(ByVal obj As Receiving)
 
-        If SQL.CanUpdate(ModulTypes.Shipping, Query.ObjectTypes.Form) Then
+        If SQL.CanUpdate(ModuleItemTypes.Receiving, Query.ObjectTypes.Form) Then
             SaveButton.Enabled = True
         Else
             SaveButton.Enabled = False

@@ -77,7 +77,7 @@ Partial Public Class SalesForm
 
                 ' For IMEI-controlled products each serial number may be on the sale only once,
                 ' with quantity 1 per serial.
-                If objProduct.ProductControlTypeNo = ProductControlTypeEnum.IMEI Then
+                If objProduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
 
                     ' AllRowSN is checked rather than one row's list, so duplicates are detected
                     ' across every grid row.
@@ -186,7 +186,7 @@ Partial Public Class SalesForm
 
                     End If
 
-                ElseIf objProduct.ProductControlTypeNo = ProductControlTypeEnum.BatchExpiredDate Then
+                ElseIf objProduct.ProductControlTypeNo = EnumProductControlType.ExpControl Then
 
                     ' For batch/expiry products the same serial (batch) may be scanned repeatedly;
                     ' each repeat raises the quantity.
@@ -446,7 +446,7 @@ Partial Public Class SalesForm
                 End If
 
                 ' Service products are exempt from the cost check and accept any price.
-                If objProduct.ProductTypeNo = ProductTypeEnum.DServices Then Exit Sub
+                If objProduct.ProductTypeNo = EnumProductType.Service Then Exit Sub
 
                 ' A price equal to the average cost also asks for confirmation, e.g. with AVGPrice
                 ' 15000 a price of 15000 prompts and 15001 does not.

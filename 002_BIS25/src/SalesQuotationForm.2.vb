@@ -114,11 +114,11 @@ Partial Public Class SalesQuotationForm
         Dim dg As Double
         ' Saving needs update rights. A validated quotation may be saved only by the user who
         ' validated it, compared without case, or by a user with the other-module right.
-        If SQL.CanUpdate(EnumModule.SalesQuotation, ObjectTypes.Form) Then
+        If SQL.CanUpdate(ModuleItemTypes.SalesQuotation, ObjectTypes.Form) Then
             If obj.HasValidate Then
                 If obj.ValidateBy.ToUpper = SQL.LoginUser.UserName.ToUpper Then
                     SaveButton.Enabled = True
-                ElseIf SQL.HasOtherModule(EnumModule.SalesQuotation, ObjectTypes.Form) Then
+                ElseIf SQL.HasOtherModule(ModuleItemTypes.SalesQuotation, ObjectTypes.Form) Then
                     SaveButton.Enabled = True
                 Else
                     SaveButton.Enabled = False

@@ -101,7 +101,7 @@ Public Class SalesmanForm
     End Sub
 
     Private Sub LoadData(ByVal obj As Salesman)
-        SaveButton.Enabled = SQL.CanUpdate(ModulesFile.SALESMAN, Query.ObjectTypes.Salesman)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Salesman, Query.ObjectTypes.Salesman)
         NextButton.Enabled = SaveButton.Enabled
         AddressMultiTypeTextBox.Text = obj.Address
         IsSuspendCheckBox.Checked = obj.IsSuspended

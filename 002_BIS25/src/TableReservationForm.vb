@@ -83,7 +83,7 @@ Public Class TableReservationForm
     ''' loads in Edit state.
     ''' </summary>
     Public Sub LoadData(ByVal Edited As ZENTAVIO.TableReservation)
-        SaveButton.Enabled = SQL.CanUpdate(CInt(MenuList.CustomerFlowMenu), ObjectTypes.TableReservation)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.TableReservation, ObjectTypes.TableReservation)
         If Not _EditedObject.CustomerNo Is Nothing Then
             ' The customer is selected before the alias is filled because the SelectedValueChanged
             ' handler overwrites the alias with the combo text. In this order the stored alias

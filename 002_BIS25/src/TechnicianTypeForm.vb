@@ -56,7 +56,7 @@ Public Class TechnicianTypeForm
     End Sub
     Private Sub LoadObject(ByVal obj As TechnicianType)
         ' The Next button follows the save permission.
-        SaveButton.Enabled = SQL.CanUpdate(DbAuthorizationMenu.ItemsMenu.MasterCategories, BISFramework.Query.ObjectTypes.DocumentMenu)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.TechnicianType, BISFramework.Query.ObjectTypes.DocumentMenu)
         NextButton.Enabled = SaveButton.Enabled
         If obj Is Nothing Then
         Else

@@ -99,7 +99,7 @@ Public Class TicketCategoryForm
         SetFormIcon(Me)
         If _state = StatusForm.Edit Then
             ' Both save buttons follow the user's update permission.
-            SaveButton.Enabled = SQL.CanUpdate(ObjectModuleName.TicketCategory)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.TicketCategory)
             NextButton.Enabled = SaveButton.Enabled
             CategoryNameMultiTypeTextBox.Text = _EditedObject.TicketCategoryName
             '#25192

@@ -129,7 +129,7 @@ Public Class VoucherForm
 
         ' Save and save-and-continue follow the update right on the voucher menu, rechecked each
         ' time a voucher is loaded.
-        NextButton.Enabled = GlobalModule.SQL.CanUpdate(RoleMenuModuleNo.Voucher)
+        NextButton.Enabled = GlobalModule.SQL.CanUpdate(ModuleItemTypes.Voucher)
         SaveButton.Enabled = NextButton.Enabled
 
         Dim SQLQueryString = String.Format("SELECT * FROM {0} where {1} = '{2}' ;", _
