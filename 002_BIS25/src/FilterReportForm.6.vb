@@ -110,8 +110,8 @@ Partial Public Class FilterReportForm
                 chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ProductName
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ProductNo
                 ' The product list is limited to rows whose ProductTypeNo equals
-                ' DbProductType.Produk, passed as a Byte.
-                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Product)(BISFramework.DbColumns.ProductTypeNo, CType(DbProductType.Produk, Byte), "")
+                ' EnumProductType.Inventory, passed as a Byte.
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Product)(BISFramework.DbColumns.ProductTypeNo, CType(EnumProductType.Inventory, Byte), "")
                 DateCheckBox.Enabled = False
                 DateCheckBox.Checked = False
                 FromDateTimePicker.Enabled = False
@@ -598,7 +598,7 @@ Partial Public Class FilterReportForm
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ProductNo
                 ' The enum value passes through Integer and is narrowed to Byte when assigned. It
                 ' must stay within 0 to 255, or the assignment throws OverflowException.
-                Dim x As Byte = CInt(DbProductType.Produk)
+                Dim x As Byte = CInt(EnumProductType.Inventory)
                 chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Product)(BISFramework.DbColumns.ProductTypeNo, x, "")
 
                 DateCheckBox.Enabled = False
@@ -694,7 +694,7 @@ Partial Public Class FilterReportForm
                 ' ValueMember set above are therefore matched against that type's properties, not
                 ' the table's columns. The two column names read here must exist in the returned
                 ' table, because Item throws ArgumentException for a name it does not know.
-                dt = SQL.SelectInherit(DbInheritNo.ProductCombination, "", False)
+                dt = SQL.SelectInherit(EnumSelectInheritType.ProductCombinationView, "", False)
                 Dim combinationlist = (From c In dt.AsEnumerable()
                                        Select New ProductCombinationValue() With {.productCombinationName = c.Item("productCombinationName"), .productCombinationNo = c.Item("productCombinationNo")}).ToList
 

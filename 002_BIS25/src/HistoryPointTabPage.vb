@@ -34,7 +34,7 @@ Public Class HistoryPointTabPage
             ElseIf (GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory) Then
                 WhereCustomer = " WHERE " & GlobalModule.SQL.CustomerTypeIn
             End If
-            GridControl1.DataSource = GlobalModule.SQL.SelectInherit(DbDataTypeDefinition.HistoryPoint, WhereCustomer, False)
+            GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.HistoryPointInherit, WhereCustomer, False)
             ' Setting a new data source would drop the search, so the search text is applied again
             ' after every reload.
             QuickFilter()

@@ -48,7 +48,7 @@ Public Class ItemHistoryFIFOTabPage
                 ' example, A'B becomes A''B.
                 Dim ProductNoValue As String = Replace(_Product.ProductNo, "'", "''")
                 If DateCheckBox.Checked Then
-                    Dim XMLQuery As String = SQL.GetXMLQuery(CustomQuery.Enum_XMLQuery.ItemHistory, False, Nothing)
+                    Dim XMLQuery As String = SQL.GetXMLQuery(EnumSelectInheritType.FifoHistory, False, Nothing)
                     ' The query text must contain this exact phrase. If it is missing, IndexOf
                     ' returns -1 and the insert below lands at position 6.
                     Dim SelectIndex As Integer = XMLQuery.IndexOf("Select * from #temp_table")
@@ -57,7 +57,7 @@ Public Class ItemHistoryFIFOTabPage
                     Dim XmlWithReplacementSelect As String = XMLQuery.Insert(SelectIndex + 7, " TOP 1 ")
                     ' Both ends of the range are included. The order by date, order number and row
                     ' number puts the running balance in sequence.
-                    Dim Data As DataTable = SQL.SelectInherit(CustomQuery.Enum_XMLQuery.ItemHistory, " WHERE " & DbTable.Product & "." & DbColumns.ProductNo & "='" & ProductNoValue & "' AND " & DbColumns.RefDate & ">='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.RefDate & "<='" & ToDateTimePicker.Value.ToString("yyyy-MM-dd") & "' Order By " & DbColumns.RefDate & "," & DbColumns.OrderNo & "," & DbColumns.No, False)
+                    Dim Data As DataTable = SQL.SelectInherit(EnumSelectInheritType.FifoHistory, " WHERE " & DbTable.Product & "." & DbColumns.ProductNo & "='" & ProductNoValue & "' AND " & DbColumns.RefDate & ">='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.RefDate & "<='" & ToDateTimePicker.Value.ToString("yyyy-MM-dd") & "' Order By " & DbColumns.RefDate & "," & DbColumns.OrderNo & "," & DbColumns.No, False)
                     ' Sorts descending with TOP 1 to get the last movement before the From date.
                     ' Its balance is carried into the range.
                     Dim LastDataTable As DataTable = SQL.Fill(CommandType.Text, XmlWithReplacementSelect & " WHERE " & DbTable.Product & "." & DbColumns.ProductNo & "='" & ProductNoValue & "' AND " & DbColumns.RefDate & "<'" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' Order By " & DbColumns.RefDate & " desc," & DbColumns.OrderNo & " desc," & DbColumns.No & " desc", Nothing, True)
@@ -96,7 +96,7 @@ Public Class ItemHistoryFIFOTabPage
                     GridControl1.DataSource = Data
                 Else
                     ' Without a date range the whole history is shown and no opening row is added.
-                    GridControl1.DataSource = SQL.SelectInherit(CustomQuery.Enum_XMLQuery.ItemHistory, " WHERE " & DbTable.Product & "." & DbColumns.ProductNo & "='" & ProductNoValue & "' Order By " & DbColumns.RefDate & "," & DbColumns.OrderNo & "," & DbColumns.No, False)
+                    GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.FifoHistory, " WHERE " & DbTable.Product & "." & DbColumns.ProductNo & "='" & ProductNoValue & "' Order By " & DbColumns.RefDate & "," & DbColumns.OrderNo & "," & DbColumns.No, False)
                 End If
 
                 ' Stops Filter from calling RefreshData again when RefreshWhenQuickFilter is set.

@@ -341,7 +341,7 @@ Partial Public Class MainForm
                 End If
             End If
 
-            Dim resSales As DataTable = SQL.SelectInherit(EnumBISInheritance.Sales, whereQuery, False)
+            Dim resSales As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, whereQuery, False)
             ' No matching sales rows means no messages and no feedback to the user.
             If resSales.Rows.Count = 0 Then
                 Exit Sub
@@ -451,7 +451,7 @@ Partial Public Class MainForm
 
             ' Due dates are read from the SO inheritance, while the expiry reminder reads from
             ' Sales.
-            Dim resSales As DataTable = SQL.SelectInherit(EnumBISInheritance.SO, whereQuery, False)
+            Dim resSales As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesOrderInherit, whereQuery, False)
             If resSales.Rows.Count = 0 Then
                 Exit Sub
             End If

@@ -116,7 +116,7 @@ Partial Public Class ProductDetailForm
         End If
 
 
-        Dim dt As DataTable = SQL.SelectInherit(CustomQueryEnum.GetQueryJoinedProductDetail, " WHERE " & DbTable.ProductDetail & "." & DbColumns.ProductNo & "='" & Replace(obj.ProductNo, "'", "''") & "'", False)
+        Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.ProductDetailInherit, " WHERE " & DbTable.ProductDetail & "." & DbColumns.ProductNo & "='" & Replace(obj.ProductNo, "'", "''") & "'", False)
         For Each dr As DataRow In dt.Rows
             Dim rowIdx As Integer = VDataGridView1.Rows.Add
             With VDataGridView1.Rows(rowIdx)

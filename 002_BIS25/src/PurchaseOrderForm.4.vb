@@ -556,7 +556,7 @@ Partial Public Class PurchaseOrderForm
                 Dim details = objs.OfType(Of SalesOrderDetail).ToList
                 ' Quotes in the order number are doubled because it is placed inside a quoted SQL
                 ' literal.
-                Dim inheritDetail = SQL.SelectInherit(EnumInheritColumns.POIndent, " WHERE " & DbTable.SalesOrder & "." & DbColumns.SalesOrderNo & "='" & Replace(no, "'", "''") & "'", False)
+                Dim inheritDetail = SQL.SelectInherit(EnumSelectInheritType.SOIndentItemView, " WHERE " & DbTable.SalesOrder & "." & DbColumns.SalesOrderNo & "='" & Replace(no, "'", "''") & "'", False)
 
                 Dim snList As List(Of ProductSerialNumberInherit) = objs.OfType(Of ProductSerialNumberInherit).ToList
 

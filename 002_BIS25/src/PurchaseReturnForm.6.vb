@@ -302,7 +302,7 @@ Partial Public Class PurchaseReturnForm
                 Dim ListSN As List(Of ProductSerialNumberInherit) = res.OfType(Of ProductSerialNumberInherit).ToList
                 ' Single quotes in the invoice number are doubled before being put into the SQL
                 ' literal.
-                Dim dtCombination As DataTable = SQL.SelectInherit(SQLSelectTypeInherit.GetPurchaseDetailCombination, " WHERE " & DbTable.PurchaseDetailCombination & "." & DbColumns.PurchaseNo & " = '" & PINo.Replace("'", "''") & "'", False)
+                Dim dtCombination As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseDetailCombinationView, " WHERE " & DbTable.PurchaseDetailCombination & "." & DbColumns.PurchaseNo & " = '" & PINo.Replace("'", "''") & "'", False)
                 Dim prdls As List(Of Product) = SQL.SelectTable(Of Product)(Nothing)
                 Dim prtls As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(Nothing)
                 Dim unitls As List(Of ProductUnit) = SQL.SelectTable(Of ProductUnit)(Nothing)

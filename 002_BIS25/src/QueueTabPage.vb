@@ -20,7 +20,7 @@ Public Class QueueTabPage
                 Where = PutAndOrWhere(Where, DbTable.Queue & "." & DbColumns.QueueDate & " >='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' And " & DbTable.Queue & "." & DbColumns.QueueDate & " <= '" & UntilDateTimePicker.Value.ToString("yyyy-MM-dd") & "'")
             End If
             Where &= " ORDER BY " & DbColumns.QueueDate & " desc"
-            GridControl1.DataSource = SQL.SelectInherit(DbView.Queue, Where, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.QueueView, Where, False)
             ' Reapplies the current search text to the freshly bound rows, so a reload keeps the
             ' user's search.
             QuickFilter()

@@ -25,7 +25,7 @@ Public Class SalesPriceScheduleTabPage
                 ' day has no effect.
                 Filter = " Where ( " & DbColumns.FromDate & ">='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.FromDate & "<='" & UntilDateTimePicker.Value.ToString("yyyy-MM-dd") & "' ) OR (" & DbColumns.ToDate & ">='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.ToDate & "<='" & UntilDateTimePicker.Value.ToString("yyyy-MM-dd") & "')"
             End If
-            GridControl1.DataSource = SQL.SelectInherit(CustomQuery.QueryList.SalesPriceSchedule, Filter, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SalesPriceScheduleInherit, Filter, False)
             GridControl1.RefreshDataSource()
             ' Re-applies the search box text to the new data, so a reload keeps the user's search.
             QuickFilter()

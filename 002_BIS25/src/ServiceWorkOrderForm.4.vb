@@ -141,7 +141,7 @@ Partial Public Class ServiceWorkOrderForm
                     CombNolist = "''"
                 End If
 
-                Dim dtCombinationName As DataTable = SQL.SelectInherit(SQLQueryList.CombinationList, " Where " & DbColumns.CombinationNo & " IN (" & CombNolist & ")", False)
+                Dim dtCombinationName As DataTable = SQL.SelectInherit(EnumSelectInheritType.DistinctCombinationNameView, " Where " & DbColumns.CombinationNo & " IN (" & CombNolist & ")", False)
                 For Each row In ItemComb
                     Dim newrow = dtSWOLogCombination.NewRow
                     newrow(DbColumns.ServiceWorkOrderItemDetailNo) = row.ServiceWorkOrderItemDetailNo
