@@ -392,7 +392,7 @@ Public Class MaterialReleaseForm
         If _state = StatusForm.Add Then
             ' New releases may only pick work orders not in closing status; edit and view load all
             ' work orders so a saved closed order still shows.
-            Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & CByte(WorkOrderStatusTypes.Closing))
+            Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & CByte(WorkOrderStatusTypes.Closed))
         ElseIf _state = StatusForm.Edit OrElse _state = StatusForm.View Then
             Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox, Nothing)
         End If
@@ -477,7 +477,7 @@ Public Class MaterialReleaseForm
             ' The browsed order is added to the combo's list so it can be selected even if the
             ' filter left it out; in view mode nothing is rebound.
             If _state = StatusForm.Add Then
-                Binding.RebindingWOToComboBox(CType(BrowseForm.SelectedObject, WorkOrder), WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & CByte(WorkOrderStatusTypes.Closing))
+                Binding.RebindingWOToComboBox(CType(BrowseForm.SelectedObject, WorkOrder), WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & CByte(WorkOrderStatusTypes.Closed))
 
             ElseIf _state = StatusForm.Edit Then
                 Binding.RebindingWOToComboBox(CType(BrowseForm.SelectedObject, WorkOrder), WorkOrderMultiColumnComboBox, Nothing)

@@ -480,7 +480,7 @@ Public Class MaterialResultForm
         ' orders so a closed one still displays.
         If _state = StatusForm.Add Then
             'sudah diclose jika buat material request
-            Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & WorkOrderStatusType.Closed)
+            Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & WorkOrderStatusTypes.Closed)
         ElseIf _state = StatusForm.Edit OrElse _state = StatusForm.View Then
             Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox)
         End If
@@ -565,7 +565,7 @@ Public Class MaterialResultForm
         Browse.BrowseType = BrowseForm.BrowseTypes.WorkOrderNotClosed
         If Browse.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If _state = StatusForm.Add Then
-                Binding.RebindingWOToComboBox(Browse.SelectedObject, WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & WorkOrderStatusType.Closed)
+                Binding.RebindingWOToComboBox(Browse.SelectedObject, WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & WorkOrderStatusTypes.Closed)
             ElseIf _state = StatusForm.Edit Then
                 Binding.RebindingWOToComboBox(Browse.SelectedObject, WorkOrderMultiColumnComboBox)
             End If

@@ -280,7 +280,7 @@ Partial Public Class SalesReturnForm
                 Dim detailprodlist As List(Of SalesDetail) = detaillist.Where(Function(sid As SalesDetail) sid.ProductNo <> "").Select(Function(sid As SalesDetail) sid).ToList
                 ' Single quotes in the sales number are doubled so it stays one SQL string
                 ' literal.
-                Dim dt = SQL.SelectInherit(SelectHeader.SIDetailComb, " WHERE " & DbTable.Sales & "." & DbColumns.SalesNo & "='" & Replace(pino, "'", "''") & "'", False)
+                Dim dt = SQL.SelectInherit(EnumSelectInheritType.SalesDetailCombinationView, " WHERE " & DbTable.Sales & "." & DbColumns.SalesNo & "='" & Replace(pino, "'", "''") & "'", False)
                 Dim listsn As List(Of ProductSerialNumberInherit) = Data.OfType(Of ProductSerialNumberInherit).ToList
                 Dim listproduct As List(Of Product) = Data.OfType(Of Product).ToList
                 Dim listproductunits As List(Of ProductUnit) = Data.OfType(Of ProductUnit).ToList

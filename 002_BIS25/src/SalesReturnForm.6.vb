@@ -28,7 +28,7 @@ Partial Public Class SalesReturnForm
                     RIDetail = (From detail In RIDetail Where CDec(detail.Quantity - detail.DeliveredQuantity) > 0).ToList()
                     ' Single quotes in the order number are doubled because it is concatenated
                     ' into the filter text.
-                    Dim tableRI As DataTable = SQL.SelectInherit(UserAppQuery.DeliveryOrder, " WHERE " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.DeliveryOrderNo & "='" & Replace(RINo, "'", "''") & "'", False)
+                    Dim tableRI As DataTable = SQL.SelectInherit(EnumSelectInheritType.DeliveryOrderDetailCombinationView, " WHERE " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.DeliveryOrderNo & "='" & Replace(RINo, "'", "''") & "'", False)
                     Dim SerialNumbers As List(Of ProductSerialNumberInherit) = source1.OfType(Of ProductSerialNumberInherit).ToList
                     Dim listProduct As List(Of Product) = source1.OfType(Of Product).ToList
                     Dim listUnit As List(Of ProductUnit) = source1.OfType(Of ProductUnit).ToList
