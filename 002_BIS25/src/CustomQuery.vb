@@ -523,6 +523,15 @@ Partial Public Class CustomQuery
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The contacts that belong to one contact group (the ContactGroups rows with that GroupNo), for
+    ''' sending an SMS to a whole group.
+    ''' </summary>
+    Function SelectContactByGroupNo(GroupNo As Integer) As List(Of Contact)
+        Return SelectTable(Of Contact)(" WHERE " & DbColumns.ContactNo & " IN (SELECT " & DbColumns.ContactNo & " FROM " & DbTable.ContactGroups &
+                                       " WHERE " & DbColumns.GroupNo & "={0})", New Object() {GroupNo})
+    End Function
+
     Public Enum CustomReportTypes As Integer
         None = 0
         NeracaSaldoV2 = 1
