@@ -18,7 +18,7 @@ Public Class AddCustomReportForm
 
   End Sub
   Private Sub OKButton_Click(sender As Object, e As EventArgs) Handles OKButton.Click
-    If TextBoxReportNo.Text.IsNullOrEmptyString Then
+    If IsNullOrEmptyString(TextBoxReportNo.Text) Then
       MsgBox("Report No tidak boleh kosong", MsgBoxStyle.Critical, MessageboxTitle)
       ' OKButton's designer DialogResult is Cancel, so setting None here keeps the dialog open
       ' after the message instead of closing it as cancelled.

@@ -259,7 +259,7 @@ Partial Public Class CustomerForm
                         ' ActualImage keeps the full-size image, while the box only shows a copy
                         ' scaled to its height and width. Image.FromFile keeps the file open for
                         ' as long as this image lives.
-                        ActualImage = Image.FromFile(ImagePath2 + Obj.FileName)
+                        ActualImage = System.Drawing.Image.FromFile(ImagePath2 + Obj.FileName)
                         PictureBox1.Image = ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
                         ' In this branch ImagePath holds only the folder, but in the URL branch it
                         ' holds the full address including the file name.
@@ -481,7 +481,7 @@ Partial Public Class CustomerForm
 
                         If File.Exists(ImagePath2 + Obj.FileName) Then
 
-                            ActualImage = Image.FromFile(ImagePath2 + Obj.FileName)
+                            ActualImage = System.Drawing.Image.FromFile(ImagePath2 + Obj.FileName)
                             PictureBox1.Image = ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
                             ImagePath = ImagePath2
                         Else

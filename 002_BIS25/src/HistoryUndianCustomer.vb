@@ -414,13 +414,13 @@ Public Class HistoryUndianCustomer
 
     End Sub
 
-    ReadOnly Property thisModule As ZENTAVIO.AlriVio.Query.ModuleItemTypes Implements ZENTAVIO.AlriVio.TabPageInterface.thisModule
+    ReadOnly Property thisModule As ZENTAVIO.AlriVio.Query.ModuleItemTypes Implements TabPageInterface.thisModule
         Get
 
         End Get
     End Property
 
-    Public Sub GridviewCheckBoxSelectorColumnName(ByVal e As System.Windows.Forms.KeyEventArgs) Implements ZENTAVIO.AlriVio.TabPageInterface.GridviewCheckBoxSelectorColumnName
+    Public Sub GridviewCheckBoxSelectorColumnName(ByVal e As System.Windows.Forms.KeyEventArgs) Implements TabPageInterface.GridviewCheckBoxSelectorColumnName
         ' KeyDown goes through the interface method so that the shared helper deals with the
         ' selection keys.
         BISGlobalFunction.SelectCellBySpace(GridView1, e)

@@ -524,7 +524,7 @@ Public Class PurchasePriceScheduleTabPage
 
     End Sub
 
-    ReadOnly Property thisModule() As ZENTAVIO.AlriVio.Query.ModuleItemTypes Implements ZENTAVIO.AlriVio.TabPageInterface.thisModule
+    ReadOnly Property thisModule() As ZENTAVIO.AlriVio.Query.ModuleItemTypes Implements TabPageInterface.thisModule
         Get
             Return Nothing
         End Get

@@ -151,7 +151,7 @@ Partial Public Class SalesReturnForm
         If Not DiscountValueMultiTypeTextBox.Focused Then
             Dim SubTotal As Decimal = 0
             If SubTotalMultiTypeTextBox.Text.Trim <> "" Then SubTotal = SubTotalMultiTypeTextBox.TextToDecimal()
-            DiscountValueMultiTypeTextBox.Text = GetDiscountValue(DiscountMultiTypeTextBox, SubTotal).ToString(DecimalFormat)
+            DiscountValueMultiTypeTextBox.Text = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, SubTotal).ToString(DecimalFormat)
             CalculateTotal()
         End If
     End Sub
@@ -163,7 +163,7 @@ Partial Public Class SalesReturnForm
             Dim subTotal As Decimal = 0
             If DiscountValueMultiTypeTextBox.Text.Trim <> "" Then DiscountValue = DiscountValueMultiTypeTextBox.TextToDecimal()
             If SubTotalMultiTypeTextBox.Text.Trim <> "" Then subTotal = SubTotalMultiTypeTextBox.TextToDecimal()
-            Dim DiscountVal As Decimal = GetDiscountValue(DiscountMultiTypeTextBox, subTotal)
+            Dim DiscountVal As Decimal = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, subTotal)
             ' If the current percentage already yields this amount, leave the percentage untouched
             ' so rounding does not rewrite what the user typed.
             If DiscountVal = DiscountValue Then

@@ -266,7 +266,7 @@ Public Class TransactionPointTypeTabPage : Implements TabPageInterface
     End Sub
 
     Public Sub Save() Implements TabPageInterface.Save
-        BIS25.Save(GridView1, GridView1.IsMultiSelect)
+        BISGlobalFunction.Save(GridView1, GridView1.IsMultiSelect)
     End Sub
 
     Private Sub SaveToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles SaveToolStripButton.Click
@@ -480,7 +480,7 @@ Public Class TransactionPointTypeTabPage : Implements TabPageInterface
     End Sub
 
     Public Sub SaveLayout() Implements TabPageInterface.SaveLayout
-        BIS25.SaveLayout(GridView1, LayoutName)
+        BISGlobalFunction.SaveLayout(GridView1, LayoutName)
     End Sub
 
     Public Sub SelectAll() Implements TabPageInterface.SelectAll
@@ -489,7 +489,7 @@ Public Class TransactionPointTypeTabPage : Implements TabPageInterface
     End Sub
 
     Public Sub Print() Implements TabPageInterface.Print
-        BIS25.Print(GridView1, GridView1.IsMultiSelect)
+        BISGlobalFunction.Print(GridView1, GridView1.IsMultiSelect)
     End Sub
 
     Public Sub AddColumn(grid As DevExpress.XtraGrid.Views.Grid.GridView) Implements TabPageInterface.AddColumn
@@ -571,7 +571,7 @@ Public Class TransactionPointTypeTabPage : Implements TabPageInterface
     End Property
 
     Public Sub GridviewCheckBoxSelectorColumnName(e As KeyEventArgs) Implements TabPageInterface.GridviewCheckBoxSelectorColumnName
-        BIS25.SelectCellBySpace(GridView1, e)
+        BISGlobalFunction.SelectCellBySpace(GridView1, e)
     End Sub
 
     ''' <summary>
@@ -584,7 +584,7 @@ Public Class TransactionPointTypeTabPage : Implements TabPageInterface
     Private Sub HistoryUbahToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HistoryUbahToolStripMenuItem.Click
         ' Nothing happens if no row has been right-clicked yet.
         If Acchis IsNot Nothing Then
-            BIS25.DataLogHistory(Acchis)
+            BISGlobalFunction.DataLogHistory(Acchis)
         End If
     End Sub
 End Class
