@@ -435,11 +435,11 @@ Module GlobalModule
         If f.ShowDialog = Windows.Forms.DialogResult.OK Then
             e.Cancel = False
             If f.destination = SentMessageConfirmationForm.SentDestination.sentemail Then
-                e.ConfirmType = BeforeSendConfirmationEventArgs.ConfirmationTypes.ConfirmTypeEmail
+                e.ConfirmType = BeforeSendConfirmationEventArgs.ConfirmationTypes.Email
             ElseIf f.destination = SentMessageConfirmationForm.SentDestination.sentsms Then
-                e.ConfirmType = BeforeSendConfirmationEventArgs.ConfirmationTypes.ConfirmTypeSMS
+                e.ConfirmType = BeforeSendConfirmationEventArgs.ConfirmationTypes.SMS
             ElseIf f.destination = SentMessageConfirmationForm.SentDestination.sentboth Then
-                e.ConfirmType = BeforeSendConfirmationEventArgs.ConfirmationTypes.ConfirmTypeBoth
+                e.ConfirmType = BeforeSendConfirmationEventArgs.ConfirmationTypes.EmailAndSMS
             End If
         Else
             e.Cancel = True
@@ -465,10 +465,10 @@ Module GlobalModule
                 MsgBox("Sedang dipakai oleh " & lofname, MsgBoxStyle.Critical, MessageboxTitle)
             End If
         Else
-            If e.ErrorKind = BISFramework.ErrorInfo.ErrorType.ErrorTypeError Then
+            If e.ErrorKind = BISFramework.ErrorInfo.ErrorType.Critical Then
                 SetStatusReady()
                 MsgBox(e.ErrorInfo, MsgBoxStyle.Critical, MessageboxTitle)
-            ElseIf e.ErrorKind = BISFramework.ErrorInfo.ErrorType.ErrorTypeWarning Then
+            ElseIf e.ErrorKind = BISFramework.ErrorInfo.ErrorType.Information Then
                 SetStatusReady()
                 MsgBox(e.ErrorInfo, MsgBoxStyle.Information, MessageboxTitle)
             End If
@@ -1095,15 +1095,15 @@ Module GlobalModule
 
     Private Sub SQL_OverLimitWarning(sender As Object, e As OverLimitWarningEventArgs) Handles SQL.OverLimitWarning
         If MsgBox("Transaksi sudah over limit. Apakah akan di lanjutkan?", MsgBoxStyle.YesNo, MessageboxTitle) = MsgBoxResult.Yes Then
-            e.Result = OverLimitWarningEventArgs.WarningResult.YesContinue
+            e.Result = OverLimitWarningEventArgs.WarningResult.Yes
         End If
     End Sub
 
     Private Sub SQL_OverLossMarginWarning(sender As Object, e As OverLossMarginEventArgs) Handles SQL.OverLossMarginWarning
         If MsgBox("Produk " & e.ProductInfo.ProductID & " - " & e.ProductInfo.ProductName & " Melebihi Loss Margin Apakah anda ingin Melanjutkan? ", MsgBoxStyle.YesNo, MessageboxTitle) = MsgBoxResult.Yes Then
-            e.Result = OverLossMarginEventArgs.WarningResult.YesContinue
+            e.Result = OverLossMarginEventArgs.WarningResult.Yes
         Else
-            e.Result = OverLossMarginEventArgs.WarningResult.NoCancel
+            e.Result = OverLossMarginEventArgs.WarningResult.No
         End If
     End Sub
 
