@@ -197,7 +197,7 @@ Public Class AccountTabPage
         If Not dtOrderDetail Is Nothing AndAlso dtOrderDetail.Count > 0 Then
             ' All accounts are deleted in one call, and the grid reloads only when that call
             ' reports success.
-            If SQL.DeleteAccountWithSP(dtOrderDetail, Nothing) Then blnDelete = True
+            If SQL.DeleteAccountWithSP(dtOrderDetail, Nothing, True) Then blnDelete = True
         End If
         SetStatusReady()
         If blnDelete Then RefreshData()

@@ -42,7 +42,7 @@ Partial Public Class BISGlobalFunction
         Else
             ' Only the first Panel among the form's direct children is moved to the top and docked
             ' to fill. Any later panels keep their layout.
-            For Each ctl As Control In frm.Controls
+            For Each ctl As System.Windows.Forms.Control In frm.Controls
                 If TypeOf ctl Is System.Windows.Forms.Panel Then
                     Dim pnl As Panel = CType(ctl, Panel)
                     ctl.Top = 0

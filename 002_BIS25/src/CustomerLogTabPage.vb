@@ -120,7 +120,7 @@ Public Class CustomerLogTabPage
             If his.IsSystem = False Then
                 ' Answering No returns before anything is deleted.
                 If ShowDeletePrompt() = MsgBoxResult.No Then Return
-                SQL.DeleteHistoryPoint(his)
+                SQL.DeleteHistoryPoint(his, Nothing, True)
             Else
                 MsgBox("Point History No " & his.HistoryPointNo & " tidak dapat dihapus.", MsgBoxStyle.Critical, MessageboxTitle)
             End If

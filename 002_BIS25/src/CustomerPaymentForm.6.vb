@@ -297,7 +297,7 @@ Partial Public Class CustomerPaymentForm
     Dim m As New MultiSelectForm
     m.WhereNo = SupplierMultiColumnComboBox.SelectedValue.ToString
     m.BrowseType = MultiSelectForm.BrowseTypes.SalesDP
-    m.Source = (From f As ZENTAVIO.CustomerDownPayment In _GlobalDP Select f.DPID.ToString).ToList()
+    m.Source = (From f As ZENTAVIO.CustomerDownPayment In _GlobalDP Select DPID = f.DPID.ToString).ToList()
 
     If m.ShowDialog = Windows.Forms.DialogResult.OK Then
       Dim selectedDPrec As List(Of String) = New List(Of String)

@@ -63,7 +63,7 @@ Public Class DesktopTabPage
                 Dim smItem As System.Windows.Forms.ToolStripMenuItem = CType(item, System.Windows.Forms.ToolStripMenuItem)
                 Dim parentItem As New System.Windows.Forms.ToolStripMenuItem(smItem.Name, smItem.Image)
                 ' Drops a single leading "&" so the accelerator mark is not shown as text.
-                parentItem.Text = If(Left(smItem.Text, 1) = "&", Mid(smItem.Text, 2, smItem.Text.Length), smItem.Text)
+                parentItem.Text = If(Strings.Left(smItem.Text, 1) = "&", Mid(smItem.Text, 2, smItem.Text.Length), smItem.Text)
                 parentItem.Name = smItem.Name
                 parentItem.Tag = smItem.Tag
                 Parent.DropDownItems.Add(parentItem)

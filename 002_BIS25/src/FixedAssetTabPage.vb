@@ -224,7 +224,7 @@ Public Class FixedAssetTabPage
         ' The handles are read once before the loop, so unselecting rows inside it does not
         ' disturb the iteration. Unlike a double-click, nothing opens when no row is checked.
         Dim RowsHandle() As Integer = Me.GridView1.GetSelectedRows
-        For Each handle In RowsHandle
+        For Each handle As Integer In RowsHandle
             If Me.GridView1.IsGroupRow(handle) Then
                 Continue For
             End If

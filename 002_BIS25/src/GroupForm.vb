@@ -185,7 +185,7 @@ Public Class GroupForm
 
         Dim listobj As New List(Of ZENTAVIO.Group)
         If _state = StatusForm.Add = True Then
-            result = SQL.SaveGroup(obj, , True)
+            result = SQL.SaveGroup(obj, Nothing, True)
         Else
             Dim xmlDelete As XElement = Nothing
 

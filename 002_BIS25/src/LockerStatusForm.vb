@@ -179,7 +179,7 @@ Public Class LockerStatusForm
                 Xdoc = Nothing
                 OldLockerStatus.Add(LockerStatus)
                 SQL.DeleteLokerStatusWithSP(OldLockerStatus, Xdoc)
-                result = SQL.SaveLokerStatus(LockerStatus, Xdoc)
+                result = SQL.SaveLokerStatus(LockerStatus, Xdoc, True)
             End If
 
             If result Then

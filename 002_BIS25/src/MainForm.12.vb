@@ -165,7 +165,7 @@ Partial Class MainForm
     ''' </summary>
     Private Sub MaintenanceDB(Force As Boolean)
         If Force = False Then
-            Dim dt As DataTable = SQL.Fill(CommandType.Text, "DBCC SQLPERF(logspace)")
+            Dim dt As DataTable = SQL.Fill(CommandType.Text, "DBCC SQLPERF(logspace)", Nothing)
             ' If the row is missing or the read fails, the check is skipped and the user is still
             ' asked.
             Try
@@ -202,7 +202,7 @@ Partial Class MainForm
                             ' truncated, so SHRINKFILE can release it. File id 2 is shrunk toward
                             ' 100 MB.
                             SQL.ExecuteNonQuery(CommandType.Text, "CHECKPOINT" & vbCrLf &
-                                                 "DBCC SHRINKFILE(2, 100)")
+                                                 "DBCC SHRINKFILE(2, 100)", Nothing)
                             Try
                                 ' Restores FULL recovery after a successful shrink. Changing to
                                 ' SIMPLE and back breaks the log backup chain, so log backups need

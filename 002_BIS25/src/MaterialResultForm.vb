@@ -482,7 +482,7 @@ Public Class MaterialResultForm
             'sudah diclose jika buat material request
             Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & WorkOrderStatusTypes.Closed)
         ElseIf _state = StatusForm.Edit OrElse _state = StatusForm.View Then
-            Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox)
+            Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox, "")
         End If
         Binding.BindBranchToComboBox(BranchMultiColumnComboBox)
         If _state = StatusForm.Add AndAlso SQL.LoginUser.BranchNo.HasValue Then
@@ -567,7 +567,7 @@ Public Class MaterialResultForm
             If _state = StatusForm.Add Then
                 Binding.RebindingWOToComboBox(Browse.SelectedObject, WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & WorkOrderStatusTypes.Closed)
             ElseIf _state = StatusForm.Edit Then
-                Binding.RebindingWOToComboBox(Browse.SelectedObject, WorkOrderMultiColumnComboBox)
+                Binding.RebindingWOToComboBox(Browse.SelectedObject, WorkOrderMultiColumnComboBox, "")
             End If
             WorkOrderMultiColumnComboBox.SelectedValue = CType(Browse.SelectedObject, WorkOrder).WorkOrderNo
         End If

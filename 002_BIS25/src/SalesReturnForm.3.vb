@@ -274,7 +274,7 @@ NextItem:
             End If
             If Not row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                 Dim lStr As List(Of ProductSerialNumberInherit) = CType(row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList()
-                For Each str In lStr
+                For Each str As ProductSerialNumberInherit In lStr
                     ' Each serial number is followed by three spaces. The report shows them as one
                     ' string.
                     returnItem.SerialNumber &= str.ProductSerialNumberID & " " & " " & " "

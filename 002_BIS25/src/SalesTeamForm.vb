@@ -205,7 +205,7 @@ Public Class SalesTeamForm
             Dim Result As Boolean = False
             Dim ListSalesTeam As New List(Of SalesTeam)
             If _State = StatusForm.Add Then
-                Result = SQL.SaveSalesTeam(Item)
+                Result = SQL.SaveSalesTeam(Item, Nothing, True)
             Else : Dim Message As XElement = Nothing
                 ListSalesTeam.Add(Item)
                 ' An edit replaces the row: delete first, then insert with the same Message. If

@@ -82,7 +82,7 @@ Partial Public Class ServiceWorkOrderForm
                     FileName = FileObjs.ToList(I).Filename
                     ' Adds a trailing backslash only when one is missing, so "C:\Img" and
                     ' "C:\Img\" both give "C:\Img\a.jpg" for "a.jpg".
-                    Dim FolderPicture As String = If(Right(MySettings.ImageFolder, 1) = "\", MySettings.ImageFolder, MySettings.ImageFolder & "\")
+                    Dim FolderPicture As String = If(Strings.Right(MySettings.ImageFolder, 1) = "\", MySettings.ImageFolder, MySettings.ImageFolder & "\")
                     ' Attached files that are missing on disk are skipped, so the list can show
                     ' fewer entries than the snapshot holds.
                     If IO.File.Exists(FolderPicture & FileName) Then

@@ -210,7 +210,7 @@ Public Class TicketCategoryForm
             ' given the same Logs variable. The delete runs first, so the row is gone before one
             ' with the same number is written.
             If _state = StatusForm.Add Then
-                result = SQL.SaveTicketCategory(objectToSave)
+                result = SQL.SaveTicketCategory(objectToSave, Nothing, True)
             Else
                 Dim Logs As XElement = Nothing
                 ObjectListToDelete.Add(_EditedObject)

@@ -351,7 +351,7 @@ Partial Public Class eFakturForm
     ''' and editors that are not TextBox, are left unchanged.
     ''' </summary>
     Private Sub ClearField()
-        For Each ctrl As Control In Me.Controls
+        For Each ctrl As System.Windows.Forms.Control In Me.Controls
             If TypeOf ctrl Is TextBox Then
                 ctrl.Text = ""
             End If
