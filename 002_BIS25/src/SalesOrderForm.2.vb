@@ -170,7 +170,7 @@ Partial Public Class SalesOrderForm
 
         Else
             ' Only a new order gets a generated number.
-            PurchaseNoMultiTypeTextBox.Text = SQL.GenerateID(Of SalesOrder)(DbColumns.SalesOrderID, PrimaryColumns.StrSalesOrderNo)
+            PurchaseNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.SalesOrder, DbColumns.SalesOrderID, PrimaryColumns.StrSalesOrderNo)
         End If
         ClosePOCheckBox.Visible = SQL.HasOtherModule(_allowCloseSOOtherModule)
         ShowType = MySettings.ShowItemDetailType
