@@ -142,14 +142,27 @@ Namespace DevExpress.XtraBars
         Public Property DockCol As Integer
         Public ReadOnly Property OptionsBar As New BarOptions
         Public ReadOnly Property LinksPersistInfo As New LinksInfo
+        Private _visible As Boolean = True
+        Private _strip As ToolStrip
+
+        ''' <summary>Shows or hides the bar's ToolStrip.</summary>
+        Public Property Visible As Boolean
+            Get
+                Return _visible
+            End Get
+            Set(value As Boolean)
+                _visible = value
+                If _strip IsNot Nothing Then _strip.Visible = value
+            End Set
+        End Property
 
         ''' <summary>The ToolStrip that shows this bar's links.</summary>
         Public Function CreateToolStrip() As ToolStrip
-            Dim strip As New ToolStrip With {.Tag = Me, .Dock = Windows.Forms.DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
+            _strip = New ToolStrip With {.Tag = Me, .Dock = Windows.Forms.DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden, .Visible = _visible}
             For Each link In LinksPersistInfo
-                strip.Items.Add(link.Item.CreateToolStripItem())
+                _strip.Items.Add(link.Item.CreateToolStripItem())
             Next
-            Return strip
+            Return _strip
         End Function
     End Class
 

@@ -10,6 +10,21 @@ Namespace DevExpress.XtraEditors
     ''' <summary>The suite's base form: a plain Form (skins change nothing here).</summary>
     Public Class XtraForm
         Inherits Form
+        Private _isInitializing As Boolean = True
+
+        ''' <summary>True from construction until the form loads: what runs before (the designer's setup,
+        ''' events raised by it, calls made on a form not yet shown) leaves the main status bar alone.</summary>
+        <Browsable(False)>
+        Public ReadOnly Property IsInitializing As Boolean
+            Get
+                Return _isInitializing
+            End Get
+        End Property
+
+        Protected Overrides Sub OnLoad(e As EventArgs)
+            _isInitializing = False
+            MyBase.OnLoad(e)
+        End Sub
     End Class
 
     ''' <summary>A horizontal line across the control's middle.</summary>

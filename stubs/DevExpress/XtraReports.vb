@@ -585,10 +585,26 @@ Namespace DevExpress.XtraReports.UserDesigner
     ''' keeps it, to be read back, and shows nothing.</summary>
     Public Class XRDesignMdiController
         Inherits Component
-        Public ReadOnly Property Report As UI.XtraReport
-        Public Sub OpenReport(report As UI.XtraReport)
-            _Report = report
+        ''' <summary>The panel of the report last opened or created; Nothing before either.</summary>
+        Public ReadOnly Property ActiveDesignPanel As XRDesignPanel
+
+        ''' <summary>Opens the layout file in a panel that keeps its file name.</summary>
+        Public Sub OpenReport(fileName As String)
+            Dim report As New UI.XtraReport
+            report.LoadLayout(fileName)
+            _ActiveDesignPanel = New XRDesignPanel With {.Report = report, .FileName = fileName}
         End Sub
+
+        ''' <summary>A blank report in a panel with no file yet.</summary>
+        Public Sub CreateNewReport()
+            _ActiveDesignPanel = New XRDesignPanel With {.Report = New UI.XtraReport, .FileName = ""}
+        End Sub
+    End Class
+
+    ''' <summary>One report in the designer and the file it was opened from or saved to.</summary>
+    Public Class XRDesignPanel
+        Public Property Report As UI.XtraReport
+        Public Property FileName As String
     End Class
 
 End Namespace

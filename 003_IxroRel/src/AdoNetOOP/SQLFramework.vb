@@ -300,6 +300,8 @@ Public Class SQLFramework
         XML = 6
         PostgreSQL
         Oracle
+        ''' <summary>The program's own database: SQL Server.</summary>
+        Normal = SQLServer
     End Enum
 
 
@@ -504,11 +506,11 @@ Public Class SQLFramework
     End Function
 
     ''' <summary>
-    ''' Sets the lock timeout time for the session. Input timeout in seconds.
+    ''' Sets the lock timeout time for the session. Input timeout in seconds; without one (-1) a lock is waited for without limit.
     ''' </summary>
     ''' <param name="Timeout"></param>
     ''' <remarks></remarks>
-    Public Sub SetLockTimeOut(ByVal Timeout As Integer)
+    Public Sub SetLockTimeOut(Optional ByVal Timeout As Integer = -1)
         ExecuteNonQuery(CommandType.Text, "SET LOCK_TIMEOUT " & Timeout.ToString, Nothing)
     End Sub
 
@@ -1170,7 +1172,7 @@ skip:
 #Region "Execute Commands"
 
 
-    Public Function ExecuteNonQuery(ByVal cmdType As CommandType, ByVal cmdText As String, ByVal commandParameters() As System.Data.Common.DbParameter, Optional ByVal ClearParam As Boolean = True) As Integer
+    Public Function ExecuteNonQuery(ByVal cmdType As CommandType, ByVal cmdText As String, Optional ByVal commandParameters() As System.Data.Common.DbParameter = Nothing, Optional ByVal ClearParam As Boolean = True) As Integer
         Open()
         Dim i As Integer = 0
         Select Case DatabaseType
@@ -1320,7 +1322,7 @@ skip:
     End Function
 
 
-    Public Function Fill(ByVal cmdType As CommandType, ByVal cmdText As String, ByVal commandParameters() As System.Data.Common.DbParameter, Optional ByVal ClearParam As Boolean = True) As DataTable
+    Public Function Fill(ByVal cmdType As CommandType, ByVal cmdText As String, Optional ByVal commandParameters() As System.Data.Common.DbParameter = Nothing, Optional ByVal ClearParam As Boolean = True) As DataTable
         Dim resultDataTable As DataTable = New DataTable
         Select Case DatabaseType
             Case DatabaseTypes.SQLServer
@@ -2537,6 +2539,7 @@ skip:
     End Function
 
 
+    <System.Runtime.CompilerServices.OverloadResolutionPriority(1)>
     Public Function SelectTable(Of T As {New, Class})(Optional ByVal Where As Func(Of T, Boolean) = Nothing) As List(Of T)
         Dim list As List(Of T) = Nothing
         Using dc As DataContext = New DataContext(Me._SQLCon)

@@ -50,6 +50,7 @@ Public Class MultiTypeTextBox
         Numberonly = NumericOnly : NumbericOnly = NumericOnly : NumeralPositive = NumericOnly
         OnlyNumeric = NumericOnly : OverdueDays = NumericOnly : TextBoxNumber = NumericOnly
         TypeInt = NumericOnly : UnSign = NumericOnly : Year = NumericOnly
+        TypeInt32 = NumericOnly : Non_Decimal = NumericOnly
 
         AllowNegativeNumericOnly = NumericWithNegative
 
@@ -63,7 +64,7 @@ Public Class MultiTypeTextBox
         Quantity = [Decimal] : Rate = [Decimal] : StorageAndDiscountPurchaseAmount = [Decimal]
         TriggerDecimal = [Decimal] : TwoDecimalNumeric = [Decimal] : TwoDigitDecimalPlance = [Decimal]
         UANG = [Decimal] : UnitPrice = [Decimal] : VCurrencyTextBox = [Decimal] : VNumericTextBox = [Decimal]
-        VPercentageTextBox = [Decimal]
+        VPercentageTextBox = [Decimal] : PO_Rate = [Decimal] : Percentage_WithoutSign = [Decimal]
 
         PasswordField = Password : PasswordString = Password : uspassword = Password : vTextBoxPassword = Password
 
@@ -75,7 +76,7 @@ Public Class MultiTypeTextBox
         AlfaNumeric = AlphaNumeric : AllCharAndNumber = AlphaNumeric : AlphabetNumericBlank = AlphaNumeric
         OnlyAlphaNumeric = AlphaNumeric
 
-        CellPhone = Phone : HPNO = Phone : PhoneFax = Phone : PhoneNumber = Phone
+        CellPhone = Phone : HPNO = Phone : PhoneFax = Phone : PhoneNumber = Phone : Phone1 = Phone
     End Enum
 
     Private _TextboxType As TextBoxSpecialField = TextBoxSpecialField.Any
