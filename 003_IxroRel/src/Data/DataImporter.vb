@@ -15,6 +15,8 @@ Namespace Data
             CSV
             XML
             DBF
+            Excel97 = Excel2003
+            DBaseIII = DBF
         End Enum
         Private _ExportType As Format = Format.Excel2007
         Private _fileName As String
