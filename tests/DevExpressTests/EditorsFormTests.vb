@@ -54,6 +54,19 @@ Public Class EditorsFormTests
     End Sub
 
     <Fact>
+    Public Sub FormIsInitializingUntilItLoads()
+        ' BIS25's forms leave the main status bar alone while IsInitializing
+        Using f As New XtraForm
+            Dim inLoad As Boolean? = Nothing
+            AddHandler f.Load, Sub() inLoad = f.IsInitializing
+            Assert.True(f.IsInitializing)
+            f.Show()
+            Assert.False(inLoad)
+            Assert.False(f.IsInitializing)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TabSelectionRaisesPageChangedAndHiddenPageReturnsToItsPlace()
         WithForm(Sub(f)
                      Assert.Same(f.Page3, f.Tabs.SelectedTabPage)
