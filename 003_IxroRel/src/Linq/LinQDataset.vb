@@ -946,11 +946,4 @@ Public Class LinQDataset
         Return obj
     End Function
 End Class
-''' <summary>LinQDataset.DataRowToObject called on the row itself.</summary>
-Public Module LinQDatasetExtensions
-    <System.Runtime.CompilerServices.Extension()>
-    Public Function DataRowToObject(Of T As {Class, New})(ByVal row As DataRow) As T
-        Return LinQDataset.DataRowToObject(Of T)(row)
-    End Function
-End Module
 End Namespace
