@@ -32,7 +32,7 @@ Partial Public Class Query
             ' Doubling single quotes keeps a quote in the customer number from ending the SQL
             ' string literal.
             filter &= " and " & DbTable.Sales & "." & DbColumns.CustomerNo & "='" & Replace(obj.CustomerNo, "'", "''") & "' and " &
-                DbColumns.ProductTypeNo & "=" & CType(ProductTypeCode.Package, Byte)
+                DbColumns.ProductTypeNo & "=" & CType(EnumProductType.Group, Byte)
             ' When an online connection is passed, every query goes to it and it is opened and
             ' closed around each use. Otherwise this instance's own connection is used.
             If Not OnlineServerConnection Is Nothing Then
@@ -169,7 +169,7 @@ Partial Public Class Query
             DbColumns.StartRecurringDate & ")<=0 and " &
             DbTable.Customer & "." & DbColumns.IsSuspended & "=0 "
         filter &= " and " & DbTable.Sales & "." & DbColumns.CustomerNo & "='" & Replace(obj.CustomerNo, "'", "''") & "' and " &
-            DbColumns.ProductTypeNo & "=" & CType(ProductTypeCode.Package, Byte)
+            DbColumns.ProductTypeNo & "=" & CType(EnumProductType.Group, Byte)
         ' Only the online path catches errors. On the local path, exceptions from SelectInherit
         ' reach the caller.
         If Not OnlineServerConnection Is Nothing Then
@@ -192,6 +192,15 @@ Partial Public Class Query
     End Function
 
 #End Region
+
+    ''' <summary>
+    ''' The member's latest check-in time, or Nothing when the member never checked in.
+    ''' </summary>
+    Function GetLastVisit(member As Customer) As Date?
+        Dim Visits As List(Of CheckIn) = SelectTable(Of CheckIn)(DbColumns.CustomerNo, member.CustomerNo, "")
+        If Visits Is Nothing OrElse Visits.Count = 0 Then Return Nothing
+        Return Visits.Max(Function(v) v.CheckInTime)
+    End Function
 
     Function GetTotalVisit(member As Customer, fromdate As Date?, todate As Date?) As Double
         ' When fromdate is given, todate must also have a value, because todate.Value throws
@@ -243,7 +252,7 @@ Partial Public Class Query
                     ' One column per reference entry, named DbColumns.ColumnName followed by
                     ' ColumnNo. ColumnNo 3 gives ColumnName & "3".
                     Dim columnNos As IEnumerable(Of String) =
-                            From ColRef In DataColumnReference Select DbColumns.ColumnName & ColRef.ColumnNo.ToString
+                            From ColRef In DataColumnReference Select DbColumns.ColumnName & ColRef.OrderNo.ToString
                     columnNo = String.Join(",", columnNos.ToArray)
                     ' _PivotTable and _SourceNoString are placeholder tokens inside the nested
                     ' template. They are replaced with the generated column list and the source
@@ -293,7 +302,7 @@ Partial Public Class Query
                 XmlQuery = GetXMLQuery(Query.QueryType.CalculatedMaterialData, False)
                 Dim columnNo As String = ""
                 Dim columnNos As IEnumerable(Of String) =
-                            From ColRef In DataColumnReference Select DbColumns.ColumnName & ColRef.ColumnNo.ToString
+                            From ColRef In DataColumnReference Select DbColumns.ColumnName & ColRef.OrderNo.ToString
                 columnNo = String.Join(",", columnNos.ToArray)
                 Dim sourcenos As String = ProDocPosSales & "," & ProDocSalesInvoice & "," & ProDocDirectSales
                 XmlQuery = XmlQuery.Replace(_PivotTable, columnNo).Replace(_SourceNoString, sourcenos)
@@ -334,7 +343,7 @@ Partial Public Class Query
                 PivotQuery = GetXMLQuery(Query.QueryType.CalculatedMaterialData, True)
                 Dim columnNo As String = ""
                 Dim columnNos As IEnumerable(Of String) =
-                            From ColRef In DataColumnReference Select DbColumns.ColumnName & ColRef.ColumnNo.ToString
+                            From ColRef In DataColumnReference Select DbColumns.ColumnName & ColRef.OrderNo.ToString
                 columnNo = String.Join(",", columnNos.ToArray)
                 PivotQuery = PivotQuery.Replace(_PivotTable, columnNo).Replace(_SourceNoString, ProDocProduct)
                 PivotQuery = " LEFT jOIN (" & PivotQuery & ") as d  on d. " & DbColumns.RefNo & " = " &
@@ -349,7 +358,7 @@ Partial Public Class Query
                 PivotQuery = GetXMLQuery(Query.QueryType.CalculatedMaterialData, True)
                 Dim columnNo As String = ""
                 Dim columnNos As IEnumerable(Of String) =
-                            From ColRef In DataColumnReference Select DbColumns.ColumnName & ColRef.ColumnNo.ToString
+                            From ColRef In DataColumnReference Select DbColumns.ColumnName & ColRef.OrderNo.ToString
                 columnNo = String.Join(",", columnNos.ToArray)
                 PivotQuery = PivotQuery.Replace(_PivotTable, columnNo).Replace(_SourceNoString, ProDocSupplier)
                 PivotQuery = " LEFT jOIN (" & PivotQuery & ") as d  on d. " & DbColumns.RefNo & " = " &

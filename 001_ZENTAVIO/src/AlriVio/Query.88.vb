@@ -93,7 +93,7 @@ Partial Public Class Query
                 If ExceptCOGS IsNot Nothing Then
                     ' Entries are compared by COGSAverageID, not by object reference.
                     Results = (From p In Results
-                        Where p.COGSAverageID <> ExceptCOGS.COGSAverageID).Select(Function(p) p).ToList
+                        Where p.No <> ExceptCOGS.No).Select(Function(p) p).ToList
                 End If
                 xScope.Complete()
             End Using

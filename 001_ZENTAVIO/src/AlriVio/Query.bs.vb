@@ -1242,5 +1242,32 @@ Partial Public Class Query
         Finger = 2
         BothPasswordAndFinger = 3
     End Enum
+    ''' <summary>
+    ''' Query templates that GetXMLQuery builds further (pivot columns, combinations) or that the
+    ''' member info reads; their IDs follow EnumSelectInheritType's in the same query table.
+    ''' </summary>
+    Public Enum QueryType
+        GetPosSalesDetail = 1001
+        GetPosSalesInfo
+        GetSalesOrderList
+        GetCombinations
+        GetPosCombinations
+        BrowseProduct
+        BrowseSupplier
+        CalculatedMaterialData
+        CalculatedProductData
+        GetPackageTicket
+    End Enum
+
+    ''' <summary>
+    ''' The documents whose extra columns (ColumnReference.SourceNo) the browse and POS queries
+    ''' pivot in.
+    ''' </summary>
+    Private Const ProDocPosSales As Integer = EnumSource.POSSales
+    Private Const ProDocSalesInvoice As Integer = EnumSource.Sales
+    Private Const ProDocDirectSales As Integer = EnumSource.SalesOrder
+    Private Const ProDocProduct As Integer = EnumSource.Product
+    Private Const ProDocSupplier As Integer = EnumSource.Supplier
+
 End Class
 End Namespace
