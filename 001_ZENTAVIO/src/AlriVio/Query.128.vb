@@ -31,15 +31,15 @@ Partial Public Class Query
 
         If listExpense IsNot Nothing Then
             FreightExpense = RoundDecimal(listExpense _
-                                          .Where(Function(element) element.DiskonExpense = True) _
-                                          .Sum(Function(element) element.TotalPrice), 4)
+                                          .Where(Function(element) element.IsApplyToSupplier = True) _
+                                          .Sum(Function(element) element.Amount), 4)
             MiscExpense = RoundDecimal(listExpense _
-                                          .Where(Function(element) element.IsMiscExpense = True) _
-                                          .Sum(Function(element) element.TotalPrice), 4)
+                                          .Where(Function(element) element.IsApplyToSupplier = True) _
+                                          .Sum(Function(element) element.Amount), 4)
             CostingExpense = RoundDecimal(listExpense _
-                                          .Where(Function(element) element.IsCosting = True) _
-                                          .Sum(Function(element) element.TotalPrice), 4)
-            ExpenseDifference = RoundDecimal(listExpense.Sum(Function(element) element.PPNBarang), 4)
+                                          .Where(Function(element) element.IsApplyToItem = True) _
+                                          .Sum(Function(element) element.Amount), 4)
+            ExpenseDifference = 0 ' purchase expenses carry no goods VAT of their own
         End If
         ' Costing and misc expenses are split evenly per detail row, not by line value. For
         ' example, 100 + 50 over 3 rows gives 50 per row. With no detail rows this division throws
@@ -254,7 +254,7 @@ Partial Public Class Query
                         ElseIf _TransactionType = TransactionTypes.Perpetual And IsCommit = False Then
                             If UpdatedDet IsNot Nothing Then
                                 Dim _check = From result In UpdatedDet
-                                             Where result.RowStatus > -1 And result.PurchaseReturnDetailNo = _ItemDet.PurchaseReturnDetailNo
+                                             Where result.PurchaseReturnDetailNo = _ItemDet.PurchaseReturnDetailNo
                                              Select result
                                 If _check.Count = 0 Then
                                     If _COGSMethod = EnumCOGSMethod.AVG Then

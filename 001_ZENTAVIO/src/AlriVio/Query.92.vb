@@ -35,10 +35,10 @@ Partial Public Class Query
 
                     End If
 
-                    ' The exclusion runs in memory on the fetched list, matched by COGSFIFONo.
+                    ' The exclusion runs in memory on the fetched list, matched by FIFONo.
                     If Not ExceptCOGS Is Nothing Then
                         result = (From p As COGSFIFO In result
-                                  Where p.COGSFIFONo <> ExceptCOGS.COGSFIFONo
+                                  Where p.FIFONo <> ExceptCOGS.FIFONo
                                   Select p).ToList()
 
                     End If

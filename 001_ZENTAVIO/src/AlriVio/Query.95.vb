@@ -65,26 +65,26 @@ Partial Public Class Query
     ''' </summary>
     Private Function UpdatePOStatus(pur As PurchaseOrder, Update As Boolean) As Boolean
         If pur.IsClosed Then
-            pur.POStatusNo = POStatus.Closed
+            pur.POStatusNo = EnumOrderStatus.Tutup
         Else
             Dim POCount = SelectRecord("Count", DbTable.PurchaseOrderDetail & _NOLOCK, "*", DbColumns.PurchaseOrderNo, pur.PurchaseOrderNo)
             ' Quotes are doubled so the order number can sit inside a SQL string literal.
             Dim POClosedCount = SelectRecord("Count", DbTable.PurchaseOrderDetail & _NOLOCK, "*", DbColumns.PurchaseOrderNo & "='" & Replace(pur.PurchaseOrderNo, "'", "''") & "' AND " & DbColumns.IsClosed & "=1")
             If POClosedCount = POCount Then
-                pur.POStatusNo = POStatus.Completed
+                pur.POStatusNo = EnumOrderStatus.Selesai
                 pur.ProgressPercentage = 100
             Else
                 Dim InProgress = SelectRecord("Count", DbTable.PurchaseOrderDetail, "*", DbColumns.PurchaseOrderNo & "='" & Replace(pur.PurchaseOrderNo, "'", "''") & "' AND " & DbColumns.QtyReceived & ">0")
                 If InProgress = 0 Then
                     pur.ProgressPercentage = 0
-                    pur.POStatusNo = POStatus.Open
+                    pur.POStatusNo = EnumOrderStatus.BelumProses
                 Else
                     Dim tmp = SelectRecord("SUM", DbTable.PurchaseOrderDetail, DbColumns.ProgressPercentage, DbColumns.PurchaseOrderNo & "='" & Replace(pur.PurchaseOrderNo, "'", "''") & "'")
 
                     ' Partial progress is the mean of the line percentages. For example, lines at
                     ' 100, 50 and 0 give 150 / 3 = 50.
                     pur.ProgressPercentage = RoundDecimal(RoundDecimal(tmp, 4) / RoundDecimal(POCount, 4), 4)
-                    pur.POStatusNo = POStatus.Partial
+                    pur.POStatusNo = EnumOrderStatus.SedangDiProses
                 End If
             End If
 
@@ -99,7 +99,7 @@ Partial Public Class Query
     Public Function SetPOStatusToClose(PO As PurchaseOrder) As Boolean
         Try
             PO.IsClosed = True
-            PO.POStatusNo = POStatus.Closed
+            PO.POStatusNo = EnumOrderStatus.Tutup
             AddUpdateTransactionObject(PO)
             Return True
         Catch ex As Exception
@@ -110,7 +110,7 @@ Partial Public Class Query
     Public Function SetSOStatusToClose(SO As SalesOrder) As Boolean
         Try
             SO.IsClosed = True
-            SO.SOStatusNo = SOStatus.Closed
+            SO.SOStatusNo = EnumOrderStatus.Tutup
             AddUpdateTransactionObject(SO)
             Return True
         Catch ex As Exception
@@ -120,23 +120,23 @@ Partial Public Class Query
     End Function
     Private Function UpdateSOStatus(pur As SalesOrder, Update As Boolean) As Boolean
         If pur.IsClosed Then
-            pur.SOStatusNo = SOStatus.Closed
+            pur.SOStatusNo = EnumOrderStatus.Tutup
         Else
             Dim POCount = SelectRecord("Count", DbTable.SalesOrderDetail & _NOLOCK, "*", DbColumns.SalesOrderNo, pur.SalesOrderNo)
             Dim POClosedCount = SelectRecord("Count", DbTable.SalesOrderDetail & _NOLOCK, "*", DbColumns.SalesOrderNo & "='" & Replace(pur.SalesOrderNo, "'", "''") & "' AND " & DbColumns.IsClosed & "=1")
             If POClosedCount = POCount Then
                 pur.ProgressPercentage = 100
-                pur.SOStatusNo = SOStatus.Completed
+                pur.SOStatusNo = EnumOrderStatus.Selesai
             Else
                 Dim InProgress = SelectRecord("Count", DbTable.SalesOrderDetail, "*", DbColumns.SalesOrderNo & "='" & Replace(pur.SalesOrderNo, "'", "''") & "' AND " & DbColumns.QtyShipped & ">0")
                 If InProgress = 0 Then
                     pur.ProgressPercentage = 0
-                    pur.SOStatusNo = SOStatus.Open
+                    pur.SOStatusNo = EnumOrderStatus.BelumProses
                 Else
                     Dim tmp = SelectRecord("SUM", DbTable.SalesOrderDetail, DbColumns.ProgressPercentage, DbColumns.SalesOrderNo & "='" & Replace(pur.SalesOrderNo, "'", "''") & "'")
 
                     pur.ProgressPercentage = RoundDecimal(RoundDecimal(tmp, 4) / RoundDecimal(POCount, 4), 4)
-                    pur.SOStatusNo = SOStatus.Partial
+                    pur.SOStatusNo = EnumOrderStatus.SedangDiProses
                 End If
             End If
 
@@ -230,21 +230,21 @@ Partial Public Class Query
     ''' </summary>
     Private Function UpdateSQStatus(pur As SalesQuotation, Update As Boolean) As Boolean
         If pur.IsClosed Then
-            pur.QuoteStatusNo = QuoteStatus.Closed
+            pur.QuoteStatusNo = EnumOrderStatus.Tutup
         Else
 
             Dim POCount = SelectRecord("Count", DbTable.SalesQuotationDetail & _NOLOCK, "*", DbColumns.SalesQuotationNo, pur.SalesQuotationNo)
             Dim POClosedCount = SelectRecord("Count", DbTable.SalesQuotationDetail & _NOLOCK, "*", DbColumns.SalesQuotationNo & "='" & Replace(pur.SalesQuotationNo, "'", "''") & "' AND " & DbColumns.IsClosed & "=1")
 
             If POClosedCount = POCount Then
-                pur.QuoteStatusNo = QuoteStatus.Completed
+                pur.QuoteStatusNo = EnumOrderStatus.Selesai
             Else
                 Dim InProgress = SelectRecord("Count", DbTable.SalesQuotationDetail, "*", DbColumns.SalesQuotationNo & "='" & Replace(pur.SalesQuotationNo, "'", "''") & "' AND " & DbColumns.QtyProceed & ">0")
                 If InProgress = 0 Then
-                    pur.QuoteStatusNo = QuoteStatus.Open
+                    pur.QuoteStatusNo = EnumOrderStatus.BelumProses
 
                 Else
-                    pur.QuoteStatusNo = QuoteStatus.Partial
+                    pur.QuoteStatusNo = EnumOrderStatus.SedangDiProses
 
 
                 End If
@@ -261,21 +261,21 @@ Partial Public Class Query
     ''' </summary>
     Private Function UpdatePQStatus(pur As PurchaseRequisition, Update As Boolean) As Boolean
         If pur.IsClosed Then
-            pur.RequisitionStatusNo = RequisitionStatus.Closed
+            pur.RequisitionStatusNo = EnumOrderStatus.Tutup
         Else
 
             Dim POCount = SelectRecord("Count", DbTable.PurchaseRequisitionDetail & _NOLOCK, "*", DbColumns.PurchaseRequisitionNo, pur.PurchaseRequisitionNo)
             Dim POClosedCount = SelectRecord("Count", DbTable.PurchaseRequisitionDetail & _NOLOCK, "*", DbColumns.PurchaseRequisitionNo & "='" & Replace(pur.PurchaseRequisitionNo, "'", "''") & "' AND " & DbColumns.IsClosed & "=1")
 
             If POClosedCount = POCount Then
-                pur.RequisitionStatusNo = RequisitionStatus.Completed
+                pur.RequisitionStatusNo = EnumOrderStatus.Selesai
             Else
                 Dim InProgress = SelectRecord("Count", DbTable.PurchaseRequisitionDetail, "*", DbColumns.PurchaseRequisitionNo & "='" & Replace(pur.PurchaseRequisitionNo, "'", "''") & "' AND " & DbColumns.QtyOrder & ">0")
                 If InProgress = 0 Then
-                    pur.RequisitionStatusNo = RequisitionStatus.Open
+                    pur.RequisitionStatusNo = EnumOrderStatus.BelumProses
 
                 Else
-                    pur.RequisitionStatusNo = RequisitionStatus.Partial
+                    pur.RequisitionStatusNo = EnumOrderStatus.SedangDiProses
 
 
                 End If

@@ -425,19 +425,19 @@ Partial Public Class Query
             Dim MaterialResults As New List(Of MaterialResult)
             For i = 0 To COGS.Count - 1
                 Dim Ref As RefProcess = COGS(i)
-                If Ref.SourceNo = EnumSource.Adjustment Then
+                If Ref.SourceNo = EnumSource.AdjPlus OrElse Ref.SourceNo = EnumSource.AdjMin Then
                     Dim Adjustment As Adjustment = SelectObject(Of Adjustment)(DbColumns.AdjustmentNo, Ref.RefNo, "")
                     CreateAdjustmentAccountHistory(Adjustment)
                 ElseIf Ref.SourceNo = EnumSource.PurchaseReturn Then
                     Dim PurchaseReturn As PurchaseReturn = SelectObject(Of PurchaseReturn)(DbColumns.PurchaseReturnNo, Ref.RefNo, "")
                     CreatePurchaseReturnHistory(PurchaseReturn, False, Nothing, PurchaseReturn.CurrencyConvertion)
-                ElseIf Ref.SourceNo = EnumSource.SalesOnCustomer Then
+                ElseIf Ref.SourceNo = EnumSource.Sales Then
                     Dim Sales As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, Ref.RefNo, "")
                     CreateSalesAccountHistory(Sales)
                 ElseIf Ref.SourceNo = EnumSource.SalesReturn Then
                     Dim SalesReturn As SalesReturn = SelectObject(Of SalesReturn)(DbColumns.SalesReturnNo, Ref.RefNo, "")
                     CreateSalesReturnHistory(SalesReturn, False, Nothing, SalesReturn.CurrencyConvertion)
-                ElseIf Ref.SourceNo = EnumSource.InventoryTransferOut Then
+                ElseIf Ref.SourceNo = EnumSource.ItemTransferOut Then
                     Dim ItemTransferOut As ItemTransferOut = SelectObject(Of ItemTransferOut)(DbColumns.ItemTransferOutNo, Ref.RefNo, "")
                     CreateItemTransferOutAccountHistory(ItemTransferOut, False, Nothing)
                 ElseIf Ref.SourceNo = EnumSource.Production Then

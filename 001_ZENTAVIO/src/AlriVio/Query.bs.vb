@@ -1269,5 +1269,12 @@ Partial Public Class Query
     Private Const ProDocProduct As Integer = EnumSource.Product
     Private Const ProDocSupplier As Integer = EnumSource.Supplier
 
+    ''' <summary>
+    ''' The state a point-history row is written with.
+    ''' </summary>
+    Public Enum RowState As Byte
+        Normal = 1
+    End Enum
+
 End Class
 End Namespace
