@@ -7,7 +7,7 @@ Imports System.Threading
 ''' <summary>
 ''' Namespace Class Client ini adalah class untuk membuat objek client yang di pakai. bekerja berdasarkan protokol komunikasi yang di buat sendiri
 ''' </summary>
-Namespace LANNEVELClient
+Namespace MPSClient
 Public Class Client
     Protected Tcp As TcpClient
     Protected TimerDelegate As TimerCallback = New TimerCallback(AddressOf Listening)
@@ -395,7 +395,7 @@ Public Class Client
         If Isconnected() Then ''  Jika Server Terhubung Maka Berikan Perintah Untuk Mengirim
             Try
                 Dim NetStream As NetworkStream = Tcp.GetStream
-                _Message = New GarvaRia.Message
+                Dim _Message As New GarvaRia.Message
                 _Message.MessageText = data
                 _Message.FromUserName = Me.UserName
                 _Message.Key = Type
@@ -432,7 +432,7 @@ Public Class Client
             Try
                 Dim NetStream As NetworkStream = Tcp.GetStream
 
-                _Message = New GarvaRia.Message
+                Dim _Message As New GarvaRia.Message
                 _Message.MessageText = data
                 _Message.FromUserName = Me.UserName
                 _Message.SendTo = ToUser
@@ -491,7 +491,7 @@ Public Class Client
                                 '' Do nothing
                             ElseIf _Message.Key = Message.EnumKey.Ping Then
                                 SendData("", Message.EnumKey.ReceivePing)
-                            ElseIf _Message.Key = Message.EnumKey.SessionConnected Then
+                            ElseIf _Message.Key = Message.EnumKey.SessionConnected AndAlso SessionID Is Nothing Then
                                 SessionID = CStr(_Message.MessageText)
                             End If
 
