@@ -468,7 +468,7 @@ Partial Public Class Query
                 ' When committing, only contacts whose source is Xls are deleted. Any other source
                 ' rolls back the queued contact and group deletes and returns False without
                 ' raising an error event.
-                If EditedContact.ContactSourceNo <> EnumContactSource.Xls Then
+                If EditedContact.ContactSourceNo <> EnumContactSource.Others Then
                     RollBack()
                     Return False
                 Else

@@ -89,7 +89,7 @@ Partial Public Class Query
 
                     If ProductSN IsNot Nothing Then
                         Dim ProductSNList = (From c In ProductSN
-                                             Where c.ShippingDetailNo = .ShippingDetailNo
+                                             Where c.DetailNo = .ShippingDetailNo
                                              Select c).ToList
                         For i = 0 To ProductSNList.Count - 1
                             With ProductSNList(i)

@@ -85,7 +85,7 @@ Partial Public Class Query
                 If Not ProductSN Is Nothing Then
                     Dim CPR As Integer = 1
                     Dim RFPSN As List(Of ProductSerialNumberInherit) = (From i As ProductSerialNumberInherit In ProductSN
-                                                                        Where i.ReceivingDetailNo = RDetail.ReceivingDetailNo
+                                                                        Where i.DetailNo = RDetail.ReceivingDetailNo
                                                                         Select i).ToList
 
                     For b As Integer = 0 To RFPSN.Count - 1
@@ -357,7 +357,7 @@ Partial Public Class Query
                 If Not ProductSN Is Nothing Then
                     Dim CPR As Integer = 1
                     Dim RFPSN As List(Of ProductSerialNumberInherit) = (From i As ProductSerialNumberInherit In ProductSN
-                                                                        Where i.ItemTransferOutDetailNo = RDetail.ItemTransferOutDetailNo
+                                                                        Where i.DetailNo = RDetail.ItemTransferOutDetailNo
                                                                         Select i).ToList
 
                     For b As Integer = 0 To RFPSN.Count - 1

@@ -62,7 +62,7 @@ Partial Public Class Query
                 ElseIf RID.UnitName.ToUpper = Product.Unit.ToUpper Then
                     RID.ConvertionValue = 1
                 Else
-                    Dim ConvertionValue = From PU As ProductUnit In ProductUnits Where UCase(PU.Unit) = UCase(RID.UnitName) Select PU
+                    Dim ConvertionValue = From PU As ProductUnit In ProductUnits Where UCase(PU.UnitName) = UCase(RID.UnitName) Select PU
                     If ConvertionValue.Count > 0 Then
                         RID.ConvertionValue = ConvertionValue.ToList()(0).ConvertionValue
                     Else
@@ -101,7 +101,7 @@ Partial Public Class Query
                     ' Serials and combinations are matched to their detail by ReceiptDetailNo, so
                     ' the numbering step above must run first or blank details would pick up every
                     ' unnumbered row.
-                    Dim RISNs As List(Of ProductSerialNumberInherit) = (From a As ProductSerialNumberInherit In RISN Where a.ReceiptDetailNo = RID.ReceiptDetailNo Select a).ToList
+                    Dim RISNs As List(Of ProductSerialNumberInherit) = (From a As ProductSerialNumberInherit In RISN Where a.DetailNo = RID.ReceiptDetailNo Select a).ToList
                     For j As Integer = 0 To RISNs.Count - 1
                         Dim RSN As ProductSerialNumberInherit = RISNs(j)
                         Dim ReceivedItemSN As New ReceivedItemSN

@@ -248,7 +248,7 @@ Partial Public Class Query
                 Else
                     ' Other units are matched against the product's unit list with =. A unit that
                     ' is not found falls back to the master unit with conversion value 1.
-                    Dim FilterPU = (From PU In ListOfProductUnit Where PU.ProductUnit = POD.UnitName Select PU)
+                    Dim FilterPU = (From PU In ListOfProductUnit Where PU.UnitName = POD.UnitName Select PU)
 
                     If FilterPU.Count > 0 Then
                         POD.ConvertionValue = FilterPU.ToList(0).ConvertionValue

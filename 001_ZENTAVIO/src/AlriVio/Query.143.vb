@@ -92,7 +92,7 @@ Partial Public Class Query
             End If
             AddInsertTransactionObject(NewServisHistory)
 
-            If NewServisHistory.ServiceStatusNo = ServiceStatus.Selesai Then
+            If NewServisHistory.ServiceStatusNo = ServiceStatus.Diganti Then
                 ' A finished (Selesai) history moves stock. The exchange product leaves the scrap
                 ' warehouse (-1 on Product and WarehouseItem), and the serviced product goes back
                 ' into the stock warehouse (+1). For example, exchange qty 10 becomes 9 and
@@ -137,7 +137,7 @@ Partial Public Class Query
 
             ' This reverses the stock moves made by SaveServiceHistory for a finished history. It
             ' must stay the exact mirror of that block.
-            If EditedServiceHistory.ServiceStatusNo = ServiceStatus.Selesai Then
+            If EditedServiceHistory.ServiceStatusNo = ServiceStatus.Diganti Then
                 AddIncrementUpdate(DbTable.Product, DbColumns.Qty, DbColumns.ProductNo, EditedServiceHistory.ExchangeProductNo, 1)
                 AddIncrementUpdate(DbTable.WarehouseItem, DbColumns.Qty, DbColumns.WarehouseNo, DbColumns.ProductNo, EditedServiceHistory.ScrapWarehouseNo, EditedServiceHistory.ExchangeProductNo, 1)
 

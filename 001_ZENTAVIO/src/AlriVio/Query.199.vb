@@ -280,7 +280,7 @@ Partial Public Class Query
             Where &= " AND " & DbColumns.CustomerPaymentDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.CustomerPaymentDate & "<='" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "' "
         End If
 
-        Dim dt As DataTable = SelectInherit(WorkingBookType.CustomerPayment, Where, False)
+        Dim dt As DataTable = SelectInherit(EnumSelectInheritType.CustomerPaymentInherit, Where, False)
 
         If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
             Dim CompanyName = _TheCompanyProfile.CompanyName

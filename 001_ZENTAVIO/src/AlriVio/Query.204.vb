@@ -135,7 +135,7 @@ Partial Public Class Query
         pivottable = pivottable
 
         branchlistString = (From C In branch
-                            Select C.BranchNamaDisplay)
+                            Select C.BranchName)
         Dim sumpivot = String.Join("+", branchlistString.ToArray)
 
         query = query.Replace("@pivottable", pivottable)
@@ -161,7 +161,7 @@ Partial Public Class Query
         pivottable = pivottable
 
         branchlistString = (From C In branch
-                            Select C.BranchNamaDisplay)
+                            Select C.BranchName)
         Dim sumpivot = String.Join("+", branchlistString.ToArray)
 
         query = query.Replace("@pivottable", pivottable)

@@ -178,7 +178,7 @@ Partial Public Class Query
 
         If ProductionDepartment.Count > 0 Then
             Dim depno = From m In ProductionDepartment
-                        Select If(m.ProductionDepartmentNo, "").Replace("'", "''")
+                        Select CStr(m.ProductionDepartmentNo).Replace("'", "''")
 
             additional = String.Join("','", depno.ToArray)
             additional = " IN ('" & additional & "')"
@@ -205,7 +205,7 @@ Partial Public Class Query
 
         If WorkOrderStatus.Count > 0 Then
             Dim stsno = From m In WorkOrderStatus
-                        Select If(m.WorkOrderStatusNo, "").Replace("'", "''")
+                        Select CStr(m.WorkOrderStatusNo).Replace("'", "''")
 
             additional = String.Join("','", stsno.ToArray)
             additional = " IN ('" & additional & "')"

@@ -57,7 +57,7 @@ Partial Public Class Query
         'where by Salesman
         If Salesman IsNot Nothing AndAlso Salesman.Count > 0 Then
             Dim list = From row In Salesman
-                       Select Replace(row.SalesMan, "'", "''")
+                       Select Replace(row.SalesmanNo, "'", "''")
             listString = String.Join("','", list.ToArray())
             listString = " IN ('" + listString + "')"
             Where = PutAndOrWhere(Where, DbTable.SalesOrder + "." + DbColumns.SalesmanNo + listString)

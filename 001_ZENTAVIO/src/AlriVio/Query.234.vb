@@ -132,7 +132,7 @@ Namespace AlriVio
                         ' Serial numbers are attached to this detail by matching SalesDetailNo,
                         ' not ShippingDetailNo.
                         Dim NewLOQty As List(Of ProductSerialNumberInherit) = (From itl In ProductSN
-                                                        Where itl.SalesDetailNo = ShippingDetail(i).SalesDetailNo
+                                                        Where itl.DetailNo = ShippingDetail(i).SalesDetailNo
                                                         Select itl).ToList
 
                         For iTL = 0 To NewLOQty.Count - 1

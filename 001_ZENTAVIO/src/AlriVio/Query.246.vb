@@ -33,7 +33,7 @@ Partial Public Class Query
             Dim ListNo As String = ""
             Dim SuccessDeleted As IEnumerable(Of Long) =
             From x In EditedReservasi
-            Select x.ReservationNo
+            Select x.RoomReservationNo
 
             ' For reservations 101 and 102 this gives "101,102". Duplicates are sent as they are,
             ' and an empty list is still sent as an empty string.
@@ -310,7 +310,7 @@ Partial Public Class Query
             Dim ListNo As String = ""
             Dim SuccessDeleted As IEnumerable(Of Long) =
             From x In EditedReservasi
-            Select x.ReservationNo
+            Select x.TableReservationNo
 
             ListNo = String.Join(",", SuccessDeleted.ToArray())
 

@@ -302,7 +302,7 @@ Partial Public Class Query
             Dim StringItemDeleted As String = ""
             ' The list is built from VoucherNo, so each voucher must carry its number before this
             ' call.
-            Dim ListSalesVoucherNo = From Item In EditedSalesVoucher Select Item.VoucherNo
+            Dim ListSalesVoucherNo = From Item In EditedSalesVoucher Select Item.SalesVoucherNo
             StringItemDeleted = String.Join(",", ListSalesVoucherNo.ToArray)
             Dim DBParam As New List(Of DbParameter)
             Dim SQLParam As SqlClient.SqlParameter

@@ -124,7 +124,7 @@ Partial Public Class Query
 
             Dim ListNo As String = ""
             ' Long keys are joined the same way, so 100 and 2500000000 become "100,2500000000".
-            Dim ListDetail As IEnumerable(Of Long) = From row In EditedLotterySchedule Select row.LotteryScheduleNo
+            Dim ListDetail As IEnumerable(Of Long) = From row In EditedLotterySchedule Select row.No
             ListNo = String.Join(",", ListDetail.ToArray)
 
             Dim ListParam As New List(Of DbParameter)

@@ -76,7 +76,7 @@ Namespace AlriVio
                 BeginTransaction()
 
                 Dim ListNo As String = ""
-                Dim rows = From myRow As Product In EditedProduct Select myRow.PartsNo
+                Dim rows = From myRow As Product In EditedProduct Select myRow.ProductNo
                 ' Keys go to the procedure as one comma-separated string. For example, PartsNo
                 ' values 10, 11 and 12 become "10,11,12", and an empty list sends "".
                 ListNo = String.Join(",", rows.ToArray())
@@ -511,7 +511,7 @@ Namespace AlriVio
                 BeginTransaction()
 
                 Dim ListNo As String = ""
-                Dim rows = From myRow As SalesmanAttendence In SalesmanAttendance Select myRow.SalesmanAttendenceNo
+                Dim rows = From myRow As SalesmanAttendence In SalesmanAttendance Select myRow.No
                 ' The SalesmanAttendenceNo values are joined with commas, and an empty list sends
                 ' "".
                 ListNo = String.Join(",", rows.ToArray())

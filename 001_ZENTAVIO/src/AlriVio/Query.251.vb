@@ -275,7 +275,7 @@ Partial Public Class Query
             Dim ListNo As String = ""
             ' IDs are joined with commas the same way as the document numbers in the other
             ' methods.
-            ListNo = String.Join(",", EditedTicketCategory.Select(Function(p) p.TicketCategoryID).ToArray())
+            ListNo = String.Join(",", EditedTicketCategory.Select(Function(p) p.TicketCategoryNo).ToArray())
 
             Dim param As List(Of DbParameter) = New List(Of DbParameter)
             Dim objParam As SqlParameter

@@ -10,7 +10,7 @@ Partial Public Class Query
     Inherits IxroRel.AdoNetOOP.SQLFramework
     Public Function SelectSerialNumberBySINo(ByVal SINo As String) As List(Of ProductSerialNumberInherit)
         Dim listOfEmp As List(Of ProductSerialNumberInherit) = Nothing
-        Using dbml As New AlriVio.Data.ZentavioDataContext(_SQLCon)
+        Using dbml As New ZentavioDataContext(_SQLCon)
             Using scope As New Transactions.TransactionScope(_ScopeOption, New TransactionOptions With {.IsolationLevel = _OtherIsoLevel})
                 ' Tracking has to be switched off before any query runs on this context.
                 dbml.ObjectTrackingEnabled = False

@@ -10,7 +10,7 @@ Namespace AlriVio
 
         Public Function SelectVoucherBySINo(ByVal SINo As String) As List(Of VoucherInherit)
             Dim ListOfVoucherInherit As List(Of VoucherInherit) = Nothing
-            Using DB As New AlriVio.ZentavioDataContext(_SQLCon)
+            Using DB As New ZentavioDataContext(_SQLCon)
                 Using ts As New TransactionScope(_ScopeOption,
                                                  New TransactionOptions With {.IsolationLevel = _OtherIsoLevel})
 

@@ -10,7 +10,7 @@ Namespace AlriVio
         Inherits IxroRel.AdoNetOOP.SQLFramework
 
         Public Function SelectSerialNumberByDODetailNo(ByVal DODetailNo As String) As List(Of ProductSerialNumberInherit)
-            Dim ss As New ds With {.drp = DODetailNo}
+            Dim ss = New With {.drp = DODetailNo}
             Dim _List As List(Of ProductSerialNumberInherit) = Nothing
             Using _db As New ZentavioDataContext(_SQLCon)
                 Using scope As New TransactionScope(_ScopeOption, New TransactionOptions With {.IsolationLevel = _OtherIsoLevel})

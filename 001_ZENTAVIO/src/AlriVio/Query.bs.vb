@@ -607,6 +607,14 @@ Partial Public Class Query
         DeleteUserLog = 10
         ResendPassword = 11
         StockOpname = 12
+        ' Named by their callers; numbered after the members above.
+        AddToCart
+        Created
+        Deleted
+        Edit
+        Import
+        Reconciled
+        Transaction
     End Enum
 
     ''' <summary>
@@ -1111,6 +1119,8 @@ Partial Public Class Query
         ' Named by their callers; numbered after the members above.
         SelectCustomerPaymentDP
         SelectCustomerPaymentData
+        ' Named by their callers; numbered after the members above.
+        LaporanKomisiSalesman
     End Enum
 
     Public Enum DeliveryCostType As Byte

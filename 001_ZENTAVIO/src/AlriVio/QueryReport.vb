@@ -88,7 +88,7 @@ Partial Public Class Query
         End If
         Dim strcmd = " WHERE " & DbTable.Salesman & "." & DbColumns.SalesmanNo & param
 
-        Dim query = CrossJoinCompanyProfile(PrintPage.LaporanKomisiSalesman, strcmd, Nothing)
+        Dim query = CrossJoinCompanyProfile(EnumSelectInheritType.LaporanKomisiSalesman, strcmd, Nothing)
         Return Fill(CommandType.Text, query, parameters.ToArray(), True)
     End Function
 

@@ -4,6 +4,9 @@ Namespace AlriVio
 
 Partial Public Class cView
 
+    Public Property FieldName As String
+    Public Property TableName As String
+
     ''' <summary>
     ''' Sets FieldName and TableName together, field name first, then table.
     ''' </summary>
