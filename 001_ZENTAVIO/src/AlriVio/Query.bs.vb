@@ -607,6 +607,14 @@ Partial Public Class Query
         DeleteUserLog = 10
         ResendPassword = 11
         StockOpname = 12
+        ' Named by their callers; numbered after the members above.
+        AddToCart
+        Created
+        Deleted
+        Edit
+        Import
+        Reconciled
+        Transaction
     End Enum
 
     ''' <summary>
@@ -1111,6 +1119,8 @@ Partial Public Class Query
         ' Named by their callers; numbered after the members above.
         SelectCustomerPaymentDP
         SelectCustomerPaymentData
+        ' Named by their callers; numbered after the members above.
+        LaporanKomisiSalesman
     End Enum
 
     Public Enum DeliveryCostType As Byte
@@ -1242,5 +1252,39 @@ Partial Public Class Query
         Finger = 2
         BothPasswordAndFinger = 3
     End Enum
+    ''' <summary>
+    ''' Query templates that GetXMLQuery builds further (pivot columns, combinations) or that the
+    ''' member info reads; their IDs follow EnumSelectInheritType's in the same query table.
+    ''' </summary>
+    Public Enum QueryType
+        GetPosSalesDetail = 1001
+        GetPosSalesInfo
+        GetSalesOrderList
+        GetCombinations
+        GetPosCombinations
+        BrowseProduct
+        BrowseSupplier
+        CalculatedMaterialData
+        CalculatedProductData
+        GetPackageTicket
+    End Enum
+
+    ''' <summary>
+    ''' The documents whose extra columns (ColumnReference.SourceNo) the browse and POS queries
+    ''' pivot in.
+    ''' </summary>
+    Private Const ProDocPosSales As Integer = EnumSource.POSSales
+    Private Const ProDocSalesInvoice As Integer = EnumSource.Sales
+    Private Const ProDocDirectSales As Integer = EnumSource.SalesOrder
+    Private Const ProDocProduct As Integer = EnumSource.Product
+    Private Const ProDocSupplier As Integer = EnumSource.Supplier
+
+    ''' <summary>
+    ''' The state a point-history row is written with.
+    ''' </summary>
+    Public Enum RowState As Byte
+        Normal = 1
+    End Enum
+
 End Class
 End Namespace
