@@ -37,7 +37,7 @@ Public Class DeliveryOrderTabPage
         ' deliveries come first.
         filter = filter & " ORDER BY " & DbColumns.DeliveryDate & " desc"
 
-        GridControl1.DataSource = (SQL.SelectInherit(ObjectTypes.DeliveryOrder, filter, False))
+        GridControl1.DataSource = (SQL.SelectInherit(EnumSelectInheritType.DeliveryOrderInherit, filter, False))
 
         ' The search text is re-applied to the freshly loaded rows, and the row count shown by
         ' SetInfo is updated with it.

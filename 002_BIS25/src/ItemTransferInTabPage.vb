@@ -44,7 +44,7 @@ Public Class ItemTransferInTabPage
         ' string. With no date filter, the string is only this clause. Newest transfers come
         ' first.
         strFilter += " ORDER BY " + DbColumns.ItemTransferDate + " desc"
-        GridControl1.DataSource = SQL.SelectInherit(ObjectTypes.ItemTransferIn, strFilter, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ItemTransferInInherit, strFilter, False)
         ' A new data source is bound here, so the search box text is applied again to the fresh
         ' rows.
         QuickFilter()

@@ -42,7 +42,7 @@ Public Class POSSalesTabPage
                 ' match both bounds, so the grid comes back empty.
                 where = GlobalModule.PutAndOrWhere(where, DbColumns.SalesDate & ">='" + FromDateTimePicker.Value.ToString("yyyy-MM-dd") + "' AND " & DbColumns.SalesDate & "<='" + UntilDateTimePicker.Value.ToString("yyyy-MM-dd") + "'")
             End If
-            GridControl1.DataSource = SQL.SelectInherit(ObjectTypes.POSSales, where, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.POSSalesInherit, where, False)
             ' The quick filter is applied again after each reload, so the search text stays in
             ' effect on the new rows.
             QuickFilter()

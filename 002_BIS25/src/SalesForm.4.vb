@@ -218,7 +218,7 @@ Partial Public Class SalesForm
         Dim Comp As List(Of InvoiceTemplate) = SQL.AllInvoiceTemplate
         If Not Comp Is Nothing AndAlso Comp.Count > 0 Then
             Dim templist = Comp.
-                            Where(Function(x) x.ModuleID = ObjectTypes.Sales).
+                            Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Sales).
                             Select(Function(x) x).
                             ToList
             If Not templist Is Nothing AndAlso templist.Count > 0 Then
@@ -243,7 +243,7 @@ Partial Public Class SalesForm
             End If
 
             templist = Comp.
-                            Where(Function(x) x.ModuleID = ObjectTypes.SalesDO).
+                            Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesDO).
                             Select(Function(x) x).
                             ToList
             If Not templist Is Nothing AndAlso templist.Count > 0 Then
@@ -261,7 +261,7 @@ Partial Public Class SalesForm
                 End If
             End If
             templist = Comp.
-                Where(Function(x) x.ModuleID = ObjectTypes.FakturPajak).
+                Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.FakturPajak).
                 Select(Function(x) x).
                 ToList
             If Not templist Is Nothing AndAlso templist.Count > 0 Then

@@ -44,7 +44,7 @@ Public Class SalesOrderTabPage
 
             ' The quick search is applied again to the new data, so the search box keeps working
             ' across reloads.
-            GridControl1.DataSource = SQL.SelectInherit(ObjectTypes.SalesOrder, whereString, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SalesOrderInherit, whereString, False)
             QuickFilter()
             If Not IsInitializing Then SetStatusReady()
         End If

@@ -53,7 +53,7 @@ Public Class SalesVoucherTabPage
         ' when no filter was added and WhereKondisi is empty.
         WhereKondisi = WhereKondisi & " ORDER BY " & DbColumns.SalesDate & " desc"
 
-        GridControl1.DataSource = SQL.SelectInherit(Query.ObjectTypes.SalesVoucher, WhereKondisi, False)
+        GridControl1.DataSource = SQL.SelectInherit(Query.EnumSelectInheritType.SalesVoucherInherit, WhereKondisi, False)
 
         ' Reapplies the current search text to the new data source and updates the row count.
         QuickFilter()

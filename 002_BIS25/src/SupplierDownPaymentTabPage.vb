@@ -48,7 +48,7 @@ Public Class SupplierDownPaymentTabPage
         ' ORDER BY must stay the last clause, after every condition added above. Rows come newest
         ' first.
         Filter = Filter & " ORDER BY " & DbColumns.DownPaymentDate & " desc"
-        GridControl1.DataSource = (SQL.SelectInherit(ObjectTypes.SupplierDP, Filter))
+        GridControl1.DataSource = (SQL.SelectInherit(EnumSelectInheritType.SupplierDownPaymentInherit, Filter))
 
         ' Replacing the data source is followed by reapplying the search text, which also
         ' refreshes the count in the status bar.

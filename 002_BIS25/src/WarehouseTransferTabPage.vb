@@ -34,7 +34,7 @@ Public Class WarehouseTransferTabPage
             ' ORDER BY is appended after any condition, so it must stay the last clause. Newest
             ' transfers come first.
             SQLQuery = SQLQuery & " ORDER BY " & DbColumns.WarehouseTransferDate & " desc"
-            GridControl1.DataSource = SQL.SelectInherit(ObjectTypes.WarehouseTransfer, SQLQuery, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.WarehouseTransferInherit, SQLQuery, False)
             ' Replacing the DataSource drops the view's filter state, so the search text is
             ' applied again to the new rows.
             QuickFilter()

@@ -43,6 +43,28 @@ Partial Public Class Query
         Allow = 1
         Forbidden = 0
         Authorize = 2
+        ' Names the callers use for the members above
+        _False = Forbidden
+        Denied = Forbidden
+        Deny = Forbidden
+        DontHave = Forbidden
+        [False] = Forbidden
+        Forbid = Forbidden
+        Full = Allow
+        NA = Forbidden
+        No = Forbidden
+        NoAccess = Forbidden
+        NoAuth = Forbidden
+        None = Forbidden
+        NoRight = Forbidden
+        [Not] = Forbidden
+        NotAuthorized = Forbidden
+        NotExist = Forbidden
+        R = Forbidden
+        [ReadOnly] = Forbidden
+        Reject = Forbidden
+        Write = Allow
+        Y = Allow
     End Enum
     Public Delegate Sub BeforeSendConfirmationEventHandler(sender As Object, e As BeforeSendConfirmationEventArgs)
 #End Region
