@@ -24,6 +24,12 @@ Partial Public Class Query
         Same = 1
         LowerThanApp = 2
         HigherThanApp = 3
+        ' Names the callers use for the members above
+        Below = LowerThanApp
+        DBVersionBigger = HigherThanApp
+        DBversionEqual = Same
+        DBversionSmaller = LowerThanApp
+        SQLGreaterThanApp = HigherThanApp
     End Enum
 #End Region
 

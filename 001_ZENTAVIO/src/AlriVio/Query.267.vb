@@ -529,6 +529,9 @@ Partial Public Class Query
     Public Enum TransactionTypes
         Perpetual = 1
         Periodic = 2
+        ' Names the callers use for the members above
+        Automaticjurnal = Perpetual
+        Real = Periodic
     End Enum
     ''' <summary>
     ''' Byte-based selector with two values. 0 and anything above 2 match no member and must be
@@ -883,6 +886,8 @@ Partial Public Class Query
     Public Enum EnumTaxCalcType As Byte
         ByMaster = 1
         ByItem = 2
+        ' Names the callers use for the members above
+        TaxItem = ByItem
     End Enum
     ''' <summary>
     ''' Byte-based, like the other enums declared As Byte here. Merged and Bill sit numerically
@@ -922,6 +927,11 @@ Partial Public Class Query
         Respon = 4
         OnProses = 5
 
+        ' Names the callers use for the members above
+        Close = Closed
+        OnProcess = OnProses
+        Reply = Replied
+        Response = Respon
     End Enum
 
     ''' <summary>

@@ -155,6 +155,31 @@ Partial Public Class Query
         ProductWithActiveDays = 13
         ProductRelease = 14
         ProductResult = 15
+        ' Names the callers use for the members above
+        AllInventoryProduct = Inventory
+        Barang = Inventory
+        AllNonInventoryProduct = NonInventory
+        Services = Service
+        JasaNonParent = Service
+        AllProduct = AllProductExcludeGroup
+        AllProducts = AllProductExcludeGroup
+        Product = AllProductExcludeGroup
+        Products = AllProductExcludeGroup
+        AllProductWithActiveDays = ProductWithActiveDays
+        FinishedorWIPMaterial = AllInventoryFinishedOrWIPMaterial
+        ProductToRelease = ProductRelease
+        Assets = 16
+        BarangInBeli = 17
+        BarangInJual = 18
+        BasedOnBarCode = 19
+        DeliveryOrder = 20
+        Faster = 21
+        GoodsAndMaterial = 22
+        inventoryandservice = 23
+        Paket = 24
+        Periodic = 25
+        ProductMaterial = 26
+        SQ = 27
     End Enum
 
     Public Enum EnumProductStatus As Byte
@@ -171,6 +196,14 @@ Partial Public Class Query
         Time = 4
         Voucher = 5
         Combination = 6
+        ' Names the callers use for the members above
+        NonSerial = NoControl
+        Serial = SNControl
+        SingleItemSN = SNControl
+        MultiItemSN = SNControl
+        SerialExpDate = ExpControl
+        Kombinasi = Combination
+        Jasa = 7
     End Enum
     ''' <summary>
     ''' As Byte, with the three methods at 1 to 3. EnumSettings.CogsMethod has no numeric link to
@@ -180,6 +213,11 @@ Partial Public Class Query
         FIFO = 1
         LIFO = 2
         AVG = 3
+        ' Names the callers use for the members above
+        AVGCOGS = AVG
+        Averrage = AVG
+        FirstFirstIn = FIFO
+        LastFirstIn = LIFO
     End Enum
     Public Enum EnumDepreciationMethod As Byte
         NoDepreciation = 1
@@ -476,6 +514,23 @@ Partial Public Class Query
 
         AllFromRoleAccount
 
+        ' Names the callers use for the members above
+        AccountWithNoParent = AllWithNoParent
+        NoParent = AllWithNoParent
+        Cash = KasBank
+        CashAndBank = KasBank
+        KasDanBank = KasBank
+        Piutang = AkunPiutang
+        HutangDagang = AkunHutang
+        AkumulasiPenyusutanAktivaTetap = AkumulasiPenyusutan
+        KewajibanLancarLainnya = HutangLancarLainnya
+        KewajibanJangkaPanjang = HutangJangkaPanjang
+        BiayaTransportasi = 19
+        DiskonPembelianDalamKota = 20
+        Other = 21
+        PembelianBarang = 22
+        PembelianDalamKota = 23
+        ReturBarang = 24
     End Enum
 
     Public Enum EnumDiskonMemberValidFor As Byte
@@ -551,6 +606,25 @@ Partial Public Class Query
         MaterialResult = 33
         SWOItemOut = 34
         Ticket = 35
+        ' Names the callers use for the members above
+        PenjualanInvoice = Sales
+        ReturnPembelian = PurchaseReturn
+        Produksi = Production
+        PesananPenjualanProyek = ServiceWorkOrder
+        PengirimanPenjualanInvoice = SalesDO
+        Customer_DP = CustomerDP
+        PenjualanLangsung = DeliveryOrder
+        ShippingCost = Shipping
+        CustomerPaymentInstallment = InstallmentCustomerPayment
+        ReceiveItem = ReceivedItem
+        BOM = BillOfMaterial
+        WO = WorkOrder
+        ResultMaterial = WorkOrderFormula
+        MaterialIssued = WorkOrderMaterial
+        ReleaseMaterial = MaterialRelease
+        ProduksiHasil = MaterialResult
+        SWOPROSES = SWOItemOut
+        TICKETING = Ticket
     End Enum
     Public Enum EnumOverPlavonType
         Warning = 1
@@ -583,6 +657,18 @@ Partial Public Class Query
         SalesReturn = 9
         ProductNonInventory = 10
         ProductService = 11
+        ' Names the callers use for the members above
+        CustomerInTransaksi = Customer
+        SupplierInTransaksi = Supplier
+        PenerimaanBarang = Purchase
+        Penjualan = Sales
+        Barang = ProductInventory
+        PembayaranHutang = SupplierPayment
+        PembayaranPiutang = CustomerPayment
+        ReturnPembelian = PurchaseReturn
+        ReturnPenjualan = SalesReturn
+        BarangInJual = 12
+        BarangInBeli = 13
     End Enum
 
     Public Enum EnumNewSourceType As Byte
@@ -607,6 +693,10 @@ Partial Public Class Query
         DeleteUserLog = 10
         ResendPassword = 11
         StockOpname = 12
+        ' Names the callers use for the members above
+        Edit = Update
+        Import = 13
+        Reconciled = 14
     End Enum
 
     ''' <summary>
@@ -769,6 +859,25 @@ Partial Public Class Query
         MaterialRelease = 21
         MaterialResult = 22
         POSSales = 23
+        ' Names the callers use for the members above
+        SalesLoad = Sales
+        SalesDetail = Sales
+        GetSalesForShippingDetail = Sales
+        spGetServiceWorkOrderItem = ServiceWorkOrder
+        PurchaseLoadForOrderAndShipping = Shipping2
+        SelectOpenPO = PurchaseOrder
+        SelectExpandPurchaseOrderDetail = PurchaseOrder
+        SelectExpandReceivedItemDetail = RI
+        POReturn = RI
+        salesorderdetail = SalesOrder
+        SpGetModifiedSOBasedOnDOData = SalesOrder
+        LoadDeliveryOrder = DeliveryOrder
+        DeliveryOrderDetail = DeliveryOrder
+        SPSelectLoadSalesOrderBySQNo = SalesQuotation
+        SelectSalesQuotationAndDetail = SalesQuotation
+        SelectPurchaseRequisitionLoadDetail = PurchaseRequisition
+        ReceivingEdit = Receiving2
+        SpGetBillOfMaterialDetail = BillOfMaterial
     End Enum
     ''' <summary>
     ''' There is no As Byte here, so the underlying type is Integer. That is required because
