@@ -85,6 +85,14 @@ Public Class Setting
             End If
         End Set
     End Property
+    ''' <summary>
+    ''' The name the program uses for SettingNo, an EnumSettings value.
+    ''' </summary>
+    Public ReadOnly Property ID() As Integer
+        Get
+            Return Me._SettingNo
+        End Get
+    End Property
     Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
     Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
     Protected Overridable Sub SendPropertyChanging()

@@ -14,4 +14,12 @@ Public Module Extension
         Return start.AddMilliseconds(Timestamp)
     End Function
 
+    ''' <summary>
+    ''' A grid row read into a new T, as the tab pages call it on the row they hold.
+    ''' </summary>
+    <System.Runtime.CompilerServices.Extension()>
+    Public Function DataRowToObject(Of T As {Class, New})(row As DataRow) As T
+        Return IxroRel.Linq.LinQDataset.DataRowToObject(Of T)(row)
+    End Function
+
 End Module

@@ -207,4 +207,41 @@ Public Class UserLog
             RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs(propertyName))
         End If
     End Sub
+
+    ''' <summary>
+    ''' The names the program uses for LogNo, the key of one log entry (0 until it is stored).
+    ''' </summary>
+    Public ReadOnly Property UserLogID() As Long
+        Get
+            Return Me._LogNo
+        End Get
+    End Property
+
+    Public ReadOnly Property ID() As Long
+        Get
+            Return Me._LogNo
+        End Get
+    End Property
+
+    Public ReadOnly Property XID() As Long
+        Get
+            Return Me._LogNo
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' True when other is the same log entry: forms that show one entry are matched by it.
+    ''' </summary>
+    Public Function CompareTo(other As UserLog) As Boolean
+        Return other IsNot Nothing AndAlso other._LogNo = Me._LogNo
+    End Function
+
+    Public Shared Operator =(a As UserLog, b As UserLog) As Boolean
+        If a Is Nothing OrElse b Is Nothing Then Return a Is b
+        Return a.CompareTo(b)
+    End Operator
+
+    Public Shared Operator <>(a As UserLog, b As UserLog) As Boolean
+        Return Not a = b
+    End Operator
 End Class

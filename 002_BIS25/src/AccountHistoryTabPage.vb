@@ -130,7 +130,7 @@ Partial Public Class AccountHistoryTabPage
             filter = filter & " ORDER BY " & DbColumns.RefDate & " ASC"
 
 
-            Dim result As DataTable = SQL.SelectInherit(ZENTAVIO.BISType.AccountHistory, filter, False)
+            Dim result As DataTable = SQL.SelectInherit(EnumSelectInheritType.AccountHistoryInherit, filter, False)
             'DEBETCREDIT
             If _Type = HistoryTypes.Account Then
                 Dim s As Object
@@ -600,50 +600,50 @@ Partial Public Class AccountHistoryTabPage
                     ' not listed does nothing. The document is looked up by the row's RefNo in
                     ' that type's number column.
                     Select Case CType(d.SourceNo, Byte)
-                        Case ZENTAVIO.BISType.Purchase
+                        Case EnumSource.Purchase
                             EditPurchaseForm(SQL.SelectObject(Of ZENTAVIO.Purchase)(DbColumns.PurchaseNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.PurchaseRetur
+                        Case EnumSource.PurchaseRetur
                             EditPurchaseReturnForm(SQL.SelectObject(Of ZENTAVIO.PurchaseReturn)(DbColumns.PurchaseReturnNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.SupplierPayment
+                        Case EnumSource.SupplierPayment
                             EditSupplierPaymentForm(SQL.SelectObject(Of ZENTAVIO.SupplierPayment)(DbColumns.SupplierPaymentNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.SupplierDownPayment
+                        Case EnumSource.SupplierDownPayment
                             EditSupplierDownPaymentForm(SQL.SelectObject(Of ZENTAVIO.SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.Sales
+                        Case EnumSource.Sales
                             EditSalesForm(SQL.SelectObject(Of ZENTAVIO.Sales)(DbColumns.SalesNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.SalesReturn
+                        Case EnumSource.SalesReturn
                             EditSalesReturnForm(SQL.SelectObject(Of ZENTAVIO.SalesReturn)(DbColumns.SalesReturnNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.CustomerPayment
+                        Case EnumSource.CustomerPayment
                             EditCustomerPaymentForm(SQL.SelectObject(Of ZENTAVIO.CustomerPayment)(DbColumns.CustomerPaymentNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.FixedAsset
+                        Case EnumSource.FixedAsset
                             EditFixedAssetForm(SQL.SelectObject(Of ZENTAVIO.FixedAsset)(DbColumns.FixedAssetNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.CustomerDownPayment
+                        Case EnumSource.CustomerDownPayment
                             EditSupplierDownPaymentForm(SQL.SelectObject(Of ZENTAVIO.CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, d.RefNo, ""))
                             Exit Select
                         ' Debit and credit adjustments open the same adjustment form.
-                        Case ZENTAVIO.BISType.AdjustmentDebit, ZENTAVIO.BISType.AdjustmentCredit
+                        Case EnumSource.AdjustmentDebit, EnumSource.AdjustmentCredit
                             EditAdjustmentForm(SQL.SelectObject(Of ZENTAVIO.Adjustment)(DbColumns.AdjustmentNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.JournalVoucher
+                        Case EnumSource.JournalVoucher
                             EditJournalVoucherForm(SQL.SelectObject(Of ZENTAVIO.JournalVoucher)(DbColumns.JournalVoucherNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.OtherDeposit
+                        Case EnumSource.OtherDeposit
                             EditOtherDepopsitForm(SQL.SelectObject(Of ZENTAVIO.OtherDeposit)(DbColumns.OtherDepositNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.OtherPayment
+                        Case EnumSource.OtherPayment
                             EditOtherPaymentForm(SQL.SelectObject(Of ZENTAVIO.OtherPayment)(DbColumns.OtherPaymentNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.MaterialRelease
+                        Case EnumSource.MaterialRelease
                             EditMaterialRelease(SQL.SelectObject(Of ZENTAVIO.MaterialRelease)(DbColumns.MaterialReleaseNo, d.RefNo, ""))
                             Exit Select
-                        Case ZENTAVIO.BISType.MaterialResult
+                        Case EnumSource.MaterialResult
                             EditMaterialResult(SQL.SelectObject(Of ZENTAVIO.MaterialResult)(DbColumns.MaterialResultNo, d.RefNo, ""))
                     End Select
                 End If

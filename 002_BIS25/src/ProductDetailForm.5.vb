@@ -142,7 +142,7 @@ Partial Public Class ProductDetailForm
         ' IsUsingSSD picks where photos go: True sends them to the online catalog, otherwise
         ' to the local image folder. Only the first matching setting counts, a blank value
         ' means False, and any other value must convert to Boolean.
-        Dim temp As List(Of Setting) = SQL.AllSettings.Where(Function(x) x.Keys = "IsUsingSSD").Select(Function(x) x).ToList
+        Dim temp As List(Of Setting) = SQL.AllSettings.Where(Function(x) x.SettingName = "IsUsingSSD").Select(Function(x) x).ToList
         Dim v As Boolean = False
         If temp IsNot Nothing AndAlso temp.Count > 0 Then
             Dim g As Setting = temp.Item(0)

@@ -19,7 +19,7 @@ Partial Public Class ServiceWorkOrderForm
     ''' <summary>
     ''' Feeds the reprint check two lines below, so it must keep its place above that declaration.
     ''' </summary>
-    Private ModuleReprint As OtherModuleItemTypes = ObjectTypes.ServiceWorkOrder
+    Private ModuleReprint As OtherModuleItemTypes = OtherModuleItemTypes.TidakBolehRePrint
     ''' <summary>
     ''' The form starts in the None state until something assigns another state.
     ''' </summary>
@@ -43,7 +43,7 @@ Partial Public Class ServiceWorkOrderForm
     ''' Runs a database query as each form instance is built, before InitializeComponent, so the
     ''' result is fixed at construction and a failing query stops the form from being created. Field
     ''' initializers run in declaration order, so this must stay below ModuleReprint; otherwise the
-    ''' call would receive that field's default value instead of ObjectTypes.ServiceWorkOrder.
+    ''' call would receive that field's default value instead of OtherModuleItemTypes.TidakBolehRePrint.
     ''' </summary>
     Private reprint As Boolean = SQL.HasOtherModule(ModuleReprint, ObjectTypes.SalesInvoice)
     Private SplitExpand As Boolean = False

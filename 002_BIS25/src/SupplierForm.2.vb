@@ -193,7 +193,7 @@ Partial Public Class SupplierForm
                 ' Whether images come from the web image bank is decided by this setting. If the
                 ' setting is missing or blank, the local image folder is used. A value CBool
                 ' cannot convert throws, which lands in the Catch and shows no image.
-                Dim mysettingusebankimportimage As IEnumerable(Of Setting) = (From str In SQL.AllSettings Where str.Setting = EnumSettings.ImageBankSupplierImport Select str)
+                Dim mysettingusebankimportimage As IEnumerable(Of Setting) = (From str In SQL.AllSettings Where str.SettingNo = EnumSettings.ImageBankSupplierImport Select str)
                 If mysettingusebankimportimage IsNot Nothing AndAlso mysettingusebankimportimage.Count > 0 Then
 
                     Dim mysetting = mysettingusebankimportimage(0)

@@ -90,7 +90,7 @@ Partial Public Class SupplierForm
                         Dim IsUseSupplierExternalDirectory As Boolean = False
 
                         Dim mylist As IEnumerable(Of Setting) = (From x As Setting In SQL.AllSettings
-                                                                 Where x.SettingsNo = CInt(EnumSettings.IsUseSuplierExternalDirectory)
+                                                                 Where x.SettingNo = CInt(EnumSettings.IsUseSuplierExternalDirectory)
                                                                  Select x)
                         If Not mylist Is Nothing AndAlso mylist.Count > 0 Then
                             Dim tmpset As Setting = mylist(0)
