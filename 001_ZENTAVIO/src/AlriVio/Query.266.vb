@@ -24,6 +24,12 @@ Partial Public Class Query
         Same = 1
         LowerThanApp = 2
         HigherThanApp = 3
+        ' Names the callers use for the members above
+        Below = LowerThanApp
+        DBVersionBigger = HigherThanApp
+        DBversionEqual = Same
+        DBversionSmaller = LowerThanApp
+        SQLGreaterThanApp = HigherThanApp
     End Enum
 #End Region
 
@@ -43,6 +49,28 @@ Partial Public Class Query
         Allow = 1
         Forbidden = 0
         Authorize = 2
+        ' Names the callers use for the members above
+        _False = Forbidden
+        Denied = Forbidden
+        Deny = Forbidden
+        DontHave = Forbidden
+        [False] = Forbidden
+        Forbid = Forbidden
+        Full = Allow
+        NA = Forbidden
+        No = Forbidden
+        NoAccess = Forbidden
+        NoAuth = Forbidden
+        None = Forbidden
+        NoRight = Forbidden
+        [Not] = Forbidden
+        NotAuthorized = Forbidden
+        NotExist = Forbidden
+        R = Forbidden
+        [ReadOnly] = Forbidden
+        Reject = Forbidden
+        Write = Allow
+        Y = Allow
     End Enum
     Public Delegate Sub BeforeSendConfirmationEventHandler(sender As Object, e As BeforeSendConfirmationEventArgs)
 #End Region
