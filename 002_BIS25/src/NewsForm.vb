@@ -280,7 +280,7 @@ Public Class NewsForm
         End If
 
         Dim UserList = SQL.SelectTable(Of User)(Nothing)
-        For Each Data In UserList
+        For Each Data As User In UserList
             Dim p = Data
             Dim i = VDataGridView2.Rows.Add()
             With VDataGridView2.Rows.Item(i)
@@ -296,7 +296,7 @@ Public Class NewsForm
                 End If
             End With
         Next
-        For Each Data In userSourceSource
+        For Each Data As ZENTAVIO.UserSource In userSourceSource
             Dim p = Data
             Dim i = SourceVDataGridView.Rows.Add()
             With SourceVDataGridView.Rows.Item(i)
