@@ -390,4 +390,107 @@ Partial Public Class SalesOrderForm
     End Sub
 
 
+
+    ''' <summary>
+    ''' Fills a grid row from a product (an object, a DataRow or a DataRowView) at the product's
+    ''' sales price in the form's currency; Nothing clears the row. With AddDetail a bundle (type 6)
+    ''' gets its components as locked child rows, priced 0, and counts as one.
+    ''' </summary>
+    Private Sub UpdateRow(ByVal RowIdx As Integer, ByVal obj As Object, ByVal productlist As List(Of Product),
+                          ByVal productunit As List(Of ProductUnit), ByVal productdet As List(Of ProductDetail), ByVal AddDetail As Boolean)
+        Dim p As Product = Nothing
+        If TypeOf obj Is DataRow Then
+            p = SQL.ConvertToObject(Of Product)(CType(obj, DataRow))
+        ElseIf TypeOf obj Is DataRowView Then
+            p = SQL.ConvertToObject(Of Product)(CType(obj, DataRowView).Row)
+        ElseIf TypeOf obj Is Product Then
+            p = CType(obj, Product)
+        End If
+
+        Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
+        Dim cellunit As DataGridViewComboBoxCell = row.Cells(UnitColumn.Index)
+        row.Cells(ParentColumn.Index).Value = Nothing
+        row.Cells(ProductDetailColumn.Index).Value = Nothing
+        row.Cells(ProductIDColumn.Index).Style.Alignment = DataGridViewContentAlignment.NotSet
+        If p Is Nothing Then
+            row.Cells(ProductNoColumn.Index).Value = Nothing
+            row.Cells(ProductIDColumn.Index).Value = Nothing
+            row.Cells(ProductIDColumn.Index).Tag = Nothing
+            row.Cells(ProductNameColumn.Index).Value = Nothing
+            row.Cells(WarehouseColumn.Index).Value = Nothing
+            cellunit.Value = Nothing
+            cellunit.DataSource = Nothing
+            Return
+        End If
+
+        ' Inventory, group and bundle lines take a warehouse and, unless serial, voucher or
+        ' combination dialogs give the quantity, a typed one; any other line is one of its kind.
+        If p.ProductTypeNo = 1 Or p.ProductTypeNo = 3 Or p.ProductTypeNo = 6 Then
+            row.Cells(QtyColumn.Index).ReadOnly = p.ProductControlTypeNo <> 1
+            row.Cells(WarehouseColumn.Index).ReadOnly = False
+        Else
+            row.Cells(QtyColumn.Index).ReadOnly = False
+            row.Cells(WarehouseColumn.Index).ReadOnly = True
+            row.Cells(QtyColumn.Index).Value = 1
+        End If
+        If p.ProductTypeNo = 6 Then row.Cells(ProductIDColumn.Index).ReadOnly = True
+        row.Cells(ProductNoColumn.Index).Value = p.ProductNo
+        row.Cells(ProductIDColumn.Index).Value = p.ProductID
+        row.Cells(ProductIDColumn.Index).Tag = p
+        row.Cells(ProductNameColumn.Index).Value = p.ProductName
+        row.Cells(WarehouseColumn.Index).Value = p.WarehouseNo
+        If p.Weight IsNot Nothing Then row.Cells(WeightColumn.Index).Value = p.Weight
+        If p.Length IsNot Nothing Then row.Cells(LengthColumn.Index).Value = p.Length
+        If p.Width IsNot Nothing Then row.Cells(WidthColumn.Index).Value = p.Width
+        If p.Height IsNot Nothing Then row.Cells(HeightColumn.Index).Value = p.Height
+
+        ' The product's own unit is offered first with conversion 1, ahead of its extra units.
+        If p.Unit Is Nothing Then p.Unit = ""
+        Dim units As List(Of ProductUnit)
+        If productunit Is Nothing Then
+            units = SQL.SelectProductUnitByProductNo(p.ProductNo, "")
+        Else
+            units = (From u In productunit Where u.ProductNo = p.ProductNo Select u).ToList
+        End If
+        units.Insert(0, New ProductUnit With {.ProductNo = p.ProductNo, .UnitName = If(p.Unit.Trim = "", Space(3), p.Unit), .ConvertionValue = 1})
+        cellunit.DisplayMember = DbColumns.UnitName
+        cellunit.ValueMember = DbColumns.UnitName
+        cellunit.DataSource = units
+        cellunit.Value = If(p.Unit.Trim = "", Nothing, p.Unit)
+        cellunit.ReadOnly = p.Unit.Trim = ""
+        ' The price of the product's own unit, as CellValidated sets it when the unit changes.
+        If RateMultiTypeTextBox.TextToDecimal <> 0 Then row.Cells(PriceColumn.Index).Value = p.SalesPrice / RateMultiTypeTextBox.TextToDecimal
+
+        If p.ProductTypeNo = 6 AndAlso AddDetail Then
+            Dim parts As List(Of ProductDetail)
+            If productdet Is Nothing Then
+                parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & p.ProductNo.Replace("'", "''") & "'", -1, "")
+            Else
+                parts = (From d In productdet Where d.ProductNo = p.ProductNo Select d).ToList
+            End If
+            For Each d In parts
+                Dim part As ProductDetail = d
+                Dim idx As Integer = VDataGridView1.Rows.Add
+                Dim child As Product
+                If productlist Is Nothing Then
+                    child = SQL.SelectObject(Of Product)(DbColumns.ProductNo, part.ItemNo, "")
+                Else
+                    child = productlist.FirstOrDefault(Function(b) b.ProductNo = part.ItemNo)
+                End If
+                UpdateRow(idx, child, productlist, productunit, productdet, True)
+                Dim drow As DataGridViewRow = VDataGridView1.Rows(idx)
+                For Each c In {ProductIDColumn, QtyColumn, PriceColumn, UnitColumn, DiscountColumn, WarehouseColumn, IsTaxableColumn}
+                    drow.Cells(c.Index).ReadOnly = True
+                Next
+                drow.Cells(PriceColumn.Index).Value = 0
+                drow.Cells(QtyColumn.Index).Value = part.Qty
+                drow.Cells(ParentColumn.Index).Value = row
+                drow.Cells(ProductDetailColumn.Index).Value = part
+                drow.Cells(ProductIDColumn.Index).Style.Alignment = DataGridViewContentAlignment.MiddleRight
+                drow.Cells(WarehouseColumn.Index).Value = row.Cells(WarehouseColumn.Index).Value
+                SetRowVisibility(p, drow)
+            Next
+            row.Cells(QtyColumn.Index).Value = 1
+        End If
+    End Sub
 End Class

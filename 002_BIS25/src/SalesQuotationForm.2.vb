@@ -386,4 +386,55 @@ Partial Public Class SalesQuotationForm
             End If
         End If
     End Sub
+
+    ''' <summary>
+    ''' Fills a grid row from a product (an object, a DataRow or a DataRowView) at the product's
+    ''' sales price in the form's currency; Nothing clears the row. The grid has no component
+    ''' rows, so a bundle stays one line.
+    ''' </summary>
+    Private Sub UpdateRow(ByVal RowIdx As Integer, ByVal obj As Object, ByVal productlist As List(Of Product),
+                          ByVal productdet As List(Of ProductDetail), ByVal productunit As List(Of ProductUnit))
+        Dim p As Product = Nothing
+        If TypeOf obj Is DataRow Then
+            p = SQL.ConvertToObject(Of Product)(CType(obj, DataRow))
+        ElseIf TypeOf obj Is DataRowView Then
+            p = SQL.ConvertToObject(Of Product)(CType(obj, DataRowView).Row)
+        ElseIf TypeOf obj Is Product Then
+            p = CType(obj, Product)
+        End If
+
+        Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
+        Dim cellunit As DataGridViewComboBoxCell = row.Cells(UnitColumn.Index)
+        If p Is Nothing Then
+            row.Cells(ProductNoColumn.Index).Value = Nothing
+            row.Cells(ProductIDColumn.Index).Value = Nothing
+            row.Cells(ProductIDColumn.Index).Tag = Nothing
+            row.Cells(ProductNameColumn.Index).Value = Nothing
+            cellunit.Value = Nothing
+            cellunit.DataSource = Nothing
+            Return
+        End If
+
+        row.Cells(ProductNoColumn.Index).Value = p.ProductNo
+        row.Cells(ProductIDColumn.Index).Value = p.ProductID
+        row.Cells(ProductIDColumn.Index).Tag = p
+        row.Cells(ProductNameColumn.Index).Value = p.ProductName
+
+        ' The product's own unit is offered first with conversion 1, ahead of its extra units.
+        If p.Unit Is Nothing Then p.Unit = ""
+        Dim units As List(Of ProductUnit)
+        If productunit Is Nothing Then
+            units = SQL.SelectProductUnitByProductNo(p.ProductNo, "")
+        Else
+            units = (From u In productunit Where u.ProductNo = p.ProductNo Select u).ToList
+        End If
+        units.Insert(0, New ProductUnit With {.ProductNo = p.ProductNo, .UnitName = If(p.Unit.Trim = "", Space(3), p.Unit), .ConvertionValue = 1})
+        cellunit.DisplayMember = DbColumns.UnitName
+        cellunit.ValueMember = DbColumns.UnitName
+        cellunit.DataSource = units
+        cellunit.Value = If(p.Unit.Trim = "", Nothing, p.Unit)
+        cellunit.ReadOnly = p.Unit.Trim = ""
+        ' The price of the product's own unit, as CellValidated sets it when the unit changes.
+        If RateMultiTypeTextBox.TextToDecimal <> 0 Then row.Cells(PriceColumn.Index).Value = p.SalesPrice / RateMultiTypeTextBox.TextToDecimal
+    End Sub
 End Class
