@@ -410,4 +410,218 @@ Partial Public Class DeliveryOrderForm
         Return True
     End Function
 
+
+    ''' <summary>
+    ''' Shows a saved delivery order with its invoiced and returned quantities. Save and Next
+    ''' follow the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As DeliveryOrder)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.DeliveryOrder)
+        NextButton.Enabled = SaveButton.Enabled
+        LoadHeader(obj)
+        Dim doNo As String = obj.DeliveryOrderNo.Replace("'", "''")
+        Dim details As List(Of DeliveryOrderDetail) = SQL.SelectTable(Of DeliveryOrderDetail)(DbColumns.DeliveryOrderNo & "='" & doNo & "'", -1, "")
+        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.DeliveryOrderDetailCombinationView, " WHERE " & DbColumns.DeliveryOrderNo & "='" & doNo & "'", False)
+        LoadDetails(details, dtcomb, SQL.SelectSerialNumberByDONo(obj.DeliveryOrderNo))
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot. Nothing is shown if it holds no DeliveryOrder.
+    ''' </summary>
+    Private Sub LoadlogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As DeliveryOrder = Allobj.OfType(Of DeliveryOrder).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        LoadHeader(obj)
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.DeliveryOrderDetailNo)
+        dtcomb.Columns.Add(DbColumns.DeliveryOrderNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In Allobj.OfType(Of DeliveryOrderDetailCombination)()
+            dtcomb.Rows.Add(c.DeliveryOrderDetailNo, c.DeliveryOrderNo, c.CombinationNo, c.Qty)
+        Next
+        ' The snapshot's serial rows become the inherit objects the rows carry, matched by detail.
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of DeliveryOrderSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.DeliveryOrderDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = obj.DeliveryOrderNo,
+                                                                                                        .Qty = p.Qty}).ToList
+        LoadDetails(Allobj.OfType(Of DeliveryOrderDetail).ToList, dtcomb, snlist)
+    End Sub
+
+    Private Sub LoadHeader(ByVal obj As DeliveryOrder)
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        PurchaseNoMultiTypeTextBox.Text = obj.DeliveryOrderID
+        PurchaseDateTimePicker.Value = obj.DeliveryDate
+        SupplierMultiColumnComboBox.SelectedValue = obj.CustomerNo
+        If obj.ShippingTypeNo IsNot Nothing Then FOBMultiColumnComboBox.SelectedValue = obj.ShippingTypeNo
+        If obj.ShipmentNo IsNot Nothing Then ShipViaMultiColumnComboBox.SelectedValue = obj.ShipmentNo
+        ShipDateDateTimePicker.Value = obj.ShipDate
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        RefMultiTypeTextBox.Text = obj.Ref
+        Ref1MultiTypeTextBox.Text = obj.Ref1
+        Ref2MultiTypeTextBox.Text = obj.Ref2
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+        ValidateCheckBox.Checked = obj.HasValidate
+        QtyInvoicedColumn.Visible = True
+        QtyReturnColumn.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' Top-level lines are loaded each with its components straight beneath it; the orders they
+    ''' come from become the picker's selection.
+    ''' </summary>
+    Private Sub LoadDetails(ByVal details As List(Of DeliveryOrderDetail), ByVal dtcomb As DataTable, ByVal snlist As List(Of ProductSerialNumberInherit))
+        VDataGridView1.Rows.Clear()
+        AllRowSN.Clear()
+        _SelectedPO.Clear()
+        If snlist Is Nothing Then snlist = New List(Of ProductSerialNumberInherit)
+        For Each sd In details.Where(Function(d) d.ParentDeliveryOrderDetailNo Is Nothing)
+            Dim parentdetail As DeliveryOrderDetail = sd
+            Dim Parent As DataGridViewRow = LoadDODetail(sd, True, dtcomb, snlist)
+            Dim pd As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & sd.ProductNo.Replace("'", "''") & "'", -1, "")
+            For Each child In details.Where(Function(d) d.ParentDeliveryOrderDetailNo = parentdetail.DeliveryOrderDetailNo)
+                SetReadonly(LoadDODetail(child, False, dtcomb, snlist), Parent, pd)
+            Next
+        Next
+    End Sub
+
+    Private Function LoadDODetail(ByVal det As DeliveryOrderDetail, ByVal IsParent As Boolean, ByVal dtcomb As DataTable, ByVal snlist As List(Of ProductSerialNumberInherit)) As DataGridViewRow
+        Dim indx As Integer = VDataGridView1.Rows.Add
+        Dim row As DataGridViewRow = VDataGridView1.Rows(indx)
+        Dim Prod As Product = SQL.SelectObject(Of Product)(DbColumns.ProductNo, det.ProductNo, "")
+        If Not IsParent Then SetRowVisibility(Prod, row)
+        UpdateRow(indx, Prod, Nothing, Nothing, Nothing, False)
+        row.Cells(DetailNoColumn.Index).Value = det.DeliveryOrderDetailNo
+        row.Cells(ProductNameColumn.Index).Value = det.ProductName
+        row.Cells(QtyColumn.Index).Value = det.Qty
+        row.Cells(WarehouseColumn.Index).Value = det.WarehouseNo
+        row.Cells(UnitColumn.Index).Value = det.UnitName
+        row.Cells(QtyInvoicedColumn.Index).Value = det.QtyInvoice
+        row.Cells(QtyReturnColumn.Index).Value = det.QtyReturn
+        row.Cells(PurchaseOrderNoColumn.Index).Value = det.SalesOrderNo
+        row.Cells(PurchaseOrderDetailNoColumn.Index).Value = det.SalesOrderDetailNo
+        If det.SalesOrderNo IsNot Nothing Then
+            If Not _SelectedPO.Contains(det.SalesOrderNo) Then _SelectedPO.Add(det.SalesOrderNo)
+            Dim so As SalesOrder = SQL.SelectObject(Of SalesOrder)(DbColumns.SalesOrderNo, det.SalesOrderNo, "")
+            If so IsNot Nothing Then row.Cells(POIDColumn.Index).Value = so.SalesOrderID
+        End If
+        If Prod Is Nothing Then Return row
+        If Prod.ProductControlTypeNo = 2 Or Prod.ProductControlTypeNo = 3 Then
+            Dim SNRow As List(Of ProductSerialNumberInherit) = snlist.Where(Function(s) s.DetailNo = det.DeliveryOrderDetailNo).ToList
+            row.Cells(SerialNumberColumn.Index).Tag = SNRow
+            AllRowSN.AddRange(SNRow)
+        ElseIf Prod.ProductControlTypeNo = 6 Then
+            Dim drc = dtcomb.Select(DbColumns.DeliveryOrderDetailNo & "='" & det.DeliveryOrderDetailNo.Replace("'", "''") & "'")
+            If drc.Length > 0 Then row.Cells(SerialNumberColumn.Index).Tag = drc.CopyToDataTable
+        End If
+        Return row
+    End Function
+
+    ''' <summary>
+    ''' Checks and saves the delivery order. A new one takes a fresh number; an edited one is
+    ''' deleted and saved again in one posting. IsNext offers a new entry afterwards, IsPrint prints
+    ''' the saved order.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If _State = StatusForm.View OrElse _State = StatusForm.None Then Exit Sub
+        If SupplierMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowCustomerWarning()
+            SupplierMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim NewDO As New DeliveryOrder
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.DeliveryOrder, DbColumns.DeliveryOrderID, PurchaseNoMultiTypeTextBox.Text) Then
+                If MessageBox.ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    PurchaseNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.DeliveryOrder, DbColumns.DeliveryOrderID, PrimaryColumns.StrDeliveryOrderNo)
+                Else
+                    PurchaseNoMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            NewDO.DeliveryOrderNo = SQL.GenerateNo(DbTable.DeliveryOrder, DbColumns.DeliveryOrderNo, PrimaryColumns.StrDeliveryOrderNo, 10)
+            NewDO.CreatedBy = SQL.LoginUser.UserName
+            NewDO.CreatedOn = Now
+        Else
+            Dim curobj As DeliveryOrder = SQL.SelectObject(Of DeliveryOrder)(DbColumns.DeliveryOrderNo, _EditedObject.DeliveryOrderNo, "")
+            If curobj Is Nothing Then
+                If MessageBox.ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                NewDO.DeliveryOrderNo = _EditedObject.DeliveryOrderNo
+                NewDO.CreatedBy = SQL.LoginUser.UserName
+                NewDO.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(curobj), DeliveryOrder)
+                NewDO = curobj
+            End If
+            If _EditedObject.DeliveryOrderID.ToUpper <> PurchaseNoMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.DeliveryOrder, DbColumns.DeliveryOrderID, PurchaseNoMultiTypeTextBox.Text) Then
+                MessageBox.ShowIDHasBeenUsed()
+                PurchaseNoMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        NewDO.DeliveryOrderID = PurchaseNoMultiTypeTextBox.Text
+        NewDO.DeliveryDate = PurchaseDateTimePicker.Value
+        NewDO.CustomerNo = SupplierMultiColumnComboBox.SelectedValue.ToString
+        NewDO.ShippingTypeNo = If(FOBMultiColumnComboBox.SelectedValue Is Nothing, Nothing, CType(FOBMultiColumnComboBox.SelectedValue, Byte?))
+        NewDO.ShipmentNo = If(ShipViaMultiColumnComboBox.SelectedValue Is Nothing, Nothing, CType(ShipViaMultiColumnComboBox.SelectedValue, Integer?))
+        NewDO.ShipDate = ShipDateDateTimePicker.Value
+        NewDO.Description = DescriptionMultiTypeTextBox.Text
+        NewDO.Ref = RefMultiTypeTextBox.Text
+        NewDO.Ref1 = Ref1MultiTypeTextBox.Text
+        NewDO.Ref2 = Ref2MultiTypeTextBox.Text
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then NewDO.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        If ValidateCheckBox.Visible AndAlso ValidateCheckBox.Checked <> NewDO.HasValidate Then
+            NewDO.HasValidate = ValidateCheckBox.Checked
+            NewDO.ValidateBy = SQL.LoginUser.UserName
+            NewDO.ValidateOn = Now
+        End If
+        NewDO.UpdateBy = SQL.LoginUser.UserName
+        NewDO.UpdateOn = Now
+
+        ' Parents are numbered first so their children can read the parent's detail number.
+        Dim details As New List(Of DeliveryOrderDetail)
+        Dim AllSN As New List(Of ProductSerialNumberInherit)
+        Dim AllComb As New List(Of DeliveryOrderDetailCombination)
+        Dim i As Integer = 0
+        Dim rows As List(Of DataGridViewRow) = VDataGridView1.Rows.Cast(Of DataGridViewRow).ToList
+        If Not ConvertRowToObject(rows.Where(Function(r) r.Cells(ParentColumn.Index).Value Is Nothing).ToArray, NewDO, details, i, AllSN, AllComb) Then Exit Sub
+        If Not ConvertRowToObject(rows.Where(Function(r) r.Cells(ParentColumn.Index).Value IsNot Nothing).ToArray, NewDO, details, i, AllSN, AllComb) Then Exit Sub
+        If details.Count = 0 Then
+            MessageBox.ShowDODetailWarning()
+            Exit Sub
+        End If
+
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SaveDOWithSP(NewDO, details, AllSN, AllComb, oldxml, True)
+        Else
+            SQL.DeleteDOWithSP(_EditedObject, oldxml, False)
+            result = SQL.SaveDOWithSP(NewDO, details, AllSN, AllComb, oldxml, False)
+        End If
+
+        If Not result Then
+            MessageBox.ShowSaveFailed()
+            Exit Sub
+        End If
+        If IsPrint Then Print(False, NewDO.DeliveryOrderNo, Nothing)
+        If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+        Else
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
 End Class

@@ -493,4 +493,313 @@ Partial Public Class SalesOrderForm
             row.Cells(QtyColumn.Index).Value = 1
         End If
     End Sub
+
+    ''' <summary>
+    ''' Shows a saved sales order. Save and Next follow the update right; a validated order is
+    ''' saved again only by its validator or a user with the other-module right, as on the quotation.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As SalesOrder)
+        Dim canSave As Boolean = SQL.CanUpdate(ModuleItemTypes.SalesOrder)
+        If canSave AndAlso obj.HasValidate AndAlso If(obj.ValidateBy, "").ToUpper <> SQL.LoginUser.UserName.ToUpper Then
+            canSave = SQL.HasOtherModule(ModuleItemTypes.SalesOrder, ObjectTypes.Form)
+        End If
+        SaveButton.Enabled = canSave
+        NextButton.Enabled = SaveButton.Enabled
+        SavePrintToolStripMenuItem.Enabled = SaveButton.Enabled
+        LoadHeader(obj)
+
+        Dim soNo As String = obj.SalesOrderNo.Replace("'", "''")
+        Dim details As List(Of SalesOrderDetail) = SQL.SelectTable(Of SalesOrderDetail)(DbColumns.SalesOrderNo & "='" & soNo & "'", -1, "")
+        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesOrderCombinationView, " WHERE " & DbTable.SalesOrder & "." & DbColumns.SalesOrderNo & "='" & soNo & "'", False)
+        Dim snlist As New List(Of ProductSerialNumberInherit)
+        For Each d In details
+            Dim sn As List(Of ProductSerialNumberInherit) = SQL.SelectSerialNumberBySODetailNo(d.SalesOrderDetailNo)
+            If sn IsNot Nothing Then snlist.AddRange(sn)
+        Next
+        LoadDetails(obj, details, dtcomb, snlist)
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot. Nothing is shown if it holds no SalesOrder.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As SalesOrder = Allobj.OfType(Of SalesOrder).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        LoadHeader(obj)
+        CustomerMultiColumnComboBox.Enabled = False
+        BrowseSupplierButton.Enabled = False
+
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.SalesOrderDetailNo)
+        dtcomb.Columns.Add(DbColumns.SalesOrderNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In Allobj.OfType(Of SalesOrderDetailCombination)()
+            dtcomb.Rows.Add(c.SalesOrderDetailNo, c.SalesOrderNo, c.CombinationNo, c.Qty)
+        Next
+        ' The snapshot's serial rows become the inherit objects LoadDetail reads, matched by detail.
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of SalesOrderSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.SalesOrderDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = p.SalesOrderNo,
+                                                                                                        .Qty = p.Qty}).ToList
+        LoadDetails(obj, Allobj.OfType(Of SalesOrderDetail).ToList, dtcomb, snlist)
+    End Sub
+
+    Private Sub LoadHeader(ByVal obj As SalesOrder)
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        ' The customer goes first: choosing it sets the currency, terms and tax, which the stored
+        ' order then replaces.
+        CustomerMultiColumnComboBox.SelectedValue = obj.CustomerNo
+        PurchaseNoMultiTypeTextBox.Text = obj.SalesOrderID
+        POMultiTypeTextBox.Text = obj.PONo
+        PurchaseDateTimePicker.Value = obj.OrderDate
+        ExpectedDateDateDateTimePicker.Value = obj.ExpectedDate
+        TermsMultiColumnComboBox.SelectedValue = obj.TermNo
+        If obj.ShipmentNo IsNot Nothing Then ShipViaMultiColumnComboBox.SelectedValue = obj.ShipmentNo
+        If obj.ShippingTypeNo IsNot Nothing Then FOBMultiColumnComboBox.SelectedValue = obj.ShippingTypeNo
+        ShipToMultiTypeTextBox.Text = obj.ShipTo
+        If obj.SalesmanNo IsNot Nothing Then SalesManNoMultiColumnComboBox.SelectedValue = obj.SalesmanNo
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+        RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString(DecimalFormat)
+        IsTaxableCheckBox.Checked = obj.IsTaxable
+        ClosePOCheckBox.Checked = obj.IsClosed
+        ValidateCheckBox.Checked = obj.HasValidate
+        DescriptionMultiTypeTextBox.Text = obj.Description
+    End Sub
+
+    ''' <summary>
+    ''' Top-level lines are loaded each with its components straight beneath it, then the stored
+    ''' totals are shown and recalculated.
+    ''' </summary>
+    Private Sub LoadDetails(ByVal obj As SalesOrder, ByVal details As List(Of SalesOrderDetail), ByVal dtcomb As DataTable, ByVal snlist As List(Of ProductSerialNumberInherit))
+        VDataGridView1.Rows.Clear()
+        AllRowSN.Clear()
+        For Each sd In details.Where(Function(d) d.ParentSalesOrderDetailNo Is Nothing)
+            Dim parentdetail As SalesOrderDetail = sd
+            Dim Parent As DataGridViewRow = LoadDetail(sd, dtcomb, snlist, Nothing, Nothing, Nothing, True)
+            For Each child In details.Where(Function(d) d.ParentSalesOrderDetailNo = parentdetail.SalesOrderDetailNo)
+                Dim crow As DataGridViewRow = LoadDetail(child, dtcomb, snlist, Nothing, Nothing, Nothing, False)
+                For Each c In {ProductIDColumn, QtyColumn, PriceColumn, UnitColumn, DiscountColumn, WarehouseColumn, IsTaxableColumn}
+                    crow.Cells(c.Index).ReadOnly = True
+                Next
+                crow.Cells(ParentColumn.Index).Value = Parent
+                crow.Cells(ProductIDColumn.Index).Style.Alignment = DataGridViewContentAlignment.MiddleRight
+            Next
+        Next
+        SubTotalMultiTypeTextBox.Text = obj.SubTotal.ToString(DecimalFormat)
+        DiscountMultiTypeTextBox.Text = obj.Discount
+        If obj.DiscountValue IsNot Nothing Then DiscountValueMultiTypeTextBox.Text = obj.DiscountValue.Value.ToString(DecimalFormat)
+        FreightMultiTypeTextBox.Text = obj.Freight.ToString(DecimalFormat)
+        If obj.IsTaxable Then
+            If obj.PercentageTax IsNot Nothing Then TaxMultiTypeTextBox.Text = obj.PercentageTax.Value.ToString(DecimalFormat)
+            If obj.TaxValue IsNot Nothing Then TaxValueMultiTypeTextBox.Text = obj.TaxValue.Value.ToString(DecimalFormat)
+        End If
+        GrandTotalMultiTypeTextBox.Text = obj.GrandTotal.ToString(DecimalFormat)
+        CalculateTotal()
+    End Sub
+
+    ''' <summary>
+    ''' Checks and saves the order. A new one takes a fresh number; an edited one is deleted and
+    ''' saved again in one posting. IsNext offers a new entry afterwards, IsPrint prints the saved
+    ''' order.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If _State = StatusForm.View OrElse _State = StatusForm.None Then Exit Sub
+        If PurchaseNoMultiTypeTextBox.Text.Trim = "" Then
+            ShowPONoWarning()
+            PurchaseNoMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If CustomerMultiColumnComboBox.SelectedValue Is Nothing Then
+            ShowCustomerWarning()
+            CustomerMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+        If FreightMultiTypeTextBox.Text.Trim = "" Then FreightMultiTypeTextBox.Text = "0"
+
+        Dim NewSO As New SalesOrder
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.SalesOrder, DbColumns.SalesOrderID, PurchaseNoMultiTypeTextBox.Text) Then
+                If ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    PurchaseNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.SalesOrder, DbColumns.SalesOrderID, PrimaryColumns.StrSalesOrderNo)
+                Else
+                    PurchaseNoMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            NewSO.SalesOrderNo = SQL.GenerateNo(DbTable.SalesOrder, DbColumns.SalesOrderNo, PrimaryColumns.StrSalesOrderNo, 10)
+            NewSO.CreatedBy = SQL.LoginUser.UserName
+            NewSO.CreatedOn = Now
+        Else
+            Dim curobj As SalesOrder = SQL.SelectObject(Of SalesOrder)(DbColumns.SalesOrderNo, _EditedObject.SalesOrderNo, "")
+            If curobj Is Nothing Then
+                If ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                NewSO.SalesOrderNo = _EditedObject.SalesOrderNo
+                NewSO.CreatedBy = SQL.LoginUser.UserName
+                NewSO.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(curobj), SalesOrder)
+                NewSO = curobj
+            End If
+            If _EditedObject.SalesOrderID.ToUpper <> PurchaseNoMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.SalesOrder, DbColumns.SalesOrderID, PurchaseNoMultiTypeTextBox.Text) Then
+                ShowIDHasBeenUsed()
+                PurchaseNoMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        NewSO.SalesOrderID = PurchaseNoMultiTypeTextBox.Text
+        NewSO.PONo = POMultiTypeTextBox.Text
+        NewSO.CustomerNo = CustomerMultiColumnComboBox.SelectedValue.ToString
+        NewSO.OrderDate = PurchaseDateTimePicker.Value
+        NewSO.ExpectedDate = ExpectedDateDateDateTimePicker.Value
+        If TermsMultiColumnComboBox.SelectedValue IsNot Nothing Then NewSO.TermNo = CByte(TermsMultiColumnComboBox.SelectedValue)
+        NewSO.ShipmentNo = If(ShipViaMultiColumnComboBox.SelectedValue Is Nothing, Nothing, CType(ShipViaMultiColumnComboBox.SelectedValue, Integer?))
+        NewSO.ShippingTypeNo = If(FOBMultiColumnComboBox.SelectedValue Is Nothing, Nothing, CType(FOBMultiColumnComboBox.SelectedValue, Byte?))
+        NewSO.ShipTo = ShipToMultiTypeTextBox.Text
+        NewSO.SalesmanNo = If(SalesManNoMultiColumnComboBox.SelectedValue Is Nothing, Nothing, SalesManNoMultiColumnComboBox.SelectedValue.ToString)
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then NewSO.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        NewSO.CurrencyConvertion = If(RateMultiTypeTextBox.TextToDecimal = 0, 1, RateMultiTypeTextBox.TextToDecimal)
+        NewSO.Description = DescriptionMultiTypeTextBox.Text
+        NewSO.SubTotal = SubTotalMultiTypeTextBox.TextToDecimal
+        NewSO.Discount = DiscountMultiTypeTextBox.Text
+        NewSO.DiscountValue = GetDiscountValue(DiscountMultiTypeTextBox, SubTotalMultiTypeTextBox.TextToDecimal)
+        NewSO.Freight = FreightMultiTypeTextBox.TextToDecimal
+        NewSO.IsClosed = ClosePOCheckBox.Checked
+        NewSO.IsTaxable = IsTaxableCheckBox.Checked
+        ' As on the quotation: the tax is the customer's, and a customer without one makes the
+        ' order untaxed.
+        NewSO.TaxNo = If(NewSO.IsTaxable, DirectCast(CustomerMultiColumnComboBox.SelectedItem, Customer).TaxNo, Nothing)
+        If NewSO.TaxNo.HasValue Then
+            NewSO.PercentageTax = TaxMultiTypeTextBox.TextToDecimal
+            NewSO.TaxValue = TaxValueMultiTypeTextBox.TextToDecimal
+        Else
+            NewSO.IsTaxable = False
+            NewSO.PercentageTax = Nothing
+            NewSO.TaxValue = Nothing
+        End If
+        NewSO.GrandTotal = GrandTotalMultiTypeTextBox.TextToDecimal
+        NewSO.HasValidate = ValidateCheckBox.Checked
+        NewSO.ValidateBy = If(NewSO.HasValidate, SQL.LoginUser.UserName, Nothing)
+        NewSO.ValidateOn = If(NewSO.HasValidate, Now, CType(Nothing, Date?))
+        NewSO.UpdateBy = SQL.LoginUser.UserName
+        NewSO.UpdateOn = Now
+
+        ' Parents are numbered first so their children can read the parent's detail number.
+        Dim details As New List(Of SalesOrderDetail)
+        Dim AllSN As New List(Of ProductSerialNumberInherit)
+        Dim AllComb As New List(Of SalesOrderDetailCombination)
+        Dim i As Integer = 0
+        Dim rows As List(Of DataGridViewRow) = VDataGridView1.Rows.Cast(Of DataGridViewRow).ToList
+        If Not ConvertRowToObject(rows.Where(Function(r) r.Cells(ParentColumn.Index).Value Is Nothing), NewSO, details, i, AllSN, AllComb) Then Exit Sub
+        If Not ConvertRowToObject(rows.Where(Function(r) r.Cells(ParentColumn.Index).Value IsNot Nothing), NewSO, details, i, AllSN, AllComb) Then Exit Sub
+        If details.Count = 0 Then
+            ShowPurchaseOrderDetailWarning()
+            Exit Sub
+        End If
+
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SaveSOWithSP(NewSO, details, AllSN, AllComb, oldxml, True)
+        ElseIf SQL.DeleteSOWithSP(New List(Of SalesOrder) From {_EditedObject}, oldxml, False) Then
+            result = SQL.SaveSOWithSP(NewSO, details, AllSN, AllComb, oldxml, False)
+        End If
+        If Not result Then
+            ShowSaveFailed()
+            Exit Sub
+        End If
+        If IsPrint Then Print(False, NewSO.SalesOrderNo, Nothing)
+        If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+        Else
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Turns grid rows into order lines, numbered on from i. A child line points at its parent's
+    ''' number, written back to the parent row when that was converted. Serial rows are kept as a
+    ''' list in the row, combinations as a table of CombinationNo and Qty.
+    ''' </summary>
+    Private Function ConvertRowToObject(ByVal rows As IEnumerable(Of DataGridViewRow), ByVal NewSO As SalesOrder, ByVal details As List(Of SalesOrderDetail), ByRef i As Integer,
+                                        ByVal AllSN As List(Of ProductSerialNumberInherit), ByVal AllComb As List(Of SalesOrderDetailCombination)) As Boolean
+        For Each row In rows
+            If row.IsNewRow OrElse row.Cells(ProductNoColumn.Index).Value Is Nothing Then Continue For
+            If row.Cells(QtyColumn.Index).Value Is Nothing OrElse row.Cells(QtyColumn.Index).Value.ToString = "" Then
+                ShowQtyWarning()
+                Return False
+            End If
+            If CDec(row.Cells(QtyColumn.Index).Value) <= 0 Then
+                ShowQtyNegativeWarning()
+                Return False
+            End If
+            If row.Cells(PriceColumn.Index).Value Is Nothing OrElse row.Cells(PriceColumn.Index).Value.ToString = "" Then
+                ShowPriceNullWarning()
+                Return False
+            End If
+            Dim p As Product = row.Cells(ProductIDColumn.Index).Tag
+            Dim d As New SalesOrderDetail
+            i += 1
+            d.SalesOrderDetailNo = NewSO.SalesOrderNo & "-" & i.ToString("0000")
+            row.Cells(DetailNoColumn.Index).Value = d.SalesOrderDetailNo
+            d.SalesOrderNo = NewSO.SalesOrderNo
+            If row.Cells(ParentColumn.Index).Value IsNot Nothing Then
+                d.ParentSalesOrderDetailNo = CType(row.Cells(ParentColumn.Index).Value, DataGridViewRow).Cells(DetailNoColumn.Index).Value
+            End If
+            d.ProductNo = row.Cells(ProductNoColumn.Index).Value.ToString
+            d.ProductName = If(row.Cells(ProductNameColumn.Index).Value, "").ToString
+            d.Qty = CDec(row.Cells(QtyColumn.Index).Value)
+            d.UnitName = If(row.Cells(UnitColumn.Index).Value, "").ToString
+            d.Price = CDec(row.Cells(PriceColumn.Index).Value)
+            d.Discount = If(row.Cells(DiscountColumn.Index).Value, "").ToString
+            d.DiscountValue = If(row.Cells(DiscountValueColumn.Index).Value Is Nothing OrElse row.Cells(DiscountValueColumn.Index).Value.ToString = "", 0D, CDec(row.Cells(DiscountValueColumn.Index).Value))
+            d.Total = If(row.Cells(SubTotalColumn.Index).Value Is Nothing OrElse row.Cells(SubTotalColumn.Index).Value.ToString = "", 0D, CDec(row.Cells(SubTotalColumn.Index).Value))
+            d.IsTaxable = IsTaxableCheckBox.Checked AndAlso CBool(If(row.Cells(IsTaxableColumn.Index).Value, False))
+            d.WarehouseNo = If(row.Cells(WarehouseColumn.Index).Value Is Nothing, Nothing, row.Cells(WarehouseColumn.Index).Value.ToString)
+            d.IsClosed = CBool(If(row.Cells(IsClosedColumn.Index).Value, False))
+            d.SalesQuotationNo = If(row.Cells(SalesQuotationNoColumn.Index).Value Is Nothing OrElse row.Cells(SalesQuotationNoColumn.Index).Value.ToString.Trim = "", Nothing, row.Cells(SalesQuotationNoColumn.Index).Value.ToString)
+            If d.SalesQuotationNo IsNot Nothing Then d.SalesQuotationDetailNo = row.Cells(SalesQuotationDetailNoColumn.Index).Value.ToString
+            If row.Cells(POQtyColumn.Index).Value IsNot Nothing AndAlso row.Cells(POQtyColumn.Index).Value.ToString <> "" Then d.POQty = CDec(row.Cells(POQtyColumn.Index).Value)
+            If row.Cells(CancelDateColumn.Index).Value IsNot Nothing AndAlso row.Cells(CancelDateColumn.Index).Value.ToString <> "" Then d.CancelIndentDate = CDate(row.Cells(CancelDateColumn.Index).Value)
+            d.Weight = CellDecimal(row.Cells(WeightColumn.Index).Value)
+            d.Length = CellDecimal(row.Cells(LengthColumn.Index).Value)
+            d.Width = CellDecimal(row.Cells(WidthColumn.Index).Value)
+            d.Height = CellDecimal(row.Cells(HeightColumn.Index).Value)
+            ' A saved line keeps what has already been shipped against it.
+            If TypeOf row.Tag Is SalesOrderDetail Then d.QtyShipped = CType(row.Tag, SalesOrderDetail).QtyShipped
+            d.Description = DescriptionMultiTypeTextBox.Text
+
+            Dim tag As Object = row.Cells(SerialNumberColumn.Index).Tag
+            If p IsNot Nothing AndAlso (p.ProductControlTypeNo = 2 Or p.ProductControlTypeNo = 3) AndAlso TypeOf tag Is List(Of ProductSerialNumberInherit) Then
+                For Each s In CType(tag, List(Of ProductSerialNumberInherit))
+                    AllSN.Add(New ProductSerialNumberInherit With {.DetailNo = d.SalesOrderDetailNo, .ProductNo = s.ProductNo, .ExpiredDate = s.ExpiredDate,
+                                                                   .ProductSerialNumberID = s.ProductSerialNumberID, .ProductSerialNumberNo = s.ProductSerialNumberNo,
+                                                                   .Qty = s.Qty, .RefNo = NewSO.SalesOrderNo})
+                Next
+            ElseIf p IsNot Nothing AndAlso p.ProductControlTypeNo = 6 AndAlso TypeOf tag Is DataTable Then
+                AllComb.AddRange(From r In CType(tag, DataTable).AsEnumerable
+                                 Select New SalesOrderDetailCombination With {.SalesOrderDetailNo = d.SalesOrderDetailNo, .SalesOrderNo = d.SalesOrderNo,
+                                                                              .CombinationNo = r.Item(DbColumns.CombinationNo), .Qty = r.Item(DbColumns.Qty)})
+            End If
+            details.Add(d)
+        Next
+        Return True
+    End Function
+
+    Private Shared Function CellDecimal(ByVal value As Object) As Decimal?
+        If value Is Nothing OrElse value.ToString = "" Then Return Nothing
+        Return CDec(value)
+    End Function
 End Class

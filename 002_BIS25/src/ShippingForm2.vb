@@ -968,4 +968,115 @@ Public Class ShippingForm2
 
 #End Region
 
+
+    ''' <summary>
+    ''' Shows a saved shipping with its lines, the customer and invoice of each line, and the
+    ''' serials or combinations it carries. Save and Next follow the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As Shippings2)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Shipping2, ObjectTypes.Module)
+        NextButton.Enabled = SaveButton.Enabled
+        LoadHeader(obj)
+
+        Dim shipNo As String = obj.ShippingNo.Replace("'", "''")
+        Dim details As List(Of ShippingDetails2) = SQL.SelectTable(Of ShippingDetails2)(DbColumns.ShippingNo & "='" & shipNo & "'", -1, "")
+        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.ShippingDetailCombinationView, " WHERE " & DbColumns.ShippingNo & "='" & shipNo & "'", False)
+        LoadDetails(details, dtcomb, Function(d) SQL.SelectSerialNumberByShippingDetailNo(d.ShippingDetailNo))
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot. Nothing is shown if it holds no Shippings2.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal AllObj As List(Of Object))
+        If AllObj Is Nothing OrElse AllObj.Count = 0 Then Exit Sub
+        Dim obj As Shippings2 = AllObj.OfType(Of Shippings2).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        LoadHeader(obj)
+
+        ' The snapshot's serial rows take the serial's ID and product from the serial table.
+        Dim snlog As List(Of ShippingSN) = AllObj.OfType(Of ShippingSN).ToList
+        Dim snNos As String = String.Join("','", snlog.Select(Function(s) If(s.ProductSerialNumberNo, "").Replace("'", "''")).ToArray)
+        Dim serials As List(Of ProductSerialNumber) = SQL.SelectTable(Of ProductSerialNumber)(DbColumns.ProductSerialNumberNo & " IN ('" & snNos & "')", -1, "")
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In snlog
+                                                             Join q In serials On p.ProductSerialNumberNo Equals q.ProductSerialNumberNo
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.ShippingDetailNo,
+                                                                                                        .ProductNo = q.ProductNo,
+                                                                                                        .ProductSerialNumberID = q.ProductSerialNumberID,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = p.ShippingNo,
+                                                                                                        .Qty = p.Qty}).ToList
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.ShippingDetailNo)
+        dtcomb.Columns.Add(DbColumns.ShippingNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In AllObj.OfType(Of ShippingDetailCombination)()
+            dtcomb.Rows.Add(c.ShippingDetailNo, c.ShippingNo, c.CombinationNo, c.Qty)
+        Next
+        LoadDetails(AllObj.OfType(Of ShippingDetails2).ToList, dtcomb, Function(d) snlist.Where(Function(s) s.DetailNo = d.ShippingDetailNo).ToList)
+    End Sub
+
+    Private Sub LoadHeader(ByVal obj As Shippings2)
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        ShippingNoMultiTypeTextBox.Text = obj.ShippingID
+        ShippingDateTimePicker.Value = obj.ShippingDate
+        DriverNameMultiTypeTextBox.Text = obj.DriverName
+        If obj.ShippingTypeNo IsNot Nothing Then ShippingTypeNoMultiColumnComboBox.SelectedValue = obj.ShippingTypeNo
+        If obj.ShipmentNo IsNot Nothing Then ShipmentNoMultiColumnComboBox.SelectedValue = obj.ShipmentNo
+        ShipDateDateTimePicker.Value = obj.ShipDate
+        DepartureDateTimePicker.Checked = obj.DepartureTime IsNot Nothing
+        If obj.DepartureTime IsNot Nothing Then DepartureDateTimePicker.Value = obj.DepartureTime.Value
+        ArrivalDateTimePicker.Checked = obj.ArrivalTime IsNot Nothing
+        If obj.ArrivalTime IsNot Nothing Then ArrivalDateTimePicker.Value = obj.ArrivalTime.Value
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        ValidateCheckBox.Checked = obj.HasValidate
+    End Sub
+
+    ''' <summary>
+    ''' One grid row per line, as BrowseSalesToolStripMenuItem_Click builds them; the invoices
+    ''' shown become the picker's selection.
+    ''' </summary>
+    Private Sub LoadDetails(ByVal details As List(Of ShippingDetails2), ByVal dtcomb As DataTable,
+                            ByVal serialsOf As Func(Of ShippingDetails2, List(Of ProductSerialNumberInherit)))
+        VDataGridView1.Rows.Clear()
+        AllRowSN.Clear()
+        _SelectedShipping.Clear()
+        For Each sd In details
+            Dim d As ShippingDetails2 = sd
+            Dim ridx As Integer = VDataGridView1.Rows.Add()
+            Dim dr As DataGridViewRow = VDataGridView1.Rows(ridx)
+            Dim p As Product = SQL.SelectObject(Of Product)(DbColumns.ProductNo, d.ProductNo, "")
+            UpdateRow(ridx, p, Nothing, Nothing, Nothing)
+            ' The unit is set after UpdateRow has given the cell its list.
+            dr.Cells(UnitColumn.Index).Value = If(d.UnitName, "").Trim
+            dr.Cells(WarehouseColumn.Index).Value = d.WarehouseNo
+            dr.Cells(QtyColumn.Index).Value = d.Qty
+            dr.Cells(ProductNameColumn.Index).Value = d.ProductName
+            dr.Cells(SalesNoColumn.Index).Value = d.SalesNo
+            dr.Cells(SalesDetailNoColumn.Index).Value = d.SalesDetailNo
+            If d.SalesNo IsNot Nothing AndAlso d.SalesNo.Trim <> "" Then
+                If Not _SelectedShipping.Contains(d.SalesNo) Then _SelectedShipping.Add(d.SalesNo)
+                Dim s As Sales = SQL.SelectObject(Of Sales)(DbColumns.SalesNo, d.SalesNo)
+                If s IsNot Nothing Then
+                    dr.Cells(SalesIDColumn.Index).Value = s.SalesID
+                    Dim c As Customer = SQL.SelectObject(Of Customer)(DbColumns.CustomerNo, s.CustomerNo)
+                    If c IsNot Nothing Then
+                        dr.Cells(CustomerNoColumn.Index).Value = c.CustomerNo
+                        dr.Cells(CustomerNameColumn.Index).Value = c.CustomerName
+                    End If
+                End If
+            End If
+            If p Is Nothing Then Continue For
+            If p.ProductControlTypeNo = 2 Or p.ProductControlTypeNo = 3 Then
+                Dim sn As List(Of ProductSerialNumberInherit) = serialsOf(d)
+                dr.Cells(SerialNumberColumn.Index).Tag = sn
+                If sn IsNot Nothing Then AllRowSN.AddRange(sn)
+            ElseIf p.ProductControlTypeNo = 6 Then
+                Dim drc = dtcomb.Select(DbColumns.ShippingDetailNo & "='" & d.ShippingDetailNo.Replace("'", "''") & "'")
+                If drc.Length > 0 Then dr.Cells(SerialNumberColumn.Index).Tag = drc.CopyToDataTable
+            End If
+        Next
+    End Sub
 End Class
