@@ -671,7 +671,7 @@ Partial Public Class SalesOrderForm
         NewSO.Description = DescriptionMultiTypeTextBox.Text
         NewSO.SubTotal = SubTotalMultiTypeTextBox.TextToDecimal
         NewSO.Discount = DiscountMultiTypeTextBox.Text
-        NewSO.DiscountValue = GetDiscountValue(DiscountMultiTypeTextBox, SubTotalMultiTypeTextBox.TextToDecimal)
+        NewSO.DiscountValue = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, SubTotalMultiTypeTextBox.TextToDecimal)
         NewSO.Freight = FreightMultiTypeTextBox.TextToDecimal
         NewSO.IsClosed = ClosePOCheckBox.Checked
         NewSO.IsTaxable = IsTaxableCheckBox.Checked
@@ -710,7 +710,7 @@ Partial Public Class SalesOrderForm
         Dim result As Boolean
         If _State = StatusForm.Add Then
             result = SQL.SaveSOWithSP(NewSO, details, AllSN, AllComb, oldxml, True)
-        ElseIf SQL.DeleteSOWithSP(New List(Of SalesOrder) From {_EditedObject}, oldxml, False) Then
+        ElseIf SQL.DeleteSOWithSP(_EditedObject, oldxml, False) Then
             result = SQL.SaveSOWithSP(NewSO, details, AllSN, AllComb, oldxml, False)
         End If
         If Not result Then

@@ -180,9 +180,9 @@ Partial Public Class SalesReturnForm
 
         'serial number
         If SelectedProduct.ProductControlTypeNo = 3 Or SelectedProduct.ProductControlTypeNo = 2 Then
-            ' Serial numbers belong to this line when their ParentNo equals the line's detail
+            ' Serial numbers belong to this line when their DetailNo equals the line's detail
             ' number. The filtered list goes into the serial number cell's Tag.
-            Dim snl = (From x As ZENTAVIO.AlriVio.ProductSerialNumberInherit In snlist Where x.ParentNo = sd.SalesReturnDetailNo Select x).ToList
+            Dim snl = (From x As ZENTAVIO.AlriVio.ProductSerialNumberInherit In snlist Where x.DetailNo = sd.SalesReturnDetailNo Select x).ToList
             row.Cells(SerialNumberColumn.Index).Tag = snl
 
             'Save All Serial Number
@@ -205,4 +205,295 @@ Partial Public Class SalesReturnForm
         Return row
     End Function
 
+
+    ''' <summary>
+    ''' Shows a saved sales return. Save and Next follow the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As SalesReturn)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.SalesReturn, ObjectTypes.Form)
+        NextButton.Enabled = SaveButton.Enabled
+        LoadHeader(obj)
+        Dim srNo As String = obj.SalesReturnNo.Replace("'", "''")
+        Dim details As List(Of SalesReturnDetail) = SQL.SelectTable(Of SalesReturnDetail)(DbColumns.SalesReturnNo & "='" & srNo & "'", -1, "")
+        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesReturnDetailCombinationView, " WHERE " & DbColumns.SalesReturnNo & "='" & srNo & "'", False)
+        LoadDetails(obj, details, dtcomb, SQL.SelectSerialNumberBySRNo(obj.SalesReturnNo))
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot. Nothing is shown if it holds no SalesReturn.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As SalesReturn = Allobj.OfType(Of SalesReturn).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        LoadHeader(obj)
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.SalesReturnDetailNo)
+        dtcomb.Columns.Add(DbColumns.SalesReturnNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In Allobj.OfType(Of SalesReturnDetailCombination)()
+            dtcomb.Rows.Add(c.SalesReturnDetailNo, c.SalesReturnNo, c.CombinationNo, c.Qty)
+        Next
+        ' The snapshot's serial rows become the inherit objects LoadDetail reads, matched by detail.
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of SalesReturnSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.SalesReturnDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = p.SalesReturnNo,
+                                                                                                        .Qty = p.Qty}).ToList
+        LoadDetails(obj, Allobj.OfType(Of SalesReturnDetail).ToList, dtcomb, snlist)
+    End Sub
+
+    Private Sub LoadHeader(ByVal obj As SalesReturn)
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        ' The customer goes first: choosing it sets the accounts and tax, which the stored return
+        ' then replaces.
+        IsTaxableCheckBox.Checked = obj.IsTaxable
+        SupplierMultiColumnComboBox.SelectedValue = obj.CustomerNo
+        AdjustmentNoMultiTypeTextBox.Text = obj.SalesReturnID
+        TransferDateTimePicker.Value = obj.SalesReturnDate
+        APAccountMultiColumnComboBox.SelectedValue = obj.ARAccountNo
+        RealizeAccountMultiColumnComboBox.SelectedValue = obj.RealizeAccountNo
+        SalesDiscountMultiColumnComboBox.SelectedValue = obj.SalesTermDiscountNo
+        RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString(DecimalFormat)
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+        ValidateCheckBox.Checked = obj.HasValidate
+    End Sub
+
+    ''' <summary>
+    ''' Top-level lines are loaded each with its components straight beneath it, then the stored
+    ''' totals are shown and recalculated.
+    ''' </summary>
+    Private Sub LoadDetails(ByVal obj As SalesReturn, ByVal details As List(Of SalesReturnDetail), ByVal dtcomb As DataTable, ByVal snlist As List(Of ProductSerialNumberInherit))
+        VDataGridView1.Rows.Clear()
+        AllRowSN.Clear()
+        _SelectedPI.Clear()
+        _SelectedRI.Clear()
+        If snlist Is Nothing Then snlist = New List(Of ProductSerialNumberInherit)
+        For Each sd In details.Where(Function(d) d.ParentSalesReturnDetailNo Is Nothing)
+            Dim parentdetail As SalesReturnDetail = sd
+            Dim Parent As DataGridViewRow = LoadDetail(sd, dtcomb, snlist, True, Nothing, Nothing, Nothing)
+            Dim pd As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & sd.ProductNo.Replace("'", "''") & "'", -1, "")
+            For Each child In details.Where(Function(d) d.ParentSalesReturnDetailNo = parentdetail.SalesReturnDetailNo)
+                SetReadonly(LoadDetail(child, dtcomb, snlist, False, Nothing, Nothing, Nothing), Parent, pd)
+            Next
+        Next
+        DiscountMultiTypeTextBox.Text = obj.Discount
+        If obj.IsTaxable AndAlso obj.PercentageTax IsNot Nothing Then TaxMultiTypeTextBox.Text = obj.PercentageTax.Value.ToString(DecimalFormat)
+        CalculateTotal()
+    End Sub
+
+    ''' <summary>
+    ''' Checks and saves the return. A new one takes a fresh number; an edited one is deleted and
+    ''' saved again in one posting. IsNext offers a new entry afterwards, IsPrint prints the saved
+    ''' return.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If _State = StatusForm.View OrElse _State = StatusForm.None Then Exit Sub
+        If AdjustmentNoMultiTypeTextBox.Text.Trim = "" Then
+            ShowSalesReturnNoWarning()
+            AdjustmentNoMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If SupplierMultiColumnComboBox.SelectedValue Is Nothing Then
+            ShowCustomerWarning()
+            SupplierMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+        If APAccountMultiColumnComboBox.SelectedValue Is Nothing Then
+            ShowARAccountNoWarning()
+            APAccountMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim NewSR As New SalesReturn
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.SalesReturn, DbColumns.SalesReturnID, AdjustmentNoMultiTypeTextBox.Text) Then
+                If ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    AdjustmentNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.SalesReturn, DbColumns.SalesReturnID, PrimaryColumns.StrSalesReturnNo)
+                Else
+                    AdjustmentNoMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            NewSR.SalesReturnNo = SQL.GenerateNo(DbTable.SalesReturn, DbColumns.SalesReturnNo, PrimaryColumns.StrSalesReturnNo, 10)
+            NewSR.CreatedBy = SQL.LoginUser.UserName
+            NewSR.CreatedOn = Now
+        Else
+            Dim curobj As SalesReturn = SQL.SelectObject(Of SalesReturn)(DbColumns.SalesReturnNo, _EditedObject.SalesReturnNo, "")
+            If curobj Is Nothing Then
+                If ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                NewSR.SalesReturnNo = _EditedObject.SalesReturnNo
+                NewSR.CreatedBy = SQL.LoginUser.UserName
+                NewSR.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(curobj), SalesReturn)
+                NewSR = curobj
+            End If
+            If _EditedObject.SalesReturnID.ToUpper <> AdjustmentNoMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.SalesReturn, DbColumns.SalesReturnID, AdjustmentNoMultiTypeTextBox.Text) Then
+                ShowIDHasBeenUsed()
+                AdjustmentNoMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        NewSR.SalesReturnID = AdjustmentNoMultiTypeTextBox.Text
+        NewSR.SalesReturnDate = TransferDateTimePicker.Value
+        NewSR.CustomerNo = SupplierMultiColumnComboBox.SelectedValue.ToString
+        NewSR.ARAccountNo = APAccountMultiColumnComboBox.SelectedValue.ToString
+        NewSR.RealizeAccountNo = If(RealizeAccountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, RealizeAccountMultiColumnComboBox.SelectedValue.ToString)
+        NewSR.SalesTermDiscountNo = If(SalesDiscountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, SalesDiscountMultiColumnComboBox.SelectedValue.ToString)
+        NewSR.CurrencyConvertion = If(RateMultiTypeTextBox.TextToDecimal = 0, 1, RateMultiTypeTextBox.TextToDecimal)
+        NewSR.Description = DescriptionMultiTypeTextBox.Text
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then NewSR.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        NewSR.SubTotal = SubTotalMultiTypeTextBox.TextToDecimal
+        NewSR.Discount = DiscountMultiTypeTextBox.Text
+        NewSR.DiscountValue = DiscountValueMultiTypeTextBox.TextToDecimal
+        NewSR.IsTaxable = IsTaxableCheckBox.Checked
+        ' The tax is the customer's; a customer without one makes the return untaxed.
+        NewSR.TaxNo = If(NewSR.IsTaxable, DirectCast(SupplierMultiColumnComboBox.SelectedItem, Customer).TaxNo, Nothing)
+        If NewSR.TaxNo.HasValue Then
+            NewSR.PercentageTax = TaxMultiTypeTextBox.TextToDecimal
+            NewSR.TaxValue = TaxValueMultiTypeTextBox.TextToDecimal
+        Else
+            NewSR.IsTaxable = False
+            NewSR.PercentageTax = Nothing
+            NewSR.TaxValue = Nothing
+        End If
+        NewSR.TotalReturn = GrandTotalMultiTypeTextBox.TextToDecimal
+        If ValidateCheckBox.Visible AndAlso ValidateCheckBox.Checked <> NewSR.HasValidate Then
+            NewSR.HasValidate = ValidateCheckBox.Checked
+            NewSR.ValidateBy = SQL.LoginUser.UserName
+            NewSR.ValidateOn = Now
+        End If
+        NewSR.UpdateBy = SQL.LoginUser.UserName
+        NewSR.UpdateOn = Now
+
+        ' Parents are numbered first so their children can read the parent's detail number.
+        Dim details As New List(Of SalesReturnDetail)
+        Dim AllSN As New List(Of ProductSerialNumberInherit)
+        Dim AllComb As New List(Of SalesReturnDetailCombination)
+        Dim i As Integer = 0
+        Dim rows As List(Of DataGridViewRow) = VDataGridView1.Rows.Cast(Of DataGridViewRow).ToList
+        If Not ConvertRowToObject(rows.Where(Function(r) r.Cells(ParentColumn.Index).Value Is Nothing), NewSR, details, i, AllSN, AllComb) Then Exit Sub
+        If Not ConvertRowToObject(rows.Where(Function(r) r.Cells(ParentColumn.Index).Value IsNot Nothing), NewSR, details, i, AllSN, AllComb) Then Exit Sub
+        If details.Count = 0 Then
+            ShowSalesDetailWarning()
+            Exit Sub
+        End If
+
+        Dim refs As New List(Of RefProcess)
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SaveSalesReturnWithSP(NewSR, details, AllSN, AllComb, refs, oldxml, True)
+        ElseIf SQL.DeleteSalesReturnWithSP(New List(Of SalesReturn) From {_EditedObject}, details, refs, oldxml, False) Then
+            result = SQL.SaveSalesReturnWithSP(NewSR, details, AllSN, AllComb, refs, oldxml, False)
+        End If
+        If Not result Then
+            ShowSaveFailed()
+            Exit Sub
+        End If
+        If IsPrint Then Print(False, NewSR.SalesReturnNo)
+        If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+        Else
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Turns grid rows into return lines, numbered on from i. A child line points at its parent's
+    ''' number, written back to the parent row when that was converted. Lines from an invoice or a
+    ''' delivery order keep their link.
+    ''' </summary>
+    Private Function ConvertRowToObject(ByVal rows As IEnumerable(Of DataGridViewRow), ByVal NewSR As SalesReturn, ByVal details As List(Of SalesReturnDetail), ByRef i As Integer,
+                                        ByVal AllSN As List(Of ProductSerialNumberInherit), ByVal AllComb As List(Of SalesReturnDetailCombination)) As Boolean
+        For Each row In rows
+            If row.IsNewRow OrElse row.Cells(ProductNoColumn.Index).Value Is Nothing Then Continue For
+            If row.Cells(QtyColumn.Index).Value Is Nothing OrElse row.Cells(QtyColumn.Index).Value.ToString = "" Then
+                ShowQtyWarning()
+                Return False
+            End If
+            If CDec(row.Cells(QtyColumn.Index).Value) <= 0 Then
+                ShowQtyNegativeWarning()
+                Return False
+            End If
+            Dim p As Product = row.Cells(ProductIDColumn.Index).Tag
+            If p IsNot Nothing AndAlso p.ProductTypeNo = 1 AndAlso row.Cells(WarehouseColumn.Index).Value Is Nothing Then
+                ShowSelectWarehouseWarning()
+                Return False
+            End If
+            Dim d As New SalesReturnDetail
+            i += 1
+            d.SalesReturnDetailNo = NewSR.SalesReturnNo & "-" & i.ToString("0000")
+            row.Cells(DetailNoColumn.Index).Value = d.SalesReturnDetailNo
+            d.SalesReturnNo = NewSR.SalesReturnNo
+            If row.Cells(ParentColumn.Index).Value IsNot Nothing Then
+                d.ParentSalesReturnDetailNo = CType(row.Cells(ParentColumn.Index).Value, DataGridViewRow).Cells(DetailNoColumn.Index).Value
+            End If
+            d.ProductNo = row.Cells(ProductNoColumn.Index).Value.ToString
+            d.ProductName = If(row.Cells(ProductNameColumn.Index).Value, "").ToString
+            d.Qty = CDec(row.Cells(QtyColumn.Index).Value)
+            d.UnitName = If(row.Cells(UnitColumn.Index).Value, "").ToString
+            d.Price = CellDecimal(row.Cells(PriceColumn.Index).Value).GetValueOrDefault
+            d.Discount = If(row.Cells(DiscountColumn.Index).Value, "").ToString
+            d.DiscountValue = CellDecimal(row.Cells(DiscountValueColumn.Index).Value).GetValueOrDefault
+            d.Total = CellDecimal(row.Cells(SubTotalColumn.Index).Value).GetValueOrDefault
+            d.IsTaxable = IsTaxableCheckBox.Checked AndAlso CBool(If(row.Cells(IsTaxableColumn.Index).Value, False))
+            d.IsClosed = CBool(If(row.Cells(IsClosedColumn.Index).Value, False))
+            d.WarehouseNo = If(row.Cells(WarehouseColumn.Index).Value Is Nothing, Nothing, row.Cells(WarehouseColumn.Index).Value.ToString)
+            d.Weight = CellDecimal(row.Cells(WeightColumn.Index).Value)
+            d.Length = CellDecimal(row.Cells(LengthColumn.Index).Value)
+            d.Width = CellDecimal(row.Cells(WidthColumn.Index).Value)
+            d.Height = CellDecimal(row.Cells(HeightColumn.Index).Value)
+            d.Description = If(row.Cells(DescriptionColumn.Index).Tag, "").ToString
+            If row.Cells(PurchaseNoColumn.Index).Value IsNot Nothing AndAlso row.Cells(PurchaseNoColumn.Index).Value.ToString.Trim <> "" Then
+                d.SalesNo = row.Cells(PurchaseNoColumn.Index).Value.ToString
+                d.SalesDetailNo = row.Cells(PurchaseDetailNoColumn.Index).Value.ToString
+            End If
+            If row.Cells(RINoColumn.Index).Value IsNot Nothing AndAlso row.Cells(RINoColumn.Index).Value.ToString.Trim <> "" Then
+                d.DeliveryOrderNo = row.Cells(RINoColumn.Index).Value.ToString
+                d.DeliveryOrderDetailNo = row.Cells(RIDetailNoColumn.Index).Value.ToString
+            End If
+
+            Dim tag As Object = row.Cells(SerialNumberColumn.Index).Tag
+            If p IsNot Nothing AndAlso (p.ProductControlTypeNo = 2 Or p.ProductControlTypeNo = 3) Then
+                If Not TypeOf tag Is List(Of ProductSerialNumberInherit) OrElse CType(tag, List(Of ProductSerialNumberInherit)).Count = 0 Then
+                    ShowSNCantNullWarning()
+                    Return False
+                End If
+                For Each s In CType(tag, List(Of ProductSerialNumberInherit))
+                    AllSN.Add(New ProductSerialNumberInherit With {.DetailNo = d.SalesReturnDetailNo, .ProductNo = s.ProductNo, .ExpiredDate = s.ExpiredDate,
+                                                                   .ProductSerialNumberID = s.ProductSerialNumberID, .ProductSerialNumberNo = s.ProductSerialNumberNo,
+                                                                   .Qty = s.Qty, .RefNo = NewSR.SalesReturnNo})
+                Next
+            ElseIf p IsNot Nothing AndAlso p.ProductControlTypeNo = 6 Then
+                If Not TypeOf tag Is DataTable Then
+                    ShowCombinationCantNullWarning()
+                    Return False
+                End If
+                AllComb.AddRange(From r In CType(tag, DataTable).AsEnumerable
+                                 Select New SalesReturnDetailCombination With {.SalesReturnDetailNo = d.SalesReturnDetailNo, .SalesReturnNo = d.SalesReturnNo,
+                                                                               .CombinationNo = r.Item(DbColumns.CombinationNo), .Qty = r.Item(DbColumns.Qty)})
+            End If
+            details.Add(d)
+        Next
+        Return True
+    End Function
+
+    Private Shared Function CellDecimal(ByVal value As Object) As Decimal?
+        If value Is Nothing OrElse value.ToString = "" Then Return Nothing
+        Return CDec(value)
+    End Function
 End Class
