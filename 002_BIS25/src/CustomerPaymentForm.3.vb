@@ -386,4 +386,285 @@ Partial Public Class CustomerPaymentForm
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
+
+    ''' <summary>
+    ''' Shows a saved payment with its invoices, returns and down payments. Save and Next follow
+    ''' the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As CustomerPayment)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.CustomerPayment, ObjectTypes.CustomerPayment)
+        NextButton.Enabled = SaveButton.Enabled
+        Dim cpNo As String = obj.CustomerPaymentNo.Replace("'", "''")
+        Dim qd As String = String.Format("Select * from {0} where {1}='{2}'; ", DbTable.CustomerPaymentDetail, DbColumns.CustomerPaymentNo, cpNo)
+        Dim qdp As String = String.Format("Select * from {0} where {1}='{2}'; ", DbTable.CustomerPaymentDP, DbColumns.CustomerPaymentNo, cpNo)
+        Dim qdisc As String = String.Format("Select * from {0} where {1}='{2}'; ", DbTable.CustomerPaymentDiscount, DbColumns.CustomerPaymentNo, cpNo)
+        Dim all As List(Of Object) = CType(SQL, SQLFramework).SelectTable(Of CustomerPaymentDetail, CustomerPaymentDP, CustomerPaymentDiscount)(qd & qdp & qdisc)
+        all.Insert(0, obj)
+        LoadLogData(all)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the form from a payment and its rows (from the database or a logged snapshot).
+    ''' Nothing is shown if the list holds no CustomerPayment.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As CustomerPayment = Allobj.OfType(Of CustomerPayment).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        ' The customer's invoices are not listed afresh: the rows below are the payment's own.
+        Dim wasLoaded As Boolean = IsFormLoad
+        IsFormLoad = False
+        SupplierMultiColumnComboBox.SelectedValue = obj.CustomerNo
+        IsFormLoad = wasLoaded
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        PaymentIDMultiTypeTextBox.Text = obj.CustomerPaymentID
+        PaymentDateTimePicker.Value = obj.CustomerPaymentDate
+        If obj.CollectorNo IsNot Nothing Then CollectorNoMultiColumnComboBox.SelectedValue = obj.CollectorNo
+        BankAccountNoMultiColumnComboBox.SelectedValue = obj.AccountNo
+        If obj.FineAccountNo IsNot Nothing Then FineAccountMultiColumnComboBox.SelectedValue = obj.FineAccountNo
+        If obj.FineDiscountAccountNo IsNot Nothing Then FineDiscAccountMultiColumnComboBox.SelectedValue = obj.FineDiscountAccountNo
+        If obj.SalesTermDiscountNo IsNot Nothing Then DiscountAccountMultiColumnComboBox.SelectedValue = obj.SalesTermDiscountNo
+        If obj.RealizeAccountNo IsNot Nothing Then RealizeMultiColumnComboBox.SelectedValue = obj.RealizeAccountNo
+        BranchMultiColumnComboBox.SelectedValue = obj.BranchNo
+        RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString(DecimalFormat)
+        ChequeNoMultiTypeTextBox.Text = obj.ChequeNo
+        If obj.ChequeDate IsNot Nothing Then ChequeDateDateTimePicker.Value = obj.ChequeDate.Value
+        ChequeAmountMultiTypeTextBox.Text = If(obj.ChequeAmount Is Nothing, "", obj.ChequeAmount.Value.ToString(DecimalFormat))
+        IsVoidChequeCheckBox.Checked = obj.IsChequeVoid
+        DescriptionMultiTypeTextBox.Text = obj.Description
+
+        Dim details As List(Of CustomerPaymentDetail) = Allobj.OfType(Of CustomerPaymentDetail).ToList
+        Dim dps As List(Of CustomerPaymentDP) = Allobj.OfType(Of CustomerPaymentDP).ToList
+        Dim discs As List(Of CustomerPaymentDiscount) = Allobj.OfType(Of CustomerPaymentDiscount).ToList
+
+        ' The customer's down payments are the pool the DP dialog draws from; what this payment
+        ' used is given back to it, as the dialog does for a row being edited.
+        _GlobalDP.Clear()
+        _GlobalDP.AddRange(CType(SQL, SQLFramework).SelectTable(Of CustomerDownPayment)(DbColumns.CustomerNo & "='" & obj.CustomerNo.Replace("'", "''") & "'", -1, ""))
+        For Each d In dps
+            Dim used As CustomerPaymentDP = d
+            Dim cdp As CustomerDownPayment = _GlobalDP.FirstOrDefault(Function(c) c.CustomerDownPaymentNo = used.CustomerDownPaymentNo)
+            If cdp IsNot Nothing Then cdp.DPLeft += used.DPUsed
+        Next
+
+        VDataGridView1.Rows.Clear()
+        VDataGridView2.Rows.Clear()
+        DPVDataGridView.Rows.Clear()
+        For Each det In details
+            Dim d As CustomerPaymentDetail = det
+            If d.SalesReturnNo IsNot Nothing Then
+                Dim ret As SalesReturn = SQL.SelectObject(Of SalesReturn)(DbColumns.SalesReturnNo, d.SalesReturnNo, "")
+                Dim ridx As Integer = VDataGridView2.Rows.Add()
+                UpdateReturnRow(ridx, ret)
+                VDataGridView2.Rows(ridx).Cells(ReturnDataGridViewCheckBoxColumn.Index).Value = True
+                VDataGridView2.Rows(ridx).Tag = d
+                Continue For
+            End If
+            If d.SalesNo Is Nothing Then Continue For
+            Dim s As Sales = SQL.SelectObject(Of Sales)(DbColumns.SalesNo, d.SalesNo, "")
+            Dim si As SalesInstallment = Nothing
+            If d.SalesInstallmentNo IsNot Nothing Then si = SQL.SelectObject(Of SalesInstallment)(DbColumns.SalesInstallmentNo, d.SalesInstallmentNo, "")
+            Dim idx As Integer = VDataGridView1.Rows.Add()
+            Dim row As DataGridViewRow = VDataGridView1.Rows(idx)
+            ' The stored detail is the row's Tag before UpdateRow, so CalculateTerm adds what this
+            ' payment took back into the owing.
+            row.Tag = d
+            row.Cells(CheckedColumn.Index).Value = True
+            row.Cells(PaidAmountColumn.Index).Value = d.Amount
+            UpdateRow(idx, s, si)
+            row.Cells(DiscountValueColumn.Index).Value = d.TermDiscountValue
+            row.Cells(FinePercentageColumn.Index).Value = d.FinePercentage
+            row.Cells(FineColumn.Index).Value = d.Fine
+            row.Cells(FineDiscountPercentageColumn.Index).Value = d.FineDiscountPercentage
+            row.Cells(FineDiscountColumn.Index).Value = d.FineDiscount
+            row.Cells(DPColumn.Index).Value = d.TotalDP.ToString(DecimalFormat)
+            row.Cells(DPColumn.Index).Tag = dps.Where(Function(p) p.SalesNo = d.SalesNo).ToList
+            row.Cells(Disc2Column.Index).Value = d.TotalOtherDiscount.ToString(DecimalFormat)
+            row.Cells(Disc2Column.Index).Tag = discs.Where(Function(p) p.SalesNo = d.SalesNo).ToList
+        Next
+        ' Down payments used by the payment as a whole stand in the down payment grid.
+        For Each d In dps.Where(Function(p) p.SalesNo Is Nothing)
+            Dim used As CustomerPaymentDP = d
+            Dim cdp As CustomerDownPayment = _GlobalDP.FirstOrDefault(Function(c) c.CustomerDownPaymentNo = used.CustomerDownPaymentNo)
+            If cdp Is Nothing Then Continue For
+            Dim idx As Integer = DPVDataGridView.Rows.Add()
+            UpdateDPRow(idx, cdp)
+            DPVDataGridView.Rows(idx).Cells(DPUsedColumn.Index).Value = used.DPUsed.ToString(DecimalFormat)
+        Next
+        CalculateReturn()
+        CalculateTotal()
+    End Sub
+
+    ''' <summary>
+    ''' Checks and saves the payment from the ticked invoice and return rows and the down payment
+    ''' grid. A new one takes a fresh number; an edited one is deleted and saved again in one
+    ''' posting. IsNext offers a new entry afterwards, IsPrint prints the saved payment.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        DPVDataGridView.EndEdit()
+        VDataGridView2.EndEdit()
+        If _State = StatusForm.View OrElse _State = StatusForm.None Then Exit Sub
+        If PaymentIDMultiTypeTextBox.Text.Trim = "" Then
+            ShowPaymentNoWarning()
+            PaymentIDMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If SupplierMultiColumnComboBox.SelectedValue Is Nothing Then
+            ShowCustomerWarning()
+            SupplierMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+        If BankAccountNoMultiColumnComboBox.SelectedValue Is Nothing Then
+            ShowBankAccountNoWarning()
+            BankAccountNoMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim NewCP As New CustomerPayment
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.CustomerPayment, DbColumns.CustomerPaymentID, PaymentIDMultiTypeTextBox.Text) Then
+                If ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    PaymentIDMultiTypeTextBox.Text = SQL.GenerateID(DbTable.CustomerPayment, DbColumns.CustomerPaymentID, PrimaryColumns.StrCustomerPaymentNo)
+                Else
+                    PaymentIDMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            NewCP.CustomerPaymentNo = SQL.GenerateNo(DbTable.CustomerPayment, DbColumns.CustomerPaymentNo, PrimaryColumns.StrCustomerPaymentNo, 10)
+            NewCP.CreatedBy = SQL.LoginUser.UserName
+            NewCP.CreatedOn = Now
+        Else
+            Dim curobj As CustomerPayment = SQL.SelectObject(Of CustomerPayment)(DbColumns.CustomerPaymentNo, _EditedObject.CustomerPaymentNo, "")
+            If curobj Is Nothing Then
+                If ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                NewCP.CustomerPaymentNo = _EditedObject.CustomerPaymentNo
+                NewCP.CreatedBy = SQL.LoginUser.UserName
+                NewCP.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(curobj), CustomerPayment)
+                NewCP = curobj
+            End If
+            If _EditedObject.CustomerPaymentID.ToUpper <> PaymentIDMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.CustomerPayment, DbColumns.CustomerPaymentID, PaymentIDMultiTypeTextBox.Text) Then
+                ShowIDHasBeenUsed()
+                PaymentIDMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        NewCP.CustomerPaymentID = PaymentIDMultiTypeTextBox.Text
+        NewCP.CustomerPaymentDate = PaymentDateTimePicker.Value
+        NewCP.CustomerNo = SupplierMultiColumnComboBox.SelectedValue.ToString
+        NewCP.CollectorNo = If(CollectorNoMultiColumnComboBox.SelectedValue Is Nothing, Nothing, CollectorNoMultiColumnComboBox.SelectedValue.ToString)
+        NewCP.AccountNo = BankAccountNoMultiColumnComboBox.SelectedValue.ToString
+        NewCP.FineAccountNo = If(FineAccountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, FineAccountMultiColumnComboBox.SelectedValue.ToString)
+        NewCP.FineDiscountAccountNo = If(FineDiscAccountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, FineDiscAccountMultiColumnComboBox.SelectedValue.ToString)
+        NewCP.SalesTermDiscountNo = If(DiscountAccountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, DiscountAccountMultiColumnComboBox.SelectedValue.ToString)
+        NewCP.RealizeAccountNo = If(RealizeMultiColumnComboBox.SelectedValue Is Nothing, Nothing, RealizeMultiColumnComboBox.SelectedValue.ToString)
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then NewCP.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        NewCP.CurrencyConvertion = If(RateMultiTypeTextBox.TextToDecimal = 0, 1, RateMultiTypeTextBox.TextToDecimal)
+        NewCP.ChequeNo = ChequeNoMultiTypeTextBox.Text
+        NewCP.ChequeDate = If(ChequeNoMultiTypeTextBox.Text.Trim = "", CType(Nothing, Date?), ChequeDateDateTimePicker.Value)
+        NewCP.ChequeAmount = If(ChequeAmountMultiTypeTextBox.Text.Trim = "", CType(Nothing, Decimal?), ChequeAmountMultiTypeTextBox.TextToDecimal)
+        NewCP.IsChequeVoid = IsVoidChequeCheckBox.Checked
+        NewCP.Description = DescriptionMultiTypeTextBox.Text
+        NewCP.TotalPaid = TotalPaymentMultiTypeTextBox.TextToDecimal
+        NewCP.TotalDP = DPMultiTypeTextBox.TextToDecimal
+        NewCP.TotalReturn = TotalReturnMultiTypeTextBox.TextToDecimal
+        NewCP.UpdateBy = SQL.LoginUser.UserName
+        NewCP.UpdateOn = Now
+
+        Dim details As New List(Of CustomerPaymentDetail)
+        Dim dps As New List(Of CustomerPaymentDP)
+        Dim discs As New List(Of CustomerPaymentDiscount)
+        Dim i As Integer = 0
+        For Each row As DataGridViewRow In VDataGridView1.Rows
+            If row.IsNewRow OrElse Not CBool(row.Cells(CheckedColumn.Index).Value) OrElse row.Cells(InvoiceNoColumn.Index).Value Is Nothing Then Continue For
+            i += 1
+            Dim d As New CustomerPaymentDetail
+            d.CustomerPaymentDetailNo = NewCP.CustomerPaymentNo & "-" & i.ToString("0000")
+            d.CustomerPaymentNo = NewCP.CustomerPaymentNo
+            d.SalesNo = row.Cells(InvoiceNoColumn.Index).Value.ToString
+            If row.Cells(SalesInstallmentNoColumn.Index).Value IsNot Nothing Then d.SalesInstallmentNo = row.Cells(SalesInstallmentNoColumn.Index).Value.ToString
+            d.Amount = CellDecimal(row.Cells(PaidAmountColumn.Index).Value)
+            d.TermDiscountValue = CellDecimal(row.Cells(DiscountValueColumn.Index).Value)
+            d.TotalDP = CellDecimal(row.Cells(DPColumn.Index).Value)
+            d.TotalOtherDiscount = CellDecimal(row.Cells(Disc2Column.Index).Value)
+            d.FinePercentage = CellDecimal(row.Cells(FinePercentageColumn.Index).Value)
+            d.Fine = CellDecimal(row.Cells(FineColumn.Index).Value)
+            d.FineDiscountPercentage = CellDecimal(row.Cells(FineDiscountPercentageColumn.Index).Value)
+            d.FineDiscount = CellDecimal(row.Cells(FineDiscountColumn.Index).Value)
+            details.Add(d)
+            If TypeOf row.Cells(DPColumn.Index).Tag Is List(Of CustomerPaymentDP) Then
+                For Each p In CType(row.Cells(DPColumn.Index).Tag, List(Of CustomerPaymentDP))
+                    dps.Add(New CustomerPaymentDP With {.CustomerPaymentNo = NewCP.CustomerPaymentNo, .CustomerDownPaymentNo = p.CustomerDownPaymentNo,
+                                                        .SalesNo = d.SalesNo, .DPUsed = p.DPUsed, .DPInput = p.DPInput})
+                Next
+            End If
+            If TypeOf row.Cells(Disc2Column.Index).Tag Is List(Of CustomerPaymentDiscount) Then
+                For Each p In CType(row.Cells(Disc2Column.Index).Tag, List(Of CustomerPaymentDiscount))
+                    discs.Add(New CustomerPaymentDiscount With {.CustomerPaymentNo = NewCP.CustomerPaymentNo, .SalesNo = d.SalesNo,
+                                                                .Amount = p.Amount, .DiscountAccountNo = p.DiscountAccountNo})
+                Next
+            End If
+        Next
+        For Each row As DataGridViewRow In VDataGridView2.Rows
+            If row.IsNewRow OrElse Not CBool(row.Cells(ReturnDataGridViewCheckBoxColumn.Index).Value) OrElse row.Cells(ReturnNoDataGridViewTextBoxColumn.Index).Value Is Nothing Then Continue For
+            i += 1
+            details.Add(New CustomerPaymentDetail With {.CustomerPaymentDetailNo = NewCP.CustomerPaymentNo & "-" & i.ToString("0000"),
+                                                        .CustomerPaymentNo = NewCP.CustomerPaymentNo,
+                                                        .SalesReturnNo = row.Cells(ReturnNoDataGridViewTextBoxColumn.Index).Value.ToString,
+                                                        .Amount = CellDecimal(row.Cells(TotalReturnVDataGridViewMultiTypeTextBoxColumn.Index).Value)})
+        Next
+        For Each row As DataGridViewRow In DPVDataGridView.Rows
+            If row.IsNewRow OrElse row.Cells(DPNoColumn.Index).Value Is Nothing Then Continue For
+            Dim used As Decimal = CellDecimal(row.Cells(DPUsedColumn.Index).Value)
+            If used = 0 Then Continue For
+            dps.Add(New CustomerPaymentDP With {.CustomerPaymentNo = NewCP.CustomerPaymentNo, .CustomerDownPaymentNo = row.Cells(DPNoColumn.Index).Value.ToString,
+                                                .DPUsed = used, .DPInput = used})
+        Next
+        If details.Count = 0 AndAlso dps.Count = 0 Then
+            ShowOrderPaymnetDetailWarning()
+            Exit Sub
+        End If
+        For n As Integer = 0 To dps.Count - 1
+            dps(n).CustomerPaymentDPNo = NewCP.CustomerPaymentNo & "-" & (n + 1).ToString("0000")
+        Next
+        For n As Integer = 0 To discs.Count - 1
+            discs(n).CustomerPaymentDiscountDetailNo = NewCP.CustomerPaymentNo & "-" & (n + 1).ToString("0000")
+        Next
+        NewCP.TotalTermDiscountValue = details.Sum(Function(d) d.TermDiscountValue)
+        NewCP.TotalOtherDiscountValue = details.Sum(Function(d) d.TotalOtherDiscount)
+
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SaveCustomerPaymentWithSP(NewCP, details, dps, discs, oldxml, True)
+        ElseIf SQL.DeleteCustomerPaymentWithSP(New List(Of CustomerPayment) From {_EditedObject}, oldxml, False) Then
+            result = SQL.SaveCustomerPaymentWithSP(NewCP, details, dps, discs, oldxml, False)
+        End If
+        If Not result Then
+            ShowSaveFailed()
+            Exit Sub
+        End If
+        If IsPrint Then Print(False, EnumPrintType.CustomerPayment, NewCP.CustomerPaymentNo)
+        If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+        Else
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
+
+    Private Shared Function CellDecimal(ByVal value As Object) As Decimal
+        If value Is Nothing OrElse value.ToString.Trim = "" Then Return 0
+        Return CDec(value)
+    End Function
 End Class

@@ -394,7 +394,7 @@ Partial Public Class SalesReturnForm
         Dim result As Boolean
         If _State = StatusForm.Add Then
             result = SQL.SaveSalesReturnWithSP(NewSR, details, AllSN, AllComb, refs, oldxml, True)
-        ElseIf SQL.DeleteSalesReturnWithSP(New List(Of SalesReturn) From {_EditedObject}, details, refs, oldxml, False) Then
+        ElseIf SQL.DeleteSalesReturnWithSP(_EditedObject, details, refs, oldxml, False) Then
             result = SQL.SaveSalesReturnWithSP(NewSR, details, AllSN, AllComb, refs, oldxml, False)
         End If
         If Not result Then
