@@ -339,4 +339,143 @@ Partial Public Class SalesForm
 
     End Sub
 
+
+    ''' <summary>
+    ''' Shows a saved invoice. IsFromRecurring loads a recurring invoice as the start of a new one:
+    ''' only its recurring lines, without its down payments, installments or record details.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As Sales, ByVal IsFromRecurring As Boolean)
+        Dim sNo As String = obj.SalesNo.Replace("'", "''")
+        Dim qd As String = String.Format("Select * from {0} where {1}='{2}'; ", DbTable.SalesDetail, DbColumns.SalesNo, sNo)
+        Dim qdp As String = String.Format("Select * from {0} where {1}='{2}'; ", DbTable.SalesDownPayment, DbColumns.SalesNo, sNo)
+        Dim qi As String = String.Format("Select * from {0} where {1}='{2}'; ", DbTable.SalesInstallment, DbColumns.SalesNo, sNo)
+        Dim all As List(Of Object) = CType(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of SalesDetail, SalesDownPayment, SalesInstallment)(qd & qdp & qi)
+        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.SalesDetailCombinationView, " WHERE " & DbTable.Sales & "." & DbColumns.SalesNo & "='" & sNo & "'", False)
+        If Not IsFromRecurring Then
+            SaveButton.Enabled = SQL.CanUpdate(Query.ModuleItemTypes.Sales, Query.ObjectTypes.Primary)
+            NextButton.Enabled = SaveButton.Enabled
+        End If
+        LoadSales(obj, IsFromRecurring, all.OfType(Of SalesDetail).ToList, dtcomb, SQL.SelectSerialNumberBySINo(obj.SalesNo), SQL.SelectVoucherBySINo(obj.SalesNo),
+                  all.OfType(Of SalesDownPayment).ToList, all.OfType(Of SalesInstallment).ToList)
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot. Nothing is shown if it holds no Sales.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As Sales = Allobj.OfType(Of Sales).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.SalesDetailNo)
+        dtcomb.Columns.Add(DbColumns.SalesNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In Allobj.OfType(Of SalesDetailCombination)()
+            dtcomb.Rows.Add(c.SalesDetailNo, c.SalesNo, c.CombinationNo, c.Qty)
+        Next
+        ' The snapshot's serial and voucher rows become the inherit objects LoadDetail reads.
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of SalesSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.SalesDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = p.SalesNo,
+                                                                                                        .Qty = p.Qty}).ToList
+        Dim vouclist As List(Of VoucherInherit) = (From p In Allobj.OfType(Of SalesDetailVoucher)()
+                                                   Select New VoucherInherit With {.DetailNo = p.SalesDetailNo, .VoucherNo = p.VoucherNo}).ToList
+        LoadSales(obj, False, Allobj.OfType(Of SalesDetail).ToList, dtcomb, snlist, vouclist,
+                  Allobj.OfType(Of SalesDownPayment).ToList, Allobj.OfType(Of SalesInstallment).ToList)
+    End Sub
+
+    Private Sub LoadSales(ByVal obj As Sales, ByVal IsFromRecurring As Boolean, ByVal details As List(Of SalesDetail), ByVal dtcomb As DataTable,
+                          ByVal snlist As List(Of ProductSerialNumberInherit), ByVal vouclist As List(Of VoucherInherit),
+                          ByVal dps As List(Of SalesDownPayment), ByVal installments As List(Of SalesInstallment))
+        If Not IsFromRecurring Then
+            InfoLabel.Visible = True
+            InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+            InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+            SalesNoMultiTypeTextBox.Text = obj.SalesID
+            PurchaseDateTimePicker.Value = obj.SalesDate
+            ValidateCheckBox.Checked = obj.HasValidate
+            QtyShippedColumn.Visible = True
+            QtyReturnColumn.Visible = True
+        End If
+        ' The customer goes first: choosing it sets the accounts, terms and tax, which the stored
+        ' invoice then replaces.
+        IsTaxableCheckBox.Checked = obj.IsTaxable
+        CustomerMultiColumnComboBox.SelectedValue = obj.CustomerNo
+        CustomerNameMultiTypeTextBox.Text = obj.CustomerName
+        ARAccountMultiColumnComboBox.SelectedValue = obj.ARAccountNo
+        If obj.SalesDiscountAccountNo IsNot Nothing Then SalesDiscountMultiColumnComboBox.SelectedValue = obj.SalesDiscountAccountNo
+        If obj.RealizeAccountNo IsNot Nothing Then RealizeAccountMultiColumnComboBox.SelectedValue = obj.RealizeAccountNo
+        If obj.FreightAccountNo IsNot Nothing Then FreightMultiColumnComboBox.SelectedValue = obj.FreightAccountNo
+        If obj.SalesmanNo IsNot Nothing Then SalesmanMultiColumnComboBox.SelectedValue = obj.SalesmanNo
+        TermsMultiColumnComboBox.SelectedValue = obj.TermNo
+        If obj.ShippingTypeNo IsNot Nothing Then FOBMultiColumnComboBox.SelectedValue = obj.ShippingTypeNo
+        If obj.ShipmentNo IsNot Nothing Then ShipViaMultiColumnComboBox.SelectedValue = obj.ShipmentNo
+        ShipDateDateTimePicker.Value = obj.ShipDate
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+        RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString(DecimalFormat)
+        IsUpdateQtyShippedCheckBox.Checked = obj.IsUpdateQtyShipped
+        RefMultiTypeTextBox.Text = obj.Ref
+        Ref1MultiTypeTextBox.Text = obj.Ref1
+        Ref2MultiTypeTextBox.Text = obj.Ref2
+        KodeFakturPajakMultiTypeTextBox.Text = obj.KodeFakturPajak
+        NoFakturPajakMultiTypeTextBox.Text = obj.FakturPajakNo
+        If obj.FakturPajakDate IsNot Nothing Then FakturPajakDateTimePicker.Value = obj.FakturPajakDate.Value
+        DescriptionMultiTypeTextBox.Text = obj.Description
+
+        VDataGridView1.Rows.Clear()
+        AllRowSN.Clear()
+        AllRowVoucher.Clear()
+        _SelectedPO.Clear()
+        _SelectedRI.Clear()
+        If snlist Is Nothing Then snlist = New List(Of ProductSerialNumberInherit)
+        If vouclist Is Nothing Then vouclist = New List(Of VoucherInherit)
+        ' Top-level lines are loaded each with its components straight beneath it.
+        For Each sd In details.Where(Function(d) d.ParentSalesDetailNo Is Nothing)
+            Dim parentdetail As SalesDetail = sd
+            Dim Parent As DataGridViewRow = LoadDetail(sd, True, dtcomb, snlist, vouclist, IsFromRecurring, Nothing, Nothing, Nothing, Nothing, Nothing)
+            If Parent Is Nothing Then Continue For
+            Dim pd As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & sd.ProductNo.Replace("'", "''") & "'", -1, "")
+            For Each child In details.Where(Function(d) d.ParentSalesDetailNo = parentdetail.SalesDetailNo)
+                Dim crow As DataGridViewRow = LoadDetail(child, False, dtcomb, snlist, vouclist, IsFromRecurring, Nothing, Nothing, Nothing, Nothing, Nothing)
+                If crow IsNot Nothing Then SetReadonly(crow, Parent, pd)
+            Next
+        Next
+
+        DPVDataGridView.Rows.Clear()
+        CicilanVDataGridView.Rows.Clear()
+        _SelectedDP.Clear()
+        If Not IsFromRecurring Then
+            For Each d In dps
+                Dim cdp As CustomerDownPayment = SQL.SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, d.CustomerDownPaymentNo, "")
+                If cdp Is Nothing Then Continue For
+                Dim idx As Integer = DPVDataGridView.Rows.Add()
+                UpdateDPRow(idx, cdp)
+                ' What this invoice used is still free to it when it is saved again.
+                DPVDataGridView.Rows(idx).Cells(DPLeftColumn.Index).Value = cdp.DPLeft + d.DPUsed
+                DPVDataGridView.Rows(idx).Cells(DPUsedColumn.Index).Value = d.DPUsed
+                _SelectedDP.Add(d.CustomerDownPaymentNo)
+            Next
+            JumlahCicilanMultiTypeTextBox.Text = obj.TotalInstallment.ToString
+            For Each c In installments.OrderBy(Function(x) x.No)
+                Dim idx As Integer = CicilanVDataGridView.Rows.Add()
+                With CicilanVDataGridView.Rows(idx)
+                    .Cells(NoColumn.Index).Value = c.No
+                    .Cells(DueDateColumn.Index).Value = c.DueDate
+                    .Cells(AmountColumn.Index).Value = c.Amount
+                    .Cells(MustPayColumn.Index).Value = c.MustPay
+                    .Tag = c
+                End With
+            Next
+        End If
+
+        FreightMultiTypeTextBox.Text = obj.Freight.ToString(DecimalFormat)
+        DiscountMultiTypeTextBox.Text = obj.Discount
+        If obj.IsTaxable AndAlso obj.PercentageTax IsNot Nothing Then TaxMultiTypeTextBox.Text = obj.PercentageTax.Value.ToString(DecimalFormat)
+        CalculateDP()
+        CalculateTotal()
+        CalculateRecurring()
+        SetCustomerVisibility()
+    End Sub
 End Class
