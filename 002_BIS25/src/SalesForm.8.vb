@@ -393,4 +393,305 @@ Partial Public Class SalesForm
         Return Nothing
     End Function
 
+
+    ''' <summary>
+    ''' Checks and saves the invoice with its lines, down payments and installments. IsPay first
+    ''' asks in PaidForm for the cash or bank account and the amount paid now (the amount due is
+    ''' offered). A new invoice takes a fresh number; an edited one is deleted and saved again in
+    ''' one posting. IsNext offers a new entry afterwards, IsPrint prints the saved invoice as Type.
+    ''' </summary>
+    Private Sub SaveAndPay(ByVal IsPay As Boolean, ByVal IsNext As Boolean, ByVal IsPrint As Boolean, ByVal Type As InvoiceType)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        DPVDataGridView.EndEdit()
+        CicilanVDataGridView.EndEdit()
+        If _State = StatusForm.View OrElse _State = StatusForm.None Then Exit Sub
+        If SalesNoMultiTypeTextBox.Text.Trim = "" Then
+            ShowInputSalesNoWarning()
+            SalesNoMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If CustomerMultiColumnComboBox.SelectedValue Is Nothing Then
+            ShowCustomerWarning()
+            CustomerMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+        If ARAccountMultiColumnComboBox.SelectedValue Is Nothing Then
+            ShowARAccountNoWarning()
+            ARAccountMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+        If FreightMultiTypeTextBox.Text.Trim = "" Then FreightMultiTypeTextBox.Text = "0"
+
+        Dim NewSales As New Sales
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.Sales, DbColumns.SalesID, SalesNoMultiTypeTextBox.Text) Then
+                If ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    SalesNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.Sales, DbColumns.SalesID, PrimaryColumns.StrSalesNo)
+                Else
+                    SalesNoMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            NewSales.SalesNo = SQL.GenerateNo(DbTable.Sales, DbColumns.SalesNo, PrimaryColumns.StrSalesNo, 10)
+            NewSales.CreatedBy = SQL.LoginUser.UserName
+            NewSales.CreatedOn = Now
+        Else
+            Dim curobj As Sales = SQL.SelectObject(Of Sales)(DbColumns.SalesNo, _EditedObject.SalesNo, "")
+            If curobj Is Nothing Then
+                If ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                NewSales.SalesNo = _EditedObject.SalesNo
+                NewSales.CreatedBy = SQL.LoginUser.UserName
+                NewSales.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(curobj), Sales)
+                NewSales = curobj
+            End If
+            If _EditedObject.SalesID.ToUpper <> SalesNoMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.Sales, DbColumns.SalesID, SalesNoMultiTypeTextBox.Text) Then
+                ShowIDHasBeenUsed()
+                SalesNoMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        NewSales.SalesID = SalesNoMultiTypeTextBox.Text
+        NewSales.SalesDate = PurchaseDateTimePicker.Value
+        NewSales.CustomerNo = CustomerMultiColumnComboBox.SelectedValue.ToString
+        NewSales.CustomerName = CustomerNameMultiTypeTextBox.Text
+        NewSales.ARAccountNo = ARAccountMultiColumnComboBox.SelectedValue.ToString
+        NewSales.SalesDiscountAccountNo = If(SalesDiscountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, SalesDiscountMultiColumnComboBox.SelectedValue.ToString)
+        NewSales.RealizeAccountNo = If(RealizeAccountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, RealizeAccountMultiColumnComboBox.SelectedValue.ToString)
+        NewSales.FreightAccountNo = If(FreightMultiColumnComboBox.SelectedValue Is Nothing, Nothing, FreightMultiColumnComboBox.SelectedValue.ToString)
+        NewSales.SalesmanNo = If(SalesmanMultiColumnComboBox.SelectedValue Is Nothing, Nothing, SalesmanMultiColumnComboBox.SelectedValue.ToString)
+        Dim term As Term = CType(TermsMultiColumnComboBox.SelectedItem, Term)
+        If term IsNot Nothing Then
+            NewSales.TermNo = term.TermNo
+            ' As the invoice prints it: the sales date plus the term's net days, or the sales date
+            ' for COD.
+            NewSales.DueDate = If(term.IsCOD, PurchaseDateTimePicker.Value, PurchaseDateTimePicker.Value.AddDays(term.NetDays))
+        Else
+            NewSales.DueDate = PurchaseDateTimePicker.Value
+        End If
+        NewSales.ShippingTypeNo = If(FOBMultiColumnComboBox.SelectedValue Is Nothing, Nothing, CType(FOBMultiColumnComboBox.SelectedValue, Byte?))
+        NewSales.ShipmentNo = If(ShipViaMultiColumnComboBox.SelectedValue Is Nothing, Nothing, CType(ShipViaMultiColumnComboBox.SelectedValue, Integer?))
+        NewSales.ShipDate = ShipDateDateTimePicker.Value
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then NewSales.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        NewSales.CurrencyConvertion = If(RateMultiTypeTextBox.TextToDecimal = 0, 1, RateMultiTypeTextBox.TextToDecimal)
+        NewSales.IsUpdateQtyShipped = IsUpdateQtyShippedCheckBox.Checked
+        NewSales.Ref = RefMultiTypeTextBox.Text
+        NewSales.Ref1 = Ref1MultiTypeTextBox.Text
+        NewSales.Ref2 = Ref2MultiTypeTextBox.Text
+        NewSales.KodeFakturPajak = KodeFakturPajakMultiTypeTextBox.Text
+        NewSales.FakturPajakNo = NoFakturPajakMultiTypeTextBox.Text
+        NewSales.FakturPajakDate = If(NoFakturPajakMultiTypeTextBox.Text.Trim = "", CType(Nothing, Date?), FakturPajakDateTimePicker.Value)
+        NewSales.Description = DescriptionMultiTypeTextBox.Text
+        NewSales.SubTotal = SubTotalMultiTypeTextBox.TextToDecimal
+        NewSales.Discount = DiscountMultiTypeTextBox.Text
+        NewSales.DiscountValue = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, SubTotalMultiTypeTextBox.TextToDecimal)
+        NewSales.Freight = FreightMultiTypeTextBox.TextToDecimal
+        NewSales.IsTaxable = IsTaxableCheckBox.Checked
+        If NewSales.IsTaxable AndAlso _CustomerTax IsNot Nothing Then
+            NewSales.TaxNo = _CustomerTax.TaxNo
+            NewSales.PercentageTax = TaxMultiTypeTextBox.TextToDecimal
+            NewSales.TaxValue = TaxValueMultiTypeTextBox.TextToDecimal
+        ElseIf NewSales.IsTaxable Then
+            NewSales.TaxValue = TaxValueMultiTypeTextBox.TextToDecimal
+        Else
+            NewSales.TaxNo = Nothing
+            NewSales.PercentageTax = Nothing
+            NewSales.TaxValue = Nothing
+        End If
+        NewSales.GrandTotal = GrandTotalMultiTypeTextBox.TextToDecimal
+        NewSales.DP = DPMultiTypeTextBox.TextToDecimal
+        NewSales.RecurringValue = If(RecurringValueMultiTypeTextBox.Text.Trim = "", CType(Nothing, Integer?), RecurringValueMultiTypeTextBox.TextToInteger)
+        NewSales.TotalInstallment = Math.Max(1, CicilanVDataGridView.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        If ValidateCheckBox.Visible AndAlso ValidateCheckBox.Checked <> NewSales.HasValidate Then
+            NewSales.HasValidate = ValidateCheckBox.Checked
+            NewSales.ValidateBy = SQL.LoginUser.UserName
+            NewSales.ValidateOn = Now
+        End If
+        NewSales.UpdateBy = SQL.LoginUser.UserName
+        NewSales.UpdateOn = Now
+
+        ' Parents are numbered first so their children can read the parent's detail number.
+        Dim details As New List(Of SalesDetail)
+        Dim AllSN As New List(Of ProductSerialNumberInherit)
+        Dim AllVouc As New List(Of VoucherInherit)
+        Dim AllComb As New List(Of SalesDetailCombination)
+        Dim i As Integer = 0
+        Dim rows As List(Of DataGridViewRow) = VDataGridView1.Rows.Cast(Of DataGridViewRow).ToList
+        If Not ConvertRowToObject(rows.Where(Function(r) r.Cells(ParentColumn.Index).Value Is Nothing), NewSales, details, i, AllSN, AllVouc, AllComb) Then Exit Sub
+        If Not ConvertRowToObject(rows.Where(Function(r) r.Cells(ParentColumn.Index).Value IsNot Nothing), NewSales, details, i, AllSN, AllVouc, AllComb) Then Exit Sub
+        If details.Count = 0 Then
+            ShowSalesDetailWarning()
+            Exit Sub
+        End If
+
+        Dim dps As New List(Of SalesDownPayment)
+        Dim cdps As New List(Of CustomerDownPayment)
+        For Each row As DataGridViewRow In DPVDataGridView.Rows
+            If row.IsNewRow OrElse row.Cells(DPNoColumn.Index).Value Is Nothing Then Continue For
+            Dim used As Decimal = If(row.Cells(DPUsedColumn.Index).Value Is Nothing OrElse row.Cells(DPUsedColumn.Index).Value.ToString = "", 0D, CDec(row.Cells(DPUsedColumn.Index).Value))
+            dps.Add(New SalesDownPayment With {.SalesNo = NewSales.SalesNo, .CustomerDownPaymentNo = row.Cells(DPNoColumn.Index).Value.ToString, .DPUsed = used, .DPInput = used})
+            Dim cdp As CustomerDownPayment = If(TryCast(row.Tag, CustomerDownPayment), SQL.SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, row.Cells(DPNoColumn.Index).Value.ToString, ""))
+            If cdp IsNot Nothing Then cdps.Add(cdp)
+        Next
+        Dim installments As New List(Of SalesInstallment)
+        For Each row As DataGridViewRow In CicilanVDataGridView.Rows
+            If row.IsNewRow OrElse row.Cells(NoColumn.Index).Value Is Nothing Then Continue For
+            Dim no As Integer = CInt(row.Cells(NoColumn.Index).Value)
+            installments.Add(New SalesInstallment With {.SalesInstallmentNo = NewSales.SalesNo & "-" & no.ToString("0000"), .SalesNo = NewSales.SalesNo, .No = no,
+                                                        .DueDate = CDate(row.Cells(DueDateColumn.Index).Value), .Amount = CDec(row.Cells(AmountColumn.Index).Value),
+                                                        .MustPay = CDec(row.Cells(MustPayColumn.Index).Value)})
+        Next
+
+        If IsPay Then
+            Dim pf As New PaidForm
+            pf.CategoryNameMultiTypeTextBox.Text = (NewSales.GrandTotal - NewSales.DP).ToString(DecimalFormat)
+            If pf.ShowDialog() <> DialogResult.OK Then
+                pf.Dispose()
+                Exit Sub
+            End If
+            NewSales.BankAccountNo = pf.APAccountMultiColumnComboBox.SelectedValue.ToString
+            NewSales.PaidAmount = pf.CategoryNameMultiTypeTextBox.TextToDecimal
+            NewSales.CardNo = pf.CardNoMultiTypeTextBox.Text
+            pf.Dispose()
+        End If
+
+        Dim refs As New List(Of RefProcess)
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SaveSalesWithSP(NewSales, details, AllSN, AllVouc, dps, installments, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, cdps, AllComb, refs, oldxml, True)
+        ElseIf SQL.DeleteSalesWithSP(_EditedObject, details, refs, oldxml, False) Then
+            result = SQL.SaveSalesWithSP(NewSales, details, AllSN, AllVouc, dps, installments, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, cdps, AllComb, refs, oldxml, False)
+        End If
+        If Not result Then
+            ShowSaveFailed()
+            Exit Sub
+        End If
+        If IsPrint Then Print(False, Type, Nothing, NewSales.SalesNo)
+        If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+        Else
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Turns grid rows into invoice lines, numbered on from i. A child line points at its parent's
+    ''' number, written back to the parent row when that was converted. Serials, vouchers and
+    ''' combinations are taken from the row's serial number cell.
+    ''' </summary>
+    Private Function ConvertRowToObject(ByVal rows As IEnumerable(Of DataGridViewRow), ByVal NewSales As Sales, ByVal details As List(Of SalesDetail), ByRef i As Integer,
+                                        ByVal AllSN As List(Of ProductSerialNumberInherit), ByVal AllVouc As List(Of VoucherInherit), ByVal AllComb As List(Of SalesDetailCombination)) As Boolean
+        For Each row In rows
+            If row.IsNewRow OrElse row.Cells(ProductNoColumn.Index).Value Is Nothing Then Continue For
+            If row.Cells(QtyColumn.Index).Value Is Nothing OrElse row.Cells(QtyColumn.Index).Value.ToString = "" Then
+                ShowQtyWarning()
+                Return False
+            End If
+            If CDec(row.Cells(QtyColumn.Index).Value) <= 0 Then
+                ShowQtyNegativeWarning()
+                Return False
+            End If
+            If row.Cells(PriceColumn.Index).Value Is Nothing OrElse row.Cells(PriceColumn.Index).Value.ToString = "" Then
+                ShowPriceNullWarning()
+                Return False
+            End If
+            Dim p As Product = row.Cells(ProductIDColumn.Index).Tag
+            If p IsNot Nothing AndAlso p.ProductTypeNo = 1 AndAlso row.Cells(WarehouseColumn.Index).Value Is Nothing Then
+                ShowSelectWarehouseWarning()
+                Return False
+            End If
+            Dim d As New SalesDetail
+            i += 1
+            d.SalesDetailNo = NewSales.SalesNo & "-" & i.ToString("0000")
+            row.Cells(DetailNoColumn.Index).Value = d.SalesDetailNo
+            d.SalesNo = NewSales.SalesNo
+            If row.Cells(ParentColumn.Index).Value IsNot Nothing Then
+                d.ParentSalesDetailNo = CType(row.Cells(ParentColumn.Index).Value, DataGridViewRow).Cells(DetailNoColumn.Index).Value
+            End If
+            d.ProductNo = row.Cells(ProductNoColumn.Index).Value.ToString
+            d.ProductName = If(row.Cells(ProductNameColumn.Index).Value, "").ToString
+            d.Qty = CDec(row.Cells(QtyColumn.Index).Value)
+            d.UnitName = If(row.Cells(UnitColumn.Index).Value, "").ToString
+            d.Price = CDec(row.Cells(PriceColumn.Index).Value)
+            d.Discount = If(row.Cells(DiscountColumn.Index).Value, "").ToString
+            d.DiscountValue = CellDecimal(row.Cells(DiscountValueColumn.Index).Value).GetValueOrDefault
+            d.Total = CellDecimal(row.Cells(SubTotalColumn.Index).Value).GetValueOrDefault
+            d.IsTaxable = IsTaxableCheckBox.Checked AndAlso CBool(If(row.Cells(IsTaxableColumn.Index).Value, False))
+            Dim tax As Tax = TryCast(row.Cells(TaxValueColumn.Index).Tag, Tax)
+            If d.IsTaxable AndAlso tax IsNot Nothing Then
+                d.TaxNo = tax.TaxNo
+                d.PercentageTax = tax.TaxValue
+                d.TaxValue = CellDecimal(row.Cells(TaxValueColumn.Index).Value)
+            End If
+            d.WarehouseNo = If(row.Cells(WarehouseColumn.Index).Value Is Nothing, Nothing, row.Cells(WarehouseColumn.Index).Value.ToString)
+            d.Weight = CellDecimal(row.Cells(WeightColumn.Index).Value)
+            d.Length = CellDecimal(row.Cells(LengthColumn.Index).Value)
+            d.Width = CellDecimal(row.Cells(WidthColumn.Index).Value)
+            d.Height = CellDecimal(row.Cells(HeightColumn.Index).Value)
+            d.Description = If(row.Cells(DescriptionColumn.Index).Tag, "").ToString
+            If row.Cells(TherapystNoColumn.Index).Value IsNot Nothing AndAlso row.Cells(TherapystNoColumn.Index).Value.ToString <> "" Then d.TherapystNo = CLng(row.Cells(TherapystNoColumn.Index).Value)
+            If row.Cells(MaxTicketColumn.Index).Value IsNot Nothing AndAlso row.Cells(MaxTicketColumn.Index).Value.ToString <> "" Then d.MaxTicket = CInt(row.Cells(MaxTicketColumn.Index).Value)
+            If row.Cells(RecurringValueColumn.Index).Value IsNot Nothing AndAlso row.Cells(RecurringValueColumn.Index).Value.ToString <> "" Then
+                d.RecurringValue = CInt(row.Cells(RecurringValueColumn.Index).Value)
+                d.RecurringDate = NewSales.SalesDate.AddDays(d.RecurringValue.Value)
+            End If
+            If row.Cells(PurchaseOrderNoColumn.Index).Value IsNot Nothing AndAlso row.Cells(PurchaseOrderNoColumn.Index).Value.ToString.Trim <> "" Then
+                d.SalesOrderNo = row.Cells(PurchaseOrderNoColumn.Index).Value.ToString
+                d.SalesOrderDetailNo = row.Cells(PurchaseOrderDetailNoColumn.Index).Value.ToString
+            End If
+            If row.Cells(RINoColumn.Index).Value IsNot Nothing AndAlso row.Cells(RINoColumn.Index).Value.ToString.Trim <> "" Then
+                d.DeliveryOrderNo = row.Cells(RINoColumn.Index).Value.ToString
+                d.DeliveryOrderDetailNo = row.Cells(RIDetailNoColumn.Index).Value.ToString
+            End If
+            ' A saved line keeps what has already been shipped and returned against it.
+            If TypeOf row.Tag Is SalesDetail Then
+                d.QtyShipped = CType(row.Tag, SalesDetail).QtyShipped
+                d.QtyReturn = CType(row.Tag, SalesDetail).QtyReturn
+            End If
+
+            Dim snTag As Object = row.Cells(SerialNumberColumn.Index).Tag
+            If p IsNot Nothing AndAlso (p.ProductControlTypeNo = 2 Or p.ProductControlTypeNo = 3) Then
+                If Not TypeOf snTag Is List(Of ProductSerialNumberInherit) OrElse CType(snTag, List(Of ProductSerialNumberInherit)).Count = 0 Then
+                    ShowSNCantNullWarning()
+                    Return False
+                End If
+                For Each s In CType(snTag, List(Of ProductSerialNumberInherit))
+                    AllSN.Add(New ProductSerialNumberInherit With {.DetailNo = d.SalesDetailNo, .ProductNo = s.ProductNo, .ExpiredDate = s.ExpiredDate,
+                                                                   .ProductSerialNumberID = s.ProductSerialNumberID, .ProductSerialNumberNo = s.ProductSerialNumberNo,
+                                                                   .Qty = s.Qty, .RefNo = NewSales.SalesNo})
+                Next
+            ElseIf p IsNot Nothing AndAlso p.ProductControlTypeNo = 5 Then
+                If TypeOf snTag Is List(Of VoucherInherit) Then
+                    For Each v In CType(snTag, List(Of VoucherInherit))
+                        v.DetailNo = d.SalesDetailNo
+                        AllVouc.Add(v)
+                    Next
+                End If
+            ElseIf p IsNot Nothing AndAlso p.ProductControlTypeNo = 6 Then
+                If Not TypeOf snTag Is DataTable Then
+                    ShowCombinationCantNullWarning()
+                    Return False
+                End If
+                AllComb.AddRange(From r In CType(snTag, DataTable).AsEnumerable
+                                 Select New SalesDetailCombination With {.SalesDetailNo = d.SalesDetailNo, .SalesNo = d.SalesNo,
+                                                                         .CombinationNo = r.Item(DbColumns.CombinationNo), .Qty = r.Item(DbColumns.Qty)})
+            End If
+            details.Add(d)
+        Next
+        Return True
+    End Function
+
+    Private Shared Function CellDecimal(ByVal value As Object) As Decimal?
+        If value Is Nothing OrElse value.ToString = "" Then Return Nothing
+        Return CDec(value)
+    End Function
 End Class
