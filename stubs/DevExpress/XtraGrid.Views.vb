@@ -1,4 +1,4 @@
-' Stand-in for DevExpress.XtraGrid.Views (.Base, .Grid, .Grid.ViewInfo, .BandedGrid): the views that
+' Stand-in for DevExpress.XtraGrid.Views (.Base, .Grid, .BandedGrid): the views that
 ' hold a grid's rows. A view reads its grid control's DataSource as a list, keeps the row handles
 ' (the rows left by the find filter, in sort order), the focused row, the selection and the
 ' columns, answers the callers from the real rows and raises its events when they change.
@@ -22,14 +22,10 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private _grid As GridControl
         Public Property Name As String = ""
-        Public Property Tag As Object
 
-        Public Event Click As EventHandler
         Public Event DoubleClick As EventHandler
         Public Event KeyDown As KeyEventHandler
         Public Event KeyUp As KeyEventHandler
-        Public Event KeyPress As KeyPressEventHandler
-        Public Event MouseDown As MouseEventHandler
 
         Public Property GridControl As GridControl
             Get
@@ -48,7 +44,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Friend MustOverride Sub BindToSource()
         Public MustOverride Sub RefreshData()
 
-        Public ReadOnly Property IsMainView As Boolean
+        Friend ReadOnly Property IsMainView As Boolean
             Get
                 Return _grid IsNot Nothing AndAlso _grid.MainView Is Me
             End Get
@@ -59,10 +55,6 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             BindToSource()
-        End Sub
-
-        Friend Sub RaiseClick(e As EventArgs)
-            RaiseEvent Click(Me, e)
         End Sub
 
         Friend Sub RaiseDoubleClick(e As EventArgs)
@@ -77,27 +69,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             RaiseEvent KeyUp(Me, e)
         End Sub
 
-        Friend Sub RaiseKeyPress(e As KeyPressEventArgs)
-            RaiseEvent KeyPress(Me, e)
-        End Sub
-
-        Friend Sub RaiseMouseDown(e As MouseEventArgs)
-            RaiseEvent MouseDown(Me, e)
-        End Sub
-
         Public Sub SaveLayoutToXml(path As String)
-            SaveLayoutToXml(path, Nothing)
-        End Sub
-
-        Public Sub SaveLayoutToXml(path As String, options As Utils.OptionsLayoutBase)
             LayoutToXml().Save(path)
         End Sub
 
         Public Sub SaveLayoutToStream(stream As IO.Stream)
-            SaveLayoutToStream(stream, Nothing)
-        End Sub
-
-        Public Sub SaveLayoutToStream(stream As IO.Stream, options As Utils.OptionsLayoutBase)
             LayoutToXml().Save(stream)
         End Sub
 
@@ -132,7 +108,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Private ReadOnly _selected As New HashSet(Of Object)(New SameObject)
         Private ReadOnly _unbound As New Dictionary(Of Object, Dictionary(Of GridColumn, Object))
         Private _focused As Integer = GridControl.InvalidRowHandle, _focusedColumn As GridColumn, _focusedRow As Object
-        Private _findText As String = "", _updates As Integer
+        Private _findText As String = "", _updates As Integer, _columnsChanged As Boolean = True
 
         Public ReadOnly Property Columns As GridColumnCollection
         Public Property ActiveFilterString As String = ""
@@ -142,7 +118,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Event FocusedColumnChanged As FocusedColumnChangedEventHandler
         Public Event CellValueChanged As CellValueChangedEventHandler
         Public Event CellValueChanging As CellValueChangedEventHandler
-        Public Event SelectionChanged As EventHandler
 
         Public Sub New()
             Columns = New GridColumnCollection(Me)
@@ -167,6 +142,8 @@ Namespace DevExpress.XtraGrid.Views.Base
             _unbound.Clear() : _selected.Clear()
             Dim ds = DataSource
             If ds IsNot Nothing Then
+                ' A data set without a member shows its first table.
+                If TypeOf ds Is DataSet AndAlso GridControl.DataMember = "" AndAlso CType(ds, DataSet).Tables.Count > 0 Then ds = CType(ds, DataSet).Tables(0)
                 Dim list = ListBindingHelper.GetList(ds, GridControl.DataMember)
                 If TypeOf list Is IList Then
                     _list = DirectCast(list, IList)
@@ -181,12 +158,13 @@ Namespace DevExpress.XtraGrid.Views.Base
                 If Columns.Count = 0 AndAlso AutoPopulate Then PopulateColumns()
             End If
             _focused = GridControl.InvalidRowHandle
+            _columnsChanged = True
             RefreshData()
         End Sub
 
         Private Sub SourceListChanged(sender As Object, e As ListChangedEventArgs)
             If e.ListChangedType = ListChangedType.ItemChanged AndAlso _updates = 0 Then
-                If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.CellChanged(e.NewIndex)
+                If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.CellChanged(_rows.IndexOf(e.NewIndex))
             ElseIf e.ListChangedType = ListChangedType.PropertyDescriptorAdded OrElse e.ListChangedType = ListChangedType.PropertyDescriptorDeleted Then
                 _props = ListBindingHelper.GetListItemProperties(_list)
                 RefreshData()
@@ -219,17 +197,28 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return If(p Is Nothing, Nothing, p.PropertyType)
         End Function
 
-        Public Sub BeginUpdate()
+        Friend Sub BeginUpdate()
             _updates += 1
         End Sub
 
-        Public Sub EndUpdate()
+        Friend Sub EndUpdate()
             _updates = Math.Max(0, _updates - 1)
             If _updates = 0 Then RefreshData()
         End Sub
 
+        ''' <summary>The columns changed: the control shows them again, now or at the end of the update.</summary>
         Friend Sub ColumnsChanged()
-            If _updates = 0 AndAlso GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncColumns()
+            _columnsChanged = True
+            If _updates = 0 AndAlso GridControl IsNot Nothing AndAlso IsMainView Then
+                _columnsChanged = False
+                GridControl.SyncColumns()
+            End If
+        End Sub
+
+        ''' <summary>A column's sorting or grouping changed: the rows are ordered again under new headers.</summary>
+        Friend Sub SortChanged()
+            _columnsChanged = True
+            RefreshData()
         End Sub
 
         ''' <summary>Builds the row handles again: the rows that pass the find filter, sorted by the
@@ -244,7 +233,9 @@ Namespace DevExpress.XtraGrid.Views.Base
                 For i = 0 To _list.Count - 1
                     If words.Length = 0 OrElse RowMatches(i, words, shown) Then _rows.Add(i)
                 Next
-                Dim sorted = Columns.Where(Function(c) c.SortOrder <> Data.ColumnSortOrder.None).OrderBy(Function(c) c.SortIndex).ToList()
+                ' Grouped columns sort first, so the rows of a group stand together.
+                Dim grouped = Columns.Where(Function(c) c.GroupIndex >= 0).OrderBy(Function(c) c.GroupIndex)
+                Dim sorted = grouped.Concat(Columns.Where(Function(c) c.SortOrder <> Data.ColumnSortOrder.None AndAlso c.GroupIndex < 0).OrderBy(Function(c) c.SortIndex)).ToList()
                 If sorted.Count > 0 Then
                     Dim keys = _rows.ToDictionary(Function(i) i, Function(i) sorted.Select(Function(c) ValueAt(i, c)).ToArray())
                     Dim order = _rows.ToList()
@@ -264,7 +255,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim h = If(focusedRow Is Nothing, -1, RowHandleOf(focusedRow))
             If h < 0 AndAlso _rows.Count > 0 Then h = 0
             If h < 0 Then h = GridControl.InvalidRowHandle
-            If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncColumns()
+            If GridControl IsNot Nothing AndAlso IsMainView Then
+                If _columnsChanged Then GridControl.SyncColumns() Else GridControl.SyncRows()
+                _columnsChanged = False
+            End If
             If h <> _focused OrElse GetRow(h) IsNot focusedRow Then FocusedRowHandle = h
         End Sub
 
@@ -337,7 +331,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
-        Public Function IsValidRowHandle(rowHandle As Integer) As Boolean
+        Friend Function IsValidRowHandle(rowHandle As Integer) As Boolean
             Return rowHandle >= 0 AndAlso rowHandle < _rows.Count
         End Function
 
@@ -378,7 +372,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return If(IsValidRowHandle(rowHandle), FieldValue(_list(_rows(rowHandle)), fieldName), Nothing)
         End Function
 
-        Public Function GetRowCellDisplayText(rowHandle As Integer, column As GridColumn) As String
+        Friend Function GetRowCellDisplayText(rowHandle As Integer, column As GridColumn) As String
             Return If(column Is Nothing, "", column.FormatValue(GetRowCellValue(rowHandle, column)))
         End Function
 
@@ -386,12 +380,12 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return GetRowCellValue(_focused, fieldName)
         End Function
 
-        ''' <summary>Writes a cell: the source field of a bound column (a DataRow's field directly),
-        ''' or the value kept for an unbound one; then CellValueChanged.</summary>
         Friend Sub RaiseCellValueChanging(e As CellValueChangedEventArgs)
             RaiseEvent CellValueChanging(Me, e)
         End Sub
 
+        ''' <summary>Writes a cell: the source field of a bound column (a DataRow's field directly),
+        ''' or the value kept for an unbound one; then CellValueChanged.</summary>
         Public Sub SetRowCellValue(rowHandle As Integer, column As GridColumn, value As Object)
             If column Is Nothing OrElse Not IsValidRowHandle(rowHandle) Then Return
             Dim item = _list(_rows(rowHandle))
@@ -519,7 +513,6 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Sub SelectionDone()
             If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.SyncRows()
-            RaiseEvent SelectionChanged(Me, EventArgs.Empty)
         End Sub
 
         Public MustOverride ReadOnly Property IsMultiSelect As Boolean
@@ -530,10 +523,6 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Return New GridColumnReadOnlyCollection(Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleKey).ThenBy(Function(c) Columns.IndexOf(c)).ToList())
             End Get
         End Property
-
-        Public Sub SetColumnPosition(column As GridColumn, visibleIndex As Integer)
-            column.VisibleIndex = visibleIndex
-        End Sub
 
         Public Overridable Sub BestFitColumns()
             If GridControl IsNot Nothing AndAlso IsMainView Then GridControl.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
@@ -566,7 +555,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                     New XAttribute("Name", If(c.Name, "")), New XAttribute("FieldName", If(c.FieldName, "")),
                     New XAttribute("Caption", If(c.Caption, "")), New XAttribute("VisibleIndex", c.VisibleIndex),
                     New XAttribute("Width", c.Width), New XAttribute("Fixed", c.Fixed.ToString()),
-                    New XAttribute("SortOrder", c.SortOrder.ToString()), New XAttribute("SortIndex", c.SortIndex),
+                    New XAttribute("SortOrder", c.SortOrder.ToString()), New XAttribute("SortIndex", c.SortIndex), New XAttribute("GroupIndex", c.GroupIndex),
                     New XAttribute("UnboundType", c.UnboundType.ToString()), New XAttribute("UnboundExpression", If(c.UnboundExpression, "")),
                     New XAttribute("FormatType", c.DisplayFormat.FormatType.ToString()), New XAttribute("FormatString", If(c.DisplayFormat.FormatString, ""))))
             Next
@@ -574,12 +563,15 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         ''' <summary>Puts the saved columns back by Name; saved columns that the view lacks are added,
-        ''' and columns that the layout lacks are removed.</summary>
+        ''' and columns that the layout lacks are removed. A document that is not such a layout is
+        ''' left unread, and a missing setting keeps the column's own.</summary>
         Friend Overrides Sub LayoutFromXml(doc As XDocument)
+            If doc.Root Is Nothing OrElse doc.Root.Name <> "Layout" Then Return
             Dim saved = doc.Root.Elements("Column").ToList()
+            Dim read = Function(x As XElement, name As String, [default] As String) If(CStr(x.Attribute(name)), [default])
             BeginUpdate()
             Try
-                Dim names = saved.Select(Function(x) CStr(x.Attribute("Name"))).ToList()
+                Dim names = saved.Select(Function(x) read(x, "Name", "")).ToList()
                 If RemoveOldColumnsOnRestore Then
                     For Each c In Columns.Where(Function(x) Not names.Contains(x.Name)).ToList()
                         Columns.Remove(c)
@@ -588,26 +580,27 @@ Namespace DevExpress.XtraGrid.Views.Base
                 For Each c In Columns
                     c.VisibleIndex = -1
                 Next
-                For Each x In saved.OrderBy(Function(e) CInt(e.Attribute("VisibleIndex")) < 0).ThenBy(Function(e) CInt(e.Attribute("VisibleIndex")))
-                    Dim c = Columns.ColumnByName(CStr(x.Attribute("Name")))
+                For Each x In saved.OrderBy(Function(e) CInt(read(e, "VisibleIndex", "-1")) < 0).ThenBy(Function(e) CInt(read(e, "VisibleIndex", "-1")))
+                    Dim c = Columns.ColumnByName(read(x, "Name", ""))
                     If c Is Nothing Then
                         If Not AddNewColumnsOnRestore Then Continue For
-                        c = New GridColumn With {.Name = CStr(x.Attribute("Name"))}
+                        c = New GridColumn With {.Name = read(x, "Name", "")}
                         Columns.Add(c)
                     End If
-                    c.FieldName = CStr(x.Attribute("FieldName"))
-                    c.Caption = CStr(x.Attribute("Caption"))
-                    c.Width = CInt(x.Attribute("Width"))
-                    c.Fixed = CType([Enum].Parse(GetType(FixedStyle), CStr(x.Attribute("Fixed"))), FixedStyle)
-                    c.UnboundType = CType([Enum].Parse(GetType(Data.UnboundColumnType), CStr(x.Attribute("UnboundType"))), Data.UnboundColumnType)
-                    c.UnboundExpression = CStr(x.Attribute("UnboundExpression"))
-                    c.DisplayFormat.FormatType = CType([Enum].Parse(GetType(Utils.FormatType), CStr(x.Attribute("FormatType"))), Utils.FormatType)
-                    c.DisplayFormat.FormatString = CStr(x.Attribute("FormatString"))
-                    c.SortIndex = CInt(x.Attribute("SortIndex"))
-                    c.SortOrder = CType([Enum].Parse(GetType(Data.ColumnSortOrder), CStr(x.Attribute("SortOrder"))), Data.ColumnSortOrder)
-                    If CInt(x.Attribute("VisibleIndex")) >= 0 Then c.Visible = True
+                    c.FieldName = read(x, "FieldName", c.FieldName)
+                    c.Caption = read(x, "Caption", c.Caption)
+                    c.Width = CInt(read(x, "Width", CStr(c.Width)))
+                    c.Fixed = CType([Enum].Parse(GetType(FixedStyle), read(x, "Fixed", c.Fixed.ToString())), FixedStyle)
+                    c.UnboundType = CType([Enum].Parse(GetType(Data.UnboundColumnType), read(x, "UnboundType", c.UnboundType.ToString())), Data.UnboundColumnType)
+                    c.UnboundExpression = read(x, "UnboundExpression", c.UnboundExpression)
+                    c.DisplayFormat.FormatType = CType([Enum].Parse(GetType(Utils.FormatType), read(x, "FormatType", c.DisplayFormat.FormatType.ToString())), Utils.FormatType)
+                    c.DisplayFormat.FormatString = read(x, "FormatString", c.DisplayFormat.FormatString)
+                    c.SortIndex = CInt(read(x, "SortIndex", CStr(c.SortIndex)))
+                    c.GroupIndex = CInt(read(x, "GroupIndex", CStr(c.GroupIndex)))
+                    c.SortOrder = CType([Enum].Parse(GetType(Data.ColumnSortOrder), read(x, "SortOrder", c.SortOrder.ToString())), Data.ColumnSortOrder)
+                    If CInt(read(x, "VisibleIndex", "-1")) >= 0 Then c.Visible = True
                 Next
-                _findText = If(CStr(doc.Root.Attribute("FindFilterText")), "")
+                _findText = read(doc.Root, "FindFilterText", "")
             Finally
                 EndUpdate()
             End Try
@@ -663,14 +656,11 @@ Namespace DevExpress.XtraGrid.Views.Base
     ''' <summary>A group row about to be drawn (the view makes no group rows, so none is raised).</summary>
     Public Class RowObjectCustomDrawEventArgs
         Inherits EventArgs
-        Public Property RowHandle As Integer
-        Public Property Handled As Boolean
     End Class
 
     ''' <summary>A cell of a group row about to be drawn (none is raised, as above).</summary>
     Public Class RowGroupRowCellEventArgs
         Inherits RowObjectCustomDrawEventArgs
-        Public Property Column As GridColumn
     End Class
 
     Public Class CellValueChangedEventArgs
@@ -792,10 +782,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End Get
         End Property
 
-        ''' <summary>No column groups the rows here: grouping is kept as column settings only.</summary>
+        ''' <summary>The columns that group the rows. The view shows no group rows: the rows of a group
+        ''' are sorted together.</summary>
         Public ReadOnly Property GroupCount As Integer
             Get
-                Return 0
+                Return GroupedColumns.Count
             End Get
         End Property
 
@@ -806,9 +797,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Property
 
         Public Sub ClearGrouping()
+            BeginUpdate()
             For Each c In Columns
                 c.GroupIndex = -1
             Next
+            EndUpdate()
         End Sub
 
         Public Sub ExpandAllGroups()
@@ -909,7 +902,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Inherits MouseEventArgs
         Public ReadOnly Property RowHandle As Integer
         Public ReadOnly Property Column As GridColumn
-        Public Property Handled As Boolean
 
         Public Sub New(button As MouseButtons, clicks As Integer, x As Integer, y As Integer, delta As Integer, rowHandle As Integer, column As GridColumn)
             MyBase.New(button, clicks, x, y, delta)
@@ -1041,7 +1033,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property Row As New Utils.AppearanceObject
         Public ReadOnly Property OddRow As New Utils.AppearanceObject
         Public ReadOnly Property EvenRow As New Utils.AppearanceObject
-        Public ReadOnly Property SelectedRow As New Utils.AppearanceObject
     End Class
 End Namespace
 
@@ -1056,7 +1047,7 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         Inherits BandedGridView
 
         ''' <summary>Places a column in a row of its band, at a place in that row.</summary>
-        Public Overloads Sub SetColumnPosition(column As BandedGridColumn, rowIndex As Integer, colIndex As Integer)
+        Public Sub SetColumnPosition(column As BandedGridColumn, rowIndex As Integer, colIndex As Integer)
             column.RowIndex = rowIndex : column.ColIndex = colIndex
             ColumnsChanged()
         End Sub

@@ -111,7 +111,7 @@ Namespace DevExpress.XtraGrid
             Dim v = View
             Syncing = True
             Try
-                ClearRows()
+                Rows.Clear()
                 MyBase.Columns.Clear()
                 If v IsNot Nothing Then
                     Dim gv = TryCast(v, GridView)
@@ -123,7 +123,13 @@ Namespace DevExpress.XtraGrid
                     Dim shown = v.VisibleColumns.OrderBy(Function(c) If(c.Fixed = FixedStyle.Left, 0, If(c.Fixed = FixedStyle.Right, 2, 1))).ToList()
                     For Each col In shown
                         Dim c As DataGridViewColumn
-                        If col.ColumnType Is GetType(Boolean) Then c = New DataGridViewCheckBoxColumn Else c = New DataGridViewTextBoxColumn
+                        If col.ColumnType Is GetType(Boolean) Then
+                            c = New DataGridViewCheckBoxColumn
+                        ElseIf col.ColumnType Is GetType(Byte()) OrElse GetType(Image).IsAssignableFrom(col.ColumnType) Then
+                            c = New DataGridViewImageColumn With {.ImageLayout = DataGridViewImageCellLayout.Zoom}
+                        Else
+                            c = New DataGridViewTextBoxColumn
+                        End If
                         c.HeaderText = col.GetCaption()
                         c.Name = col.Name
                         If col.Width > 0 Then c.Width = col.Width
@@ -131,7 +137,7 @@ Namespace DevExpress.XtraGrid
                         c.SortMode = DataGridViewColumnSortMode.Programmatic
                         If col.SortOrder = Data.ColumnSortOrder.Ascending Then c.HeaderCell.SortGlyphDirection = SortOrder.Ascending
                         If col.SortOrder = Data.ColumnSortOrder.Descending Then c.HeaderCell.SortGlyphDirection = SortOrder.Descending
-                                MyBase.Columns.Add(c)
+                        MyBase.Columns.Add(c)
                     Next
                     For Each c As DataGridViewColumn In MyBase.Columns
                         Dim col = TryCast(c.Tag, GridColumn)
@@ -154,13 +160,14 @@ Namespace DevExpress.XtraGrid
                 Dim count = If(v Is Nothing OrElse MyBase.Columns.Count = 0, 0, v.RowCount)
                 Dim shown = If(HasFooter, count + 1, count)
                 If RowCount <> shown Then
-                    If shown = 0 Then ClearRows() Else RowCount = shown
+                    If shown = 0 Then Rows.Clear() Else RowCount = shown
                 End If
                 If shown > count Then
                     Dim footer = Rows(count)
                     footer.ReadOnly = True
                     footer.DefaultCellStyle.BackColor = SystemColors.Control
-                    footer.DefaultCellStyle.Font = New Font(Font, FontStyle.Bold)
+                    If _footerFont Is Nothing OrElse _footerFont.FontFamily.Name <> Font.FontFamily.Name OrElse _footerFont.Size <> Font.Size Then _footerFont = New Font(Font, FontStyle.Bold)
+                    footer.DefaultCellStyle.Font = _footerFont
                 End If
                 If v IsNot Nothing AndAlso count > 0 Then
                     Dim h = v.FocusedRowHandle
@@ -178,10 +185,6 @@ Namespace DevExpress.XtraGrid
             Finally
                 Syncing = False
             End Try
-        End Sub
-
-        Private Sub ClearRows()
-            Rows.Clear()
         End Sub
 
         Private Function FirstShownColumn() As Integer
@@ -211,10 +214,27 @@ Namespace DevExpress.XtraGrid
             If TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
                 Dim value = v.GetRowCellValue(e.RowIndex, col)
                 e.Value = If(IsDBNull(value), Nothing, value)
+            ElseIf TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewImageColumn Then
+                e.Value = ToImage(v.GetRowCellValue(e.RowIndex, col))
             Else
                 e.Value = v.GetRowCellDisplayText(e.RowIndex, col)
             End If
         End Sub
+
+        ''' <summary>An image cell shows an image, or the picture that the bytes hold, else nothing
+        ''' (a blank image, which Mono's control draws as nothing).</summary>
+        Private Shared Function ToImage(value As Object) As Image
+            If TypeOf value Is Image Then Return CType(value, Image)
+            Dim bytes = TryCast(value, Byte())
+            If bytes Is Nothing OrElse bytes.Length = 0 Then Return NoImage
+            Try
+                Return Image.FromStream(New IO.MemoryStream(bytes))
+            Catch ex As ArgumentException
+                Return NoImage
+            End Try
+        End Function
+
+        Private Shared ReadOnly NoImage As New Bitmap(1, 1)
 
         Protected Overrides Sub OnCellValuePushed(e As DataGridViewCellValueEventArgs)
             MyBase.OnCellValuePushed(e)
@@ -226,7 +246,12 @@ Namespace DevExpress.XtraGrid
             If value Is Nothing OrElse (TypeOf value Is String AndAlso CStr(value) = "" AndAlso t IsNot GetType(String)) Then
                 value = DBNull.Value
             ElseIf t IsNot Nothing AndAlso t IsNot GetType(Object) AndAlso Not t.IsInstanceOfType(value) Then
-                value = Convert.ChangeType(value, If(Nullable.GetUnderlyingType(t), t))
+                ' A text that does not read as the column's type is refused and the old value stays.
+                Try
+                    value = Convert.ChangeType(value, If(Nullable.GetUnderlyingType(t), t))
+                Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                    Return
+                End Try
             End If
             v.SetRowCellValue(e.RowIndex, col, value)
         End Sub
@@ -234,9 +259,18 @@ Namespace DevExpress.XtraGrid
         ''' <summary>Typing in a cell's editor raises CellValueChanging with the text typed so far.</summary>
         Protected Overrides Sub OnEditingControlShowing(e As DataGridViewEditingControlShowingEventArgs)
             MyBase.OnEditingControlShowing(e)
-            If _editor IsNot Nothing Then RemoveHandler _editor.TextChanged, AddressOf EditorTextChanged
+            If _editor IsNot Nothing Then
+                RemoveHandler _editor.TextChanged, AddressOf EditorTextChanged
+                RemoveHandler _editor.KeyDown, AddressOf EditorKeyDown
+            End If
             _editor = e.Control
             AddHandler _editor.TextChanged, AddressOf EditorTextChanged
+            AddHandler _editor.KeyDown, AddressOf EditorKeyDown
+        End Sub
+
+        ''' <summary>Enter in a cell's editor puts the value into the row.</summary>
+        Private Sub EditorKeyDown(sender As Object, e As KeyEventArgs)
+            If e.KeyCode = Keys.Enter AndAlso IsCurrentCellInEditMode Then e.Handled = EndEdit()
         End Sub
 
         Private _editor As Control
@@ -253,12 +287,13 @@ Namespace DevExpress.XtraGrid
             End If
         End Sub
 
-        ''' <summary>A check box cell raises CellValueChanging and commits at once, as a click on it does.</summary>
-        Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)
-            MyBase.OnCurrentCellDirtyStateChanged(e)
-            If Not IsCurrentCellDirty OrElse Not TypeOf CurrentCell Is DataGridViewCheckBoxCell Then Return
+        ''' <summary>A click on a check box cell raises CellValueChanging and puts the value into the
+        ''' row at once (Mono's control tells of no change until the cell is left).</summary>
+        Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
+            MyBase.OnCellContentClick(e)
+            If CurrentCell Is Nothing OrElse Not TypeOf CurrentCell Is DataGridViewCheckBoxCell OrElse Not IsCurrentCellInEditMode Then Return
             RaiseChanging(CurrentCell.EditedFormattedValue)
-            If IsCurrentCellDirty Then CommitEdit(DataGridViewDataErrorContexts.Commit)
+            If IsCurrentCellInEditMode Then EndEdit()
         End Sub
 
         ''' <summary>Makes the shown columns editable as the view and its columns allow.</summary>
@@ -288,6 +323,7 @@ Namespace DevExpress.XtraGrid
         End Property
 
         Private ReadOnly _totals As New Dictionary(Of GridColumn, String)
+        Private _footerFont As Font
 
         Protected Overrides Sub OnCurrentCellChanged(e As EventArgs)
             MyBase.OnCurrentCellChanged(e)
@@ -296,30 +332,41 @@ Namespace DevExpress.XtraGrid
             v.FocusCell(CurrentCell.RowIndex, ColumnAt(CurrentCell.ColumnIndex))
         End Sub
 
-        ''' <summary>A mouse press on a row: Ctrl adds or removes the row, Shift selects up to it
-        ''' (multi-select), a click on the check box column checks or unchecks it; a right click
-        ''' focuses the row as a left click does.</summary>
-        Protected Overrides Sub OnCellMouseDown(e As DataGridViewCellMouseEventArgs)
+        ''' <summary>A mouse press on a row focuses it (a right press too). In multi-select, Ctrl adds
+        ''' or removes the row and Shift selects the rows from the focused one to it; a press on the
+        ''' check box column checks or unchecks the row.</summary>
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             Dim v = View
-            If v IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso e.RowIndex < v.RowCount Then
-                Dim row = e.RowIndex
-                If e.Button = MouseButtons.Left AndAlso e.ColumnIndex >= 0 AndAlso MyBase.Columns(e.ColumnIndex) Is _selectorColumn Then
-                    If v.IsRowSelected(row) Then v.UnselectRow(row) Else v.SelectRow(row)
-                ElseIf v.IsMultiSelect AndAlso Not v.KeepsSelectionOnFocus AndAlso (ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0 Then
-                    v.KeepSelectionOnNextFocus = True
-                    If (ModifierKeys And Keys.Shift) <> 0 AndAlso v.FocusedRowHandle >= 0 Then
-                        For h = Math.Min(row, v.FocusedRowHandle) To Math.Max(row, v.FocusedRowHandle)
-                            v.SelectRow(h)
-                        Next
-                    ElseIf v.IsRowSelected(row) Then
-                        v.UnselectRow(row)
-                    Else
-                        v.SelectRow(row)
-                    End If
-                End If
-                If e.Button = MouseButtons.Right Then v.FocusCell(row, ColumnAt(e.ColumnIndex))
+            Dim hit = HitTest(e.X, e.Y)
+            Dim row = hit.RowIndex
+            If v Is Nothing OrElse hit.Type <> DataGridViewHitTestType.Cell OrElse row < 0 OrElse row >= v.RowCount Then
+                MyBase.OnMouseDown(e)
+                Return
             End If
-            MyBase.OnCellMouseDown(e)
+            Dim toggle = False, range = False, anchor = v.FocusedRowHandle
+            If e.Button = MouseButtons.Left Then
+                If MyBase.Columns(hit.ColumnIndex) Is _selectorColumn Then
+                    toggle = True
+                ElseIf v.IsMultiSelect AndAlso Not v.KeepsSelectionOnFocus Then
+                    range = (ModifierKeys And Keys.Shift) <> 0 AndAlso anchor >= 0
+                    toggle = Not range AndAlso (ModifierKeys And Keys.Control) <> 0
+                    v.KeepSelectionOnNextFocus = toggle OrElse range
+                End If
+            End If
+            MyBase.OnMouseDown(e)
+            v.KeepSelectionOnNextFocus = False
+            If range Then
+                v.ClearSelection()
+                For h = Math.Min(row, anchor) To Math.Max(row, anchor)
+                    v.SelectRow(h)
+                Next
+            ElseIf toggle Then
+                If v.IsRowSelected(row) Then v.UnselectRow(row) Else v.SelectRow(row)
+            End If
+            If e.Button = MouseButtons.Right Then
+                If ColumnAt(hit.ColumnIndex) IsNot Nothing Then v.FocusedColumn = ColumnAt(hit.ColumnIndex)
+                v.FocusedRowHandle = row
+            End If
         End Sub
 
         Protected Overrides Sub OnCellMouseClick(e As DataGridViewCellMouseEventArgs)
@@ -360,30 +407,23 @@ Namespace DevExpress.XtraGrid
             If View IsNot Nothing Then View.RaiseDoubleClick(e)
         End Sub
 
-        Protected Overrides Sub OnClick(e As EventArgs)
-            MyBase.OnClick(e)
-            If View IsNot Nothing Then View.RaiseClick(e)
-        End Sub
-
-        ' The view's key handlers come first, on the focused row; a key they handle goes no further.
+        ''' <summary>The view's key handlers come first, on the focused row; a key they handle goes no
+        ''' further. Space on the check box column checks or unchecks the row.</summary>
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
-            If View IsNot Nothing Then View.RaiseKeyDown(e)
-            If Not e.Handled Then MyBase.OnKeyDown(e)
+            Dim v = View
+            If v IsNot Nothing Then v.RaiseKeyDown(e)
+            If e.Handled Then Return
+            If v IsNot Nothing AndAlso e.KeyCode = Keys.Space AndAlso CurrentCell IsNot Nothing AndAlso MyBase.Columns(CurrentCell.ColumnIndex) Is _selectorColumn Then
+                If v.IsRowSelected(CurrentCell.RowIndex) Then v.UnselectRow(CurrentCell.RowIndex) Else v.SelectRow(CurrentCell.RowIndex)
+                e.Handled = True
+                Return
+            End If
+            MyBase.OnKeyDown(e)
         End Sub
 
         Protected Overrides Sub OnKeyUp(e As KeyEventArgs)
             If View IsNot Nothing Then View.RaiseKeyUp(e)
             If Not e.Handled Then MyBase.OnKeyUp(e)
-        End Sub
-
-        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
-            If View IsNot Nothing Then View.RaiseKeyPress(e)
-            If Not e.Handled Then MyBase.OnKeyPress(e)
-        End Sub
-
-        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
-            MyBase.OnMouseDown(e)
-            If View IsNot Nothing Then View.RaiseMouseDown(e)
         End Sub
 
         Protected Overrides Sub OnColumnWidthChanged(e As DataGridViewColumnEventArgs)
@@ -424,7 +464,7 @@ Namespace DevExpress.XtraGrid
             Dim a As New Utils.AppearanceObject
             a.BackColor = e.CellStyle.BackColor : a.ForeColor = e.CellStyle.ForeColor : a.Font = e.CellStyle.Font
             a.Options.UseBackColor = False : a.Options.UseForeColor = False : a.Options.UseFont = False
-            Dim text = If(TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn, Nothing, gv.GetRowCellDisplayText(e.RowIndex, col))
+            Dim text = If(TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewTextBoxColumn, gv.GetRowCellDisplayText(e.RowIndex, col), Nothing)
             Dim args As New RowCellCustomDrawEventArgs(e.Graphics, e.CellBounds, a, e.RowIndex, col, text)
             gv.RaiseCustomDrawCell(args)
             If args.Handled Then
