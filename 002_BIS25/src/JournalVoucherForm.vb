@@ -804,4 +804,193 @@ Public Class JournalVoucherForm
         ' This also fires on Rows.Clear, so clearing the grid resets the totals.
         CalculateTotal()
     End Sub
+    ''' <summary>
+    ''' Shows a stored voucher with its lines and attached files. Save and Next follow the update right.
+    ''' </summary>
+    Private Sub LoadObject(ByVal obj As JournalVoucher)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.JournalVoucher)
+        NextButton.Enabled = SaveButton.Enabled
+        Dim no As String = obj.JournalVoucherNo.Replace("'", "''")
+        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.JournalVoucherDetail, DbColumns.JournalVoucherNo, no)
+        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.Account, DbColumns.AccountNo, DbTable.JournalVoucherDetail, DbColumns.JournalVoucherNo, no)
+        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.JournalVoucherImage, DbColumns.JournalVoucherNo, no)
+        Dim all As List(Of Object) = SQL.SelectTable(Of JournalVoucherDetail, Account, JournalVoucherImage)(str1 & str2 & str3)
+        LoadLogData(New List(Of Object) From {obj}.Concat(all).ToList)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the form from a voucher and its lines (a logged snapshot or a stored voucher). Lines
+    ''' whose account is not in the list are read from the database.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As JournalVoucher = Allobj.OfType(Of JournalVoucher).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        JournalVoucherNoMultiTypeTextBox.Text = obj.JournalVoucherID
+        TransferDateTimePicker.Value = obj.JournalDate
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        If obj.CostCenterNo.HasValue Then CostCenterNoMultiColumnComboBox.SelectedValue = obj.CostCenterNo.Value Else CostCenterNoMultiColumnComboBox.Text = ""
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+
+        Dim accounts As List(Of Account) = Allobj.OfType(Of Account).ToList
+        VDataGridView1.Rows.Clear()
+        For Each d In Allobj.OfType(Of JournalVoucherDetail).OrderBy(Function(x) x.JournalVoucherDetailNo)
+            Dim detail As JournalVoucherDetail = d
+            Dim acc As Account = accounts.FirstOrDefault(Function(a) a.AccountNo = detail.AccountNo)
+            If acc Is Nothing Then acc = SQL.SelectObject(Of Account)(DbColumns.AccountNo, detail.AccountNo, "")
+            Dim idx As Integer = VDataGridView1.Rows.Add
+            UpdateRow(idx, acc)
+            With VDataGridView1.Rows(idx)
+                .Cells(AccountNoColumn.Index).Value = detail.AccountNo
+                .Cells(DebitColumn.Index).Value = detail.Debit
+                .Cells(CreditColumn.Index).Value = detail.Credit
+                .Cells(DescriptionColumn.Index).Value = detail.Description
+                .Cells(RateColumn.Index).Value = detail.Rate
+                .Cells(ReconciledDateColumn.Index).Value = detail.ReconciledDate
+            End With
+        Next
+        CalculateTotal()
+
+        ListView1.Items.Clear()
+        ImageList1.Images.Clear()
+        _EditedImageList.Clear()
+        Dim folder As String = If(Strings.Right(MySettings.ImageFolder, 1) = "\", MySettings.ImageFolder, MySettings.ImageFolder & "\")
+        For Each img In Allobj.OfType(Of JournalVoucherImage)()
+            If img.FileName Is Nothing OrElse Not File.Exists(folder & img.FileName) Then Continue For
+            Dim fi As New FileInfo(folder & img.FileName)
+            If IsImage(fi) Then
+                ImageList1.Images.Add(fi.FullName, Image.FromFile(fi.FullName))
+                _EditedImageList.Add(ImageList1.Images(fi.FullName))
+                ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), fi.FullName).Tag = fi.FullName
+            Else
+                ListView1.Items.Add(fi.Name.Replace(fi.Extension, "")).Tag = fi.FullName
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Checks and saves the voucher: a new one takes a fresh number, an edited one is deleted and saved
+    ''' again in one posting. Attached files are copied into the image folder. IsNext offers a new
+    ''' entry afterwards, IsPrint prints the saved voucher.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If _State = StatusForm.View Or _State = StatusForm.None Then Exit Sub
+
+        If JournalVoucherNoMultiTypeTextBox.Text.Trim = "" Then
+            MessageBox.ShowJournalNoWarning()
+            JournalVoucherNoMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+
+        Dim NewJV As New JournalVoucher
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.JournalVoucher, DbColumns.JournalVoucherID, JournalVoucherNoMultiTypeTextBox.Text) Then
+                If MessageBox.ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    JournalVoucherNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.JournalVoucher, DbColumns.JournalVoucherID, PrimaryColumns.StrJournalVoucherNo)
+                Else
+                    JournalVoucherNoMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            NewJV.JournalVoucherNo = SQL.GenerateNo(DbTable.JournalVoucher, DbColumns.JournalVoucherNo, PrimaryColumns.StrJournalVoucherNo, 10)
+            NewJV.CreatedBy = SQL.LoginUser.UserName
+            NewJV.CreatedOn = Now
+        Else
+            Dim curobj As JournalVoucher = SQL.SelectObject(Of JournalVoucher)(DbColumns.JournalVoucherNo, _EditedObject.JournalVoucherNo, "")
+            If curobj Is Nothing Then
+                If MessageBox.ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                NewJV.JournalVoucherNo = _EditedObject.JournalVoucherNo
+                NewJV.CreatedBy = SQL.LoginUser.UserName
+                NewJV.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(curobj), JournalVoucher)
+                NewJV = curobj
+            End If
+            If _EditedObject.JournalVoucherID.ToUpper <> JournalVoucherNoMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.JournalVoucher, DbColumns.JournalVoucherID, JournalVoucherNoMultiTypeTextBox.Text) Then
+                MessageBox.ShowIDHasBeenUsed()
+                JournalVoucherNoMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        NewJV.JournalVoucherID = JournalVoucherNoMultiTypeTextBox.Text
+        NewJV.JournalDate = TransferDateTimePicker.Value
+        NewJV.Description = DescriptionMultiTypeTextBox.Text
+        If CostCenterNoMultiColumnComboBox.SelectedIndex <> -1 AndAlso CostCenterNoMultiColumnComboBox.SelectedValue IsNot Nothing Then
+            NewJV.CostCenterNo = CInt(CostCenterNoMultiColumnComboBox.SelectedValue)
+        Else
+            NewJV.CostCenterNo = Nothing
+        End If
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then NewJV.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        NewJV.UpdateBy = SQL.LoginUser.UserName
+        NewJV.UpdateOn = Now
+
+        ' A line needs an account; empty amounts count as zero and an empty rate as 1.
+        Dim details As New List(Of JournalVoucherDetail)
+        For Each row As DataGridViewRow In VDataGridView1.Rows
+            If row.IsNewRow Then Continue For
+            If row.Cells(AccountNoColumn.Index).Value Is Nothing OrElse row.Cells(AccountNoColumn.Index).Value.ToString.Trim = "" Then Continue For
+            Dim d As New JournalVoucherDetail
+            d.JournalVoucherDetailNo = NewJV.JournalVoucherNo & "-" & (details.Count + 1).ToString("0000")
+            d.JournalVoucherNo = NewJV.JournalVoucherNo
+            d.AccountNo = row.Cells(AccountNoColumn.Index).Value.ToString
+            d.Debit = If(IsNumeric(row.Cells(DebitColumn.Index).Value), CDec(row.Cells(DebitColumn.Index).Value), 0D)
+            d.Credit = If(IsNumeric(row.Cells(CreditColumn.Index).Value), CDec(row.Cells(CreditColumn.Index).Value), 0D)
+            d.Rate = If(IsNumeric(row.Cells(RateColumn.Index).Value) AndAlso CDec(row.Cells(RateColumn.Index).Value) <> 0, CDec(row.Cells(RateColumn.Index).Value), 1D)
+            d.Description = If(row.Cells(DescriptionColumn.Index).Value Is Nothing, "", row.Cells(DescriptionColumn.Index).Value.ToString)
+            If IsDate(row.Cells(ReconciledDateColumn.Index).Value) Then d.ReconciledDate = CDate(row.Cells(ReconciledDateColumn.Index).Value)
+            details.Add(d)
+        Next
+        If details.Count = 0 Then
+            MessageBox.ShowDataNothingWarning()
+            Exit Sub
+        End If
+        NewJV.TotalDebit = details.Sum(Function(d) d.Debit * d.Rate)
+        NewJV.TotalCredit = details.Sum(Function(d) d.Credit * d.Rate)
+        If NewJV.TotalDebit <> NewJV.TotalCredit Then
+            MessageBox.ShowUnbalanceWarning()
+            Exit Sub
+        End If
+
+        Dim images As New List(Of JournalVoucherImage)
+        For Each item As ListViewItem In ListView1.Items
+            Dim fi As New FileInfo(CStr(item.Tag))
+            Dim target As String = MySettings.ImageFolder & "\" & fi.Name
+            If CStr(item.Tag) <> target AndAlso Not File.Exists(target) AndAlso File.Exists(fi.FullName) Then File.Copy(fi.FullName, target)
+            images.Add(New JournalVoucherImage With {.JournalVoucherImageNo = NewJV.JournalVoucherNo & "-" & (images.Count + 1).ToString("0000"),
+                                                     .JournalVoucherNo = NewJV.JournalVoucherNo, .FileName = fi.Name})
+        Next
+
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SaveJournalVoucher(NewJV, details, images, oldxml, True)
+        Else
+            result = SQL.DeleteJournalVoucher(_EditedObject, oldxml, False) AndAlso SQL.SaveJournalVoucher(NewJV, details, images, oldxml, False)
+        End If
+        If Not result Then
+            MessageBox.ShowSaveFailed()
+            Exit Sub
+        End If
+
+        _EditedObject = NewJV
+        If IsPrint Then Print(False)
+        If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+            ListView1.Items.Clear()
+            ImageList1.Images.Clear()
+        Else
+            DialogResult = Windows.Forms.DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
 End Class

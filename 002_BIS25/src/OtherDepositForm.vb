@@ -47,7 +47,7 @@ Public Class OtherDepositForm
     ''' added.
     ''' </summary>
     Private Sub ClearField()
-        PaymentIDMultiTypeTextBox.Text = SQL.GenerateID(DbTable.OtherPayments, DbColumns.OtherPaymentID, PrimaryColumns.StrOtherPaymentNo)
+        PaymentIDMultiTypeTextBox.Text = SQL.GenerateID(DbTable.OtherDeposits, DbColumns.OtherDepositID, PrimaryColumns.StrOtherDepositNo)
         BankAccountNoMultiColumnComboBox.Text = ""
         RateMultiTypeTextBox.Text = "1"
         PayeeNameMultiTypeTextBox.Text = ""
@@ -625,6 +625,197 @@ Public Class OtherDepositForm
         If itm IsNot Nothing Then
             ' Opens the file with the application associated with it in the shell.
             Diagnostics.Process.Start(CStr(itm.Tag))
+        End If
+    End Sub
+    ''' <summary>
+    ''' Shows a stored deposit with its lines and attached files. Save and Next follow the update right.
+    ''' </summary>
+    Private Sub LoadObject(ByVal obj As OtherDeposit)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.OtherDeposit, ZENTAVIO.AlriVio.Query.ObjectTypes.Module)
+        NextButton.Enabled = SaveButton.Enabled
+        Dim no As String = obj.OtherDepositNo.Replace("'", "''")
+        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.OtherDepositDetails, DbColumns.OtherDepositNo, no)
+        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.Account, DbColumns.AccountNo, DbTable.OtherDepositDetails, DbColumns.OtherDepositNo, no)
+        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.OtherDepositImage, DbColumns.OtherDepositNo, no)
+        Dim all As List(Of Object) = SQL.SelectTable(Of OtherDepositDetail, Account, OtherDepositImage)(str1 & str2 & str3)
+        LoadLogData(New List(Of Object) From {obj}.Concat(all).ToList)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the form from a deposit and its lines (a logged snapshot or a stored deposit). Lines whose
+    ''' account is not in the list are read from the database.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As OtherDeposit = Allobj.OfType(Of OtherDeposit).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        PaymentIDMultiTypeTextBox.Text = obj.OtherDepositID
+        PaymentDateTimePicker.Value = obj.DepositDate
+        Dim bank As Account = SQL.SelectObject(Of Account)(DbColumns.AccountNo, obj.AccountNo, "")
+        If bank IsNot Nothing Then Binding.RebindingAccountToComboBox(bank, BankAccountNoMultiColumnComboBox, 1)
+        BankAccountNoMultiColumnComboBox.SelectedValue = obj.AccountNo
+        RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString
+        PayeeNameMultiTypeTextBox.Text = obj.ReceivedFrom
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        ChequeNoMultiTypeTextBox.Text = obj.ChequeNo
+        If obj.ChequeDate.HasValue Then ChequeDateDateTimePicker.Value = obj.ChequeDate.Value
+        IsVoidChequeCheckBox.Checked = obj.IsChequeVoid.HasValue AndAlso obj.IsChequeVoid.Value
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+
+        Dim accounts As List(Of Account) = Allobj.OfType(Of Account).ToList
+        VDataGridView1.Rows.Clear()
+        For Each d In Allobj.OfType(Of OtherDepositDetail).OrderBy(Function(x) x.OtherDepositDetailNo)
+            Dim detail As OtherDepositDetail = d
+            Dim acc As Account = accounts.FirstOrDefault(Function(a) a.AccountNo = detail.AccountNo)
+            If acc Is Nothing Then acc = SQL.SelectObject(Of Account)(DbColumns.AccountNo, detail.AccountNo, "")
+            Dim idx As Integer = VDataGridView1.Rows.Add
+            UpdateRow(idx, acc)
+            With VDataGridView1.Rows(idx)
+                .Cells(AccountNoColumn.Index).Value = detail.AccountNo
+                .Cells(PaidAmountColumn.Index).Value = detail.Amount
+                .Cells(MemoColumn.Index).Value = detail.Description
+            End With
+        Next
+        CalculateTotal()
+
+        ListView1.Items.Clear()
+        ImageList1.Images.Clear()
+        _EditedImageList.Clear()
+        Dim folder As String = If(Strings.Right(MySettings.ImageFolder, 1) = "\", MySettings.ImageFolder, MySettings.ImageFolder & "\")
+        For Each img In Allobj.OfType(Of OtherDepositImage)()
+            If img.FileName Is Nothing OrElse Not System.IO.File.Exists(folder & img.FileName) Then Continue For
+            Dim fi As New System.IO.FileInfo(folder & img.FileName)
+            If IsImage(fi) Then
+                ImageList1.Images.Add(fi.FullName, Image.FromFile(fi.FullName))
+                _EditedImageList.Add(ImageList1.Images(fi.FullName))
+                ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), fi.FullName).Tag = fi.FullName
+            Else
+                ListView1.Items.Add(fi.Name.Replace(fi.Extension, "")).Tag = fi.FullName
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Checks and saves the deposit: a new one takes a fresh number, an edited one is deleted and saved
+    ''' again in one posting. Attached files are copied into the image folder. IsNext offers a new
+    ''' entry afterwards, IsPrint prints the saved deposit.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If _State = StatusForm.View Or _State = StatusForm.None Then Exit Sub
+
+        If PaymentIDMultiTypeTextBox.Text.Trim = "" Then
+            MessageBox.ShowPaymentNoWarning()
+            PaymentIDMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If BankAccountNoMultiColumnComboBox.SelectedValue Is Nothing OrElse BankAccountNoMultiColumnComboBox.SelectedValue.ToString = "" Then
+            MessageBox.ShowCashBankWarning()
+            BankAccountNoMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim NewOD As New OtherDeposit
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.OtherDeposits, DbColumns.OtherDepositID, PaymentIDMultiTypeTextBox.Text) Then
+                If MessageBox.ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    PaymentIDMultiTypeTextBox.Text = SQL.GenerateID(DbTable.OtherDeposits, DbColumns.OtherDepositID, PrimaryColumns.StrOtherDepositNo)
+                Else
+                    PaymentIDMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            NewOD.OtherDepositNo = SQL.GenerateNo(DbTable.OtherDeposits, DbColumns.OtherDepositNo, PrimaryColumns.StrOtherDepositNo, 10)
+            NewOD.CreatedBy = SQL.LoginUser.UserName
+            NewOD.CreatedOn = Now
+        Else
+            Dim curobj As OtherDeposit = SQL.SelectObject(Of OtherDeposit)(DbColumns.OtherDepositNo, EditedObject.OtherDepositNo, "")
+            If curobj Is Nothing Then
+                If MessageBox.ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                NewOD.OtherDepositNo = EditedObject.OtherDepositNo
+                NewOD.CreatedBy = SQL.LoginUser.UserName
+                NewOD.CreatedOn = Now
+            Else
+                EditedObject = CType(IxroRel.Objects.Reflection.Clone(curobj), OtherDeposit)
+                NewOD = curobj
+            End If
+            If EditedObject.OtherDepositID.ToUpper <> PaymentIDMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.OtherDeposits, DbColumns.OtherDepositID, PaymentIDMultiTypeTextBox.Text) Then
+                MessageBox.ShowIDHasBeenUsed()
+                PaymentIDMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        NewOD.OtherDepositID = PaymentIDMultiTypeTextBox.Text
+        NewOD.DepositDate = PaymentDateTimePicker.Value
+        NewOD.AccountNo = BankAccountNoMultiColumnComboBox.SelectedValue.ToString
+        NewOD.CurrencyConvertion = If(IsNumeric(RateMultiTypeTextBox.Text) AndAlso CDec(RateMultiTypeTextBox.Text) <> 0, CDec(RateMultiTypeTextBox.Text), 1D)
+        NewOD.ReceivedFrom = PayeeNameMultiTypeTextBox.Text
+        NewOD.Description = DescriptionMultiTypeTextBox.Text
+        NewOD.ChequeNo = ChequeNoMultiTypeTextBox.Text
+        NewOD.ChequeDate = If(ChequeDateDateTimePicker.Checked, ChequeDateDateTimePicker.Value, CType(Nothing, Date?))
+        NewOD.IsChequeVoid = IsVoidChequeCheckBox.Checked
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then NewOD.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        NewOD.UpdateBy = SQL.LoginUser.UserName
+        NewOD.UpdateOn = Now
+
+        ' A line needs an account; an empty amount counts as zero.
+        Dim details As New List(Of OtherDepositDetail)
+        For Each row As DataGridViewRow In VDataGridView1.Rows
+            If row.IsNewRow Then Continue For
+            If row.Cells(AccountNoColumn.Index).Value Is Nothing OrElse row.Cells(AccountNoColumn.Index).Value.ToString.Trim = "" Then Continue For
+            Dim d As New OtherDepositDetail
+            d.OtherDepositDetailNo = NewOD.OtherDepositNo & "-" & (details.Count + 1).ToString("0000")
+            d.OtherDepositNo = NewOD.OtherDepositNo
+            d.AccountNo = row.Cells(AccountNoColumn.Index).Value.ToString
+            d.Amount = If(IsNumeric(row.Cells(PaidAmountColumn.Index).Value), CDec(row.Cells(PaidAmountColumn.Index).Value), 0D)
+            d.Description = If(row.Cells(MemoColumn.Index).Value Is Nothing, "", row.Cells(MemoColumn.Index).Value.ToString)
+            details.Add(d)
+        Next
+        If details.Count = 0 Then
+            MessageBox.ShowOrderDepositDetailWarning()
+            Exit Sub
+        End If
+        NewOD.TotalPaid = details.Sum(Function(d) d.Amount)
+
+        Dim images As New List(Of OtherDepositImage)
+        For Each item As ListViewItem In ListView1.Items
+            Dim fi As New System.IO.FileInfo(CStr(item.Tag))
+            Dim target As String = MySettings.ImageFolder & "\" & fi.Name
+            If CStr(item.Tag) <> target AndAlso Not System.IO.File.Exists(target) AndAlso fi.Exists Then System.IO.File.Copy(fi.FullName, target)
+            images.Add(New OtherDepositImage With {.OtherDepositImageNo = NewOD.OtherDepositNo & "-" & (images.Count + 1).ToString("0000"),
+                                                   .OtherDepositNo = NewOD.OtherDepositNo, .FileName = fi.Name})
+        Next
+
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SaveOtherDeposit(NewOD, details, images, oldxml, True)
+        Else
+            result = SQL.DeleteOtherDeposit(EditedObject, oldxml, False) AndAlso SQL.SaveOtherDeposit(NewOD, details, images, oldxml, False)
+        End If
+        If Not result Then
+            MessageBox.ShowSaveFailed()
+            Exit Sub
+        End If
+
+        EditedObject = NewOD
+        If IsPrint Then Print(False)
+        If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            EditedObject = Nothing
+            ClearField()
+            ListView1.Items.Clear()
+            ImageList1.Images.Clear()
+        Else
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+            Me.Close()
         End If
     End Sub
 End Class
