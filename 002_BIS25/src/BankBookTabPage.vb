@@ -437,4 +437,44 @@ Public Class BankBookTabPage : Implements TabPageInterface
     Private Sub RefreshToolStripButton_Click(sender As Object, e As EventArgs) Handles RefreshToolStripButton.Click
         RefreshData()
     End Sub
+    ''' <summary>
+    ''' Loads the chosen bank account's history, as AccountHistoryTabPage does for one account. With the
+    ''' date filter on, rows before the start date make the opening balance and only the range is
+    ''' listed; each row's Saldo is the running balance (debit adds, credit subtracts).
+    ''' </summary>
+    Public Sub RefreshData() Implements TabPageInterface.RefreshData
+        If Not GridControl1.IsHandleCreated Then Exit Sub
+        GridView1.OptionsBehavior.AutoPopulateColumns = False
+        If BankAccountNoMultiColumnComboBox.SelectedValue Is Nothing OrElse BankAccountNoMultiColumnComboBox.SelectedValue.ToString = "" Then
+            GridControl1.DataSource = Nothing
+            SetSaldoLabel(0, 0, 0, 0)
+            Exit Sub
+        End If
+        If Not IsInitializing Then SetStatusLoading()
+
+        Dim filter As String = " WHERE " & DbTable.AccountHistory & "." & DbColumns.AccountNo & "='" & Replace(BankAccountNoMultiColumnComboBox.SelectedValue.ToString, "'", "''") & "'"
+        If DateCheckBox.Checked Then filter = filter & " AND " & DbColumns.RefDate & "<='" & ToDateTimePicker.Value.ToString("yyyy-MM-dd") & "'"
+        filter = filter & " ORDER BY " & DbColumns.RefDate & " ASC"
+        Dim result As DataTable = SQL.SelectInherit(ZENTAVIO.BISType.AccountHistory, filter, False)
+
+        Dim SaldoAwal, Debit, Credit As Decimal
+        If Not result.Columns.Contains(DbColumns.Balance) Then result.Columns.Add(DbColumns.Balance, GetType(Decimal))
+        For Each row As DataRow In result.Select()
+            Dim d As Decimal = If(IsDBNull(row(DbColumns.Debit)), 0D, CDec(row(DbColumns.Debit)))
+            Dim c As Decimal = If(IsDBNull(row(DbColumns.Credit)), 0D, CDec(row(DbColumns.Credit)))
+            If DateCheckBox.Checked AndAlso CDate(row(DbColumns.RefDate)).Date < FromDateTimePicker.Value.Date Then
+                SaldoAwal += d - c
+                result.Rows.Remove(row)
+                Continue For
+            End If
+            Debit += d
+            Credit += c
+            row(DbColumns.Balance) = SaldoAwal + Debit - Credit
+        Next
+        GridControl1.DataSource = result
+        SetSaldoLabel(SaldoAwal, SaldoAwal + Debit - Credit, Debit, Credit)
+
+        QuickFilter()
+        If Not IsInitializing Then SetStatusReady()
+    End Sub
 End Class
