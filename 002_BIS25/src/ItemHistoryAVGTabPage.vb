@@ -943,4 +943,74 @@ Partial Public Class ItemHistoryAVGTabPage
     Private Sub GridControl1_MouseDoubleClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles GridControl1.MouseDoubleClick
 
     End Sub
+    ''' <summary>
+    ''' Loads the rows for the page's history type and its product, supplier, customer, warehouse, serial
+    ''' number or voucher, limited to the date range while the date filter is on. Movement histories
+    ''' come as ItemHistory lists; the others as DataTables, which RowCellDoubleClick reads through
+    ''' DataRowView. A page whose key object is not set yet shows nothing.
+    ''' </summary>
+    Public Sub RefreshData() Implements TabPageInterface.RefreshData
+        If Not Me.IsFormLoad OrElse Not Me.GridControl1.IsHandleCreated Then Exit Sub
+        If Not IsInitializing Then SetStatusLoading()
+        Me.GridView1.OptionsBehavior.AutoPopulateColumns = False
+        Dim FromDate As Date? = Nothing
+        Dim ToDate As Date? = Nothing
+        If Me.DateCheckBox.Checked Then
+            FromDate = Me.FromDateTimePicker.Value.Date
+            ToDate = Me.ToDateTimePicker.Value.Date
+        End If
+
+        Select Case Me._Types
+            Case ItemHistoryType.ItemHistoryAVG
+                If Me._Product IsNot Nothing Then Me.GridControl1.DataSource = SQL.SelectAvgHistory(Me._Product.ProductNo, FromDate, ToDate)
+            Case ItemHistoryType.WarehouseHistory
+                If Me._Warehouse IsNot Nothing Then Me.GridControl1.DataSource = SQL.SelectWarehouseHistory(Me._Warehouse.WarehouseNo.ToString, FromDate, ToDate)
+            Case ItemHistoryType.ItemHistoryPurchase, ItemHistoryType.UnReceivedItems
+                If Me._Product IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.PurchaseDetailInherit, DbTable.PurchaseDetail & "." & DbColumns.ProductNo, Me._Product.ProductNo, DbColumns.PurchaseDate, FromDate, ToDate, Me._Types = ItemHistoryType.UnReceivedItems)
+            Case ItemHistoryType.ItemHistoryPurchaseBySupplier
+                If Me._Supplier IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.PurchaseDetailInherit, DbTable.Purchase & "." & DbColumns.SupplierNo, Me._Supplier.SupplierNo, DbColumns.PurchaseDate, FromDate, ToDate, False)
+            Case ItemHistoryType.ItemHistorySales, ItemHistoryType.UnshippingItems
+                If Me._Product IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.SalesDetailInherit, DbTable.SalesDetail & "." & DbColumns.ProductNo, Me._Product.ProductNo, DbColumns.SalesDate, FromDate, ToDate, Me._Types = ItemHistoryType.UnshippingItems)
+            Case ItemHistoryType.ItemHistorySalesByCustomer
+                If Me._Customer IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.SalesDetailInherit, DbTable.Sales & "." & DbColumns.CustomerNo, Me._Customer.CustomerNo, DbColumns.SalesDate, FromDate, ToDate, False)
+            Case ItemHistoryType.ItemHistoryPembayaranByCustomer
+                If Me._Customer IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.CustomerPaymentDetailInehrit, DbTable.CustomerPayment & "." & DbColumns.CustomerNo, Me._Customer.CustomerNo, DbColumns.CustomerPaymentDate, FromDate, ToDate, False)
+            Case ItemHistoryType.ItemHistoryPembayaranBySupplier
+                If Me._Supplier IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.SupplierPaymentDetailInehrit, DbTable.SupplierPayment & "." & DbColumns.SupplierNo, Me._Supplier.SupplierNo, DbColumns.SupplierPaymentDate, FromDate, ToDate, False)
+            Case ItemHistoryType.SNHistoryPurchase
+                If Me._SN IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.PurchaseSNView, DbColumns.ProductSerialNumberNo, Me._SN.ProductSerialNumberNo, DbColumns.PurchaseDate, FromDate, ToDate, False)
+            Case ItemHistoryType.SNHistorySales
+                If Me._SN IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.SalesSNView, DbColumns.ProductSerialNumberNo, Me._SN.ProductSerialNumberNo, DbColumns.SalesDate, FromDate, ToDate, False)
+            Case ItemHistoryType.SNHistoryPurchaseReturn
+                If Me._SN IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.PurchaseReturnSNView, DbColumns.ProductSerialNumberNo, Me._SN.ProductSerialNumberNo, DbColumns.PurchaseReturnDate, FromDate, ToDate, False)
+            Case ItemHistoryType.SNHistorySalesReturn
+                If Me._SN IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.SalesReturnSNView, DbColumns.ProductSerialNumberNo, Me._SN.ProductSerialNumberNo, DbColumns.SalesReturnDate, FromDate, ToDate, False)
+            Case ItemHistoryType.SNHistoryAdjustment
+                If Me._SN IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.AdjustmentSNView, DbColumns.ProductSerialNumberNo, Me._SN.ProductSerialNumberNo, DbColumns.AdjustmentDate, FromDate, ToDate, False)
+            Case ItemHistoryType.SNHistoryWarehouseTransfer
+                If Me._SN IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.WarehouseTransferSNView, DbColumns.ProductSerialNumberNo, Me._SN.ProductSerialNumberNo, DbColumns.WarehouseTransferDate, FromDate, ToDate, False)
+            Case ItemHistoryType.SNHistory
+                If Me._SN IsNot Nothing Then Me.GridControl1.DataSource = SQL.SelectTable(Of SNHistory)(DbColumns.ProductSerialNumberNo & "='" & Replace(Me._SN.ProductSerialNumberNo, "'", "''") & "'" & DateRange(DbColumns.RefDate, FromDate, ToDate), -1, "")
+            Case ItemHistoryType.VoucherHistory
+                If Me._Vouchers IsNot Nothing Then Me.GridControl1.DataSource = SQL.SelectTable(Of VoucherHistory)(DbColumns.VoucherNo & "='" & Me._Vouchers.VoucherNo.ToString & "'" & DateRange(DbColumns.RefDate, FromDate, ToDate), -1, "")
+        End Select
+
+        Me.QuickFilter()
+        If Not IsInitializing Then SetStatusReady()
+    End Sub
+
+    ''' <summary>
+    ''' Rows of one inherit query whose key column holds Value, inside the date range when one is given.
+    ''' OnlyLeft keeps the lines with a quantity still left (not yet received or shipped).
+    ''' </summary>
+    Private Function SelectHistory(ID As Query.EnumSelectInheritType, KeyColumn As String, Value As Object, DateColumn As String, FromDate As Date?, ToDate As Date?, OnlyLeft As Boolean) As DataTable
+        Dim where As String = " WHERE " & KeyColumn & "='" & Replace(Value.ToString, "'", "''") & "'" & DateRange(DateColumn, FromDate, ToDate)
+        If OnlyLeft Then where = where & " AND " & DbColumns.QtyLeft & ">0"
+        Return SQL.SelectInherit(ID, where & " ORDER BY " & DateColumn, False)
+    End Function
+
+    Private Function DateRange(DateColumn As String, FromDate As Date?, ToDate As Date?) As String
+        If Not FromDate.HasValue Then Return ""
+        Return " AND " & DateColumn & ">='" & FromDate.Value.ToString("yyyy-MM-dd") & "' AND " & DateColumn & "<'" & ToDate.Value.AddDays(1).ToString("yyyy-MM-dd") & "'"
+    End Function
 End Class
