@@ -454,4 +454,133 @@ Partial Public Class ProductionForm
         Me.Save(False, True)
     End Sub
 
+    ''' <summary>
+    ''' Shows a stored production run with its materials, results, expenses, other accounts, serial
+    ''' numbers and combinations. Save and Next follow the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As Production)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Production)
+        NextButton.Enabled = SaveButton.Enabled
+        Dim no As String = obj.ProductionNo.Replace("'", "''")
+        Dim where As String = DbColumns.ProductionNo & "='" & no & "'"
+        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionDetail, where)
+        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionResult, where)
+        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionExpense, where)
+        Dim str4 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionResultAccounts, where)
+        Dim str5 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionDetailCombination, where)
+        Dim str6 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionResultCombination, where)
+        Dim all As List(Of Object) = SQL.SelectTable(Of ProductionDetail, ProductionResult, ProductionExpense, ProductionResultAccount, ProductionDetailCombination, ProductionResultCombination)(str1 & str2 & str3 & str4 & str5 & str6)
+        all.Insert(0, obj)
+        LoadProduction(all, SQL.SelectSerialNumberByProductionNo(obj.ProductionNo), SQL.SelectSerialNumberByProductionResultsNo(obj.ProductionNo))
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot; its serial-number rows are matched to the lines by
+    ''' their detail and result numbers.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim details As List(Of ProductionDetail) = Allobj.OfType(Of ProductionDetail).ToList
+        Dim results As List(Of ProductionResult) = Allobj.OfType(Of ProductionResult).ToList
+        Dim snDetail As New List(Of ProductSerialNumberInherit)
+        Dim snResult As New List(Of ProductSerialNumberInherit)
+        For Each sn In Allobj.OfType(Of ProductSerialNumberInherit)()
+            If results.Exists(Function(r) r.ProductionResultNo = sn.DetailNo) Then snResult.Add(sn) Else snDetail.Add(sn)
+        Next
+        LoadProduction(Allobj, snDetail, snResult)
+    End Sub
+
+    Private Sub LoadProduction(ByVal Allobj As List(Of Object), ByVal snDetail As List(Of ProductSerialNumberInherit), ByVal snResult As List(Of ProductSerialNumberInherit))
+        Dim obj As Production = Allobj.OfType(Of Production).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        If snDetail Is Nothing Then snDetail = New List(Of ProductSerialNumberInherit)
+        If snResult Is Nothing Then snResult = New List(Of ProductSerialNumberInherit)
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        ProductionNoMultiTypeTextBox.Text = obj.ProductionID
+        ProductionDateTimePicker.Value = obj.ProductionDate
+        If obj.FinishDate.HasValue Then FinishedDateTimePicker.Value = obj.FinishDate.Value
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+        If obj.ProductionTypeNo.HasValue Then ProductionTypeMultiColumnComboBox.SelectedValue = obj.ProductionTypeNo.Value Else ProductionTypeMultiColumnComboBox.SelectedIndex = -1
+
+        VDataGridView1.Rows.Clear()
+        For Each d In Allobj.OfType(Of ProductionDetail).OrderBy(Function(x) x.ProductionDetailNo)
+            Dim detail As ProductionDetail = d
+            Dim idx As Integer = VDataGridView1.Rows.Add()
+            UpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, detail.ProductNo, ""), Nothing)
+            Dim combos As DataTable = CombinationTable((From c In Allobj.OfType(Of ProductionDetailCombination)() Where c.ProductionDetailNo = detail.ProductionDetailNo
+                                                        Select New Object() {c.ProductComponentNo, c.ProductSerialNumberNo, c.Qty}).ToList)
+            LoadLine(VDataGridView1.Rows(idx), detail.ProductionDetailNo, detail.BillOfMaterialNo, detail.WorkOrderDetailNo, detail.Qty, detail.Weight, detail.WarehouseNo, detail.UnitName, detail.ProductName, detail.Description,
+                     snDetail.Where(Function(sn) sn.DetailNo = detail.ProductionDetailNo).ToList, combos,
+                     DetailNoColumn, BOMNoColumn, WODetailNoColumn, QtyColumn, WeightColumn, WarehouseColumn, UnitColumn, ProductNameColumn, DescriptionColumn, ProductIDColumn, SerialNumberColumn)
+        Next
+        VDataGridView3.Rows.Clear()
+        For Each r In Allobj.OfType(Of ProductionResult).OrderBy(Function(x) x.ProductionResultNo)
+            Dim result As ProductionResult = r
+            Dim idx As Integer = VDataGridView3.Rows.Add()
+            ResultUpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, result.ProductNo, ""), Nothing)
+            Dim combos As DataTable = CombinationTable((From c In Allobj.OfType(Of ProductionResultCombination)() Where c.ProductionResultNo = result.ProductionResultNo
+                                                        Select New Object() {c.ProductComponentNo, c.ProductSerialNumberNo, c.Qty}).ToList)
+            LoadLine(VDataGridView3.Rows(idx), result.ProductionResultNo, result.BillOfMaterialNo, result.WorkOrderDetailNo, result.Qty, result.Weight, result.WarehouseNo, result.UnitName, result.ProductName, result.Description,
+                     snResult.Where(Function(sn) sn.DetailNo = result.ProductionResultNo).ToList, combos,
+                     DetailNoColumn1, BOMNoColumn1, WODetailNoColumn1, QtyColumn1, WeightColumn1, WarehouseNoColumn1, UnitColumn1, ProductNameColumn1, DescriptionColumn1, ProductIDColumn1, SerialNumberColumn1)
+        Next
+        AllRowSN = snDetail
+        AllROwSN2 = snResult
+
+        ExpenseVDataGridView.Rows.Clear()
+        For Each ex In Allobj.OfType(Of ProductionExpense)()
+            Dim idx As Integer = ExpenseVDataGridView.Rows.Add()
+            UpdateExpenseRow(idx, SQL.SelectObject(Of Account)(DbColumns.AccountNo, ex.AccountNo, ""))
+            ExpenseVDataGridView.Rows(idx).Cells(ExpenseAmountColumn.Index).Value = ex.Amount
+            ExpenseVDataGridView.Rows(idx).Cells(IsApplyToItemColumn.Index).Value = ex.IsApplyToItem
+        Next
+        CalculateExpense()
+        VDataGridView2.Rows.Clear()
+        For Each acc In Allobj.OfType(Of ProductionResultAccount)()
+            Dim idx As Integer = VDataGridView2.Rows.Add()
+            UpdateOtherAccountRow(idx, SQL.SelectObject(Of Account)(DbColumns.AccountNo, acc.AccountNo, ""))
+            VDataGridView2.Rows(idx).Cells(VDataGridViewMultiTypeTextBoxColumn1.Index).Value = acc.Amount
+        Next
+        CalculateNonExpense()
+    End Sub
+
+    ''' <summary>
+    ''' A combination line's components in the table CombinationForms edits and Save reads back.
+    ''' </summary>
+    Private Function CombinationTable(ByVal rows As List(Of Object())) As DataTable
+        If rows.Count = 0 Then Return Nothing
+        Dim dt As New DataTable
+        dt.Columns.Add(PrimaryColumns.StrProductComponentNo, GetType(Integer))
+        dt.Columns.Add(DbColumns.ProductSerialNumberNo, GetType(String))
+        dt.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each r In rows
+            dt.Rows.Add(r)
+        Next
+        Return dt
+    End Function
+
+    Private Sub LoadLine(row As DataGridViewRow, detailNo As String, bomNo As String, woDetailNo As String, qty As Decimal, weight As Decimal?, warehouseNo As Object, unitName As String,
+                         productName As String, description As String, snlist As List(Of ProductSerialNumberInherit), combos As DataTable,
+                         detailCol As DataGridViewColumn, bomCol As DataGridViewColumn, woCol As DataGridViewColumn, qtyCol As DataGridViewColumn, weightCol As DataGridViewColumn,
+                         warehouseCol As DataGridViewColumn, unitCol As DataGridViewColumn, nameCol As DataGridViewColumn, descCol As DataGridViewColumn, idCol As DataGridViewColumn, snCol As DataGridViewColumn)
+        row.Cells(detailCol.Index).Value = detailNo
+        row.Cells(bomCol.Index).Value = bomNo
+        row.Cells(woCol.Index).Value = woDetailNo
+        row.Cells(qtyCol.Index).Value = qty
+        If weight.HasValue Then row.Cells(weightCol.Index).Value = weight.Value
+        row.Cells(warehouseCol.Index).Value = warehouseNo
+        If unitName IsNot Nothing AndAlso unitName.Trim <> "" Then row.Cells(unitCol.Index).Value = unitName
+        row.Cells(nameCol.Index).Value = productName
+        row.Cells(descCol.Index).Value = description
+        Dim p As Product = TryCast(row.Cells(idCol.Index).Tag, Product)
+        If p Is Nothing Then Exit Sub
+        If p.ProductControlTypeNo = 6 Then
+            row.Cells(snCol.Index).Tag = combos
+        ElseIf p.ProductControlTypeNo <> 1 Then
+            row.Cells(snCol.Index).Tag = snlist
+        End If
+    End Sub
 End Class
