@@ -485,4 +485,94 @@ Partial Public Class PurchaseReturnForm
     End Sub
 
 
+    ''' <summary>
+    ''' Shows a stored purchase return with its lines, serial numbers and combinations. Save and Next
+    ''' follow the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As PurchaseReturn)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.PurchaseReturn, ObjectTypes.Report)
+        NextButton.Enabled = SaveButton.Enabled
+        Dim where As String = DbColumns.PurchaseReturnNo & "='" & obj.PurchaseReturnNo.Replace("'", "''") & "'"
+        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseReturnDetail, where)
+        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseReturnDetailCombination, where)
+        Dim all As List(Of Object) = SQL.SelectTable(Of PurchaseReturnDetail, PurchaseReturnDetailCombination)(str1 & str2)
+        all.Insert(0, obj)
+        LoadPurchaseReturn(all, SQL.SelectSerialNumberByPRNo(obj.PurchaseReturnNo))
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot; its serial rows become the lines' serial lists.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of PurchaseReturnSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.PurchaseReturnDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = p.PurchaseReturnNo,
+                                                                                                        .Qty = p.Qty}).ToList
+        LoadPurchaseReturn(Allobj, snlist)
+    End Sub
+
+    Private Sub LoadPurchaseReturn(ByVal Allobj As List(Of Object), ByVal snlist As List(Of ProductSerialNumberInherit))
+        Dim obj As PurchaseReturn = Allobj.OfType(Of PurchaseReturn).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        If snlist Is Nothing Then snlist = New List(Of ProductSerialNumberInherit)
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        AdjustmentNoMultiTypeTextBox.Text = obj.PurchaseReturnID
+        TransferDateTimePicker.Value = obj.PurchaseReturnDate
+        SupplierMultiColumnComboBox.SelectedValue = obj.SupplierNo
+        APAccountMultiColumnComboBox.SelectedValue = obj.APAccountNo
+        RealizeAccountMultiColumnComboBox.SelectedValue = obj.RealizeAccountNo
+        RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString
+        IsTaxableCheckBox.Checked = obj.IsTaxable
+        If obj.PercentageTax.HasValue Then TaxMultiTypeTextBox.Text = obj.PercentageTax.Value.ToString
+        CheckBox1.Checked = obj.IsPending
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        ValidateCheckBox.Checked = obj.HasValidate
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+
+        Dim combos As List(Of PurchaseReturnDetailCombination) = Allobj.OfType(Of PurchaseReturnDetailCombination).ToList
+        VDataGridView1.Rows.Clear()
+        For Each d In Allobj.OfType(Of PurchaseReturnDetail).OrderBy(Function(x) x.PurchaseReturnDetailNo)
+            Dim detail As PurchaseReturnDetail = d
+            Dim idx As Integer = VDataGridView1.Rows.Add()
+            UpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, detail.ProductNo, ""), Nothing, Nothing, Nothing)
+            With VDataGridView1.Rows(idx)
+                .Cells(QtyColumn.Index).Value = detail.Qty
+                .Cells(PriceColumn.Index).Value = detail.Price
+                .Cells(SubTotalColumn.Index).Value = detail.Total
+                .Cells(WarehouseColumn.Index).Value = detail.WarehouseNo
+                If detail.UnitName IsNot Nothing AndAlso detail.UnitName.Trim <> "" Then .Cells(UnitColumn.Index).Value = detail.UnitName
+                .Cells(ProductNameColumn.Index).Value = detail.ProductName
+                .Cells(IsTaxableColumn.Index).Value = detail.IsTaxable
+                .Cells(IsClosedColumn.Index).Value = detail.IsClosed
+                .Cells(DescriptionColumn.Index).Tag = detail.Description
+                .Cells(PurchaseNoColumn.Index).Value = detail.PurchaseNo
+                .Cells(PurchaseDetailNoColumn.Index).Value = detail.PurchaseDetailNo
+                .Cells(RINoColumn.Index).Value = detail.ReceiptNo
+                .Cells(RIDetailNoColumn.Index).Value = detail.ReceiptDetailNo
+                Dim p As Product = TryCast(.Cells(ProductIDColumn.Index).Tag, Product)
+                If p Is Nothing Then Continue For
+                If p.ProductControlTypeNo = Product.ProductControlType.Combination Then
+                    Dim lines = combos.Where(Function(c) c.PurchaseReturnDetailNo = detail.PurchaseReturnDetailNo).ToList
+                    If lines.Count > 0 Then
+                        Dim dt As New DataTable
+                        For Each col In {"ProductNo", "CombinationNo", "SerialID", "SerialNumber", "Price", "Description"}
+                            dt.Columns.Add(col, GetType(Object))
+                        Next
+                        For Each c In lines
+                            dt.Rows.Add(c.ProductNo, c.CombinationNo, c.SerialID, c.SerialNumber, c.Price, c.Description)
+                        Next
+                        .Cells(SerialNumberColumn.Index).Tag = dt
+                    End If
+                ElseIf p.ProductControlTypeNo <> 1 Then
+                    .Cells(SerialNumberColumn.Index).Tag = snlist.Where(Function(sn) sn.DetailNo = detail.PurchaseReturnDetailNo).ToList
+                End If
+            End With
+            CalculateRow(idx)
+        Next
+        CalculateTotal()
+    End Sub
 End Class
