@@ -550,4 +550,62 @@ Tra:
         Next
     End Sub
 
+    ''' <summary>
+    ''' Shows a stored work order with its result lines; each line carries its materials and costs,
+    ''' which LoadRecord shows for the selected line. Save and Next follow the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As WorkOrder)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.WorkOrder)
+        NextButton.Enabled = SaveButton.Enabled
+        Dim where As String = DbColumns.WorkOrderNo & "='" & obj.WorkOrderNo.Replace("'", "''") & "'"
+        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.WorkOrderDetail, where)
+        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.WorkOrderMaterial, where)
+        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.WorkOrderCost, where)
+        Dim all As List(Of Object) = SQL.SelectTable(Of WorkOrderDetail, WorkOrderMaterial, WorkOrderCost)(str1 & str2 & str3)
+        all.Insert(0, obj)
+        LoadLogData(all)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the form from a work order and its details, materials and costs (a logged snapshot or a
+    ''' stored order). Nothing is shown if the list holds no WorkOrder.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As WorkOrder = Allobj.OfType(Of WorkOrder).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        WorkOrderNoMultiTypeTextBox.Text = obj.WorkOrderID
+        WorkOrderTitleMultiTypeTextBox.Text = obj.WorkOrderTitle
+        StartDateTimePicker.Value = obj.StartDate
+        ExpectedDateTimePicker.Value = obj.ExpectedDate
+        PersonInChargeMultiTypeTextBox.Text = obj.PersonInCharge
+        If obj.ProductionDepartmentNo.HasValue Then ProductionDepartmentMultiColumnComboBox.SelectedValue = obj.ProductionDepartmentNo.Value Else ProductionDepartmentMultiColumnComboBox.SelectedIndex = -1
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+
+        Dim materials As List(Of WorkOrderMaterial) = Allobj.OfType(Of WorkOrderMaterial).ToList
+        Dim costs As List(Of WorkOrderCost) = Allobj.OfType(Of WorkOrderCost).ToList
+        ResultVDataGridView.Rows.Clear()
+        For Each d In Allobj.OfType(Of WorkOrderDetail).OrderBy(Function(x) x.WorkOrderDetailNo)
+            Dim detail As WorkOrderDetail = d
+            Dim idx As Integer = ResultVDataGridView.Rows.Add()
+            UpdateRowResult(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, detail.ProductNo, ""), False, False, Nothing, Nothing, Nothing, Nothing, Nothing)
+            With ResultVDataGridView.Rows(idx)
+                .Cells(WorkOrderDetailColumn.Index).Value = detail.WorkOrderDetailNo
+                .Cells(WorkOrderTitleColumn.Index).Value = detail.WorkOrderDetailTitle
+                .Cells(WoDetQtyColumn.Index).Value = detail.Qty
+                If detail.UnitName IsNot Nothing AndAlso detail.UnitName.Trim <> "" Then .Cells(WoDetUnitColumn.Index).Value = detail.UnitName
+                .Cells(WoDetWarehouseNoColumn.Index).Value = detail.WarehouseNo
+                .Cells(WoDetIsClosedColumn.Index).Value = detail.IsClosed
+                .Cells(WoDetTotalCostColumnST.Index).Value = detail.TotalCost
+                .Cells(MaterialListColumn.Index).Value = materials.Where(Function(m) m.WorkOrderDetailNo = detail.WorkOrderDetailNo).ToList
+                .Cells(CostListColumn.Index).Value = costs.Where(Function(c) c.WorkOrderDetailNo = detail.WorkOrderDetailNo).ToList
+            End With
+        Next
+        If ResultVDataGridView.Rows.Count > 0 AndAlso Not ResultVDataGridView.Rows(0).IsNewRow Then
+            LoadRecord(ResultVDataGridView.Rows(0), Nothing, Nothing, Nothing)
+        End If
+    End Sub
 End Class
