@@ -563,4 +563,25 @@ Partial Public Class BISGlobalFunction
 
 #End Region
 
+    ''' <summary>
+    ''' Reads back the extra-column editors a form builds in its panel (each named OrderNo &amp; ValueBox)
+    ''' as the values to store for one record. Empty editors and unchecked dates store nothing.
+    ''' </summary>
+    Public Shared Function GetColumnReferencesValues(ByVal Panel As Control, ByVal SourceNo As Integer, ByVal RefNo As String) As List(Of ZENTAVIO.ColumnReferencesValue)
+        Dim values As New List(Of ZENTAVIO.ColumnReferencesValue)
+        For Each ctl As Control In Panel.Controls
+            If Not ctl.Name.EndsWith(GlobalModule.ValueBox) Then Continue For
+            Dim value As String
+            If TypeOf ctl Is DateTimePicker Then
+                Dim dtp As DateTimePicker = CType(ctl, DateTimePicker)
+                value = If(dtp.Checked, dtp.Value.Date.ToString, "")
+            Else
+                value = ctl.Text
+            End If
+            If value Is Nothing OrElse value.Trim = "" Then Continue For
+            values.Add(New ZENTAVIO.ColumnReferencesValue With {.SourceNo = CByte(SourceNo), .RefNo = RefNo, .Value = value,
+                                                                 .OrderNo = CInt(ctl.Name.Substring(0, ctl.Name.Length - GlobalModule.ValueBox.Length))})
+        Next
+        Return values
+    End Function
 End Class

@@ -451,4 +451,150 @@ Partial Public Class SupplierForm
         End If
 
     End Sub
+    ''' <summary>
+    ''' Checks and saves the supplier with its bank accounts, extra column values and picture. A new
+    ''' supplier takes a fresh number; an edited one is deleted and saved again in one posting. IsNext
+    ''' offers a new entry afterwards.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean)
+        VDataGridView1.EndEdit()
+        If _State = StatusForm.View Or _State = StatusForm.None Then Exit Sub
+        If SupplierIDMultiTypeTextBox.Text.Trim = "" Then
+            MessageBox.ShowSupplierIDWarning()
+            SupplierIDMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If SupplierNameMultiTypeTextBox.Text.Trim = "" Then
+            MessageBox.ShowSupplierNameWarning()
+            SupplierNameMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If SupplierTypeIDMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowSupplierTypeWarning()
+            SupplierTypeIDMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+        If CurrencyMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowCurrencyWarning()
+            CurrencyMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+        If TermsNoMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowTermWarning()
+            TermsNoMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim obj As New Supplier
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.Supplier, DbColumns.SupplierID, SupplierIDMultiTypeTextBox.Text) Then
+                If MessageBox.ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    SupplierIDMultiTypeTextBox.Text = SQL.GenerateID(DbTable.Supplier, DbColumns.SupplierID, PrimaryColumns.StrNoSupplier)
+                Else
+                    SupplierIDMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            obj.SupplierNo = SQL.GenerateNo(DbTable.Supplier, DbColumns.SupplierNo, PrimaryColumns.StrNoSupplier, 10)
+            obj.CreatedBy = SQL.LoginUser.UserName
+            obj.CreatedOn = Now
+        Else
+            Dim cur As Supplier = SQL.SelectObject(Of Supplier)(DbColumns.SupplierNo, _EditedObject.SupplierNo, "")
+            If cur Is Nothing Then
+                If MessageBox.ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                obj.SupplierNo = _EditedObject.SupplierNo
+                obj.CreatedBy = SQL.LoginUser.UserName
+                obj.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(cur), Supplier)
+                obj = cur
+            End If
+            If _EditedObject.SupplierID.ToUpper <> SupplierIDMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.Supplier, DbColumns.SupplierID, SupplierIDMultiTypeTextBox.Text) Then
+                MessageBox.ShowIDHasBeenUsed()
+                SupplierIDMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        obj.SupplierID = SupplierIDMultiTypeTextBox.Text
+        obj.SupplierName = SupplierNameMultiTypeTextBox.Text
+        obj.SupplierTypeNo = CInt(SupplierTypeIDMultiColumnComboBox.SelectedValue)
+        obj.CompanyName = CompanyNameMultiTypeTextBox.Text
+        obj.Address = AddressMultiTypeTextBox.Text
+        obj.IsSuspended = IsSuspendCheckBox.Checked
+        obj.BirthDate = If(BirthDateTimePicker.Checked, BirthDateTimePicker.Value.Date, CType(Nothing, Date?))
+        obj.DPAccountNo = If(DPAccountNoMultiColumnComboBox.SelectedValue Is Nothing, Nothing, DPAccountNoMultiColumnComboBox.SelectedValue.ToString)
+        obj.PurchaseAccountNo = If(PurchaseAccountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, PurchaseAccountMultiColumnComboBox.SelectedValue.ToString)
+        obj.PurchaseReturnAccountNo = If(PurchaseReturnAccountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, PurchaseReturnAccountMultiColumnComboBox.SelectedValue.ToString)
+        obj.ForeignExchangeAccountNo = If(ForeignExchangeAccountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, ForeignExchangeAccountMultiColumnComboBox.SelectedValue.ToString)
+        obj.PurchaseDiscountAccountNo = If(PurchaseDiscountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, PurchaseDiscountMultiColumnComboBox.SelectedValue.ToString)
+        obj.Phone = PhoneMultiTypeTextBox.Text
+        obj.HP = HPMultiTypeTextBox.Text
+        obj.HP2 = HP2MultiTypeTextBox.Text
+        obj.HP3 = HP3MultiTypeTextBox.Text
+        obj.Fax = FaxMultiTypeTextBox.Text
+        obj.TKP = TKPMultiTypeTextBox.Text
+        obj.TermNo = CByte(TermsNoMultiColumnComboBox.SelectedValue)
+        obj.CurrencyNo = CInt(CurrencyMultiColumnComboBox.SelectedValue)
+        obj.LimitBalance = If(IsNumeric(LimitBalanceMultiTypeTextBox.Text), CDec(LimitBalanceMultiTypeTextBox.Text), 0D)
+        If TaxMultiColumnComboBox.SelectedValue IsNot Nothing AndAlso IsNumeric(TaxMultiColumnComboBox.SelectedValue) Then
+            obj.TaxNo = CInt(TaxMultiColumnComboBox.SelectedValue)
+        Else
+            obj.TaxNo = Nothing
+        End If
+        obj.OverdueDays = If(IsNumeric(OverdueDaysMultiTypeTextBox.Text), CInt(OverdueDaysMultiTypeTextBox.Text), 0)
+        obj.Description = DescriptionMultiTypeTextBox.Text
+        obj.UpdateBy = SQL.LoginUser.UserName
+        obj.UpdateOn = Now
+
+        ' The picture is kept in the image folder under its own file name; no picture clears it.
+        If ActualImage Is Nothing Then
+            obj.FileName = Nothing
+        ElseIf ImagePath <> "" AndAlso System.IO.File.Exists(ImagePath) Then
+            Dim fi As New System.IO.FileInfo(ImagePath)
+            Dim target As String = BISFramework.MySettings.ImageFolder & "\" & fi.Name
+            If fi.FullName <> target AndAlso Not System.IO.File.Exists(target) Then System.IO.File.Copy(fi.FullName, target)
+            obj.FileName = fi.Name
+        End If
+
+        Dim banks As New List(Of SupplierBank)
+        For Each row As DataGridViewRow In VDataGridView1.Rows
+            If row.IsNewRow OrElse row.Cells(BankNoColumn.Index).Value Is Nothing Then Continue For
+            banks.Add(New SupplierBank With {.SupplierNo = obj.SupplierNo,
+                                              .BankNo = CInt(row.Cells(BankNoColumn.Index).Value),
+                                              .BankAccountNo = CStr(row.Cells(BankAccountNoColumn.Index).Value),
+                                              .BankBranch = CStr(row.Cells(BankBranchNameColumn.Index).Value),
+                                              .BankAccountName = CStr(row.Cells(BankAccountNameColumn.Index).Value)})
+        Next
+
+        Dim values As List(Of ColumnReferencesValue) = BISGlobalFunction.GetColumnReferencesValues(KolomLainPanel, _TabSource, obj.SupplierNo)
+
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SaveSupplier(obj, banks, values, oldxml, True)
+        Else
+            result = SQL.DeleteSupplier(_EditedObject, oldxml, False) AndAlso SQL.SaveSupplier(obj, banks, values, oldxml, False)
+        End If
+        If Not result Then
+            MessageBox.ShowSaveFailed()
+            Exit Sub
+        End If
+        _EditedObject = obj
+        If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+            VDataGridView1.Rows.Clear()
+            PictureBox1.Image = Nothing
+            ActualImage = Nothing
+            ImagePath = ""
+            RedrawDatagridview()
+        Else
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
 End Class
