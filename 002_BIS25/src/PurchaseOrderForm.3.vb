@@ -410,4 +410,67 @@ Partial Public Class PurchaseOrderForm
         BrowseSupplier.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Fills a grid row from a product (an object, a DataRow or a DataRowView), as ReceivedItemsForm does:
+    ''' number, ID, name, default warehouse and the product's units with its own unit first. Goods
+    ''' under serial or batch control take their quantity from that dialog; other types get quantity 1
+    ''' and no warehouse. A bundle (type 6) is not taken and, like Nothing, clears the row.
+    ''' </summary>
+    Private Sub UpdateRow(ByVal RowIdx As Integer, ByVal obj As Object, ByVal productdet As List(Of ProductDetail), ByVal productunit As List(Of ProductUnit))
+        Dim Prod As Product = Nothing
+        If TypeOf obj Is DataRow Then
+            Prod = SQL.ConvertToObject(Of Product)(CType(obj, DataRow))
+        ElseIf TypeOf obj Is DataRowView Then
+            Prod = SQL.ConvertToObject(Of Product)(CType(obj, DataRowView).Row)
+        ElseIf TypeOf obj Is Product Then
+            Prod = CType(obj, Product)
+        End If
+        If Prod IsNot Nothing AndAlso Prod.ProductTypeNo = 6 Then Prod = Nothing
+        Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
+        Dim Cell As DataGridViewComboBoxCell = row.Cells(UnitColumn.Index)
+        If Prod Is Nothing Then
+            row.Cells(ProductNoColumn.Index).Value = Nothing
+            row.Cells(ProductIDColumn.Index).Value = Nothing
+            row.Cells(ProductIDColumn.Index).Tag = Nothing
+            row.Cells(ProductNameColumn.Index).Value = Nothing
+            row.Cells(WarehouseColumn.Index).Value = Nothing
+            Cell.Value = Nothing
+            Cell.DisplayMember = Nothing
+            Cell.ValueMember = Nothing
+            Cell.DataSource = Nothing
+            Return
+        End If
+
+        If Prod.ProductTypeNo = 1 Or Prod.ProductTypeNo = 3 Then
+            row.Cells(QtyColumn.Index).ReadOnly = Prod.ProductControlTypeNo <> 1
+            row.Cells(WarehouseColumn.Index).ReadOnly = False
+        Else
+            row.Cells(QtyColumn.Index).ReadOnly = False
+            row.Cells(WarehouseColumn.Index).ReadOnly = True
+            row.Cells(QtyColumn.Index).Value = 1
+        End If
+        row.Cells(ProductNoColumn.Index).Value = Prod.ProductNo
+        row.Cells(ProductIDColumn.Index).Value = Prod.ProductID
+        row.Cells(ProductIDColumn.Index).Tag = Prod
+        row.Cells(ProductNameColumn.Index).Value = Prod.ProductName
+        row.Cells(WarehouseColumn.Index).Value = Prod.WarehouseNo
+
+        Dim lstUnit As List(Of ProductUnit)
+        If Prod.Unit Is Nothing OrElse Prod.Unit.Trim = "" Then
+            Cell.Value = Nothing
+            Cell.ReadOnly = True
+            lstUnit = New List(Of ProductUnit) From {New ProductUnit With {.ProductNo = Prod.ProductNo, .UnitName = Space(3), .ConvertionValue = 1}}
+        Else
+            If productunit IsNot Nothing Then
+                lstUnit = (From p In productunit Where p.ProductNo = Prod.ProductNo Select p).ToList
+            Else
+                lstUnit = SQL.SelectProductUnitByProductNo(Prod.ProductNo, "")
+            End If
+            lstUnit.Insert(0, New ProductUnit With {.ProductNo = Prod.ProductNo, .UnitName = Prod.Unit, .ConvertionValue = 1})
+        End If
+        Cell.DisplayMember = DbColumns.UnitName
+        Cell.ValueMember = DbColumns.UnitName
+        Cell.DataSource = lstUnit
+        If Prod.Unit IsNot Nothing AndAlso Prod.Unit.Trim <> "" Then Cell.Value = Prod.Unit
+    End Sub
 End Class
