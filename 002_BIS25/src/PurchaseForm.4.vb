@@ -431,4 +431,143 @@ Partial Public Class PurchaseForm
         ' Removing expense rows changes the expense total, so totals are recalculated.
         CalculateTotal()
     End Sub
+    ''' <summary>
+    ''' Shows a stored purchase with its lines, serial numbers, combinations, down payments and expenses.
+    ''' Save, Next and Pay follow the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As Purchase)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.PurchaseForm, ObjectTypes.Form)
+        NextButton.Enabled = SaveButton.Enabled
+        Dim where As String = DbColumns.PurchaseNo & "='" & obj.PurchaseNo.Replace("'", "''") & "'"
+        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseDetail, where)
+        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseDownPayment, where)
+        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseExpense, where)
+        Dim str4 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseDetailCombination, where)
+        Dim all As List(Of Object) = SQL.SelectTable(Of PurchaseDetail, PurchaseDownPayment, PurchaseExpense, PurchaseDetailCombination)(str1 & str2 & str3 & str4)
+        all.Insert(0, obj)
+        LoadPurchase(all, SQL.SelectSerialNumberByPINo(obj.PurchaseNo))
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot; its serial rows become the lines' serial lists.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of PurchaseSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.PurchaseDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = p.PurchaseNo,
+                                                                                                        .Qty = p.Qty}).ToList
+        LoadPurchase(Allobj, snlist)
+    End Sub
+
+    Private Sub LoadPurchase(ByVal Allobj As List(Of Object), ByVal snlist As List(Of ProductSerialNumberInherit))
+        Dim obj As Purchase = Allobj.OfType(Of Purchase).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        If snlist Is Nothing Then snlist = New List(Of ProductSerialNumberInherit)
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        PurchaseNoMultiTypeTextBox.Text = obj.PurchaseID
+        PurchaseDateTimePicker.Value = obj.PurchaseDate
+        SupplierMultiColumnComboBox.SelectedValue = obj.SupplierNo
+        RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString
+        TermsMultiColumnComboBox.SelectedValue = obj.TermNo
+        If obj.ShippingTypeNo.HasValue Then FOBMultiColumnComboBox.SelectedValue = obj.ShippingTypeNo.Value
+        If obj.ShipmentNo.HasValue Then ShipViaMultiColumnComboBox.SelectedValue = obj.ShipmentNo.Value
+        ShipDateDateTimePicker.Value = obj.ShipDate
+        InvoiceNoMultiTypeTextBox.Text = obj.InvoiceNo
+        APAccountMultiColumnComboBox.SelectedValue = obj.APAccountNo
+        OtherAccountNoMultiColumnComboBox.SelectedValue = obj.OtherAccountNo
+        RealizeAccountMultiColumnComboBox.SelectedValue = obj.RealizeAccountNo
+        FreightMultiColumnComboBox.SelectedValue = obj.FreightAccountNo
+        IsTaxableCheckBox.Checked = obj.IsTaxable
+        If obj.PercentageTax.HasValue Then TaxMultiTypeTextBox.Text = obj.PercentageTax.Value.ToString
+        DiscountMultiTypeTextBox.Text = obj.Discount
+        IsUpdateQtyShippedCheckBox.Checked = obj.IsUpdateQtyReceived
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        ValidateCheckBox.Checked = obj.HasValidate
+        KodeFakturPajakMultiTypeTextBox.Text = obj.KodeFakturPajak
+        NoFakturPajakMultiTypeTextBox.Text = obj.FakturPajakNo
+        If obj.FakturPajakDate.HasValue Then FakturPajakDateTimePicker.Value = obj.FakturPajakDate.Value
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.PurchaseDetailNo)
+        dtcomb.Columns.Add(DbColumns.PurchaseNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In Allobj.OfType(Of PurchaseDetailCombination)()
+            dtcomb.Rows.Add(c.PurchaseDetailNo, c.PurchaseNo, c.CombinationNo, c.Qty)
+        Next
+
+        VDataGridView1.Rows.Clear()
+        AllRowSN.Clear()
+        _SelectedPO.Clear()
+        _SelectedRI.Clear()
+        For Each d In Allobj.OfType(Of PurchaseDetail).OrderBy(Function(x) x.PurchaseDetailNo)
+            Dim detail As PurchaseDetail = d
+            Dim idx As Integer = VDataGridView1.Rows.Add()
+            UpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, detail.ProductNo, ""), Nothing)
+            With VDataGridView1.Rows(idx)
+                .Cells(DetailNoColumn.Index).Value = detail.PurchaseDetailNo
+                .Cells(PurchaseOrderNoColumn.Index).Value = detail.PurchaseOrderNo
+                .Cells(PurchaseOrderDetailNoColumn.Index).Value = detail.PurchaseOrderDetailNo
+                .Cells(RINoColumn.Index).Value = detail.ReceiptNo
+                .Cells(RIDetailNoColumn.Index).Value = detail.ReceiptDetailNo
+                .Cells(ProductNameColumn.Index).Value = detail.ProductName
+                .Cells(QtyColumn.Index).Value = detail.Qty
+                .Cells(QtyReturnColumn.Index).Value = detail.QtyReturn
+                If detail.UnitName IsNot Nothing AndAlso detail.UnitName.Trim <> "" Then .Cells(UnitColumn.Index).Value = detail.UnitName
+                .Cells(PriceColumn.Index).Value = detail.Price
+                .Cells(DiscountColumn.Index).Value = detail.Discount
+                .Cells(IsTaxableColumn.Index).Value = detail.IsTaxable
+                .Cells(WarehouseColumn.Index).Value = detail.WarehouseNo
+                .Cells(WeightColumn.Index).Value = detail.Weight
+                .Cells(ShippingCostColumn.Index).Value = detail.ShippingCost
+                .Cells(IsShippingCostApplyToItemColumn.Index).Value = detail.IsApplyToItem
+                .Cells(IsShippingCostApplyToSupplierColumn.Index).Value = detail.IsApplyToSupplier
+                .Cells(DescriptionColumn.Index).Value = detail.Description
+                If detail.PurchaseOrderNo IsNot Nothing AndAlso Not _SelectedPO.Contains(detail.PurchaseOrderNo) Then _SelectedPO.Add(detail.PurchaseOrderNo)
+                If detail.ReceiptNo IsNot Nothing AndAlso Not _SelectedRI.Contains(detail.ReceiptNo) Then _SelectedRI.Add(detail.ReceiptNo)
+                Dim p As Product = TryCast(.Cells(ProductIDColumn.Index).Tag, Product)
+                If p IsNot Nothing Then
+                    If p.ProductControlTypeNo = 6 Then
+                        Dim combos As DataRow() = dtcomb.Select(DbColumns.PurchaseDetailNo & "='" & detail.PurchaseDetailNo.Replace("'", "''") & "'")
+                        If combos.Length > 0 Then .Cells(SerialNumberColumn.Index).Tag = combos.CopyToDataTable
+                    ElseIf p.ProductControlTypeNo <> 1 Then
+                        Dim rowsn As List(Of ProductSerialNumberInherit) = snlist.Where(Function(sn) sn.DetailNo = detail.PurchaseDetailNo).ToList
+                        .Cells(SerialNumberColumn.Index).Tag = rowsn
+                        AllRowSN.AddRange(rowsn)
+                    End If
+                End If
+            End With
+            CalculateRow(idx)
+        Next
+
+        DPVDataGridView.Rows.Clear()
+        _SelectedDP.Clear()
+        For Each dp In Allobj.OfType(Of PurchaseDownPayment)()
+            Dim sdp As SupplierDownPayment = SQL.SelectObject(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, dp.SupplierDownPaymentNo, "")
+            If sdp Is Nothing Then Continue For
+            Dim idx As Integer = DPVDataGridView.Rows.Add
+            UpdateDPRow(idx, sdp)
+            DPVDataGridView.Rows(idx).Cells(DPUsedColumn.Index).Value = dp.DPUsed
+            _SelectedDP.Add(dp.SupplierDownPaymentNo)
+        Next
+        CalculateDP()
+
+        ExpenseVDataGridView.Rows.Clear()
+        For Each ex In Allobj.OfType(Of PurchaseExpense)()
+            Dim idx As Integer = ExpenseVDataGridView.Rows.Add
+            UpdateExpenseRow(idx, SQL.SelectObject(Of Account)(DbColumns.AccountNo, ex.AccountNo, ""))
+            With ExpenseVDataGridView.Rows(idx)
+                .Cells(ExpenseAmountColumn.Index).Value = ex.Amount
+                .Cells(IsApplyToItemColumn.Index).Value = ex.IsApplyToItem
+                .Cells(IsApplyToSupplierColumn.Index).Value = ex.IsApplyToSupplier
+            End With
+        Next
+        CalculateExpense()
+        CalculateTotal()
+    End Sub
 End Class
