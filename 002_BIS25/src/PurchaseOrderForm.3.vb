@@ -473,4 +473,107 @@ Partial Public Class PurchaseOrderForm
         Cell.DataSource = lstUnit
         If Prod.Unit IsNot Nothing AndAlso Prod.Unit.Trim <> "" Then Cell.Value = Prod.Unit
     End Sub
+    ''' <summary>
+    ''' Shows a stored purchase order with its lines, serial numbers and combinations. Save and Next
+    ''' follow the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As PurchaseOrder)
+        SaveButton.Enabled = SQL.CanUpdate(Query.ModuleItemTypes.PurchaseOrder, Query.ObjectTypes.Base)
+        NextButton.Enabled = SaveButton.Enabled
+        Dim where As String = DbColumns.PurchaseOrderNo & "='" & obj.PurchaseOrderNo.Replace("'", "''") & "'"
+        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseOrderDetail, where)
+        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseOrderDetailCombination, where)
+        Dim all As List(Of Object) = SQL.SelectTable(Of PurchaseOrderDetail, PurchaseOrderDetailCombination)(str1 & str2)
+        all.Insert(0, obj)
+        LoadPurchaseOrder(all, SQL.SelectSerialNumberByPONo(obj.PurchaseOrderNo))
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot; its serial rows become the lines' serial lists.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of PurchaseOrderSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.PurchaseOrderDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = p.PurchaseOrderNo,
+                                                                                                        .Qty = p.Qty}).ToList
+        LoadPurchaseOrder(Allobj, snlist)
+    End Sub
+
+    Private Sub LoadPurchaseOrder(ByVal Allobj As List(Of Object), ByVal snlist As List(Of ProductSerialNumberInherit))
+        Dim obj As PurchaseOrder = Allobj.OfType(Of PurchaseOrder).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        If snlist Is Nothing Then snlist = New List(Of ProductSerialNumberInherit)
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        PurchaseNoMultiTypeTextBox.Text = obj.PurchaseOrderID
+        PurchaseDateTimePicker.Value = obj.OrderDate
+        ExpectedDateDateDateTimePicker.Value = obj.ExpectedDate
+        SupplierMultiColumnComboBox.SelectedValue = obj.SupplierNo
+        RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString
+        TermsMultiColumnComboBox.SelectedValue = obj.TermNo
+        If obj.ShippingTypeNo.HasValue Then FOBMultiColumnComboBox.SelectedValue = obj.ShippingTypeNo.Value
+        If obj.ShipmentNo.HasValue Then ShipViaMultiColumnComboBox.SelectedValue = obj.ShipmentNo.Value
+        ShipToMultiTypeTextBox.Text = obj.ShipTo
+        IsTaxableCheckBox.Checked = obj.IsTaxable
+        If obj.PercentageTax.HasValue Then TaxMultiTypeTextBox.Text = obj.PercentageTax.Value.ToString
+        DiscountMultiTypeTextBox.Text = obj.Discount
+        FreightMultiTypeTextBox.Text = obj.Freight.ToString
+        ClosePOCheckBox.Checked = obj.IsClosed
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        ValidateCheckBox.Checked = obj.HasValidate
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.PurchaseOrderDetailNo)
+        dtcomb.Columns.Add(DbColumns.PurchaseOrderNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In Allobj.OfType(Of PurchaseOrderDetailCombination)()
+            dtcomb.Rows.Add(c.PurchaseOrderDetailNo, c.PurchaseOrderNo, c.CombinationNo, c.Qty)
+        Next
+
+        VDataGridView1.Rows.Clear()
+        AllRowSN.Clear()
+        _SelectedPQ.Clear()
+        _SelectedSO.Clear()
+        For Each d In Allobj.OfType(Of PurchaseOrderDetail).OrderBy(Function(x) x.PurchaseOrderDetailNo)
+            Dim detail As PurchaseOrderDetail = d
+            Dim idx As Integer = VDataGridView1.Rows.Add()
+            UpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, detail.ProductNo, ""), Nothing, Nothing)
+            With VDataGridView1.Rows(idx)
+                .Cells(DetailNoColumn.Index).Value = detail.PurchaseOrderDetailNo
+                .Cells(PQNoColumn.Index).Value = detail.PurchaseRequisitionNo
+                .Cells(PQDetailNoColumn.Index).Value = detail.PurchaseRequisitionDetailNo
+                .Cells(SONoColumn.Index).Value = detail.SalesOrderNo
+                .Cells(SODetailNoColumn.Index).Value = detail.SalesOrderDetailNo
+                .Cells(ProductNameColumn.Index).Value = detail.ProductName
+                .Cells(QtyColumn.Index).Value = detail.Qty
+                .Cells(QtyReceivedColumn.Index).Value = detail.QtyReceived
+                If detail.UnitName IsNot Nothing AndAlso detail.UnitName.Trim <> "" Then .Cells(UnitColumn.Index).Value = detail.UnitName
+                .Cells(PriceColumn.Index).Value = detail.Price
+                .Cells(DiscountColumn.Index).Value = detail.Discount
+                .Cells(IsTaxableColumn.Index).Value = detail.IsTaxable
+                .Cells(WarehouseColumn.Index).Value = detail.WarehouseNo
+                .Cells(IsClosedColumn.Index).Value = detail.IsClosed
+                If detail.PurchaseRequisitionNo IsNot Nothing AndAlso Not _SelectedPQ.Contains(detail.PurchaseRequisitionNo) Then _SelectedPQ.Add(detail.PurchaseRequisitionNo)
+                If detail.SalesOrderNo IsNot Nothing AndAlso Not _SelectedSO.Contains(detail.SalesOrderNo) Then _SelectedSO.Add(detail.SalesOrderNo)
+                Dim p As Product = TryCast(.Cells(ProductIDColumn.Index).Tag, Product)
+                If p IsNot Nothing Then
+                    If p.ProductControlTypeNo = 6 Then
+                        Dim combos As DataRow() = dtcomb.Select(DbColumns.PurchaseOrderDetailNo & "='" & detail.PurchaseOrderDetailNo.Replace("'", "''") & "'")
+                        If combos.Length > 0 Then .Cells(SerialNumberColumn.Index).Tag = combos.CopyToDataTable
+                    ElseIf p.ProductControlTypeNo <> 1 Then
+                        Dim rowsn As List(Of ProductSerialNumberInherit) = snlist.Where(Function(sn) sn.DetailNo = detail.PurchaseOrderDetailNo).ToList
+                        .Cells(SerialNumberColumn.Index).Tag = rowsn
+                        AllRowSN.AddRange(rowsn)
+                    End If
+                End If
+            End With
+            CalculateRow(idx)
+        Next
+        CalculateTotal()
+    End Sub
 End Class
