@@ -1220,4 +1220,92 @@ Public Class ReceivedItemsForm
 
     End Sub
 
+    ''' <summary>
+    ''' Shows a stored receipt with its lines, serial numbers and combinations. Save and Next follow the
+    ''' update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As ReceivedItem)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.ReceivedItemTab)
+        NextButton.Enabled = SaveButton.Enabled
+        Dim where As String = DbColumns.ReceiptNo & "='" & obj.ReceiptNo.Replace("'", "''") & "'"
+        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ReceivedItemDetail, where)
+        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ReceivedItemDetailCombination, where)
+        Dim all As List(Of Object) = SQL.SelectTable(Of ReceivedItemDetail, ReceivedItemDetailCombination)(str1 & str2)
+        all.Insert(0, obj)
+        LoadReceivedItem(all, SQL.SelectSerialNumberByRINo(obj.ReceiptNo, True))
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot; its serial rows become the lines' serial lists.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of ReceivedItemSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.ReceiptDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = p.ReceiptNo,
+                                                                                                        .Qty = p.Qty}).ToList
+        LoadReceivedItem(Allobj, snlist)
+    End Sub
+
+    Private Sub LoadReceivedItem(ByVal Allobj As List(Of Object), ByVal snlist As List(Of ProductSerialNumberInherit))
+        Dim obj As ReceivedItem = Allobj.OfType(Of ReceivedItem).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        If snlist Is Nothing Then snlist = New List(Of ProductSerialNumberInherit)
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        PurchaseNoMultiTypeTextBox.Text = obj.ReceiptID
+        PurchaseDateTimePicker.Value = obj.ReceivedDate
+        SupplierMultiColumnComboBox.SelectedValue = obj.SupplierNo
+        DONoMultiTypeTextBox.Text = obj.DoNo
+        If obj.ShippingTypeNo.HasValue Then FOBMultiColumnComboBox.SelectedValue = obj.ShippingTypeNo.Value
+        If obj.ShipmentNo.HasValue Then ShipViaMultiColumnComboBox.SelectedValue = obj.ShipmentNo.Value
+        ShipDateDateTimePicker.Value = obj.ShipDate
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        ValidateCheckBox.Checked = obj.HasValidate
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.ReceiptDetailNo)
+        dtcomb.Columns.Add(DbColumns.ReceiptNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In Allobj.OfType(Of ReceivedItemDetailCombination)()
+            dtcomb.Rows.Add(c.ReceiptDetailNo, c.ReceiptNo, c.CombinationNo, c.Qty)
+        Next
+
+        VDataGridView1.Rows.Clear()
+        AllRowSN.Clear()
+        _SelectedPO.Clear()
+        For Each d In Allobj.OfType(Of ReceivedItemDetail).OrderBy(Function(x) x.OrderNo)
+            Dim detail As ReceivedItemDetail = d
+            Dim idx As Integer = VDataGridView1.Rows.Add()
+            UpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, detail.ProductNo, ""), Nothing, Nothing)
+            With VDataGridView1.Rows(idx)
+                .Cells(DetailNoColumn.Index).Value = detail.ReceiptDetailNo
+                .Cells(PurchaseOrderNoColumn.Index).Value = detail.PurchaseOrderNo
+                .Cells(PurchaseOrderDetailNoColumn.Index).Value = detail.PurchaseOrderDetailNo
+                .Cells(ProductNameColumn.Index).Value = detail.ProductName
+                .Cells(QtyColumn.Index).Value = detail.Qty
+                .Cells(PriceColumn.Index).Value = detail.Price
+                If detail.UnitName IsNot Nothing AndAlso detail.UnitName.Trim <> "" Then .Cells(UnitColumn.Index).Value = detail.UnitName
+                .Cells(QtyInvoicedColumn.Index).Value = detail.QtyInvoice
+                .Cells(QtyReturnColumn.Index).Value = detail.QtyReturn
+                .Cells(WarehouseColumn.Index).Value = detail.WarehouseNo
+                If detail.PurchaseOrderNo IsNot Nothing AndAlso Not _SelectedPO.Contains(detail.PurchaseOrderNo) Then _SelectedPO.Add(detail.PurchaseOrderNo)
+                Dim p As Product = TryCast(.Cells(ProductIDColumn.Index).Tag, Product)
+                If p IsNot Nothing Then
+                    If p.ProductControlTypeNo = 6 Then
+                        Dim combos As DataRow() = dtcomb.Select(DbColumns.ReceiptDetailNo & "='" & detail.ReceiptDetailNo.Replace("'", "''") & "'")
+                        If combos.Length > 0 Then .Cells(SerialNumberColumn.Index).Tag = combos.CopyToDataTable
+                    ElseIf p.ProductControlTypeNo <> 1 Then
+                        Dim rowsn As List(Of ProductSerialNumberInherit) = snlist.Where(Function(sn) sn.DetailNo = detail.ReceiptDetailNo).ToList
+                        .Cells(SerialNumberColumn.Index).Tag = rowsn
+                        AllRowSN.AddRange(rowsn)
+                    End If
+                End If
+            End With
+        Next
+    End Sub
 End Class
