@@ -525,4 +525,90 @@ Partial Public Class SupplierPaymentForm
     ' The browse form is disposed whether or not a supplier was picked.
     form1.Dispose()
   End Sub
+  ''' <summary>
+  ''' Shows a stored supplier payment: its paid invoices with their down payments and other discounts,
+  ''' the returns it settles, and the supplier's down payments. Save and Next follow the update right.
+  ''' </summary>
+  Private Sub LoadData(ByVal obj As SupplierPayment)
+    SaveButton.Enabled = SQL.CanUpdate(Query.ModuleItemTypes.SupplierPayment, Query.ObjectTypes.Form)
+    NextButton.Enabled = SaveButton.Enabled
+    Dim where As String = DbColumns.SupplierPaymentNo & "='" & obj.SupplierPaymentNo.Replace("'", "''") & "'"
+    Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.SupplierPaymentDetail, where)
+    Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.SupplierPaymentDP, where)
+    Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.SupplierPaymentDiscount, where)
+    Dim all As List(Of Object) = SQL.SelectTable(Of SupplierPaymentDetail, SupplierPaymentDP, SupplierPaymentDiscount)(str1 & str2 & str3)
+    all.Insert(0, obj)
+    LoadLogData(all)
+  End Sub
+
+  ''' <summary>
+  ''' Fills the form from a payment and its details, down payments and discounts (a logged snapshot or
+  ''' a stored payment). Each invoice row keeps its saved detail in its Tag, so CalculateTerm adds the
+  ''' paid amount back to what is owed.
+  ''' </summary>
+  Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+    If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+    Dim obj As SupplierPayment = Allobj.OfType(Of SupplierPayment).FirstOrDefault
+    If obj Is Nothing Then Exit Sub
+    InfoLabel.Visible = True
+    InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+    InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+    PaymentIDMultiTypeTextBox.Text = obj.SupplierPaymentID
+    PaymentDateTimePicker.Value = obj.SupplierPaymentDate
+    SupplierMultiColumnComboBox.SelectedValue = obj.SupplierNo
+    BankAccountNoMultiColumnComboBox.SelectedValue = obj.AccountNo
+    RealizeMultiColumnComboBox.SelectedValue = obj.RealizeAccountNo
+    DiscountAccountMultiColumnComboBox.SelectedValue = obj.PurchaseTermDiscountNo
+    RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString
+    ChequeNoMultiTypeTextBox.Text = obj.ChequeNo
+    If obj.ChequeDate.HasValue Then ChequeDateDateTimePicker.Value = obj.ChequeDate.Value
+    IsVoidChequeCheckBox.Checked = obj.IsChequeVoid
+    ChequeAmountMultiTypeTextBox.Text = If(obj.ChequeAmount.HasValue, obj.ChequeAmount.Value.ToString(GlobalModule.DecimalFormat), "0")
+    DescriptionMultiTypeTextBox.Text = obj.Description
+    If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+
+    Dim dps As List(Of SupplierPaymentDP) = Allobj.OfType(Of SupplierPaymentDP).ToList
+    Dim discounts As List(Of SupplierPaymentDiscount) = Allobj.OfType(Of SupplierPaymentDiscount).ToList
+    VDataGridView1.Rows.Clear()
+    VDataGridView2.Rows.Clear()
+    For Each d In Allobj.OfType(Of SupplierPaymentDetail).OrderBy(Function(x) x.SupplierPaymentDetailNo)
+      Dim detail As SupplierPaymentDetail = d
+      If detail.PurchaseNo IsNot Nothing Then
+        Dim purchase As Purchase = SQL.SelectObject(Of Purchase)(DbColumns.PurchaseNo, detail.PurchaseNo, "")
+        If purchase Is Nothing Then Continue For
+        Dim idx As Integer = VDataGridView1.Rows.Add
+        Dim row As DataGridViewRow = VDataGridView1.Rows(idx)
+        row.Tag = detail
+        row.Cells(CheckedColumn.Index).Value = True
+        row.Cells(PaidAmountColumn.Index).Value = detail.AmountPaid
+        UpdateRow(idx, purchase)
+        row.Cells(DPColumn.Index).Value = detail.TotalDP
+        row.Cells(Disc2Column.Index).Value = detail.TotalOtherDiscount
+        Dim rowdp As List(Of SupplierPaymentDP) = dps.Where(Function(x) x.PurchaseNo = detail.PurchaseNo).ToList
+        If rowdp.Count > 0 Then row.Cells(DPColumn.Index).Tag = rowdp
+        Dim rowdisc As List(Of SupplierPaymentDiscount) = discounts.Where(Function(x) x.PurchaseNo = detail.PurchaseNo).ToList
+        If rowdisc.Count > 0 Then row.Cells(Disc2Column.Index).Tag = rowdisc
+      ElseIf detail.PurchaseReturnNo IsNot Nothing Then
+        Dim pr As PurchaseReturn = SQL.SelectObject(Of PurchaseReturn)(DbColumns.PurchaseReturnNo, detail.PurchaseReturnNo, "")
+        If pr Is Nothing Then Continue For
+        Dim idx As Integer = VDataGridView2.Rows.Add
+        UpdateReturnRow(idx, pr)
+        VDataGridView2.Rows(idx).Cells(ReturnDataGridViewCheckBoxColumn.Index).Value = True
+      End If
+    Next
+
+    _GlobalDP.Clear()
+    _GlobalDP.AddRange(SQL.SelectTable(Of SupplierDownPayment)(DbColumns.SupplierNo & "='" & obj.SupplierNo.Replace("'", "''") & "'", -1, ""))
+    DPVDataGridView.Rows.Clear()
+    For Each no In dps.Select(Function(x) x.SupplierDownPaymentNo).Distinct
+      Dim sdp As SupplierDownPayment = _GlobalDP.FirstOrDefault(Function(x) x.SupplierDownPaymentNo = no)
+      If sdp Is Nothing Then Continue For
+      Dim idx As Integer = DPVDataGridView.Rows.Add
+      UpdateDPRow(idx, sdp)
+      DPVDataGridView.Rows(idx).Cells(DPUsedColumn.Index).Value = dps.Where(Function(x) x.SupplierDownPaymentNo = no).Sum(Function(x) x.DPUsed).ToString(GlobalModule.DecimalFormat)
+    Next
+    CalculateDP()
+    CalculateReturn()
+    CalculateTotal()
+  End Sub
 End Class
