@@ -338,7 +338,7 @@ Public Class CheckInOutTabPage : Implements TabPageInterface
     End Sub
 
     Public Sub SaveLayout() Implements TabPageInterface.SaveLayout
-        SaveGridLayout(GridView1, LayoutName)
+        BISGlobalFunction.SaveLayout(GridView1, LayoutName)
     End Sub
 
     Public Sub SelectAll() Implements TabPageInterface.SelectAll

@@ -238,7 +238,7 @@ Public Class CustomerHistoryPointTabPage
     End Sub
     Private Sub GridView1_KeyUp(sender As Object, e As KeyEventArgs) Handles GridView1.KeyUp
         If e.KeyCode = Keys.Delete Then
-            DeleteHistory(True)
+            TabPageInterface_DeleteObject(True)
         End If
     End Sub
 

@@ -86,7 +86,7 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
         ' This runs after RestoreLayout and only fills in date formats that are still None, so
         ' formats kept in a saved layout win.
         RenameColumn(GridView1)
-        ApplyListViewSetting(GridView1)
+        MainForm.ApplyListViewSetting(GridView1)
         MainForm.ApplyToolStripSetting(FilterMultiTypeTextBox)
         BISGlobalFunction.setDefaultGridview(GridView1)
     End Sub
@@ -539,7 +539,7 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
     End Sub
 
     Public Sub SaveLayout() Implements TabPageInterface.SaveLayout
-        SaveGridLayout(GridView1, LayoutName)
+        BISGlobalFunction.SaveLayout(GridView1, LayoutName)
     End Sub
 
     Public Sub SelectAll() Implements TabPageInterface.SelectAll
