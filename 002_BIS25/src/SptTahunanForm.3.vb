@@ -30,6 +30,11 @@ Partial Public Class SPTTahunanForm
 
 	Property EditedObject As ZENTAVIO.SPT
 
+	''' <summary>
+	''' Cleared whenever a row is deleted from one of the detail grids.
+	''' </summary>
+	Private IsOverrideable As Boolean
+
 	Public Sub SetbuttonBackColor()
 		VToolStrip1.BackColor = MainForm.ThemeColor
 		CloseButton.BackColor = MainForm.ThemeColor
