@@ -544,4 +544,394 @@ Partial Public Class ProductForm
 
 #End Region
 
+#Region "Load and save"
+    ''' <summary>
+    ''' Shows a stored product with its units, price levels, photos, names per language, combinations
+    ''' and customer types. Save and Next follow the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As Product)
+        SaveButton.Enabled = SQL.CanUpdate(Query.ModuleItemTypes.Inventory)
+        NextButton.Enabled = SaveButton.Enabled
+        Dim where As String = DbColumns.ProductNo & "='" & obj.ProductNo.Replace("'", "''") & "'"
+        Dim sqltext As String = ""
+        For Each t In {DbTable.ProductUnit, DbTable.SalesPriceLevel, DbTable.ProductPhoto, DbTable.ProductLanguage, DbTable.ProductCombination, DbTable.ProductCombinationDetail, DbTable.ProductCustomerType}
+            sqltext &= String.Format("SELECT * FROM {0} WHERE {1};", t, where)
+        Next
+        Dim all As List(Of Object) = SQL.SelectTable(Of ProductUnit, SalesPriceLevel, ProductPhoto, ProductLanguage, ProductCombination, ProductCombinationDetail, ProductCustomerType)(sqltext)
+        all.Insert(0, obj)
+        LoadLogData(all)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the form from a product and its lists (a logged snapshot or a stored product). Nothing is
+    ''' shown if the list holds no Product.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim obj As Product = Allobj.OfType(Of Product).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+
+        ProductIDMultiTypeTextBox.Text = obj.ProductID
+        ProductNameMultiTypeTextBox.Text = obj.ProductName
+        BarcodeNoMultiTypeTextBox.Text = obj.BarcodeNo
+        SMSIDMultiTypeTextBox.Text = obj.SMSID
+        If obj.CategoryNo.HasValue Then CategoryIDMultiColumnComboBox.SelectedValue = obj.CategoryNo.Value Else CategoryIDMultiColumnComboBox.SelectedIndex = -1
+        If obj.BrandNo.HasValue Then BrandNoMultiColumnComboBox.SelectedValue = obj.BrandNo.Value Else BrandNoMultiColumnComboBox.SelectedIndex = -1
+        If obj.InventoryPartTypeNo.HasValue Then InvPartTypeMultiColumnComboBox.SelectedValue = obj.InventoryPartTypeNo.Value Else InvPartTypeMultiColumnComboBox.SelectedIndex = -1
+        If obj.TaxNo.HasValue Then TaxMultiColumnComboBox.SelectedValue = obj.TaxNo.Value Else TaxMultiColumnComboBox.SelectedIndex = -1
+        If obj.ParentProductNo IsNot Nothing Then ProductParentMultiColumnComboBox.SelectedValue = obj.ParentProductNo Else ProductParentMultiColumnComboBox.SelectedIndex = -1
+        WarehouseMultiColumnComboBox.SelectedValue = obj.WarehouseNo
+        UnitNameMultiTypeTextBox.Text = obj.Unit
+        DefaultUnitMultiTypeTextBox.Text = obj.DefaultUnit
+        IsSuspendCheckBox.Checked = obj.IsSuspended
+        OutOfOrderCheckBox.Checked = obj.OutOfOrder
+        IsRecurringCheckBox.Checked = obj.IsRecurring
+        DescriptionMultiTypeTextBox.Text = obj.Description
+
+        InventoryAccountNoMultiColumnComboBox.SelectedValue = obj.InventoryAccountNo
+        SalesAccountMultiColumnComboBox.SelectedValue = obj.SalesAccountNo
+        SalesReturnAccountMultiColumnComboBox.SelectedValue = obj.SalesReturnAccountNo
+        SalesDiscountAccountMultiColumnComboBox.SelectedValue = obj.SalesItemDiscountAccountNo
+        GoodsInTransitAccountMultiColumnComboBox.SelectedValue = obj.GoodsInTransitAccountNo
+        COGSAccountMultiColumnComboBox.SelectedValue = obj.COGSAccountNo
+        PurchaseReturnAccountMultiColumnComboBox.SelectedValue = obj.PurchaseReturnAccountNo
+        UnBilledGoodsAccountMultiColumnComboBox.SelectedValue = obj.UnBilledGoodsAccountNo
+        ProductionAccountMultiColumnComboBox.SelectedValue = obj.ProductionAccountNo
+        QtyMinusAccountNoMultiColumnComboBox.SelectedValue = obj.QtyMinusAccountNo
+        OBMultiColumnComboBox.SelectedValue = obj.OpeningBalanceAccountNo
+        OpeningWarehouseMultiColumnComboBox.SelectedValue = obj.OpeningWarehouseNo
+
+        SalesPriceMultiTypeTextBox.Text = obj.SalesPrice.ToString(GlobalModule.DecimalFormat)
+        SalesOrderPriceMultiTypeTextBox.Text = obj.SalesOrderPrice.ToString(GlobalModule.DecimalFormat)
+        PercentageCommissionMultiTypeTextBox.Text = obj.PercentageCommission.ToString(GlobalModule.DecimalFormat)
+        CommissionUnitPriceMultiTypeTextBox.Text = obj.CommissionValue.ToString(GlobalModule.DecimalFormat)
+        MinimumStockMultiTypeTextBox.Text = obj.MinimumQty.ToString(GlobalModule.DecimalFormat)
+        BufferQtyMultiTypeTextBox.Text = obj.BufferQty.ToString(GlobalModule.DecimalFormat)
+        WeightMultiTypeTextBox.Text = If(obj.Weight.HasValue, obj.Weight.Value.ToString, "")
+        LengthMultiTypeTextBox.Text = If(obj.Length.HasValue, obj.Length.Value.ToString, "")
+        WidthMultiTypeTextBox.Text = If(obj.Width.HasValue, obj.Width.Value.ToString, "")
+        HeightMultiTypeTextBox.Text = If(obj.Height.HasValue, obj.Height.Value.ToString, "")
+        DurationMultiTypeTextBox.Text = If(obj.Duration.HasValue, obj.Duration.Value.ToString, "")
+        ActiveDaysMultiTypeTextBox.Text = If(obj.ActiveDays.HasValue, obj.ActiveDays.Value.ToString, "")
+        EstimateddayMultiTypeTextBox.Text = If(obj.EstimatedDay.HasValue, obj.EstimatedDay.Value.ToString, "")
+        MaxticketMultiTypeTextBox.Text = If(obj.MaxTicket.HasValue, obj.MaxTicket.Value.ToString, "")
+        ProfitMarginMultiTypeTextBox.Text = If(obj.ProfitMargin.HasValue, obj.ProfitMargin.Value.ToString, "")
+        LossMarginMultiTypeTextBox.Text = If(obj.LossMargin.HasValue, obj.LossMargin.Value.ToString, "")
+        SalesDiscountMultiTypeTextBox.Text = obj.DefaultSalesDiscount
+        UseFormulaCheckBox.Checked = obj.UseDiscountFormula
+        UseDefaultFormulaCheckBox.Checked = obj.UseDefaultDiscountFormula
+        FormulaMultiTypeTextBox.Text = obj.DiscountFormula
+        DiscountTypeMultiColumnComboBox.SelectedIndex = If(obj.DiscountTypeNo = Query.EnumDiscountType.Value, 1, 0)
+        POSOrderStatusNoMultiColumnComboBox.SelectedValue = obj.POSOrderStatusNo
+
+        OpeningQtyMultiTypeTextBox.Text = obj.OpeningQty.ToString(GlobalModule.DecimalFormat)
+        OpeningUnitPriceMultiTypeTextBox.Text = obj.OpeningPrice.ToString(GlobalModule.DecimalFormat)
+        OpeningBalanceMultiTypeTextBox.Text = obj.OpeningBalance.ToString(GlobalModule.DecimalFormat)
+        OpeningBalanceDateTimePicker.Checked = obj.OpeningDate.HasValue
+        If obj.OpeningDate.HasValue Then OpeningBalanceDateTimePicker.Value = obj.OpeningDate.Value
+        QtyMultiTypeTextBox.Text = obj.Qty.ToString(GlobalModule.DecimalFormat)
+        UnitPriceMultiTypeTextBox.Text = obj.AVGPrice.ToString(GlobalModule.DecimalFormat)
+        BalanceMultiTypeTextBox.Text = obj.TotalValue.ToString(GlobalModule.DecimalFormat)
+
+        Select Case obj.ProductControlTypeNo
+            Case Query.EnumProductControlType.SNControl : SNControlRadioButton.Checked = True
+            Case Query.EnumProductControlType.ExpControl : ExpControlRadioButton.Checked = True
+            Case Query.EnumProductControlType.Time : MassageRadioButton.Checked = True
+            Case Query.EnumProductControlType.Voucher : VoucherControlRadioButton.Checked = True
+            Case Query.EnumProductControlType.Combination : KombinasiRadioButton.Checked = True
+            Case Else : NoControlRadioButton.Checked = True
+        End Select
+        Select Case obj.SalesCalculationMethodNo
+            Case Query.EnumSalesCalculationMethods.UseQtyPriceWeight : SalesCalculationMethod2RadioButton.Checked = True
+            Case Query.EnumSalesCalculationMethods.UseQtyPriceDimension : SalesCalculationMethod3RadioButton.Checked = True
+            Case Query.EnumSalesCalculationMethods.UseQtyPriceDimensionWeight : SalesCalculationMethod4RadioButton.Checked = True
+            Case Else : SalesCalculationMethod1RadioButton.Checked = True
+        End Select
+        Select Case obj.SalesPriceTypeNo
+            Case Query.EnumPriceType.Margin : SalesPriceByMarginRadioButton.Checked = True
+            Case Query.EnumPriceType.ByLastSales : SalesPriceLastSalesRadioButton.Checked = True
+            Case Query.EnumPriceType.ByDate : SalesPriceByDateRadioButton.Checked = True
+            Case Query.EnumPriceType.None : SalesNoneRadioButton.Checked = True
+            Case Else : SalesPriceFixPriceRadioButton.Checked = True
+        End Select
+        Select Case obj.PurchasePriceTypeNo
+            Case Query.EnumPriceType.Margin : PurchasePriceByMarginRadioButton.Checked = True
+            Case Query.EnumPriceType.ByLastSales : PurchasePriceLastPurchaseRadioButton.Checked = True
+            Case Query.EnumPriceType.ByDate : PurchasePriceByDateRadioButton.Checked = True
+            Case Query.EnumPriceType.None : PurchaseNoneRadioButton.Checked = True
+            Case Else : PurchasePriceFixPriceRadioButton.Checked = True
+        End Select
+
+        ' The picture comes from the image folder by its stored file name.
+        PictureBox1.Image = Nothing
+        ActualImage = Nothing
+        ImagePath = ""
+        Dim folder As String = If(Strings.Right(MySettings.ImageFolder, 1) = "\", MySettings.ImageFolder, MySettings.ImageFolder & "\")
+        If obj.FileName IsNot Nothing AndAlso obj.FileName.Trim <> "" AndAlso File.Exists(folder & obj.FileName) Then
+            ActualImage = Image.FromFile(folder & obj.FileName)
+            PictureBox1.Image = ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
+            ImagePath = folder & obj.FileName
+        End If
+        ListView1.Items.Clear()
+        ImageList1.Images.Clear()
+        _EditedImageList.Clear()
+        For Each photo In Allobj.OfType(Of ProductPhoto)()
+            If photo.FileName Is Nothing OrElse Not File.Exists(folder & photo.FileName) Then Continue For
+            Dim fi As New FileInfo(folder & photo.FileName)
+            If IsImage(fi) Then
+                ImageList1.Images.Add(fi.FullName, Image.FromFile(fi.FullName))
+                _EditedImageList.Add(ImageList1.Images(fi.FullName))
+                ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), fi.FullName).Tag = fi.FullName
+            Else
+                ListView1.Items.Add(fi.Name.Replace(fi.Extension, "")).Tag = fi.FullName
+            End If
+        Next
+
+        _UnitList = Allobj.OfType(Of ProductUnit).ToList
+        _SalesPrice = Allobj.OfType(Of SalesPriceLevel).ToList
+        For i As Byte = 1 To 10
+            Dim level As Byte = i
+            If Not _SalesPrice.Exists(Function(x) x.SalesPriceLevelNo = level) Then _SalesPrice.Add(New SalesPriceLevel With {.ProductNo = obj.ProductNo, .SalesPriceLevelNo = level, .SalesPrice = 0})
+        Next
+        ProductCOmbinationData = Allobj.OfType(Of ProductCombination).ToList
+        ProductCombinationDetailData = Allobj.OfType(Of ProductCombinationDetail).ToList
+
+        Dim names As List(Of ProductLanguage) = Allobj.OfType(Of ProductLanguage).ToList
+        LanguageVDataGridView.Rows.Clear()
+        For Each lang In SQL.SelectTable(Of Language)(Nothing)
+            Dim langNo = lang.LanguageNo
+            Dim name As ProductLanguage = names.FirstOrDefault(Function(x) x.LanguageNo = langNo)
+            LanguageVDataGridView.Rows.Add(lang.LanguageNo, lang.LanguageName, If(name Is Nothing, "", name.ProductName))
+        Next
+
+        ' The customer types the product is offered to are the checked rows of the type grid.
+        Dim types As List(Of ProductCustomerType) = Allobj.OfType(Of ProductCustomerType).ToList
+        GridView1.ClearSelection()
+        For h As Integer = 0 To GridView1.DataRowCount - 1
+            Dim ct As CustomerType = TryCast(GridView1.GetRow(h), CustomerType)
+            If ct IsNot Nothing AndAlso types.Exists(Function(x) x.CustomerTypeNo = ct.CustomerTypeNo) Then GridView1.SelectRow(h)
+        Next
+        RedrawDatagridview()
+    End Sub
+
+    ''' <summary>
+    ''' Checks and saves the product with its lists. A new product takes a fresh number and zero
+    ''' openings; an edited one is deleted and saved again in one posting, keeping its stored stock
+    ''' figures. IsNext offers a new entry afterwards.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean)
+        LanguageVDataGridView.EndEdit()
+        If _State = StatusForm.View Or _State = StatusForm.None Then Exit Sub
+        If ProductIDMultiTypeTextBox.Text.Trim = "" Then
+            MessageBox.ShowProductIDWarning()
+            ProductIDMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If ProductNameMultiTypeTextBox.Text.Trim = "" Then
+            MessageBox.ShowProductNameWarning()
+            ProductNameMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If _Types = ProductTypes.Inventory AndAlso WarehouseMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowWarehouseWarning()
+            WarehouseMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim o As New Product
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.Product, DbColumns.ProductID, ProductIDMultiTypeTextBox.Text) Then
+                If MessageBox.ShowIDHasBeenUsedContinuous = MsgBoxResult.Yes Then
+                    ProductIDMultiTypeTextBox.Text = SQL.GenerateID(DbTable.Product, DbColumns.ProductID, PrimaryColumns.StrProductNo)
+                Else
+                    ProductIDMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            o.ProductNo = SQL.GenerateNo(DbTable.Product, DbColumns.ProductNo, PrimaryColumns.StrProductNo, 10)
+        Else
+            Dim cur As Product = SQL.SelectObject(Of Product)(DbColumns.ProductNo, _EditedObject.ProductNo, "")
+            If cur Is Nothing Then
+                If MessageBox.ShowReSave <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                o.ProductNo = _EditedObject.ProductNo
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(cur), Product)
+                o = cur
+            End If
+            If _EditedObject.ProductID.ToUpper <> ProductIDMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.Product, DbColumns.ProductID, ProductIDMultiTypeTextBox.Text) Then
+                MessageBox.ShowIDHasBeenUsed()
+                ProductIDMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+        If _State = StatusForm.Add Then
+            o.OpeningQty = 0
+            o.OpeningBalance = 0
+            o.OpeningPrice = 0
+            o.OpeningDate = Nothing
+            o.AVGPrice = 0
+            o.Qty = 0
+            o.TotalValue = 0
+            o.CreatedBy = SQL.LoginUser.UserName
+            o.CreatedOn = Now
+        End If
+
+        o.ProductID = ProductIDMultiTypeTextBox.Text
+        o.ProductName = ProductNameMultiTypeTextBox.Text
+        o.ProductTypeNo = CByte(_Types)
+        o.BarcodeNo = BarcodeNoMultiTypeTextBox.Text
+        o.SMSID = SMSIDMultiTypeTextBox.Text
+        o.CategoryNo = If(CategoryIDMultiColumnComboBox.SelectedValue Is Nothing, CType(Nothing, Integer?), CInt(CategoryIDMultiColumnComboBox.SelectedValue))
+        o.BrandNo = If(BrandNoMultiColumnComboBox.SelectedValue Is Nothing, CType(Nothing, Integer?), CInt(BrandNoMultiColumnComboBox.SelectedValue))
+        o.InventoryPartTypeNo = If(InvPartTypeMultiColumnComboBox.SelectedValue Is Nothing, Nothing, InvPartTypeMultiColumnComboBox.SelectedValue)
+        o.TaxNo = If(TaxMultiColumnComboBox.SelectedValue Is Nothing OrElse Not IsNumeric(TaxMultiColumnComboBox.SelectedValue), CType(Nothing, Integer?), CInt(TaxMultiColumnComboBox.SelectedValue))
+        o.ParentProductNo = If(ProductParentMultiColumnComboBox.SelectedValue Is Nothing, Nothing, ProductParentMultiColumnComboBox.SelectedValue.ToString)
+        o.WarehouseNo = If(WarehouseMultiColumnComboBox.SelectedValue Is Nothing, Nothing, WarehouseMultiColumnComboBox.SelectedValue.ToString)
+        o.Unit = UnitNameMultiTypeTextBox.Text
+        o.DefaultUnit = DefaultUnitMultiTypeTextBox.Text
+        o.IsSuspended = IsSuspendCheckBox.Checked
+        o.OutOfOrder = OutOfOrderCheckBox.Checked
+        o.IsRecurring = IsRecurringCheckBox.Checked
+        o.Description = DescriptionMultiTypeTextBox.Text
+        o.InventoryAccountNo = AccountValue(InventoryAccountNoMultiColumnComboBox)
+        o.SalesAccountNo = AccountValue(SalesAccountMultiColumnComboBox)
+        o.SalesReturnAccountNo = AccountValue(SalesReturnAccountMultiColumnComboBox)
+        o.SalesItemDiscountAccountNo = AccountValue(SalesDiscountAccountMultiColumnComboBox)
+        o.GoodsInTransitAccountNo = AccountValue(GoodsInTransitAccountMultiColumnComboBox)
+        o.COGSAccountNo = AccountValue(COGSAccountMultiColumnComboBox)
+        o.PurchaseReturnAccountNo = AccountValue(PurchaseReturnAccountMultiColumnComboBox)
+        o.UnBilledGoodsAccountNo = AccountValue(UnBilledGoodsAccountMultiColumnComboBox)
+        o.ProductionAccountNo = AccountValue(ProductionAccountMultiColumnComboBox)
+        o.QtyMinusAccountNo = AccountValue(QtyMinusAccountNoMultiColumnComboBox)
+        o.SalesPrice = DecimalValue(SalesPriceMultiTypeTextBox)
+        o.SalesOrderPrice = DecimalValue(SalesOrderPriceMultiTypeTextBox)
+        o.PercentageCommission = DecimalValue(PercentageCommissionMultiTypeTextBox)
+        o.CommissionValue = DecimalValue(CommissionUnitPriceMultiTypeTextBox)
+        o.MinimumQty = DecimalValue(MinimumStockMultiTypeTextBox)
+        o.BufferQty = DecimalValue(BufferQtyMultiTypeTextBox)
+        o.Weight = If(IsNumeric(WeightMultiTypeTextBox.Text), CDec(WeightMultiTypeTextBox.Text), CType(Nothing, Decimal?))
+        o.Length = If(IsNumeric(LengthMultiTypeTextBox.Text), CDec(LengthMultiTypeTextBox.Text), CType(Nothing, Decimal?))
+        o.Width = If(IsNumeric(WidthMultiTypeTextBox.Text), CDec(WidthMultiTypeTextBox.Text), CType(Nothing, Decimal?))
+        o.Height = If(IsNumeric(HeightMultiTypeTextBox.Text), CDec(HeightMultiTypeTextBox.Text), CType(Nothing, Decimal?))
+        o.Duration = If(IsNumeric(DurationMultiTypeTextBox.Text), CInt(DurationMultiTypeTextBox.Text), Nothing)
+        o.ActiveDays = If(IsNumeric(ActiveDaysMultiTypeTextBox.Text), CInt(ActiveDaysMultiTypeTextBox.Text), Nothing)
+        o.EstimatedDay = If(IsNumeric(EstimateddayMultiTypeTextBox.Text), CInt(EstimateddayMultiTypeTextBox.Text), Nothing)
+        o.MaxTicket = If(IsNumeric(MaxticketMultiTypeTextBox.Text), CInt(MaxticketMultiTypeTextBox.Text), Nothing)
+        o.ProfitMargin = If(IsNumeric(ProfitMarginMultiTypeTextBox.Text), CDec(ProfitMarginMultiTypeTextBox.Text), CType(Nothing, Decimal?))
+        o.LossMargin = If(IsNumeric(LossMarginMultiTypeTextBox.Text), CDec(LossMarginMultiTypeTextBox.Text), CType(Nothing, Decimal?))
+        o.DefaultSalesDiscount = SalesDiscountMultiTypeTextBox.Text
+        o.UseDiscountFormula = UseFormulaCheckBox.Checked
+        o.UseDefaultDiscountFormula = UseDefaultFormulaCheckBox.Checked
+        o.DiscountFormula = FormulaMultiTypeTextBox.Text
+        o.DiscountTypeNo = If(DiscountTypeMultiColumnComboBox.SelectedIndex = 1, Query.EnumDiscountType.Value, Query.EnumDiscountType.Percent)
+        o.POSOrderStatusNo = If(POSOrderStatusNoMultiColumnComboBox.SelectedValue Is Nothing, CByte(1), CByte(POSOrderStatusNoMultiColumnComboBox.SelectedValue))
+        o.ProductControlTypeNo = If(SNControlRadioButton.Checked, Query.EnumProductControlType.SNControl,
+                                 If(ExpControlRadioButton.Checked, Query.EnumProductControlType.ExpControl,
+                                 If(MassageRadioButton.Checked, Query.EnumProductControlType.Time,
+                                 If(VoucherControlRadioButton.Checked, Query.EnumProductControlType.Voucher,
+                                 If(KombinasiRadioButton.Checked, Query.EnumProductControlType.Combination, Query.EnumProductControlType.NoControl)))))
+        o.SalesCalculationMethodNo = If(SalesCalculationMethod2RadioButton.Checked, Query.EnumSalesCalculationMethods.UseQtyPriceWeight,
+                                     If(SalesCalculationMethod3RadioButton.Checked, Query.EnumSalesCalculationMethods.UseQtyPriceDimension,
+                                     If(SalesCalculationMethod4RadioButton.Checked, Query.EnumSalesCalculationMethods.UseQtyPriceDimensionWeight, Query.EnumSalesCalculationMethods.UseDefault)))
+        o.SalesPriceTypeNo = If(SalesPriceByMarginRadioButton.Checked, Query.EnumPriceType.Margin,
+                             If(SalesPriceLastSalesRadioButton.Checked, Query.EnumPriceType.ByLastSales,
+                             If(SalesPriceByDateRadioButton.Checked, Query.EnumPriceType.ByDate,
+                             If(SalesNoneRadioButton.Checked, Query.EnumPriceType.None, Query.EnumPriceType.FixPrice))))
+        o.PurchasePriceTypeNo = If(PurchasePriceByMarginRadioButton.Checked, Query.EnumPriceType.Margin,
+                                If(PurchasePriceLastPurchaseRadioButton.Checked, Query.EnumPriceType.ByLastSales,
+                                If(PurchasePriceByDateRadioButton.Checked, Query.EnumPriceType.ByDate,
+                                If(PurchaseNoneRadioButton.Checked, Query.EnumPriceType.None, Query.EnumPriceType.FixPrice))))
+        o.UpdateBy = SQL.LoginUser.UserName
+        o.UpdateOn = Now
+
+        ' The picture and the photos are kept in the image folder under their own file names.
+        If ActualImage Is Nothing Then
+            o.FileName = ""
+        ElseIf ImagePath <> "" AndAlso File.Exists(ImagePath) Then
+            o.FileName = CopyToImageFolder(ImagePath)
+        End If
+        Dim photoList As New List(Of ProductPhoto)
+        For Each li As ListViewItem In ListView1.Items
+            If Not File.Exists(CStr(li.Tag)) Then Continue For
+            photoList.Add(New ProductPhoto With {.ProductNo = o.ProductNo, .FileName = CopyToImageFolder(CStr(li.Tag))})
+        Next
+
+        For Each price As SalesPriceLevel In _SalesPrice
+            If price.SalesPriceLevelNo = 1 Then price.SalesPrice = o.SalesPrice
+            price.ProductNo = o.ProductNo
+        Next
+        If _UnitList Is Nothing Then _UnitList = New List(Of ProductUnit)
+        For Each unit As ProductUnit In _UnitList
+            unit.ProductNo = o.ProductNo
+        Next
+        For Each c In ProductCOmbinationData
+            c.ProductNo = o.ProductNo
+        Next
+        For Each c In ProductCombinationDetailData
+            c.ProductNo = o.ProductNo
+        Next
+
+        Dim languageList As New List(Of ProductLanguage)
+        For Each row As DataGridViewRow In LanguageVDataGridView.Rows
+            If row.IsNewRow OrElse row.Cells(ProductNameColumn.Index).Value Is Nothing OrElse CStr(row.Cells(ProductNameColumn.Index).Value).Trim = "" Then Continue For
+            languageList.Add(New ProductLanguage With {.ProductNo = o.ProductNo, .LanguageNo = row.Cells(LanguageNoColumn.Index).Value,
+                                                       .ProductName = CStr(row.Cells(ProductNameColumn.Index).Value)})
+        Next
+
+        Dim customerTypes As New List(Of ProductCustomerType)
+        For Each h As Integer In GridView1.GetSelectedRows
+            Dim ct As CustomerType = TryCast(GridView1.GetRow(h), CustomerType)
+            If ct IsNot Nothing Then customerTypes.Add(New ProductCustomerType With {.ProductNo = o.ProductNo, .CustomerTypeNo = ct.CustomerTypeNo})
+        Next
+
+        Dim values As List(Of ColumnReferencesValue) = BISGlobalFunction.GetColumnReferencesValues(KolomLainPanel, _TabSource, o.ProductNo)
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SaveProduct(o, _UnitList, photoList, _SalesPrice, Nothing, languageList, values, ProductCOmbinationData, ProductCombinationDetailData, customerTypes, oldxml, True)
+        Else
+            result = SQL.DeleteProduct(_EditedObject, oldxml, False) AndAlso
+                     SQL.SaveProduct(o, _UnitList, photoList, _SalesPrice, Nothing, languageList, values, ProductCOmbinationData, ProductCombinationDetailData, customerTypes, oldxml, False)
+        End If
+        If Not result Then
+            MessageBox.ShowSaveFailed()
+            Exit Sub
+        End If
+        _EditedObject = o
+        If IsNext AndAlso MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+            ListView1.Items.Clear()
+            ImageList1.Images.Clear()
+            GridView1.ClearSelection()
+        Else
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
+
+    Private Function AccountValue(ByVal cb As MultiColumnComboBox) As String
+        If cb.SelectedValue Is Nothing OrElse Not cb.Enabled Then Return Nothing
+        Return cb.SelectedValue.ToString
+    End Function
+
+    Private Function DecimalValue(ByVal tb As MultiTypeTextBox) As Decimal
+        If tb.Text.Trim = "" OrElse Not IsNumeric(tb.Text) Then Return 0
+        Return CDec(tb.Text)
+    End Function
+
+    ''' <summary>
+    ''' Copies a chosen file into the image folder unless a file of that name is already there, and
+    ''' returns the name it is stored under.
+    ''' </summary>
+    Private Function CopyToImageFolder(ByVal source As String) As String
+        Dim fi As New FileInfo(source)
+        Dim target As String = MySettings.ImageFolder & "\" & fi.Name
+        If fi.FullName <> target AndAlso Not File.Exists(target) Then File.Copy(fi.FullName, target)
+        Return fi.Name
+    End Function
+#End Region
 End Class
