@@ -25,6 +25,7 @@ Partial Public Class ReportForm
         MaterialResult
         MaterialSlip
         OtherDeposit
+        OtherPayment
         PO
         Production
         Purchase
