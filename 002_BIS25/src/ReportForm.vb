@@ -19,6 +19,7 @@ Partial Public Class ReportForm
         DeliveryOrder
         FakturPajak
         InstallmentCustomerPaymentInvoice
+        ItemTransferIn
         ItemTransferout
         JournalVoucher
         MaterialRelease
@@ -126,6 +127,7 @@ Partial Public Class ReportForm
             Case InvoiceTypes.CustomerDownPayment : table = DbTable.CustomerDownPayment : key = DbColumns.CustomerDownPaymentNo
             Case InvoiceTypes.CustomerPayment, InvoiceTypes.InstallmentCustomerPaymentInvoice : table = DbTable.CustomerPayment : key = DbColumns.CustomerPaymentNo
             Case InvoiceTypes.DeliveryOrder, InvoiceTypes.SalesDeliveryOrder : table = DbTable.DeliveryOrder : key = DbColumns.DeliveryOrderNo
+            Case InvoiceTypes.ItemTransferIn : table = DbTable.ItemTransferIn : key = DbColumns.ItemTransferInNo
             Case InvoiceTypes.ItemTransferout : table = DbTable.ItemTransferOut : key = DbColumns.ItemTransferOutNo
             Case InvoiceTypes.MaterialRelease : table = DbTable.MaterialRelease : key = DbColumns.MaterialReleaseNo
             Case InvoiceTypes.MaterialResult : table = DbTable.MaterialResult : key = DbColumns.MaterialResultNo
