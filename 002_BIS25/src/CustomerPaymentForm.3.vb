@@ -471,8 +471,8 @@ Partial Public Class CustomerPaymentForm
             ' The stored detail is the row's Tag before UpdateRow, so CalculateTerm adds what this
             ' payment took back into the owing.
             row.Tag = d
-            row.Cells(CheckedColumn.Index).Value = True
             row.Cells(PaidAmountColumn.Index).Value = d.Amount
+            row.Cells(CheckedColumn.Index).Value = True
             UpdateRow(idx, s, si)
             row.Cells(DiscountValueColumn.Index).Value = d.TermDiscountValue
             row.Cells(FinePercentageColumn.Index).Value = d.FinePercentage
