@@ -17,9 +17,9 @@ Public Class DeliveryOrderTabPage
         Dim filter = ""
         ' Only the InList and InTypeOfCustomerList methods restrict customers. Any other method
         ' leaves the filter empty, so every customer's orders are listed.
-        If SQL.LoginRole.FilterCustomerMethodNo = ZENTAVIO.AlriVio.FilterCustomerMethod.InList Then
+        If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
             filter = " WHERE " & SQL.CustomerIn
-        ElseIf SQL.LoginRole.FilterCustomerMethodNo = ZENTAVIO.AlriVio.FilterCustomerMethod.InTypeOfCustomerList Then
+        ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
             filter = " WHERE " & SQL.CustomerTypeIn
         End If
 
@@ -37,7 +37,7 @@ Public Class DeliveryOrderTabPage
         ' deliveries come first.
         filter = filter & " ORDER BY " & DbColumns.DeliveryDate & " desc"
 
-        GridControl1.DataSource = (SQL.SelectInherit(ObjectTypes.DeliveryOrder, filter, False))
+        GridControl1.DataSource = (SQL.SelectInherit(EnumSelectInheritType.DeliveryOrderInherit, filter, False))
 
         ' The search text is re-applied to the freshly loaded rows, and the row count shown by
         ' SetInfo is updated with it.
