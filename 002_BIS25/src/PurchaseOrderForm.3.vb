@@ -410,4 +410,170 @@ Partial Public Class PurchaseOrderForm
         BrowseSupplier.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Fills a grid row from a product (an object, a DataRow or a DataRowView), as ReceivedItemsForm does:
+    ''' number, ID, name, default warehouse and the product's units with its own unit first. Goods
+    ''' under serial or batch control take their quantity from that dialog; other types get quantity 1
+    ''' and no warehouse. A bundle (type 6) is not taken and, like Nothing, clears the row.
+    ''' </summary>
+    Private Sub UpdateRow(ByVal RowIdx As Integer, ByVal obj As Object, ByVal productdet As List(Of ProductDetail), ByVal productunit As List(Of ProductUnit))
+        Dim Prod As Product = Nothing
+        If TypeOf obj Is DataRow Then
+            Prod = SQL.ConvertToObject(Of Product)(CType(obj, DataRow))
+        ElseIf TypeOf obj Is DataRowView Then
+            Prod = SQL.ConvertToObject(Of Product)(CType(obj, DataRowView).Row)
+        ElseIf TypeOf obj Is Product Then
+            Prod = CType(obj, Product)
+        End If
+        If Prod IsNot Nothing AndAlso Prod.ProductTypeNo = 6 Then Prod = Nothing
+        Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
+        Dim Cell As DataGridViewComboBoxCell = row.Cells(UnitColumn.Index)
+        If Prod Is Nothing Then
+            row.Cells(ProductNoColumn.Index).Value = Nothing
+            row.Cells(ProductIDColumn.Index).Value = Nothing
+            row.Cells(ProductIDColumn.Index).Tag = Nothing
+            row.Cells(ProductNameColumn.Index).Value = Nothing
+            row.Cells(WarehouseColumn.Index).Value = Nothing
+            Cell.Value = Nothing
+            Cell.DisplayMember = Nothing
+            Cell.ValueMember = Nothing
+            Cell.DataSource = Nothing
+            Return
+        End If
+
+        If Prod.ProductTypeNo = 1 Or Prod.ProductTypeNo = 3 Then
+            row.Cells(QtyColumn.Index).ReadOnly = Prod.ProductControlTypeNo <> 1
+            row.Cells(WarehouseColumn.Index).ReadOnly = False
+        Else
+            row.Cells(QtyColumn.Index).ReadOnly = False
+            row.Cells(WarehouseColumn.Index).ReadOnly = True
+            row.Cells(QtyColumn.Index).Value = 1
+        End If
+        row.Cells(ProductNoColumn.Index).Value = Prod.ProductNo
+        row.Cells(ProductIDColumn.Index).Value = Prod.ProductID
+        row.Cells(ProductIDColumn.Index).Tag = Prod
+        row.Cells(ProductNameColumn.Index).Value = Prod.ProductName
+        row.Cells(WarehouseColumn.Index).Value = Prod.WarehouseNo
+
+        Dim lstUnit As List(Of ProductUnit)
+        If Prod.Unit Is Nothing OrElse Prod.Unit.Trim = "" Then
+            Cell.Value = Nothing
+            Cell.ReadOnly = True
+            lstUnit = New List(Of ProductUnit) From {New ProductUnit With {.ProductNo = Prod.ProductNo, .UnitName = Space(3), .ConvertionValue = 1}}
+        Else
+            If productunit IsNot Nothing Then
+                lstUnit = (From p In productunit Where p.ProductNo = Prod.ProductNo Select p).ToList
+            Else
+                lstUnit = SQL.SelectProductUnitByProductNo(Prod.ProductNo, "")
+            End If
+            lstUnit.Insert(0, New ProductUnit With {.ProductNo = Prod.ProductNo, .UnitName = Prod.Unit, .ConvertionValue = 1})
+        End If
+        Cell.DisplayMember = DbColumns.UnitName
+        Cell.ValueMember = DbColumns.UnitName
+        Cell.DataSource = lstUnit
+        If Prod.Unit IsNot Nothing AndAlso Prod.Unit.Trim <> "" Then Cell.Value = Prod.Unit
+    End Sub
+    ''' <summary>
+    ''' Shows a stored purchase order with its lines, serial numbers and combinations. Save and Next
+    ''' follow the update right.
+    ''' </summary>
+    Private Sub LoadData(ByVal obj As PurchaseOrder)
+        SaveButton.Enabled = SQL.CanUpdate(Query.ModuleItemTypes.PurchaseOrder, Query.ObjectTypes.Base)
+        NextButton.Enabled = SaveButton.Enabled
+        Dim where As String = DbColumns.PurchaseOrderNo & "='" & obj.PurchaseOrderNo.Replace("'", "''") & "'"
+        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseOrderDetail, where)
+        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseOrderDetailCombination, where)
+        Dim all As List(Of Object) = SQL.SelectTable(Of PurchaseOrderDetail, PurchaseOrderDetailCombination)(str1 & str2)
+        all.Insert(0, obj)
+        LoadPurchaseOrder(all, SQL.SelectSerialNumberByPONo(obj.PurchaseOrderNo))
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the screen from a logged snapshot; its serial rows become the lines' serial lists.
+    ''' </summary>
+    Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+        If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+        Dim snlist As List(Of ProductSerialNumberInherit) = (From p In Allobj.OfType(Of PurchaseOrderSN)()
+                                                             Select New ProductSerialNumberInherit With {.DetailNo = p.PurchaseOrderDetailNo,
+                                                                                                        .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                                                                                        .RefNo = p.PurchaseOrderNo,
+                                                                                                        .Qty = p.Qty}).ToList
+        LoadPurchaseOrder(Allobj, snlist)
+    End Sub
+
+    Private Sub LoadPurchaseOrder(ByVal Allobj As List(Of Object), ByVal snlist As List(Of ProductSerialNumberInherit))
+        Dim obj As PurchaseOrder = Allobj.OfType(Of PurchaseOrder).FirstOrDefault
+        If obj Is Nothing Then Exit Sub
+        If snlist Is Nothing Then snlist = New List(Of ProductSerialNumberInherit)
+        InfoLabel.Visible = True
+        InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+        InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+        PurchaseNoMultiTypeTextBox.Text = obj.PurchaseOrderID
+        PurchaseDateTimePicker.Value = obj.OrderDate
+        ExpectedDateDateDateTimePicker.Value = obj.ExpectedDate
+        SupplierMultiColumnComboBox.SelectedValue = obj.SupplierNo
+        RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString
+        TermsMultiColumnComboBox.SelectedValue = obj.TermNo
+        If obj.ShippingTypeNo.HasValue Then FOBMultiColumnComboBox.SelectedValue = obj.ShippingTypeNo.Value
+        If obj.ShipmentNo.HasValue Then ShipViaMultiColumnComboBox.SelectedValue = obj.ShipmentNo.Value
+        ShipToMultiTypeTextBox.Text = obj.ShipTo
+        IsTaxableCheckBox.Checked = obj.IsTaxable
+        If obj.PercentageTax.HasValue Then TaxMultiTypeTextBox.Text = obj.PercentageTax.Value.ToString
+        DiscountMultiTypeTextBox.Text = obj.Discount
+        FreightMultiTypeTextBox.Text = obj.Freight.ToString
+        ClosePOCheckBox.Checked = obj.IsClosed
+        DescriptionMultiTypeTextBox.Text = obj.Description
+        ValidateCheckBox.Checked = obj.HasValidate
+        If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+
+        Dim dtcomb As New DataTable
+        dtcomb.Columns.Add(DbColumns.PurchaseOrderDetailNo)
+        dtcomb.Columns.Add(DbColumns.PurchaseOrderNo)
+        dtcomb.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
+        dtcomb.Columns.Add(DbColumns.Qty, GetType(Decimal))
+        For Each c In Allobj.OfType(Of PurchaseOrderDetailCombination)()
+            dtcomb.Rows.Add(c.PurchaseOrderDetailNo, c.PurchaseOrderNo, c.CombinationNo, c.Qty)
+        Next
+
+        VDataGridView1.Rows.Clear()
+        AllRowSN.Clear()
+        _SelectedPQ.Clear()
+        _SelectedSO.Clear()
+        For Each d In Allobj.OfType(Of PurchaseOrderDetail).OrderBy(Function(x) x.PurchaseOrderDetailNo)
+            Dim detail As PurchaseOrderDetail = d
+            Dim idx As Integer = VDataGridView1.Rows.Add()
+            UpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, detail.ProductNo, ""), Nothing, Nothing)
+            With VDataGridView1.Rows(idx)
+                .Cells(DetailNoColumn.Index).Value = detail.PurchaseOrderDetailNo
+                .Cells(PQNoColumn.Index).Value = detail.PurchaseRequisitionNo
+                .Cells(PQDetailNoColumn.Index).Value = detail.PurchaseRequisitionDetailNo
+                .Cells(SONoColumn.Index).Value = detail.SalesOrderNo
+                .Cells(SODetailNoColumn.Index).Value = detail.SalesOrderDetailNo
+                .Cells(ProductNameColumn.Index).Value = detail.ProductName
+                .Cells(QtyColumn.Index).Value = detail.Qty
+                .Cells(QtyReceivedColumn.Index).Value = detail.QtyReceived
+                If detail.UnitName IsNot Nothing AndAlso detail.UnitName.Trim <> "" Then .Cells(UnitColumn.Index).Value = detail.UnitName
+                .Cells(PriceColumn.Index).Value = detail.Price
+                .Cells(DiscountColumn.Index).Value = detail.Discount
+                .Cells(IsTaxableColumn.Index).Value = detail.IsTaxable
+                .Cells(WarehouseColumn.Index).Value = detail.WarehouseNo
+                .Cells(IsClosedColumn.Index).Value = detail.IsClosed
+                If detail.PurchaseRequisitionNo IsNot Nothing AndAlso Not _SelectedPQ.Contains(detail.PurchaseRequisitionNo) Then _SelectedPQ.Add(detail.PurchaseRequisitionNo)
+                If detail.SalesOrderNo IsNot Nothing AndAlso Not _SelectedSO.Contains(detail.SalesOrderNo) Then _SelectedSO.Add(detail.SalesOrderNo)
+                Dim p As Product = TryCast(.Cells(ProductIDColumn.Index).Tag, Product)
+                If p IsNot Nothing Then
+                    If p.ProductControlTypeNo = 6 Then
+                        Dim combos As DataRow() = dtcomb.Select(DbColumns.PurchaseOrderDetailNo & "='" & detail.PurchaseOrderDetailNo.Replace("'", "''") & "'")
+                        If combos.Length > 0 Then .Cells(SerialNumberColumn.Index).Tag = combos.CopyToDataTable
+                    ElseIf p.ProductControlTypeNo <> 1 Then
+                        Dim rowsn As List(Of ProductSerialNumberInherit) = snlist.Where(Function(sn) sn.DetailNo = detail.PurchaseOrderDetailNo).ToList
+                        .Cells(SerialNumberColumn.Index).Tag = rowsn
+                        AllRowSN.AddRange(rowsn)
+                    End If
+                End If
+            End With
+            CalculateRow(idx)
+        Next
+        CalculateTotal()
+    End Sub
 End Class
