@@ -262,7 +262,7 @@ Partial Public Class DeliveryOrderForm
                         Else
                             Dim dt1 = DirectCast(e.Row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList
                             If dt1 IsNot Nothing Then
-                                For Each val In dt1
+                                For Each val As ProductSerialNumberInherit In dt1
                                     Dim rows = From DataRow In GDetailSN Where DataRow.SerialNumberNo = val.SerialNumberNo AndAlso DataRow.TransactionNo = row.DeliveryOrderNo AndAlso DataRow.TransactionDetailNo = row.DeliveryOrderDetailNo
                                         Select DataRow
                                     If rows.Count > 0 Then

@@ -169,7 +169,7 @@ Public Class OtherPaymentTabPage
             If GridView1.GetSelectedRows.Length > 0 Then
 
 
-                For Each item In GridView1.GetSelectedRows
+                For Each item As Integer In GridView1.GetSelectedRows
                     If GridView1.IsGroupRow(item) Then
                         Continue For
                     End If
@@ -179,7 +179,7 @@ Public Class OtherPaymentTabPage
                 listSelectedData.Add(GridView1.GetFocusedRow())
             End If
         Else
-            For Each item In GridView1.GetSelectedRows
+            For Each item As Integer In GridView1.GetSelectedRows
                 If Not GridView1.IsGroupRow(item) Then
                     listSelectedData.Add(GridView1.GetRow(item))
                 End If
@@ -230,7 +230,7 @@ Public Class OtherPaymentTabPage
         ' One editor is opened per checked row, skipping group rows. Each row is unchecked after
         ' its editor call, so running this again does not reopen it. The focused row is not used
         ' here.
-        For Each item In GridView1.GetSelectedRows
+        For Each item As Integer In GridView1.GetSelectedRows
             If GridView1.IsGroupRow(item) Then
                 Continue For
             End If
