@@ -6,7 +6,7 @@ Imports ZENTAVIO.AlriVio.Query
 Imports IxroRel
 Imports IxroRel.AdoNetOOP
 Imports IxroRel.Control
-Imports vMessageBox = ZENTAVIO.AlriVio.Query.MessageBox
+Imports vMessageBox = BIS25.MessageBox
 Imports IxroRel.Linq
 Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraGrid.Views.Base

@@ -550,7 +550,7 @@ Partial Public Class SPTTahunanForm
         If e.KeyCode = Keys.Delete Then
             ' The dialog result is compared by its text, so only an answer whose name is "yes" in
             ' any letter case removes the row.
-            Dim message = MessageBox.ShowDeleteConfirmation(-1)
+            Dim message = MessageBox.ShowDeletePrompt()
             If message.ToString.ToLower = "yes" Then
                 ' The row under the current cell is removed. CurrentCell must be set when Delete
                 ' is pressed.
@@ -574,7 +574,7 @@ Partial Public Class SPTTahunanForm
 
         If e.KeyCode = Keys.Delete Then
 
-            Dim message = MessageBox.ShowDeleteConfirmation(-1)
+            Dim message = MessageBox.ShowDeletePrompt()
             If message.ToString.ToLower = "yes" Then
                 Dim rowIndex = DaftarUtangDariPemegangDataGridView.CurrentCell.RowIndex
 
@@ -594,7 +594,7 @@ Partial Public Class SPTTahunanForm
 
         If e.KeyCode = Keys.Delete Then
 
-            Dim message = MessageBox.ShowDeleteConfirmation(-1)
+            Dim message = MessageBox.ShowDeletePrompt()
             If message.ToString.ToLower = "yes" Then
                 Dim rowIndex = PenghasilanYgTdkTrmsukObjekPajakDataGridView.CurrentCell.RowIndex
 
