@@ -126,7 +126,7 @@ Public Class ReceivingTabPage
     End Sub
 
     Private Sub DeleteToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteToolStripButton.Click
-        DeleteObject()
+        DeleteObject(False)
     End Sub
 
     Private Sub RefreshToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshToolStripButton.Click
@@ -147,7 +147,7 @@ Public Class ReceivingTabPage
         If Not MySettings.PressEnterToSearch Then Filter()
     End Sub
 
-    Public Sub DeleteObject(Optional IsFromKeyPress As Boolean = False) Implements TabPageInterface.DeleteObject
+    Public Sub DeleteObject(IsFromKeyPress As Boolean) Implements TabPageInterface.DeleteObject
         ' Module access is checked before delete rights. Either failure shows the no-access
         ' message and stops.
         If SQL.HasModule(thisModule, ObjectTypes.Form) = False Then MessageBox.ShowNoAccess : Exit Sub

@@ -73,7 +73,7 @@ Public Class RoomReservationForm
             Dim kitchen As RoomReservation = Allobj.OfType(Of RoomReservation).FirstOrDefault
             If kitchen Is Nothing Then Exit Sub
 
-            Binding.BindRoomToComboBox(TableNoMultiColumnComboBox, , kitchen.RoomNo)
+            Binding.BindRoomToComboBox(TableNoMultiColumnComboBox, EnumRoomStatus.Available, kitchen.RoomNo)
             If (kitchen.CustomerNo Is Nothing) = False Then
                 CustomerMemberMultiColumnComboBox.SelectedValue = kitchen.CustomerNo
             End If
@@ -117,7 +117,7 @@ Public Class RoomReservationForm
         If _state = StatusForm.Edit Then
             ' The room list is bound before LoadData sets SelectedValue, so the value has items to
             ' match.
-            Binding.BindRoomToComboBox(TableNoMultiColumnComboBox, , _EditedObject.RoomNo)
+            Binding.BindRoomToComboBox(TableNoMultiColumnComboBox, EnumRoomStatus.Available, _EditedObject.RoomNo)
             LoadData(_EditedObject)
         ElseIf _state = StatusForm.View Then
             Dim listObj As List(Of Object)
