@@ -359,8 +359,8 @@ Public Class CollectorForm
 
                 UsernamePassword.UserName = UsernameMultiTypeTextBox.Text
                 UsernamePassword.Password = IxroRel.Cryptography.TripleDES.Encrypt(PasswordMultiTypeTextBox.Text)
-                UsernamePassword.LoginTypeNo = LoginTypes.Localized
-                UsernamePassword.UserSourceNo = UserSource.UserCollector
+                UsernamePassword.LoginTypeNo = EnumLoginTypeNo.Password
+                UsernamePassword.UserSourceNo = EnumUserSourceNo.Kolektor
                 UsernamePassword.UserRefNo = obj.CollectorNo
                 UsernamePassword.IsSuspended = False
 

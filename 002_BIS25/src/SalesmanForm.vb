@@ -398,9 +398,9 @@ Public Class SalesmanForm
 
                 objUser.UserName = UsernameMultiTypeTextBox.Text
                 objUser.Password = Cryptography.TripleDES.Encrypt(PasswordMultiTypeTextBox.Text)
-                objUser.LoginTypeNo = UserLoginType.Salesman
+                objUser.LoginTypeNo = EnumLoginTypeNo.Password
 
-                objUser.UserSourceNo = UserSource.Salesman
+                objUser.UserSourceNo = EnumUserSourceNo.Salesman
                 objUser.UserRefNo = obj.SalesmanNo
                 objUser.IsSuspended = False
                 'List Setting for Salesman
