@@ -283,7 +283,7 @@ Partial Public Class POSSalesForm
         Binding.BindPOSSalesStatusToComboBox(POSStatusMultiColumnComboBox, AllSalesStatus)
         Binding.BindPaymentMethodComboBox(MethodePaymenComboBox, True, AllPaymentMethod)
         Binding.BindUpdatePOStypeToComboBox(UpdatePostMultiColumnComboBox, AllUpdatePOSStatus)
-        Binding.BindAccountToComboBox(BankAccountMultiColumnComboBox, AllAccount, FundTransferType.Debet)
+        Binding.BindAccountToComboBox(BankAccountMultiColumnComboBox, AllAccount, EnumAccountType.KasBank)
         Binding.BindSalesmanToComboBox(SalesmanMultiColumnComboBox, AllSalesman)
 
         ' DisplayMember and ValueMember are set before DataSource so the column binds with both in
