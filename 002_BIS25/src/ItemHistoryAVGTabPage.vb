@@ -211,8 +211,8 @@ Partial Public Class ItemHistoryAVGTabPage
         Me.GridView1.Appearance.OddRow.BackColor = TabpageOddRowBackColor
 
         ' Without the module that shows cost (TampilkanModalPadaProduk), the cost columns are
-        ' dropped after the layout restore, so a saved layout cannot bring them back. Only the ItemHistoryAVG branch of AddColumn creates
-        ' BasePrice, COGS, Total and TotalBalance.
+        ' dropped after the layout restore, so a saved layout cannot bring them back. Only the
+        ' ItemHistoryAVG branch of AddColumn creates BasePrice, COGS, Total and TotalBalance.
         If Not SQL.HasOtherModule(OtherModuleItemTypes.TampilkanModalPadaProduk) Then
             Me.GridView1.Columns.Remove(GridView1.Columns.ColumnByFieldName(DbColumns.BasePrice))
             Me.GridView1.Columns.Remove(GridView1.Columns.ColumnByFieldName(DbColumns.COGS))
