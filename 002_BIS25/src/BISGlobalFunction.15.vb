@@ -38,9 +38,9 @@ Partial Public Class BISGlobalFunction
         End If
 
         If Not Obj Is Nothing Then
-            ' An open form editing a record with the same GetId is reused, so one record never
+            ' An open form editing a record with the same LokerStatusNo is reused, so one record never
             ' gets two edit windows.
-            Dim active = From f As LockerStatusForm In My.Application.OpenForms.OfType(Of LockerStatusForm)().Where(Function(x) x.EditedObject IsNot Nothing AndAlso CType(x.EditedObject, IBase).GetId = Obj.GetId)
+            Dim active = From f As LockerStatusForm In My.Application.OpenForms.OfType(Of LockerStatusForm)().Where(Function(x) x.EditedObject IsNot Nothing AndAlso x.EditedObject.LokerStatusNo = Obj.LokerStatusNo)
             If active.Count > 0 Then
                 Dim frm = active.ToList()(0)
                 ' A form hosted in a tab page is brought forward by selecting its tab. A form not
