@@ -532,6 +532,48 @@ Partial Public Class CustomQuery
                                        " WHERE " & DbColumns.GroupNo & "={0})", New Object() {GroupNo})
     End Function
 
+    ''' <summary>
+    ''' Item history of a purchase order: the received-item lines made from it.
+    ''' </summary>
+    Function SelectPOHistory(PO As PurchaseOrder) As DataTable
+        Return SelectItemHistory(DbTable.ReceivedItemDetail, DbTable.ReceivedItem, DbColumns.ReceiptNo, DbColumns.ReceivedDate, DbColumns.ReceiptID, DbColumns.PurchaseOrderNo, PO.PurchaseOrderNo)
+    End Function
+
+    ''' <summary>
+    ''' Item history of a sales order: the delivery-order lines made from it.
+    ''' </summary>
+    Function SelectSOHistory(SO As SalesOrder) As DataTable
+        Return SelectItemHistory(DbTable.DeliveryOrderDetail, DbTable.DeliveryOrder, DbColumns.DeliveryOrderNo, DbColumns.DeliveryDate, DbColumns.DeliveryOrderID, DbColumns.SalesOrderNo, SO.SalesOrderNo)
+    End Function
+
+    ''' <summary>
+    ''' Item history of a received-item note: the purchase invoice lines made from it.
+    ''' </summary>
+    Function SelectRIHistory(RI As ReceivedItem) As DataTable
+        Return SelectItemHistory(DbTable.PurchaseDetail, DbTable.Purchase, DbColumns.PurchaseNo, DbColumns.PurchaseDate, DbColumns.PurchaseID, DbColumns.ReceiptNo, RI.ReceiptNo)
+    End Function
+
+    ''' <summary>
+    ''' Item history of a delivery order: the sales invoice lines made from it.
+    ''' </summary>
+    Function SelectDOHistory(DO1 As DeliveryOrder) As DataTable
+        Return SelectItemHistory(DbTable.SalesDetail, DbTable.Sales, DbColumns.SalesNo, DbColumns.SalesDate, DbColumns.SalesID, DbColumns.DeliveryOrderNo, DO1.DeliveryOrderNo)
+    End Function
+
+    ''' <summary>
+    ''' The detail lines whose SourceColumn holds SourceNo, each with its document's date and number
+    ''' (RefDate, RefID), the product's ID and name and the quantity (TotalQty): the columns
+    ''' ListTypeTabPage shows for an item history. Oldest document first.
+    ''' </summary>
+    Private Function SelectItemHistory(DetailTable As String, HeaderTable As String, HeaderKey As String, DateColumn As String, IDColumn As String, SourceColumn As String, SourceNo As String) As DataTable
+        Dim query As String = "SELECT h." & DateColumn & " AS " & DbColumns.RefDate & ", h." & IDColumn & " AS " & DbColumns.RefID &
+            ", p." & DbColumns.ProductID & ", d." & DbColumns.ProductName & ", d." & DbColumns.TotalQty &
+            " FROM " & DetailTable & " d INNER JOIN " & HeaderTable & " h ON h." & HeaderKey & " = d." & HeaderKey &
+            " INNER JOIN " & DbTable.Product & " p ON p." & DbColumns.ProductNo & " = d." & DbColumns.ProductNo &
+            " WHERE d." & SourceColumn & " = @SourceNo ORDER BY h." & DateColumn
+        Return Fill(CommandType.Text, query, New System.Data.Common.DbParameter() {New SqlParameter("@SourceNo", SourceNo)})
+    End Function
+
     Public Enum CustomReportTypes As Integer
         None = 0
         NeracaSaldoV2 = 1
