@@ -288,13 +288,13 @@ Public Class ConvertionCostTabPage
         Dim DXMenu As DevExpress.Utils.Menu.DXMenuItem = Nothing
 
         Select Case Caption
-            Case ZENTAVIO.AlriVio.GlobalModule.freezeLeftCaption
+            Case GlobalModule.freezeLeftCaption
                 DXMenu = New DevExpress.Utils.Menu.DXMenuItem _
                     (Caption, New EventHandler(AddressOf freezeLeft))
-            Case ZENTAVIO.AlriVio.GlobalModule.freezeRightCaption
+            Case GlobalModule.freezeRightCaption
                 DXMenu = New DevExpress.Utils.Menu.DXMenuItem _
                     (Caption, New EventHandler(AddressOf freezeRight))
-            Case ZENTAVIO.AlriVio.GlobalModule.unFreezeCaption
+            Case GlobalModule.unFreezeCaption
                 DXMenu = New DevExpress.Utils.Menu.DXMenuItem _
                     (Caption, New EventHandler(AddressOf unFreeze))
             Case Else
@@ -436,7 +436,7 @@ Public Class ConvertionCostTabPage
             Dim MI As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
             Dim Col As DevExpress.XtraGrid.Columns.GridColumn = CType(MI.Tag, GridColumn)
 
-            ZENTAVIO.AlriVio.BISGlobalFunction.AddUnboundColumn(Col)
+            BISGlobalFunction.AddUnboundColumn(Col)
         End If
     End Sub
 

@@ -348,10 +348,10 @@ Public Class CurrencyTabPage
                 ' A column fixed left or right offers only unfreeze. An unfixed column offers both
                 ' freeze sides.
                 If view.Column.Fixed = FixedStyle.Left Or view.Column.Fixed = FixedStyle.Right Then
-                    view.Items.Add(Me.CreateDXMenuItem(ZENTAVIO.GlobalModule.unFreezeCaption, view.Column))
+                    view.Items.Add(Me.CreateDXMenuItem(GlobalModule.unFreezeCaption, view.Column))
                 Else
-                    view.Items.Add(Me.CreateDXMenuItem(ZENTAVIO.GlobalModule.freezeLeftCaption, view.Column))
-                    view.Items.Add(Me.CreateDXMenuItem(ZENTAVIO.GlobalModule.freezeRightCaption, view.Column))
+                    view.Items.Add(Me.CreateDXMenuItem(GlobalModule.freezeLeftCaption, view.Column))
+                    view.Items.Add(Me.CreateDXMenuItem(GlobalModule.freezeRightCaption, view.Column))
                 End If
             End If
         End If

@@ -551,7 +551,7 @@ Public Class JournalTemplateTabPage
         GridViewPopupMenuShowing(sender, e)
     End Sub
     Sub GridviewCheckBoxSelectorColumnName(ByVal e As System.Windows.Forms.KeyEventArgs) Implements TabPageInterface.GridviewCheckBoxSelectorColumnName
-        ZENTAVIO.AlriVio.BISGlobalFunction.SelectCellBySpace(GridView1, e)
+        BISGlobalFunction.SelectCellBySpace(GridView1, e)
     End Sub
     Private Sub GridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles GridView1.KeyDown
         GridviewCheckBoxSelectorColumnName(e)
@@ -562,7 +562,7 @@ Public Class JournalTemplateTabPage
     ''' </summary>
     Private Sub HistoryUbahToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HistoryUbahToolStripMenuItem.Click
         If acchis IsNot Nothing Then
-            ZENTAVIO.AlriVio.BISGlobalFunction.DataLogHistory(acchis)
+            BISGlobalFunction.DataLogHistory(acchis)
         End If
     End Sub
 End Class

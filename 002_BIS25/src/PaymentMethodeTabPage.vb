@@ -36,7 +36,7 @@ Public Class PaymentMethodeTabPage
     End Sub
 
     Public Sub Save() Implements TabPageInterface.Save
-        ZENTAVIO.AlriVio.ClassDefinitions.BISGlobalFunction.Save(GridView1,GridView1.IsMultiSelect)
+        BISGlobalFunction.Save(GridView1,GridView1.IsMultiSelect)
     End Sub
 
     Public Sub EditSelected() Implements TabPageInterface.EditSelected
@@ -312,21 +312,21 @@ Public Class PaymentMethodeTabPage
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
             Dim m As DevExpress.Utils.Menu.DXMenuItem = DirectCast(sender, DevExpress.Utils.Menu.DXMenuItem)
             Dim column As DevExpress.XtraGrid.Columns.GridColumn = CType(m.Tag, DevExpress.XtraGrid.Columns.GridColumn)
-            ZENTAVIO.AlriVio.ClassDefinitions.BISGlobalFunction.SetFreezeLeft(GridView1, column)
+            BISGlobalFunction.SetFreezeLeft(GridView1, column)
         End If
     End Sub
     Private Sub unFreeze(sender As Object, e As EventArgs)
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
             Dim m As DevExpress.Utils.Menu.DXMenuItem = DirectCast(sender, DevExpress.Utils.Menu.DXMenuItem)
             Dim column As DevExpress.XtraGrid.Columns.GridColumn = CType(m.Tag, DevExpress.XtraGrid.Columns.GridColumn)
-            ZENTAVIO.AlriVio.ClassDefinitions.BISGlobalFunction.UnFreeze(GridView1, column)
+            BISGlobalFunction.UnFreeze(GridView1, column)
         End If
     End Sub
     Private Sub freezeRight(sender As Object, e As EventArgs)
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
             Dim m As DevExpress.Utils.Menu.DXMenuItem = DirectCast(sender, DevExpress.Utils.Menu.DXMenuItem)
             Dim column As DevExpress.XtraGrid.Columns.GridColumn = CType(m.Tag, DevExpress.XtraGrid.Columns.GridColumn)
-            ZENTAVIO.AlriVio.ClassDefinitions.BISGlobalFunction.SetFreezeRight(GridView1, column)
+            BISGlobalFunction.SetFreezeRight(GridView1, column)
         End If
     End Sub
     Sub CustomDrawCell(ByVal sender As Object, ByVal e As RowCellCustomDrawEventArgs) Implements TabPageInterface.CustomDrawCell
@@ -417,7 +417,7 @@ Public Class PaymentMethodeTabPage
             Dim m As DevExpress.Utils.Menu.DXMenuItem = DirectCast(sender, DevExpress.Utils.Menu.DXMenuItem)
 
             Dim column As DevExpress.XtraGrid.Columns.GridColumn = CType(m.Tag, DevExpress.XtraGrid.Columns.GridColumn)
-            ZENTAVIO.AlriVio.ClassDefinitions.BISGlobalFunction.AddUnboundColumn(column)
+            BISGlobalFunction.AddUnboundColumn(column)
         End If
     End Sub
     Sub FormatColumn(ByVal sender As Object, ByVal e As EventArgs) Implements TabPageInterface.FormatColumn
@@ -453,7 +453,7 @@ Public Class PaymentMethodeTabPage
         End Get
     End Property
     Sub Print() Implements TabPageInterface.Print
-        ZENTAVIO.AlriVio.ClassDefinitions.BISGlobalFunction.Print(GridView1,GridView1.IsMultiSelect)
+        BISGlobalFunction.Print(GridView1,GridView1.IsMultiSelect)
     End Sub
 
 
@@ -517,7 +517,7 @@ Public Class PaymentMethodeTabPage
     End Sub
 
     Public Sub SaveLayout() Implements TabPageInterface.SaveLayout
-        ZENTAVIO.AlriVio.ClassDefinitions.BISGlobalFunction.SaveLayout(GridView1, LayoutName)
+        BISGlobalFunction.SaveLayout(GridView1, LayoutName)
     End Sub
 
     Public Sub SelectAll() Implements TabPageInterface.SelectAll
@@ -532,7 +532,7 @@ Public Class PaymentMethodeTabPage
 
     Sub GridviewCheckBoxSelectorColumnName(e As KeyEventArgs) Implements TabPageInterface.GridviewCheckBoxSelectorColumnName
         ' Lets the space key toggle the check box selection of the focused row.
-        ZENTAVIO.AlriVio.ClassDefinitions.BISGlobalFunction.SelectCellBySpace(GridView1, e)
+        BISGlobalFunction.SelectCellBySpace(GridView1, e)
     End Sub
     Private Sub GridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles GridView1.KeyDown
         GridviewCheckBoxSelectorColumnName(e)

@@ -244,7 +244,7 @@ Public Class PrinterTabPage
         DeleteObject(False)
     End Sub
     Sub Save() Implements TabPageInterface.Save
-        ZENTAVIO.BISGlobalFunction.Save(GridView1, GridView1.IsMultiSelect)
+        BISGlobalFunction.Save(GridView1, GridView1.IsMultiSelect)
     End Sub
 
     ''' <summary>
@@ -259,7 +259,7 @@ Public Class PrinterTabPage
 
             Else
 
-                ZENTAVIO.BISGlobalFunction.EditPrinterForm(Me.GridView1.GetRow(i))
+                BISGlobalFunction.EditPrinterForm(Me.GridView1.GetRow(i))
                 Me.GridView1.UnselectRow(i)
             End If
         Next
@@ -270,7 +270,7 @@ Public Class PrinterTabPage
 
 
     Sub CreateNew() Implements TabPageInterface.CreateNew
-        ZENTAVIO.BISGlobalFunction.CreateNewPrinter()
+        BISGlobalFunction.CreateNewPrinter()
     End Sub
 
     Private Sub NewToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewToolStripButton.Click
