@@ -30,6 +30,13 @@ Partial Public Class MainForm
         End If
 
     End Sub
+    ''' <summary>
+    ''' SMSShowError's work on the UI thread: the SMS error text goes to the status bar, as
+    ''' SetStatusSendingTo2 shows the sending state there.
+    ''' </summary>
+    Private Sub bzt(ByVal ErrorText As String)
+        Me.ToolStripStatusLabel1.Text = ErrorText
+    End Sub
     Public Sub SMSShowError(ByVal ErrorText As String)
 
         ' Like SetStatusMainform, a call from the UI thread does nothing.
