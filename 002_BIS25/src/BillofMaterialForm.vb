@@ -742,7 +742,7 @@ Public Class BillofMaterialForm
 
     End Sub
     Private Sub AddProductButton_Click(sender As Object, e As EventArgs) Handles AddProductButton.Click
-        If CreateNewProductDialog(ProductCreateBrowseEnum.Material, True) = Windows.Forms.DialogResult.OK Then
+        If CreateNewProductDialog(ProductForm.ProductTypes.Inventory, True) = Windows.Forms.DialogResult.OK Then
             Binding.BindProductToComboBox(ProductNoMultiColumnComboBox, "", True, "")
             ' The last item is taken as the product that was just created.
             ProductNoMultiColumnComboBox.SelectedIndex = ProductNoMultiColumnComboBox.Items.Count - 1
@@ -1004,7 +1004,7 @@ Public Class BillofMaterialForm
         If InStr(FileName, ".repx", CompareMethod.Text) <= 0 Then
             FileName = FileName & ".repx"
         End If
-        FileName = ReportFolder & "\" & FileName
+        FileName = MySettings.ReportFolder & "\" & FileName
         If My.Computer.FileSystem.FileExists(FileName) = False Then
             MessageBox.ShowReportNotFindWarning()
         Else

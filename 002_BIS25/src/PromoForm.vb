@@ -35,7 +35,7 @@ Public Class PromoForm
         CloseButton.BackColor = MainForm.ThemeColor
         AddPromoButton.BackColor = MainForm.ThemeColor
         ' Transparancy is treated as a percentage. For example, 80 gives an Opacity of 0.8.
-        Me.Opacity = Transparancy / 100
+        Me.Opacity = MySettings.Transparancy / 100
     End Sub
 #Region "State Flag"
     Public Enum StatusForm
