@@ -27,7 +27,7 @@ Public Class DesktopTabPage
     ''' file or a non-DataRow. A path is tried as given, then under IcoFolder. Images are keyed by
     ''' the stored name, so rows sharing a name share one entry.
     ''' </summary>
-    Private Function GetIcon(obj As Object)
+    Private Function GetIcon(obj As Object) As Integer
         If TypeOf obj Is DataRow Then
             Dim row As DataRow = obj
             If row(BISFramework.DbColumns.FileName).ToString = "" Then Return 0
