@@ -256,7 +256,7 @@ Partial Public Class BISGlobalFunction
             Exit Sub
         End If
 
-        Dim forms = From WinForm In My.Application.OpenForms.OfType(Of SMSForm) Where Not WinForm.EditedUserLog Is Nothing AndAlso WinForm.EditedUserLog.XID = 0 Select WinForm
+        Dim forms = From WinForm In My.Application.OpenForms.OfType(Of SMSForm) Where WinForm.Status = SMSForm.StatusForm.Add Select WinForm
         Dim newForm As SMSForm
 
         If forms.Count > 0 Then
@@ -305,7 +305,7 @@ Partial Public Class BISGlobalFunction
             Exit Sub
         End If
 
-        Dim forms = From WinForm In My.Application.OpenForms.OfType(Of SMSNotepadForm) Where Not WinForm.EditedUserLog Is Nothing AndAlso WinForm.EditedUserLog.XID = 0 Select WinForm
+        Dim forms = From WinForm In My.Application.OpenForms.OfType(Of SMSNotepadForm) Where WinForm.Status = SMSNotepadForm.StatusForm.Add Select WinForm
         Dim newForm As SMSNotepadForm
 
         If forms.Count > 0 Then
