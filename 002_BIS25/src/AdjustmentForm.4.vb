@@ -58,7 +58,7 @@ Partial Public Class AdjustmentForm
                 Dim Sel As String = _SelectedSQ(i)
                 Dim dets = SQL.SelectItemTransferOutDetailByItemTransferOutNo(Sel)
                 Dim tro = SQL.SelectObject(Of ItemTransferOut)(DbColumns.ItemTransferOutNo, Sel)
-                Dim dtcomb = SQL.SelectInherit(Query.InheritTypes.ItemTransferOutDetailCombination, " WHERE " & DbTable.ItemTransferOutDetailCombination & "." & DbColumns.ItemTransferOutNo & "='" & Sel & "'")
+                Dim dtcomb = SQL.SelectInherit(Query.EnumSelectInheritType.ItemTransferOutDetailCombinationView, " WHERE " & DbTable.ItemTransferOutDetailCombination & "." & DbColumns.ItemTransferOutNo & "='" & Sel & "'")
                 Dim sn = SQL.SelectSerialNumberByItemTransferOutNo(Sel)
 
                 Dim par = (From k In dets Where k.ParentItemTransferOutDetailNo Is Nothing Select k).ToList
@@ -94,7 +94,7 @@ Partial Public Class AdjustmentForm
 
             Dim cond = " WHERE " & DbTable.Product & "." & DbColumns.ProductID & "='" & barcode & "' OR " _
                                    & DbTable.Product & "." & DbColumns.BarcodeNo & "='" & barcode & "'"
-            Dim Prod = SQL.SelectCteInherit(Query.CteTypes.Product, cond)
+            Dim Prod = SQL.SelectCteInherit(3, cond)
             If Prod.Rows.Count > 0 Then
                 Dim ID As Integer = VDataGridView1.Rows.Add
                 UpdateRow(ID, Prod.Rows(0), True, Nothing, Nothing, Nothing)

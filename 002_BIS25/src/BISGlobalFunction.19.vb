@@ -67,7 +67,7 @@ Partial Public Class BISGlobalFunction
 
                 ' Products of service type are logged under ServiceItem. Every other product type
                 ' is logged under Product.
-                If .ProductTypeNo = ZENTAVIO.Entity.EnumProductType.Service Then
+                If .ProductTypeNo = EnumProductType.Service Then
                     rf_eso = EnumSource.ServiceItem
                 Else
                     rf_eso = EnumSource.Product

@@ -333,7 +333,7 @@ Partial Public Class BISGlobalFunction
 
 		' Bank book rights are checked through HasOtherModule against the BankBook menu item
 		' rather than a module type, and this one check is the only gate.
-		If (Not (GlobalModule.SQL.HasOtherModule(ZENTAVIO.MenuItem.BankBook, ObjectTypes.Table))) Then
+		If (Not (GlobalModule.SQL.HasOtherModule(OtherModuleItemTypes.BukuBank, ObjectTypes.Table))) Then
 			GlobalModule.SetStatusReady()
 			MessageBox.ShowNoAccess()
 			Exit Sub

@@ -95,7 +95,7 @@ Public Class CityForm
         ' Edit requires EditedObject to be set with a CityNo before the form loads. The record is
         ' then read again from the database. Add state loads nothing and leaves the name empty.
         If _state = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(ZENTAVIO.AlriVio.Query.ObjectTypes.City, ZENTAVIO.AlriVio.Query.Operation.EditMasterData)
+            SaveButton.Enabled = SQL.CanUpdate(ZENTAVIO.AlriVio.Query.ModuleItemTypes.City, ZENTAVIO.AlriVio.Query.ObjectTypes.Module)
             NextButton.Enabled = SaveButton.Enabled
             _EditedObject = SQL.SelectObject(Of ZENTAVIO.City)(ZENTAVIO.AlriVio.DbColumns.CityNo, _EditedObject.CityNo, "")
             CategoryNameMultiTypeTextBox.Text = _EditedObject.CityName

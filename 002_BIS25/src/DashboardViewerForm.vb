@@ -79,7 +79,7 @@ Public Class DashboardViewerForm
         Dim chart As DashboardItem, grid As DashboardItem = Nothing, pie As GaugeDashboardItem = Nothing, rangeFilter As RangeFilterDashboardItem = Nothing
         Dim calendarDate As Date, condition As String = "", Settings() As ZENTAVIO.Setting
         calendarDate = Now()
-        Settings = (From p In SQL.AllSettings Where p.SettingNo = ZENTAVIO.EnumSettingNo.DashboardCalendar).ToArray
+        Settings = (From p In SQL.AllSettings Where p.SettingNo = EnumSettings.Dashboard).ToArray
         If Settings IsNot Nothing AndAlso Settings.Count > 0 Then
             ' SettingValue must convert to an integer; otherwise CInt throws and the form fails to
             ' load.
@@ -111,7 +111,7 @@ Public Class DashboardViewerForm
             End If
         End If
 
-        source.DataSource = SQL.SelectInherit(ZENTAVIO.EnumTableView.Sales, condition, False)
+        source.DataSource = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, condition, False)
 
         ' Every item binds to DataSources(0), so the source must be added before the items are
         ' created.

@@ -103,10 +103,10 @@ Public Class FixedAssetForm
         End If
         SetbuttonBackColor()
         SetFormIcon(Me)
-        BindAccountToComboBox(AssetAccountNoMultiColumnComboBox, ObjectTypes.All)
-        BindAccountToComboBox(CashBankAccountMultiColumnComboBox, ObjectTypes.All)
-        BindAccountToComboBox(DepreciationAccountNoMultiColumnComboBox, ObjectTypes.All)
-        BindAccountToComboBox(AccumulateAccountMultiColumnComboBox, ObjectTypes.All)
+        BindAccountToComboBox(AssetAccountNoMultiColumnComboBox, EnumAccountType.All)
+        BindAccountToComboBox(CashBankAccountMultiColumnComboBox, EnumAccountType.All)
+        BindAccountToComboBox(DepreciationAccountNoMultiColumnComboBox, EnumAccountType.All)
+        BindAccountToComboBox(AccumulateAccountMultiColumnComboBox, EnumAccountType.All)
         BindDepreciationMethodToComboBox(MethodMultiColumnComboBox)
         BindFixedAssetTypeToComboBox(AssetTypeNoMultiColumnComboBox)
         BindBranchToComboBox(BranchMultiColumnComboBox, Nothing)
@@ -875,7 +875,7 @@ Public Class FixedAssetForm
             Dim obj As Account = CType(form.SelectedObject, Account)
 
             ' Rebinding first puts the picked account in the list so it can be selected.
-            RebindingAccountToComboBox(obj, DepreciationAccountNoMultiColumnComboBox, ObjectTypes.Span4)
+            RebindingAccountToComboBox(obj, DepreciationAccountNoMultiColumnComboBox, EnumAccountType.All)
             DepreciationAccountNoMultiColumnComboBox.SelectedValue = obj.AccountNo
         End If
         form.Dispose()
@@ -887,7 +887,7 @@ Public Class FixedAssetForm
         If form.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim obj As Account = CType(form.SelectedObject, Account)
 
-            RebindingAccountToComboBox(obj, AccumulateAccountMultiColumnComboBox, ObjectTypes.Span4)
+            RebindingAccountToComboBox(obj, AccumulateAccountMultiColumnComboBox, EnumAccountType.All)
             AccumulateAccountMultiColumnComboBox.SelectedValue = obj.AccountNo
         End If
         form.Dispose()

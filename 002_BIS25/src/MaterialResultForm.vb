@@ -534,7 +534,7 @@ Public Class MaterialResultForm
 
         Dim AllInvoice As List(Of InvoiceTemplate) = SQL.AllInvoiceTemplate
         If AllInvoice IsNot Nothing AndAlso AllInvoice.Count > 0 Then
-            Dim DT As List(Of InvoiceTemplate) = (From p In AllInvoice Where p.InvoiceTemplateTypeNo = Query.InvoiceTemplateTypes.MaterialResult Select p).ToList()
+            Dim DT As List(Of InvoiceTemplate) = (From p In AllInvoice Where p.InvoiceTemplateTypeNo = Query.EnumInvoiceTemplateType.MaterialResult Select p).ToList()
             If DT IsNot Nothing AndAlso DT.Count > 0 Then
                 ' The template marked default wins; otherwise the first MaterialResult template is
                 ' used. The submenu appears only when there is more than one template.

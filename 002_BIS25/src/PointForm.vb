@@ -267,13 +267,13 @@ Public Class PointForm
         If _state = StatusForm.Add Then
             NewObj.CreatedBy = SQL.LoginUser.UserName
             NewObj.CreatedOn = Now()
-            NewObj.State = ZENTAVIO.AlriVio.RowState.Active
+            NewObj.State = ZENTAVIO.AlriVio.Query.RowState.Active
         End If
 
         ' On a Standard database every save, add or edit, is marked ReadyToSync, which overrides
         ' the Active state set for a new record.
         If DBtype = VDBtype.Standard Then
-            NewObj.State = ZENTAVIO.AlriVio.RowState.ReadyToSync
+            NewObj.State = ZENTAVIO.AlriVio.Query.RowState.ReadyToSync
         End If
 
         NewObj.HistoryPointDate = HistoryPointDateDateTimePicker.Value

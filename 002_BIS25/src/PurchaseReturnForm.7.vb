@@ -40,7 +40,7 @@ Partial Public Class PurchaseReturnForm
                     Dim SN As List(Of ProductSerialNumberInherit) = (From p In loadedList Where TypeOf p Is ProductSerialNumberInherit Select CType(p, ProductSerialNumberInherit)).ToList
                     ' Single quotes are doubled so the receipt number stays one SQL string
                     ' literal.
-                    Dim Tbl As DataTable = SQL.SelectInherit(ZENTAVIO.AlriVio.Query.EnumSelectType.ReceivedItemDetailCombination, " WHERE " & ZENTAVIO.AlriVio.DbTable.ReceivedItemDetailCombination & "." & ZENTAVIO.AlriVio.DbColumns.ReceiptNo & " = '" & st.Replace("'", "''") & "'", False)
+                    Dim Tbl As DataTable = SQL.SelectInherit(ZENTAVIO.AlriVio.Query.EnumSelectInheritType.ReceivedItemDetailCombinationView, " WHERE " & ZENTAVIO.AlriVio.DbTable.ReceivedItemDetailCombination & "." & ZENTAVIO.AlriVio.DbColumns.ReceiptNo & " = '" & st.Replace("'", "''") & "'", False)
                     ' The product, detail and unit tables are read once per receipt and passed to
                     ' UpdateRow, not queried per row.
                     Dim products As List(Of Product) = SQL.SelectTable(Of Product)(Nothing)

@@ -924,7 +924,7 @@ Public Class ReceivedItemsForm
                 Dim PO As PurchaseOrder = lst.OfType(Of PurchaseOrder).FirstOrDefault
 
                 ' Single quotes in the PO number are doubled before it goes into the filter text.
-                Dim tbs As DataTable = SQL.SelectInherit(Query.EnumSelectInherit.PurchaseOrderCombination, " WHERE " & DbTable.PurchaseOrderDetailCombination & "." & DbColumns.PurchaseOrderNo & "='" & PoNo.Replace("'", "''") & "'", False)
+                Dim tbs As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.PurchaseOrderDetailCombinationView, " WHERE " & DbTable.PurchaseOrderDetailCombination & "." & DbColumns.PurchaseOrderNo & "='" & PoNo.Replace("'", "''") & "'", False)
 
                 Dim lstsn = lst.OfType(Of ProductSerialNumberInherit).ToList
 

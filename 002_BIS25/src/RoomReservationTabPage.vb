@@ -119,7 +119,7 @@ Public Class RoomReservationTabPage
         EditToolStripButton.Visible = SQL.CanUpdate(thisModule, ObjectTypes.Form)
 
         SetFormIcon(Me)
-        SaveLayoutToolStripButton.Image = GetSysImage(Query.SysFileName.SaveLayout)
+        SaveLayoutToolStripButton.Image = GetSysImage(SysFileName.SaveLayout)
 
         SetButtonBackColor()
 

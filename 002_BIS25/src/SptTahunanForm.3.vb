@@ -171,7 +171,7 @@ Partial Public Class SPTTahunanForm
 				LoadData(l)
 				' Save depends on the user's update right for SPT, so a user without it can view
 				' an existing return but not save it.
-				SaveButton.Enabled = SQL.CanUpdate(ZENTAVIO.AlriVio.ObjectTypes.spt, ZENTAVIO.AlriVio.Query.ObjectTypes.UserLog)
+				SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.SPTTahunan, ZENTAVIO.AlriVio.Query.ObjectTypes.UserLog)
 			End If
 		Else
 			' Log view: the return is rebuilt from the logged old object, and EditedObject is

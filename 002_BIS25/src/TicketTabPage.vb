@@ -68,7 +68,7 @@ Public Class TicketTabPage
             ' ticket number.
             refresh &= " ORDER BY " & DbColumns.TicketDate & " DESC , " & DbColumns.Isread & "," & DbColumns.PriorityNo & "," & DbColumns.TicketNo
 
-            DataTable = SQL.SelectInherit(ZENTAVIO.EnumTableType.Ticket, refresh, False)
+            DataTable = SQL.SelectInherit(EnumSelectInheritType.TicketInherit, refresh, False)
 
             ' A ticket with IsProcess above zero that is still Open, Response or Reply is shown as
             ' OnProcess. Only the loaded table changes, not the database. This runs before the

@@ -76,7 +76,7 @@ Public Class VoucherTypeForm
         SetFormIcon(Me)
         ' Status and, for Edit, EditedObject must be set before the form loads.
         If _state = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(ZENTAVIO.AlriVio.ResourceItems.VoucherType)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.VoucherType)
             NextButton.Enabled = SaveButton.Enabled
             VoucherTypeNameMultiTypeTextBox.Text = _EditedObject.VoucherTypeName
         Else

@@ -1879,6 +1879,9 @@ Partial Public Class Query
     ''' </summary>
     Public Enum RowState As Byte
         Normal = 1
+        ' The states PointForm writes a point row with: a new row as Normal, a row to send on sync after it
+        Active = Normal
+        ReadyToSync = 2
     End Enum
 
 End Class
