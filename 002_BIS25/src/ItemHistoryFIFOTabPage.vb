@@ -370,24 +370,24 @@ Public Class ItemHistoryFIFOTabPage
         ' SourceNo picks the document type, and RefNo is looked up in that type's number column.
         ' Source types not listed here do nothing.
         Select Case ite.SourceNo
-            Case ItemHistory.SourceType.Purchase
+            Case EnumSource.Purchase
                 EditPurchaseForm(SQL.SelectObject(Of ZENTAVIO.Purchase)(DbColumns.PurchaseNo, ite.RefNo, ""))
-            Case ItemHistory.SourceType.PurchaseReturn
+            Case EnumSource.PurchaseReturn
                 EditPurchaseReturnForm(SQL.SelectObject(Of ZENTAVIO.PurchaseReturn)(DbColumns.PurchaseReturnNo, ite.RefNo, ""))
-            Case ItemHistory.SourceType.Production
+            Case EnumSource.Production
                 EditProductionForm(SQL.SelectObject(Of ZENTAVIO.Production)(DbColumns.ProductionNo, ite.RefNo, ""))
-            Case ItemHistory.SourceType.Sales
+            Case EnumSource.Sales
                 EditSalesForm(SQL.SelectObject(Of ZENTAVIO.Sales)(DbColumns.SalesNo, ite.RefNo, ""))
-            Case ItemHistory.SourceType.SalesReturn
+            Case EnumSource.SalesReturn
                 EditSalesReturnForm(SQL.SelectObject(Of ZENTAVIO.SalesReturn)(DbColumns.SalesReturnNo, ite.RefNo, ""))
             ' Both adjustment directions open the same adjustment form.
-            Case ItemHistory.SourceType.InventoryAdjustmentOut
+            Case EnumSource.InventoryAdjustmentOut
                 EditAdjustmentForm(SQL.SelectObject(Of ZENTAVIO.Adjustment)(DbColumns.AdjustmentNo, ite.RefNo, ""))
-            Case ItemHistory.SourceType.InventoryAdjustmentIn
+            Case EnumSource.InventoryAdjustmentIn
                 EditAdjustmentForm(SQL.SelectObject(Of ZENTAVIO.Adjustment)(DbColumns.AdjustmentNo, ite.RefNo, ""))
-            Case ItemHistory.SourceType.MaterialRelease
+            Case EnumSource.MaterialRelease
                 EditMaterialRelease(SQL.SelectObject(Of ZENTAVIO.MaterialRelease)(DbColumns.MaterialReleaseNo, ite.RefNo, ""))
-            Case ItemHistory.SourceType.MaterialResult
+            Case EnumSource.MaterialResult
                 EditMaterialResult(SQL.SelectObject(Of ZENTAVIO.MaterialResult)(DbColumns.MaterialResultNo, ite.RefNo, ""))
         End Select
 

@@ -285,7 +285,7 @@ Partial Public Class MainForm
     Private Sub PersediaanBaruToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PersediaanBaruToolStripMenuItem.Click
         ' The same create routine serves Persediaan, Jasa and NonPersediaan products; only the
         ' ProductType argument differs.
-        CreateNewProduct(ProductType.Persediaan)
+        CreateNewProduct(EnumProductType.Inventory)
     End Sub
 
     Private Sub PajakBaruToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PajakBaruToolStripMenuItem.Click
@@ -306,15 +306,15 @@ Partial Public Class MainForm
 
     Private Sub DataPersediaanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataPersediaanToolStripMenuItem.Click
         ' The product list is opened filtered by the same ProductType used on the create menus.
-        DataProduct(ProductType.Persediaan)
+        DataProduct(EnumProductType.Inventory)
     End Sub
 
     Private Sub JasaBaruToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JasaBaruToolStripMenuItem.Click
-        CreateNewProduct(ProductType.Jasa)
+        CreateNewProduct(EnumProductType.Service)
     End Sub
 
     Private Sub NonPersediaanBaruToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NonPersediaanBaruToolStripMenuItem.Click
-        CreateNewProduct(ProductType.NonPersediaan)
+        CreateNewProduct(EnumProductType.NonInventory)
     End Sub
 
     Private Sub DataKelompokProductToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataKelompokProductToolStripMenuItem.Click

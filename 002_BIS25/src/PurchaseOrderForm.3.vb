@@ -215,7 +215,7 @@ Partial Public Class PurchaseOrderForm
                 Dim ProductRow As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
                 ' Header group products cannot be order lines, so the row is cleared and removed.
                 ' RowsRemoved then refreshes the totals.
-                If ProductRow.ProductTypeNo <> ProductType.HeaderGroup Then
+                If ProductRow.ProductTypeNo <> EnumProductType.Group Then
                     VDataGridView1.NotifyCurrentCellDirty(True)
                     UpdateRow(e.RowIndex, ProductRow, Nothing, Nothing)
                     VDataGridView1.NotifyCurrentCellDirty(False)
@@ -239,7 +239,7 @@ Partial Public Class PurchaseOrderForm
             ' is ignored.
             Dim ProductRow As Product = CType(VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag, Product)
             If ProductRow Is Nothing Then Exit Sub
-            If ProductRow.ProductControlTypeNo = ProductControlType.Combination Then
+            If ProductRow.ProductControlTypeNo = EnumProductControlType.Combination Then
                 Dim frm As New CombinationForms With {.Product = ProductRow}
 
                 If Not VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag Is Nothing Then

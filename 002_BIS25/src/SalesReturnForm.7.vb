@@ -47,7 +47,7 @@ Partial Public Class SalesReturnForm
             If dbRowSN IsNot Nothing Then
                 Dim dbRowProduct As ZENTAVIO.Product = SQL.SelectObject(Of ZENTAVIO.Product)(DbColumns.ProductNo, dbRowSN.ProductNo, "")
 
-                If dbRowProduct.ProductControlTypeNo = ProductControlType.Serial_Number Then
+                If dbRowProduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
                     ' cek apakah sudah ada produk serial di grid 
                     Dim dbLVS = From p As ZENTAVIO.AlriVio.ProductSerialNumberInherit In AllRowSN Where p.ProductNo = dbRowProduct.ProductNo Select p
                     If dbLVS.Count = 0 Then
@@ -133,7 +133,7 @@ Partial Public Class SalesReturnForm
                         End If
                     End If
 
-                ElseIf dbRowProduct.ProductControlTypeNo = ProductControlType.Expired_Date_and_Serial_Number Then
+                ElseIf dbRowProduct.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                     Dim dbRowTempSN = From p As ZENTAVIO.AlriVio.ProductSerialNumberInherit In AllRowSN Where p.ProductNo = dbRowProduct.ProductNo Select p
                     If dbRowTempSN.Count = 0 Then 'tambahkan rows baru dan serial number baru
 

@@ -18,20 +18,20 @@ Partial Public Class ServiceWorkOrderTabPage
 
         ' The list's Name holds a status number, so the Finish list alone gets the radio-button
         ' choice and every other list shows only its own status.
-        If fastdatalistview1.Name = DbTable.ServiceWorkOrderStatus.Finish Then
+        If fastdatalistview1.Name = EnumServiceWorkOrderStatus.Finish Then
             If BothRadioButton.Checked Then
 
                 ' Both: finished and cancelled orders together, matched with IN on the two status
                 ' numbers.
-                ss = " Where " & DbTable.ServiceWorkOrder & "." & DbColumns.ServiceWorkOrderStatusNo & " IN ('" & DbTable.ServiceWorkOrderStatus.Finish & "','" & DbTable.ServiceWorkOrderStatus.Cancel & "')"
+                ss = " Where " & DbTable.ServiceWorkOrder & "." & DbColumns.ServiceWorkOrderStatusNo & " IN ('" & EnumServiceWorkOrderStatus.Finish & "','" & EnumServiceWorkOrderStatus.Cancel & "')"
 
             ElseIf FinishRadioButton.Checked Then
 
-                ss = " Where " & DbTable.ServiceWorkOrder & "." & DbColumns.ServiceWorkOrderStatusNo & " = '" & DbTable.ServiceWorkOrderStatus.Finish & "'"
+                ss = " Where " & DbTable.ServiceWorkOrder & "." & DbColumns.ServiceWorkOrderStatusNo & " = '" & EnumServiceWorkOrderStatus.Finish & "'"
 
             ElseIf CancelRadioButton.Checked Then
 
-                ss = " Where " & DbTable.ServiceWorkOrder & "." & DbColumns.ServiceWorkOrderStatusNo & " = '" & DbTable.ServiceWorkOrderStatus.Cancel & "'"
+                ss = " Where " & DbTable.ServiceWorkOrder & "." & DbColumns.ServiceWorkOrderStatusNo & " = '" & EnumServiceWorkOrderStatus.Cancel & "'"
 
             End If
 

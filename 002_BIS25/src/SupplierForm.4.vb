@@ -65,8 +65,8 @@ Partial Public Class SupplierForm
                 End If
 
 
-                If R.ColumnDataType = ColumnReference.DataType.String Then
-                    If R.InputTypeNo = ColumnReference.InputType.TextBox Then
+                If R.ColumnDataType = Query.ColumnDataType.Varchar Then
+                    If R.InputTypeNo = EnumInputType.TextBox Then
                         Dim TextBox = New MultiTypeTextBox
                         TextBox.Location = New Point(X + 100, Y)
                         TextBox.TextboxType = MultiTypeTextBox.TextBoxSpecialField.String
@@ -75,7 +75,7 @@ Partial Public Class SupplierForm
                         ' row.
                         TextBox.Name = R.OrderNo & ValueBox
                         KolomLainPanel.Controls.Add(TextBox)
-                    ElseIf R.InputTypeNo = ColumnReference.InputType.ComboBox Then
+                    ElseIf R.InputTypeNo = EnumInputType.ComboBox Then
                         Dim TextBox = New MultiColumnComboBox
                         TextBox.Location = New Point(X + 100, Y)
                         Dim arra$() = Split(R.ComboValues, Delimiter)
@@ -85,15 +85,15 @@ Partial Public Class SupplierForm
                         TextBox.Name = R.OrderNo & ValueBox
                         KolomLainPanel.Controls.Add(TextBox)
                     End If
-                ElseIf R.ColumnDataType = ColumnReference.DataType.Number Then
-                    If R.InputTypeNo = ColumnReference.InputType.TextBox Then
+                ElseIf R.ColumnDataType = Query.ColumnDataType.Numeric Then
+                    If R.InputTypeNo = EnumInputType.TextBox Then
                         Dim TextBox = New MultiTypeTextBox
                         TextBox.TextboxType = MultiTypeTextBox.TextBoxSpecialField.Number
                         TextBox.Location = New Point(X + 100, Y)
                         TextBox.Text = InitialValueStr
                         TextBox.Name = R.OrderNo & ValueBox
                         KolomLainPanel.Controls.Add(TextBox)
-                    ElseIf R.InputTypeNo = ColumnReference.InputType.ComboBox Then
+                    ElseIf R.InputTypeNo = EnumInputType.ComboBox Then
                         Dim TextBox = New MultiColumnComboBox
                         TextBox.Location = New Point(X + 100, Y)
                         Dim arra$() = Split(R.ComboValues, Delimiter)
@@ -103,7 +103,7 @@ Partial Public Class SupplierForm
                         KolomLainPanel.Controls.Add(TextBox)
                     End If
 
-                ElseIf R.ColumnDataType = ColumnReference.DataType.Date Then
+                ElseIf R.ColumnDataType = Query.ColumnDataType.Dates Then
                     Dim TextBox = New DateTimePicker
                     TextBox.ShowCheckBox = True
                     ' A blank or whitespace value leaves the checkbox unchecked, meaning no date.

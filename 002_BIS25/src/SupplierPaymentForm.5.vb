@@ -118,7 +118,7 @@ Partial Public Class SupplierPaymentForm
 
                 'kembalikan sisa yang lama
                 Dim DPList = From p In _GlobalDP
-                       Where p.DownPaymentNo = DPVDataGridView.Rows(e.RowIndex).Cells("DPNoColumn").Value
+                       Where p.SupplierDownPaymentNo = DPVDataGridView.Rows(e.RowIndex).Cells("DPNoColumn").Value
                        Select p
 
                 ' Only the first down payment with this number is adjusted. A number missing from
@@ -150,7 +150,7 @@ Partial Public Class SupplierPaymentForm
             f.WhereNo = SupplierMultiColumnComboBox.SelectedValue.ToString
             f.BrowseType = MultiSelectForm.BrowseTypes.PurchaseDP
             f.Source = (From p In _GlobalDP _
-                        Select p.DownPaymentNo).ToList
+                        Select p.SupplierDownPaymentNo).ToList
             If f.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim listselected As New List(Of String)
                 listselected.AddRange(f.CheckedObjects.ToArray)
@@ -158,7 +158,7 @@ Partial Public Class SupplierPaymentForm
                 For i As Integer = 0 To listselected.Count - 1
                     Dim j As Integer
                     Dim DPNo As String = listselected(i)
-                    Dim DPList = From p In _GlobalDP Where p.DownPaymentNo = DPNo Select p
+                    Dim DPList = From p In _GlobalDP Where p.SupplierDownPaymentNo = DPNo Select p
                     If DPList.Count > 0 Then
                         j = DPVDataGridView.Rows.Add
                         Dim dp As SupplierDownPayment = DPList.ToList(0)
@@ -197,7 +197,7 @@ Partial Public Class SupplierPaymentForm
             'kembalikan sisa baru
             If IsNumeric(DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
 
-                Dim DPList = From p In _GlobalDP Where p.DownPaymentNo = DPVDataGridView.Rows(e.RowIndex).Cells("DPNoColumn").Value Select p
+                Dim DPList = From p In _GlobalDP Where p.SupplierDownPaymentNo = DPVDataGridView.Rows(e.RowIndex).Cells("DPNoColumn").Value Select p
                 If DPList.Count > 0 Then
                     Dim dp As SupplierDownPayment = DPList.ToList(0)
                     ' Remainder after this row's use. For example, DPLeft 100 with 150 entered
@@ -373,7 +373,7 @@ Partial Public Class SupplierPaymentForm
 
     Private Sub DPVDataGridView_UserDeletedRow(sender As Object, e As DataGridViewRowEventArgs) Handles DPVDataGridView.UserDeletedRow
         Dim DPList = From p In _GlobalDP _
-                                   Where p.DownPaymentNo = e.Row.Cells("DPNoColumn").Value _
+                                   Where p.SupplierDownPaymentNo = e.Row.Cells("DPNoColumn").Value _
                                    Select p
         If DPList.Count > 0 Then
             Dim dp As SupplierDownPayment = DPList.ToList(0)

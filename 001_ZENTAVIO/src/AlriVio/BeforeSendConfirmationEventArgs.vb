@@ -11,6 +11,10 @@ Namespace AlriVio
             ''' Flags attribute.
             ''' </summary>
             EmailAndSMS = 3
+            ' Names the callers use for the members above
+            ConfirmTypeEmail = Email
+            ConfirmTypeSMS = SMS
+            ConfirmTypeBoth = EmailAndSMS
         End Enum
 
         ''' <summary>

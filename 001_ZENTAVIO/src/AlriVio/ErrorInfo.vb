@@ -8,6 +8,9 @@ Namespace AlriVio
         Enum ErrorType
             Critical = 1
             Information = 2
+            ' Names the callers use for the members above
+            ErrorTypeError = Critical
+            ErrorTypeWarning = Information
         End Enum
 
         Private _ErrorNo As Integer

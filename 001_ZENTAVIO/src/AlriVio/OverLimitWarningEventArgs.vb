@@ -9,6 +9,8 @@ Namespace AlriVio
             Yes = 1
             No
             Cancel
+            ' Names the callers use for the members above
+            YesContinue = Yes
         End Enum
 
 

@@ -8,6 +8,9 @@ Namespace AlriVio
         Enum WarningResult As Byte
             Yes = 1
             No
+            ' Names the callers use for the members above
+            YesContinue = Yes
+            NoCancel = No
         End Enum
 
 

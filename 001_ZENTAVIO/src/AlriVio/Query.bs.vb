@@ -1107,6 +1107,8 @@ Partial Public Class Query
         PurchaseRetur = PurchaseReturn
         AdjustmentDebit = AdjPlus
         AdjustmentCredit = AdjMin
+        InventoryAdjustmentIn = AdjPlus
+        InventoryAdjustmentOut = AdjMin
     End Enum
 
     ''' <summary>
