@@ -445,13 +445,13 @@ Partial Public Class AdjustmentForm
 
         Dim row = VDataGridView1.Rows(RowIdx)
 
-        ' Details are joined to serials on SerialNumberNo and limited to this adjustment detail.
+        ' Details are joined to serials on ProductSerialNumberNo and limited to this adjustment detail.
         ' Serials with no matching detail are left out.
         row.Cells(SerialNumberColumn.Index).Tag = (From dtl In AllSNDetail
-                                Group Join sn In AllSN On dtl.SerialNumberNo Equals sn.SerialNumberNo
+                                Group Join sn In AllSN On dtl.ProductSerialNumberNo Equals sn.ProductSerialNumberNo
                                     Into snl = Group
                                     From sn In snl
-                                Where dtl.DetailNo = obj.AdjustmentDetailNo
+                                Where dtl.RefDetailNo = obj.AdjustmentDetailNo
                                 Select sn).ToList
 
     End Sub

@@ -181,7 +181,7 @@ Partial Public Class BISGlobalFunction
         ' the same product No, is reused and given this product. product is only dereferenced when
         ' an open page already holds a Product.
         Dim AllCurrentInstances = From t In My.Application.OpenForms.OfType(Of ProductSerialNumberWarehouseTabPage)()
-                                  Where TypeOf (t.WarehouseItem) IsNot WarehouseItem AndAlso (TypeOf (t.Product) IsNot Product OrElse TypeOf (t.Product) Is Product AndAlso CType(t.Product, Product).No = product.No)
+                                  Where TypeOf (t.WarehouseItem) IsNot WarehouseItem AndAlso (TypeOf (t.Product) IsNot Product OrElse TypeOf (t.Product) Is Product AndAlso CType(t.Product, Product).ProductNo = product.ProductNo)
 
 
         If AllCurrentInstances.Count > 0 Then
@@ -237,7 +237,7 @@ Partial Public Class BISGlobalFunction
         ' while a page for the same product is reused only if it is already Kombinasi. Type is
         ' then set to Kombinasi in both cases.
         Dim AllCurrentInstances = From t In My.Application.OpenForms.OfType(Of WarehouseItemTabPage)()
-                                  Where TypeOf (t.Product) IsNot Product OrElse TypeOf (t.Product) Is Product AndAlso CType(t.Product, Product).No = product.No AndAlso t.Type = WarehouseItemTabPage.EnumType.Kombinasi
+                                  Where TypeOf (t.Product) IsNot Product OrElse TypeOf (t.Product) Is Product AndAlso CType(t.Product, Product).ProductNo = product.ProductNo AndAlso t.Type = WarehouseItemTabPage.EnumType.Kombinasi
 
         If AllCurrentInstances.Count > 0 Then
             Dim F = AllCurrentInstances.ToList(0)
@@ -263,7 +263,7 @@ Partial Public Class BISGlobalFunction
         ' Type is neither checked nor reset, so a reused page for the same product keeps its
         ' current Type, Kombinasi included.
         Dim AllCurrentInstances = From t In My.Application.OpenForms.OfType(Of WarehouseItemTabPage)()
-                                  Where TypeOf (t.Product) IsNot Product OrElse TypeOf (t.Product) Is Product AndAlso CType(t.Product, Product).No = product.No
+                                  Where TypeOf (t.Product) IsNot Product OrElse TypeOf (t.Product) Is Product AndAlso CType(t.Product, Product).ProductNo = product.ProductNo
 
         If AllCurrentInstances.Count > 0 Then
             Dim F = AllCurrentInstances.ToList(0)

@@ -223,7 +223,7 @@ Partial Public Class DeliveryOrderForm
 
             If datatemplate IsNot Nothing AndAlso datatemplate.Count > 0 Then
 
-                DefaultDOInvoice = (From line In datatemplate Where line.IsDefaultTaxInvoice Select line).FirstOrDefault
+                DefaultDOInvoice = (From line In datatemplate Where line.IsDefault Select line).FirstOrDefault
 
                 ' If no template is flagged as default, the first template of type 44 is used
                 ' instead.

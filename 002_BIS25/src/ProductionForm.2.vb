@@ -193,7 +193,7 @@ Partial Public Class ProductionForm
                 ' ProductionPreview template is used. With no templates, DefaultProductionInvoice
                 ' stays Nothing.
                 DefaultProductionInvoice = (From c1 In listSalesInvoiceTemplate
-                            Where c1.DefaultInvoice = True
+                            Where c1.IsDefault = True
                            Select c1).FirstOrDefault
 
                 If DefaultProductionInvoice Is Nothing Then

@@ -221,9 +221,9 @@ Partial Public Class PurchaseReturnForm
         ' no matching serial number are dropped. The Tag ends up holding the ProductSerialNumber
         ' list for this row's detail.
         row.Cells(SerialNumberColumn.Index).Tag = (From sn In AllSNDetail
-                                                    Group Join asn In AllSN On sn.SerialNumberNo Equals asn.SerialNumberNo Into Group
+                                                    Group Join asn In AllSN On sn.ProductSerialNumberNo Equals asn.ProductSerialNumberNo Into Group
                                                     From g In Group
-                                                   Where sn.SourceDetailNo = obj.PurchaseReturnDetailNo
+                                                   Where sn.RefDetailNo = obj.PurchaseReturnDetailNo
                                                   Select g).ToList
 
     End Sub
@@ -235,9 +235,9 @@ Partial Public Class PurchaseReturnForm
     Private Sub UpdateSN(RowIdx As Integer, obj As ReceivedItemDetail, ByVal AllSN As List(Of ProductSerialNumber), ByVal AllSNDetail As List(Of ProductSerialNumberDetail))
         Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
         row.Cells(SerialNumberColumn.Index).Tag = (From sn In AllSNDetail
-                                                    Group Join asn In AllSN On sn.SerialNumberNo Equals asn.SerialNumberNo Into Group
+                                                    Group Join asn In AllSN On sn.ProductSerialNumberNo Equals asn.ProductSerialNumberNo Into Group
                                                     From g In Group
-                                                   Where sn.SourceDetailNo = obj.ReceivedItemDetailNo
+                                                   Where sn.RefDetailNo = obj.ReceivedItemDetailNo
                                                   Select g).ToList
 
     End Sub

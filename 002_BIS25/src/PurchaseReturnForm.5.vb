@@ -264,7 +264,7 @@ Partial Public Class PurchaseReturnForm
                     ' it the line is saved with no such rows.
                     Dim p As Product = roww.Cells(Me.ProductIDColumn.Index).Tag
                     If Not roww.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
-                        If p.ProductControlTypeNo = Product.ProductControlType.SerialNumber Or p.ProductControlTypeNo = Product.ProductControlType.Batch Then
+                        If p.ProductControlTypeNo = EnumProductControlType.SNControl Or p.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                             Dim SN As List(Of ProductSerialNumberInherit) = CType(roww.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList()
                             If IsNothing(roww.Cells(SerialNumberColumn.Index).Tag) Then
                                 MessageBox.ShowSNCantNullWarning()
@@ -284,7 +284,7 @@ Partial Public Class PurchaseReturnForm
                             MessageBox.ProductVoucherNotSupported()
                             Exit Sub
 
-                        ElseIf p.ProductControlTypeNo = Product.ProductControlType.Combination Then
+                        ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
                             If roww.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                                 MessageBox.ShowCombinationCantNullWarning()
                                 Exit Sub
@@ -555,7 +555,7 @@ Partial Public Class PurchaseReturnForm
                 .Cells(RIDetailNoColumn.Index).Value = detail.ReceiptDetailNo
                 Dim p As Product = TryCast(.Cells(ProductIDColumn.Index).Tag, Product)
                 If p Is Nothing Then Continue For
-                If p.ProductControlTypeNo = Product.ProductControlType.Combination Then
+                If p.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim lines = combos.Where(Function(c) c.PurchaseReturnDetailNo = detail.PurchaseReturnDetailNo).ToList
                     If lines.Count > 0 Then
                         Dim dt As New DataTable

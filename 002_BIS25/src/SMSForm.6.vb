@@ -39,23 +39,23 @@ Partial Public Class SMSForm
                 Dim CustList = _ObjKontak.OfType(Of ZENTAVIO.Customer).Where(Function(p) p.CustomerName = noHP).Select(Function(p) p).FirstOrDefault()
                 ' The referral customer is looked up among the Customer objects in AllObj. When
                 ' there is no referral match, the tag is removed.
-                Dim sReffNo = AllObj.OfType(Of ZENTAVIO.Customer).Where(Function(p) p.CustomerID = CustList.ReferralCustomerID).Select(Function(p) p.CustomerName).FirstOrDefault()
-                Dim [ctype] = AllObj.OfType(Of ZENTAVIO.CustomerType).Where(Function(p) p.CustomerTypeID = CustList.CustomerTypeID).Select(Function(p) p.CustomerTypeName).FirstOrDefault()
-                Dim Salesman = AllObj.OfType(Of ZENTAVIO.Salesman).Where(Function(p) p.SalesmanID = CustList.SalesmanID).Select(Function(p) p.SalesmanName).FirstOrDefault()
-                Dim Wilayah = AllObj.OfType(Of ZENTAVIO.Region).Where(Function(p) p.RegionID = CustList.RegionID).Select(Function(p) p.RegionName).FirstOrDefault()
-                Dim Terms = AllObj.OfType(Of ZENTAVIO.Term).Where(Function(p) p.TermID = CustList.TermID).Select(Function(p) p.TermName).FirstOrDefault()
-                Dim Curr = AllObj.OfType(Of ZENTAVIO.Currency).Where(Function(p) p.CurrencyID = CustList.CurrencyID).Select(Function(p) p.CurrencyName).FirstOrDefault()
-                ' The account names come from AccountWithNoParent. An account ID found only there
+                Dim sReffNo = AllObj.OfType(Of ZENTAVIO.Customer).Where(Function(p) p.CustomerNo = CustList.ParentCustomerNo).Select(Function(p) p.CustomerName).FirstOrDefault()
+                Dim [ctype] = AllObj.OfType(Of ZENTAVIO.CustomerType).Where(Function(p) p.CustomerTypeNo = CustList.CustomerTypeNo).Select(Function(p) p.CustomerTypeName).FirstOrDefault()
+                Dim Salesman = AllObj.OfType(Of ZENTAVIO.Salesman).Where(Function(p) p.SalesmanNo = CustList.SalesmanNo).Select(Function(p) p.SalesmanName).FirstOrDefault()
+                Dim Wilayah = AllObj.OfType(Of ZENTAVIO.Region).Where(Function(p) p.RegionNo = CustList.RegionNo).Select(Function(p) p.RegionName).FirstOrDefault()
+                Dim Terms = AllObj.OfType(Of ZENTAVIO.Term).Where(Function(p) p.TermNo = CustList.TermNo).Select(Function(p) p.TermName).FirstOrDefault()
+                Dim Curr = AllObj.OfType(Of ZENTAVIO.Currency).Where(Function(p) p.CurrencyNo = CustList.CurrencyNo).Select(Function(p) p.CurrencyName).FirstOrDefault()
+                ' The account names come from AccountWithNoParent. An account number found only there
                 ' or only in AllObj gives no name, and the tag is removed.
-                Dim APDPaccount = AccountWithNoParent.Where(Function(p) p.AccountID = CustList.APDPAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
-                Dim ARAccount = AccountWithNoParent.Where(Function(p) p.AccountID = CustList.ARAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
-                Dim discjualAcc = AccountWithNoParent.Where(Function(p) p.AccountID = CustList.DiscountSalesAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
-                Dim discbyrAcc = AccountWithNoParent.Where(Function(p) p.AccountID = CustList.DiscountPurchaseAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
-                Dim ReturJAcc = AccountWithNoParent.Where(Function(p) p.AccountID = CustList.SalesReturnAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
-                Dim skurAcc = AccountWithNoParent.Where(Function(p) p.AccountID = CustList.ExchangeRateDiffSalesAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
-                Dim pendAcc = AccountWithNoParent.Where(Function(p) p.AccountID = CustList.PenaltyAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
-                Dim diskpendAcc = AccountWithNoParent.Where(Function(p) p.AccountID = CustList.PenaltyDiscountAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
-                Dim pajak = AllObj.OfType(Of ZENTAVIO.Tax).Where(Function(p) p.TaxID = CustList.TaxID).Select(Function(p) p.TaxDescription).FirstOrDefault()
+                Dim APDPaccount = AccountWithNoParent.Where(Function(p) p.AccountNo = CustList.DPAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim ARAccount = AccountWithNoParent.Where(Function(p) p.AccountNo = CustList.ARAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim discjualAcc = AccountWithNoParent.Where(Function(p) p.AccountNo = CustList.SalesDiscountAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim discbyrAcc = AccountWithNoParent.Where(Function(p) p.AccountNo = CustList.PaymentDiscountAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim ReturJAcc = AccountWithNoParent.Where(Function(p) p.AccountNo = CustList.SalesReturnAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim skurAcc = AccountWithNoParent.Where(Function(p) p.AccountNo = CustList.ForeignExchangeAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim pendAcc = AccountWithNoParent.Where(Function(p) p.AccountNo = CustList.FineAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim diskpendAcc = AccountWithNoParent.Where(Function(p) p.AccountNo = CustList.FineDiscountAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim pajak = AllObj.OfType(Of ZENTAVIO.Tax).Where(Function(p) p.TaxNo = CustList.TaxNo).Select(Function(p) p.TaxName).FirstOrDefault()
                 With CustList
                     ' The customer birth date, like the supplier's, uses the parameterless
                     ' ToString rather than MySettings.DateFormat. Balance, limit and point numbers
@@ -99,16 +99,16 @@ Partial Public Class SMSForm
                 ' SupList is read below with no Nothing check, so noHP must match a SupplierID in
                 ' _ObjKontak.
                 Dim SupList = _ObjKontak.OfType(Of ZENTAVIO.Supplier).Where(Function(p) p.SupplierID = noHP).Select(Function(p) p).FirstOrDefault()
-                Dim SuptypeName = AllObj.OfType(Of ZENTAVIO.SupplierType).Where(Function(p) p.SupplierTypeID = SupList.SupplierTypeID).Select(Function(p) p.SupplierTypeName).FirstOrDefault()
-                Dim TermName = AllObj.OfType(Of ZENTAVIO.Term).Where(Function(p) p.TermID = SupList.TermID).Select(Function(p) p.TermName).FirstOrDefault()
-                Dim MataUangName = AllObj.OfType(Of ZENTAVIO.Currency).Where(Function(p) p.CurrencyID = SupList.CurrencyID).Select(Function(p) p.CurrencyName).FirstOrDefault()
-                Dim PajakName = AllObj.OfType(Of ZENTAVIO.Tax).Where(Function(p) p.TaxID = SupList.TaxID).Select(Function(p) p.TaxDescription).FirstOrDefault()
+                Dim SuptypeName = AllObj.OfType(Of ZENTAVIO.SupplierType).Where(Function(p) p.SupplierTypeNo = SupList.SupplierTypeNo).Select(Function(p) p.SupplierTypeName).FirstOrDefault()
+                Dim TermName = AllObj.OfType(Of ZENTAVIO.Term).Where(Function(p) p.TermNo = SupList.TermNo).Select(Function(p) p.TermName).FirstOrDefault()
+                Dim MataUangName = AllObj.OfType(Of ZENTAVIO.Currency).Where(Function(p) p.CurrencyNo = SupList.CurrencyNo).Select(Function(p) p.CurrencyName).FirstOrDefault()
+                Dim PajakName = AllObj.OfType(Of ZENTAVIO.Tax).Where(Function(p) p.TaxNo = SupList.TaxNo).Select(Function(p) p.TaxName).FirstOrDefault()
 
-                Dim ADPAccount = AccountWithNoParent.Where(Function(p) p.AccountID = SupList.APDPAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
-                Dim APAccount = AccountWithNoParent.Where(Function(p) p.AccountID = SupList.APAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
-                Dim DiscAccount = AccountWithNoParent.Where(Function(p) p.AccountID = SupList.DiscountAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
-                Dim ArAccount = AccountWithNoParent.Where(Function(p) p.AccountID = SupList.PurchaseReturnAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
-                Dim SelisihkursAccount = AccountWithNoParent.Where(Function(p) p.AccountID = SupList.ExchangeRateDiffPurchaseAccountID).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim ADPAccount = AccountWithNoParent.Where(Function(p) p.AccountNo = SupList.DPAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim APAccount = AccountWithNoParent.Where(Function(p) p.AccountNo = SupList.PurchaseAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim DiscAccount = AccountWithNoParent.Where(Function(p) p.AccountNo = SupList.PurchaseDiscountAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim ArAccount = AccountWithNoParent.Where(Function(p) p.AccountNo = SupList.PurchaseReturnAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
+                Dim SelisihkursAccount = AccountWithNoParent.Where(Function(p) p.AccountNo = SupList.ForeignExchangeAccountNo).Select(Function(p) p.AccountName).FirstOrDefault()
                 With SupList
                     isiPesan = isiPesan.Replace(NoSupplierSToolStripMenuItem.Tag.ToString(), .SupplierNo).Replace(NamaSupplierSToolStripMenuItem.Tag.ToString(), .SupplierName). _
                     Replace(TipeSupplierSToolStripMenuItem.Tag.ToString(), SuptypeName). _

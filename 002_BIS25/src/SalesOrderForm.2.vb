@@ -27,7 +27,7 @@ Partial Public Class SalesOrderForm
         If ProductList Is Nothing Then
             p = SQL.SelectObject(Of Product)(DbColumns.ProductNo, sd.ProductNo)
         Else
-            p = (From x In ProductList Where x.Product_No = sd.ProductNo Select x).FirstOrDefault
+            p = (From x In ProductList Where x.ProductNo = sd.ProductNo Select x).FirstOrDefault
         End If
         If Not IsParent Then SetRowVisibility(p, row)
         ' The saved detail values below are written after UpdateRow, so the row shows the order's

@@ -424,7 +424,7 @@ Partial Public Class ServiceWorkOrderTabPage
     Private Sub AddPriviewFileName()
         Dim temp = SQL.AllInvoiceTemplate
         If Not IsNothing(temp) AndAlso temp.Count > 0 Then
-            Dim Temp2 = temp.Where(Function(f) f.ServiceWorkOrderItemOUt).Select(Function(f) f).ToList
+            Dim Temp2 = temp.Where(Function(f) f.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SWOItemOut).Select(Function(f) f).ToList
             If Not IsNothing(Temp2) AndAlso Temp2.Count > 0 Then
                 DefaultSWOItemOutInvoice = Temp2.Where(Function(f) f.IsDefault).Select(Function(f) f).FirstOrDefault
                 If IsNothing(DefaultSWOItemOutInvoice) Then
