@@ -270,7 +270,7 @@ Partial Public Class CustomerPaymentForm
                     If D.ShowDialog = DialogResult.OK Then
                         Dim totalDisc As Decimal = 0
                         If D.CustomerPaymentDiscountList.Count > 0 Then
-                            totalDisc = D.CustomerPaymentDiscountList.Sum(Function(cpdd) cpdd.DiscountValue)
+                            totalDisc = D.CustomerPaymentDiscountList.Sum(Function(cpdd) cpdd.Amount)
 
                         End If
 

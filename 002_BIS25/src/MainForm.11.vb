@@ -248,7 +248,7 @@ Partial Public Class MainForm
 
             ' Only month and day are compared, so the birth year is ignored. A birthday with month
             ' 03 and day 15 matches a picked date with month 03 and day 15 in any year.
-            custList = custList.Where(Function(x As Customer) gmd.DateTimePicker.Value.ToString("MM") = CDate(x.BirthdayDate).ToString("MM") AndAlso gmd.DateTimePicker.Value.ToString("dd") = CDate(x.BirthdayDate).ToString("dd")).Select(Function(x)
+            custList = custList.Where(Function(x As Customer) gmd.DateTimePicker.Value.ToString("MM") = CDate(x.BirthDate).ToString("MM") AndAlso gmd.DateTimePicker.Value.ToString("dd") = CDate(x.BirthDate).ToString("dd")).Select(Function(x)
                                                                                                                                                                                                                                                                                          Return x
                                                                                                                                                                                                                                                                                      End Function).ToList
 
@@ -363,7 +363,7 @@ Partial Public Class MainForm
                 ' customer are skipped. Messages are built per sales row, so a customer with
                 ' several rows gets several SMS.
                 Dim cust = (From c In custList
-                 Where c.No = noCust
+                 Where c.CustomerNo = noCust
                  Select c).ToList.FirstOrDefault()
 
                 If cust Is Nothing Then
@@ -466,7 +466,7 @@ Partial Public Class MainForm
                 'get custnya
                 Dim noCust As String = row(DbColumns.CustomerNo).ToString
                 Dim cust = (From c In custList
-                 Where c.No = noCust
+                 Where c.CustomerNo = noCust
                  Select c).ToList.FirstOrDefault()
 
                 If cust Is Nothing Then

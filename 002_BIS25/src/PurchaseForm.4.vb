@@ -42,7 +42,7 @@ Partial Public Class PurchaseForm
                 For Each POD In lpod
                     Dim RowIdx As Integer = VDataGridView1.Rows.Add
                     Dim r As DataGridViewRow = VDataGridView1.Rows(RowIdx)
-                    Dim p = (From c In lp Where c.ProductID = POD.ProductID Select c).FirstOrDefault
+                    Dim p = (From c In lp Where c.ProductNo = POD.ProductNo Select c).FirstOrDefault
                     ' UpdateRow runs before the order values are written, so the quantity, price,
                     ' unit and discount below are the ones left in the row.
                     UpdateRow(RowIdx, p, lpr)
@@ -130,7 +130,7 @@ Partial Public Class PurchaseForm
 
                     Dim RowIdx As Integer = VDataGridView1.Rows.Add
                     Dim r As DataGridViewRow = VDataGridView1.Rows(RowIdx)
-                    Dim p = (From c In lp Where c.ProductID = POD.ProductID Select c).FirstOrDefault
+                    Dim p = (From c In lp Where c.ProductNo = POD.ProductNo Select c).FirstOrDefault
                     UpdateRow(RowIdx, p, lpr)
 
                     r.Cells(RINoColumn.Index).Value = POD.ReceiptNo

@@ -311,7 +311,7 @@ Partial Public Class PurchaseReturnForm
                     Dim NewRow As Integer = Me.VDataGridView1.Rows.Add
                     Dim dr As DataGridViewRow = VDataGridView1.Rows(NewRow)
                     Dim prd As Product = (From bt As Product In prdls
-                                          Where bt.ProductID = prcd.ProductID
+                                          Where bt.ProductNo = prcd.ProductNo
                                           Select bt).FirstOrDefault
                     ' UpdateRow runs first so that the quantity, price and unit taken from the
                     ' invoice line below overwrite whatever it put in the row.

@@ -272,7 +272,7 @@ Partial Public Class SMSForm
                 If _IsParameter Then
                     If _Tipe = EnumTipe.Sales Then
                         'sms penjualan ke customer dan salesman terkait
-                        Dim invCustomer As ZENTAVIO.Customer = _InvoiceCustomer.Where(Function(q) q.PhoneNumber = noHP).Select(Function(q) q).FirstOrDefault
+                        Dim invCustomer As ZENTAVIO.Customer = _InvoiceCustomer.Where(Function(q) q.HP = noHP).Select(Function(q) q).FirstOrDefault
 
                         If invCustomer IsNot Nothing Then
 

@@ -19,8 +19,8 @@ Partial Public Class SMSForm
                 Dim prosList = _ObjKontak.OfType(Of ZENTAVIO.ProspectiveCustomer).Where(Function(p) p.ProspectiveCustomerName = noHP).Select(Function(p) p).FirstOrDefault()
                 ' Region and salesman names come from AllObj, not _ObjKontak. If neither matches,
                 ' the tags are removed.
-                Dim Wilayah = AllObj.OfType(Of ZENTAVIO.Region).Where(Function(p) p.RegionID = prosList.RegionID).Select(Function(p) p.RegionName).FirstOrDefault()
-                Dim Salesman = AllObj.OfType(Of ZENTAVIO.Salesman).Where(Function(p) p.SalesmanID = prosList.SalesmanID).Select(Function(p) p.SalesmanName).FirstOrDefault()
+                Dim Wilayah = AllObj.OfType(Of ZENTAVIO.Region).Where(Function(p) p.RegionNo = prosList.RegionNo).Select(Function(p) p.RegionName).FirstOrDefault()
+                Dim Salesman = AllObj.OfType(Of ZENTAVIO.Salesman).Where(Function(p) p.SalesmanNo = prosList.SalesmanNo).Select(Function(p) p.SalesmanName).FirstOrDefault()
                 With prosList
                     ' The Replace calls run in sequence on the growing string. If a filled-in
                     ' value contains another tag's text, a later call replaces that text too.
@@ -166,7 +166,7 @@ Partial Public Class SMSForm
                 If Not TechList Is Nothing Then
                     ' The whole TechnicianType is selected so the Replace below can fall back to
                     ' "" when no type matches.
-                    Dim TechTypeName = AllObj.OfType(Of ZENTAVIO.TechnicianType).Where(Function(p) p.TechnicianTypeID = TechList.TechnicianTypeID).Select(Function(p) p).FirstOrDefault()
+                    Dim TechTypeName = AllObj.OfType(Of ZENTAVIO.TechnicianType).Where(Function(p) p.TechnicianTypeNo = TechList.TechnicianTypeNo).Select(Function(p) p).FirstOrDefault()
                     With TechList
                         isiPesan = isiPesan.Replace(TechnicianAddressToolStripMenuItem.Tag.ToString(), .Address). _
                             Replace(TechnicianBirthDateToolStripMenuItem.Tag.ToString(), If(.BirthDate Is Nothing, "", .BirthDate.Value.ToString(MySettings.DateFormat))). _

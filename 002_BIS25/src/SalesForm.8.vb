@@ -17,7 +17,7 @@ Partial Public Class SalesForm
         Dim rowindex As Integer = VDataGridView1.Rows.Add
         Dim row As DataGridViewRow = VDataGridView1.Rows(rowindex)
 
-        Dim pro As Product = (From c In ProductList Where c.ProductID = dets.ProductID Select c).FirstOrDefault
+        Dim pro As Product = (From c In ProductList Where c.ProductNo = dets.ProductNo Select c).FirstOrDefault
         If pro Is Nothing Then
             Return row
         End If

@@ -345,7 +345,7 @@ Partial Public Class ServiceWorkOrderTabPage
             If prod.Unit <> cell.Value.ToString Then
                 ' The combo cell's DataSource must be a List(Of ProductUnit), or this cast throws.
                 Dim productunit = CType(cell.DataSource, List(Of ProductUnit))
-                Dim pu = (From x As ProductUnit In productunit Where x.Unit = cell.Value.ToString Select x)
+                Dim pu = (From x As ProductUnit In productunit Where x.UnitName = cell.Value.ToString Select x)
                 Dim conversionvalue As Decimal = 1
                 If pu.Count > 0 Then
                     conversionvalue = pu(0).ConvertionValue
@@ -376,7 +376,7 @@ Partial Public Class ServiceWorkOrderTabPage
             End If
             If prod.Unit <> cell.Value.ToString Then
                 Dim productunit = CType(cell.DataSource, List(Of ProductUnit))
-                Dim pu = (From x As ProductUnit In productunit Where x.Unit = cell.Value.ToString Select x)
+                Dim pu = (From x As ProductUnit In productunit Where x.UnitName = cell.Value.ToString Select x)
                 Dim conversionvalue As Decimal = 1
                 If pu.Count > 0 Then
                     conversionvalue = pu(0).ConvertionValue

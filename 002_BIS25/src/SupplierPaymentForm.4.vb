@@ -312,7 +312,7 @@ Partial Public Class SupplierPaymentForm
                 ' Sum of every discount line returned by the dialog. It is zero when the list is
                 ' empty.
                 If Disc2FormObj.SupplierPaymentDiscountList.Count > 0 Then
-                    TotalDisc = Disc2FormObj.SupplierPaymentDiscountList.Sum(Function(CLS) CLS.DiscountValue)
+                    TotalDisc = Disc2FormObj.SupplierPaymentDiscountList.Sum(Function(CLS) CLS.Amount)
                 End If
 
                 Dim D1 As Decimal = 0

@@ -61,7 +61,7 @@ Public Class SupplierPaymentTabPage
         ' this line.
         Cmd &= " ORDER BY " & DbColumns.SupplierPaymentDate & " desc"
 
-        GridControl1.DataSource = SQL.SelectInherit(Table.SupplierPayment, Cmd, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SupplierPaymentInherit, Cmd, False)
         ' The search text is re-applied to the freshly loaded rows so the view stays filtered
         ' after a reload.
         QuickFilter()
