@@ -424,4 +424,176 @@ Partial Public Class CustomerForm
             Next
         End If
     End Sub
+    ''' <summary>
+    ''' Checks and saves the customer with its contact persons and extra column values. A new customer
+    ''' takes a fresh number; an edited one is deleted and saved again in one posting. IsNext offers a
+    ''' new entry afterwards.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean)
+        VDataGridView1.EndEdit()
+        If _State = StatusForm.View Or _State = StatusForm.None Then Exit Sub
+        If CustomerIDMultiTypeTextBox.Text.Trim = "" Then
+            MessageBox.ShowCustomerIDWarning()
+            CustomerIDMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If CustomerNameMultiTypeTextBox.Text.Trim = "" Then
+            MessageBox.ShowCustomerNameWarning()
+            CustomerNameMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If CustomerTypeIDMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowTypeWarning()
+            CustomerTypeIDMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+        If CurrencyMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowCurrencyWarning()
+            CurrencyMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+        If TermsNoMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowTermWarning()
+            TermsNoMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim obj As New ZENTAVIO.Customer
+        If _State = StatusForm.Add Then
+            If GlobalModule.SQL.CheckCode(ZENTAVIO.AlriVio.DbTable.Customer, ZENTAVIO.AlriVio.DbColumns.CustomerID, CustomerIDMultiTypeTextBox.Text) Then
+                If MessageBox.ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    CustomerIDMultiTypeTextBox.Text = GlobalModule.SQL.GenerateID(ZENTAVIO.AlriVio.DbTable.Customer, ZENTAVIO.AlriVio.DbColumns.CustomerID, ZENTAVIO.AlriVio.PrimaryColumns.StrNoCustomer)
+                Else
+                    CustomerIDMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            obj.CustomerNo = GlobalModule.SQL.GenerateNo(ZENTAVIO.AlriVio.DbTable.Customer, ZENTAVIO.AlriVio.DbColumns.CustomerNo, ZENTAVIO.AlriVio.PrimaryColumns.StrNoCustomer, 10)
+            obj.CreatedBy = GlobalModule.SQL.LoginUser.UserName
+            obj.CreatedOn = Now
+        Else
+            Dim cur As ZENTAVIO.Customer = GlobalModule.SQL.SelectObject(Of ZENTAVIO.Customer)(ZENTAVIO.AlriVio.DbColumns.CustomerNo, _EditedObject.CustomerNo, "")
+            If cur Is Nothing Then
+                If MessageBox.ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                obj.CustomerNo = _EditedObject.CustomerNo
+                obj.CreatedBy = GlobalModule.SQL.LoginUser.UserName
+                obj.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(cur), ZENTAVIO.Customer)
+                obj = cur
+            End If
+            If _EditedObject.CustomerID.ToUpper <> CustomerIDMultiTypeTextBox.Text.ToUpper AndAlso
+               GlobalModule.SQL.CheckCode(ZENTAVIO.AlriVio.DbTable.Customer, ZENTAVIO.AlriVio.DbColumns.CustomerID, CustomerIDMultiTypeTextBox.Text) Then
+                MessageBox.ShowIDHasBeenUsed()
+                CustomerIDMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        obj.CustomerID = CustomerIDMultiTypeTextBox.Text
+        obj.CustomerName = CustomerNameMultiTypeTextBox.Text
+        obj.CustomerTypeNo = CInt(CustomerTypeIDMultiColumnComboBox.SelectedValue)
+        obj.CompanyName = CompanyNameMultiTypeTextBox.Text
+        obj.Address = AddressMultiTypeTextBox.Text
+        obj.IsSuspended = IsSuspendCheckBox.Checked
+        obj.ParentCustomerNo = If(ReferralMultiColumnComboBox.SelectedValue Is Nothing, Nothing, ReferralMultiColumnComboBox.SelectedValue.ToString)
+        obj.BirthDate = If(BirthDateTimePicker.Checked, BirthDateTimePicker.Value.Date, CType(Nothing, Date?))
+        obj.DPAccountNo = ComboValue(DPAccountNoMultiColumnComboBox)
+        obj.SalesReturnAccountNo = ComboValue(PurchaseReturnAccountMultiColumnComboBox)
+        obj.ForeignExchangeAccountNo = ComboValue(ForeignExchangeAccountMultiColumnComboBox)
+        obj.SalesDiscountAccountNo = ComboValue(PurchaseDiscountMultiColumnComboBox)
+        obj.PaymentDiscountAccountNo = ComboValue(PaymentMultiColumnComboBox)
+        obj.ARAccountNo = ComboValue(ARAccountMultiColumnComboBox)
+        obj.FineAccountNo = ComboValue(FineAccountMultiColumnComboBox)
+        obj.FineDiscountAccountNo = ComboValue(FineDiscountAccountMultiColumnComboBox)
+        obj.SalesmanNo = ComboValue(SalesmanNoMultiColumnComboBox)
+        obj.RegionNo = If(RegionNoMultiColumnComboBox.SelectedValue Is Nothing, CType(Nothing, Integer?), CInt(RegionNoMultiColumnComboBox.SelectedValue))
+        obj.TaxCalcTypeNo = If(TaxCalcTypeNo1RadioButton.Checked, CByte(1), CByte(2))
+        obj.Phone = PhoneMultiTypeTextBox.Text
+        obj.HP = HPMultiTypeTextBox.Text
+        obj.HP2 = HP2MultiTypeTextBox.Text
+        obj.HP3 = HP3MultiTypeTextBox.Text
+        obj.Fax = FaxMultiTypeTextBox.Text
+        obj.NPPKP = NPPKPMultiTypeTextBox.Text
+        obj.NPWP = NPWPMultiTypeTextBox.Text
+        obj.Email = EmailMultiTypeTextBox.Text
+        obj.TermNo = CByte(TermsNoMultiColumnComboBox.SelectedValue)
+        obj.CurrencyNo = CInt(CurrencyMultiColumnComboBox.SelectedValue)
+        obj.LimitBalance = If(IsNumeric(LimitBalanceMultiTypeTextBox.Text), CDec(LimitBalanceMultiTypeTextBox.Text), 0D)
+        obj.OverdueDays = If(IsNumeric(OverdueDaysMultiTypeTextBox.Text), CInt(OverdueDaysMultiTypeTextBox.Text), 0)
+        obj.Description = DescriptionMultiTypeTextBox.Text
+        obj.MemberNo = MemberNoMultiTypeTextBox.Text
+        obj.SalesPriceLevel = CByte(SalesPriceLevelMultiColumnComboBox.SelectedIndex + 1)
+        If TaxMultiColumnComboBox.SelectedValue IsNot Nothing AndAlso IsNumeric(TaxMultiColumnComboBox.SelectedValue) Then
+            obj.TaxNo = CInt(TaxMultiColumnComboBox.SelectedValue)
+        Else
+            obj.TaxNo = Nothing
+        End If
+        obj.DefaultDiscount = DefaultDiscountMultiTypeTextBox.Text
+        obj.UpdateBy = GlobalModule.SQL.LoginUser.UserName
+        obj.UpdateOn = Now
+
+        ' The picture is kept in the image folder under its own file name; no picture clears it.
+        If ActualImage Is Nothing Then
+            obj.FileName = Nothing
+        ElseIf ImagePath <> "" AndAlso System.IO.File.Exists(ImagePath) Then
+            Dim fi As New System.IO.FileInfo(ImagePath)
+            Dim target As String = ZENTAVIO.AlriVio.MySettings.ImageFolder & "\" & fi.Name
+            If fi.FullName <> target AndAlso Not System.IO.File.Exists(target) Then System.IO.File.Copy(fi.FullName, target)
+            obj.FileName = fi.Name
+        End If
+
+        Dim details As New List(Of ZENTAVIO.CustomerDetail)
+        For Each row As DataGridViewRow In VDataGridView1.Rows
+            If row.IsNewRow OrElse row.Cells(FirstNameColumn.Index).Value Is Nothing OrElse CStr(row.Cells(FirstNameColumn.Index).Value).Trim = "" Then Continue For
+            details.Add(New ZENTAVIO.CustomerDetail With {.CustomerDetailNo = obj.CustomerNo & "-" & (details.Count + 1).ToString("0000"),
+                                                           .CustomerNo = obj.CustomerNo,
+                                                           .FirstName = CStr(row.Cells(FirstNameColumn.Index).Value),
+                                                           .LastName = CStr(row.Cells(LastNameColumn.Index).Value),
+                                                           .PostitionName = CStr(row.Cells(PositionNameColumn.Index).Value),
+                                                           .ContactBisnis1 = CStr(row.Cells(ContactBisnis1Column.Index).Value),
+                                                           .ContactBisnis2 = CStr(row.Cells(ContactBisnis2Column.Index).Value),
+                                                           .ContactExt1 = CStr(row.Cells(ContactExt1Column.Index).Value),
+                                                           .ContactExt2 = CStr(row.Cells(ContactExt2Column.Index).Value),
+                                                           .HP = CStr(row.Cells(HpColumn.Index).Value),
+                                                           .Fax = CStr(row.Cells(FaxColumn.Index).Value),
+                                                           .Pager = CStr(row.Cells(PagerColumn.Index).Value),
+                                                           .PhoneHome = CStr(row.Cells(PhoneHomeColumn.Index).Value),
+                                                           .Email = CStr(row.Cells(EmailColumn.Index).Value)})
+        Next
+
+        Dim values As List(Of ZENTAVIO.ColumnReferencesValue) = BISGlobalFunction.GetColumnReferencesValues(KolomLainPanel, _TabSource, obj.CustomerNo)
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = GlobalModule.SQL.SaveCustomer(obj, Nothing, Nothing, details, values, oldxml, True)
+        Else
+            result = GlobalModule.SQL.DeleteCustomer(_EditedObject, False, oldxml, False) AndAlso
+                     GlobalModule.SQL.SaveCustomer(obj, Nothing, Nothing, details, values, oldxml, False)
+        End If
+        If Not result Then
+            MessageBox.ShowSaveFailed()
+            Exit Sub
+        End If
+        _EditedObject = obj
+        If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+            VDataGridView1.Rows.Clear()
+            PictureBox1.Image = Nothing
+            ActualImage = Nothing
+            ImagePath = ""
+            RedrawDatagridview()
+        Else
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
+
+    Private Function ComboValue(ByVal cb As IxroRel.Control.MultiColumnComboBox) As String
+        If cb.SelectedValue Is Nothing Then Return Nothing
+        Return cb.SelectedValue.ToString
+    End Function
 End Class
