@@ -698,7 +698,7 @@ Partial Public Class ProductForm
 
         Dim names As List(Of ProductLanguage) = Allobj.OfType(Of ProductLanguage).ToList
         LanguageVDataGridView.Rows.Clear()
-        For Each lang In SQL.SelectTable(Of Language)(Nothing)
+        For Each lang In SQL.SelectTable(Of Language)()
             Dim langNo = lang.LanguageNo
             Dim name As ProductLanguage = names.FirstOrDefault(Function(x) x.LanguageNo = langNo)
             LanguageVDataGridView.Rows.Add(lang.LanguageNo, lang.LanguageName, If(name Is Nothing, "", name.ProductName))
