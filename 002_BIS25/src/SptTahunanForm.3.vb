@@ -227,4 +227,175 @@ Partial Public Class SPTTahunanForm
 	Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
 		Save(False)
 	End Sub
+	''' <summary>
+	''' Shows a stored return: the header, each attachment grid and the fiscal correction and fixed-asset
+	''' lists, as Save writes them. Save follows the update right.
+	''' </summary>
+	Private Sub LoadData(obj As ZENTAVIO.SPT)
+		SaveButton.Enabled = SQL.CanUpdate(ZENTAVIO.AlriVio.ObjectTypes.spt, ZENTAVIO.AlriVio.Query.ObjectTypes.UserLog)
+		NoFormulirMultiTypeTextBox.Text = obj.NoFormulir
+		TanggalDateTimePicker.Value = obj.TanggalFormulir
+		TahunPajakMultiTypeTextBox.Text = If(obj.TahunPajak = 0, "", obj.TahunPajak.ToString)
+		TahunPajakSPTRadioButton.Checked = obj.TahunPajak <> 0
+		TahunBukuSPTRadioButton.Checked = obj.TahunPajak = 0
+		TahunBukuDariDateTimePicker.Value = obj.FromDate
+		TahunBukuKeDateTimePicker.Value = obj.ToDate
+		NamaWajibPajakMultiTypeTextBox.Text = obj.NamaWajiibPajak
+		AlamatMultiTypeTextBox.Text = obj.Alamat
+		KelurahanKecamatanMultiTypeTextBox.Text = obj.KelurahanKecamatan
+		KotaMultiTypeTextBox.Text = obj.City
+		KodePosMultiTypeTextBox.Text = If(obj.KodePOS = 0, "", obj.KodePOS.ToString)
+		NoTelponMultiTypeTextBox.Text = obj.Phone
+		NoFaksimiliMultiTypeTextBox.Text = obj.Fax
+		NegaraMultiTypeTextBox.Text = obj.CountryName
+		JenisUsahaMultiTypeTextBox.Text = obj.Business
+		KLUMultiTypeTextBox.Text = obj.KLU
+		NamaKantorAkuntanPublikMultiTypeTextBox.Text = obj.NamaKantorAkuntanPublik
+		NamaKantorAkuntanPublikNPWPMultiTypeTextBox.Text = obj.NamaKantorAkuntanPublikNPWP
+		NamaAkuntanPublikMultiTypeTextBox.Text = obj.NamaAkuntanPublik
+		NamaAkuntanPublikNPWPMultiTypeTextBox.Text = obj.NamaAkuntanPublikNPWP
+		NamaKantorKonsultanPajakMultiTypeTextBox.Text = obj.NamaKantorKonsultanPajak
+		NamaKantorKonsultanPajakNPWPMultiTypeTextBox.Text = obj.NamaKantorKonsultanPajakNPWP
+		NamaKonsultanPublikMultiTypeTextBox.Text = obj.NamaKonsultanPajak
+		NamaKonsultanPublikNPWPMultiTypeTextBox.Text = obj.NamaKonsultanPajakNPWP
+		PembukuanDiauditRadioButton.Checked = obj.PembukuanType = 1
+		PembukuanTidakDiauditRadioButton.Checked = obj.PembukuanType = 2
+		OpiniWajarTanpaPengecualianRadioButton.Checked = obj.OpiniAkuntan = 3
+		OpiniWajarDngnPengecualianRadioButton.Checked = obj.OpiniAkuntan = 4
+		OpiniTdakWajarRadioButton.Checked = obj.OpiniAkuntan = 5
+		OpiniTdakAdaOpiniRadioButton.Checked = obj.OpiniAkuntan = 6
+		UndangUndangNoMultiTypeTextBox.Text = obj.UndangUndangNo
+		TentangMultiTypeTextBox.Text = obj.Tentang
+		PasalMultiTypeTextBox.Text = obj.Pasal
+		AyatMultiTypeTextBox.Text = obj.Ayat
+		PendapatanSebelumPajak3MultiTypeTextBox.Text = obj.PendapatanSebelumPajak.ToString
+		KompensasiKerugianMultiTypeTextBox.Text = obj.KompensasiKeuangan.ToString
+		PenghasilanKenaPajakMultiTypeTextBox.Text = obj.PenghasilanKenaPajak.ToString
+		PPhYgTerutangMultiTypeTextBox.Text = obj.PPHTerhutang.ToString
+		PengembalianPenguranganKreditPajakMultiTypeTextBox.Text = obj.PengembalianPenguranganKreditPajak.ToString
+		JumlahPPhYgTerutangMultiTypeTextBox.Text = obj.JumlahPPHTerhutang.ToString
+
+		Dim no As String = obj.SPTNo
+		BatasanPenghasilanKenaPajakDataGridView.Rows.Clear()
+		For Each x In SptRows(Of ZENTAVIO.SPTBatasanPenghasilanKenaPajak)(no).OrderBy(Function(r) r.SPTBatasanPenghasilanKenaPajakNo)
+			FillRow(BatasanPenghasilanKenaPajakDataGridView, {LebihDariColumnDatagridBatasan, SampaiDenganColumnDatagridBatasan, TarifColumnDatagridBatasan}, {x.LebihDari, x.SampaiDengan, x.Tarif})
+		Next
+		DaftarPenyertaanModalDataGridView.Rows.Clear()
+		For Each x In SptRows(Of ZENTAVIO.SPT1771VIBagianA)(no).OrderBy(Function(r) r.SPT1771VIBagianANo)
+			' Save reads the name through the shareholder grid's column index, so it is written there.
+			FillRow(DaftarPenyertaanModalDataGridView, {NoColumnDaftarPenyertaanModalDataGridView, NamaDanAlamatColumnDaftarPemegangSahamDataGridView, NPWPColumnDaftarPenyertaanModalDataGridView, ModalColumnDaftarPenyertaanModalDataGridView, PersenColumnDaftarPenyertaanModalDataGridView},
+					{x.No, x.NamaDanAlamat, x.NPWP, x.Modal, x.Percentage})
+		Next
+		DaftarUtangDariPemegangDataGridView.Rows.Clear()
+		For Each x In SptRows(Of ZENTAVIO.SPT1771VIBagianB)(no).OrderBy(Function(r) r.SPT1771VIBagianBNo)
+			Dim idx As Integer = FillRow(DaftarUtangDariPemegangDataGridView, {NoColumnDaftarUtangDariPemegangDataGridView, NamaDanAlamatColumnDaftarUtangDariPemegangDataGridView, NPWPColumnDaftarUtangDariPemegangDataGridView, PinjamanDisektorColumnDaftarUtangDariPemegangDataGridView, TahunColumnDaftarUtangDariPemegangDataGridView, BungaThColumnDaftarUtangDariPemegangDataGridView},
+					{x.No, x.NamaDanAlamat, x.NPWP, x.Pinjaman, x.Tahun, x.BungaPerTahun})
+			' Save reads the interest through the receivables grid's column index.
+			DaftarUtangDariPemegangDataGridView.Rows(idx).Cells(BungaColumnDaftarPiutangPemegangSahamDataGridView.Index).Value = x.BungaPerTahun
+		Next
+		DaftarPiutangPemegangSahamDataGridView.Rows.Clear()
+		For Each x In SptRows(Of ZENTAVIO.SPT1771VIBagianC)(no).OrderBy(Function(r) r.SPT1771VIBagianCNo)
+			FillRow(DaftarPiutangPemegangSahamDataGridView, {NoColumnDaftarPiutangPemegangSahamDataGridView, NAmaDanAlamatColumnDaftarPiutangPemegangSahamDataGridView, NPWPColumnDaftarPiutangPemegangSahamDataGridView, PinjamanColumnDaftarPiutangPemegangSahamDataGridView, TahunColumnDaftarPiutangPemegangSahamDataGridView},
+					{x.No, x.NamaDanAlamat, x.NPWP, x.Pinjaman, x.Tahun})
+		Next
+		DaftarPemegangSahamDataGridView.Rows.Clear()
+		For Each x In SptRows(Of ZENTAVIO.SPT1771VBagianA)(no).OrderBy(Function(r) r.SPT1771VBagianANo)
+			FillRow(DaftarPemegangSahamDataGridView, {NoColumnDaftarPemegangSahamDataGridView, NamaDanAlamatColumnDaftarPemegangSahamDataGridView, NPWPColumnDaftarPemegangSahamDataGridView, ModalDisektorColumnDaftarPemegangSahamDataGridView, PersenColumnDaftarPemegangSahamDataGridView, DividenColumnDaftarPemegangSahamDataGridView},
+					{x.No, x.NamaDanAlamat, x.NPWP, x.ModalDiSetor, x.Percentage, x.Dividen})
+		Next
+		DaftarSusunanPengurusDataGridView.Rows.Clear()
+		For Each x In SptRows(Of ZENTAVIO.SPT1771VBagianB)(no).OrderBy(Function(r) r.SPT1771VBagianBNo)
+			FillRow(DaftarSusunanPengurusDataGridView, {NoColumnDaftarSusunanPengurusDataGridView, NamaDanAlamatColumnDaftarSusunanPengurusDataGridView, NPWPColumnDaftarSusunanPengurusDataGridView, JabatanColumnDaftarSusunanPengurusDataGridView},
+					{x.No, x.NamaDanAlamat, x.NPWP, x.Jabatan})
+		Next
+		PPhFinalDataGridView.Rows.Clear()
+		For Each x In SptRows(Of ZENTAVIO.SPT1771IVBagianA)(no).OrderBy(Function(r) r.SPT1771IVBagianANo)
+			FillRow(PPhFinalDataGridView, {NoColumnPPhFinalDataGridView, JenisPenghasilanColumnPPhFinalDataGridView, DasarPajakColumnPPhFinalDataGridView, TarifPersenColumnPPhFinalDataGridView, PPhColumnPPhFinalDataGridView},
+					{x.No, x.JenisPenghasilan, x.DasarPajak, x.Tarif, x.PPH})
+		Next
+		PenghasilanYgTdkTrmsukObjekPajakDataGridView.Rows.Clear()
+		For Each x In SptRows(Of ZENTAVIO.SPT1771IVBagianB)(no).OrderBy(Function(r) r.SPT1771IVBagianB)
+			FillRow(PenghasilanYgTdkTrmsukObjekPajakDataGridView, {NoColumnPenghasilanYgTdkTrmsukObjekPajakDataGridView, JenisPenghasilanColumnPenghasilanYgTdkTrmsukObjekPajakDataGridView, PenghBrutoColumnPenghasilanYgTdkTrmsukObjekPajakDataGridView},
+					{x.No, x.JenisPenghasilan, x.PenghasilanBruto})
+		Next
+		KreditPajakdalamNegeriDataGridView.Rows.Clear()
+		For Each x In SptRows(Of ZENTAVIO.SPT1771III)(no).OrderBy(Function(r) r.SPTP1771IIINo)
+			FillRow(KreditPajakdalamNegeriDataGridView, {NoColumnKreditPajakdalamNegeriDataGridView, NamadanNPWPColumnKreditPajakdalamNegeriDataGridView, JenisPenghColumnKreditPajakdalamNegeriDataGridView, RupiahColumnKreditPajakdalamNegeriDataGridView, PajakPenghColumnKreditPajakdalamNegeriDataGridView, NomorBuktiColumnKreditPajakdalamNegeriDataGridView},
+					{x.No, x.NamaDanNPWP, x.JenisPenghasilan, x.Jumlah, x.PajakPenghasilan, x.NomorBukti})
+		Next
+
+		' The 1771-I and 1771-II settings are stored on every row, so the first row gives them back.
+		Dim l1771I = SptRows(Of ZENTAVIO.SPT1771I)(no).OrderBy(Function(r) r.SPT1771INo).ToList
+		DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows.Clear()
+		For Each x In l1771I
+			FillRow(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL, {NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL, UraianColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL, Kosong2ColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL},
+					{x.No, x.Uraian, x.SubNo})
+		Next
+		If l1771I.Count > 0 Then
+			KondisiNilaiComboBox1771i.SelectedIndex = If(l1771I(0).KondisiNilai = 1, 0, 1)
+			SelisihPenyusulanAmortisasiFiskalComboBox1771i.SelectedIndex = If(l1771I(0).SelisihPenyusutan = 3, 0, 1)
+			AtauBarisIniDiisiDngnNilaiCheckBox1771i.Checked = l1771I(0).AtauBarisDiIsiNilai
+			TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text = l1771I(0).AtauBarisDiIsiNilaiValue.ToString
+		End If
+		DataGridViewAkunAkun21771i.Rows.Clear()
+		For Each x In SptRows(Of ZENTAVIO.SPT1771IAccount)(no).OrderBy(Function(r) r.SPT1771INo)
+			Dim accNo As String = x.AccountNo
+			Dim acc = AccountObj.FirstOrDefault(Function(a) a.AccountNo = accNo)
+			FillRow(DataGridViewAkunAkun21771i, {NoAkunDataGridViewAkunAkun21771i, NamaAkunDataGridViewAkunAkun21771i}, {x.AccountNo, If(acc Is Nothing, "", acc.AccountName)})
+		Next
+		Dim l1771II = SptRows(Of ZENTAVIO.SPT1771II)(no).OrderBy(Function(r) r.SPT1771IINo).ToList
+		PerincianHargaPokokDataGridView.Rows.Clear()
+		For Each x In l1771II
+			FillRow(PerincianHargaPokokDataGridView, {NoColumnPerincianHargaPokokDataGridView, UraianColumnPerincianHargaPokokDataGridView}, {x.No, x.Uraian})
+		Next
+		If l1771II.Count > 0 Then
+			AtauBarisIniDisiNilaiChechkBox1771ii.Checked = l1771II(0).AtauBarisDiIsiNilai
+			HargaPokokPenjualan1771iiMultiTypeTextBox.Text = l1771II(0).HargaPokokPenjualan.ToString
+			Beban1771iiMultiTypeTextBox.Text = l1771II(0).Beban.ToString
+			BebanLainLain1771iiMultiTypeTextBox.Text = l1771II(0).BebanLainLain.ToString
+		End If
+		Akun21771iiDataGridView.Rows.Clear()
+		For Each x In SptRows(Of ZENTAVIO.SPT1771IIAccount)(no).OrderBy(Function(r) r.SPT1771IINo)
+			Dim accNo As String = x.AccountNo
+			Dim acc = AccountObj.FirstOrDefault(Function(a) a.AccountNo = accNo)
+			FillRow(Akun21771iiDataGridView, {NoAkunColumnAkun21771iiDataGridView, NamaAkunColumnAkun21771iiDataGridView}, {x.AccountNo, If(acc Is Nothing, "", acc.AccountName)})
+		Next
+		DataGridView1771.Rows.Clear()
+		For Each x In SptRows(Of ZENTAVIO.SPT1771)(no).OrderBy(Function(r) r.SPT1771No)
+			FillRow(DataGridView1771, {NoColumnDataGridView1771, UraianColumnDataGridView1771, KosongColumnDataGridView1771, Kosong2ColumnDataGridView1771, Kosong3ColumnDataGridView1771},
+					{x.No, x.Uraian, x.SubNo, x.TypeNo, x.TypeName})
+		Next
+
+		' The correction and fixed-asset lists are built from the accounts and assets, then given the
+		' stored fiscal balances and allowed percentages.
+		Dim koreksi = SptRows(Of ZENTAVIO.SPTKoreksiFiskal)(no)
+		KoreksiFiskalDataGridView.DataSource = SQL.CreateKoreksiFiskal(AccountObj)
+		For Each row As DataGridViewRow In KoreksiFiskalDataGridView.Rows
+			Dim accNo As String = CStr(row.Cells(NoAkunColumnKoreksiFiskalDataGridView.Index).Value)
+			Dim k = koreksi.FirstOrDefault(Function(x) x.AccountNo = accNo)
+			If k IsNot Nothing Then row.Cells(SaldoFiskalColumnKoreksiFiskalDataGridView.Index).Value = k.SaldoFiskal
+		Next
+		Dim aktiva = SptRows(Of ZENTAVIO.SPTAktivaTetap)(no)
+		AktivaTetapDataGridView.DataSource = SQL.CreateAktivaTetap(FixedAsset)
+		For Each row As DataGridViewRow In AktivaTetapDataGridView.Rows
+			Dim faNo As String = CStr(row.Cells(NoAktivaColumnAktivaTetapDataGridView.Index).Value)
+			Dim a = aktiva.FirstOrDefault(Function(x) x.FixedAssetNo = faNo)
+			If a IsNot Nothing Then row.Cells(PersenDiperbolehkanColumnAktivaTetapDataGridView.Index).Value = a.PercentageDiPerbolehkan
+		Next
+	End Sub
+
+	Private Function SptRows(Of T As {New, Class})(ByVal SPTNo As String) As List(Of T)
+		Return SQL.SelectTable(Of T)(DbColumns.SPTNo & "='" & SPTNo.Replace("'", "''") & "'", -1, "")
+	End Function
+
+	''' <summary>
+	''' Adds a row to the grid and writes the values into the given columns, in order.
+	''' </summary>
+	Private Function FillRow(ByVal grid As DataGridView, ByVal columns As DataGridViewColumn(), ByVal values As Object()) As Integer
+		Dim idx As Integer = grid.Rows.Add()
+		For i As Integer = 0 To columns.Length - 1
+			grid.Rows(idx).Cells(columns(i).Index).Value = values(i)
+		Next
+		Return idx
+	End Function
 End Class
