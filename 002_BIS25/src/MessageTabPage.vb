@@ -564,4 +564,18 @@ Public Class MessageTabPage
 
 #End Region
 
+    ''' <summary>
+    ''' Builds the message folder tree inside the navigation bar, then fills the grid for the inbox.
+    ''' </summary>
+    Private Sub AreaTabPage_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        SetFormIcon(Me)
+        InitMessageTreeView(GlobalModule.SQL.SelectTable(Of ZENTAVIO.Folder)())
+        MessagesTreeView.Dock = DockStyle.Fill
+        NavigateBar1.Controls.Add(MessagesTreeView)
+        MessagesTreeView.BringToFront()
+        MainForm.ApplyListViewSetting(GridView1)
+        IsFormLoad = True
+        MessagesTreeView.SelectedNode = InboxTreeNode
+        RefreshData()
+    End Sub
 End Class

@@ -191,4 +191,17 @@ Public Class SetColumnForm
         ' states.
         DataGridView1.Refresh()
     End Sub
+    ''' <summary>
+    ''' A left press on a row remembers it and the drag-size box around the pointer, so MouseMove starts
+    ''' the row drag once the pointer leaves that box. A press elsewhere cancels any pending drag.
+    ''' </summary>
+    Private Sub DataGridView1_MouseDown(sender As Object, e As MouseEventArgs)
+        fromIndex = DataGridView1.HitTest(e.X, e.Y).RowIndex
+        If fromIndex <> -1 Then
+            Dim dragSize As Size = SystemInformation.DragSize
+            dragRect = New Rectangle(New Point(e.X - dragSize.Width \ 2, e.Y - dragSize.Height \ 2), dragSize)
+        Else
+            dragRect = Rectangle.Empty
+        End If
+    End Sub
 End Class
