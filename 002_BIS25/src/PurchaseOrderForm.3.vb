@@ -576,4 +576,171 @@ Partial Public Class PurchaseOrderForm
         Next
         CalculateTotal()
     End Sub
+    ''' <summary>
+    ''' Checks and saves the order with its lines, serial numbers and combinations, as
+    ''' PurchaseRequisitionForm saves a requisition: a new order takes a fresh number, an edited one is
+    ''' deleted and saved again in one posting. IsNext offers a new entry afterwards, IsPrint prints it.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If _State = StatusForm.View Or _State = StatusForm.None Then Exit Sub
+        If PurchaseNoMultiTypeTextBox.Text.Trim = "" Then
+            MessageBox.ShowPONoWarning()
+            PurchaseNoMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If SupplierMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowSupplierWarning()
+            SupplierMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim item As New PurchaseOrder
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.PurchaseOrder, DbColumns.PurchaseOrderID, PurchaseNoMultiTypeTextBox.Text) Then
+                If MessageBox.ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    PurchaseNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.PurchaseOrder, DbColumns.PurchaseOrderID, PrimaryColumns.StrPurchaseOrderNo)
+                Else
+                    PurchaseNoMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            item.PurchaseOrderNo = SQL.GenerateNo(DbTable.PurchaseOrder, DbColumns.PurchaseOrderNo, PrimaryColumns.StrPurchaseOrderNo, 10)
+            item.CreatedBy = SQL.LoginUser.UserName
+            item.CreatedOn = Now
+        Else
+            Dim cur As PurchaseOrder = SQL.SelectObject(Of PurchaseOrder)(DbColumns.PurchaseOrderNo, _EditedObject.PurchaseOrderNo, "")
+            If cur Is Nothing Then
+                If MessageBox.ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                item.PurchaseOrderNo = _EditedObject.PurchaseOrderNo
+                item.CreatedBy = SQL.LoginUser.UserName
+                item.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(cur), PurchaseOrder)
+                item = cur
+            End If
+            If _EditedObject.PurchaseOrderID.ToUpper <> PurchaseNoMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.PurchaseOrder, DbColumns.PurchaseOrderID, PurchaseNoMultiTypeTextBox.Text) Then
+                MessageBox.ShowIDHasBeenUsed()
+                PurchaseNoMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        item.PurchaseOrderID = PurchaseNoMultiTypeTextBox.Text
+        item.OrderDate = PurchaseDateTimePicker.Value
+        item.ExpectedDate = ExpectedDateDateDateTimePicker.Value
+        item.SupplierNo = SupplierMultiColumnComboBox.SelectedValue.ToString
+        item.CurrencyConvertion = If(RateMultiTypeTextBox.Text.Trim = "" OrElse RateMultiTypeTextBox.TextToDecimal = 0, 1D, RateMultiTypeTextBox.TextToDecimal)
+        If TermsMultiColumnComboBox.SelectedValue IsNot Nothing Then item.TermNo = CByte(TermsMultiColumnComboBox.SelectedValue)
+        item.ShippingTypeNo = If(FOBMultiColumnComboBox.SelectedValue Is Nothing, CType(Nothing, Integer?), CInt(FOBMultiColumnComboBox.SelectedValue))
+        item.ShipmentNo = If(ShipViaMultiColumnComboBox.SelectedValue Is Nothing, CType(Nothing, Integer?), CInt(ShipViaMultiColumnComboBox.SelectedValue))
+        item.ShipTo = ShipToMultiTypeTextBox.Text
+        item.Discount = DiscountMultiTypeTextBox.Text
+        item.DiscountValue = DiscountValueMultiTypeTextBox.TextToDecimal
+        item.SubTotal = SubTotalMultiTypeTextBox.TextToDecimal
+        item.Freight = FreightMultiTypeTextBox.TextToDecimal
+        item.GrandTotal = GrandTotalMultiTypeTextBox.TextToDecimal
+        item.IsTaxable = IsTaxableCheckBox.Checked
+        Dim supplier As Supplier = TryCast(SupplierMultiColumnComboBox.SelectedItem, Supplier)
+        If item.IsTaxable AndAlso supplier IsNot Nothing AndAlso supplier.TaxNo IsNot Nothing Then
+            item.TaxNo = supplier.TaxNo
+            item.PercentageTax = TaxMultiTypeTextBox.TextToDecimal
+            item.TaxValue = TaxValueMultiTypeTextBox.TextToDecimal
+        Else
+            item.IsTaxable = False
+            item.TaxNo = Nothing
+            item.PercentageTax = Nothing
+            item.TaxValue = Nothing
+        End If
+        item.IsClosed = ClosePOCheckBox.Checked
+        item.Description = DescriptionMultiTypeTextBox.Text
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then item.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        item.HasValidate = ValidateCheckBox.Checked
+        item.ValidateBy = If(item.HasValidate, SQL.LoginUser.UserName, Nothing)
+        item.ValidateOn = If(item.HasValidate, Now, CType(Nothing, Date?))
+        item.UpdateBy = SQL.LoginUser.UserName
+        item.UpdateOn = Now
+
+        Dim details As New List(Of PurchaseOrderDetail)
+        Dim serials As New List(Of ProductSerialNumberInherit)
+        Dim combinations As New List(Of PurchaseOrderDetailCombination)
+        For Each row As DataGridViewRow In VDataGridView1.Rows
+            If row.IsNewRow OrElse row.Cells(ProductNoColumn.Index).Value Is Nothing Then Continue For
+            If Not IsNumeric(row.Cells(QtyColumn.Index).Value) Then
+                MessageBox.ShowQtyWarning()
+                Exit Sub
+            ElseIf CDec(row.Cells(QtyColumn.Index).Value) <= 0 Then
+                MessageBox.ShowQtyNegativeWarning()
+                Exit Sub
+            End If
+            Dim d As New PurchaseOrderDetail
+            d.PurchaseOrderDetailNo = item.PurchaseOrderNo & "-" & (details.Count + 1).ToString("0000")
+            d.PurchaseOrderNo = item.PurchaseOrderNo
+            d.ProductNo = row.Cells(ProductNoColumn.Index).Value.ToString
+            d.ProductName = If(row.Cells(ProductNameColumn.Index).Value Is Nothing, "", row.Cells(ProductNameColumn.Index).Value.ToString)
+            d.Qty = CDec(row.Cells(QtyColumn.Index).Value)
+            d.QtyReceived = If(IsNumeric(row.Cells(QtyReceivedColumn.Index).Value), CDec(row.Cells(QtyReceivedColumn.Index).Value), 0D)
+            d.UnitName = If(row.Cells(UnitColumn.Index).Value Is Nothing, "", row.Cells(UnitColumn.Index).Value.ToString)
+            d.Price = If(IsNumeric(row.Cells(PriceColumn.Index).Value), CDec(row.Cells(PriceColumn.Index).Value), 0D)
+            d.Discount = If(row.Cells(DiscountColumn.Index).Value Is Nothing, "", row.Cells(DiscountColumn.Index).Value.ToString)
+            d.DiscountValue = If(IsNumeric(row.Cells(DiscountValueColumn.Index).Value), CDec(row.Cells(DiscountValueColumn.Index).Value), 0D)
+            d.Total = If(IsNumeric(row.Cells(SubTotalColumn.Index).Value), CDec(row.Cells(SubTotalColumn.Index).Value), 0D)
+            d.IsTaxable = IsTaxableCheckBox.Checked AndAlso CBool(row.Cells(IsTaxableColumn.Index).Value)
+            d.IsClosed = CBool(row.Cells(IsClosedColumn.Index).Value)
+            d.WarehouseNo = If(row.Cells(WarehouseColumn.Index).Value Is Nothing, Nothing, row.Cells(WarehouseColumn.Index).Value.ToString)
+            If row.Cells(PQNoColumn.Index).Value IsNot Nothing AndAlso row.Cells(PQNoColumn.Index).Value.ToString.Trim <> "" Then
+                d.PurchaseRequisitionNo = row.Cells(PQNoColumn.Index).Value.ToString
+                d.PurchaseRequisitionDetailNo = CStr(row.Cells(PQDetailNoColumn.Index).Value)
+            End If
+            If row.Cells(SONoColumn.Index).Value IsNot Nothing AndAlso row.Cells(SONoColumn.Index).Value.ToString.Trim <> "" Then
+                d.SalesOrderNo = row.Cells(SONoColumn.Index).Value.ToString
+                d.SalesOrderDetailNo = CStr(row.Cells(SODetailNoColumn.Index).Value)
+            End If
+            Dim p As Product = TryCast(row.Cells(ProductIDColumn.Index).Tag, Product)
+            If p IsNot Nothing AndAlso row.Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
+                If p.ProductControlTypeNo = 6 AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is DataTable Then
+                    For Each r As DataRow In CType(row.Cells(SerialNumberColumn.Index).Tag, DataTable).Rows
+                        combinations.Add(New PurchaseOrderDetailCombination With {.PurchaseOrderNo = item.PurchaseOrderNo, .PurchaseOrderDetailNo = d.PurchaseOrderDetailNo,
+                                                                                  .CombinationNo = CLng(r(DbColumns.CombinationNo)), .Qty = CDec(r(DbColumns.Qty))})
+                    Next
+                ElseIf p.ProductControlTypeNo <> 1 AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is List(Of ProductSerialNumberInherit) Then
+                    For Each sn In CType(row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit))
+                        sn.DetailNo = d.PurchaseOrderDetailNo
+                        sn.RefNo = item.PurchaseOrderNo
+                        serials.Add(sn)
+                    Next
+                End If
+            End If
+            details.Add(d)
+        Next
+        If details.Count = 0 Then
+            MessageBox.ShowPurchaseOrderDetailWarning()
+            Exit Sub
+        End If
+
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SavePurchaseOrderWithSP(item, details, serials, combinations, oldxml, True)
+        Else
+            result = SQL.DeletePurchaseOrderWithSP(New List(Of PurchaseOrder) From {_EditedObject}, oldxml, False) AndAlso
+                     SQL.SavePurchaseOrderWithSP(item, details, serials, combinations, oldxml, False)
+        End If
+        If Not result Then
+            MessageBox.ShowSaveFailed()
+            Exit Sub
+        End If
+        If IsPrint Then Print(False, item.PurchaseOrderNo)
+        If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+        Else
+            DialogResult = Windows.Forms.DialogResult.OK
+            Close()
+        End If
+    End Sub
 End Class
