@@ -1308,4 +1308,149 @@ Public Class ReceivedItemsForm
             End With
         Next
     End Sub
+    ''' <summary>
+    ''' Checks and saves the receipt with its lines, serial numbers and combinations: a new receipt takes
+    ''' a fresh number, an edited one is deleted and saved again in one posting. IsNext offers a new
+    ''' entry afterwards, IsPrint prints it.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        If _State = StatusForm.View Or _State = StatusForm.None Then Exit Sub
+        If PurchaseNoMultiTypeTextBox.Text.Trim = "" Then
+            MessageBox.ShowPurchaseNoWarning()
+            PurchaseNoMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If SupplierMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowSupplierWarning()
+            SupplierMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim item As New ReceivedItem
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.ReceivedItem, DbColumns.ReceiptID, PurchaseNoMultiTypeTextBox.Text) Then
+                If MessageBox.ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    PurchaseNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.ReceivedItem, DbColumns.ReceiptID, PrimaryColumns.StrReceivedItemNo)
+                Else
+                    PurchaseNoMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            item.ReceiptNo = SQL.GenerateNo(DbTable.ReceivedItem, DbColumns.ReceiptNo, PrimaryColumns.StrReceivedItemNo, 10)
+            item.CreatedBy = SQL.LoginUser.UserName
+            item.CreatedOn = Now
+        Else
+            Dim cur As ReceivedItem = SQL.SelectObject(Of ReceivedItem)(DbColumns.ReceiptNo, _EditedObject.ReceiptNo, "")
+            If cur Is Nothing Then
+                If MessageBox.ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                item.ReceiptNo = _EditedObject.ReceiptNo
+                item.CreatedBy = SQL.LoginUser.UserName
+                item.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(cur), ReceivedItem)
+                item = cur
+            End If
+            If _EditedObject.ReceiptID.ToUpper <> PurchaseNoMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.ReceivedItem, DbColumns.ReceiptID, PurchaseNoMultiTypeTextBox.Text) Then
+                MessageBox.ShowIDHasBeenUsed()
+                PurchaseNoMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        item.ReceiptID = PurchaseNoMultiTypeTextBox.Text
+        item.ReceivedDate = PurchaseDateTimePicker.Value
+        item.SupplierNo = SupplierMultiColumnComboBox.SelectedValue.ToString
+        item.DoNo = DONoMultiTypeTextBox.Text
+        item.ShippingTypeNo = If(FOBMultiColumnComboBox.SelectedValue Is Nothing, CType(Nothing, Integer?), CInt(FOBMultiColumnComboBox.SelectedValue))
+        item.ShipmentNo = If(ShipViaMultiColumnComboBox.SelectedValue Is Nothing, CType(Nothing, Integer?), CInt(ShipViaMultiColumnComboBox.SelectedValue))
+        item.ShipDate = ShipDateDateTimePicker.Value
+        item.Description = DescriptionMultiTypeTextBox.Text
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then item.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        item.HasValidate = ValidateCheckBox.Checked
+        item.ValidateBy = If(item.HasValidate, SQL.LoginUser.UserName, Nothing)
+        item.ValidateOn = If(item.HasValidate, Now, CType(Nothing, Date?))
+        item.UpdateBy = SQL.LoginUser.UserName
+        item.UpdateOn = Now
+
+        Dim details As New List(Of ReceivedItemDetail)
+        Dim serials As New List(Of ProductSerialNumberInherit)
+        Dim combinations As New List(Of ReceivedItemDetailCombination)
+        For Each row As DataGridViewRow In VDataGridView1.Rows
+            If row.IsNewRow OrElse row.Cells(ProductNoColumn.Index).Value Is Nothing Then Continue For
+            If Not IsNumeric(row.Cells(QtyColumn.Index).Value) Then
+                MessageBox.ShowQtyWarning()
+                Exit Sub
+            ElseIf CDec(row.Cells(QtyColumn.Index).Value) <= 0 Then
+                MessageBox.ShowQtyNegativeWarning()
+                Exit Sub
+            End If
+            If row.Cells(WarehouseColumn.Index).Value Is Nothing AndAlso Not row.Cells(WarehouseColumn.Index).ReadOnly Then
+                MessageBox.ShowSelectWarehouseWarning()
+                Exit Sub
+            End If
+            Dim d As New ReceivedItemDetail
+            d.ReceiptDetailNo = item.ReceiptNo & "-" & (details.Count + 1).ToString("0000")
+            d.ReceiptNo = item.ReceiptNo
+            d.OrderNo = details.Count + 1
+            d.ProductNo = row.Cells(ProductNoColumn.Index).Value.ToString
+            d.ProductName = If(row.Cells(ProductNameColumn.Index).Value Is Nothing, "", row.Cells(ProductNameColumn.Index).Value.ToString)
+            d.Qty = CDec(row.Cells(QtyColumn.Index).Value)
+            d.Price = If(IsNumeric(row.Cells(PriceColumn.Index).Value), CDec(row.Cells(PriceColumn.Index).Value), 0D)
+            d.UnitName = If(row.Cells(UnitColumn.Index).Value Is Nothing, "", row.Cells(UnitColumn.Index).Value.ToString)
+            d.WarehouseNo = If(row.Cells(WarehouseColumn.Index).Value Is Nothing, Nothing, row.Cells(WarehouseColumn.Index).Value.ToString)
+            d.QtyInvoice = If(IsNumeric(row.Cells(QtyInvoicedColumn.Index).Value), CDec(row.Cells(QtyInvoicedColumn.Index).Value), 0D)
+            d.QtyReturn = If(IsNumeric(row.Cells(QtyReturnColumn.Index).Value), CDec(row.Cells(QtyReturnColumn.Index).Value), 0D)
+            If row.Cells(PurchaseOrderNoColumn.Index).Value IsNot Nothing AndAlso row.Cells(PurchaseOrderNoColumn.Index).Value.ToString.Trim <> "" Then
+                d.PurchaseOrderNo = row.Cells(PurchaseOrderNoColumn.Index).Value.ToString
+                d.PurchaseOrderDetailNo = CStr(row.Cells(PurchaseOrderDetailNoColumn.Index).Value)
+            End If
+            Dim p As Product = TryCast(row.Cells(ProductIDColumn.Index).Tag, Product)
+            If p IsNot Nothing AndAlso row.Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
+                If p.ProductControlTypeNo = 6 AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is DataTable Then
+                    For Each r As DataRow In CType(row.Cells(SerialNumberColumn.Index).Tag, DataTable).Rows
+                        combinations.Add(New ReceivedItemDetailCombination With {.ReceiptNo = item.ReceiptNo, .ReceiptDetailNo = d.ReceiptDetailNo,
+                                                                                 .CombinationNo = CLng(r(DbColumns.CombinationNo)), .Qty = CDec(r(DbColumns.Qty))})
+                    Next
+                ElseIf p.ProductControlTypeNo <> 1 AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is List(Of ProductSerialNumberInherit) Then
+                    For Each sn In CType(row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit))
+                        sn.DetailNo = d.ReceiptDetailNo
+                        sn.RefNo = item.ReceiptNo
+                        serials.Add(sn)
+                    Next
+                End If
+            End If
+            details.Add(d)
+        Next
+        If details.Count = 0 Then
+            MessageBox.ShowReceivedItemDetailWarning()
+            Exit Sub
+        End If
+
+        Dim oldxml As XElement = Nothing
+        Dim refs As New List(Of RefProcess)
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SaveReceivedItemWithSP(item, details, serials, combinations, refs, oldxml, True)
+        Else
+            result = SQL.DeleteReceivedItemWithSP(New List(Of ReceivedItem) From {_EditedObject}, details, refs, oldxml, False) AndAlso
+                     SQL.SaveReceivedItemWithSP(item, details, serials, combinations, refs, oldxml, False)
+        End If
+        If Not result Then
+            MessageBox.ShowSaveFailed()
+            Exit Sub
+        End If
+        If IsPrint Then Print(False, item.ReceiptNo)
+        If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+        Else
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
 End Class
