@@ -611,4 +611,153 @@ Partial Public Class SupplierPaymentForm
     CalculateReturn()
     CalculateTotal()
   End Sub
+  ''' <summary>
+  ''' Checks and saves the payment: each ticked invoice with its paid amount, term discount, down
+  ''' payments and other discounts, and each ticked return. A new payment takes a fresh number; an
+  ''' edited one is deleted and saved again in one posting. IsNext offers a new entry afterwards,
+  ''' IsPrint prints it.
+  ''' </summary>
+  Private Sub Save(Optional ByVal IsNext As Boolean = False, Optional ByVal IsPrint As Boolean = False)
+    VDataGridView1.EndEdit()
+    VDataGridView2.EndEdit()
+    DPVDataGridView.EndEdit()
+    If _State = StatusForm.View Or _State = StatusForm.None Then Exit Sub
+    If PaymentIDMultiTypeTextBox.Text.Trim = "" Then
+      MessageBox.ShowPaymentNoWarning()
+      PaymentIDMultiTypeTextBox.Focus()
+      Exit Sub
+    End If
+    If SupplierMultiColumnComboBox.SelectedValue Is Nothing Then
+      MessageBox.ShowSupplierWarning()
+      SupplierMultiColumnComboBox.Focus()
+      Exit Sub
+    End If
+    If BankAccountNoMultiColumnComboBox.SelectedValue Is Nothing Then
+      MessageBox.ShowCashBankWarning()
+      BankAccountNoMultiColumnComboBox.Focus()
+      Exit Sub
+    End If
+
+    Dim obj As New SupplierPayment
+    If _State = StatusForm.Add Then
+      If SQL.CheckCode(DbTable.SupplierPayment, DbColumns.SupplierPaymentID, PaymentIDMultiTypeTextBox.Text) Then
+        If MessageBox.ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+          PaymentIDMultiTypeTextBox.Text = SQL.GenerateID(DbTable.SupplierPayment, DbColumns.SupplierPaymentID, PrimaryColumns.StrSupplierPaymentNo)
+        Else
+          PaymentIDMultiTypeTextBox.Focus()
+          Exit Sub
+        End If
+      End If
+      obj.SupplierPaymentNo = SQL.GenerateNo(DbTable.SupplierPayment, DbColumns.SupplierPaymentNo, PrimaryColumns.StrSupplierPaymentNo, 10)
+      obj.CreatedBy = SQL.LoginUser.UserName
+      obj.CreatedOn = Now
+    Else
+      Dim cur As SupplierPayment = SQL.SelectObject(Of SupplierPayment)(DbColumns.SupplierPaymentNo, _EditedObject.SupplierPaymentNo, "")
+      If cur Is Nothing Then
+        If MessageBox.ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+        Status = StatusForm.Add
+        obj.SupplierPaymentNo = _EditedObject.SupplierPaymentNo
+        obj.CreatedBy = SQL.LoginUser.UserName
+        obj.CreatedOn = Now
+      Else
+        _EditedObject = CType(IxroRel.Objects.Reflection.Clone(cur), SupplierPayment)
+        obj = cur
+      End If
+      If _EditedObject.SupplierPaymentID.ToUpper <> PaymentIDMultiTypeTextBox.Text.ToUpper AndAlso
+         SQL.CheckCode(DbTable.SupplierPayment, DbColumns.SupplierPaymentID, PaymentIDMultiTypeTextBox.Text) Then
+        MessageBox.ShowIDHasBeenUsed()
+        PaymentIDMultiTypeTextBox.Focus()
+        Exit Sub
+      End If
+    End If
+
+    obj.SupplierPaymentID = PaymentIDMultiTypeTextBox.Text
+    obj.SupplierPaymentDate = PaymentDateTimePicker.Value
+    obj.SupplierNo = SupplierMultiColumnComboBox.SelectedValue.ToString
+    obj.AccountNo = BankAccountNoMultiColumnComboBox.SelectedValue.ToString
+    obj.RealizeAccountNo = If(RealizeMultiColumnComboBox.SelectedValue Is Nothing, Nothing, RealizeMultiColumnComboBox.SelectedValue.ToString)
+    obj.PurchaseTermDiscountNo = If(DiscountAccountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, DiscountAccountMultiColumnComboBox.SelectedValue.ToString)
+    obj.CurrencyConvertion = If(RateMultiTypeTextBox.Text.Trim = "" OrElse RateMultiTypeTextBox.TextToDecimal = 0, 1D, RateMultiTypeTextBox.TextToDecimal)
+    obj.ChequeNo = ChequeNoMultiTypeTextBox.Text
+    obj.ChequeDate = If(ChequeDateDateTimePicker.Checked, ChequeDateDateTimePicker.Value, CType(Nothing, Date?))
+    obj.IsChequeVoid = IsVoidChequeCheckBox.Checked
+    obj.ChequeAmount = If(ChequeAmountMultiTypeTextBox.Text.Trim = "", CType(Nothing, Decimal?), ChequeAmountMultiTypeTextBox.TextToDecimal)
+    obj.Description = DescriptionMultiTypeTextBox.Text
+    If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then obj.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+    obj.TotalPaid = If(TotalPaymentMultiTypeTextBox.Text.Trim = "", 0D, TotalPaymentMultiTypeTextBox.TextToDecimal)
+    obj.TotalDP = If(DPMultiTypeTextBox.Text.Trim = "", 0D, DPMultiTypeTextBox.TextToDecimal)
+    obj.TotalReturn = If(TotalReturnMultiTypeTextBox.Text.Trim = "", 0D, TotalReturnMultiTypeTextBox.TextToDecimal)
+    obj.UpdateBy = SQL.LoginUser.UserName
+    obj.UpdateOn = Now
+
+    Dim details As New List(Of SupplierPaymentDetail)
+    Dim dps As New List(Of SupplierPaymentDP)
+    Dim discounts As New List(Of SupplierPaymentDiscount)
+    For Each row As DataGridViewRow In VDataGridView1.Rows
+      If row.IsNewRow OrElse Not CBool(row.Cells(CheckedColumn.Index).Value) Then Continue For
+      Dim d As New SupplierPaymentDetail
+      d.SupplierPaymentDetailNo = obj.SupplierPaymentNo & "-" & (details.Count + 1).ToString("0000")
+      d.SupplierPaymentNo = obj.SupplierPaymentNo
+      d.PurchaseNo = CStr(row.Cells(InvoiceNoColumn.Index).Value)
+      d.AmountPaid = If(IsNumeric(row.Cells(PaidAmountColumn.Index).Value), CDec(row.Cells(PaidAmountColumn.Index).Value), 0D)
+      d.Amount = d.AmountPaid
+      d.TermDiscountValue = If(IsNumeric(row.Cells(DiscountValueColumn.Index).Value), CDec(row.Cells(DiscountValueColumn.Index).Value), 0D)
+      d.TotalDP = If(IsNumeric(row.Cells(DPColumn.Index).Value), CDec(row.Cells(DPColumn.Index).Value), 0D)
+      d.TotalOtherDiscount = If(IsNumeric(row.Cells(Disc2Column.Index).Value), CDec(row.Cells(Disc2Column.Index).Value), 0D)
+      If TypeOf row.Cells(DPColumn.Index).Tag Is List(Of SupplierPaymentDP) Then
+        For Each dp In CType(row.Cells(DPColumn.Index).Tag, List(Of SupplierPaymentDP))
+          dp.SupplierPaymentNo = obj.SupplierPaymentNo
+          dp.PurchaseNo = d.PurchaseNo
+          dp.SupplierPaymentDPNo = obj.SupplierPaymentNo & "-" & (dps.Count + 1).ToString("0000")
+          dps.Add(dp)
+        Next
+      End If
+      If TypeOf row.Cells(Disc2Column.Index).Tag Is List(Of SupplierPaymentDiscount) Then
+        For Each disc In CType(row.Cells(Disc2Column.Index).Tag, List(Of SupplierPaymentDiscount))
+          disc.SupplierPaymentNo = obj.SupplierPaymentNo
+          disc.SupplierPaymentDetailNo = d.SupplierPaymentDetailNo
+          disc.PurchaseNo = d.PurchaseNo
+          discounts.Add(disc)
+        Next
+      End If
+      details.Add(d)
+    Next
+    For Each row As DataGridViewRow In VDataGridView2.Rows
+      If row.IsNewRow OrElse Not CBool(row.Cells(ReturnDataGridViewCheckBoxColumn.Index).Value) Then Continue For
+      Dim d As New SupplierPaymentDetail
+      d.SupplierPaymentDetailNo = obj.SupplierPaymentNo & "-" & (details.Count + 1).ToString("0000")
+      d.SupplierPaymentNo = obj.SupplierPaymentNo
+      d.PurchaseReturnNo = CStr(row.Cells(ReturnNoDataGridViewTextBoxColumn.Index).Value)
+      d.Amount = If(IsNumeric(row.Cells(TotalReturnVDataGridViewMultiTypeTextBoxColumn.Index).Value), CDec(row.Cells(TotalReturnVDataGridViewMultiTypeTextBoxColumn.Index).Value), 0D)
+      details.Add(d)
+    Next
+    If details.Count = 0 Then
+      MessageBox.ShowInvoiceDetailWarning()
+      Exit Sub
+    End If
+    obj.TotalTermDiscountValue = details.Sum(Function(x) x.TermDiscountValue)
+    obj.TotalOtherDiscountValue = details.Sum(Function(x) x.TotalOtherDiscount)
+
+    Dim oldxml As XElement = Nothing
+    Dim result As Boolean
+    If _State = StatusForm.Add Then
+      result = SQL.SaveSupplierPaymentWithSP(obj, details, dps, discounts, oldxml, True)
+    Else
+      result = SQL.DeleteSupplierPaymentWithSP(New List(Of SupplierPayment) From {_EditedObject}, oldxml, False) AndAlso
+               SQL.SaveSupplierPaymentWithSP(obj, details, dps, discounts, oldxml, False)
+    End If
+    If Not result Then
+      MessageBox.ShowSaveFailed()
+      Exit Sub
+    End If
+    If IsPrint Then Print(False, obj.SupplierPaymentNo)
+    If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+      Status = StatusForm.Add
+      _EditedObject = Nothing
+      ClearField()
+    Else
+      DialogResult = System.Windows.Forms.DialogResult.OK
+      Close()
+    End If
+  End Sub
 End Class
