@@ -484,4 +484,233 @@ Partial Public Class PurchaseForm
         SaveAndPay(False, False, True)
     End Sub
 
+    ''' <summary>
+    ''' Checks and saves the purchase with its lines, serial numbers, combinations, down payments and
+    ''' expenses. IsPay first asks in PaidForm for the cash or bank account and the amount paid now.
+    ''' A new purchase takes a fresh number; an edited one is deleted and saved again in one posting.
+    ''' IsNext offers a new entry afterwards, IsPrint prints the saved purchase.
+    ''' </summary>
+    Private Sub SaveAndPay(ByVal IsPay As Boolean, ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        DPVDataGridView.EndEdit()
+        ExpenseVDataGridView.EndEdit()
+        If _State = StatusForm.View Or _State = StatusForm.None Then Exit Sub
+        If PurchaseNoMultiTypeTextBox.Text.Trim = "" Then
+            MessageBox.ShowInputPurchaseNoWarning()
+            PurchaseNoMultiTypeTextBox.Focus()
+            Exit Sub
+        End If
+        If SupplierMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowSupplierWarning()
+            SupplierMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+        If APAccountMultiColumnComboBox.SelectedValue Is Nothing Then
+            MessageBox.ShowAPAccountNoWarning()
+            APAccountMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim item As New Purchase
+        If _State = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.Purchase, DbColumns.PurchaseID, PurchaseNoMultiTypeTextBox.Text) Then
+                If MessageBox.ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    PurchaseNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.Purchase, DbColumns.PurchaseID, PrimaryColumns.StrPurchaseNo)
+                Else
+                    PurchaseNoMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            item.PurchaseNo = SQL.GenerateNo(DbTable.Purchase, DbColumns.PurchaseNo, PrimaryColumns.StrPurchaseNo, 10)
+            item.CreatedBy = SQL.LoginUser.UserName
+            item.CreatedOn = Now
+        Else
+            Dim cur As Purchase = SQL.SelectObject(Of Purchase)(DbColumns.PurchaseNo, _EditedObject.PurchaseNo, "")
+            If cur Is Nothing Then
+                If MessageBox.ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                item.PurchaseNo = _EditedObject.PurchaseNo
+                item.CreatedBy = SQL.LoginUser.UserName
+                item.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(cur), Purchase)
+                item = cur
+            End If
+            If _EditedObject.PurchaseID.ToUpper <> PurchaseNoMultiTypeTextBox.Text.ToUpper AndAlso
+               SQL.CheckCode(DbTable.Purchase, DbColumns.PurchaseID, PurchaseNoMultiTypeTextBox.Text) Then
+                MessageBox.ShowIDHasBeenUsed()
+                PurchaseNoMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        End If
+
+        item.PurchaseID = PurchaseNoMultiTypeTextBox.Text
+        item.PurchaseDate = PurchaseDateTimePicker.Value
+        item.SupplierNo = SupplierMultiColumnComboBox.SelectedValue.ToString
+        item.InvoiceNo = InvoiceNoMultiTypeTextBox.Text
+        item.APAccountNo = APAccountMultiColumnComboBox.SelectedValue.ToString
+        item.OtherAccountNo = If(OtherAccountNoMultiColumnComboBox.SelectedValue Is Nothing, Nothing, OtherAccountNoMultiColumnComboBox.SelectedValue.ToString)
+        item.RealizeAccountNo = If(RealizeAccountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, RealizeAccountMultiColumnComboBox.SelectedValue.ToString)
+        item.FreightAccountNo = If(FreightMultiColumnComboBox.SelectedValue Is Nothing, Nothing, FreightMultiColumnComboBox.SelectedValue.ToString)
+        item.CurrencyConvertion = If(RateMultiTypeTextBox.Text.Trim = "" OrElse RateMultiTypeTextBox.TextToDecimal = 0, 1D, RateMultiTypeTextBox.TextToDecimal)
+        If TermsMultiColumnComboBox.SelectedValue IsNot Nothing Then item.TermNo = CByte(TermsMultiColumnComboBox.SelectedValue)
+        Dim term As Term = SQL.SelectObject(Of Term)(DbColumns.TermNo, item.TermNo, "")
+        ' The due date is the purchase date plus the term's days, as the supplier payment reads it.
+        item.DueDate = If(term Is Nothing, item.PurchaseDate.Date, item.PurchaseDate.Date.AddDays(term.PaidWithin))
+        item.ShippingTypeNo = If(FOBMultiColumnComboBox.SelectedValue Is Nothing, CType(Nothing, Integer?), CInt(FOBMultiColumnComboBox.SelectedValue))
+        item.ShipmentNo = If(ShipViaMultiColumnComboBox.SelectedValue Is Nothing, CType(Nothing, Integer?), CInt(ShipViaMultiColumnComboBox.SelectedValue))
+        item.ShipDate = ShipDateDateTimePicker.Value
+        item.Discount = DiscountMultiTypeTextBox.Text
+        item.DiscountValue = DiscountValueMultiTypeTextBox.TextToDecimal
+        item.SubTotal = SubTotalMultiTypeTextBox.TextToDecimal
+        item.TotalExpense = TotalExpenseMultiTypeTextBox.TextToDecimal
+        item.TotalShippingCost = TotalShippingCostMultiTypeTextBox.TextToDecimal
+        item.GrandTotal = GrandTotalMultiTypeTextBox.TextToDecimal
+        item.DP = DPMultiTypeTextBox.TextToDecimal
+        item.IsTaxable = IsTaxableCheckBox.Checked
+        Dim supplier As Supplier = TryCast(SupplierMultiColumnComboBox.SelectedItem, Supplier)
+        If item.IsTaxable AndAlso supplier IsNot Nothing AndAlso supplier.TaxNo IsNot Nothing Then
+            item.TaxNo = supplier.TaxNo
+            item.PercentageTax = TaxMultiTypeTextBox.TextToDecimal
+            item.TaxValue = TaxValueMultiTypeTextBox.TextToDecimal
+        Else
+            item.IsTaxable = False
+            item.TaxNo = Nothing
+            item.PercentageTax = Nothing
+            item.TaxValue = Nothing
+        End If
+        item.IsUpdateQtyReceived = IsUpdateQtyShippedCheckBox.Checked
+        item.Description = DescriptionMultiTypeTextBox.Text
+        item.KodeFakturPajak = KodeFakturPajakMultiTypeTextBox.Text
+        item.FakturPajakNo = NoFakturPajakMultiTypeTextBox.Text
+        item.FakturPajakDate = If(FakturPajakDateTimePicker.Checked, FakturPajakDateTimePicker.Value, CType(Nothing, Date?))
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then item.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        item.HasValidate = ValidateCheckBox.Checked
+        item.ValidateBy = If(item.HasValidate, SQL.LoginUser.UserName, Nothing)
+        item.ValidateOn = If(item.HasValidate, Now, CType(Nothing, Date?))
+        item.UpdateBy = SQL.LoginUser.UserName
+        item.UpdateOn = Now
+
+        Dim details As New List(Of PurchaseDetail)
+        Dim serials As New List(Of ProductSerialNumberInherit)
+        Dim combinations As New List(Of PurchaseDetailCombination)
+        For Each row As DataGridViewRow In VDataGridView1.Rows
+            If row.IsNewRow OrElse row.Cells(ProductNoColumn.Index).Value Is Nothing Then Continue For
+            If Not IsNumeric(row.Cells(QtyColumn.Index).Value) Then
+                MessageBox.ShowQtyWarning()
+                Exit Sub
+            ElseIf CDec(row.Cells(QtyColumn.Index).Value) <= 0 Then
+                MessageBox.ShowQtyNegativeWarning()
+                Exit Sub
+            End If
+            If row.Cells(WarehouseColumn.Index).Value Is Nothing AndAlso Not row.Cells(WarehouseColumn.Index).ReadOnly Then
+                MessageBox.ShowSelectWarehouseWarning()
+                Exit Sub
+            End If
+            Dim d As New PurchaseDetail
+            d.PurchaseDetailNo = item.PurchaseNo & "-" & (details.Count + 1).ToString("0000")
+            d.PurchaseNo = item.PurchaseNo
+            d.ProductNo = row.Cells(ProductNoColumn.Index).Value.ToString
+            d.ProductName = If(row.Cells(ProductNameColumn.Index).Value Is Nothing, "", row.Cells(ProductNameColumn.Index).Value.ToString)
+            d.Qty = CDec(row.Cells(QtyColumn.Index).Value)
+            d.QtyReturn = If(IsNumeric(row.Cells(QtyReturnColumn.Index).Value), CDec(row.Cells(QtyReturnColumn.Index).Value), 0D)
+            d.UnitName = If(row.Cells(UnitColumn.Index).Value Is Nothing, "", row.Cells(UnitColumn.Index).Value.ToString)
+            d.Price = If(IsNumeric(row.Cells(PriceColumn.Index).Value), CDec(row.Cells(PriceColumn.Index).Value), 0D)
+            d.Discount = If(row.Cells(DiscountColumn.Index).Value Is Nothing, "", row.Cells(DiscountColumn.Index).Value.ToString)
+            d.DiscountValue = If(IsNumeric(row.Cells(DiscountValueColumn.Index).Value), CDec(row.Cells(DiscountValueColumn.Index).Value), 0D)
+            d.Total = If(IsNumeric(row.Cells(SubTotalColumn.Index).Value), CDec(row.Cells(SubTotalColumn.Index).Value), 0D)
+            d.IsTaxable = item.IsTaxable AndAlso CBool(row.Cells(IsTaxableColumn.Index).Value)
+            d.WarehouseNo = If(row.Cells(WarehouseColumn.Index).Value Is Nothing, Nothing, row.Cells(WarehouseColumn.Index).Value.ToString)
+            d.Weight = If(IsNumeric(row.Cells(WeightColumn.Index).Value), CDec(row.Cells(WeightColumn.Index).Value), 0D)
+            d.ShippingCost = If(IsNumeric(row.Cells(ShippingCostColumn.Index).Value), CDec(row.Cells(ShippingCostColumn.Index).Value), 0D)
+            d.TotalShippingCost = If(IsNumeric(row.Cells(TotalShippingCostColumn.Index).Value), CDec(row.Cells(TotalShippingCostColumn.Index).Value), 0D)
+            d.IsApplyToItem = CBool(row.Cells(IsShippingCostApplyToItemColumn.Index).Value)
+            d.IsApplyToSupplier = CBool(row.Cells(IsShippingCostApplyToSupplierColumn.Index).Value)
+            d.Description = If(row.Cells(DescriptionColumn.Index).Value Is Nothing, Nothing, row.Cells(DescriptionColumn.Index).Value.ToString)
+            If row.Cells(PurchaseOrderNoColumn.Index).Value IsNot Nothing AndAlso row.Cells(PurchaseOrderNoColumn.Index).Value.ToString.Trim <> "" Then
+                d.PurchaseOrderNo = row.Cells(PurchaseOrderNoColumn.Index).Value.ToString
+                d.PurchaseOrderDetailNo = CStr(row.Cells(PurchaseOrderDetailNoColumn.Index).Value)
+            End If
+            If row.Cells(RINoColumn.Index).Value IsNot Nothing AndAlso row.Cells(RINoColumn.Index).Value.ToString.Trim <> "" Then
+                d.ReceiptNo = row.Cells(RINoColumn.Index).Value.ToString
+                d.ReceiptDetailNo = CStr(row.Cells(RIDetailNoColumn.Index).Value)
+            End If
+            Dim p As Product = TryCast(row.Cells(ProductIDColumn.Index).Tag, Product)
+            If p IsNot Nothing AndAlso row.Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
+                If p.ProductControlTypeNo = 6 AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is DataTable Then
+                    For Each r As DataRow In CType(row.Cells(SerialNumberColumn.Index).Tag, DataTable).Rows
+                        combinations.Add(New PurchaseDetailCombination With {.PurchaseNo = item.PurchaseNo, .PurchaseDetailNo = d.PurchaseDetailNo,
+                                                                             .CombinationNo = CLng(r(DbColumns.CombinationNo)), .Qty = CDec(r(DbColumns.Qty))})
+                    Next
+                ElseIf p.ProductControlTypeNo <> 1 AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is List(Of ProductSerialNumberInherit) Then
+                    For Each sn In CType(row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit))
+                        sn.DetailNo = d.PurchaseDetailNo
+                        sn.RefNo = item.PurchaseNo
+                        serials.Add(sn)
+                    Next
+                End If
+            End If
+            details.Add(d)
+        Next
+        If details.Count = 0 Then
+            MessageBox.ShowPurchaseDetailWarning()
+            Exit Sub
+        End If
+
+        Dim downpayments As New List(Of PurchaseDownPayment)
+        For Each row As DataGridViewRow In DPVDataGridView.Rows
+            If row.IsNewRow OrElse row.Cells(DPNoColumn.Index).Value Is Nothing Then Continue For
+            Dim used As Decimal = If(IsNumeric(row.Cells(DPUsedColumn.Index).Value), CDec(row.Cells(DPUsedColumn.Index).Value), 0D)
+            downpayments.Add(New PurchaseDownPayment With {.PurchaseNo = item.PurchaseNo, .SupplierDownPaymentNo = row.Cells(DPNoColumn.Index).Value.ToString, .DPUsed = used, .DPInput = used})
+        Next
+        Dim expenses As New List(Of PurchaseExpense)
+        For Each row As DataGridViewRow In ExpenseVDataGridView.Rows
+            If row.IsNewRow OrElse row.Cells(AccountNoColumn.Index).Value Is Nothing Then Continue For
+            expenses.Add(New PurchaseExpense With {.PurchaseExpenseNo = item.PurchaseNo & "-" & (expenses.Count + 1).ToString("0000"), .PurchaseNo = item.PurchaseNo,
+                                                   .AccountNo = row.Cells(AccountNoColumn.Index).Value.ToString,
+                                                   .Amount = If(IsNumeric(row.Cells(ExpenseAmountColumn.Index).Value), CDec(row.Cells(ExpenseAmountColumn.Index).Value), 0D),
+                                                   .IsApplyToItem = CBool(row.Cells(IsApplyToItemColumn.Index).Value),
+                                                   .IsApplyToSupplier = CBool(row.Cells(IsApplyToSupplierColumn.Index).Value)})
+        Next
+
+        ' Paying now records the cash or bank account and the amount; what is left stays owed.
+        If IsPay Then
+            Dim paid As New PaidForm
+            paid.CategoryNameMultiTypeTextBox.Text = (item.GrandTotal - item.DP).ToString(DecimalFormat)
+            If paid.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                paid.Dispose()
+                Exit Sub
+            End If
+            item.BankAccountNo = paid.APAccountMultiColumnComboBox.SelectedValue.ToString
+            item.CardNo = paid.CardNoMultiTypeTextBox.Text
+            item.PaidAmount = paid.CategoryNameMultiTypeTextBox.TextToDecimal
+            paid.Dispose()
+        End If
+        item.TotalPaid = item.PaidAmount
+        item.MustPay = item.GrandTotal - item.DP - item.PaidAmount - item.TotalReturn
+
+        Dim oldxml As XElement = Nothing
+        Dim refs As New List(Of RefProcess)
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SavePurchaseWithSP(item, details, serials, combinations, downpayments, expenses, refs, oldxml, True)
+        Else
+            result = SQL.DeletePurchaseWithSP(New List(Of Purchase) From {_EditedObject}, details, refs, oldxml, False) AndAlso
+                     SQL.SavePurchaseWithSP(item, details, serials, combinations, downpayments, expenses, refs, oldxml, False)
+        End If
+        If Not result Then
+            MessageBox.ShowSaveFailed()
+            Exit Sub
+        End If
+        If IsPrint Then Print(False, item.PurchaseNo)
+        If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+        Else
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
 End Class
