@@ -381,4 +381,11 @@ Public Class ChatForm
         Dim pageWidth As Single = DevExpress.Office.Utils.Units.DocumentsToPixelsF(PesanRichTextBox.Document.Sections(0).Page.Width, PesanRichTextBox.DpiX)
         PesanRichTextBox.Views.PrintLayoutView.ZoomFactor = (controlWidth / pageWidth)
     End Sub
+    ''' <summary>
+    ''' Thread entry for a chat window opened on its own thread: the window runs its own message loop
+    ''' there until it closes.
+    ''' </summary>
+    Public Sub OpenForm()
+        Me.ShowDialog()
+    End Sub
 End Class

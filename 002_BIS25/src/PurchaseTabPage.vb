@@ -142,7 +142,7 @@ Public Class PurchaseTabPage
         ' None, so a format saved in the layout file takes precedence.
         RenameColumn(GridView1)
 
-        MainForm.ApplySetting(GridView1)
+        MainForm.ApplyListViewSetting(GridView1)
         MainForm.ApplyToolStripSetting(FilterMultiTypeTextBox)
         setDefaultGridview(GridView1)
     End Sub
