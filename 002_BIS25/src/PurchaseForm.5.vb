@@ -490,7 +490,7 @@ Partial Public Class PurchaseForm
     ''' A new purchase takes a fresh number; an edited one is deleted and saved again in one posting.
     ''' IsNext offers a new entry afterwards, IsPrint prints the saved purchase.
     ''' </summary>
-    Private Sub SaveAndPay(ByVal IsPay As Boolean, ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+    Public Sub SaveAndPay(ByVal IsPay As Boolean, ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
         VDataGridView1.EndEdit()
         VDataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
         DPVDataGridView.EndEdit()

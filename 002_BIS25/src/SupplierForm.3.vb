@@ -456,7 +456,7 @@ Partial Public Class SupplierForm
     ''' supplier takes a fresh number; an edited one is deleted and saved again in one posting. IsNext
     ''' offers a new entry afterwards.
     ''' </summary>
-    Private Sub Save(ByVal IsNext As Boolean)
+    Public Sub Save(ByVal IsNext As Boolean)
         VDataGridView1.EndEdit()
         If _State = StatusForm.View Or _State = StatusForm.None Then Exit Sub
         If SupplierIDMultiTypeTextBox.Text.Trim = "" Then
