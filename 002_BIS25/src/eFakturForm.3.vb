@@ -293,7 +293,7 @@ Partial Public Class eFakturForm
                 PPnBMDisetorDimukaTextBox.Text = "0"
             End If
 
-            NamaLampiranTextBox.Text = obj.LampiranJabatan
+            NamaLampiranTextBox.Text = obj.LampiranNama
             JabatanLampiranTextBox.Text = obj.LampiranJabatan
 
             A1CheckBox.Checked = obj.Lampiran1111A1
@@ -383,4 +383,123 @@ Partial Public Class eFakturForm
             Return
         End If
     End Sub
+    ''' <summary>
+    ''' Saves the return from the fields LoadData fills and the output and input tax lists in the two
+    ''' grids. A new return takes a fresh number; an edited one is deleted and saved again in one
+    ''' posting. IsNext offers a new entry afterwards.
+    ''' </summary>
+    Private Sub Save(ByVal IsNext As Boolean)
+        VDataGridView1.EndEdit()
+        VDataGridView2.EndEdit()
+        If _state = StatusForm.View Or _state = StatusForm.None Then Exit Sub
+        Dim obj As New EFaktur
+        If _state = StatusForm.Add Then
+            If SQL.CheckCode(DbTable.EFaktur, DbColumns.SPTID, NoSPTMultiTypeTextBox.Text) Then
+                If MessageBox.ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+                    NoSPTMultiTypeTextBox.Text = SQL.GenerateID(DbTable.EFaktur, DbColumns.SPTID, PrimaryColumns.StrEFakur)
+                Else
+                    NoSPTMultiTypeTextBox.Focus()
+                    Exit Sub
+                End If
+            End If
+            obj.SPTNo = SQL.GenerateNo(DbTable.EFaktur, DbColumns.SPTNo, PrimaryColumns.StrEFakur, 10)
+            obj.CreatedBy = SQL.LoginUser.UserName
+            obj.CreatedOn = Now
+        Else
+            Dim cur As EFaktur = SQL.SelectObject(Of EFaktur)(DbColumns.SPTNo, _EditedObject.SPTNo, "")
+            If cur Is Nothing Then
+                If MessageBox.ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                obj.SPTNo = _EditedObject.SPTNo
+                obj.CreatedBy = SQL.LoginUser.UserName
+                obj.CreatedOn = Now
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(cur), EFaktur)
+                obj = cur
+            End If
+        End If
+
+        obj.SPTID = NoSPTMultiTypeTextBox.Text
+        obj.SPTDate = TanggalDateTimePicker.Value
+        obj.PKPName = PKPNameMultiTypeTextBox.Text
+        obj.Address = AddressTextBox.Text
+        obj.City = CityMultiTypeTextBox.Text
+        obj.Phone = PhoneMultiTypeTextBox.Text
+        obj.KLU = KLUMultiTypeTextBox.Text
+        obj.BranchCode = KodeCabangMultiTypeTextBox.Text
+        obj.NPWP = NPWPMultiTypeTextBox.Text
+        obj.DPPPajakKeluaranDigunggung = Amount(DPPMultiTypeTextBox)
+        obj.PPNPajakKeluaranDigunggung = Amount(PPNMultiTypeTextBox)
+        obj.PPNBMPajakKeluaranDigunggung = Amount(PPNBMMultiTypeTextBox)
+        obj.PenyerahanBarangKenaPajakPercent = Amount(PenyerahanBarangKenaPajakMultiTypeTextBox)
+        obj.PenyerahanBarangKenaPajakAmount = Amount(PenyerahanBarangKenaPajakRpMultiTypeTextBox)
+        obj.PenyerahanBarangKenaPajakTotal = Amount(PenyerahanBarangKenaPajakHasilMultiTypeTextBox)
+        obj.PenyerahanJasaKenaPajakPercent = Amount(PenyerahanJasaKenaPajakMultiTypeTextBox)
+        obj.PenyerahanJasaKenaPajakAmount = Amount(PenyerahanJasaKenaPajakRpMultiTypeTextBox)
+        obj.PenyerahanJasaKenaPajakTotal = Amount(PenyerahanJasaKenaPajakHasilMultiTypeTextBox)
+        obj.KompensasiKelebihanPPNMasaPajakSebelumnya = Amount(KompensasiKelebihanPPnMultyTypeTextbox)
+        obj.KompensasiKelebihanPPNPembetulanSPTPPNMasaPajakValue = Amount(KompensasiPembetulanSptMultyTypeTextBox)
+        obj.KompensasiKelebihanPPNPembetulanSPTPPNMasaPajak = KompensasiPembetulanSpt2MultyTypeTextBox.Text
+        obj.HasilPerhitunganKembaliPajakMasukkanTelahDiKreditkan = Amount(HasilPerhitunganPMMultiTypeTextBox)
+        obj.TidakTerhutangPPN = Amount(TidakTerutangPPNMultiTypeTextBox)
+        obj.PPNSetorDiMuka = Amount(PPNDisetorDimukaMultyTypeTextbox)
+        obj.PPNBayarSPTDibetulkan = If(Amount(PPNKurangBayarSPTYgDibetulkanMultyTypeTextBox), 0D)
+        obj.JumlahDasarPenganaanPajakNTPN = JumlahPengenaaanPajakMultyTypeTextBox.Text
+        obj.PajakJualBarangMewahPPNBmSetorMuka = Amount(PPnBMDisetorDimukaTextBox)
+        obj.LampiranNama = NamaLampiranTextBox.Text
+        obj.LampiranJabatan = JabatanLampiranTextBox.Text
+        obj.Lampiran1111A1 = A1CheckBox.Checked
+        obj.Lampiran1111A2 = A2CheckBox.Checked
+        obj.Lampiran1111B1 = B1CheckBox.Checked
+        obj.Lampiran1111B2 = B2CheckBox.Checked
+        obj.Lampiran1111B3 = B3CheckBox.Checked
+        obj.Lampiran1111AB = ABCheckBox.Checked
+        obj.LampiranSSPPPNLembar = If(IsNumeric(SSPPPNTextBox.Text), CInt(SSPPPNTextBox.Text), CType(Nothing, Integer?))
+        obj.LampiranSSPPPNBmLembar = If(IsNumeric(SSPPPnBMTextBox.Text), CInt(SSPPPnBMTextBox.Text), CType(Nothing, Integer?))
+        obj.LampiranSSPPPN = SSPPPNCheckBox.Checked
+        obj.LampiranSSPPPNBm = SSPPPnBMCheckBox.Checked
+        obj.PPNKurangBayarLunasiTanggalNPTN = NTPNMultyTypeTextBox.Text
+        obj.PPNKurangBayarLunasiTanggal = JumlahKurangBayarTglDateTimePicker.Value
+        obj.UpdateBy = SQL.LoginUser.UserName
+        obj.UpdateOn = Now
+
+        Dim keluaran As New List(Of PajakKeluaranInherit)
+        If TypeOf VDataGridView1.DataSource Is IEnumerable(Of PajakKeluaranInherit) Then keluaran = CType(VDataGridView1.DataSource, IEnumerable(Of PajakKeluaranInherit)).ToList
+        For Each k In keluaran
+            k.SPTNo = obj.SPTNo
+            k.EFakturPajakKeluarNo = obj.SPTNo & "-" & (keluaran.IndexOf(k) + 1).ToString("0000")
+        Next
+        Dim masukan As New List(Of PajakMasukanInherit)
+        If TypeOf VDataGridView2.DataSource Is IEnumerable(Of PajakMasukanInherit) Then masukan = CType(VDataGridView2.DataSource, IEnumerable(Of PajakMasukanInherit)).ToList
+        For Each m In masukan
+            m.SPTNo = obj.SPTNo
+            m.EFakturPajakMasukNo = obj.SPTNo & "-" & (masukan.IndexOf(m) + 1).ToString("0000")
+        Next
+
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _state = StatusForm.Add Then
+            result = SQL.SaveEFaktur(obj, masukan, keluaran, oldxml, True)
+        Else
+            result = SQL.DeleteEFakturWithSP(New List(Of EFaktur) From {_EditedObject}, oldxml, False) AndAlso
+                     SQL.SaveEFaktur(obj, masukan, keluaran, oldxml, False)
+        End If
+        If Not result Then
+            MessageBox.ShowSaveFailed()
+            Exit Sub
+        End If
+        If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+        Else
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+        End If
+    End Sub
+
+    Private Function Amount(ByVal tb As Control) As Decimal?
+        If tb.Text Is Nothing OrElse Not IsNumeric(tb.Text) Then Return Nothing
+        Return CDec(tb.Text)
+    End Function
 End Class
