@@ -159,7 +159,7 @@ Partial Public Class eFakturForm
             Else
                 PPnBMDisetorDimukaTextBox.Text = "0"
             End If
-            Me.NamaLampiranTextBox.Text = itm.LampiranJabatan
+            Me.NamaLampiranTextBox.Text = itm.LampiranNama
             Me.JabatanLampiranTextBox.Text = itm.LampiranJabatan
             Me.A1CheckBox.Checked = itm.Lampiran1111A1
             Me.A2CheckBox.Checked = itm.Lampiran1111A2
