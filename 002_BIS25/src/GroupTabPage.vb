@@ -360,7 +360,7 @@ Partial Public Class GroupTabPage
             If GridViewMenu.Column IsNot Nothing Then
 
                 GridViewMenu.Items.Add(CreateDXMenuItem(DxItemMenuRenameName, GridViewMenu.Column))
-                Dim mnu = New DevExpress.Utils.Menu.DXMenuItem("Change Column Type", New EventHandler(AddressOf ChangeColumnTypeHeader))
+                Dim mnu = New DevExpress.Utils.Menu.DXMenuItem("Change Column Type", New EventHandler(AddressOf TabPageInterface_ChangeColumnTypeHeader))
 
                 mnu.Tag = GridViewMenu.Column
                 GridViewMenu.Items.Add(mnu)
