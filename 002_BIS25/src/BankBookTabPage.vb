@@ -456,6 +456,7 @@ Public Class BankBookTabPage : Implements TabPageInterface
         If DateCheckBox.Checked Then filter = filter & " AND " & DbColumns.RefDate & "<='" & ToDateTimePicker.Value.ToString("yyyy-MM-dd") & "'"
         filter = filter & " ORDER BY " & DbColumns.RefDate & " ASC"
         Dim result As DataTable = SQL.SelectInherit(ZENTAVIO.BISType.AccountHistory, filter, False)
+        If result Is Nothing Then result = New DataTable
 
         Dim SaldoAwal, Debit, Credit As Decimal
         If Not result.Columns.Contains(DbColumns.Balance) Then result.Columns.Add(DbColumns.Balance, GetType(Decimal))
