@@ -452,14 +452,18 @@ Public Class BankBookTabPage : Implements TabPageInterface
         End If
         If Not IsInitializing Then SetStatusLoading()
 
-        Dim filter As String = " WHERE " & DbTable.AccountHistory & "." & DbColumns.AccountNo & "='" & Replace(BankAccountNoMultiColumnComboBox.SelectedValue.ToString, "'", "''") & "'"
-        If DateCheckBox.Checked Then filter = filter & " AND " & DbColumns.RefDate & "<='" & ToDateTimePicker.Value.ToString("yyyy-MM-dd") & "'"
-        filter = filter & " ORDER BY " & DbColumns.RefDate & " ASC"
-        Dim result As DataTable = SQL.SelectInherit(EnumSelectInheritType.AccountHistoryInherit, filter, False)
+        Dim result As DataTable = SQL.SelectInherit(EnumSelectInheritType.AccountHistoryInherit, " ORDER BY " & DbColumns.RefDate & " ASC", False)
+        If result Is Nothing Then result = New DataTable
 
         Dim SaldoAwal, Debit, Credit As Decimal
         If Not result.Columns.Contains(DbColumns.Balance) Then result.Columns.Add(DbColumns.Balance, GetType(Decimal))
         For Each row As DataRow In result.Select()
+            ' Only the chosen account, and with the date filter on, nothing after the end date.
+            If row(DbColumns.AccountNo).ToString <> BankAccountNoMultiColumnComboBox.SelectedValue.ToString OrElse
+               (DateCheckBox.Checked AndAlso CDate(row(DbColumns.RefDate)).Date > ToDateTimePicker.Value.Date) Then
+                result.Rows.Remove(row)
+                Continue For
+            End If
             Dim d As Decimal = If(IsDBNull(row(DbColumns.Debit)), 0D, CDec(row(DbColumns.Debit)))
             Dim c As Decimal = If(IsDBNull(row(DbColumns.Credit)), 0D, CDec(row(DbColumns.Credit)))
             If DateCheckBox.Checked AndAlso CDate(row(DbColumns.RefDate)).Date < FromDateTimePicker.Value.Date Then
