@@ -455,7 +455,7 @@ Public Class BankBookTabPage : Implements TabPageInterface
         Dim filter As String = " WHERE " & DbTable.AccountHistory & "." & DbColumns.AccountNo & "='" & Replace(BankAccountNoMultiColumnComboBox.SelectedValue.ToString, "'", "''") & "'"
         If DateCheckBox.Checked Then filter = filter & " AND " & DbColumns.RefDate & "<='" & ToDateTimePicker.Value.ToString("yyyy-MM-dd") & "'"
         filter = filter & " ORDER BY " & DbColumns.RefDate & " ASC"
-        Dim result As DataTable = SQL.SelectInherit(ZENTAVIO.BISType.AccountHistory, filter, False)
+        Dim result As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.AccountHistoryInherit, filter, False)
         If result Is Nothing Then result = New DataTable
 
         Dim SaldoAwal, Debit, Credit As Decimal
