@@ -47,6 +47,100 @@ Partial Public Class RoleForm
     End Function
 
     ''' <summary>
+    ''' Saves the role with the rows ticked in each grid. A new role takes the next RoleNo; an
+    ''' edited one is deleted and written again in one transaction, as the other master forms do.
+    ''' </summary>
+    Private Sub Save(IsNext As Boolean)
+        If Not Validation() Then Exit Sub
+        Dim NewRole As New Role
+        If _state = StatusForm.Add Then
+            NewRole.RoleNo = CInt(SQL.GenerateNo(DbTable.Roles, DbColumns.RoleNo))
+        Else
+            NewRole.RoleNo = _EditedObject.RoleNo
+        End If
+        NewRole.RoleName = RoleNameMultiTypeTextBox.Text.Trim
+        NewRole.IsAllSMSReport = IsAllSMSReportCheckBox.Checked
+        NewRole.IsChatAllUser = IsChatAllUserCheckBox.Checked
+        NewRole.ShowAllAdvanceReport = ShowAllAdvanceReportCheckBox.Checked
+        NewRole.IsAllRole = AllRoleCheckBox.Checked
+        NewRole.FilterCustomerMethodNo = FilterCustomerMultiColumnComboBox.SelectedValue
+        NewRole.FilterSupplierMethodNo = FilterSupplierMultiColumnComboBox.SelectedValue
+        NewRole.FilterProductMethodNo = FilterProdukMultiColumnComboBox.SelectedValue
+        NewRole.FilterSalesMethodNo = FilterSalesMultiColumnComboBox.SelectedValue
+        NewRole.FilterJVMethodNo = FilterJvMultiColumnComboBox.SelectedValue
+        NewRole.FilterReportMethodNo = ReportMultiColumnComboBox.SelectedValue
+        NewRole.FilterAccountMethodNo = FilterAccountMultiColumnComboBox.SelectedValue
+        If WarehouseDefaultMultiColumnComboBox.SelectedValue IsNot Nothing Then NewRole.DefaultWarehouseNo = WarehouseDefaultMultiColumnComboBox.SelectedValue.ToString
+        If AreaMultiColumnComboBox.SelectedValue IsNot Nothing Then NewRole.DefaultAreaNo = AreaMultiColumnComboBox.SelectedValue
+
+        ' The module, report and other-module grids list the program's own items (ReportType 1)
+        ' and the custom ones (ReportType 2), which are stored in their own tables.
+        Dim Modules = CheckedRows(Of RoleModuleInherit)(VDataGridView1, NewRole.RoleNo)
+        Dim CustomModules = (From m In Modules Where m.ReportType = 2 Select New RoleCustomModule With {.RoleNo = m.RoleNo, .ModuleNo = m.ModuleNo, .IsInsertAllowed = m.IsInsertAllowed, .IsUpdatedAllowed = m.IsUpdatedAllowed, .IsDeleteAllowed = m.IsDeleteAllowed, .IsViewAllowed = m.IsViewAllowed}).ToList
+        Dim Reports = CheckedRows(Of RoleReportInherit)(VDataGridView2, NewRole.RoleNo)
+        Dim CustomReports = (From r In Reports Where r.ReportType = 2 Select New RoleCustomReport With {.RoleNo = r.RoleNo, .ReportNo = r.ReportNo}).ToList
+        ' The grid has no column of its own for IsAllowed: a ticked other module is an allowed one.
+        Dim OtherModules = CheckedRows(Of RoleOtherModuleInherit)(VDataGridView3, NewRole.RoleNo)
+        For Each o In OtherModules
+            o.IsAllowed = True
+        Next
+        Dim CustomOtherModules = (From o In OtherModules Where o.ReportType = 2 Select New RoleCustomOtherModule With {.RoleNo = o.RoleNo, .OtherModuleNo = o.OtherModuleNo, .IsAllowed = True}).ToList
+
+        ' Settings 1 to 9 (EnumOtherSetting) as LoadData reads them back: 1 is stored 1-based from
+        ' the combo index, 2 only when given, 3 to 9 as minimum and maximum.
+        Dim Settings As New List(Of RoleOtherSetting)
+        Settings.Add(SQL.SetRoleOtherSettingValue(1, NewRole.RoleNo, (OverPlafonTypeMultiColumnComboBox.SelectedIndex + 1).ToString, Nothing))
+        If MaximalAutorisasiPlafonMultiTypeTextBox.Text.Trim <> "" Then
+            Settings.Add(SQL.SetRoleOtherSettingValue(2, NewRole.RoleNo, CDec(MaximalAutorisasiPlafonMultiTypeTextBox.Text).ToString, Nothing))
+        End If
+        Dim Limits = {AuthorityPOMinMultiTypeTextBox, AuthorityPOMaxMultiTypeTextBox, AuthorityPurchaseMinMultiTypeTextBox, AuthorityPurchaseMaxMultiTypeTextBox,
+                      AuthorityPurchaseReturnMinMultiTypeTextBox, AuthorityPurchaseReturnMaxMultiTypeTextBox, AuthoritySalesQuotationMinMultiTypeTextBox, AuthoritySalesQuotationMaxMultiTypeTextBox,
+                      AuthoritySalesOrderMinMultiTypeTextBox, AuthoritySalesOrderMaxMultiTypeTextBox, AuthoritySalesMinMultiTypeTextBox, AuthoritySalesMaxMultiTypeTextBox,
+                      AuthoritySalesReturnMinMultiTypeTextBox, AuthoritySalesReturnMaxMultiTypeTextBox}
+        For i = 0 To 6
+            Settings.Add(SQL.SetRoleOtherSettingValue(i + 3, NewRole.RoleNo, CDec(If(Limits(2 * i).Text.Trim = "", "0", Limits(2 * i).Text)).ToString, CDec(If(Limits(2 * i + 1).Text.Trim = "", "0", Limits(2 * i + 1).Text)).ToString))
+        Next
+
+        Dim OldObject As XElement = Nothing
+        If _state <> StatusForm.Add Then SQL.DeleteRole(_EditedObject, OldObject, False)
+        Dim IsValid = SQL.SaveRole(NewRole, Modules.Where(Function(m) m.ReportType <> 2).ToList, CustomModules, Reports.Where(Function(r) r.ReportType <> 2).ToList, CustomReports,
+                                   OtherModules.Where(Function(o) o.ReportType <> 2).ToList, CustomOtherModules,
+                                   CheckedRows(Of RoleCustomerInherit)(VDataGridView5, NewRole.RoleNo), CheckedRows(Of RoleSupplierInherit)(VDataGridView4, NewRole.RoleNo),
+                                   CheckedRows(Of RoleProductInherit)(VDataGridView7, NewRole.RoleNo), CheckedRows(Of RoleCustomerTypeInherit)(VDataGridView9, NewRole.RoleNo),
+                                   CheckedRows(Of RoleSupplierTypeInherit)(VDataGridView8, NewRole.RoleNo), CheckedRows(Of RoleProductCategoryInherit)(VDataGridView6, NewRole.RoleNo),
+                                   CheckedRows(Of RoleChatInherit)(VDataGridView10, NewRole.RoleNo), CheckedRows(Of RoleAccountInherit)(VDataGridView11, NewRole.RoleNo),
+                                   CheckedRows(Of RoleAccountAuthorizationInherit)(VDataGridView13, NewRole.RoleNo), CheckedRows(Of RoleAccountVerificationInherit)(VDataGridView12, NewRole.RoleNo),
+                                   CheckedRows(Of RoleReportCategoryInherit)(VDataGridView14, NewRole.RoleNo), CheckedRows(Of RoleKitchenCategoryinherit)(VDataGridView15, NewRole.RoleNo),
+                                   Settings, CheckedRows(Of RoleAccountTypeInherit)(VDataGridView16, NewRole.RoleNo), CheckedRows(Of RoleReminderTypeInherit)(ReminderTypeVDataGridView, NewRole.RoleNo),
+                                   CheckedRows(Of RoleAdvanceReportInherit)(AdvanceReportVDataGridView, NewRole.RoleNo), CheckedRows(Of RoleBranchInherit)(BranchVDataGridView, NewRole.RoleNo),
+                                   CheckedRows(Of AllowedRoleInherit)(AllowedRoleVDataGridView, NewRole.RoleNo), OldObject, _state = StatusForm.Add)
+        If IsValid Then
+            _EditedObject = NewRole
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+            Me.Close()
+        Else
+            ShowSaveFailed()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The rows of a grid's list that are ticked (IsChecked), each given the role's number.
+    ''' </summary>
+    Private Function CheckedRows(Of T As Class)(grid As DataGridView, RoleNo As Integer) As List(Of T)
+        grid.EndEdit()
+        Dim rows As New List(Of T)
+        If TypeOf grid.DataSource Is IEnumerable Then
+            For Each row As Object In CType(grid.DataSource, IEnumerable).OfType(Of T)()
+                If row.IsChecked Then
+                    row.RoleNo = RoleNo
+                    rows.Add(row)
+                End If
+            Next
+        End If
+        Return rows
+    End Function
+
+    ''' <summary>
     ''' Passes False to Save; what the flag controls is defined inside Save.
     ''' </summary>
     Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click

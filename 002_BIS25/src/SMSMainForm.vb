@@ -154,6 +154,23 @@ Public Class SMSMainForm
         doubleclickcell()
     End Sub
 
+    ''' <summary>
+    ''' Grup Chat opens one conference chat with every selected contact, as a double click on
+    ''' several selected rows does.
+    ''' </summary>
+    Private Sub GrupChatToolStripMenuItem_Click(sender As Object, e As EventArgs)
+        Dim f As New ConferenceChatForm
+        For Each s In GridView1.GetSelectedRows()
+            If GridView1.IsGroupRow(s) Then Continue For
+            f.BuddyList.Add(SQL.ConvertToObject(Of Contact)(CType(GridView1.GetRow(s), DataRowView).Row))
+        Next
+        GlobalModule.ConferenceChatFormList.Add(f)
+        Dim t As New System.Threading.Thread(AddressOf f.ShowDialog)
+        t.SetApartmentState(Threading.ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+    End Sub
+
     Private Sub SMSIDMultiTypeTextBox_TextChanged(sender As Object, e As EventArgs) Handles SMSIDMultiTypeTextBox.TextChanged
         ' The filter is applied on every keystroke.
         MainForm.QuickFilter(GridView1, SMSIDMultiTypeTextBox.Text)
