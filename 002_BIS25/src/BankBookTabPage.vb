@@ -60,7 +60,7 @@ Public Class BankBookTabPage : Implements TabPageInterface
     ''' formats them.
     ''' </summary>
     Private Sub MembersTabPage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, AccountHelper.BankAccountTypeIndex)
+        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, EnumAccountType.KasBank)
 
         SetFormIcon(Me)
         ' The range starts on the first day of the current month, e.g. 17 March gives 1 March.

@@ -498,7 +498,7 @@ Partial Public Class eFakturForm
         End If
     End Sub
 
-    Private Function Amount(ByVal tb As Control) As Decimal?
+    Private Function Amount(ByVal tb As System.Windows.Forms.Control) As Decimal?
         If tb.Text Is Nothing OrElse Not IsNumeric(tb.Text) Then Return Nothing
         Return CDec(tb.Text)
     End Function
