@@ -43,6 +43,7 @@ Public Class AccountForm
     Edit = 1
     View = 2
     None = 3
+    Delete = 4
   End Enum
 
   Private _State As StatusForm = StatusForm.None

@@ -18,6 +18,7 @@ Partial Public Class AdvanceReportForm
         Edit
         View
         None
+        Delete
     End Enum
 
     Public Delegate Sub StatusFormChangedEventHandler(ByVal sender As Object, ByVal e As AdvanceReportForm.StatusForm)

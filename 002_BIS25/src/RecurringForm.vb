@@ -119,6 +119,7 @@ Public Class RecurringForm
         [Edit] = 1
         View = 2
         None = 3
+        Delete = 4
     End Enum
 
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As RecurringForm.StatusForm)

@@ -13,6 +13,7 @@ Partial Public Class SalesOrderForm
         Edit = 1
         View = 2
         None = 3
+        Delete = 4
     End Enum
 
     Public Delegate Sub StatusFormChangedEventHandler(sender As Object, e As StatusForm)
