@@ -100,6 +100,11 @@ Partial Public Class RoleForm
         BindFilterReportMethodeToComboBox(ReportMultiColumnComboBox)
         BindWarehouseToComboBox(WarehouseDefaultMultiColumnComboBox)
         BindAreaToComboBox(AreaMultiColumnComboBox)
+        ' The over-plafon types in number order: Add selects the first, and LoadData selects the
+        ' stored number by its index (number - 1).
+        OverPlafonTypeMultiColumnComboBox.ValueMember = NameOf(OverPlafonType.OverPlafonTypeNo)
+        OverPlafonTypeMultiColumnComboBox.DisplayMember = NameOf(OverPlafonType.OverPlafonTypeName)
+        OverPlafonTypeMultiColumnComboBox.DataSource = SQL.SelectTable(Of OverPlafonType)().OrderBy(Function(t) t.OverPlafonTypeNo).ToList
         BindFilterJVMethodeToComboBox(FilterJvMultiColumnComboBox)
         BindFilterSalesMethodeToComboBox(FilterSalesMultiColumnComboBox)
 
