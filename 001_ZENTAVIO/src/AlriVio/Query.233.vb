@@ -200,7 +200,7 @@ Partial Public Class Query
                         ShipD.ConvertionValue = 1
                     Else
                         Dim productunitD As IEnumerable(Of ProductUnit) = From Data As ProductUnit In ProductUnits
-                                                                          Where Data.Unit = ShipD.UnitName
+                                                                          Where Data.UnitName = ShipD.UnitName
                         If productunitD.Count > 0 Then
                             ShipD.ConvertionValue = productunitD.ToList(0).ConvertionValue
                         Else
@@ -251,7 +251,7 @@ Partial Public Class Query
                 If ProductSN IsNot Nothing Then
                     Dim SNNo As Integer = 1
                     Dim ListProductSN As List(Of ProductSerialNumberInherit) = (From Data As ProductSerialNumberInherit In ProductSN
-                                                                                Where Data.ProductDetailNo = ShipD.ProductDetailNo).ToList
+                                                                                Where Data.DetailNo = ShipD.ShippingDetailNo).ToList
                     For SNIndex As Integer = 0 To ListProductSN.Count - 1
                         Dim SN As ProductSerialNumberInherit = ListProductSN(SNIndex)
                         SN.Qty = RoundDecimal(SN.Qty)

@@ -169,7 +169,7 @@ Partial Public Class Query
                     ' Serial entries belong to a detail only through ReceiptDetailNo. They must
                     ' carry the same number the detail ends up with.
                     Dim PINs As List(Of ProductSerialNumberInherit) = (From a In RISN
-                                                                       Where a.ReceiptDetailNo = RIDetail.ReceiptDetailNo
+                                                                       Where a.DetailNo = RIDetail.ReceiptDetailNo
                                                                        Select a).ToList
                     For k = 0 To PINs.Count - 1
                         Dim PIN As ProductSerialNumberInherit = PINs(k)
@@ -222,10 +222,9 @@ Partial Public Class Query
                     Next
                 End If
                 If Combinations IsNot Nothing Then
-                    ' Combinations are matched by ParentNo against the product number, not the
-                    ' detail number.
+                    ' Combinations are matched to this detail by its ReceiptDetailNo.
                     Dim Comb As List(Of ReceivedItemDetailCombination) = (From a In Combinations
-                                                                          Where a.ParentNo = RIDetail.ProductNo).ToList
+                                                                          Where a.ReceiptDetailNo = RIDetail.ReceiptDetailNo).ToList
 
                     For z = 0 To Comb.Count - 1
                         Dim CurrentComb As ReceivedItemDetailCombination = Comb(z)
@@ -395,7 +394,7 @@ Partial Public Class Query
                     ' Serial entries are matched by purchase detail number. They only reference
                     ' existing serial numbers; no new serial records are created here.
                     Dim ListSNs As List(Of ProductSerialNumberInherit) = (From b In ProductSN
-                                            Where b.PurchaseDetailNo = RIDetail.PurchaseDetailNo
+                                            Where b.DetailNo = RIDetail.PurchaseDetailNo
                                             Select b).ToList
                     For j = 0 To ListSNs.Count - 1
                         Dim ProductSerialNo As ProductSerialNumberInherit = ListSNs(j)
@@ -411,7 +410,7 @@ Partial Public Class Query
 
                 If Combinations IsNot Nothing Then
                     Dim Comb As List(Of ReceivingDetailCombination) = (From b In Combinations
-                                                        Where b.ParentNo = RIDetail.ProductNo).ToList
+                                                        Where b.ReceivingDetailNo = RIDetail.ReceivingDetailNo).ToList
 
                     For k = 0 To Comb.Count - 1
                         Dim CurrentComb As ReceivingDetailCombination = Comb(k)
