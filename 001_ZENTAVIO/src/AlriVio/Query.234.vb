@@ -479,6 +479,13 @@ Namespace AlriVio
         End Function
 
         ''' <summary>
+        ''' The base-unit quantity received on the purchase order lines made from one requisition line.
+        ''' </summary>
+        Public Function SUMQtyReceivedPurchaseRequisition(ByVal PurchaseRequisitionDetailNo As String) As Decimal
+            Return New Decimal(SelectRecord("Sum", DbTable.PurchaseOrderDetail, DbColumns.QtyReceived, DbColumns.PurchaseRequisitionDetailNo, PurchaseRequisitionDetailNo))
+        End Function
+
+        ''' <summary>
         ''' With IsCommit True, a requisition referenced by any purchase order detail is refused,
         ''' then authorization is checked. The validated-by check applies in both modes. Errors
         ''' raise error 48.
