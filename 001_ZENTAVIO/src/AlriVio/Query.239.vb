@@ -26,13 +26,13 @@ Partial Public Class Query
             Dim [ParamArray] As List(Of DbParameter)
 
             Dim strSalesNo As String = ""
-            listStrParam = (From p In EditedSales Select p.BuktiPenjualanNo)
+            listStrParam = (From p In EditedSales Select p.SalesNo)
             strSalesNo = String.Join(",", listStrParam.ToArray)
 
             Dim strDetSalesNo As String = ""
 
             If Not UpdatedDet Is Nothing AndAlso UpdatedDet.Count > 0 Then
-                listStrParam = (From p In UpdatedDet Select p.JualDetailNo)
+                listStrParam = (From p In UpdatedDet Select p.SalesDetailNo)
                 If Not listStrParam Is Nothing AndAlso listStrParam.Count > 0 Then
                     strDetSalesNo = String.Join(",", listStrParam.ToArray)
                 End If
@@ -137,7 +137,7 @@ Partial Public Class Query
             Dim strDetPINo As String = ""
 
             If Not UpdatedDet Is Nothing AndAlso UpdatedDet.Count > 0 Then
-                listStrParam = (From p In UpdatedDet Select p.InvoiceDetailNo)
+                listStrParam = (From p In UpdatedDet Select p.PurchaseDetailNo)
                 If Not listStrParam Is Nothing AndAlso listStrParam.Count > 0 Then
                     strDetPINo = String.Join(",", listStrParam.ToArray)
                 End If
@@ -233,13 +233,13 @@ Partial Public Class Query
             Dim [ParamArray] As List(Of DbParameter)
 
             Dim strAdjNo As String = ""
-            listStrParam = (From p In NewAdj Select p.AdjustNo)
+            listStrParam = (From p In NewAdj Select p.AdjustmentNo)
             strAdjNo = String.Join(",", listStrParam.ToArray)
 
             Dim strDetAdjNo As String = ""
 
             If Not UpdatedDet Is Nothing AndAlso UpdatedDet.Count > 0 Then
-                listStrParam = (From p In UpdatedDet Select p.AdjustNo)
+                listStrParam = (From p In UpdatedDet Select p.AdjustmentDetailNo)
                 If Not listStrParam Is Nothing AndAlso listStrParam.Count > 0 Then
                     strDetAdjNo = String.Join(",", listStrParam.ToArray)
                 End If

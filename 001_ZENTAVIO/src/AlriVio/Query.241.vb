@@ -27,7 +27,7 @@ Namespace AlriVio
                 ' in the exception handler.
                 Me.BeginTransaction()
                 Dim ListNo As String = ""
-                Dim QueryResult = EditedWarehouse.Select(Function(wh) wh.No)
+                Dim QueryResult = EditedWarehouse.Select(Function(wh) wh.WarehouseNo)
                 ' The keys go to the procedure as one comma-separated string. For example, No
                 ' values W01 and W02 give "W01,W02". An empty list sends an empty string.
                 ListNo = String.Join(",", QueryResult.ToArray)
@@ -125,7 +125,7 @@ Namespace AlriVio
             Try
                 Me.BeginTransaction()
                 Dim ListNo As String = ""
-                Dim QueryResult = EditedSalesman.Select(Function(sm) sm.No)
+                Dim QueryResult = EditedSalesman.Select(Function(sm) sm.SalesmanNo)
                 ListNo = String.Join(",", QueryResult.ToArray)
                 Dim parList As New List(Of Common.DbParameter)
                 Dim param As SqlClient.SqlParameter
@@ -202,7 +202,7 @@ Namespace AlriVio
             Try
                 Me.BeginTransaction()
                 Dim ListNo As String = ""
-                Dim QueryResult = EditedTechnician.Select(Function(tech) tech.No)
+                Dim QueryResult = EditedTechnician.Select(Function(tech) tech.TechnicianNo)
                 ListNo = String.Join(",", QueryResult.ToArray)
                 Dim parList As New List(Of Common.DbParameter)
                 Dim param As SqlClient.SqlParameter
@@ -279,7 +279,7 @@ Namespace AlriVio
             Try
                 Me.BeginTransaction()
                 Dim ListNo As String = ""
-                Dim QueryResult = EditedCollector.Select(Function(col) col.No)
+                Dim QueryResult = EditedCollector.Select(Function(col) col.CollectorNo)
                 ListNo = String.Join(",", QueryResult.ToArray)
                 Dim parList As New List(Of Common.DbParameter)
                 Dim param As SqlClient.SqlParameter
@@ -359,7 +359,7 @@ Namespace AlriVio
             Try
                 Me.BeginTransaction()
                 Dim ListNo As String = ""
-                Dim QueryResult = EditedObj.Select(Function(dept) dept.No)
+                Dim QueryResult = EditedObj.Select(Function(dept) dept.ProductionDepartmentNo)
                 ' For example, No values D1 and D2 give "D1,D2".
                 ListNo = String.Join(",", QueryResult.ToArray)
                 Dim parList As New List(Of Common.DbParameter)

@@ -33,7 +33,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim ListNo As String = ""
-            Dim Lists = From ld In EditedRegion Select ld.ID
+            Dim Lists = From ld In EditedRegion Select ld.RegionNo
             ' The query is enumerated once by ToArray, and the IDs are joined with commas: IDs 3,
             ' 7 and 12 give "3,7,12". An empty list gives an empty string. A list that is Nothing
             ' makes the query throw, which the Catch turns into a rollback and error 38.
@@ -128,7 +128,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim ListNo As String = ""
-            Dim Lists = From ld In EditedBrand Select ld.ID
+            Dim Lists = From ld In EditedBrand Select ld.BrandNo
             ListNo = String.Join(",", Lists.ToArray())
             Dim DBParam As New List(Of DbParameter)
             Dim DBParameter As SqlParameter
@@ -203,7 +203,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim ListNo As String = ""
-            Dim Lists = From ld In EditedCategory Select ld.ID
+            Dim Lists = From ld In EditedCategory Select ld.BranchNo
             ListNo = String.Join(",", Lists.ToArray())
             Dim DBParam As New List(Of DbParameter)
             Dim DBParameter As SqlParameter
@@ -277,7 +277,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim ListNo As String = ""
-            Dim Lists = From ld In EditedCity Select ld.ID
+            Dim Lists = From ld In EditedCity Select ld.CityNo
             ListNo = String.Join(",", Lists.ToArray())
             Dim DBParam As New List(Of DbParameter)
             Dim DBParameter As SqlParameter
@@ -352,7 +352,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim ListNo As String = ""
-            Dim Lists = From ld In EditedOP Select ld.ID
+            Dim Lists = From ld In EditedOP Select ld.OtherPaymentNo
             ListNo = String.Join(",", Lists.ToArray())
             Dim DBParam As New List(Of DbParameter)
             Dim DBParameter As SqlParameter

@@ -28,7 +28,7 @@ Partial Public Class Query : Inherits SQLFramework
             ' nothing to roll back.
             BeginTransaction()
             Dim strItemNames = ""
-            Dim items As IEnumerable(Of String) = EditedOD.[Select](Function(t) t.No)
+            Dim items As IEnumerable(Of String) = EditedOD.[Select](Function(t) t.OtherDepositNo)
             ' Numbers go to the procedure as one comma-separated string, e.g. numbers A1 and A2
             ' give "A1,A2". An empty list sends an empty string.
             strItemNames = String.Join(",", items.ToArray())
@@ -110,7 +110,7 @@ Partial Public Class Query : Inherits SQLFramework
         Try
             BeginTransaction()
             Dim strListNo = ""
-            Dim items As IEnumerable(Of String) = EditedJV.[Select](Function(t) t.No)
+            Dim items As IEnumerable(Of String) = EditedJV.[Select](Function(t) t.JournalVoucherNo)
             strListNo = String.Join(",", items.ToArray())
             Dim params As New List(Of DbParameter)
             Dim prmListNo As New SqlParameter("@ListNo", strListNo)
@@ -178,8 +178,8 @@ Partial Public Class Query : Inherits SQLFramework
         Try
             BeginTransaction()
             Dim strListNo = ""
-            Dim items As IEnumerable(Of String) = EditedBudget.[Select](Function(t) t.Name)
-            ' e.g. budgets named Ops and Sales give "Ops,Sales".
+            Dim items As IEnumerable(Of String) = EditedBudget.[Select](Function(t) t.BudgetNo)
+            ' e.g. budget numbers B1 and B2 give "B1,B2".
             strListNo = String.Join(",", items.ToArray())
             Dim params As New List(Of DbParameter)
             Dim prmListNo As New SqlParameter("@ListNo", strListNo)
@@ -247,7 +247,7 @@ Partial Public Class Query : Inherits SQLFramework
         Try
             BeginTransaction()
             Dim strListNo = ""
-            Dim items As IEnumerable(Of Integer) = EditedCity.[Select](Function(t) t.ID)
+            Dim items As IEnumerable(Of Integer) = EditedCity.[Select](Function(t) t.ProvinceNo)
             ' IDs are joined as text, e.g. IDs 3 and 7 give "3,7".
             strListNo = String.Join(Of Integer)(",", items.ToArray())
             Dim params As New List(Of DbParameter)
@@ -315,7 +315,7 @@ Partial Public Class Query : Inherits SQLFramework
         Try
             BeginTransaction()
             Dim strListNo = ""
-            Dim items As IEnumerable(Of Integer) = EditedCity.[Select](Function(t) t.ID)
+            Dim items As IEnumerable(Of Integer) = EditedCity.[Select](Function(t) t.CountryNo)
             strListNo = String.Join(Of Integer)(",", items.ToArray())
             Dim params As New List(Of DbParameter)
             Dim prmListNo As New SqlParameter("@ListNo", strListNo)

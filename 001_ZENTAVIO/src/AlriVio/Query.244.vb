@@ -25,7 +25,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim listNo As String = ""
-            Dim ids = EditedObject.Select(Function(x) x.ID)
+            Dim ids = EditedObject.Select(Function(x) x.JournalTemplateNo)
             listNo = String.Join(",", ids.ToArray())
             Dim params As New List(Of DbParameter)
             Dim param As SqlParameter
@@ -83,7 +83,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim listNo As String = ""
-            Dim serials = NewSN.Select(Function(x) x.SerialNumber)
+            Dim serials = NewSN.Select(Function(x) x.ProductSerialNumberNo)
             listNo = String.Join(",", serials.ToArray())
             Dim params As New List(Of DbParameter)
             Dim param As SqlParameter
@@ -135,7 +135,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim listNo As String = ""
-            Dim ids = EditedSalesPriceSchedule.Select(Function(x) x.ID)
+            Dim ids = EditedSalesPriceSchedule.Select(Function(x) x.No)
             listNo = String.Join(",", ids.ToArray())
             Dim params As New List(Of DbParameter)
             Dim param As SqlParameter
@@ -193,7 +193,7 @@ Partial Public Class Query
             End If
             BeginTransaction()
             Dim listNo As String = ""
-            Dim ids = EditedPromo.Select(Function(x) x.ID)
+            Dim ids = EditedPromo.Select(Function(x) x.PromoNo)
             listNo = String.Join(",", ids.ToArray())
             Dim params As New List(Of DbParameter)
             Dim param As SqlParameter
@@ -251,7 +251,7 @@ Partial Public Class Query
             End If
             BeginTransaction()
             Dim listNo As String = ""
-            Dim ids = EditedMethode.Select(Function(x) x.ID)
+            Dim ids = EditedMethode.Select(Function(x) x.PaymentMethodNo)
             listNo = String.Join(",", ids.ToArray())
             Dim params As New List(Of DbParameter)
             Dim param As SqlParameter

@@ -17,7 +17,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim ListNo As String = ""
             ' Join Id
-            Dim IdList = From i In Data Select i.ID
+            Dim IdList = From i In Data Select i.TechnicianFieldReportNo
             ' Finish Id
 
             ListNo = String.Join(",", IdList.ToArray())
@@ -112,7 +112,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim ListNo As String = ""
             ' Join Id
-            Dim IdList = From i In EditedFA Select i.ItemCode
+            Dim IdList = From i In EditedFA Select i.FixedAssetNo
             ' Finish Id
 
 
@@ -207,7 +207,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim ListNo As String = ""
             ' Join Id
-            Dim IdList = From i In EditedFixedAssetType Select i.ID
+            Dim IdList = From i In EditedFixedAssetType Select i.FixedAssetTypeNo
             ' Finish Id
 
             ListNo = String.Join(",", IdList.ToArray())
@@ -298,7 +298,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim ListNo As String = ""
             ' Join Id
-            Dim IdList = From i In Data Select i.ID
+            Dim IdList = From i In Data Select i.JobTypeNo
             ' Finish Id
 
             ListNo = String.Join(",", IdList.ToArray())
@@ -389,7 +389,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim ListNo As String = ""
             ' Join Id
-            Dim IdList = From i In EditedGroup Select i.ID
+            Dim IdList = From i In EditedGroup Select i.GroupNo
             ' Finish Id
 
 

@@ -30,7 +30,7 @@ Partial Public Class Query
             ' become "R1,R2", and an empty list becomes "". A comma inside a ListNo cannot be told
             ' apart from the separator. A Nothing list throws here, and the Catch turns that into
             ' a rollback.
-            Dim ArID As IEnumerable(Of String) = From i In EditedRI Select i.ListNo
+            Dim ArID As IEnumerable(Of String) = From i In EditedRI Select i.ReceiptNo
             Result = String.Join(",", ArID.ToArray)
             Dim Parameters As New List(Of DbParameter)
             Dim ParamX As SqlParameter
@@ -113,7 +113,7 @@ Partial Public Class Query
             End If
             BeginTransaction()
             Dim Result As String = ""
-            Dim ArID As IEnumerable(Of String) = From i In EditedReceiving Select i.ListNo
+            Dim ArID As IEnumerable(Of String) = From i In EditedReceiving Select i.ReceivingNo
             Result = String.Join(",", ArID.ToArray)
             Dim Parameters As New List(Of DbParameter)
             Dim ParamX As SqlParameter
@@ -182,7 +182,7 @@ Partial Public Class Query
             End If
             BeginTransaction()
             Dim Result As String = ""
-            Dim ArID As IEnumerable(Of String) = From i In EditedReceiving Select i.ListNo
+            Dim ArID As IEnumerable(Of String) = From i In EditedReceiving Select i.ReceivingNo
             Result = String.Join(",", ArID.ToArray)
             Dim Parameters As New List(Of DbParameter)
             Dim ParamX As SqlParameter
@@ -254,7 +254,7 @@ Partial Public Class Query
             End If
             BeginTransaction()
             Dim Result As String = ""
-            Dim ArID As IEnumerable(Of String) = From i In EditedPR Select i.ListNo
+            Dim ArID As IEnumerable(Of String) = From i In EditedPR Select i.PurchaseReturnNo
             Result = String.Join(",", ArID.ToArray)
             Dim Parameters As New List(Of DbParameter)
             Dim ParamX As SqlParameter
@@ -266,7 +266,7 @@ Partial Public Class Query
             ' present for the procedure.
             Dim UpDetResult As String = ""
             If UpdatedDet IsNot Nothing AndAlso UpdatedDet.Count > 0 Then
-                Dim ArUpDetID As IEnumerable(Of String) = From i In UpdatedDet Select i.ListNo
+                Dim ArUpDetID As IEnumerable(Of String) = From i In UpdatedDet Select i.PurchaseReturnDetailNo
                 If ArUpDetID IsNot Nothing AndAlso ArUpDetID.Count > 0 Then
                     UpDetResult = String.Join(",", ArUpDetID.ToArray)
                 End If
@@ -340,7 +340,7 @@ Partial Public Class Query
             ' A payment list of Nothing throws in the query below. That happens after
             ' BeginTransaction, so the Catch can still roll back.
             Dim Result As String = ""
-            Dim ArID As IEnumerable(Of String) = From i In NewPayment Select i.ListNo
+            Dim ArID As IEnumerable(Of String) = From i In NewPayment Select i.SupplierPaymentNo
             Result = String.Join(",", ArID.ToArray)
             Dim Parameters As New List(Of DbParameter)
             Dim ParamX As SqlParameter

@@ -30,7 +30,7 @@ Namespace AlriVio
                 Dim soNo As String = ""
                 ' Labels are joined into one comma-separated string, e.g. "Q1", "Q2" and "Q3"
                 ' become "Q1,Q2,Q3". An empty list gives "".
-                Dim ListSo = From data As SalesQuotation In EditedPO Select data.Label
+                Dim ListSo = From data As SalesQuotation In EditedPO Select data.SalesQuotationNo
                 soNo = String.Join(",", ListSo.ToArray)
 
                 Dim cmdparams As New List(Of DbParameter)
@@ -133,7 +133,7 @@ Namespace AlriVio
                 Dim soNo As String = ""
                 ' Sales order labels are joined with commas into one string. An empty list gives
                 ' "".
-                Dim ListSo = From data As SalesOrder In EditedSO Select data.Label
+                Dim ListSo = From data As SalesOrder In EditedSO Select data.SalesOrderNo
                 soNo = String.Join(",", ListSo.ToArray)
 
                 Dim cmdparams As New List(Of DbParameter)
@@ -217,7 +217,7 @@ Namespace AlriVio
                 Dim soNo As String = ""
                 ' Delivery order labels are joined with commas, e.g. "D1,D2". An empty list gives
                 ' "".
-                Dim ListSo = From data As DeliveryOrder In EditedDO Select data.Label
+                Dim ListSo = From data As DeliveryOrder In EditedDO Select data.DeliveryOrderNo
                 soNo = String.Join(",", ListSo.ToArray)
 
                 Dim cmdparams As New List(Of DbParameter)
@@ -300,7 +300,7 @@ Namespace AlriVio
                 BeginTransaction()
                 Dim soNo As String = ""
                 ' Shipping labels are joined with commas into one string. An empty list gives "".
-                Dim ListSo = From data As Shipping In EditedShipping Select data.Label
+                Dim ListSo = From data As Shipping In EditedShipping Select data.ShippingNo
                 soNo = String.Join(",", ListSo.ToArray)
 
                 Dim cmdparams As New List(Of DbParameter)
@@ -384,7 +384,7 @@ Namespace AlriVio
                 Dim soNo As String = ""
                 ' Shippings2 labels are joined with commas into one string. An empty list gives
                 ' "".
-                Dim ListSo = From data As Shippings2 In EditedShipping Select data.Label
+                Dim ListSo = From data As Shippings2 In EditedShipping Select data.ShippingNo
                 soNo = String.Join(",", ListSo.ToArray)
 
                 Dim cmdparams As New List(Of DbParameter)
