@@ -1,5 +1,6 @@
 Public Module Extension
 
+    <System.Runtime.CompilerServices.Extension()>
     Public Function IsNullOrEmptyString(Str As String) As Boolean
 
         Return String.IsNullOrEmpty(Str)

@@ -54,7 +54,7 @@ Partial Public Class Query
                 Desc &= vbCrLf & "Dengan Detail : "
             End If
 
-            Dim Products As String() = (From DetailItem In DODetails Select DetailItem.ProductCode).ToArray
+            Dim Products As String() = (From DetailItem In DODetails Select DetailItem.ProductNo).ToArray
             Dim SelectedProducts As List(Of Product) = SelectProductsFromSource(Products)
             Dim SelectedProductsUnit As List(Of ProductUnit) = SelectProductsUnitFromSource(Products)
             Products = Nothing
@@ -82,14 +82,14 @@ Partial Public Class Query
                         Loop
                     End If
 
-                    Dim DO_SelectedProducts = From Product In SelectedProducts Where Product.ProductCode = .ProductCode Select Product
+                    Dim DO_SelectedProducts = From Product In SelectedProducts Where Product.ProductNo = .ProductNo Select Product
 
                     Dim P As Product = Nothing
                     If DO_SelectedProducts IsNot Nothing AndAlso DO_SelectedProducts.Count > 0 Then
                         P = DO_SelectedProducts(0)
                     End If
 
-                    Dim Product_Unit = (From Unit In SelectedProductsUnit Where Unit.ProductCode = .ProductCode Select Unit).ToList
+                    Dim Product_Unit = (From Unit In SelectedProductsUnit Where Unit.ProductNo = .ProductNo Select Unit).ToList
                     ' UnitName must not be Nothing. A blank unit or the product's base unit gets
                     ' factor 1. A known alternate unit uses its own ConvertionValue. An unknown
                     ' unit falls back to the base unit with factor 1.
@@ -100,7 +100,7 @@ Partial Public Class Query
                         If .UnitName.ToUpper = P.Unit.ToUpper Then
                             .ConvertionValue = 1
                         Else
-                            Dim SelectedUnit = From Unit In Product_Unit Where Unit.Unit = .UnitName Select Unit
+                            Dim SelectedUnit = From Unit In Product_Unit Where Unit.UnitName = .UnitName Select Unit
                             If SelectedUnit.Count > 0 Then
                                 .ConvertionValue = SelectedUnit.ToList.Item(0).ConvertionValue
                             Else
@@ -118,7 +118,7 @@ Partial Public Class Query
                     ' Stock is checked against this product's total across every detail of the DO.
                     ' Splitting one product over several lines cannot get past the check line by
                     ' line.
-                    Dim TotalQty As Decimal = (From DODetail In DODetails Where DODetail.ProductCode = .ProductCode).Sum(Function(QueryNo) QueryNo.TotalQty)
+                    Dim TotalQty As Decimal = (From DODetail In DODetails Where DODetail.ProductNo = .ProductNo).Sum(Function(QueryNo) QueryNo.TotalQty)
                     TotalQty = RoundDecimal(TotalQty, 4)
                     If Not PassQtyMinus(P, TotalQty) Then
                         ' A stock failure rejects the whole DO, not just the failing line.
@@ -149,7 +149,7 @@ Partial Public Class Query
                         i = 1
                         ' Serial rows are matched by detail number, so numbers must be assigned
                         ' above before this point.
-                        Dim DetailSNs As List(Of ProductSerialNumberInherit) = (From D In DOSN Where D.DeliveryOrderDetailNo = .DeliveryOrderDetailNo Select D).ToList
+                        Dim DetailSNs As List(Of ProductSerialNumberInherit) = (From D In DOSN Where D.DetailNo = .DeliveryOrderDetailNo Select D).ToList
                         For k = 0 To DetailSNs.Count - 1
                             Dim SN As ProductSerialNumberInherit = DetailSNs(k)
 

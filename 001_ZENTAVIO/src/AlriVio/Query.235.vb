@@ -391,10 +391,10 @@ Partial Public Class Query
                 Dim CurrentPurchaseDetail As PurchaseDetail = SelectObject(Of PurchaseDetail)(DbColumns.PurchaseDetailNo, RIDetail.PurchaseDetailNo, "")
                 If ProductSN IsNot Nothing Then
                     Dim a As Integer = 1
-                    ' Serial entries are matched by purchase detail number. They only reference
-                    ' existing serial numbers; no new serial records are created here.
+                    ' Serial entries are matched to this detail by its ReceivingDetailNo. They only
+                    ' reference existing serial numbers; no new serial records are created here.
                     Dim ListSNs As List(Of ProductSerialNumberInherit) = (From b In ProductSN
-                                            Where b.DetailNo = RIDetail.PurchaseDetailNo
+                                            Where b.DetailNo = RIDetail.ReceivingDetailNo
                                             Select b).ToList
                     For j = 0 To ListSNs.Count - 1
                         Dim ProductSerialNo As ProductSerialNumberInherit = ListSNs(j)

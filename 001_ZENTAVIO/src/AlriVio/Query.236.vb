@@ -87,7 +87,7 @@ Partial Public Class Query
             Dim ReceiveNo As New List(Of String)
             Dim PurchaseDetailNo As New List(Of String)
 
-            Dim ProductIDs() As String = ReceivingDetail.Select(Function(x) x.ProductID).ToArray
+            Dim ProductIDs() As String = ReceivingDetail.Select(Function(x) x.ProductNo).ToArray
             Dim Prods As List(Of Product) = SelectProductsFromSource(ProductIDs)
             Dim TmpProdUnits As List(Of ProductUnit) = SelectProductsUnitFromSource(ProductIDs)
             ProductIDs = Nothing
@@ -103,9 +103,9 @@ Partial Public Class Query
 
                 ' If a product ID is not in Prods, SelProd is Nothing and the unit checks below
                 ' throw. The Catch then rolls back the whole save.
-                SelProd = Prods.Where(Function(y) y.ProductID = CurrRecv.ProductID).Select(Function(z) z).FirstOrDefault
+                SelProd = Prods.Where(Function(y) y.ProductNo = CurrRecv.ProductNo).Select(Function(z) z).FirstOrDefault
 
-                Dim SelUnit As List(Of ProductUnit) = TmpProdUnits.Where(Function(y) y.ProductID = CurrRecv.ProductID).
+                Dim SelUnit As List(Of ProductUnit) = TmpProdUnits.Where(Function(y) y.ProductNo = CurrRecv.ProductNo).
                     Select(Function(z) z).ToList
 
                 ' A blank unit means the product's default unit, with a conversion of 1.
@@ -118,7 +118,7 @@ Partial Public Class Query
                     If CurrRecv.UnitName.ToUpper = SelProd.Unit.ToUpper Then 'convvalue 1 untuk unit default
                         CurrRecv.ConvertionValue = 1
                     Else
-                        Dim TmpUnitConv = TmpProdUnits.Where(Function(y) y.ProductID = CurrRecv.ProductID AndAlso
+                        Dim TmpUnitConv = TmpProdUnits.Where(Function(y) y.ProductNo = CurrRecv.ProductNo AndAlso
                                                                     y.UnitName = CurrRecv.UnitName).Select(Function(z) z)
                         If TmpUnitConv.Count > 0 Then 'convvalue beasarkan yg ada di ref unit
                             CurrRecv.ConvertionValue = TmpUnitConv.ToList(0).ConvertionValue
@@ -140,11 +140,10 @@ Partial Public Class Query
 
                 Dim RecvDet = SelectObject(Of PurchaseDetail)(DbColumns.PurchaseDetailNo, CurrRecv.PurchaseDetailNo, "")
 
-                ' Serial rows are matched by product only, so each detail line of a product takes
-                ' every serial row given for that product.
+                ' Serial rows are matched to this detail line by its ReceivingDetailNo.
                 If Not ProductSN Is Nothing Then '4bila barang sn & batch kriteria diisi
                     Dim m As Integer = 1
-                    Dim ld = ProductSN.Where(Function(y) y.ProductID = CurrRecv.ProductID).ToList
+                    Dim ld = ProductSN.Where(Function(y) y.DetailNo = CurrRecv.ReceivingDetailNo).ToList
 
                     For i = 0 To ld.Count - 1
                         Dim sn = ld(i)
@@ -353,7 +352,7 @@ Partial Public Class Query
 
 #Region "Production With SP (DONE Auth)"
     ''' <summary>
-    ''' UpdatedDet only provides its closing detail numbers. UpdatedResult and mResult are not used
+    ''' UpdatedDet only provides its detail numbers. UpdatedResult and mResult are not used
     ''' here.
     ''' </summary>
     Public Function DeleteProductionWithSP(ByVal EditedProduction As Production, ByVal UpdatedDet As List(Of ProductionDetail),
@@ -377,9 +376,9 @@ Partial Public Class Query
 
             Dim ClsProdDetailID As String = ""
             If Not UpdatedDet Is Nothing AndAlso UpdatedDet.Count > 0 Then
-                ' Closing detail numbers are sent as one comma-separated string. For example, 12
+                ' Detail numbers are sent as one comma-separated string. For example, 12
                 ' and 15 give "12,15", and no details give "".
-                Dim ClsDetailNo = UpdatedDet.Select(Function(x) x.ValueClosingDetailNo)
+                Dim ClsDetailNo = UpdatedDet.Select(Function(x) x.ProductionDetailNo)
 
                 If Not ClsDetailNo Is Nothing AndAlso ClsDetailNo.Count > 0 Then
                     ClsProdDetailID = String.Join(",", ClsDetailNo.ToArray)

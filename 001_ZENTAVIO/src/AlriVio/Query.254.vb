@@ -42,7 +42,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim ListNo = ""
             Dim lst As IEnumerable(Of String) = From amb As ServiceHistory In EditedServiceHistory
-                                                Select amb.GetCustomPropertyValues(ServiceHistory.ColumnNames.ID)
+                                                Select amb.ServiceHistoryNo
 
             ' Builds one comma-separated ID list for the procedure. For example, IDs 12, 15 and 20
             ' give "12,15,20", and an empty input list sends an empty string.
@@ -168,7 +168,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim ListNo = ""
             Dim lst As IEnumerable(Of String) = From amb As ServiceWorkOrder In EditedService
-                                                Select amb.GetCustomPropertyValues(ServiceWorkOrder.ColumnNames.ID)
+                                                Select amb.ServiceWorkOrderNo
 
             ListNo = String.Join(",", lst.ToArray)
 
@@ -277,7 +277,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim ListNo = ""
             Dim lst As IEnumerable(Of String) = From amb As Recurring In EditedRecurring
-                                                Select amb.GetCustomPropertyValues(Recurring.ColumnNames.ID)
+                                                Select amb.RecurringNo
 
             ListNo = String.Join(",", lst.ToArray)
 
@@ -386,7 +386,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim ListNo = ""
             Dim lst As IEnumerable(Of String) = From amb As ChangeSN In EditedChangeSN
-                                                Select amb.GetCustomPropertyValues(ChangeSN.ColumnNames.ID)
+                                                Select amb.ChangeSNNo
 
             ListNo = String.Join(",", lst.ToArray)
 
@@ -495,7 +495,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim ListNo = ""
             Dim lst As IEnumerable(Of String) = From amb As WorkOrder In EditedWO
-                                                Select amb.GetCustomPropertyValues(WorkOrder.ColumnNames.ID)
+                                                Select amb.WorkOrderNo
 
             ListNo = String.Join(",", lst.ToArray)
 

@@ -41,7 +41,7 @@ Partial Public Class Query
             ' IDs are joined with commas, e.g. IDs 12, 15 and 20 give "12,15,20". An empty list
             ' sends an empty string. A list that is Nothing throws inside the Try after the
             ' transaction has begun, so it is rolled back and False is returned.
-            Dim ListNoList = From O In EditedCategory Select O.ID.ToString
+            Dim ListNoList = From O In EditedCategory Select O.ConvertionCostNo
             ListNo = String.Join(",", ListNoList.ToArray())
 
             'parameter handle
@@ -149,7 +149,7 @@ Partial Public Class Query
             Me.BeginTransaction()
 
             Dim ListNo As String = ""
-            Dim ListNoList = From O In EditedBOM Select O.ID.ToString
+            Dim ListNoList = From O In EditedBOM Select O.BillOfMaterialNo
             ListNo = String.Join(",", ListNoList.ToArray())
 
             'parameter handle
@@ -243,7 +243,7 @@ Partial Public Class Query
             Me.BeginTransaction()
 
             Dim ListNo As String = ""
-            Dim ListNoList = From O In EditedDP Select O.ID.ToString
+            Dim ListNoList = From O In EditedDP Select O.SupplierDownPaymentNo
             ListNo = String.Join(",", ListNoList.ToArray())
 
             'parameter handle
@@ -336,7 +336,7 @@ Partial Public Class Query
             Me.BeginTransaction()
 
             Dim ListNo As String = ""
-            Dim ListNoList = From O In EditedPO Select O.ID.ToString
+            Dim ListNoList = From O In EditedPO Select O.PurchaseRequisitionNo
             ListNo = String.Join(",", ListNoList.ToArray())
 
             'parameter handle
@@ -428,7 +428,7 @@ Partial Public Class Query
             Me.BeginTransaction()
 
             Dim ListNo As String = ""
-            Dim ListNoList = From O In EditedPO Select O.ID.ToString
+            Dim ListNoList = From O In EditedPO Select O.PurchaseOrderNo
             ListNo = String.Join(",", ListNoList.ToArray())
 
             'parameter handle
