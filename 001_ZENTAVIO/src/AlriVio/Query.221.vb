@@ -25,7 +25,7 @@ Partial Public Class Query
             wheretgl = " WHERE cast(" & DbColumns.ExpectedDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.ExpectedDate & " as date)"
         End If
 
-        Dim sql As String = CrossJoinCompanyProfile(ReportIndex.MaterialResourceScheduleReport, "", Nothing)
+        Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialResourceSchedule, "", Nothing)
         sql = sql.Replace("@where", wheretgl)
 
         Return Fill(CommandType.Text, sql, Nothing, True)
@@ -57,13 +57,13 @@ Partial Public Class Query
             wheretgl3 = " Where cast(" & DbColumns.StartDate & "as date)<'1888-01-01'"
         End If
 
-        sql = CrossJoinCompanyProfile(ReportIndex.COGMSubReport, "", Nothing)
+        sql = CrossJoinCompanyProfile(EnumSelectInheritType.CostofGoodsManufacture, "", Nothing)
         sql = sql.Replace("@whererefdate1", wheretgl1).Replace("@whererefdate2", wheretgl2).Replace("@wherestartdate1", wheretgl3).Replace("@wherestartdate2", wheretgl4).Replace("@wherecustom1", customwhere1).Replace("@wherecustom2", customwhere2)
 
         costmethod = GetSetting(EnumSettings.CogsMethod)
         ' The setting is stored as text, so the enum is compared through CStr, which gives its
         ' numeric value as a string.
-        If costmethod = CStr(EnumCogsMethod.Average) Then
+        If costmethod = CStr(EnumCOGSMethod.AVG) Then
             sql = sql.Replace("@COGS", DbTable.COGSAverage)
         ElseIf costmethod = CStr(EnumCogsMethod.FIFO) Or costmethod = CStr(EnumCogsMethod.LIFO) Then
             sql = sql.Replace("@COGS", DbTable.COGSFifo)
@@ -105,11 +105,11 @@ Partial Public Class Query
 
         ' This reuses the COGMSubReport template. It differs from the sub report only in the
         ' part-type filter, which excludes types 4 and 5, and in @wherecustom2 being cleared.
-        sql = CrossJoinCompanyProfile(ReportIndex.COGMSubReport, "", Nothing)
+        sql = CrossJoinCompanyProfile(EnumSelectInheritType.CostofGoodsManufacture, "", Nothing)
         sql = sql.Replace("@whererefdate1", wheretgl1).Replace("@whererefdate2", wheretgl2).Replace("@wherestartdate1", wheretgl3).Replace("@wherestartdate2", wheretgl4).Replace("@wherecustom1", customwhere1).Replace("@wherecustom2", "")
 
         costmethod = GetSetting(EnumSettings.CogsMethod)
-        If costmethod = CStr(EnumCogsMethod.Average) Then
+        If costmethod = CStr(EnumCOGSMethod.AVG) Then
             sql = sql.Replace("@COGS", DbTable.COGSAverage)
         ElseIf costmethod = CStr(EnumCogsMethod.FIFO) Or costmethod = CStr(EnumCogsMethod.LIFO) Then
             sql = sql.Replace("@COGS", DbTable.COGSFifo)
@@ -150,7 +150,7 @@ Partial Public Class Query
         If FromDate.HasValue = True Then
             wheretgl1 = " where cast(" & DbColumns.StartDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.StartDate & " as date)"
         End If
-        Dim sql As String = CrossJoinCompanyProfile(ReportIndex.WIPInventoryReport, "", Nothing)
+        Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.WIPInventoryView, "", Nothing)
         ' "@wheredate" must be replaced before "@where". "@where" is a prefix of "@wheredate", so
         ' reversing the order would put wheretgl2 into that slot and leave a stray "date" behind
         ' it.
@@ -177,7 +177,7 @@ Partial Public Class Query
         If FromDate.HasValue = True Then
             wheretgl1 = " Where cast(" & DbColumns.StartDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.StartDate & " as date)"
         End If
-        Dim sql As String = CrossJoinCompanyProfile(ReportIndex.WIPInventorybyWorkOrderReport, "", Nothing)
+        Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.WIPInventorybyWorkOrder, "", Nothing)
         sql = sql.Replace("@wheredate", wheretgl1).Replace("@wherewo", wheretgl2)
 
         Return Fill(CommandType.Text, sql, Nothing, True)
@@ -192,7 +192,7 @@ Partial Public Class Query
             wheretgl1 = " Where cast(" & DbColumns.StartDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.StartDate & " as date)"
         End If
 
-        Dim sql As String = CrossJoinCompanyProfile(ReportIndex.WIPInventorybyWorkOrderReport, "", Nothing)
+        Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.WIPInventorybyWorkOrder, "", Nothing)
         sql = sql.Replace("@wheredate", wheretgl1).Replace("@wherewo", wheretgl2)
 
         Return Fill(CommandType.Text, sql, Nothing, True)
@@ -216,7 +216,7 @@ Partial Public Class Query
         If FromDate.HasValue = True Then
             where = " Where " & DbColumns.StartDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>=" & DbColumns.StartDate
         End If
-        Dim sql As String = CrossJoinCompanyProfile(ReportIndex.WIPbyWorkOrderReport, "", Nothing)
+        Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.WIPView, "", Nothing)
         ' "@where1" and "@where2" differ only in their last character, so the order of these
         ' replacements does not matter.
         sql = sql.Replace("@where1", where).Replace("@where2", where2)
@@ -234,7 +234,7 @@ Partial Public Class Query
             wheretgl1 = " Where " & DbColumns.StartDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>=" & DbColumns.StartDate
         End If
 
-        Dim sql As String = CrossJoinCompanyProfile(ReportIndex.WIPbyWorkOrderReport, "", Nothing)
+        Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.WIPView, "", Nothing)
         sql = sql.Replace("@where1", wheretgl1).Replace("@where2", wheretgl2)
         Return Fill(CommandType.Text, sql, Nothing, True)
     End Function
@@ -255,7 +255,7 @@ Partial Public Class Query
         ' The ORDER BY is carried inside the filter string, so nothing may be appended to where2
         ' after it.
         where2 = where2 & " ORDER BY " & DbColumns.ProductionDepartmentNo
-        Dim sql As String = CrossJoinCompanyProfile(ReportIndex.ProductionDepartmentList, where2, Nothing)
+        Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.ProductionDepartmentInherit, where2, Nothing)
         Return Fill(CommandType.Text, sql, Nothing, True)
     End Function
     Public Function CreateVarianceProductionReport(FromDate As Date?, ToDate As Date?) As DataTable
@@ -264,7 +264,7 @@ Partial Public Class Query
         Dim whereprod As String
         ' Posted work orders are always excluded from the variance report. CByte turns the enum
         ' into the number the status column stores.
-        whereprod = DbTable.WorkOrder & "." & DbColumns.WorkOrderStatusNo & " <> " & CByte(EnumWoStatus.posted).ToString
+        whereprod = DbTable.WorkOrder & "." & DbColumns.WorkOrderStatusNo & " <> " & CByte(WOStatus.Posted).ToString
 
         If FromDate.HasValue = True Then
             wheretgl1 = " where cast(" & DbColumns.StartDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.StartDate & " as date) "
@@ -273,7 +273,7 @@ Partial Public Class Query
             wheretgl2 = " WHERE cast(" & DbColumns.StartDate & " as date)<='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
 
-        Dim sql As String = CrossJoinCompanyProfile(ReportIndex.VarianceProductionReport, "", Nothing)
+        Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.VarianceofProduction, "", Nothing)
         sql = sql.Replace("@wheredate1", wheretgl1).Replace("@wheredate2", wheretgl2).Replace("@whereprod", whereprod)
         Return Fill(CommandType.Text, sql, Nothing, True)
     End Function
@@ -298,7 +298,7 @@ Partial Public Class Query
             wheretgl1 = " WHERE cast(" & DbColumns.StartDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.StartDate & " as date)"
         End If
 
-        Dim sql As String = CrossJoinCompanyProfile(ReportIndex.VarianceProductionbyWO, "", Nothing)
+        Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.VariantProductionbyWO, "", Nothing)
         sql = sql.Replace("@wheredate", wheretgl1).Replace("@wherewo", wheretgl2)
         Return Fill(CommandType.Text, sql, Nothing, True)
     End Function
@@ -312,7 +312,7 @@ Partial Public Class Query
             wheretgl1 = " WHERE cast(" & DbColumns.StartDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.StartDate & " as date)"
         End If
 
-        Dim sql As String = CrossJoinCompanyProfile(ReportIndex.VarianceProductionbyWO, "", Nothing)
+        Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.VariantProductionbyWO, "", Nothing)
         sql = sql.Replace("@wheredate", wheretgl1).Replace("@wherewo", wheretgl2)
         Return Fill(CommandType.Text, sql, Nothing, True)
     End Function
@@ -371,7 +371,7 @@ Partial Public Class Query
             where = PutAndOrWhere(where, "cast(" & DbColumns.ProductionDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.ProductionDate & " as date)")
         End If
 
-        Dim sql As String = CrossJoinCompanyProfile(ReportIndex.ProductionDetailReport, where, Nothing)
+        Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.ProductionDetailAndResultView, where, Nothing)
 
         Return Fill(CommandType.Text, sql, Nothing, True)
     End Function
@@ -418,7 +418,7 @@ Partial Public Class Query
         ' less are dropped.
         where = PutAndOrWhere(where, "  (" & DbTable.ProductionDetailCombination & "." & DbColumns.Qty & " > 0 OR " & DbTable.ProductionDetailCombination & "." & DbColumns.Qty & " IS NULL ) ")
 
-        Dim sql As String = CrossJoinCompanyProfile(ReportIndex.ProductionDetailReport, "", Nothing)
+        Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.ProductionDetailAndResultView, "", Nothing)
         ' The assembled filter goes to JoinCombination rather than into the base query. That is
         ' why CrossJoinCompanyProfile receives an empty filter here.
         sql = JoinCombination(EnumSelectInheritType.ProductionDetailAndResultView, sql, where, True)

@@ -31,7 +31,7 @@ Partial Public Class Query
 			If Product.Count > 0 Then
 				' Doubling each single quote keeps a number inside its SQL literal. For example,
 				' Nos "A1" and "B'2" become IN ('A1','B''2').
-				Dim a As IEnumerable(Of String) = Product.Select(Function(x) Replace(x.No, "'", "''"))
+				Dim a As IEnumerable(Of String) = Product.Select(Function(x) Replace(x.ProductNo, "'", "''"))
 				where = String.Join("','", a.ToArray)
 				where = " IN ('" & where & "')"
 				' The same IN list is tested on both the detail and the result product number, so
@@ -44,7 +44,7 @@ Partial Public Class Query
 
         If Production IsNot Nothing Then
             If Production.Count > 0 Then
-                Dim a As IEnumerable(Of String) = Production.Select(Function(x) Replace(x.No, "'", "''"))
+                Dim a As IEnumerable(Of String) = Production.Select(Function(x) Replace(x.ProductionNo, "'", "''"))
                 where = String.Join("','", a.ToArray)
                 where = " IN ('" & where & "')"
                 andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbTable.Production & "." & DbColumns.ProductionNo & where)
@@ -86,7 +86,7 @@ Partial Public Class Query
         Dim d As Nullable(Of Integer)
         ' d is passed unassigned, so it holds Nothing at this call.
         joincombination = CrossJoinCompanyProfile(243, "", d)
-        joincombination = JoinCombination(Query.EnumSelectInheritType.ProductionDetailAndResultView, joincombination, andor, False)
+        joincombination = Me.JoinCombination(EnumSelectInheritType.ProductionDetailAndResultView, joincombination, andor, False)
 
 		Return Fill(CommandType.Text, joincombination, Nothing, True)
 
@@ -104,7 +104,7 @@ Partial Public Class Query
 
 		If Product IsNot Nothing Then
 			If Product.Count > 0 Then
-				Dim a As IEnumerable(Of String) = Product.Select(Function(x) Replace(x.No, "'", "''"))
+				Dim a As IEnumerable(Of String) = Product.Select(Function(x) Replace(x.ProductNo, "'", "''"))
 				where = String.Join("','", a.ToArray)
 				where = " IN ('" & where & "')"
 				andor = PutAndOrWhere(FirstQuery:=andor, Query:="(" & DbTable.ProductionDetail & "." & DbColumns.ProductNo & where & " OR " & DbTable.ProductionResult & "." & DbColumns.ProductNo & where & ")")
@@ -115,7 +115,7 @@ Partial Public Class Query
 
         If Production IsNot Nothing Then
             If Production.Count > 0 Then
-                Dim a As IEnumerable(Of String) = Production.Select(Function(x) Replace(x.No, "'", "''"))
+                Dim a As IEnumerable(Of String) = Production.Select(Function(x) Replace(x.ProductionNo, "'", "''"))
                 where = String.Join("','", a.ToArray)
                 where = " IN ('" & where & "')"
                 andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbTable.Production & "." & DbColumns.ProductionNo & where)
@@ -158,7 +158,7 @@ Partial Public Class Query
         ' An empty list returns an empty table without touching the database. A list that is
         ' Nothing throws here, because Count is read on it.
         If ConversionCost.Count > 0 Then
-			Dim a As IEnumerable(Of String) = ConversionCost.Select(Function(x) Replace(x.No, "'", "''"))
+			Dim a As IEnumerable(Of String) = ConversionCost.Select(Function(x) Replace(x.ConvertionCostNo, "'", "''"))
 			where = String.Join("','", a.ToArray)
 			where = " IN ('" & where & "')"
 		Else
@@ -178,7 +178,7 @@ Partial Public Class Query
         Dim SQLCOMMAND As String
 
         If Customer.Count > 0 Then
-            Dim a As IEnumerable(Of String) = Customer.Select(Function(x) Replace(x.No, "'", "''"))
+            Dim a As IEnumerable(Of String) = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
             where = String.Join("','", a.ToArray)
             where = " IN ('" & where & "')"
         Else
@@ -196,7 +196,7 @@ Partial Public Class Query
         Dim SQLCOMMAND As String
 
         If Customer.Count > 0 Then
-            Dim a As IEnumerable(Of String) = Customer.Select(Function(x) Replace(x.No, "'", "''"))
+            Dim a As IEnumerable(Of String) = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
             where = String.Join("','", a.ToArray)
             where = " IN ('" & where & "')"
         Else
@@ -213,7 +213,7 @@ Partial Public Class Query
         Dim SQLCOMMAND As String
         Dim temp As String
         If Shipping2.Count > 0 Then
-            Dim a As IEnumerable(Of String) = Shipping2.Select(Function(x) Replace(x.No, "'", "''"))
+            Dim a As IEnumerable(Of String) = Shipping2.Select(Function(x) Replace(x.ShippingNo, "'", "''"))
             where = String.Join("','", a.ToArray)
             where = " IN ('" & where & "')"
         Else
@@ -244,7 +244,7 @@ Partial Public Class Query
         Dim SQLCOMMAND As String
         Dim temp As String
         If Shipping.Count > 0 Then
-            Dim a As IEnumerable(Of String) = Shipping.Select(Function(x) Replace(x.No, "'", "''"))
+            Dim a As IEnumerable(Of String) = Shipping.Select(Function(x) Replace(x.ShippingNo, "'", "''"))
             where = String.Join("','", a.ToArray)
             where = " IN ('" & where & "')"
         Else
@@ -272,7 +272,7 @@ Partial Public Class Query
         Dim SQLCOMMAND As String
         Dim temp As String
         If Shippings2.Count > 0 Then
-            Dim a As IEnumerable(Of String) = Shippings2.Select(Function(x) Replace(x.No, "'", "''"))
+            Dim a As IEnumerable(Of String) = Shippings2.Select(Function(x) Replace(x.ShippingNo, "'", "''"))
             where = String.Join("','", a.ToArray)
             where = " IN ('" & where & "')"
         Else
@@ -300,7 +300,7 @@ Partial Public Class Query
         Dim SQLCOMMAND As String
         Dim temp As String
         If Shipping.Count > 0 Then
-            Dim a As IEnumerable(Of String) = Shipping.Select(Function(x) Replace(x.No, "'", "''"))
+            Dim a As IEnumerable(Of String) = Shipping.Select(Function(x) Replace(x.ShippingNo, "'", "''"))
             where = String.Join("','", a.ToArray)
             where = " IN ('" & where & "')"
         Else
@@ -329,7 +329,7 @@ Partial Public Class Query
         Dim SQLCOMMAND As String
         Dim temp As String
         If Shipment.Count > 0 Then
-            Dim a As IEnumerable(Of String) = Shipment.Select(Function(x) Replace(x.No, "'", "''"))
+            Dim a As IEnumerable(Of String) = Shipment.Select(Function(x) Replace(x.ShipmentNo, "'", "''"))
             where = String.Join("','", a.ToArray)
             where = " IN ('" & where & "')"
         Else
@@ -356,7 +356,7 @@ Partial Public Class Query
         Dim SQLCOMMAND As String
         Dim temp As String
         If Shipment.Count > 0 Then
-            Dim a As IEnumerable(Of String) = Shipment.Select(Function(x) Replace(x.No, "'", "''"))
+            Dim a As IEnumerable(Of String) = Shipment.Select(Function(x) Replace(x.ShipmentNo, "'", "''"))
             where = String.Join("','", a.ToArray)
             where = " IN ('" & where & "')"
         Else
@@ -383,7 +383,7 @@ Partial Public Class Query
         Dim SQLCOMMAND As String
         Dim temp As String
         If WorkOrder.Count > 0 Then
-            Dim a As IEnumerable(Of String) = WorkOrder.Select(Function(x) Replace(x.No, "'", "''"))
+            Dim a As IEnumerable(Of String) = WorkOrder.Select(Function(x) Replace(x.WorkOrderNo, "'", "''"))
             where = String.Join("','", a.ToArray)
             where = " IN ('" & where & "')"
         Else
@@ -416,7 +416,7 @@ Partial Public Class Query
         Dim temp As String
 
         If PR.Count > 0 Then
-			Dim a As IEnumerable(Of String) = PR.Select(Function(x) Replace(x.No, "'", "''"))
+			Dim a As IEnumerable(Of String) = PR.Select(Function(x) Replace(x.PurchaseRequisitionNo, "'", "''"))
 			where = String.Join("','", a.ToArray)
             where = " IN ('" & where & "')"
         Else
@@ -457,7 +457,7 @@ Partial Public Class Query
 
         If Supplier IsNot Nothing Then
             If Supplier.Count > 0 Then
-                Dim a As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.No, "'", "''"))
+                Dim a As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
                 where = String.Join("','", a.ToArray)
                 where = " IN ('" & where & "')"
                 andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbTable.PurchaseOrder & "." & DbColumns.SupplierNo & where)

@@ -1536,6 +1536,8 @@ Partial Public Class Query
         WaitingList = 1
         OnProgress = 2
         Closed = 3
+        ' Named by its caller; numbered after the members above.
+        Posted = 4
     End Enum
 
 #End Region
