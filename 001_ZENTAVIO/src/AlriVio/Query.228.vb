@@ -27,7 +27,7 @@ Partial Public Class Query
         SQLCommand = " Where " & DbTable.ServiceWorkOrder & "." & DbColumns.CustomerNo & " IN ('" & AllCustomer & "') "
 
         SQLCommand = SQLCommand & " Order By " & DbTable.ServiceWorkOrderConfirmation & "." & DbColumns.CreatedOn
-        SQL = CrossJoinCompanyProfile(DbView.View_251_ServiceWorkOrderConfirmation, SQLCommand)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.ServiceWorkOrderConfirmationInherit, SQLCommand)
 
 
         Return Fill(CommandType.Text, SQL)
@@ -45,7 +45,7 @@ Partial Public Class Query
         SQLCommand = " Where " & DbTable.TechnicianFieldReport & "." & DbColumns.CustomerNo & " IN ('" & AllCustomer & "') "
 
         SQLCommand = SQLCommand & " Order By " & DbColumns.FieldReportDate
-        SQL = CrossJoinCompanyProfile(DbView.View_200_TechnicianFieldReport, SQLCommand)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.TechnicianFieldReportInherit, SQLCommand)
 
 
         Return Fill(CommandType.Text, SQL)
@@ -62,7 +62,7 @@ Partial Public Class Query
         SQLCommand = " Where " & DbTable.ServiceWorkOrder & "." & DbColumns.TicketNo & " IN ('" & AllTicket & "') "
 
         SQLCommand = SQLCommand & " Order By " & DbTable.ServiceWorkOrderConfirmation & "." & DbColumns.CreatedOn
-        SQL = CrossJoinCompanyProfile(DbView.View_251_ServiceWorkOrderConfirmation, SQLCommand)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.ServiceWorkOrderConfirmationInherit, SQLCommand)
 
 
         Return Fill(CommandType.Text, SQL)
@@ -79,7 +79,7 @@ Partial Public Class Query
         SQLCommand = " Where " & DbTable.TechnicianFieldReport & "." & DbColumns.TicketNo & " IN ('" & AllTicket & "') "
 
         SQLCommand = SQLCommand & " Order By " & DbColumns.FieldReportDate
-        SQL = CrossJoinCompanyProfile(DbView.View_200_TechnicianFieldReport, SQLCommand)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.TechnicianFieldReportInherit, SQLCommand)
 
 
         Return Fill(CommandType.Text, SQL)
@@ -139,7 +139,7 @@ Partial Public Class Query
         End If
 
         SQLCommand = SQLCommand & " Order By " & DbColumns.ProductNo
-        SQL = CrossJoinCompanyProfile(DbView.View_52_POSDetailNota, SQLCommand)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailInherit, SQLCommand)
 
 
         Return Fill(CommandType.Text, SQL)
@@ -166,7 +166,7 @@ Partial Public Class Query
         End If
 
 
-        SQL = CrossJoinCompanyProfile(DbView.View_247_QueueCurrent, SQLCommand)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.QueueCurrentInherit, SQLCommand)
 
         Dim datas As DataTable
         datas = Fill(CommandType.Text, SQL)
@@ -189,14 +189,14 @@ Partial Public Class Query
             param.Add(OrderDate(1).ToString(MySettings.InternationalDateFormat))
         End If
 
-        Dim Obj As List(Of SalesOrderInherit) = SelectInherit(Of SalesOrderInherit)(DbView.View_19_SalesOrder, SQLCommand, param.ToArray)
+        Dim Obj As List(Of SalesOrderInherit) = SelectInherit(Of SalesOrderInherit)(EnumSelectInheritType.SalesOrderInherit, SQLCommand, param.ToArray)
 
         Return Obj
     End Function
     Public Function GetSalesOrderByNo(SalesOrderNo As String, Optional SalesmanNo As String = "") As SalesOrderInherit
         Dim SQLCommand As String = String.Format("WHERE ({{0}}='' OR {0}.{1}={{0}}) AND {0}.{2}={{1}}", DbTable.Sales, DbColumns.SalesmanNo, DbColumns.SalesNo)
         Dim param() As String = {SalesmanNo, SalesOrderNo}
-        Dim Obj As List(Of SalesOrderInherit) = SelectInherit(Of SalesOrderInherit)(DbView.View_8_Sales, SQLCommand, param)
+        Dim Obj As List(Of SalesOrderInherit) = SelectInherit(Of SalesOrderInherit)(EnumSelectInheritType.SalesInherit, SQLCommand, param)
         If Not Obj Is Nothing Then
             Return Obj.FirstOrDefault
         Else
@@ -206,7 +206,7 @@ Partial Public Class Query
     Public Function GetSalesOrderByID(SalesOrderID As String, Optional SalesmanNo As String = "") As SalesOrderInherit
         Dim SQLCommand As String = String.Format("WHERE ({{0}}='' OR {0}.{1}={{0}}) AND {0}.{2}={{1}}", DbTable.Sales, DbColumns.SalesmanNo, DbColumns.SalesID)
         Dim param() As String = {SalesmanNo, SalesOrderID}
-        Dim Obj As List(Of SalesOrderInherit) = SelectInherit(Of SalesOrderInherit)(DbView.View_8_Sales, SQLCommand, param)
+        Dim Obj As List(Of SalesOrderInherit) = SelectInherit(Of SalesOrderInherit)(EnumSelectInheritType.SalesInherit, SQLCommand, param)
         If Not Obj Is Nothing Then
             Return Obj.FirstOrDefault
         Else
