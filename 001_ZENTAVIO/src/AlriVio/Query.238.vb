@@ -139,7 +139,7 @@ NewDetNo:
                     End If
                     Dim Prod As Product = Nothing
                     Dim Prods = From P In Products
-                                Where P.ProductID = .ProductID
+                                Where P.ProductNo = .ProductNo
                                 Select P
                     If Prods IsNot Nothing AndAlso Prods.Count > 0 Then
                         Prod = Prods(0)
@@ -181,7 +181,7 @@ NewDetNo:
                 With NewMaterialResultDetail(k)
                     Dim Prod As Product = Nothing
                     Dim Prods = From P In Products
-                                Where P.ProductID = .ProductID
+                                Where P.ProductNo = .ProductNo
                                 Select P
                     If Prods.Count > 0 Then
                         Prod = Prods.ToList(0)
@@ -224,21 +224,14 @@ NewDetNo:
                         End If
                     End If
 
-                    ' Serial numbers are recorded only for ProductTypeNo 1. They must match the
-                    ' detail on all eight combination IDs.
+                    ' Serial numbers are recorded only for ProductTypeNo 1. They are matched to the
+                    ' detail by its MaterialResultDetailNo.
                     If Prod.ProductTypeNo = 1 Then
                         If MRSN IsNot Nothing Then
                             Dim SNSeq As Integer = 1
                             Dim nSNHistNo As Long = GenerateSNHistoryNo()
                             Dim lProductsSerialNumberInherit As List(Of ProductSerialNumberInherit) = (From C In MRSN
-                                                                     Where C.CombinationID1 = .CombinationID1 AndAlso
-                                         C.CombinationID2 = .CombinationID2 AndAlso
-                                         C.CombinationID3 = .CombinationID3 AndAlso
-                                         C.CombinationID4 = .CombinationID4 AndAlso
-                                         C.CombinationID5 = .CombinationID5 AndAlso
-                                         C.CombinationID6 = .CombinationID6 AndAlso
-                                         C.CombinationID7 = .CombinationID7 AndAlso
-                                         C.CombinationID8 = .CombinationID8
+                                                                     Where C.DetailNo = .MaterialResultDetailNo
                              Select C).ToList
                             For i = 0 To lProductsSerialNumberInherit.Count - 1
                                 Dim SerialNumber = lProductsSerialNumberInherit(i)
@@ -287,18 +280,11 @@ NewDetNo:
                             Next
                         End If
                     End If
-                    ' Combinations are matched on the same eight IDs. The caller's objects are
+                    ' Combinations are matched by the same detail number. The caller's objects are
                     ' changed in place and queued for insert.
                     If Not Combinations Is Nothing Then
                         Dim Combination = (From C In Combinations
-                                           Where C.CombinationID1 = .CombinationID1 AndAlso
-                                         C.CombinationID2 = .CombinationID2 AndAlso
-                                         C.CombinationID3 = .CombinationID3 AndAlso
-                                         C.CombinationID4 = .CombinationID4 AndAlso
-                                         C.CombinationID5 = .CombinationID5 AndAlso
-                                         C.CombinationID6 = .CombinationID6 AndAlso
-                                         C.CombinationID7 = .CombinationID7 AndAlso
-                                         C.CombinationID8 = .CombinationID8
+                                           Where C.MaterialResultDetailNo = .MaterialResultDetailNo
                                          Select C).ToList
                         For i = 0 To Combination.Count - 1
                             Dim MatResCombination = Combination(i)
@@ -318,7 +304,7 @@ NewDetNo:
                         If WorkOrderDetail IsNot Nothing Then
                             Prod = Nothing
                             Prods = From P In Products
-                                    Where P.ProductID = WorkOrderDetail.ProductID
+                                    Where P.ProductNo = WorkOrderDetail.ProductNo
                                     Select P
                             If Prods.Count > 0 Then
                                 Prod = Prods.ToList(0)
