@@ -374,5 +374,140 @@ Partial Public Class Query
 
 #End Region
 
+
+#Region "Keys and output parameters of the list deletes above"
+
+    ' Each delete above sends its records' keys, then reads its three output parameters back by name.
+    Private Shared Function SalesReturnNo(ByVal Item As SalesReturn) As String
+        Return Item.SalesReturnNo
+    End Function
+
+    Private Shared Function SalesReturnDetailKey(ByVal Item As SalesReturnDetail) As String
+        Return Item.SalesReturnDetailNo
+    End Function
+
+    Private Shared Function CustomerPaymentNo(ByVal Item As CustomerPayment) As String
+        Return Item.CustomerPaymentNo
+    End Function
+
+    Private Shared Function UserKey(ByVal Item As User) As String
+        Return Item.UserName
+    End Function
+
+    Private Shared Function TicketDepartmentId(ByVal Item As TicketDepartment) As Integer
+        Return Item.TicketDepartmentNo
+    End Function
+
+    Private Shared Function ServiceNo(ByVal Item As Service) As String
+        Return Item.ServiceNo
+    End Function
+
+    Private Function IsSalesReturnErrorParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = _ErrorParamText
+    End Function
+    Private Shared Function SalesReturnErrorParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsSalesReturnXMLParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = XMLParameter
+    End Function
+    Private Shared Function SalesReturnXMLParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsSalesReturnSuccessParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = ParamSuccessCount
+    End Function
+    Private Shared Function SalesReturnSuccessParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsCustomerPaymentErrorParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = _ErrorParamText
+    End Function
+    Private Shared Function CustomerPaymentErrorParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsCustomerPaymentXMLParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = XMLParameter
+    End Function
+    Private Shared Function CustomerPaymentXMLParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsCustomerPaymentSuccessParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = ParamSuccessCount
+    End Function
+    Private Shared Function CustomerPaymentSuccessParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsUserErrorParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = _ErrorParamText
+    End Function
+    Private Shared Function UserErrorParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsUserXMLParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = XMLParameter
+    End Function
+    Private Shared Function UserXMLParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsUserSuccessParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = ParamSuccessCount
+    End Function
+    Private Shared Function UserSuccessParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsTicketDepartmentErrorParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = _ErrorParamText
+    End Function
+    Private Shared Function TicketDepartmentErrorParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsTicketDepartmentXMLParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = XMLParameter
+    End Function
+    Private Shared Function TicketDepartmentXMLParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsTicketDepartmentSuccessParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = ParamSuccessCount
+    End Function
+    Private Shared Function TicketDepartmentSuccessParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsServiceErrorParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = _ErrorParamText
+    End Function
+    Private Shared Function ServiceErrorParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsServiceXMLParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = XMLParameter
+    End Function
+    Private Shared Function ServiceXMLParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+    Private Function IsServiceSuccessParam(ByVal Param As DbParameter) As Boolean
+        Return Param.ParameterName = ParamSuccessCount
+    End Function
+    Private Shared Function ServiceSuccessParam(ByVal Param As DbParameter) As DbParameter
+        Return Param
+    End Function
+
+#End Region
+
 End Class
 End Namespace
