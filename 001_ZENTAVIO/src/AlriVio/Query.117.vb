@@ -161,7 +161,7 @@ Partial Public Class Query
 
                 If Not ProductSN Is Nothing Then
                     Dim HeaderNo As Integer = 1
-                    Dim ListSN As List(Of ProductSerialNumberInherit) = (From SN In ProductSN Where SN.ShippingDetailNo = ShippingD.ShippingDetailNo Select SN).ToList
+                    Dim ListSN As List(Of ProductSerialNumberInherit) = (From SN In ProductSN Where SN.DetailNo = ShippingD.ShippingDetailNo Select SN).ToList
                     For j As Integer = 0 To ListSN.Count - 1
                         Dim SN2 = ListSN(j)
                         SN2.Qty = RoundDecimal(SN2.Qty, 4)

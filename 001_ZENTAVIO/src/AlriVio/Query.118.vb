@@ -137,7 +137,7 @@ Partial Public Class Query
                     If RD.UnitName.ToUpper = Product.Unit.ToUpper Then
                         RD.ConvertionValue = 1
                     Else
-                        Dim Temp = From Data In ProductUnitList Where Data.Unit = RD.UnitName Select Data
+                        Dim Temp = From Data In ProductUnitList Where Data.UnitName = RD.UnitName Select Data
                         If Temp.Count > 0 Then
                             RD.ConvertionValue = Temp.ToList(0).ConvertionValue
                         Else
@@ -166,7 +166,7 @@ Partial Public Class Query
                     Dim no As Integer = 1
                     ' Serial rows are matched to this line by ReceivingDetailNo. With ProductSN
                     ' Nothing, no serial stock is touched.
-                    Dim ListOfSN As List(Of ProductSerialNumberInherit) = (From Data In ProductSN Where Data.ReceivingDetailNo = RD.ReceivingDetailNo Select Data).ToList
+                    Dim ListOfSN As List(Of ProductSerialNumberInherit) = (From Data In ProductSN Where Data.DetailNo = RD.ReceivingDetailNo Select Data).ToList
                     For Each SN In ListOfSN
                         SN.Qty = RoundDecimal(SN.Qty)
                         Dim NewReceivingSN As New ReceivingSN

@@ -77,7 +77,7 @@ Partial Public Class Query
                             Sales.TotalPaid -= PaymentDetail.AmountPaid
                             ' Finds the newest other payment on this instalment to restore
                             ' LastPaymentDate. If there is none, the date is cleared.
-                            ReturnDT = SelectInherit(EnumObjectType.CustomerPayment, " WHERE " & DbColumns.SalesInstallmentNo & "='" & Replace(SalesInstallment.SalesInstallmentNo, "'", "''") & "' AND " & DbTable.CustomerPayment & "." & DbColumns.CustomerPaymentNo & "<>'" & Replace(NewPayment.CustomerPaymentNo, "'", "''") & "' Order By " & DbColumns.CustomerPaymentDate & " DESC", False)
+                            ReturnDT = SelectInherit(EnumSelectInheritType.CustomerPaymentInherit, " WHERE " & DbColumns.SalesInstallmentNo & "='" & Replace(SalesInstallment.SalesInstallmentNo, "'", "''") & "' AND " & DbTable.CustomerPayment & "." & DbColumns.CustomerPaymentNo & "<>'" & Replace(NewPayment.CustomerPaymentNo, "'", "''") & "' Order By " & DbColumns.CustomerPaymentDate & " DESC", False)
                             If ReturnDT.Rows.Count > 0 Then
                                 SalesInstallment.LastPaymentDate = ReturnDT.Rows(0)(DbColumns.CustomerPaymentDate)
                             Else

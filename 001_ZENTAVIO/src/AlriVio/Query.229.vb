@@ -61,7 +61,7 @@ Partial Public Class Query
                         WarehouseTransferDetail(i).ConvertionValue = 1
                     Else
                         Dim ProductUnit = (From c In ProductUnitTemp Where c.ProductNo = WarehouseTransferDetail(i).ProductNo _
-                                                                                     AndAlso c.Unit = WarehouseTransferDetail(i).UnitName)
+                                                                                     AndAlso c.UnitName = WarehouseTransferDetail(i).UnitName)
                         If ProductUnit.Count > 0 Then
                             WarehouseTransferDetail(i).ConvertionValue = ProductUnit.ToList(0).ConvertionValue
                         Else
@@ -75,7 +75,7 @@ Partial Public Class Query
                     Dim detailno = 1
                     ' Serial entries are tied to a detail line by WarehouseTransferDetailNo.
                     ' Entries matching no line are not saved.
-                    Dim ProductSNList = (From c In ProductSN Where c.WarehouseTransferDetailNo = WarehouseTransferDetail(i).WarehouseTransferDetailNo).ToList
+                    Dim ProductSNList = (From c In ProductSN Where c.DetailNo = WarehouseTransferDetail(i).WarehouseTransferDetailNo).ToList
                     For j = 0 To ProductSNList.Count - 1
                         Dim m = ProductSNList(j)
                         m.Qty = RoundDecimal(m.Qty, 4)
@@ -240,7 +240,7 @@ Partial Public Class Query
                         det.ConvertionValue = 1
                     Else
                         Dim ProductUnit = (From d In ProductUnitTemp Where d.ProductNo = det.ProductNo _
-                                                                                     AndAlso d.Unit = det.UnitName)
+                                                                                     AndAlso d.UnitName = det.UnitName)
                         If ProductUnit.Count > 0 Then
                             det.ConvertionValue = ProductUnit.ToList(0).ConvertionValue
                         Else
@@ -278,7 +278,7 @@ Partial Public Class Query
                 '*** NEW SERIAL NUMBER
                 If AdjustmentSN IsNot Nothing Then
                     j = 1
-                    Dim AdjSN = (From c In AdjustmentSN Where c.AdjustmentDetailNo = det.AdjustmentDetailNo).ToList
+                    Dim AdjSN = (From c In AdjustmentSN Where c.DetailNo = det.AdjustmentDetailNo).ToList
                     For y2 = 0 To AdjSN.Count - 1
                         Dim m2 = AdjSN(y2)
                         m2.Qty = RoundDecimal(m2.Qty, 4)

@@ -61,7 +61,7 @@ Partial Public Class Query
                     Return False
                 End If
             End If
-            Dim _DB As New BisDataContext(SQLConn)
+            Dim _DB As New BisDataContext(_SQLCon)
             ' The voucher list is read in its own scope with _OtherIsoLevel. Tracking is off
             ' because the vouchers are only read.
             Using TransScope As New TransactionScope(_ScopeOption, New System.Transactions.TransactionOptions With {.IsolationLevel = _OtherIsoLevel})
@@ -112,7 +112,7 @@ Partial Public Class Query
 
             Dim _EditDet As String = ""
             If UpdatedDet IsNot Nothing AndAlso UpdatedDet.Count > 0 Then
-                Dim QDet = From MD In UpdatedDet Select MD.ProductCode
+                Dim QDet = From MD In UpdatedDet Select MD.ProductNo
 
                 ' Product codes are joined with commas, for example "A01,B02". The value stays an
                 ' empty string when no details are passed.
@@ -210,7 +210,7 @@ Partial Public Class Query
 
             Dim _EditDet As String = ""
             If UpdatedDet IsNot Nothing AndAlso UpdatedDet.Count > 0 Then
-                Dim QDet = From MD In UpdatedDet Select MD.ProductCode
+                Dim QDet = From MD In UpdatedDet Select MD.ProductNo
 
                 If QDet IsNot Nothing AndAlso QDet.Count > 0 Then _EditDet = String.Join(",", QDet.ToArray)
             End If

@@ -200,7 +200,7 @@ Partial Public Class Query
                         ShipD.ConvertionValue = 1
                     Else
                         Dim productunitD As IEnumerable(Of ProductUnit) = From Data As ProductUnit In ProductUnits
-                                                                          Where Data.Unit = ShipD.UnitName
+                                                                          Where Data.UnitName = ShipD.UnitName
                         If productunitD.Count > 0 Then
                             ShipD.ConvertionValue = productunitD.ToList(0).ConvertionValue
                         Else

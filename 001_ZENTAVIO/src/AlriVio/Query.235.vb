@@ -169,7 +169,7 @@ Partial Public Class Query
                     ' Serial entries belong to a detail only through ReceiptDetailNo. They must
                     ' carry the same number the detail ends up with.
                     Dim PINs As List(Of ProductSerialNumberInherit) = (From a In RISN
-                                                                       Where a.ReceiptDetailNo = RIDetail.ReceiptDetailNo
+                                                                       Where a.DetailNo = RIDetail.ReceiptDetailNo
                                                                        Select a).ToList
                     For k = 0 To PINs.Count - 1
                         Dim PIN As ProductSerialNumberInherit = PINs(k)
@@ -395,7 +395,7 @@ Partial Public Class Query
                     ' Serial entries are matched by purchase detail number. They only reference
                     ' existing serial numbers; no new serial records are created here.
                     Dim ListSNs As List(Of ProductSerialNumberInherit) = (From b In ProductSN
-                                            Where b.PurchaseDetailNo = RIDetail.PurchaseDetailNo
+                                            Where b.DetailNo = RIDetail.PurchaseDetailNo
                                             Select b).ToList
                     For j = 0 To ListSNs.Count - 1
                         Dim ProductSerialNo As ProductSerialNumberInherit = ListSNs(j)

@@ -226,8 +226,8 @@ Partial Public Class Query
             Dim FIFOList = New List(Of COGSFIFO)
 
             ' All products and units are loaded without a filter and looked up in memory.
-            Dim AllProducts = Me.SelectTable(Of Product)(Nothing)
-            Dim ProductUnits = Me.SelectTable(Of ProductUnit)(Nothing)
+            Dim AllProducts = Me.SelectTable(Of Product)()
+            Dim ProductUnits = Me.SelectTable(Of ProductUnit)()
             Dim lsnList As New List(Of MaterialReleaseSN)
             Dim mrdcList As New List(Of MaterialReleaseDetailCombination)
 
@@ -305,7 +305,7 @@ Partial Public Class Query
                     ' from 0001. They still skip numbers already in use.
                     mrCount = 1
                     Dim CSCounResultter As Long = Me.GenerateSNHistoryNo()
-                    Dim InheritList = (From i In MRSN Where i.SourceDetailNo = rd.MaterialReleaseDetailNo Select i).ToList()
+                    Dim InheritList = (From i In MRSN Where i.DetailNo = rd.MaterialReleaseDetailNo Select i).ToList()
                     For i As Integer = 0 To InheritList.Count - 1
                         Dim inherit As ProductSerialNumberInherit = InheritList(i)
 

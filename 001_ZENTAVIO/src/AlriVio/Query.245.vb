@@ -129,7 +129,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim lokerstatusstr As String = ""
             ' Each id is turned into text and joined with commas, so ids 4 and 7 become "4,7".
-            Dim lokerstatuses = From t In EditedCategory Select t.id
+            Dim lokerstatuses = From t In EditedCategory Select t.LokerStatusNo
             lokerstatusstr = String.Join(",", lokerstatuses.ToArray)
             Dim Params As New List(Of System.Data.Common.DbParameter)
             Dim Param As SqlParameter
@@ -301,7 +301,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim roomstatusstr As String = ""
             ' Ids 2 and 5 go out as "2,5".
-            Dim roomstatuses = From t In EditedCategory Select t.id
+            Dim roomstatuses = From t In EditedCategory Select t.RoomStatusNo
             roomstatusstr = String.Join(",", roomstatuses.ToArray)
             Dim Params As New List(Of System.Data.Common.DbParameter)
             Dim Param As SqlParameter
@@ -386,7 +386,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim therapistno As String = ""
             ' Ids 8 and 9 go out as "8,9". An empty list sends an empty string.
-            Dim therapistnos = From t In EditedTherapist Select t.TherapystId
+            Dim therapistnos = From t In EditedTherapist Select t.TherapystNo
             therapistno = String.Join(",", therapistnos.ToArray)
             Dim Params As New List(Of System.Data.Common.DbParameter)
             Dim Param As SqlParameter

@@ -23,7 +23,7 @@ Partial Public Class Query
             'array
             Dim ListNo As String = ""
             Dim ListNoArray = From row In EditedItemTransferIn
-                              Select row.TransferInNo
+                              Select row.ItemTransferInNo
             ListNo = String.Join(",", ListNoArray.ToArray)
 
             Dim ListSqlParam As New List(Of DbParameter)
@@ -98,7 +98,7 @@ Partial Public Class Query
             'array
             Dim ListNo As String = ""
             Dim ListNoArray = From row In EditedPrinter
-                              Select row.PrinterID
+                              Select row.PrinterNo
             ListNo = String.Join(",", ListNoArray.ToArray)
 
             Dim ListSqlParam As New List(Of DbParameter)
@@ -249,7 +249,7 @@ Partial Public Class Query
             'array
             Dim ListNo As String = ""
             Dim ListNoArray = From row In EditedRequestInfo
-                              Select row.RequestInfoID
+                              Select row.POSRequestInfoNo
             ListNo = String.Join(",", ListNoArray.ToArray)
 
             Dim ListSqlParam As New List(Of DbParameter)
@@ -318,7 +318,7 @@ Partial Public Class Query
             'array
             Dim ListNo As String = ""
             Dim ListNoArray = From row In EditedPurchasePriceSchedule
-                              Select row.PurchaseScheduleID
+                              Select row.No
             ListNo = String.Join(",", ListNoArray.ToArray)
 
             Dim ListSqlParam As New List(Of DbParameter)

@@ -30,7 +30,7 @@ Partial Public Class Query
             Dim QueryParams As New List(Of DbParameter)
             Dim Prm As SqlParameter
 
-            Dim EditedContactID = From l In EditedContact Select l.ContactID
+            Dim EditedContactID = From l In EditedContact Select l.ContactNo
             ' The IDs travel as one comma-joined string, so IDs 3, 7 and 12 become "3,7,12". An
             ' empty list sends an empty string.
             ListNo = String.Join(",", EditedContactID.ToArray)
@@ -221,7 +221,7 @@ Partial Public Class Query
             Dim QueryParams As New List(Of DbParameter)
             Dim Prm As SqlParameter
 
-            Dim EditedNewsID = From l In EditedNew Select l.NewsID
+            Dim EditedNewsID = From l In EditedNew Select l.NewsNo
             ListNo = String.Join(",", EditedNewsID.ToArray)
 
 
@@ -307,7 +307,7 @@ Partial Public Class Query
             Dim QueryParams As New List(Of DbParameter)
             Dim Prm As SqlParameter
 
-            Dim EditedObjectID = From l In EditedObject Select l.NoBuktiInternal
+            Dim EditedObjectID = From l In EditedObject Select l.SPTNo
             ' Values are joined as they stand, so a value that itself holds a comma would split
             ' into two items in ListNo.
             ListNo = String.Join(",", EditedObjectID.ToArray)
@@ -395,7 +395,7 @@ Partial Public Class Query
             Dim QueryParams As New List(Of DbParameter)
             Dim Prm As SqlParameter
 
-            Dim EditedObjectID = From l In EditedObject Select l.InvoiceNo
+            Dim EditedObjectID = From l In EditedObject Select l.SPTNo
             ' Values are joined as they stand, so a value that itself holds a comma would split
             ' into two items in ListNo.
             ListNo = String.Join(",", EditedObjectID.ToArray)

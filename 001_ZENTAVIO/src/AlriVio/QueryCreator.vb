@@ -35,7 +35,7 @@ Partial Public Class Query
             Me.BeginTransaction()
             Dim ObjectNo As String = ""
             '================================================
-            Dim ListNo = (From det In EditedCategory Select det.Category_num).ToArray
+            Dim ListNo = (From det In EditedCategory Select det.CategoryNo).ToArray
             ' The keys are sent as one comma separated string, for example 3, 7 and 12 become
             ' "3,7,12". An empty list sends "", and duplicate keys are sent as they are.
             ObjectNo = String.Join(",", ListNo)
@@ -135,7 +135,7 @@ Partial Public Class Query
             Me.BeginTransaction()
             Dim ObjectNo As String = ""
             '================================================
-            Dim ListNo = (From det In EditedObject Select det.AttribNum).ToArray
+            Dim ListNo = (From det In EditedObject Select det.AttributeNo).ToArray
             ' AttribNum values are joined with commas; an empty list sends "".
             ObjectNo = String.Join(",", ListNo)
             '=================================================
@@ -217,7 +217,7 @@ Partial Public Class Query
             Me.BeginTransaction()
             Dim ObjectNo As String = ""
             '================================================
-            Dim ListNo = (From det In EditedShipment Select det.ID).ToArray
+            Dim ListNo = (From det In EditedShipment Select det.ShipmentNo).ToArray
             ' Shipment ID values are joined with commas; an empty list sends "".
             ObjectNo = String.Join(",", ListNo)
             '=================================================
@@ -299,7 +299,7 @@ Partial Public Class Query
             Me.BeginTransaction()
             Dim ObjectNo As String = ""
             '================================================
-            Dim ListNo = (From det In EditedCustomerType Select det.CustType_num).ToArray
+            Dim ListNo = (From det In EditedCustomerType Select det.CustomerTypeNo).ToArray
             ' CustType_num values are joined with commas; an empty list sends "".
             ObjectNo = String.Join(",", ListNo)
             '=================================================
@@ -381,7 +381,7 @@ Partial Public Class Query
             Me.BeginTransaction()
             Dim ObjectNo As String = ""
             '================================================
-            Dim ListNo = (From det In EditedSupplierType Select det.SupplierType_Num).ToArray
+            Dim ListNo = (From det In EditedSupplierType Select det.SupplierTypeNo).ToArray
             ' SupplierType_Num values are joined with commas; an empty list sends "".
             ObjectNo = String.Join(",", ListNo)
             '=================================================

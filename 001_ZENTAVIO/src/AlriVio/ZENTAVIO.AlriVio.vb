@@ -20,7 +20,7 @@ Partial Public Class Query
             ' The transaction is opened inside Try so that any failure below reaches RollBack.
             BeginTransaction()
             Dim tListNo As String = ""
-            Dim t = From tLbl As TechnicianType In EditedTechnician Select tLbl.TechnicianTypeID
+            Dim t = From tLbl As TechnicianType In EditedTechnician Select tLbl.TechnicianTypeNo
             ' IDs are sent as one comma-separated string, so IDs 3, 7 and 12 become "3,7,12". An
             ' empty list sends "", and duplicate IDs are passed through unchanged.
             tListNo = String.Join(",", t.ToArray)
@@ -135,7 +135,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim tListNo As String = ""
-            Dim t = From tLbl As Term In EditedTerm Select tLbl.TermID
+            Dim t = From tLbl As Term In EditedTerm Select tLbl.TermNo
             ' TermIDs are joined as "1,2,5". An empty list sends "".
             tListNo = String.Join(",", t.ToArray)
 
@@ -236,7 +236,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim tListNo As String = ""
-            Dim t = From tLbl As Tax In EditedTax Select tLbl.TaxID
+            Dim t = From tLbl As Tax In EditedTax Select tLbl.TaxNo
             ' TaxIDs are joined with commas. An empty list sends "".
             tListNo = String.Join(",", t.ToArray)
 
@@ -336,7 +336,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim tListNo As String = ""
-            Dim t = From tLbl As Currency In EditedCurrency Select tLbl.CurrencyID
+            Dim t = From tLbl As Currency In EditedCurrency Select tLbl.CurrencyNo
             ' CurrencyIDs are joined with commas. An empty list sends "".
             tListNo = String.Join(",", t.ToArray)
 
@@ -435,7 +435,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim tListNo As String = ""
-            Dim t = From tLbl As SalesTeam In EditedSalesTeam Select tLbl.SalesTeamID
+            Dim t = From tLbl As SalesTeam In EditedSalesTeam Select tLbl.SalesTeamNo
             ' SalesTeamIDs are joined with commas. An empty list sends "".
             tListNo = String.Join(",", t.ToArray)
 
