@@ -240,7 +240,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "1200"
             Acc.AccountName = "Persediaan Barang Dagang"
-            Acc.AccountTypeNo = EnumAccountType.Inventory
+            Acc.AccountTypeNo = EnumAccountType.Persediaan
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -251,7 +251,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "1201"
             Acc.AccountName = "Barang DiKirim"
-            Acc.AccountTypeNo = EnumAccountType.Inventory
+            Acc.AccountTypeNo = EnumAccountType.Persediaan
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -263,7 +263,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "1600"
             Acc.AccountName = "PPN Masukan"
-            Acc.AccountTypeNo = EnumAccountType.OtherCurrentAsset
+            Acc.AccountTypeNo = EnumAccountType.AktivaLancarLainnya
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -299,7 +299,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "2100"
             Acc.AccountName = "PPN Keluaran"
-            Acc.AccountTypeNo = EnumAccountType.OtherCurrentLiability
+            Acc.AccountTypeNo = EnumAccountType.HutangLancarLainnya
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -395,7 +395,7 @@ Partial Public Class Query
             Acc.AccountNo = code
             Acc.AccountID = "5000"
             Acc.AccountName = "COGS"
-            Acc.AccountTypeNo = EnumAccountType.Cost
+            Acc.AccountTypeNo = EnumAccountType.HPP
             Acc.ParentAccountNo = Nothing
             AddInsertTransactionObject(Acc)
             ParentAccount = Acc
@@ -534,7 +534,7 @@ Partial Public Class Query
             Dim Settings As List(Of Setting) = SelectTable(Of Setting)(Nothing)
             Dim SubjectText As String = ""
             Dim querySettings = From n In Settings
-                                Where n.SettingKey = EnumSetting.PASSWORD_EMAIL_TEXT
+                                Where n.SettingNo = EnumSettings.ForgetPasswordSubject
 
             ' A missing or blank subject setting leaves the subject empty. The message setting
             ' below is handled the same way.
@@ -548,7 +548,7 @@ Partial Public Class Query
 
             Dim name As String = ""
             querySettings = From n In Settings
-                            Where n.SettingKey = EnumSetting.PASSWORD_EMAIL_MESSAGE
+                            Where n.SettingNo = EnumSettings.ForgetPasswordEmail
             If querySettings IsNot Nothing AndAlso querySettings.Count > 0 Then
                 Dim [Set] As Setting = querySettings(0)
                 If [Set].SettingValue IsNot Nothing AndAlso [Set].SettingValue.Trim <> "" Then
@@ -624,6 +624,15 @@ Partial Public Class Query
     End Function
 
 #End Region
+
+    ''' <summary>
+    ''' The query kinds that CrossJoinCompanyProfile wraps whole as a derived table; the tax
+    ''' reports give them as the numbers of their query templates.
+    ''' </summary>
+    Public Enum EnumSearchType
+        RawData = EnumSelectInheritType.PajakKeluaranView
+        GroupData = EnumSelectInheritType.PajakMasukanView
+    End Enum
 
 End Class
 End Namespace
