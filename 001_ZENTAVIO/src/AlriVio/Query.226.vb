@@ -82,7 +82,7 @@ Partial Public Class Query
         End If
         mSQLOrder = PutAndOrWhere(mSQLOrder, "( " & DbTable.MaterialReleaseDetailCombination & "." & DbColumns.Qty & " > 0 OR " & DbTable.MaterialReleaseDetailCombination & "." & DbColumns.Qty & " IS NULL )")
         mSQLOrder = mSQLOrder & " ORDER BY " & DbTable.MaterialRelease & "." & DbColumns.MaterialReleaseNo
-        mSQLStr = CrossJoinCompanyProfile(Enums.EnumIDSQL.MaterialReleaseReport, , )
+        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialReleaseInherit, , )
         mSQLStr = JoinCombination(EnumSelectInheritType.MaterialReleaseInherit, mSQLStr, mSQLOrder, True)
         Return Me.Fill(CommandType.Text, mSQLStr)
     End Function
@@ -103,7 +103,7 @@ Partial Public Class Query
             mSQLOrder = mSQLOrder & " AND " & DbColumns.ProductionDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>=" & DbColumns.ProductionDate
         End If
         mSQLOrder = mSQLOrder & " ORDER BY " & DbColumns.ProductionNo
-        mSQLStr = CrossJoinCompanyProfile(Enums.EnumIDSQL.HargaPokokbyProductionReport, mSQLOrder, )
+        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.HargaPokokbyProduction, mSQLOrder, )
         Return Me.Fill(CommandType.Text, mSQLStr)
     End Function
     Public Function CreateHargaPokokbyWODetailReport(FromDate As Date?, ToDate As Date?, WorkOrder As List(Of WorkOrder)) As DataTable
@@ -123,7 +123,7 @@ Partial Public Class Query
             mSQLOrder = mSQLOrder & " AND " & DbColumns.StartDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>=" & DbColumns.StartDate
         End If
         mSQLOrder = mSQLOrder & " ORDER BY " & DbColumns.WorkOrderNo
-        mSQLStr = CrossJoinCompanyProfile(Enums.EnumIDSQL.HargaPokokbyWODetail, mSQLOrder, )
+        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.HargaPokokbyWODetail, mSQLOrder, )
         Return Me.Fill(CommandType.Text, mSQLStr)
     End Function
     Public Function CreateWorkOrderDetailReport(FromDate As Date?, ToDate As Date?, WorkOrder As List(Of WorkOrder)) As DataTable
@@ -144,7 +144,7 @@ Partial Public Class Query
         Else
             mSQLOrder = mSQLOrder
         End If
-        mSQLStr = CrossJoinCompanyProfile(Enums.EnumIDSQL.WorkOrderReport, )
+        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderDetailView, )
         Dim iInStr As Integer = InStr(mSQLStr, ")", CompareMethod.Text)
         mSQLStr = mSQLStr.Insert(iInStr - 1, mSQLOrder)
         Return Me.Fill(CommandType.Text, mSQLStr)
@@ -158,7 +158,7 @@ Partial Public Class Query
         Else
             mWhereStr = mWhereStr
         End If
-        mSQLStr = CrossJoinCompanyProfile(Enums.EnumIDSQL.WorkOrderReport, )
+        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderDetailView, )
         Dim iInStr As Integer = InStr(mSQLStr, ")", CompareMethod.Text)
         mSQLStr = mSQLStr.Insert(iInStr - 1, mWhereStr)
         Return Me.Fill(CommandType.Text, mSQLStr)
@@ -187,7 +187,7 @@ Partial Public Class Query
         End If
 
         mSQLOrder = mSQLOrder & " ORDER BY " & DbTable.SalesDetail & "." & DbColumns.RecurringDate
-        mSQLStr = CrossJoinCompanyProfile(Enums.EnumIDSQL.PackageMemberReport, mSQLOrder, )
+        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.PaketMemberView, mSQLOrder, )
         Return Me.Fill(CommandType.Text, mSQLStr)
     End Function
     Public Function CreateKartuStokAverageReport(FromDate As Date?, ToDate As Date?, product As List(Of Product)) As DataTable
@@ -218,7 +218,7 @@ Partial Public Class Query
             End If
         End If
         mTempWhere &= " ORDER BY " & DbColumns.RefDate & " asc," & DbColumns.OrderNo & " asc"
-        mSQLStr = CrossJoinCompanyProfile(Enums.EnumIDSQL.StockReportAverage, mTempWhere, )
+        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.COGSAvgInherit, mTempWhere, )
         result = Me.Fill(CommandType.Text, mSQLStr)
         Return result
     End Function
@@ -236,13 +236,13 @@ Partial Public Class Query
             Return New DataTable
         End If
 
-        mSQLOrder = " WHERE " & DbColumns.AccountNo & mWhereStr & " AND " & DbColumns.ReconciledDate & " IS NULL AND (" & DbColumns.ChequeNo & " IS NOT NULL AND " & DbColumns.ChequeNo & "<>'') AND " & DbColumns.SourceNo & " IN (" & EnumSource.PembayaranPiutang & "," & EnumSource.PengeluaranKas & ")"
+        mSQLOrder = " WHERE " & DbColumns.AccountNo & mWhereStr & " AND " & DbColumns.ReconciledDate & " IS NULL AND (" & DbColumns.ChequeNo & " IS NOT NULL AND " & DbColumns.ChequeNo & "<>'') AND " & DbColumns.SourceNo & " IN (" & EnumSource.CustomerPayment & "," & EnumSource.OtherPayment & ")"
 
         If FromDate.HasValue Then
             mSQLOrder = mSQLOrder & " and " & DbColumns.ChequeDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ChequeDate & "<='" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
 
-        mSQLStr = CrossJoinCompanyProfile(Enums.EnumIDSQL.LaporanGiroBelumCair, mSQLOrder & " Order By ChequeDate ", )
+        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.LaporanGiroView, mSQLOrder & " Order By ChequeDate ", )
         Return Me.Fill(CommandType.Text, mSQLStr)
     End Function
     Public Function CreateLaporanGiroYangBelumCairbyPelanggan(FromDate As Date?, ToDate As Date?, Accounts As List(Of Customer)) As DataTable
@@ -259,13 +259,13 @@ Partial Public Class Query
             Return New DataTable
         End If
 
-        mSQLOrder = " WHERE " & DbColumns.CustomerNo & mWhereStr & " AND " & DbColumns.ReconciledDate & " IS NULL AND (" & DbColumns.ChequeNo & " IS NOT NULL AND " & DbColumns.ChequeNo & "<>'') AND " & DbColumns.SourceNo & " IN (" & EnumSource.PembayaranPiutang & "," & EnumSource.PengeluaranKas & ")"
+        mSQLOrder = " WHERE " & DbColumns.CustomerNo & mWhereStr & " AND " & DbColumns.ReconciledDate & " IS NULL AND (" & DbColumns.ChequeNo & " IS NOT NULL AND " & DbColumns.ChequeNo & "<>'') AND " & DbColumns.SourceNo & " IN (" & EnumSource.CustomerPayment & "," & EnumSource.OtherPayment & ")"
 
         If FromDate.HasValue Then
             mSQLOrder = mSQLOrder & " and " & DbColumns.ChequeDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ChequeDate & "<='" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
 
-        mSQLStr = CrossJoinCompanyProfile(Enums.EnumIDSQL.LaporanGiroBelumCair, mSQLOrder & " Order By  " & DbColumns.CustomerName & " ASC ," & DbColumns.ChequeDate & " ASC", )
+        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.LaporanGiroView, mSQLOrder & " Order By  " & DbColumns.CustomerName & " ASC ," & DbColumns.ChequeDate & " ASC", )
         Return Me.Fill(CommandType.Text, mSQLStr)
     End Function
     Public Function CreateLaporanHistoryPoint(FromDate As Date?, Todate As Date?, Customer As List(Of Customer)) As DataTable
@@ -285,7 +285,7 @@ Partial Public Class Query
             mSQLOrder = mSQLOrder & " and " & DbColumns.HistoryPointDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.HistoryPointDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
 
-        mSQLStr = CrossJoinCompanyProfile(Enums.EnumIDSQL.HistoryPointReport, , )
+        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.HistoryPointInherit, , )
         Return Me.Fill(CommandType.Text, mSQLStr)
     End Function
     Public Function CreateKartuStokFIFOReport(FromDate As Date?, ToDate As Date?, product As List(Of Product)) As DataTable
@@ -311,7 +311,7 @@ Partial Public Class Query
             End If
         End If
         mSQLOrder = mSQLOrder & " ORDER BY " & DbColumns.RefDate
-        mSQLStr = CrossJoinCompanyProfile(Enums.EnumIDSQL.StockReportFIFO, mSQLOrder, )
+        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.FifoHistory, mSQLOrder, )
         Return Me.Fill(CommandType.Text, mSQLStr)
 
     End Function
@@ -328,7 +328,7 @@ Partial Public Class Query
         End If
         mSQLOrder = mWhereStr & " ORDER BY " & DbTable.Customer & "." & DbColumns.CreatedOn & ", " & DbTable.Customer & "." & DbColumns.CustomerID
 
-        Dim itemID As EnumIDSQL = 1
+        Dim itemID As EnumSelectInheritType = 1
         mSQLStr = GetXMLQuery(itemID)
         mSQLStr = CrossJoinCompanyProfile(mSQLStr, DbColumns.ExpiredDate, 10, mSQLOrder)
         Dim dt As DataTable
@@ -346,7 +346,7 @@ Partial Public Class Query
             wherestr = wherestr
         End If
         mSQLOrder = wherestr & " ORDER BY " & DbTable.Customer & "." & DbColumns.BirthDate & ", " & DbTable.Customer & "." & DbColumns.CustomerID
-        Dim itemID As EnumIDSQL = 1
+        Dim itemID As EnumSelectInheritType = 1
         Sqlstr = GetXMLQuery(itemID)
         Sqlstr = CrossJoinCompanyProfile(Sqlstr, DbColumns.ExpiredDate, 10, mSQLOrder)
         Dim dt As DataTable
