@@ -146,10 +146,10 @@ Partial Public Class Query
         Dim strWHERE As String
         'where 
         '1 TicketStatusNo
-        strWHERE = " where " & DbTable.Ticket & "." & DbColumns.TicketStatusNo & " <> " & CByte(TicketStatusType.MenungguBarang) & " "
+        strWHERE = " where " & DbTable.Ticket & "." & DbColumns.TicketStatusNo & " <> " & CByte(EnumTicketStatus.MenungguBarang) & " "
         'and 2 expired date 
         strWHERE = strWHERE & " AND (( 0 > DATEDIFF (DAY,GETDATE() , " & DbTable.Ticket & "." & DbColumns.ExpiredDate & ") AND  DATEDIFF (DAY,GETDATE() , " & DbTable.Ticket & "." & DbColumns.ExpiredDate & ") >=" & -BedaHari.Value & ") or " & DbTable.Ticket & "." & DbColumns.ExpiredDate & " is null )"
-        strSQL = CrossJoinCompanyProfile(MenuLaporanTicketLewatHariKerja.Sc_040_Penjualan_ID, strWHERE)
+        strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.TicketInherit, strWHERE)
         ResultDT = Fill(CommandType.Text, strSQL)
         Return ResultDT
     End Function
@@ -191,7 +191,7 @@ Partial Public Class Query
             End If
         End If
 
-        strSQL = CrossJoinCompanyProfile(MenuLaporanServiceWorkOrder.Sc_140_SO_ID, strWHERE)
+        strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ServiceWorkOrderInherit, strWHERE)
         ResultDT = Fill(CommandType.Text, strSQL)
         Return ResultDT
     End Function
@@ -311,6 +311,46 @@ Partial Public Class Query
 #End Region
 
 #End Region
+
+    ''' <summary>
+    ''' One sales order's history: its own lines (quantities in), then the delivery-order and
+    ''' invoice lines made from it (quantities out).
+    ''' </summary>
+    Public Function SelectSOHistory(ByVal SO As SalesOrder) As List(Of ItemHistory)
+        Dim Result As New List(Of ItemHistory)
+        For Each d In SelectTable(Of SalesOrderDetail)(DbColumns.SalesOrderNo, SO.SalesOrderNo)
+            Result.Add(New ItemHistory With {.SONo = SO.SalesOrderNo, .SourceNo = EnumSource.SalesOrder, .RefNo = SO.SalesOrderNo, .RefID = SO.SalesOrderID, .RefDate = SO.OrderDate,
+                                             .ProductNo = d.ProductNo, .ProductName = d.ProductName, .UnitName = d.UnitName, .WarehouseNo = d.WarehouseNo, .QtyIn = d.TotalQty, .SalesPrice = d.Price})
+        Next
+        For Each d In SelectTable(Of DeliveryOrderDetail)(DbColumns.SalesOrderNo, SO.SalesOrderNo)
+            Result.Add(New ItemHistory With {.SONo = SO.SalesOrderNo, .SourceNo = EnumSource.DeliveryOrder, .RefNo = d.DeliveryOrderNo,
+                                             .ProductNo = d.ProductNo, .ProductName = d.ProductName, .UnitName = d.UnitName, .WarehouseNo = d.WarehouseNo, .QtyOut = d.TotalQty})
+        Next
+        For Each d In SelectTable(Of SalesDetail)(DbColumns.SalesOrderNo, SO.SalesOrderNo)
+            Result.Add(New ItemHistory With {.SONo = SO.SalesOrderNo, .SourceNo = EnumSource.Sales, .RefNo = d.SalesNo,
+                                             .ProductNo = d.ProductNo, .ProductName = d.ProductName, .UnitName = d.UnitName, .WarehouseNo = d.WarehouseNo, .QtyOut = d.TotalQty, .SalesPrice = d.Price})
+        Next
+        Return Result
+    End Function
+
+    ''' <summary>
+    ''' The service work-order statuses as CreateLaporanSWO names them: those that stand for an
+    ''' EnumServiceWorkOrderStatus take its number, the others are numbered after its members.
+    ''' </summary>
+    Public Enum ServiceWorkorderStatusType As Byte
+        OPEN = EnumServiceWorkOrderStatus.baru
+        Troubleshoot = EnumServiceWorkOrderStatus.OnProgress
+        Confirm = EnumServiceWorkOrderStatus.WaitingCUstomerInformation
+        WaitingForPart = EnumServiceWorkOrderStatus.Indent
+        Solved = EnumServiceWorkOrderStatus.Finish
+        CancelWO = EnumServiceWorkOrderStatus.Cancel
+        DalamPengiriman = 13
+        Pause = 14
+        NotSolve = 15
+        Back = 16
+        CustomerCancel = 17
+        Dummy = 18
+    End Enum
 
 End Class
 End Namespace

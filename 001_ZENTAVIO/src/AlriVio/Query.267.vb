@@ -1465,6 +1465,8 @@ Partial Public Class Query
         Closed = 3
         Respon = 4
         OnProses = 5
+        ' Named by its caller; numbered after the members above.
+        MenungguBarang = 6
 
         ' Names the callers use for the members above
         Close = Closed
