@@ -506,5 +506,79 @@ Partial Public Class Query
 
 #End Region
 
+#Region "What the list saves above run on"
+
+    ''' <summary>
+    ''' The output parameters of the last procedure that Q_SP ran.
+    ''' </summary>
+    Private OutputParams As New List(Of DbParameter)
+
+    ''' <summary>
+    ''' Traces a list save with the number of items it carries.
+    ''' </summary>
+    Private Sub Up(ByVal SaveName As String, ByVal Items As IEnumerable)
+        Trace.WriteLine(SaveName & ": " & If(Items Is Nothing, 0, Items.Cast(Of Object).Count) & " item(s)")
+    End Sub
+
+    ''' <summary>
+    ''' A parameter that goes in with Value and comes back with what the procedure sets; text has
+    ''' no length limit.
+    ''' </summary>
+    Private Function MkParam(ByVal Name As String, ByVal ValueType As Type, ByVal Value As Object) As DbParameter
+        Dim Param As New SqlClient.SqlParameter(Name, If(Value, DBNull.Value)) With {.Direction = ParameterDirection.InputOutput}
+        If ValueType Is GetType(String) Then Param.Size = -1
+        Return Param
+    End Function
+
+    ''' <summary>
+    ''' Runs a stored procedure with the given parameters and the error text and success count
+    ''' outputs, and keeps every output in OutputParams. A failure is raised as error 38 and leaves
+    ''' OutputParams empty.
+    ''' </summary>
+    Private Sub Q_SP(ByVal ProcedureName As String, ByVal Params As DbParameter())
+        Dim AllParams As New List(Of DbParameter)(Params)
+        AllParams.Add(New SqlClient.SqlParameter(_ErrorParamText, SqlDbType.VarChar, -1) With {.Direction = ParameterDirection.Output})
+        AllParams.Add(New SqlClient.SqlParameter(ParamSuccessCount, SqlDbType.Int) With {.Value = 0, .Direction = ParameterDirection.Output})
+        OutputParams = New List(Of DbParameter)
+        Try
+            ExecuteNonQuery(CommandType.StoredProcedure, ProcedureName, AllParams.ToArray, True)
+            OutputParams = AllParams.Where(Function(p) p.Direction <> ParameterDirection.Input).ToList
+        Catch ex As Exception
+            OnErrorOccured(Me, New ErrorInfo(38, ex.Message, ErrorInfo.ErrorType.Critical))
+        End Try
+    End Sub
+
+#End Region
+
 End Class
+
+''' <summary>
+''' Model lists as the XML documents that the list-saving procedures read.
+''' </summary>
+Friend Module Util
+    ''' <summary>
+    ''' One RootName element holding an ItemName element per item, with a child element per
+    ''' public property of a plain value (text, number, date, Boolean), for example
+    ''' &lt;Taxes&gt;&lt;Tax&gt;&lt;TaxNo&gt;1&lt;/TaxNo&gt;...&lt;/Tax&gt;&lt;/Taxes&gt;. Properties holding Nothing are left out.
+    ''' </summary>
+    Public Function ModelListToXML(Of T)(ByVal RootName As String, ByVal ItemName As String, ByVal Items As IEnumerable(Of T)) As String
+        Dim Properties = GetType(T).GetProperties().Where(Function(p) p.CanRead AndAlso p.GetIndexParameters().Length = 0 AndAlso IsPlainValue(p.PropertyType)).ToList
+        Dim Root As New XElement(RootName)
+        For Each Item In Items
+            Dim Element As New XElement(ItemName)
+            For Each p In Properties
+                Dim Value = p.GetValue(Item, Nothing)
+                If Value IsNot Nothing Then Element.Add(New XElement(p.Name, Value))
+            Next
+            Root.Add(Element)
+        Next
+        Return Root.ToString(SaveOptions.DisableFormatting)
+    End Function
+
+    Private Function IsPlainValue(ByVal ValueType As Type) As Boolean
+        Dim BaseType As Type = If(Nullable.GetUnderlyingType(ValueType), ValueType)
+        Return BaseType.IsPrimitive OrElse BaseType.IsEnum OrElse BaseType Is GetType(String) OrElse BaseType Is GetType(Decimal) OrElse
+               BaseType Is GetType(Date) OrElse BaseType Is GetType(Guid)
+    End Function
+End Module
 End Namespace
