@@ -555,7 +555,7 @@ End Class
 ''' <summary>
 ''' Model lists as the XML documents that the list-saving procedures read.
 ''' </summary>
-Friend Module Util
+Public Module Util
     ''' <summary>
     ''' One RootName element holding an ItemName element per item, with a child element per
     ''' public property of a plain value (text, number, date, Boolean), for example
