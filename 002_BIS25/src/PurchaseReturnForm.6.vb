@@ -302,7 +302,7 @@ Partial Public Class PurchaseReturnForm
                 Dim ListSN As List(Of ProductSerialNumberInherit) = res.OfType(Of ProductSerialNumberInherit).ToList
                 ' Single quotes in the invoice number are doubled before being put into the SQL
                 ' literal.
-                Dim dtCombination As DataTable = SQL.SelectInherit(SQLSelectTypeInherit.GetPurchaseDetailCombination, " WHERE " & DbTable.PurchaseDetailCombination & "." & DbColumns.PurchaseNo & " = '" & PINo.Replace("'", "''") & "'", False)
+                Dim dtCombination As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseDetailCombinationView, " WHERE " & DbTable.PurchaseDetailCombination & "." & DbColumns.PurchaseNo & " = '" & PINo.Replace("'", "''") & "'", False)
                 Dim prdls As List(Of Product) = SQL.SelectTable(Of Product)(Nothing)
                 Dim prtls As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(Nothing)
                 Dim unitls As List(Of ProductUnit) = SQL.SelectTable(Of ProductUnit)(Nothing)
@@ -311,7 +311,7 @@ Partial Public Class PurchaseReturnForm
                     Dim NewRow As Integer = Me.VDataGridView1.Rows.Add
                     Dim dr As DataGridViewRow = VDataGridView1.Rows(NewRow)
                     Dim prd As Product = (From bt As Product In prdls
-                                          Where bt.ProductID = prcd.ProductID
+                                          Where bt.ProductNo = prcd.ProductNo
                                           Select bt).FirstOrDefault
                     ' UpdateRow runs first so that the quantity, price and unit taken from the
                     ' invoice line below overwrite whatever it put in the row.

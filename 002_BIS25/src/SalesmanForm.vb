@@ -101,7 +101,7 @@ Public Class SalesmanForm
     End Sub
 
     Private Sub LoadData(ByVal obj As Salesman)
-        SaveButton.Enabled = SQL.CanUpdate(ModulesFile.SALESMAN, Query.ObjectTypes.Salesman)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Salesman, Query.ObjectTypes.Salesman)
         NextButton.Enabled = SaveButton.Enabled
         AddressMultiTypeTextBox.Text = obj.Address
         IsSuspendCheckBox.Checked = obj.IsSuspended
@@ -398,9 +398,9 @@ Public Class SalesmanForm
 
                 objUser.UserName = UsernameMultiTypeTextBox.Text
                 objUser.Password = Cryptography.TripleDES.Encrypt(PasswordMultiTypeTextBox.Text)
-                objUser.LoginTypeNo = UserLoginType.Salesman
+                objUser.LoginTypeNo = EnumLoginTypeNo.Password
 
-                objUser.UserSourceNo = UserSource.Salesman
+                objUser.UserSourceNo = EnumUserSourceNo.Salesman
                 objUser.UserRefNo = obj.SalesmanNo
                 objUser.IsSuspended = False
                 'List Setting for Salesman
