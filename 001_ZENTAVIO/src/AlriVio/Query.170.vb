@@ -63,4 +63,21 @@ Partial Public Class Query
 
 
 End Class
+
+''' <summary>
+''' A branch joined to its role row, as CreateRoleBranchUpdate selects them, turned into one
+''' checked grid row.
+''' </summary>
+Public Module RoleBranchExtension
+    <Extension()>
+    Public Function ToAllRoleBranchInherit(Of T)(Involve As T) As RoleBranchInherit
+        Dim Pair As Object = Involve
+        Dim Brc As Branch = Pair._Brc
+        Dim Role As RoleBranch = Pair._Role
+        Return New RoleBranchInherit With {.IsChecked = True,
+                                           .BranchName = Brc.BranchName,
+                                           .BranchNo = Brc.BranchNo,
+                                           .RoleNo = Role.RoleNo}
+    End Function
+End Module
 End Namespace

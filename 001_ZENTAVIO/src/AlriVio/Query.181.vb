@@ -52,23 +52,23 @@ Namespace AlriVio
                                             .IsChecked = False,
                                             .ReportType = 1}).ToList
 
-                    ' Granted rows take ModuleName, ReportType and the rights from the caller's
-                    ' RoleData, not from the database. The left join keeps every matching RoleData
-                    ' row, even one whose module is missing from Modules.
+                    ' Granted rows take the rights from the caller's RoleData and the module name
+                    ' from the database. The left join keeps every matching RoleData row, even one
+                    ' whose module is missing from Modules (its name is then Nothing).
                     result = (From p In RoleData
                               Group Join q In resOldModule On p.ModuleNo Equals q.ModuleNo Into rm = Group
                               From r In rm.DefaultIfEmpty
                               Where p.RoleNo = RoleNo
-                              Order By p.ModuleName
+                              Order By r?.ModuleName
                               Select New RoleModuleInherit With {.IsDeleteAllowed = p.IsDeleteAllowed,
                                     .IsInsertAllowed = p.IsInsertAllowed,
                                     .IsUpdatedAllowed = p.IsUpdatedAllowed,
                                     .IsViewAllowed = p.IsViewAllowed,
                                     .ModuleNo = p.ModuleNo,
-                                    .ModuleName = p.ModuleName,
+                                    .ModuleName = r?.ModuleName,
                                     .RoleNo = p.RoleNo,
                                     .IsChecked = True,
-                                    .ReportType = p.ReportType}).ToList
+                                    .ReportType = 1}).ToList
 
                     ' This is the complement of the granted set, using the same RoleNo filter, so
                     ' each standard module lands in exactly one of the two lists.
@@ -108,16 +108,16 @@ Namespace AlriVio
                                         Group Join q In resOldModuleCustom On p.ModuleNo Equals q.ModuleNo Into rm = Group
                                         From r In rm.DefaultIfEmpty
                                         Where p.RoleNo = RoleNo
-                                        Order By p.ModuleName
+                                        Order By r?.ModuleName
                                         Select New RoleModuleInherit With {.IsDeleteAllowed = p.IsDeleteAllowed,
                                             .IsInsertAllowed = p.IsInsertAllowed,
                                             .IsUpdatedAllowed = p.IsUpdatedAllowed,
                                             .IsViewAllowed = p.IsViewAllowed,
                                             .ModuleNo = p.ModuleNo,
-                                            .ModuleName = p.ModuleName,
+                                            .ModuleName = r?.ModuleName,
                                             .RoleNo = p.RoleNo,
                                             .IsChecked = True,
-                                            .ReportType = p.ReportType}).ToList
+                                            .ReportType = 2}).ToList
 
                     Dim resModuleFalseCustom = (From p In db.CustomModules
                                                 Where (From q In RoleDataCustom

@@ -55,7 +55,7 @@ Partial Public Class Query
 
         ' Only payments with a non-empty cheque number that come from sales or receivable payments
         ' are included.
-        Dim Where As String = " WHERE " & DbColumns.CustomerNo & CustomerNo & " AND   (" & DbColumns.ChequeNo & " IS NOT NULL AND " & DbColumns.ChequeNo & "<>'') AND " & DbColumns.SourceNo & " IN (" & SourceCollection.Sales & "," & SourceCollection.ReceiveablePayment & ")"
+        Dim Where As String = " WHERE " & DbColumns.CustomerNo & CustomerNo & " AND   (" & DbColumns.ChequeNo & " IS NOT NULL AND " & DbColumns.ChequeNo & "<>'') AND " & DbColumns.SourceNo & " IN (" & EnumSource.Sales & "," & EnumSource.CustomerPayment & ")"
         ' The flag chooses between reconciled cheques (date set) and unreconciled ones (date
         ' null). There is no option for both.
         If IsReconciled = True Then
@@ -179,7 +179,7 @@ Partial Public Class Query
     Public Function CreatePOSSalesReportByArea(FromDate As Date?, Todate As Date?, area As List(Of Area)) As DataTable
         Dim AreaNo As String = ""
         Dim nobrdstr As String
-        Dim Where As String = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & EnumPOSSalesStatus.Paid
+        Dim Where As String = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & EnumPOSSalesStatus.NoVoid
         If FromDate.HasValue Then
             Where = Where & " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         Else
@@ -206,7 +206,7 @@ Partial Public Class Query
 
     Public Function CreateSPAOverCheckout(FromDate As Date?, Todate As Date?) As DataTable
         Dim nobrdstr As String
-        Dim Where As String = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & EnumPOSSalesStatus.Paid
+        Dim Where As String = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & EnumPOSSalesStatus.NoVoid
         If FromDate.HasValue Then
             Where = Where & " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         Else
@@ -233,7 +233,7 @@ Partial Public Class Query
     Public Function CreateRoomNotMinCharge(FromDate As Date?, Todate As Date?, room As List(Of Room)) As DataTable
         Dim roomno As String = ""
         Dim nobrdstr As String
-        Dim Where As String = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & EnumPOSSalesStatus.Paid
+        Dim Where As String = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & EnumPOSSalesStatus.NoVoid
         If FromDate.HasValue Then
             Where = Where & " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         Else

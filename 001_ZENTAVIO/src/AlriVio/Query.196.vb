@@ -72,25 +72,25 @@ Namespace AlriVio
 
             CreateGroup(16, 1, "L/R Bersih (Setelah Pajak)", StartDate, EndDate, TotalKredit, result, True, "")
 
-            Dim QueryResult = (From p In result Where Not String.IsNullOrWhiteSpace(p.ID))
+            Dim QueryResult = (From p In result Where Not String.IsNullOrWhiteSpace(p.NoAkun))
 
             If QueryResult.Count > 0 Then
                 Do
                     result.Remove(QueryResult.ToList(0))
                 Loop While QueryResult.Count <> 0
             End If
-            Dim ListResult As IEnumerable(Of PrintAccount) = (From p In result Where String.IsNullOrEmpty(p.ID) And p.AccountNo Is Nothing).Select(Function(p) p)
+            Dim ListResult As IEnumerable(Of PrintAccount) = (From p In result Where String.IsNullOrEmpty(p.NoAkun) And p.NoAkun Is Nothing).Select(Function(p) p)
 
             Dim i As Integer = 0
             If ListResult.Count > 0 Then
                 Do
-                    Dim Account$ = ListResult.ToList()(i).Name
-                    Dim QueryResult2 = (From p In result Where Not String.IsNullOrWhiteSpace(p.ID) AndAlso p.Level > ListResult.ToList()(i).Level And p.Name Like Account$ + "*")
+                    Dim Account$ = ListResult.ToList()(i).Akun
+                    Dim QueryResult2 = (From p In result Where Not String.IsNullOrWhiteSpace(p.NoAkun) AndAlso p.Idx > ListResult.ToList()(i).Idx And p.Akun Like Account$ + "*")
 
                     If QueryResult2.Count = 0 Then
                         result.Remove(ListResult.ToList()(i))
                     Else
-                        Dim total As Decimal = QueryResult2.Sum(Function(p) p.Total)
+                        Dim total As Decimal = QueryResult2.Sum(Function(p) p.Value)
                         If total = 0 Then
                             result.Remove(QueryResult2.ToList()(0))
                         Else
@@ -176,7 +176,7 @@ Namespace AlriVio
             Dim BranchNumber$ = ""
             Dim Where$
             If branch.Count > 0 Then
-                Dim Data = From p In branch Select If(p.BranchNo, "").Replace("'", "''")
+                Dim Data = From p In branch Select CStr(p.BranchNo).Replace("'", "''")
                 BranchNumber = String.Join("','", Data.ToArray)
                 BranchNumber = " IN ('" & BranchNumber & "')"
             Else

@@ -323,5 +323,21 @@ Partial Public Class Query
         Return Fill(CommandType.Text, _SQL, Nothing, True)
     End Function
 #End Region
+    ''' <summary>
+    ''' The names these profit reports give their query templates, each the template of the
+    ''' same kind in EnumSelectInheritType (FIFOLIFO ones are the FIFO templates).
+    ''' </summary>
+    Public Enum EnumReport
+        Profilit_LabaRugiSN_Customer = EnumSelectInheritType.LabaRugiSNCustomer
+        Profilit_LabaRugiSN_CustomerType = EnumSelectInheritType.LabaRugiSNCustomerTypeQuery
+        Profilit_LabaRugi_Wilayah = EnumSelectInheritType.LabaRugiRegionQuery
+        Profilit_LabaRugiSN_Wilayah_FIFOLIFO = EnumSelectInheritType.LabaRugiFifoRegionQuery
+        Profilit_LabaRugiSN_Wilayah = EnumSelectInheritType.LabaRugiSNRegion
+        Profilit_LabaRugi_Salesman = EnumSelectInheritType.LabaRugiSalesmanQuery
+        Profilit_LabaRugiSN_Salesman_FIFOLIFO = EnumSelectInheritType.LabaRugiFifoSalesmanQuery
+        Profilit_LabaRugiSN_Salesman = EnumSelectInheritType.LabaRugiSNSalesman
+        Profilit_LabaRugiSN_SalesTeam = EnumSelectInheritType.LabaRugiSalesTeamQuery
+        Profilit_LabaRugiSN_SalesTeam_FIFOLIFO = EnumSelectInheritType.LabaRugiFifoSalesTeamQuery
+    End Enum
 End Class
 End Namespace

@@ -283,5 +283,15 @@ Partial Public Class Query
         Return Convert.ToString(value).Replace("'", "''")
     End Function
 
+    ''' <summary>
+    ''' The names these reports give their query templates in EnumSelectInheritType.
+    ''' </summary>
+    Public Enum Enum_ReportNo
+        CustomerVisit = EnumSelectInheritType.CheckInInherit
+        CoaAktiva = EnumSelectInheritType.FixedAssetInherit
+        AdjustmentDetail = EnumSelectInheritType.AdjusmentDetailInherit
+        AdjustmentReport = EnumSelectInheritType.AdjustmentInherit
+        GeneralLedger = EnumSelectInheritType.JournalVoucherDetailInherit
+    End Enum
 End Class
 End Namespace

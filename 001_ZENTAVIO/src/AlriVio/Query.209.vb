@@ -110,11 +110,11 @@ Partial Public Class Query
                 ' removal index i already points at the next remaining line. i only moves on when
                 ' a line is kept.
                 Dim groupAccount = listto.ToList()(i)
-                Dim totalsum = From p In list Where p.IndentasiGrup = groupAccount.IndentasiGrup - 1 Select p
+                Dim totalsum = From p In list Where p.Idx = groupAccount.Idx - 1 Select p
                 If totalsum.Count = 0 Then
                     list.Remove(groupAccount)
                 Else
-                    Dim total = totalsum.Sum(Function(p) p.Total)
+                    Dim total = totalsum.Sum(Function(p) p.Value)
                     If total = 0 Then
                         list.Remove(totalsum.ToList()(0))
                     Else

@@ -492,5 +492,18 @@ Partial Public Class Query
         F = CrossJoinCompanyProfile(ReportPath.ReportPathStockItem, tmp_where, Nothing)
         Return Fill(CommandType.Text, F, Nothing, True)
     End Function
+    ''' <summary>
+    ''' The names these reports give their query templates in EnumSelectInheritType.
+    ''' </summary>
+    Public Enum ReportPath
+        ReportPathGLHistory = EnumSelectInheritType.AccountHistoryInherit
+        ReportPathGudangSNStockReport = EnumSelectInheritType.ProductSerialNumberWarehouseInherit
+        ReportPathItemTransferOutSN = EnumSelectInheritType.ItemTransferOutDetailSNView
+        ReportPathItemTransferInDetailSN = EnumSelectInheritType.ItemTransferInDetailView
+        ReportPathItemTransferInDetailSNDetail = EnumSelectInheritType.ItemTransferInDetailSNView
+        ReportPathItemTransferOutDetailSNDetail = EnumSelectInheritType.ItemTransferOutDetailInherit
+        ReportPathHutangReports = EnumSelectInheritType.SupplierInherit
+        ReportPathStockItem = EnumSelectInheritType.WarehouseItemInherit
+    End Enum
 End Class
 End Namespace

@@ -183,7 +183,7 @@ Partial Public Class Query
         End If
 
         If Not Shipment Is Nothing AndAlso Shipment.Count > 0 Then
-            Dim shipments As IEnumerable(Of Integer) = Shipment.Select(Function(b) b.PrimaryKey)
+            Dim shipments As IEnumerable(Of Integer) = Shipment.Select(Function(b) b.ShipmentNo)
             Customerss = String.Join("','", shipments.ToArray())
             Customerss = " IN ('" + Customerss + "')"
 
@@ -426,7 +426,7 @@ Partial Public Class Query
             Dim Customers As IEnumerable(Of String) = Category.Select(Function(b) Replace(b.productNo, "'", "''"))
             Customerss = String.Join("','", Customers.ToArray())
             Customerss = " IN ('" + Customerss + "')"
-            WhereCustomer = " WHERE " & DbTable.Product & "." & DbColumns.ProductNo & Customerss & " AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & " = " & EnumProductTipe.Goods
+            WhereCustomer = " WHERE " & DbTable.Product & "." & DbColumns.ProductNo & Customerss & " AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & " = " & EnumProductType.Inventory
         Else
             Return New DataTable
         End If
@@ -441,5 +441,17 @@ Partial Public Class Query
         Dim q As String = Me.CrossJoinCompanyProfile(EnumTableFeatures.Product, where, Nothing)
         Return Me.Fill(CommandType.Text, q, Nothing, True)
     End Function
+    ''' <summary>
+    ''' The names these reports give their query templates in EnumSelectInheritType.
+    ''' </summary>
+    Public Enum EnumTableFeatures
+        DeliveryOrder = EnumSelectInheritType.DeliveryOrderDetailInherit
+        ReceivedItem = EnumSelectInheritType.ReceivedItemInherit
+        ReceivedItemDetail = EnumSelectInheritType.ReceivedItemDetailInherit
+        FeedBack = EnumSelectInheritType.FeedBackView
+        CustomerPayment = EnumSelectInheritType.CustomerPaymentDetailInehrit
+        OtherPayment = EnumSelectInheritType.OtherPaymentDetailInherit
+        Product = EnumSelectInheritType.ProductInherit
+    End Enum
 End Class
 End Namespace

@@ -36,7 +36,7 @@ Partial Public Class Query
 
         ' Products with no category are always included, whatever categories are chosen. Only
         ' products of type ProductType.Barang are listed.
-        Where = " WHERE (" & DbTable.Product & "." & DbColumns.CategoryNo & Filter & " OR " & DbTable.Product & "." & DbColumns.CategoryNo & " IS NULL ) AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & " = " & ProductType.Barang
+        Where = " WHERE (" & DbTable.Product & "." & DbColumns.CategoryNo & Filter & " OR " & DbTable.Product & "." & DbColumns.CategoryNo & " IS NULL ) AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & " = " & EnumProductType.Barang
         If Not ShowZeroQty Then
             ' ORDER BY is carried inside the Where text, so it must stay the last clause. Any
             ' condition added after this point would end up behind it.
@@ -507,5 +507,15 @@ Partial Public Class Query
         Return " IN ('" & String.Join("','", Items.ToArray()) & "')"
     End Function
 
+    ''' <summary>
+    ''' The names the paid-invoice profit reports give their query templates in
+    ''' EnumSelectInheritType; the cash halves are the per-invoice profit templates.
+    ''' </summary>
+    Public Enum EnumXMLQueryFileName
+        RptLabaRugiFakturLunasAVG = EnumSelectInheritType.LabaRugiFakturLunasAVGQuery
+        RptLabaRugiFakturLunasFIFO = EnumSelectInheritType.LabaRugiFakturLunasFIFOQuery
+        RptLabaRugiFakturCashAVG = EnumSelectInheritType.LabaRugiFakturQuery
+        RptLabaRugiFakturCashFIFO = EnumSelectInheritType.LabaRugiFifoSalesQuery
+    End Enum
 End Class
 End Namespace

@@ -187,6 +187,10 @@ Partial Public Class Query
         DalamPesanan = 2
         Batal = 3
         BatalTapiSudahSiap = 4
+        ' Names the POS detail report counts, new numbers
+        Sales = 5
+        SpaServiceRequest = 6
+        BookingRoom = 7
     End Enum
 
     Public Enum EnumProductControlType As Byte
@@ -204,6 +208,7 @@ Partial Public Class Query
         SerialExpDate = ExpControl
         Kombinasi = Combination
         Jasa = 7
+        MainMenu = 8
     End Enum
     ''' <summary>
     ''' As Byte, with the three methods at 1 to 3. EnumSettings.CogsMethod has no numeric link to

@@ -35,7 +35,7 @@ Partial Public Class Query
             Me.BeginTransaction()
             Dim ObjectNo As String = ""
             '================================================
-            Dim ListNo = (From det In EditedCategory Select det.Category_num).ToArray
+            Dim ListNo = (From det In EditedCategory Select det.CategoryNo).ToArray
             ' The keys are sent as one comma separated string, for example 3, 7 and 12 become
             ' "3,7,12". An empty list sends "", and duplicate keys are sent as they are.
             ObjectNo = String.Join(",", ListNo)
@@ -117,7 +117,7 @@ Partial Public Class Query
     End Function '===========================================================  Query.DeleteCategoryWithSP
 
     ''' <summary>
-    ''' Same steps as DeleteCategoryWithSP, for attributes keyed by AttribNum and checked against
+    ''' Same steps as DeleteCategoryWithSP, for attributes keyed by AttributeNo and checked against
     ''' ModuleItemTypes.Attribute.
     ''' </summary>
     Public Function DeleteAttributeWithSP(ByVal EditedObject As List(Of Attribute), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
@@ -135,8 +135,8 @@ Partial Public Class Query
             Me.BeginTransaction()
             Dim ObjectNo As String = ""
             '================================================
-            Dim ListNo = (From det In EditedObject Select det.AttribNum).ToArray
-            ' AttribNum values are joined with commas; an empty list sends "".
+            Dim ListNo = (From det In EditedObject Select det.AttributeNo).ToArray
+            ' AttributeNo values are joined with commas; an empty list sends "".
             ObjectNo = String.Join(",", ListNo)
             '=================================================
             Dim lstParam As New List(Of DbParameter)
@@ -217,7 +217,7 @@ Partial Public Class Query
             Me.BeginTransaction()
             Dim ObjectNo As String = ""
             '================================================
-            Dim ListNo = (From det In EditedShipment Select det.ID).ToArray
+            Dim ListNo = (From det In EditedShipment Select det.ShipmentNo).ToArray
             ' Shipment ID values are joined with commas; an empty list sends "".
             ObjectNo = String.Join(",", ListNo)
             '=================================================
@@ -282,7 +282,7 @@ Partial Public Class Query
     End Function '===========================================================  Query.DeleteShipmentWithSP
 
     ''' <summary>
-    ''' Same steps as DeleteCategoryWithSP, for customer types keyed by CustType_num and checked
+    ''' Same steps as DeleteCategoryWithSP, for customer types keyed by CustomerTypeNo and checked
     ''' against ModuleItemTypes.TipePelanggan.
     ''' </summary>
     Public Function DeleteCustomerTypeWithSP(ByVal EditedCustomerType As List(Of CustomerType), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
@@ -299,8 +299,8 @@ Partial Public Class Query
             Me.BeginTransaction()
             Dim ObjectNo As String = ""
             '================================================
-            Dim ListNo = (From det In EditedCustomerType Select det.CustType_num).ToArray
-            ' CustType_num values are joined with commas; an empty list sends "".
+            Dim ListNo = (From det In EditedCustomerType Select det.CustomerTypeNo).ToArray
+            ' CustomerTypeNo values are joined with commas; an empty list sends "".
             ObjectNo = String.Join(",", ListNo)
             '=================================================
             Dim lstParam As New List(Of DbParameter)
@@ -364,7 +364,7 @@ Partial Public Class Query
     End Function '===========================================================  Query.DeleteCustomerTypeWithSP
 
     ''' <summary>
-    ''' Same steps as DeleteCategoryWithSP, for supplier types keyed by SupplierType_Num and checked
+    ''' Same steps as DeleteCategoryWithSP, for supplier types keyed by SupplierTypeNo and checked
     ''' against ModuleItemTypes.TipeSupplier.
     ''' </summary>
     Public Function DeleteSupplierTypeWithSP(ByVal EditedSupplierType As List(Of SupplierType), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
@@ -381,8 +381,8 @@ Partial Public Class Query
             Me.BeginTransaction()
             Dim ObjectNo As String = ""
             '================================================
-            Dim ListNo = (From det In EditedSupplierType Select det.SupplierType_Num).ToArray
-            ' SupplierType_Num values are joined with commas; an empty list sends "".
+            Dim ListNo = (From det In EditedSupplierType Select det.SupplierTypeNo).ToArray
+            ' SupplierTypeNo values are joined with commas; an empty list sends "".
             ObjectNo = String.Join(",", ListNo)
             '=================================================
             Dim lstParam As New List(Of DbParameter)

@@ -20,7 +20,7 @@ Partial Public Class Query
             ' The transaction is opened inside Try so that any failure below reaches RollBack.
             BeginTransaction()
             Dim tListNo As String = ""
-            Dim t = From tLbl As TechnicianType In EditedTechnician Select tLbl.TechnicianTypeID
+            Dim t = From tLbl As TechnicianType In EditedTechnician Select tLbl.TechnicianTypeNo
             ' IDs are sent as one comma-separated string, so IDs 3, 7 and 12 become "3,7,12". An
             ' empty list sends "", and duplicate IDs are passed through unchanged.
             tListNo = String.Join(",", t.ToArray)
@@ -135,8 +135,8 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim tListNo As String = ""
-            Dim t = From tLbl As Term In EditedTerm Select tLbl.TermID
-            ' TermIDs are joined as "1,2,5". An empty list sends "".
+            Dim t = From tLbl As Term In EditedTerm Select tLbl.TermNo
+            ' TermNos are joined as "1,2,5". An empty list sends "".
             tListNo = String.Join(",", t.ToArray)
 
             Dim tParams As New List(Of System.Data.Common.DbParameter)
@@ -236,8 +236,8 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim tListNo As String = ""
-            Dim t = From tLbl As Tax In EditedTax Select tLbl.TaxID
-            ' TaxIDs are joined with commas. An empty list sends "".
+            Dim t = From tLbl As Tax In EditedTax Select tLbl.TaxNo
+            ' TaxNos are joined with commas. An empty list sends "".
             tListNo = String.Join(",", t.ToArray)
 
             Dim tParams As New List(Of System.Data.Common.DbParameter)
@@ -336,8 +336,8 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim tListNo As String = ""
-            Dim t = From tLbl As Currency In EditedCurrency Select tLbl.CurrencyID
-            ' CurrencyIDs are joined with commas. An empty list sends "".
+            Dim t = From tLbl As Currency In EditedCurrency Select tLbl.CurrencyNo
+            ' CurrencyNos are joined with commas. An empty list sends "".
             tListNo = String.Join(",", t.ToArray)
 
             Dim tParams As New List(Of System.Data.Common.DbParameter)
@@ -435,8 +435,8 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim tListNo As String = ""
-            Dim t = From tLbl As SalesTeam In EditedSalesTeam Select tLbl.SalesTeamID
-            ' SalesTeamIDs are joined with commas. An empty list sends "".
+            Dim t = From tLbl As SalesTeam In EditedSalesTeam Select tLbl.SalesTeamNo
+            ' SalesTeamNos are joined with commas. An empty list sends "".
             tListNo = String.Join(",", t.ToArray)
 
             Dim tParams As New List(Of System.Data.Common.DbParameter)

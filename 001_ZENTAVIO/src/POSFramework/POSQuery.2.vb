@@ -28,7 +28,7 @@ Partial Public Class POSQuery
                 ' This is an inner join, so a sale line whose ProductNo has no matching Products
                 ' row is dropped.
                 lst = (From p In db.POSSalesDetails Join a In db.Products On p.ProductNo Equals a.ProductNo
-                        Where p.SalesNo = SalesNo AndAlso a.ProductControlTypeNo <> AlriVio.EnumControlTypeProduct.MainMenu AndAlso Not p.ProductNo = ProductSalesDefaultMembership
+                        Where p.SalesNo = SalesNo AndAlso a.ProductControlTypeNo <> EnumProductControlType.MainMenu AndAlso Not p.ProductNo = ProductSalesDefaultMembership
                         Select New AlriVio.POSSalesDetailInherit With
                     {
                         .SalesDetailNo = p.SalesDetailNo,
@@ -69,7 +69,7 @@ Partial Public Class POSQuery
                 ' Same projection as the branch above, minus the membership filter. A field added
                 ' to one branch must be added to the other.
                 lst = (From p In db.POSSalesDetails Join a In db.Products On p.ProductNo Equals a.ProductNo
-        Where p.SalesNo = SalesNo AndAlso a.ProductControlTypeNo <> AlriVio.EnumControlTypeProduct.MainMenu
+        Where p.SalesNo = SalesNo AndAlso a.ProductControlTypeNo <> EnumProductControlType.MainMenu
         Select New AlriVio.POSSalesDetailInherit With
                     {
                         .SalesDetailNo = p.SalesDetailNo,

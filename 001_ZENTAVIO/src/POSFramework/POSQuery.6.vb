@@ -25,7 +25,7 @@ Partial Public Class POSQuery
         ' Only an open sale with an amount still due, no locker and no check-out counts as holding
         ' the room. A match here moves the whole sale, both header and detail rows, to the new
         ' room.
-        Dim sales = SelectTable(Of POSSales)(DbColumns.RoomNo & "=" & OldRoom.RoomNo & " AND " & DbColumns.MustPay & ">0 AND " & DbColumns.POSSalesStatusNo & "=" & CType(EnumPOSSaleStatus.Open, Byte) & " AND " & DbColumns.LokerNo & " IS NULL AND " & DbColumns.DateOut & " IS NULL ")
+        Dim sales = SelectTable(Of POSSales)(DbColumns.RoomNo & "=" & OldRoom.RoomNo & " AND " & DbColumns.MustPay & ">0 AND " & DbColumns.POSSalesStatusNo & "=" & CType(EnumPOSSalesStatus.NoVoid, Byte) & " AND " & DbColumns.LokerNo & " IS NULL AND " & DbColumns.DateOut & " IS NULL ")
         If sales IsNot Nothing AndAlso sales.Count > 0 Then
             Try
                 BeginTransaction()
@@ -49,7 +49,7 @@ Partial Public Class POSQuery
             ' With no match at header level, the room is held only on detail lines. This search
             ' joins sale and detail, so only those detail rows are moved and the sale header keeps
             ' its room.
-            Dim dt = SelectInherit(204, " WHERE " & DbTable.POSSalesDetail & "." & DbColumns.RoomNo & "=" & OldRoom.RoomNo & " AND " & DbTable.POSSales & "." & DbColumns.MustPay & ">0 AND " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & CType(EnumPOSSaleStatus.Open, Byte) & " AND " & DbTable.POSSalesDetail & "." & DbColumns.DateOut & " IS NULL ", False)
+            Dim dt = SelectInherit(204, " WHERE " & DbTable.POSSalesDetail & "." & DbColumns.RoomNo & "=" & OldRoom.RoomNo & " AND " & DbTable.POSSales & "." & DbColumns.MustPay & ">0 AND " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & CType(EnumPOSSalesStatus.NoVoid, Byte) & " AND " & DbTable.POSSalesDetail & "." & DbColumns.DateOut & " IS NULL ", False)
             If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
                 Try
                     BeginTransaction()
@@ -107,7 +107,7 @@ Partial Public Class POSQuery
 
     Public Function MoveLoker(OldLoker As Loker, NewLoker As Loker) As Boolean
         'Cek di POS Sales apakah ada salesnya yang sudah ga dipake tidak
-        Dim sales = SelectTable(Of POSSales)(DbColumns.LokerNo & "=" & OldLoker.LokerNo & " AND " & DbColumns.POSSalesStatusNo & "=" & CType(EnumPOSSaleStatus.Open, Byte) & " AND " & DbColumns.MustPay & ">0")
+        Dim sales = SelectTable(Of POSSales)(DbColumns.LokerNo & "=" & OldLoker.LokerNo & " AND " & DbColumns.POSSalesStatusNo & "=" & CType(EnumPOSSalesStatus.NoVoid, Byte) & " AND " & DbColumns.MustPay & ">0")
         ' Without an open sale that still has an amount due, nothing changes and the result is
         ' False.
         If sales IsNot Nothing AndAlso sales.Count > 0 Then
@@ -139,7 +139,7 @@ Partial Public Class POSQuery
     End Function
 
     Public Function MoveTherapyst(OldTherapyst As Therapyst, NewTherapyst As Therapyst) As Boolean
-        Dim dt = SelectInherit(204, " WHERE " & DbTable.POSSales & "." & DbColumns.MustPay & ">0 and " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & CType(EnumPOSSaleStatus.Open, Byte) & " and " & DbTable.POSSalesDetail & "." & DbColumns.TherapystNo & "=" & OldTherapyst.TherapystNo, False)
+        Dim dt = SelectInherit(204, " WHERE " & DbTable.POSSales & "." & DbColumns.MustPay & ">0 and " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & CType(EnumPOSSalesStatus.NoVoid, Byte) & " and " & DbTable.POSSalesDetail & "." & DbColumns.TherapystNo & "=" & OldTherapyst.TherapystNo, False)
         ' Without an open payable sale for the old therapist, nothing changes and the result is
         ' False.
         If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then

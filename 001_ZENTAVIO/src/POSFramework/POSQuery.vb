@@ -194,10 +194,10 @@ Partial Public Class POSQuery
                                Or x.PaymentMethodNo = PaymentMethodCode.Transfer)
         Dim SalesNo As String = ""
         If Sales.Count > 0 Then
-            ' Sales are counted net of change. GrandTotal 120 with ChangeMoney 20 adds 100, and
+            ' Sales are counted net of change. GrandTotal 120 with ChangeAmount 20 adds 100, and
             ' the 20 goes to KembalianTunai.
-            Cashier.TotalBelanjaan = Sales.Sum(Function(x) x.GrandTotal - x.ChangeMoney)
-            Cashier.KembalianTunai = Sales.Sum(Function(x) x.ChangeMoney)
+            Cashier.TotalBelanjaan = Sales.Sum(Function(x) x.GrandTotal - x.ChangeAmount)
+            Cashier.KembalianTunai = Sales.Sum(Function(x) x.ChangeAmount)
             ' Only cash and transfer sales feed this list, so multi-payment lines are read only
             ' for those sales. Sale numbers are joined without quotes, so sales 5 and 9 give " IN
             ' (5,9)".
@@ -217,7 +217,7 @@ Partial Public Class POSQuery
         Sales = POSSales.Where(Function(x) x.PaymentMethodNo = PaymentMethodCode.Tunai)
 
         If Sales.Count > 0 Then
-            Cashier.PembayaranTunai = Sales.Sum(Function(x) x.GrandTotal - x.ChangeMoney)
+            Cashier.PembayaranTunai = Sales.Sum(Function(x) x.GrandTotal - x.ChangeAmount)
         End If
         ' Multi-payment lines that are not EDC, voucher, draft or transfer count as cash.
         Dim MpNoTunai As IEnumerable(Of POSMultiPayment) = MultiPayments.Where(Function(x) Not x.PaymentMethodNo = PaymentMethodCode.Edc _
@@ -231,11 +231,11 @@ Partial Public Class POSQuery
         ' voucher and draft multi-payment lines.
         Sales = POSSales.Where(Function(x) x.PaymentMethodNo = PaymentMethodCode.Voucher)
         If Sales.Count > 0 Then
-            Cashier.PembayaranVoucher = Sales.Sum(Function(x) x.GrandTotal - x.ChangeMoney)
+            Cashier.PembayaranVoucher = Sales.Sum(Function(x) x.GrandTotal - x.ChangeAmount)
         End If
         Sales = POSSales.Where(Function(x) x.PaymentMethodNo = PaymentMethodCode.Draft)
         If Sales.Count > 0 Then
-            Cashier.PembayaranVoucher += Sales.Sum(Function(x) x.GrandTotal - x.ChangeMoney)
+            Cashier.PembayaranVoucher += Sales.Sum(Function(x) x.GrandTotal - x.ChangeAmount)
         End If
 
         Dim MpVoucher As IEnumerable(Of POSMultiPayment) = MultiPayments.Where(Function(x) x.PaymentMethodNo = PaymentMethodCode.Voucher).Select(Function(x) x)
@@ -247,17 +247,17 @@ Partial Public Class POSQuery
             Cashier.PembayaranVoucher += MpDraft.Sum(Function(x) x.Amount)
         End If
 
-        ' The setting is a comma-separated list of card codes matched against CardNumber1. Each
+        ' The setting is a comma-separated list of card codes matched against CardNo. Each
         ' code is trimmed, so "A, B" matches "B".
         Dim DebitCardCOde As String = GetSetting(EnumSettings.POSDebitCard)
 
         For Each crdcode As String In DebitCardCOde.Split(",")
             crdcode = crdcode.Trim
-            Sales = POSSales.Where(Function(x) x.CardNumber1 = crdcode)
+            Sales = POSSales.Where(Function(x) x.CardNo = crdcode)
             If Sales.Count > 0 Then
-                Cashier.PembayaranDebit = Sales.Sum(Function(x) x.GrandTotal - x.ChangeMoney)
+                Cashier.PembayaranDebit = Sales.Sum(Function(x) x.GrandTotal - x.ChangeAmount)
             End If
-            Dim MpDebit As IEnumerable(Of POSMultiPayment) = MultiPayments.Where(Function(x) x.CardNumber1 = crdcode).Select(Function(x) x)
+            Dim MpDebit As IEnumerable(Of POSMultiPayment) = MultiPayments.Where(Function(x) x.CardNo = crdcode).Select(Function(x) x)
             If MpDebit.Count > 0 Then
                 Cashier.PembayaranDebit += MpDebit.Sum(Function(x) x.Amount)
             End If
@@ -267,21 +267,21 @@ Partial Public Class POSQuery
 
         For Each crdcode As String In CreditCardCOde.Split(",")
             crdcode = crdcode.Trim
-            Sales = POSSales.Where(Function(x) x.CardNumber1 = crdcode)
+            Sales = POSSales.Where(Function(x) x.CardNo = crdcode)
             If Sales.Count > 0 Then
-                Cashier.PembayaranKartuKredit = Sales.Sum(Function(x) x.GrandTotal - x.ChangeMoney)
+                Cashier.PembayaranKartuKredit = Sales.Sum(Function(x) x.GrandTotal - x.ChangeAmount)
             End If
-            Dim MpKredit As IEnumerable(Of POSMultiPayment) = MultiPayments.Where(Function(x) x.CardNumber1 = crdcode).Select(Function(x) x)
+            Dim MpKredit As IEnumerable(Of POSMultiPayment) = MultiPayments.Where(Function(x) x.CardNo = crdcode).Select(Function(x) x)
             If MpKredit.Count > 0 Then
                 Cashier.PembayaranKartuKredit += MpKredit.Sum(Function(x) x.Amount)
             End If
 
         Next
-        ' The payment totals above do not filter on IsVoid. This is a separate sum of voided
+        ' The payment totals above do not filter on the void status. This is a separate sum of voided
         ' sales.
-        Sales = POSSales.Where(Function(x) x.IsVoid = 1)
+        Sales = POSSales.Where(Function(x) x.POSSalesStatusNo = EnumPOSSalesStatus.Void)
         If Sales.Count > 0 Then
-            Cashier.NilaiVoid = Sales.Sum(Function(x) x.GrandTotal - x.ChangeMoney)
+            Cashier.NilaiVoid = Sales.Sum(Function(x) x.GrandTotal - x.ChangeAmount)
         End If
         Cashier.Total = Cashier.UangAwal + Cashier.PembayaranTunai - Cashier.UangKeluar - Cashier.KembalianTunai
         Return Cashier
@@ -436,20 +436,31 @@ Partial Public Class POSQuery
         ' plus KM cost 2000 times distance 5 evaluates to 20000.
         Formula = ReplaceFormula(Formula, FormulaFunctionName.Jam, POSSales.CreatedOn.Hour)
 
-        Formula = ReplaceFormula(Formula, FormulaFunctionName.Tax, If(POSSales.TaxValue Is Nothing, 0, POSSales.TaxValue))
+        Formula = ReplaceFormula(Formula, FormulaFunctionName.Tax, If(POSSales.TaxValue, 0))
 
         Formula = ReplaceFormula(Formula, FormulaFunctionName.GrandTotal, POSSales.GrandTotal)
         Formula = ReplaceFormula(Formula, FormulaFunctionName.SubTotal, POSSales.SubTotal)
-        Formula = ReplaceFormula(Formula, FormulaFunctionName.PaymentNo, If(POSSales.PaymentMethodNo Is Nothing, -1, POSSales.PaymentMethodNo))
+        Formula = ReplaceFormula(Formula, FormulaFunctionName.PaymentNo, If(POSSales.PaymentMethodNo, -1))
         Formula = ReplaceFormula(Formula, FormulaFunctionName.CustomerNo, cust.CustomerID)
         Formula = ReplaceFormula(Formula, FormulaFunctionName.KMDeliveryCost, CDec(CostByKM))
         Formula = ReplaceFormula(Formula, FormulaFunctionName.StandardDeliveryCost, CDec(Cost))
 
-        Formula = ReplaceFormula(Formula, FormulaFunctionName.Distance, If(POSSales.Distance Is Nothing, 0, POSSales.Distance))
+        Formula = ReplaceFormula(Formula, FormulaFunctionName.Distance, If(POSSales.Distance, 0))
         Dim Hasil As Decimal = DLL.Evaluate(Formula)
 
 
         Return Hasil
     End Function
+    ''' <summary>
+    ''' The payment methods the cashier summary sorts sales by: cash and voucher are the system
+    ''' methods of EnumPaymentMethod; EDC, draft and transfer keep new numbers.
+    ''' </summary>
+    Public Enum PaymentMethodCode
+        Tunai = EnumPaymentMethod.Cash
+        Voucher = EnumPaymentMethod.Voucher
+        Edc = 6
+        Draft = 7
+        Transfer = 8
+    End Enum
 End Class
 End Namespace
