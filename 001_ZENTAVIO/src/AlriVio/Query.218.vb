@@ -468,4 +468,18 @@ Partial Public Class Query
         Return " IN ('" & String.Join("','", items.ToArray) & "')"
     End Function
 End Class
+
+''' <summary>
+''' The names these purchase, transfer and return reports give their query templates in
+''' Query.EnumSelectInheritType.
+''' </summary>
+Public Enum SpName
+    LaporanPembelianDetailKombinasi = Query.EnumSelectInheritType.PurchaseDetailCombinationView
+    PembelianReport = Query.EnumSelectInheritType.PurchaseInherit
+    PembelianSNDetailReport = Query.EnumSelectInheritType.PurchaseSNView
+    MutasiDetailReport = Query.EnumSelectInheritType.WarehouseTransferDetailView
+    MutasiDetailSNReport = Query.EnumSelectInheritType.WarehouseTransferSNView
+    ReturPembelianSNDetailReport = Query.EnumSelectInheritType.PurchaseReturnSNView
+    ReturPenjualanSNDetailReport = Query.EnumSelectInheritType.SalesReturnSNView
+End Enum
 End Namespace
