@@ -28,7 +28,7 @@ Partial Public Class SalesReturnForm
                     RIDetail = (From detail In RIDetail Where CDec(detail.Quantity - detail.DeliveredQuantity) > 0).ToList()
                     ' Single quotes in the order number are doubled because it is concatenated
                     ' into the filter text.
-                    Dim tableRI As DataTable = SQL.SelectInherit(UserAppQuery.DeliveryOrder, " WHERE " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.DeliveryOrderNo & "='" & Replace(RINo, "'", "''") & "'", False)
+                    Dim tableRI As DataTable = SQL.SelectInherit(EnumSelectInheritType.DeliveryOrderDetailCombinationView, " WHERE " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.DeliveryOrderNo & "='" & Replace(RINo, "'", "''") & "'", False)
                     Dim SerialNumbers As List(Of ProductSerialNumberInherit) = source1.OfType(Of ProductSerialNumberInherit).ToList
                     Dim listProduct As List(Of Product) = source1.OfType(Of Product).ToList
                     Dim listUnit As List(Of ProductUnit) = source1.OfType(Of ProductUnit).ToList
@@ -151,7 +151,7 @@ Partial Public Class SalesReturnForm
         If Not DiscountValueMultiTypeTextBox.Focused Then
             Dim SubTotal As Decimal = 0
             If SubTotalMultiTypeTextBox.Text.Trim <> "" Then SubTotal = SubTotalMultiTypeTextBox.TextToDecimal()
-            DiscountValueMultiTypeTextBox.Text = GetDiscountValue(DiscountMultiTypeTextBox, SubTotal).ToString(DecimalFormat)
+            DiscountValueMultiTypeTextBox.Text = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, SubTotal).ToString(DecimalFormat)
             CalculateTotal()
         End If
     End Sub
@@ -163,7 +163,7 @@ Partial Public Class SalesReturnForm
             Dim subTotal As Decimal = 0
             If DiscountValueMultiTypeTextBox.Text.Trim <> "" Then DiscountValue = DiscountValueMultiTypeTextBox.TextToDecimal()
             If SubTotalMultiTypeTextBox.Text.Trim <> "" Then subTotal = SubTotalMultiTypeTextBox.TextToDecimal()
-            Dim DiscountVal As Decimal = GetDiscountValue(DiscountMultiTypeTextBox, subTotal)
+            Dim DiscountVal As Decimal = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, subTotal)
             ' If the current percentage already yields this amount, leave the percentage untouched
             ' so rounding does not rewrite what the user typed.
             If DiscountVal = DiscountValue Then
