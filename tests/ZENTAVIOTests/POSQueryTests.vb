@@ -29,4 +29,18 @@ Public Class POSQueryTests
     Public Sub BlankSwipeGivesNoCard()
         Assert.Null(POSQuery.GetCardInfo("   "))
     End Sub
+
+    <Fact>
+    Public Sub QRCodeOfASaleWithoutCustomerCarriesTotalAndMerchant()
+        Dim SQL As New POSQuery()
+        SQL.TheCompanyProfile = New ZENTAVIO.CompanyProfile With {.MerchantID = "M-01"}
+        Dim Sale As New ZENTAVIO.POSSales With {.GrandTotal = 1500D}
+        Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        Try
+            Assert.Equal("1,500|M-01|||", SQL.ReplaceQRCodeTemplate("@GrandTotal|MerchantID|@KodeMember|@CustomerName|", Sale))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+    End Sub
 End Class
