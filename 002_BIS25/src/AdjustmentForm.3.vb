@@ -115,11 +115,11 @@ Partial Public Class AdjustmentForm
     Private Sub AddPriviewFileName()
         Dim AllInvoiceTemplate = SQL.AllInvoiceTemplate
         If Not AllInvoiceTemplate Is Nothing AndAlso AllInvoiceTemplate.Count > 0 Then
-            Dim JournalInvoice = AllInvoiceTemplate.Where(Function(q) q.InvoiceType = StrJournalNo AndAlso q.FormType = "Form").Select(Function(q) q).ToList
+            Dim JournalInvoice = AllInvoiceTemplate.Where(Function(q) q.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Adjustment).Select(Function(q) q).ToList
             If Not JournalInvoice Is Nothing AndAlso JournalInvoice.Count > 0 Then
-                ' The template flagged with DefaultInvoice = 1 wins, and otherwise the first
+                ' The template flagged IsDefault wins, and otherwise the first
                 ' journal template is used.
-                DefaultJournalInvoice = JournalInvoice.Where(Function(q) q.DefaultInvoice = 1).Select(Function(q) q).FirstOrDefault
+                DefaultJournalInvoice = JournalInvoice.Where(Function(q) q.IsDefault).Select(Function(q) q).FirstOrDefault
                 If DefaultJournalInvoice Is Nothing Then DefaultJournalInvoice = JournalInvoice(0)
                 ' The submenu is built only when more than one journal template exists. With a
                 ' single one, only DefaultJournalInvoice is set.

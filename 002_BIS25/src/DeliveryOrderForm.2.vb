@@ -219,13 +219,13 @@ Partial Public Class DeliveryOrderForm
         Dim uaa As System.Drawing.Color
 
         If AllTemplate IsNot Nothing AndAlso AllTemplate.Count > 0 Then
-            Dim datatemplate As List(Of InvoiceTemplate) = (From line In AllTemplate Where line.InvoiceType = 44 Select line).ToList
+            Dim datatemplate As List(Of InvoiceTemplate) = (From line In AllTemplate Where line.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.DeliveryOrder Select line).ToList
 
             If datatemplate IsNot Nothing AndAlso datatemplate.Count > 0 Then
 
                 DefaultDOInvoice = (From line In datatemplate Where line.IsDefault Select line).FirstOrDefault
 
-                ' If no template is flagged as default, the first template of type 44 is used
+                ' If no template is flagged as default, the first delivery order template is used
                 ' instead.
                 If DefaultDOInvoice Is Nothing Then DefaultDOInvoice = datatemplate(0)
 

@@ -112,7 +112,7 @@ Public Class ItemTransferInForm
 
     Private Sub AddPriviewFileName()
         If SQL.AllInvoiceTemplate IsNot Nothing AndAlso SQL.AllInvoiceTemplate.Count > 0 Then
-            Dim AllItemTransferInInvoice As List(Of InvoiceTemplate) = (From p In SQL.AllInvoiceTemplate Where p.InvoiceTemplateTypeNo = InvoiceTemplateTypes.ItemTransferIn Select p).ToList
+            Dim AllItemTransferInInvoice As List(Of InvoiceTemplate) = (From p In SQL.AllInvoiceTemplate Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ItemTransferIn Select p).ToList
             If AllItemTransferInInvoice.Count > 0 Then
                 DefaultItemTransferInInvoice = (From p In AllItemTransferInInvoice Where p.IsDefault Select p).FirstOrDefault
                 If DefaultItemTransferInInvoice Is Nothing Then DefaultItemTransferInInvoice = AllItemTransferInInvoice(0)

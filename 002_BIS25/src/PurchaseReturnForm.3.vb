@@ -186,9 +186,9 @@ Partial Public Class PurchaseReturnForm
     Private Sub AddPriviewFileName()
         Dim AllInvoice = SQL.AllInvoiceTemplate
         If AllInvoice IsNot Nothing AndAlso AllInvoice.Count > 0 Then
-            ' Only templates with LayoutType 12 are offered. The IsDefault one is preferred, and
+            ' Only purchase return templates are offered. The IsDefault one is preferred, and
             ' the first in the list is used when none is flagged.
-            Dim PurchaseInvoice = AllInvoice.Where(Function(i) i.LayoutType = 12).ToList
+            Dim PurchaseInvoice = AllInvoice.Where(Function(i) i.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.PurchaseReturn).ToList
             If PurchaseInvoice IsNot Nothing AndAlso PurchaseInvoice.Count > 0 Then
                 DefaultPurchaseReturnInvoice = PurchaseInvoice.Where(Function(i) i.IsDefault).FirstOrDefault
                 If DefaultPurchaseReturnInvoice Is Nothing Then

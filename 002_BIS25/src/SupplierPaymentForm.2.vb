@@ -191,14 +191,14 @@ Partial Public Class SupplierPaymentForm
         Dim Templates = SQL.AllInvoiceTemplate
         If Templates IsNot Nothing AndAlso Templates.Count > 0 Then
             Dim PriviewLists = (From dps In Templates _
-                                Where dps.PrintingName = PurchaseOrderFormName AndAlso dps.Active _
+                                Where dps.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SupplierPayment _
                                 Select dps).ToList
             If PriviewLists IsNot Nothing AndAlso PriviewLists.Count > 0 Then
                 DefaultSupplierPaymentInvoice = (From dpu In PriviewLists _
-                                                 Where dpu.UseDefaultPreview _
+                                                 Where dpu.IsDefault _
                                                  Select dpu).FirstOrDefault
 
-                ' With no template marked UseDefaultPreview, the first active one becomes the
+                ' With no template marked IsDefault, the first one becomes the
                 ' default. PriviewLists is non-empty here, so the default is never Nothing after
                 ' this line.
                 If DefaultSupplierPaymentInvoice Is Nothing Then DefaultSupplierPaymentInvoice = PriviewLists(0)
