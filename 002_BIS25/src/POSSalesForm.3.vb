@@ -154,7 +154,7 @@ Partial Public Class POSSalesForm
             ' Code that reads the Tag must check its type.
             If objProduct.ProductControlTypeNo = 3 Or objProduct.ProductControlTypeNo = 2 Then
                 Dim allSerialItem As List(Of ProductSerialNumberInherit) = (From v In allSerial Where v.ProductNo = detail.ProductNo _
-                                       AndAlso v.SalesDetailNo = detail.SalesDetailNo Select v).ToList
+                                       AndAlso v.DetailNo = detail.SalesDetailNo Select v).ToList
                 gridRow.Cells(SerialNumberColumn.Index).Tag = allSerialItem
                 ' AllRowSN must already be created before LoadData runs. The list from ToList is
                 ' never Nothing, but it may be empty.

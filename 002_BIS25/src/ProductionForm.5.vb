@@ -63,7 +63,7 @@ Partial Public Class ProductionForm
                             Me.VDataGridView1.Rows(e.RowIndex).Cells(Me.SerialNumberColumn.Index).Tag = SerialNumberForm.RowSN
                             ' The row quantity becomes the sum of the picked serial quantities.
                             ' For example, picks of 2 and 3 give 5. An empty pick gives 0.
-                            Me.VDataGridView1.Rows(e.RowIndex).Cells(Me.QtyColumn.Index).Value = (From O In SerialNumberForm.RowSN Select O.Quantity).Sum
+                            Me.VDataGridView1.Rows(e.RowIndex).Cells(Me.QtyColumn.Index).Value = (From O In SerialNumberForm.RowSN Select O.Qty).Sum
                             RemainingSN.AddRange(SerialNumberForm.RowSN)
                             AllRowSN = RemainingSN
                         End If
@@ -122,7 +122,7 @@ Partial Public Class ProductionForm
                         SerialNumberForm.AllRowSN = Me.AllROwSN2.ToList
                         If SerialNumberForm.ShowDialog = Windows.Forms.DialogResult.OK Then
                             Me.VDataGridView3.Rows(e.RowIndex).Cells(Me.SerialNumberColumn1.Index).Tag = SerialNumberForm.RowSN
-                            Me.VDataGridView3.Rows(e.RowIndex).Cells(Me.QtyColumn1.Index).Value = (From O In SerialNumberForm.RowSN Select O.Quantity).Sum
+                            Me.VDataGridView3.Rows(e.RowIndex).Cells(Me.QtyColumn1.Index).Value = (From O In SerialNumberForm.RowSN Select O.Qty).Sum
                             RemainingSN.AddRange(SerialNumberForm.RowSN)
 
                             AllROwSN2 = RemainingSN

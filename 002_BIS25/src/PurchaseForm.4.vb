@@ -66,7 +66,7 @@ Partial Public Class PurchaseForm
                     ' this detail line. Type 6 takes its rows from the DataTable instead. Any
                     ' other type leaves the serial cell Tag empty.
                     If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
-                        Dim lpoSN = (From c In lPurchaseOrderSN Where c.PurchaseOrderDetailNo = POD.PurchaseOrderDetailNo Select c).ToList
+                        Dim lpoSN = (From c In lPurchaseOrderSN Where c.DetailNo = POD.PurchaseOrderDetailNo Select c).ToList
                         r.Cells(SerialNumberColumn.Index).Tag = lpoSN
                         If lpoSN IsNot Nothing Then
                             AllRowSN.AddRange(lpoSN)

@@ -340,7 +340,7 @@ Partial Public Class PurchaseReturnForm
 
                     If prd.ProductControlTypeNo = 3 Or prd.ProductControlTypeNo = 2 Then
                         Dim listSNReceipt As List(Of ProductSerialNumberInherit) = (From bt As ProductSerialNumberInherit In ListSN
-                                                                                    Where bt.PurchaseDetailNo = prcd.PurchaseDetailNo
+                                                                                    Where bt.DetailNo = prcd.PurchaseDetailNo
                                                                                     Select bt).ToList
 
                         ' These serials are matched to this detail line by PurchaseDetailNo and

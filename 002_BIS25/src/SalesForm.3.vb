@@ -220,7 +220,7 @@ Partial Public Class SalesForm
         ' voucher lists (type 5) are not loaded.
         If (Not salesdetaildata Is Nothing) AndAlso (salesdetaildata.Count > 0) Then
             If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then 'seiko, batch
-                Dim SNList2 As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = (From n In snlist Where n.SalesDetailNo = sd.SalesDetailNo Select n).ToList
+                Dim SNList2 As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = (From n In snlist Where n.DetailNo = sd.SalesDetailNo Select n).ToList
                 Row.Cells(SerialNumberColumn.Index).Tag = SNList2
                 If Not SNList2 Is Nothing Then 'Jika tidak ada barang tersebut, artinya barang tersebut batch namun item batch masing hanya 1
                     ' AllRowSN gathers the serial or batch entries of every loaded row, so it
@@ -243,13 +243,13 @@ Partial Public Class SalesForm
 
         Else
             If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then 'seiko, batch
-                Dim SNList2 As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = (From n In snlist Where n.SalesDetailNo = sd.SalesDetailNo Select n).ToList
+                Dim SNList2 As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = (From n In snlist Where n.DetailNo = sd.SalesDetailNo Select n).ToList
                 Row.Cells(SerialNumberColumn.Index).Tag = SNList2
                 If Not SNList2 Is Nothing Then 'Jika tidak ada barang tersebut, artinya barang tersebut batch namun item batch masing hanya 1
                     AllRowSN.AddRange(SNList2)
                 End If
             ElseIf p.ProductControlTypeNo = 5 Then 'voucher
-                Dim VoucList2 As List(Of VoucherInherit) = (From n In VoucList Where n.SalesDetailNo = sd.SalesDetailNo Select n).ToList
+                Dim VoucList2 As List(Of VoucherInherit) = (From n In VoucList Where n.DetailNo = sd.SalesDetailNo Select n).ToList
                 Row.Cells(SerialNumberColumn.Index).Tag = VoucList2
                 If Not VoucList2 Is Nothing Then 'Jika tidak ada barang tersebut, artinya barang tersebut batch namun item batch masing hanya 1
                     ' Vouchers of every row are gathered in AllRowVoucher, in the same way as

@@ -141,7 +141,7 @@ Partial Public Class SalesReturnForm
                     VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag = productserialform.RowSN
                     ' For serial products the quantity comes from the picked serials, not from
                     ' typing. For example, picks with quantities 1, 1 and 3 give Qty 5.
-                    VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = productserialform.RowSN.Sum(Function(pp As ProductSerialNumberInherit) pp.ProductSerialNumberQty)
+                    VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = productserialform.RowSN.Sum(Function(pp As ProductSerialNumberInherit) pp.Qty)
                     listdeliveredSN.AddRange(productserialform.RowSN)
                     ' AllRowSN is only replaced on OK. A cancelled dialog leaves every row's
                     ' claims as they were.
