@@ -257,7 +257,7 @@ Partial Public Class POSSalesForm
                     End If
                     COmbForm.Dispose()
                     Exit Sub
-                ElseIf Prod.ProductControlTypeNo <> EnumProductControlType.SNControl Then
+                ElseIf Prod.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     Dim ProductNo As String
 
                     Dim SNform As New SerialNumberForm
