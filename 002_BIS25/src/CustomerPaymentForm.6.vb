@@ -277,7 +277,7 @@ Partial Public Class CustomerPaymentForm
         DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "0"
         Return
       End If
-      Dim QDP = From c In _GlobalDP Where c.DPID.ToString = DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString Select c
+      Dim QDP = From c In _GlobalDP Where c.CustomerDownPaymentNo.ToString = DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString Select c
       If QDP.Count > 0 Then
         Dim tempDP As ZENTAVIO.CustomerDownPayment = QDP.ToList(0)
         tempDP.DPLeft = tempDP.DPLeft + CDec(DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
@@ -297,14 +297,14 @@ Partial Public Class CustomerPaymentForm
     Dim m As New MultiSelectForm
     m.WhereNo = SupplierMultiColumnComboBox.SelectedValue.ToString
     m.BrowseType = MultiSelectForm.BrowseTypes.SalesDP
-    m.Source = (From f As ZENTAVIO.CustomerDownPayment In _GlobalDP Select DPID = f.DPID.ToString).ToList()
+    m.Source = (From f As ZENTAVIO.CustomerDownPayment In _GlobalDP Select DPNo = f.CustomerDownPaymentNo.ToString).ToList()
 
     If m.ShowDialog = Windows.Forms.DialogResult.OK Then
       Dim selectedDPrec As List(Of String) = New List(Of String)
       selectedDPrec.AddRange(m.CheckedObjects.ToArray)
       For a As Integer = 0 To selectedDPrec.Count - 1
         Dim mDPID As String = selectedDPrec(a)
-        Dim QDP = From c In _GlobalDP Where c.DPID.ToString = mDPID Select c
+        Dim QDP = From c In _GlobalDP Where c.CustomerDownPaymentNo.ToString = mDPID Select c
         If QDP.Count > 0 Then
           Dim rowindex = DPVDataGridView.Rows.Add
           Dim tempDP As ZENTAVIO.CustomerDownPayment = QDP.ToList(0)
@@ -347,7 +347,7 @@ Partial Public Class CustomerPaymentForm
         DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "0"
         Return
       End If
-      Dim QDP = From c In _GlobalDP Where c.DPID.ToString = DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString Select c
+      Dim QDP = From c In _GlobalDP Where c.CustomerDownPaymentNo.ToString = DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString Select c
       If QDP.Count > 0 Then
         Dim tempDP As ZENTAVIO.CustomerDownPayment = QDP.ToList(0)
         Dim sisadp As Decimal = tempDP.DPLeft - CDec(DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)

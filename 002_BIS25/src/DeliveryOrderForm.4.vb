@@ -263,7 +263,7 @@ Partial Public Class DeliveryOrderForm
                             Dim dt1 = DirectCast(e.Row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList
                             If dt1 IsNot Nothing Then
                                 For Each val As ProductSerialNumberInherit In dt1
-                                    Dim rows = From DataRow In GDetailSN Where DataRow.SerialNumberNo = val.SerialNumberNo AndAlso DataRow.TransactionNo = row.DeliveryOrderNo AndAlso DataRow.TransactionDetailNo = row.DeliveryOrderDetailNo
+                                    Dim rows = From DataRow In GDetailSN Where DataRow.ProductSerialNumberNo = val.ProductSerialNumberNo AndAlso DataRow.RefNo = row.DeliveryOrderNo AndAlso DataRow.RefDetailNo = row.DeliveryOrderDetailNo
                                         Select DataRow
                                     If rows.Count > 0 Then
                                         MessageBox.ShowSNAlredyUsedWarning()

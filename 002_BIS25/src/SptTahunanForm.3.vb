@@ -232,7 +232,7 @@ Partial Public Class SPTTahunanForm
 	''' lists, as Save writes them. Save follows the update right.
 	''' </summary>
 	Private Sub LoadData(obj As ZENTAVIO.SPT)
-		SaveButton.Enabled = SQL.CanUpdate(ZENTAVIO.AlriVio.ObjectTypes.spt, ZENTAVIO.AlriVio.Query.ObjectTypes.UserLog)
+		SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.SPTTahunan, ZENTAVIO.AlriVio.Query.ObjectTypes.UserLog)
 		NoFormulirMultiTypeTextBox.Text = obj.NoFormulir
 		TanggalDateTimePicker.Value = obj.TanggalFormulir
 		TahunPajakMultiTypeTextBox.Text = If(obj.TahunPajak = 0, "", obj.TahunPajak.ToString)
