@@ -313,7 +313,7 @@ Public Class MultiFilterAdjustmentDetailReportForm
 
         Me.ChkCombo2.VCheckedListBox1.DisplayMember = DbColumns.AccountName
         Me.ChkCombo2.VCheckedListBox1.ValueMember = DbColumns.AccountNo
-        Me.ChkCombo2.VCheckedListBox1.DataSource = SQL.ReplaceAccountInForBinding(ZENTAVIO.Account.AccountNoEnum.PENJUALAN)
+        Me.ChkCombo2.VCheckedListBox1.DataSource = SQL.ReplaceAccountInForBinding(EnumAccountType.Pendapatan)
 
         ' The popups exist only after Load, so both select buttons depend on Load having run.
         popup = New Popup(Me.ChkCombo)

@@ -157,7 +157,7 @@ Partial Public Class PurchaseForm
                     Else
                     End If
                     If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
-                        Dim lpoSN = (From c In lPurchaseSN Where c.ReceiptDetailNo = POD.ReceiptDetailNo Select c).ToList
+                        Dim lpoSN = (From c In lPurchaseSN Where c.DetailNo = POD.ReceiptDetailNo Select c).ToList
                         r.Cells(SerialNumberColumn.Index).Tag = lpoSN
                         If lpoSN IsNot Nothing Then
                             AllRowSN.AddRange(lpoSN)

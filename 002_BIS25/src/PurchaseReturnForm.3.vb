@@ -237,7 +237,7 @@ Partial Public Class PurchaseReturnForm
         row.Cells(SerialNumberColumn.Index).Tag = (From sn In AllSNDetail
                                                     Group Join asn In AllSN On sn.ProductSerialNumberNo Equals asn.ProductSerialNumberNo Into Group
                                                     From g In Group
-                                                   Where sn.RefDetailNo = obj.ReceivedItemDetailNo
+                                                   Where sn.RefDetailNo = obj.ReceiptDetailNo
                                                   Select g).ToList
 
     End Sub

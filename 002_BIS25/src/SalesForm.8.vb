@@ -115,9 +115,9 @@ Partial Public Class SalesForm
                     parentrow.Cells(ProductIDColumn.Index).ReadOnly = True
                     parentrow.Cells(UnitColumn.Index).ReadOnly = True
 
-                    ' Children are linked to their parent by DeliveryOrderDetailParent and are
+                    ' Children are linked to their parent by ParentDeliveryOrderDetailNo and are
                     ' added right after it, keeping each group together in the grid.
-                    Dim ChildList As List(Of DeliveryOrderDetail) = (From c In deliveryOrderDetail Where c.DeliveryOrderDetailParent = dets.DeliveryOrderDetailNo Select c).ToList
+                    Dim ChildList As List(Of DeliveryOrderDetail) = (From c In deliveryOrderDetail Where c.ParentDeliveryOrderDetailNo = dets.DeliveryOrderDetailNo Select c).ToList
                     ' Only the parent product's details are passed to SetReadonly for its
                     ' children.
                     Dim productdet As List(Of ProductDetail) = (From c In productdetlist Where c.ProductID = dets.ProductID).ToList

@@ -23,9 +23,9 @@ Partial Public Class SalesReturnForm
                     Dim RINo As String = _SelectedRI(i)
                     Dim source1 As List(Of Object) = SQL.SelectLoadDetailUsingSP(EnumSelectStoreProcedure.DeliveryOrderDetail, RINo, "")
                     Dim RIDetail As List(Of DeliveryOrderDetail) = source1.OfType(Of DeliveryOrderDetail).ToList()
-                    ' Keeps only lines with an outstanding quantity, e.g. 10 ordered and 10
-                    ' delivered leaves 0, so the line is skipped.
-                    RIDetail = (From detail In RIDetail Where CDec(detail.Quantity - detail.DeliveredQuantity) > 0).ToList()
+                    ' Keeps only lines with an outstanding quantity, e.g. 10 delivered and 10
+                    ' returned leaves 0, so the line is skipped.
+                    RIDetail = (From detail In RIDetail Where CDec(detail.Qty - detail.QtyReturn) > 0).ToList()
                     ' Single quotes in the order number are doubled because it is concatenated
                     ' into the filter text.
                     Dim tableRI As DataTable = SQL.SelectInherit(EnumSelectInheritType.DeliveryOrderDetailCombinationView, " WHERE " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.DeliveryOrderNo & "='" & Replace(RINo, "'", "''") & "'", False)
@@ -42,7 +42,7 @@ Partial Public Class SalesReturnForm
                         row.Cells(ProductIDColumn.Index).ReadOnly = True
                         row.Cells(UnitColumn.Index).ReadOnly = True
                         Dim listPODetail As List(Of DeliveryOrderDetail) = (From detail In source1.OfType(Of DeliveryOrderDetail)()
-                                              Where CDec(detail.Quantity) - detail.DeliveredQuantity > 0 AndAlso detail.ProductNo = RIDet.ProductNo).ToList()
+                                              Where CDec(detail.Qty) - detail.QtyReturn > 0 AndAlso detail.ProductNo = RIDet.ProductNo).ToList()
                         Dim productdetail As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & Replace(RIDet.ProductNo, "'", "''") & "'", -1, "")
                         For Each subItem As DeliveryOrderDetail In listPODetail
                             Dim rowDetail As DataGridViewRow = LoadDODetail(subItem, tableRI, SerialNumbers, False, listProduct, listProductDetail, listUnit)

@@ -328,12 +328,12 @@ Partial Public Class ServiceWorkOrderTabPage
 
                         Dim endarray = (From sts In allstatus
                                         Where sts.ServiceWorkOrderStatusNo = trueendstatus
-                                        Select sts.ToServiceWorkOrderStatusNo).ToList
+                                        Select sts.ServiceWorkOrderStatusNo).ToList
 
 
                         Dim beforarray = (From sts In allstatus
                                           Where sts.ServiceWorkOrderStatusNo = truebeforestatus
-                                          Select sts.ToServiceWorkOrderStatusName).ToList
+                                          Select sts.ServiceWorkOrderStatusName).ToList
 
 
                         ' A confirmation is shown only when both its from-status and to-status
