@@ -251,7 +251,7 @@ Partial Public Class Query
                 If ProductSN IsNot Nothing Then
                     Dim SNNo As Integer = 1
                     Dim ListProductSN As List(Of ProductSerialNumberInherit) = (From Data As ProductSerialNumberInherit In ProductSN
-                                                                                Where Data.ProductDetailNo = ShipD.ProductDetailNo).ToList
+                                                                                Where Data.DetailNo = ShipD.ShippingDetailNo).ToList
                     For SNIndex As Integer = 0 To ListProductSN.Count - 1
                         Dim SN As ProductSerialNumberInherit = ListProductSN(SNIndex)
                         SN.Qty = RoundDecimal(SN.Qty)

@@ -117,7 +117,7 @@ Partial Public Class Query
     End Function '===========================================================  Query.DeleteCategoryWithSP
 
     ''' <summary>
-    ''' Same steps as DeleteCategoryWithSP, for attributes keyed by AttribNum and checked against
+    ''' Same steps as DeleteCategoryWithSP, for attributes keyed by AttributeNo and checked against
     ''' ModuleItemTypes.Attribute.
     ''' </summary>
     Public Function DeleteAttributeWithSP(ByVal EditedObject As List(Of Attribute), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
@@ -136,7 +136,7 @@ Partial Public Class Query
             Dim ObjectNo As String = ""
             '================================================
             Dim ListNo = (From det In EditedObject Select det.AttributeNo).ToArray
-            ' AttribNum values are joined with commas; an empty list sends "".
+            ' AttributeNo values are joined with commas; an empty list sends "".
             ObjectNo = String.Join(",", ListNo)
             '=================================================
             Dim lstParam As New List(Of DbParameter)
@@ -282,7 +282,7 @@ Partial Public Class Query
     End Function '===========================================================  Query.DeleteShipmentWithSP
 
     ''' <summary>
-    ''' Same steps as DeleteCategoryWithSP, for customer types keyed by CustType_num and checked
+    ''' Same steps as DeleteCategoryWithSP, for customer types keyed by CustomerTypeNo and checked
     ''' against ModuleItemTypes.TipePelanggan.
     ''' </summary>
     Public Function DeleteCustomerTypeWithSP(ByVal EditedCustomerType As List(Of CustomerType), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
@@ -300,7 +300,7 @@ Partial Public Class Query
             Dim ObjectNo As String = ""
             '================================================
             Dim ListNo = (From det In EditedCustomerType Select det.CustomerTypeNo).ToArray
-            ' CustType_num values are joined with commas; an empty list sends "".
+            ' CustomerTypeNo values are joined with commas; an empty list sends "".
             ObjectNo = String.Join(",", ListNo)
             '=================================================
             Dim lstParam As New List(Of DbParameter)
@@ -364,7 +364,7 @@ Partial Public Class Query
     End Function '===========================================================  Query.DeleteCustomerTypeWithSP
 
     ''' <summary>
-    ''' Same steps as DeleteCategoryWithSP, for supplier types keyed by SupplierType_Num and checked
+    ''' Same steps as DeleteCategoryWithSP, for supplier types keyed by SupplierTypeNo and checked
     ''' against ModuleItemTypes.TipeSupplier.
     ''' </summary>
     Public Function DeleteSupplierTypeWithSP(ByVal EditedSupplierType As List(Of SupplierType), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
@@ -382,7 +382,7 @@ Partial Public Class Query
             Dim ObjectNo As String = ""
             '================================================
             Dim ListNo = (From det In EditedSupplierType Select det.SupplierTypeNo).ToArray
-            ' SupplierType_Num values are joined with commas; an empty list sends "".
+            ' SupplierTypeNo values are joined with commas; an empty list sends "".
             ObjectNo = String.Join(",", ListNo)
             '=================================================
             Dim lstParam As New List(Of DbParameter)
