@@ -80,7 +80,7 @@ Partial Public Class ServiceWorkOrderForm
     ''' SelectedService must be set first. An empty list returns False.
     ''' </summary>
     Private Function CheckCode(ByVal List As List(Of Service)) As Boolean
-        Dim query = From obj In List Where obj.Code = SelectedService.Code Select obj
+        Dim query = From obj In List Where obj.ServiceID = SelectedService.ServiceID Select obj
         If query.Count > 0 Then
             Return True
         Else
