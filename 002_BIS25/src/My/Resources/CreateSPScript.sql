@@ -504,6 +504,20 @@ BEGIN
 END
 GO
 
+IF OBJECT_ID(N'[dbo].[EksportPOSWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[EksportPOSWithSP];
+GO
+CREATE PROCEDURE [dbo].[EksportPOSWithSP]
+    @FromDate DateTime = NULL,
+    @ToDate DateTime = NULL,
+    @SalesNo VarChar(MAX) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The POS sales chosen are all of them, those dated @FromDate to @ToDate, or the numbers listed in @SalesNo; no posting into the books is written here yet.
+    RETURN 0;
+END
+GO
+
 IF OBJECT_ID(N'[dbo].[GETOldObjectXMLSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[GETOldObjectXMLSP];
 GO
 CREATE PROCEDURE [dbo].[GETOldObjectXMLSP]
@@ -3082,6 +3096,18 @@ BEGIN
 END
 GO
 
+IF OBJECT_ID(N'[dbo].[SaveCustomerPaymentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveCustomerPaymentWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveCustomerPaymentWithSP]
+    @CustomerPaymentNo Char(10) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[CustomerPayments] [CustomerPaymentNo] = @CustomerPaymentNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
 IF OBJECT_ID(N'[dbo].[SaveDOWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveDOWithSP];
 GO
 CREATE PROCEDURE [dbo].[SaveDOWithSP]
@@ -3166,6 +3192,59 @@ AS
 BEGIN
     SET NOCOUNT ON;
     -- The caller has written the rows of [dbo].[ReceivedItems] [ReceiptNo] = @RINo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SaveSalesOrderWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveSalesOrderWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveSalesOrderWithSP]
+    @SalesOrderNo Char(10) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[SalesOrders] [SalesOrderNo] = @SalesOrderNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SaveSalesQuotationWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveSalesQuotationWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveSalesQuotationWithSP]
+    @SalesQuotationNo Char(10) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[SalesQuotations] [SalesQuotationNo] = @SalesQuotationNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SaveSalesReturnWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveSalesReturnWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveSalesReturnWithSP]
+    @SalesReturnNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[SalesReturns] [SalesReturnNo] = @SalesReturnNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SaveSalesWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveSalesWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveSalesWithSP]
+    @SalesNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL,
+    @AutoCalcPoin Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[Sales] [SalesNo] = @SalesNo in this transaction; nothing further is posted here.
     RETURN 0;
 END
 GO
