@@ -85,7 +85,7 @@ Public Class LockerStatusForm
         SetbuttonBackColor()
 
         If _State = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(ObjectList.LockerStatusForm, BISFramework.Query.ObjectTypes.Menu)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.LockerStatus, BISFramework.Query.ObjectTypes.Menu)
             NextButton.Enabled = SaveButton.Enabled
             DepartmentNameMultiTypeTextBox.Text = _EditedObject.LokerStatusName
             ColorLabel.BackColor = Color.FromArgb(_EditedObject.Red, _EditedObject.Green, _EditedObject.Blue)
@@ -179,7 +179,7 @@ Public Class LockerStatusForm
                 Xdoc = Nothing
                 OldLockerStatus.Add(LockerStatus)
                 SQL.DeleteLokerStatusWithSP(OldLockerStatus, Xdoc)
-                result = SQL.SaveLokerStatus(LockerStatus, Xdoc)
+                result = SQL.SaveLokerStatus(LockerStatus, Xdoc, True)
             End If
 
             If result Then

@@ -480,9 +480,9 @@ Public Class MaterialResultForm
         ' orders so a closed one still displays.
         If _state = StatusForm.Add Then
             'sudah diclose jika buat material request
-            Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & WorkOrderStatusType.Closed)
+            Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & WorkOrderStatusTypes.Closed)
         ElseIf _state = StatusForm.Edit OrElse _state = StatusForm.View Then
-            Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox)
+            Binding.BindWorkOrderToComboBox(WorkOrderMultiColumnComboBox, "")
         End If
         Binding.BindBranchToComboBox(BranchMultiColumnComboBox)
         If _state = StatusForm.Add AndAlso SQL.LoginUser.BranchNo.HasValue Then
@@ -534,7 +534,7 @@ Public Class MaterialResultForm
 
         Dim AllInvoice As List(Of InvoiceTemplate) = SQL.AllInvoiceTemplate
         If AllInvoice IsNot Nothing AndAlso AllInvoice.Count > 0 Then
-            Dim DT As List(Of InvoiceTemplate) = (From p In AllInvoice Where p.InvoiceTemplateTypeNo = Query.InvoiceTemplateTypes.MaterialResult Select p).ToList()
+            Dim DT As List(Of InvoiceTemplate) = (From p In AllInvoice Where p.InvoiceTemplateTypeNo = Query.EnumInvoiceTemplateType.MaterialResult Select p).ToList()
             If DT IsNot Nothing AndAlso DT.Count > 0 Then
                 ' The template marked default wins; otherwise the first MaterialResult template is
                 ' used. The submenu appears only when there is more than one template.
@@ -565,9 +565,9 @@ Public Class MaterialResultForm
         Browse.BrowseType = BrowseForm.BrowseTypes.WorkOrderNotClosed
         If Browse.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If _state = StatusForm.Add Then
-                Binding.RebindingWOToComboBox(Browse.SelectedObject, WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & WorkOrderStatusType.Closed)
+                Binding.RebindingWOToComboBox(Browse.SelectedObject, WorkOrderMultiColumnComboBox, DbColumns.WorkOrderStatusNo & "<>" & WorkOrderStatusTypes.Closed)
             ElseIf _state = StatusForm.Edit Then
-                Binding.RebindingWOToComboBox(Browse.SelectedObject, WorkOrderMultiColumnComboBox)
+                Binding.RebindingWOToComboBox(Browse.SelectedObject, WorkOrderMultiColumnComboBox, "")
             End If
             WorkOrderMultiColumnComboBox.SelectedValue = CType(Browse.SelectedObject, WorkOrder).WorkOrderNo
         End If

@@ -31,9 +31,9 @@ Public Class POSSalesTabPage
             ' The customer restriction comes from the login role. Only the CustomerIn and
             ' CustomerTypeIn methods add a clause; any other method leaves where empty, so the
             ' date range becomes the only condition.
-            If SQL.LoginRole.FilterCustomerMethodNo = LoginRole.FilterCustomerMethod.CustomerIn Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 where = " where " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = LoginRole.FilterCustomerMethod.CustomerTypeIn Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 where = " where " & SQL.CustomerTypeIn
             End If
             If DateCheckBox.Checked = True Then
@@ -42,7 +42,7 @@ Public Class POSSalesTabPage
                 ' match both bounds, so the grid comes back empty.
                 where = GlobalModule.PutAndOrWhere(where, DbColumns.SalesDate & ">='" + FromDateTimePicker.Value.ToString("yyyy-MM-dd") + "' AND " & DbColumns.SalesDate & "<='" + UntilDateTimePicker.Value.ToString("yyyy-MM-dd") + "'")
             End If
-            GridControl1.DataSource = SQL.SelectInherit(ObjectTypes.POSSales, where, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.POSSalesInherit, where, False)
             ' The quick filter is applied again after each reload, so the search text stays in
             ' effect on the new rows.
             QuickFilter()

@@ -186,9 +186,9 @@ Partial Public Class PurchaseReturnForm
     Private Sub AddPriviewFileName()
         Dim AllInvoice = SQL.AllInvoiceTemplate
         If AllInvoice IsNot Nothing AndAlso AllInvoice.Count > 0 Then
-            ' Only templates with LayoutType 12 are offered. The IsDefault one is preferred, and
+            ' Only purchase return templates are offered. The IsDefault one is preferred, and
             ' the first in the list is used when none is flagged.
-            Dim PurchaseInvoice = AllInvoice.Where(Function(i) i.LayoutType = 12).ToList
+            Dim PurchaseInvoice = AllInvoice.Where(Function(i) i.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.PurchaseReturn).ToList
             If PurchaseInvoice IsNot Nothing AndAlso PurchaseInvoice.Count > 0 Then
                 DefaultPurchaseReturnInvoice = PurchaseInvoice.Where(Function(i) i.IsDefault).FirstOrDefault
                 If DefaultPurchaseReturnInvoice Is Nothing Then
@@ -221,9 +221,9 @@ Partial Public Class PurchaseReturnForm
         ' no matching serial number are dropped. The Tag ends up holding the ProductSerialNumber
         ' list for this row's detail.
         row.Cells(SerialNumberColumn.Index).Tag = (From sn In AllSNDetail
-                                                    Group Join asn In AllSN On sn.SerialNumberNo Equals asn.SerialNumberNo Into Group
+                                                    Group Join asn In AllSN On sn.ProductSerialNumberNo Equals asn.ProductSerialNumberNo Into Group
                                                     From g In Group
-                                                   Where sn.SourceDetailNo = obj.PurchaseReturnDetailNo
+                                                   Where sn.RefDetailNo = obj.PurchaseReturnDetailNo
                                                   Select g).ToList
 
     End Sub
@@ -235,9 +235,9 @@ Partial Public Class PurchaseReturnForm
     Private Sub UpdateSN(RowIdx As Integer, obj As ReceivedItemDetail, ByVal AllSN As List(Of ProductSerialNumber), ByVal AllSNDetail As List(Of ProductSerialNumberDetail))
         Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
         row.Cells(SerialNumberColumn.Index).Tag = (From sn In AllSNDetail
-                                                    Group Join asn In AllSN On sn.SerialNumberNo Equals asn.SerialNumberNo Into Group
+                                                    Group Join asn In AllSN On sn.ProductSerialNumberNo Equals asn.ProductSerialNumberNo Into Group
                                                     From g In Group
-                                                   Where sn.SourceDetailNo = obj.ReceivedItemDetailNo
+                                                   Where sn.RefDetailNo = obj.ReceiptDetailNo
                                                   Select g).ToList
 
     End Sub

@@ -17,9 +17,9 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
         If GridControl1.IsHandleCreated Then
             If Not IsInitializing Then SetStatusLoading()
             Dim Criteria As String = ""
-            If GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = FilterSupplier.Method.SupplierNo Then
+            If GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Criteria = " where " & GlobalModule.SQL.SupplierIn
-            ElseIf GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = FilterSupplier.Method.SupplierTypeNo Then
+            ElseIf GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Criteria = " where " & GlobalModule.SQL.SupplierTypeIn
             End If
             If DateCheckBox.Checked Then
@@ -86,7 +86,7 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
         ' This runs after RestoreLayout and only fills in date formats that are still None, so
         ' formats kept in a saved layout win.
         RenameColumn(GridView1)
-        ApplyListViewSetting(GridView1)
+        MainForm.ApplyListViewSetting(GridView1)
         MainForm.ApplyToolStripSetting(FilterMultiTypeTextBox)
         BISGlobalFunction.setDefaultGridview(GridView1)
     End Sub
@@ -539,7 +539,7 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
     End Sub
 
     Public Sub SaveLayout() Implements TabPageInterface.SaveLayout
-        SaveGridLayout(GridView1, LayoutName)
+        BISGlobalFunction.SaveLayout(GridView1, LayoutName)
     End Sub
 
     Public Sub SelectAll() Implements TabPageInterface.SelectAll

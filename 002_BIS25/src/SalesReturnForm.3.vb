@@ -123,8 +123,8 @@ NextItem:
         ' each binding.
         Dim CoAccount = SQL.SelectTable(Of Customer, Account, Warehouse)("")
         Binding.BindCustomerToComboBox(SupplierMultiColumnComboBox, CoAccount.OfType(Of Customer)().ToList(), If(_EditedObject IsNot Nothing, _EditedObject.CustomerNo, ""))
-        Binding.BindAccountToComboBox(APAccountMultiColumnComboBox, CoAccount.OfType(Of Account).ToList(), AccountRole.AccountPayable)
-        Binding.BindAccountToComboBox(SalesDiscountMultiColumnComboBox, CoAccount.OfType(Of Account).ToList(), AccountRole.AccountPayable)
+        Binding.BindAccountToComboBox(APAccountMultiColumnComboBox, CoAccount.OfType(Of Account).ToList(), EnumAccountType.AkunHutang)
+        Binding.BindAccountToComboBox(SalesDiscountMultiColumnComboBox, CoAccount.OfType(Of Account).ToList(), EnumAccountType.AkunHutang)
         Binding.BindBranchToComboBox(BranchMultiColumnComboBox, Nothing)
 
         ' Only new returns default to the login user's branch. Changing the branch requires
@@ -181,7 +181,7 @@ NextItem:
         Dim AllInvoiceTemplate = SQL.AllInvoiceTemplate
         If Not AllInvoiceTemplate Is Nothing AndAlso AllInvoiceTemplate.Count > 0 Then
             Dim SalesReturnInvoiceList = (From itm In AllInvoiceTemplate
-                                          Where itm.Value = InvoiceTypes.SalesReturnInvoice
+                                          Where itm.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesReturn
                                           Select itm).ToList()
             If Not SalesReturnInvoiceList Is Nothing AndAlso SalesReturnInvoiceList.Count > 0 Then
                 ' The template marked IsDefault is used, or the first sales return template when
@@ -274,7 +274,7 @@ NextItem:
             End If
             If Not row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                 Dim lStr As List(Of ProductSerialNumberInherit) = CType(row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList()
-                For Each str In lStr
+                For Each str As ProductSerialNumberInherit In lStr
                     ' Each serial number is followed by three spaces. The report shows them as one
                     ' string.
                     returnItem.SerialNumber &= str.ProductSerialNumberID & " " & " " & " "

@@ -23,12 +23,12 @@ Partial Public Class SalesReturnForm
                     Dim RINo As String = _SelectedRI(i)
                     Dim source1 As List(Of Object) = SQL.SelectLoadDetailUsingSP(EnumSelectStoreProcedure.DeliveryOrderDetail, RINo, "")
                     Dim RIDetail As List(Of DeliveryOrderDetail) = source1.OfType(Of DeliveryOrderDetail).ToList()
-                    ' Keeps only lines with an outstanding quantity, e.g. 10 ordered and 10
-                    ' delivered leaves 0, so the line is skipped.
-                    RIDetail = (From detail In RIDetail Where CDec(detail.Quantity - detail.DeliveredQuantity) > 0).ToList()
+                    ' Keeps only lines with an outstanding quantity, e.g. 10 delivered and 10
+                    ' returned leaves 0, so the line is skipped.
+                    RIDetail = (From detail In RIDetail Where CDec(detail.Qty - detail.QtyReturn) > 0).ToList()
                     ' Single quotes in the order number are doubled because it is concatenated
                     ' into the filter text.
-                    Dim tableRI As DataTable = SQL.SelectInherit(UserAppQuery.DeliveryOrder, " WHERE " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.DeliveryOrderNo & "='" & Replace(RINo, "'", "''") & "'", False)
+                    Dim tableRI As DataTable = SQL.SelectInherit(EnumSelectInheritType.DeliveryOrderDetailCombinationView, " WHERE " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.DeliveryOrderNo & "='" & Replace(RINo, "'", "''") & "'", False)
                     Dim SerialNumbers As List(Of ProductSerialNumberInherit) = source1.OfType(Of ProductSerialNumberInherit).ToList
                     Dim listProduct As List(Of Product) = source1.OfType(Of Product).ToList
                     Dim listUnit As List(Of ProductUnit) = source1.OfType(Of ProductUnit).ToList
@@ -42,7 +42,7 @@ Partial Public Class SalesReturnForm
                         row.Cells(ProductIDColumn.Index).ReadOnly = True
                         row.Cells(UnitColumn.Index).ReadOnly = True
                         Dim listPODetail As List(Of DeliveryOrderDetail) = (From detail In source1.OfType(Of DeliveryOrderDetail)()
-                                              Where CDec(detail.Quantity) - detail.DeliveredQuantity > 0 AndAlso detail.ProductNo = RIDet.ProductNo).ToList()
+                                              Where CDec(detail.Qty) - detail.QtyReturn > 0 AndAlso detail.ProductNo = RIDet.ProductNo).ToList()
                         Dim productdetail As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & Replace(RIDet.ProductNo, "'", "''") & "'", -1, "")
                         For Each subItem As DeliveryOrderDetail In listPODetail
                             Dim rowDetail As DataGridViewRow = LoadDODetail(subItem, tableRI, SerialNumbers, False, listProduct, listProductDetail, listUnit)
@@ -151,7 +151,7 @@ Partial Public Class SalesReturnForm
         If Not DiscountValueMultiTypeTextBox.Focused Then
             Dim SubTotal As Decimal = 0
             If SubTotalMultiTypeTextBox.Text.Trim <> "" Then SubTotal = SubTotalMultiTypeTextBox.TextToDecimal()
-            DiscountValueMultiTypeTextBox.Text = GetDiscountValue(DiscountMultiTypeTextBox, SubTotal).ToString(DecimalFormat)
+            DiscountValueMultiTypeTextBox.Text = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, SubTotal).ToString(DecimalFormat)
             CalculateTotal()
         End If
     End Sub
@@ -163,7 +163,7 @@ Partial Public Class SalesReturnForm
             Dim subTotal As Decimal = 0
             If DiscountValueMultiTypeTextBox.Text.Trim <> "" Then DiscountValue = DiscountValueMultiTypeTextBox.TextToDecimal()
             If SubTotalMultiTypeTextBox.Text.Trim <> "" Then subTotal = SubTotalMultiTypeTextBox.TextToDecimal()
-            Dim DiscountVal As Decimal = GetDiscountValue(DiscountMultiTypeTextBox, subTotal)
+            Dim DiscountVal As Decimal = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, subTotal)
             ' If the current percentage already yields this amount, leave the percentage untouched
             ' so rounding does not rewrite what the user typed.
             If DiscountVal = DiscountValue Then

@@ -525,4 +525,239 @@ Partial Public Class SupplierPaymentForm
     ' The browse form is disposed whether or not a supplier was picked.
     form1.Dispose()
   End Sub
+  ''' <summary>
+  ''' Shows a stored supplier payment: its paid invoices with their down payments and other discounts,
+  ''' the returns it settles, and the supplier's down payments. Save and Next follow the update right.
+  ''' </summary>
+  Private Sub LoadData(ByVal obj As SupplierPayment)
+    SaveButton.Enabled = SQL.CanUpdate(Query.ModuleItemTypes.SupplierPayment, Query.ObjectTypes.Form)
+    NextButton.Enabled = SaveButton.Enabled
+    Dim where As String = DbColumns.SupplierPaymentNo & "='" & obj.SupplierPaymentNo.Replace("'", "''") & "'"
+    Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.SupplierPaymentDetail, where)
+    Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.SupplierPaymentDP, where)
+    Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.SupplierPaymentDiscount, where)
+    Dim all As List(Of Object) = SQL.SelectTable(Of SupplierPaymentDetail, SupplierPaymentDP, SupplierPaymentDiscount)(str1 & str2 & str3)
+    all.Insert(0, obj)
+    LoadLogData(all)
+  End Sub
+
+  ''' <summary>
+  ''' Fills the form from a payment and its details, down payments and discounts (a logged snapshot or
+  ''' a stored payment). Each invoice row keeps its saved detail in its Tag, so CalculateTerm adds the
+  ''' paid amount back to what is owed.
+  ''' </summary>
+  Private Sub LoadLogData(ByVal Allobj As List(Of Object))
+    If Allobj Is Nothing OrElse Allobj.Count = 0 Then Exit Sub
+    Dim obj As SupplierPayment = Allobj.OfType(Of SupplierPayment).FirstOrDefault
+    If obj Is Nothing Then Exit Sub
+    InfoLabel.Visible = True
+    InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")
+    InfoLabel.Text = InfoLabel.Text & vbCr & "Edited By: " & obj.UpdateBy & " On " & obj.UpdateOn.ToString("dd-MM-yy HH:mm:ss")
+    PaymentIDMultiTypeTextBox.Text = obj.SupplierPaymentID
+    PaymentDateTimePicker.Value = obj.SupplierPaymentDate
+    SupplierMultiColumnComboBox.SelectedValue = obj.SupplierNo
+    BankAccountNoMultiColumnComboBox.SelectedValue = obj.AccountNo
+    RealizeMultiColumnComboBox.SelectedValue = obj.RealizeAccountNo
+    DiscountAccountMultiColumnComboBox.SelectedValue = obj.PurchaseTermDiscountNo
+    RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString
+    ChequeNoMultiTypeTextBox.Text = obj.ChequeNo
+    If obj.ChequeDate.HasValue Then ChequeDateDateTimePicker.Value = obj.ChequeDate.Value
+    IsVoidChequeCheckBox.Checked = obj.IsChequeVoid
+    ChequeAmountMultiTypeTextBox.Text = If(obj.ChequeAmount.HasValue, obj.ChequeAmount.Value.ToString(GlobalModule.DecimalFormat), "0")
+    DescriptionMultiTypeTextBox.Text = obj.Description
+    If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
+
+    Dim dps As List(Of SupplierPaymentDP) = Allobj.OfType(Of SupplierPaymentDP).ToList
+    Dim discounts As List(Of SupplierPaymentDiscount) = Allobj.OfType(Of SupplierPaymentDiscount).ToList
+    VDataGridView1.Rows.Clear()
+    VDataGridView2.Rows.Clear()
+    For Each d In Allobj.OfType(Of SupplierPaymentDetail).OrderBy(Function(x) x.SupplierPaymentDetailNo)
+      Dim detail As SupplierPaymentDetail = d
+      If detail.PurchaseNo IsNot Nothing Then
+        Dim purchase As Purchase = SQL.SelectObject(Of Purchase)(DbColumns.PurchaseNo, detail.PurchaseNo, "")
+        If purchase Is Nothing Then Continue For
+        Dim idx As Integer = VDataGridView1.Rows.Add
+        Dim row As DataGridViewRow = VDataGridView1.Rows(idx)
+        row.Tag = detail
+        row.Cells(CheckedColumn.Index).Value = True
+        row.Cells(PaidAmountColumn.Index).Value = detail.AmountPaid
+        UpdateRow(idx, purchase)
+        row.Cells(DPColumn.Index).Value = detail.TotalDP
+        row.Cells(Disc2Column.Index).Value = detail.TotalOtherDiscount
+        Dim rowdp As List(Of SupplierPaymentDP) = dps.Where(Function(x) x.PurchaseNo = detail.PurchaseNo).ToList
+        If rowdp.Count > 0 Then row.Cells(DPColumn.Index).Tag = rowdp
+        Dim rowdisc As List(Of SupplierPaymentDiscount) = discounts.Where(Function(x) x.PurchaseNo = detail.PurchaseNo).ToList
+        If rowdisc.Count > 0 Then row.Cells(Disc2Column.Index).Tag = rowdisc
+      ElseIf detail.PurchaseReturnNo IsNot Nothing Then
+        Dim pr As PurchaseReturn = SQL.SelectObject(Of PurchaseReturn)(DbColumns.PurchaseReturnNo, detail.PurchaseReturnNo, "")
+        If pr Is Nothing Then Continue For
+        Dim idx As Integer = VDataGridView2.Rows.Add
+        UpdateReturnRow(idx, pr)
+        VDataGridView2.Rows(idx).Cells(ReturnDataGridViewCheckBoxColumn.Index).Value = True
+      End If
+    Next
+
+    _GlobalDP.Clear()
+    _GlobalDP.AddRange(SQL.SelectTable(Of SupplierDownPayment)(DbColumns.SupplierNo & "='" & obj.SupplierNo.Replace("'", "''") & "'", -1, ""))
+    DPVDataGridView.Rows.Clear()
+    For Each no In dps.Select(Function(x) x.SupplierDownPaymentNo).Distinct
+      Dim sdp As SupplierDownPayment = _GlobalDP.FirstOrDefault(Function(x) x.SupplierDownPaymentNo = no)
+      If sdp Is Nothing Then Continue For
+      Dim idx As Integer = DPVDataGridView.Rows.Add
+      UpdateDPRow(idx, sdp)
+      DPVDataGridView.Rows(idx).Cells(DPUsedColumn.Index).Value = dps.Where(Function(x) x.SupplierDownPaymentNo = no).Sum(Function(x) x.DPUsed).ToString(GlobalModule.DecimalFormat)
+    Next
+    CalculateDP()
+    CalculateReturn()
+    CalculateTotal()
+  End Sub
+  ''' <summary>
+  ''' Checks and saves the payment: each ticked invoice with its paid amount, term discount, down
+  ''' payments and other discounts, and each ticked return. A new payment takes a fresh number; an
+  ''' edited one is deleted and saved again in one posting. IsNext offers a new entry afterwards,
+  ''' IsPrint prints it.
+  ''' </summary>
+  Private Sub Save(Optional ByVal IsNext As Boolean = False, Optional ByVal IsPrint As Boolean = False)
+    VDataGridView1.EndEdit()
+    VDataGridView2.EndEdit()
+    DPVDataGridView.EndEdit()
+    If _State = StatusForm.View Or _State = StatusForm.None Then Exit Sub
+    If PaymentIDMultiTypeTextBox.Text.Trim = "" Then
+      MessageBox.ShowPaymentNoWarning()
+      PaymentIDMultiTypeTextBox.Focus()
+      Exit Sub
+    End If
+    If SupplierMultiColumnComboBox.SelectedValue Is Nothing Then
+      MessageBox.ShowSupplierWarning()
+      SupplierMultiColumnComboBox.Focus()
+      Exit Sub
+    End If
+    If BankAccountNoMultiColumnComboBox.SelectedValue Is Nothing Then
+      MessageBox.ShowCashBankWarning()
+      BankAccountNoMultiColumnComboBox.Focus()
+      Exit Sub
+    End If
+
+    Dim obj As New SupplierPayment
+    If _State = StatusForm.Add Then
+      If SQL.CheckCode(DbTable.SupplierPayment, DbColumns.SupplierPaymentID, PaymentIDMultiTypeTextBox.Text) Then
+        If MessageBox.ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
+          PaymentIDMultiTypeTextBox.Text = SQL.GenerateID(DbTable.SupplierPayment, DbColumns.SupplierPaymentID, PrimaryColumns.StrSupplierPaymentNo)
+        Else
+          PaymentIDMultiTypeTextBox.Focus()
+          Exit Sub
+        End If
+      End If
+      obj.SupplierPaymentNo = SQL.GenerateNo(DbTable.SupplierPayment, DbColumns.SupplierPaymentNo, PrimaryColumns.StrSupplierPaymentNo, 10)
+      obj.CreatedBy = SQL.LoginUser.UserName
+      obj.CreatedOn = Now
+    Else
+      Dim cur As SupplierPayment = SQL.SelectObject(Of SupplierPayment)(DbColumns.SupplierPaymentNo, _EditedObject.SupplierPaymentNo, "")
+      If cur Is Nothing Then
+        If MessageBox.ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+        Status = StatusForm.Add
+        obj.SupplierPaymentNo = _EditedObject.SupplierPaymentNo
+        obj.CreatedBy = SQL.LoginUser.UserName
+        obj.CreatedOn = Now
+      Else
+        _EditedObject = CType(IxroRel.Objects.Reflection.Clone(cur), SupplierPayment)
+        obj = cur
+      End If
+      If _EditedObject.SupplierPaymentID.ToUpper <> PaymentIDMultiTypeTextBox.Text.ToUpper AndAlso
+         SQL.CheckCode(DbTable.SupplierPayment, DbColumns.SupplierPaymentID, PaymentIDMultiTypeTextBox.Text) Then
+        MessageBox.ShowIDHasBeenUsed()
+        PaymentIDMultiTypeTextBox.Focus()
+        Exit Sub
+      End If
+    End If
+
+    obj.SupplierPaymentID = PaymentIDMultiTypeTextBox.Text
+    obj.SupplierPaymentDate = PaymentDateTimePicker.Value
+    obj.SupplierNo = SupplierMultiColumnComboBox.SelectedValue.ToString
+    obj.AccountNo = BankAccountNoMultiColumnComboBox.SelectedValue.ToString
+    obj.RealizeAccountNo = If(RealizeMultiColumnComboBox.SelectedValue Is Nothing, Nothing, RealizeMultiColumnComboBox.SelectedValue.ToString)
+    obj.PurchaseTermDiscountNo = If(DiscountAccountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, DiscountAccountMultiColumnComboBox.SelectedValue.ToString)
+    obj.CurrencyConvertion = If(RateMultiTypeTextBox.Text.Trim = "" OrElse RateMultiTypeTextBox.TextToDecimal = 0, 1D, RateMultiTypeTextBox.TextToDecimal)
+    obj.ChequeNo = ChequeNoMultiTypeTextBox.Text
+    obj.ChequeDate = If(ChequeDateDateTimePicker.Checked, ChequeDateDateTimePicker.Value, CType(Nothing, Date?))
+    obj.IsChequeVoid = IsVoidChequeCheckBox.Checked
+    obj.ChequeAmount = If(ChequeAmountMultiTypeTextBox.Text.Trim = "", CType(Nothing, Decimal?), ChequeAmountMultiTypeTextBox.TextToDecimal)
+    obj.Description = DescriptionMultiTypeTextBox.Text
+    If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then obj.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+    obj.TotalPaid = If(TotalPaymentMultiTypeTextBox.Text.Trim = "", 0D, TotalPaymentMultiTypeTextBox.TextToDecimal)
+    obj.TotalDP = If(DPMultiTypeTextBox.Text.Trim = "", 0D, DPMultiTypeTextBox.TextToDecimal)
+    obj.TotalReturn = If(TotalReturnMultiTypeTextBox.Text.Trim = "", 0D, TotalReturnMultiTypeTextBox.TextToDecimal)
+    obj.UpdateBy = SQL.LoginUser.UserName
+    obj.UpdateOn = Now
+
+    Dim details As New List(Of SupplierPaymentDetail)
+    Dim dps As New List(Of SupplierPaymentDP)
+    Dim discounts As New List(Of SupplierPaymentDiscount)
+    For Each row As DataGridViewRow In VDataGridView1.Rows
+      If row.IsNewRow OrElse Not CBool(row.Cells(CheckedColumn.Index).Value) Then Continue For
+      Dim d As New SupplierPaymentDetail
+      d.SupplierPaymentDetailNo = obj.SupplierPaymentNo & "-" & (details.Count + 1).ToString("0000")
+      d.SupplierPaymentNo = obj.SupplierPaymentNo
+      d.PurchaseNo = CStr(row.Cells(InvoiceNoColumn.Index).Value)
+      d.AmountPaid = If(IsNumeric(row.Cells(PaidAmountColumn.Index).Value), CDec(row.Cells(PaidAmountColumn.Index).Value), 0D)
+      d.Amount = d.AmountPaid
+      d.TermDiscountValue = If(IsNumeric(row.Cells(DiscountValueColumn.Index).Value), CDec(row.Cells(DiscountValueColumn.Index).Value), 0D)
+      d.TotalDP = If(IsNumeric(row.Cells(DPColumn.Index).Value), CDec(row.Cells(DPColumn.Index).Value), 0D)
+      d.TotalOtherDiscount = If(IsNumeric(row.Cells(Disc2Column.Index).Value), CDec(row.Cells(Disc2Column.Index).Value), 0D)
+      If TypeOf row.Cells(DPColumn.Index).Tag Is List(Of SupplierPaymentDP) Then
+        For Each dp In CType(row.Cells(DPColumn.Index).Tag, List(Of SupplierPaymentDP))
+          dp.SupplierPaymentNo = obj.SupplierPaymentNo
+          dp.PurchaseNo = d.PurchaseNo
+          dp.SupplierPaymentDPNo = obj.SupplierPaymentNo & "-" & (dps.Count + 1).ToString("0000")
+          dps.Add(dp)
+        Next
+      End If
+      If TypeOf row.Cells(Disc2Column.Index).Tag Is List(Of SupplierPaymentDiscount) Then
+        For Each disc In CType(row.Cells(Disc2Column.Index).Tag, List(Of SupplierPaymentDiscount))
+          disc.SupplierPaymentNo = obj.SupplierPaymentNo
+          disc.SupplierPaymentDetailNo = d.SupplierPaymentDetailNo
+          disc.PurchaseNo = d.PurchaseNo
+          discounts.Add(disc)
+        Next
+      End If
+      details.Add(d)
+    Next
+    For Each row As DataGridViewRow In VDataGridView2.Rows
+      If row.IsNewRow OrElse Not CBool(row.Cells(ReturnDataGridViewCheckBoxColumn.Index).Value) Then Continue For
+      Dim d As New SupplierPaymentDetail
+      d.SupplierPaymentDetailNo = obj.SupplierPaymentNo & "-" & (details.Count + 1).ToString("0000")
+      d.SupplierPaymentNo = obj.SupplierPaymentNo
+      d.PurchaseReturnNo = CStr(row.Cells(ReturnNoDataGridViewTextBoxColumn.Index).Value)
+      d.Amount = If(IsNumeric(row.Cells(TotalReturnVDataGridViewMultiTypeTextBoxColumn.Index).Value), CDec(row.Cells(TotalReturnVDataGridViewMultiTypeTextBoxColumn.Index).Value), 0D)
+      details.Add(d)
+    Next
+    If details.Count = 0 Then
+      MessageBox.ShowInvoiceDetailWarning()
+      Exit Sub
+    End If
+    obj.TotalTermDiscountValue = details.Sum(Function(x) x.TermDiscountValue)
+    obj.TotalOtherDiscountValue = details.Sum(Function(x) x.TotalOtherDiscount)
+
+    Dim oldxml As XElement = Nothing
+    Dim result As Boolean
+    If _State = StatusForm.Add Then
+      result = SQL.SaveSupplierPaymentWithSP(obj, details, dps, discounts, oldxml, True)
+    Else
+      result = SQL.DeleteSupplierPaymentWithSP(New List(Of SupplierPayment) From {_EditedObject}, oldxml, False) AndAlso
+               SQL.SaveSupplierPaymentWithSP(obj, details, dps, discounts, oldxml, False)
+    End If
+    If Not result Then
+      MessageBox.ShowSaveFailed()
+      Exit Sub
+    End If
+    If IsPrint Then Print(False, obj.SupplierPaymentNo)
+    If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+      Status = StatusForm.Add
+      _EditedObject = Nothing
+      ClearField()
+    Else
+      DialogResult = System.Windows.Forms.DialogResult.OK
+      Close()
+    End If
+  End Sub
 End Class

@@ -155,6 +155,31 @@ Partial Public Class Query
         ProductWithActiveDays = 13
         ProductRelease = 14
         ProductResult = 15
+        ' Names the callers use for the members above
+        AllInventoryProduct = Inventory
+        Barang = Inventory
+        AllNonInventoryProduct = NonInventory
+        Services = Service
+        JasaNonParent = Service
+        AllProduct = AllProductExcludeGroup
+        AllProducts = AllProductExcludeGroup
+        Product = AllProductExcludeGroup
+        Products = AllProductExcludeGroup
+        AllProductWithActiveDays = ProductWithActiveDays
+        FinishedorWIPMaterial = AllInventoryFinishedOrWIPMaterial
+        ProductToRelease = ProductRelease
+        Assets = 16
+        BarangInBeli = 17
+        BarangInJual = 18
+        BasedOnBarCode = 19
+        DeliveryOrder = 20
+        Faster = 21
+        GoodsAndMaterial = 22
+        inventoryandservice = 23
+        Paket = 24
+        Periodic = 25
+        ProductMaterial = 26
+        SQ = 27
     End Enum
 
     Public Enum EnumProductStatus As Byte
@@ -162,6 +187,10 @@ Partial Public Class Query
         DalamPesanan = 2
         Batal = 3
         BatalTapiSudahSiap = 4
+        ' Names the POS detail report counts, new numbers
+        Sales = 5
+        SpaServiceRequest = 6
+        BookingRoom = 7
     End Enum
 
     Public Enum EnumProductControlType As Byte
@@ -171,6 +200,15 @@ Partial Public Class Query
         Time = 4
         Voucher = 5
         Combination = 6
+        ' Names the callers use for the members above
+        NonSerial = NoControl
+        Serial = SNControl
+        SingleItemSN = SNControl
+        MultiItemSN = SNControl
+        SerialExpDate = ExpControl
+        Kombinasi = Combination
+        Jasa = 7
+        MainMenu = 8
     End Enum
     ''' <summary>
     ''' As Byte, with the three methods at 1 to 3. EnumSettings.CogsMethod has no numeric link to
@@ -180,6 +218,11 @@ Partial Public Class Query
         FIFO = 1
         LIFO = 2
         AVG = 3
+        ' Names the callers use for the members above
+        AVGCOGS = AVG
+        Averrage = AVG
+        FirstFirstIn = FIFO
+        LastFirstIn = LIFO
     End Enum
     Public Enum EnumDepreciationMethod As Byte
         NoDepreciation = 1
@@ -402,6 +445,249 @@ Partial Public Class Query
         ForgetPasswordSubject = 146
         ForgetPasswordEmail = 147
         ForgetPasswordSMS = 148
+        ' Names the callers use for the members above, then the callers' members that none above stands for
+        Print_Time = PrintTimes
+        Addon_Karoke_FormatNo = 149
+        Addon_Spa_FormatNo = 150
+        AfterExpiredAlert = TenggangWaktuSesudahExpired
+        AllowMinus = AllowQtyMinus
+        AllowNegativeStock = 151
+        AmbilMemberOnline = 152
+        APIGetImageAddress = 153
+        APISaveImageAddress = SavePictureURL
+        ARAccount = AkunAR
+        ARAccountNo = AkunAR
+        BCCEmail = BCC
+        BebanAccount = AkunBeban
+        BebanAccountNo = AkunBeban
+        BeforeExpiredReminder = TenggangWaktuSebelumExpired
+        BirthDaySMSTemplate = BirthDaySMS
+        CancelPOSTemplate = CancelMail
+        CatalogePath = 154
+        CCEmail = CC
+        CCEmailPOSByModule = 155
+        Chat_Address = ChatServerIPAddress
+        Chat_Port = ChatServerPort
+        ChatAddress = ChatServerIPAddress
+        ChatPort = ChatServerPort
+        COGS = CogsMethod
+        COGSAccount = AkunHPP
+        COGSAccountNo = AkunHPP
+        CollectorUserType = 156
+        ConfirmationInvoice = 157
+        Currency = 158
+        CustomerAccountNo = 159
+        CustomerDownPaymentFormat = CustomerDownPaymentNoFormat
+        CustomerPaymentFormat = CustomerPaymentNoFormat
+        CustomerSalesReturnAccount = AkunReturJual
+        DBtype = 160
+        DefaultAccountStockMinus = QtyMinusAccountNo
+        DefaultBahanBakuAccount = 161
+        DefaultBiayaAccount = AkunBeban
+        DefaultCOGSAccount = AkunHPP
+        DefaultComfirmationSetting = ConfirmationDefault
+        DefaultCurrencyID = 162
+        DefaultCustomer = DefaultPOSCustomer
+        DefaultCustomerRole = SetAsDefaultCustomerRole
+        DefaultDeliveryChargeSalesAccountNo = DeliveryAccount
+        DefaultDeliveryCost = DeliveryCost
+        DefaultDeliveryCostTaxAccountNo = DeliveryCostTax
+        DefaultDeliveryCostType = DeliveryCostType
+        DefaultGoodsInTransitAccount = AkunBarangTerkirim
+        DefaultInventoryAccount = AkunPersediaan
+        DefaultKolektorRole = SetAsDefaultCollectorRole
+        DefaultLevelPrice = 163
+        DefaultMemberCustomerType = CustomerTypeMembership
+        DefaultMemberProduct = ProductSalesDefaultMembership
+        DefaultPurchaseReturnAccount = AkunReturPembelian
+        DefaultSalesAccount = AkunPenjualan
+        DefaultSalesDiscountAccount = AkunDiskonPenjualan
+        DefaultSalesmanORFormula = DefaultSalesmanCommissionORFormula
+        DefaultSalesmanRole = SetAsDefaultSalesmanRole
+        DefaultSalesReturnAccount = AkunReturPenjualan
+        DefaultUnBilledGoodsAccount = AkunBelumTertagih
+        DeliveryCostDefault = DeliveryCost
+        DeliveryFormula = DeliveryCostFormula
+        DeliveryOrderFormat = DeliveryOrderNoFormat
+        DiscFormula = DefaultDiscountFormula
+        DiscountMemberValidFor = DiskonMemberValidFor
+        DownPaymentAccountPurchase = AkunDPBeli
+        DownPaymentAccountSales = AkunDPJual
+        DPAccount = 164
+        DPAccountNo = 165
+        DPPurchasingAccount = AkunDPBeli
+        DPSalesAccount = AkunDPJual
+        EmailPassword = FromPassword
+        ExternalDirectorySuplier = 166
+        Fine = 167
+        FineAccount = AkunDenda
+        FineAccountNo = AkunDenda
+        FineDiscount = 168
+        FineDiscountAccount = AkunDiscDenda
+        FineDiscountAccountNo = AkunDiscDenda
+        FineIncomeAccount = AkunDenda
+        FingerCount = JumlahJari
+        ForeignExchangeAccount = 169
+        ForeignExchangeAccountNo = 170
+        ForeignExchangesAccount = 171
+        ForgotPasswordEmailTemplate = ForgetPasswordEmail
+        ForgotPasswordMailTemplate = ForgetPasswordEmail
+        ForgotPasswordSMS = ForgetPasswordSMS
+        ForgotPasswordSMSTemplate = ForgetPasswordSMS
+        ForgotPasswordSubject = ForgetPasswordSubject
+        FromEmailPassword = FromPassword
+        GoodsInTransitAccount = AkunBarangTerkirim
+        GoodsInTransitAccountNo = AkunBarangTerkirim
+        GuestDiscount = MemberGuestDiscount
+        GuestmemberdiscountMultiTypeTextBox = MemberGuestDiscount
+        ImageBankSupplierImport = 172
+        ImageBankSupplierPath = 173
+        ImageCompression = PictureCompressionPercent
+        ImageCompressionPercent = PictureCompressionPercent
+        ImageOnlinePath = 174
+        ImageOnWeb = 175
+        ImageStorage = 176
+        ImageURLTextBox = ImageURL
+        InventoryAccount = AkunPersediaan
+        InventoryAccountNo = AkunPersediaan
+        IsPictureOfDatabase = 177
+        IsUseSuplierExternalDirectory = 178
+        Karoke_FormatNo = 179
+        KolektorKomisiFormula = DefaultCollectorCommissionFormula
+        LicenseStatus = 180
+        LotteryFormula = FormulaLottery
+        MemberExpiredSMSTemplate = MemberExpiredSMS
+        ModelPenerimaan = ReceivingModel
+        ModelPengiriman = ShippingModel
+        ModPoin = ModPoint
+        NilaiTukarPoinToUang = NilaiTukarPoin
+        PaymentAccount = 181
+        PaymentAccountTypeAccountNo = 182
+        PaymentCalculationCollectorKomisi = 183
+        PaymentCalculationSalesmanKomisi = 184
+        PaymentDiscountAccount = AkunDiscPembayara
+        PB1CalcType = 185
+        PB1CalKType = 186
+        PembulatanBerantai = 187
+        Perhitungan = IsPerpetual
+        PerhitunganSatuan2 = 188
+        Periode = 189
+        PeriodeDashboard = 190
+        POSCreditCardFee = POSCreditCard
+        POSDebitCardFee = POSDebitCard
+        POSDiscountType = TipeDiskonPOS
+        PosLastDigitCreditCard = 191
+        PosLastDigitDebitCard = 192
+        Present_Variable_AddOn_Karoke = 193
+        Present_Variable_AddOn_Spa = 194
+        Present_Variable_Karoke = 195
+        Present_Variable_Spa = 196
+        PriceLevel = 197
+        PrintCCMultiTypeTextBox = PrintCC
+        PrintTimeDelay = 198
+        ProductDefaultMembership = ProductSalesDefaultMembership
+        ProductImagePath = 199
+        ProductionAccountNo = ProductioNAccount
+        PurchaseAccount = 200
+        PurchaseAccountNo = 201
+        PurchaseDiscountAccount = AkunDiscPembelian
+        PurchaseDiscountAccountNo = AkunDiscPembelian
+        PurchaseDownPaymentAccountNo = 202
+        PurchaseDPAccount = 203
+        PurchaseDPAccountNo = 204
+        PurchaseFineDiscountAccount = AkunDiscDenda
+        PurchaseFormat = PurchaseNoFormat
+        PurchaseOrderFormat = PurchaseOrderNoFormat
+        PurchaseQuotationFormat = 205
+        PurchaseQuotationNoFormat = 206
+        PurchaseReceivedItemAccountNo = 207
+        PurchaseReturnAccount = AkunReturBeli
+        PurchaseReturnAccountNo = AkunReturBeli
+        PurchaseReturnFormat = PurchaseReturnNoFormat
+        PurchaseTaxAccount = 208
+        QtyMinusAccount = QtyMinusAccountNo
+        QualityImgAPI = 209
+        QuickPointFormula = 210
+        ReceivedItemFormat = ReceivedItemNoFormat
+        ReceivingFormat = ReceivingNoFormat
+        ReceiviningMenu = 211
+        ReminderSMSTemplate = 212
+        RenewMemberOnline = 213
+        RoleSalesman = SetAsDefaultSalesmanRole
+        SalesAccount = AkunPenjualan
+        SalesAccountNo = AkunPenjualan
+        SalesDiscountAccount = AkunDiskonPenjualan
+        SalesDiscountAccountNo = AkunDiskonPenjualan
+        SalesFormat = SalesNoFormat
+        SalesItemDiscountAccount = 214
+        SalesmanKomisiFormula = DefaultSalesmanCommissionFormula
+        SalesOrderFormat = SalesOrderNoFormat
+        SalesquotationFormat = SalesQuotationNoFormat
+        SalesReturnAccount = AkunReturPenjualan
+        SalesReturnAccountNo = AkunReturPenjualan
+        SalesreturnFormat = SalesReturnNoFormat
+        SelisihKursAccountNoSetting = AkunSelisihKurs
+        ServerConnectionString = ServerMemberConnectionString
+        ServerConnectioString = ServerMemberConnectionString
+        ServerType = JenisServerMember
+        ServiceIncludeTax = ServiceChargeIsIncludeTax
+        ServiceIncludeTaxDefault = ServiceChargeIsIncludeTax
+        ServiceTaxCalcType = ServiceChargeCalcType
+        ServiceWorkOrderFromTicketSubjectTextBox = SWOFromTicketTitle
+        ServiceWorkOrderNoFormat = ServiceWorkOrderFormat
+        ServiceWorkOrderSubjectTextBox = SWOTitle
+        SettingProductIsHideImage = 215
+        ShipmentFormat = ShippingNoFormat
+        ShipmentModel = ShippingModel
+        ShippingMenu = 216
+        SMSPenjualanHarian = TemplateSMSPenjualanHarian
+        SMSReminderSalesDueDate = SalesDueDateSMS
+        SMSSales = 217
+        SMSSalesHarian = TemplateSMSPenjualanHarian
+        SMSTemplateBirthday = BirthDaySMS
+        SMSTemplateDueDateNotification = SalesDueDateSMS
+        SMSTemplateMemberExpireNotification = MemberExpiredSMS
+        SMSTicket = TicketSMSTemplate
+        SMSTicketTemplate = TicketSMSTemplate
+        Spa_FormatNo = 218
+        SubjectEmail = Subject
+        SupplierDownPaymentFormat = SupplierDPNoFormat
+        SupplierPaymentFormat = SupplierPaymentNoFormat
+        SWOEmailTemplate = ServiceWorkOrderEmail
+        SWOFormat = ServiceWorkOrderFormat
+        SWOFromTicketEmailTemplate = ServiceWorkOrderEmailFromTicket
+        SWOFromTicketSubject = SWOFromTicketTitle
+        SWOMail = ServiceWorkOrderEmail
+        SWOMailFromTicket = ServiceWorkOrderEmailFromTicket
+        SWOSubject = SWOTitle
+        TaxAccount = 219
+        TaxCalcTypeDefault = TaxCalcTypeNo
+        TaxCalculationType = 220
+        TechnicianFieldReportReportBody = FieldReportEmail
+        TechnicianFieldReportReportTitle = FieldReportTitle
+        TechnicianFieldReportTemplate = FieldReportEmail
+        TechnicianFieldReportTitle = FieldReportTitle
+        TicketEmailTemplate = TicketEmail
+        TicketFormat = TicketNoFormat
+        TicketMail = TicketEmail
+        TicketRespone = TicketReponseSubject
+        TicketResponseEmailTemplate = TicketReponseTemplate
+        TicketResponseSubject = TicketReponseSubject
+        TicketResponseTemplate = TicketReponseTemplate
+        TicketSubject = TicketTitle
+        Timer = 221
+        UnBilledGoodsAccount = AkunBelumTertagih
+        UnBilledGoodsAccountNo = AkunBelumTertagih
+        UnBillGoodsAccount = AkunBelumTertagih
+        UploadImageURL = SavePictureURL
+        UploadImageURLTextBox = SavePictureURL
+        URLForImage = ImageURL
+        UrlImagesPath = 222
+        UseImageFromOnline = LoadPictureOnline
+        VerificationMetod = MetodeVerifikasi
+        VerificationMetode = MetodeVerifikasi
+        VoidPOSTemplate = VoidMail
+        WaktuRubahStatusKeExpired = 223
     End Enum
 
     Public Enum EnumDashboardPeriode
@@ -476,6 +762,23 @@ Partial Public Class Query
 
         AllFromRoleAccount
 
+        ' Names the callers use for the members above
+        AccountWithNoParent = AllWithNoParent
+        NoParent = AllWithNoParent
+        Cash = KasBank
+        CashAndBank = KasBank
+        KasDanBank = KasBank
+        Piutang = AkunPiutang
+        HutangDagang = AkunHutang
+        AkumulasiPenyusutanAktivaTetap = AkumulasiPenyusutan
+        KewajibanLancarLainnya = HutangLancarLainnya
+        KewajibanJangkaPanjang = HutangJangkaPanjang
+        BiayaTransportasi = 19
+        DiskonPembelianDalamKota = 20
+        Other = 21
+        PembelianBarang = 22
+        PembelianDalamKota = 23
+        ReturBarang = 24
     End Enum
 
     Public Enum EnumDiskonMemberValidFor As Byte
@@ -551,6 +854,25 @@ Partial Public Class Query
         MaterialResult = 33
         SWOItemOut = 34
         Ticket = 35
+        ' Names the callers use for the members above
+        PenjualanInvoice = Sales
+        ReturnPembelian = PurchaseReturn
+        Produksi = Production
+        PesananPenjualanProyek = ServiceWorkOrder
+        PengirimanPenjualanInvoice = SalesDO
+        Customer_DP = CustomerDP
+        PenjualanLangsung = DeliveryOrder
+        ShippingCost = Shipping
+        CustomerPaymentInstallment = InstallmentCustomerPayment
+        ReceiveItem = ReceivedItem
+        BOM = BillOfMaterial
+        WO = WorkOrder
+        ResultMaterial = WorkOrderFormula
+        MaterialIssued = WorkOrderMaterial
+        ReleaseMaterial = MaterialRelease
+        ProduksiHasil = MaterialResult
+        SWOPROSES = SWOItemOut
+        TICKETING = Ticket
     End Enum
     Public Enum EnumOverPlavonType
         Warning = 1
@@ -583,6 +905,18 @@ Partial Public Class Query
         SalesReturn = 9
         ProductNonInventory = 10
         ProductService = 11
+        ' Names the callers use for the members above
+        CustomerInTransaksi = Customer
+        SupplierInTransaksi = Supplier
+        PenerimaanBarang = Purchase
+        Penjualan = Sales
+        Barang = ProductInventory
+        PembayaranHutang = SupplierPayment
+        PembayaranPiutang = CustomerPayment
+        ReturnPembelian = PurchaseReturn
+        ReturnPenjualan = SalesReturn
+        BarangInJual = 12
+        BarangInBeli = 13
     End Enum
 
     Public Enum EnumNewSourceType As Byte
@@ -611,10 +945,11 @@ Partial Public Class Query
         AddToCart
         Created
         Deleted
-        Edit
         Import
         Reconciled
         Transaction
+        ' Names the callers use for the members above
+        Edit = Update
     End Enum
 
     ''' <summary>
@@ -746,6 +1081,39 @@ Partial Public Class Query
         SPTTahunan = 122
         TicketFavourite = 123
         JobType = 124
+        ' Names the callers use for the members above, then the callers' members that none above stands for
+        Service = Services
+        SupplierTabPage = Supplier
+        Absensi = 125
+        Adjustment = AdjMin
+        AdjustmmentIn = AdjPlus
+        CustomerDownPayment = SalesDP
+        Desktop = 126
+        FixedAsset = FA
+        FixedAssetType = AssetType
+        InventoryProduct = Inventory
+        JadwalUndian = LotterySchedule
+        List = 127
+        LokerStatus = LockerStatus
+        NonInventoryProduct = NonInventory
+        PaymentMethod = PaymentMethode
+        PemenangUndian = LotteryWinner
+        ProductionHasil = MaterialResult
+        ReceiveItem = RI
+        Receivings2 = Receiving2
+        ServiceItem = Services
+        ServiceProduct = Services
+        Shippings2 = Shipping2
+        SPT = SPTTahunan
+        SupplierDownPayment = PurchaseDP
+        TicketReply = TicketRespon
+        Undian = Lottery
+        Voucher = 128
+        PurchaseRetur = PurchaseReturn
+        AdjustmentDebit = AdjPlus
+        AdjustmentCredit = AdjMin
+        InventoryAdjustmentIn = AdjPlus
+        InventoryAdjustmentOut = AdjMin
     End Enum
 
     ''' <summary>
@@ -777,6 +1145,25 @@ Partial Public Class Query
         MaterialRelease = 21
         MaterialResult = 22
         POSSales = 23
+        ' Names the callers use for the members above
+        SalesLoad = Sales
+        SalesDetail = Sales
+        GetSalesForShippingDetail = Sales
+        spGetServiceWorkOrderItem = ServiceWorkOrder
+        PurchaseLoadForOrderAndShipping = Shipping2
+        SelectOpenPO = PurchaseOrder
+        SelectExpandPurchaseOrderDetail = PurchaseOrder
+        SelectExpandReceivedItemDetail = RI
+        POReturn = RI
+        salesorderdetail = SalesOrder
+        SpGetModifiedSOBasedOnDOData = SalesOrder
+        LoadDeliveryOrder = DeliveryOrder
+        DeliveryOrderDetail = DeliveryOrder
+        SPSelectLoadSalesOrderBySQNo = SalesQuotation
+        SelectSalesQuotationAndDetail = SalesQuotation
+        SelectPurchaseRequisitionLoadDetail = PurchaseRequisition
+        ReceivingEdit = Receiving2
+        SpGetBillOfMaterialDetail = BillOfMaterial
     End Enum
     ''' <summary>
     ''' There is no As Byte here, so the underlying type is Integer. That is required because
@@ -1121,6 +1508,221 @@ Partial Public Class Query
         SelectCustomerPaymentData
         ' Named by their callers; numbered after the members above.
         LaporanKomisiSalesman
+        ' Names the callers use for the members above, then the callers' members that none above stands for
+        PurchaseReturnDetail = PurchaseReturnDetailInherit
+        ReleaseAndResultbyWorkOrder = ReleaseAndResultbyWorkOrderReport
+        SalesReturnDetail = SalesReturnDetailInherit
+        WorkOrder = WorkOrderInherit
+        ARAP = 336
+        BailoutTicketListing = 337
+        BalanceSheet = 338
+        Billing = 339
+        BOP = 340
+        CapitalListing = 341
+        CashExpense = 342
+        CashExpenseListing = 343
+        CashierDepositListing = 344
+        CashierRegisterListing = 345
+        CashPurchase = 346
+        ChangeSNListing = 347
+        ChequeListing = 348
+        ConsignmentInListing = 349
+        ConsignmentOutListing = 350
+        ConsignmentReturnListing = 351
+        CostOfGoodManufacturing = 352
+        CreditNoteExtractListing = 353
+        CreditNoteListing = 354
+        CustomerInfo = 355
+        CustomerPaymentListing = 356
+        CustomerPointBalance = 357
+        CustomerServiceTypeBalance = 358
+        CustomerServiceTypeHistoryListing = 359
+        DecisionQuotationListing = 360
+        Delivery = 361
+        DeliveryReceived = 362
+        DepositListing = 363
+        EmployeeAccessoriesListing = 364
+        EmployeeInfoListing = 365
+        ExpenseOutstanding = 366
+        GoodsReceivedAnalysis = 367
+        GoodsReceivedBySupplier = 368
+        GoodsReceivedDetail = 369
+        GoodsReceivedListing = 370
+        Inventory = 371
+        ItemAdjustmentListing = 372
+        ItemTransferInListing = 373
+        ItemTransferInTransit = 374
+        ItemTransferListing = 375
+        ItemTransferOutListing = 376
+        JournalHPP = 377
+        JournalInventory = 378
+        JournalLabaRugiReportBrand = 379
+        JournalLabaRugiReportBySales = 380
+        LaporanPembelianGroupBySupplier = 381
+        LogApprovalListing = 382
+        MaterialRequestPPB = 383
+        MessageLogListing = 384
+        OnTimeEffectiveListing = 385
+        OrderAcceptance = 386
+        OrderAgeingDetail = 387
+        OrderRequirement = 388
+        OutstandingDownPayment = 389
+        PajakKeluaranListTahunan = 390
+        PajakMasukanListTahunan = 391
+        PartInfo = 392
+        PartServiceListing = 393
+        PaymentListing = 394
+        PaymentVoucherListing = 395
+        PBListing = 396
+        PenjualanDetailGroupByProduct = 397
+        PIPH = 398
+        PIPR = 399
+        PointBalance = 400
+        PointHistoryListing = 401
+        PointMutationByMoney = 402
+        PointMutationByPurchasing = 403
+        PointMutationReport = 404
+        PointPurchaseHistoryListing = 405
+        PointSource = 406
+        PointUsageListing = 407
+        ProductConsolidation = 408
+        ProductInfo = 409
+        Production = 410
+        ProductionListing = 411
+        ProductionPerformance = 412
+        ProductionPlanListing = 413
+        ProductionRequest = 414
+        ProductionResultListing = 415
+        ProductionReturnListing = 416
+        ProductionSummary = 417
+        ProductSalesListing = 418
+        ProductStock = 419
+        ProfitLossByBranch = 420
+        ProfitLossByBrand = 421
+        ProfitLossByCategory = 422
+        ProfitLossByCustomer = 423
+        ProfitLossByCustomerType = 424
+        ProfitLossByProduct = 425
+        ProfitLossByRegion = 426
+        ProfitLossBySalesCustomerType = 427
+        ProfitLossBySalesman = 428
+        ProfitLossBySalesTeam = 429
+        ProfitLossByWarehouse = 430
+        ProfitLossJournal = 431
+        ProfitLossJournalCategory = 432
+        ProfitLossJournalLunasAVG = 433
+        ProfitLossJournalLunasFIFO = 434
+        ProfitLossJournalProduct = 435
+        ProfitLossJournalRegion = 436
+        ProfitLossJournalSales = 437
+        ProfitLossJournalSalesTeam = 438
+        ProfitLossJournalWarehouse = 439
+        ProfitLossLunasFIFO = 440
+        Promo = 441
+        PromotionInfo = 442
+        PurchaseAnalysis = 443
+        PurchaseAnalysisByItem = 444
+        PurchaseAnalysisBySupplier = 445
+        PurchaseDiscountListing = 446
+        PurchaseHistoryListing = 447
+        PurchaseOrderAnalysis = 448
+        PurchaseOrderDetail = 449
+        PurchaseOrderListing = 450
+        PurchaseOrderOutstanding = 451
+        PurchaseRequest = 452
+        PurchaseReturnAnalysis = 453
+        PurchaseReturnAnalysisByItem = 454
+        PurchaseReturnAnalysisBySupplier = 455
+        PurchaseReturnListing = 456
+        QueueHistoryListing = 457
+        QueueListing = 458
+        QueueSummary = 459
+        QuotationAnalysis = 460
+        QuotationListing = 461
+        RecurringSalesListing = 462
+        RekapPajakListTahunan = 463
+        RekapPersediaanByUnit = 464
+        RekapPersediaanListingGroupByProduct = 465
+        ReleaseOrderListing = 466
+        RequestQuotationListing = 467
+        RequisitionListing = 468
+        RequisitionOutstanding = 469
+        ResultAnalysis = 470
+        ResultDetailListing = 471
+        SalesBillingListing = 472
+        SalesDeliveryListing = 473
+        SalesDetailBrand = 474
+        SalesDetailCategory = 475
+        SalesDetailCustomer = 476
+        SalesDetailProduct = 477
+        SalesDetailProductHistory = 478
+        SalesDetailRevenue = 479
+        SalesDetailSalesman = 480
+        SalesInvoice = 481
+        SalesMonitoring = 482
+        SalesOrderAnalysis = 483
+        SalesOrderListing = 484
+        SalesOrderOutstanding = 485
+        SalesReturnAnalysis = 486
+        SalesReturnAnalysisByCustomer = 487
+        SalesReturnAnalysisByItem = 488
+        SalesReturnDeliveryListing = 489
+        SalesReturnListing = 490
+        SalesTargetProjection = 491
+        SalesVisitListing = 492
+        ScheduleProductionItem = 493
+        SellingRequestListing = 494
+        ServiceBalance = 495
+        ServiceFieldReportListing = 496
+        ServiceHistoryListing = 497
+        ServiceInfoListing = 498
+        ServiceVehicleBalance = 499
+        ServiceVehicleHistoryListing = 500
+        ServiceVehicleListing = 501
+        ServiceWorkOrderListing = 502
+        ShippingListing = 503
+        SNBilling = 504
+        SNKardex = 505
+        SNProfitLoss = 506
+        SNProfitLossByBrand = 507
+        SNProfitLossByCategory = 508
+        SNProfitLossByCustomer = 509
+        SNProfitLossByCustomerType = 510
+        SNProfitLossByFaktur = 511
+        SNProfitLossByProduct = 512
+        SNProfitLossByRegion = 513
+        SNProfitLossBySalesman = 514
+        SNProfitLossBySalesTeam = 515
+        SNProfitLossByWarehouse = 516
+        SNStockAging = 517
+        SOSI = 518
+        SOSO = 519
+        SOSR = 520
+        SOSS = 521
+        SPAOverCheckout = 522
+        StandardAndActualCostReport = 523
+        StockAgingListing = 524
+        StockOpnameListing = 525
+        SupplierPointBalance = 526
+        SupplierPointHistoryListing = 527
+        TermPayable = 528
+        TermReceivable = 529
+        TransferIndentRequest = 530
+        TrialBalance = 531
+        UnClosedServiceBalance = 532
+        UserLogListing = 533
+        VarianceProductionReport = 534
+        VehicleInfoListing = 535
+        VehiclePaymentListing = 536
+        VehiclePaymentStatus = 537
+        VehicleServiceSPKListing = 538
+        WarehouseMutationAccumulation = 539
+        WarehouseTransferInListing = 540
+        WarehouseTransferInTransit = 541
+        WarehouseTransferOutListing = 542
+        WIPReport = 543
+        WorkOrderDetail = 544
+        WorkOrderResultListing = 545
     End Enum
 
     Public Enum DeliveryCostType As Byte
@@ -1284,6 +1886,9 @@ Partial Public Class Query
     ''' </summary>
     Public Enum RowState As Byte
         Normal = 1
+        ' The states PointForm writes a point row with: a new row as Normal, a row to send on sync after it
+        Active = Normal
+        ReadyToSync = 2
     End Enum
 
 End Class
