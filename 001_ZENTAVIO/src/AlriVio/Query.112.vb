@@ -57,7 +57,7 @@ Partial Public Class Query
                         ' amounts match the stored ones, e.g. 2.50004 becomes 2.5000.
                         .TotalQty = Me.RoundDecimal(.TotalQty, 4)
 
-                        If Product.ProductTypeNo = ProductTypeNo.BarangBuatan Then
+                        If Product.ProductTypeNo = EnumProductType.BarangBuatan Then
 
                             Me.UpdateWODetailStatus(.WorkOrderDetailNo, True)
                             ' A result added stock, so deleting it subtracts TotalQty from the
@@ -116,7 +116,7 @@ Partial Public Class Query
                                     Total = 0
                                     If lstMatN.Count > 0 Then
                                         Total = Me.RoundDecimal(lstMatN.Sum(Function(c) c.TotalQty), 4)
-                                        Price = Me.RoundDecimal(lstMatN.Sum(Function(c) c.TotalPrice), 4)
+                                        Price = Me.RoundDecimal(lstMatN.Sum(Function(c) c.Total), 4)
                                     End If
 
                                 End If
@@ -147,9 +147,9 @@ Partial Public Class Query
                         End If
 
                         If lstMatRolCombi IsNot Nothing Then
-                            ' Combination rows are matched to the detail by ProductNo alone.
+                            ' Combination rows are matched to the detail by its detail number.
                             Dim lstEditedMatRolCombi = (From objEdited In lstMatRolCombi
-                                                      Where objEdited.ProductNo = EditedMatRolDet.ProductNo
+                                                      Where objEdited.MaterialResultDetailNo = EditedMatRolDet.MaterialResultDetailNo
                                                       Select objEdited).ToList
 
                             For x As Integer = 0 To lstEditedMatRolCombi.Count - 1
@@ -254,7 +254,7 @@ Partial Public Class Query
                         Product = Me.SelectObject(Of Product)(DbColumns.ProductNo, EditedMatRolDet.ProductNo, _XLOCK)
                         .Qty = Me.RoundDecimal(.Qty, 4)
                         .TotalQty = Me.RoundDecimal(.TotalQty, 4)
-                        If Product.ProductTypeNo = ProductTypeNo.BarangBuatan Then
+                        If Product.ProductTypeNo = EnumProductType.BarangBuatan Then
                             ' Lowers the quantity taken on the work-order material line by the
                             ' released amount.
                             Me.AddIncrementUpdate(DbTable.WorkOrderMaterial, DbColumns.QtyTaken, DbColumns.WorkOrderDetailNo, DbColumns.ProductNo, EditedMatRolDet.WorkOrderDetailNo, EditedMatRolDet.ProductNo, Decimal.Negate(.TotalQty))
@@ -268,7 +268,7 @@ Partial Public Class Query
 
                             If _TransactionType = TransactionTypes.Perpetual And IsCommit Then
 
-                                If Product.ProductTypeNo = ProductTypeNo.BarangBuatan Then
+                                If Product.ProductTypeNo = EnumProductType.BarangBuatan Then
 
                                     If _COGSMethod = EnumCOGSMethod.AVG Then
                                         Call Me.DeleteAvgCogs(.MaterialReleaseDetailNo, mResult)
@@ -281,7 +281,7 @@ Partial Public Class Query
                                 End If
 
                             ElseIf _TransactionType = TransactionTypes.Perpetual And Not IsCommit Then
-                                If Product.ProductTypeNo = ProductTypeNo.BarangBuatan Then
+                                If Product.ProductTypeNo = EnumProductType.BarangBuatan Then
                                     If UpdatedDet IsNot Nothing Then
                                         Dim lst1 = From obj In UpdatedDet
                                                  Where obj.ProductNo = .ProductNo
@@ -327,7 +327,7 @@ Partial Public Class Query
                         'kalau ada combi
                         If lstMatRolCombi IsNot Nothing Then
                             Dim lstEditedMatRolCombi = (From objEdited In lstMatRolCombi
-                                                      Where objEdited.ProductNo = EditedMatRolDet.ProductNo
+                                                      Where objEdited.MaterialReleaseDetailNo = EditedMatRolDet.MaterialReleaseDetailNo
                                                       Select objEdited).ToList
 
                             For x As Integer = 0 To lstEditedMatRolCombi.Count - 1

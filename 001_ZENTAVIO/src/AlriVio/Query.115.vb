@@ -80,7 +80,7 @@ Partial Public Class Query
                     ' Serial numbers are matched to this line by product and by the outgoing
                     ' detail number, not by the incoming detail number.
                     Dim ObjProductSN As List(Of ProductSerialNumberInherit) = (From m In ProductSN
-                                                                         Where m.ProductNo = h.ProductNo And m.ItemTransferDetailNo = h.ItemTransferOutDetailNo
+                                                                         Where m.ProductNo = h.ProductNo And m.DetailNo = h.ItemTransferOutDetailNo
                                                                          Select m).ToList
                     For g As Integer = 0 To ObjProductSN.Count - 1
                         Dim sn = ObjProductSN(g)
@@ -104,10 +104,10 @@ Partial Public Class Query
                 'Update Combination qty
                 If Not Combinations Is Nothing Then
 
-                    ' Combinations are matched only by CombinationNo. Their quantities are rounded
+                    ' Combinations are matched by this line's detail number. Their quantities are rounded
                     ' but not multiplied by the conversion factor.
                     Dim ObjNewItemTransferInDetailCombination As List(Of ItemTransferInDetailCombination) = (From m In Combinations
-                                                                                                             Where m.CombinationNo = h.CombinationNo
+                                                                                                             Where m.ItemTransferInDetailNo = h.ItemTransferInDetailNo
                                                                                                              Select m).ToList
                     For j As Integer = 0 To ObjNewItemTransferInDetailCombination.Count - 1
                         Dim jj = ObjNewItemTransferInDetailCombination(j)

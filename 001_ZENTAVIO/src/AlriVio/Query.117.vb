@@ -336,7 +336,7 @@ Partial Public Class Query
                 Dim Prod = SelectObject(Of Product)(DbColumns.ProductNo, ShippingD.ProductNo, "")
                 ' Serial rows are only reversed for serial-controlled products. For other
                 ' products, any ShippingSN rows are deleted without restoring serial stock.
-                If Prod.ProductControlTypeNo = ProductControlType.SerialNumber Or Prod.ProductControlTypeNo = ProductControlType.UniqueSerialNumber Then
+                If Prod.ProductControlTypeNo = EnumProductControlType.SerialNumber Or Prod.ProductControlTypeNo = EnumProductControlType.UniqueSerialNumber Then
                     Dim ListSN = SelectTable(Of ShippingSN)(DbColumns.ShippingDetailNo & "='" & Replace(ShippingD.ShippingDetailNo, "'", "''") & "'", -1, "")
                     For j As Integer = 0 To ListSN.Count - 1
                         Dim ShippingSN = ListSN(j)

@@ -78,7 +78,7 @@ Partial Public Class Query
                 ElseIf Product.ProductControlTypeNo = 6 Then
                     ' Combination rows may be absent for a shipping.
                     If Not ListOfShippingCombination Is Nothing Then
-                        For Each SC In (From Data In ListOfShippingCombination Where Data.ShippingDetail2No = SD.ShippingDetail2No Select Data).ToList
+                        For Each SC In (From Data In ListOfShippingCombination Where Data.ShippingDetailNo = SD.ShippingDetailNo Select Data).ToList
                             UpdateCombinationQty(SC.CombinationNo, SD.ProductNo, 0, 0, 0, 0, 0, 0, SC.Qty, 0, SD.WarehouseNo)
                             AddIncrementUpdate(DbTable.SalesDetailCombination, DbColumns.QtyShipped, DbColumns.SalesDetailNo, DbColumns.CombinationNo, SD.SalesDetailNo, SC.CombinationNo, -SC.Qty)
                         Next

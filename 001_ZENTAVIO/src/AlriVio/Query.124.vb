@@ -146,8 +146,8 @@ Partial Public Class Query
                 End If
                 If Not lProductionComb Is Nothing Then
                     Dim lProductComb As List(Of ProductionDetailCombination)
-                    ' Detail combinations are matched on both CombinationNo and Counter.
-                    lProductComb = lProductionComb.Where(Function(x) x.CombinationNo = mProductionDet.CombinationNo And x.Counter = mProductionDet.Counter).Select(Function(x) x).ToList
+                    ' Detail combinations are matched on the detail number.
+                    lProductComb = lProductionComb.Where(Function(x) x.ProductionDetailNo = mProductionDet.ProductionDetailNo).Select(Function(x) x).ToList
                     For Each mComb In lProductComb
                         UpdateCombinationQty(mComb.CombinationNo, mProductionDet.ProductNo, mComb.Qty, 0, 0, 0, 0, 0, 0, 0, mProductionDet.WarehouseNo)
 
@@ -200,9 +200,8 @@ Partial Public Class Query
                 End If
                 If Not lProductionResultComb Is Nothing Then
                     Dim lProductResultComb As List(Of ProductionResultCombination)
-                    ' Result combinations are matched on CombinationNo only. Every result row with
-                    ' that combination reverses all matching rows.
-                    lProductResultComb = lProductionResultComb.Where(Function(x) x.CombinationNo = mProductionResult.CombinationNo).Select(Function(x) x).ToList
+                    ' Result combinations are matched on the result number.
+                    lProductResultComb = lProductionResultComb.Where(Function(x) x.ProductionResultNo = mProductionResult.ProductionResultNo).Select(Function(x) x).ToList
                     For Each mComb In lProductResultComb
                         UpdateCombinationQty(mComb.CombinationNo, mProductionResult.ProductNo, -mComb.Qty, 0, 0, 0, 0, 0, 0, 0, mProductionResult.WarehouseNo)
                     Next

@@ -66,7 +66,7 @@ Partial Public Class Query
                 'KembalikanStok
                 For Each i In DetailPOSs.Select(Function(x)
                                                     Return New With {.VoucherNo = x.VoucherNo, .WarehouseNo = x.WarehouseNo, .ProductNo = x.ProductNo,
-                                                                     .TotalQty = x.TotalQty, .HargaBeli = x.HargaBeli, .SalesDetailNo = x.SalesDetailNo}
+                                                                     .TotalQty = x.TotalQty, .SalesDetailNo = x.SalesDetailNo}
                                                 End Function).ToList
                     i.TotalQty = RoundDecimal(i.TotalQty, 4)
 
@@ -182,9 +182,9 @@ Partial Public Class Query
                             End If
                         End If
 
-                        ' Serial rows are matched to the detail by ProductNo and returned to that
+                        ' Serial rows are matched to the detail by its number and returned to that
                         ' detail's warehouse.
-                        Dim SNs = (From a In POSSNs Where a.ProductNo = i.ProductNo).Select(Function(x)
+                        Dim SNs = (From a In POSSNs Where a.SalesDetailNo = i.SalesDetailNo).Select(Function(x)
                                                                                                 Return x
                                                                                             End Function).ToList
 

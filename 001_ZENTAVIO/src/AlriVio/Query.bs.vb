@@ -180,6 +180,9 @@ Partial Public Class Query
         Periodic = 25
         ProductMaterial = 26
         SQ = 27
+        BarangDagang = Inventory
+        BarangBuatan = 28
+        ConsignAtCustomer = 29
     End Enum
 
     Public Enum EnumProductStatus As Byte
@@ -205,6 +208,10 @@ Partial Public Class Query
         Serial = SNControl
         SingleItemSN = SNControl
         MultiItemSN = SNControl
+        SNOnly = SNControl
+        SNAndQty = SNControl
+        SerialNumber = SNControl
+        UniqueSerialNumber = SNControl
         SerialExpDate = ExpControl
         Kombinasi = Combination
         Jasa = 7
