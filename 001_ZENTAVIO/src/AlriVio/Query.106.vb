@@ -25,15 +25,16 @@ Partial Public Class Query : Inherits SQLFramework
                 ' This query is deferred, so every Count and ToList call below scans AllProduct
                 ' again.
                 Dim ExistingProduct = From P In AllProduct
-                                      Where P.ProductID = OldProduct.ProductID And P.Branch.BranchNo = BranchNo
+                                      Where P.ProductID = OldProduct.ProductID
                                       Select P
-                ' Products that are not in the branch's current product list are skipped. No
+                ' Products that are not in this database's product list (a product row holds no
+                ' branch) are skipped. No
                 ' import record is written for them.
                 If ExistingProduct.Count <= 0 Then
                     Continue For
                 End If
                 Dim ExistingImportProduct = From IP In AllImportProduct
-                                            Where IP.ProductID = OldProduct.ProductID And IP.Branch.BranchNo = BranchNo
+                                            Where IP.ProductID = OldProduct.ProductID And IP.BranchNo = BranchNo
                                             Select IP
                 ' Only the first existing import record for this product and branch is queued for
                 ' delete before the new one is inserted.

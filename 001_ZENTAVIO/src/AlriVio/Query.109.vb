@@ -269,17 +269,17 @@ Selese:
                 Dim FilteredUser As New List(Of User)
                 Dim FilterCriteria As String = ""
 
-                ' EnumDestination.Both gathers recipients from both the user list and the
+                ' EnumTicketDestinationNo.Both gathers recipients from both the user list and the
                 ' department members.
-                If Ticket.TicketDestinationNo = EnumDestination.User OrElse Ticket.TicketDestinationNo = EnumDestination.Both Then
+                If Ticket.TicketDestinationNo = EnumTicketDestinationNo.User OrElse Ticket.TicketDestinationNo = EnumTicketDestinationNo.Both Then
                     If Not SentToUser Is Nothing AndAlso SentToUser.Count > 0 Then
-                        FilteredUser.AddRange(SentToUser.Select(Function(x) New User With {._UserName = x.UserName}))
+                        FilteredUser.AddRange(SentToUser.Select(Function(x) New User With {.UserName = x.ToUsername}))
                     End If
                 End If
 
-                If Ticket.TicketDestinationNo = EnumDestination.Department OrElse Ticket.TicketDestinationNo = EnumDestination.Both Then
+                If Ticket.TicketDestinationNo = EnumTicketDestinationNo.Department OrElse Ticket.TicketDestinationNo = EnumTicketDestinationNo.Both Then
                     If Not SentToDept Is Nothing AndAlso SentToDept.Count > 0 Then
-                        Dim Departments = SentToDept.Select(Function(x) x.TicketDepartmentNo)
+                        Dim Departments = SentToDept.Select(Function(x) x.ToTicketDepartmentNo)
                         If Not Departments Is Nothing AndAlso Departments.Count > 0 Then
                             Dim FilterCriteriadept As String = ""
                             FilterCriteriadept = String.Join(",", Departments.ToArray)
@@ -287,7 +287,7 @@ Selese:
                             ' works with numeric department numbers.
                             Dim detail = SelectTable(Of TicketDepartmentDetail)(DbColumns.TicketDepartmentNo & " IN( " & FilterCriteriadept & ")", -1, "")
                             If Not detail Is Nothing AndAlso detail.Count > 0 Then
-                                FilteredUser.AddRange(detail.Select(Function(x) New User With {._UserName = x.UserName}))
+                                FilteredUser.AddRange(detail.Select(Function(x) New User With {.UserName = x.UserName}))
                             End If
                         End If
                     End If
@@ -305,21 +305,15 @@ Selese:
 
                 If Not users Is Nothing AndAlso users.Count > 0 Then
 
-                    Dim ListTechnicianEmail = ""
                     Dim ListTechnicianID = ""
                     Dim ListCollectorID = ""
 
-                    Dim AllTechnicianEmail As IEnumerable(Of String) = users.Where(Function(x) x.Email IsNot Nothing AndAlso x.Email.Trim <> "").Select(Function(x) x.Email)
-                    If Not AllTechnicianEmail Is Nothing AndAlso AllTechnicianEmail.Count > 0 Then
-                        ListTechnicianEmail = String.Join("','", AllTechnicianEmail)
-                    End If
-
-                    Dim AllTechnicianID As IEnumerable(Of String) = users.Where(Function(x) x._TechnicianNo IsNot Nothing AndAlso x._TechnicianNo.Trim <> "").Select(Function(x) x._TechnicianNo)
+                    Dim AllTechnicianID As IEnumerable(Of String) = users.Where(Function(x) x.UserSourceNo = EnumSource.Technician AndAlso x.UserRefNo IsNot Nothing AndAlso x.UserRefNo.Trim <> "").Select(Function(x) x.UserRefNo)
                     If Not AllTechnicianID Is Nothing AndAlso AllTechnicianID.Count > 0 Then
                         ListTechnicianID = String.Join("','", AllTechnicianID.Select(Function(v) v.Replace("'", "''")))
                     End If
 
-                    Dim AllCollectorID As IEnumerable(Of String) = users.Where(Function(x) x._CollectorNo IsNot Nothing AndAlso x._CollectorNo.Trim <> "").Select(Function(x) x._CollectorNo)
+                    Dim AllCollectorID As IEnumerable(Of String) = users.Where(Function(x) x.UserSourceNo = EnumSource.Collector AndAlso x.UserRefNo IsNot Nothing AndAlso x.UserRefNo.Trim <> "").Select(Function(x) x.UserRefNo)
                     If Not AllCollectorID Is Nothing AndAlso AllCollectorID.Count > 0 Then
                         ListCollectorID = String.Join("','", AllCollectorID.Select(Function(v) v.Replace("'", "''")))
                     End If

@@ -25,12 +25,12 @@ Partial Public Class Query
             Dim Recipients As String = ""
             If Ticket.TicketDestinationNo = Query.EnumTicketDestinationNo.Department Or Ticket.TicketDestinationNo = Query.EnumTicketDestinationNo.Both Then
                 If SentToUser IsNot Nothing AndAlso SentToUser.Count > 0 Then
-                    ListUser.AddRange((From c In SentToUser Select New User With {.UserName = c.TicketUserNo, .UserNo = c.TicketUserNo}))
+                    ListUser.AddRange((From c In SentToUser Select New User With {.UserName = c.ToUsername}))
                 End If
             End If
             If Ticket.TicketDestinationNo = Query.EnumTicketDestinationNo.User Or Ticket.TicketDestinationNo = Query.EnumTicketDestinationNo.Both Then
                 If SentToDept IsNot Nothing AndAlso SentToDept.Count > 0 Then
-                    Dim EnumDeptNo = (From c In SentToDept Select c.TicketDepartmentNo)
+                    Dim EnumDeptNo = (From c In SentToDept Select c.ToTicketDepartmentNo)
                     If EnumDeptNo IsNot Nothing AndAlso EnumDeptNo.Count > 0 Then
                         Dim DeptNo As String = ""
                         ' Department numbers are joined without quotes, e.g. 3 and 7 give IN(
@@ -38,7 +38,7 @@ Partial Public Class Query
                         DeptNo = String.Join(",", EnumDeptNo.ToArray)
                         Dim SentToUserbyDept = SelectTable(Of TicketDepartmentDetail)(DbColumns.TicketDepartmentNo & " IN( " & DeptNo & ")", -1, "")
                         If SentToUserbyDept IsNot Nothing AndAlso SentToUserbyDept.Count > 0 Then
-                            ListUser.AddRange((From c In SentToUserbyDept Select New User With {.UserNo = c.TicketDepartmentDetailUserNo, .UserName = c.TicketDepartmentDetailUserNo}))
+                            ListUser.AddRange((From c In SentToUserbyDept Select New User With {.UserName = c.Username}))
                         End If
                     End If
 
@@ -56,17 +56,13 @@ Partial Public Class Query
                 Dim Tempvalue As String = ""
                 Dim Tempvalue2 As String = ""
                 Dim TempvalueT As String = ""
-                Dim ArrayString = (From Td In ListDetailUser Where Td.Role IsNot Nothing AndAlso Td.Role = 2 Select If(Td.PhoneNo, "").Replace("'", "''")).ToArray
-                If ArrayString IsNot Nothing AndAlso ArrayString.Count > 0 Then
-                    Tempvalue = String.Join("','", ArrayString)
-                End If
-                ' Phone numbers of role 1 users are matched against TechnicianNo, and those of
-                ' role 4 users against CollectorNo.
-                Dim ArrayString2 = (From Td In ListDetailUser Where Td.Role IsNot Nothing AndAlso Td.Role = 1 Select If(Td.PhoneNo, "").Replace("'", "''")).ToArray
+                ' The reference numbers of technician users are matched against TechnicianNo,
+                ' and those of collector users against CollectorNo.
+                Dim ArrayString2 = (From Td In ListDetailUser Where Td.UserSourceNo = EnumSource.Technician Select If(Td.UserRefNo, "").Replace("'", "''")).ToArray
                 If ArrayString2 IsNot Nothing AndAlso ArrayString2.Count > 0 Then
                     Tempvalue2 = String.Join("','", ArrayString2)
                 End If
-                Dim ArrayString3 = (From Td In ListDetailUser Where Td.Role IsNot Nothing AndAlso Td.Role = 4 Select If(Td.PhoneNo, "").Replace("'", "''")).ToArray
+                Dim ArrayString3 = (From Td In ListDetailUser Where Td.UserSourceNo = EnumSource.Collector Select If(Td.UserRefNo, "").Replace("'", "''")).ToArray
                 If ArrayString3 IsNot Nothing AndAlso ArrayString3.Count > 0 Then
                     TempvalueT = String.Join("','", ArrayString3)
                 End If
