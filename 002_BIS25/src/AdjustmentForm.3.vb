@@ -465,15 +465,15 @@ Partial Public Class AdjustmentForm
         NextButton.Enabled = SaveButton.Enabled
         LoadHeader(obj)
 
-        Dim adjNo As String = obj.AdjustmentNo.Replace("'", "''")
-        ' The statements run as one batch, in the order of SelectTable's type arguments.
-        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.AdjustmentDetail, DbColumns.AdjustmentNo, adjNo)
-        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.Product, DbColumns.ProductNo, DbTable.AdjustmentDetail, DbColumns.AdjustmentNo, adjNo)
-        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.ProductDetail, DbColumns.ProductNo, DbTable.AdjustmentDetail, DbColumns.AdjustmentNo, adjNo)
-        Dim str4 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.ProductUnit, DbColumns.ProductNo, DbTable.AdjustmentDetail, DbColumns.AdjustmentNo, adjNo)
-        Dim all As List(Of Object) = CType(SQL, AdoNetOOP.SQLFramework).SelectTable(Of AdjustmentDetail, Product, ProductDetail, ProductUnit)(str1 & str2 & str3 & str4)
+        Dim adjNo As Object() = {obj.AdjustmentNo}
+        ' The detail lines, then the products, parts and units those lines name.
+        Dim inDetail As String = " WHERE " & DbColumns.ProductNo & " IN (SELECT " & DbColumns.ProductNo & " FROM " & DbTable.AdjustmentDetail & " WHERE " & DbColumns.AdjustmentNo & "={0})"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of AdjustmentDetail)(DbColumns.AdjustmentNo & "={0}", adjNo))
+        all.AddRange(SQL.SelectTable(Of Product)(inDetail, adjNo))
+        all.AddRange(SQL.SelectTable(Of ProductDetail)(inDetail, adjNo))
+        all.AddRange(SQL.SelectTable(Of ProductUnit)(inDetail, adjNo))
 
-        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.AdjustmentDetailCombinationView, " WHERE " & DbColumns.AdjustmentNo & "='" & adjNo & "'", False)
+        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.AdjustmentDetailCombinationView, " WHERE " & DbColumns.AdjustmentNo & "=@No", New List(Of System.Data.Common.DbParameter) From {New System.Data.SqlClient.SqlParameter("@No", obj.AdjustmentNo)}, False)
         LoadDetails(all.OfType(Of AdjustmentDetail).ToList, dtcomb, SQL.SelectSerialNumberByAdjustmentNo(obj.AdjustmentNo), SQL.SelectVoucherByAdjustmentNo(obj.AdjustmentNo),
                     all.OfType(Of Product).ToList, all.OfType(Of ProductDetail).ToList, all.OfType(Of ProductUnit).ToList)
     End Sub
@@ -536,7 +536,7 @@ Partial Public Class AdjustmentForm
         For Each sd In details.Where(Function(d) d.ParentAdjustmentDetailNo Is Nothing)
             Dim parentdetail As AdjustmentDetail = sd
             Dim Parent As DataGridViewRow = LoadDetail(sd, True, dtcomb, snlist, vouclist, productlist, productdet, productunit)
-            Dim pd As List(Of ProductDetail) = If(productdet, SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & sd.ProductNo.Replace("'", "''") & "'", -1, "")).Where(Function(d) d.ProductNo = parentdetail.ProductNo).ToList
+            Dim pd As List(Of ProductDetail) = If(productdet, SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {sd.ProductNo})).Where(Function(d) d.ProductNo = parentdetail.ProductNo).ToList
             For Each child In details.Where(Function(d) d.ParentAdjustmentDetailNo = parentdetail.AdjustmentDetailNo)
                 SetReadonly(LoadDetail(child, False, dtcomb, snlist, vouclist, productlist, productdet, productunit), Parent, pd)
             Next
@@ -600,7 +600,7 @@ Partial Public Class AdjustmentForm
         If p.ProductTypeNo = 6 AndAlso AddDetail Then
             Dim parts As List(Of ProductDetail)
             If productdet Is Nothing Then
-                parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & p.ProductNo.Replace("'", "''") & "'", -1, "")
+                parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {p.ProductNo})
             Else
                 parts = (From d In productdet Where d.ProductNo = p.ProductNo Select d).ToList
             End If

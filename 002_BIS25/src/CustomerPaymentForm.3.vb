@@ -394,11 +394,11 @@ Partial Public Class CustomerPaymentForm
     Private Sub LoadData(ByVal obj As CustomerPayment)
         SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.CustomerPayment, ObjectTypes.CustomerPayment)
         NextButton.Enabled = SaveButton.Enabled
-        Dim cpNo As String = obj.CustomerPaymentNo.Replace("'", "''")
-        Dim qd As String = String.Format("Select * from {0} where {1}='{2}'; ", DbTable.CustomerPaymentDetail, DbColumns.CustomerPaymentNo, cpNo)
-        Dim qdp As String = String.Format("Select * from {0} where {1}='{2}'; ", DbTable.CustomerPaymentDP, DbColumns.CustomerPaymentNo, cpNo)
-        Dim qdisc As String = String.Format("Select * from {0} where {1}='{2}'; ", DbTable.CustomerPaymentDiscount, DbColumns.CustomerPaymentNo, cpNo)
-        Dim all As List(Of Object) = CType(SQL, SQLFramework).SelectTable(Of CustomerPaymentDetail, CustomerPaymentDP, CustomerPaymentDiscount)(qd & qdp & qdisc)
+        Dim cpNo As Object() = {obj.CustomerPaymentNo}
+        Dim where As String = DbColumns.CustomerPaymentNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of CustomerPaymentDetail)(where, cpNo))
+        all.AddRange(SQL.SelectTable(Of CustomerPaymentDP)(where, cpNo))
+        all.AddRange(SQL.SelectTable(Of CustomerPaymentDiscount)(where, cpNo))
         all.Insert(0, obj)
         LoadLogData(all)
     End Sub
@@ -442,7 +442,7 @@ Partial Public Class CustomerPaymentForm
         ' The customer's down payments are the pool the DP dialog draws from; what this payment
         ' used is given back to it, as the dialog does for a row being edited.
         _GlobalDP.Clear()
-        _GlobalDP.AddRange(CType(SQL, SQLFramework).SelectTable(Of CustomerDownPayment)(DbColumns.CustomerNo & "='" & obj.CustomerNo.Replace("'", "''") & "'", -1, ""))
+        _GlobalDP.AddRange(CType(SQL, SQLFramework).SelectTable(Of CustomerDownPayment)(DbColumns.CustomerNo & "={0}", New Object() {obj.CustomerNo}))
         For Each d In dps
             Dim used As CustomerPaymentDP = d
             Dim cdp As CustomerDownPayment = _GlobalDP.FirstOrDefault(Function(c) c.CustomerDownPaymentNo = used.CustomerDownPaymentNo)

@@ -419,9 +419,9 @@ Partial Public Class DeliveryOrderForm
         SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.DeliveryOrder)
         NextButton.Enabled = SaveButton.Enabled
         LoadHeader(obj)
-        Dim doNo As String = obj.DeliveryOrderNo.Replace("'", "''")
-        Dim details As List(Of DeliveryOrderDetail) = SQL.SelectTable(Of DeliveryOrderDetail)(DbColumns.DeliveryOrderNo & "='" & doNo & "'", -1, "")
-        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.DeliveryOrderDetailCombinationView, " WHERE " & DbColumns.DeliveryOrderNo & "='" & doNo & "'", False)
+        Dim doNo As String = obj.DeliveryOrderNo
+        Dim details As List(Of DeliveryOrderDetail) = SQL.SelectTable(Of DeliveryOrderDetail)(DbColumns.DeliveryOrderNo & "={0}", New Object() {doNo})
+        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.DeliveryOrderDetailCombinationView, " WHERE " & DbColumns.DeliveryOrderNo & "=@No", New List(Of System.Data.Common.DbParameter) From {New System.Data.SqlClient.SqlParameter("@No", doNo)}, False)
         LoadDetails(details, dtcomb, SQL.SelectSerialNumberByDONo(obj.DeliveryOrderNo))
     End Sub
 
@@ -482,7 +482,7 @@ Partial Public Class DeliveryOrderForm
         For Each sd In details.Where(Function(d) d.ParentDeliveryOrderDetailNo Is Nothing)
             Dim parentdetail As DeliveryOrderDetail = sd
             Dim Parent As DataGridViewRow = LoadDODetail(sd, True, dtcomb, snlist)
-            Dim pd As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & sd.ProductNo.Replace("'", "''") & "'", -1, "")
+            Dim pd As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {sd.ProductNo})
             For Each child In details.Where(Function(d) d.ParentDeliveryOrderDetailNo = parentdetail.DeliveryOrderDetailNo)
                 SetReadonly(LoadDODetail(child, False, dtcomb, snlist), Parent, pd)
             Next

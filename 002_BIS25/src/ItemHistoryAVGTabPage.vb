@@ -990,9 +990,9 @@ Partial Public Class ItemHistoryAVGTabPage
             Case ItemHistoryType.SNHistoryWarehouseTransfer
                 If Me._SN IsNot Nothing Then Me.GridControl1.DataSource = SelectHistory(Query.EnumSelectInheritType.WarehouseTransferSNView, DbColumns.ProductSerialNumberNo, Me._SN.ProductSerialNumberNo, DbColumns.WarehouseTransferDate, FromDate, ToDate, False)
             Case ItemHistoryType.SNHistory
-                If Me._SN IsNot Nothing Then Me.GridControl1.DataSource = SQL.SelectTable(Of SNHistory)(DbColumns.ProductSerialNumberNo & "='" & Replace(Me._SN.ProductSerialNumberNo, "'", "''") & "'" & DateRange(DbColumns.RefDate, FromDate, ToDate), -1, "")
+                If Me._SN IsNot Nothing Then Me.GridControl1.DataSource = SQL.SelectTable(Of SNHistory)(DbColumns.ProductSerialNumberNo & "={0}" & DateRange(DbColumns.RefDate, FromDate, "{1}", "{2}"), DateArgs(Me._SN.ProductSerialNumberNo, FromDate, ToDate))
             Case ItemHistoryType.VoucherHistory
-                If Me._Vouchers IsNot Nothing Then Me.GridControl1.DataSource = SQL.SelectTable(Of VoucherHistory)(DbColumns.VoucherNo & "='" & Me._Vouchers.VoucherNo.ToString & "'" & DateRange(DbColumns.RefDate, FromDate, ToDate), -1, "")
+                If Me._Vouchers IsNot Nothing Then Me.GridControl1.DataSource = SQL.SelectTable(Of VoucherHistory)(DbColumns.VoucherNo & "={0}" & DateRange(DbColumns.RefDate, FromDate, "{1}", "{2}"), DateArgs(Me._Vouchers.VoucherNo.ToString, FromDate, ToDate))
         End Select
 
         Me.QuickFilter()
@@ -1004,13 +1004,24 @@ Partial Public Class ItemHistoryAVGTabPage
     ''' OnlyLeft keeps the lines with a quantity still left (not yet received or shipped).
     ''' </summary>
     Private Function SelectHistory(ID As Query.EnumSelectInheritType, KeyColumn As String, Value As Object, DateColumn As String, FromDate As Date?, ToDate As Date?, OnlyLeft As Boolean) As DataTable
-        Dim where As String = " WHERE " & KeyColumn & "='" & Replace(Value.ToString, "'", "''") & "'" & DateRange(DateColumn, FromDate, ToDate)
+        Dim where As String = " WHERE " & KeyColumn & "=@p0" & DateRange(DateColumn, FromDate, "@p1", "@p2")
         If OnlyLeft Then where = where & " AND " & DbColumns.QtyLeft & ">0"
-        Return SQL.SelectInherit(ID, where & " ORDER BY " & DateColumn, False)
+        Return SQL.SelectInherit(ID, where & " ORDER BY " & DateColumn, DateArgs(Value.ToString, FromDate, ToDate).Select(Function(v, i) CType(New System.Data.SqlClient.SqlParameter("@p" & i, v), System.Data.Common.DbParameter)).ToList, False)
     End Function
 
-    Private Function DateRange(DateColumn As String, FromDate As Date?, ToDate As Date?) As String
+    ''' <summary>
+    ''' The date condition on DateColumn, its bounds named FromName and ToName (filled from DateArgs); none without a FromDate.
+    ''' </summary>
+    Private Function DateRange(DateColumn As String, FromDate As Date?, FromName As String, ToName As String) As String
         If Not FromDate.HasValue Then Return ""
-        Return " AND " & DateColumn & ">='" & FromDate.Value.ToString("yyyy-MM-dd") & "' AND " & DateColumn & "<'" & ToDate.Value.AddDays(1).ToString("yyyy-MM-dd") & "'"
+        Return " AND " & DateColumn & ">=" & FromName & " AND " & DateColumn & "<" & ToName
+    End Function
+
+    ''' <summary>
+    ''' The key value, then the first day of the range and the day after its last (whole days).
+    ''' </summary>
+    Private Function DateArgs(Value As Object, FromDate As Date?, ToDate As Date?) As Object()
+        If Not FromDate.HasValue Then Return {Value}
+        Return {Value, FromDate.Value.Date, ToDate.Value.Date.AddDays(1)}
     End Function
 End Class

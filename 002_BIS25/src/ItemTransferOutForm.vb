@@ -971,7 +971,7 @@ Public Class ItemTransferOutForm
         NextButton.Enabled = SaveButton.Enabled
         LoadHeader(obj)
         Dim details As List(Of ItemTransferOutDetail) = SQL.SelectItemTransferOutDetailByItemTransferOutNo(obj.ItemTransferOutNo, True)
-        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.ItemTransferOutDetailCombinationView, " WHERE " & DbColumns.ItemTransferOutNo & "='" & obj.ItemTransferOutNo.Replace("'", "''") & "'", False)
+        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.ItemTransferOutDetailCombinationView, " WHERE " & DbColumns.ItemTransferOutNo & "=@No", New List(Of System.Data.Common.DbParameter) From {New System.Data.SqlClient.SqlParameter("@No", obj.ItemTransferOutNo)}, False)
         LoadDetails(details, dtcomb, SQL.SelectSerialNumberByItemTransferOutNo(obj.ItemTransferOutNo))
     End Sub
 
@@ -1024,7 +1024,7 @@ Public Class ItemTransferOutForm
         For Each sd In details.Where(Function(d) d.ParentItemTransferOutDetailNo Is Nothing)
             Dim parentdetail As ItemTransferOutDetail = sd
             Dim Parent As DataGridViewRow = LoadDetail(sd, True, dtcomb, snlist, Nothing, Nothing)
-            Dim pd As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & sd.ProductNo.Replace("'", "''") & "'", -1, "")
+            Dim pd As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {sd.ProductNo})
             For Each child In details.Where(Function(d) d.ParentItemTransferOutDetailNo = parentdetail.ItemTransferOutDetailNo)
                 SetReadonly(LoadDetail(child, False, dtcomb, snlist, Nothing, Nothing), Parent, pd)
             Next

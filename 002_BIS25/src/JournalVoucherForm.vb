@@ -810,11 +810,11 @@ Public Class JournalVoucherForm
     Private Sub LoadObject(ByVal obj As JournalVoucher)
         SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.JournalVoucher)
         NextButton.Enabled = SaveButton.Enabled
-        Dim no As String = obj.JournalVoucherNo.Replace("'", "''")
-        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.JournalVoucherDetail, DbColumns.JournalVoucherNo, no)
-        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.Account, DbColumns.AccountNo, DbTable.JournalVoucherDetail, DbColumns.JournalVoucherNo, no)
-        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.JournalVoucherImage, DbColumns.JournalVoucherNo, no)
-        Dim all As List(Of Object) = SQL.SelectTable(Of JournalVoucherDetail, Account, JournalVoucherImage)(str1 & str2 & str3)
+        Dim no As Object() = {obj.JournalVoucherNo}
+        Dim where As String = DbColumns.JournalVoucherNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of JournalVoucherDetail)(where, no))
+        all.AddRange(SQL.SelectTable(Of Account)(" WHERE " & DbColumns.AccountNo & " IN (SELECT " & DbColumns.AccountNo & " FROM " & DbTable.JournalVoucherDetail & " WHERE " & where & ")", no))
+        all.AddRange(SQL.SelectTable(Of JournalVoucherImage)(where, no))
         LoadLogData(New List(Of Object) From {obj}.Concat(all).ToList)
     End Sub
 

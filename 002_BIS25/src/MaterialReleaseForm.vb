@@ -999,7 +999,7 @@ Public Class MaterialReleaseForm
         NextButton.Enabled = SaveButton.Enabled
         LoadHeader(obj)
         Dim details As List(Of MaterialReleaseDetail) = SQL.SelectTable(Of MaterialReleaseDetail)(DbColumns.MaterialReleaseNo, obj.MaterialReleaseNo, "")
-        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.MaterialReleaseDetailCombinationView, " WHERE " & DbColumns.MaterialReleaseNo & "='" & obj.MaterialReleaseNo.Replace("'", "''") & "'", False)
+        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.MaterialReleaseDetailCombinationView, " WHERE " & DbColumns.MaterialReleaseNo & "=@No", New List(Of System.Data.Common.DbParameter) From {New System.Data.SqlClient.SqlParameter("@No", obj.MaterialReleaseNo)}, False)
         LoadDetails(details, SQL.SelectSerialNumberByMaterialReleaseNo(obj.MaterialReleaseNo), dtcomb)
     End Sub
 

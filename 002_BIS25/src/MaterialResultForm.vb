@@ -1009,7 +1009,7 @@ Public Class MaterialResultForm
         NextButton.Enabled = SaveButton.Enabled
         LoadHeader(obj)
         Dim details As List(Of MaterialResultDetail) = SQL.SelectTable(Of MaterialResultDetail)(DbColumns.MaterialResultNo, obj.MaterialResultNo, "")
-        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.MaterialResultDetailCombinationView, " WHERE " & DbColumns.MaterialResultNo & "='" & obj.MaterialResultNo.Replace("'", "''") & "'", False)
+        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.MaterialResultDetailCombinationView, " WHERE " & DbColumns.MaterialResultNo & "=@No", New List(Of System.Data.Common.DbParameter) From {New System.Data.SqlClient.SqlParameter("@No", obj.MaterialResultNo)}, False)
         LoadDetails(details, SQL.SelectSerialNumberByMaterialResultNo(obj.MaterialResultNo), dtcomb)
     End Sub
 

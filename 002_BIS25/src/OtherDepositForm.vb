@@ -633,11 +633,11 @@ Public Class OtherDepositForm
     Private Sub LoadObject(ByVal obj As OtherDeposit)
         SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.OtherDeposit, ZENTAVIO.AlriVio.Query.ObjectTypes.Module)
         NextButton.Enabled = SaveButton.Enabled
-        Dim no As String = obj.OtherDepositNo.Replace("'", "''")
-        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.OtherDepositDetails, DbColumns.OtherDepositNo, no)
-        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.Account, DbColumns.AccountNo, DbTable.OtherDepositDetails, DbColumns.OtherDepositNo, no)
-        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.OtherDepositImage, DbColumns.OtherDepositNo, no)
-        Dim all As List(Of Object) = SQL.SelectTable(Of OtherDepositDetail, Account, OtherDepositImage)(str1 & str2 & str3)
+        Dim no As Object() = {obj.OtherDepositNo}
+        Dim where As String = DbColumns.OtherDepositNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of OtherDepositDetail)(where, no))
+        all.AddRange(SQL.SelectTable(Of Account)(" WHERE " & DbColumns.AccountNo & " IN (SELECT " & DbColumns.AccountNo & " FROM " & DbTable.OtherDepositDetails & " WHERE " & where & ")", no))
+        all.AddRange(SQL.SelectTable(Of OtherDepositImage)(where, no))
         LoadLogData(New List(Of Object) From {obj}.Concat(all).ToList)
     End Sub
 

@@ -633,11 +633,11 @@ Public Class OtherPaymentForm
     Private Sub LoadObject(ByVal obj As OtherPayment)
         SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.OtherPayment, ZENTAVIO.AlriVio.Query.ObjectTypes.Module)
         NextButton.Enabled = SaveButton.Enabled
-        Dim no As String = obj.OtherPaymentNo.Replace("'", "''")
-        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.OtherPaymentDetails, DbColumns.OtherPaymentNo, no)
-        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.Account, DbColumns.AccountNo, DbTable.OtherPaymentDetails, DbColumns.OtherPaymentNo, no)
-        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.OtherPaymentImage, DbColumns.OtherPaymentNo, no)
-        Dim all As List(Of Object) = SQL.SelectTable(Of OtherPaymentDetail, Account, OtherPaymentImage)(str1 & str2 & str3)
+        Dim no As Object() = {obj.OtherPaymentNo}
+        Dim where As String = DbColumns.OtherPaymentNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of OtherPaymentDetail)(where, no))
+        all.AddRange(SQL.SelectTable(Of Account)(" WHERE " & DbColumns.AccountNo & " IN (SELECT " & DbColumns.AccountNo & " FROM " & DbTable.OtherPaymentDetails & " WHERE " & where & ")", no))
+        all.AddRange(SQL.SelectTable(Of OtherPaymentImage)(where, no))
         LoadLogData(New List(Of Object) From {obj}.Concat(all).ToList)
     End Sub
 

@@ -552,12 +552,15 @@ Partial Public Class ProductForm
     Private Sub LoadData(ByVal obj As Product)
         SaveButton.Enabled = SQL.CanUpdate(Query.ModuleItemTypes.Inventory)
         NextButton.Enabled = SaveButton.Enabled
-        Dim where As String = DbColumns.ProductNo & "='" & obj.ProductNo.Replace("'", "''") & "'"
-        Dim sqltext As String = ""
-        For Each t In {DbTable.ProductUnit, DbTable.SalesPriceLevel, DbTable.ProductPhoto, DbTable.ProductLanguage, DbTable.ProductCombination, DbTable.ProductCombinationDetail, DbTable.ProductCustomerType}
-            sqltext &= String.Format("SELECT * FROM {0} WHERE {1};", t, where)
-        Next
-        Dim all As List(Of Object) = SQL.SelectTable(Of ProductUnit, SalesPriceLevel, ProductPhoto, ProductLanguage, ProductCombination, ProductCombinationDetail, ProductCustomerType)(sqltext)
+        Dim no As Object() = {obj.ProductNo}
+        Dim where As String = DbColumns.ProductNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of ProductUnit)(where, no))
+        all.AddRange(SQL.SelectTable(Of SalesPriceLevel)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductPhoto)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductLanguage)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductCombination)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductCombinationDetail)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductCustomerType)(where, no))
         all.Insert(0, obj)
         LoadLogData(all)
     End Sub

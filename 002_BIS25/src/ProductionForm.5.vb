@@ -461,15 +461,14 @@ Partial Public Class ProductionForm
     Private Sub LoadData(ByVal obj As Production)
         SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Production)
         NextButton.Enabled = SaveButton.Enabled
-        Dim no As String = obj.ProductionNo.Replace("'", "''")
-        Dim where As String = DbColumns.ProductionNo & "='" & no & "'"
-        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionDetail, where)
-        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionResult, where)
-        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionExpense, where)
-        Dim str4 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionResultAccounts, where)
-        Dim str5 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionDetailCombination, where)
-        Dim str6 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionResultCombination, where)
-        Dim all As List(Of Object) = SQL.SelectTable(Of ProductionDetail, ProductionResult, ProductionExpense, ProductionResultAccount, ProductionDetailCombination, ProductionResultCombination)(str1 & str2 & str3 & str4 & str5 & str6)
+        Dim no As Object() = {obj.ProductionNo}
+        Dim where As String = DbColumns.ProductionNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of ProductionDetail)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductionResult)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductionExpense)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductionResultAccount)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductionDetailCombination)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductionResultCombination)(where, no))
         all.Insert(0, obj)
         LoadProduction(all, SQL.SelectSerialNumberByProductionNo(obj.ProductionNo), SQL.SelectSerialNumberByProductionResultsNo(obj.ProductionNo))
     End Sub

@@ -438,12 +438,12 @@ Partial Public Class PurchaseForm
     Private Sub LoadData(ByVal obj As Purchase)
         SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.PurchaseForm, ObjectTypes.Form)
         NextButton.Enabled = SaveButton.Enabled
-        Dim where As String = DbColumns.PurchaseNo & "='" & obj.PurchaseNo.Replace("'", "''") & "'"
-        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseDetail, where)
-        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseDownPayment, where)
-        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseExpense, where)
-        Dim str4 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseDetailCombination, where)
-        Dim all As List(Of Object) = SQL.SelectTable(Of PurchaseDetail, PurchaseDownPayment, PurchaseExpense, PurchaseDetailCombination)(str1 & str2 & str3 & str4)
+        Dim no As Object() = {obj.PurchaseNo}
+        Dim where As String = DbColumns.PurchaseNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of PurchaseDetail)(where, no))
+        all.AddRange(SQL.SelectTable(Of PurchaseDownPayment)(where, no))
+        all.AddRange(SQL.SelectTable(Of PurchaseExpense)(where, no))
+        all.AddRange(SQL.SelectTable(Of PurchaseDetailCombination)(where, no))
         all.Insert(0, obj)
         LoadPurchase(all, SQL.SelectSerialNumberByPINo(obj.PurchaseNo))
     End Sub

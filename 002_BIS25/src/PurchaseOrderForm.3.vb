@@ -480,10 +480,10 @@ Partial Public Class PurchaseOrderForm
     Private Sub LoadData(ByVal obj As PurchaseOrder)
         SaveButton.Enabled = SQL.CanUpdate(Query.ModuleItemTypes.PurchaseOrder, Query.ObjectTypes.Base)
         NextButton.Enabled = SaveButton.Enabled
-        Dim where As String = DbColumns.PurchaseOrderNo & "='" & obj.PurchaseOrderNo.Replace("'", "''") & "'"
-        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseOrderDetail, where)
-        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseOrderDetailCombination, where)
-        Dim all As List(Of Object) = SQL.SelectTable(Of PurchaseOrderDetail, PurchaseOrderDetailCombination)(str1 & str2)
+        Dim no As Object() = {obj.PurchaseOrderNo}
+        Dim where As String = DbColumns.PurchaseOrderNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of PurchaseOrderDetail)(where, no))
+        all.AddRange(SQL.SelectTable(Of PurchaseOrderDetailCombination)(where, no))
         all.Insert(0, obj)
         LoadPurchaseOrder(all, SQL.SelectSerialNumberByPONo(obj.PurchaseOrderNo))
     End Sub

@@ -492,10 +492,10 @@ Partial Public Class PurchaseReturnForm
     Private Sub LoadData(ByVal obj As PurchaseReturn)
         SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.PurchaseReturn, ObjectTypes.Report)
         NextButton.Enabled = SaveButton.Enabled
-        Dim where As String = DbColumns.PurchaseReturnNo & "='" & obj.PurchaseReturnNo.Replace("'", "''") & "'"
-        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseReturnDetail, where)
-        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.PurchaseReturnDetailCombination, where)
-        Dim all As List(Of Object) = SQL.SelectTable(Of PurchaseReturnDetail, PurchaseReturnDetailCombination)(str1 & str2)
+        Dim no As Object() = {obj.PurchaseReturnNo}
+        Dim where As String = DbColumns.PurchaseReturnNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of PurchaseReturnDetail)(where, no))
+        all.AddRange(SQL.SelectTable(Of PurchaseReturnDetailCombination)(where, no))
         all.Insert(0, obj)
         LoadPurchaseReturn(all, SQL.SelectSerialNumberByPRNo(obj.PurchaseReturnNo))
     End Sub

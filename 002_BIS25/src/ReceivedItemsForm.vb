@@ -1227,10 +1227,10 @@ Public Class ReceivedItemsForm
     Private Sub LoadData(ByVal obj As ReceivedItem)
         SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.ReceivedItemTab)
         NextButton.Enabled = SaveButton.Enabled
-        Dim where As String = DbColumns.ReceiptNo & "='" & obj.ReceiptNo.Replace("'", "''") & "'"
-        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ReceivedItemDetail, where)
-        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ReceivedItemDetailCombination, where)
-        Dim all As List(Of Object) = SQL.SelectTable(Of ReceivedItemDetail, ReceivedItemDetailCombination)(str1 & str2)
+        Dim no As Object() = {obj.ReceiptNo}
+        Dim where As String = DbColumns.ReceiptNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of ReceivedItemDetail)(where, no))
+        all.AddRange(SQL.SelectTable(Of ReceivedItemDetailCombination)(where, no))
         all.Insert(0, obj)
         LoadReceivedItem(all, SQL.SelectSerialNumberByRINo(obj.ReceiptNo, True))
     End Sub

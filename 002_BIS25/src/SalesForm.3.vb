@@ -345,12 +345,12 @@ Partial Public Class SalesForm
     ''' only its recurring lines, without its down payments, installments or record details.
     ''' </summary>
     Private Sub LoadData(ByVal obj As Sales, ByVal IsFromRecurring As Boolean)
-        Dim sNo As String = obj.SalesNo.Replace("'", "''")
-        Dim qd As String = String.Format("Select * from {0} where {1}='{2}'; ", DbTable.SalesDetail, DbColumns.SalesNo, sNo)
-        Dim qdp As String = String.Format("Select * from {0} where {1}='{2}'; ", DbTable.SalesDownPayment, DbColumns.SalesNo, sNo)
-        Dim qi As String = String.Format("Select * from {0} where {1}='{2}'; ", DbTable.SalesInstallment, DbColumns.SalesNo, sNo)
-        Dim all As List(Of Object) = CType(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of SalesDetail, SalesDownPayment, SalesInstallment)(qd & qdp & qi)
-        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.SalesDetailCombinationView, " WHERE " & DbTable.Sales & "." & DbColumns.SalesNo & "='" & sNo & "'", False)
+        Dim sNo As Object() = {obj.SalesNo}
+        Dim where As String = DbColumns.SalesNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of SalesDetail)(where, sNo))
+        all.AddRange(SQL.SelectTable(Of SalesDownPayment)(where, sNo))
+        all.AddRange(SQL.SelectTable(Of SalesInstallment)(where, sNo))
+        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.SalesDetailCombinationView, " WHERE " & DbTable.Sales & "." & DbColumns.SalesNo & "=@No", New List(Of System.Data.Common.DbParameter) From {New System.Data.SqlClient.SqlParameter("@No", obj.SalesNo)}, False)
         If Not IsFromRecurring Then
             SaveButton.Enabled = SQL.CanUpdate(Query.ModuleItemTypes.Sales, Query.ObjectTypes.Primary)
             NextButton.Enabled = SaveButton.Enabled
@@ -436,7 +436,7 @@ Partial Public Class SalesForm
             Dim parentdetail As SalesDetail = sd
             Dim Parent As DataGridViewRow = LoadDetail(sd, True, dtcomb, snlist, vouclist, IsFromRecurring, Nothing, Nothing, Nothing, Nothing, Nothing)
             If Parent Is Nothing Then Continue For
-            Dim pd As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & sd.ProductNo.Replace("'", "''") & "'", -1, "")
+            Dim pd As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {sd.ProductNo})
             For Each child In details.Where(Function(d) d.ParentSalesDetailNo = parentdetail.SalesDetailNo)
                 Dim crow As DataGridViewRow = LoadDetail(child, False, dtcomb, snlist, vouclist, IsFromRecurring, Nothing, Nothing, Nothing, Nothing, Nothing)
                 If crow IsNot Nothing Then SetReadonly(crow, Parent, pd)

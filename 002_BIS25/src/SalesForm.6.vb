@@ -559,7 +559,7 @@ Partial Public Class SalesForm
         If p.ProductTypeNo = 6 AndAlso AddDetail Then
             Dim parts As List(Of ProductDetail)
             If productdet Is Nothing Then
-                parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & p.ProductNo.Replace("'", "''") & "'", -1, "")
+                parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {p.ProductNo})
             Else
                 parts = (From d In productdet Where d.ProductNo = p.ProductNo Select d).ToList
             End If

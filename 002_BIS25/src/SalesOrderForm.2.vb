@@ -464,7 +464,7 @@ Partial Public Class SalesOrderForm
         If p.ProductTypeNo = 6 AndAlso AddDetail Then
             Dim parts As List(Of ProductDetail)
             If productdet Is Nothing Then
-                parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & p.ProductNo.Replace("'", "''") & "'", -1, "")
+                parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {p.ProductNo})
             Else
                 parts = (From d In productdet Where d.ProductNo = p.ProductNo Select d).ToList
             End If
@@ -508,9 +508,9 @@ Partial Public Class SalesOrderForm
         SavePrintToolStripMenuItem.Enabled = SaveButton.Enabled
         LoadHeader(obj)
 
-        Dim soNo As String = obj.SalesOrderNo.Replace("'", "''")
-        Dim details As List(Of SalesOrderDetail) = SQL.SelectTable(Of SalesOrderDetail)(DbColumns.SalesOrderNo & "='" & soNo & "'", -1, "")
-        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesOrderCombinationView, " WHERE " & DbTable.SalesOrder & "." & DbColumns.SalesOrderNo & "='" & soNo & "'", False)
+        Dim soNo As String = obj.SalesOrderNo
+        Dim details As List(Of SalesOrderDetail) = SQL.SelectTable(Of SalesOrderDetail)(DbColumns.SalesOrderNo & "={0}", New Object() {soNo})
+        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesOrderCombinationView, " WHERE " & DbTable.SalesOrder & "." & DbColumns.SalesOrderNo & "=@No", New List(Of System.Data.Common.DbParameter) From {New System.Data.SqlClient.SqlParameter("@No", soNo)}, False)
         Dim snlist As New List(Of ProductSerialNumberInherit)
         For Each d In details
             Dim sn As List(Of ProductSerialNumberInherit) = SQL.SelectSerialNumberBySODetailNo(d.SalesOrderDetailNo)

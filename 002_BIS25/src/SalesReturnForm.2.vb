@@ -213,9 +213,9 @@ Partial Public Class SalesReturnForm
         SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.SalesReturn, ObjectTypes.Form)
         NextButton.Enabled = SaveButton.Enabled
         LoadHeader(obj)
-        Dim srNo As String = obj.SalesReturnNo.Replace("'", "''")
-        Dim details As List(Of SalesReturnDetail) = SQL.SelectTable(Of SalesReturnDetail)(DbColumns.SalesReturnNo & "='" & srNo & "'", -1, "")
-        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesReturnDetailCombinationView, " WHERE " & DbColumns.SalesReturnNo & "='" & srNo & "'", False)
+        Dim srNo As String = obj.SalesReturnNo
+        Dim details As List(Of SalesReturnDetail) = SQL.SelectTable(Of SalesReturnDetail)(DbColumns.SalesReturnNo & "={0}", New Object() {srNo})
+        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesReturnDetailCombinationView, " WHERE " & DbColumns.SalesReturnNo & "=@No", New List(Of System.Data.Common.DbParameter) From {New System.Data.SqlClient.SqlParameter("@No", srNo)}, False)
         LoadDetails(obj, details, dtcomb, SQL.SelectSerialNumberBySRNo(obj.SalesReturnNo))
     End Sub
 
@@ -276,7 +276,7 @@ Partial Public Class SalesReturnForm
         For Each sd In details.Where(Function(d) d.ParentSalesReturnDetailNo Is Nothing)
             Dim parentdetail As SalesReturnDetail = sd
             Dim Parent As DataGridViewRow = LoadDetail(sd, dtcomb, snlist, True, Nothing, Nothing, Nothing)
-            Dim pd As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & sd.ProductNo.Replace("'", "''") & "'", -1, "")
+            Dim pd As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {sd.ProductNo})
             For Each child In details.Where(Function(d) d.ParentSalesReturnDetailNo = parentdetail.SalesReturnDetailNo)
                 SetReadonly(LoadDetail(child, dtcomb, snlist, False, Nothing, Nothing, Nothing), Parent, pd)
             Next

@@ -978,9 +978,9 @@ Public Class ShippingForm2
         NextButton.Enabled = SaveButton.Enabled
         LoadHeader(obj)
 
-        Dim shipNo As String = obj.ShippingNo.Replace("'", "''")
-        Dim details As List(Of ShippingDetails2) = SQL.SelectTable(Of ShippingDetails2)(DbColumns.ShippingNo & "='" & shipNo & "'", -1, "")
-        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.ShippingDetailCombinationView, " WHERE " & DbColumns.ShippingNo & "='" & shipNo & "'", False)
+        Dim shipNo As String = obj.ShippingNo
+        Dim details As List(Of ShippingDetails2) = SQL.SelectTable(Of ShippingDetails2)(DbColumns.ShippingNo & "={0}", New Object() {shipNo})
+        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.ShippingDetailCombinationView, " WHERE " & DbColumns.ShippingNo & "=@No", New List(Of System.Data.Common.DbParameter) From {New System.Data.SqlClient.SqlParameter("@No", shipNo)}, False)
         LoadDetails(details, dtcomb, Function(d) SQL.SelectSerialNumberByShippingDetailNo(d.ShippingDetailNo))
     End Sub
 
@@ -995,8 +995,8 @@ Public Class ShippingForm2
 
         ' The snapshot's serial rows take the serial's ID and product from the serial table.
         Dim snlog As List(Of ShippingSN) = AllObj.OfType(Of ShippingSN).ToList
-        Dim snNos As String = String.Join("','", snlog.Select(Function(s) If(s.ProductSerialNumberNo, "").Replace("'", "''")).ToArray)
-        Dim serials As List(Of ProductSerialNumber) = SQL.SelectTable(Of ProductSerialNumber)(DbColumns.ProductSerialNumberNo & " IN ('" & snNos & "')", -1, "")
+        Dim snNos As Object() = snlog.Select(Function(s) CObj(If(s.ProductSerialNumberNo, ""))).DefaultIfEmpty("").ToArray
+        Dim serials As List(Of ProductSerialNumber) = SQL.SelectTable(Of ProductSerialNumber)(DbColumns.ProductSerialNumberNo & " IN (" & String.Join(",", snNos.Select(Function(s, i) "{" & i & "}")) & ")", snNos)
         Dim snlist As List(Of ProductSerialNumberInherit) = (From p In snlog
                                                              Join q In serials On p.ProductSerialNumberNo Equals q.ProductSerialNumberNo
                                                              Select New ProductSerialNumberInherit With {.DetailNo = p.ShippingDetailNo,

@@ -385,7 +385,7 @@ Partial Public Class SPTTahunanForm
 	End Sub
 
 	Private Function SptRows(Of T As {New, Class})(ByVal SPTNo As String) As List(Of T)
-		Return SQL.SelectTable(Of T)(DbColumns.SPTNo & "='" & SPTNo.Replace("'", "''") & "'", -1, "")
+		Return SQL.SelectTable(Of T)(DbColumns.SPTNo & "={0}", New Object() {SPTNo})
 	End Function
 
 	''' <summary>

@@ -532,11 +532,11 @@ Partial Public Class SupplierPaymentForm
   Private Sub LoadData(ByVal obj As SupplierPayment)
     SaveButton.Enabled = SQL.CanUpdate(Query.ModuleItemTypes.SupplierPayment, Query.ObjectTypes.Form)
     NextButton.Enabled = SaveButton.Enabled
-    Dim where As String = DbColumns.SupplierPaymentNo & "='" & obj.SupplierPaymentNo.Replace("'", "''") & "'"
-    Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.SupplierPaymentDetail, where)
-    Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.SupplierPaymentDP, where)
-    Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.SupplierPaymentDiscount, where)
-    Dim all As List(Of Object) = SQL.SelectTable(Of SupplierPaymentDetail, SupplierPaymentDP, SupplierPaymentDiscount)(str1 & str2 & str3)
+    Dim no As Object() = {obj.SupplierPaymentNo}
+    Dim where As String = DbColumns.SupplierPaymentNo & "={0}"
+    Dim all As New List(Of Object)(SQL.SelectTable(Of SupplierPaymentDetail)(where, no))
+    all.AddRange(SQL.SelectTable(Of SupplierPaymentDP)(where, no))
+    all.AddRange(SQL.SelectTable(Of SupplierPaymentDiscount)(where, no))
     all.Insert(0, obj)
     LoadLogData(all)
   End Sub
@@ -598,7 +598,7 @@ Partial Public Class SupplierPaymentForm
     Next
 
     _GlobalDP.Clear()
-    _GlobalDP.AddRange(SQL.SelectTable(Of SupplierDownPayment)(DbColumns.SupplierNo & "='" & obj.SupplierNo.Replace("'", "''") & "'", -1, ""))
+    _GlobalDP.AddRange(SQL.SelectTable(Of SupplierDownPayment)(DbColumns.SupplierNo & "={0}", New Object() {obj.SupplierNo}))
     DPVDataGridView.Rows.Clear()
     For Each no In dps.Select(Function(x) x.SupplierDownPaymentNo).Distinct
       Dim sdp As SupplierDownPayment = _GlobalDP.FirstOrDefault(Function(x) x.SupplierDownPaymentNo = no)

@@ -136,11 +136,11 @@ Public Class TicketForm
     ''' Shows a stored ticket with its recipients and files.
     ''' </summary>
     Private Sub LoadObject(ByVal obj As Ticket)
-        Dim no As String = obj.TicketNo.Replace("'", "''")
-        Dim s1 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.TicketTo, DbColumns.TicketNo, no)
-        Dim s2 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.TicketDepartmentto, DbColumns.TicketNo, no)
-        Dim s3 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.Ticketfile, DbColumns.TicketNo, no)
-        Dim all As List(Of Object) = SQL.SelectTable(Of TicketTo, TicketDepartmentTo, TicketFile)(s1 & s2 & s3)
+        Dim no As Object() = {obj.TicketNo}
+        Dim where As String = DbColumns.TicketNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of TicketTo)(where, no))
+        all.AddRange(SQL.SelectTable(Of TicketDepartmentTo)(where, no))
+        all.AddRange(SQL.SelectTable(Of TicketFile)(where, no))
         LoadLogData(New List(Of Object) From {obj}.Concat(all).ToList)
     End Sub
 
@@ -343,9 +343,9 @@ Public Class TicketForm
             result = SQL.SaveTicket(NewTicket, Files, oldxml, True, SentToDept, SentToUser, Nothing, FromUser)
         Else
             ' The senders are kept as they were; DeleteTicket removes them with the rest.
-            Dim no As String = NewTicket.TicketNo.Replace("'", "''")
-            Dim senders As List(Of Object) = SQL.SelectTable(Of TicketFromUser, TicketFromDepartment)(
-                String.Format("SELECT * FROM {0} WHERE {1}='{2}'; SELECT * FROM {3} WHERE {1}='{2}';", DbTable.TicketFromUser, DbColumns.TicketNo, no, DbTable.TicketFromDepartment))
+            Dim no As Object() = {NewTicket.TicketNo}
+            Dim senders As New List(Of Object)(SQL.SelectTable(Of TicketFromUser)(DbColumns.TicketNo & "={0}", no))
+            senders.AddRange(SQL.SelectTable(Of TicketFromDepartment)(DbColumns.TicketNo & "={0}", no))
             result = SQL.DeleteTicket(EditedObject, oldxml, False) AndAlso
                      SQL.SaveTicket(NewTicket, Files, oldxml, False, SentToDept, SentToUser, senders.OfType(Of TicketFromDepartment).ToList, senders.OfType(Of TicketFromUser).ToList)
         End If

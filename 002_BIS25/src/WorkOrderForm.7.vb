@@ -557,11 +557,11 @@ Tra:
     Private Sub LoadData(ByVal obj As WorkOrder)
         SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.WorkOrder)
         NextButton.Enabled = SaveButton.Enabled
-        Dim where As String = DbColumns.WorkOrderNo & "='" & obj.WorkOrderNo.Replace("'", "''") & "'"
-        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.WorkOrderDetail, where)
-        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.WorkOrderMaterial, where)
-        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.WorkOrderCost, where)
-        Dim all As List(Of Object) = SQL.SelectTable(Of WorkOrderDetail, WorkOrderMaterial, WorkOrderCost)(str1 & str2 & str3)
+        Dim no As Object() = {obj.WorkOrderNo}
+        Dim where As String = DbColumns.WorkOrderNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of WorkOrderDetail)(where, no))
+        all.AddRange(SQL.SelectTable(Of WorkOrderMaterial)(where, no))
+        all.AddRange(SQL.SelectTable(Of WorkOrderCost)(where, no))
         all.Insert(0, obj)
         LoadLogData(all)
     End Sub
