@@ -136,7 +136,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim tListNo As String = ""
             Dim t = From tLbl As Term In EditedTerm Select tLbl.TermNo
-            ' TermIDs are joined as "1,2,5". An empty list sends "".
+            ' TermNos are joined as "1,2,5". An empty list sends "".
             tListNo = String.Join(",", t.ToArray)
 
             Dim tParams As New List(Of System.Data.Common.DbParameter)
@@ -237,7 +237,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim tListNo As String = ""
             Dim t = From tLbl As Tax In EditedTax Select tLbl.TaxNo
-            ' TaxIDs are joined with commas. An empty list sends "".
+            ' TaxNos are joined with commas. An empty list sends "".
             tListNo = String.Join(",", t.ToArray)
 
             Dim tParams As New List(Of System.Data.Common.DbParameter)
@@ -337,7 +337,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim tListNo As String = ""
             Dim t = From tLbl As Currency In EditedCurrency Select tLbl.CurrencyNo
-            ' CurrencyIDs are joined with commas. An empty list sends "".
+            ' CurrencyNos are joined with commas. An empty list sends "".
             tListNo = String.Join(",", t.ToArray)
 
             Dim tParams As New List(Of System.Data.Common.DbParameter)
@@ -436,7 +436,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim tListNo As String = ""
             Dim t = From tLbl As SalesTeam In EditedSalesTeam Select tLbl.SalesTeamNo
-            ' SalesTeamIDs are joined with commas. An empty list sends "".
+            ' SalesTeamNos are joined with commas. An empty list sends "".
             tListNo = String.Join(",", t.ToArray)
 
             Dim tParams As New List(Of System.Data.Common.DbParameter)
