@@ -3122,6 +3122,18 @@ BEGIN
 END
 GO
 
+IF OBJECT_ID(N'[dbo].[SavePOWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePOWithSP];
+GO
+CREATE PROCEDURE [dbo].[SavePOWithSP]
+    @PONo Char(10) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[PurchaseOrder] [PurchaseOrderNo] = @PONo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
 IF OBJECT_ID(N'[dbo].[SavePurchaseRequisitionWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePurchaseRequisitionWithSP];
 GO
 CREATE PROCEDURE [dbo].[SavePurchaseRequisitionWithSP]
