@@ -169,6 +169,214 @@ Partial Public Class Query
     Public Function DeleteReceivedItemWithSP(EditedRI As List(Of ReceivedItem), UpdatedDet As List(Of ReceivedItemDetail), ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Return DeleteRIWithSP(EditedRI, OldObject, IsCommit)
     End Function
+
+    ''' <summary>
+    ''' Saves a purchase with its lines as SaveRIWithSP saves a receipt (goods come in): lines
+    ''' numbered, unit factors and totals set, the returned quantity read back from the return lines,
+    ''' serials kept as PurchaseSN rows and vouchers as PurchaseVoucher rows, then the down payments,
+    ''' installments, expenses and combinations tied to the purchase, and SavePurchaseWithSP. On a
+    ''' copy from another database (IsCopy) the supplier down payments the target lacks are added.
+    ''' </summary>
+    Public Function SavePurchaseWithSP(NewPurchase As Purchase, Details As List(Of PurchaseDetail), PurchaseSNs As List(Of ProductSerialNumberInherit), Vouchers As List(Of VoucherInherit),
+                                       DownPayments As List(Of PurchaseDownPayment), Installments As List(Of PurchaseInstallment), Expenses As List(Of PurchaseExpense), IsCopy As Boolean,
+                                       SupplierDownPayments As List(Of SupplierDownPayment), Combinations As List(Of PurchaseDetailCombination), ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
+        Try
+            BeginSaveWithSP(NewPurchase.PurchaseNo, NewPurchase.PurchaseID, EnumSource.Purchase, "Faktur Beli", OldObject, IsCommit)
+            Dim ProductNos = Details.Select(Function(D) D.ProductNo).ToArray
+            Dim Products = SelectProductsFromSource(ProductNos), Units = SelectProductsUnitFromSource(ProductNos)
+            Dim LastSN As Integer = FirstFreeSerialNo(), i As Integer = 1
+            Dim SNs As New List(Of PurchaseSN), PurchaseVouchers As New List(Of PurchaseVoucher)
+            For Each D In Details
+                If String.IsNullOrEmpty(D.PurchaseDetailNo) Then D.PurchaseDetailNo = NextDetailNo(NewPurchase.PurchaseNo, Details.Select(Function(X) X.PurchaseDetailNo), i)
+                D.PurchaseNo = NewPurchase.PurchaseNo
+                D.Price = RoundDecimal(D.Price, 4)
+                D.TotalQty = ApplyDetailUnit(Products.First(Function(P) P.ProductNo = D.ProductNo), Units, D.UnitName, D.ConvertionValue, D.Qty)
+                D.QtyReturn = RoundDecimal(SelectRecord("Sum", DbTable.PurchaseReturnDetail, DbColumns.TotalQty, DbColumns.PurchaseDetailNo, D.PurchaseDetailNo), 4)
+                For Each SN In SerialsOf(PurchaseSNs, D.PurchaseDetailNo)
+                    SNs.Add(New PurchaseSN With {.PurchaseNo = NewPurchase.PurchaseNo, .PurchaseDetailNo = D.PurchaseDetailNo,
+                            .ProductSerialNumberNo = IncomingSerialNo(SN, D.ProductNo, NewPurchase.PurchaseNo, LastSN), .Qty = SN.Qty})
+                Next
+                For Each V In If(Vouchers, New List(Of VoucherInherit)).Where(Function(X) X.DetailNo = D.PurchaseDetailNo)
+                    PurchaseVouchers.Add(New PurchaseVoucher With {.PurchaseNo = NewPurchase.PurchaseNo, .PurchaseDetailNo = D.PurchaseDetailNo, .VoucherNo = V.VoucherNo})
+                Next
+            Next
+            For Each C In If(Combinations, New List(Of PurchaseDetailCombination))
+                C.PurchaseNo = NewPurchase.PurchaseNo
+                C.Qty = RoundDecimal(C.Qty, 4)
+            Next
+            For Each DP In If(DownPayments, New List(Of PurchaseDownPayment))
+                DP.PurchaseNo = NewPurchase.PurchaseNo
+            Next
+            For Each Installment In If(Installments, New List(Of PurchaseInstallment))
+                Installment.PurchaseNo = NewPurchase.PurchaseNo
+            Next
+            For Each Expense In If(Expenses, New List(Of PurchaseExpense))
+                Expense.PurchaseNo = NewPurchase.PurchaseNo
+            Next
+            If IsCopy AndAlso SupplierDownPayments IsNot Nothing Then
+                For Each SDP In SupplierDownPayments.Where(Function(X) SelectObject(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, X.SupplierDownPaymentNo, "") Is Nothing)
+                    AddInsertTransactionObject(SDP)
+                Next
+            End If
+            InsertDocumentRows(NewPurchase, Details, SNs, PurchaseVouchers, Combinations, DownPayments, Installments, Expenses)
+            ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SavePurchaseWithSP,
+                            {New SqlParameter("@PurchaseNo", NewPurchase.PurchaseNo), New SqlParameter("@QuickCalc", QuickCalc), New SqlParameter("@IsCommit", IsCommit)}, True)
+            Commit()
+            Return True
+        Catch ex As Exception
+            RollBack()
+            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.ErrorCode.TransactionFailed, ex.Message, ErrorInfo.ErrorType.Critical))
+        End Try
+    End Function
+
+    ''' <summary>The purchase form's call: no vouchers, installments or supplier down payments, and no copy.</summary>
+    Public Function SavePurchaseWithSP(NewPurchase As Purchase, Details As List(Of PurchaseDetail), PurchaseSNs As List(Of ProductSerialNumberInherit), Combinations As List(Of PurchaseDetailCombination),
+                                       DownPayments As List(Of PurchaseDownPayment), Expenses As List(Of PurchaseExpense), ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
+        Return SavePurchaseWithSP(NewPurchase, Details, PurchaseSNs, Nothing, DownPayments, Nothing, Expenses, False, Nothing, Combinations, mResult, OldObject, IsCommit)
+    End Function
+
+    ''' <summary>
+    ''' Saves a purchase return as SaveDOWithSP saves a delivery (goods go out): lines numbered,
+    ''' unit factors and totals set, each product's, serial's and combination's stock checked over
+    ''' the whole return, serials kept as PurchaseReturnSN rows, then SavePurchaseReturnWithSP.
+    ''' </summary>
+    Public Function SavePurchaseReturnWithSP(NewPR As PurchaseReturn, Details As List(Of PurchaseReturnDetail), ReturnSNs As List(Of ProductSerialNumberInherit), Combinations As List(Of PurchaseReturnDetailCombination),
+                                             ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
+        Try
+            BeginSaveWithSP(NewPR.PurchaseReturnNo, NewPR.PurchaseReturnID, EnumSource.PurchaseReturn, "Retur Beli", OldObject, IsCommit)
+            Dim Caption As String = "Retur Beli " & NewPR.PurchaseReturnID
+            Dim ProductNos = Details.Select(Function(D) D.ProductNo).ToArray
+            Dim Products = SelectProductsFromSource(ProductNos), Units = SelectProductsUnitFromSource(ProductNos)
+            Dim i As Integer = 1
+            Dim SNs As New List(Of PurchaseReturnSN)
+            For Each D In Details
+                If String.IsNullOrEmpty(D.PurchaseReturnDetailNo) Then D.PurchaseReturnDetailNo = NextDetailNo(NewPR.PurchaseReturnNo, Details.Select(Function(X) X.PurchaseReturnDetailNo), i)
+                D.PurchaseReturnNo = NewPR.PurchaseReturnNo
+                D.Price = RoundDecimal(D.Price, 4)
+                D.TotalQty = ApplyDetailUnit(Products.First(Function(P) P.ProductNo = D.ProductNo), Units, D.UnitName, D.ConvertionValue, D.Qty)
+            Next
+            For Each D In Details
+                If Not PassQtyMinus(Products.First(Function(P) P.ProductNo = D.ProductNo), RoundDecimal(Details.Where(Function(X) X.ProductNo = D.ProductNo).Sum(Function(X) X.TotalQty), 4)) Then Return RejectSave(Caption)
+                For Each SN In SerialsOf(ReturnSNs, D.PurchaseReturnDetailNo)
+                    Dim SerialNo As String = Nothing
+                    If Not OutgoingSerialNo(SN, ReturnSNs, SerialNo) Then Return RejectSave(Caption)
+                    SNs.Add(New PurchaseReturnSN With {.PurchaseReturnNo = NewPR.PurchaseReturnNo, .PurchaseReturnDetailNo = D.PurchaseReturnDetailNo, .ProductSerialNumberNo = SerialNo, .Qty = SN.Qty})
+                Next
+            Next
+            For Each C In If(Combinations, New List(Of PurchaseReturnDetailCombination))
+                C.PurchaseReturnNo = NewPR.PurchaseReturnNo
+                C.Qty = RoundDecimal(C.Qty, 4)
+                If Not PassQtyMinus(C.CombinationNo, RoundDecimal(Combinations.Where(Function(X) X.CombinationNo = C.CombinationNo).Sum(Function(X) X.Qty), 4)) Then Return RejectSave(Caption)
+            Next
+            InsertDocumentRows(NewPR, Details, SNs, Combinations)
+            ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SavePurchaseReturnWithSP,
+                            {New SqlParameter("@PurchaseReturnNo", NewPR.PurchaseReturnNo), New SqlParameter("@QuickCalc", QuickCalc), New SqlParameter("@IsCommit", IsCommit)}, True)
+            Commit()
+            Return True
+        Catch ex As Exception
+            RollBack()
+            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.ErrorCode.TransactionFailed, ex.Message, ErrorInfo.ErrorType.Critical))
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Saves a production: its material lines go out as in SaveDOWithSP (stock checked per product,
+    ''' serial and combination over the whole production, serials kept as ProductionSN rows), its
+    ''' result lines come in as in SaveRIWithSP (serials kept or created as ProductionResultSN rows);
+    ''' both are numbered and get their unit factors and totals, expenses and result accounts are
+    ''' tied to the production, then SaveProductionWithSP.
+    ''' </summary>
+    Public Function SaveProductionWithSP(NewProduction As Production, Expenses As List(Of ProductionExpense), Details As List(Of ProductionDetail), Results As List(Of ProductionResult),
+                                         DetailSNs As List(Of ProductSerialNumberInherit), ResultSNs As List(Of ProductSerialNumberInherit), ResultAccounts As List(Of ProductionResultAccount),
+                                         DetailCombinations As List(Of ProductionDetailCombination), ResultCombinations As List(Of ProductionResultCombination),
+                                         ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
+        Try
+            BeginSaveWithSP(NewProduction.ProductionNo, NewProduction.ProductionID, EnumSource.Production, "Production", OldObject, IsCommit)
+            Dim Caption As String = "Produksi " & NewProduction.ProductionID
+            Dim ProductNos = Details.Select(Function(D) D.ProductNo).Concat(Results.Select(Function(R) R.ProductNo)).ToArray
+            Dim Products = SelectProductsFromSource(ProductNos), Units = SelectProductsUnitFromSource(ProductNos)
+            Dim LastSN As Integer = FirstFreeSerialNo(), i As Integer = 1
+            Dim SNs As New List(Of ProductionSN), NewResultSNs As New List(Of ProductionResultSN)
+            For Each D In Details
+                If String.IsNullOrEmpty(D.ProductionDetailNo) Then D.ProductionDetailNo = NextDetailNo(NewProduction.ProductionNo, Details.Select(Function(X) X.ProductionDetailNo), i)
+                D.ProductionNo = NewProduction.ProductionNo
+                D.TotalQty = ApplyDetailUnit(Products.First(Function(P) P.ProductNo = D.ProductNo), Units, D.UnitName, D.ConvertionValue, D.Qty)
+            Next
+            For Each D In Details
+                If Not PassQtyMinus(Products.First(Function(P) P.ProductNo = D.ProductNo), RoundDecimal(Details.Where(Function(X) X.ProductNo = D.ProductNo).Sum(Function(X) X.TotalQty), 4)) Then Return RejectSave(Caption)
+                For Each SN In SerialsOf(DetailSNs, D.ProductionDetailNo)
+                    Dim SerialNo As String = Nothing
+                    If Not OutgoingSerialNo(SN, DetailSNs, SerialNo) Then Return RejectSave(Caption)
+                    SNs.Add(New ProductionSN With {.ProductionNo = NewProduction.ProductionNo, .ProductionDetailNo = D.ProductionDetailNo, .ProductSerialNumberNo = SerialNo, .Qty = SN.Qty})
+                Next
+            Next
+            For Each C In If(DetailCombinations, New List(Of ProductionDetailCombination))
+                C.ProductionNo = NewProduction.ProductionNo
+                C.Qty = RoundDecimal(C.Qty, 4)
+                If Not PassQtyMinus(C.CombinationNo, RoundDecimal(DetailCombinations.Where(Function(X) X.CombinationNo = C.CombinationNo).Sum(Function(X) X.Qty), 4)) Then Return RejectSave(Caption)
+            Next
+            i = 1
+            For Each R In Results
+                If String.IsNullOrEmpty(R.ProductionResultNo) Then R.ProductionResultNo = NextDetailNo(NewProduction.ProductionNo, Results.Select(Function(X) X.ProductionResultNo), i)
+                R.ProductionNo = NewProduction.ProductionNo
+                R.TotalQty = ApplyDetailUnit(Products.First(Function(P) P.ProductNo = R.ProductNo), Units, R.UnitName, R.ConvertionValue, R.Qty)
+                For Each SN In SerialsOf(ResultSNs, R.ProductionResultNo)
+                    NewResultSNs.Add(New ProductionResultSN With {.ProductionNo = NewProduction.ProductionNo, .ProductionResultNo = R.ProductionResultNo,
+                                     .ProductSerialNumberNo = IncomingSerialNo(SN, R.ProductNo, NewProduction.ProductionNo, LastSN), .Qty = SN.Qty})
+                Next
+            Next
+            For Each C In If(ResultCombinations, New List(Of ProductionResultCombination))
+                C.ProductionNo = NewProduction.ProductionNo
+                C.Qty = RoundDecimal(C.Qty, 4)
+            Next
+            For Each Expense In If(Expenses, New List(Of ProductionExpense))
+                Expense.ProductionNo = NewProduction.ProductionNo
+            Next
+            For Each Account In If(ResultAccounts, New List(Of ProductionResultAccount))
+                Account.ProductionNo = NewProduction.ProductionNo
+            Next
+            InsertDocumentRows(NewProduction, Details, SNs, DetailCombinations, Results, NewResultSNs, ResultCombinations, Expenses, ResultAccounts)
+            ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveProductionWithSP,
+                            {New SqlParameter("@ProductionNo", NewProduction.ProductionNo), New SqlParameter("@QuickCalc", QuickCalc), New SqlParameter("@IsCommit", IsCommit)}, True)
+            Commit()
+            Return True
+        Catch ex As Exception
+            RollBack()
+            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.ErrorCode.TransactionFailed, ex.Message, ErrorInfo.ErrorType.Critical))
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Saves a supplier payment: its lines and down payments are numbered as the other details are
+    ''' and, with its discounts, tied to the payment; then SaveSupplierPaymentWithSP.
+    ''' </summary>
+    Public Function SaveSupplierPaymentWithSP(NewPayment As SupplierPayment, Details As List(Of SupplierPaymentDetail), DownPayments As List(Of SupplierPaymentDP), Discounts As List(Of SupplierPaymentDiscount),
+                                              ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
+        Try
+            BeginSaveWithSP(NewPayment.SupplierPaymentNo, NewPayment.SupplierPaymentID, EnumSource.SupplierPayment, "Pembayaran", OldObject, IsCommit)
+            Dim i As Integer = 1
+            For Each D In Details
+                If String.IsNullOrEmpty(D.SupplierPaymentDetailNo) Then D.SupplierPaymentDetailNo = NextDetailNo(NewPayment.SupplierPaymentNo, Details.Select(Function(X) X.SupplierPaymentDetailNo), i)
+                D.SupplierPaymentNo = NewPayment.SupplierPaymentNo
+            Next
+            DownPayments = If(DownPayments, New List(Of SupplierPaymentDP))
+            i = 1
+            For Each DP In DownPayments
+                If String.IsNullOrEmpty(DP.SupplierPaymentDPNo) Then DP.SupplierPaymentDPNo = NextDetailNo(NewPayment.SupplierPaymentNo, DownPayments.Select(Function(X) X.SupplierPaymentDPNo), i)
+                DP.SupplierPaymentNo = NewPayment.SupplierPaymentNo
+            Next
+            For Each Discount In If(Discounts, New List(Of SupplierPaymentDiscount))
+                Discount.SupplierPaymentNo = NewPayment.SupplierPaymentNo
+            Next
+            InsertDocumentRows(NewPayment, Details, DownPayments, Discounts)
+            ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveSupplierPaymentWithSP, {New SqlParameter("@SupplierPaymentNo", NewPayment.SupplierPaymentNo)}, True)
+            Commit()
+            Return True
+        Catch ex As Exception
+            RollBack()
+            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.ErrorCode.TransactionFailed, ex.Message, ErrorInfo.ErrorType.Critical))
+        End Try
+    End Function
 #End Region
 
 End Class

@@ -3134,6 +3134,20 @@ BEGIN
 END
 GO
 
+IF OBJECT_ID(N'[dbo].[SaveProductionWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveProductionWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveProductionWithSP]
+    @ProductionNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[Production] [ProductionNo] = @ProductionNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
 IF OBJECT_ID(N'[dbo].[SavePurchaseRequisitionWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePurchaseRequisitionWithSP];
 GO
 CREATE PROCEDURE [dbo].[SavePurchaseRequisitionWithSP]
@@ -3142,6 +3156,34 @@ AS
 BEGIN
     SET NOCOUNT ON;
     -- The caller has written the rows of [dbo].[PurchaseRequisitions] [PurchaseRequisitionNo] = @PRNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SavePurchaseReturnWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePurchaseReturnWithSP];
+GO
+CREATE PROCEDURE [dbo].[SavePurchaseReturnWithSP]
+    @PurchaseReturnNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[PurchaseReturns] [PurchaseReturnNo] = @PurchaseReturnNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SavePurchaseWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePurchaseWithSP];
+GO
+CREATE PROCEDURE [dbo].[SavePurchaseWithSP]
+    @PurchaseNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[Purchases] [PurchaseNo] = @PurchaseNo in this transaction; nothing further is posted here.
     RETURN 0;
 END
 GO
@@ -3214,6 +3256,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     -- The caller has written the rows of [dbo].[SupplierDownPayments] [SupplierDownPaymentNo] = @SupplierDPNO in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SaveSupplierPaymentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveSupplierPaymentWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveSupplierPaymentWithSP]
+    @SupplierPaymentNo Char(10) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[SupplierPayments] [SupplierPaymentNo] = @SupplierPaymentNo in this transaction; nothing further is posted here.
     RETURN 0;
 END
 GO
