@@ -3148,6 +3148,32 @@ BEGIN
 END
 GO
 
+IF OBJECT_ID(N'[dbo].[SavePOWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePOWithSP];
+GO
+CREATE PROCEDURE [dbo].[SavePOWithSP]
+    @PONo Char(10) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[PurchaseOrder] [PurchaseOrderNo] = @PONo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SaveProductionWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveProductionWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveProductionWithSP]
+    @ProductionNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[Production] [ProductionNo] = @ProductionNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
 IF OBJECT_ID(N'[dbo].[SavePurchaseRequisitionWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePurchaseRequisitionWithSP];
 GO
 CREATE PROCEDURE [dbo].[SavePurchaseRequisitionWithSP]
@@ -3156,6 +3182,34 @@ AS
 BEGIN
     SET NOCOUNT ON;
     -- The caller has written the rows of [dbo].[PurchaseRequisitions] [PurchaseRequisitionNo] = @PRNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SavePurchaseReturnWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePurchaseReturnWithSP];
+GO
+CREATE PROCEDURE [dbo].[SavePurchaseReturnWithSP]
+    @PurchaseReturnNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[PurchaseReturns] [PurchaseReturnNo] = @PurchaseReturnNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SavePurchaseWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePurchaseWithSP];
+GO
+CREATE PROCEDURE [dbo].[SavePurchaseWithSP]
+    @PurchaseNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[Purchases] [PurchaseNo] = @PurchaseNo in this transaction; nothing further is posted here.
     RETURN 0;
 END
 GO
@@ -3281,6 +3335,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     -- The caller has written the rows of [dbo].[SupplierDownPayments] [SupplierDownPaymentNo] = @SupplierDPNO in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SaveSupplierPaymentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveSupplierPaymentWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveSupplierPaymentWithSP]
+    @SupplierPaymentNo Char(10) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[SupplierPayments] [SupplierPaymentNo] = @SupplierPaymentNo in this transaction; nothing further is posted here.
     RETURN 0;
 END
 GO
