@@ -56,7 +56,7 @@ Partial Public Class AdjustmentForm
             _SelectedSQ.AddRange(f.CheckedObjects.ToArray)
             For i = 0 To _SelectedSQ.Count - 1
                 Dim Sel As String = _SelectedSQ(i)
-                Dim dets = SQL.SelectItemTransferOutDetailByItemTransferOutNo(Sel)
+                Dim dets = SQL.SelectItemTransferOutDetailByItemTransferOutNo(Sel, True)
                 Dim tro = SQL.SelectObject(Of ItemTransferOut)(DbColumns.ItemTransferOutNo, Sel)
                 Dim dtcomb = SQL.SelectInherit(Query.EnumSelectInheritType.ItemTransferOutDetailCombinationView, " WHERE " & DbTable.ItemTransferOutDetailCombination & "." & DbColumns.ItemTransferOutNo & "='" & Sel & "'")
                 Dim sn = SQL.SelectSerialNumberByItemTransferOutNo(Sel)

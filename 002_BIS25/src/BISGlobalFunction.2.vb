@@ -60,7 +60,7 @@ Partial Public Class BISGlobalFunction
                     Historys.Insert(0, History)
                 End If
             Else
-                Historys = GlobalModule.SQL.SelectAvgHistory(Product.ProductNo)
+                Historys = GlobalModule.SQL.SelectAvgHistory(Product.ProductNo, Nothing, Nothing)
             End If
 
 

@@ -183,7 +183,7 @@ Public Class DeliveryOrderTabPage
 
         If Not objects Is Nothing Then
             If objects.Count > 0 Then
-                If SQL.DeleteDOWithSP(objects, True) Then
+                If SQL.DeleteDOWithSP(objects, Nothing, True) Then
                     canDelete = True
                 End If
             End If

@@ -685,7 +685,7 @@ Public Class FastVoucherForm
                         ' In Edit mode the edited voucher is deleted first and the generated list
                         ' is then saved in its place.
                         ListEdVouch.Add(_EditedObject)
-                        SQL.DeleteVoucherWithSP(ListEdVouch, errorMessage)
+                        SQL.DeleteVoucherWithSP(ListEdVouch, errorMessage, False)
                         IsSuccess = SQL.SaveFastVoucher(ListVoucher2, ListVoucherCategory, ListVoucherProduct, False)
                     End If
 

@@ -165,7 +165,7 @@ Public Class JobTypeTabPage
         If Not objs Is Nothing AndAlso objs.Count > 0 Then
             ' All chosen job types go in one call. The grid reloads only when that call reports
             ' success.
-            If SQL.DeleteJobTypeWithSP(objs) = True Then
+            If SQL.DeleteJobTypeWithSP(objs, Nothing, True) = True Then
                 gotChanged = True
             End If
         End If

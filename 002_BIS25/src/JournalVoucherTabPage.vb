@@ -198,7 +198,7 @@ Public Class JournalVoucherTabPage : Implements TabPageInterface
 		If ListProduction IsNot Nothing AndAlso ListProduction.Count > 0 Then
 			' All vouchers are deleted in one call, and the grid is reloaded only when that call
 			' reports success.
-			success = SQL.DeleteJournalVoucherWithSP(ListProduction, Nothing)
+			success = SQL.DeleteJournalVoucherWithSP(ListProduction, Nothing, True)
 			If success Then
 				SetStatusReady()
 				RefreshData()

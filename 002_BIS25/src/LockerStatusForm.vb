@@ -178,7 +178,7 @@ Public Class LockerStatusForm
                 ' same Xdoc passed to both calls.
                 Xdoc = Nothing
                 OldLockerStatus.Add(LockerStatus)
-                SQL.DeleteLokerStatusWithSP(OldLockerStatus, Xdoc)
+                SQL.DeleteLokerStatusWithSP(OldLockerStatus, Xdoc, False)
                 result = SQL.SaveLokerStatus(LockerStatus, Xdoc, True)
             End If
 

@@ -191,7 +191,7 @@ Public Class LotteryScheduleTabPage
         Next
         If codes IsNot Nothing AndAlso codes.Count > 0 Then
             ' All rows are deleted in one call. The grid reloads only when that call returns True.
-            If GlobalModule.SQL.DeleteLotteryScheduleWithSP(codes) Then del = True
+            If GlobalModule.SQL.DeleteLotteryScheduleWithSP(codes, Nothing, True) Then del = True
         End If
         GlobalModule.SetStatusReady()
         If del Then RefreshData()

@@ -340,7 +340,7 @@ Public Class MyDataTabPage
 
         ' All tickets go to one delete call; the list reloads only when it reports success.
         If listObj IsNot Nothing AndAlso listObj.Count > 0 Then
-            If SQL.DeleteTicketWithSP(listObj) = True Then IsAnySuccess = True
+            If SQL.DeleteTicketWithSP(listObj, Nothing, True) = True Then IsAnySuccess = True
         End If
 
 

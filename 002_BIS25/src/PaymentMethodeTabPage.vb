@@ -222,7 +222,7 @@ Public Class PaymentMethodeTabPage
         If list IsNot Nothing AndAlso list.Count > 0 Then
             ' The grid reloads only when the stored procedure reports success. Otherwise the rows
             ' stay as they were.
-            If SQL.DeletePaymentMethodeWithSP(list) Then
+            If SQL.DeletePaymentMethodeWithSP(list, Nothing, True) Then
                 HasChanged = True
             End If
         End If

@@ -360,7 +360,7 @@ Public Class ProductTabPage
         ' All products go to one delete call. An empty list makes no call and leaves success
         ' False.
         If Not listObj Is Nothing AndAlso listObj.Count > 0 Then
-            If GlobalModule.SQL.DeleteProductWithSP(listObj) Then success = True
+            If GlobalModule.SQL.DeleteProductWithSP(listObj, Nothing, True) Then success = True
         End If
         ' The status is reset whether or not anything was deleted. The list reloads only when the
         ' delete call returns True.

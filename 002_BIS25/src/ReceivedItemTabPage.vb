@@ -159,7 +159,7 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
             listobj.Add(theObj)
         Next
         If Not listobj Is Nothing AndAlso listobj.Count > 0 Then
-            If GlobalModule.SQL.DeleteRIWithSP(listobj) Then
+            If GlobalModule.SQL.DeleteRIWithSP(listobj, Nothing, True) Then
                 success = True
             End If
         End If

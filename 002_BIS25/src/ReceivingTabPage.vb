@@ -202,7 +202,7 @@ Public Class ReceivingTabPage
         If ListOfElementToDelete IsNot Nothing AndAlso ListOfElementToDelete.Count > 0 Then
             ' undeleted becomes True when DeleteReceivingWithSP returns True. The list is reloaded
             ' only in that case.
-            If SQL.DeleteReceivingWithSP(ListOfElementToDelete) Then undeleted = True
+            If SQL.DeleteReceivingWithSP(ListOfElementToDelete, Nothing, True) Then undeleted = True
         End If
 
 

@@ -194,7 +194,7 @@ Public Class RoomStatusTabpage
             If ListObject IsNot Nothing AndAlso ListObject.Count > 0 Then
                 ' cancel is True only when the delete reports success. Only then is the grid
                 ' reloaded.
-                If SQL.DeleteRoomStatusWithSP(ListObject) Then
+                If SQL.DeleteRoomStatusWithSP(ListObject, Nothing, True) Then
                     cancel = True
                 End If
 

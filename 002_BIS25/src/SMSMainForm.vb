@@ -137,7 +137,7 @@ Public Class SMSMainForm
                         Dim row = CType(GridView1.GetRow(selectedIndex), DataRowView).Row
                         Dim AccObj = SQL.ConvertToObject(Of ZENTAVIO.Contact)(row)
                         al.Add(AccObj)
-                        If SQL.DeleteContactWithSP(al) Then HasUpdate = True
+                        If SQL.DeleteContactWithSP(al, Nothing, True) Then HasUpdate = True
                     Next
 
                     If HasUpdate Then

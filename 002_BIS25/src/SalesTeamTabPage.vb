@@ -189,7 +189,7 @@ Public Class SalesTeamTabPage
         If ListOfDelete IsNot Nothing AndAlso ListOfDelete.Count > 0 Then
             ' All chosen teams go to the database in one call. The grid is reloaded only if that
             ' call reports success.
-            If SQL.DeleteSalesTeamWithSP(ListOfDelete, Nothing) Then
+            If SQL.DeleteSalesTeamWithSP(ListOfDelete, Nothing, True) Then
                 IsHasDeleted = True
             End If
         End If

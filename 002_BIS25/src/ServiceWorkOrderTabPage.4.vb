@@ -160,22 +160,18 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
             Dim salesdetailitems As New List(Of SalesDetail)
             If Not listdetail Is Nothing AndAlso listdetail.Count > 0 Then
-                ' Service rows carry DetailPrice as the per-qty price and ReferenceType.SWO. Part
-                ' rows below use ReferenceType.SWOItem. In both, ReferenceDetailNo holds the
-                ' source row's No, so each invoice line traces back to its row.
+                ' Service and part rows are copied field by field; SalesDetailNo holds the source
+                ' row's number, so each invoice line traces back to its row.
                 salesdetailitems.AddRange((From x In listdetail
-                                           Select New SalesDetail With {.Amount = x.Amount,
-                                                                        .DiscountNominal = x.DiscountNominal,
-                                                                        .DiscountPercent = x.DiscountPercent,
+                                           Select New SalesDetail With {.Total = x.Total,
+                                                                        .Discount = x.Discount,
                                                                         .DiscountValue = x.DiscountValue,
-                                                                        .NoWarehouse = x.NoWarehouse,
-                                                                        .ProductID = x.ProductID,
+                                                                        .WarehouseNo = x.WarehouseNo,
                                                                         .ProductNo = x.ProductNo,
-                                                                        .ProductPricePerQty = x.DetailPrice,
-                                                                        .UnitCode = x.UnitCode,
-                                                                        .Quantity = x.Quantity,
-                                                                        .ReferenceDetailNo = x.No,
-                                                                        .ReferenceNoType = ReferenceType.SWO
+                                                                        .Price = x.Price,
+                                                                        .UnitName = x.UnitName,
+                                                                        .Qty = x.Qty,
+                                                                        .SalesDetailNo = x.ServiceWorkOrderDetailNo
                                            }))
 
             End If
@@ -184,18 +180,15 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             If Not AccHis.ServiceWorkOrderStatusNo = 7 Then
                 If Not listitem Is Nothing AndAlso listitem.Count > 0 Then
                     salesdetailitems.AddRange((From x In listitem
-                                               Select New SalesDetail With {.Amount = x.Amount,
-                                                                            .DiscountNominal = x.DiscountNominal,
-                                                                            .DiscountPercent = x.DiscountPercent,
+                                               Select New SalesDetail With {.Total = x.Total,
+                                                                            .Discount = x.Discount,
                                                                             .DiscountValue = x.DiscountValue,
-                                                                            .NoWarehouse = x.NoWarehouse,
-                                                                            .ProductID = x.ProductID,
+                                                                            .WarehouseNo = x.WarehouseNo,
                                                                             .ProductNo = x.ProductNo,
-                                                                            .ProductPricePerQty = x.ProductPricePerQty,
-                                                                            .UnitCode = x.UnitCode,
-                                                                            .Quantity = x.Quantity,
-                                                                            .ReferenceNoType = ReferenceType.SWOItem,
-                                                                            .ReferenceDetailNo = x.No
+                                                                            .Price = x.Price,
+                                                                            .UnitName = x.UnitName,
+                                                                            .Qty = x.Qty,
+                                                                            .SalesDetailNo = x.ServiceWorkOrderItemDetailNo
                                                }))
 
                 End If

@@ -192,7 +192,7 @@ Public Class ShipmentTabPage : Implements TabPageInterface
         If Not Mx Is Nothing AndAlso Mx.Count > 0 Then
             ' All collected shipments go in one call. hasil stays False if the call reports
             ' failure.
-            If SQL.DeleteShipmentWithSP(Mx, Nothing) Then
+            If SQL.DeleteShipmentWithSP(Mx, Nothing, True) Then
                 hasil = True
             End If
 

@@ -527,7 +527,7 @@ Public Class ShippingForm2
                 Dim result As Boolean = False
                 Dim list As New List(Of Shippings2)
                 If _State = StatusForm.Add Then
-                    result = SQL.SaveShipping2WithSP(sdh, ShippingDtls2, SerialNumbers, ShippingDtlCombinations2, Nothing)
+                    result = SQL.SaveShipping2WithSP(sdh, ShippingDtls2, SerialNumbers, ShippingDtlCombinations2, Nothing, True)
                 Else
                     ' On edit the old shipping is deleted first, and the log that the delete fills
                     ' in is passed to the save. The new rows are written only if the delete

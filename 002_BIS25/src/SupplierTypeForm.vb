@@ -157,7 +157,7 @@ Public Class SupplierTypeForm
             Dim res As Boolean = False
             Dim AllSupplierType As New List(Of SupplierType)
             If _State = StatusForm.Add Then
-                res = SQL.SaveSupplierType(ResSupplierType)
+                res = SQL.SaveSupplierType(ResSupplierType, Nothing, True)
             Else
                 Dim xRes As XElement = Nothing
                 AllSupplierType.Add(ResSupplierType)

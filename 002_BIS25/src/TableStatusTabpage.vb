@@ -183,7 +183,7 @@ Public Class TableStatusTabpage : Implements TabPageInterface
         If AccList IsNot Nothing AndAlso AccList.Count > 0 Then
             ' All entries are deleted in one call. The grid reloads only when that call returns
             ' True, so on failure the rows stay on screen.
-            If SQL.DeleteTableStatusWithSP(AccList, Nothing) Then
+            If SQL.DeleteTableStatusWithSP(AccList, Nothing, True) Then
                 success = True
             End If
 

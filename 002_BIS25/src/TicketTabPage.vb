@@ -290,7 +290,7 @@ Public Class TicketTabPage
 
 
                 ' All tickets go to one call, and the grid reloads only when it reports success.
-                If SQL.DeleteTicketWithSP(ListTicket) Then IsDeleted = True
+                If SQL.DeleteTicketWithSP(ListTicket, Nothing, True) Then IsDeleted = True
 
 
             End If

@@ -213,7 +213,7 @@ Public Class TransactionPointTypeTabPage : Implements TabPageInterface
         ' All collected rows go to one stored-procedure call. The call is skipped when nothing was
         ' collected, such as a button click with no checked rows.
         If DeletedItems IsNot Nothing AndAlso DeletedItems.Count > 0 Then
-            If SQL.DeleteTransactionPointTypeWithSP(DeletedItems) Then IsDataDeleted = True
+            If SQL.DeleteTransactionPointTypeWithSP(DeletedItems, Nothing, True) Then IsDataDeleted = True
         End If
 
         SetStatusReady()

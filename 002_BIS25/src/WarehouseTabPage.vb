@@ -194,7 +194,7 @@ Public Class WarehouseTabPage
         ' All chosen warehouses go to the database in one call. The grid is reloaded only when
         ' that call reports success.
         If ListofDeletedItem IsNot Nothing AndAlso ListofDeletedItem.Count > 0 Then
-            If GlobalModule.SQL.DeleteWarehouseWithSP(ListofDeletedItem) = True Then
+            If GlobalModule.SQL.DeleteWarehouseWithSP(ListofDeletedItem, Nothing, True) = True Then
                 IsAnySDeleted = True
             End If
         End If
