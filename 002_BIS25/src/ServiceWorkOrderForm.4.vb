@@ -104,14 +104,10 @@ Partial Public Class ServiceWorkOrderForm
                                            Select New ZENTAVIO.AlriVio.ProductSerialNumberInherit With {
                 .ProductSerialNumberNo = SerialNumber.ProductSerialNumberNo,
                 .ProductSerialNumberID = SerialNumber.ProductSerialNumberID,
-                .ProductSerialNumberCode = SerialNumber.ProductSerialNumberCode,
                 .ProductNo = SerialNumber.ProductNo,
-                .FirstStock = SerialNumber.FirstStock,
-                .DateAdd = SerialNumber.DateAdd,
-                .DateEdit = SerialNumber.DateEdit,
-                .EditBy = SerialNumber.EditBy,
-                .Active = SerialNumber.Active,
-                .IsInvoice = SerialNumber.IsInvoiceLink}).ToList
+                .ExpiredDate = SerialNumber.ExpiredDate,
+                .Qty = SN.Qty,
+                .DetailNo = SN.ServiceWorkOrderItemDetailNo}).ToList
             End If
 
 #End Region
@@ -229,18 +225,14 @@ Partial Public Class ServiceWorkOrderForm
                     ' is linked to combinations. Any other type gets no "SN" marker.
                     If Product.ProductControlTypeNo = 3 Or Product.ProductControlTypeNo = 2 Then
                         Dim ResultList = (From SNItem In SerialNumberInheritList
-                                          Where SNItem.ServiceWorkOrderItemDetailNo = Row.ServiceWorkOrderItemDetailNo And SNItem.ProductNo = Row.ProductNo
+                                          Where SNItem.DetailNo = Row.ServiceWorkOrderItemDetailNo And SNItem.ProductNo = Row.ProductNo
                                           Select New ZENTAVIO.AlriVio.ProductSerialNumberInherit With {
                                                        .ProductSerialNumberNo = SNItem.ProductSerialNumberNo,
                                                        .ProductSerialNumberID = SNItem.ProductSerialNumberID,
-                                                       .ProductSerialNumberCode = SNItem.ProductSerialNumberCode,
                                                        .ProductNo = SNItem.ProductNo,
-                                                       .FirstStock = SNItem.FirstStock,
-                                                      .DateAdd = SNItem.DateAdd,
-                                                      .DateEdit = SNItem.DateEdit,
-                                                      .EditBy = SNItem.EditBy,
-                                                      .Active = SNItem.Active,
-                                                      .IsInvoice = SNItem.IsInvoice}).ToList
+                                                       .ExpiredDate = SNItem.ExpiredDate,
+                                                       .Qty = SNItem.Qty,
+                                                       .DetailNo = SNItem.DetailNo}).ToList
                         If ResultList IsNot Nothing AndAlso ResultList.Count > 0 Then
                             ' The cell shows "SN" and its Tag holds the serial numbers. For
                             ' combination lines the Tag holds a DataTable instead, so anything

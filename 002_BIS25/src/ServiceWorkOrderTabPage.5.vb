@@ -458,20 +458,13 @@ Partial Public Class ServiceWorkOrderTabPage
                             ShowSNCantNullWarning()
                             Exit Sub
                         End If
-                        ' Each serial number becomes its own record that copies the item's price,
-                        ' quantity and item number; its warehouse comes from the serial entry.
+                        ' Each serial number becomes its own record that copies the item's quantity
+                        ' and item number.
                         Dim ilpoitemsn = (From t In lstPSN Select u = New ServiceWorkOrderItemSN With {
-                                                               .Price = iDetail.Price,
-                                                               .ProductNo = iDetail.ProductNo,
                                                                .Qty = iDetail.Qty,
                                                                .ServiceWorkOrderItemDetailNo = iDetail.ServiceWorkOrderItemDetailNo,
                                                                .ServiceWorkOrderNo = selectedwo.ServiceWorkOrderNo,
-                                                               .SerialNumber = t.SerialNumber,
-                                                               .WarehouseNo = t.WarehouseNo,
-                                                               .CreatedBy = SQL.LoginUser.UserName,
-                                                               .CreatedOn = Now(),
-                                                               .UpdateBy = SQL.LoginUser.UserName,
-                                                               .UpdateOn = Now()
+                                                               .ProductSerialNumberNo = t.ProductSerialNumberNo
                                                                }).ToList
                         lstswoitemsn.AddRange(ilpoitemsn)
                     ElseIf iproduct.ProductControlTypeNo = 6 Then 'obat
@@ -483,16 +476,10 @@ Partial Public Class ServiceWorkOrderTabPage
                         ' Each combination row is linked to this item by the item number built
                         ' above.
                         Dim ilpocomb = From rs In dt Select u = New ServiceWorkOrderItemCombination With {
-                                        .CombinationName = rs.Item(DbColumns.CombinationName),
-                                        .SalesPrice = rs.Item(DbColumns.SalesPrice),
                                         .ServiceWorkOrderItemDetailNo = iDetail.ServiceWorkOrderItemDetailNo,
                                         .ServiceWorkOrderNo = selectedwo.ServiceWorkOrderNo,
-                                        .ProductNo = iDetail.ProductNo,
-                                        .ServiceWorkOrderItemCombinationNo = rs.Item(DbColumns.ServiceWorkOrderItemCombinationNo),
-                                        .CreatedOn = Now(),
-                                        .CreatedBy = SQL.LoginUser.UserName,
-                                        .UpdateOn = Now(),
-                                        .UpdateBy = SQL.LoginUser.UserName
+                                        .CombinationNo = rs.Item(DbColumns.CombinationNo),
+                                        .Qty = rs.Item(DbColumns.Qty)
                                                                }
                         lstswoitemcomb.AddRange(ilpocomb)
                     End If
