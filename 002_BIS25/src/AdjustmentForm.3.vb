@@ -212,8 +212,9 @@ Partial Public Class AdjustmentForm
         row.Cells(WarehouseColumn.Index).ReadOnly = True
         row.Cells(QtyColumn.Index).ReadOnly = True
         row.Cells(ProductIDColumn.Index).Style.Alignment = DataGridViewContentAlignment.MiddleRight
-        ' The detail is matched on the master row's current index. Only the first match is kept.
-        Dim detail = From q As ProductDetail In detailGrp Where q.ParentRowIndex = MasterRow.Index Select q
+        ' The component definition is matched on ItemNo equal to the row's ProductNo. Only the
+        ' first match is kept.
+        Dim detail = From q As ProductDetail In detailGrp Where q.ItemNo = row.Cells(ProductNoColumn.Index).Value.ToString Select q
         If detail.Count > 0 Then
             row.Cells(ProductDetailColumn.Index).Value = detail.ToList(0)
         End If
@@ -366,16 +367,16 @@ Partial Public Class AdjustmentForm
                                 Return False
                             End If
 
-                            ' Each serial is copied into a new object. QtyOut is Qty times
-                            ' SNDetail, so Qty 2 with SNDetail 3 gives 6.
+                            ' Each serial is copied into a new object tied to this detail.
                             Dim ListSnAsset = From q In thissnli
                                               Let sn = New ProductSerialNumberInherit With _
                                                 {
-                                                    .SerialNumberNo = q.SerialNumberNo,
-                                                    .SerialNumber = q.SerialNumber,
-                                                    .CurrentSN = q.CurrentSN,
-                                                    .CurrentSerialNumberNo = q.CurrentSerialNumberNo,
-                                                    .QtyOut = CDec(q.Qty * q.SNDetail)
+                                                    .DetailNo = detailobject.AdjustmentDetailNo,
+                                                    .ProductSerialNumberNo = q.ProductSerialNumberNo,
+                                                    .ProductSerialNumberID = q.ProductSerialNumberID,
+                                                    .ProductNo = q.ProductNo,
+                                                    .ExpiredDate = q.ExpiredDate,
+                                                    .Qty = q.Qty
                                                 }
                                               Select sn
                             AllSN.AddRange(ListSnAsset.ToList)
@@ -392,8 +393,8 @@ Partial Public Class AdjustmentForm
                             Dim ListSnAsset = (From q In thissnli
                                               Let sn = New VoucherInherit With _
                                                 {
-                                                    .VoucherNo = q.VoucherNo,
-                                                    .Voucher = q.Voucher
+                                                    .DetailNo = detailobject.AdjustmentDetailNo,
+                                                    .VoucherNo = q.VoucherNo
                                                 }
                                               Select sn)
                             AllVouc.AddRange(ListSnAsset.ToList)
@@ -407,11 +408,10 @@ Partial Public Class AdjustmentForm
                             Dim list = (From q As DataRow In SingleCombi
                                 Let comb = New AdjustmentDetailCombination With _
                                     {
-                                    .AdjustmentNoCombination = q(StrAdjustmentNoCombination),
-                                    .DetailNo = q(DetailNo),
-                                    .ProductNo = q(ProductNo),
-                                    .ProductNoCombination = q(StrProductNoCombination),
-                                    .Qty = q(StrQty)
+                                    .AdjustmentDetailNo = detailobject.AdjustmentDetailNo,
+                                    .AdjustmentNo = detailobject.AdjustmentNo,
+                                    .CombinationNo = q(DbColumns.CombinationNo),
+                                    .Qty = IIf(IsDBNull(q(DbColumns.Qty)), 0, q(DbColumns.Qty))
                                     }
                                         Select comb)
 
