@@ -233,8 +233,7 @@ Partial Public Class ProductionForm
                                 Select New ProductionDetailCombination With {
                                     .ProductionNo = _Production.ProductionNo,
                                     .ProductionDetailNo = _productionDetail.ProductionDetailNo,
-                                    .ProductComponentNo = CInt(r.Item(PrimaryColumns.StrProductComponentNo)),
-                                    .ProductSerialNumberNo = CStr(r.Item(DbColumns.ProductSerialNumberNo)),
+                                    .CombinationNo = CLng(r.Item(DbColumns.CombinationNo)),
                                     .Qty = CDec(r.Item(DbColumns.Qty))
                         }
                         _lstProductionDetailComb.AddRange(q)
@@ -256,12 +255,12 @@ Partial Public Class ProductionForm
                         Dim q = From p In _lstPSC
                                 Select New ProductSerialNumberInherit() With {
                                     .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                    .ProductSerialNumberID = p.ProductSerialNumberID,
                                     .ProductNo = p.ProductNo,
-                                    .SerialNumber = p.SerialNumber,
-                                    .LastProductionNo = _Production.ProductionNo,
-                                    .LastProductionDetailNo = _productionDetail.ProductionDetailNo,
-                                    .CreatedOn = Now(),
-                                    .CreatedBy = SQL.LoginUser.UserName
+                                    .ExpiredDate = p.ExpiredDate,
+                                    .Qty = p.Qty,
+                                    .RefNo = _Production.ProductionNo,
+                                    .DetailNo = _productionDetail.ProductionDetailNo
                                 }
                         ' Serials of material rows go to _lstPScafter. Serials of result rows go
                         ' to _lstPScbefore.
@@ -448,8 +447,7 @@ Partial Public Class ProductionForm
                                 Select New ProductionResultCombination With {
                                     .ProductionNo = _Production.ProductionNo,
                                     .ProductionResultNo = _productionResult.ProductionResultNo,
-                                    .ProductComponentNo = CInt(r.Item(PrimaryColumns.StrProductComponentNo)),
-                                    .ProductSerialNumberNo = CStr(r.Item(DbColumns.ProductSerialNumberNo)),
+                                    .CombinationNo = CLng(r.Item(DbColumns.CombinationNo)),
                                     .Qty = CDec(r.Item(DbColumns.Qty))
                         }
                         _lstProductionResultComb.AddRange(q)
@@ -467,12 +465,12 @@ Partial Public Class ProductionForm
                         Dim q = From p In _lstPSC
                                 Select New ProductSerialNumberInherit() With {
                                     .ProductSerialNumberNo = p.ProductSerialNumberNo,
+                                    .ProductSerialNumberID = p.ProductSerialNumberID,
                                     .ProductNo = p.ProductNo,
-                                    .SerialNumber = p.SerialNumber,
-                                    .LastProductionNo = _Production.ProductionNo,
-                                    .LastProductionResultNo = _productionResult.ProductionResultNo,
-                                    .CreatedOn = Now(),
-                                    .CreatedBy = SQL.LoginUser.UserName
+                                    .ExpiredDate = p.ExpiredDate,
+                                    .Qty = p.Qty,
+                                    .RefNo = _Production.ProductionNo,
+                                    .DetailNo = _productionResult.ProductionResultNo
                                 }
                         _lstPScbefore.AddRange(q.ToList)
                     End If

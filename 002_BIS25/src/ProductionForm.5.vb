@@ -511,7 +511,7 @@ Partial Public Class ProductionForm
             Dim idx As Integer = VDataGridView1.Rows.Add()
             UpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, detail.ProductNo, ""), Nothing)
             Dim combos As DataTable = CombinationTable((From c In Allobj.OfType(Of ProductionDetailCombination)() Where c.ProductionDetailNo = detail.ProductionDetailNo
-                                                        Select New Object() {c.ProductComponentNo, c.ProductSerialNumberNo, c.Qty}).ToList)
+                                                        Select New Object() {c.CombinationNo, c.Qty}).ToList)
             LoadLine(VDataGridView1.Rows(idx), detail.ProductionDetailNo, detail.BillOfMaterialNo, detail.WorkOrderDetailNo, detail.Qty, detail.Weight, detail.WarehouseNo, detail.UnitName, detail.ProductName, detail.Description,
                      snDetail.Where(Function(sn) sn.DetailNo = detail.ProductionDetailNo).ToList, combos,
                      DetailNoColumn, BOMNoColumn, WODetailNoColumn, QtyColumn, WeightColumn, WarehouseColumn, UnitColumn, ProductNameColumn, DescriptionColumn, ProductIDColumn, SerialNumberColumn)
@@ -522,7 +522,7 @@ Partial Public Class ProductionForm
             Dim idx As Integer = VDataGridView3.Rows.Add()
             ResultUpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, result.ProductNo, ""), Nothing)
             Dim combos As DataTable = CombinationTable((From c In Allobj.OfType(Of ProductionResultCombination)() Where c.ProductionResultNo = result.ProductionResultNo
-                                                        Select New Object() {c.ProductComponentNo, c.ProductSerialNumberNo, c.Qty}).ToList)
+                                                        Select New Object() {c.CombinationNo, c.Qty}).ToList)
             LoadLine(VDataGridView3.Rows(idx), result.ProductionResultNo, result.BillOfMaterialNo, result.WorkOrderDetailNo, result.Qty, result.Weight, result.WarehouseNo, result.UnitName, result.ProductName, result.Description,
                      snResult.Where(Function(sn) sn.DetailNo = result.ProductionResultNo).ToList, combos,
                      DetailNoColumn1, BOMNoColumn1, WODetailNoColumn1, QtyColumn1, WeightColumn1, WarehouseNoColumn1, UnitColumn1, ProductNameColumn1, DescriptionColumn1, ProductIDColumn1, SerialNumberColumn1)
@@ -553,8 +553,7 @@ Partial Public Class ProductionForm
     Private Function CombinationTable(ByVal rows As List(Of Object())) As DataTable
         If rows.Count = 0 Then Return Nothing
         Dim dt As New DataTable
-        dt.Columns.Add(PrimaryColumns.StrProductComponentNo, GetType(Integer))
-        dt.Columns.Add(DbColumns.ProductSerialNumberNo, GetType(String))
+        dt.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
         dt.Columns.Add(DbColumns.Qty, GetType(Decimal))
         For Each r In rows
             dt.Rows.Add(r)
