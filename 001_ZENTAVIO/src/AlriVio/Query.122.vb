@@ -61,8 +61,8 @@ Namespace AlriVio
                     Dim TotalSales As Double
                     Dim TotalPayment As Double
                     DeleteAccountHistory(EditedDP.CustomerDownPaymentNo)
-                    TotalSales = SelectRecord(DbFunction.Sum, DbTable.SalesDownPayment, DbColumns.DPInput, DbColumns.CustomerDownPaymentNo, EditedDP.CustomerDownPaymentNo)
-                    TotalPayment = SelectRecord(DbFunction.Sum, DbTable.CustomerPaymentDP, DbColumns.DPInput, DbColumns.CustomerDownPaymentNo, EditedDP.CustomerDownPaymentNo)
+                    TotalSales = SelectRecord("SUM", DbTable.SalesDownPayment, DbColumns.DPInput, DbColumns.CustomerDownPaymentNo, EditedDP.CustomerDownPaymentNo)
+                    TotalPayment = SelectRecord("SUM", DbTable.CustomerPaymentDP, DbColumns.DPInput, DbColumns.CustomerDownPaymentNo, EditedDP.CustomerDownPaymentNo)
                     Dim CustomerPaymentDPs As List(Of CustomerPaymentDP) = SelectTable(Of CustomerPaymentDP)(DbColumns.CustomerDownPaymentNo + "='" + If(EditedDP.CustomerDownPaymentNo, "").Replace("'", "''") + "'")
                     ' Payment links are undone only when their DPInput sum is non-zero. Rows
                     ' without a SalesNo are left as they are.
@@ -201,8 +201,8 @@ Namespace AlriVio
 
                     ' QtyInvoice and QtyReturn are recomputed from the sales and return detail
                     ' rows that point at this line, replacing whatever the caller sent.
-                    DODetail.QtyInvoice = RoundDecimal(SelectRecord(DbFunction.Sum, DbTable.SalesDetail, DbColumns.TotalQty, DbColumns.DeliveryOrderDetailNo, DODetail.DeliveryOrderDetailNo))
-                    DODetail.QtyReturn = RoundDecimal(SelectRecord(DbFunction.Sum, DbTable.SalesReturnDetail, DbColumns.TotalQty, DbColumns.DeliveryOrderDetailNo, DODetail.DeliveryOrderDetailNo))
+                    DODetail.QtyInvoice = RoundDecimal(SelectRecord("SUM", DbTable.SalesDetail, DbColumns.TotalQty, DbColumns.DeliveryOrderDetailNo, DODetail.DeliveryOrderDetailNo))
+                    DODetail.QtyReturn = RoundDecimal(SelectRecord("SUM", DbTable.SalesReturnDetail, DbColumns.TotalQty, DbColumns.DeliveryOrderDetailNo, DODetail.DeliveryOrderDetailNo))
                     LogDescription = LogDescription & vbCrLf + "Nama Product : " + DODetail.ProductName + " Jumlah Qty : " & DODetail.TotalQty.ToString(MySettings.CurrencyFormat)
                     If DODetail.UnitName.Trim <> "" AndAlso DODetail.UnitName IsNot Nothing Then
                         LogDescription = LogDescription + " " + DODetail.UnitName
@@ -245,7 +245,7 @@ Namespace AlriVio
                         ' Serial entries without a detail number match every line in this loop,
                         ' along with the entries already tagged with this line's number.
                         Dim NewDOSNs As List(Of ProductSerialNumberInherit) = (From DOSN1 In DOSN
-                                                                               Where DOSN1.DeliveryOrderDetailNo Is Nothing OrElse DOSN1.DeliveryOrderDetailNo = "" OrElse DOSN1.DeliveryOrderDetailNo = DODetail.DeliveryOrderDetailNo
+                                                                               Where DOSN1.DetailNo Is Nothing OrElse DOSN1.DetailNo = "" OrElse DOSN1.DetailNo = DODetail.DeliveryOrderDetailNo
                                                                                Select DOSN1).ToList()
                         For j = 0 To NewDOSNs.Count - 1
                             Dim TempDOSN As ProductSerialNumberInherit = NewDOSNs(j)

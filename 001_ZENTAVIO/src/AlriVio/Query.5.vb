@@ -38,7 +38,7 @@ Partial Public Class Query
         Dim myIndex As Integer
         xy = " Where " & condition
 
-        Dim tableCommand As String = GetXMLQuery(BisQueryList.SelectWarehouseItemData, False)
+        Dim tableCommand As String = GetXMLQuery(EnumSelectInheritType.SelectWarehouseItemData, False)
         myIndex = InStr(tableCommand, "Group By", CompareMethod.Text)
         If myIndex <> 0 Then
             tableCommand = tableCommand.Insert(myIndex - 1, xy)
@@ -52,7 +52,7 @@ Partial Public Class Query
 
         Dim xy As String = ""
         Dim myIndex As Integer
-        Dim tableCommand As String = GetXMLQuery(BisQueryList.SelectAccount, False)
+        Dim tableCommand As String = GetXMLQuery(EnumSelectInheritType.SelectAccount, False)
         If IsAll Then
             If AccountTipe = EnumAccountType.All Then
             ElseIf AccountTipe = EnumAccountType.AllWithNoParent Then
@@ -86,7 +86,7 @@ Partial Public Class Query
         Dim myIndex As Integer
 
 
-        Dim tableCommand As String = GetXMLQuery(BisQueryList.SelectSPTTahunan, False)
+        Dim tableCommand As String = GetXMLQuery(EnumSelectInheritType.SelectSPTTahunan, False)
         myIndex = InStr(tableCommand, "Group By", CompareMethod.Text)
         If myIndex <> 0 Then
             tableCommand = tableCommand.Insert(myIndex - 1, xy)

@@ -34,7 +34,7 @@ Partial Public Class Query
         Else
 
         End If
-        ds = SelectInherit(DbRelation.SalesmanCommission, FilterSales, False)
+        ds = SelectInherit(EnumSelectInheritType.SalesmanCommission, FilterSales, False)
         'join dengan tabel cashmemo sampai modul pembayaran sales.
         'Contoh Hitung commission dengan formula SalesBeforePPN/1.1*0.05
         If ds.Rows.Count = 0 Then Return New List(Of SalesmanCommission)
@@ -48,14 +48,14 @@ Partial Public Class Query
         End If
         Dim query As String = ""
         If Me._COGSMethod = EnumCOGSMethod.AVG Then
-            query = Me.GetXMLQuery(REPORT_COGS_AVERAGE, False, CategoryNo)
+            query = Me.GetXMLQuery(EnumSelectInheritType.REPORT_COGS_AVERAGE, False, CategoryNo)
             ' InStr is 1-based and matches case-insensitively, so StrLoc - 1 is the 0-based index
             ' of the first "Group By". The date filter goes in just before it. If the text has no
             ' "Group By", InStr returns 0 and Insert(-1) throws.
             Dim StrLoc As Integer = InStr(query, "Group By", CompareMethod.Text)
             query = query.Insert(StrLoc - 1, FilterFrom)
         ElseIf Me._COGSMethod = EnumCOGSMethod.FIFO Or Me._COGSMethod = EnumCOGSMethod.LIFO Then
-            query = Me.GetXMLQuery(REPORT_COGS_FIFO_LIFO, False, CategoryNo)
+            query = Me.GetXMLQuery(EnumSelectInheritType.REPORT_COGS_FIFO_LIFO, False, CategoryNo)
             ' The FIFO/LIFO query gets the date filter appended at its end, so that query text
             ' must end where a WHERE clause can follow.
             query &= FilterFrom
@@ -76,7 +76,7 @@ Partial Public Class Query
         Dim JumlahPembayaranSettle As Decimal = 0
         Dim TotalFakturLunas As Decimal = 0
 
-        query = Me.GetXMLQuery(REPORT_SALES_TOTAL_PAYMENT, False, CategoryNo)
+        query = Me.GetXMLQuery(EnumSelectInheritType.REPORT_SALES_TOTAL_PAYMENT, False, CategoryNo)
         ' Only payment lines with a positive amount count.
         FilterFrom = " where " & DbTable.CustomerPaymentDetail & "." & DbColumns.SalesNo & " IN ('" & SalesNoString & "') AND " & DbTable.CustomerPaymentDetail & "." & DbColumns.Amount & " > 0"
         If FromDate IsNot Nothing Then
@@ -108,7 +108,7 @@ Partial Public Class Query
         FilterFrom = ""
 
 
-        query = Me.GetXMLQuery(REPORT_SALES_DETAIL_PAYMENT_DP, False, CategoryNo)
+        query = Me.GetXMLQuery(EnumSelectInheritType.REPORT_SALES_DETAIL_PAYMENT_DP, False, CategoryNo)
         FilterFrom = " where " & DbTable.CustomerPaymentDP & "." & DbColumns.CustomerPaymentNo & " IN ('" & SalesNoString & "') AND " & DbTable.CustomerPaymentDP & "." & DbColumns.DPUsed & " > 0"
         If FromDate IsNot Nothing Then
             FilterFrom &= " AND " & DbColumns.CustomerPaymentDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.CustomerPaymentDate & " <=' " & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -237,7 +237,7 @@ Partial Public Class Query
                     End If
                     ' The query doesn't depend on the current row, so every sales row gets the
                     ' same override totals.
-                    Dim dsClosing As DataTable = SelectInherit(DbRelation.SalesmanCommission, FilterSales, False)
+                    Dim dsClosing As DataTable = SelectInherit(EnumSelectInheritType.SalesmanCommission, FilterSales, False)
                     Dim SalesNoInClosing = (From row In dsClosing.AsEnumerable() Select row.Item(DbColumns.SalesNo).ToString().Replace("'", "''"))
                     SalesmanNoString2 = String.Join("','", SalesNoInClosing.ToArray())
                     If dsClosing.Rows.Count > 0 Then
@@ -249,7 +249,7 @@ Partial Public Class Query
                         If Not IsDBNull(dsClosing.Compute("SUM(" & DbColumns.Total & ")", DbColumns.SalesmanNo & " <> '" & Salesman.SalesmanNo & "'")) Then
                             JumlahDPSettle = dsClosing.Compute("SUM(" & DbColumns.Total & ")", DbColumns.SalesmanNo & " <> '" & Salesman.SalesmanNo & "'")
                         End If
-                        query = Me.GetXMLQuery(REPORT_SALES_TOTAL_PAYMENT, False, CategoryNo)
+                        query = Me.GetXMLQuery(EnumSelectInheritType.REPORT_SALES_TOTAL_PAYMENT, False, CategoryNo)
                         FilterFrom = " where " & DbTable.CustomerPaymentDetail & "." & DbColumns.SalesNo & " IN ('" & SalesmanNoString2 & "') AND " & DbTable.CustomerPaymentDetail & "." & DbColumns.Amount & " > 0"
                         If FromDate IsNot Nothing Then
                             FilterFrom &= " AND " & DbColumns.CustomerPaymentDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.CustomerPaymentDate & " <=' " & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -300,7 +300,7 @@ Partial Public Class Query
 
                         FilterFrom = ""
 
-                        query = Me.GetXMLQuery(REPORT_SALES_DETAIL_PAYMENT_DP, False, CategoryNo)
+                        query = Me.GetXMLQuery(EnumSelectInheritType.REPORT_SALES_DETAIL_PAYMENT_DP, False, CategoryNo)
                         FilterFrom = " where " & DbTable.CustomerPaymentDP & "." & DbColumns.CustomerPaymentNo & " IN ('" & SalesmanNoString2 & "') AND " & DbTable.CustomerPaymentDP & "." & DbColumns.DPUsed & " > 0"
                         If FromDate IsNot Nothing Then
                             FilterFrom &= " AND " & DbColumns.CustomerPaymentDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.CustomerPaymentDate & " <=' " & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "' "

@@ -1730,6 +1730,15 @@ Partial Public Class Query
         WIPReport = 543
         WorkOrderDetail = 544
         WorkOrderResultListing = 545
+        ' Named by their callers; numbered after the members above.
+        REPORT_COGS_AVERAGE
+        REPORT_COGS_FIFO_LIFO
+        REPORT_SALES_DETAIL_PAYMENT_DP
+        REPORT_SALES_TOTAL_PAYMENT
+        SalesmanCommission
+        SelectAccount
+        SelectSPTTahunan
+        SelectWarehouseItemData
     End Enum
 
     Public Enum DeliveryCostType As Byte
