@@ -379,5 +379,40 @@ Partial Public Class Query
     End Function
 #End Region
 
+#Region "Account history"
+    ''' <summary>
+    ''' The entries of one account for reconciling, oldest first, each with its source's name and
+    ''' Clear set when it holds a reconciled date. FromDate and ToDate bound RefDate by whole days
+    ''' when given; IsReconciled, when given, keeps only the reconciled (True) or open (False)
+    ''' entries. WithBalance fills each entry's Balance with the running debit less credit.
+    ''' </summary>
+    Public Function SelectAccountHistoryInheritByAccountNoAndDate(FromDate As Date?, ToDate As Date?, AccountNo As String, IsReconciled As Boolean?, WithBalance As Boolean) As List(Of AccountHistoryInherit)
+        Dim Parameters As New List(Of DbParameter) From {New SqlParameter("@AccountNo", AccountNo)}
+        Dim Where As String = $"h.{DbColumns.AccountNo} = @AccountNo"
+        If FromDate.HasValue Then
+            Where &= $" AND h.{DbColumns.RefDate} >= @FromDate"
+            Parameters.Add(New SqlParameter("@FromDate", FromDate.Value.Date))
+        End If
+        If ToDate.HasValue Then
+            Where &= $" AND h.{DbColumns.RefDate} < @ToDate"
+            Parameters.Add(New SqlParameter("@ToDate", ToDate.Value.Date.AddDays(1)))
+        End If
+        If IsReconciled.HasValue Then Where &= $" AND h.{DbColumns.ReconciledDate} IS {If(IsReconciled.Value, "NOT NULL", "NULL")}"
+        Dim Table As DataTable = Fill(CommandType.Text, $"SELECT h.*, s.{DbColumns.SourceName} FROM {DbTable.AccountHistory} h LEFT JOIN {DbTable.Source} s ON s.{DbColumns.SourceNo} = h.{DbColumns.SourceNo} WHERE {Where} ORDER BY h.{DbColumns.RefDate}, h.{DbColumns.AccountHistoryNo}", Parameters.ToArray)
+        Dim Result As New List(Of AccountHistoryInherit)
+        Dim Balance As Decimal = 0
+        For Each Row As DataRow In Table.Rows
+            Dim Entry = ConvertToObject(Of AccountHistoryInherit)(Row)
+            Entry.Clear = Entry.ReconciledDate.HasValue
+            If WithBalance Then
+                Balance += Entry.Debit - Entry.Credit
+                Entry.Balance = Balance
+            End If
+            Result.Add(Entry)
+        Next
+        Return Result
+    End Function
+#End Region
+
 End Class
 End Namespace
