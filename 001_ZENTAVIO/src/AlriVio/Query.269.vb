@@ -414,5 +414,111 @@ Partial Public Class Query
     End Function
 #End Region
 
+#Region "e-Faktur"
+    ''' <summary>
+    ''' Reads through a data context as SelectLastFIFOHistory does: no tracking, inside the open
+    ''' transaction, at the read isolation level.
+    ''' </summary>
+    Private Function ReadContext(Of T)(Read As Func(Of ZentavioDataContext, T)) As T
+        Using Context As New ZentavioDataContext(_SQLCon)
+            Using Scope = New System.Transactions.TransactionScope(_ScopeOption, New System.Transactions.TransactionOptions With {.IsolationLevel = _OtherIsoLevel})
+                Context.ObjectTrackingEnabled = False
+                Context.Transaction = _Transac
+                Context.CommandTimeout = _TimeOut
+                ReadContext = Read(Context)
+                Scope.Complete()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>A stored row as the inherit class the e-Faktur grids hold: its mapped columns copied over.</summary>
+    Private Shared Function InheritOf(Of TBase, TInherit As {TBase, New})(Row As TBase) As TInherit
+        Dim Result As New TInherit
+        For Each P In GetType(TBase).GetProperties.Where(Function(X) X.IsDefined(GetType(System.Data.Linq.Mapping.ColumnAttribute), True))
+            P.SetValue(Result, P.GetValue(Row, Nothing), Nothing)
+        Next
+        Return Result
+    End Function
+
+    ''' <summary>
+    ''' The output-tax lines of a new SPT: every taxed sale that no SPT lists yet, with its customer,
+    ''' tax invoice number, tax invoice date (the sale's date where none is set) and tax.
+    ''' </summary>
+    Public Function CreatePajakKeluaran() As List(Of PajakKeluaranInherit)
+        Return ReadContext(Function(C) (From S In C.Sales Join Cu In C.Customers On S.CustomerNo Equals Cu.CustomerNo
+                                        Where S.IsTaxable AndAlso Not C.EFakturPajakKeluars.Any(Function(E) E.SalesNo = S.SalesNo)
+                                        Order By S.SalesDate, S.SalesNo
+                                        Select S.SalesNo, S.SalesDate, S.FakturPajakNo, S.FakturPajakDate, S.TaxValue, Cu.CustomerNo, Cu.CustomerName).ToList).
+            Select(Function(X) New PajakKeluaranInherit With {.SalesNo = X.SalesNo, .FakturPajakKeluarId = X.FakturPajakNo, .FakturPajakDate = If(X.FakturPajakDate, X.SalesDate),
+                                                             .PPNPajakKeluaran = If(X.TaxValue, 0D), .CustomerNo = X.CustomerNo, .CustomerName = X.CustomerName}).ToList
+    End Function
+
+    ''' <summary>The input-tax lines of a new SPT, as CreatePajakKeluaran: every taxed purchase that no SPT lists yet.</summary>
+    Public Function CreatePajakMasukan() As List(Of PajakMasukanInherit)
+        Return ReadContext(Function(C) (From P In C.Purchases Join S In C.Suppliers On P.SupplierNo Equals S.SupplierNo
+                                        Where P.IsTaxable AndAlso Not C.EFakturPajakMasuks.Any(Function(E) E.PurchaseNo = P.PurchaseNo)
+                                        Order By P.PurchaseDate, P.PurchaseNo
+                                        Select P.PurchaseNo, P.PurchaseDate, P.FakturPajakNo, P.FakturPajakDate, P.TaxValue, S.SupplierNo, S.SupplierName).ToList).
+            Select(Function(X) New PajakMasukanInherit With {.PurchaseNo = X.PurchaseNo, .FakturPajakMasukId = X.FakturPajakNo, .FakturPajakDate = If(X.FakturPajakDate, X.PurchaseDate),
+                                                            .PPNPajakMasukan = If(X.TaxValue, 0D), .SupplierNo = X.SupplierNo, .Pemasok = X.SupplierName}).ToList
+    End Function
+
+    ''' <summary>Stored output-tax lines with their sale's customer, tax invoice number and tax, as CreatePajakKeluaran shows them.</summary>
+    Private Function PajakKeluaranOf(Rows As List(Of EFakturPajakKeluar)) As List(Of PajakKeluaranInherit)
+        Dim SalesNos = Rows.Select(Function(E) E.SalesNo).ToArray
+        Dim Sales = ReadContext(Function(C) (From S In C.Sales Join Cu In C.Customers On S.CustomerNo Equals Cu.CustomerNo Where SalesNos.Contains(S.SalesNo)
+                                             Select S.SalesNo, S.FakturPajakNo, S.TaxValue, Cu.CustomerNo, Cu.CustomerName).ToList)
+        Return Rows.Select(Function(E)
+                               Dim Line = InheritOf(Of EFakturPajakKeluar, PajakKeluaranInherit)(E)
+                               Dim S = Sales.FirstOrDefault(Function(X) X.SalesNo = E.SalesNo)
+                               If S IsNot Nothing Then
+                                   Line.FakturPajakKeluarId = S.FakturPajakNo
+                                   Line.PPNPajakKeluaran = If(S.TaxValue, 0D)
+                                   Line.CustomerNo = S.CustomerNo
+                                   Line.CustomerName = S.CustomerName
+                               End If
+                               Return Line
+                           End Function).ToList
+    End Function
+
+    ''' <summary>Stored input-tax lines with their purchase's supplier, tax invoice number and tax.</summary>
+    Private Function PajakMasukanOf(Rows As List(Of EFakturPajakMasuk)) As List(Of PajakMasukanInherit)
+        Dim PurchaseNos = Rows.Select(Function(E) E.PurchaseNo).ToArray
+        Dim Purchases = ReadContext(Function(C) (From P In C.Purchases Join S In C.Suppliers On P.SupplierNo Equals S.SupplierNo Where PurchaseNos.Contains(P.PurchaseNo)
+                                                 Select P.PurchaseNo, P.FakturPajakNo, P.TaxValue, S.SupplierNo, S.SupplierName).ToList)
+        Return Rows.Select(Function(E)
+                               Dim Line = InheritOf(Of EFakturPajakMasuk, PajakMasukanInherit)(E)
+                               Dim P = Purchases.FirstOrDefault(Function(X) X.PurchaseNo = E.PurchaseNo)
+                               If P IsNot Nothing Then
+                                   Line.FakturPajakMasukId = P.FakturPajakNo
+                                   Line.PPNPajakMasukan = If(P.TaxValue, 0D)
+                                   Line.SupplierNo = P.SupplierNo
+                                   Line.Pemasok = P.SupplierName
+                               End If
+                               Return Line
+                           End Function).ToList
+    End Function
+
+    ''' <summary>The output-tax lines an SPT holds, for editing it.</summary>
+    Public Function EditPajakKeluaran(SPTNo As String) As List(Of PajakKeluaranInherit)
+        Return PajakKeluaranOf(ReadContext(Function(C) C.EFakturPajakKeluars.Where(Function(E) E.SPTNo = SPTNo).OrderBy(Function(E) E.EFakturPajakKeluarNo).ToList))
+    End Function
+
+    ''' <summary>The input-tax lines an SPT holds, for editing it.</summary>
+    Public Function EditPajakMasukan(SPTNo As String) As List(Of PajakMasukanInherit)
+        Return PajakMasukanOf(ReadContext(Function(C) C.EFakturPajakMasuks.Where(Function(E) E.SPTNo = SPTNo).OrderBy(Function(E) E.EFakturPajakMasukNo).ToList))
+    End Function
+
+    ''' <summary>The output-tax lines of an SPT as a logged version held them.</summary>
+    Public Function CreateHistoryPajakKeluaran(SPTNo As String, Rows As List(Of EFakturPajakKeluar)) As List(Of PajakKeluaranInherit)
+        Return PajakKeluaranOf(Rows.Where(Function(E) E.SPTNo = SPTNo).ToList)
+    End Function
+
+    ''' <summary>The input-tax lines of an SPT as a logged version held them.</summary>
+    Public Function CreateHistoryPajakMasukan(SPTNo As String, Rows As List(Of EFakturPajakMasuk)) As List(Of PajakMasukanInherit)
+        Return PajakMasukanOf(Rows.Where(Function(E) E.SPTNo = SPTNo).ToList)
+    End Function
+#End Region
+
 End Class
 End Namespace
