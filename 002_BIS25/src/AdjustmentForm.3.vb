@@ -212,8 +212,9 @@ Partial Public Class AdjustmentForm
         row.Cells(WarehouseColumn.Index).ReadOnly = True
         row.Cells(QtyColumn.Index).ReadOnly = True
         row.Cells(ProductIDColumn.Index).Style.Alignment = DataGridViewContentAlignment.MiddleRight
-        ' The detail is matched on the master row's current index. Only the first match is kept.
-        Dim detail = From q As ProductDetail In detailGrp Where q.ParentRowIndex = MasterRow.Index Select q
+        ' The component definition is matched on ItemNo equal to the row's ProductNo. Only the
+        ' first match is kept.
+        Dim detail = From q As ProductDetail In detailGrp Where q.ItemNo = row.Cells(ProductNoColumn.Index).Value.ToString Select q
         If detail.Count > 0 Then
             row.Cells(ProductDetailColumn.Index).Value = detail.ToList(0)
         End If
@@ -366,16 +367,16 @@ Partial Public Class AdjustmentForm
                                 Return False
                             End If
 
-                            ' Each serial is copied into a new object. QtyOut is Qty times
-                            ' SNDetail, so Qty 2 with SNDetail 3 gives 6.
+                            ' Each serial is copied into a new object tied to this detail.
                             Dim ListSnAsset = From q In thissnli
                                               Let sn = New ProductSerialNumberInherit With _
                                                 {
-                                                    .SerialNumberNo = q.SerialNumberNo,
-                                                    .SerialNumber = q.SerialNumber,
-                                                    .CurrentSN = q.CurrentSN,
-                                                    .CurrentSerialNumberNo = q.CurrentSerialNumberNo,
-                                                    .QtyOut = CDec(q.Qty * q.SNDetail)
+                                                    .DetailNo = detailobject.AdjustmentDetailNo,
+                                                    .ProductSerialNumberNo = q.ProductSerialNumberNo,
+                                                    .ProductSerialNumberID = q.ProductSerialNumberID,
+                                                    .ProductNo = q.ProductNo,
+                                                    .ExpiredDate = q.ExpiredDate,
+                                                    .Qty = q.Qty
                                                 }
                                               Select sn
                             AllSN.AddRange(ListSnAsset.ToList)
@@ -392,8 +393,8 @@ Partial Public Class AdjustmentForm
                             Dim ListSnAsset = (From q In thissnli
                                               Let sn = New VoucherInherit With _
                                                 {
-                                                    .VoucherNo = q.VoucherNo,
-                                                    .Voucher = q.Voucher
+                                                    .DetailNo = detailobject.AdjustmentDetailNo,
+                                                    .VoucherNo = q.VoucherNo
                                                 }
                                               Select sn)
                             AllVouc.AddRange(ListSnAsset.ToList)
@@ -407,11 +408,10 @@ Partial Public Class AdjustmentForm
                             Dim list = (From q As DataRow In SingleCombi
                                 Let comb = New AdjustmentDetailCombination With _
                                     {
-                                    .AdjustmentNoCombination = q(StrAdjustmentNoCombination),
-                                    .DetailNo = q(DetailNo),
-                                    .ProductNo = q(ProductNo),
-                                    .ProductNoCombination = q(StrProductNoCombination),
-                                    .Qty = q(StrQty)
+                                    .AdjustmentDetailNo = detailobject.AdjustmentDetailNo,
+                                    .AdjustmentNo = detailobject.AdjustmentNo,
+                                    .CombinationNo = q(DbColumns.CombinationNo),
+                                    .Qty = IIf(IsDBNull(q(DbColumns.Qty)), 0, q(DbColumns.Qty))
                                     }
                                         Select comb)
 
@@ -465,15 +465,15 @@ Partial Public Class AdjustmentForm
         NextButton.Enabled = SaveButton.Enabled
         LoadHeader(obj)
 
-        Dim adjNo As String = obj.AdjustmentNo.Replace("'", "''")
-        ' The statements run as one batch, in the order of SelectTable's type arguments.
-        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1}='{2}';", DbTable.AdjustmentDetail, DbColumns.AdjustmentNo, adjNo)
-        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.Product, DbColumns.ProductNo, DbTable.AdjustmentDetail, DbColumns.AdjustmentNo, adjNo)
-        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.ProductDetail, DbColumns.ProductNo, DbTable.AdjustmentDetail, DbColumns.AdjustmentNo, adjNo)
-        Dim str4 As String = String.Format("SELECT * FROM {0} WHERE {1} IN (SELECT {1} FROM {2} WHERE {3}='{4}');", DbTable.ProductUnit, DbColumns.ProductNo, DbTable.AdjustmentDetail, DbColumns.AdjustmentNo, adjNo)
-        Dim all As List(Of Object) = CType(SQL, AdoNetOOP.SQLFramework).SelectTable(Of AdjustmentDetail, Product, ProductDetail, ProductUnit)(str1 & str2 & str3 & str4)
+        Dim adjNo As Object() = {obj.AdjustmentNo}
+        ' The detail lines, then the products, parts and units those lines name.
+        Dim inDetail As String = " WHERE " & DbColumns.ProductNo & " IN (SELECT " & DbColumns.ProductNo & " FROM " & DbTable.AdjustmentDetail & " WHERE " & DbColumns.AdjustmentNo & "={0})"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of AdjustmentDetail)(DbColumns.AdjustmentNo & "={0}", adjNo))
+        all.AddRange(SQL.SelectTable(Of Product)(inDetail, adjNo))
+        all.AddRange(SQL.SelectTable(Of ProductDetail)(inDetail, adjNo))
+        all.AddRange(SQL.SelectTable(Of ProductUnit)(inDetail, adjNo))
 
-        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.AdjustmentDetailCombinationView, " WHERE " & DbColumns.AdjustmentNo & "='" & adjNo & "'", False)
+        Dim dtcomb As DataTable = SQL.SelectInherit(Query.EnumSelectInheritType.AdjustmentDetailCombinationView, " WHERE " & DbColumns.AdjustmentNo & "=@No", New List(Of System.Data.Common.DbParameter) From {New System.Data.SqlClient.SqlParameter("@No", obj.AdjustmentNo)}, False)
         LoadDetails(all.OfType(Of AdjustmentDetail).ToList, dtcomb, SQL.SelectSerialNumberByAdjustmentNo(obj.AdjustmentNo), SQL.SelectVoucherByAdjustmentNo(obj.AdjustmentNo),
                     all.OfType(Of Product).ToList, all.OfType(Of ProductDetail).ToList, all.OfType(Of ProductUnit).ToList)
     End Sub
@@ -536,7 +536,7 @@ Partial Public Class AdjustmentForm
         For Each sd In details.Where(Function(d) d.ParentAdjustmentDetailNo Is Nothing)
             Dim parentdetail As AdjustmentDetail = sd
             Dim Parent As DataGridViewRow = LoadDetail(sd, True, dtcomb, snlist, vouclist, productlist, productdet, productunit)
-            Dim pd As List(Of ProductDetail) = If(productdet, SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & sd.ProductNo.Replace("'", "''") & "'", -1, "")).Where(Function(d) d.ProductNo = parentdetail.ProductNo).ToList
+            Dim pd As List(Of ProductDetail) = If(productdet, SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {sd.ProductNo})).Where(Function(d) d.ProductNo = parentdetail.ProductNo).ToList
             For Each child In details.Where(Function(d) d.ParentAdjustmentDetailNo = parentdetail.AdjustmentDetailNo)
                 SetReadonly(LoadDetail(child, False, dtcomb, snlist, vouclist, productlist, productdet, productunit), Parent, pd)
             Next
@@ -600,7 +600,7 @@ Partial Public Class AdjustmentForm
         If p.ProductTypeNo = 6 AndAlso AddDetail Then
             Dim parts As List(Of ProductDetail)
             If productdet Is Nothing Then
-                parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & p.ProductNo.Replace("'", "''") & "'", -1, "")
+                parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {p.ProductNo})
             Else
                 parts = (From d In productdet Where d.ProductNo = p.ProductNo Select d).ToList
             End If

@@ -461,15 +461,14 @@ Partial Public Class ProductionForm
     Private Sub LoadData(ByVal obj As Production)
         SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Production)
         NextButton.Enabled = SaveButton.Enabled
-        Dim no As String = obj.ProductionNo.Replace("'", "''")
-        Dim where As String = DbColumns.ProductionNo & "='" & no & "'"
-        Dim str1 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionDetail, where)
-        Dim str2 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionResult, where)
-        Dim str3 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionExpense, where)
-        Dim str4 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionResultAccounts, where)
-        Dim str5 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionDetailCombination, where)
-        Dim str6 As String = String.Format("SELECT * FROM {0} WHERE {1};", DbTable.ProductionResultCombination, where)
-        Dim all As List(Of Object) = SQL.SelectTable(Of ProductionDetail, ProductionResult, ProductionExpense, ProductionResultAccount, ProductionDetailCombination, ProductionResultCombination)(str1 & str2 & str3 & str4 & str5 & str6)
+        Dim no As Object() = {obj.ProductionNo}
+        Dim where As String = DbColumns.ProductionNo & "={0}"
+        Dim all As New List(Of Object)(SQL.SelectTable(Of ProductionDetail)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductionResult)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductionExpense)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductionResultAccount)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductionDetailCombination)(where, no))
+        all.AddRange(SQL.SelectTable(Of ProductionResultCombination)(where, no))
         all.Insert(0, obj)
         LoadProduction(all, SQL.SelectSerialNumberByProductionNo(obj.ProductionNo), SQL.SelectSerialNumberByProductionResultsNo(obj.ProductionNo))
     End Sub
@@ -511,7 +510,7 @@ Partial Public Class ProductionForm
             Dim idx As Integer = VDataGridView1.Rows.Add()
             UpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, detail.ProductNo, ""), Nothing)
             Dim combos As DataTable = CombinationTable((From c In Allobj.OfType(Of ProductionDetailCombination)() Where c.ProductionDetailNo = detail.ProductionDetailNo
-                                                        Select New Object() {c.ProductComponentNo, c.ProductSerialNumberNo, c.Qty}).ToList)
+                                                        Select New Object() {c.CombinationNo, c.Qty}).ToList)
             LoadLine(VDataGridView1.Rows(idx), detail.ProductionDetailNo, detail.BillOfMaterialNo, detail.WorkOrderDetailNo, detail.Qty, detail.Weight, detail.WarehouseNo, detail.UnitName, detail.ProductName, detail.Description,
                      snDetail.Where(Function(sn) sn.DetailNo = detail.ProductionDetailNo).ToList, combos,
                      DetailNoColumn, BOMNoColumn, WODetailNoColumn, QtyColumn, WeightColumn, WarehouseColumn, UnitColumn, ProductNameColumn, DescriptionColumn, ProductIDColumn, SerialNumberColumn)
@@ -522,7 +521,7 @@ Partial Public Class ProductionForm
             Dim idx As Integer = VDataGridView3.Rows.Add()
             ResultUpdateRow(idx, SQL.SelectObject(Of Product)(DbColumns.ProductNo, result.ProductNo, ""), Nothing)
             Dim combos As DataTable = CombinationTable((From c In Allobj.OfType(Of ProductionResultCombination)() Where c.ProductionResultNo = result.ProductionResultNo
-                                                        Select New Object() {c.ProductComponentNo, c.ProductSerialNumberNo, c.Qty}).ToList)
+                                                        Select New Object() {c.CombinationNo, c.Qty}).ToList)
             LoadLine(VDataGridView3.Rows(idx), result.ProductionResultNo, result.BillOfMaterialNo, result.WorkOrderDetailNo, result.Qty, result.Weight, result.WarehouseNo, result.UnitName, result.ProductName, result.Description,
                      snResult.Where(Function(sn) sn.DetailNo = result.ProductionResultNo).ToList, combos,
                      DetailNoColumn1, BOMNoColumn1, WODetailNoColumn1, QtyColumn1, WeightColumn1, WarehouseNoColumn1, UnitColumn1, ProductNameColumn1, DescriptionColumn1, ProductIDColumn1, SerialNumberColumn1)
@@ -553,8 +552,7 @@ Partial Public Class ProductionForm
     Private Function CombinationTable(ByVal rows As List(Of Object())) As DataTable
         If rows.Count = 0 Then Return Nothing
         Dim dt As New DataTable
-        dt.Columns.Add(PrimaryColumns.StrProductComponentNo, GetType(Integer))
-        dt.Columns.Add(DbColumns.ProductSerialNumberNo, GetType(String))
+        dt.Columns.Add(DbColumns.CombinationNo, GetType(Int64))
         dt.Columns.Add(DbColumns.Qty, GetType(Decimal))
         For Each r In rows
             dt.Rows.Add(r)
