@@ -8,66 +8,6 @@ Partial Public Class Query
 
 #Region "Purchase side saves"
     ''' <summary>
-    ''' Opens a save as SaveDOWithSP and SaveRIWithSP do: with IsCommit a transaction of its own and
-    ''' an insert log; without it the caller's delete has opened the transaction, and the save is
-    ''' logged as an update.
-    ''' </summary>
-    Private Sub BeginSaveWithSP(No As String, ID As String, Source As EnumSource, ModuleName As String, OldObject As XElement, IsCommit As Boolean)
-        If IsCommit Then BeginTransaction(_TransactionIsoLevel)
-        InsertLog(If(IsCommit, EnumActionType.Insert, EnumActionType.Update), No, ID, Source, ModuleName, Nothing, OldObject)
-    End Sub
-
-    ''' <summary>
-    ''' Writes the rows and the header as the siblings do, once every detail holds its number, unit
-    ''' and totals: each non-empty list in bulk, then the header. The stored procedure runs after.
-    ''' </summary>
-    Private Sub InsertDocumentRows(Header As Object, ParamArray Rows() As IEnumerable)
-        For Each Items In Rows
-            Dim Objects = If(Items Is Nothing, Nothing, Items.Cast(Of Object).ToArray)
-            If Objects IsNot Nothing AndAlso Objects.Length > 0 Then BulkInsertObject(Objects)
-        Next
-        AddInsertTransactionObject(Header)
-    End Sub
-
-    ''' <summary>A stock failure rejects the whole document, as in SaveDOWithSP.</summary>
-    Private Function RejectSave(Caption As String) As Boolean
-        RollBack()
-        OnErrorOccured(Me, New ErrorInfo(1, Caption & " tidak bisa disimpan karena stok sudah 0", ErrorInfo.ErrorType.Critical))
-        Return False
-    End Function
-
-    ''' <summary>
-    ''' The detail numbering of SaveDOWithSP: DocNo-i, skipping numbers the list already holds, so
-    ''' with DocNo-1 taken the next free detail gets DocNo-2. Used is read afresh on each try.
-    ''' </summary>
-    Private Shared Function NextDetailNo(DocNo As String, Used As IEnumerable(Of String), ByRef i As Integer) As String
-        Do
-            Dim No As String = String.Concat(DocNo, "-", i.ToString)
-            i += 1
-            If Not Used.Contains(No) Then Return No
-        Loop
-    End Function
-
-    ''' <summary>
-    ''' The unit rule of SaveDOWithSP and SaveRIWithSP: a blank unit or the product's own gets factor
-    ''' 1, a listed unit its own factor, an unknown unit falls back to the product's with factor 1.
-    ''' Qty is kept to four places; the result is the quantity in base units.
-    ''' </summary>
-    Private Function ApplyDetailUnit(P As Product, Units As List(Of ProductUnit), ByRef UnitName As String, ByRef ConvertionValue As Decimal, ByRef Qty As Decimal) As Decimal
-        Dim Name As String = If(UnitName, "").Trim
-        Dim Unit = If(Name = "" OrElse Name.ToUpper = P.Unit.ToUpper, Nothing,
-                      Units.FirstOrDefault(Function(U) U.ProductNo = P.ProductNo AndAlso U.UnitName.ToUpper = Name.ToUpper))
-        If Unit IsNot Nothing Then
-            ConvertionValue = Unit.ConvertionValue
-        Else
-            If Name = "" OrElse Name.ToUpper <> P.Unit.ToUpper Then UnitName = P.Unit
-            ConvertionValue = 1
-        End If
-        Qty = RoundDecimal(Qty, 4)
-        Return RoundDecimal(ConvertionValue * Qty, 4)
-    End Function
-
-    ''' <summary>
     ''' The serial rule of SaveRIWithSP for goods coming in: a known serial number is reused, moved
     ''' to the detail's product if it named another; an unknown one is created with Qty 0 under the
     ''' next free number (LastSN, then LastSN + 1). Returns the serial number.
@@ -120,27 +60,21 @@ Partial Public Class Query
     ''' </summary>
     Public Function SavePOWithSP(NewPO As PurchaseOrder, PODetails As List(Of PurchaseOrderDetail), POSN As List(Of ProductSerialNumberInherit), Combinations As List(Of PurchaseOrderDetailCombination), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
-            BeginSaveWithSP(NewPO.PurchaseOrderNo, NewPO.PurchaseOrderID, EnumSource.PurchaseOrder, "PO Barang", OldObject, IsCommit)
-            Dim ProductNos = PODetails.Select(Function(D) D.ProductNo).ToArray
-            Dim Products = SelectProductsFromSource(ProductNos), Units = SelectProductsUnitFromSource(ProductNos)
-            Dim LastSN As Integer = FirstFreeSerialNo(), i As Integer = 1
+            BeginSaveLog(IsCommit, NewPO.PurchaseOrderNo, NewPO.PurchaseOrderID, EnumSource.PurchaseOrder, "PO Barang", OldObject)
+            PrepareSaveDetails(NewPO.PurchaseOrderNo, "PurchaseOrderNo", "PurchaseOrderDetailNo", PODetails, "")
+            Dim LastSN As Integer = FirstFreeSerialNo()
             Dim SNs As New List(Of PurchaseOrderSN)
             For Each D In PODetails
-                If String.IsNullOrEmpty(D.PurchaseOrderDetailNo) Then D.PurchaseOrderDetailNo = NextDetailNo(NewPO.PurchaseOrderNo, PODetails.Select(Function(X) X.PurchaseOrderDetailNo), i)
-                D.PurchaseOrderNo = NewPO.PurchaseOrderNo
                 D.Price = RoundDecimal(D.Price, 4)
-                D.TotalQty = ApplyDetailUnit(Products.First(Function(P) P.ProductNo = D.ProductNo), Units, D.UnitName, D.ConvertionValue, D.Qty)
                 D.QtyReceived = RoundDecimal(SelectRecord("Sum", DbTable.ReceivedItemDetail, DbColumns.TotalQty, DbColumns.PurchaseOrderDetailNo, D.PurchaseOrderDetailNo), 4)
                 For Each SN In SerialsOf(POSN, D.PurchaseOrderDetailNo)
                     SNs.Add(New PurchaseOrderSN With {.PurchaseOrderNo = NewPO.PurchaseOrderNo, .PurchaseOrderDetailNo = D.PurchaseOrderDetailNo,
                             .ProductSerialNumberNo = IncomingSerialNo(SN, D.ProductNo, NewPO.PurchaseOrderNo, LastSN), .Qty = SN.Qty})
                 Next
             Next
-            For Each C In If(Combinations, New List(Of PurchaseOrderDetailCombination))
-                C.PurchaseOrderNo = NewPO.PurchaseOrderNo
-                C.Qty = RoundDecimal(C.Qty, 4)
-            Next
-            InsertDocumentRows(NewPO, PODetails, SNs, Combinations)
+            PrepareCombinations(NewPO.PurchaseOrderNo, "PurchaseOrderNo", Combinations, False)
+            InsertRows(PODetails, SNs, Combinations)
+            AddInsertTransactionObject(NewPO)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SavePOWithSP, {New SqlParameter("@PONo", NewPO.PurchaseOrderNo)}, True)
             Commit()
             Return True
@@ -181,16 +115,12 @@ Partial Public Class Query
                                        DownPayments As List(Of PurchaseDownPayment), Installments As List(Of PurchaseInstallment), Expenses As List(Of PurchaseExpense), IsCopy As Boolean,
                                        SupplierDownPayments As List(Of SupplierDownPayment), Combinations As List(Of PurchaseDetailCombination), ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
-            BeginSaveWithSP(NewPurchase.PurchaseNo, NewPurchase.PurchaseID, EnumSource.Purchase, "Faktur Beli", OldObject, IsCommit)
-            Dim ProductNos = Details.Select(Function(D) D.ProductNo).ToArray
-            Dim Products = SelectProductsFromSource(ProductNos), Units = SelectProductsUnitFromSource(ProductNos)
-            Dim LastSN As Integer = FirstFreeSerialNo(), i As Integer = 1
+            BeginSaveLog(IsCommit, NewPurchase.PurchaseNo, NewPurchase.PurchaseID, EnumSource.Purchase, "Faktur Beli", OldObject)
+            PrepareSaveDetails(NewPurchase.PurchaseNo, "PurchaseNo", "PurchaseDetailNo", Details, "")
+            Dim LastSN As Integer = FirstFreeSerialNo()
             Dim SNs As New List(Of PurchaseSN), PurchaseVouchers As New List(Of PurchaseVoucher)
             For Each D In Details
-                If String.IsNullOrEmpty(D.PurchaseDetailNo) Then D.PurchaseDetailNo = NextDetailNo(NewPurchase.PurchaseNo, Details.Select(Function(X) X.PurchaseDetailNo), i)
-                D.PurchaseNo = NewPurchase.PurchaseNo
                 D.Price = RoundDecimal(D.Price, 4)
-                D.TotalQty = ApplyDetailUnit(Products.First(Function(P) P.ProductNo = D.ProductNo), Units, D.UnitName, D.ConvertionValue, D.Qty)
                 D.QtyReturn = RoundDecimal(SelectRecord("Sum", DbTable.PurchaseReturnDetail, DbColumns.TotalQty, DbColumns.PurchaseDetailNo, D.PurchaseDetailNo), 4)
                 For Each SN In SerialsOf(PurchaseSNs, D.PurchaseDetailNo)
                     SNs.Add(New PurchaseSN With {.PurchaseNo = NewPurchase.PurchaseNo, .PurchaseDetailNo = D.PurchaseDetailNo,
@@ -200,25 +130,19 @@ Partial Public Class Query
                     PurchaseVouchers.Add(New PurchaseVoucher With {.PurchaseNo = NewPurchase.PurchaseNo, .PurchaseDetailNo = D.PurchaseDetailNo, .VoucherNo = V.VoucherNo})
                 Next
             Next
-            For Each C In If(Combinations, New List(Of PurchaseDetailCombination))
-                C.PurchaseNo = NewPurchase.PurchaseNo
-                C.Qty = RoundDecimal(C.Qty, 4)
-            Next
+            PrepareCombinations(NewPurchase.PurchaseNo, "PurchaseNo", Combinations, False)
             For Each DP In If(DownPayments, New List(Of PurchaseDownPayment))
                 DP.PurchaseNo = NewPurchase.PurchaseNo
             Next
-            For Each Installment In If(Installments, New List(Of PurchaseInstallment))
-                Installment.PurchaseNo = NewPurchase.PurchaseNo
-            Next
-            For Each Expense In If(Expenses, New List(Of PurchaseExpense))
-                Expense.PurchaseNo = NewPurchase.PurchaseNo
-            Next
+            NumberRows(NewPurchase.PurchaseNo, "PurchaseNo", "PurchaseInstallmentNo", Installments)
+            NumberRows(NewPurchase.PurchaseNo, "PurchaseNo", "PurchaseExpenseNo", Expenses)
             If IsCopy AndAlso SupplierDownPayments IsNot Nothing Then
                 For Each SDP In SupplierDownPayments.Where(Function(X) SelectObject(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, X.SupplierDownPaymentNo, "") Is Nothing)
                     AddInsertTransactionObject(SDP)
                 Next
             End If
-            InsertDocumentRows(NewPurchase, Details, SNs, PurchaseVouchers, Combinations, DownPayments, Installments, Expenses)
+            InsertRows(Details, SNs, PurchaseVouchers, Combinations, DownPayments, Installments, Expenses)
+            AddInsertTransactionObject(NewPurchase)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SavePurchaseWithSP,
                             {New SqlParameter("@PurchaseNo", NewPurchase.PurchaseNo), New SqlParameter("@QuickCalc", QuickCalc), New SqlParameter("@IsCommit", IsCommit)}, True)
             Commit()
@@ -243,32 +167,22 @@ Partial Public Class Query
     Public Function SavePurchaseReturnWithSP(NewPR As PurchaseReturn, Details As List(Of PurchaseReturnDetail), ReturnSNs As List(Of ProductSerialNumberInherit), Combinations As List(Of PurchaseReturnDetailCombination),
                                              ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
-            BeginSaveWithSP(NewPR.PurchaseReturnNo, NewPR.PurchaseReturnID, EnumSource.PurchaseReturn, "Retur Beli", OldObject, IsCommit)
+            BeginSaveLog(IsCommit, NewPR.PurchaseReturnNo, NewPR.PurchaseReturnID, EnumSource.PurchaseReturn, "Retur Beli", OldObject)
             Dim Caption As String = "Retur Beli " & NewPR.PurchaseReturnID
-            Dim ProductNos = Details.Select(Function(D) D.ProductNo).ToArray
-            Dim Products = SelectProductsFromSource(ProductNos), Units = SelectProductsUnitFromSource(ProductNos)
-            Dim i As Integer = 1
+            Dim Products = PrepareSaveDetails(NewPR.PurchaseReturnNo, "PurchaseReturnNo", "PurchaseReturnDetailNo", Details, "")
+            If Not PassDetailsStock(Details, Products) Then Return RefuseStock(Caption)
             Dim SNs As New List(Of PurchaseReturnSN)
             For Each D In Details
-                If String.IsNullOrEmpty(D.PurchaseReturnDetailNo) Then D.PurchaseReturnDetailNo = NextDetailNo(NewPR.PurchaseReturnNo, Details.Select(Function(X) X.PurchaseReturnDetailNo), i)
-                D.PurchaseReturnNo = NewPR.PurchaseReturnNo
                 D.Price = RoundDecimal(D.Price, 4)
-                D.TotalQty = ApplyDetailUnit(Products.First(Function(P) P.ProductNo = D.ProductNo), Units, D.UnitName, D.ConvertionValue, D.Qty)
-            Next
-            For Each D In Details
-                If Not PassQtyMinus(Products.First(Function(P) P.ProductNo = D.ProductNo), RoundDecimal(Details.Where(Function(X) X.ProductNo = D.ProductNo).Sum(Function(X) X.TotalQty), 4)) Then Return RejectSave(Caption)
                 For Each SN In SerialsOf(ReturnSNs, D.PurchaseReturnDetailNo)
                     Dim SerialNo As String = Nothing
-                    If Not OutgoingSerialNo(SN, ReturnSNs, SerialNo) Then Return RejectSave(Caption)
+                    If Not OutgoingSerialNo(SN, ReturnSNs, SerialNo) Then Return RefuseStock(Caption)
                     SNs.Add(New PurchaseReturnSN With {.PurchaseReturnNo = NewPR.PurchaseReturnNo, .PurchaseReturnDetailNo = D.PurchaseReturnDetailNo, .ProductSerialNumberNo = SerialNo, .Qty = SN.Qty})
                 Next
             Next
-            For Each C In If(Combinations, New List(Of PurchaseReturnDetailCombination))
-                C.PurchaseReturnNo = NewPR.PurchaseReturnNo
-                C.Qty = RoundDecimal(C.Qty, 4)
-                If Not PassQtyMinus(C.CombinationNo, RoundDecimal(Combinations.Where(Function(X) X.CombinationNo = C.CombinationNo).Sum(Function(X) X.Qty), 4)) Then Return RejectSave(Caption)
-            Next
-            InsertDocumentRows(NewPR, Details, SNs, Combinations)
+            If Not PrepareCombinations(NewPR.PurchaseReturnNo, "PurchaseReturnNo", Combinations, True) Then Return RefuseStock(Caption)
+            InsertRows(Details, SNs, Combinations)
+            AddInsertTransactionObject(NewPR)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SavePurchaseReturnWithSP,
                             {New SqlParameter("@PurchaseReturnNo", NewPR.PurchaseReturnNo), New SqlParameter("@QuickCalc", QuickCalc), New SqlParameter("@IsCommit", IsCommit)}, True)
             Commit()
@@ -291,51 +205,31 @@ Partial Public Class Query
                                          DetailCombinations As List(Of ProductionDetailCombination), ResultCombinations As List(Of ProductionResultCombination),
                                          ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
-            BeginSaveWithSP(NewProduction.ProductionNo, NewProduction.ProductionID, EnumSource.Production, "Production", OldObject, IsCommit)
+            BeginSaveLog(IsCommit, NewProduction.ProductionNo, NewProduction.ProductionID, EnumSource.Production, "Production", OldObject)
             Dim Caption As String = "Produksi " & NewProduction.ProductionID
-            Dim ProductNos = Details.Select(Function(D) D.ProductNo).Concat(Results.Select(Function(R) R.ProductNo)).ToArray
-            Dim Products = SelectProductsFromSource(ProductNos), Units = SelectProductsUnitFromSource(ProductNos)
-            Dim LastSN As Integer = FirstFreeSerialNo(), i As Integer = 1
+            If Not PassDetailsStock(Details, PrepareSaveDetails(NewProduction.ProductionNo, "ProductionNo", "ProductionDetailNo", Details, "")) Then Return RefuseStock(Caption)
+            PrepareSaveDetails(NewProduction.ProductionNo, "ProductionNo", "ProductionResultNo", Results, "")
+            Dim LastSN As Integer = FirstFreeSerialNo()
             Dim SNs As New List(Of ProductionSN), NewResultSNs As New List(Of ProductionResultSN)
             For Each D In Details
-                If String.IsNullOrEmpty(D.ProductionDetailNo) Then D.ProductionDetailNo = NextDetailNo(NewProduction.ProductionNo, Details.Select(Function(X) X.ProductionDetailNo), i)
-                D.ProductionNo = NewProduction.ProductionNo
-                D.TotalQty = ApplyDetailUnit(Products.First(Function(P) P.ProductNo = D.ProductNo), Units, D.UnitName, D.ConvertionValue, D.Qty)
-            Next
-            For Each D In Details
-                If Not PassQtyMinus(Products.First(Function(P) P.ProductNo = D.ProductNo), RoundDecimal(Details.Where(Function(X) X.ProductNo = D.ProductNo).Sum(Function(X) X.TotalQty), 4)) Then Return RejectSave(Caption)
                 For Each SN In SerialsOf(DetailSNs, D.ProductionDetailNo)
                     Dim SerialNo As String = Nothing
-                    If Not OutgoingSerialNo(SN, DetailSNs, SerialNo) Then Return RejectSave(Caption)
+                    If Not OutgoingSerialNo(SN, DetailSNs, SerialNo) Then Return RefuseStock(Caption)
                     SNs.Add(New ProductionSN With {.ProductionNo = NewProduction.ProductionNo, .ProductionDetailNo = D.ProductionDetailNo, .ProductSerialNumberNo = SerialNo, .Qty = SN.Qty})
                 Next
             Next
-            For Each C In If(DetailCombinations, New List(Of ProductionDetailCombination))
-                C.ProductionNo = NewProduction.ProductionNo
-                C.Qty = RoundDecimal(C.Qty, 4)
-                If Not PassQtyMinus(C.CombinationNo, RoundDecimal(DetailCombinations.Where(Function(X) X.CombinationNo = C.CombinationNo).Sum(Function(X) X.Qty), 4)) Then Return RejectSave(Caption)
-            Next
-            i = 1
+            If Not PrepareCombinations(NewProduction.ProductionNo, "ProductionNo", DetailCombinations, True) Then Return RefuseStock(Caption)
             For Each R In Results
-                If String.IsNullOrEmpty(R.ProductionResultNo) Then R.ProductionResultNo = NextDetailNo(NewProduction.ProductionNo, Results.Select(Function(X) X.ProductionResultNo), i)
-                R.ProductionNo = NewProduction.ProductionNo
-                R.TotalQty = ApplyDetailUnit(Products.First(Function(P) P.ProductNo = R.ProductNo), Units, R.UnitName, R.ConvertionValue, R.Qty)
                 For Each SN In SerialsOf(ResultSNs, R.ProductionResultNo)
                     NewResultSNs.Add(New ProductionResultSN With {.ProductionNo = NewProduction.ProductionNo, .ProductionResultNo = R.ProductionResultNo,
                                      .ProductSerialNumberNo = IncomingSerialNo(SN, R.ProductNo, NewProduction.ProductionNo, LastSN), .Qty = SN.Qty})
                 Next
             Next
-            For Each C In If(ResultCombinations, New List(Of ProductionResultCombination))
-                C.ProductionNo = NewProduction.ProductionNo
-                C.Qty = RoundDecimal(C.Qty, 4)
-            Next
-            For Each Expense In If(Expenses, New List(Of ProductionExpense))
-                Expense.ProductionNo = NewProduction.ProductionNo
-            Next
-            For Each Account In If(ResultAccounts, New List(Of ProductionResultAccount))
-                Account.ProductionNo = NewProduction.ProductionNo
-            Next
-            InsertDocumentRows(NewProduction, Details, SNs, DetailCombinations, Results, NewResultSNs, ResultCombinations, Expenses, ResultAccounts)
+            PrepareCombinations(NewProduction.ProductionNo, "ProductionNo", ResultCombinations, False)
+            NumberRows(NewProduction.ProductionNo, "ProductionNo", "ProductionExpenseNo", Expenses)
+            NumberRows(NewProduction.ProductionNo, "ProductionNo", "ProductionResultAccountNo", ResultAccounts)
+            InsertRows(Details, SNs, DetailCombinations, Results, NewResultSNs, ResultCombinations, Expenses, ResultAccounts)
+            AddInsertTransactionObject(NewProduction)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveProductionWithSP,
                             {New SqlParameter("@ProductionNo", NewProduction.ProductionNo), New SqlParameter("@QuickCalc", QuickCalc), New SqlParameter("@IsCommit", IsCommit)}, True)
             Commit()
@@ -353,22 +247,14 @@ Partial Public Class Query
     Public Function SaveSupplierPaymentWithSP(NewPayment As SupplierPayment, Details As List(Of SupplierPaymentDetail), DownPayments As List(Of SupplierPaymentDP), Discounts As List(Of SupplierPaymentDiscount),
                                               ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
-            BeginSaveWithSP(NewPayment.SupplierPaymentNo, NewPayment.SupplierPaymentID, EnumSource.SupplierPayment, "Pembayaran", OldObject, IsCommit)
-            Dim i As Integer = 1
-            For Each D In Details
-                If String.IsNullOrEmpty(D.SupplierPaymentDetailNo) Then D.SupplierPaymentDetailNo = NextDetailNo(NewPayment.SupplierPaymentNo, Details.Select(Function(X) X.SupplierPaymentDetailNo), i)
-                D.SupplierPaymentNo = NewPayment.SupplierPaymentNo
-            Next
-            DownPayments = If(DownPayments, New List(Of SupplierPaymentDP))
-            i = 1
-            For Each DP In DownPayments
-                If String.IsNullOrEmpty(DP.SupplierPaymentDPNo) Then DP.SupplierPaymentDPNo = NextDetailNo(NewPayment.SupplierPaymentNo, DownPayments.Select(Function(X) X.SupplierPaymentDPNo), i)
-                DP.SupplierPaymentNo = NewPayment.SupplierPaymentNo
-            Next
+            BeginSaveLog(IsCommit, NewPayment.SupplierPaymentNo, NewPayment.SupplierPaymentID, EnumSource.SupplierPayment, "Pembayaran", OldObject)
+            NumberRows(NewPayment.SupplierPaymentNo, "SupplierPaymentNo", "SupplierPaymentDetailNo", Details)
+            NumberRows(NewPayment.SupplierPaymentNo, "SupplierPaymentNo", "SupplierPaymentDPNo", DownPayments)
             For Each Discount In If(Discounts, New List(Of SupplierPaymentDiscount))
                 Discount.SupplierPaymentNo = NewPayment.SupplierPaymentNo
             Next
-            InsertDocumentRows(NewPayment, Details, DownPayments, Discounts)
+            InsertRows(Details, DownPayments, Discounts)
+            AddInsertTransactionObject(NewPayment)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveSupplierPaymentWithSP, {New SqlParameter("@SupplierPaymentNo", NewPayment.SupplierPaymentNo)}, True)
             Commit()
             Return True
