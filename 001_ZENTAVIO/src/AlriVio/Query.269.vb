@@ -406,5 +406,55 @@ Partial Public Class Query
     End Function
 #End Region
 
+#Region "Reminder"
+    ''' <summary>
+    ''' The reminders of the types the login role holds, each titled with its type's name and No
+    ''' holding the type: purchases (Hutang) and sales (Piutang) due by today and not paid off,
+    ''' cheques of customer and supplier payments due by today and neither cleared nor void (Giro),
+    ''' recurring sales due whose next invoice is neither made nor cancelled (RecurringInvoice), and
+    ''' customers whose birthday is today (Birthdate).
+    ''' </summary>
+    Public Function CreateReminder() As List(Of Reminder)
+        Dim Types = If(_LoginRoleReminder, New List(Of RoleReminder)).Select(Function(R) CType(R.ReminderTypeNo, EnumReminderTypes)).ToList
+        Dim Until As Date = Date.Today
+        Return ReadContext(
+            Function(C)
+                Dim Result As New List(Of Reminder)
+                If Types.Contains(EnumReminderTypes.Hutang) Then
+                    Result.AddRange(From P In C.Purchases Join S In C.Suppliers On P.SupplierNo Equals S.SupplierNo Where P.MustPay > 0 AndAlso P.DueDate <= Until Order By P.DueDate
+                                    Select New Reminder With {.No = EnumReminderTypes.Hutang, .RefNo = P.PurchaseNo, .RefID = P.PurchaseID, .Name = S.SupplierName, .Amount = P.MustPay, .DueDate = P.DueDate, .Description = P.Description})
+                End If
+                If Types.Contains(EnumReminderTypes.Piutang) Then
+                    Result.AddRange(From S In C.Sales Join Cu In C.Customers On S.CustomerNo Equals Cu.CustomerNo Where S.MustPay > 0 AndAlso S.DueDate <= Until Order By S.DueDate
+                                    Select New Reminder With {.No = EnumReminderTypes.Piutang, .RefNo = S.SalesNo, .RefID = S.SalesID, .Name = Cu.CustomerName, .Amount = S.MustPay, .DueDate = S.DueDate, .Description = S.Description})
+                End If
+                If Types.Contains(EnumReminderTypes.Giro) Then
+                    Result.AddRange(From P In C.CustomerPayments Join Cu In C.Customers On P.CustomerNo Equals Cu.CustomerNo
+                                    Where P.ChequeNo IsNot Nothing AndAlso P.ChequeNo <> "" AndAlso P.ChequeDate <= Until AndAlso P.ReconciledDate Is Nothing AndAlso Not P.IsChequeVoid
+                                    Order By P.ChequeDate
+                                    Select New Reminder With {.No = EnumReminderTypes.Giro, .RefNo = P.CustomerPaymentNo, .RefID = P.CustomerPaymentID, .Name = Cu.CustomerName, .Amount = If(P.ChequeAmount, 0D), .DueDate = P.ChequeDate.Value, .Description = P.ChequeNo})
+                    Result.AddRange(From P In C.SupplierPayments Join S In C.Suppliers On P.SupplierNo Equals S.SupplierNo
+                                    Where P.ChequeNo IsNot Nothing AndAlso P.ChequeNo <> "" AndAlso P.ChequeDate <= Until AndAlso P.ReconciledDate Is Nothing AndAlso Not P.IsChequeVoid
+                                    Order By P.ChequeDate
+                                    Select New Reminder With {.No = EnumReminderTypes.Giro, .RefNo = P.SupplierPaymentNo, .RefID = P.SupplierPaymentID, .Name = S.SupplierName, .Amount = If(P.ChequeAmount, 0D), .DueDate = P.ChequeDate.Value, .Description = P.ChequeNo})
+                End If
+                If Types.Contains(EnumReminderTypes.RecurringInvoice) Then
+                    Result.AddRange(From S In C.Sales Join Cu In C.Customers On S.CustomerNo Equals Cu.CustomerNo
+                                    Where S.RecurringDate <= Until AndAlso S.RecurringSalesNo Is Nothing AndAlso Not S.IsCancelRecurring Order By S.RecurringDate
+                                    Select New Reminder With {.No = EnumReminderTypes.RecurringInvoice, .RefNo = S.SalesNo, .RefID = S.SalesID, .Name = Cu.CustomerName, .Amount = S.GrandTotal, .DueDate = S.RecurringDate.Value, .Description = S.Description})
+                End If
+                If Types.Contains(EnumReminderTypes.Birthdate) Then
+                    Result.AddRange(From Cu In C.Customers Where Cu.BirthDate.Value.Month = Until.Month AndAlso Cu.BirthDate.Value.Day = Until.Day
+                                    Select New Reminder With {.No = EnumReminderTypes.Birthdate, .RefNo = Cu.CustomerNo, .RefID = Cu.CustomerID, .Name = Cu.CustomerName, .DueDate = Cu.BirthDate.Value})
+                End If
+                Dim Names = C.ReminderTypes.ToDictionary(Function(T) T.ReminderTypeNo, Function(T) T.ReminderName)
+                For Each R In Result
+                    R.TitleName = If(Names.ContainsKey(R.No), Names(R.No), CType(R.No, EnumReminderTypes).ToString)
+                Next
+                Return Result
+            End Function)
+    End Function
+#End Region
+
 End Class
 End Namespace
