@@ -54,7 +54,7 @@ Partial Public Class Query
             Dim ListSODeletedStatus As New List(Of String)
             Dim ListSOClosedStatus As New List(Of String)
 
-            For Each data In ListDeliveryOrderDetail
+            For Each data As DeliveryOrderDetail In ListDeliveryOrderDetail
                 ' Rounded to 4 decimals before being negated and used in every reversal below. For
                 ' example, 1.23456 becomes 1.2346.
                 data.TotalQty = RoundDecimal(data.TotalQty, 4)
@@ -69,16 +69,16 @@ Partial Public Class Query
                 ' SalesOrderDetail stays Nothing when the detail has no SO link. Stock is then
                 ' reversed in the DO warehouse only, with no SO warehouse passed.
                 If SalesOrderDetail Is Nothing Then
-                    If Product.ProductTypeNo = ProductTypes.Barang Then
+                    If Product.ProductTypeNo = EnumProductType.Barang Then
                         UpdateMasterQty(Nothing, data.WarehouseNo, data.ProductNo, data.TotalQty * -1, EnumSource.DeliveryOrder, False, Nothing, Nothing)
-                    ElseIf Product.ProductTypeNo = ProductTypes.Paket Then
+                    ElseIf Product.ProductTypeNo = EnumProductType.Paket Then
                         UpdateProductQty(data.ProductNo, 0, 0, data.TotalQty * -1, 0, 0, 0, 0, 0, Nothing, Nothing)
                         UpdateWarehouseItem(data.ProductNo, data.WarehouseNo, 0, 0, data.TotalQty * -1, 0, 0, 0, 0, 0)
                     End If
                 Else
-                    If Product.ProductTypeNo = ProductTypes.Barang Then
+                    If Product.ProductTypeNo = EnumProductType.Barang Then
                         UpdateMasterQty(SalesOrderDetail.WarehouseNo, data.WarehouseNo, data.ProductNo, data.TotalQty * -1, EnumSource.DeliveryOrder, False, Nothing, Nothing)
-                    ElseIf Product.ProductTypeNo = ProductTypes.Paket Then
+                    ElseIf Product.ProductTypeNo = EnumProductType.Paket Then
                         ' When linked to an SO detail, a Paket line also passes +TotalQty in the
                         ' eighth quantity slot (and the last slot of UpdateWarehouseItem). The
                         ' unlinked branch leaves these slots at 0.
