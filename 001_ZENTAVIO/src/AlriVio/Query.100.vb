@@ -204,7 +204,7 @@ Partial Public Class Query
         Try
             BeginTransaction(_TransactionIsoLevel)
 
-            If serviceworkorder.ServiceWorkOrderStatusNo = ServiceWorkOrderStatus.Closed_RepaidNo Or serviceworkorder.ServiceWorkOrderStatusNo = ServiceWorkOrderStatus.Closed_ReplacedNo Then
+            If serviceworkorder.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Closed_RepaidNo Or serviceworkorder.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Closed_ReplacedNo Then
                 If sales IsNot Nothing Then
                     ' The rounded value is written back into the sale itself, so the sale and the
                     ' order hold the same total.
@@ -250,7 +250,7 @@ Partial Public Class Query
                 Next
             End If
 
-            SO.IndentStatusNo = IndentStatus.CancelIndentNo
+            SO.IndentStatusNo = EnumIndentStatus.CancelIndent
             AddUpdateTransactionObject(SO)
 
             Commit()

@@ -28,7 +28,7 @@ Namespace AlriVio
         ''' it wins and later blocks cannot overwrite it. Placeholders whose source argument is
         ''' Nothing stay in the text unless a later block clears them.
         ''' </summary>
-        Public Function ReplaceTemplateParameter(Email As String, DataSales As POSSales, customer As Customer, serviceworkorder As ServiceWorkOrder, updatefrom As ServiceWorkOrderStatus, ticket As Ticket, FieldReport As TechnicianFieldReport, Optional TicketReponseData As TicketReponse = Nothing) As String
+        Public Function ReplaceTemplateParameter(Email As String, DataSales As POSSales, customer As Customer, serviceworkorder As ServiceWorkOrder, updatefrom As ServiceWorkOrderStatus, ticket As Ticket, Optional FieldReport As TechnicianFieldReport = Nothing, Optional TicketReponseData As TicketReponse = Nothing) As String
 
             ' An empty or blank template returns an empty string at once and skips every database
             ' lookup below.

@@ -1121,6 +1121,7 @@ Partial Public Class Query
         AdjustmentCredit = AdjMin
         InventoryAdjustmentIn = AdjPlus
         InventoryAdjustmentOut = AdjMin
+        NoSource = 0
     End Enum
 
     ''' <summary>
@@ -1825,6 +1826,8 @@ Partial Public Class Query
         Wasted = 10
         Preparing = 11
         Indent = 12
+        Closed_RepaidNo = 13
+        Closed_ReplacedNo = 14
     End Enum
 
     Public Enum EnumSalesCalculationMethods As Byte
