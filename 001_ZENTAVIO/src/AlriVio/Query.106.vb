@@ -28,8 +28,7 @@ Partial Public Class Query : Inherits SQLFramework
                                       Where P.ProductID = OldProduct.ProductID
                                       Select P
                 ' Products that are not in this database's product list (a product row holds no
-                ' branch) are skipped. No
-                ' import record is written for them.
+                ' branch) are skipped. No import record is written for them.
                 If ExistingProduct.Count <= 0 Then
                     Continue For
                 End If
