@@ -28,4 +28,14 @@ Public Class KoreksiFiskalInherit
         End Set
     End Property
 
+    Private _SPTNo As String
+    Public Property SPTNo() As String
+        Get
+            Return _SPTNo
+        End Get
+        Set(ByVal value As String)
+            _SPTNo = value
+        End Set
+    End Property
+
 End Class

@@ -17,8 +17,8 @@ Namespace AlriVio
             ' the input accounts. A Nothing list throws ArgumentNullException from LINQ.
             listKoreksiFiskal = (From p In akun
                                  Select New KoreksiFiskalInherit With {
-                                     .Akun = p.AccCode,
-                                     .NamaTransaksi = p.AccName
+                                     .AccountNo = p.AccountNo,
+                                     .AccountName = p.AccountName
                                      }).ToList
 
             listKoreksiFiskal = listKoreksiFiskal.ToList
@@ -35,8 +35,8 @@ Namespace AlriVio
 
             listKoreksiFiskal = (From p In akun
                                  Select New FixedAsset With {
-                                     .AktivaTetapNo = p.AktivaTetapNo,
-                                     .Nama = p.Nama
+                                     .FixedAssetNo = p.FixedAssetNo,
+                                     .FixedAssetName = p.FixedAssetName
                                      }).ToList
 
             listKoreksiFiskal = listKoreksiFiskal.ToList
@@ -55,23 +55,23 @@ Namespace AlriVio
             ' Left join, then keeps only accounts with no saved row. For example, 5 accounts with
             ' 3 already saved under SptNo yield 2 entries.
             ListKoreksiFiskal = akun.
-                                GroupJoin(SPTKoreksiFiskal, Function(y) y.AccCode, Function(o) o.Akun, Function(x, y) New With {Key .akun = x, Key .list = y}).
+                                GroupJoin(SPTKoreksiFiskal, Function(y) y.AccountNo, Function(o) o.AccountNo, Function(x, y) New With {Key .akun = x, Key .list = y}).
                                 SelectMany(Function(xy) xy.list.DefaultIfEmpty, Function(x, y) New With {Key .e1 = x.akun, Key .e2 = y}).
                                 Where(Function(SPTKA) SPTKA.e2 Is Nothing).
                                 Select(Function(p) New KoreksiFiskalInherit With {
                                      .SPTNo = SptNo,
-                                     .Akun = p.e1.AccCode,
-                                     .NamaTransaksi = p.e1.AccName
+                                     .AccountNo = p.e1.AccountNo,
+                                     .AccountName = p.e1.AccountName
                                  }).ToList
 
-            ' Accounts with User set are added whether or not they are already saved for this
+            ' Accounts with CreatedBy set are added whether or not they are already saved for this
             ' return.
             Dim listKoreksiFiskalUser As List(Of KoreksiFiskalInherit) = (From p In akun
-                                                                          Where p.User IsNot Nothing
+                                                                          Where p.CreatedBy IsNot Nothing
                                                                           Select New KoreksiFiskalInherit With {
                                                                               .SPTNo = SptNo,
-                                                                              .Akun = p.AccCode,
-                                                                              .NamaTransaksi = p.AccName
+                                                                              .AccountNo = p.AccountNo,
+                                                                              .AccountName = p.AccountName
                                                                               }).ToList
 
             ' Union drops only items that KoreksiFiskalInherit's own equality treats as equal.
@@ -90,18 +90,18 @@ Namespace AlriVio
             ' Left join with no filter keeps every asset. An asset matched by 2 saved rows yields
             ' 2 entries, and an unmatched asset yields 1.
             ListAktivaTetap = akun.
-                              GroupJoin(SPTAktivaTetap, Function(y) y.AktivaTetapNo, Function(o) o.AktivaTetap, Function(x, y) New With {Key .ft = x, Key .list = y}).
+                              GroupJoin(SPTAktivaTetap, Function(y) y.FixedAssetNo, Function(o) o.FixedAssetNo, Function(x, y) New With {Key .ft = x, Key .list = y}).
                               SelectMany(Function(xy) xy.list.DefaultIfEmpty, Function(x, y) New AktivaTetapInherit With {
-                                   .AktivaTetapNo = x.ft.AktivaTetapNo,
-                                   .Nama = x.ft.Nama
+                                   .FixedAssetNo = x.ft.FixedAssetNo,
+                                   .FixedAssetName = x.ft.FixedAssetName
                                }).ToList
 
-            ' Assets with UserCreate set are added regardless of saved rows.
+            ' Assets with CreatedBy set are added regardless of saved rows.
             Dim listAktivaTetapUser As List(Of AktivaTetapInherit) = (From p In akun
-                                                                      Where p.UserCreate IsNot Nothing
+                                                                      Where p.CreatedBy IsNot Nothing
                                                                       Select New AktivaTetapInherit With {
-                                                                          .AktivaTetapNo = p.AktivaTetapNo,
-                                                                          .Nama = p.Nama
+                                                                          .FixedAssetNo = p.FixedAssetNo,
+                                                                          .FixedAssetName = p.FixedAssetName
                                                                               }).ToList
 
             ListAktivaTetap = ListAktivaTetap.Union(listAktivaTetapUser).ToList
@@ -124,7 +124,6 @@ Namespace AlriVio
                                  Select New SPT1771I With {
                                      .No = p.No,
                                      .Uraian = p.Uraian,
-                                     .Nilai = p.Nilai,
                                      .SPTNo = p.SPTNo}).ToList
 
             listOfBankAccount = listOfBankAccount.ToList
@@ -137,7 +136,7 @@ Namespace AlriVio
         Public Function CreatePerincianHargaPokokSPTTAhunan(ByVal SPTNo As String) As List(Of SPT1771II)
             Dim listOfBankAccount As List(Of SPT1771II) = Nothing
 
-            ' Same pattern: the full table is read and filtered in memory. Only the four projected
+            ' Same pattern: the full table is read and filtered in memory. Only the three projected
             ' fields reach the caller.
             Dim tmPerhitunganPenghasilanNeto As List(Of SPT1771II) = SelectTable(Of SPT1771II)()
 
@@ -146,7 +145,6 @@ Namespace AlriVio
                                  Select New SPT1771II With {
                                      .No = p.No,
                                      .Uraian = p.Uraian,
-                                     .Nilai = p.Nilai,
                                      .SPTNo = p.SPTNo}).ToList
 
             listOfBankAccount = listOfBankAccount.ToList
@@ -163,9 +161,7 @@ Namespace AlriVio
             listOfBankAccount = (From p In tmPerhitunganPenghasilanNeto
                                  Where p.SPTNo = SPTNo
                                  Select New SPT1771IIAccount With {
-                                     .AccNo = p.AccNo,
-                                     .AccName = p.AccName,
-                                     .AccValue = p.AccValue,
+                                     .AccountNo = p.AccountNo,
                                      .SPTNo = p.SPTNo}).ToList
 
             listOfBankAccount = listOfBankAccount.ToList
@@ -181,9 +177,7 @@ Namespace AlriVio
             listOfBankAccount = (From p In tmPerhitunganPenghasilanNeto
                                  Where p.SPTNo = SPTNo
                                  Select New SPT1771IAccount With {
-                                     .AccNo = p.AccNo,
-                                     .AccName = p.AccName,
-                                     .AccValue = p.AccValue,
+                                     .AccountNo = p.AccountNo,
                                      .SPTNo = p.SPTNo}).ToList
 
             listOfBankAccount = listOfBankAccount.ToList
