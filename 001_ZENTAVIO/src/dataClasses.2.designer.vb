@@ -156,6 +156,31 @@ Public Class AccountInherit
         MyBase.New
     End Sub
     
+    ''' <summary>
+    ''' Takes the columns of Account and the ID of the root account the entry belongs to.
+    ''' </summary>
+    Public Sub New(ByVal Account As Account, ByVal Root As Account)
+        MyBase.New
+        _AccountNo = Account.AccountNo
+        _AccountID = Account.AccountID
+        _AccountTypeNo = Account.AccountTypeNo
+        _AccountName = Account.AccountName
+        _ParentAccountNo = Account.ParentAccountNo
+        _IsSuspended = Account.IsSuspended
+        _IsFiscal = Account.IsFiscal
+        _Description = Account.Description
+        _OpeningBalance = Account.OpeningBalance
+        _OpeningDate = Account.OpeningDate
+        _TotalChild = Account.TotalChild
+        _LevelNo = Account.LevelNo
+        _CreatedBy = Account.CreatedBy
+        _CreatedOn = Account.CreatedOn
+        _UpdateBy = Account.UpdateBy
+        _UpdateOn = Account.UpdateOn
+        _Balance = Account.Balance
+        _RootID = Root.AccountID
+    End Sub
+    
     <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Node", DbType:="NVarChar(4000)")>  _
     Public Property Node() As String
         Get

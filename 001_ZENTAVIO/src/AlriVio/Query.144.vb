@@ -450,10 +450,10 @@ Partial Public Class Query
 
     ''' <summary>
     ''' With no account type (zero or less), every account is returned, or only those whose
-    ''' LevelCode appears in ObjBaru. With a type, accounts of that type are kept, further limited
-    ''' to Level3 values found in ObjBaru when it is given. Each entry pairs the account with
-    ''' itself. For example, type 3 with ObjBaru Level3 {"11"} keeps only type-3 accounts whose
-    ''' Level3 is "11".
+    ''' AccountID appears in ObjBaru. With a type, accounts of that type are kept, further limited
+    ''' to AccountID values found in ObjBaru when it is given. Each entry pairs the account with
+    ''' itself. For example, type 3 with ObjBaru AccountID {"11"} keeps only the type-3 account
+    ''' whose AccountID is "11".
     ''' </summary>
     Public Function CreateAccountSPTTahunan1771i(ByVal akun As List(Of Account), ByVal AccountTypeNo As Double, ByVal ObjBaru As List(Of Account)) As List(Of AccountInherit)
         Dim result As List(Of AccountInherit) = Nothing
@@ -463,7 +463,7 @@ Partial Public Class Query
                 result = akun.Select(Function(a) New AccountInherit(a, a)).ToList
 
             Else
-                result = akun.Where(Function(z) ObjBaru.Any(Function(y) y.LevelCode = z.LevelCode)).Select(Function(a) New AccountInherit(a, a)).ToList
+                result = akun.Where(Function(z) ObjBaru.Any(Function(y) y.AccountID = z.AccountID)).Select(Function(a) New AccountInherit(a, a)).ToList
             End If
         Else
 
@@ -471,20 +471,20 @@ Partial Public Class Query
                 result = akun.Where(Function(z) z.AccountTypeNo = AccountTypeNo).Select(Function(a) New AccountInherit(a, a)).ToList
 
             Else
-                result = akun.Where(Function(m) ObjBaru.Any(Function(a) m.Level3 = a.Level3) And m.AccountTypeNo = AccountTypeNo).Select(Function(a) New AccountInherit(a, a)).ToList
+                result = akun.Where(Function(m) ObjBaru.Any(Function(a) m.AccountID = a.AccountID) And m.AccountTypeNo = AccountTypeNo).Select(Function(a) New AccountInherit(a, a)).ToList
             End If
         End If
         result = result.ToList
         Return result
     End Function
     ''' <summary>
-    ''' With no account type, only root accounts (Parent Nothing) are returned. Otherwise every
+    ''' With no account type, only root accounts (ParentAccountNo Nothing) are returned. Otherwise every
     ''' account of that type is returned. ObjBaru does not change the result.
     ''' </summary>
     Public Function CreateAccountSPTTahunan1771ii(ByVal akun As List(Of Account), ByVal AccountTypeNo As Double, ByVal ObjBaru As List(Of Account)) As List(Of AccountInherit)
         Dim result As List(Of AccountInherit) = Nothing
         If AccountTypeNo <= 0 Or CStr(AccountTypeNo) Is Nothing Then
-            result = akun.Where(Function(m) m.Parent Is Nothing).Select(Function(a) New AccountInherit(a, a)).ToList
+            result = akun.Where(Function(m) m.ParentAccountNo Is Nothing).Select(Function(a) New AccountInherit(a, a)).ToList
         Else
             result = akun.Where(Function(m) m.AccountTypeNo = AccountTypeNo).Select(Function(a) New AccountInherit(a, a)).ToList
         End If
