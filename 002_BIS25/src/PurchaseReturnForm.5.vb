@@ -277,7 +277,7 @@ Partial Public Class PurchaseReturnForm
                             ' Copies each entry into a new object stamped with this return's
                             ' numbers, so the list in the grid is not changed.
                             Dim q = From r In SN
-                                    Select New ZENTAVIO.AlriVio.ProductSerialNumberInherit With {.ProductNo = r.ProductNo, .UnitName = r.UnitName, .SerialNumber = r.SerialNumber, .Qty = r.Qty, .WheelNo = r.WheelNo, .TotalLines = r.TotalLines, .PurchaseReturnNo = item.PurchaseReturnNo, .PurchaseReturnDetailNo = itemdet.PurchaseReturnDetailNo}
+                                    Select New ZENTAVIO.AlriVio.ProductSerialNumberInherit With {.ProductNo = r.ProductNo, .ProductSerialNumberNo = r.ProductSerialNumberNo, .ProductSerialNumberID = r.ProductSerialNumberID, .ExpiredDate = r.ExpiredDate, .Qty = r.Qty, .RefNo = item.PurchaseReturnNo, .DetailNo = itemdet.PurchaseReturnDetailNo}
                             serial.AddRange(q.ToList)
 
                         ElseIf p.ProductControlTypeNo = 5 Then
@@ -292,7 +292,7 @@ Partial Public Class PurchaseReturnForm
                             Dim dt As DataTable = roww.Cells(SerialNumberColumn.Index).Tag
                             ' Each row of the combination table becomes one combination line with
                             ' Qty 1.
-                            Dim q = From r In dt Select New ZENTAVIO.PurchaseReturnDetailCombination With {.PurchaseReturnNo = item.PurchaseReturnNo, .PurchaseReturnDetailNo = itemdet.PurchaseReturnDetailNo, .ProductNo = r("ProductNo"), .CombinationNo = r("CombinationNo"), .SerialID = r("SerialID"), .SerialNumber = r("SerialNumber"), .Price = r("Price"), .Description = r("Description"), .Qty = 1}
+                            Dim q = From r In dt Select New ZENTAVIO.PurchaseReturnDetailCombination With {.PurchaseReturnNo = item.PurchaseReturnNo, .PurchaseReturnDetailNo = itemdet.PurchaseReturnDetailNo, .CombinationNo = r("CombinationNo"), .Qty = 1}
                             combination.AddRange(q)
                         End If
                     End If
@@ -372,7 +372,7 @@ Partial Public Class PurchaseReturnForm
             ' For these product types, quantity is editable only for control type 1 and the
             ' warehouse can be chosen. Other types get a fixed quantity of 1 and a locked
             ' warehouse.
-            If p.ProductTypeNo = Product.ProductType.Barang Or p.ProductTypeNo = Product.ProductType.Kombinasi Or p.ProductTypeNo = Product.ProductType.Paket Then
+            If p.ProductTypeNo = EnumProductType.Inventory Or p.ProductTypeNo = EnumProductType.Group Or p.ProductTypeNo = EnumProductType.Service Then
                 If p.ProductControlTypeNo <> 1 Then
                     row.Cells(QtyColumn.Index).ReadOnly = True
                 Else
@@ -382,7 +382,7 @@ Partial Public Class PurchaseReturnForm
                 row.Cells(WarehouseColumn.Index).ReadOnly = False
 
                 ' Kombinasi products cannot have their product swapped once set.
-                If p.ProductTypeNo = Product.ProductType.Kombinasi Then
+                If p.ProductTypeNo = EnumProductType.Group Then
                     row.Cells(ProductIDColumn.Index).ReadOnly = True
                 End If
             Else
@@ -559,11 +559,9 @@ Partial Public Class PurchaseReturnForm
                     Dim lines = combos.Where(Function(c) c.PurchaseReturnDetailNo = detail.PurchaseReturnDetailNo).ToList
                     If lines.Count > 0 Then
                         Dim dt As New DataTable
-                        For Each col In {"ProductNo", "CombinationNo", "SerialID", "SerialNumber", "Price", "Description"}
-                            dt.Columns.Add(col, GetType(Object))
-                        Next
+                        dt.Columns.Add("CombinationNo", GetType(Object))
                         For Each c In lines
-                            dt.Rows.Add(c.ProductNo, c.CombinationNo, c.SerialID, c.SerialNumber, c.Price, c.Description)
+                            dt.Rows.Add(c.CombinationNo)
                         Next
                         .Cells(SerialNumberColumn.Index).Tag = dt
                     End If

@@ -235,7 +235,7 @@ Partial Public Class PurchaseReturnForm
                     If frmSN.RowSN IsNot Nothing Then
                         allSN = (From bt As ProductSerialNumberInherit In allSN
                                               Where frmSN.RowSN.Any(Function(bu As ProductSerialNumberInherit)
-                                                                        Return bt.SerialNumber = bu.SerialNumber
+                                                                        Return bt.ProductSerialNumberID = bu.ProductSerialNumberID
                                                                     End Function) = False
                                               Select bt).ToList
                     End If

@@ -34,9 +34,9 @@ Partial Public Class PurchaseReturnForm
                     Dim loadedList As List(Of Object) = SQL.SelectLoadDetailUsingSP(ZENTAVIO.AlriVio.Query.EnumSelectStoreProcedure.POReturn, st, "")
                     Dim RI As List(Of ReceivedItemDetail) = (From p In loadedList Where TypeOf p Is ReceivedItemDetail Select CType(p, ReceivedItemDetail)).ToList
 
-                    ' Lines with nothing left to return (AvailLeft of zero or less) never become
+                    ' Lines with nothing left to return (received less invoiced and returned) never become
                     ' rows.
-                    RI = (From p As ReceivedItemDetail In RI Where p.AvailLeft > 0 Select p).ToList
+                    RI = (From p As ReceivedItemDetail In RI Where p.TotalQty - p.QtyInvoice - p.QtyReturn > 0 Select p).ToList
                     Dim SN As List(Of ProductSerialNumberInherit) = (From p In loadedList Where TypeOf p Is ProductSerialNumberInherit Select CType(p, ProductSerialNumberInherit)).ToList
                     ' Single quotes are doubled so the receipt number stays one SQL string
                     ' literal.
