@@ -75,13 +75,13 @@ Partial Public Class eFakturForm
             ' Month and year are both compared, so picking month 3 keeps only invoices from month
             ' 3 of that same year.
             Dim custnoai = From dd In listDataGrid1
-                           Where dd.TanggalFaktur.Month = DariDatetimePicker.Value.Month And dd.TanggalFaktur.Year = DariDatetimePicker.Value.Year
-                           Select dd.NoFaktur
+                           Where dd.FakturPajakDate.Month = DariDatetimePicker.Value.Month And dd.FakturPajakDate.Year = DariDatetimePicker.Value.Year
+                           Select dd.SalesNo
             Dim custno = From dd In listDataGrid1
-                         Where dd.TanggalFaktur.Month = DariDatetimePicker.Value.Month And dd.TanggalFaktur.Year = DariDatetimePicker.Value.Year
-                         Select dd.InvoiceNo
+                         Where dd.FakturPajakDate.Month = DariDatetimePicker.Value.Month And dd.FakturPajakDate.Year = DariDatetimePicker.Value.Year
+                         Select dd.CustomerNo
             Dim listByTanggal = From dd In listDataGrid1
-                                Where dd.TanggalFaktur.Month = DariDatetimePicker.Value.Month And dd.TanggalFaktur.Year = DariDatetimePicker.Value.Year
+                                Where dd.FakturPajakDate.Month = DariDatetimePicker.Value.Month And dd.FakturPajakDate.Year = DariDatetimePicker.Value.Year
                                 Select dd
             ' Each value has its single quotes doubled and the values are joined with ',' so the
             ' filter reads IN ('A1','O''B') for the values A1 and O'B.
@@ -100,10 +100,10 @@ Partial Public Class eFakturForm
             Dim idx = 0
             For Each dt In listByTanggal
                 Dim row = VDataGridView1.Rows(idx)
-                ' The customer is looked up by the invoice's InvoiceNo. With duplicates the first
+                ' The customer is looked up by the invoice's CustomerNo. With duplicates the first
                 ' match wins, and with none the whole invoice is skipped, so it gets no FK, LT or
                 ' OF line.
-                Dim datCust = (From c In listcust Where c.CustomerNo = dt.InvoiceNo Select c).FirstOrDefault
+                Dim datCust = (From c In listcust Where c.CustomerNo = dt.CustomerNo Select c).FirstOrDefault
                 If datCust Is Nothing Then Continue For
                 sw.Write("FK" & Delimiter)
                 sw.Write("0" & Delimiter)
@@ -176,9 +176,9 @@ Partial Public Class eFakturForm
                 sw.Write(datCust.Phone & Delimiter) ' Nomer Telepon
                 sw.WriteLine()
 
-                ' Detail lines are matched by SalesNo against the invoice's InvoiceNo. An invoice
+                ' Detail lines are matched by SalesNo against the invoice's SalesNo. An invoice
                 ' with no detail lines still gets its FK and LT lines, but no OF line.
-                Dim listdet = (From d In listcustNoai Where d.SalesNo = dt.InvoiceNo Select d).ToList
+                Dim listdet = (From d In listcustNoai Where d.SalesNo = dt.SalesNo Select d).ToList
                 If listdet Is Nothing Then Continue For
                 For Each dd In listdet
                     Dim prod = (From f In listproduct Where f.ProductID = dd.ProductNo Select f).FirstOrDefault
@@ -327,10 +327,10 @@ err:
             ' ends in the Catch block.
             Dim listDataGrid2 = CType(VDataGridView2.DataSource, List(Of PajakMasukanInherit))
             Dim custno = From dd In listDataGrid2
-                         Where dd.TanggalFaktur.Month = DariDatetimePicker.Value.Month And dd.TanggalFaktur.Year = DariDatetimePicker.Value.Year
-                         Select dd.SupplierCode
+                         Where dd.FakturPajakDate.Month = DariDatetimePicker.Value.Month And dd.FakturPajakDate.Year = DariDatetimePicker.Value.Year
+                         Select dd.SupplierNo
             Dim listByTanggal = From dd In listDataGrid2
-                                Where dd.TanggalFaktur.Month = Me.DariDatetimePicker.Value.Month And dd.TanggalFaktur.Year = Me.DariDatetimePicker.Value.Year
+                                Where dd.FakturPajakDate.Month = Me.DariDatetimePicker.Value.Month And dd.FakturPajakDate.Year = Me.DariDatetimePicker.Value.Year
                                 Select dd
             Dim joinedListDataGrid1list = String.Join("','", From c In custno Select Replace(c, "'", "''"))
 
@@ -340,7 +340,7 @@ err:
             ' row.
             Dim index = 0
             For Each dt In listByTanggal
-                Dim datSup = (From c In listsup Where c.SupplierNo = dt.SupplierCode Select c).FirstOrDefault
+                Dim datSup = (From c In listsup Where c.SupplierNo = dt.SupplierNo Select c).FirstOrDefault
                 If datSup Is Nothing Then Continue For
                 Dim row = Me.VDataGridView2.Rows(index)
                 sw.Write("FM" & Delimiter)
