@@ -504,6 +504,20 @@ BEGIN
 END
 GO
 
+IF OBJECT_ID(N'[dbo].[EksportPOSWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[EksportPOSWithSP];
+GO
+CREATE PROCEDURE [dbo].[EksportPOSWithSP]
+    @FromDate DateTime = NULL,
+    @ToDate DateTime = NULL,
+    @SalesNo VarChar(MAX) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The POS sales chosen are all of them, those dated @FromDate to @ToDate, or the numbers listed in @SalesNo; no posting into the books is written here yet.
+    RETURN 0;
+END
+GO
+
 IF OBJECT_ID(N'[dbo].[GETOldObjectXMLSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[GETOldObjectXMLSP];
 GO
 CREATE PROCEDURE [dbo].[GETOldObjectXMLSP]
@@ -3082,6 +3096,18 @@ BEGIN
 END
 GO
 
+IF OBJECT_ID(N'[dbo].[SaveCustomerPaymentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveCustomerPaymentWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveCustomerPaymentWithSP]
+    @CustomerPaymentNo Char(10) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[CustomerPayments] [CustomerPaymentNo] = @CustomerPaymentNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
 IF OBJECT_ID(N'[dbo].[SaveDOWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveDOWithSP];
 GO
 CREATE PROCEDURE [dbo].[SaveDOWithSP]
@@ -3122,6 +3148,32 @@ BEGIN
 END
 GO
 
+IF OBJECT_ID(N'[dbo].[SavePOWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePOWithSP];
+GO
+CREATE PROCEDURE [dbo].[SavePOWithSP]
+    @PONo Char(10) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[PurchaseOrder] [PurchaseOrderNo] = @PONo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SaveProductionWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveProductionWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveProductionWithSP]
+    @ProductionNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[Production] [ProductionNo] = @ProductionNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
 IF OBJECT_ID(N'[dbo].[SavePurchaseRequisitionWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePurchaseRequisitionWithSP];
 GO
 CREATE PROCEDURE [dbo].[SavePurchaseRequisitionWithSP]
@@ -3130,6 +3182,34 @@ AS
 BEGIN
     SET NOCOUNT ON;
     -- The caller has written the rows of [dbo].[PurchaseRequisitions] [PurchaseRequisitionNo] = @PRNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SavePurchaseReturnWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePurchaseReturnWithSP];
+GO
+CREATE PROCEDURE [dbo].[SavePurchaseReturnWithSP]
+    @PurchaseReturnNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[PurchaseReturns] [PurchaseReturnNo] = @PurchaseReturnNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SavePurchaseWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SavePurchaseWithSP];
+GO
+CREATE PROCEDURE [dbo].[SavePurchaseWithSP]
+    @PurchaseNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[Purchases] [PurchaseNo] = @PurchaseNo in this transaction; nothing further is posted here.
     RETURN 0;
 END
 GO
@@ -3170,6 +3250,59 @@ BEGIN
 END
 GO
 
+IF OBJECT_ID(N'[dbo].[SaveSalesOrderWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveSalesOrderWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveSalesOrderWithSP]
+    @SalesOrderNo Char(10) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[SalesOrders] [SalesOrderNo] = @SalesOrderNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SaveSalesQuotationWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveSalesQuotationWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveSalesQuotationWithSP]
+    @SalesQuotationNo Char(10) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[SalesQuotations] [SalesQuotationNo] = @SalesQuotationNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SaveSalesReturnWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveSalesReturnWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveSalesReturnWithSP]
+    @SalesReturnNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[SalesReturns] [SalesReturnNo] = @SalesReturnNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SaveSalesWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveSalesWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveSalesWithSP]
+    @SalesNo Char(10) = NULL,
+    @QuickCalc Bit = NULL,
+    @IsCommit Bit = NULL,
+    @AutoCalcPoin Bit = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[Sales] [SalesNo] = @SalesNo in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
 IF OBJECT_ID(N'[dbo].[SaveShipping2WithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveShipping2WithSP];
 GO
 CREATE PROCEDURE [dbo].[SaveShipping2WithSP]
@@ -3202,6 +3335,18 @@ AS
 BEGIN
     SET NOCOUNT ON;
     -- The caller has written the rows of [dbo].[SupplierDownPayments] [SupplierDownPaymentNo] = @SupplierDPNO in this transaction; nothing further is posted here.
+    RETURN 0;
+END
+GO
+
+IF OBJECT_ID(N'[dbo].[SaveSupplierPaymentWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveSupplierPaymentWithSP];
+GO
+CREATE PROCEDURE [dbo].[SaveSupplierPaymentWithSP]
+    @SupplierPaymentNo Char(10) = NULL
+AS
+BEGIN
+    SET NOCOUNT ON;
+    -- The caller has written the rows of [dbo].[SupplierPayments] [SupplierPaymentNo] = @SupplierPaymentNo in this transaction; nothing further is posted here.
     RETURN 0;
 END
 GO
