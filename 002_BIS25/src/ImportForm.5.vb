@@ -261,7 +261,7 @@ Partial Public Class ImportForm
                                 Dim reference As New ColumnReferencesValue
                                 reference.OrderNo = orderNo
                                 reference.RefNo = objProduct.ProductNo
-                                reference.SourceNo = ImportColumnSources.CustomerInventoryProduct
+                                reference.SourceNo = EnumSource.InventoryProduct
                                 If Me.AllColumnDefinition(i).SourceColumnNo = 1 Then
                                 Else
                                     If Me.AllColumnDefinition(i).SourceColumnNo = 2 Then
@@ -398,10 +398,10 @@ Partial Public Class ImportForm
                         Else
                             objCustomer.CustomerTypeNo = currentRow.Item(Me.AllColumnDefinition(2).SourceColumnName)
                         End If
-                        ' Matches the type by name or number and only checks that one exists.
+                        ' Matches the type by number and only checks that one exists.
                         ' CustomerTypeNo keeps the value as read.
                         Dim checkCustomerType = From p In customerTypeTable
-                                                Where p.CustomerTypeName.Trim.ToUpper = objCustomer.CustomerType.Trim.ToUpper Or p.CustomerTypeNo = objCustomer.CustomerTypeNo
+                                                Where p.CustomerTypeNo = objCustomer.CustomerTypeNo
                                                 Select p
                         If checkCustomerType.Count = 0 Then
                             SQL.RollBack()
@@ -429,10 +429,10 @@ Partial Public Class ImportForm
                         Else
                             objCustomer.CurrencyNo = currentRow.Item(Me.AllColumnDefinition(5).SourceColumnName)
                         End If
-                        ' Matches the currency by number or symbol. The matched CurrencyNo is
+                        ' Matches the currency by number. The matched CurrencyNo is
                         ' written back, so the stored value is always the table's number.
                         Dim checkCur = From p In curTable
-                                       Where p.CurrencyNo = objCustomer.CurrencyNo Or p.CurrencySymbol = objCustomer.CurrencySymbol
+                                       Where p.CurrencyNo = objCustomer.CurrencyNo
                                        Select p
                         If checkCur.Count > 0 Then
                             objCustomer.CurrencyNo = checkCur(0).CurrencyNo
@@ -552,10 +552,10 @@ Partial Public Class ImportForm
                         Else
                             objSupplier.SupplierTypeNo = currentRow.Item(Me.AllColumnDefinition(2).SourceColumnName)
                         End If
-                        ' Matches the type by name or number and only checks that one exists.
+                        ' Matches the type by number and only checks that one exists.
                         ' SupplierTypeNo keeps the value as read.
                         Dim checksupplierType = From p In supplierTypeTable
-                                                Where p.SupplierTypeName.Trim.ToUpper = objSupplier.SupplierType.Trim.ToUpper Or p.SupplierTypeNo = objSupplier.SupplierTypeNo
+                                                Where p.SupplierTypeNo = objSupplier.SupplierTypeNo
                                                 Select p
                         If checksupplierType.Count = 0 Then
                             SQL.RollBack()
@@ -584,7 +584,7 @@ Partial Public Class ImportForm
                             objSupplier.CurrencyNo = currentRow.Item(Me.AllColumnDefinition(5).SourceColumnName)
                         End If
                         Dim checkCur = From p In curTable
-                                       Where p.CurrencyNo = objSupplier.CurrencyNo Or p.CurrencySymbol = objSupplier.CurrencySymbol
+                                       Where p.CurrencyNo = objSupplier.CurrencyNo
                                        Select p
                         ' The matched CurrencyNo is written back, so the stored value is always
                         ' the table's number.
@@ -1085,10 +1085,8 @@ Partial Public Class ImportForm
                                         Continue Do
                                     End If
                                     Dim grs = From p As DataRow In dtPC.AsEnumerable
-                                              Select New AdjustmentDetailCombination() With {.AdjustmenDetailNo = AdjustmentDetail.AdjustmentDetailNo, .Qty = combinationQty,
-                                               .ProductSerialNumberNo = CStr(p(DbColumns.ProductSerialNumberNo)), .ProductSerialNumberID = CStr(p(DbColumns.ProductSerialNumberID)),
-                                               .ProductSerialNumberName = CStr(p(DbColumns.ProductSerialNumberName)), .ProductNo = CStr(p(DbColumns.ProductNo)), .ProductName = CStr(p(DbColumns.ProductName)),
-                                               .CombinationNo = CInt(p(DbColumns.CombinationNo)), .DefinitionNo = CStr(p(DbColumns.DefinitionNo)), .DefinitionID = CStr(p(DbColumns.DefinitionID)), .Definition = CStr(p(DbColumns.Definition))}
+                                              Select New AdjustmentDetailCombination() With {.AdjustmentDetailNo = AdjustmentDetail.AdjustmentDetailNo, .Qty = combinationQty,
+                                               .CombinationNo = CLng(p(DbColumns.CombinationNo))}
                                     If grs IsNot Nothing AndAlso grs.Count > 0 Then productCombinations.AddRange(grs)
 
                                 Else
@@ -1107,11 +1105,11 @@ Partial Public Class ImportForm
                                     warehouseNO = detailRow.Item(Me.AllColumnDefinition(5).SourceColumnName)
                                 End If
 
-                                ' Accepts the warehouse's ID, number or name, trimmed and
+                                ' Accepts the warehouse's number or name, trimmed and
                                 ' case-insensitive. The matched WarehouseNo is stored on the
                                 ' detail.
                                 Dim warehouseAccess = From p In tblWarehouse
-                                                      Where p.WarehouseID.Trim.ToUpper = warehouseNO.Trim.ToUpper Or p.WarehouseNo.Trim.ToUpper = warehouseNO.Trim.ToUpper Or p.WarehouseName.Trim.ToUpper = warehouseNO.Trim.ToUpper
+                                                      Where p.WarehouseNo.Trim.ToUpper = warehouseNO.Trim.ToUpper Or p.WarehouseName.Trim.ToUpper = warehouseNO.Trim.ToUpper
                                                       Select p
 
                                 If warehouseAccess.Count = 0 Then
@@ -1448,7 +1446,7 @@ Partial Public Class ImportForm
                         ' Matches by SourceNo or Source and only checks that one exists. SourceNo
                         ' keeps the value as read.
                         Dim tblSrc = From p In tblSource
-                                     Where p.SourceNo = obj.SourceNo Or p.Source = obj.SourceNo
+                                     Where p.SourceNo = obj.SourceNo
                                      Select p
                         If tblSrc.Count = 0 Then
                             SQL.RollBack()
@@ -1552,10 +1550,9 @@ Partial Public Class ImportForm
                         Else
                             objImportProduct.ProductID = currentRow.Item(Me.AllColumnDefinition(vi).SourceColumnName).ToString.Trim()
                         End If
-                        ' The product must belong to the same branch as the row, matched exactly
-                        ' by ID or number.
+                        ' The product is matched exactly by ID or number.
                         Dim tblp = From j In tblProduct
-                                        Where (j.ProductID = objImportProduct.ProductID Or j.ProductNo = objImportProduct.ProductID) And j.BranchNo = objImportProduct.BranchNo
+                                        Where (j.ProductID = objImportProduct.ProductID Or j.ProductNo = objImportProduct.ProductID)
                                         Select j
                         If tblp.Count = 0 Then
                             SQL.RollBack()
@@ -1659,11 +1656,9 @@ Partial Public Class ImportForm
                         If objImportProduct.WarehouseNo Is Nothing OrElse objImportProduct.WarehouseNo.Trim = "" Then
                             objImportProduct.WarehouseNo = Nothing
                         Else
-                            ' A warehouse must match by number or ID and belong to the row's
-                            ' branch or to branch 0. Branch 0 warehouses are accepted for any
-                            ' branch.
+                            ' A warehouse must match by number.
                             Dim resultWarehouse = From p In tblWarehouse
-                                        Where (p.WarehouseNo = objImportProduct.WarehouseNo Or p.WarehouseID = objImportProduct.WarehouseNo) And (p.BranchNo = objImportProduct.BranchNo Or p.BranchNo = 0)
+                                        Where p.WarehouseNo = objImportProduct.WarehouseNo
                                         Select p
                             If resultWarehouse.Count = 0 Then
                                 SQL.RollBack()
