@@ -1443,7 +1443,7 @@ Partial Public Class ImportForm
                         Else
                             obj.SourceNo = currentRow.Item(Me.AllColumnDefinition(2).SourceColumnName).ToString.Trim()
                         End If
-                        ' Matches by SourceNo or Source and only checks that one exists. SourceNo
+                        ' Matches by SourceNo and only checks that one exists. SourceNo
                         ' keeps the value as read.
                         Dim tblSrc = From p In tblSource
                                      Where p.SourceNo = obj.SourceNo
