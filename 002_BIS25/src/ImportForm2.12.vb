@@ -88,10 +88,10 @@ Partial Public Class ImportForm2
                 If oSR IsNot Nothing Then
                     rSR = oSR
 
-                    Dim SRDetails = lstSRD.Where(Function(x) x.SalesReturnID = iSalesReturn.SalesReturnID).Select(Function(sr) sr).ToList()
+                    Dim SRDetails = lstSRD.Where(Function(x) x.SalesReturnNo = oSR.SalesReturnNo).Select(Function(sr) sr).ToList()
                     For Each SRD In SRDetails
-                        Dim SRSNDetails = lstSN.Where(Function(x) x.SalesReturnDetailID = SRD.SalesReturnDetailID).Select(Function(sr) sr).ToList()
-                        Dim SRDCDetails = lstDC.Where(Function(x) x.SalesReturnDetailID = SRD.SalesReturnDetailID).Select(Function(sr) sr).ToList()
+                        Dim SRSNDetails = lstSN.Where(Function(x) x.SalesReturnDetailNo = SRD.SalesReturnDetailNo).Select(Function(sr) sr).ToList()
+                        Dim SRDCDetails = lstDC.Where(Function(x) x.SalesReturnDetailNo = SRD.SalesReturnDetailNo).Select(Function(sr) sr).ToList()
 
                         If SRSNDetails IsNot Nothing AndAlso SRSNDetails.Count > 0 Then
                             For Each SRsn In SRSNDetails
@@ -229,10 +229,10 @@ Partial Public Class ImportForm2
                 If oCP IsNot Nothing Then
                     rCP = oCP
 
-                    Dim CPDetails = lstCPD.Where(Function(x) x.CustomerPaymentID = iCustomerPayment.CustomerPaymentID).Select(Function(sr) sr).ToList()
+                    Dim CPDetails = lstCPD.Where(Function(x) x.CustomerPaymentNo = oCP.CustomerPaymentNo).Select(Function(sr) sr).ToList()
                     For Each CPD In CPDetails
-                        Dim CPDPDetails = lstCPDP.Where(Function(x) x.CustomerPaymentDetailID = CPD.CustomerPaymentDetailID).Select(Function(sr) sr).ToList()
-                        Dim DiscountDetails = lstCPDiscount.Where(Function(x) x.CustomerPaymentDetailID = CPD.CustomerPaymentDetailID).Select(Function(sr) sr).ToList()
+                        Dim CPDPDetails = lstCPDP.Where(Function(x) x.CustomerPaymentNo = CPD.CustomerPaymentNo AndAlso x.SalesNo = CPD.SalesNo).Select(Function(sr) sr).ToList()
+                        Dim DiscountDetails = lstCPDiscount.Where(Function(x) x.CustomerPaymentNo = CPD.CustomerPaymentNo AndAlso x.SalesNo = CPD.SalesNo).Select(Function(sr) sr).ToList()
                         If CPDPDetails IsNot Nothing AndAlso CPDPDetails.Count > 0 Then
                             lstRCPDP.AddRange(CPDPDetails)
                         End If
@@ -246,7 +246,7 @@ Partial Public Class ImportForm2
 
                     ' Down payments tied to the payment header itself are gathered here, in
                     ' addition to those linked to its details.
-                    Dim CPDPHeaderDetails = lstCPDP.Where(Function(x) x.CustomerPaymentID = iCustomerPayment.CustomerPaymentID).Select(Function(sr) sr).ToList()
+                    Dim CPDPHeaderDetails = lstCPDP.Where(Function(x) x.CustomerPaymentNo = oCP.CustomerPaymentNo AndAlso x.SalesNo Is Nothing).Select(Function(sr) sr).ToList()
                     If CPDPHeaderDetails IsNot Nothing AndAlso CPDPHeaderDetails.Count > 0 Then
                         lstRCPDP.AddRange(CPDPHeaderDetails)
                     End If

@@ -111,7 +111,7 @@ Partial Public Class ImportForm2
                         End If
 
                         Dim listReceivingSN As List(Of ReceivingSN) = (From p In receivingSNList Where p.ReceivingDetailNo.ToString = joinresultdtl Select p).ToList
-                        Dim listcombination As List(Of ReceivingDetailCombination) = (From p In receivingDetailCombination Where p.ReceivingDetailNo_Primary.ToString = joinresultdtl Select p).ToList
+                        Dim listcombination As List(Of ReceivingDetailCombination) = (From p In receivingDetailCombination Where p.ReceivingDetailNo.ToString = joinresultdtl Select p).ToList
                         If listReceivingSN IsNot Nothing AndAlso listReceivingSN.Count > 0 Then
                             For Each sn As ReceivingSN In listReceivingSN
                                 Dim snamp As New ProductSerialNumberInherit
@@ -271,7 +271,7 @@ Partial Public Class ImportForm2
                         End If
 
                         Dim listPurchaseReturnSN As List(Of PurchaseReturnSN) = (From p In preturnSNList Where p.PurchaseReturnDetailNo.ToString = joinresultdtl Select p).ToList
-                        Dim listcombination As List(Of PurchaseReturnDetailCombination) = (From p In preturnDetailCombination Where p.PurchaseReturnDetailNo_Primary.ToString = joinresultdtl Select p).ToList
+                        Dim listcombination As List(Of PurchaseReturnDetailCombination) = (From p In preturnDetailCombination Where p.PurchaseReturnDetailNo.ToString = joinresultdtl Select p).ToList
                         If listPurchaseReturnSN IsNot Nothing AndAlso listPurchaseReturnSN.Count > 0 Then
                             For Each sn As PurchaseReturnSN In listPurchaseReturnSN
                                 Dim snamp As New ProductSerialNumberInherit
