@@ -84,10 +84,9 @@ Partial Public Class BISGlobalFunction
             Exit Sub
         End If
 
-        ' A form counts as an open new budget when it has no edited object yet, or when its budget
-        ' number is zero or less while ExistsInDatabase is set. Only the first such form is
-        ' reused.
-        Dim active = From f As BudgetForm In My.Application.OpenForms.OfType(Of BudgetForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse (CType(x.EditedObject, Budget).BudgetNo <= 0 AndAlso CType(x.EditedObject, Budget).ExistsInDatabase)))
+        ' A form counts as an open new budget when it has no edited object yet, or when it is in
+        ' Add state. Only the first such form is reused.
+        Dim active = From f As BudgetForm In My.Application.OpenForms.OfType(Of BudgetForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse x.Status = BudgetForm.StatusForm.Add))
         Dim NewBudget As BudgetForm
         If active.Count > 0 Then
             ' When the setting allows several new forms, another blank form opens even though one
@@ -163,7 +162,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         ' This uses the same reuse rule as CreateNewBudget, keyed on TicketCategoryNo.
-        Dim active = From f As TicketCategoryForm In My.Application.OpenForms.OfType(Of TicketCategoryForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse (CType(x.EditedObject, TicketCategory).TicketCategoryNo <= 0 AndAlso CType(x.EditedObject, TicketCategory).ExistsInDatabase)))
+        Dim active = From f As TicketCategoryForm In My.Application.OpenForms.OfType(Of TicketCategoryForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse x.Status = TicketCategoryForm.StatusForm.Add))
         Dim NewTicketCategory As TicketCategoryForm
         If active.Count > 0 Then
             If MySettings.AllowShowMultipleNewForm Then
@@ -206,8 +205,8 @@ Partial Public Class BISGlobalFunction
             Exit Sub
         End If
 
-        ' This uses the same reuse rule as CreateNewBudget, keyed on VoucherCategoryNo.
-        Dim active = From f As VoucherTypeForm In My.Application.OpenForms.OfType(Of VoucherTypeForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse (CType(x.EditedObject, VoucherType).VoucherCategoryNo <= 0 AndAlso CType(x.EditedObject, VoucherType).ExistsInDatabase)))
+        ' This uses the same reuse rule as CreateNewBudget.
+        Dim active = From f As VoucherTypeForm In My.Application.OpenForms.OfType(Of VoucherTypeForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse x.Status = VoucherTypeForm.StatusForm.Add))
         Dim NewVoucher As VoucherTypeForm
         If active.Count > 0 Then
             If MySettings.AllowShowMultipleNewForm Then
@@ -250,7 +249,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         ' This uses the same reuse rule as CreateNewBudget, keyed on RejectReasonNo.
-        Dim active = From f As RejectReasonForm In My.Application.OpenForms.OfType(Of RejectReasonForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse (CType(x.EditedObject, RejectReason).RejectReasonNo <= 0 AndAlso CType(x.EditedObject, RejectReason).ExistsInDatabase)))
+        Dim active = From f As RejectReasonForm In My.Application.OpenForms.OfType(Of RejectReasonForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse x.Status = RejectReasonForm.StatusForm.Add))
         Dim newReject As RejectReasonForm
         If active.Count > 0 Then
             If MySettings.AllowShowMultipleNewForm Then
@@ -450,7 +449,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         ' This uses the same reuse rule as CreateNewBudget, keyed on TicketDepartmentNo.
-        Dim active = From f As TicketDepartmentForm In My.Application.OpenForms.OfType(Of TicketDepartmentForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse (CType(x.EditedObject, TicketDepartment).TicketDepartmentNo <= 0 AndAlso CType(x.EditedObject, TicketDepartment).ExistsInDatabase)))
+        Dim active = From f As TicketDepartmentForm In My.Application.OpenForms.OfType(Of TicketDepartmentForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse x.Status = TicketDepartmentForm.StatusForm.Add))
         Dim NewTicketDepartment As TicketDepartmentForm
         If active.Count > 0 Then
             If MySettings.AllowShowMultipleNewForm Then

@@ -203,11 +203,11 @@ Partial Public Class BISGlobalFunction
     Public Shared Sub DataSNByWarehouse(WI As WarehouseItem)
         GlobalModule.SetStatusLoading()
 
-        ' Pages are keyed by item No and warehouse Code, so the same item in two warehouses gets
-        ' two pages. Pages opened by product alone never match. WI and its Warehouse must not be
-        ' Nothing once any page holds a warehouse item.
+        ' Pages are keyed by ProductNo and WarehouseNo, so the same item in two warehouses gets
+        ' two pages. Pages opened by product alone never match. WI must not be Nothing once any
+        ' page holds a warehouse item.
         Dim AllCurrentInstances = From t In My.Application.OpenForms.OfType(Of ProductSerialNumberWarehouseTabPage)()
-                                  Where TypeOf (t.WarehouseItem) Is WarehouseItem AndAlso CType(t.WarehouseItem, WarehouseItem).No = WI.No AndAlso CType(t.WarehouseItem, WarehouseItem).Warehouse.Code = WI.Warehouse.Code
+                                  Where TypeOf (t.WarehouseItem) Is WarehouseItem AndAlso CType(t.WarehouseItem, WarehouseItem).ProductNo = WI.ProductNo AndAlso CType(t.WarehouseItem, WarehouseItem).WarehouseNo = WI.WarehouseNo
 
 
         If AllCurrentInstances.Count > 0 Then

@@ -36,13 +36,10 @@ Partial Public Class BISGlobalFunction
         End If
 
         If wo IsNot Nothing Then
-            ' A window matches only when both POID and WorkOrderNo are equal. For example, work
-            ' order 5 under POID 10 and work order 5 under POID 11 open separate windows. Forms
-            ' with no EditedObject are skipped before the cast, because otherwise POID would be
-            ' read from Nothing.
+            ' A window matches when its WorkOrderNo is equal. Forms with no EditedObject are
+            ' skipped before the cast, because otherwise WorkOrderNo would be read from Nothing.
             Dim wfs = From wf In My.Application.OpenForms.OfType(Of WorkOrderForm)()
                       Where wf.EditedObject IsNot Nothing AndAlso
-                            CType(wf.EditedObject, WorkOrder).POID = wo.POID AndAlso
                             CType(wf.EditedObject, WorkOrder).WorkOrderNo = wo.WorkOrderNo
                       Select wf
             ' The query is deferred, so Count and ToList each run it over the open forms again.
@@ -101,7 +98,6 @@ Partial Public Class BISGlobalFunction
         If pr IsNot Nothing Then
             Dim prs = From p In My.Application.OpenForms.OfType(Of ProductionForm)()
                       Where p.EditedObject IsNot Nothing AndAlso
-                            CType(p.EditedObject, Production).POID = pr.POID AndAlso
                             CType(p.EditedObject, Production).ProductionNo = pr.ProductionNo
                       Select p
             If prs.Count > 0 Then
@@ -150,7 +146,7 @@ Partial Public Class BISGlobalFunction
         If pr IsNot Nothing Then
             Dim prs = From p In My.Application.OpenForms.OfType(Of PurchaseOrderForm)()
                       Where p.EditedObject IsNot Nothing AndAlso
-                            CType(p.EditedObject, PurchaseOrder).PONo = pr.PONo
+                            CType(p.EditedObject, PurchaseOrder).PurchaseOrderNo = pr.PurchaseOrderNo
                       Select p
             If prs.Count > 0 Then
                 Dim prf = prs.ToList.Item(0)
@@ -244,8 +240,8 @@ Partial Public Class BISGlobalFunction
         If wt IsNot Nothing Then
             Dim wts = From w In My.Application.OpenForms.OfType(Of WarehouseTransferForm)()
                       Where w.EditedObject IsNot Nothing AndAlso
-                            CType(w.EditedObject, WarehouseTransfer).WTID = wt.WTID AndAlso
-                            CType(w.EditedObject, WarehouseTransfer).TransferNo = wt.TransferNo
+                            CType(w.EditedObject, WarehouseTransfer).WarehouseTransferID = wt.WarehouseTransferID AndAlso
+                            CType(w.EditedObject, WarehouseTransfer).WarehouseTransferNo = wt.WarehouseTransferNo
                       Select w
             If wts.Count > 0 Then
                 Dim wtf = wts.ToList.Item(0)
