@@ -79,7 +79,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' This follows the same flow as EditWorkOrderForm for Production. An open window matches on
-    ''' both POID and ProductionNo.
+    ''' ProductionNo.
     ''' </summary>
     Public Shared Sub EditProductionForm(dr As Object)
         GlobalModule.SetStatusLoading()
@@ -126,7 +126,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' This follows the same flow for PurchaseOrder. A window matches on PONo alone, with no parent
+    ''' This follows the same flow for PurchaseOrder. A window matches on PurchaseOrderNo alone, with no parent
     ''' ID in the key.
     ''' </summary>
     Public Shared Sub EditPurchaseOrderForm(dr As Object)
@@ -221,7 +221,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 
     ''' <summary>
-    ''' This follows the same flow for WarehouseTransfer, matched on both WTID and TransferNo.
+    ''' This follows the same flow for WarehouseTransfer, matched on both WarehouseTransferID and WarehouseTransferNo.
     ''' </summary>
     Public Shared Sub EditWarehouseTransferForm(dr As Object)
         GlobalModule.SetStatusLoading()
