@@ -431,9 +431,9 @@ Partial Public Class DeliveryOrderForm
 
         row.Cells(ProductIDColumn.Index).Style.Alignment = DataGridViewContentAlignment.MiddleRight
 
-        ' The detail number stored on the row is matched against the ProductDetail list, and the
+        ' The row's product number is matched against the ProductDetail list's ItemNo, and the
         ' first match becomes the row's component definition used by UpdateChildRow.
-        Dim tgr As IEnumerable(Of ZENTAVIO.ProductDetail) = (From line In detailGrp Where line.ProductDetailNo = CType(row.Cells(DetailNoColumn.Index).Value, String) Select line)
+        Dim tgr As IEnumerable(Of ZENTAVIO.ProductDetail) = (From line In detailGrp Where line.ItemNo = CType(row.Cells(ProductNoColumn.Index).Value, String) Select line)
         If tgr.Count > 0 Then
             row.Cells(ProductDetailColumn.Index).Value = tgr.ToList(0)
         End If

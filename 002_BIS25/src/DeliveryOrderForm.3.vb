@@ -380,14 +380,12 @@ Partial Public Class DeliveryOrderForm
                         Return False
                     End If
                     Dim WarrantyTable As DataTable = thisrow.Cells(SerialNumberColumn.Index).Tag
-                    ' Columns are read by position: 1 product number, 2 serial number, 3 expiry, 4
-                    ' quantity. Each record is tied to this row's detail number.
+                    ' Each record is tied to this row's detail number.
                     Dim NunewSN = (From p As DataRow In WarrantyTable.AsEnumerable Select New ZENTAVIO.DeliveryOrderDetailCombination With {
                                                                   .DeliveryOrderDetailNo = ThisSalesItem.DeliveryOrderDetailNo,
-                                                                 .ProductNo = p(1),
-                                                                  .ProductSN = If(p(2) Is Nothing, "", p(2)),
-                                                                  .Expire = p(3),
-                                                                   .EnterQty = p(4)})
+                                                                  .DeliveryOrderNo = ThisSalesItem.DeliveryOrderNo,
+                                                                  .CombinationNo = p(DbColumns.CombinationNo),
+                                                                  .Qty = IIf(IsDBNull(p(DbColumns.Qty)), 0, p(DbColumns.Qty))})
                     allCombs.AddRange(NunewSN)
                 End If
             Else
