@@ -188,12 +188,12 @@ Partial Public Class POSSalesForm
                 Dim AllSerialNumber = Resultobjects.OfType(Of ProductSerialNumber).ToList
                 If AllSerialNumber IsNot Nothing AndAlso AllSerialNumber.Count > 0 Then
                     ' This is an inner join as well. Snapshot serials missing from
-                    ' ProductSerialNumber are dropped, and ReferenceNo comes from the snapshot,
+                    ' ProductSerialNumber are dropped, and DetailNo and Qty come from the snapshot,
                     ' not the table.
                     AllSNInherit = (From i In AllSN
                                     Group Join s In AllSerialNumber On i.ProductSerialNumberNo Equals s.ProductSerialNumberNo Into Sn = Group
                                     From x In Sn
-                                    Select New ProductSerialNumberInherit With {.ProductSerialNumberNo = x.ProductSerialNumberNo, .ProductSerialNumber = x.ProductSerialNumber, .ReferenceNo = i.ReferenceNo}).ToList
+                                    Select New ProductSerialNumberInherit With {.ProductSerialNumberNo = x.ProductSerialNumberNo, .ProductSerialNumberID = x.ProductSerialNumberID, .ProductNo = x.ProductNo, .Qty = i.Qty, .DetailNo = i.SalesDetailNo}).ToList
                 End If
 
                 Dim AllProd = Resultobjects.OfType(Of Product)().ToList
@@ -228,17 +228,16 @@ Partial Public Class POSSalesForm
                     r.Cells(QtyReturnColumn.Index).Value = GRNDetail.QtyReturn
                     r.Cells(TherapystNoColumn.Index).Value = GRNDetail.TherapystNo
 
-                    If Prod.ProductControlTypeNo = ProductControlType.Serial Or Prod.ProductControlTypeNo = ProductControlType.Lot Then
-                        ' Serials are matched to the line by RefId, then re-keyed to the line's
-                        ' SalesDetailNo.
-                        Dim AllProductNo = AllSNInherit.Where(Function(x) GRNDetail.RefId = x.ReferenceNo).Select(Function(x) New ProductSerialNumberInherit With {.ProductSerialNumberNo = x.ProductSerialNumberNo, .ProductSerialNumber = x.ProductSerialNumber, .ReferenceNo = GRNDetail.SalesDetailNo}).ToList
+                    If Prod.ProductControlTypeNo = EnumProductControlType.SNControl Or Prod.ProductControlTypeNo = EnumProductControlType.ExpControl Then
+                        ' Serials are matched to the line by its SalesDetailNo.
+                        Dim AllProductNo = AllSNInherit.Where(Function(x) GRNDetail.SalesDetailNo = x.DetailNo).ToList
                         r.Cells(SerialNumberColumn.Index).Tag = AllProductNo
                         If AllSN IsNot Nothing Then
                             ' AllSN comes from ToList and is never Nothing, so every matched
                             ' serial list is added to AllRowSN.
                             AllRowSN.AddRange(AllProductNo)
                         End If
-                    ElseIf Prod.ProductControlTypeNo = ProductControlType.OptionalLot Then
+                    ElseIf Prod.ProductControlTypeNo = EnumProductControlType.Combination Then
                         Dim dr1 = DataCombination.Select(DbColumns.SalesDetailNo & "='" & GRNDetail.SalesDetailNo & "'")
                         If dr1.Length > 0 Then
                             ' CopyToDataTable gives each row its own table of combinations.
