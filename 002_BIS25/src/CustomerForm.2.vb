@@ -197,7 +197,7 @@ Partial Public Class CustomerForm
         ' string comparison follows the file's Option Compare setting. The customer being
         ' edited counts as a match too if the list holds it, so in edit mode its own code is
         ' reported as taken unless the caller leaves it out of the list.
-        Dim ListCust = From kt In List Where kt.Code = CodeTextBox.Text Select kt
+        Dim ListCust = From kt In List Where kt.CustomerID = CustomerIDMultiTypeTextBox.Text Select kt
 
         ' Count walks the whole query, and one match or several duplicates give the same True.
         If ListCust.Count > 0 Then

@@ -413,7 +413,7 @@ Partial Public Class ProductForm
 
                     Dim value As String = ""
                     If Not ValueRecord Is Nothing Then
-                        Dim result = ValueRecord.Where(Function(x) x.CrID = gvv.CrID).Select(Function(x) x)
+                        Dim result = ValueRecord.Where(Function(x) x.OrderNo = gvv.OrderNo).Select(Function(x) x)
                         If result.Count > 0 Then
                             value = result.ToList()(0).Value
                         End If

@@ -234,7 +234,7 @@ Public Class RoomReservationForm
             ' _EditedObject set. They take the replace path: the old row is deleted and data is
             ' saved under the same RoomReservationNo, with one xml variable handed to both calls.
             If _EditedObject Is Nothing Then
-                Saved = SQL.SaveRoomReservation(data)
+                Saved = SQL.SaveRoomReservation(data, Nothing, True)
             Else
                 Dim xml As XElement = Nothing
                 SavedList.Add(_EditedObject)

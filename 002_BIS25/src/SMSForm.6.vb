@@ -90,8 +90,9 @@ Partial Public Class SMSForm
                         If AllColRefValues Is Nothing Then
                             Continue For
                         End If
-                        ' If no CRID matches, vCol is Nothing and that tag is removed.
-                        Dim vCol = AllColRefValues.Where(Function(p) p.CRID.ToString = itm.Tag.ToString).Select(Function(p) p.CRV).FirstOrDefault
+                        ' Items carry the column's OrderNo in Name. If no OrderNo matches, vCol is Nothing and
+                        ' that tag is removed.
+                        Dim vCol = AllColRefValues.Where(Function(p) p.OrderNo.ToString = itm.Name).Select(Function(p) p.Value).FirstOrDefault
                         isiPesan = isiPesan.Replace(itm.Tag.ToString, vCol)
                     Next
                 End If
@@ -129,14 +130,14 @@ Partial Public Class SMSForm
                     Replace(AkunReturBeliSToolStripMenuItem.Tag.ToString(), ArAccount). _
                     Replace(AkunSelisihKursSToolStripMenuItem.Tag.ToString(), SelisihkursAccount)
                 End With
-                ' The rules are the same as for customers: the Tag is the CRID, an unmatched CRID
-                ' removes its tag, and a Nothing AllColRefValues leaves the tags unchanged.
+                ' The rules are the same as for customers: the Name is the OrderNo, an unmatched
+                ' OrderNo removes its tag, and a Nothing AllColRefValues leaves the tags unchanged.
                 If Not validasiParameterLain Is Nothing AndAlso validasiParameterLain.Count > 0 Then
                     For Each itm In validasiParameterLain
                         If AllColRefValues Is Nothing Then
                             Continue For
                         End If
-                        Dim vCol = AllColRefValues.Where(Function(p) p.CRID.ToString = itm.Tag.ToString).Select(Function(p) p.CRV).FirstOrDefault
+                        Dim vCol = AllColRefValues.Where(Function(p) p.OrderNo.ToString = itm.Name).Select(Function(p) p.Value).FirstOrDefault
                         isiPesan = isiPesan.Replace(itm.Tag.ToString, vCol)
                     Next
 

@@ -327,7 +327,7 @@ Partial Public Class SalesForm
 
         ' The master row's ProductID cell Tag must hold an object with ProductNo, since it is read
         ' late-bound here. Only the first matching ProductDetail is stored.
-        Dim p2 = (From n In detailGrp Where n.ProductDetailMasterNo = MasterRow.Cells(ProductIDColumn.Index).Tag.ProductNo Select n)
+        Dim p2 = (From n In detailGrp Where n.ProductNo = MasterRow.Cells(ProductIDColumn.Index).Tag.ProductNo Select n)
         If p2.Count > 0 Then
             row.Cells(ProductDetailColumn.Index).Value = p2.ToList(0)
         End If

@@ -365,7 +365,7 @@ Partial Public Class SalesForm
                     ' child row. Each child is tied to the parent through the product details that
                     ' list this product as a component.
                     Dim listDetail = dt.Where(Function(hh) hh.ProductNo = iPODet.ProductNo).Select(Function(hh) hh).ToList
-                    prodDet = prodDet.Where(Function(hh) hh.ComponentProductNo = iPODet.ProductNo).Select(Function(hh) hh).ToList
+                    prodDet = prodDet.Where(Function(hh) hh.ItemNo = iPODet.ProductNo).Select(Function(hh) hh).ToList
 
                     For Each PODet In listDetail
                         Dim newrow2 = LoadSODetail(PODet, dtcomb, SNs, listproduct, listdetprod, listproductunit, PO, False)

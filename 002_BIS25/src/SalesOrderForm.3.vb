@@ -221,7 +221,7 @@ Partial Public Class SalesOrderForm
                         ' ones instead of being counted twice. Example: AllRowSN {A,B,C}, this row
                         ' held {B}, user now picks {B,D}: DSN is {A,C} and AllRowSN becomes
                         ' {A,C,B,D}.
-                        DSN = (From item In DSN Where sf.RowSN.Where(Function(x) x.ProductSerialNumber.ProductSerialNumberNo = item.ProductSerialNumber.ProductSerialNumberNo).Count = 0).ToList
+                        DSN = (From item In DSN Where sf.RowSN.Where(Function(x) x.ProductSerialNumberNo = item.ProductSerialNumberNo).Count = 0).ToList
                     End If
 
                     sf.AllRowSN = AllRowSN

@@ -314,7 +314,7 @@ Partial Public Class SPTTahunanForm
 					{x.No, x.JenisPenghasilan, x.DasarPajak, x.Tarif, x.PPH})
 		Next
 		PenghasilanYgTdkTrmsukObjekPajakDataGridView.Rows.Clear()
-		For Each x In SptRows(Of ZENTAVIO.SPT1771IVBagianB)(no).OrderBy(Function(r) r.SPT1771IVBagianB)
+		For Each x In SptRows(Of ZENTAVIO.SPT1771IVBagianB)(no).OrderBy(Function(r) r.fgv)
 			FillRow(PenghasilanYgTdkTrmsukObjekPajakDataGridView, {NoColumnPenghasilanYgTdkTrmsukObjekPajakDataGridView, JenisPenghasilanColumnPenghasilanYgTdkTrmsukObjekPajakDataGridView, PenghBrutoColumnPenghasilanYgTdkTrmsukObjekPajakDataGridView},
 					{x.No, x.JenisPenghasilan, x.PenghasilanBruto})
 		Next

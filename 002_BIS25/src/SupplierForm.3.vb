@@ -197,10 +197,9 @@ Partial Public Class SupplierForm
         Binding.BindSupplierTypeToComboBox(SupplierTypeIDMultiColumnComboBox, AllObj.OfType(Of SupplierType)().ToList)
         Binding.BindTermsToComboBox(TermsNoMultiColumnComboBox, AllObj.OfType(Of Term)().ToList)
         Binding.BindTaxToComboBox(TaxMultiColumnComboBox, AllObj.OfType(Of Tax)().ToList)
-        ' Only accounts with AccountType 2 or with no type are offered. With a Nothing type, "= 2"
-        ' yields Nothing, and "Or" with the Is Nothing test still gives True.
+        ' Only accounts with AccountTypeNo 2 are offered.
         Dim MyAccount As List(Of Account) = (From x As Account In AllObj.OfType(Of Account)()
-                                             Where x.AccountType = 2 Or x.AccountType Is Nothing).ToList
+                                             Where x.AccountTypeNo = 2).ToList
 
         ' Each combo gets its own ToList copy. Binding one list instance to several combos would
         ' make them share one current position, so picking an account in one would move the
