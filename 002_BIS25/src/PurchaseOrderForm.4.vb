@@ -365,7 +365,7 @@ Partial Public Class PurchaseOrderForm
                     Dim row = VDataGridView1.Rows.Item(rows)
                     Dim pro As Product = Nothing
                     If products IsNot Nothing Then
-                        pro = products.Where(Of Product)(Function(p) p.ProductNo = det.ProductNo).FirstOrDefault
+                        pro = products.Where(Function(p) p.ProductNo = det.ProductNo).FirstOrDefault
                     Else
                         'get product 
                         pro = SQL.SelectObject(Of Product)(DbColumns.ProductNo, det.ProductNo, "")
@@ -595,7 +595,7 @@ Partial Public Class PurchaseOrderForm
                     Dim row = VDataGridView1.Rows.Item(rows)
                     Dim pro As Product = Nothing
                     If details2 IsNot Nothing Then
-                        pro = products.Where(Of Product)(Function(p) p.ProductNo = det.ProductNo).FirstOrDefault
+                        pro = products.Where(Function(p) p.ProductNo = det.ProductNo).FirstOrDefault
                     Else
                         'get product 
                         pro = SQL.SelectObject(Of Product)(DbColumns.ProductNo, det.ProductNo, "")

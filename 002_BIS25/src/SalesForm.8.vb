@@ -95,10 +95,7 @@ Partial Public Class SalesForm
                 Dim invoiceno As String = _SelectedRI(x)
                 Dim objects As List(Of Object) = SQL.SelectLoadDetailUsingSP(Query.EnumSelectStoreProcedure.LoadDeliveryOrder, invoiceno, "")
                 Dim deliveryOrderDetail As List(Of DeliveryOrderDetail) = objects.OfType(Of DeliveryOrderDetail).ToList
-                ' Only details sharing the first detail's PropertyType are loaded from each
-                ' delivery order.
-                deliveryOrderDetail = (From c In deliveryOrderDetail Where c.PropertyType = deliveryOrderDetail(0).PropertyType).ToList
-                Dim parentList = (From c In deliveryOrderDetail Where c.IsParent = True Select c).ToList
+                Dim parentList = (From c In deliveryOrderDetail Where c.ParentDeliveryOrderDetailNo Is Nothing Select c).ToList
                 ' Single quotes in the delivery order number are doubled so the number stays a
                 ' literal inside the WHERE clause.
                 Dim dtcomb As DataTable = SQL.SelectInherit(221, " WHERE " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.DeliveryOrderNo & "='" & Replace(invoiceno, "'", "''") & "'", False)
@@ -120,7 +117,7 @@ Partial Public Class SalesForm
                     Dim ChildList As List(Of DeliveryOrderDetail) = (From c In deliveryOrderDetail Where c.ParentDeliveryOrderDetailNo = dets.DeliveryOrderDetailNo Select c).ToList
                     ' Only the parent product's details are passed to SetReadonly for its
                     ' children.
-                    Dim productdet As List(Of ProductDetail) = (From c In productdetlist Where c.ProductID = dets.ProductID).ToList
+                    Dim productdet As List(Of ProductDetail) = (From c In productdetlist Where c.ProductNo = dets.ProductNo).ToList
                     For Each chs In ChildList
                         Dim ds As DeliveryOrderDetail = chs
                         Dim row As DataGridViewRow = LoadDODetail(chs, dtcomb, SNList, ProductList, productdetlist, productunit, svo, False)
