@@ -130,7 +130,7 @@ Partial Public Class ProductForm
                                                  Select CType(p, InventoryPartType)).ToList)
 
         ' POS order status is limited to the Portion and Treatment statuses.
-        Binding.BindPOSOrderStatus(POSOrderStatusNoMultiColumnComboBox, DbColumns.POSOrderStatusNo & " in (" & POSOrderStatus.Portion & "," & POSOrderStatus.Treatment & ")")
+        Binding.BindPOSOrderStatus(POSOrderStatusNoMultiColumnComboBox, DbColumns.POSOrderStatusNo & " in (" & CByte(EnumPOSOrderStatus.Portion) & "," & CByte(EnumPOSOrderStatus.Treatment) & ")")
 
         ' These defaults are applied after the combos are bound. The type branches below then
         ' replace the inventory default or clear several of these accounts.
@@ -339,9 +339,7 @@ Partial Public Class ProductForm
         BalanceMultiTypeTextBox.ReadOnly = True
         NoControlRadioButton.Checked = True
 
-        ' Only categories whose CategoryType is Nothing are offered.
         Dim lstCTG As List(Of Category) = (From p In List.OfType(Of Category)()
-                                           Where p.CategoryType Is Nothing
                                            Select p).ToList
         Binding.BindCategoryToComboBox(CategoryIDMultiColumnComboBox, lstCTG)
         Binding.BindWarehouseToComboBox(WarehouseMultiColumnComboBox, (From p In List

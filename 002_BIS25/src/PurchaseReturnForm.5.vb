@@ -381,7 +381,7 @@ Partial Public Class PurchaseReturnForm
 
                 row.Cells(WarehouseColumn.Index).ReadOnly = False
 
-                ' Kombinasi products cannot have their product swapped once set.
+                ' Group products (type 6) cannot have their product swapped once set.
                 If p.ProductTypeNo = EnumProductType.Group Then
                     row.Cells(ProductIDColumn.Index).ReadOnly = True
                 End If

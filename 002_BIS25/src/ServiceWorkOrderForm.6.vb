@@ -31,18 +31,15 @@ Partial Public Class ServiceWorkOrderForm
 
 
             With ItemVDataGridView.Rows(RowIdx)
-                ' The print column and print total are reset only when the row gets a different
-                ' product or had none. Picking the same product again keeps the row's print
-                ' choices.
+                ' The print total is reset only when the row gets a different product or had none.
+                ' Picking the same product again keeps the row's print total.
                 If Not .Cells(ItemVDataGridView.Columns(ProductNoColumn.Index).Name).Value Is Nothing Then
                     If .Cells(ItemVDataGridView.Columns(ProductNoColumn.Index).Name).Value.ToString = SelectedProduct.ProductNo Then
 
                     Else
-                        .Cells(itemPrintColumn.Index).Value = Nothing
                         .Cells(TotalPrintColumn.Index).Value = 0
                     End If
                 Else
-                    .Cells(itemPrintColumn.Index).Value = Nothing
                     .Cells(TotalPrintColumn.Index).Value = 0
                 End If
                 .Cells(ItemVDataGridView.Columns(ProductNoColumn.Index).Name).Value = SelectedProduct.ProductNo
@@ -51,17 +48,18 @@ Partial Public Class ServiceWorkOrderForm
                 .Cells(ItemVDataGridView.Columns(ProductNameColumn.Index).Name).Value = SelectedProduct.ProductName
                 .Cells(ItemVDataGridView.Columns(WareHouseColumn.Index).Name).Value = SelectedProduct.WarehouseNo
 
-                ' Manufactured, bundled and FA products allow a warehouse choice, and their
-                ' quantity is editable only for control type 1. Bundles also lock the product ID.
+                ' Inventory, group and service products (types 1, 6 and 3) allow a warehouse choice,
+                ' and their quantity is editable only for control type 1. Groups also lock the
+                ' product ID.
                 ' All other types lock the warehouse and reset the quantity to "1".
-                If SelectedProduct.ProductTypeNo = ProductType.Manufacture Or SelectedProduct.ProductTypeNo = ProductType.Bundling Or SelectedProduct.ProductTypeNo = ProductType.FA Then
+                If SelectedProduct.ProductTypeNo = EnumProductType.Inventory Or SelectedProduct.ProductTypeNo = EnumProductType.Group Or SelectedProduct.ProductTypeNo = EnumProductType.Service Then
                     If SelectedProduct.ProductControlTypeNo <> 1 Then
                         .Cells(ItemVDataGridView.Columns(QtyColumn.Index).Name).ReadOnly = True
                     Else
                         .Cells(ItemVDataGridView.Columns(QtyColumn.Index).Name).ReadOnly = False
                     End If
                     .Cells(ItemVDataGridView.Columns(WareHouseColumn.Index).Name).ReadOnly = False
-                    If SelectedProduct.ProductTypeNo = ProductType.Bundling Then
+                    If SelectedProduct.ProductTypeNo = EnumProductType.Group Then
                         .Cells(ItemVDataGridView.Columns(ProductIDColumn.Index).Name).ReadOnly = True
                     End If
                 Else

@@ -1798,6 +1798,8 @@ Partial Public Class Query
         DiAmbil = 3
         Batal = 4
         Dikirim = 5
+        Portion = 6
+        Treatment = 7
     End Enum
 
 
