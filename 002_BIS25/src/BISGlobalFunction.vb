@@ -13,7 +13,7 @@ Partial Public Class BISGlobalFunction
     Public Shared Function IsUsingImageOnline(ByRef ImageURL As String, ByVal IsLoad As Boolean) As Boolean
         Dim Setting As ZENTAVIO.Setting
         Dim IsUsingOnline As Boolean
-        Dim lSettings = SQL.AllSettings.Where(Function(x) x.SettingName = IsUsingImageOnlineStr).Select(Function(y) y).ToList
+        Dim lSettings = SQL.AllSettings.Where(Function(x) x.SettingNo = ZENTAVIO.AlriVio.Query.EnumSettings.UseImageFromOnline).Select(Function(y) y).ToList
         IsUsingOnline = False
         If Not lSettings Is Nothing AndAlso lSettings.Count > 0 Then
             Setting = lSettings(0)

@@ -22,9 +22,9 @@ Public Class CheckInOutTabPage : Implements TabPageInterface
             ' Which daily query runs depends only on the check-in radio button. The column set
             ' from AddColumn must match the fields that query returns.
             If Not CheckInRadioButton.Checked Then
-                GridControl1.DataSource = SQL.SelectInherit(SQLSelectType.SelectCheckInDaily, "", False)
+                GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SelectCheckInDaily, "", False)
             Else
-                GridControl1.DataSource = SQL.SelectInherit(SQLSelectType.SelectCheckOutDaily, "", False)
+                GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SelectCheckOutDaily, "", False)
             End If
 
             ' A new data source drops the applied filter, so the search text is applied again

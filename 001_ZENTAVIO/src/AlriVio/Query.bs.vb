@@ -1730,6 +1730,9 @@ Partial Public Class Query
         WIPReport = 543
         WorkOrderDetail = 544
         WorkOrderResultListing = 545
+        ' The daily check-in and check-out lists CheckInOutTabPage shows
+        SelectCheckInDaily = 546
+        SelectCheckOutDaily = 547
     End Enum
 
     Public Enum DeliveryCostType As Byte
