@@ -145,7 +145,7 @@ Partial Public Class ProductForm
         SetStringSetting(ProductionAccountMultiColumnComboBox, EnumSettings.DefaultBahanBakuAccount, False)
         SetStringSetting(QtyMinusAccountNoMultiColumnComboBox, EnumSettings.DefaultAccountStockMinus, False)
         ' The setup button is enabled only when the bill of material module is not present.
-        SetupButton.Enabled = Not SQL.HasOtherModule(ModuleList.BillOfMaterial, ObjectTypes.Program)
+        SetupButton.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.BillOfMaterial, ObjectTypes.Program)
 
         BalanceMultiTypeTextBox.Text = "0"
         OpeningQtyMultiTypeTextBox.Text = "0"
@@ -376,7 +376,7 @@ Partial Public Class ProductForm
         SetKombinasiButton.Enabled = KombinasiRadioButton.Checked
         ' Without the product combination module, both combination groups stay hidden for every
         ' item type. This runs last so that it wins over the branches above.
-        If Not SQL.HasOtherModule(ModuleList.ProductCombination, ObjectTypes.Program) Then
+        If Not SQL.HasOtherModule(OtherModuleItemTypes.ProductCombination, ObjectTypes.Program) Then
             GroupBox2.Visible = False
             KombinasiGroupBox.Visible = False
         End If

@@ -1387,6 +1387,7 @@ Partial Public Class Query
         TotalPrintinInvoice = TidakBolehRePrint
         TutupBuku = TutupPeriode
         USER = 171
+        ProductCombination = 172
         Validation = AllowValidatePurchaseRequisition
     End Enum
     Public Enum ServiceStatus
