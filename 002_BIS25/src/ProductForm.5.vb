@@ -21,7 +21,7 @@ Partial Public Class ProductForm
         Dim f As New SalesPriceLevelForm
         ' The level-1 price typed on this form is written into the list before the dialog opens,
         ' so the dialog starts from the current text box value. An empty box counts as 0.
-        Dim SePrc = Me._SalesPrice.Where(Function(x) x.SalesPriceLevelID = BISGlobalModule.SalesPriceLevel1Text).Select(Function(x) x)
+        Dim SePrc = Me._SalesPrice.Where(Function(x) x.SalesPriceLevelNo = 1).Select(Function(x) x)
         Dim ITE As SalesPriceLevel
         Dim PE As Decimal
         If SePrc.Count > 0 Then
@@ -44,7 +44,7 @@ Partial Public Class ProductForm
         If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The list is queried again after OK. This picks up the dialog's edits only if the
             ' dialog changed this same list object.
-            SePrc = Me._SalesPrice.Where(Function(x) x.SalesPriceLevelID = BISGlobalModule.SalesPriceLevel1Text).Select(Function(x) x)
+            SePrc = Me._SalesPrice.Where(Function(x) x.SalesPriceLevelNo = 1).Select(Function(x) x)
             If SePrc.Count > 0 Then
                 ITE = SePrc.ToList()(0)
                 ' A zero price is shown as a plain "0" rather than through DecimalFormat.
