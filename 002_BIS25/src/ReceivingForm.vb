@@ -534,7 +534,7 @@ Public Class ReceivingForm
             pr = CType(obj, Product)
         End If
         If Not pr Is Nothing Then
-            If pr.ProductTypeNo = BISFramework.ProductTypes.Agreement Then
+            If pr.ProductTypeNo = EnumProductType.Agreement Then
                 pr = Nothing
             End If
         End If

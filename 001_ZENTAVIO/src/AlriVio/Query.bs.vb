@@ -183,6 +183,7 @@ Partial Public Class Query
         BarangDagang = Inventory
         BarangBuatan = 28
         ConsignAtCustomer = 29
+        Agreement = 30
     End Enum
 
     Public Enum EnumProductStatus As Byte
