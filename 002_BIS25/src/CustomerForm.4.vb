@@ -37,8 +37,9 @@ Partial Public Class CustomerForm
         Binding.BindSalesmanToComboBox(SalesmanNoMultiColumnComboBox, args.OfType(Of ZENTAVIO.Salesman)().ToList())
         Binding.BindRegionToComboBox(RegionNoMultiColumnComboBox, args.OfType(Of ZENTAVIO.Region)().ToList())
         Binding.BindCustomerToComboBox(ReferralMultiColumnComboBox, listcust, "")
-        ' Header accounts are left out, so only non-header accounts can be chosen as defaults.
-        Dim listacc As List(Of ZENTAVIO.Account) = (From obj In args.OfType(Of ZENTAVIO.Account)() Where obj.IsHeader = False).ToList
+        ' Header accounts (those with children) are left out, so only non-header accounts can be
+        ' chosen as defaults.
+        Dim listacc As List(Of ZENTAVIO.Account) = (From obj In args.OfType(Of ZENTAVIO.Account)() Where obj.TotalChild = 0).ToList
         ' Each account combo gets its own copy of the list, so no two combos are handed the same
         ' list instance.
         Binding.BindAccountToComboBox(DPAccountNoMultiColumnComboBox, listacc.ToList)
