@@ -696,7 +696,7 @@ Partial Public Class FilterReportForm
                 ' table, because Item throws ArgumentException for a name it does not know.
                 dt = SQL.SelectInherit(EnumSelectInheritType.ProductCombinationView, "", False)
                 Dim combinationlist = (From c In dt.AsEnumerable()
-                                       Select New ProductCombinationValue() With {.productCombinationName = c.Item("productCombinationName"), .productCombinationNo = c.Item("productCombinationNo")}).ToList
+                                       Select New ProductCombinationValue() With {.CombinationName = c.Item(BISFramework.DbColumns.CombinationName), .CombinationNo = c.Item(BISFramework.DbColumns.CombinationNo)}).ToList
 
                 chkCombo.VCheckedListBox1.DataSource = combinationlist
             Case ReportNumber.Report_NO_008_Laporan_Treatment_Per_Ruangan, ReportNumber.BIS18LP_LaporanRuangan

@@ -1473,7 +1473,7 @@ Partial Public Class FilterReportForm
                                 st = CType(SQL, SQLFramework).ConvertToObject(Of ProductCombination)(CType(item, DataRow))
                             End If
                             Dim matches = (From x In dt
-                                    Where x.CombinationNo = st.ProductCombinationNo).Select(Function(x) x)
+                                    Where x.CombinationNo = st.CombinationNo).Select(Function(x) x)
                             If matches.Count > 0 Then
                                 .SetItemCheckedByValue(matches.ToList(0).CombinationNo, CheckState.Checked)
                             End If
