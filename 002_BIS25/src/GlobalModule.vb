@@ -133,7 +133,7 @@ Module GlobalModule
     Public CPULicense As CustomerLicense = Nothing
     Public Restart As Boolean = False
     Public ExecuteAbleName As String = ""
-    Public ListType() As Type = AllBISClassType(Assembly.LoadFrom("BISFramework.dll"), "BIS")
+    Public ListType() As Type = AllBISClassType(GetType(Customer).Assembly, GetType(Customer).Namespace)
     Public ExcludeQueryList As New List(Of EnumSelectInheritType) From {
         EnumSelectInheritType.PurchaseRequestApproval, EnumSelectInheritType.PurchaseOrderApproval, EnumSelectInheritType.SalesOrderApproval, EnumSelectInheritType.SalesApproval, EnumSelectInheritType.DeliveryOrderApproval, EnumSelectInheritType.DeliveryCancelApproval,
         EnumSelectInheritType.DeliveryPeminjamanApproval, EnumSelectInheritType.DeliveryOutApproval, EnumSelectInheritType.DeliveryPeminjamanReturApproval, EnumSelectInheritType.DeliveryReturApproval, EnumSelectInheritType.DeliveryAdjustmentOutApproval, EnumSelectInheritType.DeliveryMutationOutApproval, EnumSelectInheritType.DeliveryAdjustmentInApproval,
@@ -626,7 +626,7 @@ Module GlobalModule
     End Sub
 
     Public Sub ValidateLicense()
-        If MySettings.LicenseManagerIP.Trim <> "" Then
+        If MySettings.LicenseManagerIP.Trim <> "" AndAlso CPUUniqueID <> "" Then
             Try
                 If My.Computer.Network.Ping(MySettings.LicenseManagerIP) Then
                     Dim connection As New TcpClient(MySettings.LicenseManagerIP, 8251)
@@ -688,11 +688,16 @@ Module GlobalModule
     End Function
 
     Public Function GetUniqueID() As String
-        Dim classOBJ As New ManagementClass("Win32_ComputerSystemProduct")
-        Dim objSet As ManagementObjectCollection = classOBJ.GetInstances()
-        For Each obj As ManagementObject In objSet
-            Return obj.Properties("UUID").Value.ToString
-        Next
+        Try
+            Dim classOBJ As New ManagementClass("Win32_ComputerSystemProduct")
+            Dim objSet As ManagementObjectCollection = classOBJ.GetInstances()
+            For Each obj As ManagementObject In objSet
+                Return obj.Properties("UUID").Value.ToString
+            Next
+        Catch ex As NotImplementedException
+            ' Mono has no WMI: the system's machine id names this machine instead.
+            If File.Exists("/etc/machine-id") Then Return File.ReadAllText("/etc/machine-id").Trim
+        End Try
         Return ""
     End Function
     Public Sub GetUpdateInfo()
