@@ -696,7 +696,7 @@ Module GlobalModule
             Next
         Catch ex As NotImplementedException
             ' Mono has no WMI: the system's machine id names this machine instead.
-            If File.Exists("/etc/machine-id") Then Return File.ReadAllText("/etc/machine-id").Trim
+            If System.IO.File.Exists("/etc/machine-id") Then Return System.IO.File.ReadAllText("/etc/machine-id").Trim
         End Try
         Return ""
     End Function
