@@ -1121,6 +1121,7 @@ Partial Public Class Query
         AdjustmentCredit = AdjMin
         InventoryAdjustmentIn = AdjPlus
         InventoryAdjustmentOut = AdjMin
+        NoSource = 0
     End Enum
 
     ''' <summary>
@@ -1730,6 +1731,15 @@ Partial Public Class Query
         WIPReport = 543
         WorkOrderDetail = 544
         WorkOrderResultListing = 545
+        ' Named by their callers; numbered after the members above.
+        REPORT_COGS_AVERAGE
+        REPORT_COGS_FIFO_LIFO
+        REPORT_SALES_DETAIL_PAYMENT_DP
+        REPORT_SALES_TOTAL_PAYMENT
+        SalesmanCommission
+        SelectAccount
+        SelectSPTTahunan
+        SelectWarehouseItemData
     End Enum
 
     Public Enum DeliveryCostType As Byte
@@ -1825,6 +1835,8 @@ Partial Public Class Query
         Wasted = 10
         Preparing = 11
         Indent = 12
+        Closed_RepaidNo = 13
+        Closed_ReplacedNo = 14
     End Enum
 
     Public Enum EnumSalesCalculationMethods As Byte
