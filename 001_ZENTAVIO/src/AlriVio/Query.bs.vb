@@ -183,6 +183,7 @@ Partial Public Class Query
         BarangDagang = Inventory
         BarangBuatan = 28
         ConsignAtCustomer = 29
+        Agreement = 30
     End Enum
 
     Public Enum EnumProductStatus As Byte
@@ -1121,6 +1122,7 @@ Partial Public Class Query
         AdjustmentCredit = AdjMin
         InventoryAdjustmentIn = AdjPlus
         InventoryAdjustmentOut = AdjMin
+        NoSource = 0
     End Enum
 
     ''' <summary>
@@ -1739,6 +1741,9 @@ Partial Public Class Query
         SelectAccount
         SelectSPTTahunan
         SelectWarehouseItemData
+        ' The daily check-in and check-out lists CheckInOutTabPage shows
+        SelectCheckInDaily
+        SelectCheckOutDaily
     End Enum
 
     Public Enum DeliveryCostType As Byte
@@ -1807,6 +1812,8 @@ Partial Public Class Query
         DiAmbil = 3
         Batal = 4
         Dikirim = 5
+        Portion = 6
+        Treatment = 7
     End Enum
 
 
@@ -1834,6 +1841,8 @@ Partial Public Class Query
         Wasted = 10
         Preparing = 11
         Indent = 12
+        Closed_RepaidNo = 13
+        Closed_ReplacedNo = 14
     End Enum
 
     Public Enum EnumSalesCalculationMethods As Byte
