@@ -16,7 +16,7 @@ Partial Public Class Query
 
 #Region "Save"
     ''' <summary>
-    ''' Sets ReconciledDate to ReconcileDate for every item flagged IsReconciled and clears it to
+    ''' Sets ReconciledDate to ReconcileDate for every item that carries a ReconciledDate and clears it to
     ''' NULL for the rest, across all supported record types, as one SQL batch in one transaction.
     ''' Returns True on commit; any failure rolls back every table and returns False after raising
     ''' error 48.
@@ -30,76 +30,76 @@ Partial Public Class Query
             ' the caller.
             Dim AccountHistory = obj.OfType(Of AccountHistoryInherit)().ToList()
             Dim ReconciledAccountHistory = (From x In AccountHistory
-                                            Where x.IsReconciled = True
+                                            Where x.ReconciledDate IsNot Nothing
                                             Select x).ToList()
             Dim UnReconciledAccountHistory = (From x In AccountHistory
-                                              Where x.IsReconciled = False
+                                              Where x.ReconciledDate Is Nothing
                                               Select x).ToList()
 
-            ' Each type is split by IsReconciled into two lists. Every item lands in exactly one
+            ' Each type is split by its ReconciledDate into two lists. Every item lands in exactly one
             ' of them, so it gets either the date or NULL.
             Dim SupplierDownPayment = obj.OfType(Of SupplierDownPayment)().ToList()
             Dim ReconciledSupplierDownPayment = (From x In SupplierDownPayment
-                                                 Where x.IsReconciled = True
+                                                 Where x.ReconciledDate IsNot Nothing
                                                  Select x).ToList()
             Dim UnReconciledSupplierDownPayment = (From x In SupplierDownPayment
-                                                   Where x.IsReconciled = False
+                                                   Where x.ReconciledDate Is Nothing
                                                    Select x).ToList()
 
             Dim CustomerDownPayment = obj.OfType(Of CustomerDownPayment)().ToList()
             Dim ReconciledCustomerDownPayment = (From x In CustomerDownPayment
-                                                 Where x.IsReconciled = True
+                                                 Where x.ReconciledDate IsNot Nothing
                                                  Select x).ToList()
             Dim UnReconciledCustomerDownPayment = (From x In CustomerDownPayment
-                                                   Where x.IsReconciled = False
+                                                   Where x.ReconciledDate Is Nothing
                                                    Select x).ToList()
 
             Dim SupplierPayment = obj.OfType(Of SupplierPayment)().ToList()
             Dim ReconciledSupplierPayment = (From x In SupplierPayment
-                                             Where x.IsReconciled = True
+                                             Where x.ReconciledDate IsNot Nothing
                                              Select x).ToList()
             Dim UnReconciledSupplierPayment = (From x In SupplierPayment
-                                               Where x.IsReconciled = False
+                                               Where x.ReconciledDate Is Nothing
                                                Select x).ToList()
 
             Dim CustomerPayment = obj.OfType(Of CustomerPayment)().ToList()
             Dim ReconciledCustomerPayment = (From x In CustomerPayment
-                                             Where x.IsReconciled = True
+                                             Where x.ReconciledDate IsNot Nothing
                                              Select x).ToList()
             Dim UnReconciledCustomerPayment = (From x In CustomerPayment
-                                               Where x.IsReconciled = False
+                                               Where x.ReconciledDate Is Nothing
                                                Select x).ToList()
 
             Dim OtherPayment = obj.OfType(Of OtherPayment)().ToList()
             Dim ReconciledOtherPayment = (From x In OtherPayment
-                                          Where x.IsReconciled = True
+                                          Where x.ReconciledDate IsNot Nothing
                                           Select x).ToList()
             Dim UnReconciledOtherPayment = (From x In OtherPayment
-                                            Where x.IsReconciled = False
+                                            Where x.ReconciledDate Is Nothing
                                             Select x).ToList()
 
             Dim JournalVoucherDetail = obj.OfType(Of JournalVoucherDetail)().ToList()
             Dim ReconciledJournalVoucherDetail = (From x In JournalVoucherDetail
-                                                  Where x.IsReconciled = True
+                                                  Where x.ReconciledDate IsNot Nothing
                                                   Select x).ToList()
             Dim UnReconciledJournalVoucherDetail = (From x In JournalVoucherDetail
-                                                    Where x.IsReconciled = False
+                                                    Where x.ReconciledDate Is Nothing
                                                     Select x).ToList()
 
             Dim Sales = obj.OfType(Of Sales)().ToList()
             Dim ReconciledSales = (From x In Sales
-                                   Where x.IsReconciled = True
+                                   Where x.ReconciledDate IsNot Nothing
                                    Select x).ToList()
             Dim UnReconciledSales = (From x In Sales
-                                     Where x.IsReconciled = False
+                                     Where x.ReconciledDate Is Nothing
                                      Select x).ToList()
 
             Dim Purchase = obj.OfType(Of Purchase)().ToList()
             Dim ReconciledPurchase = (From x In Purchase
-                                      Where x.IsReconciled = True
+                                      Where x.ReconciledDate IsNot Nothing
                                       Select x).ToList()
             Dim UnReconciledPurchase = (From x In Purchase
-                                        Where x.IsReconciled = False
+                                        Where x.ReconciledDate Is Nothing
                                         Select x).ToList()
 
             Dim sb As New StringBuilder
@@ -117,7 +117,7 @@ Partial Public Class Query
             ' Skipped when the list is empty, because an empty IN () list is not valid SQL.
             If ReconciledAccountHistory IsNot Nothing AndAlso ReconciledAccountHistory.Count > 0 Then
                 Dim List = (From sm In ReconciledAccountHistory
-                            Select sm.History).ToList()
+                            Select sm.AccountHistoryNo).ToList()
                 ' Single quotes are doubled so a key cannot end the string literal early. A
                 ' Nothing key becomes '' and matches only rows whose key is an empty string.
                 Dim strAccountHistory = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
@@ -127,7 +127,7 @@ Partial Public Class Query
             End If
             If UnReconciledAccountHistory IsNot Nothing AndAlso UnReconciledAccountHistory.Count > 0 Then
                 Dim List = (From sm In UnReconciledAccountHistory
-                            Select sm.History).ToList()
+                            Select sm.AccountHistoryNo).ToList()
                 Dim strAccountHistory = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 ' Same key list as the reconciled branch, but the column is cleared to NULL
                 ' instead of dated.
@@ -136,28 +136,27 @@ Partial Public Class Query
 
             If ReconciledSupplierDownPayment IsNot Nothing AndAlso ReconciledSupplierDownPayment.Count > 0 Then
                 Dim List = (From sm In ReconciledSupplierDownPayment
-                            Select sm.SDPNo).ToList()
+                            Select sm.SupplierDownPaymentNo).ToList()
                 Dim strSupplierDownPaymentNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateReconcile + Condition, DbTable.SupplierDownPayment, DbColumns.ReconciledDate, ReconcileDate, DbColumns.SupplierDownPaymentNo, strSupplierDownPaymentNo))
             End If
             If UnReconciledSupplierDownPayment IsNot Nothing AndAlso UnReconciledSupplierDownPayment.Count > 0 Then
                 Dim List = (From sm In UnReconciledSupplierDownPayment
-                            Select sm.SDPNo).ToList()
+                            Select sm.SupplierDownPaymentNo).ToList()
                 Dim strSupplierDownPaymentNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateNotReconcile + Condition, DbTable.SupplierDownPayment, DbColumns.ReconciledDate, DBNull.Value, DbColumns.SupplierDownPaymentNo, strSupplierDownPaymentNo))
             End If
 
-            ' Customer down payments are keyed by their SDPNo property, written to
-            ' CustomerDownPaymentNo.
+            ' Customer down payments are keyed by CustomerDownPaymentNo.
             If ReconciledCustomerDownPayment IsNot Nothing AndAlso ReconciledCustomerDownPayment.Count > 0 Then
                 Dim List = (From sm In ReconciledCustomerDownPayment
-                            Select sm.SDPNo).ToList()
+                            Select sm.CustomerDownPaymentNo).ToList()
                 Dim strCustomerDownPaymentNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateReconcile + Condition, DbTable.CustomerDownPayment, DbColumns.ReconciledDate, ReconcileDate, DbColumns.CustomerDownPaymentNo, strCustomerDownPaymentNo))
             End If
             If UnReconciledCustomerDownPayment IsNot Nothing AndAlso UnReconciledCustomerDownPayment.Count > 0 Then
                 Dim List = (From sm In UnReconciledCustomerDownPayment
-                            Select sm.SDPNo).ToList()
+                            Select sm.CustomerDownPaymentNo).ToList()
                 Dim strCustomerDownPaymentNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateNotReconcile + Condition, DbTable.CustomerDownPayment, DbColumns.ReconciledDate, DBNull.Value, DbColumns.CustomerDownPaymentNo, strCustomerDownPaymentNo))
             End If
@@ -165,13 +164,13 @@ Partial Public Class Query
             ' - Supplier Payment 
             If ReconciledSupplierPayment IsNot Nothing AndAlso ReconciledSupplierPayment.Count > 0 Then
                 Dim List = (From sm In ReconciledSupplierPayment
-                            Select sm.SPNo).ToList()
+                            Select sm.SupplierPaymentNo).ToList()
                 Dim strSupplierPaymentNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateReconcile + Condition, DbTable.SupplierPayment, DbColumns.ReconciledDate, ReconcileDate, DbColumns.SupplierPaymentNo, strSupplierPaymentNo))
             End If
             If UnReconciledSupplierPayment IsNot Nothing AndAlso UnReconciledSupplierPayment.Count > 0 Then
                 Dim List = (From sm In UnReconciledSupplierPayment
-                            Select sm.SPNo).ToList()
+                            Select sm.SupplierPaymentNo).ToList()
                 Dim strSupplierPaymentNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateNotReconcile + Condition, DbTable.SupplierPayment, DbColumns.ReconciledDate, DBNull.Value, DbColumns.SupplierPaymentNo, strSupplierPaymentNo))
             End If
@@ -179,13 +178,13 @@ Partial Public Class Query
             ' - Customer Payment 
             If ReconciledCustomerPayment IsNot Nothing AndAlso ReconciledCustomerPayment.Count > 0 Then
                 Dim List = (From sm In ReconciledCustomerPayment
-                            Select sm.CPNo).ToList()
+                            Select sm.CustomerPaymentNo).ToList()
                 Dim strCustomerPaymentNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateReconcile + Condition, DbTable.CustomerPayment, DbColumns.ReconciledDate, ReconcileDate, DbColumns.CustomerPaymentNo, strCustomerPaymentNo))
             End If
             If UnReconciledCustomerPayment IsNot Nothing AndAlso UnReconciledCustomerPayment.Count > 0 Then
                 Dim List = (From sm In UnReconciledCustomerPayment
-                            Select sm.CPNo).ToList()
+                            Select sm.CustomerPaymentNo).ToList()
                 Dim strCustomerPaymentNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateNotReconcile + Condition, DbTable.CustomerPayment, DbColumns.ReconciledDate, DBNull.Value, DbColumns.CustomerPaymentNo, strCustomerPaymentNo))
             End If
@@ -193,13 +192,13 @@ Partial Public Class Query
             ' - Other Payments Payment
             If ReconciledOtherPayment IsNot Nothing AndAlso ReconciledOtherPayment.Count > 0 Then
                 Dim List = (From sm In ReconciledOtherPayment
-                            Select sm.OPNo).ToList()
+                            Select sm.OtherPaymentNo).ToList()
                 Dim strOtherPaymentsNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateReconcile + Condition, DbTable.OtherPayments, DbColumns.ReconciledDate, ReconcileDate, DbColumns.OtherPaymentNo, strOtherPaymentsNo))
             End If
             If UnReconciledOtherPayment IsNot Nothing AndAlso UnReconciledOtherPayment.Count > 0 Then
                 Dim List = (From sm In UnReconciledOtherPayment
-                            Select sm.OPNo).ToList()
+                            Select sm.OtherPaymentNo).ToList()
                 Dim strOtherPaymentsNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateNotReconcile + Condition, DbTable.OtherPayments, DbColumns.ReconciledDate, DBNull.Value, DbColumns.OtherPaymentNo, strOtherPaymentsNo))
             End If
@@ -207,13 +206,13 @@ Partial Public Class Query
             ' - Journal Voucher Detail
             If ReconciledJournalVoucherDetail IsNot Nothing AndAlso ReconciledJournalVoucherDetail.Count > 0 Then
                 Dim List = (From sm In ReconciledJournalVoucherDetail
-                            Select sm.JVDNo).ToList()
+                            Select sm.JournalVoucherDetailNo).ToList()
                 Dim strJournalVoucherDetailNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateReconcile + Condition, DbTable.JournalVoucherDetail, DbColumns.ReconciledDate, ReconcileDate, DbColumns.JournalVoucherDetailNo, strJournalVoucherDetailNo))
             End If
             If UnReconciledJournalVoucherDetail IsNot Nothing AndAlso UnReconciledJournalVoucherDetail.Count > 0 Then
                 Dim List = (From sm In UnReconciledJournalVoucherDetail
-                            Select sm.JVDNo).ToList()
+                            Select sm.JournalVoucherDetailNo).ToList()
                 Dim strJournalVoucherDetailNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateNotReconcile + Condition, DbTable.JournalVoucherDetail, DbColumns.ReconciledDate, DBNull.Value, DbColumns.JournalVoucherDetailNo, strJournalVoucherDetailNo))
             End If
