@@ -130,7 +130,7 @@ Partial Public Class ProductForm
                                                  Select CType(p, InventoryPartType)).ToList)
 
         ' POS order status is limited to the Portion and Treatment statuses.
-        Binding.BindPOSOrderStatus(POSOrderStatusNoMultiColumnComboBox, DbColumns.POSOrderStatusNo & " in (" & POSOrderStatus.Portion & "," & POSOrderStatus.Treatment & ")")
+        Binding.BindPOSOrderStatus(POSOrderStatusNoMultiColumnComboBox, DbColumns.POSOrderStatusNo & " in (" & CByte(EnumPOSOrderStatus.Portion) & "," & CByte(EnumPOSOrderStatus.Treatment) & ")")
 
         ' These defaults are applied after the combos are bound. The type branches below then
         ' replace the inventory default or clear several of these accounts.
@@ -145,7 +145,7 @@ Partial Public Class ProductForm
         SetStringSetting(ProductionAccountMultiColumnComboBox, EnumSettings.DefaultBahanBakuAccount, False)
         SetStringSetting(QtyMinusAccountNoMultiColumnComboBox, EnumSettings.DefaultAccountStockMinus, False)
         ' The setup button is enabled only when the bill of material module is not present.
-        SetupButton.Enabled = Not SQL.HasOtherModule(ModuleList.BillOfMaterial, ObjectTypes.Program)
+        SetupButton.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.BillOfMaterial, ObjectTypes.Program)
 
         BalanceMultiTypeTextBox.Text = "0"
         OpeningQtyMultiTypeTextBox.Text = "0"
@@ -339,9 +339,7 @@ Partial Public Class ProductForm
         BalanceMultiTypeTextBox.ReadOnly = True
         NoControlRadioButton.Checked = True
 
-        ' Only categories whose CategoryType is Nothing are offered.
         Dim lstCTG As List(Of Category) = (From p In List.OfType(Of Category)()
-                                           Where p.CategoryType Is Nothing
                                            Select p).ToList
         Binding.BindCategoryToComboBox(CategoryIDMultiColumnComboBox, lstCTG)
         Binding.BindWarehouseToComboBox(WarehouseMultiColumnComboBox, (From p In List
@@ -378,7 +376,7 @@ Partial Public Class ProductForm
         SetKombinasiButton.Enabled = KombinasiRadioButton.Checked
         ' Without the product combination module, both combination groups stay hidden for every
         ' item type. This runs last so that it wins over the branches above.
-        If Not SQL.HasOtherModule(ModuleList.ProductCombination, ObjectTypes.Program) Then
+        If Not SQL.HasOtherModule(OtherModuleItemTypes.ProductCombination, ObjectTypes.Program) Then
             GroupBox2.Visible = False
             KombinasiGroupBox.Visible = False
         End If

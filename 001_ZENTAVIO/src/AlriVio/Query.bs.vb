@@ -183,6 +183,7 @@ Partial Public Class Query
         BarangDagang = Inventory
         BarangBuatan = 28
         ConsignAtCustomer = 29
+        Agreement = 30
     End Enum
 
     Public Enum EnumProductStatus As Byte
@@ -1731,6 +1732,18 @@ Partial Public Class Query
         WIPReport = 543
         WorkOrderDetail = 544
         WorkOrderResultListing = 545
+        ' Named by their callers; numbered after the members above.
+        REPORT_COGS_AVERAGE
+        REPORT_COGS_FIFO_LIFO
+        REPORT_SALES_DETAIL_PAYMENT_DP
+        REPORT_SALES_TOTAL_PAYMENT
+        SalesmanCommission
+        SelectAccount
+        SelectSPTTahunan
+        SelectWarehouseItemData
+        ' The daily check-in and check-out lists CheckInOutTabPage shows
+        SelectCheckInDaily
+        SelectCheckOutDaily
     End Enum
 
     Public Enum DeliveryCostType As Byte
@@ -1799,6 +1812,8 @@ Partial Public Class Query
         DiAmbil = 3
         Batal = 4
         Dikirim = 5
+        Portion = 6
+        Treatment = 7
     End Enum
 
 
