@@ -300,9 +300,9 @@ Partial Public Class Query
             If Not CheckDeleteAuthorization(ModuleItemTypes.Shipping, Nothing) Then
                 Return False
             End If
-            ' Queued before the transaction begins. It removes logs recorded under the
-            ' DeletedShipping source for this shipping number.
-            AddDeleteQuery(DbTable.CustomerLogs, DbColumns.RefNo & " = '" & Replace(EditedShipping.ShippingNo, "'", "''") & "' AND " & DbColumns.SourceNo & " = " & ModuleItemTypes.DeletedShipping)
+            ' Queued before the transaction begins. It removes the customer logs recorded under
+            ' the Shipping source for this shipping number.
+            AddDeleteQuery(DbTable.CustomerLogs, DbColumns.RefNo & " = '" & Replace(EditedShipping.ShippingNo, "'", "''") & "' AND " & DbColumns.SourceNo & " = " & EnumSource.Shipping)
 
         End If
 

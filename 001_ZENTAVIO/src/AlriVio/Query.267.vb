@@ -1135,7 +1135,6 @@ Partial Public Class Query
         SalaryNumberChanges = 137
         TAKSTAT = 138
         TechnicianGroup = 139
-        DeletedShipping = 140
     End Enum
     ''' <summary>
     ''' A plain numbered list of switches, not a &lt;Flags&gt; enum. The values are consecutive

@@ -181,8 +181,8 @@ Partial Public Class Query
         ProductMaterial = 26
         SQ = 27
         BarangDagang = Inventory
-        BarangBuatan = 28
-        ConsignAtCustomer = 29
+        BarangBuatan = Inventory
+        ConsignAtCustomer = 28
         Agreement = 30
     End Enum
 
