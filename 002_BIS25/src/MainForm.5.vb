@@ -202,8 +202,8 @@ Partial Public Class MainForm
             End If
             chtFrm.ReceivedChat(msg)
         Else
-            ' This falls back to matching Contact.Name. That path does not flash the window.
-            Dim smsFormCurrent As IEnumerable(Of ChatForm) = (From c As ChatForm In ChatFormList Where TypeOf c Is ChatForm And c.Contact.Name.Equals(msg.FromUserName) Select c)
+            ' This falls back to matching Contact.ContactName. That path does not flash the window.
+            Dim smsFormCurrent As IEnumerable(Of ChatForm) = (From c As ChatForm In ChatFormList Where TypeOf c Is ChatForm And c.Contact.ContactName.Equals(msg.FromUserName) Select c)
             If smsFormCurrent.Count > 0 Then
                 isAlreadyShow = True
                 Dim smsFrm As ChatForm = smsFormCurrent(0)

@@ -268,7 +268,7 @@ Public Class RoomReservationTabPage
 
         ' The copy is taken before the cancel fields are set, so it carries the values from before
         ' cancelling. It is passed to SaveCancelRoomReservation as the previous state.
-        oldobj = editobj.Clone
+        oldobj = IxroRel.Objects.Reflection.Clone(editobj)
 
         editobj.CancelReservation = True
         editobj.CancelBy = SQL.LoginUser.UserName

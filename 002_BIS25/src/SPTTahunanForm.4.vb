@@ -325,7 +325,7 @@ Partial Public Class SPTTahunanForm
                     .JenisPenghasilan = If(row.Cells(JenisPenghasilanColumnPenghasilanYgTdkTrmsukObjekPajakDataGridView.Index).Value Is Nothing, "", row.Cells(JenisPenghasilanColumnPenghasilanYgTdkTrmsukObjekPajakDataGridView.Index).Value.ToString)
                     .PenghasilanBruto = If(row.Cells(PenghBrutoColumnPenghasilanYgTdkTrmsukObjekPajakDataGridView.Index).Value Is Nothing, 0, row.Cells(PenghBrutoColumnPenghasilanYgTdkTrmsukObjekPajakDataGridView.Index).Value)
                     .SPTNo = savedObject.SPTNo
-                    .SPT1771IVBagianB = .SPTNo & "-" & idx1771IVBagianB.ToString("0000")
+                    .fgv = .SPTNo & "-" & idx1771IVBagianB.ToString("0000")
                 End With
                 idx1771IVBagianB = idx1771IVBagianB + 1
                 listOf1771IVBagianB.Add(BagianB)

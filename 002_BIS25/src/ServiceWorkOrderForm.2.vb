@@ -76,11 +76,11 @@ Partial Public Class ServiceWorkOrderForm
     End Sub
 
     ''' <summary>
-    ''' Returns True when any service in List has the same Code as SelectedService, so
-    ''' SelectedService must be set first. An empty list returns False.
+    ''' Returns True when any service in List has the ID typed in IdServiceTextBox. An empty
+    ''' list returns False.
     ''' </summary>
     Private Function CheckCode(ByVal List As List(Of Service)) As Boolean
-        Dim query = From obj In List Where obj.ServiceID = SelectedService.ServiceID Select obj
+        Dim query = From obj In List Where obj.ServiceID = IdServiceTextBox.Text Select obj
         If query.Count > 0 Then
             Return True
         Else

@@ -61,7 +61,7 @@ Partial Public Class ServiceWorkOrderForm
 
                     Dim ListAll As List(Of ProductSerialNumberInherit) = AllRowSN.ToList
                     If Not IsNothing(SerialNumberForm.RowSN) Then
-                        ListAll = (From n In ListAll Where SerialNumberForm.RowSN.Any(Function(x) x.SerialNumberID = n.SerialNumberID) Select n).ToList
+                        ListAll = (From n In ListAll Where SerialNumberForm.RowSN.Any(Function(x) x.ProductSerialNumberID = n.ProductSerialNumberID) Select n).ToList
                     End If
                     ' The picker gets the form-wide AllRowSN list as well as this row's own
                     ' serials.

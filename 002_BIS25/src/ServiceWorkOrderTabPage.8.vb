@@ -104,7 +104,7 @@ Partial Class ServiceWorkOrderTabPage
                     Dim AllSnTemp = AllRowVoucher.ToList
                     If sf.RowSN IsNot Nothing Then
                         Dim query = From row In AllSnTemp
-                                    Where Not sf.RowSN.Any(Function(rr) rr.RedeemVoucherID = row.RedeemVoucherID)
+                                    Where Not sf.RowSN.Any(Function(rr) rr.VoucherNo = row.VoucherNo)
                                     Select row
                         AllSnTemp = query.ToList
                     End If
