@@ -122,7 +122,7 @@ Partial Public Class PurchaseForm
                 Dim lDetaiP = (From c In l.OfType(Of PurchaseSN)() Select c).ToList()
                 Dim lPurchaseSN = (From c In l.OfType(Of ProductSerialNumberInherit)() Select c).ToList()
                 ' Serials are narrowed to this receipt before being matched per detail line below.
-                lPurchaseSN = (From c In lPurchaseSN Where c.ReceiptNo = RINo Select c).ToList
+                lPurchaseSN = (From c In lPurchaseSN Where c.RefNo = RINo Select c).ToList
                 Dim lp = (From c In l.OfType(Of Product)() Select c).ToList
                 Dim lpr = (From c In l.OfType(Of ProductUnit)() Select c).ToList
                 Dim lpd = (From c In l.OfType(Of ProductDetail)() Select c).ToList
