@@ -360,8 +360,8 @@ Partial Public Class SettingForm
         ' Every stored invoice template is deleted before the list gathered above is saved, so any
         ' template not shown in one of these list boxes is gone once the transaction commits. If
         ' either step fails, the rollback keeps the old templates.
-        If SQL.DeleteInvoiceTemplate() Then
-            If Not SQL.SaveInvoiceTemplate(listInvoice) Then
+        If SQL.DeleteInvoiceTemplate(False) Then
+            If Not SQL.SaveInvoiceTemplate(listInvoice, False) Then
                 ' Only database work is undone here. The MySettings values assigned at the top
                 ' stay changed in memory, MyConfig.SaveSettings is not reached, and the form stays
                 ' open.
