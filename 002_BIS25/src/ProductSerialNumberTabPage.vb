@@ -196,7 +196,7 @@ Public Class ProductSerialNumberTabPage
         MainForm.ApplyListViewSetting(Me.GridView1)
         MainForm.ApplyToolStripSetting(Me.FilterMultiTypeTextBox)
 
-        Me.GridView1.SetDefaultGridView()
+        BISGlobalFunction.setDefaultGridview(Me.GridView1)
     End Sub
 
     Private Sub GudangToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GudangToolStripMenuItem.Click
