@@ -189,9 +189,9 @@ Public Class BrowseForm2
         ElseIf _Types = BrowseTypes.Account Then
             GridControl1.DataSource = GlobalModule.SQL.SelectAccount(EnumAccountType.All, True)
         ElseIf _Types = BrowseTypes.AccountWithNoParent Then
-            GridControl1.DataSource = GlobalModule.SQL.SelectAccount(EnumAccountType.NoParent)
+            GridControl1.DataSource = GlobalModule.SQL.SelectAccount(EnumAccountType.NoParent, False)
         ElseIf _Types = BrowseTypes.CashBank Then
-            GridControl1.DataSource = GlobalModule.SQL.SelectAccount(EnumAccountType.Cash)
+            GridControl1.DataSource = GlobalModule.SQL.SelectAccount(EnumAccountType.Cash, False)
         ElseIf _Types = BrowseTypes.Supplier Then
             Dim WhereSupplier As String = ""
             ' Role filter: method 2 limits the list to allowed suppliers and method 3 to allowed

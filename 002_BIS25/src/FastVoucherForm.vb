@@ -672,7 +672,7 @@ Public Class FastVoucherForm
                         Me.Close()
                         Exit Sub
                     Else
-                        IsSuccess = SQL.SaveFastVoucher(ListVoucher2, ListVoucherCategory, ListVoucherProduct)
+                        IsSuccess = SQL.SaveFastVoucher(ListVoucher2, ListVoucherCategory, ListVoucherProduct, True)
                     End If
                 Else
                     If _IsOnlyGenerate Then

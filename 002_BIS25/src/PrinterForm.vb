@@ -206,14 +206,14 @@ Public Class PrinterForm
                 result = False
                 Dim sqlCommand As List(Of Printer) = New List(Of Printer)
                 If Me._state = StatusForm.Add Then
-                    result = SQL.SavePrinter(Printer)
+                    result = SQL.SavePrinter(Printer, Nothing, True)
                 Else
                     Dim xDoc As Xml.Linq.XElement = Nothing
                     sqlCommand.Add(Printer)
                     ' An edit is a delete followed by a save. The xDoc left by the delete call is
                     ' passed on to the save.
                     SQL.DeletePrinterWithSP(sqlCommand, xDoc, False)
-                    result = SQL.SavePrinter(Printer, xDoc)
+                    result = SQL.SavePrinter(Printer, xDoc, True)
                 End If
 
                 If result Then
