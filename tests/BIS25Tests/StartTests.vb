@@ -30,14 +30,22 @@ Public Class StartTests
         Dim machineId = File.ReadAllText("/etc/machine-id").Trim()
         Dim zendeRix = Start(ZendeRixFolder(), "ZendeRix.exe", "")
         Dim output As New Text.StringBuilder
-        AddHandler zendeRix.OutputDataReceived, Sub(s, e) SyncLock output : output.AppendLine(e.Data) : End SyncLock
+        AddHandler zendeRix.OutputDataReceived, Sub(s, e)
+                                                    SyncLock output
+                                                        output.AppendLine(e.Data)
+                                                    End SyncLock
+                                                End Sub
         zendeRix.BeginOutputReadLine()
         zendeRix.StandardInput.WriteLine("TEST")
         Dim folder = NewFolder()
         For Each f In Directory.GetFiles(BuildFolder)
             File.Copy(f, Path.Combine(folder, Path.GetFileName(f)))
         Next
-        Dim validations = Function() Text.RegularExpressions.Regex.Matches(output.ToString(), "Validating " & machineId).Count
+        Dim validations = Function()
+                              SyncLock output
+                                  Return Text.RegularExpressions.Regex.Matches(output.ToString(), "Validating " & machineId).Count
+                              End SyncLock
+                          End Function
         Dim bis = Start(folder, "BIS25.exe", "")
         Try
             ' With no config.xml the licence manager is looked for at 127.0.0.1; this machine gets no licence.
