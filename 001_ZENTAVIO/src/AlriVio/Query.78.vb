@@ -32,7 +32,7 @@ Partial Public Class Query
             _TransactionType = AllSettings.ToList()(0).SettingValue
         End If
 
-        AllSettings = From All In _AllSettings Where All.SettingName = SettingConstant.RecalcOnSave Select All
+        AllSettings = From All In _AllSettings Where All.SettingName = GetSettingName(EnumSettings.Recalc) Select All
         If AllSettings.Count > 0 Then
             _RecalcOnSave = AllSettings.ToList()(0).SettingValue
         End If
@@ -42,17 +42,17 @@ Partial Public Class Query
             _DefaultPOSCustomer = AllSettings.ToList()(0).SettingValue
         End If
 
-        AllSettings = From All In _AllSettings Where All.SettingName = SettingConstant.DefaultPOSWarehouse Select All
+        AllSettings = From All In _AllSettings Where All.SettingName = GetSettingName(EnumSettings.DefaultPOSWarehouse) Select All
         If AllSettings.Count > 0 Then
             _DefaultPOSWarehouse = AllSettings.ToList()(0).SettingValue
         End If
 
-        AllSettings = From All In _AllSettings Where All.SettingName = SettingConstant.ChatServerIPAddress Select All
+        AllSettings = From All In _AllSettings Where All.SettingName = GetSettingName(EnumSettings.ChatServerIPAddress) Select All
         If AllSettings.Count > 0 Then
             _ChatServerIPAddress = AllSettings.ToList()(0).SettingValue
         End If
 
-        AllSettings = From All In _AllSettings Where All.SettingName = SettingConstant.ChatServerPort Select All
+        AllSettings = From All In _AllSettings Where All.SettingName = GetSettingName(EnumSettings.ChatServerPort) Select All
         If AllSettings.Count > 0 Then
             Dim Setting = AllSettings.ToList()(0)
             ' A blank port is skipped because converting an empty string to Integer throws. The
@@ -62,17 +62,17 @@ Partial Public Class Query
             End If
         End If
 
-        AllSettings = From All In _AllSettings Where All.SettingName = Constant.SettingConstant.PriorityPurchase Select All
+        AllSettings = From All In _AllSettings Where All.SettingName = GetSettingName(EnumSettings.PriorityPurchase) Select All
         If AllSettings.Count > 0 Then
             _PriorityPurchase = AllSettings.ToList()(0).SettingValue
         End If
 
-        AllSettings = From All In _AllSettings Where All.SettingName = SettingConstant.AllowQtyMinus Select All
+        AllSettings = From All In _AllSettings Where All.SettingName = GetSettingName(EnumSettings.AllowQtyMinus) Select All
         If AllSettings.Count > 0 Then
             _AllowQtyMinus = AllSettings.ToList()(0).SettingValue
         End If
 
-        AllSettings = From All In _AllSettings Where All.SettingName = SettingConstant.QuickCalc Select All
+        AllSettings = From All In _AllSettings Where All.SettingName = GetSettingName(EnumSettings.QuickCalc) Select All
         If AllSettings.Count > 0 Then
             _QuickCalc = AllSettings.ToList()(0).SettingValue
         End If

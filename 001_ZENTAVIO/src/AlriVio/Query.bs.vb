@@ -1098,6 +1098,7 @@ Partial Public Class Query
         CustomerDownPayment = SalesDP
         Desktop = 126
         FixedAsset = FA
+        FA_Normal = FA
         FixedAssetType = AssetType
         InventoryProduct = Inventory
         JadwalUndian = LotterySchedule
