@@ -470,6 +470,7 @@ Public Class PurchaseDetail
 	Private _IsApplyToItem As Boolean
 	
 	Private _IsApplyToSupplier As Boolean
+	Private _TotalLandedCostApplyToSupplier As Decimal
 	
 	Private _Length As System.Nullable(Of Decimal)
 	
@@ -889,6 +890,21 @@ Public Class PurchaseDetail
 				Me.SendPropertyChanging
 				Me._IsApplyToSupplier = value
 				Me.SendPropertyChanged("IsApplyToSupplier")
+			End If
+		End Set
+	End Property
+	
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_TotalLandedCostApplyToSupplier", DbType:="Money NOT NULL")>  _
+	Public Property TotalLandedCostApplyToSupplier() As Decimal
+		Get
+			Return Me._TotalLandedCostApplyToSupplier
+		End Get
+		Set
+			If ((Me._TotalLandedCostApplyToSupplier = value)  _
+						= false) Then
+				Me.SendPropertyChanging
+				Me._TotalLandedCostApplyToSupplier = value
+				Me.SendPropertyChanged("TotalLandedCostApplyToSupplier")
 			End If
 		End Set
 	End Property

@@ -49,6 +49,10 @@ Public Class ProductionDetail
 
     Private _WorkOrderDetailNo As String
 
+    Private _Total As Decimal
+
+    Private _IsApplyToItem As Boolean
+
     Public Sub New()
         MyBase.New()
     End Sub
@@ -308,6 +312,34 @@ Public Class ProductionDetail
         End Set
     End Property
 
+    <Column(Storage:="_Total", DbType:="Money NOT NULL")> _
+    Public Property Total As Decimal
+        Get
+            Return Me._Total
+        End Get
+        Set(value As Decimal)
+            If (Me._Total <> value) Then
+                Me.SendPropertyChanging()
+                Me._Total = value
+                Me.SendPropertyChanged("Total")
+            End If
+        End Set
+    End Property
+
+    <Column(Storage:="_IsApplyToItem", DbType:="Bit NOT NULL")> _
+    Public Property IsApplyToItem As Boolean
+        Get
+            Return Me._IsApplyToItem
+        End Get
+        Set(value As Boolean)
+            If (Me._IsApplyToItem <> value) Then
+                Me.SendPropertyChanging()
+                Me._IsApplyToItem = value
+                Me.SendPropertyChanged("IsApplyToItem")
+            End If
+        End Set
+    End Property
+
     Public Event PropertyChanging As PropertyChangingEventHandler Implements INotifyPropertyChanging.PropertyChanging
 
     Public Event PropertyChanged As PropertyChangedEventHandler Implements INotifyPropertyChanged.PropertyChanged
@@ -373,6 +405,8 @@ Public Class ProductionResult
     Private _BillOfMaterialNo As String
 
     Private _WorkOrderDetailNo As String
+
+    Private _IsApplyToItem As Boolean
 
     Public Sub New()
         MyBase.New()
@@ -602,6 +636,20 @@ Public Class ProductionResult
                 Me.SendPropertyChanging()
                 Me._WorkOrderDetailNo = value
                 Me.SendPropertyChanged("WorkOrderDetailNo")
+            End If
+        End Set
+    End Property
+
+    <Column(Storage:="_IsApplyToItem", DbType:="Bit NOT NULL")> _
+    Public Property IsApplyToItem As Boolean
+        Get
+            Return Me._IsApplyToItem
+        End Get
+        Set(value As Boolean)
+            If (Me._IsApplyToItem <> value) Then
+                Me.SendPropertyChanging()
+                Me._IsApplyToItem = value
+                Me.SendPropertyChanged("IsApplyToItem")
             End If
         End Set
     End Property

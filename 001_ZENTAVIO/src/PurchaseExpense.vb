@@ -21,6 +21,8 @@ Public Class PurchaseExpense
 
     Private _IsApplyToSupplier As Boolean
 
+    Private _TypeExpense As Byte
+
     Public Sub New()
     End Sub
 
@@ -122,6 +124,21 @@ Public Class PurchaseExpense
                 Me.SendPropertyChanging()
                 Me._IsApplyToSupplier = value
                 Me.SendPropertyChanged("IsApplyToSupplier")
+            End If
+        End Set
+    End Property
+
+
+    <Column(Storage:="_TypeExpense", DbType:="TinyInt NOT NULL")> _
+    Public Property TypeExpense() As Byte
+        Get
+            Return Me._TypeExpense
+        End Get
+        Set(ByVal value As Byte)
+            If Me._TypeExpense <> value Then
+                Me.SendPropertyChanging()
+                Me._TypeExpense = value
+                Me.SendPropertyChanged("TypeExpense")
             End If
         End Set
     End Property

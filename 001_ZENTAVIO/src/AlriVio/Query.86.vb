@@ -502,6 +502,71 @@ Partial Public Class Query
         Return Results
     End Function
 
+    ''' <summary>
+    ''' Writes one FIFO/LIFO cost record, as CreateAVGCogs does for average cost. A positive Qty is a
+    ''' new layer priced at Total times Kurs over Qty; a negative one draws its cost from the layers
+    ''' through InsertFifoDetail. TotalQty and TotalValue run on from the record before it, and the
+    ''' product's later records are run again through CalculateFifo.
+    ''' </summary>
+    Private Function CreateCOGSFifo(CogsNo As Long, Qty As Decimal, Total As Decimal, ProductNo As String, RefDate As DateTime, RefNo As String, RefID As String, RefDetailNo As String, WarehouseNo As String, OrderNo As Nullable(Of Integer), Source As EnumSource, ByRef mrList As List(Of RefProcess), RefName As String, Remarks As String, Optional Kurs As Decimal = 1) As COGSFIFO
+        Dim COGS As New COGSFIFO
+        COGS.FIFONo = CogsNo
+        COGS.WarehouseNo = WarehouseNo
+        COGS.ProductNo = ProductNo
+        COGS.RefDate = RefDate.Date
+        COGS.RefDetailNo = RefDetailNo
+        COGS.RefID = RefID
+        COGS.RefNo = RefNo
+        COGS.SourceNo = Source
+        COGS.Remarks = Remarks
+        COGS.RefName = RefName
+
+        Total = RoundDecimal(Total * Kurs, 4)
+        Qty = RoundDecimal(Qty, 4)
+        If Qty > 0 Then
+            COGS.QtyIn = Qty
+            COGS.QtyLeft = Qty
+            COGS.BasePrice = RoundDecimal(Total / Qty, 4)
+            COGS.TotalIn = RoundDecimal(COGS.QtyIn * COGS.BasePrice, 4)
+        Else
+            COGS.QtyOut = Math.Abs(Qty)
+            If COGS.QtyOut <> 0 Then COGS.SellPrice = RoundDecimal(Total / COGS.QtyOut, 4)
+        End If
+
+        If OrderNo IsNot Nothing Then
+            COGS.OrderNo = OrderNo.Value
+        Else
+            COGS.OrderNo = GenerateOrderNo(DbTable.COGSFifo, ProductNo, RefDate.Date, Source, COGS.QtyIn > 0)
+        End If
+        ' Another row already holds this date, order and product, so UpdateCOGSOrder runs before
+        ' the insert.
+        Dim DoubleSource = SelectObject(Of COGSFIFO)("SELECT * FROM " & DbTable.COGSFifo & " WHERE " & DbColumns.RefDate & "='" & RefDate.ToString("yyyy-MM-dd") & "' AND " & DbColumns.OrderNo & "=" & COGS.OrderNo & " AND " & DbColumns.ProductNo & "='" & Replace(COGS.ProductNo, "'", "''") & "'")
+        If DoubleSource IsNot Nothing Then
+            UpdateCOGSOrder(COGS.OrderNo, COGS.ProductNo, COGS.RefDate, DbTable.COGSFifo)
+        End If
+
+        ' The row is written first, so the draw details that InsertFifoDetail writes refer to it.
+        AddInsertTransactionObject(COGS)
+        If COGS.QtyOut > 0 Then
+            COGS.TotalOut = InsertFifoDetail(COGS)
+            COGS.BasePrice = RoundDecimal(COGS.TotalOut / COGS.QtyOut, 4)
+        End If
+        Dim BeforeCOGS = GetLastCOGSFifo(COGS.RefDate, ProductNo, COGS.OrderNo)
+        If BeforeCOGS Is Nothing Then
+            COGS.TotalQty = RoundDecimal(COGS.QtyIn - COGS.QtyOut, 4)
+            COGS.TotalValue = RoundDecimal(COGS.TotalIn - COGS.TotalOut, 4)
+        Else
+            COGS.TotalQty = RoundDecimal(BeforeCOGS.TotalQty + COGS.QtyIn - COGS.QtyOut, 4)
+            COGS.TotalValue = RoundDecimal(BeforeCOGS.TotalValue + COGS.TotalIn - COGS.TotalOut, 4)
+        End If
+        AddUpdateTransactionObject(COGS)
+
+        ' Later records of the product draw and run on again from this one; CalculateFifo also
+        ' updates the product's FIFO figures.
+        CalculateFifo(COGS, Nothing, mrList, 1D)
+        Return COGS
+    End Function
+
 #End Region
 
 End Class

@@ -136,6 +136,15 @@ Partial Public Class Query
     End Enum
 
     ''' <summary>
+    ''' What a purchase expense (PurchaseExpense.TypeExpense) is: an expense spread over the
+    ''' purchase lines, or a non-inventory cost added to the lines by quantity.
+    ''' </summary>
+    Public Enum EnumTypeExpense As Byte
+        Expense = 1
+        NonInventory = 2
+    End Enum
+
+    ''' <summary>
     ''' No member has 9. The values jump from AllWithNoParent (8) to
     ''' AllInventoryFinishedOrWIPMaterial (10), so a value of 9 matches no member and ToString
     ''' returns "9".

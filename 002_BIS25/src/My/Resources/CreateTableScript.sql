@@ -2687,6 +2687,8 @@ CREATE TABLE [dbo].[ProductionDetails] (
     [Description] VarChar(MAX),
     [BillOfMaterialNo] Char(10),
     [WorkOrderDetailNo] Char(15),
+    [Total] Money NOT NULL,
+    [IsApplyToItem] Bit NOT NULL,
     CONSTRAINT [PK_ProductionDetails] PRIMARY KEY ([ProductionDetailNo])
 )
 GO
@@ -2735,6 +2737,7 @@ CREATE TABLE [dbo].[ProductionResults] (
     [Description] Text,
     [BillOfMaterialNo] Char(10),
     [WorkOrderDetailNo] Char(15),
+    [IsApplyToItem] Bit NOT NULL,
     CONSTRAINT [PK_ProductionResults] PRIMARY KEY ([ProductionResultNo])
 )
 GO
@@ -3104,6 +3107,7 @@ CREATE TABLE [dbo].[PurchaseDetails] (
     [TotalShippingCost] Money NOT NULL,
     [IsApplyToItem] Bit NOT NULL,
     [IsApplyToSupplier] Bit NOT NULL,
+    [TotalLandedCostApplyToSupplier] Money NOT NULL,
     [Length] Decimal(18,5),
     [Width] Decimal(18,5),
     [Height] Decimal(18,5),
@@ -3127,6 +3131,7 @@ CREATE TABLE [dbo].[PurchaseExpenses] (
     [Amount] Money NOT NULL,
     [IsApplyToItem] Bit NOT NULL,
     [IsApplyToSupplier] Bit NOT NULL,
+    [TypeExpense] TinyInt NOT NULL,
     CONSTRAINT [PK_PurchaseExpenses] PRIMARY KEY ([PurchaseExpenseNo])
 )
 GO
