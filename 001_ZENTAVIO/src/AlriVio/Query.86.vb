@@ -64,7 +64,7 @@ Partial Public Class Query
                             Dim Expenses = (From p In Conn.PurchaseExpenses Where p.PurchaseNo = dvv.PurchaseNo).ToList
                             If (Expenses IsNot Nothing) AndAlso (Expenses.Count > 0) Then
                                 TotalQuademex = (From p In Expenses Where p.AccountNo = "1-11003" Select p.Amount).Sum()
-                                totalExpenseApplyToSupplier = (From p In Conn.PurchaseExpenses Where p.IsApplyToSupplier = True And p.IsApplyToItem = True).Sum(Function(p) p.Amount)
+                                totalExpenseApplyToSupplier = (From p In Expenses Where p.IsApplyToSupplier = True And p.IsApplyToItem = True).Sum(Function(p) p.Amount)
                                 totalExpense = (From p In Expenses Where p.TypeExpense = EnumTypeExpense.Expense Select p.Amount).Sum()
                                 totalExpenseApplyToItem = (From p In Expenses Select p.Amount).Sum()
                                 totalExpenseNonInventory = (From p In Expenses Where p.TypeExpense = EnumTypeExpense.NonInventory Select p.Amount).Sum()
@@ -385,6 +385,7 @@ Partial Public Class Query
                                     TotalMaterialCost += RoundDecimal(Total, 4)
                                     COGSNo += 1
                                 End If
+                                it.Total = Total
                                 AddUpdateTransactionObject(it)
                             Next
                             ' This overwrites TotalProduction with the recalculated material cost.
