@@ -169,6 +169,21 @@ Partial Public Class Query
     End Function
 
     ''' <summary>
+    ''' Closes the ticket that the work order was opened from, inside the caller's transaction
+    ''' (the caller commits). Returns the ticket, or Nothing when no stored ticket has that number.
+    ''' </summary>
+    Public Function UpdateSWOReport(ByVal TicketNo As String) As ConnectedSWOReport
+        Dim TicketData As Ticket = SelectObject(Of Ticket)(DbColumns.TicketNo, TicketNo, "")
+        If TicketData IsNot Nothing Then
+            TicketData.TicketStatusNo = EnumTicketStatus.Closed
+            TicketData.CloseBy = LoginUser.UserName
+            TicketData.CloseOn = GetServerDateTime()
+            AddUpdateTransactionObject(TicketData)
+        End If
+        Return TicketData
+    End Function
+
+    ''' <summary>
     ''' A Nothing comment reaches the end of the function and returns False. When no order matches,
     ''' it returns True without saving anything.
     ''' </summary>
