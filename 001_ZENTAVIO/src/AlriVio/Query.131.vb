@@ -36,14 +36,13 @@ Namespace AlriVio
                 If TemplateList IsNot Nothing AndAlso TemplateList.Count > 0 Then
                     Dim TempList As New List(Of InvoiceTemplate)
                     ' One starting number serves the whole batch and is not reset per type. For
-                    ' example, if GenerateNo gives 10, two PerformaInvoiceItemNo templates get 10
-                    ' and 11, and three PurchaseOrderNo templates then get 12, 13 and 14. A value
+                    ' example, if GenerateNo gives 10, two SalesQuotation templates get 10
+                    ' and 11, and three PurchaseOrder templates then get 12, 13 and 14. A value
                     ' CInt cannot convert throws and ends in the Catch below.
                     Dim No As Integer = CInt(GenerateNo(DbTable.InvoiceTemplate, DbColumns.No))
-                    ' The groups are not exclusive. A template carrying more than one type number
-                    ' is matched by each of those filters, and the last matching group below
-                    ' decides its final No and IsDefault.
-                    Dim templateListPerfItem = TemplateList.Where(Function(x) x.PerformaInvoiceItemNo IsNot Nothing).ToList
+                    ' Each group is one EnumInvoiceTemplateType (the template's
+                    ' InvoiceTemplateTypeNo), so a template falls in one group at most.
+                    Dim templateListPerfItem = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesQuotation).ToList
                     ' An empty group is skipped, so the counter only advances for templates that
                     ' exist.
                     If templateListPerfItem IsNot Nothing AndAlso templateListPerfItem.Count > 0 Then
@@ -68,7 +67,7 @@ Namespace AlriVio
                     ' The groups run in a fixed order, and each one continues numbering where the
                     ' previous one stopped. Reordering these blocks changes which No each template
                     ' receives.
-                    Dim templateListPO = TemplateList.Where(Function(x) x.PurchaseOrderNo IsNot Nothing).ToList
+                    Dim templateListPO = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.PurchaseOrder).ToList
                     If templateListPO IsNot Nothing AndAlso templateListPO.Count > 0 Then
                         For i = 0 To templateListPO.Count - 1
                             Dim obj = templateListPO(i)
@@ -83,7 +82,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListPO)
                     End If
 
-                    Dim templateListReg = TemplateList.Where(Function(x) x.RegistrationNo IsNot Nothing).ToList
+                    Dim templateListReg = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Ticket).ToList
                     If templateListReg IsNot Nothing AndAlso templateListReg.Count > 0 Then
                         For i = 0 To templateListReg.Count - 1
                             Dim obj = templateListReg(i)
@@ -98,7 +97,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListReg)
                     End If
 
-                    Dim templateListCustomerSO = TemplateList.Where(Function(x) x.CustomerSalesOrderNo IsNot Nothing).ToList
+                    Dim templateListCustomerSO = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesOrder).ToList
                     If templateListCustomerSO IsNot Nothing AndAlso templateListCustomerSO.Count > 0 Then
                         For i = 0 To templateListCustomerSO.Count - 1
                             Dim obj = templateListCustomerSO(i)
@@ -113,7 +112,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListCustomerSO)
                     End If
 
-                    Dim templateListSC = TemplateList.Where(Function(x) x.StockCorrectionNo IsNot Nothing).ToList
+                    Dim templateListSC = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Adjustment).ToList
                     If templateListSC IsNot Nothing AndAlso templateListSC.Count > 0 Then
                         For i = 0 To templateListSC.Count - 1
                             Dim obj = templateListSC(i)
@@ -128,7 +127,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListSC)
                     End If
 
-                    Dim templateListSi = TemplateList.Where(Function(x) x.StockInNo IsNot Nothing).ToList
+                    Dim templateListSi = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ItemTransferIn).ToList
                     If templateListSi IsNot Nothing AndAlso templateListSi.Count > 0 Then
                         For i = 0 To templateListSi.Count - 1
                             Dim obj = templateListSi(i)
@@ -143,7 +142,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListSi)
                     End If
 
-                    Dim templateListSo = TemplateList.Where(Function(x) x.StockOutNo IsNot Nothing).ToList
+                    Dim templateListSo = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ItemTransferOut).ToList
                     If templateListSo IsNot Nothing AndAlso templateListSo.Count > 0 Then
                         For i = 0 To templateListSo.Count - 1
                             Dim obj = templateListSo(i)
@@ -158,7 +157,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListSo)
                     End If
 
-                    Dim templateListStockReg = TemplateList.Where(Function(x) x.StockRegistrationNo IsNot Nothing).ToList
+                    Dim templateListStockReg = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ReceivedItem).ToList
                     If templateListStockReg IsNot Nothing AndAlso templateListStockReg.Count > 0 Then
                         For i = 0 To templateListStockReg.Count - 1
                             Dim obj = templateListStockReg(i)
@@ -173,7 +172,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListStockReg)
                     End If
 
-                    Dim templateListInstrument = TemplateList.Where(Function(x) x.InstrumentNo IsNot Nothing).ToList
+                    Dim templateListInstrument = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.BillOfMaterial).ToList
                     If templateListInstrument IsNot Nothing AndAlso templateListInstrument.Count > 0 Then
                         For i = 0 To templateListInstrument.Count - 1
                             Dim obj = templateListInstrument(i)
@@ -188,7 +187,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListInstrument)
                     End If
 
-                    Dim templateListGRN = TemplateList.Where(Function(x) x.GoodReceivalNo IsNot Nothing).ToList
+                    Dim templateListGRN = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Receiving).ToList
                     If templateListGRN IsNot Nothing AndAlso templateListGRN.Count > 0 Then
                         For i = 0 To templateListGRN.Count - 1
                             Dim obj = templateListGRN(i)
@@ -203,7 +202,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListGRN)
                     End If
 
-                    Dim templateListOnCall = TemplateList.Where(Function(x) x.OnCallNo IsNot Nothing).ToList
+                    Dim templateListOnCall = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ServiceWorkOrder).ToList
                     If templateListOnCall IsNot Nothing AndAlso templateListOnCall.Count > 0 Then
                         For i = 0 To templateListOnCall.Count - 1
                             Dim obj = templateListOnCall(i)
@@ -218,7 +217,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListOnCall)
                     End If
 
-                    Dim templateListJournal = TemplateList.Where(Function(x) x.JournalNo IsNot Nothing).ToList
+                    Dim templateListJournal = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Journal).ToList
                     If templateListJournal IsNot Nothing AndAlso templateListJournal.Count > 0 Then
                         For i = 0 To templateListJournal.Count - 1
                             Dim obj = templateListJournal(i)
@@ -233,7 +232,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListJournal)
                     End If
 
-                    Dim templateListStockMovement = TemplateList.Where(Function(x) x.StockMovementNo IsNot Nothing).ToList
+                    Dim templateListStockMovement = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.MaterialRelease).ToList
                     If templateListStockMovement IsNot Nothing AndAlso templateListStockMovement.Count > 0 Then
                         For i = 0 To templateListStockMovement.Count - 1
                             Dim obj = templateListStockMovement(i)
@@ -248,7 +247,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListStockMovement)
                     End If
 
-                    Dim templateListGeneralLedger = TemplateList.Where(Function(x) x.GeneralLedgerNo IsNot Nothing).ToList
+                    Dim templateListGeneralLedger = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.WorkOrderFormula).ToList
                     If templateListGeneralLedger IsNot Nothing AndAlso templateListGeneralLedger.Count > 0 Then
                         For i = 0 To templateListGeneralLedger.Count - 1
                             Dim obj = templateListGeneralLedger(i)
@@ -263,7 +262,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListGeneralLedger)
                     End If
 
-                    Dim templateListFinanceSales = TemplateList.Where(Function(x) x.FinanceSalesNo IsNot Nothing).ToList
+                    Dim templateListFinanceSales = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.FakturPajak).ToList
                     If templateListFinanceSales IsNot Nothing AndAlso templateListFinanceSales.Count > 0 Then
                         For i = 0 To templateListFinanceSales.Count - 1
                             Dim obj = templateListFinanceSales(i)
@@ -278,7 +277,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListFinanceSales)
                     End If
 
-                    Dim templateListFinancePurchase = TemplateList.Where(Function(x) x.FinancePurchaseNo IsNot Nothing).ToList
+                    Dim templateListFinancePurchase = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.PurchaseRequisition).ToList
                     If templateListFinancePurchase IsNot Nothing AndAlso templateListFinancePurchase.Count > 0 Then
                         For i = 0 To templateListFinancePurchase.Count - 1
                             Dim obj = templateListFinancePurchase(i)
@@ -293,7 +292,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListFinancePurchase)
                     End If
 
-                    Dim templateListSales = TemplateList.Where(Function(x) x.SalesNo IsNot Nothing).ToList
+                    Dim templateListSales = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Sales).ToList
                     If templateListSales IsNot Nothing AndAlso templateListSales.Count > 0 Then
                         For i = 0 To templateListSales.Count - 1
                             Dim obj = templateListSales(i)
@@ -308,7 +307,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListSales)
                     End If
 
-                    Dim templateListPurchase = TemplateList.Where(Function(x) x.PurchaseNo IsNot Nothing).ToList
+                    Dim templateListPurchase = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Purchase).ToList
                     If templateListPurchase IsNot Nothing AndAlso templateListPurchase.Count > 0 Then
                         For i = 0 To templateListPurchase.Count - 1
                             Dim obj = templateListPurchase(i)
@@ -323,7 +322,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListPurchase)
                     End If
 
-                    Dim templateListCustomerPayment = TemplateList.Where(Function(x) x.CustomerPaymentNo IsNot Nothing).ToList
+                    Dim templateListCustomerPayment = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.CustomerPayment).ToList
                     If templateListCustomerPayment IsNot Nothing AndAlso templateListCustomerPayment.Count > 0 Then
                         For i = 0 To templateListCustomerPayment.Count - 1
                             Dim obj = templateListCustomerPayment(i)
@@ -338,7 +337,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListCustomerPayment)
                     End If
 
-                    Dim templateListSupplierPayment = TemplateList.Where(Function(x) x.SupplierPaymentNo IsNot Nothing).ToList
+                    Dim templateListSupplierPayment = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SupplierPayment).ToList
                     If templateListSupplierPayment IsNot Nothing AndAlso templateListSupplierPayment.Count > 0 Then
                         For i = 0 To templateListSupplierPayment.Count - 1
                             Dim obj = templateListSupplierPayment(i)
@@ -353,7 +352,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListSupplierPayment)
                     End If
 
-                    Dim templateListProjectCost = TemplateList.Where(Function(x) x.ProjectCostNo IsNot Nothing).ToList
+                    Dim templateListProjectCost = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.WorkOrder).ToList
                     If templateListProjectCost IsNot Nothing AndAlso templateListProjectCost.Count > 0 Then
                         For i = 0 To templateListProjectCost.Count - 1
                             Dim obj = templateListProjectCost(i)
@@ -368,7 +367,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListProjectCost)
                     End If
 
-                    Dim templateListServicePart = TemplateList.Where(Function(x) x.ServicePartNo IsNot Nothing).ToList
+                    Dim templateListServicePart = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SWOItemOut).ToList
                     If templateListServicePart IsNot Nothing AndAlso templateListServicePart.Count > 0 Then
                         For i = 0 To templateListServicePart.Count - 1
                             Dim obj = templateListServicePart(i)
@@ -383,7 +382,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListServicePart)
                     End If
 
-                    Dim templateListServiceCall = TemplateList.Where(Function(x) x.ServiceCallNo IsNot Nothing).ToList
+                    Dim templateListServiceCall = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Shipping).ToList
                     If templateListServiceCall IsNot Nothing AndAlso templateListServiceCall.Count > 0 Then
                         For i = 0 To templateListServiceCall.Count - 1
                             Dim obj = templateListServiceCall(i)
@@ -398,7 +397,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListServiceCall)
                     End If
 
-                    Dim templateListRAD = TemplateList.Where(Function(x) x.RADNo IsNot Nothing).ToList
+                    Dim templateListRAD = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.MaterialResult).ToList
                     If templateListRAD IsNot Nothing AndAlso templateListRAD.Count > 0 Then
                         For i = 0 To templateListRAD.Count - 1
                             Dim obj = templateListRAD(i)
@@ -413,7 +412,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListRAD)
                     End If
 
-                    Dim templateListLoan = TemplateList.Where(Function(x) x.LoanNo IsNot Nothing).ToList
+                    Dim templateListLoan = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.InstallmentCustomerPayment).ToList
                     If templateListLoan IsNot Nothing AndAlso templateListLoan.Count > 0 Then
                         For i = 0 To templateListLoan.Count - 1
                             Dim obj = templateListLoan(i)
@@ -428,7 +427,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListLoan)
                     End If
 
-                    Dim templateListDO = TemplateList.Where(Function(x) x.DONo IsNot Nothing).ToList
+                    Dim templateListDO = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.DeliveryOrder).ToList
                     If templateListDO IsNot Nothing AndAlso templateListDO.Count > 0 Then
                         For i = 0 To templateListDO.Count - 1
                             Dim obj = templateListDO(i)
@@ -443,7 +442,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListDO)
                     End If
 
-                    Dim templateListCashReceipt = TemplateList.Where(Function(x) x.CashReceiptNo IsNot Nothing).ToList
+                    Dim templateListCashReceipt = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.OtherDeposit).ToList
                     If templateListCashReceipt IsNot Nothing AndAlso templateListCashReceipt.Count > 0 Then
                         For i = 0 To templateListCashReceipt.Count - 1
                             Dim obj = templateListCashReceipt(i)
@@ -458,7 +457,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListCashReceipt)
                     End If
 
-                    Dim templateListCDN = TemplateList.Where(Function(x) x.CreditDebitNoteNo IsNot Nothing).ToList
+                    Dim templateListCDN = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesReturn).ToList
                     If templateListCDN IsNot Nothing AndAlso templateListCDN.Count > 0 Then
                         For i = 0 To templateListCDN.Count - 1
                             Dim obj = templateListCDN(i)
@@ -473,7 +472,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListCDN)
                     End If
 
-                    Dim templateListPrepayment = TemplateList.Where(Function(x) x.PrepaymentNo IsNot Nothing).ToList
+                    Dim templateListPrepayment = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.CustomerDP).ToList
                     If templateListPrepayment IsNot Nothing AndAlso templateListPrepayment.Count > 0 Then
                         For i = 0 To templateListPrepayment.Count - 1
                             Dim obj = templateListPrepayment(i)
@@ -488,7 +487,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListPrepayment)
                     End If
 
-                    Dim templateListInvoice = TemplateList.Where(Function(x) x.InvoiceNo IsNot Nothing).ToList
+                    Dim templateListInvoice = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SalesDO).ToList
                     If templateListInvoice IsNot Nothing AndAlso templateListInvoice.Count > 0 Then
                         For i = 0 To templateListInvoice.Count - 1
                             Dim obj = templateListInvoice(i)
@@ -503,7 +502,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListInvoice)
                     End If
 
-                    Dim templateListCreditControl = TemplateList.Where(Function(x) x.CreditControlNo IsNot Nothing).ToList
+                    Dim templateListCreditControl = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.PurchaseReturn).ToList
                     If templateListCreditControl IsNot Nothing AndAlso templateListCreditControl.Count > 0 Then
                         For i = 0 To templateListCreditControl.Count - 1
                             Dim obj = templateListCreditControl(i)
@@ -518,7 +517,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListCreditControl)
                     End If
 
-                    Dim templateListAROpeningBalance = TemplateList.Where(Function(x) x.ARNo IsNot Nothing).ToList
+                    Dim templateListAROpeningBalance = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Production).ToList
                     If templateListAROpeningBalance IsNot Nothing AndAlso templateListAROpeningBalance.Count > 0 Then
                         For i = 0 To templateListAROpeningBalance.Count - 1
                             Dim obj = templateListAROpeningBalance(i)
@@ -533,7 +532,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListAROpeningBalance)
                     End If
 
-                    Dim templateListAPOpeningBalance = TemplateList.Where(Function(x) x.APNo IsNot Nothing).ToList
+                    Dim templateListAPOpeningBalance = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SupplierDP).ToList
                     If templateListAPOpeningBalance IsNot Nothing AndAlso templateListAPOpeningBalance.Count > 0 Then
                         For i = 0 To templateListAPOpeningBalance.Count - 1
                             Dim obj = templateListAPOpeningBalance(i)
@@ -548,7 +547,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListAPOpeningBalance)
                     End If
 
-                    Dim templateListGLOpeningBalance = TemplateList.Where(Function(x) x.GLNo IsNot Nothing).ToList
+                    Dim templateListGLOpeningBalance = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.WorkOrderMaterial).ToList
                     If templateListGLOpeningBalance IsNot Nothing AndAlso templateListGLOpeningBalance.Count > 0 Then
                         For i = 0 To templateListGLOpeningBalance.Count - 1
                             Dim obj = templateListGLOpeningBalance(i)
@@ -563,7 +562,7 @@ Namespace AlriVio
                         TempList.AddRange(templateListGLOpeningBalance)
                     End If
 
-                    Dim templateListARAPGLPayment = TemplateList.Where(Function(x) x.ARAPGLPaymentNo IsNot Nothing).ToList
+                    Dim templateListARAPGLPayment = TemplateList.Where(Function(x) x.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.OtherPayment).ToList
                     If templateListARAPGLPayment IsNot Nothing AndAlso templateListARAPGLPayment.Count > 0 Then
                         For i = 0 To templateListARAPGLPayment.Count - 1
                             Dim obj = templateListARAPGLPayment(i)
@@ -579,7 +578,7 @@ Namespace AlriVio
                     End If
 
                     ' The whole input list is inserted, not only the templates picked up by the
-                    ' groups above. A template with none of the type numbers set is still saved,
+                    ' groups above. A template whose type no group names is still saved,
                     ' with the No and IsDefault it arrived with.
                     BulkInsertObject(TemplateList.ToArray)
                 End If
