@@ -361,6 +361,11 @@ Public Class SalesQuotationDetail
         End Set
     End Property
 
+    ''' <summary>
+    ''' Not a column: SalesOrderForm skips quotation lines already taken by the order it edits; nothing in this program fills it.
+    ''' </summary>
+    Public Property SalesOrderNo As String
+
 #End Region
 
 #Region "Constructor"

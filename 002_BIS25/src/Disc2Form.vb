@@ -95,7 +95,7 @@ Public Class Disc2Form
         End If
 
         SetFormIcon(Me)
-        Binding.BindAccountToComboBox(AccountNoMultiColumnComboBox, AccountType.Laporan_Laba_Rugi)
+        Binding.BindAccountToComboBox(AccountNoMultiColumnComboBox, EnumAccountType.Laporan_Laba_Rugi)
         ' Account names are looked up in the accounts bound to the combo box. A discount whose
         ' account is not among them gets a row with a blank name.
         AllAccount = AccountNoMultiColumnComboBox.DataSource

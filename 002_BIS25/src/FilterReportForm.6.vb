@@ -263,7 +263,7 @@ Partial Public Class FilterReportForm
                 ' The condition is built from the column name, "=", and the numeric value of
                 ' AccountType.Account, so only accounts of that type are listed. The account lists
                 ' in the other branches pass no condition and show every account.
-                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Account)(BISFramework.DbColumns.AccountTypeNo & "=" & CByte(AccountType.Account), -1, "")
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Account)(BISFramework.DbColumns.AccountTypeNo & "=" & CByte(EnumAccountType.Account), -1, "")
             Case ReportNumber.Report_BIS_007_Per_Kategori_Produk
                 BrowseButton.Visible = True
                 DateCheckBox.Enabled = False

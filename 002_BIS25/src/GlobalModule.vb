@@ -78,6 +78,10 @@ Module GlobalModule
 
 #Region "Database Setting"
     Public DBtype As Byte = 1
+    ' PointForm compares DBtype with this; no file gives the database types a number, so Standard is the first.
+    Public Enum VDBtype As Byte
+        Standard
+    End Enum
     Public Delimiter As String = "|"
     Public kdJenisTransaksi As String = "13"
     Public KodeTransaksi As String = ""

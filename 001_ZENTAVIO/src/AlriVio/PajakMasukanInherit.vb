@@ -67,6 +67,10 @@ Public Class PajakMasukanInherit
         End Set
     End Property
 
+    ''' <summary>
+    ''' Read by eFakturForm's export ("0" picks a row); no query in this program fills it.
+    ''' </summary>
+    Public Property IsDPPNominalWaperaOk As String
 
 End Class
 End Namespace

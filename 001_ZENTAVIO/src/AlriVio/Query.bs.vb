@@ -787,6 +787,9 @@ Partial Public Class Query
         PembelianBarang = 22
         PembelianDalamKota = 23
         ReturBarang = 24
+        ' No account type row holds these two; the forms name them, nothing gives them a number.
+        Account = 25
+        Laporan_Laba_Rugi = 26
     End Enum
 
     Public Enum EnumDiskonMemberValidFor As Byte
