@@ -524,6 +524,22 @@ Partial Public Class CustomQuery
     End Sub
 
     ''' <summary>
+    ''' Stock value on a day from the average-cost history: for each product its last COGSAverage row
+    ''' on or before that day, valued as SelectAvgHistory values a row (TotalBalance, else QtyLeft * COGS,
+    ''' and 0 for a negative QtyLeft).
+    ''' </summary>
+    Private Function GetCOgs(OnDate As Date) As Decimal
+        Using con As New BisDataContext(_SQLCon)
+            con.ObjectTrackingEnabled = False
+            Dim LastRows = (From p In con.COGSAverages
+                            Where p.RefDate.Date <= OnDate.Date
+                            Group p By p.ProductNo Into g = Group
+                            Select g.OrderByDescending(Function(r) r.RefDate).ThenByDescending(Function(r) r.OrderNo).FirstOrDefault).ToList
+            Return LastRows.Sum(Function(r) If(r.TotalBalance.HasValue, r.TotalBalance.Value, If(r.QtyLeft < 0, 0D, r.QtyLeft * r.COGS)))
+        End Using
+    End Function
+
+    ''' <summary>
     ''' The contacts that belong to one contact group (the ContactGroups rows with that GroupNo), for
     ''' sending an SMS to a whole group.
     ''' </summary>
