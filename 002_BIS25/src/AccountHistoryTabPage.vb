@@ -681,4 +681,11 @@ Partial Public Class AccountHistoryTabPage
     End Sub
     Private Sub GridControl1_Click(sender As Object, e As EventArgs) Handles GridControl1.Click
     End Sub
+    ''' <summary>
+    ''' The list of accounts that do not balance (No Akun, Nama Akun, Selisih, Keterangan). No file says
+    ''' what an account is checked against.
+    ''' </summary>
+    Private Function CekAccountBalancing() As Object
+        Throw New NotSupportedException("Checking account balances: no query in this program says what an account is checked against.")
+    End Function
 End Class

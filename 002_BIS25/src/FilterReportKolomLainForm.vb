@@ -731,4 +731,11 @@ Public Class FilterReportKolomLainForm
     End Sub
 #End Region
 
+
+    ''' <summary>
+    ''' Preview, Print and Save of the reports by other columns. No query in this program builds their data.
+    ''' </summary>
+    Private Sub PrintOrPreview(ByVal IsPrint As Boolean, ByVal IsPreview As Boolean, ByVal IsSave As Boolean)
+        Throw New NotSupportedException("The report " & _Report.ToString & " by other columns: no query in this program builds its data.")
+    End Sub
 End Class

@@ -384,4 +384,23 @@ Partial Public Class ImportForm2
         UserNameVTextbox.Enabled = NonDefaultRadioButton.Checked
         PasswordMultiTypeTextBox.Enabled = NonDefaultRadioButton.Checked
     End Sub
+
+    ''' <summary>
+    ''' Four of the import types have no code that reads or writes their data anywhere in this program.
+    ''' </summary>
+    Private Sub ImportAccountHistory()
+        Throw New NotSupportedException("Importing account history: no code in this program holds it.")
+    End Sub
+
+    Private Sub ImportPOS()
+        Throw New NotSupportedException("Importing POS sales: no code in this program holds it.")
+    End Sub
+
+    Private Sub ImportRaptorPOS()
+        Throw New NotSupportedException("Importing Raptor POS sales: no code in this program holds it.")
+    End Sub
+
+    Private Sub CopyPOSSales()
+        Throw New NotSupportedException("Copying POS sales to another database: no query in this program saves a POS sale.")
+    End Sub
 End Class

@@ -358,4 +358,11 @@ Partial Public Class POSSalesForm
     Private Sub TaxValueMultiTypeTextBox_TextChanged(sender As Object, e As EventArgs) Handles TaxValueMultiTypeTextBox.TextChanged
 
     End Sub
+
+    ''' <summary>
+    ''' Save, Save and Print, and Next save the POS sale. No query in this program saves a POS sale.
+    ''' </summary>
+    Private Sub SaveAndPay(ByVal IsPay As Boolean, ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
+        Throw New NotSupportedException("Saving a POS sale: no query in this program holds it.")
+    End Sub
 End Class

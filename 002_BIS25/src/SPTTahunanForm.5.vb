@@ -294,4 +294,13 @@ Partial Public Class SPTTahunanForm
         End With
         datanya.Add(skn)
     End Sub
+
+    ''' <summary>
+    ''' The 1771-I calculation for the fiscal row in barisTag (as Perhitungan1771II is for 1771-II).
+    ''' No file says what it computes from the chosen accounts, the multiplier, the conditions and the
+    ''' added or subtracted rows, nor where the figure goes.
+    ''' </summary>
+    Private Sub Perhitungan1771I()
+        Throw New NotSupportedException("The SPT 1771-I calculation: no code in this program holds its rule.")
+    End Sub
 End Class

@@ -526,4 +526,12 @@ Partial Public Class SPTTahunanForm
 #End Region
 #End Region
 
+    ''' <summary>
+    ''' The menu items print one SPT 1771 form: its report, its part and up to five sub-reports. No
+    ''' file says which of the form's data each report and sub-report is given.
+    ''' </summary>
+    Private Sub Print(ByVal isPreview As Boolean, ByVal ReportName As String, ByVal SptType As EnumSptTahunan, ByVal SubReport1 As String, ByVal SubReport2 As String, ByVal SubReport3 As String, ByVal SubReport4 As String, ByVal SubReport5 As String)
+        Throw New NotSupportedException("Printing SPT " & SptType.ToString & " (" & ReportName & "): nothing in this program says which data the report and its sub-reports get.")
+    End Sub
+
 End Class
