@@ -1101,6 +1101,7 @@ Partial Public Class Query
         CustomerDownPayment = SalesDP
         Desktop = 126
         FixedAsset = FA
+        FA_Normal = FA
         FixedAssetType = AssetType
         InventoryProduct = Inventory
         JadwalUndian = LotterySchedule
