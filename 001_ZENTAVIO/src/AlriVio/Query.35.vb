@@ -8,7 +8,6 @@ Imports System.Linq.Expressions
 Namespace AlriVio
 Partial Public Class Query : Inherits SQLFramework
 
-    Protected _ScopeOption As System.Transactions.TransactionScopeOption
 
 
 #Region "SELECT"
