@@ -315,10 +315,11 @@ Partial Public Class Query
 				Dim DPPayment As Decimal = 0
 
 				If oDP.Count > 0 Then
-					' Advance-payment DP counts toward the balance along with TotalPaid and term
-					' discount. For example, 900 + 50 + 100 = 1050.
+					' Advance-payment DP (a row tied to no purchase, as in SaveSupplierDP) counts
+					' toward the balance along with TotalPaid and term discount. For example,
+					' 900 + 50 + 100 = 1050.
 					AmountWithTerm = Aggregate p In oDP
-									 Where p.IsAdvancePayment = True
+									 Where String.IsNullOrEmpty(p.PurchaseNo)
 									 Into Sum(p.DPUsed)
 					DPPayment = Me.RoundDecimal((Aggregate p In oDP Into Sum(p.DPUsed)), 4)
 				End If

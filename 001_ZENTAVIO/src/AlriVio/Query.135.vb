@@ -118,7 +118,7 @@ Partial Public Class Query
                 Dim TotalBalanceLeft As Decimal = 0
 
                 If PaymentDPs.Count > 0 Then
-                    TotalDPLeft = PaymentDPs.Where(Function(dp) dp.CustomerDPCheckNo = 0).Sum(Function(dp) dp.DPUsed)
+                    TotalDPLeft = PaymentDPs.Where(Function(dp) String.IsNullOrEmpty(dp.SalesNo)).Sum(Function(dp) dp.DPUsed)
                     TotalBalanceLeft = PaymentDPs.Sum(Function(dp) dp.DPUsed)
                 End If
                 ' Puts the down payments used and the cash total of this payment back on the
@@ -145,7 +145,7 @@ Partial Public Class Query
             ' Any failure undoes every queued change. The error is reported through the event and
             ' False is returned, so nothing is thrown.
             RollBack()
-            OnErrorOccured(Me, New ErrorInfo(ErrorMessage.DeleteData, ex.Message, ErrorInfo.ErrorType.Critical))
+            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Errors.ErrorFailedDeleteData, ex.Message, ErrorInfo.ErrorType.Critical))
             Return False
         End Try
     End Function
