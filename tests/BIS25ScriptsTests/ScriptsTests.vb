@@ -46,6 +46,17 @@ Public Class ScriptsTests
     End Function
 
     <Fact>
+    Public Sub ProgramServesTheScriptsAtRunTime()
+        ' BIS25.exe as built, read the way its My.Resources reads them.
+        Dim program = Reflection.Assembly.LoadFrom(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "BIS25.exe"))
+        Dim resources As New Resources.ResourceManager("BIS25.Resources", program)
+        For Each script In Scripts()
+            Assert.Equal(script.Value, resources.GetString(script.Key))
+        Next
+        Assert.Equal(8, Scripts().Count)
+    End Sub
+
+    <Fact>
     Public Sub EveryScriptMyResourcesDeclaresParses()
         Dim declared = Regex.Matches(File.ReadAllText(Path.Combine(ResourceFolder, "Resources.Designer.vb")), "Property (\w+)\(\) As String").
             Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList
