@@ -6,21 +6,20 @@ Imports Xunit
 ''' <summary>Starts BIS25.exe as the README does and drives its windows with xdotool.</summary>
 Public Class StartTests
 
-    Private Shared Function Window(title As String) As String
-        Return Shell("xdotool search --onlyvisible --name '^" & title & "$' 2>/dev/null | head -1").Trim()
+    Private Shared Function Window(name As String) As String
+        Return Shell("xdotool search --onlyvisible --name '^" & name & "$' 2>/dev/null | head -1").Trim()
     End Function
 
-    Private Shared Sub Click(title As String, x As Integer, y As Integer)
-        Shell("xdotool mousemove --window " & Window(title) & " " & x & " " & y & " click 1")
+    ''' <summary>Clicks a button: Mono gives each control an X window named by its text.</summary>
+    Private Shared Sub Click(button As String)
+        Shell("xdotool mousemove --window " & Window(button) & " 10 10 click 1")
     End Sub
 
-    ''' <summary>Waits for RegistrationForm, answering with Enter the message boxes shown before it.</summary>
-    Private Shared Function WaitForRegistration() As Boolean
+    ''' <summary>Waits for a window, answering with Enter the program's message boxes (titled BIS25) shown before it.</summary>
+    Private Shared Function WaitForWindow(name As String) As Boolean
         Return WaitFor(Function()
-                           If Window("Registration") <> "" Then Return True
-                           For Each id In Shell("xdotool search --onlyvisible --name '.' 2>/dev/null").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
-                               Shell("xdotool windowfocus " & id & " key Return")
-                           Next
+                           If Window(name) <> "" Then Return True
+                           Shell("for m in $(xdotool search --onlyvisible --name '^BIS25$' 2>/dev/null); do xdotool windowfocus $m key Return; done")
                            Return False
                        End Function, 90)
     End Function
@@ -48,17 +47,18 @@ Public Class StartTests
                           End Function
         Dim bis = Start(folder, "BIS25.exe", "")
         Try
-            ' With no config.xml the licence manager is looked for at 127.0.0.1; this machine gets no licence.
+            ' With no config.xml the licence manager is looked for at 127.0.0.1; this machine gets no licence,
+            ' the program says the answer cannot be read, then asks for registration.
             Assert.True(WaitFor(Function() validations() = 1, 60), output.ToString())
-            Assert.True(WaitForRegistration())
+            Assert.True(WaitForWindow("Registration"))
 
             ' Setting stores the address in config.xml; the restart question is left open.
-            Click("Registration", 41, 279)
-            Assert.True(WaitFor(Function() Window("Setting") <> "", 20))
-            Shell("xdotool windowfocus " & Window("Setting") & " key End key --repeat 12 BackSpace type localhost")
-            Shell("xdotool windowfocus " & Window("Setting") & " key Return")
-            Assert.True(WaitFor(Function() File.Exists(Path.Combine(folder, "config.xml")) AndAlso
-                                    File.ReadAllText(Path.Combine(folder, "config.xml")).Contains("<LicenseManagerIP>localhost</LicenseManagerIP>"), 20))
+            Click("Setting")
+            Assert.True(WaitFor(Function() Window("License Manager IP") <> "", 20))
+            Shell("xdotool key End key --repeat 12 BackSpace type localhost")
+            Shell("xdotool key Return")
+            Dim config = Path.Combine(folder, "config.xml")
+            Assert.True(WaitFor(Function() File.Exists(config) AndAlso File.ReadAllText(config).Contains("<LicenseManagerIP>localhost</LicenseManagerIP>"), 20))
         Finally
             bis.Kill()
         End Try
@@ -67,11 +67,12 @@ Public Class StartTests
         bis = Start(folder, "BIS25.exe", "")
         Try
             Assert.True(WaitFor(Function() validations() = 2, 60), output.ToString())
-            Assert.True(WaitForRegistration())
-            Click("Registration", 302, 279)
+            Assert.True(WaitForWindow("Registration"))
+            Click("Trial")
             Assert.True(WaitFor(Function() Window("Trial License Type") <> "", 20))
-            Click("Trial License Type", 56, 33)
-            Assert.True(WaitFor(Function() Window("Database Management") <> "", 60))
+            Click("Basic")
+            ' Without a licence DatabaseForm makes a LocalDB database, which cannot run here: the program shows that error.
+            Assert.True(WaitForWindow("Database Management"))
         Finally
             bis.Kill()
             zendeRix.Kill()
