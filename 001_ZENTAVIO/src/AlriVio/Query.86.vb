@@ -541,7 +541,7 @@ Partial Public Class Query
         End If
         ' Another row already holds this date, order and product, so UpdateCOGSOrder runs before
         ' the insert.
-        Dim DoubleSource = SelectObject(Of COGSFIFO)("SELECT * FROM " & DbTable.COGSFifo & " WHERE " & DbColumns.RefDate & "='" & RefDate.ToString("yyyy-MM-dd") & "' AND " & DbColumns.OrderNo & "=" & COGS.OrderNo & " AND " & DbColumns.ProductNo & "='" & Replace(COGS.ProductNo, "'", "''") & "'")
+        Dim DoubleSource = SelectObject(Of COGSFIFO)("SELECT * FROM " & DbTable.COGSFifo & " WHERE " & DbColumns.RefDate & "={0} AND " & DbColumns.OrderNo & "={1} AND " & DbColumns.ProductNo & "={2}", New Object() {RefDate.Date, COGS.OrderNo, COGS.ProductNo})
         If DoubleSource IsNot Nothing Then
             UpdateCOGSOrder(COGS.OrderNo, COGS.ProductNo, COGS.RefDate, DbTable.COGSFifo)
         End If
