@@ -281,7 +281,7 @@ Module GlobalModule
     Public Function GetSysImage(ByVal FileName As String, ByVal Height As Integer, ByVal Width As Integer) As Image
         Dim icopath As String = SQL.IcoFolder & "\" & FileName
         If My.Computer.FileSystem.FileExists(icopath) Then
-            Return ScaleImage(System.Drawing.Image.FromFile(icopath), Height, Width)
+            Return ScaleImage(System.Drawing.Image.FromStream(New IO.MemoryStream(My.Computer.FileSystem.ReadAllBytes(icopath))), Height, Width)
         Else
             Return Nothing
         End If
@@ -289,7 +289,7 @@ Module GlobalModule
     Public Function GetSysImage(ByVal FileName As String) As Image
         Dim icopath As String = SQL.IcoFolder & "\" & FileName
         If My.Computer.FileSystem.FileExists(icopath) Then
-            Return System.Drawing.Image.FromFile(icopath)
+            Return System.Drawing.Image.FromStream(New IO.MemoryStream(My.Computer.FileSystem.ReadAllBytes(icopath)))
         Else
             Return Nothing
         End If
