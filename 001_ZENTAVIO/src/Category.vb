@@ -294,6 +294,20 @@ Public Class Category
 
     End Property
 
+    <Column(Storage:="_CategoryType", DbType:="TinyInt")> _
+    Public Property CategoryType() As System.Nullable(Of Byte)
+        Get
+            Return Me._CategoryType
+        End Get
+        Set(ByVal value As System.Nullable(Of Byte))
+            If ((Me._CategoryType.Equals(value) = False)) Then
+                Me.SendPropertyChanging()
+                Me._CategoryType = value
+                Me.SendPropertyChanged("CategoryType")
+            End If
+        End Set
+    End Property
+
 #End Region
 
 #Region "Object Relational Mapping"
@@ -313,6 +327,8 @@ Public Class Category
 #End Region
 
 #Region "Interface"
+
+    Private _CategoryType As System.Nullable(Of Byte)
 
     Public Event PropertyChanging As PropertyChangingEventHandler Implements INotifyPropertyChanging.PropertyChanging
 

@@ -55,6 +55,15 @@ Public Class DeliveryOrderDetail
         End Set
     End Property
 
+    ''' <summary>
+    ''' A top row of the delivery order: one that no other row holds as its parent. Not a column.
+    ''' </summary>
+    Public ReadOnly Property IsParent() As Boolean
+        Get
+            Return Me._ParentDeliveryOrderDetailNo Is Nothing
+        End Get
+    End Property
+
     Private _DeliveryOrderNo As String
     ''' <summary>
     ''' Unlike the other number columns this is VarChar(100), so it is not padded to a fixed width
@@ -426,12 +435,28 @@ Public Class DeliveryOrderDetail
         End Set
     End Property
 
+    <Column(Storage:="_PropertyType", DbType:="TinyInt NOT NULL")> _
+    Public Property PropertyType() As Byte
+        Get
+            Return Me._PropertyType
+        End Get
+        Set(ByVal value As Byte)
+            If Me._PropertyType <> value Then
+                Me.SendPropertyChanging()
+                Me._PropertyType = value
+                Me.SendPropertyChanged("PropertyType")
+            End If
+        End Set
+    End Property
+
 #End Region
 
 #Region "Constructor"
     ''' <summary>
     ''' LINQ to SQL creates instances through this parameterless constructor when it reads rows.
     ''' </summary>
+    Private _PropertyType As Byte
+
     Public Sub New()
 
     End Sub

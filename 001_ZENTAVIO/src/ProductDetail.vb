@@ -31,6 +31,10 @@ Public Class ProductDetail
 	
 	Private _TotalQty As Decimal
 	
+	Private _SalesOrderNo As String
+
+	Private _SalesOrderRowNo As System.Nullable(Of Integer)
+
 	Public Sub New()
 		MyBase.New
 	End Sub
@@ -134,6 +138,34 @@ Public Class ProductDetail
 				Me.SendPropertyChanging
 				Me._TotalQty = value
 				Me.SendPropertyChanged("TotalQty")
+			End If
+		End Set
+	End Property
+
+	<Column(Storage:="_SalesOrderNo", DbType:="Char(10)")> _
+	Public Property SalesOrderNo() As String
+		Get
+			Return Me._SalesOrderNo
+		End Get
+		Set(ByVal value As String)
+			If (String.Equals(Me._SalesOrderNo, value) = False) Then
+				Me.SendPropertyChanging()
+				Me._SalesOrderNo = value
+				Me.SendPropertyChanged("SalesOrderNo")
+			End If
+		End Set
+	End Property
+
+	<Column(Storage:="_SalesOrderRowNo", DbType:="Int")> _
+	Public Property SalesOrderRowNo() As System.Nullable(Of Integer)
+		Get
+			Return Me._SalesOrderRowNo
+		End Get
+		Set(ByVal value As System.Nullable(Of Integer))
+			If ((Me._SalesOrderRowNo.Equals(value) = False)) Then
+				Me.SendPropertyChanging()
+				Me._SalesOrderRowNo = value
+				Me.SendPropertyChanged("SalesOrderRowNo")
 			End If
 		End Set
 	End Property

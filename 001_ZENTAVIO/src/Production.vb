@@ -36,6 +36,8 @@ Public Class Production
     ''' <summary>
     ''' LINQ to SQL materializes rows through this parameterless constructor.
     ''' </summary>
+    Private _POID As String
+
     Public Sub New()
         MyBase.New()
     End Sub
@@ -280,6 +282,20 @@ Public Class Production
                 Me.SendPropertyChanging()
                 Me._BranchNo = value
                 Me.SendPropertyChanged("BranchNo")
+            End If
+        End Set
+    End Property
+
+    <Column(Storage:="_POID", DbType:="VarChar(100)")> _
+    Public Property POID() As String
+        Get
+            Return Me._POID
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._POID, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._POID = value
+                Me.SendPropertyChanged("POID")
             End If
         End Set
     End Property

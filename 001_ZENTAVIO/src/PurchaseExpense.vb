@@ -23,6 +23,16 @@ Public Class PurchaseExpense
 
     Private _TypeExpense As Byte
 
+    Private _DiskonExpense As Boolean
+
+    Private _IsMiscExpense As Boolean
+
+    Private _IsCosting As Boolean
+
+    Private _TotalPrice As Decimal
+
+    Private _PPNBarang As Decimal
+
     Public Sub New()
     End Sub
 
@@ -143,6 +153,76 @@ Public Class PurchaseExpense
         End Set
     End Property
 
+
+    <Column(Storage:="_DiskonExpense", DbType:="Bit NOT NULL")> _
+    Public Property DiskonExpense() As Boolean
+        Get
+            Return Me._DiskonExpense
+        End Get
+        Set(ByVal value As Boolean)
+            If Me._DiskonExpense <> value Then
+                Me.SendPropertyChanging()
+                Me._DiskonExpense = value
+                Me.SendPropertyChanged("DiskonExpense")
+            End If
+        End Set
+    End Property
+
+    <Column(Storage:="_IsMiscExpense", DbType:="Bit NOT NULL")> _
+    Public Property IsMiscExpense() As Boolean
+        Get
+            Return Me._IsMiscExpense
+        End Get
+        Set(ByVal value As Boolean)
+            If Me._IsMiscExpense <> value Then
+                Me.SendPropertyChanging()
+                Me._IsMiscExpense = value
+                Me.SendPropertyChanged("IsMiscExpense")
+            End If
+        End Set
+    End Property
+
+    <Column(Storage:="_IsCosting", DbType:="Bit NOT NULL")> _
+    Public Property IsCosting() As Boolean
+        Get
+            Return Me._IsCosting
+        End Get
+        Set(ByVal value As Boolean)
+            If Me._IsCosting <> value Then
+                Me.SendPropertyChanging()
+                Me._IsCosting = value
+                Me.SendPropertyChanged("IsCosting")
+            End If
+        End Set
+    End Property
+
+    <Column(Storage:="_TotalPrice", DbType:="Money NOT NULL")> _
+    Public Property TotalPrice() As Decimal
+        Get
+            Return Me._TotalPrice
+        End Get
+        Set(ByVal value As Decimal)
+            If Me._TotalPrice <> value Then
+                Me.SendPropertyChanging()
+                Me._TotalPrice = value
+                Me.SendPropertyChanged("TotalPrice")
+            End If
+        End Set
+    End Property
+
+    <Column(Storage:="_PPNBarang", DbType:="Money NOT NULL")> _
+    Public Property PPNBarang() As Decimal
+        Get
+            Return Me._PPNBarang
+        End Get
+        Set(ByVal value As Decimal)
+            If Me._PPNBarang <> value Then
+                Me.SendPropertyChanging()
+                Me._PPNBarang = value
+                Me.SendPropertyChanged("PPNBarang")
+            End If
+        End Set
+    End Property
 
     Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
     Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged

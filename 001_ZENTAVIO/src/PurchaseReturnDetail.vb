@@ -61,6 +61,8 @@ Public Class PurchaseReturnDetail
 	Private _Height As System.Nullable(Of Decimal)
 #End Region
 
+	Private _RowStatus As Integer
+
 	Public Sub New()
 		MyBase.New()
 	End Sub
@@ -447,6 +449,20 @@ Public Class PurchaseReturnDetail
 				Me.SendPropertyChanging()
 				Me._Height = value
 				Me.SendPropertyChanged("Height")
+			End If
+		End Set
+	End Property
+
+	<Column(Storage:="_RowStatus", DbType:="Int NOT NULL")> _
+	Public Property RowStatus() As Integer
+		Get
+			Return Me._RowStatus
+		End Get
+		Set(ByVal value As Integer)
+			If Me._RowStatus <> value Then
+				Me.SendPropertyChanging()
+				Me._RowStatus = value
+				Me.SendPropertyChanged("RowStatus")
 			End If
 		End Set
 	End Property

@@ -86,6 +86,10 @@ Public Class SalesDetail
 	
 	Private _Height As System.Nullable(Of Decimal)
 	
+	Private _ReferenceDetailNo As String
+
+	Private _ReferenceNoType As System.Nullable(Of Byte)
+
 	Public Sub New()
 		MyBase.New
 	End Sub
@@ -642,6 +646,34 @@ Public Class SalesDetail
 				Me.SendPropertyChanging
 				Me._Height = value
 				Me.SendPropertyChanged("Height")
+			End If
+		End Set
+	End Property
+
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_ReferenceDetailNo", DbType:="Char(15)")> _
+	Public Property ReferenceDetailNo() As String
+		Get
+			Return Me._ReferenceDetailNo
+		End Get
+		Set(ByVal value As String)
+			If (String.Equals(Me._ReferenceDetailNo, value) = False) Then
+				Me.SendPropertyChanging()
+				Me._ReferenceDetailNo = value
+				Me.SendPropertyChanged("ReferenceDetailNo")
+			End If
+		End Set
+	End Property
+
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_ReferenceNoType", DbType:="TinyInt")> _
+	Public Property ReferenceNoType() As System.Nullable(Of Byte)
+		Get
+			Return Me._ReferenceNoType
+		End Get
+		Set(ByVal value As System.Nullable(Of Byte))
+			If ((Me._ReferenceNoType.Equals(value) = False)) Then
+				Me.SendPropertyChanging()
+				Me._ReferenceNoType = value
+				Me.SendPropertyChanged("ReferenceNoType")
 			End If
 		End Set
 	End Property

@@ -64,6 +64,12 @@ Public Class SalesOrderDetail
 
 	Private _Height As System.Nullable(Of Decimal)
 
+	Private _ReplaceFromNo As String
+
+	Private _ReplaceFromRowNo As System.Nullable(Of Integer)
+
+	Private _RowNo As System.Nullable(Of Integer)
+
 	Public Event PropertyChanging As PropertyChangingEventHandler Implements INotifyPropertyChanging.PropertyChanging
 
 	Public Event PropertyChanged As PropertyChangedEventHandler Implements INotifyPropertyChanged.PropertyChanged
@@ -483,6 +489,48 @@ Public Class SalesOrderDetail
 				Me.SendPropertyChanging()
 				Me._Height = value
 				Me.SendPropertyChanged("Height")
+			End If
+		End Set
+	End Property
+
+	<Column(Storage:="_ReplaceFromNo", DbType:="Char(10)")> _
+	Public Property ReplaceFromNo() As String
+		Get
+			Return Me._ReplaceFromNo
+		End Get
+		Set(ByVal value As String)
+			If (String.Equals(Me._ReplaceFromNo, value) = False) Then
+				Me.SendPropertyChanging()
+				Me._ReplaceFromNo = value
+				Me.SendPropertyChanged("ReplaceFromNo")
+			End If
+		End Set
+	End Property
+
+	<Column(Storage:="_ReplaceFromRowNo", DbType:="Int")> _
+	Public Property ReplaceFromRowNo() As System.Nullable(Of Integer)
+		Get
+			Return Me._ReplaceFromRowNo
+		End Get
+		Set(ByVal value As System.Nullable(Of Integer))
+			If ((Me._ReplaceFromRowNo.Equals(value) = False)) Then
+				Me.SendPropertyChanging()
+				Me._ReplaceFromRowNo = value
+				Me.SendPropertyChanged("ReplaceFromRowNo")
+			End If
+		End Set
+	End Property
+
+	<Column(Storage:="_RowNo", DbType:="Int")> _
+	Public Property RowNo() As System.Nullable(Of Integer)
+		Get
+			Return Me._RowNo
+		End Get
+		Set(ByVal value As System.Nullable(Of Integer))
+			If ((Me._RowNo.Equals(value) = False)) Then
+				Me.SendPropertyChanging()
+				Me._RowNo = value
+				Me.SendPropertyChanged("RowNo")
 			End If
 		End Set
 	End Property

@@ -244,6 +244,22 @@ Public Class WorkOrder
             End If
         End Set
     End Property
+
+    <Column(Storage:="_POID", DbType:="VarChar(100)")> _
+    Public Property POID() As String
+        Get
+            Return Me._POID
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._POID, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._POID = value
+                Me.SendPropertyChanged("POID")
+            End If
+        End Set
+    End Property
+    Private _POID As String
+
     Public Event PropertyChanging As PropertyChangingEventHandler Implements INotifyPropertyChanging.PropertyChanging
 
     Public Event PropertyChanged As PropertyChangedEventHandler Implements INotifyPropertyChanged.PropertyChanged

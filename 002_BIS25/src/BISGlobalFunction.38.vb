@@ -36,10 +36,13 @@ Partial Public Class BISGlobalFunction
         End If
 
         If wo IsNot Nothing Then
-            ' A window matches when its WorkOrderNo is equal. Forms with no EditedObject are
-            ' skipped before the cast, because otherwise WorkOrderNo would be read from Nothing.
+            ' A window matches only when both POID and WorkOrderNo are equal. For example, work
+            ' order 5 under POID 10 and work order 5 under POID 11 open separate windows. Forms
+            ' with no EditedObject are skipped before the cast, because otherwise POID would be
+            ' read from Nothing.
             Dim wfs = From wf In My.Application.OpenForms.OfType(Of WorkOrderForm)()
                       Where wf.EditedObject IsNot Nothing AndAlso
+                            CType(wf.EditedObject, WorkOrder).POID = wo.POID AndAlso
                             CType(wf.EditedObject, WorkOrder).WorkOrderNo = wo.WorkOrderNo
                       Select wf
             ' The query is deferred, so Count and ToList each run it over the open forms again.
@@ -79,7 +82,7 @@ Partial Public Class BISGlobalFunction
 
     ''' <summary>
     ''' This follows the same flow as EditWorkOrderForm for Production. An open window matches on
-    ''' ProductionNo.
+    ''' both POID and ProductionNo.
     ''' </summary>
     Public Shared Sub EditProductionForm(dr As Object)
         GlobalModule.SetStatusLoading()
@@ -98,6 +101,7 @@ Partial Public Class BISGlobalFunction
         If pr IsNot Nothing Then
             Dim prs = From p In My.Application.OpenForms.OfType(Of ProductionForm)()
                       Where p.EditedObject IsNot Nothing AndAlso
+                            CType(p.EditedObject, Production).POID = pr.POID AndAlso
                             CType(p.EditedObject, Production).ProductionNo = pr.ProductionNo
                       Select p
             If prs.Count > 0 Then

@@ -41,7 +41,8 @@ Partial Public Class DeliveryOrderForm
                     theData = SQL.SelectLoadDetailUsingSP(EnumSelectStoreProcedure.SpGetModifiedSOBasedOnDOData, SONo, "")
 
                     Dim SOD As List(Of SalesOrderDetail) = theData.OfType(Of SalesOrderDetail).ToList
-                    Dim SODReplace As List(Of SalesOrderDetail) = SOD.Where(Function(row As SalesOrderDetail) row.ParentSalesOrderDetailNo Is Nothing).Select(Function(row) row).ToList
+                    SOD = SOD.Where(Function(row As SalesOrderDetail) row.ReplaceFromNo Is Nothing).Select(Function(row) row).ToList
+                    Dim SODReplace As List(Of SalesOrderDetail) = SOD.Where(Function(row As SalesOrderDetail) row.ReplaceFromNo IsNot Nothing).Select(Function(row) row).ToList
                     ' Quotes in the order number are doubled so it stays a single SQL string
                     ' literal.
                     Dim SO As DataTable = SQL.SelectInherit(220, " WHERE " & DbTable.SalesOrder & "." & DbColumns.SalesOrderNo & "='" & SONo.Replace("'", "''") & "'", False)
@@ -55,12 +56,13 @@ Partial Public Class DeliveryOrderForm
                     For Each currRow As SalesOrderDetail In SODReplace
                         Dim RowOfReplaceFrom As SalesOrderDetail = currRow
 
-                        ' A parent line is loaded first, then each of its component lines.
-                        ' SetReadonly receives the component row, the parent row and the parent
-                        ' product's component definitions.
+                        ' A replaced line is loaded first, then each line that replaces it.
+                        ' SetReadonly receives the replacing row, the replaced row and the product
+                        ' details whose SalesOrderNo and SalesOrderRowNo equal the replaced line's
+                        ' ReplaceFromNo and ReplaceFromRowNo.
                         Dim ROD As DataGridViewRow = LoadSODetail(RowOfReplaceFrom, SONoGettedFromPOOnMaster, SO, SN, True, SONoGettedFromPOOnDetail, SONoGettedFromPOOnDetailProductDetail, SONoGettedFromPOOnDetailProductControlType)
-                        Dim SODReplaceBy As List(Of SalesOrderDetail) = SOD.Where(Function(row As SalesOrderDetail) row.ParentSalesOrderDetailNo = RowOfReplaceFrom.SalesOrderDetailNo).Select(Function(row) row).ToList
-                        Dim SNReplaceBy As List(Of ProductDetail) = SONoGettedFromPOOnDetailProductDetail.Where(Function(pd As ProductDetail) pd.ProductNo = RowOfReplaceFrom.ProductNo).ToList
+                        Dim SODReplaceBy As List(Of SalesOrderDetail) = SOD.Where(Function(row As SalesOrderDetail) row.ReplaceFromNo = RowOfReplaceFrom.RowNo).Select(Function(row) row).ToList
+                        Dim SNReplaceBy As List(Of ProductDetail) = SONoGettedFromPOOnDetailProductDetail.Where(Function(pd As ProductDetail) pd.SalesOrderNo = RowOfReplaceFrom.ReplaceFromNo AndAlso pd.SalesOrderRowNo = RowOfReplaceFrom.ReplaceFromRowNo).ToList
                         For Each currRowReplaceBy As SalesOrderDetail In SODReplaceBy
                             Dim RowOfReplaceBy As SalesOrderDetail = currRowReplaceBy
 

@@ -78,9 +78,9 @@ Module GlobalModule
 
 #Region "Database Setting"
     Public DBtype As Byte = 1
-    ' PointForm compares DBtype with this; no file gives the database types a number, so Standard is the first.
+    ' PointForm compares DBtype with this; Standard is 1, the type DBtype starts at and the one the program runs as.
     Public Enum VDBtype As Byte
-        Standard
+        Standard = 1
     End Enum
     Public Delimiter As String = "|"
     Public kdJenisTransaksi As String = "13"
@@ -439,11 +439,11 @@ Module GlobalModule
         If f.ShowDialog = Windows.Forms.DialogResult.OK Then
             e.Cancel = False
             If f.destination = SentMessageConfirmationForm.SentDestination.sentemail Then
-                e.ConfirmType = BeforeSendConfirmationEventArgs.ConfirmationTypes.Email
+                e.ConfirmType = BeforeSendConfirmationEventArgs.ConfirmationTypes.ConfirmTypeEmail
             ElseIf f.destination = SentMessageConfirmationForm.SentDestination.sentsms Then
-                e.ConfirmType = BeforeSendConfirmationEventArgs.ConfirmationTypes.SMS
+                e.ConfirmType = BeforeSendConfirmationEventArgs.ConfirmationTypes.ConfirmTypeSMS
             ElseIf f.destination = SentMessageConfirmationForm.SentDestination.sentboth Then
-                e.ConfirmType = BeforeSendConfirmationEventArgs.ConfirmationTypes.EmailAndSMS
+                e.ConfirmType = BeforeSendConfirmationEventArgs.ConfirmationTypes.ConfirmTypeBoth
             End If
         Else
             e.Cancel = True
@@ -469,10 +469,10 @@ Module GlobalModule
                 MsgBox("Sedang dipakai oleh " & lofname, MsgBoxStyle.Critical, MessageboxTitle)
             End If
         Else
-            If e.ErrorKind = BISFramework.ErrorInfo.ErrorType.Critical Then
+            If e.ErrorKind = BISFramework.ErrorInfo.ErrorType.ErrorTypeError Then
                 SetStatusReady()
                 MsgBox(e.ErrorInfo, MsgBoxStyle.Critical, MessageboxTitle)
-            ElseIf e.ErrorKind = BISFramework.ErrorInfo.ErrorType.Information Then
+            ElseIf e.ErrorKind = BISFramework.ErrorInfo.ErrorType.ErrorTypeWarning Then
                 SetStatusReady()
                 MsgBox(e.ErrorInfo, MsgBoxStyle.Information, MessageboxTitle)
             End If
@@ -1104,15 +1104,15 @@ Module GlobalModule
 
     Private Sub SQL_OverLimitWarning(sender As Object, e As OverLimitWarningEventArgs) Handles SQL.OverLimitWarning
         If MsgBox("Transaksi sudah over limit. Apakah akan di lanjutkan?", MsgBoxStyle.YesNo, MessageboxTitle) = MsgBoxResult.Yes Then
-            e.Result = OverLimitWarningEventArgs.WarningResult.Yes
+            e.Result = OverLimitWarningEventArgs.WarningResult.YesContinue
         End If
     End Sub
 
     Private Sub SQL_OverLossMarginWarning(sender As Object, e As OverLossMarginEventArgs) Handles SQL.OverLossMarginWarning
         If MsgBox("Produk " & e.ProductInfo.ProductID & " - " & e.ProductInfo.ProductName & " Melebihi Loss Margin Apakah anda ingin Melanjutkan? ", MsgBoxStyle.YesNo, MessageboxTitle) = MsgBoxResult.Yes Then
-            e.Result = OverLossMarginEventArgs.WarningResult.Yes
+            e.Result = OverLossMarginEventArgs.WarningResult.YesContinue
         Else
-            e.Result = OverLossMarginEventArgs.WarningResult.No
+            e.Result = OverLossMarginEventArgs.WarningResult.NoCancel
         End If
     End Sub
 

@@ -339,7 +339,9 @@ Partial Public Class ProductForm
         BalanceMultiTypeTextBox.ReadOnly = True
         NoControlRadioButton.Checked = True
 
+        ' Only categories whose CategoryType is Nothing are offered.
         Dim lstCTG As List(Of Category) = (From p In List.OfType(Of Category)()
+                                           Where p.CategoryType Is Nothing
                                            Select p).ToList
         Binding.BindCategoryToComboBox(CategoryIDMultiColumnComboBox, lstCTG)
         Binding.BindWarehouseToComboBox(WarehouseMultiColumnComboBox, (From p In List

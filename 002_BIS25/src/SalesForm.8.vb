@@ -95,7 +95,10 @@ Partial Public Class SalesForm
                 Dim invoiceno As String = _SelectedRI(x)
                 Dim objects As List(Of Object) = SQL.SelectLoadDetailUsingSP(Query.EnumSelectStoreProcedure.LoadDeliveryOrder, invoiceno, "")
                 Dim deliveryOrderDetail As List(Of DeliveryOrderDetail) = objects.OfType(Of DeliveryOrderDetail).ToList
-                Dim parentList = (From c In deliveryOrderDetail Where c.ParentDeliveryOrderDetailNo Is Nothing Select c).ToList
+                ' Only details sharing the first detail's PropertyType are loaded from each
+                ' delivery order.
+                deliveryOrderDetail = (From c In deliveryOrderDetail Where c.PropertyType = deliveryOrderDetail(0).PropertyType).ToList
+                Dim parentList = (From c In deliveryOrderDetail Where c.IsParent = True Select c).ToList
                 ' Single quotes in the delivery order number are doubled so the number stays a
                 ' literal inside the WHERE clause.
                 Dim dtcomb As DataTable = SQL.SelectInherit(221, " WHERE " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.DeliveryOrderNo & "='" & Replace(invoiceno, "'", "''") & "'", False)
@@ -556,6 +559,8 @@ Partial Public Class SalesForm
             NewSales.CardNo = pf.CardNoMultiTypeTextBox.Text
             pf.Dispose()
         End If
+        NewSales.TotalPaid = NewSales.PaidAmount
+        NewSales.MustPay = NewSales.GrandTotal - NewSales.DP - NewSales.PaidAmount - NewSales.TotalReturn
 
         Dim refs As New List(Of RefProcess)
         Dim oldxml As XElement = Nothing

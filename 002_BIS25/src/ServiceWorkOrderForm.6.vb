@@ -31,15 +31,18 @@ Partial Public Class ServiceWorkOrderForm
 
 
             With ItemVDataGridView.Rows(RowIdx)
-                ' The print total is reset only when the row gets a different product or had none.
-                ' Picking the same product again keeps the row's print total.
+                ' The print column and print total are reset only when the row gets a different
+                ' product or had none. Picking the same product again keeps the row's print
+                ' choices.
                 If Not .Cells(ItemVDataGridView.Columns(ProductNoColumn.Index).Name).Value Is Nothing Then
                     If .Cells(ItemVDataGridView.Columns(ProductNoColumn.Index).Name).Value.ToString = SelectedProduct.ProductNo Then
 
                     Else
+                        .Cells(itemPrintColumn.Index).Value = Nothing
                         .Cells(TotalPrintColumn.Index).Value = 0
                     End If
                 Else
+                    .Cells(itemPrintColumn.Index).Value = Nothing
                     .Cells(TotalPrintColumn.Index).Value = 0
                 End If
                 .Cells(ItemVDataGridView.Columns(ProductNoColumn.Index).Name).Value = SelectedProduct.ProductNo
@@ -48,18 +51,17 @@ Partial Public Class ServiceWorkOrderForm
                 .Cells(ItemVDataGridView.Columns(ProductNameColumn.Index).Name).Value = SelectedProduct.ProductName
                 .Cells(ItemVDataGridView.Columns(WareHouseColumn.Index).Name).Value = SelectedProduct.WarehouseNo
 
-                ' Inventory, group and service products (types 1, 6 and 3) allow a warehouse choice,
-                ' and their quantity is editable only for control type 1. Groups also lock the
-                ' product ID.
+                ' Manufactured, bundled and FA products allow a warehouse choice, and their
+                ' quantity is editable only for control type 1. Bundles also lock the product ID.
                 ' All other types lock the warehouse and reset the quantity to "1".
-                If SelectedProduct.ProductTypeNo = EnumProductType.Inventory Or SelectedProduct.ProductTypeNo = EnumProductType.Group Or SelectedProduct.ProductTypeNo = EnumProductType.Service Then
+                If SelectedProduct.ProductTypeNo = EnumProductType.Manufacture Or SelectedProduct.ProductTypeNo = EnumProductType.Bundling Or SelectedProduct.ProductTypeNo = EnumProductType.FA Then
                     If SelectedProduct.ProductControlTypeNo <> 1 Then
                         .Cells(ItemVDataGridView.Columns(QtyColumn.Index).Name).ReadOnly = True
                     Else
                         .Cells(ItemVDataGridView.Columns(QtyColumn.Index).Name).ReadOnly = False
                     End If
                     .Cells(ItemVDataGridView.Columns(WareHouseColumn.Index).Name).ReadOnly = False
-                    If SelectedProduct.ProductTypeNo = EnumProductType.Group Then
+                    If SelectedProduct.ProductTypeNo = EnumProductType.Bundling Then
                         .Cells(ItemVDataGridView.Columns(ProductIDColumn.Index).Name).ReadOnly = True
                     End If
                 Else

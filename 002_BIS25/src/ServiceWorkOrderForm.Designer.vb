@@ -89,6 +89,7 @@ Partial Class ServiceWorkOrderForm
         Me.RemarksColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DetailNoColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.TotalPrintColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.itemPrintColumn = New System.Windows.Forms.DataGridViewCheckBoxColumn()
         Me.VDataGridView3 = New IxroRel.Control.VDataGridView()
         Me.SOWProductNoColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ServiceWorkOrderDetailNoColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -976,7 +977,7 @@ Partial Class ServiceWorkOrderForm
         Me.ItemVDataGridView.Anchor = CType((System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.ItemVDataGridView.BackgroundColor = System.Drawing.Color.White
         Me.ItemVDataGridView.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ItemVDataGridView.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ProductNoColumn, Me.ServiceWorkOrderItemNoColumn, Me.WarehouseDetailNoColumn, Me.ProductIDColumn, Me.ProductNameColumn, Me.QtyColumn, Me.UnitColumn, Me.PriceColumn, Me.DiscountColumn, Me.DiscountValueColumn, Me.SubtotalColumn, Me.WareHouseColumn, Me.SerialNumberColumn, Me.HariColumn, Me.RemarksColumn, Me.DetailNoColumn, Me.TotalPrintColumn})
+        Me.ItemVDataGridView.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ProductNoColumn, Me.ServiceWorkOrderItemNoColumn, Me.WarehouseDetailNoColumn, Me.ProductIDColumn, Me.ProductNameColumn, Me.QtyColumn, Me.UnitColumn, Me.PriceColumn, Me.DiscountColumn, Me.DiscountValueColumn, Me.SubtotalColumn, Me.WareHouseColumn, Me.SerialNumberColumn, Me.HariColumn, Me.RemarksColumn, Me.DetailNoColumn, Me.itemPrintColumn, Me.TotalPrintColumn})
         Me.ItemVDataGridView.Location = New System.Drawing.Point(5, 229)
         Me.ItemVDataGridView.Name = "ItemVDataGridView"
         Me.ItemVDataGridView.ReadOnly = True
@@ -1100,6 +1101,11 @@ Partial Class ServiceWorkOrderForm
         Me.DetailNoColumn.Name = "DetailNoColumn"
         Me.DetailNoColumn.ReadOnly = True
         Me.DetailNoColumn.Visible = False
+        '
+        'itemPrintColumn
+        '
+        Me.itemPrintColumn.HeaderText = "Print"
+        Me.itemPrintColumn.Name = "itemPrintColumn"
         '
         'TotalPrintColumn
         '

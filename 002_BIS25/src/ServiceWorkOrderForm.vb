@@ -101,6 +101,7 @@ Partial Public Class ServiceWorkOrderForm
     Friend WithEvents RemarksColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DetailNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents TotalPrintColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents itemPrintColumn As System.Windows.Forms.DataGridViewCheckBoxColumn
     Friend WithEvents VDataGridView3 As IxroRel.Control.VDataGridView
     Friend WithEvents SOWProductNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents ServiceWorkOrderDetailNoColumn As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -160,8 +160,9 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
             Dim salesdetailitems As New List(Of SalesDetail)
             If Not listdetail Is Nothing AndAlso listdetail.Count > 0 Then
-                ' Service and part rows are copied field by field; SalesDetailNo holds the source
-                ' row's number, so each invoice line traces back to its row.
+                ' Service rows carry DetailPrice as the per-qty price and ReferenceType.SWO. Part
+                ' rows below use ReferenceType.SWOItem. In both, ReferenceDetailNo holds the
+                ' source row's No, so each invoice line traces back to its row.
                 salesdetailitems.AddRange((From x In listdetail
                                            Select New SalesDetail With {.Total = x.Total,
                                                                         .Discount = x.Discount,
@@ -171,7 +172,9 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                                                                         .Price = x.Price,
                                                                         .UnitName = x.UnitName,
                                                                         .Qty = x.Qty,
-                                                                        .SalesDetailNo = x.ServiceWorkOrderDetailNo
+                                                                        .SalesDetailNo = x.ServiceWorkOrderDetailNo,
+                                                                        .ReferenceDetailNo = x.ServiceWorkOrderDetailNo,
+                                                                        .ReferenceNoType = ReferenceType.SWO
                                            }))
 
             End If
@@ -188,7 +191,9 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                                                                             .Price = x.Price,
                                                                             .UnitName = x.UnitName,
                                                                             .Qty = x.Qty,
-                                                                            .SalesDetailNo = x.ServiceWorkOrderItemDetailNo
+                                                                            .SalesDetailNo = x.ServiceWorkOrderItemDetailNo,
+                                                                            .ReferenceNoType = ReferenceType.SWOItem,
+                                                                            .ReferenceDetailNo = x.ServiceWorkOrderItemDetailNo
                                                }))
 
                 End If

@@ -31,15 +31,15 @@ Partial Public Class Query
 
         If listExpense IsNot Nothing Then
             FreightExpense = RoundDecimal(listExpense _
-                                          .Where(Function(element) element.IsApplyToSupplier = True) _
-                                          .Sum(Function(element) element.Amount), 4)
+                                          .Where(Function(element) element.DiskonExpense = True) _
+                                          .Sum(Function(element) element.TotalPrice), 4)
             MiscExpense = RoundDecimal(listExpense _
-                                          .Where(Function(element) element.IsApplyToSupplier = True) _
-                                          .Sum(Function(element) element.Amount), 4)
+                                          .Where(Function(element) element.IsMiscExpense = True) _
+                                          .Sum(Function(element) element.TotalPrice), 4)
             CostingExpense = RoundDecimal(listExpense _
-                                          .Where(Function(element) element.IsApplyToItem = True) _
-                                          .Sum(Function(element) element.Amount), 4)
-            ExpenseDifference = 0 ' purchase expenses carry no goods VAT of their own
+                                          .Where(Function(element) element.IsCosting = True) _
+                                          .Sum(Function(element) element.TotalPrice), 4)
+            ExpenseDifference = RoundDecimal(listExpense.Sum(Function(element) element.PPNBarang), 4)
         End If
         ' Costing and misc expenses are split evenly per detail row, not by line value. For
         ' example, 100 + 50 over 3 rows gives 50 per row. With no detail rows this division throws
@@ -55,17 +55,17 @@ Partial Public Class Query
             If Not ItemDet.IsApplyToItem Then
                 ' When shipping is not applied to the item, it is posted to the freight account on
                 ' its own.
-                CreateAccountHistory(Purchase.FreightAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.Purchase, Nothing, Nothing, Nothing, ItemDet.TotalShippingCost, 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
+                CreateAccountHistory(Purchase.FreightAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.PembelianAset, Nothing, Nothing, Nothing, ItemDet.TotalShippingCost, 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
             End If
             If Not ItemDet.IsApplyToSupplier Then
-                CreateAccountHistory(Purchase.OtherAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.Purchase, Nothing, Nothing, Nothing, 0, ItemDet.TotalShippingCost, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
+                CreateAccountHistory(Purchase.OtherAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.PembelianAset, Nothing, Nothing, Nothing, 0, ItemDet.TotalShippingCost, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
             End If
 
             If Not ItemDet.IsApplyToItem Then
-                CreateAccountHistory(ItemDet.InventoryAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.Purchase, Nothing, Nothing, Nothing, InventoryTotal, 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
+                CreateAccountHistory(ItemDet.InventoryAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.PembelianAset, Nothing, Nothing, Nothing, InventoryTotal, 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
             Else
                 ' When shipping is applied to the item, it is added to the inventory line instead.
-                CreateAccountHistory(ItemDet.InventoryAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.Purchase, Nothing, Nothing, Nothing, InventoryTotal + ItemDet.TotalShippingCost, 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
+                CreateAccountHistory(ItemDet.InventoryAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.PembelianAset, Nothing, Nothing, Nothing, InventoryTotal + ItemDet.TotalShippingCost, 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
             End If
 
         Next
@@ -85,7 +85,7 @@ Partial Public Class Query
                     Dim SpD As SupplierDownPayment = SelectObject(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, DP.SupplierDownPaymentNo, "")
 
                     If DP.DPUsed > 0 Then
-                        CreateAccountHistory(SpD.DPAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Purchase.SupplierNo, Nothing, PurchaseDate, PurchaseDate, EnumSource.Purchase, Nothing, Nothing, Nothing, 0, RoundDecimal(DP.DPUsed * SpD.CurrencyConvertion, 4), Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
+                        CreateAccountHistory(SpD.DPAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Purchase.SupplierNo, Nothing, PurchaseDate, PurchaseDate, EnumSource.PembelianAset, Nothing, Nothing, Nothing, 0, RoundDecimal(DP.DPUsed * SpD.CurrencyConvertion, 4), Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
                         ' A down payment is posted at its own rate, but the purchase is at the
                         ' purchase rate, so the gap builds up here. For example, 100 used at 15000
                         ' against a purchase rate of 14500 adds 50000.
@@ -98,13 +98,13 @@ Partial Public Class Query
         Dim TaxValueCurr As Decimal = 0
         If Purchase.TaxValue IsNot Nothing Then
             TaxValueCurr = RoundDecimal((Purchase.TaxValue.Value * Purchase.CurrencyConvertion), 4)
-            CreateAccountHistory(Purchase.PurchaseTaxAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.Purchase, Nothing, Nothing, Nothing, TaxValueCurr, 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
+            CreateAccountHistory(Purchase.PurchaseTaxAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.PembelianAset, Nothing, Nothing, Nothing, TaxValueCurr, 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
         End If
 
         Dim BankCurrAmount As Decimal = 0
         If Purchase.PaidAmount > 0 Then
             BankCurrAmount = RoundDecimal(Purchase.PaidAmount * Purchase.CurrencyConvertion, 4)
-            CreateAccountHistory(Purchase.BankAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.Purchase, Nothing, Nothing, Nothing, 0, BankCurrAmount, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
+            CreateAccountHistory(Purchase.BankAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.PembelianAset, Nothing, Nothing, Nothing, 0, BankCurrAmount, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
         End If
         ' For example, with rate 1: GrandTotal 1000, paid 200, down payment 100, freight 30 and
         ' costing 20 give 750.
@@ -112,9 +112,9 @@ Partial Public Class Query
         ' A negative AP total means more was paid than is owed, so it is posted in the other
         ' amount column.
         If APTotal >= 0 Then
-            CreateAccountHistory(Purchase.APAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Purchase.SupplierNo, Nothing, PurchaseDate, PurchaseDate, EnumSource.Purchase, Nothing, Nothing, Nothing, 0, APTotal, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
+            CreateAccountHistory(Purchase.APAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Purchase.SupplierNo, Nothing, PurchaseDate, PurchaseDate, EnumSource.PembelianAset, Nothing, Nothing, Nothing, 0, APTotal, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
         Else
-            CreateAccountHistory(Purchase.APAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Purchase.SupplierNo, Nothing, PurchaseDate, PurchaseDate, EnumSource.Purchase, Nothing, Nothing, Nothing, APTotal, 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
+            CreateAccountHistory(Purchase.APAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Purchase.SupplierNo, Nothing, PurchaseDate, PurchaseDate, EnumSource.PembelianAset, Nothing, Nothing, Nothing, APTotal, 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
         End If
 
         ' The down payment rate gap is posted to the realize account. A positive gap goes in the
@@ -122,9 +122,9 @@ Partial Public Class Query
         ' absolute value.
         If DPCurrDifference <> 0 Then
             If DPCurrDifference > 0 Then
-                CreateAccountHistory(Purchase.RealizeAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.Purchase, Nothing, Nothing, Nothing, DPCurrDifference, 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
+                CreateAccountHistory(Purchase.RealizeAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.PembelianAset, Nothing, Nothing, Nothing, DPCurrDifference, 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
             Else
-                CreateAccountHistory(Purchase.RealizeAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.Purchase, Nothing, Nothing, Nothing, 0, Math.Abs(DPCurrDifference), Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
+                CreateAccountHistory(Purchase.RealizeAccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.PembelianAset, Nothing, Nothing, Nothing, 0, Math.Abs(DPCurrDifference), Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
             End If
         End If
 
@@ -254,7 +254,7 @@ Partial Public Class Query
                         ElseIf _TransactionType = TransactionTypes.Perpetual And IsCommit = False Then
                             If UpdatedDet IsNot Nothing Then
                                 Dim _check = From result In UpdatedDet
-                                             Where result.PurchaseReturnDetailNo = _ItemDet.PurchaseReturnDetailNo
+                                             Where result.RowStatus > -1 And result.PurchaseReturnDetailNo = _ItemDet.PurchaseReturnDetailNo
                                              Select result
                                 If _check.Count = 0 Then
                                     If _COGSMethod = EnumCOGSMethod.AVG Then

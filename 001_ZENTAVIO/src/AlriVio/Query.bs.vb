@@ -145,6 +145,14 @@ Partial Public Class Query
     End Enum
 
     ''' <summary>
+    ''' What a sales line's ReferenceDetailNo names: a service row or a part row of a service work order.
+    ''' </summary>
+    Public Enum ReferenceType As Byte
+        SWO = 1
+        SWOItem = 2
+    End Enum
+
+    ''' <summary>
     ''' No member has 9. The values jump from AllWithNoParent (8) to
     ''' AllInventoryFinishedOrWIPMaterial (10), so a value of 9 matches no member and ToString
     ''' returns "9".
@@ -191,6 +199,9 @@ Partial Public Class Query
         SQ = 27
         BarangDagang = Inventory
         BarangBuatan = Inventory
+        Manufacture = Inventory
+        Bundling = Group
+        FA = Assets
         ConsignAtCustomer = 28
         Agreement = 30
     End Enum
@@ -1103,6 +1114,7 @@ Partial Public Class Query
         JobType = 124
         ' Names the callers use for the members above, then the callers' members that none above stands for
         Service = Services
+        PembelianAset = Purchase
         SupplierTabPage = Supplier
         Absensi = 125
         Adjustment = AdjMin

@@ -343,6 +343,7 @@ CREATE TABLE [dbo].[Categories] (
     [PrinterNo] Int,
     [PrintPosTypeNo] TinyInt,
     [ShowOnTicket] Bit NOT NULL,
+    [CategoryType] TinyInt,
     CONSTRAINT [PK_Categories] PRIMARY KEY ([CategoryNo])
 )
 GO
@@ -929,6 +930,7 @@ CREATE TABLE [dbo].[DeliveryOrderDetails] (
     [Length] Decimal(18,5),
     [Width] Decimal(18,5),
     [Height] Decimal(18,5),
+    [PropertyType] TinyInt NOT NULL,
     CONSTRAINT [PK_DeliveryOrderDetails] PRIMARY KEY ([DeliveryOrderDetailNo])
 )
 GO
@@ -2552,6 +2554,8 @@ CREATE TABLE [dbo].[ProductDetails] (
     [UnitName] Char(3) NOT NULL,
     [ConvertionValue] Decimal(18,5) NOT NULL,
     [TotalQty] Decimal(18,5) NOT NULL,
+    [SalesOrderNo] Char(10),
+    [SalesOrderRowNo] Int,
     CONSTRAINT [PK_ProductDetails] PRIMARY KEY ([ProductNo], [ItemNo])
 )
 GO
@@ -2650,6 +2654,7 @@ CREATE TABLE [dbo].[Production] (
     [ProductionTypeNo] TinyInt,
     [FinishDate] Date,
     [BranchNo] Int,
+    [POID] VarChar(100),
     CONSTRAINT [PK_Production] PRIMARY KEY ([ProductionNo])
 )
 GO
@@ -3132,6 +3137,11 @@ CREATE TABLE [dbo].[PurchaseExpenses] (
     [IsApplyToItem] Bit NOT NULL,
     [IsApplyToSupplier] Bit NOT NULL,
     [TypeExpense] TinyInt NOT NULL,
+    [DiskonExpense] Bit NOT NULL,
+    [IsMiscExpense] Bit NOT NULL,
+    [IsCosting] Bit NOT NULL,
+    [TotalPrice] Money NOT NULL,
+    [PPNBarang] Money NOT NULL,
     CONSTRAINT [PK_PurchaseExpenses] PRIMARY KEY ([PurchaseExpenseNo])
 )
 GO
@@ -3327,6 +3337,7 @@ CREATE TABLE [dbo].[PurchaseReturnDetails] (
     [Length] Decimal(18,5),
     [Width] Decimal(18,5),
     [Height] Decimal(18,5),
+    [RowStatus] Int NOT NULL,
     CONSTRAINT [PK_PurchaseReturnDetails] PRIMARY KEY ([PurchaseReturnDetailNo])
 )
 GO
@@ -4192,6 +4203,8 @@ CREATE TABLE [dbo].[SalesDetails] (
     [Length] Decimal(18,5),
     [Width] Decimal(18,5),
     [Height] Decimal(18,5),
+    [ReferenceDetailNo] Char(15),
+    [ReferenceNoType] TinyInt,
     CONSTRAINT [PK_SalesDetails] PRIMARY KEY ([SalesDetailNo])
 )
 GO
@@ -4498,6 +4511,9 @@ CREATE TABLE [dbo].[SalesOrderDetails] (
     [Length] Decimal(18,5),
     [Width] Decimal(18,5),
     [Height] Decimal(18,5),
+    [ReplaceFromNo] Char(10),
+    [ReplaceFromRowNo] Int,
+    [RowNo] Int,
     CONSTRAINT [PK_SalesOrderDetails] PRIMARY KEY ([SalesOrderDetailNo])
 )
 GO
@@ -6551,6 +6567,7 @@ CREATE TABLE [dbo].[WorkOrders] (
     [UpdateBy] VarChar(100) NOT NULL,
     [UpdateOn] DateTime NOT NULL,
     [BranchNo] Int,
+    [POID] VarChar(100),
     CONSTRAINT [PK_WorkOrders] PRIMARY KEY ([WorkOrderNo])
 )
 GO
