@@ -188,6 +188,10 @@ Public Class Product : Implements INotifyPropertyChanging, INotifyPropertyChange
     ''' datetime type used by CreatedOn and UpdateOn. All of these must therefore be set before the
     ''' object is inserted.
     ''' </summary>
+	Private _SupplierNo As String
+
+	Private _Serial As String
+
     Public Sub New()
 	End Sub
 
@@ -1460,6 +1464,34 @@ Public Class Product : Implements INotifyPropertyChanging, INotifyPropertyChange
 				Me.SendPropertyChanging
 				Me._SalesOrderPrice = value
 				Me.SendPropertyChanged("SalesOrderPrice")
+			End If
+		End Set
+	End Property
+
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_SupplierNo", DbType:="Char(10)")> _
+	Public Property SupplierNo() As String
+		Get
+			Return Me._SupplierNo
+		End Get
+		Set(ByVal value As String)
+			If (String.Equals(Me._SupplierNo, value) = False) Then
+				Me.SendPropertyChanging()
+				Me._SupplierNo = value
+				Me.SendPropertyChanged("SupplierNo")
+			End If
+		End Set
+	End Property
+
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Serial", DbType:="VarChar(100)")> _
+	Public Property Serial() As String
+		Get
+			Return Me._Serial
+		End Get
+		Set(ByVal value As String)
+			If (String.Equals(Me._Serial, value) = False) Then
+				Me.SendPropertyChanging()
+				Me._Serial = value
+				Me.SendPropertyChanged("Serial")
 			End If
 		End Set
 	End Property

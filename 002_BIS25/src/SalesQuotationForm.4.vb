@@ -422,7 +422,7 @@ Partial Public Class SalesQuotationForm
             If CTable(i).Trim = "" Then Continue For
             Dim CRow As String() = CTable(i).Split(vbTab)
             Dim thsItem As Product = (From j In plist
-                                      Where j.ProductNo = CRow(0)
+                                      Where j.ProductNo = CRow(0) OrElse j.SupplierNo = CRow(0) OrElse j.Serial = CRow(0)
                                       Select j).FirstOrDefault
 
             If thsItem Is Nothing Then

@@ -2879,6 +2879,8 @@ CREATE TABLE [dbo].[Products] (
     [LossMargin] Decimal(18,5),
     [QtyMinusAccountNo] Char(10),
     [SalesOrderPrice] Money NOT NULL,
+    [SupplierNo] Char(10),
+    [Serial] VarChar(100),
     CONSTRAINT [PK_Products] PRIMARY KEY ([ProductNo])
 )
 GO
