@@ -53,8 +53,8 @@ Partial Public Class Query
             ' With no start date, the opening-balance parts (refdate1/startdate1) only select rows
             ' dated before 1888-01-01. The period parts (refdate2/startdate2) stay empty, so they
             ' run unfiltered.
-            wheretgl1 = " Where cast(" & DbColumns.RefDate & "as date)<'1888-01-01'"
-            wheretgl3 = " Where cast(" & DbColumns.StartDate & "as date)<'1888-01-01'"
+            wheretgl1 = " Where cast(" & DbColumns.RefDate & " as date)<'1888-01-01'"
+            wheretgl3 = " Where cast(" & DbColumns.StartDate & " as date)<'1888-01-01'"
         End If
 
         sql = CrossJoinCompanyProfile(EnumSelectInheritType.CostofGoodsManufacture, "", Nothing)

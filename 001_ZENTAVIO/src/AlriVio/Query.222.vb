@@ -78,7 +78,7 @@ Partial Public Class Query
         ' ToDate is read only when FromDate is set, so callers must supply both together. Both
         ' bounds are inclusive and compare whole dates.
         If FromDate IsNot Nothing Then
-			andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbColumns.ProductionDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.ProductionDate & " as date)")
+			andor = PutAndOrWhere(FirstQuery:=andor, Query:="cast(" & DbColumns.ProductionDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.ProductionDate & " as date)")
 		End If
 		' A NULL combination Qty still passes, so rows without a positive combination quantity are
 		' kept only when that quantity is missing.
@@ -140,7 +140,7 @@ Partial Public Class Query
         End If
 
         If FromDate IsNot Nothing Then
-			andor = PutAndOrWhere(FirstQuery:=andor, Query:=DbColumns.ProductionDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.ProductionDate & " as date)")
+			andor = PutAndOrWhere(FirstQuery:=andor, Query:="cast(" & DbColumns.ProductionDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.ProductionDate & " as date)")
 		End If
 		' Keeps a row when a serial number is present on either the production side or the result
 		' side.
