@@ -1,0 +1,215 @@
+Imports IxroRel.AdoNetOOP
+
+Namespace AlriVio
+Partial Public Class Query
+    Inherits SQLFramework
+
+#Region "Posting of the documents saved and deleted with SP"
+
+    ''' <summary>
+    ''' Moves a saved document's stock (Sign 1), or takes it back before its rows are deleted
+    ''' (Sign -1), from its detail, serial and combination rows (TDetail, TSN, TComb) read by
+    ''' DocNoName. Each line of a stocked product (type 1) that Skip doesn't name moves Direction (1
+    ''' in, -1 out) times its TotalQty in its warehouse (or in Warehouse), as DeleteSalesReturn and
+    ''' DeletePOSSales move a line: on hand of the warehouse item and of the product, its serials
+    ''' (their Qty in the line's unit) and its combinations. With a Value (the line's incoming value
+    ''' in the book's currency) a perpetual book gives each line its cost row under the detail number,
+    ''' CreateAVGCogs or CreateCOGSFifo as _COGSMethod says, which the take-back deletes with
+    ''' DeleteAvgCogs/DeleteFifoCOGS, and the document its TransactionOrder row, which ClosePeriod and
+    ''' UpdateCOGSByTransactioNo walk. Returns the cost of each line posted, by detail number.
+    ''' </summary>
+    Private Function PostStock(Of TDetail As {New, Class}, TSN As {New, Class}, TComb As {New, Class})(Source As EnumSource, RefNo As String, RefID As String, RefDate As Date,
+                               DocNoName As String, DetailNoName As String, Direction As Integer, Sign As Integer, Value As Func(Of Object, Decimal),
+                               ByRef mResult As List(Of RefProcess), Optional Skip As Func(Of Object, Boolean) = Nothing, Optional Warehouse As String = Nothing) As Dictionary(Of String, Decimal)
+        Dim Costs As New Dictionary(Of String, Decimal)
+        If mResult Is Nothing Then mResult = New List(Of RefProcess)
+        Dim SNs = SelectTable(Of TSN)(DocNoName, RefNo, "").Cast(Of Object).ToList
+        Dim Combs = SelectTable(Of TComb)(DocNoName, RefNo, "").Cast(Of Object).ToList
+        For Each D As Object In SelectTable(Of TDetail)(DocNoName, RefNo, "")
+            Dim P As Product = SelectObject(Of Product)(DbColumns.ProductNo, CStr(D.ProductNo), "")
+            If P Is Nothing OrElse P.ProductTypeNo <> 1 OrElse (Skip IsNot Nothing AndAlso Skip(D)) Then Continue For
+            Dim DetailNo As String = CStr(CallByName(D, DetailNoName, CallType.Get))
+            Dim WarehouseNo As String = If(Warehouse, CStr(D.WarehouseNo))
+            Dim Qty As Decimal = RoundDecimal(Direction * CDec(D.TotalQty), 4)
+            UpdateWarehouseItem(P.ProductNo, WarehouseNo, Sign * Qty)
+            UpdateProductQty(P.ProductNo, Sign * Qty)
+            For Each S In SNs.Where(Function(X) CStr(CallByName(X, DetailNoName, CallType.Get)) = DetailNo)
+                Dim SNQty As Decimal = RoundDecimal(Sign * Direction * CDec(S.Qty) * CDec(D.ConvertionValue), 4)
+                UpdateSNQty(CStr(S.ProductSerialNumberNo), SNQty)
+                UpdateProductSNWarehouse(CStr(S.ProductSerialNumberNo), WarehouseNo, SNQty)
+            Next
+            For Each C In Combs.Where(Function(X) CStr(CallByName(X, DetailNoName, CallType.Get)) = DetailNo)
+                UpdateCombinationQty(CLng(C.CombinationNo), P.ProductNo, RoundDecimal(Sign * Direction * CDec(C.Qty), 4), WarehouseNo:=WarehouseNo)
+            Next
+            If Value Is Nothing OrElse _TransactionType <> TransactionTypes.Perpetual Then Continue For
+            If Sign < 0 Then
+                If _COGSMethod = EnumCOGSMethod.AVG Then
+                    DeleteAvgCogs(DetailNo, mResult)
+                ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
+                    DeleteFifoCOGS(DetailNo, mResult)
+                End If
+            ElseIf _COGSMethod = EnumCOGSMethod.AVG Then
+                Dim Avg = CreateAVGCogs(0, Qty, Value(D), P.ProductNo, RefDate, RefNo, RefID, DetailNo, Source, Nothing, WarehouseNo, mResult, Nothing, Nothing)
+                Costs(DetailNo) = If(Qty > 0, Avg.TotalIn, RoundDecimal(Avg.COGS * Avg.QtyOut, 4))
+            ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
+                Dim Fifo = CreateCOGSFifo(GenerateCOGSNo, Qty, Value(D), P.ProductNo, RefDate, RefNo, RefID, DetailNo, WarehouseNo, Nothing, Source, mResult, Nothing, Nothing)
+                Costs(DetailNo) = If(Qty > 0, Fifo.TotalIn, Fifo.TotalOut)
+            End If
+        Next
+        If Value IsNot Nothing Then
+            If Sign > 0 Then
+                CheckTransactionOrder(RefNo, RefID, RefDate, Source, Nothing)
+            Else
+                AddDeleteQuery(DbTable.TransactionOrder, DbColumns.RefNo, RefNo)
+            End If
+        End If
+        Return Costs
+    End Function
+
+    ''' <summary>Writes each posted line's unit cost (its cost over its TotalQty) into the column COGSPrice of its row in Table.</summary>
+    Private Sub SetCOGSPrice(Table As String, DetailNoName As String, Costs As Dictionary(Of String, Decimal), Details As IEnumerable)
+        For Each D In Details
+            Dim DetailNo As String = CStr(CallByName(D, DetailNoName, CallType.Get))
+            If Costs.ContainsKey(DetailNo) AndAlso CDec(D.TotalQty) <> 0 Then
+                AddUpdateQuery(Table, DbColumns.COGSPrice, DetailNoName, DetailNo, RoundDecimal(Costs(DetailNo) / CDec(D.TotalQty), 4))
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' What a sales return does to the invoices it returns from and to the customer, as
+    ''' DeleteSalesReturn takes it back (Sign -1) and the save posts it (Sign 1): a return that is
+    ''' not pending adds each line's total, less the return's discount on it, to its invoice's
+    ''' TotalReturn and works out MustPay and the invoice status again; every line adds its quantity
+    ''' to the sales line's QtyReturn; the customer's balance goes down by the return's total.
+    ''' </summary>
+    Private Sub ApplySalesReturn(SR As SalesReturn, Sign As Integer)
+        For Each D In SelectTable(Of SalesReturnDetail)(DbColumns.SalesReturnNo, SR.SalesReturnNo, "").Where(Function(X) Not String.IsNullOrEmpty(X.SalesNo))
+            AddIncrementUpdate(DbTable.SalesDetail, DbColumns.QtyReturn, DbColumns.SalesDetailNo, D.SalesDetailNo, Sign * RoundDecimal(D.TotalQty, 4))
+            If SR.IsPending Then Continue For
+            Dim SI As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, _XLOCK)
+            SI.TotalReturn = RoundDecimal(SI.TotalReturn + Sign * (RoundDecimal(D.Total, 4) + RoundDecimal(GetDiscountValue(SR.Discount, D.Total), 4)), 4)
+            SI.MustPay = RoundDecimal(SI.GrandTotal - SI.TotalPaid - SI.TotalReturn, 4)
+            SI.InvoiceStatusNo = SetSalesInvoiceStatus(SI)
+            AddUpdateTransactionObject(SI)
+        Next
+        If Not SR.IsPending Then AddIncrementUpdate(DbTable.Customer, DbColumns.Balance, DbColumns.CustomerNo, SR.CustomerNo, -Sign * RoundDecimal(SR.TotalReturn, 4))
+    End Sub
+
+    ''' <summary>The purchase side of ApplySalesReturn, as DeletePurchaseReturn takes it back: each line's total goes to its purchase's TotalReturn.</summary>
+    Private Sub ApplyPurchaseReturn(PR As PurchaseReturn, Sign As Integer)
+        For Each D In SelectTable(Of PurchaseReturnDetail)(DbColumns.PurchaseReturnNo, PR.PurchaseReturnNo, "").Where(Function(X) Not String.IsNullOrEmpty(X.PurchaseNo))
+            AddIncrementUpdate(DbTable.PurchaseDetail, DbColumns.QtyReturn, DbColumns.PurchaseDetailNo, D.PurchaseDetailNo, Sign * RoundDecimal(D.TotalQty, 4))
+            If PR.IsPending Then Continue For
+            Dim PI As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, D.PurchaseNo, _XLOCK)
+            PI.TotalReturn = RoundDecimal(PI.TotalReturn + Sign * RoundDecimal(D.Total, 4), 4)
+            PI.MustPay = RoundDecimal(PI.GrandTotal - PI.TotalPaid - PI.TotalReturn, 4)
+            PI.InvoiceStatusNo = SetPurchaseInvoiceStatus(PI)
+            AddUpdateTransactionObject(PI)
+        Next
+        If Not PR.IsPending Then AddIncrementUpdate(DbTable.Supplier, DbColumns.Balance, DbColumns.SupplierNo, PR.SupplierNo, -Sign * RoundDecimal(PR.TotalReturn, 4))
+    End Sub
+
+    ''' <summary>
+    ''' The journal and balances of a down payment, as SaveCustomerDP/SaveSupplierDP post them: the
+    ''' bank takes TotalDP at the DP's rate on one side and the DP account on the other (a customer's
+    ''' DP comes into the bank, a supplier's goes out of it), the party's DP rises by TotalDP and its
+    ''' balance falls by what is already used. Sign -1 takes it back, as DeleteCustomerDP and
+    ''' DeleteSupplierDP do. A voided cheque posts nothing.
+    ''' </summary>
+    Private Sub PostDownPayment(DP As Object, IsCustomer As Boolean, Sign As Integer)
+        If DP Is Nothing OrElse CBool(DP.IsChequeVoid) Then Exit Sub
+        Dim No As String = If(IsCustomer, DP.CustomerDownPaymentNo, DP.SupplierDownPaymentNo)
+        Dim Used As Decimal = RoundDecimal(CDec(DP.TotalDP) - CDec(DP.DPLeft), 4)
+        If IsCustomer Then
+            UpdateBalanceAndDP(DbTable.Customer, Sign * CDec(DP.TotalDP), -Sign * Used, DbColumns.CustomerNo, CStr(DP.CustomerNo))
+        Else
+            UpdateBalanceAndDP(DbTable.Supplier, Sign * CDec(DP.TotalDP), -Sign * Used, DbColumns.SupplierNo, CStr(DP.SupplierNo))
+        End If
+        DeleteAccountHistory(No)
+        If Sign < 0 Then Exit Sub
+        Dim Value As Decimal = RoundDecimal(CDec(DP.TotalDP) * CDec(DP.CurrencyConvertion), 4)
+        Dim Source As EnumSource = If(IsCustomer, EnumSource.SalesDP, EnumSource.PurchaseDP)
+        Dim ID As String = If(IsCustomer, DP.CustomerDownPaymentID, DP.SupplierDownPaymentID)
+        Dim Idx As Integer = 1
+        CreateAccountHistory(DP.DPAccountNo, No, ID, DP.DownPaymentDate, Idx, If(IsCustomer, DP.CustomerNo, DP.SupplierNo), , , , Source, , , DP.Description,
+                             If(IsCustomer, 0D, Value), If(IsCustomer, Value, 0D), DP.CurrencyConvertion)
+        CreateAccountHistory(DP.BankAccountNo, No, ID, DP.DownPaymentDate, Idx, , DP.ChequeNo, DP.ChequeDate, DP.ReconciledDate, Source, , , DP.Description,
+                             If(IsCustomer, Value, 0D), If(IsCustomer, 0D, Value), DP.CurrencyConvertion)
+    End Sub
+
+    ''' <summary>
+    ''' The journal and balance of a customer payment, as DeleteCustomerPayment takes them back: its
+    ''' account takes the cash paid, the term discount account the term discount and each down
+    ''' payment used its DP account; each invoice's receivable is credited with all three. The
+    ''' customer's balance falls by them and its DP by the down payments used. Sign -1 takes it back.
+    ''' A voided cheque posts nothing.
+    ''' </summary>
+    Private Sub PostCustomerPayment(CP As CustomerPayment, Sign As Integer)
+        DeleteAccountHistory(CP.CustomerPaymentNo)
+        If CP.IsChequeVoid Then Exit Sub
+        Dim Details = SelectTable(Of CustomerPaymentDetail)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).ToList
+        Dim DPs = SelectTable(Of CustomerPaymentDP)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
+        Dim Cash As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP), 4)
+        UpdateBalanceAndDP(DbTable.Customer, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Cash, DbColumns.CustomerNo, CP.CustomerNo)
+        If Sign < 0 Then Exit Sub
+        Dim Rate As Decimal = CP.CurrencyConvertion, Idx As Integer = 1, Lines As New List(Of AccountHistory)
+        CreateAccountHistory(CP.AccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, CP.ChequeNo, CP.ChequeDate, CP.ReconciledDate, EnumSource.CustomerPayment, , , CP.Description,
+                             RoundDecimal(Details.Sum(Function(D) D.Amount) * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        CreateAccountHistory(CP.SalesTermDiscountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                             RoundDecimal(Details.Sum(Function(D) D.TermDiscountValue) * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        For Each DP In DPs
+            Dim Down As CustomerDownPayment = SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, DP.CustomerDownPaymentNo, "")
+            If Down IsNot Nothing Then CreateAccountHistory(Down.DPAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                                                            RoundDecimal(DP.DPInput * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        Next
+        For Each D In Details
+            Dim SI As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, "")
+            CreateAccountHistory(SI.ARAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                                 0, RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP) * Rate, 4), Rate, Lines, , CP.BranchNo)
+        Next
+    End Sub
+
+    ''' <summary>The supplier side of PostCustomerPayment, as DeleteSupplierPayment takes it back: each purchase's payable is debited and the cash, term discount and DP accounts credited.</summary>
+    Private Sub PostSupplierPayment(SP As SupplierPayment, Sign As Integer)
+        DeleteAccountHistory(SP.SupplierPaymentNo)
+        If SP.IsChequeVoid Then Exit Sub
+        Dim Details = SelectTable(Of SupplierPaymentDetail)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseNo)).ToList
+        Dim DPs = SelectTable(Of SupplierPaymentDP)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "")
+        Dim Cash As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP), 4)
+        UpdateBalanceAndDP(DbTable.Supplier, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Cash, DbColumns.SupplierNo, SP.SupplierNo)
+        If Sign < 0 Then Exit Sub
+        Dim Rate As Decimal = SP.CurrencyConvertion, Idx As Integer = 1, Lines As New List(Of AccountHistory)
+        CreateAccountHistory(SP.AccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, SP.ChequeNo, SP.ChequeDate, SP.ReconciledDate, EnumSource.SupplierPayment, , , SP.Description,
+                             0, RoundDecimal(Details.Sum(Function(D) D.Amount) * Rate, 4), Rate, Lines, , SP.BranchNo)
+        CreateAccountHistory(SP.PurchaseTermDiscountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
+                             0, RoundDecimal(Details.Sum(Function(D) D.TermDiscountValue) * Rate, 4), Rate, Lines, , SP.BranchNo)
+        For Each DP In DPs
+            Dim Down As SupplierDownPayment = SelectObject(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, DP.SupplierDownPaymentNo, "")
+            If Down IsNot Nothing Then CreateAccountHistory(Down.DPAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
+                                                            0, RoundDecimal(DP.DPInput * Rate, 4), Rate, Lines, , SP.BranchNo)
+        Next
+        For Each D In Details
+            Dim PI As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, D.PurchaseNo, "")
+            CreateAccountHistory(PI.APAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
+                                 RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP) * Rate, 4), 0, Rate, Lines, , SP.BranchNo)
+        Next
+    End Sub
+
+    ''' <summary>DPLeft of a supplier's down payment, as UpdateCustomerDPLeft works out a customer's: the total less what purchases and supplier payments have used; a voided cheque leaves nothing.</summary>
+    Private Sub UpdateSupplierDPLeft(DP As SupplierDownPayment)
+        If DP Is Nothing Then Exit Sub
+        If DP.IsChequeVoid Then
+            DP.DPLeft = Decimal.Zero
+        Else
+            Dim Taken As Double = SelectRecord("Sum", DbTable.PurchaseDownPayment, DbColumns.DPInput, DbColumns.SupplierDownPaymentNo, DP.SupplierDownPaymentNo)
+            Dim Used As Double = SelectRecord("Sum", DbTable.SupplierPaymentDP, DbColumns.DPInput, DbColumns.SupplierDownPaymentNo, DP.SupplierDownPaymentNo)
+            DP.DPLeft = RoundDecimal(DP.TotalDP - Used - Taken, 4)
+        End If
+        AddUpdateTransactionObject(DP)
+    End Sub
+
+#End Region
+
+End Class
+End Namespace
