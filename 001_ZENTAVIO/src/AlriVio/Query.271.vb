@@ -16,11 +16,13 @@ Partial Public Class Query
     ''' in the book's currency) a perpetual book gives each line its cost row under the detail number,
     ''' CreateAVGCogs or CreateCOGSFifo as _COGSMethod says, which the take-back deletes with
     ''' DeleteAvgCogs/DeleteFifoCOGS, and the document its TransactionOrder row, which ClosePeriod and
-    ''' UpdateCOGSByTransactioNo walk. Returns the cost of each line posted, by detail number.
+    ''' UpdateCOGSByTransactioNo walk. With a CostTable each line posted gets its unit cost (its cost
+    ''' over its TotalQty) in that table's COGSPrice. Returns the cost of each line posted, by detail
+    ''' number.
     ''' </summary>
     Private Function PostStock(Of TDetail As {New, Class}, TSN As {New, Class}, TComb As {New, Class})(Source As EnumSource, RefNo As String, RefID As String, RefDate As Date,
                                DocNoName As String, DetailNoName As String, Direction As Integer, Sign As Integer, Value As Func(Of Object, Decimal),
-                               ByRef mResult As List(Of RefProcess), Optional Skip As Func(Of Object, Boolean) = Nothing, Optional Warehouse As String = Nothing) As Dictionary(Of String, Decimal)
+                               ByRef mResult As List(Of RefProcess), Optional Skip As Func(Of Object, Boolean) = Nothing, Optional Warehouse As String = Nothing, Optional CostTable As String = Nothing) As Dictionary(Of String, Decimal)
         Dim Costs As New Dictionary(Of String, Decimal)
         If mResult Is Nothing Then mResult = New List(Of RefProcess)
         Dim SNs = SelectTable(Of TSN)(DocNoName, RefNo, "").Cast(Of Object).ToList
@@ -55,6 +57,9 @@ Partial Public Class Query
                 Dim Fifo = CreateCOGSFifo(GenerateCOGSNo, Qty, Value(D), P.ProductNo, RefDate, RefNo, RefID, DetailNo, WarehouseNo, Nothing, Source, mResult, Nothing, Nothing)
                 Costs(DetailNo) = If(Qty > 0, Fifo.TotalIn, Fifo.TotalOut)
             End If
+            If CostTable IsNot Nothing AndAlso Costs.ContainsKey(DetailNo) AndAlso Qty <> 0 Then
+                AddUpdateQuery(CostTable, DbColumns.COGSPrice, DetailNoName, DetailNo, RoundDecimal(Costs(DetailNo) / Math.Abs(Qty), 4))
+            End If
         Next
         If Value IsNot Nothing Then
             If Sign > 0 Then
@@ -65,16 +70,6 @@ Partial Public Class Query
         End If
         Return Costs
     End Function
-
-    ''' <summary>Writes each posted line's unit cost (its cost over its TotalQty) into the column COGSPrice of its row in Table.</summary>
-    Private Sub SetCOGSPrice(Table As String, DetailNoName As String, Costs As Dictionary(Of String, Decimal), Details As IEnumerable)
-        For Each D In Details
-            Dim DetailNo As String = CStr(CallByName(D, DetailNoName, CallType.Get))
-            If Costs.ContainsKey(DetailNo) AndAlso CDec(D.TotalQty) <> 0 Then
-                AddUpdateQuery(Table, DbColumns.COGSPrice, DetailNoName, DetailNo, RoundDecimal(Costs(DetailNo) / CDec(D.TotalQty), 4))
-            End If
-        Next
-    End Sub
 
     ''' <summary>
     ''' What a sales return does to the invoices it returns from and to the customer, as
@@ -207,6 +202,120 @@ Partial Public Class Query
             DP.DPLeft = RoundDecimal(DP.TotalDP - Used - Taken, 4)
         End If
         AddUpdateTransactionObject(DP)
+    End Sub
+
+    ''' <summary>
+    ''' Posts a saved sale (Sign 1): the lines not taken from a delivery order leave stock and get
+    ''' their cost, a line from a delivery order takes the cost its delivery line got, and
+    ''' RecalculateSales works out TotalPaid, MustPay and the status and writes the journal
+    ''' (CreateSalesAccountHistory). Sign -1 takes the stock, cost and journal back before the rows
+    ''' are deleted. Returns the customer down payments the sale uses, whose DPLeft is worked out
+    ''' again once its rows have changed.
+    ''' </summary>
+    Private Function PostSales(SalesNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess)) As List(Of String)
+        Dim S As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, SalesNo, "")
+        If S Is Nothing Then Return New List(Of String)
+        PostStock(Of SalesDetail, SalesSN, SalesDetailCombination)(EnumSource.Sales, S.SalesNo, S.SalesID, S.SalesDate, DbColumns.SalesNo, DbColumns.SalesDetailNo, -1, Sign,
+                                                                  Function(D) CDec(D.Total), mResult, Function(D) Not String.IsNullOrEmpty(D.DeliveryOrderDetailNo), , DbTable.SalesDetail)
+        If Sign > 0 Then
+            For Each D In SelectTable(Of SalesDetail)(DbColumns.SalesNo, SalesNo, "").Where(Function(X) Not String.IsNullOrEmpty(X.DeliveryOrderDetailNo))
+                Dim DOD As DeliveryOrderDetail = SelectObject(Of DeliveryOrderDetail)(DbColumns.DeliveryOrderDetailNo, D.DeliveryOrderDetailNo, "")
+                If DOD IsNot Nothing Then AddUpdateQuery(DbTable.SalesDetail, DbColumns.COGSPrice, DbColumns.SalesDetailNo, D.SalesDetailNo, DOD.COGSPrice)
+            Next
+            RecalculateSales(SalesNo)
+        Else
+            DeleteAccountHistory(SalesNo)
+        End If
+        Return SelectTable(Of SalesDownPayment)(DbColumns.SalesNo, SalesNo, "").Select(Function(D) D.CustomerDownPaymentNo).ToList
+    End Function
+
+    ''' <summary>Works out again the DPLeft of each customer down payment named, once the rows that use it have changed.</summary>
+    Private Sub RefreshCustomerDPs(DPNos As IEnumerable(Of String))
+        For Each No In DPNos.Distinct.ToList
+            Dim DP As CustomerDownPayment = SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, No, _XLOCK)
+            If DP IsNot Nothing Then UpdateCustomerDPLeft(DP)
+        Next
+    End Sub
+
+    ''' <summary>Works out again the DPLeft of each supplier down payment named, as RefreshCustomerDPs does.</summary>
+    Private Sub RefreshSupplierDPs(DPNos As IEnumerable(Of String))
+        For Each No In DPNos.Distinct.ToList
+            UpdateSupplierDPLeft(SelectObject(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, No, _XLOCK))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Posts a saved purchase (Sign 1): the lines not received by a receipt come into stock at their
+    ''' total in the book's currency, and RecalculatePurchase works out TotalPaid, MustPay and the
+    ''' status and writes the journal (CreatePurchaseAccountHistory). Sign -1 takes the stock, cost
+    ''' and journal back. Returns the supplier down payments the purchase uses.
+    ''' </summary>
+    Private Function PostPurchase(PurchaseNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess)) As List(Of String)
+        Dim P As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, PurchaseNo, "")
+        If P Is Nothing Then Return New List(Of String)
+        PostStock(Of PurchaseDetail, PurchaseSN, PurchaseDetailCombination)(EnumSource.Purchase, P.PurchaseNo, P.PurchaseID, P.PurchaseDate, DbColumns.PurchaseNo, DbColumns.PurchaseDetailNo, 1, Sign,
+                                                                       Function(D) RoundDecimal(CDec(D.Total) * P.CurrencyConvertion, 4), mResult, Function(D) Not String.IsNullOrEmpty(D.ReceiptDetailNo))
+        If Sign > 0 Then RecalculatePurchase(PurchaseNo) Else DeleteAccountHistory(PurchaseNo)
+        Return SelectTable(Of PurchaseDownPayment)(DbColumns.PurchaseNo, PurchaseNo, "").Select(Function(D) D.SupplierDownPaymentNo).ToList
+    End Function
+
+    ''' <summary>A delivery order's lines leave stock and get their cost (Sign 1), or come back (Sign -1).</summary>
+    Private Sub PostDO(DONo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim D As DeliveryOrder = SelectObject(Of DeliveryOrder)(DbColumns.DeliveryOrderNo, DONo, "")
+        If D Is Nothing Then Exit Sub
+        PostStock(Of DeliveryOrderDetail, DeliveryOrderSN, DeliveryOrderDetailCombination)(EnumSource.DeliveryOrder, D.DeliveryOrderNo, D.DeliveryOrderID, D.DeliveryDate, DbColumns.DeliveryOrderNo, DbColumns.DeliveryOrderDetailNo, -1, Sign,
+                                                                                      Function(X) 0D, mResult, , , DbTable.DeliveryOrderDetail)
+    End Sub
+
+    ''' <summary>A receipt's lines come into stock at their price in the book's currency (Sign 1), or go back out (Sign -1).</summary>
+    Private Sub PostRI(RINo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim R As ReceivedItem = SelectObject(Of ReceivedItem)(DbColumns.ReceiptNo, RINo, "")
+        If R Is Nothing Then Exit Sub
+        PostStock(Of ReceivedItemDetail, ReceivedItemSN, ReceivedItemDetailCombination)(EnumSource.RI, R.ReceiptNo, R.ReceiptID, R.ReceivedDate, DbColumns.ReceiptNo, DbColumns.ReceiptDetailNo, 1, Sign,
+                                                                                   Function(X) RoundDecimal(CDec(X.Price) * CDec(X.Qty) * CDec(X.CurrencyConvertion), 4), mResult)
+    End Sub
+
+    ''' <summary>
+    ''' A sales return's goods come back into stock at their cost price, ApplySalesReturn moves its
+    ''' invoices and customer, and CreateSalesReturnHistory writes its journal (Sign 1); Sign -1
+    ''' takes all of it back.
+    ''' </summary>
+    Private Sub PostSalesReturn(SRNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim R As SalesReturn = SelectObject(Of SalesReturn)(DbColumns.SalesReturnNo, SRNo, "")
+        If R Is Nothing Then Exit Sub
+        PostStock(Of SalesReturnDetail, SalesReturnSN, SalesReturnDetailCombination)(EnumSource.SalesReturn, R.SalesReturnNo, R.SalesReturnID, R.SalesReturnDate, DbColumns.SalesReturnNo, DbColumns.SalesReturnDetailNo, 1, Sign,
+                                                                                Function(X) RoundDecimal(CDec(X.COGSPrice) * CDec(X.TotalQty), 4), mResult)
+        ApplySalesReturn(R, Sign)
+        If Sign > 0 Then CreateSalesReturnHistory(R, False, Nothing, R.CurrencyConvertion) Else DeleteAccountHistory(SRNo)
+    End Sub
+
+    ''' <summary>The purchase side of PostSalesReturn: the goods leave stock at their cost, which the lines keep as COGSPrice, and CreatePurchaseReturnHistory writes the journal.</summary>
+    Private Sub PostPurchaseReturn(PRNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim R As PurchaseReturn = SelectObject(Of PurchaseReturn)(DbColumns.PurchaseReturnNo, PRNo, "")
+        If R Is Nothing Then Exit Sub
+        PostStock(Of PurchaseReturnDetail, PurchaseReturnSN, PurchaseReturnDetailCombination)(EnumSource.PurchaseReturn, R.PurchaseReturnNo, R.PurchaseReturnID, R.PurchaseReturnDate, DbColumns.PurchaseReturnNo, DbColumns.PurchaseReturnDetailNo, -1, Sign,
+                                                                                         Function(X) RoundDecimal(CDec(X.Total) * R.CurrencyConvertion, 4), mResult, , , DbTable.PurchaseReturnDetail)
+        ApplyPurchaseReturn(R, Sign)
+        If Sign > 0 Then CreatePurchaseReturnHistory(R, False, Nothing, R.CurrencyConvertion) Else DeleteAccountHistory(PRNo)
+    End Sub
+
+    ''' <summary>An adjustment's lines come into stock at their total (plus) or leave it at their cost (minus), and CreateAdjustmentAccountHistory writes the journal (Sign 1); Sign -1 takes it back.</summary>
+    Private Sub PostAdjustment(AdjNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim A As Adjustment = SelectObject(Of Adjustment)(DbColumns.AdjustmentNo, AdjNo, "")
+        If A Is Nothing Then Exit Sub
+        PostStock(Of AdjustmentDetail, AdjustmentSN, AdjustmentDetailCombination)(If(A.IsPositive, EnumSource.AdjPlus, EnumSource.AdjMin), A.AdjustmentNo, A.AdjustmentID, A.AdjustmentDate, DbColumns.AdjustmentNo, DbColumns.AdjustmentDetailNo,
+                                                                             If(A.IsPositive, 1, -1), Sign, Function(X) CDec(X.Total), mResult)
+        If Sign > 0 Then CreateAdjustmentAccountHistory(A) Else DeleteAccountHistory(AdjNo)
+    End Sub
+
+    ''' <summary>A warehouse transfer's lines leave its From warehouse and come into its To warehouse (Sign 1), or go back (Sign -1); the product's own quantity and cost stay.</summary>
+    Private Sub PostWarehouseTransfer(TransferNo As String, Sign As Integer)
+        Dim T As WarehouseTransfer = SelectObject(Of WarehouseTransfer)(DbColumns.WarehouseTransferNo, TransferNo, "")
+        If T Is Nothing Then Exit Sub
+        For Each Direction In {-1, 1}
+            PostStock(Of WarehouseTransferDetail, WarehouseTransferSN, WarehouseTransferDetailCombination)(Nothing, T.WarehouseTransferNo, T.WarehouseTransferID, T.WarehouseTransferDate, DbColumns.WarehouseTransferNo, DbColumns.WarehouseTransferDetailNo,
+                                                                                                      Direction, Sign, Nothing, Nothing, , If(Direction < 0, T.FromWarehouseNo, T.ToWarehouseNo))
+        Next
     End Sub
 
 #End Region
