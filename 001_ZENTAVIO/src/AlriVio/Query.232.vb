@@ -246,6 +246,7 @@ Partial Public Class Query
 
             Parameters.Add(DOParam)
 
+            PostDO(NewDO.DeliveryOrderNo, 1, Nothing)
             ' The stored procedure runs last, after the details, serials, combinations, header and
             ' customer log have been queued.
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveDOWithSP, Parameters.ToArray, True)
@@ -299,6 +300,7 @@ Partial Public Class Query
 
 
             Parameters.Add(DOParam)
+            PostDO(EditedDO.DeliveryOrderNo, -1, Nothing)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteDOWithSP, Parameters.ToArray, True)
 
             ' Without IsCommit, neither the audit log nor the commit happens here.
@@ -435,6 +437,7 @@ Partial Public Class Query
             Dim CustomerDPNoParam = New SqlClient.SqlParameter("@CustomerDPNo", NewCustomerDP.CustomerDownPaymentNo)
 
             Parameters.Add(CustomerDPNoParam)
+            PostDownPayment(NewCustomerDP, True, 1)
 
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveCustomerDPWithSP, Parameters.ToArray, True)
             Commit()

@@ -51,6 +51,7 @@ Partial Public Class Query
             Dim ListOfParam As New List(Of DbParameter)
             Dim CustomerDPNoParam As New SqlParameter("@CustomerDPNo", EditedDP.CustomerDownPaymentNo)
             ListOfParam.Add(CustomerDPNoParam)
+            PostDownPayment(SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, EditedDP.CustomerDownPaymentNo, _XLOCK), True, -1)
 
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteCustomerDPWithSP, ListOfParam.ToArray, True)
 

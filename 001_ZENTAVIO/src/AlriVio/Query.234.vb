@@ -300,6 +300,7 @@ Namespace AlriVio
                 Dim listOfParam As New List(Of DbParameter)
                 Dim sdpNo As SqlClient.SqlParameter = New SqlClient.SqlParameter("@SupplierDPNO", NewSupplierDP.SupplierDownPaymentNo)
                 listOfParam.Add(sdpNo)
+                PostDownPayment(NewSupplierDP, False, 1)
 
                 ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveSupplierDPWithSP, listOfParam.ToArray, True)
 
@@ -348,6 +349,7 @@ Namespace AlriVio
                     Dim listOfParam As New List(Of DbParameter)
                     Dim delNo As SqlClient.SqlParameter = New SqlClient.SqlParameter("@SupplierDPNO", EditedDP.SupplierDownPaymentNo)
                     listOfParam.Add(delNo)
+                    PostDownPayment(EditedDP, False, -1)
 
                     ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteSupplierDPWithSP, listOfParam.ToArray, True)
 

@@ -252,6 +252,7 @@ Partial Public Class Query
             Dim ParamList As New List(Of System.Data.Common.DbParameter)
             Dim RINOParam As New System.Data.SqlClient.SqlParameter("@RINo", NewRI.ReceiptNo)
             ParamList.Add(RINOParam)
+            PostRI(NewRI.ReceiptNo, 1, Nothing)
             ' The stored procedure gets only the receipt number, so it reads the rows written
             ' above in this same transaction.
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveRIWithSP,
@@ -299,6 +300,7 @@ Partial Public Class Query
                 Dim ParamList As New List(Of System.Data.Common.DbParameter)
                 Dim RINoParam As New System.Data.SqlClient.SqlParameter("@RINo", EditedRI.ReceiptNo)
                 ParamList.Add(RINoParam)
+                PostRI(EditedRI.ReceiptNo, -1, Nothing)
                 ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteRIWithSP,
                                                    ParamList.ToArray, True)
 

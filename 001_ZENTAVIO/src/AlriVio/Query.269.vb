@@ -143,6 +143,7 @@ Partial Public Class Query
             End If
             InsertRows(Details, SNs, PurchaseVouchers, Combinations, DownPayments, Installments, Expenses)
             AddInsertTransactionObject(NewPurchase)
+            RefreshSupplierDPs(PostPurchase(NewPurchase.PurchaseNo, 1, mResult))
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SavePurchaseWithSP,
                             {New SqlParameter("@PurchaseNo", NewPurchase.PurchaseNo), New SqlParameter("@QuickCalc", QuickCalc), New SqlParameter("@IsCommit", IsCommit)}, True)
             Commit()
@@ -183,6 +184,7 @@ Partial Public Class Query
             If Not PrepareCombinations(NewPR.PurchaseReturnNo, "PurchaseReturnNo", Combinations, True) Then Return RefuseStock(Caption)
             InsertRows(Details, SNs, Combinations)
             AddInsertTransactionObject(NewPR)
+            PostPurchaseReturn(NewPR.PurchaseReturnNo, 1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SavePurchaseReturnWithSP,
                             {New SqlParameter("@PurchaseReturnNo", NewPR.PurchaseReturnNo), New SqlParameter("@QuickCalc", QuickCalc), New SqlParameter("@IsCommit", IsCommit)}, True)
             Commit()
@@ -255,6 +257,9 @@ Partial Public Class Query
             Next
             InsertRows(Details, DownPayments, Discounts)
             AddInsertTransactionObject(NewPayment)
+            PostSupplierPayment(NewPayment, 1)
+            If Details IsNot Nothing Then Details.Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseNo)).Select(Function(D) D.PurchaseNo).Distinct.ToList.ForEach(Sub(No) RecalculatePurchase(No))
+            If DownPayments IsNot Nothing Then RefreshSupplierDPs(DownPayments.Select(Function(D) D.SupplierDownPaymentNo))
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveSupplierPaymentWithSP, {New SqlParameter("@SupplierPaymentNo", NewPayment.SupplierPaymentNo)}, True)
             Commit()
             Return True

@@ -39,6 +39,7 @@ Partial Public Class Query
             AddInsertTransactionObject(NewSales)
             If UpdateCustomerDP AndAlso CustomerDPs IsNot Nothing Then CustomerDPs.ForEach(AddressOf UpdateCustomerDPLeft)
             QueueCustomerLog(IsCommit, NewSales.CustomerNo, NewSales.SalesNo, NewSales.SalesID, NewSales.SalesDate, EnumSource.Sales, Desc, NewSales.Description)
+            RefreshCustomerDPs(PostSales(NewSales.SalesNo, 1, mResult))
 
             ExecuteSaveProcedure(DBStoreProcedure.SaveSalesWithSP, New SqlParameter("@SalesNo", NewSales.SalesNo), New SqlParameter("@QuickCalc", QuickCalc),
                                  New SqlParameter("@IsCommit", IsCommit), New SqlParameter("@AutoCalcPoin", _AutoCalcPoin))
@@ -108,6 +109,7 @@ Partial Public Class Query
             InsertRows(SRDetails, SNs, Combinations)
             AddInsertTransactionObject(NewSR)
             QueueCustomerLog(IsCommit, NewSR.CustomerNo, NewSR.SalesReturnNo, NewSR.SalesReturnID, NewSR.SalesReturnDate, EnumSource.SalesReturn, Desc, NewSR.Description)
+            PostSalesReturn(NewSR.SalesReturnNo, 1, mResult)
 
             ExecuteSaveProcedure(DBStoreProcedure.SaveSalesReturnWithSP, New SqlParameter("@SalesReturnNo", NewSR.SalesReturnNo), New SqlParameter("@QuickCalc", QuickCalc),
                                  New SqlParameter("@IsCommit", IsCommit))
@@ -145,6 +147,8 @@ Partial Public Class Query
                 Next
             End If
             QueueCustomerLog(IsCommit, NewCP.CustomerNo, NewCP.CustomerPaymentNo, NewCP.CustomerPaymentID, NewCP.CustomerPaymentDate, EnumSource.CustomerPayment, Desc, NewCP.Description)
+            PostCustomerPayment(NewCP, 1)
+            If CPDetails IsNot Nothing Then CPDetails.Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).Select(Function(D) D.SalesNo).Distinct.ToList.ForEach(Sub(No) RecalculateSales(No))
 
             ExecuteSaveProcedure(DBStoreProcedure.SaveCustomerPaymentWithSP, New SqlParameter("@CustomerPaymentNo", NewCP.CustomerPaymentNo))
             Return True
