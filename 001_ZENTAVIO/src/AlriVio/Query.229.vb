@@ -124,6 +124,7 @@ Partial Public Class Query
             param.Add(p)
             ' The procedure receives only the transfer number and works from the rows inserted
             ' above in this transaction. That is why it must run after the bulk inserts.
+            PostWarehouseTransfer(NewWarehouseTransfer.WarehouseTransferNo, 1)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveWarehouseTransferWithSP, param.ToArray, True)
             Commit()
             Return True
@@ -156,6 +157,7 @@ Partial Public Class Query
             Dim param As New List(Of DbParameter)
             Dim p As New SqlParameter("@WareHouseTransferNo", EditedWarehouseTransfer.WarehouseTransferNo)
             param.Add(p)
+            PostWarehouseTransfer(EditedWarehouseTransfer.WarehouseTransferNo, -1)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteWarehouseTransferWithSP, param.ToArray, True)
             If IsCommit Then
                 InsertLog(EnumActionType.Delete, EditedWarehouseTransfer.WarehouseTransferNo, EditedWarehouseTransfer.WarehouseTransferID, EnumSource.WareHouseTransfer, "Mutasi", , OldObject)
@@ -364,6 +366,8 @@ Partial Public Class Query
             If CombinationList IsNot Nothing AndAlso CombinationList.Count > 0 Then
                 BulkInsertObject(CombinationList.ToArray)
             End If
+            If AdjustmentVoucher IsNot Nothing Then InsertRows((From V In AdjustmentVoucher Select New AdjustmentDetailVoucher With {.AdjustmentDetailNo = V.DetailNo, .VoucherNo = V.VoucherNo, .AdjustmentNo = NewAdj.AdjustmentNo}).ToList)
+            PostAdjustment(NewAdj.AdjustmentNo, 1, mResult)
             Dim param As New List(Of DbParameter)
             Dim p As New SqlParameter("@AdjNo", NewAdj.AdjustmentNo)
             param.Add(p)

@@ -65,6 +65,7 @@ Partial Public Class Query
             ParamSp = New SqlParameter("@UpdatedDetailProductNo", strProductNo)
             Paramssp.Add(ParamSp)
 
+            PostAdjustment(NewAdj.AdjustmentNo, -1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteAdjustmentWithSP, Paramssp.ToArray, True)
 
             ' The log and the Commit happen only with IsCommit. Otherwise True is returned with
@@ -272,7 +273,9 @@ Partial Public Class Query
             ParamSp = New SqlParameter("@UpdatedDet", strProductNo)
             Paramssp.Add(ParamSp)
 
+            Dim UsedDPs As List(Of String) = PostSales(EditedSales.SalesNo, -1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteSalesWithSP, Paramssp.ToArray, True)
+            RefreshCustomerDPs(UsedDPs)
 
             If IsCommit Then
                 InsertLog(EnumActionType.Delete, EditedSales.SalesNo, EditedSales.SalesID, EnumSource.Sales, "Faktur Jual", Nothing, OldObject)
@@ -358,6 +361,7 @@ Partial Public Class Query
             ParamSp = New SqlParameter("@UpdatedDet", strProductformula)
             Paramssp.Add(ParamSp)
 
+            PostSalesReturn(EditedPR.SalesReturnNo, -1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteSalesReturnWithSP, Paramssp.ToArray, True)
 
 

@@ -128,7 +128,9 @@ Partial Public Class Query
             _listOfSqlParameter.Add(_parameterSql)
             _parameterSql = New SqlParameter("@UpdatedDet", _EditDet)
             _listOfSqlParameter.Add(_parameterSql)
+            Dim UsedDPs As List(Of String) = PostPurchase(EditedPI.PurchaseNo, -1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeletePurchaseWithSP, _listOfSqlParameter.ToArray, True)
+            RefreshSupplierDPs(UsedDPs)
             ' Without IsCommit the stored procedure still runs, but this method does not commit.
             ' The caller must finish the transaction opened by BeginTransaction.
             If IsCommit Then
@@ -224,6 +226,7 @@ Partial Public Class Query
             _listOfSqlParameter.Add(_parameterSql)
             _parameterSql = New SqlParameter("@UpdatedDet", _EditDet)
             _listOfSqlParameter.Add(_parameterSql)
+            PostPurchaseReturn(EditedPR.PurchaseReturnNo, -1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeletePurchaseReturnWithSP, _listOfSqlParameter.ToArray, True)
             If IsCommit Then
                 InsertLog(EnumActionType.Delete, EditedPR.PurchaseReturnNo, EditedPR.PurchaseReturnID, EnumSource.PurchaseReturn, "Retur Beli",
