@@ -290,12 +290,9 @@ Partial Public Class Query
                 Dim P As New SqlParameter("@CustomerPaymentNo", NewPayment.CustomerPaymentNo)
                 Params.Add(P)
 
-                PostCustomerPayment(NewPayment, -1)
-                Dim Paid = SelectTable(Of CustomerPaymentDetail)(DbColumns.CustomerPaymentNo, NewPayment.CustomerPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).Select(Function(D) D.SalesNo).Distinct.ToList
-                Dim UsedDPs = SelectTable(Of CustomerPaymentDP)(DbColumns.CustomerPaymentNo, NewPayment.CustomerPaymentNo, "").Select(Function(D) D.CustomerDownPaymentNo).ToList
+                Dim Rest As System.Action = UnpostCustomerPayment(NewPayment)
                 ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteCustomerPaymentWithSP, Params.ToArray, True)
-                Paid.ForEach(Sub(No) RecalculateSales(No))
-                RefreshCustomerDPs(UsedDPs)
+                Rest()
             End If
 
             If IsCommit Then
@@ -339,12 +336,9 @@ Partial Public Class Query
                 Dim P As New SqlParameter("@SupplierPaymentNo", NewPayment.SupplierPaymentNo)
                 Params.Add(P)
 
-                PostSupplierPayment(NewPayment, -1)
-                Dim Paid = SelectTable(Of SupplierPaymentDetail)(DbColumns.SupplierPaymentNo, NewPayment.SupplierPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseNo)).Select(Function(D) D.PurchaseNo).Distinct.ToList
-                Dim UsedDPs = SelectTable(Of SupplierPaymentDP)(DbColumns.SupplierPaymentNo, NewPayment.SupplierPaymentNo, "").Select(Function(D) D.SupplierDownPaymentNo).ToList
+                Dim Rest As System.Action = UnpostSupplierPayment(NewPayment)
                 ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteSupplierPaymentWithSP, Params.ToArray, True)
-                Paid.ForEach(Sub(No) RecalculatePurchase(No))
-                RefreshSupplierDPs(UsedDPs)
+                Rest()
             End If
 
             If IsCommit Then

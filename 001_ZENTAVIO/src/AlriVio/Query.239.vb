@@ -72,7 +72,12 @@ Partial Public Class Query
             ParamValue.Direction = ParameterDirection.Output
             [ParamArray].Add(ParamValue)
 
+            Dim UsedDPs As New List(Of String)
+            For Each S In EditedSales
+                UsedDPs.AddRange(PostSales(S.SalesNo, -1, mResult))
+            Next
             Me.ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteSales, [ParamArray].ToArray, True)
+            RefreshCustomerDPs(UsedDPs)
 
             Dim exParam As DbParameter = (From p As DbParameter In [ParamArray]
                                           Where p.ParameterName = _ErrorParamText
@@ -174,7 +179,12 @@ Partial Public Class Query
             ParamValue.Direction = ParameterDirection.Output
             [ParamArray].Add(ParamValue)
 
+            Dim UsedDPs As New List(Of String)
+            For Each P In EditedPI
+                UsedDPs.AddRange(PostPurchase(P.PurchaseNo, -1, mResult))
+            Next
             Me.ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeletePurchase, [ParamArray].ToArray, True)
+            RefreshSupplierDPs(UsedDPs)
 
             Dim exParam As DbParameter = (From p As DbParameter In [ParamArray]
                                           Where p.ParameterName = _ErrorParamText
@@ -276,6 +286,9 @@ Partial Public Class Query
             ParamValue.Direction = ParameterDirection.Output
             [ParamArray].Add(ParamValue)
 
+            For Each A In NewAdj
+                PostAdjustment(A.AdjustmentNo, -1, mResult)
+            Next
             Me.ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteAdjustment, [ParamArray].ToArray, True)
 
             Dim exParam As DbParameter = (From p As DbParameter In [ParamArray]

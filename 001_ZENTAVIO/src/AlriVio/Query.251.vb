@@ -149,6 +149,7 @@ Partial Public Class Query
             objParam.Direction = ParameterDirection.Output
             param.Add(objParam)
 
+            EditedWarehouseTransfer.ForEach(Sub(T) PostWarehouseTransfer(T.WarehouseTransferNo, -1))
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteWarehouseTransferWithSP, param.ToArray, True)
 
             ' Output values are found again by parameter name. The three name fields must differ
@@ -231,6 +232,7 @@ Partial Public Class Query
             objParam.Direction = ParameterDirection.Output
             param.Add(objParam)
 
+            EditedDP.ForEach(Sub(D) PostDownPayment(SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, D.CustomerDownPaymentNo, _XLOCK), True, -1))
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteCustomerDPWithSP, param.ToArray, True)
 
             Dim dbParam As DbParameter = (From p In param Where p.ParameterName = _ErrorParamText Select p).FirstOrDefault

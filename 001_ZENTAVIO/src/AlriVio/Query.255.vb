@@ -274,6 +274,7 @@ Partial Public Class Query
             prmParamSuccessCount.Direction = ParameterDirection.Output
             arParam.Add(prmParamSuccessCount)
 
+            EditedDP.ForEach(Sub(D) PostDownPayment(SelectObject(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, D.SupplierDownPaymentNo, _XLOCK), False, -1))
             Me.ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteSupplierDPWithSP, arParam.ToArray, True)
 
             Dim DBParam As DbParameter

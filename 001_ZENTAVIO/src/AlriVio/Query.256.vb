@@ -53,6 +53,7 @@ Partial Public Class Query
             Parameters.Add(ParamX)
 
             ' Execute the stored procedure; ignore any results (none expected).
+            EditedRI.ForEach(Sub(R) PostRI(R.ReceiptNo, -1, Nothing))
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteRIWithSP, Parameters.ToArray, True)
 
             Dim DVParam As DbParameter
@@ -289,6 +290,9 @@ Partial Public Class Query
             Parameters.Add(ParamX)
 
             ' Execute the stored procedure; ignore any results (none expected).
+            For Each R In EditedPR
+                PostPurchaseReturn(R.PurchaseReturnNo, -1, mResult)
+            Next
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeletePurchaseReturnWithSP, Parameters.ToArray, True)
 
             Dim DVParam As DbParameter
@@ -361,7 +365,9 @@ Partial Public Class Query
             Parameters.Add(ParamX)
 
             ' Execute the stored procedure; ignore any results (none expected).
+            Dim Rest As List(Of System.Action) = NewPayment.Select(Function(P) UnpostSupplierPayment(SelectObject(Of SupplierPayment)(DbColumns.SupplierPaymentNo, P.SupplierPaymentNo, _XLOCK))).ToList
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteSupplierPaymentWithSP, Parameters.ToArray, True)
+            Rest.ForEach(Sub(A) A())
 
             Dim DVParam As DbParameter
             Dim ErrMessage As String = ""

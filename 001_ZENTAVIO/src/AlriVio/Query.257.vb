@@ -243,6 +243,7 @@ Namespace AlriVio
                 param.Value = 0
                 param.Direction = ParameterDirection.Output
                 cmdparams.Add(param)
+                EditedDO.ForEach(Sub(D) PostDO(D.DeliveryOrderNo, -1, Nothing))
                 ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteDOWithSP, cmdparams.ToArray, True)
                 Dim errorParam As DbParameter = (From data As DbParameter In cmdparams Where data.ParameterName = _ErrorParamText Select data).FirstOrDefault
                 Dim message As String = ""

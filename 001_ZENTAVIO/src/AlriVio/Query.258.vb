@@ -75,6 +75,9 @@ Partial Public Class Query
             Params.Add(Param)
             ' The output values are filled into the same parameter objects only after this call
             ' has run. They are read back below by searching Params.
+            For Each R In EditedPR
+                PostSalesReturn(R.SalesReturnNo, -1, mResult)
+            Next
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteSalesReturnWithSP, Params.ToArray(), True)
             ' FirstOrDefault yields Nothing when no parameter matches.
             Dim ResultParam As DbParameter = Params.Where(New Func(Of DbParameter, Boolean)(AddressOf IsSalesReturnErrorParam)).Select(New Func(Of DbParameter, DbParameter)(AddressOf SalesReturnErrorParam)).FirstOrDefault()
@@ -151,7 +154,9 @@ Partial Public Class Query
             Params.Add(Param)
             ' The outputs are read from Params after this call, using the same shared parameter
             ' names.
+            Dim Rest As List(Of System.Action) = NewPayment.Select(Function(P) UnpostCustomerPayment(SelectObject(Of CustomerPayment)(DbColumns.CustomerPaymentNo, P.CustomerPaymentNo, _XLOCK))).ToList
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteCustomerPaymentWithSP, Params.ToArray(), True)
+            Rest.ForEach(Sub(A) A())
             Dim ResultParam As DbParameter = Params.Where(New Func(Of DbParameter, Boolean)(AddressOf IsCustomerPaymentErrorParam)).Select(New Func(Of DbParameter, DbParameter)(AddressOf CustomerPaymentErrorParam)).FirstOrDefault()
             Dim ErrorText As String = ""
             ErrorText = DBParameterValueToString(ResultParam)

@@ -318,6 +318,36 @@ Partial Public Class Query
         Next
     End Sub
 
+    ''' <summary>
+    ''' Takes back a customer payment before its rows are deleted (PostCustomerPayment, Sign -1) and
+    ''' returns what is left to do once they are gone: its invoices' TotalPaid and MustPay worked out
+    ''' again (RecalculateSales) and its down payments' DPLeft.
+    ''' </summary>
+    Private Function UnpostCustomerPayment(CP As CustomerPayment) As System.Action
+        If CP Is Nothing Then Return Sub()
+                                     End Sub
+        PostCustomerPayment(CP, -1)
+        Dim Paid = SelectTable(Of CustomerPaymentDetail)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).Select(Function(D) D.SalesNo).Distinct.ToList
+        Dim UsedDPs = SelectTable(Of CustomerPaymentDP)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "").Select(Function(D) D.CustomerDownPaymentNo).ToList
+        Return Sub()
+                   Paid.ForEach(Sub(No) RecalculateSales(No))
+                   RefreshCustomerDPs(UsedDPs)
+               End Sub
+    End Function
+
+    ''' <summary>The supplier side of UnpostCustomerPayment: RecalculatePurchase for its purchases and the supplier down payments' DPLeft.</summary>
+    Private Function UnpostSupplierPayment(SP As SupplierPayment) As System.Action
+        If SP Is Nothing Then Return Sub()
+                                     End Sub
+        PostSupplierPayment(SP, -1)
+        Dim Paid = SelectTable(Of SupplierPaymentDetail)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseNo)).Select(Function(D) D.PurchaseNo).Distinct.ToList
+        Dim UsedDPs = SelectTable(Of SupplierPaymentDP)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "").Select(Function(D) D.SupplierDownPaymentNo).ToList
+        Return Sub()
+                   Paid.ForEach(Sub(No) RecalculatePurchase(No))
+                   RefreshSupplierDPs(UsedDPs)
+               End Sub
+    End Function
+
 #End Region
 
 End Class
