@@ -376,6 +376,7 @@ Partial Public Class Query
             DBParameter.Value = 0
             DBParameter.Direction = ParameterDirection.Output
             DBParam.Add(DBParameter)
+            EditedOP.ForEach(Sub(P) DeleteAccountHistory(P.OtherPaymentNo))
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteOtherPaymentWithSP, DBParam.ToArray, True)
             Dim Err As DbParameter
             Err = (From P In DBParam Where P.ParameterName = _ErrorParamText Select P).FirstOrDefault

@@ -54,6 +54,7 @@ Partial Public Class Query : Inherits SQLFramework
             prmDeposit.Value = 0
             prmDeposit.Direction = ParameterDirection.Output
             params.Add(prmDeposit)
+            EditedOD.ForEach(Sub(D) DeleteAccountHistory(D.OtherDepositNo))
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteOtherDepositWithSP, params.ToArray, True)
             ' Output values are read back from the same parameter objects passed to the call,
             ' found by name.
@@ -103,6 +104,11 @@ Partial Public Class Query : Inherits SQLFramework
     Public Function DeleteJournalVoucherWithSP(ByVal EditedJV As List(Of JournalVoucher), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         Dim AuthorizedUser As User = Nothing
         If IsCommit Then
+            ' A closed journal is refused as DeleteJournalVoucher refuses it; the others are deleted.
+            For Each JV In EditedJV.Where(Function(J) J.IsClosed)
+                OnErrorOccured(Me, New ErrorInfo(1, "Jurnal no " + JV.JournalVoucherID + " tidak bisa dihapus karena sudah terdapat di proses", ErrorInfo.ErrorType.Critical))
+            Next
+            EditedJV = EditedJV.Where(Function(J) Not J.IsClosed).ToList
             If Not CheckDeleteAuthorization(ModuleItemTypes.JurnalUmum, AuthorizedUser) Then
                 Return False
             End If
@@ -132,6 +138,7 @@ Partial Public Class Query : Inherits SQLFramework
             prmListNo.Value = 0
             prmListNo.Direction = ParameterDirection.Output
             params.Add(prmListNo)
+            EditedJV.ForEach(Sub(J) DeleteAccountHistory(J.JournalVoucherNo))
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteJournalVoucherWithSP, params.ToArray, True)
             Dim prmErrorMessage = (From r In params Where r.ParameterName = _ErrorParamText Select r).FirstOrDefault
             Dim strErrVal As String = ""
