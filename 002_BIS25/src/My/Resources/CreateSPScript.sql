@@ -328,6 +328,7 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Roles] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0 FOR XML RAW('Roles'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[AllowedRoles] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
     DELETE FROM [dbo].[RoleAccountAuthorizations] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
     DELETE FROM [dbo].[RoleAccountType] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
     DELETE FROM [dbo].[RoleAccountVerifications] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
@@ -2478,6 +2479,7 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SPT'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[SPT1771] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[SPT1771I] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[SPT1771IAccount] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[SPT1771IDetail] WHERE [SPTNo] IN (SELECT [SPTNo] FROM [dbo].[SPT] WHERE CHARINDEX(',' + RTRIM(CAST([SPTNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -3042,8 +3044,7 @@ CREATE PROCEDURE [dbo].[SaveAdjustmentWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[Adjustment] [AdjustmentNo] = @AdjNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveAdjustmentWithSP posts the adjustment before it calls here (PostAdjustment: stock, cost rows, TransactionOrder, CreateAdjustmentAccountHistory).
 END
 GO
 
@@ -3057,17 +3058,18 @@ CREATE PROCEDURE [dbo].[SaveAdvanceReportWithSP]
     @FileName Xml = NULL,
     @PivotFile Xml = NULL,
     @IsPivot Bit = NULL,
-    @ChartType Int = NULL
+    @ChartType Int = NULL,
+    @IsShowChartLabel Bit = NULL
 AS
 BEGIN
     SET NOCOUNT ON;
     IF EXISTS (SELECT 1 FROM [dbo].[AdvanceReports] WHERE [AdvanceReportNo] = @No)
         UPDATE [dbo].[AdvanceReports] SET [AdvanceReportName] = @Name, [AdvanceReportXML] = @XML, [QueryID] = @ID, [ReportFile] = @FileName,
-            [PivotFile] = @PivotFile, [IsPivot] = @IsPivot, [ChartTypeNo] = @ChartType
+            [PivotFile] = @PivotFile, [IsPivot] = @IsPivot, [ChartTypeNo] = @ChartType, [IsShowChartLabel] = ISNULL(@IsShowChartLabel, 0)
         WHERE [AdvanceReportNo] = @No;
     ELSE
         INSERT INTO [dbo].[AdvanceReports] ([AdvanceReportNo], [AdvanceReportName], [AdvanceReportXML], [QueryID], [ReportFile], [IsPivot], [PivotFile], [ChartTypeNo], [IsShowChartLabel])
-        VALUES (@No, @Name, @XML, @ID, @FileName, @IsPivot, @PivotFile, @ChartType, 0);
+        VALUES (@No, @Name, @XML, @ID, @FileName, @IsPivot, @PivotFile, @ChartType, ISNULL(@IsShowChartLabel, 0));
 END
 GO
 
@@ -3091,8 +3093,7 @@ CREATE PROCEDURE [dbo].[SaveCustomerDPWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[CustomerDownPayments] [CustomerDownPaymentNo] = @CustomerDPNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveCustomerDPWithSP posts the down payment before it calls here (PostDownPayment: journal, the customer's DP and balance).
 END
 GO
 
@@ -3103,8 +3104,7 @@ CREATE PROCEDURE [dbo].[SaveCustomerPaymentWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[CustomerPayments] [CustomerPaymentNo] = @CustomerPaymentNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveCustomerPaymentWithSP posts the payment before it calls here (PostCustomerPayment: journal and balance; RecalculateSales: the invoices' TotalPaid and MustPay; UpdateCustomerDPLeft).
 END
 GO
 
@@ -3115,8 +3115,7 @@ CREATE PROCEDURE [dbo].[SaveDOWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[DeliveryOrders] [DeliveryOrderNo] = @DONo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveDOWithSP posts the delivery before it calls here (PostDO: stock, cost rows, COGSPrice, TransactionOrder).
 END
 GO
 
@@ -3195,8 +3194,7 @@ CREATE PROCEDURE [dbo].[SavePurchaseReturnWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[PurchaseReturns] [PurchaseReturnNo] = @PurchaseReturnNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SavePurchaseReturnWithSP posts the return before it calls here (PostPurchaseReturn: stock, cost rows, the purchases' TotalReturn and MustPay, CreatePurchaseReturnHistory).
 END
 GO
 
@@ -3209,8 +3207,7 @@ CREATE PROCEDURE [dbo].[SavePurchaseWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[Purchases] [PurchaseNo] = @PurchaseNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SavePurchaseWithSP posts the purchase before it calls here (PostPurchase: stock, cost rows, TransactionOrder; RecalculatePurchase: MustPay and CreatePurchaseAccountHistory; UpdateSupplierDPLeft).
 END
 GO
 
@@ -3245,8 +3242,7 @@ CREATE PROCEDURE [dbo].[SaveRIWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[ReceivedItems] [ReceiptNo] = @RINo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveRIWithSP posts the receipt before it calls here (PostRI: stock, cost rows, TransactionOrder).
 END
 GO
 
@@ -3283,8 +3279,7 @@ CREATE PROCEDURE [dbo].[SaveSalesReturnWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[SalesReturns] [SalesReturnNo] = @SalesReturnNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveSalesReturnWithSP posts the return before it calls here (PostSalesReturn: stock, cost rows, the invoices' TotalReturn and MustPay, CreateSalesReturnHistory).
 END
 GO
 
@@ -3298,8 +3293,7 @@ CREATE PROCEDURE [dbo].[SaveSalesWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[Sales] [SalesNo] = @SalesNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveSalesWithSP posts the sale before it calls here (PostSales: stock, cost rows, TransactionOrder; RecalculateSales: MustPay and CreateSalesAccountHistory; UpdateCustomerDPLeft).
 END
 GO
 
@@ -3334,8 +3328,7 @@ CREATE PROCEDURE [dbo].[SaveSupplierDPWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[SupplierDownPayments] [SupplierDownPaymentNo] = @SupplierDPNO in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveSupplierDPWithSP posts the down payment before it calls here (PostDownPayment: journal, the supplier's DP and balance).
 END
 GO
 
@@ -3346,8 +3339,7 @@ CREATE PROCEDURE [dbo].[SaveSupplierPaymentWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[SupplierPayments] [SupplierPaymentNo] = @SupplierPaymentNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveSupplierPaymentWithSP posts the payment before it calls here (PostSupplierPayment: journal and balance; RecalculatePurchase: the purchases' TotalPaid and MustPay; UpdateSupplierDPLeft).
 END
 GO
 
@@ -3393,8 +3385,7 @@ CREATE PROCEDURE [dbo].[SaveWarehouseTransferWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[WarehouseTransfers] [WarehouseTransferNo] = @WareHouseTransferNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveWarehouseTransferWithSP moves the stock before it calls here (PostWarehouseTransfer: out of the From warehouse, into the To warehouse).
 END
 GO
 
