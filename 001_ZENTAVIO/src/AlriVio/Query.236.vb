@@ -405,6 +405,7 @@ Partial Public Class Query
             P = New SqlParameter("@UpdatedDet", ClsProdDetailID)
             Params.Add(P)
 
+            PostProduction(EditedProduction.ProductionNo, -1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteProductionWithSP, Params.ToArray, True)
 
             If IsCommit Then

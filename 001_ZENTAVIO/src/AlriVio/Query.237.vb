@@ -401,6 +401,7 @@ Partial Public Class Query
             iParam = New SqlParameter("@IsCommit", IsCommit)
             iListParam.Add(iParam)
 
+            PostMaterialRelease(NewRelease.MaterialReleaseNo, 1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveMaterialReleaseWithSP, iListParam.ToArray, True)
 
             Me.Commit()

@@ -58,6 +58,7 @@ Partial Public Class Query
 
             ' The procedure receives IsCommit as well, so it can tell a committed delete from one
             ' run inside a larger unit of work.
+            PostMaterialRelease(EditedMaterialRelease.MaterialReleaseNo, -1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteMaterialReleaseWithSP, ParamList.ToArray, True)
             If IsCommit Then
                 InsertLog(EnumActionType.Delete, EditedMaterialRelease.MaterialReleaseNo, EditedMaterialRelease.MaterialReleaseID, EnumSource.MaterialRelease, "Material Release", Nothing, OldObject)
@@ -327,7 +328,8 @@ NewDetNo:
             If newMaterialResultDetailCombinations IsNot Nothing AndAlso newMaterialResultDetailCombinations.Count > 0 Then
                 BulkInsertObject(newMaterialResultDetailCombinations.ToArray)
             End If
-            ' GrandTotal is never accumulated in this method, so the header is saved with 0.
+            ' GrandTotal is never accumulated in this method, so the header is saved with 0 and
+            ' PostMaterialResult sets it from the lines' totals.
             NewResult.GrandTotal = GrandTotal
             NewResult.GrandTotal = RoundDecimal(NewResult.GrandTotal, 4)
             AddInsertTransactionObject(NewResult)
@@ -340,6 +342,7 @@ NewDetNo:
             param = New SqlParameter("@IsCommit", IsCommit)
             Params.Add(param)
 
+            PostMaterialResult(NewResult.MaterialResultNo, 1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveMaterialResultWithSP, Params.ToArray, True)
             Commit()
             Return True
@@ -389,6 +392,7 @@ NewDetNo:
             param = New SqlParameter("@UpdatedDet", UpdatedDetailNo)
             ParamList.Add(param)
 
+            PostMaterialResult(EditedMaterialResult.MaterialResultNo, -1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteMaterialResultWithSP, ParamList.ToArray, True)
             If IsCommit Then
                 InsertLog(EnumActionType.Delete, EditedMaterialResult.MaterialResultNo, EditedMaterialResult.MaterialResultID, EnumSource.MaterialResult, "Material Result", Nothing, OldObject)

@@ -393,6 +393,9 @@ Partial Public Class Query
             ParamValue.Direction = ParameterDirection.Output
             [ParamArray].Add(ParamValue)
 
+            For Each P In EditedProduction
+                PostProduction(P.ProductionNo, -1, mResult)
+            Next
             Me.ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteProduction, [ParamArray].ToArray, True)
 
             Dim exParam As DbParameter = (From p As DbParameter In [ParamArray]

@@ -70,6 +70,7 @@ Partial Public Class Query
             ' The procedure fills the three output parameters. The lookups below find them again
             ' by the same names, so these names must differ from each other and from the input
             ' names.
+            EditedMaterialRelease.ForEach(Sub(R) PostMaterialRelease(R.MaterialReleaseNo, -1, mResult))
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteMaterialRelease, SQLQueryParams.ToArray, True)
             Dim dbParam As DbParameter
             dbParam = (From p In SQLQueryParams Where (p.ParameterName = _ErrorParamText) Select p).FirstOrDefault
@@ -153,6 +154,9 @@ Partial Public Class Query
             Param.Value = 0
             Param.Direction = ParameterDirection.Output
             SQLQueryParams.Add(Param)
+            For Each R In EditedMaterialResult
+                PostMaterialResult(R.MaterialResultNo, -1, mResult)
+            Next
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteMaterialResult, SQLQueryParams.ToArray, True)
             Dim dbParam As DbParameter
             dbParam = (From p In SQLQueryParams Where (p.ParameterName = _ErrorParamText) Select p).FirstOrDefault

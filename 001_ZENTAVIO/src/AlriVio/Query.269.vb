@@ -232,6 +232,7 @@ Partial Public Class Query
             NumberRows(NewProduction.ProductionNo, "ProductionNo", "ProductionResultAccountNo", ResultAccounts)
             InsertRows(Details, SNs, DetailCombinations, Results, NewResultSNs, ResultCombinations, Expenses, ResultAccounts)
             AddInsertTransactionObject(NewProduction)
+            PostProduction(NewProduction.ProductionNo, 1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveProductionWithSP,
                             {New SqlParameter("@ProductionNo", NewProduction.ProductionNo), New SqlParameter("@QuickCalc", QuickCalc), New SqlParameter("@IsCommit", IsCommit)}, True)
             Commit()

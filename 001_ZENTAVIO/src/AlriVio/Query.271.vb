@@ -348,6 +348,58 @@ Partial Public Class Query
                End Sub
     End Function
 
+    ''' <summary>
+    ''' A production's materials leave stock at their cost (kept as their COGSPrice) and its results
+    ''' come in sharing, by quantity, that cost and the expenses applied to the item;
+    ''' CreateProductionAccountHistory writes the journal (Sign 1). Sign -1 takes it all back.
+    ''' </summary>
+    Private Sub PostProduction(ProductionNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim P As Production = SelectObject(Of Production)(DbColumns.ProductionNo, ProductionNo, "")
+        If P Is Nothing Then Exit Sub
+        Dim Used = PostStock(Of ProductionDetail, ProductionSN, ProductionDetailCombination)(EnumSource.Production, P.ProductionNo, P.ProductionID, P.ProductionDate, DbColumns.ProductionNo, DbColumns.ProductionDetailNo, -1, Sign,
+                                                                                       Function(X) 0D, mResult, , , DbTable.ProductionDetail)
+        Dim Cost As Decimal = Used.Values.Sum + SelectTable(Of ProductionExpense)(DbColumns.ProductionNo, ProductionNo, "").Where(Function(E) E.IsApplyToItem).Sum(Function(E) E.Amount)
+        Dim Made As Decimal = SelectTable(Of ProductionResult)(DbColumns.ProductionNo, ProductionNo, "").Sum(Function(R) R.TotalQty)
+        PostStock(Of ProductionResult, ProductionResultSN, ProductionResultCombination)(EnumSource.Production, P.ProductionNo, P.ProductionID, P.ProductionDate, DbColumns.ProductionNo, DbColumns.ProductionResultNo, 1, Sign,
+                                                                                   Function(X) If(Made = 0, 0D, RoundDecimal(Cost * CDec(X.TotalQty) / Made, 4)), mResult, , , DbTable.ProductionResult)
+        If Sign > 0 Then CreateProductionAccountHistory(P) Else DeleteAccountHistory(ProductionNo)
+    End Sub
+
+    ''' <summary>
+    ''' A material release's lines leave stock at their cost, kept as their COGSPrice and Total, and
+    ''' CreateMaterialReleaseAccountHistory moves it to production and works out the results on its
+    ''' work order again (CalculateMaterialResult) (Sign 1). Sign -1 takes it back.
+    ''' </summary>
+    Private Sub PostMaterialRelease(ReleaseNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim R As MaterialRelease = SelectObject(Of MaterialRelease)(DbColumns.MaterialReleaseNo, ReleaseNo, "")
+        If R Is Nothing Then Exit Sub
+        Dim Costs = PostStock(Of MaterialReleaseDetail, MaterialReleaseSN, MaterialReleaseDetailCombination)(EnumSource.MaterialRelease, R.MaterialReleaseNo, R.MaterialReleaseID, R.ReleaseDate, DbColumns.MaterialReleaseNo, DbColumns.MaterialReleaseDetailNo, -1, Sign,
+                                                                                                       Function(X) 0D, mResult, , , DbTable.MaterialReleaseDetail)
+        If Sign < 0 Then
+            DeleteAccountHistory(ReleaseNo)
+            Exit Sub
+        End If
+        For Each C In Costs
+            AddUpdateQuery(DbTable.MaterialReleaseDetail, DbColumns.Total, DbColumns.MaterialReleaseDetailNo, C.Key, C.Value)
+        Next
+        Dim Results As New List(Of MaterialResult)
+        CreateMaterialReleaseAccountHistory(R, Results)
+        CalculateMaterialResult(Results)
+    End Sub
+
+    ''' <summary>
+    ''' A material result's lines take their share (Portion) of what was released to their work order
+    ''' line and come into stock at it, and CreateMaterialResultAccountHistory moves it from
+    ''' production to inventory (Sign 1). Sign -1 takes it back.
+    ''' </summary>
+    Private Sub PostMaterialResult(ResultNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim R As MaterialResult = SelectObject(Of MaterialResult)(DbColumns.MaterialResultNo, ResultNo, "")
+        If R Is Nothing Then Exit Sub
+        If Sign > 0 Then CreateMaterialResultAccountHistory(R, True) Else DeleteAccountHistory(ResultNo)
+        PostStock(Of MaterialResultDetail, MaterialResultSN, MaterialResultDetailCombination)(EnumSource.MaterialResult, R.MaterialResultNo, R.MaterialResultID, R.ResultDate, DbColumns.MaterialResultNo, DbColumns.MaterialResultDetailNo, 1, Sign,
+                                                                                         Function(X) CDec(X.Total), mResult, , , DbTable.MaterialResultDetail)
+    End Sub
+
 #End Region
 
 End Class

@@ -3128,8 +3128,7 @@ CREATE PROCEDURE [dbo].[SaveMaterialReleaseWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[MaterialReleases] [MaterialReleaseNo] = @MaterialReleaseNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveMaterialReleaseWithSP posts the release before it calls here (PostMaterialRelease: stock, cost rows, CreateMaterialReleaseAccountHistory, CalculateMaterialResult).
 END
 GO
 
@@ -3142,8 +3141,7 @@ CREATE PROCEDURE [dbo].[SaveMaterialResultWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[MaterialResults] [MaterialResultNo] = @MaterialResultNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveMaterialResultWithSP posts the result before it calls here (PostMaterialResult: CreateMaterialResultAccountHistory, stock, cost rows).
 END
 GO
 
@@ -3168,8 +3166,7 @@ CREATE PROCEDURE [dbo].[SaveProductionWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[Production] [ProductionNo] = @ProductionNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Query.SaveProductionWithSP posts the production before it calls here (PostProduction: materials out and results in, cost rows, TransactionOrder, CreateProductionAccountHistory).
 END
 GO
 
