@@ -182,8 +182,9 @@ Partial Public Class Query
     End Function
 
     ''' <summary>
-    ''' Posts POS sales into the books through the procedure EksportPOSWithSP: all of them when no
-    ''' date and no list is given, those dated FromDate to ToDate, or the listed ones.
+    ''' Posts the POS sales not yet closed into the books (PostPOSSales), then runs the procedure
+    ''' EksportPOSWithSP: all of them when no date and no list is given, those dated FromDate to
+    ''' ToDate, or the listed ones.
     ''' </summary>
     Public Function EksportPOSWithSP(Optional FromDate As Date? = Nothing, Optional ToDate As Date? = Nothing, Optional POSSales As List(Of POSSales) = Nothing) As Boolean
         Try
@@ -191,6 +192,10 @@ Partial Public Class Query
             Dim SalesNos As Object = DBNull.Value
             If POSSales IsNot Nothing Then SalesNos = String.Join(",", POSSales.Select(Function(S) S.SalesNo))
             InsertLog(EnumActionType.Insert, Nothing, Nothing, EnumSource.POSSales, "Export POS")
+            For Each S In SelectTable(Of POSSales)(Function(P) Not P.IsClosed AndAlso (POSSales Is Nothing OrElse POSSales.Any(Function(L) L.SalesNo = P.SalesNo)) AndAlso
+                                                   (FromDate Is Nothing OrElse P.SalesDate.Date >= FromDate.Value.Date) AndAlso (ToDate Is Nothing OrElse P.SalesDate.Date <= ToDate.Value.Date))
+                PostPOSSales(S, Nothing)
+            Next
             ExecuteSaveProcedure("EksportPOSWithSP", New SqlParameter("@FromDate", If(FromDate, CObj(DBNull.Value))), New SqlParameter("@ToDate", If(ToDate, CObj(DBNull.Value))),
                                  New SqlParameter("@SalesNo", SalesNos))
             Return True

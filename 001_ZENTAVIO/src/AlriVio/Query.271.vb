@@ -18,27 +18,28 @@ Partial Public Class Query
     ''' DeleteAvgCogs/DeleteFifoCOGS, and the document its TransactionOrder row, which ClosePeriod and
     ''' UpdateCOGSByTransactioNo walk. With a CostTable each line posted gets its unit cost (its cost
     ''' over its TotalQty) in that table's COGSPrice. Returns the cost of each line posted, by detail
-    ''' number.
+    ''' number. Without MoveWarehouse the warehouse quantities stay (a POS sale has moved them);
+    ''' TComb Object stands for a document with no combinations.
     ''' </summary>
     Private Function PostStock(Of TDetail As {New, Class}, TSN As {New, Class}, TComb As {New, Class})(Source As EnumSource, RefNo As String, RefID As String, RefDate As Date,
                                DocNoName As String, DetailNoName As String, Direction As Integer, Sign As Integer, Value As Func(Of Object, Decimal),
-                               ByRef mResult As List(Of RefProcess), Optional Skip As Func(Of Object, Boolean) = Nothing, Optional Warehouse As String = Nothing, Optional CostTable As String = Nothing) As Dictionary(Of String, Decimal)
+                               ByRef mResult As List(Of RefProcess), Optional Skip As Func(Of Object, Boolean) = Nothing, Optional Warehouse As String = Nothing, Optional CostTable As String = Nothing, Optional MoveWarehouse As Boolean = True) As Dictionary(Of String, Decimal)
         Dim Costs As New Dictionary(Of String, Decimal)
         If mResult Is Nothing Then mResult = New List(Of RefProcess)
         Dim SNs = SelectTable(Of TSN)(DocNoName, RefNo, "").Cast(Of Object).ToList
-        Dim Combs = SelectTable(Of TComb)(DocNoName, RefNo, "").Cast(Of Object).ToList
+        Dim Combs As List(Of Object) = If(GetType(TComb) Is GetType(Object), New List(Of Object), SelectTable(Of TComb)(DocNoName, RefNo, "").Cast(Of Object).ToList)
         For Each D As Object In SelectTable(Of TDetail)(DocNoName, RefNo, "")
             Dim P As Product = SelectObject(Of Product)(DbColumns.ProductNo, CStr(D.ProductNo), "")
             If P Is Nothing OrElse P.ProductTypeNo <> 1 OrElse (Skip IsNot Nothing AndAlso Skip(D)) Then Continue For
             Dim DetailNo As String = CStr(CallByName(D, DetailNoName, CallType.Get))
             Dim WarehouseNo As String = If(Warehouse, CStr(D.WarehouseNo))
             Dim Qty As Decimal = RoundDecimal(Direction * CDec(D.TotalQty), 4)
-            UpdateWarehouseItem(P.ProductNo, WarehouseNo, Sign * Qty)
+            If MoveWarehouse Then UpdateWarehouseItem(P.ProductNo, WarehouseNo, Sign * Qty)
             UpdateProductQty(P.ProductNo, Sign * Qty)
             For Each S In SNs.Where(Function(X) CStr(CallByName(X, DetailNoName, CallType.Get)) = DetailNo)
                 Dim SNQty As Decimal = RoundDecimal(Sign * Direction * CDec(S.Qty) * CDec(D.ConvertionValue), 4)
                 UpdateSNQty(CStr(S.ProductSerialNumberNo), SNQty)
-                UpdateProductSNWarehouse(CStr(S.ProductSerialNumberNo), WarehouseNo, SNQty)
+                If MoveWarehouse Then UpdateProductSNWarehouse(CStr(S.ProductSerialNumberNo), WarehouseNo, SNQty)
             Next
             For Each C In Combs.Where(Function(X) CStr(CallByName(X, DetailNoName, CallType.Get)) = DetailNo)
                 UpdateCombinationQty(CLng(C.CombinationNo), P.ProductNo, RoundDecimal(Sign * Direction * CDec(C.Qty), 4), WarehouseNo:=WarehouseNo)
@@ -398,6 +399,46 @@ Partial Public Class Query
         If Sign > 0 Then CreateMaterialResultAccountHistory(R, True) Else DeleteAccountHistory(ResultNo)
         PostStock(Of MaterialResultDetail, MaterialResultSN, MaterialResultDetailCombination)(EnumSource.MaterialResult, R.MaterialResultNo, R.MaterialResultID, R.ResultDate, DbColumns.MaterialResultNo, DbColumns.MaterialResultDetailNo, 1, Sign,
                                                                                          Function(X) CDec(X.Total), mResult, , , DbTable.MaterialResultDetail)
+    End Sub
+
+    ''' <summary>
+    ''' Posts one POS sale into the books, as the POS export claims, and closes it. What the POS left
+    ''' of its stock leaves now, as DeletePOSSales reads UpdatePOSTypeNo: with 3 the POS moved it
+    ''' all and took its cost, with 2 it moved the warehouse only, otherwise nothing. The journal is
+    ''' a sale's, as CreateSalesAccountHistory writes it: each line credits its product's sales
+    ''' account and its tax, and moves its cost from inventory to COGS; the discount is debited, the
+    ''' service tax credited to the income account and the delivery to its account, the grand total
+    ''' debited to the bank, and the card fee moved from the bank to the fee account.
+    ''' </summary>
+    Private Sub PostPOSSales(S As POSSales, ByRef mResult As List(Of RefProcess))
+        Dim Costs As New Dictionary(Of String, Decimal)
+        If S.UpdatePOSTypeNo <> 3 Then
+            Costs = PostStock(Of POSSalesDetail, POSSN, Object)(EnumSource.POSSales, S.SalesNo, S.SalesNo, S.SalesDate, DbColumns.SalesNo, DbColumns.SalesDetailNo, -1, 1, Function(D) CDec(D.Total), mResult, , , , S.UpdatePOSTypeNo <> 2)
+        End If
+        Dim Idx As Integer = 1, Lines As New List(Of AccountHistory), Rate As Decimal = S.CurrencyConvertion
+        For Each D In SelectTable(Of POSSalesDetail)(DbColumns.SalesNo, S.SalesNo, "")
+            Dim P As Product = SelectObject(Of Product)(DbColumns.ProductNo, D.ProductNo, "")
+            If P Is Nothing Then Continue For
+            CreateAccountHistory(P.SalesAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , 0, RoundDecimal(D.Total * Rate, 4), Rate, Lines, , S.BranchNo)
+            CreateAccountHistory(D.SalesTaxAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , 0, RoundDecimal(D.TaxValue * Rate, 4), Rate, Lines, , S.BranchNo)
+            Dim Cost As Decimal = 0
+            If Costs.ContainsKey(D.SalesDetailNo) Then
+                Cost = Costs(D.SalesDetailNo)
+            ElseIf _COGSMethod = EnumCOGSMethod.AVG Then
+                Dim Avg As COGSAverage = SelectObject(Of COGSAverage)(DbColumns.RefDetailNo, D.SalesDetailNo, "")
+                If Avg IsNot Nothing Then Cost = RoundDecimal(Avg.COGS * Avg.QtyOut, 4)
+            Else
+                Cost = CDec(SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalOut, DbColumns.RefDetailNo, D.SalesDetailNo))
+            End If
+            CreateAccountHistory(P.COGSAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , Cost, 0, 1, Lines, , S.BranchNo)
+            CreateAccountHistory(P.InventoryAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, Cost, 1, Lines, , S.BranchNo)
+        Next
+        CreateAccountHistory(S.SalesDiscountAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , RoundDecimal(S.DiscountValue * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(S.IncomeAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.ServiceTaxValue * Rate, 4), Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(S.DeliveryAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.DeliveryCost * Rate, 4), Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(S.BankAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , RoundDecimal((S.GrandTotal - S.FeeValue) * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(S.FeeAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , RoundDecimal(S.FeeValue * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        AddUpdateQuery(DbTable.POSSales, DbColumns.IsClosed, DbColumns.SalesNo, S.SalesNo, True)
     End Sub
 
 #End Region

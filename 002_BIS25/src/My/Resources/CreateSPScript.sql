@@ -514,8 +514,7 @@ CREATE PROCEDURE [dbo].[EksportPOSWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The POS sales chosen are all of them, those dated @FromDate to @ToDate, or the numbers listed in @SalesNo; no posting into the books is written here yet.
-    RETURN 0;
+    -- Query.EksportPOSWithSP posts the POS sales chosen (all, dated @FromDate to @ToDate, or listed in @SalesNo) before it calls here (PostPOSSales: stock, cost rows, journal, closed).
 END
 GO
 
