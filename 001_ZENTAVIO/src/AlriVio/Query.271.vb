@@ -209,8 +209,9 @@ Partial Public Class Query
     ''' Posts a saved sale (Sign 1): the lines not taken from a delivery order leave stock and get
     ''' their cost, a line from a delivery order takes the cost its delivery line got, and
     ''' RecalculateSales works out TotalPaid, MustPay and the status and writes the journal
-    ''' (CreateSalesAccountHistory). Sign -1 takes the stock, cost and journal back before the rows
-    ''' are deleted. Returns the customer down payments the sale uses, whose DPLeft is worked out
+    ''' (CreateSalesAccountHistory); the customer's balance rises by what the sale leaves owing, as a
+    ''' payment or a return lowers it. Sign -1 takes the stock, cost, balance and journal back before
+    ''' the rows are deleted. Returns the customer down payments the sale uses, whose DPLeft is worked out
     ''' again once its rows have changed.
     ''' </summary>
     Private Function PostSales(SalesNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess)) As List(Of String)
@@ -218,6 +219,7 @@ Partial Public Class Query
         If S Is Nothing Then Return New List(Of String)
         PostStock(Of SalesDetail, SalesSN, SalesDetailCombination)(EnumSource.Sales, S.SalesNo, S.SalesID, S.SalesDate, DbColumns.SalesNo, DbColumns.SalesDetailNo, -1, Sign,
                                                                   Function(D) CDec(D.Total), mResult, Function(D) Not String.IsNullOrEmpty(D.DeliveryOrderDetailNo), , DbTable.SalesDetail)
+        AddIncrementUpdate(DbTable.Customer, DbColumns.Balance, DbColumns.CustomerNo, S.CustomerNo, Sign * RoundDecimal(S.GrandTotal - S.PaidAmount - S.DP, 4))
         If Sign > 0 Then
             For Each D In SelectTable(Of SalesDetail)(DbColumns.SalesNo, SalesNo, "").Where(Function(X) Not String.IsNullOrEmpty(X.DeliveryOrderDetailNo))
                 Dim DOD As DeliveryOrderDetail = SelectObject(Of DeliveryOrderDetail)(DbColumns.DeliveryOrderDetailNo, D.DeliveryOrderDetailNo, "")
@@ -248,14 +250,15 @@ Partial Public Class Query
     ''' <summary>
     ''' Posts a saved purchase (Sign 1): the lines not received by a receipt come into stock at their
     ''' total in the book's currency, and RecalculatePurchase works out TotalPaid, MustPay and the
-    ''' status and writes the journal (CreatePurchaseAccountHistory). Sign -1 takes the stock, cost
-    ''' and journal back. Returns the supplier down payments the purchase uses.
+    ''' status and writes the journal (CreatePurchaseAccountHistory); the supplier's balance rises by
+    ''' what the purchase leaves owing. Sign -1 takes the stock, cost, balance and journal back. Returns the supplier down payments the purchase uses.
     ''' </summary>
     Private Function PostPurchase(PurchaseNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess)) As List(Of String)
         Dim P As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, PurchaseNo, "")
         If P Is Nothing Then Return New List(Of String)
         PostStock(Of PurchaseDetail, PurchaseSN, PurchaseDetailCombination)(EnumSource.Purchase, P.PurchaseNo, P.PurchaseID, P.PurchaseDate, DbColumns.PurchaseNo, DbColumns.PurchaseDetailNo, 1, Sign,
                                                                        Function(D) RoundDecimal(CDec(D.Total) * P.CurrencyConvertion, 4), mResult, Function(D) Not String.IsNullOrEmpty(D.ReceiptDetailNo))
+        AddIncrementUpdate(DbTable.Supplier, DbColumns.Balance, DbColumns.SupplierNo, P.SupplierNo, Sign * RoundDecimal(P.GrandTotal - P.PaidAmount - P.DP, 4))
         If Sign > 0 Then RecalculatePurchase(PurchaseNo) Else DeleteAccountHistory(PurchaseNo)
         Return SelectTable(Of PurchaseDownPayment)(DbColumns.PurchaseNo, PurchaseNo, "").Select(Function(D) D.SupplierDownPaymentNo).ToList
     End Function
