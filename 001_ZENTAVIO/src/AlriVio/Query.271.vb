@@ -34,6 +34,7 @@ Partial Public Class Query
             Dim DetailNo As String = CStr(CallByName(D, DetailNoName, CallType.Get))
             Dim WarehouseNo As String = If(Warehouse, CStr(D.WarehouseNo))
             Dim Qty As Decimal = RoundDecimal(Direction * CDec(D.TotalQty), 4)
+            If Qty = 0 Then Continue For
             If MoveWarehouse Then UpdateWarehouseItem(P.ProductNo, WarehouseNo, Sign * Qty)
             UpdateProductQty(P.ProductNo, Sign * Qty)
             For Each S In SNs.Where(Function(X) CStr(CallByName(X, DetailNoName, CallType.Get)) = DetailNo)
@@ -58,7 +59,7 @@ Partial Public Class Query
                 Dim Fifo = CreateCOGSFifo(GenerateCOGSNo, Qty, Value(D), P.ProductNo, RefDate, RefNo, RefID, DetailNo, WarehouseNo, Nothing, Source, mResult, Nothing, Nothing)
                 Costs(DetailNo) = If(Qty > 0, Fifo.TotalIn, Fifo.TotalOut)
             End If
-            If CostTable IsNot Nothing AndAlso Costs.ContainsKey(DetailNo) AndAlso Qty <> 0 Then
+            If CostTable IsNot Nothing AndAlso Costs.ContainsKey(DetailNo) Then
                 AddUpdateQuery(CostTable, DbColumns.COGSPrice, DetailNoName, DetailNo, RoundDecimal(Costs(DetailNo) / Math.Abs(Qty), 4))
             End If
         Next
