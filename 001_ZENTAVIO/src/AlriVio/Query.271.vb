@@ -212,8 +212,8 @@ Partial Public Class Query
     ''' RecalculateSales works out TotalPaid, MustPay and the status and writes the journal
     ''' (CreateSalesAccountHistory); the customer's balance rises by what the sale leaves owing, as a
     ''' payment or a return lowers it. Sign -1 takes the stock, cost, balance and journal back before
-    ''' the rows are deleted. Returns the customer down payments the sale uses, whose DPLeft is worked out
-    ''' again once its rows have changed.
+    ''' the rows are deleted, and with AutoCalcPoin the points the sale gave. Returns the customer
+    ''' down payments the sale uses, whose DPLeft is worked out again once its rows have changed.
     ''' </summary>
     Private Function PostSales(SalesNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess)) As List(Of String)
         Dim S As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, SalesNo, "")
@@ -229,6 +229,7 @@ Partial Public Class Query
             RecalculateSales(SalesNo)
         Else
             DeleteAccountHistory(SalesNo)
+            If _AutoCalcPoin Then DeletePoinHistory(SalesNo)
         End If
         Return SelectTable(Of SalesDownPayment)(DbColumns.SalesNo, SalesNo, "").Select(Function(D) D.CustomerDownPaymentNo).ToList
     End Function
