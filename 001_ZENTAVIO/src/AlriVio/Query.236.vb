@@ -290,7 +290,9 @@ Partial Public Class Query
                 Dim P As New SqlParameter("@CustomerPaymentNo", NewPayment.CustomerPaymentNo)
                 Params.Add(P)
 
+                Dim Rest As System.Action = UnpostCustomerPayment(NewPayment)
                 ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteCustomerPaymentWithSP, Params.ToArray, True)
+                Rest()
             End If
 
             If IsCommit Then
@@ -334,7 +336,9 @@ Partial Public Class Query
                 Dim P As New SqlParameter("@SupplierPaymentNo", NewPayment.SupplierPaymentNo)
                 Params.Add(P)
 
+                Dim Rest As System.Action = UnpostSupplierPayment(NewPayment)
                 ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteSupplierPaymentWithSP, Params.ToArray, True)
+                Rest()
             End If
 
             If IsCommit Then
@@ -401,6 +405,7 @@ Partial Public Class Query
             P = New SqlParameter("@UpdatedDet", ClsProdDetailID)
             Params.Add(P)
 
+            PostProduction(EditedProduction.ProductionNo, -1, mResult)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteProductionWithSP, Params.ToArray, True)
 
             If IsCommit Then

@@ -39,6 +39,7 @@ Partial Public Class Query
             AddInsertTransactionObject(NewSales)
             If UpdateCustomerDP AndAlso CustomerDPs IsNot Nothing Then CustomerDPs.ForEach(AddressOf UpdateCustomerDPLeft)
             QueueCustomerLog(IsCommit, NewSales.CustomerNo, NewSales.SalesNo, NewSales.SalesID, NewSales.SalesDate, EnumSource.Sales, Desc, NewSales.Description)
+            RefreshCustomerDPs(PostSales(NewSales.SalesNo, 1, mResult))
 
             ExecuteSaveProcedure(DBStoreProcedure.SaveSalesWithSP, New SqlParameter("@SalesNo", NewSales.SalesNo), New SqlParameter("@QuickCalc", QuickCalc),
                                  New SqlParameter("@IsCommit", IsCommit), New SqlParameter("@AutoCalcPoin", _AutoCalcPoin))
@@ -108,6 +109,7 @@ Partial Public Class Query
             InsertRows(SRDetails, SNs, Combinations)
             AddInsertTransactionObject(NewSR)
             QueueCustomerLog(IsCommit, NewSR.CustomerNo, NewSR.SalesReturnNo, NewSR.SalesReturnID, NewSR.SalesReturnDate, EnumSource.SalesReturn, Desc, NewSR.Description)
+            PostSalesReturn(NewSR.SalesReturnNo, 1, mResult)
 
             ExecuteSaveProcedure(DBStoreProcedure.SaveSalesReturnWithSP, New SqlParameter("@SalesReturnNo", NewSR.SalesReturnNo), New SqlParameter("@QuickCalc", QuickCalc),
                                  New SqlParameter("@IsCommit", IsCommit))
@@ -145,6 +147,8 @@ Partial Public Class Query
                 Next
             End If
             QueueCustomerLog(IsCommit, NewCP.CustomerNo, NewCP.CustomerPaymentNo, NewCP.CustomerPaymentID, NewCP.CustomerPaymentDate, EnumSource.CustomerPayment, Desc, NewCP.Description)
+            PostCustomerPayment(NewCP, 1)
+            If CPDetails IsNot Nothing Then CPDetails.Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).Select(Function(D) D.SalesNo).Distinct.ToList.ForEach(Sub(No) RecalculateSales(No))
 
             ExecuteSaveProcedure(DBStoreProcedure.SaveCustomerPaymentWithSP, New SqlParameter("@CustomerPaymentNo", NewCP.CustomerPaymentNo))
             Return True
@@ -178,8 +182,9 @@ Partial Public Class Query
     End Function
 
     ''' <summary>
-    ''' Posts POS sales into the books through the procedure EksportPOSWithSP: all of them when no
-    ''' date and no list is given, those dated FromDate to ToDate, or the listed ones.
+    ''' Posts the POS sales not yet closed into the books (PostPOSSales), then runs the procedure
+    ''' EksportPOSWithSP: all of them when no date and no list is given, those dated FromDate to
+    ''' ToDate, or the listed ones.
     ''' </summary>
     Public Function EksportPOSWithSP(Optional FromDate As Date? = Nothing, Optional ToDate As Date? = Nothing, Optional POSSales As List(Of POSSales) = Nothing) As Boolean
         Try
@@ -187,6 +192,10 @@ Partial Public Class Query
             Dim SalesNos As Object = DBNull.Value
             If POSSales IsNot Nothing Then SalesNos = String.Join(",", POSSales.Select(Function(S) S.SalesNo))
             InsertLog(EnumActionType.Insert, Nothing, Nothing, EnumSource.POSSales, "Export POS")
+            For Each S In SelectTable(Of POSSales)(Function(P) Not P.IsClosed AndAlso (POSSales Is Nothing OrElse POSSales.Any(Function(L) L.SalesNo = P.SalesNo)) AndAlso
+                                                   (FromDate Is Nothing OrElse P.SalesDate.Date >= FromDate.Value.Date) AndAlso (ToDate Is Nothing OrElse P.SalesDate.Date <= ToDate.Value.Date))
+                PostPOSSales(S, Nothing)
+            Next
             ExecuteSaveProcedure("EksportPOSWithSP", New SqlParameter("@FromDate", If(FromDate, CObj(DBNull.Value))), New SqlParameter("@ToDate", If(ToDate, CObj(DBNull.Value))),
                                  New SqlParameter("@SalesNo", SalesNos))
             Return True

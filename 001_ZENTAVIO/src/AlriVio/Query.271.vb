@@ -1,0 +1,452 @@
+Imports IxroRel.AdoNetOOP
+
+Namespace AlriVio
+Partial Public Class Query
+    Inherits SQLFramework
+
+#Region "Posting of the documents saved and deleted with SP"
+
+    ''' <summary>
+    ''' Moves a saved document's stock (Sign 1), or takes it back before its rows are deleted
+    ''' (Sign -1), from its detail, serial and combination rows (TDetail, TSN, TComb) read by
+    ''' DocNoName. Each line of a stocked product (type 1) that Skip doesn't name moves Direction (1
+    ''' in, -1 out) times its TotalQty in its warehouse (or in Warehouse), as DeleteSalesReturn and
+    ''' DeletePOSSales move a line: on hand of the warehouse item and of the product, its serials
+    ''' (their Qty in the line's unit) and its combinations. With a Value (the line's incoming value
+    ''' in the book's currency) a perpetual book gives each line its cost row under the detail number,
+    ''' CreateAVGCogs or CreateCOGSFifo as _COGSMethod says, which the take-back deletes with
+    ''' DeleteAvgCogs/DeleteFifoCOGS, and the document its TransactionOrder row, which ClosePeriod and
+    ''' UpdateCOGSByTransactioNo walk. With a CostTable each line posted gets its unit cost (its cost
+    ''' over its TotalQty) in that table's COGSPrice. Returns the cost of each line posted, by detail
+    ''' number. Without MoveWarehouse the warehouse quantities stay (a POS sale has moved them);
+    ''' TComb Object stands for a document with no combinations.
+    ''' </summary>
+    Private Function PostStock(Of TDetail As {New, Class}, TSN As {New, Class}, TComb As {New, Class})(Source As EnumSource, RefNo As String, RefID As String, RefDate As Date,
+                               DocNoName As String, DetailNoName As String, Direction As Integer, Sign As Integer, Value As Func(Of Object, Decimal),
+                               ByRef mResult As List(Of RefProcess), Optional Skip As Func(Of Object, Boolean) = Nothing, Optional Warehouse As String = Nothing, Optional CostTable As String = Nothing, Optional MoveWarehouse As Boolean = True) As Dictionary(Of String, Decimal)
+        Dim Costs As New Dictionary(Of String, Decimal)
+        If mResult Is Nothing Then mResult = New List(Of RefProcess)
+        Dim SNs = SelectTable(Of TSN)(DocNoName, RefNo, "").Cast(Of Object).ToList
+        Dim Combs As List(Of Object) = If(GetType(TComb) Is GetType(Object), New List(Of Object), SelectTable(Of TComb)(DocNoName, RefNo, "").Cast(Of Object).ToList)
+        For Each D As Object In SelectTable(Of TDetail)(DocNoName, RefNo, "")
+            Dim P As Product = SelectObject(Of Product)(DbColumns.ProductNo, CStr(D.ProductNo), "")
+            If P Is Nothing OrElse P.ProductTypeNo <> 1 OrElse (Skip IsNot Nothing AndAlso Skip(D)) Then Continue For
+            Dim DetailNo As String = CStr(CallByName(D, DetailNoName, CallType.Get))
+            Dim WarehouseNo As String = If(Warehouse, CStr(D.WarehouseNo))
+            Dim Qty As Decimal = RoundDecimal(Direction * CDec(D.TotalQty), 4)
+            If Qty = 0 Then Continue For
+            If MoveWarehouse Then UpdateWarehouseItem(P.ProductNo, WarehouseNo, Sign * Qty)
+            UpdateProductQty(P.ProductNo, Sign * Qty)
+            For Each S In SNs.Where(Function(X) CStr(CallByName(X, DetailNoName, CallType.Get)) = DetailNo)
+                Dim SNQty As Decimal = RoundDecimal(Sign * Direction * CDec(S.Qty) * CDec(D.ConvertionValue), 4)
+                UpdateSNQty(CStr(S.ProductSerialNumberNo), SNQty)
+                If MoveWarehouse Then UpdateProductSNWarehouse(CStr(S.ProductSerialNumberNo), WarehouseNo, SNQty)
+            Next
+            For Each C In Combs.Where(Function(X) CStr(CallByName(X, DetailNoName, CallType.Get)) = DetailNo)
+                UpdateCombinationQty(CLng(C.CombinationNo), P.ProductNo, RoundDecimal(Sign * Direction * CDec(C.Qty), 4), WarehouseNo:=WarehouseNo)
+            Next
+            If Value Is Nothing OrElse _TransactionType <> TransactionTypes.Perpetual Then Continue For
+            If Sign < 0 Then
+                If _COGSMethod = EnumCOGSMethod.AVG Then
+                    DeleteAvgCogs(DetailNo, mResult)
+                ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
+                    DeleteFifoCOGS(DetailNo, mResult)
+                End If
+            ElseIf _COGSMethod = EnumCOGSMethod.AVG Then
+                Dim Avg = CreateAVGCogs(0, Qty, Value(D), P.ProductNo, RefDate, RefNo, RefID, DetailNo, Source, Nothing, WarehouseNo, mResult, Nothing, Nothing)
+                Costs(DetailNo) = If(Qty > 0, Avg.TotalIn, RoundDecimal(Avg.COGS * Avg.QtyOut, 4))
+            ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
+                Dim Fifo = CreateCOGSFifo(GenerateCOGSNo, Qty, Value(D), P.ProductNo, RefDate, RefNo, RefID, DetailNo, WarehouseNo, Nothing, Source, mResult, Nothing, Nothing)
+                Costs(DetailNo) = If(Qty > 0, Fifo.TotalIn, Fifo.TotalOut)
+            End If
+            If CostTable IsNot Nothing AndAlso Costs.ContainsKey(DetailNo) Then
+                AddUpdateQuery(CostTable, DbColumns.COGSPrice, DetailNoName, DetailNo, RoundDecimal(Costs(DetailNo) / Math.Abs(Qty), 4))
+            End If
+        Next
+        If Value IsNot Nothing Then
+            If Sign > 0 Then
+                CheckTransactionOrder(RefNo, RefID, RefDate, Source, Nothing)
+            Else
+                AddDeleteQuery(DbTable.TransactionOrder, DbColumns.RefNo, RefNo)
+            End If
+        End If
+        Return Costs
+    End Function
+
+    ''' <summary>
+    ''' What a sales return does to the invoices it returns from and to the customer, as
+    ''' DeleteSalesReturn takes it back (Sign -1) and the save posts it (Sign 1): a return that is
+    ''' not pending adds each line's total, less the return's discount on it, to its invoice's
+    ''' TotalReturn and works out MustPay and the invoice status again; every line adds its quantity
+    ''' to the sales line's QtyReturn; the customer's balance goes down by the return's total.
+    ''' </summary>
+    Private Sub ApplySalesReturn(SR As SalesReturn, Sign As Integer)
+        For Each D In SelectTable(Of SalesReturnDetail)(DbColumns.SalesReturnNo, SR.SalesReturnNo, "").Where(Function(X) Not String.IsNullOrEmpty(X.SalesNo))
+            AddIncrementUpdate(DbTable.SalesDetail, DbColumns.QtyReturn, DbColumns.SalesDetailNo, D.SalesDetailNo, Sign * RoundDecimal(D.TotalQty, 4))
+            If SR.IsPending Then Continue For
+            Dim SI As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, _XLOCK)
+            SI.TotalReturn = RoundDecimal(SI.TotalReturn + Sign * (RoundDecimal(D.Total, 4) + RoundDecimal(GetDiscountValue(SR.Discount, D.Total), 4)), 4)
+            SI.MustPay = RoundDecimal(SI.GrandTotal - SI.TotalPaid - SI.TotalReturn, 4)
+            SI.InvoiceStatusNo = SetSalesInvoiceStatus(SI)
+            AddUpdateTransactionObject(SI)
+        Next
+        If Not SR.IsPending Then AddIncrementUpdate(DbTable.Customer, DbColumns.Balance, DbColumns.CustomerNo, SR.CustomerNo, -Sign * RoundDecimal(SR.TotalReturn, 4))
+    End Sub
+
+    ''' <summary>The purchase side of ApplySalesReturn, as DeletePurchaseReturn takes it back: each line's total goes to its purchase's TotalReturn.</summary>
+    Private Sub ApplyPurchaseReturn(PR As PurchaseReturn, Sign As Integer)
+        For Each D In SelectTable(Of PurchaseReturnDetail)(DbColumns.PurchaseReturnNo, PR.PurchaseReturnNo, "").Where(Function(X) Not String.IsNullOrEmpty(X.PurchaseNo))
+            AddIncrementUpdate(DbTable.PurchaseDetail, DbColumns.QtyReturn, DbColumns.PurchaseDetailNo, D.PurchaseDetailNo, Sign * RoundDecimal(D.TotalQty, 4))
+            If PR.IsPending Then Continue For
+            Dim PI As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, D.PurchaseNo, _XLOCK)
+            PI.TotalReturn = RoundDecimal(PI.TotalReturn + Sign * RoundDecimal(D.Total, 4), 4)
+            PI.MustPay = RoundDecimal(PI.GrandTotal - PI.TotalPaid - PI.TotalReturn, 4)
+            PI.InvoiceStatusNo = SetPurchaseInvoiceStatus(PI)
+            AddUpdateTransactionObject(PI)
+        Next
+        If Not PR.IsPending Then AddIncrementUpdate(DbTable.Supplier, DbColumns.Balance, DbColumns.SupplierNo, PR.SupplierNo, -Sign * RoundDecimal(PR.TotalReturn, 4))
+    End Sub
+
+    ''' <summary>
+    ''' The journal and balances of a down payment, as SaveCustomerDP/SaveSupplierDP post them: the
+    ''' bank takes TotalDP at the DP's rate on one side and the DP account on the other (a customer's
+    ''' DP comes into the bank, a supplier's goes out of it), the party's DP rises by TotalDP and its
+    ''' balance falls by what is already used. Sign -1 takes it back, as DeleteCustomerDP and
+    ''' DeleteSupplierDP do. A voided cheque posts nothing.
+    ''' </summary>
+    Private Sub PostDownPayment(DP As Object, IsCustomer As Boolean, Sign As Integer)
+        If DP Is Nothing OrElse CBool(DP.IsChequeVoid) Then Exit Sub
+        Dim No As String = If(IsCustomer, DP.CustomerDownPaymentNo, DP.SupplierDownPaymentNo)
+        Dim Used As Decimal = RoundDecimal(CDec(DP.TotalDP) - CDec(DP.DPLeft), 4)
+        If IsCustomer Then
+            UpdateBalanceAndDP(DbTable.Customer, Sign * CDec(DP.TotalDP), -Sign * Used, DbColumns.CustomerNo, CStr(DP.CustomerNo))
+        Else
+            UpdateBalanceAndDP(DbTable.Supplier, Sign * CDec(DP.TotalDP), -Sign * Used, DbColumns.SupplierNo, CStr(DP.SupplierNo))
+        End If
+        DeleteAccountHistory(No)
+        If Sign < 0 Then Exit Sub
+        Dim Value As Decimal = RoundDecimal(CDec(DP.TotalDP) * CDec(DP.CurrencyConvertion), 4)
+        Dim Source As EnumSource = If(IsCustomer, EnumSource.SalesDP, EnumSource.PurchaseDP)
+        Dim ID As String = If(IsCustomer, DP.CustomerDownPaymentID, DP.SupplierDownPaymentID)
+        Dim Idx As Integer = 1
+        CreateAccountHistory(DP.DPAccountNo, No, ID, DP.DownPaymentDate, Idx, If(IsCustomer, DP.CustomerNo, DP.SupplierNo), , , , Source, , , DP.Description,
+                             If(IsCustomer, 0D, Value), If(IsCustomer, Value, 0D), DP.CurrencyConvertion)
+        CreateAccountHistory(DP.BankAccountNo, No, ID, DP.DownPaymentDate, Idx, , DP.ChequeNo, DP.ChequeDate, DP.ReconciledDate, Source, , , DP.Description,
+                             If(IsCustomer, Value, 0D), If(IsCustomer, 0D, Value), DP.CurrencyConvertion)
+    End Sub
+
+    ''' <summary>
+    ''' The journal and balance of a customer payment, as DeleteCustomerPayment takes them back: its
+    ''' account takes the cash paid, the term discount account the term discount and each down
+    ''' payment used its DP account; each invoice's receivable is credited with all three. The
+    ''' customer's balance falls by them and its DP by the down payments used. Sign -1 takes it back.
+    ''' A voided cheque posts nothing.
+    ''' </summary>
+    Private Sub PostCustomerPayment(CP As CustomerPayment, Sign As Integer)
+        DeleteAccountHistory(CP.CustomerPaymentNo)
+        If CP.IsChequeVoid Then Exit Sub
+        Dim Details = SelectTable(Of CustomerPaymentDetail)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).ToList
+        Dim DPs = SelectTable(Of CustomerPaymentDP)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
+        Dim Cash As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP), 4)
+        UpdateBalanceAndDP(DbTable.Customer, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Cash, DbColumns.CustomerNo, CP.CustomerNo)
+        If Sign < 0 Then Exit Sub
+        Dim Rate As Decimal = CP.CurrencyConvertion, Idx As Integer = 1, Lines As New List(Of AccountHistory)
+        CreateAccountHistory(CP.AccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, CP.ChequeNo, CP.ChequeDate, CP.ReconciledDate, EnumSource.CustomerPayment, , , CP.Description,
+                             RoundDecimal(Details.Sum(Function(D) D.Amount) * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        CreateAccountHistory(CP.SalesTermDiscountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                             RoundDecimal(Details.Sum(Function(D) D.TermDiscountValue) * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        For Each DP In DPs
+            Dim Down As CustomerDownPayment = SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, DP.CustomerDownPaymentNo, "")
+            If Down IsNot Nothing Then CreateAccountHistory(Down.DPAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                                                            RoundDecimal(DP.DPInput * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        Next
+        For Each D In Details
+            Dim SI As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, "")
+            CreateAccountHistory(SI.ARAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                                 0, RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP) * Rate, 4), Rate, Lines, , CP.BranchNo)
+        Next
+    End Sub
+
+    ''' <summary>The supplier side of PostCustomerPayment, as DeleteSupplierPayment takes it back: each purchase's payable is debited and the cash, term discount and DP accounts credited.</summary>
+    Private Sub PostSupplierPayment(SP As SupplierPayment, Sign As Integer)
+        DeleteAccountHistory(SP.SupplierPaymentNo)
+        If SP.IsChequeVoid Then Exit Sub
+        Dim Details = SelectTable(Of SupplierPaymentDetail)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseNo)).ToList
+        Dim DPs = SelectTable(Of SupplierPaymentDP)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "")
+        Dim Cash As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP), 4)
+        UpdateBalanceAndDP(DbTable.Supplier, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Cash, DbColumns.SupplierNo, SP.SupplierNo)
+        If Sign < 0 Then Exit Sub
+        Dim Rate As Decimal = SP.CurrencyConvertion, Idx As Integer = 1, Lines As New List(Of AccountHistory)
+        CreateAccountHistory(SP.AccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, SP.ChequeNo, SP.ChequeDate, SP.ReconciledDate, EnumSource.SupplierPayment, , , SP.Description,
+                             0, RoundDecimal(Details.Sum(Function(D) D.Amount) * Rate, 4), Rate, Lines, , SP.BranchNo)
+        CreateAccountHistory(SP.PurchaseTermDiscountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
+                             0, RoundDecimal(Details.Sum(Function(D) D.TermDiscountValue) * Rate, 4), Rate, Lines, , SP.BranchNo)
+        For Each DP In DPs
+            Dim Down As SupplierDownPayment = SelectObject(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, DP.SupplierDownPaymentNo, "")
+            If Down IsNot Nothing Then CreateAccountHistory(Down.DPAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
+                                                            0, RoundDecimal(DP.DPInput * Rate, 4), Rate, Lines, , SP.BranchNo)
+        Next
+        For Each D In Details
+            Dim PI As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, D.PurchaseNo, "")
+            CreateAccountHistory(PI.APAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
+                                 RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP) * Rate, 4), 0, Rate, Lines, , SP.BranchNo)
+        Next
+    End Sub
+
+    ''' <summary>DPLeft of a supplier's down payment, as UpdateCustomerDPLeft works out a customer's: the total less what purchases and supplier payments have used; a voided cheque leaves nothing.</summary>
+    Private Sub UpdateSupplierDPLeft(DP As SupplierDownPayment)
+        If DP Is Nothing Then Exit Sub
+        If DP.IsChequeVoid Then
+            DP.DPLeft = Decimal.Zero
+        Else
+            Dim Taken As Double = SelectRecord("Sum", DbTable.PurchaseDownPayment, DbColumns.DPInput, DbColumns.SupplierDownPaymentNo, DP.SupplierDownPaymentNo)
+            Dim Used As Double = SelectRecord("Sum", DbTable.SupplierPaymentDP, DbColumns.DPInput, DbColumns.SupplierDownPaymentNo, DP.SupplierDownPaymentNo)
+            DP.DPLeft = RoundDecimal(DP.TotalDP - Used - Taken, 4)
+        End If
+        AddUpdateTransactionObject(DP)
+    End Sub
+
+    ''' <summary>
+    ''' Posts a saved sale (Sign 1): the lines not taken from a delivery order leave stock and get
+    ''' their cost, a line from a delivery order takes the cost its delivery line got, and
+    ''' RecalculateSales works out TotalPaid, MustPay and the status and writes the journal
+    ''' (CreateSalesAccountHistory); the customer's balance rises by what the sale leaves owing, as a
+    ''' payment or a return lowers it. Sign -1 takes the stock, cost, balance and journal back before
+    ''' the rows are deleted, and with AutoCalcPoin the points the sale gave. Returns the customer
+    ''' down payments the sale uses, whose DPLeft is worked out again once its rows have changed.
+    ''' </summary>
+    Private Function PostSales(SalesNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess)) As List(Of String)
+        Dim S As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, SalesNo, "")
+        If S Is Nothing Then Return New List(Of String)
+        PostStock(Of SalesDetail, SalesSN, SalesDetailCombination)(EnumSource.Sales, S.SalesNo, S.SalesID, S.SalesDate, DbColumns.SalesNo, DbColumns.SalesDetailNo, -1, Sign,
+                                                                  Function(D) CDec(D.Total), mResult, Function(D) Not String.IsNullOrEmpty(D.DeliveryOrderDetailNo), , DbTable.SalesDetail)
+        AddIncrementUpdate(DbTable.Customer, DbColumns.Balance, DbColumns.CustomerNo, S.CustomerNo, Sign * RoundDecimal(S.GrandTotal - S.PaidAmount - S.DP, 4))
+        If Sign > 0 Then
+            For Each D In SelectTable(Of SalesDetail)(DbColumns.SalesNo, SalesNo, "").Where(Function(X) Not String.IsNullOrEmpty(X.DeliveryOrderDetailNo))
+                Dim DOD As DeliveryOrderDetail = SelectObject(Of DeliveryOrderDetail)(DbColumns.DeliveryOrderDetailNo, D.DeliveryOrderDetailNo, "")
+                If DOD IsNot Nothing Then AddUpdateQuery(DbTable.SalesDetail, DbColumns.COGSPrice, DbColumns.SalesDetailNo, D.SalesDetailNo, DOD.COGSPrice)
+            Next
+            RecalculateSales(SalesNo)
+        Else
+            DeleteAccountHistory(SalesNo)
+            If _AutoCalcPoin Then DeletePoinHistory(SalesNo)
+        End If
+        Return SelectTable(Of SalesDownPayment)(DbColumns.SalesNo, SalesNo, "").Select(Function(D) D.CustomerDownPaymentNo).ToList
+    End Function
+
+    ''' <summary>Works out again the DPLeft of each customer down payment named, once the rows that use it have changed.</summary>
+    Private Sub RefreshCustomerDPs(DPNos As IEnumerable(Of String))
+        For Each No In DPNos.Distinct.ToList
+            Dim DP As CustomerDownPayment = SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, No, _XLOCK)
+            If DP IsNot Nothing Then UpdateCustomerDPLeft(DP)
+        Next
+    End Sub
+
+    ''' <summary>Works out again the DPLeft of each supplier down payment named, as RefreshCustomerDPs does.</summary>
+    Private Sub RefreshSupplierDPs(DPNos As IEnumerable(Of String))
+        For Each No In DPNos.Distinct.ToList
+            UpdateSupplierDPLeft(SelectObject(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, No, _XLOCK))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Posts a saved purchase (Sign 1): the lines not received by a receipt come into stock at their
+    ''' total in the book's currency, and RecalculatePurchase works out TotalPaid, MustPay and the
+    ''' status and writes the journal (CreatePurchaseAccountHistory); the supplier's balance rises by
+    ''' what the purchase leaves owing. Sign -1 takes the stock, cost, balance and journal back. Returns the supplier down payments the purchase uses.
+    ''' </summary>
+    Private Function PostPurchase(PurchaseNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess)) As List(Of String)
+        Dim P As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, PurchaseNo, "")
+        If P Is Nothing Then Return New List(Of String)
+        PostStock(Of PurchaseDetail, PurchaseSN, PurchaseDetailCombination)(EnumSource.Purchase, P.PurchaseNo, P.PurchaseID, P.PurchaseDate, DbColumns.PurchaseNo, DbColumns.PurchaseDetailNo, 1, Sign,
+                                                                       Function(D) RoundDecimal(CDec(D.Total) * P.CurrencyConvertion, 4), mResult, Function(D) Not String.IsNullOrEmpty(D.ReceiptDetailNo))
+        AddIncrementUpdate(DbTable.Supplier, DbColumns.Balance, DbColumns.SupplierNo, P.SupplierNo, Sign * RoundDecimal(P.GrandTotal - P.PaidAmount - P.DP, 4))
+        If Sign > 0 Then RecalculatePurchase(PurchaseNo) Else DeleteAccountHistory(PurchaseNo)
+        Return SelectTable(Of PurchaseDownPayment)(DbColumns.PurchaseNo, PurchaseNo, "").Select(Function(D) D.SupplierDownPaymentNo).ToList
+    End Function
+
+    ''' <summary>A delivery order's lines leave stock and get their cost (Sign 1), or come back (Sign -1).</summary>
+    Private Sub PostDO(DONo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim D As DeliveryOrder = SelectObject(Of DeliveryOrder)(DbColumns.DeliveryOrderNo, DONo, "")
+        If D Is Nothing Then Exit Sub
+        PostStock(Of DeliveryOrderDetail, DeliveryOrderSN, DeliveryOrderDetailCombination)(EnumSource.DeliveryOrder, D.DeliveryOrderNo, D.DeliveryOrderID, D.DeliveryDate, DbColumns.DeliveryOrderNo, DbColumns.DeliveryOrderDetailNo, -1, Sign,
+                                                                                      Function(X) 0D, mResult, , , DbTable.DeliveryOrderDetail)
+    End Sub
+
+    ''' <summary>A receipt's lines come into stock at their price in the book's currency (Sign 1), or go back out (Sign -1).</summary>
+    Private Sub PostRI(RINo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim R As ReceivedItem = SelectObject(Of ReceivedItem)(DbColumns.ReceiptNo, RINo, "")
+        If R Is Nothing Then Exit Sub
+        PostStock(Of ReceivedItemDetail, ReceivedItemSN, ReceivedItemDetailCombination)(EnumSource.RI, R.ReceiptNo, R.ReceiptID, R.ReceivedDate, DbColumns.ReceiptNo, DbColumns.ReceiptDetailNo, 1, Sign,
+                                                                                   Function(X) RoundDecimal(CDec(X.Price) * CDec(X.Qty) * CDec(X.CurrencyConvertion), 4), mResult)
+    End Sub
+
+    ''' <summary>
+    ''' A sales return's goods come back into stock at their cost price, ApplySalesReturn moves its
+    ''' invoices and customer, and CreateSalesReturnHistory writes its journal (Sign 1); Sign -1
+    ''' takes all of it back.
+    ''' </summary>
+    Private Sub PostSalesReturn(SRNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim R As SalesReturn = SelectObject(Of SalesReturn)(DbColumns.SalesReturnNo, SRNo, "")
+        If R Is Nothing Then Exit Sub
+        PostStock(Of SalesReturnDetail, SalesReturnSN, SalesReturnDetailCombination)(EnumSource.SalesReturn, R.SalesReturnNo, R.SalesReturnID, R.SalesReturnDate, DbColumns.SalesReturnNo, DbColumns.SalesReturnDetailNo, 1, Sign,
+                                                                                Function(X) RoundDecimal(CDec(X.COGSPrice) * CDec(X.TotalQty), 4), mResult)
+        ApplySalesReturn(R, Sign)
+        If Sign > 0 Then CreateSalesReturnHistory(R, False, Nothing, R.CurrencyConvertion) Else DeleteAccountHistory(SRNo)
+    End Sub
+
+    ''' <summary>The purchase side of PostSalesReturn: the goods leave stock at their cost, which the lines keep as COGSPrice, and CreatePurchaseReturnHistory writes the journal.</summary>
+    Private Sub PostPurchaseReturn(PRNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim R As PurchaseReturn = SelectObject(Of PurchaseReturn)(DbColumns.PurchaseReturnNo, PRNo, "")
+        If R Is Nothing Then Exit Sub
+        PostStock(Of PurchaseReturnDetail, PurchaseReturnSN, PurchaseReturnDetailCombination)(EnumSource.PurchaseReturn, R.PurchaseReturnNo, R.PurchaseReturnID, R.PurchaseReturnDate, DbColumns.PurchaseReturnNo, DbColumns.PurchaseReturnDetailNo, -1, Sign,
+                                                                                         Function(X) RoundDecimal(CDec(X.Total) * R.CurrencyConvertion, 4), mResult, , , DbTable.PurchaseReturnDetail)
+        ApplyPurchaseReturn(R, Sign)
+        If Sign > 0 Then CreatePurchaseReturnHistory(R, False, Nothing, R.CurrencyConvertion) Else DeleteAccountHistory(PRNo)
+    End Sub
+
+    ''' <summary>An adjustment's lines come into stock at their total (plus) or leave it at their cost (minus), and CreateAdjustmentAccountHistory writes the journal (Sign 1); Sign -1 takes it back.</summary>
+    Private Sub PostAdjustment(AdjNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim A As Adjustment = SelectObject(Of Adjustment)(DbColumns.AdjustmentNo, AdjNo, "")
+        If A Is Nothing Then Exit Sub
+        PostStock(Of AdjustmentDetail, AdjustmentSN, AdjustmentDetailCombination)(If(A.IsPositive, EnumSource.AdjPlus, EnumSource.AdjMin), A.AdjustmentNo, A.AdjustmentID, A.AdjustmentDate, DbColumns.AdjustmentNo, DbColumns.AdjustmentDetailNo,
+                                                                             If(A.IsPositive, 1, -1), Sign, Function(X) CDec(X.Total), mResult)
+        If Sign > 0 Then CreateAdjustmentAccountHistory(A) Else DeleteAccountHistory(AdjNo)
+    End Sub
+
+    ''' <summary>A warehouse transfer's lines leave its From warehouse and come into its To warehouse (Sign 1), or go back (Sign -1); the product's own quantity and cost stay.</summary>
+    Private Sub PostWarehouseTransfer(TransferNo As String, Sign As Integer)
+        Dim T As WarehouseTransfer = SelectObject(Of WarehouseTransfer)(DbColumns.WarehouseTransferNo, TransferNo, "")
+        If T Is Nothing Then Exit Sub
+        For Each Direction In {-1, 1}
+            PostStock(Of WarehouseTransferDetail, WarehouseTransferSN, WarehouseTransferDetailCombination)(Nothing, T.WarehouseTransferNo, T.WarehouseTransferID, T.WarehouseTransferDate, DbColumns.WarehouseTransferNo, DbColumns.WarehouseTransferDetailNo,
+                                                                                                      Direction, Sign, Nothing, Nothing, , If(Direction < 0, T.FromWarehouseNo, T.ToWarehouseNo))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Takes back a customer payment before its rows are deleted (PostCustomerPayment, Sign -1) and
+    ''' returns what is left to do once they are gone: its invoices' TotalPaid and MustPay worked out
+    ''' again (RecalculateSales) and its down payments' DPLeft.
+    ''' </summary>
+    Private Function UnpostCustomerPayment(CP As CustomerPayment) As System.Action
+        If CP Is Nothing Then Return Sub()
+                                     End Sub
+        PostCustomerPayment(CP, -1)
+        Dim Paid = SelectTable(Of CustomerPaymentDetail)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).Select(Function(D) D.SalesNo).Distinct.ToList
+        Dim UsedDPs = SelectTable(Of CustomerPaymentDP)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "").Select(Function(D) D.CustomerDownPaymentNo).ToList
+        Return Sub()
+                   Paid.ForEach(Sub(No) RecalculateSales(No))
+                   RefreshCustomerDPs(UsedDPs)
+               End Sub
+    End Function
+
+    ''' <summary>The supplier side of UnpostCustomerPayment: RecalculatePurchase for its purchases and the supplier down payments' DPLeft.</summary>
+    Private Function UnpostSupplierPayment(SP As SupplierPayment) As System.Action
+        If SP Is Nothing Then Return Sub()
+                                     End Sub
+        PostSupplierPayment(SP, -1)
+        Dim Paid = SelectTable(Of SupplierPaymentDetail)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseNo)).Select(Function(D) D.PurchaseNo).Distinct.ToList
+        Dim UsedDPs = SelectTable(Of SupplierPaymentDP)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "").Select(Function(D) D.SupplierDownPaymentNo).ToList
+        Return Sub()
+                   Paid.ForEach(Sub(No) RecalculatePurchase(No))
+                   RefreshSupplierDPs(UsedDPs)
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' A production's materials leave stock at their cost (kept as their COGSPrice) and its results
+    ''' come in sharing, by quantity, that cost and the expenses applied to the item;
+    ''' CreateProductionAccountHistory writes the journal (Sign 1). Sign -1 takes it all back.
+    ''' </summary>
+    Private Sub PostProduction(ProductionNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim P As Production = SelectObject(Of Production)(DbColumns.ProductionNo, ProductionNo, "")
+        If P Is Nothing Then Exit Sub
+        Dim Used = PostStock(Of ProductionDetail, ProductionSN, ProductionDetailCombination)(EnumSource.Production, P.ProductionNo, P.ProductionID, P.ProductionDate, DbColumns.ProductionNo, DbColumns.ProductionDetailNo, -1, Sign,
+                                                                                       Function(X) 0D, mResult, , , DbTable.ProductionDetail)
+        Dim Cost As Decimal = Used.Values.Sum + SelectTable(Of ProductionExpense)(DbColumns.ProductionNo, ProductionNo, "").Where(Function(E) E.IsApplyToItem).Sum(Function(E) E.Amount)
+        Dim Made As Decimal = SelectTable(Of ProductionResult)(DbColumns.ProductionNo, ProductionNo, "").Sum(Function(R) R.TotalQty)
+        PostStock(Of ProductionResult, ProductionResultSN, ProductionResultCombination)(EnumSource.Production, P.ProductionNo, P.ProductionID, P.ProductionDate, DbColumns.ProductionNo, DbColumns.ProductionResultNo, 1, Sign,
+                                                                                   Function(X) If(Made = 0, 0D, RoundDecimal(Cost * CDec(X.TotalQty) / Made, 4)), mResult, , , DbTable.ProductionResult)
+        If Sign > 0 Then CreateProductionAccountHistory(P) Else DeleteAccountHistory(ProductionNo)
+    End Sub
+
+    ''' <summary>
+    ''' A material release's lines leave stock at their cost, kept as their COGSPrice and Total, and
+    ''' CreateMaterialReleaseAccountHistory moves it to production and works out the results on its
+    ''' work order again (CalculateMaterialResult) (Sign 1). Sign -1 takes it back.
+    ''' </summary>
+    Private Sub PostMaterialRelease(ReleaseNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim R As MaterialRelease = SelectObject(Of MaterialRelease)(DbColumns.MaterialReleaseNo, ReleaseNo, "")
+        If R Is Nothing Then Exit Sub
+        Dim Costs = PostStock(Of MaterialReleaseDetail, MaterialReleaseSN, MaterialReleaseDetailCombination)(EnumSource.MaterialRelease, R.MaterialReleaseNo, R.MaterialReleaseID, R.ReleaseDate, DbColumns.MaterialReleaseNo, DbColumns.MaterialReleaseDetailNo, -1, Sign,
+                                                                                                       Function(X) 0D, mResult, , , DbTable.MaterialReleaseDetail)
+        If Sign < 0 Then
+            DeleteAccountHistory(ReleaseNo)
+            Exit Sub
+        End If
+        For Each C In Costs
+            AddUpdateQuery(DbTable.MaterialReleaseDetail, DbColumns.Total, DbColumns.MaterialReleaseDetailNo, C.Key, C.Value)
+        Next
+        Dim Results As New List(Of MaterialResult)
+        CreateMaterialReleaseAccountHistory(R, Results)
+        CalculateMaterialResult(Results)
+    End Sub
+
+    ''' <summary>
+    ''' A material result's lines take their share (Portion) of what was released to their work order
+    ''' line and come into stock at it, and CreateMaterialResultAccountHistory moves it from
+    ''' production to inventory (Sign 1). Sign -1 takes it back.
+    ''' </summary>
+    Private Sub PostMaterialResult(ResultNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+        Dim R As MaterialResult = SelectObject(Of MaterialResult)(DbColumns.MaterialResultNo, ResultNo, "")
+        If R Is Nothing Then Exit Sub
+        If Sign > 0 Then CreateMaterialResultAccountHistory(R, True) Else DeleteAccountHistory(ResultNo)
+        PostStock(Of MaterialResultDetail, MaterialResultSN, MaterialResultDetailCombination)(EnumSource.MaterialResult, R.MaterialResultNo, R.MaterialResultID, R.ResultDate, DbColumns.MaterialResultNo, DbColumns.MaterialResultDetailNo, 1, Sign,
+                                                                                         Function(X) CDec(X.Total), mResult, , , DbTable.MaterialResultDetail)
+    End Sub
+
+    ''' <summary>
+    ''' Posts one POS sale into the books, as the POS export claims, and closes it. What the POS left
+    ''' of its stock leaves now, as DeletePOSSales reads UpdatePOSTypeNo: with 3 the POS moved it
+    ''' all and took its cost, with 2 it moved the warehouse only, otherwise nothing. The journal is
+    ''' a sale's, as CreateSalesAccountHistory writes it: each line credits its product's sales
+    ''' account and its tax, and moves its cost from inventory to COGS; the discount is debited, the
+    ''' service tax credited to the income account and the delivery to its account, the grand total
+    ''' debited to the bank, and the card fee moved from the bank to the fee account.
+    ''' </summary>
+    Private Sub PostPOSSales(S As POSSales, ByRef mResult As List(Of RefProcess))
+        Dim Costs As New Dictionary(Of String, Decimal)
+        If S.UpdatePOSTypeNo <> 3 Then
+            Costs = PostStock(Of POSSalesDetail, POSSN, Object)(EnumSource.POSSales, S.SalesNo, S.SalesNo, S.SalesDate, DbColumns.SalesNo, DbColumns.SalesDetailNo, -1, 1, Function(D) CDec(D.Total), mResult, , , , S.UpdatePOSTypeNo <> 2)
+        End If
+        Dim Idx As Integer = 1, Lines As New List(Of AccountHistory), Rate As Decimal = S.CurrencyConvertion
+        For Each D In SelectTable(Of POSSalesDetail)(DbColumns.SalesNo, S.SalesNo, "")
+            Dim P As Product = SelectObject(Of Product)(DbColumns.ProductNo, D.ProductNo, "")
+            If P Is Nothing Then Continue For
+            CreateAccountHistory(P.SalesAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , 0, RoundDecimal(D.Total * Rate, 4), Rate, Lines, , S.BranchNo)
+            CreateAccountHistory(D.SalesTaxAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , 0, RoundDecimal(D.TaxValue * Rate, 4), Rate, Lines, , S.BranchNo)
+            Dim Cost As Decimal = 0
+            If Costs.ContainsKey(D.SalesDetailNo) Then
+                Cost = Costs(D.SalesDetailNo)
+            ElseIf _COGSMethod = EnumCOGSMethod.AVG Then
+                Dim Avg As COGSAverage = SelectObject(Of COGSAverage)(DbColumns.RefDetailNo, D.SalesDetailNo, "")
+                If Avg IsNot Nothing Then Cost = RoundDecimal(Avg.COGS * Avg.QtyOut, 4)
+            Else
+                Cost = CDec(SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalOut, DbColumns.RefDetailNo, D.SalesDetailNo))
+            End If
+            CreateAccountHistory(P.COGSAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , Cost, 0, 1, Lines, , S.BranchNo)
+            CreateAccountHistory(P.InventoryAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, Cost, 1, Lines, , S.BranchNo)
+        Next
+        CreateAccountHistory(S.SalesDiscountAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , RoundDecimal(S.DiscountValue * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(S.IncomeAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.ServiceTaxValue * Rate, 4), Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(S.DeliveryAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.DeliveryCost * Rate, 4), Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(S.BankAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , RoundDecimal((S.GrandTotal - S.FeeValue) * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(S.FeeAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , RoundDecimal(S.FeeValue * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        AddUpdateQuery(DbTable.POSSales, DbColumns.IsClosed, DbColumns.SalesNo, S.SalesNo, True)
+    End Sub
+
+#End Region
+
+End Class
+End Namespace
