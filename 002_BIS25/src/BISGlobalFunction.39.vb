@@ -33,9 +33,10 @@ Partial Public Class BISGlobalFunction
         If Not EditObj Is Nothing Then
             ' An open form matches only when its EditedObject has exactly EditObj's runtime type
             ' and the same AdjustmentNo. For example, opening adjustment 5 twice brings back the
-            ' first window instead of creating a second one.
+            ' first window instead of creating a second one. A form with no EditedObject (a new
+            ' adjustment) never matches.
             Dim Exist = From c In My.Application.OpenForms.OfType(Of AdjustmentForm)()
-                        Where c.EditedObject.GetType Is EditObj.GetType And
+                        Where c.EditedObject IsNot Nothing AndAlso c.EditedObject.GetType Is EditObj.GetType AndAlso
                         CType(c.EditedObject, ZENTAVIO.Adjustment).AdjustmentNo = EditObj.AdjustmentNo
                         Select c
 

@@ -92,6 +92,11 @@ Public Class ServerTests
             alice.CreateGroup("Team")
             Assert.True(WaitFor(Function() alice.MyGroup.Any(Function(g) g.GroupName = "Team" AndAlso g.GroupNo = 1)))
             Assert.Equal("alice", alice.MyBuddy.UserName)
+            ' Renaming the group renames it for the users put in it.
+            alice.UpdateGroupNo(New Group("alice") With {.GroupNo = 1, .GroupName = "Team"}, "bob")
+            Assert.True(WaitFor(Function() alice.MyGroup.Any(Function(g) g.FriendUserName = "bob")))
+            alice.UpdateGroupName(New Group("alice") With {.GroupNo = 1, .GroupName = "Crew"})
+            alice.UpdateStatus("Away")
 
             ' Leaving: the others are told, and the user leaves the server's list.
             alice.SignOut()
@@ -110,7 +115,7 @@ Public Class ServerTests
             Assert.Contains("<UserName>alice</UserName>", users)
             Assert.Contains("<UserName>bob</UserName>", users)
             Assert.DoesNotContain("carol", users)
-            Assert.Contains("<GroupName>Team</GroupName>", New StreamReader(store.GetEntry("GroupData.xml").Open()).ReadToEnd())
+            Assert.Matches("<FriendUserName>bob</FriendUserName>\s*<GroupNo>1</GroupNo>\s*<GroupName>Crew</GroupName>", New StreamReader(store.GetEntry("GroupData.xml").Open()).ReadToEnd())
         End Using
     End Sub
 

@@ -473,6 +473,7 @@ Namespace AlriVio
         Public Shared ReadOnly TempCOGS As String = LinQQueryBuilder.GetTableName(GetType(TempCOGS))
         Public Shared ReadOnly RoleAdvanceReport As String = LinQQueryBuilder.GetTableName(GetType(RoleAdvanceReport))
         Public Shared ReadOnly RoleBranch As String = LinQQueryBuilder.GetTableName(GetType(RoleBranch))
+        Public Shared ReadOnly AllowedRole As String = LinQQueryBuilder.GetTableName(GetType(AllowedRole))
         Public Shared ReadOnly JournalTemplate As String = LinQQueryBuilder.GetTableName(GetType(JournalTemplate))
         Public Shared ReadOnly JournalTemplateDetail As String = LinQQueryBuilder.GetTableName(GetType(JournalTemplateDetail))
         ''' <summary>

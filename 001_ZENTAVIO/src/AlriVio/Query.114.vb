@@ -80,7 +80,7 @@ Partial Public Class Query
             ObjectParam = New SqlParameter("@ChartType", NewAdvanceReport.ChartTypeNo)
             listOfParam.Add(ObjectParam)
 
-            ObjectParam = New SqlParameter("@IsShowChartLabel ", NewAdvanceReport.IsShowChartLabel)
+            ObjectParam = New SqlParameter("@IsShowChartLabel", NewAdvanceReport.IsShowChartLabel)
             listOfParam.Add(ObjectParam)
 
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveAdvanceReportWithSP, listOfParam.ToArray(), True)

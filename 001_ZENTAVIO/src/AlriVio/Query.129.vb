@@ -180,6 +180,7 @@ Partial Public Class Query
             AddDeleteQuery(DbTable.RoleReminder, DbColumns.RoleNo, EditedRole.RoleNo)
             AddDeleteQuery(DbTable.RoleAdvanceReport, DbColumns.RoleNo, EditedRole.RoleNo)
             AddDeleteQuery(DbTable.RoleBranch, DbColumns.RoleNo, EditedRole.RoleNo)
+            AddDeleteQuery(DbTable.AllowedRole, DbColumns.RoleNo, EditedRole.RoleNo)
 
             AddDeleteTransactionObject(EditedRole)
             If IsCommit Then

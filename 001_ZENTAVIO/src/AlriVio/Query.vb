@@ -214,7 +214,7 @@ Namespace AlriVio
             Try
 
                 Dim db As Microsoft.SqlServer.Management.Smo.Database
-                Dim oServer As New Microsoft.SqlServer.Management.Smo.Server(New Microsoft.SqlServer.Management.Common.ServerConnection(Me._SQLCon))
+                Dim oServer As New Microsoft.SqlServer.Management.Smo.Server(New Microsoft.SqlServer.Management.Common.ServerConnection(New Microsoft.Data.SqlClient.SqlConnection(Me.ConnectionString)))
                 db = oServer.Databases(Database)
 
                 Try

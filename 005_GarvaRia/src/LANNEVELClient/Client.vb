@@ -614,7 +614,7 @@ Public Class Client
     End Sub
 
     Public Sub UpdateGroupName(Group As Group)
-        SendDataToUser(Group, CStr(15), Message.EnumKey.Whisper)
+        SendData(Group, Message.EnumKey.UpdateGroupName)
     End Sub
 
     Public Sub CreateGroup(Name As String)

@@ -18,3 +18,7 @@ WHERE NOT EXISTS (SELECT 1 FROM [dbo].[RoleOtherModules] r WHERE r.[RoleNo] = 1 
 OPTION (MAXRECURSION 1000);
 IF NOT EXISTS (SELECT 1 FROM [dbo].[CompanyProfile])
     INSERT INTO [dbo].[CompanyProfile] ([ID], [CompanyName]) VALUES (1, '');
+-- The first user, so a new database can be logged into: admin, password admin, stored as LoginForm encrypts it
+-- (Cryptography.TripleDES under the key LoginForm sets), signing in by password (EnumLoginTypeNo.Password), in role 1.
+IF NOT EXISTS (SELECT 1 FROM [dbo].[Users])
+    INSERT INTO [dbo].[Users] ([UserName], [Password], [RoleNo], [LoginTypeNo], [IsSuspended]) VALUES ('admin', 'NUgFJCesEQE=', 1, 1, 0);
