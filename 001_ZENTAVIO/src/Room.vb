@@ -20,6 +20,8 @@ Public Class Room
     Private _ProductNo As String
     
     Private _AdditionalPrice As Decimal
+    
+    Private _MinimumCharge As Nullable(Of Decimal)
 
     Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
 
@@ -115,6 +117,23 @@ Public Class Room
                 Me.SendPropertyChanging
                 Me._AdditionalPrice = value
                 Me.SendPropertyChanged("AdditionalPrice")
+            End If
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The least a stay in this room should bill; CreateRoomNotMinCharge lists sales below it.
+    ''' </summary>
+    <Column(Storage:="_MinimumCharge", DbType:="Money")>  _
+    Public Property MinimumCharge() As Nullable(Of Decimal)
+        Get
+            Return Me._MinimumCharge
+        End Get
+        Set(ByVal value As Nullable(Of Decimal))
+            If (Me._MinimumCharge.Equals(value) = false) Then
+                Me.SendPropertyChanging
+                Me._MinimumCharge = value
+                Me.SendPropertyChanged("MinimumCharge")
             End If
         End Set
     End Property

@@ -21,7 +21,7 @@ Public Class CheckInOutTabPage : Implements TabPageInterface
             RenameColumn(GridView1)
             ' Which daily query runs depends only on the check-in radio button. The column set
             ' from AddColumn must match the fields that query returns.
-            If Not CheckInRadioButton.Checked Then
+            If CheckInRadioButton.Checked Then
                 GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SelectCheckInDaily, "", False)
             Else
                 GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SelectCheckOutDaily, "", False)

@@ -25,7 +25,7 @@ Public Class ConvertionCostTabPage
         If Not IsInitializing Then GlobalModule.SetStatusLoading()
         ' Each call replaces the whole data source. The search text is then reapplied so the new
         ' rows are filtered and the count matches them.
-        Me.GridControl1.DataSource = GlobalModule.SQL.SelectInherit(ModuleItemTypes.ConvertionCost, "", False)
+        Me.GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.ConvertionCostView, "", False)
         Call QuickFilter()
         If Not IsInitializing Then GlobalModule.SetStatusReady()
     End Sub

@@ -34,7 +34,7 @@ Public Class LokerTabPage
         ' initialization.
         If GridControl1.IsHandleCreated Then
             If Not IsInitializing Then SetStatusLoading()
-            GridControl1.DataSource = SQL.SelectInherit(ModuleItemTypes.LokerAdmin, "", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.LokerView, "", False)
 
             ' The filter text is applied again to the new data source, and the count is updated.
             QuickFilter()

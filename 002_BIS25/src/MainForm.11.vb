@@ -449,9 +449,8 @@ Partial Public Class MainForm
                 End If
             End If
 
-            ' Due dates are read from the SO inheritance, while the expiry reminder reads from
-            ' Sales.
-            Dim resSales As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesOrderInherit, whereQuery, False)
+            ' Due dates and MustPay are read from Sales, as the expiry reminder reads them.
+            Dim resSales As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, whereQuery, False)
             If resSales.Rows.Count = 0 Then
                 Exit Sub
             End If

@@ -196,7 +196,7 @@ Public Class MessageTabPage
             End If
 
 
-            GridControl1.DataSource = GlobalModule.SQL.SelectInherit(ModuleItemTypes.Message, where, False)
+            GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.MessageInherit, where, False)
 
             ' This reapplies the current search text to the newly bound data and updates the count
             ' shown in the status bar.

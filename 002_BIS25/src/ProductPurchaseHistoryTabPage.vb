@@ -82,12 +82,12 @@ Public Class ProductPurchaseHistoryTabPage
                     ' becomes O''B.
                     stb = " WHERE " & DbTable.PurchaseDetail & "." & DbColumns.ProductNo & "='" & Replace(_Product.ProductNo, "'", "''") & "'"
                 End If
-                ' Filter method 2 limits rows to the login's customer list and 3 to its customer
+                ' Filter method 2 limits rows to the login's supplier list and 3 to its supplier
                 ' types. Any other value adds no restriction.
-                If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
-                    stb &= " and " & SQL.CustomerIn
-                ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
-                    stb &= " and " & SQL.CustomerTypeIn
+                If SQL.LoginRole.FilterSupplierMethodNo = 2 Then
+                    stb &= " and " & SQL.SupplierIn
+                ElseIf SQL.LoginRole.FilterSupplierMethodNo = 3 Then
+                    stb &= " and " & SQL.SupplierTypeIn
                 End If
                 If DateCheckBox.Checked Then
                     ' Both bounds are inclusive and compared as yyyy-MM-dd text with the time

@@ -64,7 +64,7 @@ Public Class ProductSalesHistoryTabPage
         WhereClause += " ORDER BY " & DbColumns.SalesDate & " DESC"
 
 
-        MyDataTable = SQL.SelectInherit(Query.ModuleItemTypes.SalesDetail, WhereClause, False)
+        MyDataTable = SQL.SelectInherit(Query.EnumSelectInheritType.SalesDetailInherit, WhereClause, False)
 
 
 

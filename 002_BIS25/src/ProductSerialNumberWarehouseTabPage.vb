@@ -84,7 +84,7 @@ Public Class ProductSerialNumberWarehouseTabPage
             ' ORDER BY is always appended. With no target set, the query has no WHERE and lists
             ' every warehouse, sorted by warehouse number.
             Filter &= " ORDER BY " & DbTable.ProductSerialNumberWarehouse & "." & DbColumns.WarehouseNo & " asc"
-            GridControl1.DataSource = SQL.SelectInherit(Query.ModuleItemTypes.ProductSerialNumber, Filter, False)
+            GridControl1.DataSource = SQL.SelectInherit(Query.EnumSelectInheritType.ProductSerialNumberWarehouseInherit, Filter, False)
             ' Replacing DataSource drops the quick filter, so the text in the filter box is
             ' applied again to the new rows.
             QuickFilter()

@@ -147,7 +147,7 @@ Public Class PromoForm
 
         ' The query is filtered only by PromoNo, and each returned row becomes one grid line.
         Dim whereClause As String = " WHERE " & DbTable.Promo & "." & DbColumns.PromoNo & "=" & obj.PromoNo
-        Dim dtPromo As DataTable = SQL.SelectInherit(ModuleItemTypes.Promo, whereClause, False)
+        Dim dtPromo As DataTable = SQL.SelectInherit(EnumSelectInheritType.PromoDetailInherit, whereClause, False)
 
         VDataGridView1.Rows.Clear()
         For i = 0 To dtPromo.Rows.Count - 1

@@ -33,7 +33,7 @@ Public Class PurchasePriceScheduleTabPage
             Sqlstr = " Where ( " & DbColumns.FromDate & ">='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.FromDate & "<='" & UntilDateTimePicker.Value.ToString("yyyy-MM-dd") & "' ) OR (" & DbColumns.ToDate & ">='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.ToDate & "<='" & UntilDateTimePicker.Value.ToString("yyyy-MM-dd") & "')"
         End If
 
-        GridControl1.DataSource = SQL.SelectInherit(ModuleItemTypes.PurchasePriceSchedule, Sqlstr, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.PurchasePriceScheduleInherit, Sqlstr, False)
 
         GridControl1.RefreshDataSource()
         ' The search text is applied again after every reload, so a refresh never shows unfiltered

@@ -55,7 +55,7 @@ Public Class PurchaseReturnTabPage
         ' ORDER BY has to be appended after every filter clause. When no supplier or date filter
         ' applies, the text starts with ORDER BY and has no where.
         where = where & " ORDER BY " & DbColumns.PurchaseReturnDate & " desc"
-        GridControl1.DataSource = SQL.SelectInherit(ModuleItemTypes.SalesReturn, where, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.PurchaseReturnInherit, where, False)
         ' The search text is reapplied after each reload, so a refresh keeps the current quick
         ' filter and updates the count.
         QuickFilter()

@@ -45,7 +45,7 @@ Public Class ReceivingTabPage
         ' ORDER BY is appended after every condition, so any new condition must be added above
         ' this line. Rows come back newest shipping date first.
         FilterBy = FilterBy & " ORDER BY " & DbColumns.ShippingDate & " desc"
-        GridControl1.DataSource = SQL.SelectInherit(ModuleItemTypes.ReceivingItem, FilterBy, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ReceivingInherit, FilterBy, False)
         ' The current search text is reapplied to the new data, and the row count is updated.
         QuickFilter()
         If Not IsInitializing Then SetStatusReady()

@@ -44,7 +44,7 @@ Public Class ReceivingTabPage2
             ' The ordering is appended even when there is no date condition, so the clause may
             ' hold only " ORDER BY ...". Newest shipping date comes first.
             OriginalWhereClause &= " ORDER BY " & DbColumns.ShippingDate & " desc"
-            GridControl1.DataSource = SQL.SelectInherit(ModuleItemTypes.Receivings2, OriginalWhereClause, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ReceivingView2, OriginalWhereClause, False)
 
             ' Reapplies the search text to the new data source and updates the count.
             QuickFilter()

@@ -360,8 +360,7 @@ Partial Public Class Query
         ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
             Query = CrossJoinCompanyProfile(76, "", LimitUser)
 
-            Dim index1 As Integer = InStr(Query, "ORDER BY")
-            Query = Query.Insert(index1 - 1, Where)
+            Query &= Where
         End If
 
 

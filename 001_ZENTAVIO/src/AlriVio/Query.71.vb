@@ -109,7 +109,7 @@ Partial Public Class Query
 
 
         query = Me.GetXMLQuery(EnumSelectInheritType.REPORT_SALES_DETAIL_PAYMENT_DP, False, CategoryNo)
-        FilterFrom = " where " & DbTable.CustomerPaymentDP & "." & DbColumns.CustomerPaymentNo & " IN ('" & SalesNoString & "') AND " & DbTable.CustomerPaymentDP & "." & DbColumns.DPUsed & " > 0"
+        FilterFrom = " where " & DbTable.CustomerPaymentDP & "." & DbColumns.SalesNo & " IN ('" & SalesNoString & "') AND " & DbTable.CustomerPaymentDP & "." & DbColumns.DPUsed & " > 0"
         If FromDate IsNot Nothing Then
             FilterFrom &= " AND " & DbColumns.CustomerPaymentDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.CustomerPaymentDate & " <=' " & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "' "
         Else
@@ -301,7 +301,7 @@ Partial Public Class Query
                         FilterFrom = ""
 
                         query = Me.GetXMLQuery(EnumSelectInheritType.REPORT_SALES_DETAIL_PAYMENT_DP, False, CategoryNo)
-                        FilterFrom = " where " & DbTable.CustomerPaymentDP & "." & DbColumns.CustomerPaymentNo & " IN ('" & SalesmanNoString2 & "') AND " & DbTable.CustomerPaymentDP & "." & DbColumns.DPUsed & " > 0"
+                        FilterFrom = " where " & DbTable.CustomerPaymentDP & "." & DbColumns.SalesNo & " IN ('" & SalesmanNoString2 & "') AND " & DbTable.CustomerPaymentDP & "." & DbColumns.DPUsed & " > 0"
                         If FromDate IsNot Nothing Then
                             FilterFrom &= " AND " & DbColumns.CustomerPaymentDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.CustomerPaymentDate & " <=' " & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "' "
                         Else

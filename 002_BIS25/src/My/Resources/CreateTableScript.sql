@@ -3999,6 +3999,7 @@ CREATE TABLE [dbo].[Rooms] (
     [RoomStatusNo] TinyInt NOT NULL,
     [ProductNo] Char(10),
     [AdditionalPrice] Money NOT NULL,
+    [MinimumCharge] Money,
     CONSTRAINT [PK_Rooms] PRIMARY KEY ([RoomNo])
 )
 GO
