@@ -98,6 +98,7 @@ Public Class POSSalesDetail
     Private _SalesTaxAccountNo As String
 
     Private _VoucherNo As Nullable(Of Long)
+    Private _HargaBeli As Nullable(Of Decimal)
 
     Public Event PropertyChanging As PropertyChangingEventHandler Implements INotifyPropertyChanging.PropertyChanging
 
@@ -722,6 +723,23 @@ Public Class POSSalesDetail
                 Me.SendPropertyChanging()
                 Me._VoucherNo = value
                 Me.SendPropertyChanged("VoucherNo")
+            End If
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The line's cost per unit, from the cost record SavePOSSales makes for it.
+    ''' </summary>
+    <Column(Storage:="_HargaBeli", DbType:="Money")> _
+    Public Property HargaBeli() As Nullable(Of Decimal)
+        Get
+            Return Me._HargaBeli
+        End Get
+        Set
+            If (Me._HargaBeli.Equals(value) = False) Then
+                Me.SendPropertyChanging()
+                Me._HargaBeli = value
+                Me.SendPropertyChanged("HargaBeli")
             End If
         End Set
     End Property

@@ -99,7 +99,7 @@ Partial Public Class ImportForm2
             Sql2.Open()
 
             Try
-                l = SQL.SelectTable(Of ZENTAVIO.Product)()
+                l = Sql2.SelectTable(Of ZENTAVIO.Product)()
                 Sql2.Close()
             Catch ex As Exception
                 Sql2.Close()

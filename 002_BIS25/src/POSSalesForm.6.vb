@@ -237,7 +237,7 @@ Partial Public Class POSSalesForm
                 ' For combination products, the serial-number cell's Tag holds a DataTable. For
                 ' other products it holds a list of serial numbers. The type of the Tag tells the
                 ' two apart.
-                If Prod.ProductControlTypeNo = EnumProductControlType.Combination Then
+                If Prod.ProductControlTypeNo = ZENTAVIO.AlriVio.Glob.BISEnum.ProductType.Combination Then
                     'combination
                     Dim COmbForm As New CombinationForms
                     COmbForm.Product = Prod
@@ -257,7 +257,7 @@ Partial Public Class POSSalesForm
                     End If
                     COmbForm.Dispose()
                     Exit Sub
-                ElseIf Prod.ProductControlTypeNo <> EnumProductControlType.NoControl Then
+                ElseIf Prod.ProductControlTypeNo <> ZENTAVIO.AlriVio.Glob.BISEnum.ProductType.ProductSeries Then
                     Dim ProductNo As String
 
                     Dim SNform As New SerialNumberForm

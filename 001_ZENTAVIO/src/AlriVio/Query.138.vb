@@ -66,7 +66,7 @@ Partial Public Class Query
                 'KembalikanStok
                 For Each i In DetailPOSs.Select(Function(x)
                                                     Return New With {.VoucherNo = x.VoucherNo, .WarehouseNo = x.WarehouseNo, .ProductNo = x.ProductNo,
-                                                                     .TotalQty = x.TotalQty, .SalesDetailNo = x.SalesDetailNo}
+                                                                     .TotalQty = x.TotalQty, .HargaBeli = x.HargaBeli, .SalesDetailNo = x.SalesDetailNo}
                                                 End Function).ToList
                     i.TotalQty = RoundDecimal(i.TotalQty, 4)
 
@@ -550,6 +550,111 @@ Partial Public Class Query
             Return False
         End Try
 
+    End Function
+
+    ''' <summary>
+    ''' Saves a POS sale, doing in reverse what DeletePOSSales undoes: the sale, its lines, serials,
+    ''' combinations, tables, payments and guest are inserted; for POSSalesStatusNo 1 the lines'
+    ''' vouchers are used and stock leaves the warehouse (UpdatePOSTypeNo 2) or also the product
+    ''' and its cost (3), a line's cost being made only where an edit's delete kept none for it. A
+    ''' SalesNo above 0 is kept through identity insert, otherwise the database gives it; the lines
+    ''' are numbered after it in their order, and their serials (by DetailNo) and combinations
+    ''' follow the number each line came with. IsCommit begins the transaction and logs an Insert;
+    ''' without it the caller's transaction (the edit's delete) goes on and an Update is logged.
+    ''' Commit runs in both cases.
+    ''' </summary>
+    Public Function SavePOSSales(ByVal NewPOSSales As POSSales, ByVal Details As List(Of POSSalesDetail), ByVal ProductSN As List(Of ProductSerialNumberInherit), ByVal Combinations As List(Of POSCombination),
+                                 ByVal Tables As List(Of POSTable), ByVal MultiPayments As List(Of POSMultiPayment), ByVal Guest As POSSalesGuest, ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+        Try
+            If IsCommit Then BeginTransaction()
+            If NewPOSSales.SalesNo > 0 Then
+                ExecuteNonQuery(CommandType.Text, "Set Identity_Insert " & DbTable.POSSales & " On", Nothing, True)
+                IdentityOn = True
+                AddInsertTransactionObject(NewPOSSales)
+                IdentityOn = False
+                ExecuteNonQuery(CommandType.Text, "Set Identity_Insert " & DbTable.POSSales & " Off", Nothing, True)
+            Else
+                AddInsertTransactionObject(NewPOSSales)
+                NewPOSSales.SalesNo = GetIdentityNo()
+            End If
+            InsertLog(If(IsCommit, EnumActionType.Insert, EnumActionType.Update), NewPOSSales.SalesNo.ToString, Nothing, EnumSource.POSSales, "POS Sales", Nothing, OldObject)
+
+            Dim COGSNo As Long = GenerateCOGSNo()
+            For n = 0 To Details.Count - 1
+                Dim d = Details(n)
+                Dim CameNo = d.SalesDetailNo
+                d.SalesNo = NewPOSSales.SalesNo
+                d.SalesDetailNo = NewPOSSales.SalesNo & "-" & (n + 1)
+                d.TotalQty = RoundDecimal(d.TotalQty, 4)
+                Dim SNs = If(ProductSN, New List(Of ProductSerialNumberInherit)).Where(Function(x) x.DetailNo = CameNo).ToList
+                Dim Product = SelectObject(Of Product)(DbColumns.ProductNo, d.ProductNo, If(NewPOSSales.UpdatePOSTypeNo = 3, _XLOCK, ""))
+                If NewPOSSales.POSSalesStatusNo = 1 Then
+                    ' The line's voucher is used once more.
+                    If d.VoucherNo IsNot Nothing Then
+                        AddIncrementUpdate(DbTable.Voucher, DbColumns.TotalUsage, DbColumns.VoucherNo, d.VoucherNo.Value, 1)
+                        AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, d.VoucherNo.Value, True)
+                    End If
+                    If Product IsNot Nothing AndAlso Product.ProductTypeNo = 1 AndAlso (NewPOSSales.UpdatePOSTypeNo = 2 Or NewPOSSales.UpdatePOSTypeNo = 3) Then
+                        UpdateWarehouseItem(d.ProductNo, d.WarehouseNo, -d.TotalQty)
+                        If NewPOSSales.UpdatePOSTypeNo = 3 Then
+                            UpdateProductQty(d.ProductNo, -d.TotalQty)
+                            If _COGSMethod = EnumCOGSMethod.AVG AndAlso SelectObject(Of COGSAverage)(DbColumns.RefDetailNo, d.SalesDetailNo, "") Is Nothing Then
+                                d.HargaBeli = RoundDecimal(CreateAVGCogs(COGSNo, -d.TotalQty, d.Total, d.ProductNo, NewPOSSales.SalesDate, NewPOSSales.SalesNo.ToString, NewPOSSales.SalesNo.ToString, d.SalesDetailNo, EnumSource.POSSales, Nothing, d.WarehouseNo, mResult, NewPOSSales.CustomerName, NewPOSSales.Description, NewPOSSales.CurrencyConvertion).COGS, 4)
+                                COGSNo += 1
+                            ElseIf (_COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO) AndAlso SelectObject(Of COGSFIFO)(DbColumns.RefDetailNo, d.SalesDetailNo, "") Is Nothing Then
+                                d.HargaBeli = CreateCOGSFifo(COGSNo, -d.TotalQty, d.Total, d.ProductNo, NewPOSSales.SalesDate, NewPOSSales.SalesNo.ToString, NewPOSSales.SalesNo.ToString, d.SalesDetailNo, d.WarehouseNo, Nothing, EnumSource.POSSales, mResult, NewPOSSales.CustomerName, NewPOSSales.Description, NewPOSSales.CurrencyConvertion).BasePrice
+                                COGSNo += 1
+                            End If
+                        End If
+                        ' Serials leave the line's warehouse; type 3 also lowers the serial's own Qty.
+                        For Each s In SNs
+                            UpdateProductSNWarehouse(s.ProductSerialNumberNo, d.WarehouseNo, -RoundDecimal(s.Qty, 4))
+                            If NewPOSSales.UpdatePOSTypeNo = 3 Then AddIncrementUpdate(DbTable.ProductSerialNumber, DbColumns.Qty, DbColumns.ProductSerialNumberNo, s.ProductSerialNumberNo, -RoundDecimal(s.Qty, 4))
+                        Next
+                    End If
+                End If
+                AddInsertTransactionObject(d)
+                For Each s In SNs
+                    AddInsertTransactionObject(New POSSN With {.SalesDetailNo = d.SalesDetailNo, .ProductSerialNumberNo = s.ProductSerialNumberNo, .SalesNo = d.SalesNo, .Qty = RoundDecimal(s.Qty, 4)})
+                Next
+                For Each c In If(Combinations, New List(Of POSCombination)).Where(Function(x) x.SalesDetailNo = CameNo).ToList
+                    c.SalesDetailNo = d.SalesDetailNo
+                    c.SalesNo = d.SalesNo
+                    AddInsertTransactionObject(c)
+                Next
+            Next
+
+            ' The sale's own voucher is used, and a voucher paying a split payment is used once more.
+            If NewPOSSales.PaymentMethodNo = 2 Then AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, NewPOSSales.VoucherNo.Value, True)
+            For Each p In If(MultiPayments, New List(Of POSMultiPayment))
+                p.SalesNo = NewPOSSales.SalesNo
+                AddInsertTransactionObject(p)
+                If p.PaymentMethodNo = 2 Then
+                    AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, p.VoucherNo.Value, True)
+                    AddIncrementUpdate(DbTable.Voucher, DbColumns.TotalUsage, DbColumns.VoucherNo, p.VoucherNo.Value, 1)
+                End If
+            Next
+
+            ' The sale's tables are taken while it is open and unpaid, as the table status reads them.
+            Dim Status = CByte(If(NewPOSSales.POSSalesStatusNo = 1 AndAlso NewPOSSales.PaymentMethodNo Is Nothing, EnumTableStatus.InOrder, EnumTableStatus.Available))
+            If NewPOSSales.TableNo IsNot Nothing Then AddUpdateQuery(DbTable.Table, DbColumns.TableStatusNo, DbColumns.TableNo, NewPOSSales.TableNo.Value, Status)
+            For Each t In If(Tables, New List(Of POSTable))
+                t.SalesNo = NewPOSSales.SalesNo
+                AddInsertTransactionObject(t)
+                AddUpdateQuery(DbTable.Table, DbColumns.TableStatusNo, DbColumns.TableNo, t.TableNo, Status)
+            Next
+
+            If Guest IsNot Nothing Then
+                Guest.POSSalesNo = NewPOSSales.SalesNo
+                AddInsertTransactionObject(Guest)
+            End If
+            Commit()
+            Return True
+        Catch ex As Exception
+            RollBack()
+            OnErrorOccured(Me, New ErrorInfo(ErrorInfo.EnumErrorCode.RecordUpdateFailedWhileNothingChanged, ex.Message, ErrorInfo.ErrorType.Critical))
+        End Try
+        Return False
     End Function
 #End Region
 #End Region

@@ -2273,6 +2273,7 @@ CREATE TABLE [dbo].[POSSalesDetails] (
     [TaxValue] Money,
     [SalesTaxAccountNo] Char(10),
     [VoucherNo] BigInt,
+    [HargaBeli] Money,
     CONSTRAINT [PK_POSSalesDetails] PRIMARY KEY ([SalesDetailNo])
 )
 GO
