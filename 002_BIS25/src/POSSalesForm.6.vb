@@ -360,9 +360,172 @@ Partial Public Class POSSalesForm
     End Sub
 
     ''' <summary>
-    ''' Save, Save and Print, and Next save the POS sale. No query in this program saves a POS sale.
+    ''' Save, Save and Print, and Next save the POS sale as SalesForm saves an invoice: the controls
+    ''' go back onto POSSales, POSSalesDetail, the split payments and the guest as LoadData brought
+    ''' them out. An edited sale is deleted and saved again in one transaction, keeping its number
+    ''' and tables. IsPay first asks in PaidForm for the account and the amount paid, IsPrint prints
+    ''' after saving, IsNext offers a new entry.
     ''' </summary>
     Private Sub SaveAndPay(ByVal IsPay As Boolean, ByVal IsNext As Boolean, ByVal IsPrint As Boolean)
-        Throw New NotSupportedException("Saving a POS sale: no query in this program holds it.")
+        VDataGridView1.EndEdit()
+        VDataGridView2.EndEdit()
+        If _State = StatusForm.View OrElse _State = StatusForm.None Then Exit Sub
+        If SupplierMultiColumnComboBox.SelectedValue Is Nothing Then
+            ShowCustomerWarning()
+            SupplierMultiColumnComboBox.Focus()
+            Exit Sub
+        End If
+
+        Dim NewSales As New POSSales With {.CreatedBy = SQL.LoginUser.UserName, .CreatedOn = Now, .POSSalesStatusNo = 1}
+        If _State = StatusForm.Edit Then
+            Dim curobj As POSSales = SQL.SelectObject(Of POSSales)(DbColumns.SalesNo, _EditedObject.SalesNo, "")
+            If curobj Is Nothing Then
+                If ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
+                Status = StatusForm.Add
+                NewSales.SalesNo = _EditedObject.SalesNo
+            Else
+                _EditedObject = CType(IxroRel.Objects.Reflection.Clone(curobj), POSSales)
+                NewSales = curobj
+            End If
+        End If
+        Dim Cust As ZENTAVIO.Customer = SupplierMultiColumnComboBox.SelectedItem
+        NewSales.SalesDate = SalesDateTimePicker.Value
+        NewSales.CustomerNo = Cust.CustomerNo
+        NewSales.CustomerName = Cust.CustomerName
+        NewSales.CurrencyConvertion = If(RateMultiTypeTextBox.TextToDecimal = 0, 1, RateMultiTypeTextBox.TextToDecimal)
+        NewSales.PaymentMethodNo = If(MethodePaymenComboBox.SelectedValue Is Nothing, Nothing, CType(MethodePaymenComboBox.SelectedValue, Integer?))
+        NewSales.Fee = FeeTextBox.TextToDecimal
+        NewSales.FeeValue = FeeValueMultiTypeTextBox.TextToDecimal
+        NewSales.TotalOtherFeeValue = TotalFeeMultiTypeTextBox.TextToDecimal - NewSales.FeeValue
+        If UpdatePostMultiColumnComboBox.SelectedValue IsNot Nothing Then NewSales.UpdatePOSTypeNo = CInt(UpdatePostMultiColumnComboBox.SelectedValue)
+        If POSStatusMultiColumnComboBox.SelectedValue IsNot Nothing Then NewSales.POSSalesStatusNo = CByte(POSStatusMultiColumnComboBox.SelectedValue)
+        NewSales.IsTaxable = IsTaxableCheckBox.Checked
+        NewSales.TaxNo = If(IsTaxableCheckBox.Checked, Cust.TaxNo, Nothing)
+        NewSales.PercentageTax = If(IsTaxableCheckBox.Checked AndAlso TaxMultiTypeTextBox.Text.Trim <> "", TaxMultiTypeTextBox.TextToDecimal, CType(Nothing, Decimal?))
+        NewSales.TaxValue = If(TaxValueMultiTypeTextBox.Text.Trim = "", CType(Nothing, Decimal?), TaxValueMultiTypeTextBox.TextToDecimal)
+        NewSales.PercentageServiceTax = If(ServiceTaxMultiTypeTextBox.Text.Trim = "", CType(Nothing, Decimal?), ServiceTaxMultiTypeTextBox.TextToDecimal)
+        NewSales.ServiceTaxValue = If(NewSales.PercentageServiceTax Is Nothing, Nothing, CType(ServiceTaxValueMultiTypeTextBox.TextToDecimal, Decimal?))
+        NewSales.DeliveryCost = If(DeliveryCostMultiTypeTextBox.Text.Trim = "", CType(Nothing, Decimal?), DeliveryCostMultiTypeTextBox.TextToDecimal)
+        NewSales.SubTotal = SubTotalMultiTypeTextBox.TextToDecimal
+        NewSales.Discount = DiscountMultiTypeTextBox.Text
+        NewSales.DiscountValue = DiscountValueMultiTypeTextBox.TextToDecimal
+        NewSales.Discount2 = Disc2MultiTypeTextBox.TextToDecimal
+        NewSales.GrandTotal = GrandTotalMultiTypeTextBox.TextToDecimal
+        NewSales.PaidAmount = AmountMultiTypeTextBox.TextToDecimal
+        NewSales.TotalPaid = PaidAmountMultiTypeTextBox.TextToDecimal
+        NewSales.ChangeAmount = ReturnMultiTypeTextBox.TextToDecimal
+        NewSales.Description = DescriptionMultiTypeTextBox.Text
+        NewSales.CardNo = CardNoMultiTypeTextBox.Text
+        NewSales.BankAccountNo = If(BankAccountMultiColumnComboBox.SelectedValue Is Nothing, Nothing, BankAccountMultiColumnComboBox.SelectedValue.ToString)
+        NewSales.SalesmanNo = If(SalesmanMultiColumnComboBox.SelectedValue Is Nothing, Nothing, SalesmanMultiColumnComboBox.SelectedValue.ToString)
+        NewSales.UpdateBy = SQL.LoginUser.UserName
+        NewSales.UpdateOn = Now
+
+        ' Lines are numbered after the sale in grid order; serials and combinations go with them.
+        Dim details As New List(Of POSSalesDetail)
+        Dim AllSN As New List(Of ProductSerialNumberInherit)
+        Dim AllComb As New List(Of POSCombination)
+        For Each row As DataGridViewRow In VDataGridView1.Rows
+            If row.IsNewRow OrElse row.Cells(ProductNoColumn.Index).Value Is Nothing Then Continue For
+            If row.Cells(QtyColumn.Index).Value Is Nothing OrElse row.Cells(QtyColumn.Index).Value.ToString = "" Then
+                ShowQtyWarning()
+                Exit Sub
+            End If
+            Dim p As Product = row.Cells(ProductIDColumn.Index).Tag
+            Dim d As POSSalesDetail = If(TryCast(row.Tag, POSSalesDetail), New POSSalesDetail With {.CreatedBy = SQL.LoginUser.UserName, .CreatedOn = Now, .ProductStatusNo = 1})
+            d.SalesDetailNo = NewSales.SalesNo & "-" & (details.Count + 1)
+            d.ProductNo = row.Cells(ProductNoColumn.Index).Value.ToString
+            d.ProductName = If(row.Cells(ProductNameColumn.Index).Value, "").ToString
+            d.Qty = CDec(row.Cells(QtyColumn.Index).Value)
+            d.UnitName = If(row.Cells(UnitColumn.Index).Value, "").ToString
+            Dim Units = TryCast(CType(row.Cells(UnitColumn.Index), DataGridViewComboBoxCell).DataSource, List(Of ProductUnit))
+            Dim Unit = If(Units, New List(Of ProductUnit)).FirstOrDefault(Function(u) u.UnitName = d.UnitName)
+            d.ConvertionValue = If(Unit Is Nothing, 1D, Unit.ConvertionValue)
+            d.TotalQty = d.Qty * d.ConvertionValue
+            d.Price = If(row.Cells(PriceColumn.Index).Value Is Nothing OrElse row.Cells(PriceColumn.Index).Value.ToString = "", 0D, CDec(row.Cells(PriceColumn.Index).Value))
+            d.Discount = If(row.Cells(DiscountColumn.Index).Value, "").ToString
+            d.DiscountValue = If(row.Cells(DiscountValueColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(DiscountValueColumn.Index).Value))
+            d.Total = If(row.Cells(SubTotalColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(SubTotalColumn.Index).Value))
+            d.IsTaxable = CBool(If(row.Cells(IsTaxableColumn.Index).Value, False))
+            Dim tax As Tax = TryCast(row.Cells(TaxValueColumn.Index).Tag, Tax)
+            d.TaxNo = If(tax Is Nothing, Nothing, CType(tax.TaxNo, Integer?))
+            d.PercentageTax = If(tax Is Nothing, Nothing, CType(tax.TaxValue, Decimal?))
+            d.TaxValue = If(row.Cells(TaxValueColumn.Index).Value Is Nothing OrElse row.Cells(TaxValueColumn.Index).Value.ToString = "", CType(Nothing, Decimal?), CDec(row.Cells(TaxValueColumn.Index).Value))
+            d.WarehouseNo = If(row.Cells(WarehouseColumn.Index).Value Is Nothing OrElse row.Cells(WarehouseColumn.Index).Value.ToString = "", Nothing, row.Cells(WarehouseColumn.Index).Value.ToString)
+            d.TherapystNo = If(row.Cells(TherapystNoColumn.Index).Value Is Nothing OrElse row.Cells(TherapystNoColumn.Index).Value.ToString = "", CType(Nothing, Long?), CLng(row.Cells(TherapystNoColumn.Index).Value))
+            d.VoucherNo = If(row.Cells(VoucherNoColumn.Index).Value Is Nothing OrElse row.Cells(VoucherNoColumn.Index).Value.ToString = "", CType(Nothing, Long?), CLng(row.Cells(VoucherNoColumn.Index).Value))
+            d.UpdateBy = SQL.LoginUser.UserName
+            d.UpdateOn = Now
+            Dim snTag As Object = row.Cells(SerialNumberColumn.Index).Tag
+            If TypeOf snTag Is List(Of ProductSerialNumberInherit) Then
+                For Each s In CType(snTag, List(Of ProductSerialNumberInherit))
+                    AllSN.Add(New ProductSerialNumberInherit With {.DetailNo = d.SalesDetailNo, .ProductNo = d.ProductNo, .ProductSerialNumberID = s.ProductSerialNumberID, .ProductSerialNumberNo = s.ProductSerialNumberNo, .Qty = s.Qty})
+                Next
+            ElseIf TypeOf snTag Is DataTable Then
+                AllComb.AddRange(From r In CType(snTag, DataTable).AsEnumerable
+                                 Select New POSCombination With {.SalesDetailNo = d.SalesDetailNo, .CombinationNo = r.Item(DbColumns.CombinationNo), .Qty = r.Item(DbColumns.Qty)})
+            End If
+            details.Add(d)
+        Next
+        If details.Count = 0 Then
+            ShowSalesDetailWarning()
+            Exit Sub
+        End If
+
+        Dim payments As New List(Of POSMultiPayment)
+        For Each row As DataGridViewRow In VDataGridView2.Rows
+            If row.IsNewRow OrElse row.Cells(PaymentMethodNameColumn.Index).Value Is Nothing Then Continue For
+            Dim mp As POSMultiPayment = If(TryCast(row.Tag, POSMultiPayment), New POSMultiPayment With {.DiscountPercentage = ""})
+            mp.PaymentMethodNo = CInt(row.Cells(PaymentMethodNameColumn.Index).Value)
+            mp.CardNo = If(row.Cells(CardNoColumn.Index).Value, "").ToString
+            mp.Amount = If(row.Cells(PaidAmountColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(PaidAmountColumn.Index).Value))
+            mp.FeeValue = If(row.Cells(FeeValueColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(FeeValueColumn.Index).Value))
+            mp.Fee = If(row.Cells(PercentageFeeColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(PercentageFeeColumn.Index).Value))
+            payments.Add(mp)
+        Next
+        Dim guest As POSSalesGuest = Nothing
+        If GuestNameTextBox.Text <> "" OrElse GuestContactTextBox.Text <> "" OrElse GuestAddressTextBox.Text <> "" OrElse RefMultiColumnComboBox1.SelectedValue IsNot Nothing Then
+            guest = New POSSalesGuest With {.GuestName = GuestNameTextBox.Text, .GuestContact = GuestContactTextBox.Text, .GuestAddress = GuestAddressTextBox.Text,
+                                             .ReferralNo = If(RefMultiColumnComboBox1.SelectedValue Is Nothing, Nothing, RefMultiColumnComboBox1.SelectedValue.ToString)}
+        End If
+
+        If IsPay Then
+            Dim pf As New PaidForm
+            pf.CategoryNameMultiTypeTextBox.Text = NewSales.GrandTotal.ToString(DecimalFormat)
+            If pf.ShowDialog() <> DialogResult.OK Then
+                pf.Dispose()
+                Exit Sub
+            End If
+            NewSales.BankAccountNo = pf.APAccountMultiColumnComboBox.SelectedValue.ToString
+            NewSales.PaidAmount = pf.CategoryNameMultiTypeTextBox.TextToDecimal
+            NewSales.CardNo = pf.CardNoMultiTypeTextBox.Text
+            pf.Dispose()
+        End If
+
+        Dim refs As New List(Of RefProcess)
+        Dim oldxml As XElement = Nothing
+        Dim result As Boolean
+        If _State = StatusForm.Add Then
+            result = SQL.SavePOSSales(NewSales, details, AllSN, AllComb, Nothing, payments, guest, refs, oldxml, True)
+        Else
+            Dim tables = SQL.SelectTable(Of POSTable)(DbColumns.SalesNo, _EditedObject.SalesNo)
+            If SQL.DeletePOSSales(_EditedObject, details.Select(Function(x) New POSSalesDetailInherit With {.SalesDetailNo = x.SalesDetailNo}).ToList, refs, oldxml, False) Then
+                result = SQL.SavePOSSales(NewSales, details, AllSN, AllComb, tables, payments, guest, refs, oldxml, False)
+            End If
+        End If
+        If Not result Then
+            ShowSaveFailed()
+            Exit Sub
+        End If
+        _EditedObject = NewSales
+        If IsPrint Then Print(False)
+        If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            Status = StatusForm.Add
+            _EditedObject = Nothing
+            ClearField()
+        Else
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+        End If
     End Sub
 End Class

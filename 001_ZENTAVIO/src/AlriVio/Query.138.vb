@@ -628,6 +628,7 @@ Partial Public Class Query
             If NewPOSSales.PaymentMethodNo = 2 Then AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, NewPOSSales.VoucherNo.Value, True)
             For Each p In If(MultiPayments, New List(Of POSMultiPayment))
                 p.SalesNo = NewPOSSales.SalesNo
+                p.POSPaymentNo = NewPOSSales.SalesNo & "-" & (MultiPayments.IndexOf(p) + 1)
                 AddInsertTransactionObject(p)
                 If p.PaymentMethodNo = 2 Then
                     AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, p.VoucherNo.Value, True)
