@@ -386,21 +386,190 @@ Partial Public Class ImportForm2
     End Sub
 
     ''' <summary>
-    ''' Four of the import types have no code that reads or writes their data anywhere in this program.
+    ''' The checks and connection ImportProduct makes before it reads the chosen database: a database
+    ''' other than the current one (or the Local DB file) and a branch. Sql2 is left open.
+    ''' </summary>
+    Private Function OpenImportSource() As Boolean
+        If Not LocalDBRadioButton.Checked Then
+            If DatabaseComboBox.SelectedIndex <= -1 Then
+                MsgBox("Database harap dipilih.", MsgBoxStyle.Critical, MessageboxTitle)
+                DatabaseComboBox.Focus()
+                Return False
+            ElseIf CurrentServer = ServerNameVTextbox.Text AndAlso CurrentDatabase = DatabaseComboBox.Text Then
+                MessageBox.ShowImportFailedWarning()
+                Return False
+            End If
+            Sql2.ConnectionString = CS.Replace("master", DatabaseComboBox.Text)
+        Else
+            Sql2.ConnectionString = CS
+        End If
+        If FilterMultiColumnComboBox.SelectedIndex <= -1 Then
+            MsgBox("Filter harap dipilih.", MsgBoxStyle.Critical, MessageboxTitle)
+            FilterMultiColumnComboBox.Focus()
+            Return False
+        End If
+        Try
+            Sql2.Open()
+        Catch ex As Exception
+            MsgBox("Database tidak valid.", MsgBoxStyle.Critical, MessageboxTitle)
+            Return False
+        End Try
+        Me.Cursor = Cursors.WaitCursor
+        PleaseWaitLabel.Visible = True
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The chosen database's account history (within the dates when DateCheckBox is ticked) becomes
+    ''' the imported history of the branch in FilterMultiColumnComboBox, each row mapped as a file
+    ''' import maps it (ImportForm): its account found here by number or name, or the import stops.
+    ''' The branch's imported rows in those dates are replaced in one transaction.
     ''' </summary>
     Private Sub ImportAccountHistory()
-        Throw New NotSupportedException("Importing account history: no code in this program holds it.")
+        If Not OpenImportSource() Then Exit Sub
+        Try
+            Dim Rows = If(DateCheckBox.Checked, Sql2.SelectTable(Of ZENTAVIO.AccountHistory)(DbColumns.RefDate & ">={0} AND " & DbColumns.RefDate & "<={1}", New Object() {FromDateTimePicker.Value.Date, ToDateTimePicker.Value.Date}), Sql2.SelectTable(Of ZENTAVIO.AccountHistory)(""))
+            Dim SourceAccounts = Sql2.SelectTable(Of ZENTAVIO.Account)("")
+            Sql2.Close()
+            Dim tblAccount = SQL.SelectTable(Of ZENTAVIO.Account)("")
+            Dim BranchNo = CInt(FilterMultiColumnComboBox.SelectedValue)
+            Dim no As Long = SQL.GenerateNo(DbTable.ImportAccountHistory, DbColumns.ImportAccountHistoryNo)
+            Dim list As New List(Of ZENTAVIO.ImportAccountHistory)
+            For Each h In Rows
+                Dim src = SourceAccounts.FirstOrDefault(Function(a) a.AccountNo = h.AccountNo)
+                Dim acc = tblAccount.FirstOrDefault(Function(a) a.AccountNo = h.AccountNo OrElse (src IsNot Nothing AndAlso a.AccountName = src.AccountName))
+                If acc Is Nothing Then
+                    MsgBox("Ada data yang tidak di temukan pada data ke " & list.Count + 1, MsgBoxStyle.Critical, MessageboxTitle)
+                    Exit Sub
+                End If
+                list.Add(New ZENTAVIO.ImportAccountHistory With {.ImportAccountHistoryNo = no + list.Count, .BranchNo = BranchNo, .AccountNo = acc.AccountNo, .AccountID = If(src Is Nothing, h.AccountNo, src.AccountID),
+                                                              .SourceNo = h.SourceNo, .RefNo = h.RefNo, .RefID = h.RefID, .RefDate = h.RefDate, .Rate = h.Rate, .Debit = h.Debit, .Credit = h.Credit, .Description = h.Description})
+            Next
+            If list.Count = 0 Then Exit Sub
+            Dim FromDate = If(DateCheckBox.Checked, FromDateTimePicker.Value.Date, list.Min(Function(x) x.RefDate))
+            Dim ToDate = If(DateCheckBox.Checked, ToDateTimePicker.Value.Date, list.Max(Function(x) x.RefDate))
+            If SQL.DeleteImportAccountHistory(FromDate, ToDate, BranchNo, False) AndAlso SQL.SaveImportAccountHistory(list, False) Then
+                SQL.InsertLog(ZENTAVIO.AlriVio.Query.EnumActionType.Import, Nothing, Nothing, Nothing, "Import Konsolidasi Akun data dengan jumlah data " & list.Count, Nothing, Nothing)
+                MessageBox.ShowImportSuccesedWarning()
+                Me.DialogResult = DialogResult.OK
+                Me.Close()
+            Else
+                MessageBox.ShowImportFailedWarning()
+            End If
+        Catch ex As Exception
+            Sql2.Close()
+            MsgBox(ex.ToString, MsgBoxStyle.Critical, MessageboxTitle)
+        Finally
+            Me.Cursor = Cursors.Default
+            PleaseWaitLabel.Visible = False
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' The chosen database's POS sales of the branch in FilterMultiColumnComboBox (within the dates
+    ''' when DateCheckBox is ticked) are saved here through SavePOSSales, each taking a new number.
+    ''' </summary>
     Private Sub ImportPOS()
-        Throw New NotSupportedException("Importing POS sales: no code in this program holds it.")
+        If Not OpenImportSource() Then Exit Sub
+        Try
+            Dim Where = DbColumns.BranchNo & "={0}" & If(DateCheckBox.Checked, " AND " & DbColumns.SalesDate & ">={1} AND " & DbColumns.SalesDate & "<={2}", "")
+            Dim [resume] As Boolean = False
+            For Each Sale In Sql2.SelectTable(Of ZENTAVIO.POSSales)(Where, New Object() {CInt(FilterMultiColumnComboBox.SelectedValue), FromDateTimePicker.Value.Date, ToDateTimePicker.Value.Date})
+                Dim SourceNo = Sale.SalesNo
+                If SavePOSSaleTo(Sql2, Sale, SQL, True) Then
+                    [resume] = True
+                Else
+                    MessageBox.ShowCopyFailedWarning(SourceNo.ToString)
+                End If
+            Next
+            Sql2.Close()
+            If [resume] Then
+                MessageBox.ShowImportSuccesedWarning()
+                Me.DialogResult = DialogResult.OK
+                Me.Close()
+            End If
+        Catch ex As Exception
+            Sql2.Close()
+            MsgBox(ex.ToString, MsgBoxStyle.Critical, MessageboxTitle)
+        Finally
+            Me.Cursor = Cursors.Default
+            PleaseWaitLabel.Visible = False
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' No code in this program says which tables or columns a Raptor POS database holds.
+    ''' </summary>
     Private Sub ImportRaptorPOS()
-        Throw New NotSupportedException("Importing Raptor POS sales: no code in this program holds it.")
+        Throw New NotSupportedException("Importing Raptor POS sales: no code in this program says what a Raptor POS database holds.")
     End Sub
 
+    ''' <summary>
+    ''' Copies the POS sales picked in POSSalesTabPage to the chosen database as CopySales copies
+    ''' invoices, each through Sql2.SavePOSSales under its own number.
+    ''' </summary>
     Private Sub CopyPOSSales()
-        Throw New NotSupportedException("Copying POS sales to another database: no query in this program saves a POS sale.")
+        Dim [resume] As Boolean = False
+        If Not LocalDBRadioButton.Checked Then
+            If DatabaseComboBox.SelectedIndex <= -1 Then
+                MsgBox("Database harap dipilih.", MsgBoxStyle.Critical + vbOKOnly, MessageboxTitle)
+                DatabaseComboBox.Focus()
+                Exit Sub
+            End If
+            If Not CurrentServer = ServerNameVTextbox.Text OrElse Not CurrentDatabase = DatabaseComboBox.Text Then
+                MessageBox.ShowImportFailedWarning()
+                Exit Sub
+            End If
+        End If
+        Try
+            SetStatusLoading()
+            Me.Cursor = Cursors.WaitCursor
+            PleaseWaitLabel.Visible = True
+            If Not LocalDBRadioButton.Checked Then Sql2.ConnectionString = CS.Replace("master", DatabaseComboBox.Text)
+            Sql2.LogUser = SQL.LogUser
+            Sql2.LoginUser = SQL.LoginUser
+            Sql2.Open()
+            Sql2.LoginRoleOtherSetting = SQL.LoginRoleOtherSetting
+            For Each iSales In _SelectedObject.OfType(Of ZENTAVIO.POSSales)
+                Dim oSales = GlobalModule.SQL.SelectObject(Of ZENTAVIO.POSSales)(DbColumns.SalesNo, iSales.SalesNo)
+                If oSales Is Nothing Then Continue For
+                If SavePOSSaleTo(GlobalModule.SQL, oSales, Sql2, False) Then
+                    [resume] = True
+                Else
+                    MessageBox.ShowCopyFailedWarning(iSales.SalesNo.ToString)
+                End If
+            Next
+            Sql2.Close()
+            If [resume] Then
+                DetachLocalDBTarget()
+                SetStatusReady()
+                MessageBox.ShowCopySuccess()
+                Me.DialogResult = DialogResult.OK
+                Me.Close()
+            End If
+            SetStatusReady()
+        Catch ex As Exception
+            DetachLocalDBTarget()
+            SetStatusReady()
+            MsgBox(ex.ToString, vbCritical, MessageboxTitle)
+        Finally
+            Me.Cursor = Cursors.Default
+            PleaseWaitLabel.Visible = False
+        End Try
     End Sub
+
+    ''' <summary>
+    ''' Reads one POS sale's lines, serials, combinations, tables, split payments and guest from
+    ''' Source and saves them with it through Target.SavePOSSales; IsNewNo lets Target number it.
+    ''' </summary>
+    Private Function SavePOSSaleTo(Source As Query, Sale As ZENTAVIO.POSSales, Target As Query, IsNewNo As Boolean) As Boolean
+        Dim SNs = Source.SelectTable(Of ZENTAVIO.POSSN)(DbColumns.SalesNo, Sale.SalesNo).Select(Function(x) New ZENTAVIO.AlriVio.ProductSerialNumberInherit With {.DetailNo = x.SalesDetailNo, .ProductSerialNumberNo = x.ProductSerialNumberNo, .Qty = x.Qty}).ToList
+        Dim Details = Source.SelectTable(Of ZENTAVIO.POSSalesDetail)(DbColumns.SalesNo, Sale.SalesNo)
+        Dim Combinations = Source.SelectTable(Of ZENTAVIO.POSCombination)(DbColumns.SalesNo, Sale.SalesNo)
+        Dim Tables = Source.SelectTable(Of ZENTAVIO.POSTable)(DbColumns.SalesNo, Sale.SalesNo)
+        Dim Payments = Source.SelectTable(Of ZENTAVIO.POSMultiPayment)(DbColumns.SalesNo, Sale.SalesNo)
+        Dim Guest = Source.SelectObject(Of ZENTAVIO.POSSalesGuest)(DbColumns.POSSalesNo, Sale.SalesNo)
+        If IsNewNo Then Sale.SalesNo = 0
+        Return Target.SavePOSSales(Sale, Details, SNs, Combinations, Tables, Payments, Guest, New List(Of RefProcess), Nothing, True)
+    End Function
 End Class
