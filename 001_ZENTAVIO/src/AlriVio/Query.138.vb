@@ -556,7 +556,7 @@ Partial Public Class Query
     ''' Saves a POS sale, doing in reverse what DeletePOSSales undoes: the sale, its lines, serials,
     ''' combinations, tables, payments and guest are inserted; for POSSalesStatusNo 1 the lines'
     ''' vouchers are used and stock leaves the warehouse (UpdatePOSTypeNo 2) or also the product
-    ''' and its cost (3), a line's cost being made only where an edit's delete kept none for it. A
+    ''' and its cost (3), a line's cost being made unless an edit's delete kept one for it. A
     ''' SalesNo above 0 is kept through identity insert, otherwise the database gives it; the lines
     ''' are numbered after it in their order, and their serials (by DetailNo) and combinations
     ''' follow the number each line came with. IsCommit begins the transaction and logs an Insert;
@@ -598,10 +598,11 @@ Partial Public Class Query
                         UpdateWarehouseItem(d.ProductNo, d.WarehouseNo, -d.TotalQty)
                         If NewPOSSales.UpdatePOSTypeNo = 3 Then
                             UpdateProductQty(d.ProductNo, -d.TotalQty)
-                            If _COGSMethod = EnumCOGSMethod.AVG AndAlso SelectObject(Of COGSAverage)(DbColumns.RefDetailNo, d.SalesDetailNo, "") Is Nothing Then
+                            ' An edit's delete keeps the cost of the lines the sale still holds; only the others get one.
+                            If _COGSMethod = EnumCOGSMethod.AVG AndAlso (IsCommit OrElse SelectObject(Of COGSAverage)(DbColumns.RefDetailNo, d.SalesDetailNo, "") Is Nothing) Then
                                 d.HargaBeli = RoundDecimal(CreateAVGCogs(COGSNo, -d.TotalQty, d.Total, d.ProductNo, NewPOSSales.SalesDate, NewPOSSales.SalesNo.ToString, NewPOSSales.SalesNo.ToString, d.SalesDetailNo, EnumSource.POSSales, Nothing, d.WarehouseNo, mResult, NewPOSSales.CustomerName, NewPOSSales.Description, NewPOSSales.CurrencyConvertion).COGS, 4)
                                 COGSNo += 1
-                            ElseIf (_COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO) AndAlso SelectObject(Of COGSFIFO)(DbColumns.RefDetailNo, d.SalesDetailNo, "") Is Nothing Then
+                            ElseIf (_COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO) AndAlso (IsCommit OrElse SelectObject(Of COGSFIFO)(DbColumns.RefDetailNo, d.SalesDetailNo, "") Is Nothing) Then
                                 d.HargaBeli = CreateCOGSFifo(COGSNo, -d.TotalQty, d.Total, d.ProductNo, NewPOSSales.SalesDate, NewPOSSales.SalesNo.ToString, NewPOSSales.SalesNo.ToString, d.SalesDetailNo, d.WarehouseNo, Nothing, EnumSource.POSSales, mResult, NewPOSSales.CustomerName, NewPOSSales.Description, NewPOSSales.CurrencyConvertion).BasePrice
                                 COGSNo += 1
                             End If
