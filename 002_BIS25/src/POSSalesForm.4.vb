@@ -228,7 +228,7 @@ Partial Public Class POSSalesForm
                     r.Cells(QtyReturnColumn.Index).Value = GRNDetail.QtyReturn
                     r.Cells(TherapystNoColumn.Index).Value = GRNDetail.TherapystNo
 
-                    If Prod.ProductControlTypeNo = EnumProductControlType.SNControl Or Prod.ProductControlTypeNo = EnumProductControlType.ExpControl Then
+                    If Prod.ProductControlTypeNo = ProductControlType.Serial Or Prod.ProductControlTypeNo = ProductControlType.Lot Then
                         ' Serials are matched to the line by its SalesDetailNo.
                         Dim AllProductNo = AllSNInherit.Where(Function(x) GRNDetail.SalesDetailNo = x.DetailNo).ToList
                         r.Cells(SerialNumberColumn.Index).Tag = AllProductNo
@@ -237,7 +237,7 @@ Partial Public Class POSSalesForm
                             ' serial list is added to AllRowSN.
                             AllRowSN.AddRange(AllProductNo)
                         End If
-                    ElseIf Prod.ProductControlTypeNo = EnumProductControlType.Combination Then
+                    ElseIf Prod.ProductControlTypeNo = ProductControlType.OptionalLot Then
                         Dim dr1 = DataCombination.Select(DbColumns.SalesDetailNo & "='" & GRNDetail.SalesDetailNo & "'")
                         If dr1.Length > 0 Then
                             ' CopyToDataTable gives each row its own table of combinations.
@@ -282,7 +282,7 @@ Partial Public Class POSSalesForm
         Binding.BindPOSSalesStatusToComboBox(POSStatusMultiColumnComboBox, AllSalesStatus)
         Binding.BindPaymentMethodComboBox(MethodePaymenComboBox, True, AllPaymentMethod)
         Binding.BindUpdatePOStypeToComboBox(UpdatePostMultiColumnComboBox, AllUpdatePOSStatus)
-        Binding.BindAccountToComboBox(BankAccountMultiColumnComboBox, AllAccount, EnumAccountType.KasBank)
+        Binding.BindAccountToComboBox(BankAccountMultiColumnComboBox, AllAccount, FundTransferType.Debet)
         Binding.BindSalesmanToComboBox(SalesmanMultiColumnComboBox, AllSalesman)
 
         ' DisplayMember and ValueMember are set before DataSource so the column binds with both in

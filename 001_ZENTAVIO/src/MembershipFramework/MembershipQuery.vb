@@ -291,7 +291,7 @@ Public Class MembershipQuery
     ''' or later and MustPay = 0. MemberNo is compared with the CustomerID column.
     ''' </summary>
     Public Function CheckPaketAktif(MemberNo As String) As Boolean
-        Dim dt As DataTable = SelectInherit(EnumSelectInheritType.SalesInherit, " where " & DbTable.Sales & "." & DbColumns.RecurringDate & " >= '" & Today.ToString(MySettings.InternationalDateFormat) & "' and " & DbTable.Customer & "." & DbColumns.CustomerID & " ='" & Replace(MemberNo, "'", "''") & "' AND " & DbColumns.MustPay & "=0", False)
+        Dim dt As DataTable = SelectInherit(EnumTableInheritance.TableInheritanceMode.SalesDirect, " where " & DbTable.Sales & "." & DbColumns.RecurringDate & " >= '" & Today.ToString(MySettings.InternationalDateFormat) & "' and " & DbTable.Customer & "." & DbColumns.CustomerID & " ='" & Replace(MemberNo, "'", "''") & "' AND " & DbColumns.MustPay & "=0", False)
         If dt.Rows.Count > 0 Then
             Return True
         Else
