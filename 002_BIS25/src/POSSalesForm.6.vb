@@ -508,9 +508,15 @@ Partial Public Class POSSalesForm
         If _State = StatusForm.Add Then
             result = SQL.SavePOSSales(NewSales, details, AllSN, AllComb, Nothing, payments, guest, refs, oldxml, True)
         Else
+            ' What the delete removes and the POS issued is read first, to be saved again.
             Dim tables = SQL.SelectTable(Of POSTable)(DbColumns.SalesNo, _EditedObject.SalesNo)
+            Dim Kept As New List(Of Object)
+            If _EditedObject.PaymentPoinHistoryNo IsNot Nothing Then Kept.Add(SQL.SelectObject(Of HistoryPoint)(DbColumns.HistoryPointNo, _EditedObject.PaymentPoinHistoryNo.Value, ""))
+            If _EditedObject.IsCalcPoint Then Kept.Add(SQL.SelectObject(Of HistoryPoint)(DbColumns.POSSalesNo, _EditedObject.SalesNo, ""))
+            Kept.AddRange(SQL.SelectTable(Of FreeVoucher)(DbColumns.POSSalesNo, _EditedObject.SalesNo))
+            Kept.AddRange(SQL.SelectTable(Of VoucherHistory)(DbColumns.RefNo & "={0} AND " & DbColumns.SourceNo & "={1}", New Object() {_EditedObject.SalesNo.ToString, CByte(Query.EnumSource.POSSales)}))
             If SQL.DeletePOSSales(_EditedObject, details.Select(Function(x) New POSSalesDetailInherit With {.SalesDetailNo = x.SalesDetailNo}).ToList, refs, oldxml, False) Then
-                result = SQL.SavePOSSales(NewSales, details, AllSN, AllComb, tables, payments, guest, refs, oldxml, False)
+                result = SQL.SavePOSSales(NewSales, details, AllSN, AllComb, tables, payments, guest, refs, oldxml, False, Kept.Where(Function(k) k IsNot Nothing).ToList)
             End If
         End If
         If Not result Then

@@ -561,10 +561,10 @@ Partial Public Class Query
     ''' are numbered after it in their order, and their serials (by DetailNo) and combinations
     ''' follow the number each line came with. IsCommit begins the transaction and logs an Insert;
     ''' without it the caller's transaction (the edit's delete) goes on and an Update is logged.
-    ''' Commit runs in both cases.
+    ''' Commit runs in both cases. Kept holds rows the edit's delete removed, to be put back.
     ''' </summary>
     Public Function SavePOSSales(ByVal NewPOSSales As POSSales, ByVal Details As List(Of POSSalesDetail), ByVal ProductSN As List(Of ProductSerialNumberInherit), ByVal Combinations As List(Of POSCombination),
-                                 ByVal Tables As List(Of POSTable), ByVal MultiPayments As List(Of POSMultiPayment), ByVal Guest As POSSalesGuest, ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+                                 ByVal Tables As List(Of POSTable), ByVal MultiPayments As List(Of POSMultiPayment), ByVal Guest As POSSalesGuest, ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, ByVal IsCommit As Boolean, Optional ByVal Kept As List(Of Object) = Nothing) As Boolean
         Try
             If IsCommit Then BeginTransaction()
             If NewPOSSales.SalesNo > 0 Then
@@ -650,6 +650,13 @@ Partial Public Class Query
                 Guest.POSSalesNo = NewPOSSales.SalesNo
                 AddInsertTransactionObject(Guest)
             End If
+            ' The point histories, free vouchers and voucher histories an edit's delete took away
+            ' are put back as they were, with the customer's points and the vouchers taken again.
+            For Each k In If(Kept, New List(Of Object))
+                AddInsertTransactionObject(k)
+                If TypeOf k Is HistoryPoint Then AddIncrementUpdate(DbTable.Customer, DbColumns.TotalPoint, DbColumns.CustomerNo, CType(k, HistoryPoint).CustomerNo, CType(k, HistoryPoint).Point)
+                If TypeOf k Is FreeVoucher Then AddUpdateQuery(DbTable.Voucher, DbColumns.IsTaken, DbColumns.VoucherNo, CType(k, FreeVoucher).VoucherNo, True)
+            Next
             Commit()
             Return True
         Catch ex As Exception
