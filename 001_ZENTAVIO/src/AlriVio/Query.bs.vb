@@ -1180,7 +1180,7 @@ Partial Public Class Query
         MaterialResult = 22
         POSSales = 23
         ' Names the callers use for the members above
-        SalesLoad = Sales
+        SalesLoad = POSSales
         SalesDetail = Sales
         GetSalesForShippingDetail = Sales
         spGetServiceWorkOrderItem = ServiceWorkOrder
