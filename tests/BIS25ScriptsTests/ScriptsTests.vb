@@ -72,14 +72,23 @@ Public Class ScriptsTests
         Next
     End Sub
 
+    ''' <summary>A mapped name the program only reads may stand as a view returning every mapped column (no key, no identity).</summary>
     <Fact>
     Public Sub CreateTableScriptHoldsEveryMappedTableWithItsColumnsKeysAndIdentities()
         Dim created = All(Of CreateTableStatement)(Parse("CreateTableScript", Scripts()("CreateTableScript"))).
             ToDictionary(Function(t) t.SchemaObjectName.BaseIdentifier.Value, StringComparer.OrdinalIgnoreCase)
+        Dim views = New QueryNames(Scripts()("CreateTableScript")).Catalog
         Dim mapped = Mappings.Tables()
         Assert.NotEmpty(mapped)
+        Assert.Contains("ProductSerialNumberInheritView", mapped.Keys.Where(Function(t) Not created.ContainsKey(t)))
         For Each table In mapped
-            Assert.True(created.ContainsKey(table.Key), "no table " & table.Key)
+            If Not created.ContainsKey(table.Key) Then
+                Assert.True(views.ContainsKey(table.Key), "no table or view " & table.Key)
+                For Each column In table.Value
+                    Assert.True(views(table.Key).Contains(column.Name) AndAlso Not column.IsPrimaryKey AndAlso Not column.IsDbGenerated, $"view column {table.Key}.{column.Name}")
+                Next
+                Continue For
+            End If
             Dim definition = created(table.Key).Definition
             Dim columns = definition.ColumnDefinitions.ToDictionary(Function(c) c.ColumnIdentifier.Value, StringComparer.OrdinalIgnoreCase)
             Dim key = definition.TableConstraints.OfType(Of UniqueConstraintDefinition).Where(Function(c) c.IsPrimaryKey).
@@ -90,6 +99,26 @@ Public Class ScriptsTests
                 If column.IsDbGenerated Then Assert.True(columns(column.Name).IdentityOptions IsNot Nothing, $"identity {table.Key}.{column.Name}")
             Next
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Every query ID the code reads has a row in QueryList.xml as the program loads it (Query's ReadQueryDataset, the row
+    ''' found by ID as GetXMLQuery finds it), and each row's SQL and each view of the scripts parses and names only tables,
+    ''' views and columns the scripts create.
+    ''' </summary>
+    <Fact>
+    Public Sub EveryQueryTheCodeReadsHasARowNamingOnlyTablesAndColumnsOfTheScripts()
+        Dim rows = New ZENTAVIO.AlriVio.Query(Path.Combine(Mappings.Root, "002_BIS25", "src")).QueryListDataset.Tables(0)
+        Dim ids = QueryNames.CodeIds(Mappings.Root)
+        Assert.Contains("CustomerInherit", ids(1))
+        Assert.Contains("GetPosSalesDetail", ids(1001))
+        Assert.True(ids.ContainsKey(62), "SelectUnbalanceAccount's GetXMLQuery(62)")
+        Dim names As New QueryNames(Scripts()("CreateTableScript"))
+        For Each id In ids.Keys.OrderBy(Function(i) i)
+            Dim row = rows.Rows.Find(id)
+            If row Is Nothing Then names.Problems.Add($"ID {id}: no row ({String.Join(" / ", ids(id))})") Else names.CheckQuery(id.ToString, row.Item(2).ToString)
+        Next
+        Assert.True(names.Problems.Count = 0, String.Join(vbLf, names.Problems))
     End Sub
 
     <Fact>
@@ -113,13 +142,14 @@ Public Class ScriptsTests
         Dim served = Scripts()
         Dim created = All(Of CreateTableStatement)(Parse("CreateTableScript", served("CreateTableScript"))).ToDictionary(
             Function(t) t.SchemaObjectName.BaseIdentifier.Value, Function(t) t.Definition.ColumnDefinitions.Select(Function(c) c.ColumnIdentifier.Value).ToList, StringComparer.OrdinalIgnoreCase)
+        Dim readable = New QueryNames(served("CreateTableScript")).Catalog
         Dim name = Function(t As NamedTableReference) t.SchemaObject.BaseIdentifier.Value
         Dim column = Function(c As ColumnReferenceExpression) c.MultiPartIdentifier.Identifiers.Last.Value
         For Each script In {"CreateSPScript", "MasterDefault", "LicenceValidate"}
             Dim tree = Parse(script, served(script))
             Dim cteNames = All(Of CommonTableExpression)(tree).Select(Function(c) c.ExpressionName.Value).ToList
             For Each table In All(Of NamedTableReference)(tree).Where(Function(t) Not cteNames.Contains(name(t)))
-                Assert.True(created.ContainsKey(name(table)), $"{script}: no table {name(table)}")
+                Assert.True(readable.ContainsKey(name(table)), $"{script}: no table or view {name(table)}")
             Next
             For Each insert In All(Of InsertSpecification)(tree)
                 Dim target = name(CType(insert.Target, NamedTableReference))

@@ -24,32 +24,6 @@ CREATE TABLE [dbo].[AccountHistories] (
 )
 GO
 
-CREATE TABLE [dbo].[AccountInherit] (
-    [Node] NVarChar(4000),
-    [AccountNo] Char(10),
-    [AccountID] VarChar(100),
-    [AccountTypeNo] TinyInt,
-    [AccountName] VarChar(100),
-    [ParentAccountNo] Char(10),
-    [IsSuspended] Bit,
-    [IsFiscal] Bit,
-    [Description] VarChar(MAX),
-    [OpeningBalance] Money,
-    [OpeningDate] Date,
-    [TotalChild] Int,
-    [LevelNo] Int,
-    [CreatedBy] VarChar(100),
-    [CreatedOn] DateTime,
-    [UpdateBy] VarChar(100),
-    [UpdateOn] DateTime,
-    [Balance] Money,
-    [RootID] Char(10),
-    [ROW_NUMBER] BigInt,
-    [AccountTypeNameIDN] VarChar(100),
-    [AccountTypeNameEN] VarChar(100)
-)
-GO
-
 CREATE TABLE [dbo].[Accounts] (
     [AccountNo] Char(10) NOT NULL,
     [AccountID] VarChar(100) NOT NULL,
@@ -116,18 +90,6 @@ CREATE TABLE [dbo].[AdjustmentDetailCombinations] (
     [AdjustmentNo] Char(10) NOT NULL,
     [Qty] Decimal(18,5) NOT NULL,
     CONSTRAINT [PK_AdjustmentDetailCombinations] PRIMARY KEY ([AdjustmentDetailNo], [CombinationNo])
-)
-GO
-
-CREATE TABLE [dbo].[AdjustmentDetailCombinationView] (
-    [ProductNo] Char(10) NOT NULL,
-    [ProductID] VarChar(100) NOT NULL,
-    [ProductName] VarChar(100) NOT NULL,
-    [AdjustmentDetailNo] Char(15) NOT NULL,
-    [CombinationNo] BigInt NOT NULL,
-    [AdjustmentNo] Char(10) NOT NULL,
-    [Qty] Decimal(18,5) NOT NULL,
-    [combinationName] VarChar(1) NOT NULL
 )
 GO
 
@@ -2050,16 +2012,6 @@ CREATE TABLE [dbo].[POIDetails] (
 )
 GO
 
-CREATE TABLE [dbo].[POIDetailsInherit] (
-    [POIDetailNo] VarChar(50) NOT NULL,
-    [POINo] BigInt NOT NULL,
-    [Latitude] Decimal(18,8),
-    [Longitude] Decimal(18,8),
-    [UserName] VarChar(100) NOT NULL,
-    [PlaceName] VarChar(50) NOT NULL
-)
-GO
-
 CREATE TABLE [dbo].[POSCombinations] (
     [SalesDetailNo] VarChar(50) NOT NULL,
     [CombinationNo] BigInt NOT NULL,
@@ -2288,98 +2240,6 @@ CREATE TABLE [dbo].[POSSalesGuest] (
 )
 GO
 
-CREATE TABLE [dbo].[POSSalesInherit] (
-    [SalesNo] BigInt NOT NULL,
-    [SalesDate] Date NOT NULL,
-    [TableNo] Int,
-    [BillNo] Int,
-    [OrderTypeNo] TinyInt,
-    [PaymentMethodNo] Int,
-    [Fee] Decimal(18,5) NOT NULL,
-    [BankAccountNo] Char(10),
-    [CardNo] VarChar(200),
-    [OrderTypeName] VarChar(100),
-    [CustomerID] VarChar(100) NOT NULL,
-    [CustomerNo] Char(10) NOT NULL,
-    [CurrencyConvertion] Money NOT NULL,
-    [SubTotal] Money NOT NULL,
-    [Discount] VarChar(50) NOT NULL,
-    [DiscountValue] Money,
-    [IsTaxable] Bit NOT NULL,
-    [TaxNo] Int,
-    [TaxName] VarChar(100),
-    [PercentageTax] Decimal(18,5),
-    [TaxValue] Money,
-    [ServiceTaxNo] Int,
-    [PercentageServiceTax] Decimal(18,5),
-    [GrandTotal] Money NOT NULL,
-    [TotalPaid] Money NOT NULL,
-    [MustPay] Money NOT NULL,
-    [PaidAmount] Money NOT NULL,
-    [TotalOtherPaid] Money NOT NULL,
-    [POSOrderStatusNo] TinyInt NOT NULL,
-    [POSOrderStatusName] VarChar(100) NOT NULL,
-    [UpdatePOSTypeNo] Int NOT NULL,
-    [UpdatePOSTypeName] VarChar(100) NOT NULL,
-    [Description] VarChar(MAX),
-    [IsClosed] Bit NOT NULL,
-    [POSSalesStatusName] VarChar(100) NOT NULL,
-    [POSSalesStatusNo] TinyInt NOT NULL,
-    [PaymentMethodName] VarChar(100),
-    [CustomerName] VarChar(100) NOT NULL,
-    [MemberNo] VarChar(50),
-    [Address] VarChar(200),
-    [Phone] VarChar(100),
-    [HP] VarChar(15),
-    [UpdateOn] DateTime NOT NULL,
-    [UpdateBy] VarChar(100) NOT NULL,
-    [CreatedOn] DateTime NOT NULL,
-    [CreatedBy] VarChar(100) NOT NULL,
-    [FeeAccountNo] Char(10),
-    [SplitNo] VarChar(100),
-    [ServiceTaxValue] Money,
-    [VoidRemarks] VarChar(MAX),
-    [TotalPrint] Int NOT NULL,
-    [ActualFeeValue] Money NOT NULL,
-    [SalesDiscountAccountNo] Char(10),
-    [ActualFee] Decimal(18,5) NOT NULL,
-    [ShipmentNo] Int,
-    [ShipmentOn] DateTime,
-    [TotalOtherFeeValue] Money NOT NULL,
-    [Discount2] Money NOT NULL,
-    [FeeValue] Money NOT NULL,
-    [CashierOn] DateTime,
-    [CashierBy] VarChar(100),
-    [PaymentPoinHistoryNo] BigInt,
-    [BranchNo] Int,
-    [IsCalcLottery] Bit NOT NULL,
-    [IsCalcVoucher] Bit NOT NULL,
-    [IsCalcPoint] Bit NOT NULL,
-    [LokerNo] Int,
-    [ChangeAmount] Money NOT NULL,
-    [POSNo] VarChar(50),
-    [Comments] VarChar(MAX),
-    [TotalDuration] Int NOT NULL,
-    [EstimatedDateOut] DateTime,
-    [DateOut] DateTime,
-    [DateIn] DateTime,
-    [RoomNo] Int,
-    [DeliveryCost] Money,
-    [DeliveryAccountNo] Char(10),
-    [VoucherNo] BigInt,
-    [IncomeAccountNo] Char(10),
-    [VoidBy] VarChar(100),
-    [VoidOn] DateTime,
-    [TableName] VarChar(100),
-    [AreaName] VarChar(100),
-    [RoomName] VarChar(50),
-    [MinimumCharge] Money,
-    [LokerName] VarChar(100),
-    [Latitude] Decimal(18,8),
-    [Longitude] Decimal(18,8)
-)
-GO
-
 CREATE TABLE [dbo].[POSSalesStatus] (
     [POSSalesStatusNo] TinyInt NOT NULL,
     [POSSalesStatusName] VarChar(100) NOT NULL,
@@ -2520,31 +2380,6 @@ CREATE TABLE [dbo].[ProductCustomerTypes] (
 )
 GO
 
-CREATE TABLE [dbo].[ProductDetailInherit] (
-    [ProductNo] Char(10) NOT NULL,
-    [ItemNo] Char(10) NOT NULL,
-    [Qty] Decimal(18,5) NOT NULL,
-    [ProductName] VarChar(100) NOT NULL,
-    [WarehouseNo] Char(5),
-    [CategoryNo] Int,
-    [ProductControlTypeNo] TinyInt NOT NULL,
-    [SMSID] VarChar(20),
-    [WarehouseName] VarChar(100) NOT NULL,
-    [CategoryName] VarChar(100),
-    [productgroupname] VarChar(100) NOT NULL,
-    [UnitName] Char(3) NOT NULL,
-    [ConvertionValue] Decimal(18,5),
-    [TotalQty] Decimal(18,5) NOT NULL,
-    [Modal] Decimal(18,5),
-    [groupproductID] VarChar(100) NOT NULL,
-    [Unit] Char(3),
-    [ProductID] VarChar(100) NOT NULL,
-    [SalesPrice] Money NOT NULL,
-    [BarcodeNo] VarChar(50),
-    [ShowOnWeb] Bit
-)
-GO
-
 CREATE TABLE [dbo].[ProductDetails] (
     [ProductNo] Char(10) NOT NULL,
     [ItemNo] Char(10) NOT NULL,
@@ -2553,84 +2388,6 @@ CREATE TABLE [dbo].[ProductDetails] (
     [ConvertionValue] Decimal(18,5) NOT NULL,
     [TotalQty] Decimal(18,5) NOT NULL,
     CONSTRAINT [PK_ProductDetails] PRIMARY KEY ([ProductNo], [ItemNo])
-)
-GO
-
-CREATE TABLE [dbo].[ProductInherit] (
-    [ProductNo] Char(10) NOT NULL,
-    [ProductID] VarChar(100) NOT NULL,
-    [ProductName] VarChar(100) NOT NULL,
-    [ProductTypeNo] TinyInt NOT NULL,
-    [ProductTypeName] VarChar(50),
-    [CategoryNo] Int,
-    [CategoryName] VarChar(100),
-    [OpeningQty] Decimal(18,5) NOT NULL,
-    [OpeningPrice] Money NOT NULL,
-    [OpeningDate] Date,
-    [OpeningBalance] Money NOT NULL,
-    [QtyInHand] Decimal(20,5),
-    [Qty] Decimal(18,5) NOT NULL,
-    [Unit] Char(3),
-    [MinimumQty] Decimal(18,5) NOT NULL,
-    [TotalValue] Money NOT NULL,
-    [DefaultSalesDiscount] VarChar(50) NOT NULL,
-    [SalesPrice] Money NOT NULL,
-    [BarcodeNo] VarChar(50),
-    [SMSID] VarChar(20),
-    [PercentageCommission] Decimal(18,5) NOT NULL,
-    [IsSuspended] Bit NOT NULL,
-    [CommissionValue] Money NOT NULL,
-    [ProductControlTypeNo] TinyInt NOT NULL,
-    [Description] VarChar(MAX),
-    [CreatedBy] VarChar(100) NOT NULL,
-    [CreatedOn] DateTime NOT NULL,
-    [UpdateBy] VarChar(100) NOT NULL,
-    [UpdateOn] DateTime NOT NULL,
-    [WarehouseNo] Char(5),
-    [DiscountFormula] VarChar(MAX),
-    [UseFormula] Bit NOT NULL,
-    [FIFOPrice] Money NOT NULL,
-    [LastFIFOPrice] Money NOT NULL,
-    [AVGPrice] Money NOT NULL,
-    [InventoryAccountNo] Char(10),
-    [SalesAccountNo] Char(10),
-    [SalesReturnAccountNo] Char(10),
-    [SalesItemDiscountAccountNo] Char(10),
-    [GoodsInTransitAccountNo] Char(10),
-    [COGSAccountNo] Char(10),
-    [PurchaseReturnAccountNo] Char(10),
-    [UnBilledGoodsAccountNo] Char(10),
-    [LastSalesPrice] Money NOT NULL,
-    [LastPurchasePrice] Money NOT NULL,
-    [QtyRI] Decimal(18,5) NOT NULL,
-    [QtyDO] Decimal(18,5) NOT NULL,
-    [QtyTransfer] Decimal(18,5) NOT NULL,
-    [DefaultUnit] Char(3),
-    [BrandNo] Int,
-    [QtyShipped] Decimal(18,5) NOT NULL,
-    [Weight] Decimal(18,5),
-    [ProductionAccountNo] Char(10),
-    [Duration] Int,
-    [QtyReceived] Decimal(18,5) NOT NULL,
-    [QtyPO] Decimal(18,5) NOT NULL,
-    [QtySO] Decimal(18,5) NOT NULL,
-    [IsRecurring] Bit NOT NULL,
-    [BrandName] VarChar(100),
-    [ActiveDays] Int,
-    [InventoryPartTypeNo] TinyInt,
-    [FileName] VarChar(250),
-    [OpeningBalanceAccountNo] Char(10),
-    [OpeningWarehouseNo] Char(5),
-    [DiscountTypeNo] TinyInt NOT NULL,
-    [POSOrderStatusNo] TinyInt NOT NULL,
-    [TaxNo] Int,
-    [TaxName] VarChar(100),
-    [Expr1] Text,
-    [TaxValue] Decimal(18,5),
-    [SalesPriceTypeNo] TinyInt,
-    [PurchasePriceTypeNo] TinyInt,
-    [ProfitMargin] Decimal(18,4),
-    [LossMargin] Decimal(18,4)
 )
 GO
 
@@ -2764,14 +2521,6 @@ CREATE TABLE [dbo].[ProductionTypes] (
     [ProductionTypeNo] TinyInt NOT NULL,
     [ProductionTypeName] VarChar(100) NOT NULL,
     CONSTRAINT [PK_ProductionTypes] PRIMARY KEY ([ProductionTypeNo])
-)
-GO
-
-CREATE TABLE [dbo].[ProductLanguageInherit] (
-    [ProductNo] Char(10) NOT NULL,
-    [LanguageNo] TinyInt NOT NULL,
-    [ProductName] NVarChar(250) NOT NULL,
-    [LanguageName] VarChar(100) NOT NULL
 )
 GO
 
@@ -2912,38 +2661,6 @@ CREATE TABLE [dbo].[ProductSerialNumberDetails] (
 )
 GO
 
-CREATE TABLE [dbo].[ProductSerialNumberInheritView] (
-    [DetailNo] Char(15) NOT NULL,
-    [ProductNo] Char(10),
-    [ProductSerialNumberID] VarChar(200),
-    [Qty] Decimal(18,5) NOT NULL,
-    [ProductSerialNumberNo] Char(10),
-    [RefNo] Char(10) NOT NULL
-)
-GO
-
-CREATE TABLE [dbo].[ProductSerialNumberView] (
-    [ProductSerialNumberID] VarChar(200) NOT NULL,
-    [ProductNo] Char(10) NOT NULL,
-    [Qty] Decimal(18,5) NOT NULL,
-    [ExpiredDate] Date,
-    [ProductID] VarChar(100) NOT NULL,
-    [ProductName] VarChar(100) NOT NULL,
-    [RefNo] Char(10) NOT NULL,
-    [ProductSerialNumberNo] Char(10) NOT NULL,
-    [LastSalesPrice] Money NOT NULL,
-    [LastPurchasePrice] Money NOT NULL,
-    [QtyRI] Decimal(18,5) NOT NULL,
-    [QtyDO] Decimal(18,5) NOT NULL,
-    [QtyTransfer] Decimal(18,5) NOT NULL,
-    [QtyShipped] Decimal(18,5) NOT NULL,
-    [QtyReceived] Decimal(18,5) NOT NULL,
-    [QtyInHand] Decimal(20,5),
-    [QtyPO] Decimal(18,5) NOT NULL,
-    [QtySO] Decimal(18,5) NOT NULL
-)
-GO
-
 CREATE TABLE [dbo].[ProductSerialNumberWarehouse] (
     [ProductSerialNumberNo] Char(10) NOT NULL,
     [WarehouseNo] Char(5) NOT NULL,
@@ -3003,36 +2720,6 @@ CREATE TABLE [dbo].[PromoDetails] (
     [Formula] Text NOT NULL,
     [Description] Text,
     CONSTRAINT [PK_PromoDetails] PRIMARY KEY ([PromoDetailNo])
-)
-GO
-
-CREATE TABLE [dbo].[ProspectiveCustomerInherit] (
-    [ProspectiveCustomerNo] Int NOT NULL,
-    [ProspectiveCustomerName] NVarChar(100) NOT NULL,
-    [CompanyName] NVarChar(100),
-    [Address] NVarChar(200),
-    [BirthDate] Date,
-    [Phone] NVarChar(100),
-    [HP] NVarChar(50),
-    [Fax] NVarChar(100),
-    [Email] NVarChar(100),
-    [IsSuspended] Bit NOT NULL,
-    [SalesmanNo] Char(10),
-    [RegionNo] Int,
-    [Description] Text,
-    [CreatedBy] VarChar(100) NOT NULL,
-    [CreatedOn] DateTime NOT NULL,
-    [UpdateBy] VarChar(100) NOT NULL,
-    [UpdateOn] DateTime NOT NULL,
-    [HP2] VarChar(15),
-    [HP3] VarChar(15),
-    [SalesmanName] VarChar(100),
-    [TotalVisit] Int,
-    [Lastvisit] DateTime,
-    [LastVisitStatus] VarChar(100),
-    [LastVIsitBy] VarChar(100),
-    [RegionName] VarChar(100),
-    [RegionID] VarChar(100)
 )
 GO
 
@@ -4105,53 +3792,6 @@ CREATE TABLE [dbo].[SalesDetailCombinations] (
 )
 GO
 
-CREATE TABLE [dbo].[SalesDetailInherit] (
-    [SalesDetailNo] Char(15) NOT NULL,
-    [SalesNo] Char(10) NOT NULL,
-    [SalesOrderNo] Char(10),
-    [SalesOrderDetailNo] Char(15),
-    [DeliveryOrderDetailNo] Char(15),
-    [DeliveryOrderNo] Char(10),
-    [ProductNo] Char(10) NOT NULL,
-    [Qty] Decimal(18,5) NOT NULL,
-    [QtyReturn] Decimal(18,5) NOT NULL,
-    [ConvertionValue] Decimal(18,5) NOT NULL,
-    [TotalQty] Decimal(18,5) NOT NULL,
-    [UnitName] Char(3) NOT NULL,
-    [COGSPrice] Decimal(18,5) NOT NULL,
-    [Price] Money NOT NULL,
-    [IsTaxable] Bit NOT NULL,
-    [Discount] VarChar(50) NOT NULL,
-    [DiscountValue] Money NOT NULL,
-    [Total] Money NOT NULL,
-    [WarehouseNo] Char(5),
-    [Description] Text,
-    [SalesAccountNo] Char(10),
-    [COGSAccountNo] Char(10),
-    [InventoryAccountNo] Char(10),
-    [SalesItemDiscountAccountNo] Char(10),
-    [SalesDate] Date NOT NULL,
-    [SalesID] VarChar(100) NOT NULL,
-    [CustomerName] VarChar(100) NOT NULL,
-    [CustomerID] VarChar(100) NOT NULL,
-    [CustomerNo] Char(10) NOT NULL,
-    [QtyShipped] Decimal(18,5) NOT NULL,
-    [ProductName] VarChar(200) NOT NULL,
-    [ProductID] VarChar(100) NOT NULL,
-    [RegionNo] Int,
-    [RegionName] VarChar(100),
-    [RegionID] VarChar(100),
-    [TherapystNo] BigInt,
-    [TherapystName] VarChar(100),
-    [SalesmanID] VarChar(100),
-    [SalesmanName] VarChar(100),
-    [WarehouseName] VarChar(100),
-    [CategoryNo] Int,
-    [LevelNo] Int,
-    [SalesmanNo] Char(10)
-)
-GO
-
 CREATE TABLE [dbo].[SalesDetails] (
     [SalesDetailNo] Char(15) NOT NULL,
     [ParentSalesDetailNo] Char(15),
@@ -4231,90 +3871,6 @@ CREATE TABLE [dbo].[SalesInformation] (
 )
 GO
 
-CREATE TABLE [dbo].[SalesInherit] (
-    [SalesNo] Char(10) NOT NULL,
-    [SalesID] VarChar(100) NOT NULL,
-    [SalesDate] Date NOT NULL,
-    [TermName] VarChar(200) NOT NULL,
-    [ShipmentNo] Int,
-    [ShipmentName] VarChar(100),
-    [ShipDate] Date NOT NULL,
-    [ShippingTypeNo] TinyInt,
-    [ShippingTypeName] VarChar(50),
-    [CustomerNo] Char(10) NOT NULL,
-    [CustomerID] VarChar(100) NOT NULL,
-    [CurrencyConvertion] Money NOT NULL,
-    [SalesmanNo] Char(10),
-    [SalesmanID] VarChar(100),
-    [SalesmanName] VarChar(100),
-    [SubTotal] Money NOT NULL,
-    [Discount] VarChar(50) NOT NULL,
-    [DiscountValue] Money,
-    [IsTaxable] Bit NOT NULL,
-    [TaxNo] Int,
-    [PercentageTax] Decimal(18,5),
-    [TaxCode] Char(1),
-    [TaxName] VarChar(100),
-    [TaxValue] Money,
-    [Freight] Money NOT NULL,
-    [GrandTotal] Money NOT NULL,
-    [DP] Money NOT NULL,
-    [TotalPaid] Money NOT NULL,
-    [MustPay] Money NOT NULL,
-    [InvoiceStatusNo] TinyInt NOT NULL,
-    [Description] Text,
-    [IsClosed] Bit NOT NULL,
-    [CreatedBy] VarChar(100) NOT NULL,
-    [CreatedOn] DateTime NOT NULL,
-    [UpdateBy] VarChar(100) NOT NULL,
-    [ARAccountNo] Char(10),
-    [FreightAccountNo] Char(10),
-    [SalesTaxAccountNo] Char(10),
-    [SalesDiscountAccountNo] Char(10),
-    [RealizeAccountNo] Char(10),
-    [TotalPrint] Int NOT NULL,
-    [UpdateOn] DateTime NOT NULL,
-    [TermNo] TinyInt NOT NULL,
-    [BankAccountNo] Char(10),
-    [CardNo] VarChar(200),
-    [PaidAmount] Money NOT NULL,
-    [TotalInstallment] Int NOT NULL,
-    [DueDate] Date NOT NULL,
-    [RecurringValue] Int,
-    [RecurringDate] Date,
-    [ServiceTaxNo] Int,
-    [PercentageServiceTax] Decimal(18,5),
-    [ServiceTax] Money,
-    [Interest] Decimal(18,5) NOT NULL,
-    [TotalReturn] Money NOT NULL,
-    [ReconciledDate] Date,
-    [IsFullShipped] Bit NOT NULL,
-    [IsUpdateQtyShipped] Bit NOT NULL,
-    [RegionNo] Int,
-    [RegionID] VarChar(100),
-    [RegionName] VarChar(100),
-    [FeeAccountNo] Char(10),
-    [Fee] Money NOT NULL,
-    [CustomerName] VarChar(100),
-    [POSSalesNo] BigInt,
-    [RecurringSalesNo] Char(10),
-    [NoResi] VarChar(100),
-    [IsCancelRecurring] Bit NOT NULL,
-    [RoomNo] Int,
-    [DateIn] DateTime,
-    [DateOut] DateTime,
-    [EstimatedDateOut] DateTime,
-    [TotalDuration] Int NOT NULL,
-    [Comments] Text,
-    [Ref] VarChar(MAX),
-    [HasValidate] Bit NOT NULL,
-    [ValidateBy] VarChar(100),
-    [ValidateOn] DateTime,
-    [CurrencyNo] Int NOT NULL,
-    [CurrencyName] VarChar(5) NOT NULL
-)
-GO
-
 CREATE TABLE [dbo].[SalesInstallments] (
     [SalesInstallmentNo] Char(15) NOT NULL,
     [SalesNo] Char(10) NOT NULL,
@@ -4356,35 +3912,6 @@ CREATE TABLE [dbo].[Salesman] (
     [UpdateBy] VarChar(100) NOT NULL,
     [UpdateOn] DateTime NOT NULL,
     CONSTRAINT [PK_Salesman] PRIMARY KEY ([SalesmanNo])
-)
-GO
-
-CREATE TABLE [dbo].[SalesmanAttendanceInherit] (
-    [StartVisitDate] DateTime NOT NULL,
-    [No] BigInt NOT NULL,
-    [EndVisitDate] DateTime NOT NULL,
-    [SalesmanNo] Char(10) NOT NULL,
-    [ProspectiveCustomerNo] Int NOT NULL,
-    [Title] NVarChar(MAX) NOT NULL,
-    [Offering] NVarChar(MAX) NOT NULL,
-    [Responses] NVarChar(MAX) NOT NULL,
-    [ResponseStateNo] TinyInt NOT NULL,
-    [RejectReasonNo] Int,
-    [RejectReasonRemarks] NVarChar(MAX),
-    [CreatedBy] VarChar(100) NOT NULL,
-    [CreatedOn] DateTime NOT NULL,
-    [UpdateBy] VarChar(100) NOT NULL,
-    [UpdateOn] DateTime NOT NULL,
-    [FollowUpByNo] TinyInt NOT NULL,
-    [AccompanyBy] NVarChar(MAX),
-    [ExpectedNextVisitDate] Date,
-    [SalesmanName] VarChar(100),
-    [ProspectiveCustomerName] NVarChar(100),
-    [CompanyName] NVarChar(100),
-    [RejectReasonName] NVarChar(100),
-    [ReasonStateName] VarChar(100) NOT NULL,
-    [FollowUpByName] VarChar(100),
-    [OfferedProduct] VarChar(MAX) NOT NULL
 )
 GO
 
@@ -4499,84 +4026,6 @@ CREATE TABLE [dbo].[SalesOrderDetails] (
     [Width] Decimal(18,5),
     [Height] Decimal(18,5),
     CONSTRAINT [PK_SalesOrderDetails] PRIMARY KEY ([SalesOrderDetailNo])
-)
-GO
-
-CREATE TABLE [dbo].[SalesOrderDetailsInherit] (
-    [SalesOrderNo] Char(10) NOT NULL,
-    [SalesOrderID] VarChar(100) NOT NULL,
-    [OrderDate] Date NOT NULL,
-    [ExpectedDate] Date NOT NULL,
-    [TermNo] TinyInt NOT NULL,
-    [ShipmentNo] Int,
-    [ShippingTypeNo] TinyInt,
-    [ShipTo] VarChar(200),
-    [CustomerNo] Char(10) NOT NULL,
-    [CustomerID] VarChar(100) NOT NULL,
-    [CustomerName] VarChar(100) NOT NULL,
-    [SalesOrderDetailNo] Char(15) NOT NULL,
-    [ParentSalesOrderDetailNo] Char(15),
-    [ProductNo] Char(10) NOT NULL,
-    [ProductName] VarChar(200) NOT NULL,
-    [Qty] Decimal(18,5) NOT NULL,
-    [ConvertionValue] Decimal(18,5) NOT NULL,
-    [TotalQty] Decimal(18,5) NOT NULL,
-    [QtyShipped] Decimal(18,5) NOT NULL,
-    [UnitName] Char(3) NOT NULL,
-    [Price] Money NOT NULL,
-    [IsTaxable] Bit NOT NULL,
-    [Discount] VarChar(50) NOT NULL,
-    [DiscountValue] Money NOT NULL,
-    [WarehouseNo] Char(5) NOT NULL,
-    [Total] Money NOT NULL,
-    [Description] Text,
-    [IsClosed] Bit NOT NULL,
-    [ShipmentName] VarChar(100),
-    [ShippingTypeName] VarChar(50),
-    [TermName] VarChar(200) NOT NULL,
-    [SalesOrderProgresspercentage] Decimal(18,5) NOT NULL,
-    [productprogresspercentage] Decimal(18,5) NOT NULL,
-    [OrderStatusName] VarChar(50) NOT NULL,
-    [remarks] VarChar(MAX) NOT NULL
-)
-GO
-
-CREATE TABLE [dbo].[SalesOrderInherit] (
-    [SalesOrderNo] Char(10) NOT NULL,
-    [SalesOrderID] VarChar(100) NOT NULL,
-    [OrderDate] Date NOT NULL,
-    [ExpectedDate] Date NOT NULL,
-    [ShipmentNo] Int,
-    [ShipmentName] VarChar(100),
-    [ShippingTypeNo] TinyInt,
-    [ShipTo] VarChar(200),
-    [CustomerNo] Char(10) NOT NULL,
-    [CustomerID] VarChar(100) NOT NULL,
-    [CustomerName] VarChar(100) NOT NULL,
-    [CurrencyConvertion] Money NOT NULL,
-    [SubTotal] Money NOT NULL,
-    [Discount] VarChar(50) NOT NULL,
-    [DiscountValue] Money,
-    [IsTaxable] Bit NOT NULL,
-    [TaxNo] Int,
-    [PercentageTax] Decimal(18,5),
-    [TaxValue] Money,
-    [Freight] Money NOT NULL,
-    [GrandTotal] Money NOT NULL,
-    [Description] Text,
-    [SOStatusNo] TinyInt NOT NULL,
-    [IsClosed] Bit NOT NULL,
-    [TotalPrint] Int NOT NULL,
-    [CreatedBy] VarChar(100) NOT NULL,
-    [CreatedOn] DateTime NOT NULL,
-    [UpdateBy] VarChar(100) NOT NULL,
-    [UpdateOn] DateTime NOT NULL,
-    [TermNo] TinyInt NOT NULL,
-    [OrderStatusName] VarChar(50) NOT NULL,
-    [HasValidate] Bit NOT NULL,
-    [ValidateBy] VarChar(100),
-    [ValidateOn] DateTime,
-    [ProgressPercentage] Decimal(18,5) NOT NULL
 )
 GO
 
@@ -4974,51 +4423,6 @@ CREATE TABLE [dbo].[ServiceWorkOrderFiles] (
     [ServiceWorkOrderNo] Char(10) NOT NULL,
     [Filename] VarChar(200) NOT NULL,
     CONSTRAINT [PK_ServiceWorkOrderFiles] PRIMARY KEY ([ServiceWorkOrderFilesNo])
-)
-GO
-
-CREATE TABLE [dbo].[ServiceWorkOrderInherit] (
-    [ServiceWorkOrderNo] Char(10) NOT NULL,
-    [ServiceWorkOrderID] VarChar(100) NOT NULL,
-    [ServiceWorkOrderDate] Date NOT NULL,
-    [SalesmanNo] Char(10),
-    [CustomerNo] Char(10) NOT NULL,
-    [Alias] VarChar(200),
-    [HP] VarChar(15),
-    [HP2] VarChar(15),
-    [Address] VarChar(200),
-    [Email] VarChar(100),
-    [CreatedBy] VarChar(100) NOT NULL,
-    [CreatedOn] DateTime NOT NULL,
-    [UpdateBy] VarChar(100) NOT NULL,
-    [UpdateOn] DateTime NOT NULL,
-    [ServiceWorkOrderTitle] VarChar(200) NOT NULL,
-    [Remarks] VarChar(MAX),
-    [ServiceWorkOrderStatusNo] TinyInt NOT NULL,
-    [TotalEstimatedDays] Int,
-    [TotalPrice] Money,
-    [LastRemarks] VarChar(MAX),
-    [SalesNo] Char(10),
-    [TicketNo] Char(10),
-    [CustomerDownPaymentNo] Char(10),
-    [ProductNo] Char(10),
-    [ProductSerialNumberNo] Char(10),
-    [ProductSerialNumberID] VarChar(200),
-    [TechnicianNo] Char(10),
-    [SalesmanName] VarChar(100),
-    [CustomerName] VarChar(100) NOT NULL,
-    [TechnicianName] VarChar(100),
-    [ServiceWorkOrderStatusName] VarChar(50) NOT NULL,
-    [ProductID] VarChar(100),
-    [ProductName] VarChar(100),
-    [TotalPrint] Int NOT NULL,
-    [TotalGeneratedFaktur] Int NOT NULL,
-    [JumlahHariIndent] Int,
-    [IndentDate] Date,
-    [TanggalAkhirIndent] Date,
-    [SalesID] VarChar(100),
-    [SalesDate] Date,
-    [TicketID] VarChar(50)
 )
 GO
 
@@ -5556,16 +4960,6 @@ CREATE TABLE [dbo].[SPTP1771Detail] (
 )
 GO
 
-CREATE TABLE [dbo].[SupplierBankInherit] (
-    [SupplierNo] Char(10) NOT NULL,
-    [BankNo] Int NOT NULL,
-    [BankAccountNo] VarChar(50) NOT NULL,
-    [BankBranch] VarChar(50) NOT NULL,
-    [BankAccountName] VarChar(50) NOT NULL,
-    [BankName] VarChar(50) NOT NULL
-)
-GO
-
 CREATE TABLE [dbo].[SupplierBanks] (
     [SupplierNo] Char(10) NOT NULL,
     [BankNo] Int NOT NULL,
@@ -5813,40 +5207,6 @@ CREATE TABLE [dbo].[Taxs] (
 )
 GO
 
-CREATE TABLE [dbo].[TechnicianFieldReportInherit] (
-    [TechnicianFieldReportNo] BigInt NOT NULL,
-    [CustomerNo] Char(10) NOT NULL,
-    [FieldReportDate] Date NOT NULL,
-    [JobTypeNo] Int,
-    [JobTitle] VarChar(MAX) NOT NULL,
-    [JobDescription] VarChar(MAX) NOT NULL,
-    [Question] VarChar(MAX),
-    [FileName] VarChar(MAX) NOT NULL,
-    [ApprovedBy] VarChar(50) NOT NULL,
-    [CreatedBy] VarChar(100) NOT NULL,
-    [CreatedOn] DateTime NOT NULL,
-    [UpdateBy] VarChar(100) NOT NULL,
-    [UpdateOn] DateTime NOT NULL,
-    [JobTypeName] VarChar(100),
-    [CustomerID] VarChar(100) NOT NULL,
-    [CustomerName] VarChar(100) NOT NULL,
-    [Address] VarChar(200),
-    [CompanyName] VarChar(100),
-    [BirthDate] Date,
-    [Phone] VarChar(100),
-    [HP] VarChar(15),
-    [Fax] VarChar(100),
-    [Email] VarChar(100),
-    [HP2] VarChar(15),
-    [ServiceWorkOrderNo] Char(10),
-    [TicketNo] Char(10),
-    [TicketID] VarChar(50),
-    [ServiceWorkOrderID] VarChar(100),
-    [TechnicianID] VarChar(100) NOT NULL,
-    [TechnicianName] VarChar(100) NOT NULL
-)
-GO
-
 CREATE TABLE [dbo].[TechnicianFieldReports] (
     [TechnicianFieldReportNo] BigInt NOT NULL,
     [CustomerNo] Char(10) NOT NULL,
@@ -5997,13 +5357,6 @@ CREATE TABLE [dbo].[TicketDepartmentTo] (
 )
 GO
 
-CREATE TABLE [dbo].[TicketDepartmentToInherit] (
-    [TicketNo] Char(10) NOT NULL,
-    [ToTicketDepartmentNo] Int NOT NULL,
-    [TicketDepartmentName] VarChar(100) NOT NULL
-)
-GO
-
 CREATE TABLE [dbo].[TicketDestinations] (
     [TicketDestinationNo] TinyInt NOT NULL,
     [TicketDestinationName] VarChar(100) NOT NULL,
@@ -6033,60 +5386,9 @@ CREATE TABLE [dbo].[TicketFromDepartment] (
 )
 GO
 
-CREATE TABLE [dbo].[TicketFromDepartmentInherit] (
-    [TicketNo] Char(10) NOT NULL,
-    [FromTicketDepartmentNo] Int NOT NULL,
-    [TicketDepartmentName] VarChar(100) NOT NULL
-)
-GO
-
 CREATE TABLE [dbo].[TicketFromUser] (
     [TicketNo] Char(10) NOT NULL,
     [FromUsername] VarChar(100) NOT NULL
-)
-GO
-
-CREATE TABLE [dbo].[TicketInherit] (
-    [TicketNo] Char(10) NOT NULL,
-    [TicketID] VarChar(50) NOT NULL,
-    [CustomerNo] Char(10) NOT NULL,
-    [TicketDate] DateTime NOT NULL,
-    [TicketStatusNo] TinyInt NOT NULL,
-    [TicketCategoryNo] TinyInt NOT NULL,
-    [TicketSubject] VarChar(100) NOT NULL,
-    [TicketMessage] VarChar(MAX) NOT NULL,
-    [TicketDays] Int,
-    [ExpiredDate] Date,
-    [CreatedBy] VarChar(100) NOT NULL,
-    [CreatedOn] DateTime NOT NULL,
-    [UpdateBy] VarChar(100) NOT NULL,
-    [UpdateOn] DateTime NOT NULL,
-    [TicketStatusName] VarChar(50),
-    [TicketCategoryName] VarChar(50) NOT NULL,
-    [CustomerName] VarChar(100) NOT NULL,
-    [ReadOn] DateTime,
-    [ReadBy] VarChar(100),
-    [IsRead] Bit NOT NULL,
-    [PriorityNo] TinyInt NOT NULL,
-    [TicketDestinationNo] TinyInt NOT NULL,
-    [TicketFromNo] TinyInt NOT NULL,
-    [PriorityName] VarChar(50) NOT NULL,
-    [Email] VarChar(100),
-    [Alias] VarChar(100),
-    [Address] VarChar(200),
-    [HP2] VarChar(15),
-    [HP] VarChar(15),
-    [ProductSerialNumberID] VarChar(200),
-    [ProductSerialNumberNo] Char(10),
-    [ProductNo] Char(10),
-    [CustomerDownPaymentNo] Char(10),
-    [DPLeft] Money,
-    [IsChequeVoid] Bit,
-    [ProductID] VarChar(100),
-    [ProductName] VarChar(100),
-    [ResponseIsRead] Bit,
-    [ISProcess] Int,
-    [TechnicianFieldReportNo] BigInt
 )
 GO
 
@@ -6334,23 +5636,6 @@ CREATE TABLE [dbo].[VoucherHistories] (
 )
 GO
 
-CREATE TABLE [dbo].[VoucherInheritView] (
-    [DetailNo] Char(15) NOT NULL,
-    [Amount] Money,
-    [CreatedOn] DateTime,
-    [CreatedBy] VarChar(100),
-    [ExpiredDate] Date,
-    [IsTaken] Bit,
-    [IsUsed] Bit,
-    [RefNo] Char(10) NOT NULL,
-    [StartDate] Date,
-    [UpdateBy] VarChar(100),
-    [UpdateOn] DateTime,
-    [VoucherID] VarChar(100),
-    [VoucherNo] BigInt
-)
-GO
-
 CREATE TABLE [dbo].[VoucherKinds] (
     [VoucherKindNo] TinyInt NOT NULL,
     [VoucherKindName] VarChar(100) NOT NULL,
@@ -6560,4 +5845,317 @@ CREATE TABLE [dbo].[WorkOrderStatus] (
     [WorkOrderStatusName] VarChar(100) NOT NULL,
     CONSTRAINT [PK_WorkOrderStatus] PRIMARY KEY ([WorkOrderStatusNo])
 )
+GO
+
+-- Views: the ...Inherit / ...View names the entities map read their base table joined to what the extra columns name.
+-- The program reads them and writes none; each returns every column its entity class maps, under the mapped name.
+
+CREATE VIEW [dbo].[AccountInherit]
+AS
+WITH [Tree] AS (
+    SELECT [AccountNo], CAST('/' + RTRIM([AccountID]) + '/' AS NVarChar(4000)) AS [Node], [AccountID] AS [RootID]
+    FROM [dbo].[Accounts] WHERE [ParentAccountNo] IS NULL
+    UNION ALL
+    SELECT a.[AccountNo], CAST(t.[Node] + RTRIM(a.[AccountID]) + '/' AS NVarChar(4000)), t.[RootID]
+    FROM [dbo].[Accounts] a INNER JOIN [Tree] t ON a.[ParentAccountNo] = t.[AccountNo]
+)
+SELECT t.[Node], a.[AccountNo], a.[AccountID], a.[AccountTypeNo], a.[AccountName], a.[ParentAccountNo], a.[IsSuspended], a.[IsFiscal],
+    a.[Description], a.[OpeningBalance], a.[OpeningDate], a.[TotalChild], a.[LevelNo], a.[CreatedBy], a.[CreatedOn], a.[UpdateBy],
+    a.[UpdateOn], a.[Balance], t.[RootID], ROW_NUMBER() OVER (ORDER BY t.[Node]) AS [ROW_NUMBER], y.[AccountTypeNameIDN], y.[AccountTypeNameEN]
+FROM [dbo].[Accounts] a
+INNER JOIN [Tree] t ON t.[AccountNo] = a.[AccountNo]
+LEFT JOIN [dbo].[AccountTypes] y ON y.[AccountTypeNo] = a.[AccountTypeNo]
+GO
+
+CREATE VIEW [dbo].[AdjustmentDetailCombinationView]
+AS
+SELECT d.[ProductNo], p.[ProductID], p.[ProductName], c.[AdjustmentDetailNo], c.[CombinationNo], c.[AdjustmentNo], c.[Qty],
+    ISNULL(STUFF((SELECT ' ' + v.[AttributeValue] FROM [dbo].[ProductCombinationDetails] x
+        INNER JOIN [dbo].[AttributeDetails] v ON v.[AttributeDetailNo] = x.[AttributeDetailNo]
+        WHERE x.[CombinationNo] = c.[CombinationNo] ORDER BY x.[AttributeNo] FOR XML PATH('')), 1, 1, ''), '') AS [combinationName]
+FROM [dbo].[AdjustmentDetailCombinations] c
+INNER JOIN [dbo].[AdjustmentDetails] d ON d.[AdjustmentDetailNo] = c.[AdjustmentDetailNo]
+INNER JOIN [dbo].[Products] p ON p.[ProductNo] = d.[ProductNo]
+GO
+
+CREATE VIEW [dbo].[POIDetailsInherit]
+AS
+SELECT d.[POIDetailNo], d.[POINo], d.[Latitude], d.[Longitude], u.[UserName], i.[PlaceName]
+FROM [dbo].[POIDetails] d
+INNER JOIN [dbo].[POI] i ON i.[No] = d.[POINo]
+INNER JOIN [dbo].[Users] u ON u.[UserSourceNo] = i.[UserSourceNo] AND u.[UserRefNo] = i.[RefNo]
+GO
+
+CREATE VIEW [dbo].[POSSalesInherit]
+AS
+SELECT s.[SalesNo], s.[SalesDate], s.[TableNo], s.[BillNo], s.[OrderTypeNo], s.[PaymentMethodNo], s.[Fee], s.[BankAccountNo], s.[CardNo],
+    o.[OrderTypeName], c.[CustomerID], s.[CustomerNo], s.[CurrencyConvertion], s.[SubTotal], s.[Discount], s.[DiscountValue], s.[IsTaxable],
+    s.[TaxNo], x.[TaxName], s.[PercentageTax], s.[TaxValue], s.[ServiceTaxNo], s.[PercentageServiceTax], s.[GrandTotal], s.[TotalPaid],
+    s.[MustPay], s.[PaidAmount], s.[TotalOtherPaid], s.[POSOrderStatusNo], os.[POSOrderStatusName], s.[UpdatePOSTypeNo],
+    ut.[UpdatePOSTypeName], s.[Description], s.[IsClosed], ss.[POSSalesStatusName], s.[POSSalesStatusNo], m.[PaymentMethodName],
+    s.[CustomerName], c.[MemberNo], c.[Address], c.[Phone], c.[HP], s.[UpdateOn], s.[UpdateBy], s.[CreatedOn], s.[CreatedBy],
+    s.[FeeAccountNo], s.[SplitNo], s.[ServiceTaxValue], s.[VoidRemarks], s.[TotalPrint], s.[ActualFeeValue], s.[SalesDiscountAccountNo],
+    s.[ActualFee], s.[ShipmentNo], s.[ShipmentOn], s.[TotalOtherFeeValue], s.[Discount2], s.[FeeValue], s.[CashierOn], s.[CashierBy],
+    s.[PaymentPoinHistoryNo], s.[BranchNo], s.[IsCalcLottery], s.[IsCalcVoucher], s.[IsCalcPoint], s.[LokerNo], s.[ChangeAmount], s.[POSNo],
+    s.[Comments], s.[TotalDuration], s.[EstimatedDateOut], s.[DateOut], s.[DateIn], s.[RoomNo], s.[DeliveryCost], s.[DeliveryAccountNo],
+    s.[VoucherNo], s.[IncomeAccountNo], s.[VoidBy], s.[VoidOn], t.[TableName], a.[AreaName], r.[RoomName], t.[Price] AS [MinimumCharge],
+    l.[LokerName], s.[Latitude], s.[Longitude]
+FROM [dbo].[POSSales] s
+INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = s.[CustomerNo]
+INNER JOIN [dbo].[POSOrderStatus] os ON os.[POSOrderStatusNo] = s.[POSOrderStatusNo]
+INNER JOIN [dbo].[UpdatePOSTypes] ut ON ut.[UpdatePOSTypeNo] = s.[UpdatePOSTypeNo]
+INNER JOIN [dbo].[POSSalesStatus] ss ON ss.[POSSalesStatusNo] = s.[POSSalesStatusNo]
+LEFT JOIN [dbo].[OrderTypes] o ON o.[OrderTypeNo] = s.[OrderTypeNo]
+LEFT JOIN [dbo].[Taxs] x ON x.[TaxNo] = s.[TaxNo]
+LEFT JOIN [dbo].[PaymentMethods] m ON m.[PaymentMethodNo] = s.[PaymentMethodNo]
+LEFT JOIN [dbo].[Tables] t ON t.[TableNo] = s.[TableNo]
+LEFT JOIN [dbo].[Area] a ON a.[AreaNo] = t.[AreaNo]
+LEFT JOIN [dbo].[Rooms] r ON r.[RoomNo] = s.[RoomNo]
+LEFT JOIN [dbo].[Loker] l ON l.[LokerNo] = s.[LokerNo]
+GO
+
+CREATE VIEW [dbo].[ProductDetailInherit]
+AS
+SELECT d.[ProductNo], d.[ItemNo], d.[Qty], i.[ProductName], i.[WarehouseNo], i.[CategoryNo], i.[ProductControlTypeNo], i.[SMSID],
+    w.[WarehouseName], c.[CategoryName], g.[ProductName] AS [productgroupname], d.[UnitName], d.[ConvertionValue], d.[TotalQty],
+    i.[AVGPrice] AS [Modal], g.[ProductID] AS [groupproductID], i.[Unit], i.[ProductID], i.[SalesPrice], i.[BarcodeNo], c.[ShowOnWeb]
+FROM [dbo].[ProductDetails] d
+INNER JOIN [dbo].[Products] g ON g.[ProductNo] = d.[ProductNo]
+INNER JOIN [dbo].[Products] i ON i.[ProductNo] = d.[ItemNo]
+LEFT JOIN [dbo].[Warehouses] w ON w.[WarehouseNo] = i.[WarehouseNo]
+LEFT JOIN [dbo].[Categories] c ON c.[CategoryNo] = i.[CategoryNo]
+GO
+
+CREATE VIEW [dbo].[ProductInherit]
+AS
+SELECT p.[ProductNo], p.[ProductID], p.[ProductName], p.[ProductTypeNo], t.[ProductTypeName], p.[CategoryNo], c.[CategoryName],
+    p.[OpeningQty], p.[OpeningPrice], p.[OpeningDate], p.[OpeningBalance], p.[Qty] + p.[QtyRI] - p.[QtyDO] AS [QtyInHand], p.[Qty], p.[Unit],
+    p.[MinimumQty], p.[TotalValue], p.[DefaultSalesDiscount], p.[SalesPrice], p.[BarcodeNo], p.[SMSID], p.[PercentageCommission],
+    p.[IsSuspended], p.[CommissionValue], p.[ProductControlTypeNo], p.[Description], p.[CreatedBy], p.[CreatedOn], p.[UpdateBy], p.[UpdateOn],
+    p.[WarehouseNo], p.[DiscountFormula], p.[UseFormula], p.[FIFOPrice], p.[LastFIFOPrice], p.[AVGPrice], p.[InventoryAccountNo],
+    p.[SalesAccountNo], p.[SalesReturnAccountNo], p.[SalesItemDiscountAccountNo], p.[GoodsInTransitAccountNo], p.[COGSAccountNo],
+    p.[PurchaseReturnAccountNo], p.[UnBilledGoodsAccountNo], p.[LastSalesPrice], p.[LastPurchasePrice], p.[QtyRI], p.[QtyDO],
+    p.[QtyTransfer], p.[DefaultUnit], p.[BrandNo], p.[QtyShipped], p.[Weight], p.[ProductionAccountNo], p.[Duration], p.[QtyReceived],
+    p.[QtyPO], p.[QtySO], p.[IsRecurring], b.[BrandName], p.[ActiveDays], p.[InventoryPartTypeNo], p.[FileName],
+    p.[OpeningBalanceAccountNo], p.[OpeningWarehouseNo], p.[DiscountTypeNo], p.[POSOrderStatusNo], p.[TaxNo], x.[TaxName],
+    x.[Description] AS [Expr1], x.[TaxValue], p.[SalesPriceTypeNo], p.[PurchasePriceTypeNo], p.[ProfitMargin], p.[LossMargin]
+FROM [dbo].[Products] p
+LEFT JOIN [dbo].[ProductTypes] t ON t.[ProductTypeNo] = p.[ProductTypeNo]
+LEFT JOIN [dbo].[Categories] c ON c.[CategoryNo] = p.[CategoryNo]
+LEFT JOIN [dbo].[Brands] b ON b.[BrandNo] = p.[BrandNo]
+LEFT JOIN [dbo].[Taxs] x ON x.[TaxNo] = p.[TaxNo]
+GO
+
+CREATE VIEW [dbo].[ProductLanguageInherit]
+AS
+SELECT p.[ProductNo], p.[LanguageNo], p.[ProductName], l.[LanguageName]
+FROM [dbo].[ProductLanguages] p
+INNER JOIN [dbo].[Languages] l ON l.[LanguageNo] = p.[LanguageNo]
+GO
+
+-- One row a serial number on a document line: DetailNo is the line (RefDetailNo), RefNo the document.
+CREATE VIEW [dbo].[ProductSerialNumberInheritView]
+AS
+SELECT d.[RefDetailNo] AS [DetailNo], d.[ProductNo], s.[ProductSerialNumberID], d.[Qty], d.[ProductSerialNumberNo], d.[RefNo]
+FROM [dbo].[ProductSerialNumberDetails] d
+INNER JOIN [dbo].[ProductSerialNumber] s ON s.[ProductSerialNumberNo] = d.[ProductSerialNumberNo]
+GO
+
+CREATE VIEW [dbo].[ProductSerialNumberView]
+AS
+SELECT s.[ProductSerialNumberID], s.[ProductNo], s.[Qty], s.[ExpiredDate], p.[ProductID], p.[ProductName], s.[RefNo],
+    s.[ProductSerialNumberNo], s.[LastSalesPrice], s.[LastPurchasePrice], s.[QtyRI], s.[QtyDO], s.[QtyTransfer], s.[QtyShipped],
+    s.[QtyReceived], s.[Qty] + s.[QtyRI] - s.[QtyDO] AS [QtyInHand], s.[QtyPO], s.[QtySO]
+FROM [dbo].[ProductSerialNumber] s
+INNER JOIN [dbo].[Products] p ON p.[ProductNo] = s.[ProductNo]
+GO
+
+CREATE VIEW [dbo].[ProspectiveCustomerInherit]
+AS
+SELECT c.[ProspectiveCustomerNo], c.[ProspectiveCustomerName], c.[CompanyName], c.[Address], c.[BirthDate], c.[Phone], c.[HP], c.[Fax],
+    c.[Email], c.[IsSuspended], c.[SalesmanNo], c.[RegionNo], c.[Description], c.[CreatedBy], c.[CreatedOn], c.[UpdateBy], c.[UpdateOn],
+    c.[HP2], c.[HP3], s.[SalesmanName],
+    (SELECT COUNT(*) FROM [dbo].[SalesmanAttendences] v WHERE v.[ProspectiveCustomerNo] = c.[ProspectiveCustomerNo]) AS [TotalVisit],
+    l.[StartVisitDate] AS [Lastvisit], l.[ReasonStateName] AS [LastVisitStatus], l.[SalesmanName] AS [LastVIsitBy], r.[RegionName], r.[RegionID]
+FROM [dbo].[ProspectiveCustomers] c
+LEFT JOIN [dbo].[Salesman] s ON s.[SalesmanNo] = c.[SalesmanNo]
+LEFT JOIN [dbo].[Regions] r ON r.[RegionNo] = c.[RegionNo]
+OUTER APPLY (SELECT TOP 1 v.[StartVisitDate], rs.[ReasonStateName], vs.[SalesmanName] FROM [dbo].[SalesmanAttendences] v
+    LEFT JOIN [dbo].[ResponseStates] rs ON rs.[ResponseStateNo] = v.[ResponseStateNo]
+    LEFT JOIN [dbo].[Salesman] vs ON vs.[SalesmanNo] = v.[SalesmanNo]
+    WHERE v.[ProspectiveCustomerNo] = c.[ProspectiveCustomerNo] ORDER BY v.[StartVisitDate] DESC) l
+GO
+
+CREATE VIEW [dbo].[SalesDetailInherit]
+AS
+SELECT d.[SalesDetailNo], d.[SalesNo], d.[SalesOrderNo], d.[SalesOrderDetailNo], d.[DeliveryOrderDetailNo], d.[DeliveryOrderNo], d.[ProductNo],
+    d.[Qty], d.[QtyReturn], d.[ConvertionValue], d.[TotalQty], d.[UnitName], d.[COGSPrice], d.[Price], d.[IsTaxable], d.[Discount],
+    d.[DiscountValue], d.[Total], d.[WarehouseNo], d.[Description], d.[SalesAccountNo], d.[COGSAccountNo], d.[InventoryAccountNo],
+    d.[SalesItemDiscountAccountNo], s.[SalesDate], s.[SalesID], s.[CustomerName], c.[CustomerID], s.[CustomerNo], d.[QtyShipped],
+    d.[ProductName], p.[ProductID], c.[RegionNo], r.[RegionName], r.[RegionID], d.[TherapystNo], t.[TherapystName], m.[SalesmanID],
+    m.[SalesmanName], w.[WarehouseName], p.[CategoryNo], g.[LevelNo], s.[SalesmanNo]
+FROM [dbo].[SalesDetails] d
+INNER JOIN [dbo].[Sales] s ON s.[SalesNo] = d.[SalesNo]
+INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = s.[CustomerNo]
+INNER JOIN [dbo].[Products] p ON p.[ProductNo] = d.[ProductNo]
+LEFT JOIN [dbo].[Regions] r ON r.[RegionNo] = c.[RegionNo]
+LEFT JOIN [dbo].[Therapysts] t ON t.[TherapystNo] = d.[TherapystNo]
+LEFT JOIN [dbo].[Salesman] m ON m.[SalesmanNo] = s.[SalesmanNo]
+LEFT JOIN [dbo].[Warehouses] w ON w.[WarehouseNo] = d.[WarehouseNo]
+LEFT JOIN [dbo].[Categories] g ON g.[CategoryNo] = p.[CategoryNo]
+GO
+
+CREATE VIEW [dbo].[SalesInherit]
+AS
+SELECT s.[SalesNo], s.[SalesID], s.[SalesDate], t.[TermName], s.[ShipmentNo], sh.[ShipmentName], s.[ShipDate], s.[ShippingTypeNo],
+    st.[ShippingTypeName], s.[CustomerNo], c.[CustomerID], s.[CurrencyConvertion], s.[SalesmanNo], m.[SalesmanID], m.[SalesmanName],
+    s.[SubTotal], s.[Discount], s.[DiscountValue], s.[IsTaxable], s.[TaxNo], s.[PercentageTax], x.[TaxCode], x.[TaxName], s.[TaxValue],
+    s.[Freight], s.[GrandTotal], s.[DP], s.[TotalPaid], s.[MustPay], s.[InvoiceStatusNo], s.[Description], s.[IsClosed], s.[CreatedBy],
+    s.[CreatedOn], s.[UpdateBy], s.[ARAccountNo], s.[FreightAccountNo], s.[SalesTaxAccountNo], s.[SalesDiscountAccountNo],
+    s.[RealizeAccountNo], s.[TotalPrint], s.[UpdateOn], s.[TermNo], s.[BankAccountNo], s.[CardNo], s.[PaidAmount], s.[TotalInstallment],
+    s.[DueDate], s.[RecurringValue], s.[RecurringDate], s.[ServiceTaxNo], s.[PercentageServiceTax], s.[ServiceTax], s.[Interest],
+    s.[TotalReturn], s.[ReconciledDate], s.[IsFullShipped], s.[IsUpdateQtyShipped], c.[RegionNo], r.[RegionID], r.[RegionName],
+    s.[FeeAccountNo], s.[Fee], s.[CustomerName], s.[POSSalesNo], s.[RecurringSalesNo], s.[NoResi], s.[IsCancelRecurring], s.[RoomNo],
+    s.[DateIn], s.[DateOut], s.[EstimatedDateOut], s.[TotalDuration], s.[Comments], s.[Ref], s.[HasValidate], s.[ValidateBy],
+    s.[ValidateOn], c.[CurrencyNo], y.[CurrencyName]
+FROM [dbo].[Sales] s
+INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = s.[CustomerNo]
+INNER JOIN [dbo].[Terms] t ON t.[TermNo] = s.[TermNo]
+INNER JOIN [dbo].[Currency] y ON y.[CurrencyNo] = c.[CurrencyNo]
+LEFT JOIN [dbo].[Shipments] sh ON sh.[ShipmentNo] = s.[ShipmentNo]
+LEFT JOIN [dbo].[ShippingTypes] st ON st.[ShippingTypeNo] = s.[ShippingTypeNo]
+LEFT JOIN [dbo].[Salesman] m ON m.[SalesmanNo] = s.[SalesmanNo]
+LEFT JOIN [dbo].[Taxs] x ON x.[TaxNo] = s.[TaxNo]
+LEFT JOIN [dbo].[Regions] r ON r.[RegionNo] = c.[RegionNo]
+GO
+
+CREATE VIEW [dbo].[SalesmanAttendanceInherit]
+AS
+SELECT a.[StartVisitDate], a.[No], a.[EndVisitDate], a.[SalesmanNo], a.[ProspectiveCustomerNo], a.[Title], a.[Offering], a.[Responses],
+    a.[ResponseStateNo], a.[RejectReasonNo], a.[RejectReasonRemarks], a.[CreatedBy], a.[CreatedOn], a.[UpdateBy], a.[UpdateOn],
+    a.[FollowUpByNo], a.[AccompanyBy], a.[ExpectedNextVisitDate], s.[SalesmanName], c.[ProspectiveCustomerName], c.[CompanyName],
+    j.[RejectReasonName], r.[ReasonStateName], f.[FollowUpByName],
+    ISNULL(STUFF((SELECT ', ' + p.[ProductName] FROM [dbo].[SalesmanAttendenceProducts] o
+        INNER JOIN [dbo].[Products] p ON p.[ProductNo] = o.[ProductNo]
+        WHERE o.[SalesmanAttendanceNo] = a.[No] ORDER BY p.[ProductName] FOR XML PATH('')), 1, 2, ''), '') AS [OfferedProduct]
+FROM [dbo].[SalesmanAttendences] a
+INNER JOIN [dbo].[ResponseStates] r ON r.[ResponseStateNo] = a.[ResponseStateNo]
+LEFT JOIN [dbo].[Salesman] s ON s.[SalesmanNo] = a.[SalesmanNo]
+LEFT JOIN [dbo].[ProspectiveCustomers] c ON c.[ProspectiveCustomerNo] = a.[ProspectiveCustomerNo]
+LEFT JOIN [dbo].[RejectReasons] j ON j.[RejectReasonNo] = a.[RejectReasonNo]
+LEFT JOIN [dbo].[FollowUpBy] f ON f.[FollowUpByNo] = a.[FollowUpByNo]
+GO
+
+CREATE VIEW [dbo].[SalesOrderDetailsInherit]
+AS
+SELECT o.[SalesOrderNo], o.[SalesOrderID], o.[OrderDate], o.[ExpectedDate], o.[TermNo], o.[ShipmentNo], o.[ShippingTypeNo], o.[ShipTo],
+    o.[CustomerNo], c.[CustomerID], c.[CustomerName], d.[SalesOrderDetailNo], d.[ParentSalesOrderDetailNo], d.[ProductNo], d.[ProductName],
+    d.[Qty], d.[ConvertionValue], d.[TotalQty], d.[QtyShipped], d.[UnitName], d.[Price], d.[IsTaxable], d.[Discount], d.[DiscountValue],
+    d.[WarehouseNo], d.[Total], d.[Description], d.[IsClosed], sh.[ShipmentName], st.[ShippingTypeName], t.[TermName],
+    o.[ProgressPercentage] AS [SalesOrderProgresspercentage], d.[ProgressPercentage] AS [productprogresspercentage], s.[OrderStatusName],
+    ISNULL(CAST(o.[Description] AS VarChar(MAX)), '') AS [remarks]
+FROM [dbo].[SalesOrderDetails] d
+INNER JOIN [dbo].[SalesOrder] o ON o.[SalesOrderNo] = d.[SalesOrderNo]
+INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = o.[CustomerNo]
+INNER JOIN [dbo].[Terms] t ON t.[TermNo] = o.[TermNo]
+INNER JOIN [dbo].[OrderStatus] s ON s.[OrderStatusNo] = o.[SOStatusNo]
+LEFT JOIN [dbo].[Shipments] sh ON sh.[ShipmentNo] = o.[ShipmentNo]
+LEFT JOIN [dbo].[ShippingTypes] st ON st.[ShippingTypeNo] = o.[ShippingTypeNo]
+GO
+
+CREATE VIEW [dbo].[SalesOrderInherit]
+AS
+SELECT o.[SalesOrderNo], o.[SalesOrderID], o.[OrderDate], o.[ExpectedDate], o.[ShipmentNo], sh.[ShipmentName], o.[ShippingTypeNo], o.[ShipTo],
+    o.[CustomerNo], c.[CustomerID], c.[CustomerName], o.[CurrencyConvertion], o.[SubTotal], o.[Discount], o.[DiscountValue], o.[IsTaxable],
+    o.[TaxNo], o.[PercentageTax], o.[TaxValue], o.[Freight], o.[GrandTotal], o.[Description], o.[SOStatusNo], o.[IsClosed], o.[TotalPrint],
+    o.[CreatedBy], o.[CreatedOn], o.[UpdateBy], o.[UpdateOn], o.[TermNo], s.[OrderStatusName], o.[HasValidate], o.[ValidateBy],
+    o.[ValidateOn], o.[ProgressPercentage]
+FROM [dbo].[SalesOrder] o
+INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = o.[CustomerNo]
+INNER JOIN [dbo].[OrderStatus] s ON s.[OrderStatusNo] = o.[SOStatusNo]
+LEFT JOIN [dbo].[Shipments] sh ON sh.[ShipmentNo] = o.[ShipmentNo]
+GO
+
+CREATE VIEW [dbo].[ServiceWorkOrderInherit]
+AS
+SELECT w.[ServiceWorkOrderNo], w.[ServiceWorkOrderID], w.[ServiceWorkOrderDate], w.[SalesmanNo], w.[CustomerNo], w.[Alias], w.[HP], w.[HP2],
+    w.[Address], w.[Email], w.[CreatedBy], w.[CreatedOn], w.[UpdateBy], w.[UpdateOn], w.[ServiceWorkOrderTitle], w.[Remarks],
+    w.[ServiceWorkOrderStatusNo], w.[TotalEstimatedDays], w.[TotalPrice], w.[LastRemarks], w.[SalesNo], w.[TicketNo],
+    w.[CustomerDownPaymentNo], w.[ProductNo], w.[ProductSerialNumberNo], w.[ProductSerialNumberID], w.[TechnicianNo], m.[SalesmanName],
+    c.[CustomerName], t.[TechnicianName], s.[ServiceWorkOrderStatusName], p.[ProductID], p.[ProductName], w.[TotalPrint],
+    w.[TotalGeneratedFaktur], w.[JumlahHariIndent], w.[IndentDate], DATEADD(DAY, w.[JumlahHariIndent], w.[IndentDate]) AS [TanggalAkhirIndent],
+    a.[SalesID], a.[SalesDate], k.[TicketID]
+FROM [dbo].[ServiceWorkOrders] w
+INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = w.[CustomerNo]
+INNER JOIN [dbo].[ServiceWorkOrderStatus] s ON s.[ServiceWorkOrderStatusNo] = w.[ServiceWorkOrderStatusNo]
+LEFT JOIN [dbo].[Salesman] m ON m.[SalesmanNo] = w.[SalesmanNo]
+LEFT JOIN [dbo].[Technicians] t ON t.[TechnicianNo] = w.[TechnicianNo]
+LEFT JOIN [dbo].[Products] p ON p.[ProductNo] = w.[ProductNo]
+LEFT JOIN [dbo].[Sales] a ON a.[SalesNo] = w.[SalesNo]
+LEFT JOIN [dbo].[Tickets] k ON k.[TicketNo] = w.[TicketNo]
+GO
+
+CREATE VIEW [dbo].[SupplierBankInherit]
+AS
+SELECT s.[SupplierNo], s.[BankNo], s.[BankAccountNo], s.[BankBranch], s.[BankAccountName], b.[BankName]
+FROM [dbo].[SupplierBanks] s
+INNER JOIN [dbo].[Banks] b ON b.[BankNo] = s.[BankNo]
+GO
+
+CREATE VIEW [dbo].[TechnicianFieldReportInherit]
+AS
+SELECT f.[TechnicianFieldReportNo], f.[CustomerNo], f.[FieldReportDate], f.[JobTypeNo], f.[JobTitle], f.[JobDescription], f.[Question],
+    f.[FileName], f.[ApprovedBy], f.[CreatedBy], f.[CreatedOn], f.[UpdateBy], f.[UpdateOn], j.[JobTypeName], c.[CustomerID], c.[CustomerName],
+    c.[Address], c.[CompanyName], c.[BirthDate], c.[Phone], c.[HP], c.[Fax], c.[Email], c.[HP2], f.[ServiceWorkOrderNo], f.[TicketNo],
+    k.[TicketID], w.[ServiceWorkOrderID], t.[TechnicianID], t.[TechnicianName]
+FROM [dbo].[TechnicianFieldReports] f
+INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = f.[CustomerNo]
+INNER JOIN [dbo].[Technicians] t ON t.[TechnicianNo] = f.[TechnicianNo]
+LEFT JOIN [dbo].[JobTypes] j ON j.[JobTypeNo] = f.[JobTypeNo]
+LEFT JOIN [dbo].[Tickets] k ON k.[TicketNo] = f.[TicketNo]
+LEFT JOIN [dbo].[ServiceWorkOrders] w ON w.[ServiceWorkOrderNo] = f.[ServiceWorkOrderNo]
+GO
+
+CREATE VIEW [dbo].[TicketDepartmentToInherit]
+AS
+SELECT t.[TicketNo], t.[ToTicketDepartmentNo], d.[TicketDepartmentName]
+FROM [dbo].[TicketDepartmentTo] t
+INNER JOIN [dbo].[TicketDepartments] d ON d.[TicketDepartmentNo] = t.[ToTicketDepartmentNo]
+GO
+
+CREATE VIEW [dbo].[TicketFromDepartmentInherit]
+AS
+SELECT t.[TicketNo], t.[FromTicketDepartmentNo], d.[TicketDepartmentName]
+FROM [dbo].[TicketFromDepartment] t
+INNER JOIN [dbo].[TicketDepartments] d ON d.[TicketDepartmentNo] = t.[FromTicketDepartmentNo]
+GO
+
+CREATE VIEW [dbo].[TicketInherit]
+AS
+SELECT t.[TicketNo], t.[TicketID], t.[CustomerNo], t.[TicketDate], t.[TicketStatusNo], t.[TicketCategoryNo], t.[TicketSubject], t.[TicketMessage],
+    t.[TicketDays], t.[ExpiredDate], t.[CreatedBy], t.[CreatedOn], t.[UpdateBy], t.[UpdateOn], s.[TicketStatusName], g.[TicketCategoryName],
+    c.[CustomerName], t.[ReadOn], t.[ReadBy], t.[IsRead], t.[PriorityNo], t.[TicketDestinationNo], t.[TicketFromNo], r.[PriorityName],
+    t.[Email], t.[Alias], t.[Address], t.[HP2], t.[HP], t.[ProductSerialNumberID], t.[ProductSerialNumberNo], t.[ProductNo],
+    t.[CustomerDownPaymentNo], d.[DPLeft], d.[IsChequeVoid], p.[ProductID], p.[ProductName],
+    (SELECT TOP 1 e.[IsRead] FROM [dbo].[TicketReponses] e WHERE e.[TicketNo] = t.[TicketNo] ORDER BY e.[ReplyDate] DESC) AS [ResponseIsRead],
+    (SELECT COUNT(*) FROM [dbo].[ServiceWorkOrders] w WHERE w.[TicketNo] = t.[TicketNo]) AS [ISProcess],
+    (SELECT MAX(f.[TechnicianFieldReportNo]) FROM [dbo].[TechnicianFieldReports] f WHERE f.[TicketNo] = t.[TicketNo]) AS [TechnicianFieldReportNo]
+FROM [dbo].[Tickets] t
+INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = t.[CustomerNo]
+INNER JOIN [dbo].[TicketCategories] g ON g.[TicketCategoryNo] = t.[TicketCategoryNo]
+INNER JOIN [dbo].[Priority] r ON r.[PriorityNo] = t.[PriorityNo]
+LEFT JOIN [dbo].[TicketStatus] s ON s.[TicketStatusNo] = t.[TicketStatusNo]
+LEFT JOIN [dbo].[CustomerDownPayments] d ON d.[CustomerDownPaymentNo] = t.[CustomerDownPaymentNo]
+LEFT JOIN [dbo].[Products] p ON p.[ProductNo] = t.[ProductNo]
+GO
+
+-- One row a voucher on a document line: DetailNo is the line, RefNo the document.
+CREATE VIEW [dbo].[VoucherInheritView]
+AS
+SELECT l.[DetailNo], v.[Amount], v.[CreatedOn], v.[CreatedBy], v.[ExpiredDate], v.[IsTaken], v.[IsUsed], l.[RefNo], v.[StartDate],
+    v.[UpdateBy], v.[UpdateOn], v.[VoucherID], v.[VoucherNo]
+FROM (SELECT [AdjustmentDetailNo] AS [DetailNo], [AdjustmentNo] AS [RefNo], [VoucherNo] FROM [dbo].[AdjustmentDetailVouchers]
+    UNION ALL SELECT [SalesDetailNo], [SalesNo], [VoucherNo] FROM [dbo].[SalesDetailVouchers]
+    UNION ALL SELECT [PurchaseDetailNo], [PurchaseNo], [VoucherNo] FROM [dbo].[PurchaseVouchers]) l
+INNER JOIN [dbo].[Vouchers] v ON v.[VoucherNo] = l.[VoucherNo]
 GO
