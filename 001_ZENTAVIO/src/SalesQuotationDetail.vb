@@ -362,7 +362,8 @@ Public Class SalesQuotationDetail
     End Property
 
     ''' <summary>
-    ''' Not a column: SalesOrderForm skips quotation lines already taken by the order it edits; nothing in this program fills it.
+    ''' Not a column: the order holding this line, which SalesOrderForm fills from the order lines' SalesQuotationDetailNo and
+    ''' uses to skip quotation lines already taken by the order it edits.
     ''' </summary>
     Public Property SalesOrderNo As String
 

@@ -331,6 +331,9 @@ Partial Public Class SalesOrderForm
                 Dim _SQNo As String = _SelectedSQ(i)
                 Dim _obj = SQL.SelectLoadDetailUsingSP(EnumSelectStoreProcedure.SPSelectLoadSalesOrderBySQNo, _SQNo, "")
                 Dim _SQDetails As List(Of SalesQuotationDetail) = _obj.OfType(Of SalesQuotationDetail)().ToList
+                ' Each quotation line takes the order that holds it (the edited one first), joined on SalesOrderDetail.SalesQuotationDetailNo.
+                Dim _OrderLines = SQL.SelectTable(Of SalesOrderDetail)(DbColumns.SalesQuotationNo, _SQNo).OrderBy(Function(o) _EditedObject Is Nothing OrElse o.SalesOrderNo <> _EditedObject.SalesOrderNo).ToList
+                _SQDetails.ForEach(Sub(d) d.SalesOrderNo = _OrderLines.Where(Function(o) o.SalesQuotationDetailNo = d.SalesQuotationDetailNo).Select(Function(o) o.SalesOrderNo).FirstOrDefault)
                 _SQDetails = (From i1 In _SQDetails Where (_EditedObject Is Nothing OrElse _EditedObject.SalesOrderNo Is Nothing OrElse Not _EditedObject.SalesOrderNo.Equals(i1.SalesOrderNo)) Select i1).ToList
 
                 Dim _ProductList As List(Of Product) = _obj.OfType(Of Product)().ToList

@@ -68,9 +68,14 @@ Public Class PajakMasukanInherit
     End Property
 
     ''' <summary>
-    ''' Read by eFakturForm's export ("0" picks a row); no query in this program fills it.
+    ''' "0" for a line without a tax invoice number, which eFakturForm exports as another document (Dokumen
+    ''' Lain) under its own number; "1" for one with a number.
     ''' </summary>
-    Public Property IsDPPNominalWaperaOk As String
+    Public ReadOnly Property IsDPPNominalWaperaOk As String
+        Get
+            Return If(String.IsNullOrEmpty(FakturPajakMasukId), "0", "1")
+        End Get
+    End Property
 
 End Class
 End Namespace
