@@ -142,11 +142,13 @@ Public Class ScriptsTests
         Dim served = Scripts()
         Dim created = All(Of CreateTableStatement)(Parse("CreateTableScript", served("CreateTableScript"))).ToDictionary(
             Function(t) t.SchemaObjectName.BaseIdentifier.Value, Function(t) t.Definition.ColumnDefinitions.Select(Function(c) c.ColumnIdentifier.Value).ToList, StringComparer.OrdinalIgnoreCase)
-        Dim readable = New QueryNames(served("CreateTableScript")).Catalog
+        Dim reads As New QueryNames(served("CreateTableScript"))
+        Dim readable = reads.Catalog
         Dim name = Function(t As NamedTableReference) t.SchemaObject.BaseIdentifier.Value
         Dim column = Function(c As ColumnReferenceExpression) c.MultiPartIdentifier.Identifiers.Last.Value
         For Each script In {"CreateSPScript", "MasterDefault", "LicenceValidate"}
             Dim tree = Parse(script, served(script))
+            reads.Check(script, tree)
             Dim cteNames = All(Of CommonTableExpression)(tree).Select(Function(c) c.ExpressionName.Value).ToList
             For Each table In All(Of NamedTableReference)(tree).Where(Function(t) Not cteNames.Contains(name(t)))
                 Assert.True(readable.ContainsKey(name(table)), $"{script}: no table or view {name(table)}")
@@ -164,6 +166,7 @@ Public Class ScriptsTests
                 Next
             Next
         Next
+        Assert.True(reads.Problems.Count = 0, String.Join(vbLf, reads.Problems))
     End Sub
 
     ''' <summary>Query.SelectLoadDetailUsingSP reads each FunctionAttribute procedure's result sets in turn as entity types.</summary>

@@ -5847,7 +5847,7 @@ CREATE TABLE [dbo].[WorkOrderStatus] (
 )
 GO
 
--- Views: the ...Inherit / ...View names the entities map read their base table joined to what the extra columns name.
+-- Views: the ...Inherit / ...View names the entities map read their base table left-joined to what the extra columns name.
 -- The program reads them and writes none; each returns every column its entity class maps, under the mapped name.
 
 CREATE VIEW [dbo].[AccountInherit]
@@ -5874,16 +5874,16 @@ SELECT d.[ProductNo], p.[ProductID], p.[ProductName], c.[AdjustmentDetailNo], c.
         INNER JOIN [dbo].[AttributeDetails] v ON v.[AttributeDetailNo] = x.[AttributeDetailNo]
         WHERE x.[CombinationNo] = c.[CombinationNo] ORDER BY x.[AttributeNo] FOR XML PATH('')), 1, 1, ''), '') AS [combinationName]
 FROM [dbo].[AdjustmentDetailCombinations] c
-INNER JOIN [dbo].[AdjustmentDetails] d ON d.[AdjustmentDetailNo] = c.[AdjustmentDetailNo]
-INNER JOIN [dbo].[Products] p ON p.[ProductNo] = d.[ProductNo]
+LEFT JOIN [dbo].[AdjustmentDetails] d ON d.[AdjustmentDetailNo] = c.[AdjustmentDetailNo]
+LEFT JOIN [dbo].[Products] p ON p.[ProductNo] = d.[ProductNo]
 GO
 
 CREATE VIEW [dbo].[POIDetailsInherit]
 AS
 SELECT d.[POIDetailNo], d.[POINo], d.[Latitude], d.[Longitude], u.[UserName], i.[PlaceName]
 FROM [dbo].[POIDetails] d
-INNER JOIN [dbo].[POI] i ON i.[No] = d.[POINo]
-INNER JOIN [dbo].[Users] u ON u.[UserSourceNo] = i.[UserSourceNo] AND u.[UserRefNo] = i.[RefNo]
+LEFT JOIN [dbo].[POI] i ON i.[No] = d.[POINo]
+LEFT JOIN [dbo].[Users] u ON u.[UserSourceNo] = i.[UserSourceNo] AND u.[UserRefNo] = i.[RefNo]
 GO
 
 CREATE VIEW [dbo].[POSSalesInherit]
@@ -5901,10 +5901,10 @@ SELECT s.[SalesNo], s.[SalesDate], s.[TableNo], s.[BillNo], s.[OrderTypeNo], s.[
     s.[VoucherNo], s.[IncomeAccountNo], s.[VoidBy], s.[VoidOn], t.[TableName], a.[AreaName], r.[RoomName], t.[Price] AS [MinimumCharge],
     l.[LokerName], s.[Latitude], s.[Longitude]
 FROM [dbo].[POSSales] s
-INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = s.[CustomerNo]
-INNER JOIN [dbo].[POSOrderStatus] os ON os.[POSOrderStatusNo] = s.[POSOrderStatusNo]
-INNER JOIN [dbo].[UpdatePOSTypes] ut ON ut.[UpdatePOSTypeNo] = s.[UpdatePOSTypeNo]
-INNER JOIN [dbo].[POSSalesStatus] ss ON ss.[POSSalesStatusNo] = s.[POSSalesStatusNo]
+LEFT JOIN [dbo].[Customers] c ON c.[CustomerNo] = s.[CustomerNo]
+LEFT JOIN [dbo].[POSOrderStatus] os ON os.[POSOrderStatusNo] = s.[POSOrderStatusNo]
+LEFT JOIN [dbo].[UpdatePOSTypes] ut ON ut.[UpdatePOSTypeNo] = s.[UpdatePOSTypeNo]
+LEFT JOIN [dbo].[POSSalesStatus] ss ON ss.[POSSalesStatusNo] = s.[POSSalesStatusNo]
 LEFT JOIN [dbo].[OrderTypes] o ON o.[OrderTypeNo] = s.[OrderTypeNo]
 LEFT JOIN [dbo].[Taxs] x ON x.[TaxNo] = s.[TaxNo]
 LEFT JOIN [dbo].[PaymentMethods] m ON m.[PaymentMethodNo] = s.[PaymentMethodNo]
@@ -5920,8 +5920,8 @@ SELECT d.[ProductNo], d.[ItemNo], d.[Qty], i.[ProductName], i.[WarehouseNo], i.[
     w.[WarehouseName], c.[CategoryName], g.[ProductName] AS [productgroupname], d.[UnitName], d.[ConvertionValue], d.[TotalQty],
     i.[AVGPrice] AS [Modal], g.[ProductID] AS [groupproductID], i.[Unit], i.[ProductID], i.[SalesPrice], i.[BarcodeNo], c.[ShowOnWeb]
 FROM [dbo].[ProductDetails] d
-INNER JOIN [dbo].[Products] g ON g.[ProductNo] = d.[ProductNo]
-INNER JOIN [dbo].[Products] i ON i.[ProductNo] = d.[ItemNo]
+LEFT JOIN [dbo].[Products] g ON g.[ProductNo] = d.[ProductNo]
+LEFT JOIN [dbo].[Products] i ON i.[ProductNo] = d.[ItemNo]
 LEFT JOIN [dbo].[Warehouses] w ON w.[WarehouseNo] = i.[WarehouseNo]
 LEFT JOIN [dbo].[Categories] c ON c.[CategoryNo] = i.[CategoryNo]
 GO
@@ -5950,7 +5950,7 @@ CREATE VIEW [dbo].[ProductLanguageInherit]
 AS
 SELECT p.[ProductNo], p.[LanguageNo], p.[ProductName], l.[LanguageName]
 FROM [dbo].[ProductLanguages] p
-INNER JOIN [dbo].[Languages] l ON l.[LanguageNo] = p.[LanguageNo]
+LEFT JOIN [dbo].[Languages] l ON l.[LanguageNo] = p.[LanguageNo]
 GO
 
 -- One row a serial number on a document line: DetailNo is the line (RefDetailNo), RefNo the document.
@@ -5958,7 +5958,7 @@ CREATE VIEW [dbo].[ProductSerialNumberInheritView]
 AS
 SELECT d.[RefDetailNo] AS [DetailNo], d.[ProductNo], s.[ProductSerialNumberID], d.[Qty], d.[ProductSerialNumberNo], d.[RefNo]
 FROM [dbo].[ProductSerialNumberDetails] d
-INNER JOIN [dbo].[ProductSerialNumber] s ON s.[ProductSerialNumberNo] = d.[ProductSerialNumberNo]
+LEFT JOIN [dbo].[ProductSerialNumber] s ON s.[ProductSerialNumberNo] = d.[ProductSerialNumberNo]
 GO
 
 CREATE VIEW [dbo].[ProductSerialNumberView]
@@ -5967,7 +5967,7 @@ SELECT s.[ProductSerialNumberID], s.[ProductNo], s.[Qty], s.[ExpiredDate], p.[Pr
     s.[ProductSerialNumberNo], s.[LastSalesPrice], s.[LastPurchasePrice], s.[QtyRI], s.[QtyDO], s.[QtyTransfer], s.[QtyShipped],
     s.[QtyReceived], s.[Qty] + s.[QtyRI] - s.[QtyDO] AS [QtyInHand], s.[QtyPO], s.[QtySO]
 FROM [dbo].[ProductSerialNumber] s
-INNER JOIN [dbo].[Products] p ON p.[ProductNo] = s.[ProductNo]
+LEFT JOIN [dbo].[Products] p ON p.[ProductNo] = s.[ProductNo]
 GO
 
 CREATE VIEW [dbo].[ProspectiveCustomerInherit]
@@ -5995,9 +5995,9 @@ SELECT d.[SalesDetailNo], d.[SalesNo], d.[SalesOrderNo], d.[SalesOrderDetailNo],
     d.[ProductName], p.[ProductID], c.[RegionNo], r.[RegionName], r.[RegionID], d.[TherapystNo], t.[TherapystName], m.[SalesmanID],
     m.[SalesmanName], w.[WarehouseName], p.[CategoryNo], g.[LevelNo], s.[SalesmanNo]
 FROM [dbo].[SalesDetails] d
-INNER JOIN [dbo].[Sales] s ON s.[SalesNo] = d.[SalesNo]
-INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = s.[CustomerNo]
-INNER JOIN [dbo].[Products] p ON p.[ProductNo] = d.[ProductNo]
+LEFT JOIN [dbo].[Sales] s ON s.[SalesNo] = d.[SalesNo]
+LEFT JOIN [dbo].[Customers] c ON c.[CustomerNo] = s.[CustomerNo]
+LEFT JOIN [dbo].[Products] p ON p.[ProductNo] = d.[ProductNo]
 LEFT JOIN [dbo].[Regions] r ON r.[RegionNo] = c.[RegionNo]
 LEFT JOIN [dbo].[Therapysts] t ON t.[TherapystNo] = d.[TherapystNo]
 LEFT JOIN [dbo].[Salesman] m ON m.[SalesmanNo] = s.[SalesmanNo]
@@ -6019,9 +6019,9 @@ SELECT s.[SalesNo], s.[SalesID], s.[SalesDate], t.[TermName], s.[ShipmentNo], sh
     s.[DateIn], s.[DateOut], s.[EstimatedDateOut], s.[TotalDuration], s.[Comments], s.[Ref], s.[HasValidate], s.[ValidateBy],
     s.[ValidateOn], c.[CurrencyNo], y.[CurrencyName]
 FROM [dbo].[Sales] s
-INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = s.[CustomerNo]
-INNER JOIN [dbo].[Terms] t ON t.[TermNo] = s.[TermNo]
-INNER JOIN [dbo].[Currency] y ON y.[CurrencyNo] = c.[CurrencyNo]
+LEFT JOIN [dbo].[Customers] c ON c.[CustomerNo] = s.[CustomerNo]
+LEFT JOIN [dbo].[Terms] t ON t.[TermNo] = s.[TermNo]
+LEFT JOIN [dbo].[Currency] y ON y.[CurrencyNo] = c.[CurrencyNo]
 LEFT JOIN [dbo].[Shipments] sh ON sh.[ShipmentNo] = s.[ShipmentNo]
 LEFT JOIN [dbo].[ShippingTypes] st ON st.[ShippingTypeNo] = s.[ShippingTypeNo]
 LEFT JOIN [dbo].[Salesman] m ON m.[SalesmanNo] = s.[SalesmanNo]
@@ -6039,7 +6039,7 @@ SELECT a.[StartVisitDate], a.[No], a.[EndVisitDate], a.[SalesmanNo], a.[Prospect
         INNER JOIN [dbo].[Products] p ON p.[ProductNo] = o.[ProductNo]
         WHERE o.[SalesmanAttendanceNo] = a.[No] ORDER BY p.[ProductName] FOR XML PATH('')), 1, 2, ''), '') AS [OfferedProduct]
 FROM [dbo].[SalesmanAttendences] a
-INNER JOIN [dbo].[ResponseStates] r ON r.[ResponseStateNo] = a.[ResponseStateNo]
+LEFT JOIN [dbo].[ResponseStates] r ON r.[ResponseStateNo] = a.[ResponseStateNo]
 LEFT JOIN [dbo].[Salesman] s ON s.[SalesmanNo] = a.[SalesmanNo]
 LEFT JOIN [dbo].[ProspectiveCustomers] c ON c.[ProspectiveCustomerNo] = a.[ProspectiveCustomerNo]
 LEFT JOIN [dbo].[RejectReasons] j ON j.[RejectReasonNo] = a.[RejectReasonNo]
@@ -6055,10 +6055,10 @@ SELECT o.[SalesOrderNo], o.[SalesOrderID], o.[OrderDate], o.[ExpectedDate], o.[T
     o.[ProgressPercentage] AS [SalesOrderProgresspercentage], d.[ProgressPercentage] AS [productprogresspercentage], s.[OrderStatusName],
     ISNULL(CAST(o.[Description] AS VarChar(MAX)), '') AS [remarks]
 FROM [dbo].[SalesOrderDetails] d
-INNER JOIN [dbo].[SalesOrder] o ON o.[SalesOrderNo] = d.[SalesOrderNo]
-INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = o.[CustomerNo]
-INNER JOIN [dbo].[Terms] t ON t.[TermNo] = o.[TermNo]
-INNER JOIN [dbo].[OrderStatus] s ON s.[OrderStatusNo] = o.[SOStatusNo]
+LEFT JOIN [dbo].[SalesOrder] o ON o.[SalesOrderNo] = d.[SalesOrderNo]
+LEFT JOIN [dbo].[Customers] c ON c.[CustomerNo] = o.[CustomerNo]
+LEFT JOIN [dbo].[Terms] t ON t.[TermNo] = o.[TermNo]
+LEFT JOIN [dbo].[OrderStatus] s ON s.[OrderStatusNo] = o.[SOStatusNo]
 LEFT JOIN [dbo].[Shipments] sh ON sh.[ShipmentNo] = o.[ShipmentNo]
 LEFT JOIN [dbo].[ShippingTypes] st ON st.[ShippingTypeNo] = o.[ShippingTypeNo]
 GO
@@ -6071,8 +6071,8 @@ SELECT o.[SalesOrderNo], o.[SalesOrderID], o.[OrderDate], o.[ExpectedDate], o.[S
     o.[CreatedBy], o.[CreatedOn], o.[UpdateBy], o.[UpdateOn], o.[TermNo], s.[OrderStatusName], o.[HasValidate], o.[ValidateBy],
     o.[ValidateOn], o.[ProgressPercentage]
 FROM [dbo].[SalesOrder] o
-INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = o.[CustomerNo]
-INNER JOIN [dbo].[OrderStatus] s ON s.[OrderStatusNo] = o.[SOStatusNo]
+LEFT JOIN [dbo].[Customers] c ON c.[CustomerNo] = o.[CustomerNo]
+LEFT JOIN [dbo].[OrderStatus] s ON s.[OrderStatusNo] = o.[SOStatusNo]
 LEFT JOIN [dbo].[Shipments] sh ON sh.[ShipmentNo] = o.[ShipmentNo]
 GO
 
@@ -6086,8 +6086,8 @@ SELECT w.[ServiceWorkOrderNo], w.[ServiceWorkOrderID], w.[ServiceWorkOrderDate],
     w.[TotalGeneratedFaktur], w.[JumlahHariIndent], w.[IndentDate], DATEADD(DAY, w.[JumlahHariIndent], w.[IndentDate]) AS [TanggalAkhirIndent],
     a.[SalesID], a.[SalesDate], k.[TicketID]
 FROM [dbo].[ServiceWorkOrders] w
-INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = w.[CustomerNo]
-INNER JOIN [dbo].[ServiceWorkOrderStatus] s ON s.[ServiceWorkOrderStatusNo] = w.[ServiceWorkOrderStatusNo]
+LEFT JOIN [dbo].[Customers] c ON c.[CustomerNo] = w.[CustomerNo]
+LEFT JOIN [dbo].[ServiceWorkOrderStatus] s ON s.[ServiceWorkOrderStatusNo] = w.[ServiceWorkOrderStatusNo]
 LEFT JOIN [dbo].[Salesman] m ON m.[SalesmanNo] = w.[SalesmanNo]
 LEFT JOIN [dbo].[Technicians] t ON t.[TechnicianNo] = w.[TechnicianNo]
 LEFT JOIN [dbo].[Products] p ON p.[ProductNo] = w.[ProductNo]
@@ -6099,7 +6099,7 @@ CREATE VIEW [dbo].[SupplierBankInherit]
 AS
 SELECT s.[SupplierNo], s.[BankNo], s.[BankAccountNo], s.[BankBranch], s.[BankAccountName], b.[BankName]
 FROM [dbo].[SupplierBanks] s
-INNER JOIN [dbo].[Banks] b ON b.[BankNo] = s.[BankNo]
+LEFT JOIN [dbo].[Banks] b ON b.[BankNo] = s.[BankNo]
 GO
 
 CREATE VIEW [dbo].[TechnicianFieldReportInherit]
@@ -6109,8 +6109,8 @@ SELECT f.[TechnicianFieldReportNo], f.[CustomerNo], f.[FieldReportDate], f.[JobT
     c.[Address], c.[CompanyName], c.[BirthDate], c.[Phone], c.[HP], c.[Fax], c.[Email], c.[HP2], f.[ServiceWorkOrderNo], f.[TicketNo],
     k.[TicketID], w.[ServiceWorkOrderID], t.[TechnicianID], t.[TechnicianName]
 FROM [dbo].[TechnicianFieldReports] f
-INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = f.[CustomerNo]
-INNER JOIN [dbo].[Technicians] t ON t.[TechnicianNo] = f.[TechnicianNo]
+LEFT JOIN [dbo].[Customers] c ON c.[CustomerNo] = f.[CustomerNo]
+LEFT JOIN [dbo].[Technicians] t ON t.[TechnicianNo] = f.[TechnicianNo]
 LEFT JOIN [dbo].[JobTypes] j ON j.[JobTypeNo] = f.[JobTypeNo]
 LEFT JOIN [dbo].[Tickets] k ON k.[TicketNo] = f.[TicketNo]
 LEFT JOIN [dbo].[ServiceWorkOrders] w ON w.[ServiceWorkOrderNo] = f.[ServiceWorkOrderNo]
@@ -6120,14 +6120,14 @@ CREATE VIEW [dbo].[TicketDepartmentToInherit]
 AS
 SELECT t.[TicketNo], t.[ToTicketDepartmentNo], d.[TicketDepartmentName]
 FROM [dbo].[TicketDepartmentTo] t
-INNER JOIN [dbo].[TicketDepartments] d ON d.[TicketDepartmentNo] = t.[ToTicketDepartmentNo]
+LEFT JOIN [dbo].[TicketDepartments] d ON d.[TicketDepartmentNo] = t.[ToTicketDepartmentNo]
 GO
 
 CREATE VIEW [dbo].[TicketFromDepartmentInherit]
 AS
 SELECT t.[TicketNo], t.[FromTicketDepartmentNo], d.[TicketDepartmentName]
 FROM [dbo].[TicketFromDepartment] t
-INNER JOIN [dbo].[TicketDepartments] d ON d.[TicketDepartmentNo] = t.[FromTicketDepartmentNo]
+LEFT JOIN [dbo].[TicketDepartments] d ON d.[TicketDepartmentNo] = t.[FromTicketDepartmentNo]
 GO
 
 CREATE VIEW [dbo].[TicketInherit]
@@ -6141,9 +6141,9 @@ SELECT t.[TicketNo], t.[TicketID], t.[CustomerNo], t.[TicketDate], t.[TicketStat
     (SELECT COUNT(*) FROM [dbo].[ServiceWorkOrders] w WHERE w.[TicketNo] = t.[TicketNo]) AS [ISProcess],
     (SELECT MAX(f.[TechnicianFieldReportNo]) FROM [dbo].[TechnicianFieldReports] f WHERE f.[TicketNo] = t.[TicketNo]) AS [TechnicianFieldReportNo]
 FROM [dbo].[Tickets] t
-INNER JOIN [dbo].[Customers] c ON c.[CustomerNo] = t.[CustomerNo]
-INNER JOIN [dbo].[TicketCategories] g ON g.[TicketCategoryNo] = t.[TicketCategoryNo]
-INNER JOIN [dbo].[Priority] r ON r.[PriorityNo] = t.[PriorityNo]
+LEFT JOIN [dbo].[Customers] c ON c.[CustomerNo] = t.[CustomerNo]
+LEFT JOIN [dbo].[TicketCategories] g ON g.[TicketCategoryNo] = t.[TicketCategoryNo]
+LEFT JOIN [dbo].[Priority] r ON r.[PriorityNo] = t.[PriorityNo]
 LEFT JOIN [dbo].[TicketStatus] s ON s.[TicketStatusNo] = t.[TicketStatusNo]
 LEFT JOIN [dbo].[CustomerDownPayments] d ON d.[CustomerDownPaymentNo] = t.[CustomerDownPaymentNo]
 LEFT JOIN [dbo].[Products] p ON p.[ProductNo] = t.[ProductNo]
