@@ -12,6 +12,8 @@ Public Class QueryNames
     ''' <summary>Table or view name to its columns (Nothing: any column).</summary>
     Public ReadOnly Catalog As New Dictionary(Of String, HashSet(Of String))(StringComparer.OrdinalIgnoreCase)
     Public ReadOnly Problems As New List(Of String)
+    ''' <summary>The marks the callers replace as text before they run a row (see Markers).</summary>
+    Public ReadOnly TextMarkers As New HashSet(Of String)
     Private ReadOnly Ctes As New Dictionary(Of String, HashSet(Of String))(StringComparer.OrdinalIgnoreCase)
     Private Label As String
 
@@ -40,14 +42,27 @@ Public Class QueryNames
 
     ''' <summary>
     ''' Checks one QueryText as GetXMLQuery (Query.101.vb) hands it out: #lock# removed or made an XLOCK hint, both of
-    ''' which must parse; the pivot column-list marker stands where the column names go, so it is read as a name.
+    ''' which must parse. A text mark (one the callers replace, or GetXMLQuery's pivot column list @PivotTbl) stands where
+    ''' its caller puts SQL: the row must parse with the marks as they are (values), or with each @where... mark left out
+    ''' (a WHERE clause that may be empty; after WHERE, AND, OR or ON a condition) and each other read as a name (a table,
+    ''' column list or alias).
     ''' </summary>
     Public Sub CheckQuery(id As String, text As String)
-        text = text.Replace("@PivotTbl", "[@PivotTbl]")
-        Dim before = Problems.Count
-        Dim tree = Parse(text.Replace("#lock#", ""), Problems, "ID " & id)
-        Parse(text.Replace("#lock#", " WITH (XLOCK) "), Problems, "ID " & id & " (#lock# as WITH (XLOCK))")
-        If Problems.Count = before Then Check("ID " & id, tree)
+        Dim marks = TextMarkers.Concat({"@PivotTbl"}).Where(Function(m) Regex.IsMatch(text, Regex.Escape(m) & "\b")).ToList
+        Dim named = marks.Aggregate(text, Function(t, m) Regex.Replace(t, "((?i:\b(?:WHERE|AND|OR|ON))\s+)?" & Regex.Escape(m) & "\b",
+            Function(x) x.Groups(1).Value & If(Not m.StartsWith("@where"), "[" & m & "]", If(x.Groups(1).Success, "1 = 1", ""))))
+        Dim first As List(Of String) = Nothing
+        For Each attempt In {text, named}.Distinct
+            Dim errors As New List(Of String)
+            Dim tree = Parse(attempt.Replace("#lock#", ""), errors, "ID " & id)
+            If attempt.Contains("#lock#") Then Parse(attempt.Replace("#lock#", " WITH (XLOCK) "), errors, "ID " & id & " (#lock# as WITH (XLOCK))")
+            If errors.Count = 0 Then
+                Check("ID " & id, tree)
+                Return
+            End If
+            If first Is Nothing Then first = errors
+        Next
+        Problems.AddRange(first)
     End Sub
 
     Public Sub Check(label As String, fragment As TSqlFragment)
@@ -142,7 +157,7 @@ Public Class QueryNames
 
         Public Overrides Sub Visit(node As NamedTableReference)
             Dim name = node.SchemaObject.BaseIdentifier.Value
-            If Not (Owner.Ctes.ContainsKey(name) OrElse Owner.Catalog.ContainsKey(name) OrElse name.StartsWith("#")) Then Owner.Problem("no table or view " & name)
+            If Not (Owner.Ctes.ContainsKey(name) OrElse Owner.Catalog.ContainsKey(name) OrElse name.StartsWith("#") OrElse name.StartsWith("@")) Then Owner.Problem("no table or view " & name)
         End Sub
 
         ''' <summary>The date part DATEADD, DATEDIFF, DATEPART and DATENAME take first parses as a column.</summary>
@@ -161,7 +176,7 @@ Public Class QueryNames
             If node.MultiPartIdentifier Is Nothing OrElse node.ColumnType <> ColumnType.Regular OrElse Scopes.Count = 0 OrElse NotColumns.Contains(node) Then Return
             Dim parts = node.MultiPartIdentifier.Identifiers
             Dim column = parts.Last.Value
-            If column = "@PivotTbl" Then Return
+            If column.StartsWith("@") Then Return
             If parts.Count = 1 Then
                 If Not Scopes.Any(Function(s) s.Item2.Contains(column) OrElse s.Item1.Values.Any(Function(c) c Is Nothing OrElse c.Contains(column))) Then Owner.Problem("no column " & column)
             Else
@@ -209,6 +224,12 @@ Public Class QueryNames
             Next
         Next
         Return result
+    End Function
+
+    ''' <summary>The @marks the code replaces as text (.Replace("@...", ...)) in ZENTAVIO, BIS25 and IxroRel.</summary>
+    Public Shared Function Markers(root As String) As IEnumerable(Of String)
+        Return {"001_ZENTAVIO", "002_BIS25", "003_IxroRel"}.SelectMany(Function(p) Directory.GetFiles(Path.Combine(root, p), "*.vb", SearchOption.AllDirectories)).
+            SelectMany(Function(f) Regex.Matches(File.ReadAllText(f), "\.Replace\(""(@\w+)""").Cast(Of Match).Select(Function(m) m.Groups(1).Value)).Distinct
     End Function
 
     ''' <summary>The Query rows (ID, Name, QueryText) of a QueryList file, wherever they stand in it.</summary>

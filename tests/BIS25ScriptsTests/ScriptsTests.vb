@@ -114,6 +114,7 @@ Public Class ScriptsTests
         Assert.Contains("GetPosSalesDetail", ids(1001))
         Assert.True(ids.ContainsKey(62), "SelectUnbalanceAccount's GetXMLQuery(62)")
         Dim names As New QueryNames(Scripts()("CreateTableScript"))
+        names.TextMarkers.UnionWith(QueryNames.Markers(Mappings.Root))
         For Each id In ids.Keys.OrderBy(Function(i) i)
             Dim row = rows.Rows.Find(id)
             If row Is Nothing Then names.Problems.Add($"ID {id}: no row ({String.Join(" / ", ids(id))})") Else names.CheckQuery(id.ToString, row.Item(2).ToString)
