@@ -58,6 +58,7 @@ Public Class QueryNames
             If attempt.Contains("#lock#") Then Parse(attempt.Replace("#lock#", " WITH (XLOCK) "), errors, "ID " & id & " (#lock# as WITH (XLOCK))")
             If errors.Count = 0 Then
                 Check("ID " & id, tree)
+                If tree.Batches.Count = 0 Then Problems.Add($"ID {id}: no SQL")
                 Return
             End If
             If first Is Nothing Then first = errors
