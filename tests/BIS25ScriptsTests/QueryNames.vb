@@ -215,7 +215,9 @@ Public Class QueryNames
                   End Sub
         Dim lookup As New Regex("\b(?:SelectInherit|SelectCteInherit|SelectAccount|GetXMLQuery|SelectInheritWithParams)\s*(?:\(Of [^()]*(?:\([^()]*\))?[^()]*\))?\s*\(\s*(\d+)\b")
         For Each file In {"001_ZENTAVIO", "002_BIS25", "003_IxroRel"}.SelectMany(Function(p) Directory.GetFiles(Path.Combine(root, p), "*.vb", SearchOption.AllDirectories))
-            For Each line In IO.File.ReadLines(file).Where(Function(l) Not l.TrimStart.StartsWith("'"))
+            ' ExcludeQueryList (GlobalModule) names the queries the query lists hide; naming them there reads none.
+            Dim text = Regex.Replace(IO.File.ReadAllText(file), "ExcludeQueryList As New List\(Of \w+\) From \{.*?\}", "", RegexOptions.Singleline)
+            For Each line In text.Split(ControlChars.Lf).Where(Function(l) Not l.TrimStart.StartsWith("'"))
                 For Each m As Match In Regex.Matches(line, "\b(EnumSelectInheritType|QueryType|EnumXMLQueryFileName)\.(\w+)")
                     If values.ContainsKey(m.Value) Then add(values(m.Value), m.Groups(2).Value)
                 Next

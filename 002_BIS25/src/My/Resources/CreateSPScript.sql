@@ -3457,7 +3457,7 @@ BEGIN
     SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] = @AdjustmentNo);
     SELECT * FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] = @AdjustmentNo;
     SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] = @AdjustmentNo);
-    SELECT * FROM [dbo].[VoucherInheritView] WHERE [DetailNo] IN (SELECT [DetailNo] FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[AdjustmentDetails] WHERE [AdjustmentNo] = @AdjustmentNo));
+    SELECT * FROM [dbo].[VoucherInheritView] WHERE [RefNo] = @AdjustmentNo;
 END
 GO
 
@@ -3598,7 +3598,7 @@ BEGIN
     SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] = @PurchaseNo);
     SELECT * FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] = @PurchaseNo;
     SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] = @PurchaseNo);
-    SELECT * FROM [dbo].[VoucherInheritView] WHERE [DetailNo] IN (SELECT [DetailNo] FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] = @PurchaseNo));
+    SELECT * FROM [dbo].[VoucherInheritView] WHERE [RefNo] = @PurchaseNo;
     SELECT * FROM [dbo].[PurchaseDownPayments] WHERE [PurchaseNo] = @PurchaseNo;
     SELECT * FROM [dbo].[PurchaseInstallments] WHERE [PurchaseNo] = @PurchaseNo;
     SELECT * FROM [dbo].[SupplierDownPayments] WHERE [SupplierDownPaymentNo] IN (SELECT [SupplierDownPaymentNo] FROM [dbo].[PurchaseDownPayments] WHERE [PurchaseNo] = @PurchaseNo);
@@ -3652,7 +3652,7 @@ BEGIN
     SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] = @PurchaseReturnNo);
     SELECT * FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] = @PurchaseReturnNo;
     SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] = @PurchaseReturnNo);
-    SELECT * FROM [dbo].[VoucherInheritView] WHERE [DetailNo] IN (SELECT [DetailNo] FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] = @PurchaseReturnNo));
+    SELECT * FROM [dbo].[VoucherInheritView] WHERE [DetailNo] IN (SELECT [PurchaseDetailNo] FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] = @PurchaseReturnNo);
 END
 GO
 
@@ -3702,7 +3702,7 @@ BEGIN
     SELECT * FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[SalesDetails] WHERE [SalesNo] = @SalesNo);
     SELECT * FROM [dbo].[SalesDetails] WHERE [SalesNo] = @SalesNo;
     SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[SalesDetails] WHERE [SalesNo] = @SalesNo);
-    SELECT * FROM [dbo].[VoucherInheritView] WHERE [DetailNo] IN (SELECT [DetailNo] FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[SalesDetails] WHERE [SalesNo] = @SalesNo));
+    SELECT * FROM [dbo].[VoucherInheritView] WHERE [RefNo] = @SalesNo;
     SELECT * FROM [dbo].[SalesDownPayments] WHERE [SalesNo] = @SalesNo;
     SELECT * FROM [dbo].[SalesInstallments] WHERE [SalesNo] = @SalesNo;
     SELECT * FROM [dbo].[CustomerDownPayments] WHERE [CustomerDownPaymentNo] IN (SELECT [CustomerDownPaymentNo] FROM [dbo].[SalesDownPayments] WHERE [SalesNo] = @SalesNo);

@@ -5919,7 +5919,7 @@ SELECT s.[SalesNo], s.[SalesDate], s.[TableNo], s.[BillNo], s.[OrderTypeNo], s.[
     s.[ActualFee], s.[ShipmentNo], s.[ShipmentOn], s.[TotalOtherFeeValue], s.[Discount2], s.[FeeValue], s.[CashierOn], s.[CashierBy],
     s.[PaymentPoinHistoryNo], s.[BranchNo], s.[IsCalcLottery], s.[IsCalcVoucher], s.[IsCalcPoint], s.[LokerNo], s.[ChangeAmount], s.[POSNo],
     s.[Comments], s.[TotalDuration], s.[EstimatedDateOut], s.[DateOut], s.[DateIn], s.[RoomNo], s.[DeliveryCost], s.[DeliveryAccountNo],
-    s.[VoucherNo], s.[IncomeAccountNo], s.[VoidBy], s.[VoidOn], t.[TableName], a.[AreaName], r.[RoomName], t.[Price] AS [MinimumCharge],
+    s.[VoucherNo], s.[IncomeAccountNo], s.[VoidBy], s.[VoidOn], t.[TableName], a.[AreaName], r.[RoomName], r.[MinimumCharge],
     l.[LokerName], s.[Latitude], s.[Longitude]
 FROM [dbo].[POSSales] s
 LEFT JOIN [dbo].[Customers] c ON c.[CustomerNo] = s.[CustomerNo]
