@@ -166,6 +166,8 @@ Partial Public Class SPT1771I
 	
 	Private _TotalNilaiBarisDikali As Decimal
 	
+	Private _Nilai As Global.System.Nullable(Of Decimal)
+	
 	Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
 	
 	Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
@@ -318,6 +320,20 @@ Partial Public Class SPT1771I
 		End Set
 	End Property
 	
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Nilai", DbType:="Money")>  _
+	Public Property Nilai() As Global.System.Nullable(Of Decimal)
+		Get
+			Return Me._Nilai
+		End Get
+		Set
+			If (Me._Nilai.Equals(value) = false) Then
+				Me.SendPropertyChanging
+				Me._Nilai = value
+				Me.SendPropertyChanged("Nilai")
+			End If
+		End Set
+	End Property
+	
 	Protected Overridable Sub SendPropertyChanging()
 		If ((Me.PropertyChangingEvent Is Nothing)  _
 					= false) Then
@@ -342,6 +358,10 @@ Partial Public Class SPT1771IAccount
 	Private _AccountNo As String
 	
 	Private _SPTNo As String
+	
+	Private _AccName As String
+	
+	Private _AccValue As Global.System.Nullable(Of Decimal)
 	
 	Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
 	
@@ -395,6 +415,34 @@ Partial Public Class SPT1771IAccount
 		End Set
 	End Property
 	
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_AccName", DbType:="VarChar(100)")>  _
+	Public Property AccName() As String
+		Get
+			Return Me._AccName
+		End Get
+		Set
+			If (String.Equals(Me._AccName, value) = false) Then
+				Me.SendPropertyChanging
+				Me._AccName = value
+				Me.SendPropertyChanged("AccName")
+			End If
+		End Set
+	End Property
+	
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_AccValue", DbType:="Money")>  _
+	Public Property AccValue() As Global.System.Nullable(Of Decimal)
+		Get
+			Return Me._AccValue
+		End Get
+		Set
+			If (Me._AccValue.Equals(value) = false) Then
+				Me.SendPropertyChanging
+				Me._AccValue = value
+				Me.SendPropertyChanged("AccValue")
+			End If
+		End Set
+	End Property
+	
 	Protected Overridable Sub SendPropertyChanging()
 		If ((Me.PropertyChangingEvent Is Nothing)  _
 					= false) Then
@@ -429,6 +477,8 @@ Partial Public Class SPT1771II
 	Private _Beban As Global.System.Nullable(Of Decimal)
 	
 	Private _BebanLainLain As Global.System.Nullable(Of Decimal)
+	
+	Private _Nilai As Global.System.Nullable(Of Decimal)
 	
 	Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
 	
@@ -549,6 +599,20 @@ Partial Public Class SPT1771II
 				Me.SendPropertyChanging
 				Me._BebanLainLain = value
 				Me.SendPropertyChanged("BebanLainLain")
+			End If
+		End Set
+	End Property
+	
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Nilai", DbType:="Money")>  _
+	Public Property Nilai() As Global.System.Nullable(Of Decimal)
+		Get
+			Return Me._Nilai
+		End Get
+		Set
+			If (Me._Nilai.Equals(value) = false) Then
+				Me.SendPropertyChanging
+				Me._Nilai = value
+				Me.SendPropertyChanged("Nilai")
 			End If
 		End Set
 	End Property

@@ -57,6 +57,34 @@ Public Class SPT1771IIAccount
         End Set
     End Property
 
+    <Column(Storage:="_AccName", DbType:="VarChar(100)")>
+    Public Property AccName As String
+        Get
+            Return Me._AccName
+        End Get
+        Set(value As String)
+            If (String.Equals(Me._AccName, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._AccName = value
+                Me.SendPropertyChanged("AccName")
+            End If
+        End Set
+    End Property
+
+    <Column(Storage:="_AccValue", DbType:="Money")>
+    Public Property AccValue As Decimal?
+        Get
+            Return Me._AccValue
+        End Get
+        Set(value As Decimal?)
+            If (Me._AccValue.Equals(value) = False) Then
+                Me.SendPropertyChanging()
+                Me._AccValue = value
+                Me.SendPropertyChanged("AccValue")
+            End If
+        End Set
+    End Property
+
     Public Event PropertyChanging As PropertyChangingEventHandler Implements INotifyPropertyChanging.PropertyChanging
     Public Event PropertyChanged As PropertyChangedEventHandler Implements INotifyPropertyChanged.PropertyChanged
 
@@ -64,6 +92,8 @@ Public Class SPT1771IIAccount
     Private _SPT1771IINo As String
     Private _AccountNo As String
     Private _SPTNo As String
+    Private _AccName As String
+    Private _AccValue As Decimal?
 
     Protected Overridable Sub SendPropertyChanging()
         If (Not Me.PropertyChangingEvent Is Nothing) Then

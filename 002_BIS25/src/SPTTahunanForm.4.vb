@@ -371,6 +371,7 @@ Partial Public Class SPTTahunanForm
                     .SubNo = row.Cells(Kosong2ColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString
                     .SPTNo = savedObject.SPTNo
                     .SPT1771INo = .SPTNo & "-" & idx1771I.ToString("0000")
+                    .Nilai = Nilai1771I(row.Index)
                 End With
                 idx1771I = idx1771I + 1
                 listOf1771I.Add(sptTemp)
@@ -387,6 +388,9 @@ Partial Public Class SPTTahunanForm
                     .AccountNo = If(row.Cells(NoAkunDataGridViewAkunAkun21771i.Index).Value IsNot Nothing, row.Cells(NoAkunDataGridViewAkunAkun21771i.Index).Value.ToString, "0")
                     .SPTNo = savedObject.SPTNo
                     .SPT1771INo = .SPTNo & "-" & idx1771IAccount.ToString("0000")
+                    ' The name and balance Perhitungan1771I put on the account chosen for the shown row.
+                    Dim dipilih = datanya.OfType(Of SPT1771IAccount).LastOrDefault(Function(c) c.AccountNo = sptTemp.AccountNo & barisTag.ToString)
+                    If dipilih IsNot Nothing Then .AccName = dipilih.AccName : .AccValue = dipilih.AccValue
                 End With
                 idx1771IAccount = idx1771IAccount + 1
                 listOf1771IAccount.Add(sptTemp)

@@ -273,6 +273,8 @@ Partial Public Class SPTTahunanForm
         Dim skn As New ZENTAVIO.SPT1771I
         With skn
             .No = If(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value Is Nothing, "", DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString) & barisTag.ToString
+            ' The figure that Perhitungan1771I worked out last for this row.
+            .Nilai = Nilai1771I(barisTag)
             ' Combo indexes 0 and 1 are stored as codes 1 and 2. With no selection, the property
             ' keeps its default.
             If KondisiNilaiComboBox1771i.SelectedIndex = 0 Then
@@ -296,11 +298,51 @@ Partial Public Class SPTTahunanForm
     End Sub
 
     ''' <summary>
-    ''' The 1771-I calculation for the fiscal row in barisTag (as Perhitungan1771II is for 1771-II).
-    ''' No file says what it computes from the chosen accounts, the multiplier, the conditions and the
-    ''' added or subtracted rows, nor where the figure goes.
+    ''' The figure of the fiscal row in barisTag: the balances of its chosen accounts, plus or minus the
+    ''' figures of the rows that the calculation grid names by their running number, times the
+    ''' multiplier (empty is 1). The condition makes it 0 when it is below 0 (first choice) or above 0
+    ''' (second choice), and a ticked fixed value replaces it. Each chosen account's name and balance
+    ''' go on its SPT1771IAccount in datanya, the figure on a SPT1771I under the row's key. For example,
+    ''' balances 1,000 and 500 less row 2's figure 300, times 2, give 2,400.
     ''' </summary>
     Private Sub Perhitungan1771I()
-        Throw New NotSupportedException("The SPT 1771-I calculation: no code in this program holds its rule.")
+        Dim Nilai As Decimal = 0
+        For Each baris As DataGridViewRow In DataGridViewAkunAkun21771i.Rows
+            If baris.IsNewRow Then Continue For
+            Dim NoAkun As String = CStr(baris.Cells(NoAkunDataGridViewAkunAkun21771i.Index).Value)
+            Dim akun = AccountObj.FirstOrDefault(Function(c) c.AccountNo = NoAkun)
+            If akun Is Nothing Then Continue For
+            Nilai += akun.Balance
+            For Each dipilih In datanya.OfType(Of ZENTAVIO.SPT1771IAccount).Where(Function(c) c.AccountNo = NoAkun & barisTag.ToString)
+                dipilih.AccName = akun.AccountName
+                dipilih.AccValue = akun.Balance
+            Next
+        Next
+        For Each baris As DataGridViewRow In DataGridViewDenganPerhitunganIsian1771i.Rows
+            If baris.IsNewRow Or baris.Cells(DitambahDikurangColumnDataGridViewDenganPerhitunganIsian1771i.Index).Value Is Nothing Or baris.Cells(BarisColumnDataGridViewDenganPerhitunganIsian1771i.Index).Value Is Nothing Then Continue For
+            Dim lain = Nilai1771I(CInt(baris.Cells(BarisColumnDataGridViewDenganPerhitunganIsian1771i.Index).Value) - 1)
+            Nilai += If(baris.Cells(DitambahDikurangColumnDataGridViewDenganPerhitunganIsian1771i.Index).Value.ToString = "DIKURANG", -lain, lain)
+        Next
+        Nilai *= CDec(If(TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text = "", "1", TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text))
+        If (KondisiNilaiComboBox1771i.SelectedIndex = 0 AndAlso Nilai < 0) OrElse (KondisiNilaiComboBox1771i.SelectedIndex = 1 AndAlso Nilai > 0) Then Nilai = 0
+        If AtauBarisIniDiisiDngnNilaiCheckBox1771i.Checked Then Nilai = CDec(If(AtauBaris1771IMultiTypeTextBox.Text = "", "0", AtauBaris1771IMultiTypeTextBox.Text))
+        datanya.Add(New ZENTAVIO.SPT1771I With {.No = Kunci1771I(barisTag), .Nilai = Nilai})
     End Sub
+
+    ''' <summary>
+    ''' The key of a fiscal row's records in datanya: its No text followed by its index.
+    ''' </summary>
+    Private Function Kunci1771I(ByVal baris As Integer) As String
+        Dim no = DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(baris).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value
+        Return If(no Is Nothing, "", no.ToString) & baris.ToString
+    End Function
+
+    ''' <summary>
+    ''' The latest figure worked out for a fiscal row, 0 before any (the row's add/subtract records,
+    ''' Spt1771IInherit, carry none).
+    ''' </summary>
+    Private Function Nilai1771I(ByVal baris As Integer) As Decimal
+        Dim kunci = Kunci1771I(baris)
+        Return If(datanya.OfType(Of ZENTAVIO.SPT1771I).Where(Function(c) c.No = kunci AndAlso c.Nilai.HasValue).Select(Function(c) c.Nilai).LastOrDefault, 0D)
+    End Function
 End Class

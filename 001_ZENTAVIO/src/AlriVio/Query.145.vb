@@ -124,6 +124,7 @@ Namespace AlriVio
                                  Select New SPT1771I With {
                                      .No = p.No,
                                      .Uraian = p.Uraian,
+                                     .Nilai = p.Nilai,
                                      .SPTNo = p.SPTNo}).ToList
 
             listOfBankAccount = listOfBankAccount.ToList
@@ -136,7 +137,7 @@ Namespace AlriVio
         Public Function CreatePerincianHargaPokokSPTTAhunan(ByVal SPTNo As String) As List(Of SPT1771II)
             Dim listOfBankAccount As List(Of SPT1771II) = Nothing
 
-            ' Same pattern: the full table is read and filtered in memory. Only the three projected
+            ' Same pattern: the full table is read and filtered in memory. Only the four projected
             ' fields reach the caller.
             Dim tmPerhitunganPenghasilanNeto As List(Of SPT1771II) = SelectTable(Of SPT1771II)()
 
@@ -145,6 +146,7 @@ Namespace AlriVio
                                  Select New SPT1771II With {
                                      .No = p.No,
                                      .Uraian = p.Uraian,
+                                     .Nilai = p.Nilai,
                                      .SPTNo = p.SPTNo}).ToList
 
             listOfBankAccount = listOfBankAccount.ToList
@@ -162,6 +164,8 @@ Namespace AlriVio
                                  Where p.SPTNo = SPTNo
                                  Select New SPT1771IIAccount With {
                                      .AccountNo = p.AccountNo,
+                                     .AccName = p.AccName,
+                                     .AccValue = p.AccValue,
                                      .SPTNo = p.SPTNo}).ToList
 
             listOfBankAccount = listOfBankAccount.ToList
@@ -178,6 +182,8 @@ Namespace AlriVio
                                  Where p.SPTNo = SPTNo
                                  Select New SPT1771IAccount With {
                                      .AccountNo = p.AccountNo,
+                                     .AccName = p.AccName,
+                                     .AccValue = p.AccValue,
                                      .SPTNo = p.SPTNo}).ToList
 
             listOfBankAccount = listOfBankAccount.ToList

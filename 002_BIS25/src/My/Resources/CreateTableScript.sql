@@ -5378,6 +5378,7 @@ CREATE TABLE [dbo].[SPT1771I] (
     [AtauBarisDiIsiNilai] Bit NOT NULL,
     [AtauBarisDiIsiNilaiValue] Decimal(18,5),
     [TotalNilaiBarisDikali] Decimal(18,5) NOT NULL,
+    [Nilai] Money,
     CONSTRAINT [PK_SPT1771I] PRIMARY KEY ([SPT1771INo])
 )
 GO
@@ -5386,6 +5387,8 @@ CREATE TABLE [dbo].[SPT1771IAccount] (
     [SPT1771INo] Char(15) NOT NULL,
     [AccountNo] Char(10) NOT NULL,
     [SPTNo] Char(10) NOT NULL,
+    [AccName] VarChar(100),
+    [AccValue] Money,
     CONSTRAINT [PK_SPT1771IAccount] PRIMARY KEY ([SPT1771INo], [AccountNo])
 )
 GO
@@ -5409,6 +5412,7 @@ CREATE TABLE [dbo].[SPT1771II] (
     [HargaPokokPenjualan] Money,
     [Beban] Money,
     [BebanLainLain] Money,
+    [Nilai] Money,
     CONSTRAINT [PK_SPT1771II] PRIMARY KEY ([SPT1771IINo])
 )
 GO
@@ -5417,6 +5421,8 @@ CREATE TABLE [dbo].[SPT1771IIAccount] (
     [SPT1771IINo] Char(15) NOT NULL,
     [AccountNo] Char(10) NOT NULL,
     [SPTNo] Char(10) NOT NULL,
+    [AccName] VarChar(100),
+    [AccValue] Money,
     CONSTRAINT [PK_SPT1771IIAccount] PRIMARY KEY ([SPT1771IINo], [AccountNo])
 )
 GO

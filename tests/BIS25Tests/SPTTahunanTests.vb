@@ -1,0 +1,74 @@
+Imports System.Reflection
+Imports Xunit
+
+''' <summary>The annual tax return form's 1771-I calculation, run on the form as the program makes it (its Load, which
+''' reads the accounts from SQL Server, is left out: the accounts are handed to it).</summary>
+Public Class SPTTahunanTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Private Shared Function Part(Of T)(owner As Object, name As String) As T
+        Dim p = owner.GetType().GetProperty(name, Flags)
+        Return CType(If(p IsNot Nothing, p.GetValue(owner), owner.GetType().GetField(name, Flags).GetValue(owner)), T)
+    End Function
+
+    Private Shared Sub Run(owner As Object, name As String)
+        owner.GetType().GetMethod(name, Flags, Nothing, Type.EmptyTypes, Nothing).Invoke(owner, Nothing)
+    End Sub
+
+    ''' <summary>Moves the accounts into the chosen list of fiscal row Row, as KananButton1771i does, and works the row out.</summary>
+    Private Shared Function Figure(f As Object, row As Integer, ParamArray accounts As String()) As Decimal
+        f.GetType().GetField("barisTag", Flags).SetValue(f, row)
+        Dim chosen = Part(Of DataGridView)(f, "DataGridViewAkunAkun21771i")
+        chosen.Rows.Clear()
+        For Each no In accounts
+            chosen.Rows(chosen.Rows.Add()).Cells(Part(Of DataGridViewColumn)(f, "NoAkunDataGridViewAkunAkun21771i").Index).Value = no
+            Part(Of List(Of Object))(f, "datanya").Add(New ZENTAVIO.SPT1771IAccount With {.AccountNo = no & row.ToString})
+        Next
+        Run(f, "Perhitungan1771I")
+        Return Part(Of List(Of Object))(f, "datanya").OfType(Of ZENTAVIO.SPT1771I).Last.Nilai.Value
+    End Function
+
+    <Fact>
+    Public Sub Row1771IIsItsAccountsPlusOrMinusOtherRowsTimesTheMultiplierUnderItsCondition()
+        Using f As New BIS25.SPTTahunanForm
+            f.GetType().GetField("AccountObj", Flags).SetValue(f, New List(Of ZENTAVIO.Account) From {
+                New ZENTAVIO.Account With {.AccountNo = "K1", .AccountName = "Kas", .Balance = 1000},
+                New ZENTAVIO.Account With {.AccountNo = "B1", .AccountName = "Bank", .Balance = 500},
+                New ZENTAVIO.Account With {.AccountNo = "H1", .AccountName = "HPP", .Balance = 300}})
+            Run(f, "Spt1771I")
+            Dim multiplier = Part(Of Control)(f, "TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i")
+            Dim condition = Part(Of ComboBox)(f, "KondisiNilaiComboBox1771i")
+            Dim fixedValue = Part(Of CheckBox)(f, "AtauBarisIniDiisiDngnNilaiCheckBox1771i")
+            Dim datanya = Part(Of List(Of Object))(f, "datanya")
+
+            ' Row 2 (1b) is its one account; the account carries its name and balance.
+            Assert.Equal(300D, Figure(f, 1, "H1"))
+            Dim h1 = datanya.OfType(Of ZENTAVIO.SPT1771IAccount).Single(Function(a) a.AccountNo = "H11")
+            Assert.Equal("HPP:300", h1.AccName & ":" & h1.AccValue.Value.ToString("0"))
+
+            ' Row 4 (1d): 1,000 + 500 less row 2, times 2.
+            Dim rows = Part(Of DataGridView)(f, "DataGridViewDenganPerhitunganIsian1771i")
+            With rows.Rows(rows.Rows.Add())
+                .Cells(Part(Of DataGridViewColumn)(f, "DitambahDikurangColumnDataGridViewDenganPerhitunganIsian1771i").Index).Value = "DIKURANG"
+                .Cells(Part(Of DataGridViewColumn)(f, "BarisColumnDataGridViewDenganPerhitunganIsian1771i").Index).Value = "2"
+            End With
+            multiplier.Text = "2"
+            Assert.Equal(2400D, Figure(f, 3, "K1", "B1"))
+            multiplier.Text = "-1"
+            Assert.Equal(-1200D, Figure(f, 3, "K1", "B1"))
+
+            ' "0 JIKA <0" zeroes a negative figure; "0 JIKA > 0" keeps it.
+            condition.SelectedIndex = 0
+            Assert.Equal(0D, Figure(f, 3, "K1", "B1"))
+            condition.SelectedIndex = 1
+            Assert.Equal(-1200D, Figure(f, 3, "K1", "B1"))
+
+            ' A ticked fixed value replaces the figure, and the row's saved settings carry it.
+            fixedValue.Checked = True
+            Part(Of Control)(f, "AtauBaris1771IMultiTypeTextBox").Text = "75"
+            Assert.Equal(75D, Figure(f, 3, "K1", "B1"))
+            Run(f, "Simpan1771I")
+            Assert.Equal(75D, datanya.OfType(Of ZENTAVIO.SPT1771I).Last.Nilai.Value)
+        End Using
+    End Sub
+End Class
