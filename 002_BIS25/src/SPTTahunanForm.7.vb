@@ -527,11 +527,80 @@ Partial Public Class SPTTahunanForm
 #End Region
 
     ''' <summary>
-    ''' The menu items print one SPT 1771 form: its report, its part and up to five sub-reports. No
-    ''' file says which of the form's data each report and sub-report is given.
+    ''' Prints or previews one SPT 1771 form. Its rows are the return's detail lists as Save builds
+    ''' them; 1771 itself gets one row per line of the main grid with the return's header, and the
+    ''' attachments IV, V and VI get one item that carries their parts and that header (CreateSpt1771V).
+    ''' The layouts come from the report folder: the sub-reports, given in order, get the parts and
+    ''' then the header.
     ''' </summary>
     Private Sub Print(ByVal isPreview As Boolean, ByVal ReportName As String, ByVal SptType As EnumSptTahunan, ByVal SubReport1 As String, ByVal SubReport2 As String, ByVal SubReport3 As String, ByVal SubReport4 As String, ByVal SubReport5 As String)
-        Throw New NotSupportedException("Printing SPT " & SptType.ToString & " (" & ReportName & "): nothing in this program says which data the report and its sub-reports get.")
+        SptDetails(If(_EditedObject, New SPT With {.SPTNo = ""}))
+        Dim Induk As New List(Of Object)
+        For i = 0 To listOf1771.Count - 1
+            Dim x = listOf1771(i)
+            Induk.Add(New Spt1771Inherit With {.SPT1771No = x.SPT1771No, .SPTNo = x.SPTNo, .No = x.No, .SubNo = x.SubNo, .TypeNo = x.TypeNo, .TypeName = x.TypeName, .Uraian = x.Uraian,
+                .Rupiah = CDec(If(DataGridView1771.Rows(i).Cells(RupiahColumnDataGridView1771.Index).Value, 0)),
+                .FromDate = TahunBukuDariDateTimePicker.Value.ToString(MySettings.DateFormat), .ToDate = TahunBukuKeDateTimePicker.Value.ToString(MySettings.DateFormat),
+                .TahunPajak = TahunPajakMultiTypeTextBox.Text, .NamaWajibPajak = NamaWajibPajakMultiTypeTextBox.Text, .JenisUsaha = JenisUsahaMultiTypeTextBox.Text, .KLU = KLUMultiTypeTextBox.Text,
+                .NoTelepon = NoTelponMultiTypeTextBox.Text, .NoFax = NoFaksimiliMultiTypeTextBox.Text, .Negara = NegaraMultiTypeTextBox.Text,
+                .Diaudit = PembukuanDiauditRadioButton.Checked, .TidakDiaudit = PembukuanTidakDiauditRadioButton.Checked,
+                .OpiniAkuntan = If(OpiniWajarTanpaPengecualianRadioButton.Checked, 3, If(OpiniWajarDngnPengecualianRadioButton.Checked, 4, If(OpiniTdakWajarRadioButton.Checked, 5, If(OpiniTdakAdaOpiniRadioButton.Checked, 6, 0)))),
+                .NamaKantorAkuntanPublik = NamaKantorAkuntanPublikMultiTypeTextBox.Text, .NPWPKantorAkuntanPublik = NamaKantorAkuntanPublikNPWPMultiTypeTextBox.Text,
+                .NamaAkuntanPublik = NamaAkuntanPublikMultiTypeTextBox.Text, .NPWPAkuntanPublik = NamaAkuntanPublikNPWPMultiTypeTextBox.Text,
+                .NamaKantorKonsultanPajak = NamaKantorKonsultanPajakMultiTypeTextBox.Text, .NPWPKantorKonsultanPajak = NamaKantorKonsultanPajakNPWPMultiTypeTextBox.Text,
+                .NamaKonsultanPajak = NamaKonsultanPublikMultiTypeTextBox.Text, .NPWPKonsultanPajak = NamaKonsultanPublikNPWPMultiTypeTextBox.Text})
+        Next
+
+        Dim Bagian As New List(Of List(Of Object))
+        Dim data As Object = Nothing
+        Select Case SptType
+            Case EnumSptTahunan.Spt1771 : data = Induk
+            Case EnumSptTahunan.Spt1771I : data = listOf1771I
+            Case EnumSptTahunan.Spt1771II : data = listOf1771II
+            Case EnumSptTahunan.Spt1771III : data = listOf1771III
+            Case EnumSptTahunan.Spt1771IV : Bagian.AddRange({listOf1771IVBagianA.Cast(Of Object).ToList, listOf1771IVBagianB.Cast(Of Object).ToList})
+            Case EnumSptTahunan.Spt1771V : Bagian.AddRange({listOf1771VBagianA.Cast(Of Object).ToList, listOf1771VBagianB.Cast(Of Object).ToList})
+            Case EnumSptTahunan.Spt1771VI : Bagian.AddRange({listOf1771VIBagianA.Cast(Of Object).ToList, listOf1771VIBagianB.Cast(Of Object).ToList, listOf1771VIBagianC.Cast(Of Object).ToList})
+        End Select
+        If Bagian.Count > 0 Then
+            data = CreateSpt1771V(Bagian(0), Bagian(1), If(Bagian.Count > 2, Bagian(2), Nothing), If(Induk.Count > 0, Induk, Nothing))
+            Bagian.Add(Induk)
+        End If
+
+        Dim ReportFileName = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & ReportName & ".repx"
+        If Not My.Computer.FileSystem.FileExists(ReportFileName) Then
+            ShowReportNotFindWarning()
+            Exit Sub
+        End If
+        Dim SubReports As New List(Of DevExpress.XtraReports.UI.XtraReport)
+        For Each SubReportName In {SubReport1, SubReport2, SubReport3, SubReport4, SubReport5}.Where(Function(n) n IsNot Nothing)
+            Dim SubReportFileName = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & SubReportName & ".repx"
+            If Not My.Computer.FileSystem.FileExists(SubReportFileName) Then
+                ShowSubReportNotFindWarning()
+                Exit Sub
+            End If
+            Dim crep As New DevExpress.XtraReports.UI.XtraReport
+            crep.LoadLayout(SubReportFileName)
+            If SubReports.Count < Bagian.Count Then crep.DataSource = Bagian(SubReports.Count)
+            SubReports.Add(crep)
+        Next
+
+        Dim frm As New ReportForm
+        Dim rep As New DevExpress.XtraReports.UI.XtraReport
+        rep.LoadLayout(ReportFileName)
+        rep.DataSource = data
+        frm.ReportPath = ReportFileName
+        frm.IsInvoice = False
+        If SubReports.Count > 0 Then frm.SubReport1 = SubReports(0)
+        If SubReports.Count > 1 Then frm.SubReport2 = SubReports(1)
+        frm.DocumentViewer1.DocumentSource = rep
+        If isPreview Then
+            ShowForm(frm, Nothing)
+            SelectForm(frm)
+        Else
+            frm.PrintReport()
+            frm.Dispose()
+        End If
     End Sub
 
 End Class
