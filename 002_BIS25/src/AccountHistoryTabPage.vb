@@ -682,10 +682,24 @@ Partial Public Class AccountHistoryTabPage
     Private Sub GridControl1_Click(sender As Object, e As EventArgs) Handles GridControl1.Click
     End Sub
     ''' <summary>
-    ''' The list of accounts that do not balance (No Akun, Nama Akun, Selisih, Keterangan). No file says
-    ''' what an account is checked against.
+    ''' The accounts whose balance differs from their journal history (No Akun, Nama Akun, Selisih,
+    ''' Keterangan). Posting adds each history line's debit and takes its credit from the account's
+    ''' Balance, and UpdateAllAccount rebuilds a leaf account's Balance as the sum of its history's
+    ''' debit minus credit, so each account without children is checked against that sum. For
+    ''' example, a balance of 1,000 with history debits 900 and credits 0 is listed with Selisih 100.
     ''' </summary>
     Private Function CekAccountBalancing() As Object
-        Throw New NotSupportedException("Checking account balances: no query in this program says what an account is checked against.")
+        Dim History = SQL.Fill(CommandType.Text, "SELECT " & DbColumns.AccountNo & ", SUM(" & DbColumns.Debit & "-" & DbColumns.Credit & ") FROM " & DbTable.AccountHistory & " GROUP BY " & DbColumns.AccountNo).
+            Rows.Cast(Of DataRow).ToDictionary(Function(r) r(0).ToString, Function(r) CDec(r(1)))
+        Dim Result As New List(Of ZENTAVIO.Account)
+        For Each akun In SQL.SelectTable(Of ZENTAVIO.Account)(DbColumns.TotalChild & " = 0", -1, "")
+            Dim Saldo As Decimal = 0
+            History.TryGetValue(akun.AccountNo, Saldo)
+            If akun.Balance <> Saldo Then
+                Result.Add(New ZENTAVIO.Account With {.AccountNo = akun.AccountNo, .AccountID = akun.AccountID, .AccountName = akun.AccountName, .Balance = akun.Balance - Saldo,
+                           .Description = "Saldo akun " & akun.Balance.ToString(MySettings.AccountingFormat) & ", history jurnal " & Saldo.ToString(MySettings.AccountingFormat)})
+            End If
+        Next
+        Return Result
     End Function
 End Class
