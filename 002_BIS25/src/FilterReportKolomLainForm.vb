@@ -733,9 +733,72 @@ Public Class FilterReportKolomLainForm
 
 
     ''' <summary>
-    ''' Preview, Print and Save of the reports by other columns. No query in this program builds their data.
+    ''' Preview, Print and Save of the reports by other columns. The sales report takes the dates (while
+    ''' checked) and the checked warehouses, products, brands and salesmen one for one; the stock report
+    ''' takes the period and the checked warehouses, products and brands. Each filled editor in Panel1
+    ''' keeps only the rows whose product, warehouse or brand holds its value for that column (a list:
+    ''' one of its checked values), as the record forms store them in ColumnReferencesValues.
     ''' </summary>
     Private Sub PrintOrPreview(ByVal IsPrint As Boolean, ByVal IsPreview As Boolean, ByVal IsSave As Boolean)
-        Throw New NotSupportedException("The report " & _Report.ToString & " by other columns: no query in this program builds its data.")
+        SetStatusLoading()
+        Dim ReportPathName = GetReportFilename(_Report)
+        If Not My.Computer.FileSystem.FileExists(ReportPathName) Then
+            SetStatusReady()
+            MessageBox.ShowReportNotFindWarning()
+            Exit Sub
+        End If
+        Dim Daftar = Function(Nos As IEnumerable(Of String)) "('" & String.Join("','", Nos.Select(Function(n) Replace(n, "'", "''"))) & "')"
+        Dim Warehouses = ChkCombo.VCheckedListBox1.CheckedItems.OfType(Of Warehouse).ToList
+        Dim Products = ProductChkCombo.VCheckedListBox1.CheckedItems.OfType(Of Product).ToList
+        Dim Brands = BrandChkCombo.VCheckedListBox1.CheckedItems.OfType(Of Brand).ToList
+
+        Dim KolomLain As String = ""
+        For Each Editor In Panel1.Controls.Cast(Of System.Windows.Forms.Control).Concat(RefColumnChkCombo).Where(Function(c) TypeOf c.Tag Is ColumnReference)
+            Dim Values As New List(Of Object)
+            If TypeOf Editor Is CheckedListBox Then
+                Values.AddRange(CType(Editor, CheckedListBox).CheckedItems.Cast(Of Object).Select(Function(v) v.ToString))
+            ElseIf TypeOf Editor Is DateTimePicker Then
+                If CType(Editor, DateTimePicker).Checked Then Values.Add(CType(Editor, DateTimePicker).Value.Date.ToString)
+            ElseIf Editor.Text.Trim <> "" Then
+                Values.Add(Editor.Text)
+            End If
+            If Values.Count = 0 Then Continue For
+            Dim Ref = CType(Editor.Tag, ColumnReference)
+            Dim RefNos = SQL.SelectTable(Of ColumnReferencesValue)(DbColumns.SourceNo & "={0} AND " & DbColumns.OrderNo & "={1} AND " & DbColumns.Value & " IN ({" & String.Join("},{", Enumerable.Range(2, Values.Count)) & "})",
+                                                                    New Object() {Ref.SourceNo, Ref.OrderNo}.Concat(Values).ToArray).Select(Function(v) v.RefNo)
+            Dim Kolom = If(Ref.SourceNo = EnumSource.Warehouse, DbColumns.WarehouseNo, If(Ref.SourceNo = EnumSource.Brand, DbColumns.BrandNo, DbColumns.ProductNo))
+            KolomLain &= " AND " & DbTable.Product & "." & Kolom & " IN " & Daftar(RefNos)
+        Next
+
+        Dim rpt As New DevExpress.XtraReports.UI.XtraReport
+        rpt.LoadLayout(ReportPathName)
+        Select Case _Report
+            Case ReportTypes.LaporanPenjualanDetailByKolom
+                Dim NoDate As Date? = Nothing
+                rpt.DataSource = SQL.CreateLaporanPOSDetailByKolomLain(If(DateCheckBox.Checked, FromDateTimePicker.Value, NoDate), If(DateCheckBox.Checked, ToDateTimePicker.Value, NoDate), Warehouses, Products, Brands,
+                                                                      SalesmanChkCombo.VCheckedListBox1.CheckedItems.OfType(Of Salesman).ToList, KolomLain)
+            Case ReportTypes.LaporanStockByKolomLain
+                rpt.DataSource = SQL.CreateLaporanRekapStock(FromDateTimePicker.Value, ToDateTimePicker.Value,
+                    " WHERE " & DbTable.Product & "." & DbColumns.WarehouseNo & " IN " & Daftar(Warehouses.Select(Function(w) w.WarehouseNo)) &
+                    " AND " & DbTable.Product & "." & DbColumns.ProductNo & " IN " & Daftar(Products.Select(Function(p) p.ProductNo)) &
+                    " AND " & DbTable.Product & "." & DbColumns.BrandNo & " IN " & Daftar(Brands.Select(Function(b) b.BrandNo)) & KolomLain)
+        End Select
+
+        Dim frmRpt As New ReportForm
+        frmRpt.ReportType = _Report
+        frmRpt.ReportPath = ReportPathName
+        frmRpt.IsInvoice = False
+        frmRpt.DocumentViewer1.DocumentSource = rpt
+        SetStatusReady()
+        If IsPreview Then frmResult = frmRpt
+        DialogResult = DialogResult.OK
+        If IsPrint Then
+            frmRpt.PrintReport()
+            DialogResult = DialogResult.Yes
+        ElseIf IsSave Then
+            frmRpt.ExportReport()
+            DialogResult = DialogResult.Yes
+        End If
+        Me.Close()
     End Sub
 End Class
