@@ -781,7 +781,7 @@ Public Class FilterReportKolomLainForm
                 rpt.DataSource = SQL.CreateLaporanRekapStock(FromDateTimePicker.Value, ToDateTimePicker.Value,
                     " WHERE " & DbTable.Product & "." & DbColumns.WarehouseNo & " IN " & Daftar(Warehouses.Select(Function(w) w.WarehouseNo)) &
                     " AND " & DbTable.Product & "." & DbColumns.ProductNo & " IN " & Daftar(Products.Select(Function(p) p.ProductNo)) &
-                    " AND " & DbTable.Product & "." & DbColumns.BrandNo & " IN " & Daftar(Brands.Select(Function(b) b.BrandNo)) & KolomLain)
+                    " AND " & DbTable.Product & "." & DbColumns.BrandNo & " IN " & Daftar(Brands.Select(Function(b) b.BrandNo.ToString)) & KolomLain)
         End Select
 
         Dim frmRpt As New ReportForm
