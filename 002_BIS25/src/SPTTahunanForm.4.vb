@@ -500,6 +500,8 @@ Partial Public Class SPTTahunanForm
                 .AccountNo = If(row.Cells(NoAkunColumnAkun21771iiDataGridView.Index).Value IsNot Nothing, row.Cells(NoAkunColumnAkun21771iiDataGridView.Index).Value.ToString, "0")
                 .SPTNo = savedObject.SPTNo
                 .SPT1771IINo = .SPTNo & "-" & idx1771IIAccount.ToString("0000")
+                Dim dipilih = datanya.OfType(Of SPT1771IIAccount).LastOrDefault(Function(c) c.AccountNo = sptTemp.AccountNo & barisTag.ToString)
+                If dipilih IsNot Nothing Then .AccName = dipilih.AccName : .AccValue = dipilih.AccValue
             End With
             idx1771IIAccount = idx1771IIAccount + 1
             listOf1771IIAccount.Add(sptTemp)

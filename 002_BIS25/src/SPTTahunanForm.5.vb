@@ -114,6 +114,9 @@ Partial Public Class SPTTahunanForm
             ' If several accounts share the number, a later match of the same type overwrites an
             ' earlier one instead of adding to it.
             For Each x In AccountObj.Where(Function(c) c.AccountNo = AccountNo).Select(Function(c) c)
+                ' The moved account keeps its name and balance, as the 1771-I accounts do.
+                akun.AccName = x.AccountName
+                akun.AccValue = x.Balance
                 If x.AccountTypeNo = 13 Then
                     f1 = x.Balance
                 ElseIf x.AccountTypeNo = 14 Then
