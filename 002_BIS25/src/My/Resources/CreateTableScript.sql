@@ -4802,6 +4802,7 @@ CREATE TABLE [dbo].[SPT1771I] (
     [AtauBarisDiIsiNilai] Bit NOT NULL,
     [AtauBarisDiIsiNilaiValue] Decimal(18,5),
     [TotalNilaiBarisDikali] Decimal(18,5) NOT NULL,
+    [Nilai] Money,
     CONSTRAINT [PK_SPT1771I] PRIMARY KEY ([SPT1771INo])
 )
 GO
@@ -4810,6 +4811,8 @@ CREATE TABLE [dbo].[SPT1771IAccount] (
     [SPT1771INo] Char(15) NOT NULL,
     [AccountNo] Char(10) NOT NULL,
     [SPTNo] Char(10) NOT NULL,
+    [AccName] VarChar(100),
+    [AccValue] Money,
     CONSTRAINT [PK_SPT1771IAccount] PRIMARY KEY ([SPT1771INo], [AccountNo])
 )
 GO
@@ -4833,6 +4836,7 @@ CREATE TABLE [dbo].[SPT1771II] (
     [HargaPokokPenjualan] Money,
     [Beban] Money,
     [BebanLainLain] Money,
+    [Nilai] Money,
     CONSTRAINT [PK_SPT1771II] PRIMARY KEY ([SPT1771IINo])
 )
 GO
@@ -4841,6 +4845,8 @@ CREATE TABLE [dbo].[SPT1771IIAccount] (
     [SPT1771IINo] Char(15) NOT NULL,
     [AccountNo] Char(10) NOT NULL,
     [SPTNo] Char(10) NOT NULL,
+    [AccName] VarChar(100),
+    [AccValue] Money,
     CONSTRAINT [PK_SPT1771IIAccount] PRIMARY KEY ([SPT1771IINo], [AccountNo])
 )
 GO
