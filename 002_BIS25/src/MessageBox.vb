@@ -1025,6 +1025,12 @@ Public Class MessageBox
         Return MsgBox("Apakah anda yakin ingin menghapus data yang dicentang?", MsgBoxStyle.YesNo, GlobalModule.MessageboxTitle)
     End Function
     ''' <summary>
+    ''' Asks before deleting Count rows; a negative Count asks about the current row.
+    ''' </summary>
+    Public Shared Function ShowDeleteConfirmation(ByVal Count As Integer) As MsgBoxResult
+        Return MsgBox(If(Count < 0, "Apakah anda yakin ingin menghapus data ini?", "Apakah anda yakin ingin menghapus " & Count & " data?"), MsgBoxStyle.YesNo, GlobalModule.MessageboxTitle)
+    End Function
+    ''' <summary>
     ''' Same as ShowDeletePrompt, but for log data of the checked rows. Enter picks Yes.
     ''' </summary>
     Public Shared Function ShowDeleteLogPrompt() As MsgBoxResult

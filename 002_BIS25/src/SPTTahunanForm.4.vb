@@ -581,7 +581,7 @@ Partial Public Class SPTTahunanForm
         If e.KeyCode = Keys.Delete Then
             ' The dialog result is compared by its text, so only an answer whose name is "yes" in
             ' any letter case removes the row.
-            Dim message = MessageBox.ShowDeletePrompt()
+            Dim message = MessageBox.ShowDeleteConfirmation(-1)
             If message.ToString.ToLower = "yes" Then
                 ' The row under the current cell is removed. CurrentCell must be set when Delete
                 ' is pressed.
@@ -605,7 +605,7 @@ Partial Public Class SPTTahunanForm
 
         If e.KeyCode = Keys.Delete Then
 
-            Dim message = MessageBox.ShowDeletePrompt()
+            Dim message = MessageBox.ShowDeleteConfirmation(-1)
             If message.ToString.ToLower = "yes" Then
                 Dim rowIndex = DaftarUtangDariPemegangDataGridView.CurrentCell.RowIndex
 
@@ -625,7 +625,7 @@ Partial Public Class SPTTahunanForm
 
         If e.KeyCode = Keys.Delete Then
 
-            Dim message = MessageBox.ShowDeletePrompt()
+            Dim message = MessageBox.ShowDeleteConfirmation(-1)
             If message.ToString.ToLower = "yes" Then
                 Dim rowIndex = PenghasilanYgTdkTrmsukObjekPajakDataGridView.CurrentCell.RowIndex
 
