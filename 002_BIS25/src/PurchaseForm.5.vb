@@ -667,11 +667,15 @@ Partial Public Class PurchaseForm
         Dim expenses As New List(Of PurchaseExpense)
         For Each row As DataGridViewRow In ExpenseVDataGridView.Rows
             If row.IsNewRow OrElse row.Cells(AccountNoColumn.Index).Value Is Nothing Then Continue For
+            Dim amount As Decimal = If(IsNumeric(row.Cells(ExpenseAmountColumn.Index).Value), CDec(row.Cells(ExpenseAmountColumn.Index).Value), 0D)
+            Dim toItem As Boolean = CBool(row.Cells(IsApplyToItemColumn.Index).Value), toSupplier As Boolean = CBool(row.Cells(IsApplyToSupplierColumn.Index).Value)
+            ' The purchase journal (CreatePurchaseAccountHistory) posts TotalPrice: freight owed to the supplier only,
+            ' misc expense into the items only, costing into the items and owed to the supplier.
             expenses.Add(New PurchaseExpense With {.PurchaseExpenseNo = item.PurchaseNo & "-" & (expenses.Count + 1).ToString("0000"), .PurchaseNo = item.PurchaseNo,
                                                    .AccountNo = row.Cells(AccountNoColumn.Index).Value.ToString,
-                                                   .Amount = If(IsNumeric(row.Cells(ExpenseAmountColumn.Index).Value), CDec(row.Cells(ExpenseAmountColumn.Index).Value), 0D),
-                                                   .IsApplyToItem = CBool(row.Cells(IsApplyToItemColumn.Index).Value),
-                                                   .IsApplyToSupplier = CBool(row.Cells(IsApplyToSupplierColumn.Index).Value)})
+                                                   .Amount = amount, .TotalPrice = amount,
+                                                   .IsApplyToItem = toItem, .IsApplyToSupplier = toSupplier,
+                                                   .DiskonExpense = toSupplier AndAlso Not toItem, .IsMiscExpense = toItem AndAlso Not toSupplier, .IsCosting = toItem AndAlso toSupplier})
         Next
 
         ' Paying now records the cash or bank account and the amount; what is left stays owed.
