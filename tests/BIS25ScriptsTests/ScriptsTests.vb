@@ -232,4 +232,20 @@ Public Class ScriptsTests
             Assert.True(passed.Contains(name, StringComparer.OrdinalIgnoreCase) Xor declared.Contains(name, StringComparer.OrdinalIgnoreCase), name & " is neither passed nor declared once")
         Next
     End Sub
+
+    <Fact>
+    Public Sub ANewDatabaseHasAUserLoginFormSignsIn()
+        ' MasterDefault seeds the user the README names; LoginForm encrypts the typed password under its key and SPLogin
+        ' matches it to the stored one.
+        Dim insert = All(Of InsertStatement)(Parse("MasterDefault", Scripts()("MasterDefault"))).
+            Single(Function(i) CType(i.InsertSpecification.Target, NamedTableReference).SchemaObject.BaseIdentifier.Value = "Users")
+        Dim values = CType(insert.InsertSpecification.InsertSource, ValuesInsertSource).RowValues.Single.ColumnValues
+        Dim row = insert.InsertSpecification.Columns.Select(Function(c, i) (c.MultiPartIdentifier.Identifiers.Last.Value, CType(values(i), Literal).Value)).
+            ToDictionary(Function(c) c.Item1, Function(c) c.Item2)
+        IxroRel.Cryptography.TripleDES.Key = Regex.Match(File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "LoginForm.vb")), "TripleDES\.Key = ""([^""]*)""").Groups(1).Value
+        IxroRel.Cryptography.TripleDES.IV = ""
+        Assert.Equal("admin", row("UserName"))
+        Assert.Equal(IxroRel.Cryptography.TripleDES.Encrypt("admin"), row("Password"))
+        Assert.Equal({"1", "1", "0"}, {row("RoleNo"), row("LoginTypeNo"), row("IsSuspended")})
+    End Sub
 End Class
