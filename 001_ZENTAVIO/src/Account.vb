@@ -353,6 +353,22 @@ Public Class Account
 			End If
 		End Set
 	End Property
+
+    Private _CashBank As Byte
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_CashBank", DbType:="TinyInt NOT NULL")> _
+    Public Property CashBank() As Byte
+        Get
+            Return Me._CashBank
+        End Get
+        Set(ByVal value As Byte)
+            If (Me._CashBank <> value) Then
+                Me.SendPropertyChanging()
+                Me._CashBank = value
+                Me.SendPropertyChanged("CashBank")
+            End If
+        End Set
+    End Property
 	
 	Public Event PropertyChanging As PropertyChangingEventHandler Implements INotifyPropertyChanging.PropertyChanging
 	

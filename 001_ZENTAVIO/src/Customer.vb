@@ -949,6 +949,38 @@ Public Class Customer
         End Set
     End Property
 
+    Private _CustomerType As String
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_CustomerType", DbType:="VarChar(100)")> _
+    Public Property CustomerType() As String
+        Get
+            Return Me._CustomerType
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._CustomerType, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._CustomerType = value
+                Me.SendPropertyChanged("CustomerType")
+            End If
+        End Set
+    End Property
+
+    Private _CurrencySymbol As String
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_CurrencySymbol", DbType:="VarChar(5)")> _
+    Public Property CurrencySymbol() As String
+        Get
+            Return Me._CurrencySymbol
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._CurrencySymbol, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._CurrencySymbol = value
+                Me.SendPropertyChanged("CurrencySymbol")
+            End If
+        End Set
+    End Property
+
     ''' <summary>
     ''' LINQ to SQL subscribes to this event to learn that an entity is about to change. Raising
     ''' it is what marks the row for update.

@@ -1496,6 +1496,22 @@ Public Class Product : Implements INotifyPropertyChanging, INotifyPropertyChange
 		End Set
 	End Property
 
+    Private _BranchNo As System.Nullable(Of Integer)
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_BranchNo", DbType:="Int")> _
+    Public Property BranchNo() As System.Nullable(Of Integer)
+        Get
+            Return Me._BranchNo
+        End Get
+        Set(ByVal value As System.Nullable(Of Integer))
+            If (Me._BranchNo.Equals(value) = False) Then
+                Me.SendPropertyChanging()
+                Me._BranchNo = value
+                Me.SendPropertyChanged("BranchNo")
+            End If
+        End Set
+    End Property
+
 	''' <summary>
 	''' Declared to satisfy INotifyPropertyChanging; a tracking DataContext attaches here.
 	''' </summary>

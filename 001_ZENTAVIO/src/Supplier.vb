@@ -600,6 +600,38 @@ Public Class Supplier
         End Set
     End Property
 
+    Private _SupplierType As String
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_SupplierType", DbType:="VarChar(100)")> _
+    Public Property SupplierType() As String
+        Get
+            Return Me._SupplierType
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._SupplierType, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._SupplierType = value
+                Me.SendPropertyChanged("SupplierType")
+            End If
+        End Set
+    End Property
+
+    Private _CurrencySymbol As String
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_CurrencySymbol", DbType:="VarChar(5)")> _
+    Public Property CurrencySymbol() As String
+        Get
+            Return Me._CurrencySymbol
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._CurrencySymbol, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._CurrencySymbol = value
+                Me.SendPropertyChanged("CurrencySymbol")
+            End If
+        End Set
+    End Property
+
 
 #Region "typical code"
 #Region "INotifyPropertyChanging Members"

@@ -323,6 +323,22 @@ Public Class User
         End Set
     End Property
 
+    Private _Email As String
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Email", DbType:="VarChar(100)")> _
+    Public Property Email() As String
+        Get
+            Return Me._Email
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._Email, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._Email = value
+                Me.SendPropertyChanged("Email")
+            End If
+        End Set
+    End Property
+
 
     ''' <summary>
     ''' Overrides must still raise the event, or the DataContext misses changes to this entity.

@@ -149,6 +149,38 @@ Public Class Warehouse
         End Set
     End Property
 
+    Private _WarehouseID As String
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_WarehouseID", DbType:="VarChar(100)")> _
+    Public Property WarehouseID() As String
+        Get
+            Return Me._WarehouseID
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._WarehouseID, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._WarehouseID = value
+                Me.SendPropertyChanged("WarehouseID")
+            End If
+        End Set
+    End Property
+
+    Private _BranchNo As Integer
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_BranchNo", DbType:="Int NOT NULL")> _
+    Public Property BranchNo() As Integer
+        Get
+            Return Me._BranchNo
+        End Get
+        Set(ByVal value As Integer)
+            If (Me._BranchNo <> value) Then
+                Me.SendPropertyChanging()
+                Me._BranchNo = value
+                Me.SendPropertyChanged("BranchNo")
+            End If
+        End Set
+    End Property
+
     ''' <summary>
     ''' Raised before each field is written so the tracker can record the old value; skipped when
     ''' nothing has subscribed.

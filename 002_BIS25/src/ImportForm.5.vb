@@ -285,6 +285,7 @@ Partial Public Class ImportForm
                         objProduct.TotalValue = 0
                         objProduct.MinimumQty = 0
                         objProduct.CreatedBy = SQL.LoginUser.UserName
+                        objProduct.BranchNo = SQL.LoginUser.BranchNo
                         ' Each row gets a CreatedOn 25 ms later than the row before it, so records
                         ' sort in source order. Example: row 40 is stamped 1000 ms, one second,
                         ' after the import started.
@@ -393,15 +394,17 @@ Partial Public Class ImportForm
                         End If
                         '<-- Customer Type->
                         If Me.AllColumnDefinition(2).SourceColumnNo = 2 Then
+                            objCustomer.CustomerType = Me.AllColumnDefinition(2).DefaultValue
                             objCustomer.CustomerTypeNo = Me.AllColumnDefinition(2).DefaultValue
                         ElseIf Me.AllColumnDefinition(2).SourceColumnNo = 1 Then
                         Else
+                            objCustomer.CustomerType = currentRow.Item(Me.AllColumnDefinition(2).SourceColumnName).ToString
                             objCustomer.CustomerTypeNo = currentRow.Item(Me.AllColumnDefinition(2).SourceColumnName)
                         End If
-                        ' Matches the type by number and only checks that one exists.
+                        ' Matches the type by name or number and only checks that one exists.
                         ' CustomerTypeNo keeps the value as read.
                         Dim checkCustomerType = From p In customerTypeTable
-                                                Where p.CustomerTypeNo = objCustomer.CustomerTypeNo
+                                                Where p.CustomerTypeName.Trim.ToUpper = objCustomer.CustomerType.Trim.ToUpper Or p.CustomerTypeNo = objCustomer.CustomerTypeNo
                                                 Select p
                         If checkCustomerType.Count = 0 Then
                             SQL.RollBack()
@@ -429,10 +432,10 @@ Partial Public Class ImportForm
                         Else
                             objCustomer.CurrencyNo = currentRow.Item(Me.AllColumnDefinition(5).SourceColumnName)
                         End If
-                        ' Matches the currency by number. The matched CurrencyNo is
+                        ' Matches the currency by number or symbol. The matched CurrencyNo is
                         ' written back, so the stored value is always the table's number.
                         Dim checkCur = From p In curTable
-                                       Where p.CurrencyNo = objCustomer.CurrencyNo
+                                       Where p.CurrencyNo = objCustomer.CurrencyNo Or p.CurrencySymbol = objCustomer.CurrencySymbol
                                        Select p
                         If checkCur.Count > 0 Then
                             objCustomer.CurrencyNo = checkCur(0).CurrencyNo
@@ -547,15 +550,17 @@ Partial Public Class ImportForm
                         End If
                         '<-- Supplier Type->
                         If Me.AllColumnDefinition(2).SourceColumnNo = 2 Then
+                            objSupplier.SupplierType = Me.AllColumnDefinition(2).DefaultValue
                             objSupplier.SupplierTypeNo = Me.AllColumnDefinition(2).DefaultValue
                         ElseIf Me.AllColumnDefinition(2).SourceColumnNo = 1 Then
                         Else
+                            objSupplier.SupplierType = currentRow.Item(Me.AllColumnDefinition(2).SourceColumnName).ToString
                             objSupplier.SupplierTypeNo = currentRow.Item(Me.AllColumnDefinition(2).SourceColumnName)
                         End If
-                        ' Matches the type by number and only checks that one exists.
+                        ' Matches the type by name or number and only checks that one exists.
                         ' SupplierTypeNo keeps the value as read.
                         Dim checksupplierType = From p In supplierTypeTable
-                                                Where p.SupplierTypeNo = objSupplier.SupplierTypeNo
+                                                Where p.SupplierTypeName.Trim.ToUpper = objSupplier.SupplierType.Trim.ToUpper Or p.SupplierTypeNo = objSupplier.SupplierTypeNo
                                                 Select p
                         If checksupplierType.Count = 0 Then
                             SQL.RollBack()
@@ -584,7 +589,7 @@ Partial Public Class ImportForm
                             objSupplier.CurrencyNo = currentRow.Item(Me.AllColumnDefinition(5).SourceColumnName)
                         End If
                         Dim checkCur = From p In curTable
-                                       Where p.CurrencyNo = objSupplier.CurrencyNo
+                                       Where p.CurrencyNo = objSupplier.CurrencyNo Or p.CurrencySymbol = objSupplier.CurrencySymbol
                                        Select p
                         ' The matched CurrencyNo is written back, so the stored value is always
                         ' the table's number.
@@ -1105,11 +1110,11 @@ Partial Public Class ImportForm
                                     warehouseNO = detailRow.Item(Me.AllColumnDefinition(5).SourceColumnName)
                                 End If
 
-                                ' Accepts the warehouse's number or name, trimmed and
+                                ' Accepts the warehouse's ID, number or name, trimmed and
                                 ' case-insensitive. The matched WarehouseNo is stored on the
                                 ' detail.
                                 Dim warehouseAccess = From p In tblWarehouse
-                                                      Where p.WarehouseNo.Trim.ToUpper = warehouseNO.Trim.ToUpper Or p.WarehouseName.Trim.ToUpper = warehouseNO.Trim.ToUpper
+                                                      Where p.WarehouseID.Trim.ToUpper = warehouseNO.Trim.ToUpper Or p.WarehouseNo.Trim.ToUpper = warehouseNO.Trim.ToUpper Or p.WarehouseName.Trim.ToUpper = warehouseNO.Trim.ToUpper
                                                       Select p
 
                                 If warehouseAccess.Count = 0 Then
@@ -1550,9 +1555,10 @@ Partial Public Class ImportForm
                         Else
                             objImportProduct.ProductID = currentRow.Item(Me.AllColumnDefinition(vi).SourceColumnName).ToString.Trim()
                         End If
-                        ' The product is matched exactly by ID or number.
+                        ' The product must belong to the same branch as the row, matched exactly
+                        ' by ID or number.
                         Dim tblp = From j In tblProduct
-                                        Where (j.ProductID = objImportProduct.ProductID Or j.ProductNo = objImportProduct.ProductID)
+                                        Where (j.ProductID = objImportProduct.ProductID Or j.ProductNo = objImportProduct.ProductID) And j.BranchNo = objImportProduct.BranchNo
                                         Select j
                         If tblp.Count = 0 Then
                             SQL.RollBack()
@@ -1656,9 +1662,11 @@ Partial Public Class ImportForm
                         If objImportProduct.WarehouseNo Is Nothing OrElse objImportProduct.WarehouseNo.Trim = "" Then
                             objImportProduct.WarehouseNo = Nothing
                         Else
-                            ' A warehouse must match by number.
+                            ' A warehouse must match by number or ID and belong to the row's
+                            ' branch or to branch 0. Branch 0 warehouses are accepted for any
+                            ' branch.
                             Dim resultWarehouse = From p In tblWarehouse
-                                        Where p.WarehouseNo = objImportProduct.WarehouseNo
+                                        Where (p.WarehouseNo = objImportProduct.WarehouseNo Or p.WarehouseID = objImportProduct.WarehouseNo) And (p.BranchNo = objImportProduct.BranchNo Or p.BranchNo = 0)
                                         Select p
                             If resultWarehouse.Count = 0 Then
                                 SQL.RollBack()

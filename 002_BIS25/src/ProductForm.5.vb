@@ -779,6 +779,7 @@ Partial Public Class ProductForm
             o.TotalValue = 0
             o.CreatedBy = SQL.LoginUser.UserName
             o.CreatedOn = Now
+            o.BranchNo = SQL.LoginUser.BranchNo
         End If
 
         o.ProductID = ProductIDMultiTypeTextBox.Text

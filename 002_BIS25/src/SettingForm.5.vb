@@ -85,9 +85,9 @@ Partial Public Class SettingForm
         ' The customer combo must be filled before DefaultCustomer is applied to it further down.
         Binding.BindCustomerToComboBox(DefaultCustomerComboBox, listObjects.OfType(Of Customer).ToList, "")
 
-        ' Title accounts (those with children) are excluded, and every account combo below except
-        ' the AR one draws from this subset.
-        Dim listAccount As List(Of Account) = listObjects.OfType(Of Account).Where(Function(x) x.TotalChild = 0).ToList
+        ' Title accounts are excluded. Only accounts whose CashBank is None, Payments or ARAP
+        ' remain, and every account combo below except the AR one draws from this subset.
+        Dim listAccount As List(Of Account) = listObjects.OfType(Of Account).Where(Function(x) x.TotalChild = 0 AndAlso (x.CashBank = CashBankPosition.None OrElse x.CashBank = CashBankPosition.Payments OrElse x.CashBank = CashBankPosition.ARAP)).ToList
 
         ' ToList on each call gives each combo box its own new list, so no two controls are bound
         ' to the same list instance.

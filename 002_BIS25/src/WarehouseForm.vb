@@ -136,6 +136,7 @@ Public Class WarehouseForm
                 End If
 
             End If
+            EditObj.WarehouseID = EditObj.WarehouseNo
             EditObj.Location = LocationMultiTypeTextBox.Text
             EditObj.WarehouseName = WarehouseNameMultiTypeTextBox.Text
             EditObj.IsSuspended = IsSuspendCheckBox.Checked

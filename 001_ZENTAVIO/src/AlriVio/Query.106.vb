@@ -25,10 +25,10 @@ Partial Public Class Query : Inherits SQLFramework
                 ' This query is deferred, so every Count and ToList call below scans AllProduct
                 ' again.
                 Dim ExistingProduct = From P In AllProduct
-                                      Where P.ProductID = OldProduct.ProductID
+                                      Where P.ProductID = OldProduct.ProductID And P.BranchNo = BranchNo
                                       Select P
-                ' Products that are not in this database's product list (a product row holds no
-                ' branch) are skipped. No import record is written for them.
+                ' Products that are not in the branch's current product list are skipped. No
+                ' import record is written for them.
                 If ExistingProduct.Count <= 0 Then
                     Continue For
                 End If

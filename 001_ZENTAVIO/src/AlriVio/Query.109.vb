@@ -305,8 +305,14 @@ Selese:
 
                 If Not users Is Nothing AndAlso users.Count > 0 Then
 
+                    Dim ListTechnicianEmail = ""
                     Dim ListTechnicianID = ""
                     Dim ListCollectorID = ""
+
+                    Dim AllTechnicianEmail As IEnumerable(Of String) = users.Where(Function(x) x.Email IsNot Nothing AndAlso x.Email.Trim <> "").Select(Function(x) x.Email)
+                    If Not AllTechnicianEmail Is Nothing AndAlso AllTechnicianEmail.Count > 0 Then
+                        ListTechnicianEmail = String.Join("','", AllTechnicianEmail)
+                    End If
 
                     Dim AllTechnicianID As IEnumerable(Of String) = users.Where(Function(x) x.UserSourceNo IsNot Nothing AndAlso x.UserSourceNo = EnumSource.Technician AndAlso x.UserRefNo IsNot Nothing AndAlso x.UserRefNo.Trim <> "").Select(Function(x) x.UserRefNo)
                     If Not AllTechnicianID Is Nothing AndAlso AllTechnicianID.Count > 0 Then

@@ -145,6 +145,15 @@ Partial Public Class Query
     End Enum
 
     ''' <summary>
+    ''' Where an account stands among cash/bank, payment and receivable/payable accounts (Account.CashBank).
+    ''' </summary>
+    Public Enum CashBankPosition As Byte
+        None = 0
+        Payments = 1
+        ARAP = 2
+    End Enum
+
+    ''' <summary>
     ''' What a sales line's ReferenceDetailNo names: a service row or a part row of a service work order.
     ''' </summary>
     Public Enum ReferenceType As Byte

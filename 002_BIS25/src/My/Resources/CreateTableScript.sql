@@ -69,6 +69,7 @@ CREATE TABLE [dbo].[Accounts] (
     [UpdateBy] VarChar(100) NOT NULL,
     [UpdateOn] DateTime NOT NULL,
     [IsProduction] Bit NOT NULL,
+    [CashBank] TinyInt NOT NULL,
     CONSTRAINT [PK_Accounts] PRIMARY KEY ([AccountNo])
 )
 GO
@@ -837,6 +838,8 @@ CREATE TABLE [dbo].[Customers] (
     [HP3] VarChar(15),
     [ProspectiveCustomerNo] Int,
     [State] TinyInt,
+    [CustomerType] VarChar(100),
+    [CurrencySymbol] VarChar(5),
     CONSTRAINT [PK_Customers] PRIMARY KEY ([CustomerNo])
 )
 GO
@@ -2881,6 +2884,7 @@ CREATE TABLE [dbo].[Products] (
     [SalesOrderPrice] Money NOT NULL,
     [SupplierNo] Char(10),
     [Serial] VarChar(100),
+    [BranchNo] Int,
     CONSTRAINT [PK_Products] PRIMARY KEY ([ProductNo])
 )
 GO
@@ -5730,6 +5734,8 @@ CREATE TABLE [dbo].[Suppliers] (
     [HP2] VarChar(15),
     [HP3] VarChar(15),
     [Email] VarChar(100),
+    [SupplierType] VarChar(100),
+    [CurrencySymbol] VarChar(5),
     CONSTRAINT [PK_Suppliers] PRIMARY KEY ([SupplierNo])
 )
 GO
@@ -6282,6 +6288,7 @@ CREATE TABLE [dbo].[Users] (
     [RegID] VarChar(MAX),
     [Desktop] Xml,
     [DesktopASP] Xml,
+    [Email] VarChar(100),
     CONSTRAINT [PK_Users] PRIMARY KEY ([UserName])
 )
 GO
@@ -6461,6 +6468,8 @@ CREATE TABLE [dbo].[Warehouses] (
     [Description] Text,
     [Latitude] Decimal(18,8),
     [Longitude] Decimal(18,8),
+    [WarehouseID] VarChar(100),
+    [BranchNo] Int NOT NULL,
     CONSTRAINT [PK_Warehouses] PRIMARY KEY ([WarehouseNo])
 )
 GO
