@@ -79,6 +79,134 @@ Public Class ServiceWorkOrderItemSN
             End If
         End Set
     End Property
+
+    Private _Price As Decimal
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Price", DbType:="Money NOT NULL")> _
+    Public Property Price() As Decimal
+        Get
+            Return Me._Price
+        End Get
+        Set(ByVal value As Decimal)
+            If (Me._Price <> value) Then
+                Me.SendPropertyChanging()
+                Me._Price = value
+                Me.SendPropertyChanged("Price")
+            End If
+        End Set
+    End Property
+
+    Private _ProductNo As String
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_ProductNo", DbType:="Char(10)")> _
+    Public Property ProductNo() As String
+        Get
+            Return Me._ProductNo
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._ProductNo, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._ProductNo = value
+                Me.SendPropertyChanged("ProductNo")
+            End If
+        End Set
+    End Property
+
+    Private _SerialNumber As String
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_SerialNumber", DbType:="VarChar(100)")> _
+    Public Property SerialNumber() As String
+        Get
+            Return Me._SerialNumber
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._SerialNumber, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._SerialNumber = value
+                Me.SendPropertyChanged("SerialNumber")
+            End If
+        End Set
+    End Property
+
+    Private _WarehouseNo As String
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_WarehouseNo", DbType:="Char(5)")> _
+    Public Property WarehouseNo() As String
+        Get
+            Return Me._WarehouseNo
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._WarehouseNo, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._WarehouseNo = value
+                Me.SendPropertyChanged("WarehouseNo")
+            End If
+        End Set
+    End Property
+
+    Private _CreatedBy As String
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_CreatedBy", DbType:="VarChar(100)")> _
+    Public Property CreatedBy() As String
+        Get
+            Return Me._CreatedBy
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._CreatedBy, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._CreatedBy = value
+                Me.SendPropertyChanged("CreatedBy")
+            End If
+        End Set
+    End Property
+
+    Private _CreatedOn As Date
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_CreatedOn", DbType:="DateTime NOT NULL")> _
+    Public Property CreatedOn() As Date
+        Get
+            Return Me._CreatedOn
+        End Get
+        Set(ByVal value As Date)
+            If (Me._CreatedOn <> value) Then
+                Me.SendPropertyChanging()
+                Me._CreatedOn = value
+                Me.SendPropertyChanged("CreatedOn")
+            End If
+        End Set
+    End Property
+
+    Private _UpdateBy As String
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_UpdateBy", DbType:="VarChar(100)")> _
+    Public Property UpdateBy() As String
+        Get
+            Return Me._UpdateBy
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._UpdateBy, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._UpdateBy = value
+                Me.SendPropertyChanged("UpdateBy")
+            End If
+        End Set
+    End Property
+
+    Private _UpdateOn As Date
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_UpdateOn", DbType:="DateTime NOT NULL")> _
+    Public Property UpdateOn() As Date
+        Get
+            Return Me._UpdateOn
+        End Get
+        Set(ByVal value As Date)
+            If (Me._UpdateOn <> value) Then
+                Me.SendPropertyChanging()
+                Me._UpdateOn = value
+                Me.SendPropertyChanged("UpdateOn")
+            End If
+        End Set
+    End Property
 #End Region
 
 #Region "Implements"

@@ -458,12 +458,19 @@ Partial Public Class ServiceWorkOrderTabPage
                             ShowSNCantNullWarning()
                             Exit Sub
                         End If
-                        ' Each serial number becomes its own record that copies the item's quantity
-                        ' and item number.
+                        ' Each serial number becomes its own record that copies the item's price,
+                        ' quantity and item number.
                         Dim ilpoitemsn = (From t In lstPSN Select u = New ServiceWorkOrderItemSN With {
+                                                               .Price = iDetail.Price,
+                                                               .ProductNo = iDetail.ProductNo,
                                                                .Qty = iDetail.Qty,
                                                                .ServiceWorkOrderItemDetailNo = iDetail.ServiceWorkOrderItemDetailNo,
                                                                .ServiceWorkOrderNo = selectedwo.ServiceWorkOrderNo,
+                                                               .SerialNumber = t.ProductSerialNumberID,
+                                                               .CreatedBy = SQL.LoginUser.UserName,
+                                                               .CreatedOn = Now(),
+                                                               .UpdateBy = SQL.LoginUser.UserName,
+                                                               .UpdateOn = Now(),
                                                                .ProductSerialNumberNo = t.ProductSerialNumberNo
                                                                }).ToList
                         lstswoitemsn.AddRange(ilpoitemsn)

@@ -5084,6 +5084,14 @@ CREATE TABLE [dbo].[ServiceWorkOrderItemSN] (
     [ProductSerialNumberNo] Char(10) NOT NULL,
     [ServiceWorkOrderNo] Char(10) NOT NULL,
     [Qty] Decimal(18,5) NOT NULL,
+    [Price] Money NOT NULL,
+    [ProductNo] Char(10),
+    [SerialNumber] VarChar(100),
+    [WarehouseNo] Char(5),
+    [CreatedBy] VarChar(100),
+    [CreatedOn] DateTime NOT NULL,
+    [UpdateBy] VarChar(100),
+    [UpdateOn] DateTime NOT NULL,
     CONSTRAINT [PK_ServiceWorkOrderItemSN] PRIMARY KEY ([ServiceWorkOrderItemDetailNo], [ProductSerialNumberNo])
 )
 GO
