@@ -353,10 +353,10 @@ Partial Public Class DeliveryOrderForm
             ' This Tag holds a list of serial numbers for serial or batch products, and a
             ' DataTable for combination products.
             If thisrow.Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
-                If TheProduct.ProductControlTypeNo = EnumProductControlType.SNControl Or TheProduct.ProductControlTypeNo = EnumProductControlType.ExpControl Then
+                If TheProduct.ProductControlTypeNo = ItemControlTypes.SerialNumber Or TheProduct.ProductControlTypeNo = ItemControlTypes.Batch Then
                     Dim SerialNumbers As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = CType(thisrow.Cells(SerialNumberColumn.Index).Tag, List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit)).ToList
 
-                    If TheProduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or TheProduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
+                    If TheProduct.ProductControlTypeNo = ItemControlTypes.Batch Or TheProduct.ProductControlTypeNo = ItemControlTypes.SerialNumber Then
                         If thisrow.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                             MessageBox.ShowSNCantNullWarning()
                             Return False
@@ -370,10 +370,10 @@ Partial Public Class DeliveryOrderForm
 
                     Dim NunewSN = (From p As ZENTAVIO.AlriVio.ProductSerialNumberInherit In SerialNumbers Select p)
                     AllSN.AddRange(NunewSN.ToList)
-                ElseIf TheProduct.ProductControlTypeNo = EnumProductControlType.Voucher Then
+                ElseIf TheProduct.ProductControlTypeNo = ItemControlTypes.Voucher Then
                     MessageBox.ProductVoucherNotSupported()
                     Return False
-                ElseIf TheProduct.ProductControlTypeNo = EnumProductControlType.Combination Then
+                ElseIf TheProduct.ProductControlTypeNo = ItemControlTypes.Combination Then
                     If thisrow.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                         MessageBox.ShowCombinationCantNullWarning()
 
@@ -389,10 +389,10 @@ Partial Public Class DeliveryOrderForm
                     allCombs.AddRange(NunewSN)
                 End If
             Else
-                If TheProduct.ProductControlTypeNo = EnumProductControlType.SNControl Or TheProduct.ProductControlTypeNo = EnumProductControlType.ExpControl Then
+                If TheProduct.ProductControlTypeNo = ItemControlTypes.SerialNumber Or TheProduct.ProductControlTypeNo = ItemControlTypes.Batch Then
                     MessageBox.ShowSNCantNullWarning()
                     Return False
-                ElseIf TheProduct.ProductControlTypeNo = EnumProductControlType.Voucher Then
+                ElseIf TheProduct.ProductControlTypeNo = ItemControlTypes.Voucher Then
                     MessageBox.ProductVoucherNotSupported()
                     Return False
 

@@ -172,7 +172,7 @@ Partial Public Class ImportForm
                             Exit For
                         End If
                         Dim objProduct As New Product
-                        objProduct.ProductControlTypeNo = EnumProductControlType.NoControl
+                        objProduct.ProductControlTypeNo = ProductControlTypes.Qty
                         objProduct.ProductID = ""
                         ' The mapping rule used throughout. SourceColumnNo 2 takes the
                         ' definition's DefaultValue. SourceColumnNo 1 leaves the property as it
@@ -1051,8 +1051,8 @@ Partial Public Class ImportForm
                                 ' Quantity-controlled products need nothing more. Combination
                                 ' inventory also collects combination entries. Any other control
                                 ' type stops the whole import with a rollback.
-                                If objProduct.ProductControlTypeNo = EnumProductControlType.NoControl Then
-                                ElseIf objProduct.ProductControlTypeNo = EnumProductControlType.Combination Then
+                                If objProduct.ProductControlTypeNo = ProductControlTypes.Qty Then
+                                ElseIf objProduct.ProductControlTypeNo = ProductControlTypes.CombinationInventory Then
                                     Dim combinationNo As Long
                                     If Me.AllColumnDefinition(8).SourceColumnNo = 2 Then
                                         combinationNo = Me.AllColumnDefinition(8).DefaultValue

@@ -104,7 +104,7 @@ Public Class MaterialReleaseForm
             RowData.Cells(ProductNameColumn.Index).Value = Produk.ProductName
 
             RowData.Cells(WarehouseColumn.Index).Value = Produk.WarehouseNo
-            If Produk.ProductControlTypeNo <> EnumProductControlType.NoControl Then
+            If Produk.ProductControlTypeNo <> ProductControlTypes.Quantity Then
                 RowData.Cells(QtyColumn.Index).ReadOnly = True
             Else
                 RowData.Cells(QtyColumn.Index).ReadOnly = False
@@ -306,7 +306,7 @@ Public Class MaterialReleaseForm
                 Dim pr As Product = .Cells(ProductIDColumn.Index).Tag
 
                 If .Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
-                    If pr.ProductControlTypeNo = EnumProductControlType.Combination Then
+                    If pr.ProductControlTypeNo = ProductControlTypes.Combination Then
                         If .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                             ShowCombinationCantNullWarning()
                             Return False
@@ -318,7 +318,7 @@ Public Class MaterialReleaseForm
                         Dim Res = dt.AsEnumerable.Select(Function(p) New MaterialReleaseDetailCombination With {.MaterialReleaseDetailNo = OO.MaterialReleaseDetailNo, .MaterialReleaseNo = OO.MaterialReleaseNo, .CombinationNo = CLng(p(DbColumns.CombinationNo)), .Qty = IIf(IsDBNull(p(DbColumns.Qty)), 0, p(DbColumns.Qty))})
 
                         AllComb.AddRange(Res)
-                    ElseIf pr.ProductControlTypeNo <> EnumProductControlType.NoControl Then
+                    ElseIf pr.ProductControlTypeNo <> ProductControlTypes.Quantity Then
                         Dim Res2 = CType(.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList
 
                         If .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
@@ -345,7 +345,7 @@ Public Class MaterialReleaseForm
                 Else
                     ' A product tracked by serial number or combination cannot be saved until its
                     ' SN dialog has been filled.
-                    If pr.ProductControlTypeNo <> EnumProductControlType.NoControl Then
+                    If pr.ProductControlTypeNo <> ProductControlTypes.Quantity Then
                         ShowSNCantNullWarning()
                         Return False
                     End If
@@ -493,7 +493,7 @@ Public Class MaterialReleaseForm
         If e.ColumnIndex = SerialNumberColumn.Index Then
             Dim Product As Product = VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag
             If Product IsNot Nothing Then
-                If Product.ProductControlTypeNo = EnumProductControlType.Combination Then
+                If Product.ProductControlTypeNo = ProductControlTypes.Combination Then
                     Dim CF As New CombinationForms
                     CF.Product = Product
                     If VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
@@ -509,7 +509,7 @@ Public Class MaterialReleaseForm
                         VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = CF.Total
                     End If
                     CF.Dispose()
-                ElseIf Product.ProductControlTypeNo <> EnumProductControlType.NoControl Then
+                ElseIf Product.ProductControlTypeNo <> ProductControlTypes.Quantity Then
                     'Track Serial Number
                     Dim FormSN As New SerialNumberForm
                     FormSN.Product = Product

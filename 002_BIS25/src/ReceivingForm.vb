@@ -664,7 +664,7 @@ Public Class ReceivingForm
         If e.ColumnIndex = SerialNumberColumn.Index Then
             Dim prd As Product = VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag
             If prd Is Nothing Then Exit Sub
-            If prd.ProductControlTypeNo <> EnumProductControlType.NoControl Then
+            If prd.ProductControlTypeNo <> ProductControlTypes.Bebas Then
                 Dim idsn As New SerialNumberForm
                 idsn.Product = prd
                 idsn.IsIn = False

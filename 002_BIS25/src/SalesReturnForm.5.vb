@@ -99,7 +99,7 @@ Partial Public Class SalesReturnForm
         If e.ColumnIndex = SerialNumberColumn.Index Then
             Dim prod As Product = VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag
             If prod Is Nothing Then Exit Sub
-            If prod.ProductControlTypeNo = EnumProductControlType.Combination Then 'combination
+            If prod.ProductControlTypeNo = ProductControlTypes.Combination Then 'combination
                 Dim cbf As New CombinationForms
                 cbf.Product = prod
                 If VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
@@ -115,7 +115,7 @@ Partial Public Class SalesReturnForm
                 End If
                 ' The dialog is disposed whether or not OK was chosen.
                 cbf.Dispose()
-            ElseIf prod.ProductControlTypeNo = EnumProductControlType.SNControl Or prod.ProductControlTypeNo = EnumProductControlType.ExpControl Then
+            ElseIf prod.ProductControlTypeNo = ProductControlTypes.Serial Or prod.ProductControlTypeNo = ProductControlTypes.SerialBatch Then
                 Dim productserialform As New SerialNumberForm
                 productserialform.Product = prod
                 productserialform.IsIn = False
@@ -238,13 +238,13 @@ Partial Public Class SalesReturnForm
             row.Cells(PriceColumn.Index).Value = det.Price
         End If
         row.Cells(UnitColumn.Index).Value = det.UnitName
-        If prod.ProductControlTypeNo = EnumProductControlType.ExpControl Or prod.ProductControlTypeNo = EnumProductControlType.SNControl Then
+        If prod.ProductControlTypeNo = ProductControlTypes.SerialBatch Or prod.ProductControlTypeNo = ProductControlTypes.Serial Then
             Dim sndt = SQL.SelectSerialNumberBySIDetailNo(det.SalesDetailNo)
             row.Cells(SerialNumberColumn.Index).Tag = sndt
             ' Serials loaded from the invoice are claimed in AllRowSN at once, so other rows'
             ' serial dialogs see them as taken.
             If sndt IsNot Nothing Then AllRowSN.AddRange(sndt)
-        ElseIf prod.ProductControlTypeNo = EnumProductControlType.Combination Then
+        ElseIf prod.ProductControlTypeNo = ProductControlTypes.Combination Then
             Dim drdt As DataRow() = dtcomb.Select(DbColumns.SalesDetailNo & "='" & det.SalesDetailNo & "'")
             ' CopyToDataTable throws on an empty sequence, so the tag is only set when at least
             ' one combination row matches. Otherwise it stays Nothing.
@@ -338,11 +338,11 @@ Partial Public Class SalesReturnForm
             row.Cells(IDColumn.Index).Tag = si
         Else
         End If
-        If prod.ProductControlTypeNo = EnumProductControlType.ExpControl Or prod.ProductControlTypeNo = EnumProductControlType.SNControl Then
+        If prod.ProductControlTypeNo = ProductControlTypes.SerialBatch Or prod.ProductControlTypeNo = ProductControlTypes.Serial Then
             Dim sndt = SQL.SelectSerialNumberByDODetailNo(det.DeliveryOrderDetailNo)
             row.Cells(SerialNumberColumn.Index).Tag = sndt
             If sndt IsNot Nothing Then AllRowSN.AddRange(sndt)
-        ElseIf prod.ProductControlTypeNo = EnumProductControlType.Combination Then
+        ElseIf prod.ProductControlTypeNo = ProductControlTypes.Combination Then
             Dim drdt As DataRow() = dtcomb.Select(DbColumns.DeliveryOrderDetailNo & "='" & det.DeliveryOrderDetailNo & "'")
             If drdt.Length > 0 Then row.Cells(SerialNumberColumn.Index).Tag = drdt.CopyToDataTable
             drdt = Nothing

@@ -244,6 +244,12 @@ Partial Public Class Query
         UniqueSerialNumber = SNControl
         SerialExpDate = ExpControl
         Kombinasi = Combination
+        Qty = NoControl
+        Quantity = NoControl
+        Bebas = NoControl
+        Batch = ExpControl
+        SerialBatch = ExpControl
+        CombinationInventory = Combination
         Jasa = 7
         MainMenu = 8
     End Enum
