@@ -110,6 +110,7 @@ Partial Public Class ProductDetailForm
             o.TotalValue = 0
             o.CreatedBy = SQL.LoginUser.UserName
             o.CreatedOn = Now()
+            o.BranchNo = SQL.LoginUser.BranchNo
         End If
         o.ProductID = ProductIDMultiTypeTextBox.Text
         o.ProductName = ProductNameMultiTypeTextBox.Text

@@ -149,7 +149,7 @@ Partial Public Class Query : Inherits SQLFramework
     ''' passes. The stock quantity is rounded to 4 decimals and written back onto the product.
     ''' </summary>
     Private Function PassQtyMinus(ByVal pro As Product, ByVal Qty As Decimal) As Boolean
-        If pro.ProductControlTypeNo = EnumProductControlType.ExpControl OrElse pro.ProductControlTypeNo = EnumProductControlType.SNControl OrElse pro.ProductControlTypeNo = EnumProductControlType.NoControl OrElse pro.ProductControlTypeNo = EnumProductControlType.SNControl Then
+        If pro.ProductControlTypeNo = EnumProductControlType.Batch OrElse pro.ProductControlTypeNo = EnumProductControlType.FullSerialNumber OrElse pro.ProductControlTypeNo = EnumProductControlType.NoControl OrElse pro.ProductControlTypeNo = EnumProductControlType.AutoFullSerialNumber Then
             pro.Qty = RoundDecimal(pro.Qty, 4)
             If Not _AllowQtyMinus Then
                 ' Both sides are rounded to 4 decimals, so stock 5.00004 against a request of 5

@@ -250,6 +250,8 @@ Partial Public Class Query
         Batch = ExpControl
         SerialBatch = ExpControl
         CombinationInventory = Combination
+        FullSerialNumber = SNControl
+        AutoFullSerialNumber = SNControl
         Jasa = 7
         MainMenu = 8
     End Enum
