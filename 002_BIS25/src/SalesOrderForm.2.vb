@@ -60,7 +60,7 @@ Partial Public Class SalesOrderForm
         ' Control types 2 and 3 keep serial numbers as a list matched on product, order and detail
         ' number, and also collect them in AllRowSN. Type 6 keeps them as a DataTable.
         If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
-            Dim tmp As List(Of ProductSerialNumberInherit) = (From sn In SNList Where sn.ProductNo = sd.ProductNo And sn.DetailNo = sd.SalesOrderDetailNo Select sn).ToList
+            Dim tmp As List(Of ProductSerialNumberInherit) = (From sn In SNList Where sn.ProductNo = sd.ProductNo And sn.RefNo = sd.SalesOrderNo And sn.DetailNo = sd.SalesOrderDetailNo Select sn).ToList
 
             row.Cells(SerialNumberColumn.Index).Tag = tmp
             If tmp IsNot Nothing Then AllRowSN.AddRange(tmp)
