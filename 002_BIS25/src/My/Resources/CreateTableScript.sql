@@ -5087,7 +5087,6 @@ CREATE TABLE [dbo].[ServiceWorkOrderItemSN] (
     [Price] Money NOT NULL,
     [ProductNo] Char(10),
     [SerialNumber] VarChar(100),
-    [WarehouseNo] Char(5),
     [CreatedBy] VarChar(100),
     [CreatedOn] DateTime NOT NULL,
     [UpdateBy] VarChar(100),
