@@ -145,6 +145,15 @@ Partial Public Class Query
     End Enum
 
     ''' <summary>
+    ''' Where an account stands among cash/bank, payment and receivable/payable accounts (Account.CashBank).
+    ''' </summary>
+    Public Enum CashBankPosition As Byte
+        None = 0
+        Payments = 1
+        ARAP = 2
+    End Enum
+
+    ''' <summary>
     ''' What a sales line's ReferenceDetailNo names: a service row or a part row of a service work order.
     ''' </summary>
     Public Enum ReferenceType As Byte
@@ -235,6 +244,14 @@ Partial Public Class Query
         UniqueSerialNumber = SNControl
         SerialExpDate = ExpControl
         Kombinasi = Combination
+        Qty = NoControl
+        Quantity = NoControl
+        Bebas = NoControl
+        Batch = ExpControl
+        SerialBatch = ExpControl
+        CombinationInventory = Combination
+        FullSerialNumber = SNControl
+        AutoFullSerialNumber = SNControl
         Jasa = 7
         MainMenu = 8
     End Enum

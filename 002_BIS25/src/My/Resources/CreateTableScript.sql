@@ -43,6 +43,7 @@ CREATE TABLE [dbo].[Accounts] (
     [UpdateBy] VarChar(100) NOT NULL,
     [UpdateOn] DateTime NOT NULL,
     [IsProduction] Bit NOT NULL,
+    [CashBank] TinyInt NOT NULL,
     CONSTRAINT [PK_Accounts] PRIMARY KEY ([AccountNo])
 )
 GO
@@ -799,6 +800,8 @@ CREATE TABLE [dbo].[Customers] (
     [HP3] VarChar(15),
     [ProspectiveCustomerNo] Int,
     [State] TinyInt,
+    [CustomerType] VarChar(100),
+    [CurrencySymbol] VarChar(5),
     CONSTRAINT [PK_Customers] PRIMARY KEY ([CustomerNo])
 )
 GO
@@ -2631,6 +2634,7 @@ CREATE TABLE [dbo].[Products] (
     [SalesOrderPrice] Money NOT NULL,
     [SupplierNo] Char(10),
     [Serial] VarChar(100),
+    [BranchNo] Int,
     CONSTRAINT [PK_Products] PRIMARY KEY ([ProductNo])
 )
 GO
@@ -4486,6 +4490,13 @@ CREATE TABLE [dbo].[ServiceWorkOrderItemSN] (
     [ProductSerialNumberNo] Char(10) NOT NULL,
     [ServiceWorkOrderNo] Char(10) NOT NULL,
     [Qty] Decimal(18,5) NOT NULL,
+    [Price] Money NOT NULL,
+    [ProductNo] Char(10),
+    [SerialNumber] VarChar(100),
+    [CreatedBy] VarChar(100),
+    [CreatedOn] DateTime NOT NULL,
+    [UpdateBy] VarChar(100),
+    [UpdateOn] DateTime NOT NULL,
     CONSTRAINT [PK_ServiceWorkOrderItemSN] PRIMARY KEY ([ServiceWorkOrderItemDetailNo], [ProductSerialNumberNo])
 )
 GO
@@ -5132,6 +5143,8 @@ CREATE TABLE [dbo].[Suppliers] (
     [HP2] VarChar(15),
     [HP3] VarChar(15),
     [Email] VarChar(100),
+    [SupplierType] VarChar(100),
+    [CurrencySymbol] VarChar(5),
     CONSTRAINT [PK_Suppliers] PRIMARY KEY ([SupplierNo])
 )
 GO
@@ -5592,6 +5605,7 @@ CREATE TABLE [dbo].[Users] (
     [RegID] VarChar(MAX),
     [Desktop] Xml,
     [DesktopASP] Xml,
+    [Email] VarChar(100),
     CONSTRAINT [PK_Users] PRIMARY KEY ([UserName])
 )
 GO
@@ -5754,6 +5768,8 @@ CREATE TABLE [dbo].[Warehouses] (
     [Description] Text,
     [Latitude] Decimal(18,8),
     [Longitude] Decimal(18,8),
+    [WarehouseID] VarChar(100),
+    [BranchNo] Int NOT NULL,
     CONSTRAINT [PK_Warehouses] PRIMARY KEY ([WarehouseNo])
 )
 GO
