@@ -136,7 +136,7 @@ Partial Public Class Query
             Dim [ParamArray] As List(Of DbParameter)
 
             Dim strPINo As String = ""
-            listStrParam = (From p In EditedPI Select p.invoiceNo)
+            listStrParam = (From p In EditedPI Select p.PurchaseNo)
             strPINo = String.Join(",", listStrParam.ToArray)
 
             Dim strDetPINo As String = ""

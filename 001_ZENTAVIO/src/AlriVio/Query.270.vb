@@ -182,7 +182,7 @@ Partial Public Class Query
     End Function
 
     ''' <summary>
-    ''' Posts the POS sales not yet closed into the books (PostPOSSales), then runs the procedure
+    ''' Posts the POS sales not voided nor yet closed into the books (PostPOSSales), then runs the procedure
     ''' EksportPOSWithSP: all of them when no date and no list is given, those dated FromDate to
     ''' ToDate, or the listed ones.
     ''' </summary>
@@ -192,7 +192,7 @@ Partial Public Class Query
             Dim SalesNos As Object = DBNull.Value
             If POSSales IsNot Nothing Then SalesNos = String.Join(",", POSSales.Select(Function(S) S.SalesNo))
             InsertLog(EnumActionType.Insert, Nothing, Nothing, EnumSource.POSSales, "Export POS")
-            For Each S In SelectTable(Of POSSales)(Function(P) Not P.IsClosed AndAlso (POSSales Is Nothing OrElse POSSales.Any(Function(L) L.SalesNo = P.SalesNo)) AndAlso
+            For Each S In SelectTable(Of POSSales)(Function(P) Not P.IsClosed AndAlso P.POSSalesStatusNo = EnumPOSSalesStatus.NoVoid AndAlso (POSSales Is Nothing OrElse POSSales.Any(Function(L) L.SalesNo = P.SalesNo)) AndAlso
                                                    (FromDate Is Nothing OrElse P.SalesDate.Date >= FromDate.Value.Date) AndAlso (ToDate Is Nothing OrElse P.SalesDate.Date <= ToDate.Value.Date))
                 PostPOSSales(S, Nothing)
             Next

@@ -16,7 +16,7 @@ Partial Public Class Query
     ''' in the book's currency) a perpetual book gives each line its cost row under the detail number,
     ''' CreateAVGCogs or CreateCOGSFifo as _COGSMethod says, which the take-back deletes with
     ''' DeleteAvgCogs/DeleteFifoCOGS, and the document its TransactionOrder row, which ClosePeriod and
-    ''' UpdateCOGSByTransactioNo walk. With a CostTable each line posted gets its unit cost (its cost
+    ''' UpdateCOGSByTransactioNo walk (not a POS sale: the walk would drop its journal and rebuild none). With a CostTable each line posted gets its unit cost (its cost
     ''' over its TotalQty) in that table's COGSPrice. Returns the cost of each line posted, by detail
     ''' number. Without MoveWarehouse the warehouse quantities stay (a POS sale has moved them);
     ''' TComb Object stands for a document with no combinations.
@@ -63,7 +63,7 @@ Partial Public Class Query
                 AddUpdateQuery(CostTable, DbColumns.COGSPrice, DetailNoName, DetailNo, RoundDecimal(Costs(DetailNo) / Math.Abs(Qty), 4))
             End If
         Next
-        If Value IsNot Nothing Then
+        If Value IsNot Nothing AndAlso Source <> EnumSource.POSSales Then
             If Sign > 0 Then
                 CheckTransactionOrder(RefNo, RefID, RefDate, Source, Nothing)
             Else
