@@ -5980,12 +5980,32 @@ FROM [dbo].[ProductLanguages] p
 LEFT JOIN [dbo].[Languages] l ON l.[LanguageNo] = p.[LanguageNo]
 GO
 
--- One row a serial number on a document line: DetailNo is the line (RefDetailNo), RefNo the document.
+-- One row a serial number on a document line, from the lines' serial tables the documents save: DetailNo is the line,
+-- RefNo the document.
 CREATE VIEW [dbo].[ProductSerialNumberInheritView]
 AS
-SELECT d.[RefDetailNo] AS [DetailNo], d.[ProductNo], s.[ProductSerialNumberID], d.[Qty], d.[ProductSerialNumberNo], d.[RefNo]
-FROM [dbo].[ProductSerialNumberDetails] d
-LEFT JOIN [dbo].[ProductSerialNumber] s ON s.[ProductSerialNumberNo] = d.[ProductSerialNumberNo]
+SELECT d.[DetailNo], s.[ProductNo], s.[ProductSerialNumberID], d.[Qty], d.[ProductSerialNumberNo], d.[RefNo]
+FROM (SELECT [AdjustmentDetailNo] AS [DetailNo], [AdjustmentNo] AS [RefNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[AdjustmentSN]
+    UNION ALL SELECT [DeliveryOrderDetailNo], [DeliveryOrderNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[DeliveryOrderSN]
+    UNION ALL SELECT [ItemTransferInDetailNo], [ItemTransferInNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ItemTransferInSN]
+    UNION ALL SELECT [ItemTransferOutDetailNo], [ItemTransferOutNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ItemTransferOutSN]
+    UNION ALL SELECT [MaterialReleaseDetailNo], [MaterialReleaseNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[MaterialReleaseSN]
+    UNION ALL SELECT [MaterialResultDetailNo], [MaterialResultNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[MaterialResultSN]
+    UNION ALL SELECT [SalesDetailNo], [SalesNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[POSSN]
+    UNION ALL SELECT [ProductionDetailNo], [ProductionNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ProductionSN]
+    UNION ALL SELECT [ProductionResultNo], [ProductionNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ProductionResultSN]
+    UNION ALL SELECT [PurchaseOrderDetailNo], [PurchaseOrderNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[PurchaseOrderSN]
+    UNION ALL SELECT [PurchaseDetailNo], [PurchaseNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[PurchaseSN]
+    UNION ALL SELECT [PurchaseReturnDetailNo], [PurchaseReturnNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[PurchaseReturnSN]
+    UNION ALL SELECT [ReceiptDetailNo], [ReceiptNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ReceivedItemSN]
+    UNION ALL SELECT [ReceivingDetailNo], [ReceivingNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ReceivingSN]
+    UNION ALL SELECT [SalesOrderDetailNo], [SalesOrderNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[SalesOrderSN]
+    UNION ALL SELECT [SalesDetailNo], [SalesNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[SalesSN]
+    UNION ALL SELECT [SalesReturnDetailNo], [SalesReturnNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[SalesReturnSN]
+    UNION ALL SELECT [ServiceWorkOrderItemDetailNo], [ServiceWorkOrderNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ServiceWorkOrderItemSN]
+    UNION ALL SELECT [ShippingDetailNo], [ShippingNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ShippingSN]
+    UNION ALL SELECT [WarehouseTransferDetailNo], [WarehouseTransferNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[WarehouseTransferSN]) d
+INNER JOIN [dbo].[ProductSerialNumber] s ON s.[ProductSerialNumberNo] = d.[ProductSerialNumberNo]
 GO
 
 CREATE VIEW [dbo].[ProductSerialNumberView]
