@@ -3577,8 +3577,8 @@ BEGIN
     SELECT * FROM [dbo].[ProductionResultAccounts] WHERE [ProductionNo] = @ProductionNo;
     SELECT * FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo;
     SELECT * FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo;
-    SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [ProductNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo);
-    SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [ProductNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo);
+    SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [DetailNo] IN (SELECT [ProductionDetailNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo);
+    SELECT * FROM [dbo].[ProductSerialNumberInheritView] WHERE [DetailNo] IN (SELECT [ProductionResultNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo);
     SELECT * FROM [dbo].[BillOfMaterials] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [BillOfMaterialNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo);
     SELECT * FROM [dbo].[WorkOrders] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderDetailNo] IN (SELECT [WorkOrderDetailNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [WorkOrderDetailNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo));
     SELECT * FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderDetailNo] IN (SELECT [WorkOrderDetailNo] FROM [dbo].[ProductionDetails] WHERE [ProductionNo] = @ProductionNo UNION SELECT [WorkOrderDetailNo] FROM [dbo].[ProductionResults] WHERE [ProductionNo] = @ProductionNo);
