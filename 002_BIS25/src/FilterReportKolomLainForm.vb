@@ -753,7 +753,7 @@ Public Class FilterReportKolomLainForm
         Dim Brands = BrandChkCombo.VCheckedListBox1.CheckedItems.OfType(Of Brand).ToList
 
         Dim KolomLain As String = ""
-        For Each Editor In Panel1.Controls.Cast(Of System.Windows.Forms.Control).Concat(RefColumnChkCombo).Where(Function(c) TypeOf c.Tag Is ColumnReference)
+        For Each Editor In Panel1.Controls.Cast(Of System.Windows.Forms.Control).Concat(RefColumnChkCombo).Where(Function(c) TypeOf c.Tag Is ColumnReference AndAlso Not TypeOf c Is Button)
             Dim Values As New List(Of Object)
             If TypeOf Editor Is CheckedListBox Then
                 Values.AddRange(CType(Editor, CheckedListBox).CheckedItems.Cast(Of Object).Select(Function(v) v.ToString))

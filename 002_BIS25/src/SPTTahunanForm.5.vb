@@ -305,7 +305,7 @@ Partial Public Class SPTTahunanForm
     ''' figures of the rows that the calculation grid names by their running number, times the
     ''' multiplier (empty is 1). The condition makes it 0 when it is below 0 (first choice) or above 0
     ''' (second choice), and a ticked fixed value replaces it. Each chosen account's name and balance
-    ''' go on its SPT1771IAccount in datanya, the figure on a SPT1771I under the row's key. For example,
+    ''' go on its SPT1771IAccount in datanya, the figure on the row's SPT1771I. For example,
     ''' balances 1,000 and 500 less row 2's figure 300, times 2, give 2,400.
     ''' </summary>
     Private Sub Perhitungan1771I()
@@ -329,7 +329,12 @@ Partial Public Class SPTTahunanForm
         Nilai *= CDec(If(TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text = "", "1", TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text))
         If (KondisiNilaiComboBox1771i.SelectedIndex = 0 AndAlso Nilai < 0) OrElse (KondisiNilaiComboBox1771i.SelectedIndex = 1 AndAlso Nilai > 0) Then Nilai = 0
         If AtauBarisIniDiisiDngnNilaiCheckBox1771i.Checked Then Nilai = CDec(If(AtauBaris1771IMultiTypeTextBox.Text = "", "0", AtauBaris1771IMultiTypeTextBox.Text))
-        datanya.Add(New ZENTAVIO.SPT1771I With {.No = Kunci1771I(barisTag), .Nilai = Nilai})
+        ' The figure goes on the row's latest record, whose settings RowEnter shows; a row with none
+        ' gets one with the settings RowEnter shows for a row with nothing saved.
+        Dim Kunci = Kunci1771I(barisTag)
+        Dim Catatan = datanya.OfType(Of ZENTAVIO.SPT1771I).LastOrDefault(Function(c) c.No = Kunci)
+        If Catatan Is Nothing Then Catatan = New ZENTAVIO.SPT1771I With {.No = Kunci, .TotalNilaiBarisDikali = 1, .AtauBarisDiIsiNilaiValue = 0} : datanya.Add(Catatan)
+        Catatan.Nilai = Nilai
     End Sub
 
     ''' <summary>

@@ -45,6 +45,9 @@ Public Class SPTTahunanTests
             Assert.Equal(300D, Figure(f, 1, "H1"))
             Dim h1 = datanya.OfType(Of ZENTAVIO.SPT1771IAccount).Single(Function(a) a.AccountNo = "H11")
             Assert.Equal("HPP:300", h1.AccName & ":" & h1.AccValue.Value.ToString("0"))
+            ' Entering the row again shows the settings of a row with none saved: the figure is no setting.
+            f.GetType().GetMethod("DataGridViewPERHITUNGANPENGHASILANNETOFISKAL_RowEnter", Flags).Invoke(f, New Object() {Nothing, New DataGridViewCellEventArgs(0, 1)})
+            Assert.Equal("1", multiplier.Text)
 
             ' Row 4 (1d): 1,000 + 500 less row 2, times 2.
             Dim rows = Part(Of DataGridView)(f, "DataGridViewDenganPerhitunganIsian1771i")

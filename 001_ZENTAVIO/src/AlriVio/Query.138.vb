@@ -580,6 +580,8 @@ Partial Public Class Query
             InsertLog(If(IsCommit, EnumActionType.Insert, EnumActionType.Update), NewPOSSales.SalesNo.ToString, Nothing, EnumSource.POSSales, "POS Sales", Nothing, OldObject)
 
             Dim COGSNo As Long = GenerateCOGSNo()
+            ' Combinations are grouped by the number their line came with before any line is renumbered.
+            Dim CombinationsOf = If(Combinations, New List(Of POSCombination)).ToLookup(Function(x) x.SalesDetailNo)
             For n = 0 To Details.Count - 1
                 Dim d = Details(n)
                 Dim CameNo = d.SalesDetailNo
@@ -618,7 +620,7 @@ Partial Public Class Query
                 For Each s In SNs
                     AddInsertTransactionObject(New POSSN With {.SalesDetailNo = d.SalesDetailNo, .ProductSerialNumberNo = s.ProductSerialNumberNo, .SalesNo = d.SalesNo, .Qty = RoundDecimal(s.Qty, 4)})
                 Next
-                For Each c In If(Combinations, New List(Of POSCombination)).Where(Function(x) x.SalesDetailNo = CameNo).ToList
+                For Each c In CombinationsOf(CameNo)
                     c.SalesDetailNo = d.SalesDetailNo
                     c.SalesNo = d.SalesNo
                     AddInsertTransactionObject(c)
