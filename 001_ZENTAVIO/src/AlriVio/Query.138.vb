@@ -52,6 +52,8 @@ Partial Public Class Query
             ' The snapshot is taken inside the transaction and before any change is queued. The
             ' delete log at the end therefore records the sale as it was.
             OldObject = GetOldObjectXML(EditedPOSSales.SalesNo.ToString, EnumSource.POSSales)
+            ' A closed sale has been exported: its journal (PostPOSSales) is taken back with the balances.
+            If EditedPOSSales.IsClosed Then DeleteAccountHistory(EditedPOSSales.SalesNo.ToString)
 
             ' Tables and multi-payments are read now because their rows are deleted further down.
             Dim POSTable = SelectTable(Of POSTable)(DbColumns.SalesNo & "=" & EditedPOSSales.SalesNo)
@@ -659,6 +661,8 @@ Partial Public Class Query
                 If TypeOf k Is HistoryPoint Then AddIncrementUpdate(DbTable.Customer, DbColumns.TotalPoint, DbColumns.CustomerNo, CType(k, HistoryPoint).CustomerNo, CType(k, HistoryPoint).Point)
                 If TypeOf k Is FreeVoucher Then AddUpdateQuery(DbTable.Voucher, DbColumns.IsTaken, DbColumns.VoucherNo, CType(k, FreeVoucher).VoucherNo, True)
             Next
+            ' An exported (closed) sale keeps its place in the books: its journal, which the edit's delete took back, is posted again.
+            If Not IsCommit AndAlso NewPOSSales.IsClosed AndAlso NewPOSSales.POSSalesStatusNo = EnumPOSSalesStatus.NoVoid Then PostPOSSales(NewPOSSales, mResult)
             Commit()
             Return True
         Catch ex As Exception

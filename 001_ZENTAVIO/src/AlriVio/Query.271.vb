@@ -413,7 +413,8 @@ Partial Public Class Query
     ''' a sale's, as CreateSalesAccountHistory writes it: each line credits its product's sales
     ''' account and its tax, and moves its cost from inventory to COGS; the discount is debited, the
     ''' service tax credited to the income account and the delivery to its account, the grand total
-    ''' debited to the bank, and the card fee moved from the bank to the fee account.
+    ''' debited to the bank, and the card fee moved from the bank to the fee account. The sale is
+    ''' then marked 3, all moved, so DeletePOSSales takes back its stock and cost with its journal.
     ''' </summary>
     Private Sub PostPOSSales(S As POSSales, ByRef mResult As List(Of RefProcess))
         Dim Costs As New Dictionary(Of String, Decimal)
@@ -443,7 +444,7 @@ Partial Public Class Query
         CreateAccountHistory(S.DeliveryAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.DeliveryCost * Rate, 4), Rate, Lines, , S.BranchNo)
         CreateAccountHistory(S.BankAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , RoundDecimal((S.GrandTotal - S.FeeValue) * Rate, 4), 0, Rate, Lines, , S.BranchNo)
         CreateAccountHistory(S.FeeAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , RoundDecimal(S.FeeValue * Rate, 4), 0, Rate, Lines, , S.BranchNo)
-        AddUpdateQuery(DbTable.POSSales, DbColumns.IsClosed, DbColumns.SalesNo, S.SalesNo, True)
+        AddUpdateQuery(DbTable.POSSales, DbColumns.IsClosed, DbColumns.UpdatePOSTypeNo, DbColumns.SalesNo, S.SalesNo, True, 3)
     End Sub
 
 #End Region
