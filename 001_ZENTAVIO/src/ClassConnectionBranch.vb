@@ -251,6 +251,8 @@ Public Class ProductSerialNumberInheritView
 	
 	Private _RefNo As String
 	
+	Private _WarehouseNo As String
+	
 	Public Sub New()
 		MyBase.New
 	End Sub
@@ -332,6 +334,18 @@ Public Class ProductSerialNumberInheritView
 		Set
 			If (String.Equals(Me._RefNo, value) = false) Then
 				Me._RefNo = value
+			End If
+		End Set
+	End Property
+	
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_WarehouseNo", DbType:="Char(5)")>  _
+	Public Property WarehouseNo() As String
+		Get
+			Return Me._WarehouseNo
+		End Get
+		Set
+			If (String.Equals(Me._WarehouseNo, value) = false) Then
+				Me._WarehouseNo = value
 			End If
 		End Set
 	End Property

@@ -128,6 +128,22 @@ Public Class ServiceWorkOrderItemSN
         End Set
     End Property
 
+    Private _WarehouseNo As String
+
+    <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_WarehouseNo", DbType:="Char(5)")> _
+    Public Property WarehouseNo() As String
+        Get
+            Return Me._WarehouseNo
+        End Get
+        Set(ByVal value As String)
+            If (String.Equals(Me._WarehouseNo, value) = False) Then
+                Me.SendPropertyChanging()
+                Me._WarehouseNo = value
+                Me.SendPropertyChanged("WarehouseNo")
+            End If
+        End Set
+    End Property
+
     Private _CreatedBy As String
 
     <Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_CreatedBy", DbType:="VarChar(100)")> _

@@ -459,7 +459,7 @@ Partial Public Class ServiceWorkOrderTabPage
                             Exit Sub
                         End If
                         ' Each serial number becomes its own record that copies the item's price,
-                        ' quantity and item number.
+                        ' quantity and item number; its warehouse comes from the serial entry.
                         Dim ilpoitemsn = (From t In lstPSN Select u = New ServiceWorkOrderItemSN With {
                                                                .Price = iDetail.Price,
                                                                .ProductNo = iDetail.ProductNo,
@@ -467,6 +467,7 @@ Partial Public Class ServiceWorkOrderTabPage
                                                                .ServiceWorkOrderItemDetailNo = iDetail.ServiceWorkOrderItemDetailNo,
                                                                .ServiceWorkOrderNo = selectedwo.ServiceWorkOrderNo,
                                                                .SerialNumber = t.ProductSerialNumberID,
+                                                               .WarehouseNo = t.WarehouseNo,
                                                                .CreatedBy = SQL.LoginUser.UserName,
                                                                .CreatedOn = Now(),
                                                                .UpdateBy = SQL.LoginUser.UserName,

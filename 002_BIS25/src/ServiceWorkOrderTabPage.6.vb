@@ -248,7 +248,7 @@ Partial Public Class ServiceWorkOrderTabPage
                                         ' left out of the list.
                                         Dim pos As ProductSerialNumber = SQL.SelectObject(Of ProductSerialNumber)(DbColumns.ProductSerialNumberNo, sd.ProductSerialNumberNo, "")
                                         If pos IsNot Nothing Then
-                                            snlist.Add(New ProductSerialNumberInherit() With {.DetailNo = sd.ServiceWorkOrderItemDetailNo, .Qty = sd.Qty, .ProductSerialNumberNo = sd.ProductSerialNumberNo, .ProductSerialNumberID = pos.ProductSerialNumberID})
+                                            snlist.Add(New ProductSerialNumberInherit() With {.DetailNo = sd.ServiceWorkOrderItemDetailNo, .Qty = sd.Qty, .ProductSerialNumberNo = sd.ProductSerialNumberNo, .ProductSerialNumberID = pos.ProductSerialNumberID, .WarehouseNo = sd.WarehouseNo})
                                         End If
                                     Next
                                 End If

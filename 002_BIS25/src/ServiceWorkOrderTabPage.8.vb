@@ -76,6 +76,8 @@ Partial Class ServiceWorkOrderTabPage
                     sf.AllRowSN = AllRowSN
                     If sf.ShowDialog = Windows.Forms.DialogResult.OK Then
                         ItemVDataGridView.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag = sf.RowSN
+                        ' The picked serials leave from the line's warehouse.
+                        sf.RowSN.ForEach(Sub(s) s.WarehouseNo = ItemVDataGridView.Rows(e.RowIndex).Cells(WareHouseColumn.Index).Value)
                         ' Quantity is the sum of the picked serials' qty, so serials with qty 1, 1
                         ' and 2 give 4.
                         ItemVDataGridView.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = sf.RowSN.Sum(Function(row) row.qty)

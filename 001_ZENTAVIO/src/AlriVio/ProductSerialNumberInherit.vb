@@ -8,6 +8,7 @@ Public Class ProductSerialNumberInherit
     ''' </summary>
     Private _QtyReturn As Decimal
     Private _QtyInvoice As Decimal
+    Private _WarehouseNo As String
 
     Public Sub New()
     End Sub
@@ -22,6 +23,7 @@ Public Class ProductSerialNumberInherit
         ProductSerialNumberNo = View.ProductSerialNumberNo
         Qty = View.Qty
         RefNo = View.RefNo
+        WarehouseNo = View.WarehouseNo
     End Sub
 
     Public Property QtyInvoice() As Decimal
@@ -47,6 +49,18 @@ Public Class ProductSerialNumberInherit
         End Get
         Set(ByVal value As String)
             _DetailNo = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The warehouse the serial moves from or into on its line.
+    ''' </summary>
+    Public Property WarehouseNo() As String
+        Get
+            Return _WarehouseNo
+        End Get
+        Set(ByVal value As String)
+            _WarehouseNo = value
         End Set
     End Property
 

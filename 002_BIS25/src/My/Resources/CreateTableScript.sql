@@ -4493,6 +4493,7 @@ CREATE TABLE [dbo].[ServiceWorkOrderItemSN] (
     [Price] Money NOT NULL,
     [ProductNo] Char(10),
     [SerialNumber] VarChar(100),
+    [WarehouseNo] Char(5),
     [CreatedBy] VarChar(100),
     [CreatedOn] DateTime NOT NULL,
     [UpdateBy] VarChar(100),
@@ -5997,30 +5998,30 @@ LEFT JOIN [dbo].[Languages] l ON l.[LanguageNo] = p.[LanguageNo]
 GO
 
 -- One row a serial number on a document line, from the lines' serial tables the documents save: DetailNo is the line,
--- RefNo the document.
+-- RefNo the document, WarehouseNo the line's warehouse (the serial line's own where it has one).
 CREATE VIEW [dbo].[ProductSerialNumberInheritView]
 AS
-SELECT d.[DetailNo], s.[ProductNo], s.[ProductSerialNumberID], d.[Qty], d.[ProductSerialNumberNo], d.[RefNo]
-FROM (SELECT [AdjustmentDetailNo] AS [DetailNo], [AdjustmentNo] AS [RefNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[AdjustmentSN]
-    UNION ALL SELECT [DeliveryOrderDetailNo], [DeliveryOrderNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[DeliveryOrderSN]
-    UNION ALL SELECT [ItemTransferInDetailNo], [ItemTransferInNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ItemTransferInSN]
-    UNION ALL SELECT [ItemTransferOutDetailNo], [ItemTransferOutNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ItemTransferOutSN]
-    UNION ALL SELECT [MaterialReleaseDetailNo], [MaterialReleaseNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[MaterialReleaseSN]
-    UNION ALL SELECT [MaterialResultDetailNo], [MaterialResultNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[MaterialResultSN]
-    UNION ALL SELECT [SalesDetailNo], [SalesNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[POSSN]
-    UNION ALL SELECT [ProductionDetailNo], [ProductionNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ProductionSN]
-    UNION ALL SELECT [ProductionResultNo], [ProductionNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ProductionResultSN]
-    UNION ALL SELECT [PurchaseOrderDetailNo], [PurchaseOrderNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[PurchaseOrderSN]
-    UNION ALL SELECT [PurchaseDetailNo], [PurchaseNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[PurchaseSN]
-    UNION ALL SELECT [PurchaseReturnDetailNo], [PurchaseReturnNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[PurchaseReturnSN]
-    UNION ALL SELECT [ReceiptDetailNo], [ReceiptNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ReceivedItemSN]
-    UNION ALL SELECT [ReceivingDetailNo], [ReceivingNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ReceivingSN]
-    UNION ALL SELECT [SalesOrderDetailNo], [SalesOrderNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[SalesOrderSN]
-    UNION ALL SELECT [SalesDetailNo], [SalesNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[SalesSN]
-    UNION ALL SELECT [SalesReturnDetailNo], [SalesReturnNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[SalesReturnSN]
-    UNION ALL SELECT [ServiceWorkOrderItemDetailNo], [ServiceWorkOrderNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ServiceWorkOrderItemSN]
-    UNION ALL SELECT [ShippingDetailNo], [ShippingNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[ShippingSN]
-    UNION ALL SELECT [WarehouseTransferDetailNo], [WarehouseTransferNo], [ProductSerialNumberNo], [Qty] FROM [dbo].[WarehouseTransferSN]) d
+SELECT d.[DetailNo], s.[ProductNo], s.[ProductSerialNumberID], d.[Qty], d.[ProductSerialNumberNo], d.[RefNo], d.[WarehouseNo]
+FROM (SELECT x.[AdjustmentDetailNo] AS [DetailNo], x.[AdjustmentNo] AS [RefNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[AdjustmentSN] x LEFT JOIN [dbo].[AdjustmentDetails] l ON l.[AdjustmentDetailNo] = x.[AdjustmentDetailNo]
+    UNION ALL SELECT x.[DeliveryOrderDetailNo], x.[DeliveryOrderNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[DeliveryOrderSN] x LEFT JOIN [dbo].[DeliveryOrderDetails] l ON l.[DeliveryOrderDetailNo] = x.[DeliveryOrderDetailNo]
+    UNION ALL SELECT x.[ItemTransferInDetailNo], x.[ItemTransferInNo], x.[ProductSerialNumberNo], x.[Qty], NULL FROM [dbo].[ItemTransferInSN] x
+    UNION ALL SELECT x.[ItemTransferOutDetailNo], x.[ItemTransferOutNo], x.[ProductSerialNumberNo], x.[Qty], NULL FROM [dbo].[ItemTransferOutSN] x
+    UNION ALL SELECT x.[MaterialReleaseDetailNo], x.[MaterialReleaseNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[MaterialReleaseSN] x LEFT JOIN [dbo].[MaterialReleaseDetails] l ON l.[MaterialReleaseDetailNo] = x.[MaterialReleaseDetailNo]
+    UNION ALL SELECT x.[MaterialResultDetailNo], x.[MaterialResultNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[MaterialResultSN] x LEFT JOIN [dbo].[MaterialResultDetails] l ON l.[MaterialResultDetailNo] = x.[MaterialResultDetailNo]
+    UNION ALL SELECT x.[SalesDetailNo], x.[SalesNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[POSSN] x LEFT JOIN [dbo].[POSSalesDetails] l ON l.[SalesDetailNo] = x.[SalesDetailNo]
+    UNION ALL SELECT x.[ProductionDetailNo], x.[ProductionNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[ProductionSN] x LEFT JOIN [dbo].[ProductionDetails] l ON l.[ProductionDetailNo] = x.[ProductionDetailNo]
+    UNION ALL SELECT x.[ProductionResultNo], x.[ProductionNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[ProductionResultSN] x LEFT JOIN [dbo].[ProductionResults] l ON l.[ProductionResultNo] = x.[ProductionResultNo]
+    UNION ALL SELECT x.[PurchaseOrderDetailNo], x.[PurchaseOrderNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[PurchaseOrderSN] x LEFT JOIN [dbo].[PurchaseOrderDetails] l ON l.[PurchaseOrderDetailNo] = x.[PurchaseOrderDetailNo]
+    UNION ALL SELECT x.[PurchaseDetailNo], x.[PurchaseNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[PurchaseSN] x LEFT JOIN [dbo].[PurchaseDetails] l ON l.[PurchaseDetailNo] = x.[PurchaseDetailNo]
+    UNION ALL SELECT x.[PurchaseReturnDetailNo], x.[PurchaseReturnNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[PurchaseReturnSN] x LEFT JOIN [dbo].[PurchaseReturnDetails] l ON l.[PurchaseReturnDetailNo] = x.[PurchaseReturnDetailNo]
+    UNION ALL SELECT x.[ReceiptDetailNo], x.[ReceiptNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[ReceivedItemSN] x LEFT JOIN [dbo].[ReceivedItemDetails] l ON l.[ReceiptDetailNo] = x.[ReceiptDetailNo]
+    UNION ALL SELECT x.[ReceivingDetailNo], x.[ReceivingNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[ReceivingSN] x LEFT JOIN [dbo].[ReceivingDetails] l ON l.[ReceivingDetailNo] = x.[ReceivingDetailNo]
+    UNION ALL SELECT x.[SalesOrderDetailNo], x.[SalesOrderNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[SalesOrderSN] x LEFT JOIN [dbo].[SalesOrderDetails] l ON l.[SalesOrderDetailNo] = x.[SalesOrderDetailNo]
+    UNION ALL SELECT x.[SalesDetailNo], x.[SalesNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[SalesSN] x LEFT JOIN [dbo].[SalesDetails] l ON l.[SalesDetailNo] = x.[SalesDetailNo]
+    UNION ALL SELECT x.[SalesReturnDetailNo], x.[SalesReturnNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[SalesReturnSN] x LEFT JOIN [dbo].[SalesReturnDetails] l ON l.[SalesReturnDetailNo] = x.[SalesReturnDetailNo]
+    UNION ALL SELECT x.[ServiceWorkOrderItemDetailNo], x.[ServiceWorkOrderNo], x.[ProductSerialNumberNo], x.[Qty], x.[WarehouseNo] FROM [dbo].[ServiceWorkOrderItemSN] x
+    UNION ALL SELECT x.[ShippingDetailNo], x.[ShippingNo], x.[ProductSerialNumberNo], x.[Qty], l.[WarehouseNo] FROM [dbo].[ShippingSN] x LEFT JOIN [dbo].[ShippingDetails] l ON l.[ShippingDetailNo] = x.[ShippingDetailNo]
+    UNION ALL SELECT x.[WarehouseTransferDetailNo], x.[WarehouseTransferNo], x.[ProductSerialNumberNo], x.[Qty], NULL FROM [dbo].[WarehouseTransferSN] x) d
 INNER JOIN [dbo].[ProductSerialNumber] s ON s.[ProductSerialNumberNo] = d.[ProductSerialNumberNo]
 GO
 
