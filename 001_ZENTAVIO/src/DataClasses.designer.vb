@@ -82,6 +82,11 @@ Public Class TicketCategory
 	
 	Private _EstimatedDay As System.Nullable(Of Integer)
 	
+	''' <summary>
+	''' Whether the object stands in the database; no column, and the data layer leaves it False.
+	''' </summary>
+	Public Property ExistsInDatabase As Boolean
+	
 	Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
 	
 	Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged

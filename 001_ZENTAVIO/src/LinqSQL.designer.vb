@@ -610,6 +610,11 @@ Public Class RejectReason
 	
 	Private _RejectReasonName As String
 	
+	''' <summary>
+	''' Whether the object stands in the database; no column, and the data layer leaves it False.
+	''' </summary>
+	Public Property ExistsInDatabase As Boolean
+	
 	Public Event PropertyChanging As PropertyChangingEventHandler Implements INotifyPropertyChanging.PropertyChanging
 	
 	Public Event PropertyChanged As PropertyChangedEventHandler Implements INotifyPropertyChanged.PropertyChanged

@@ -277,6 +277,11 @@ Partial Public Class TicketDepartment
     
     Private _TicketDepartmentName As String
     
+    ''' <summary>
+    ''' Whether the object stands in the database; no column, and the data layer leaves it False.
+    ''' </summary>
+    Public Property ExistsInDatabase As Boolean
+    
     <Global.System.Diagnostics.CodeAnalysis.SuppressMessageAttribute("Microsoft.Performance", "CA1811:AvoidUncalledPrivateCode")>  _
     Public Sub New()
         MyBase.New

@@ -14,6 +14,8 @@ Public Class InvoiceTemplate
 	
 	Private _ReportName As String
 	
+	Private _FormType As String
+	
     Public Sub New()
         MyBase.New
     End Sub
@@ -87,6 +89,23 @@ Public Class InvoiceTemplate
 				Me.SendPropertyChanging
 				Me._ReportName = value
 				Me.SendPropertyChanged("ReportName")
+			End If
+		End Set
+	End Property
+	
+	''' <summary>
+	''' What the template prints from: "Form" for a document's own screen.
+	''' </summary>
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_FormType", DbType:="VarChar(50)")>  _
+	Public Property FormType() As String
+		Get
+			Return Me._FormType
+		End Get
+		Set
+			If (String.Equals(Me._FormType, value) = false) Then
+				Me.SendPropertyChanging
+				Me._FormType = value
+				Me.SendPropertyChanged("FormType")
 			End If
 		End Set
 	End Property

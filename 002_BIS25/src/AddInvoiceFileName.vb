@@ -101,6 +101,7 @@ Public Class AddInvoiceFileName
         _Template.FileName = FileNameMultiTypeTextBox.Text
         _Template.ReportName = ReportNameMultiTypeTextBox.Text
         _Template.InvoiceTemplateTypeNo = _InvoiceType
+        _Template.FormType = "Form"
 
         DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()

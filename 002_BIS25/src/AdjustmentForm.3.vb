@@ -115,7 +115,7 @@ Partial Public Class AdjustmentForm
     Private Sub AddPriviewFileName()
         Dim AllInvoiceTemplate = SQL.AllInvoiceTemplate
         If Not AllInvoiceTemplate Is Nothing AndAlso AllInvoiceTemplate.Count > 0 Then
-            Dim JournalInvoice = AllInvoiceTemplate.Where(Function(q) q.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Adjustment).Select(Function(q) q).ToList
+            Dim JournalInvoice = AllInvoiceTemplate.Where(Function(q) q.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Adjustment AndAlso q.FormType = "Form").Select(Function(q) q).ToList
             If Not JournalInvoice Is Nothing AndAlso JournalInvoice.Count > 0 Then
                 ' The template flagged IsDefault wins, and otherwise the first
                 ' journal template is used.

@@ -162,7 +162,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         ' This uses the same reuse rule as CreateNewBudget, keyed on TicketCategoryNo.
-        Dim active = From f As TicketCategoryForm In My.Application.OpenForms.OfType(Of TicketCategoryForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse x.Status = TicketCategoryForm.StatusForm.Add))
+        Dim active = From f As TicketCategoryForm In My.Application.OpenForms.OfType(Of TicketCategoryForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse (CType(x.EditedObject, TicketCategory).TicketCategoryNo <= 0 AndAlso CType(x.EditedObject, TicketCategory).ExistsInDatabase)))
         Dim NewTicketCategory As TicketCategoryForm
         If active.Count > 0 Then
             If MySettings.AllowShowMultipleNewForm Then
@@ -249,7 +249,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         ' This uses the same reuse rule as CreateNewBudget, keyed on RejectReasonNo.
-        Dim active = From f As RejectReasonForm In My.Application.OpenForms.OfType(Of RejectReasonForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse x.Status = RejectReasonForm.StatusForm.Add))
+        Dim active = From f As RejectReasonForm In My.Application.OpenForms.OfType(Of RejectReasonForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse (CType(x.EditedObject, RejectReason).RejectReasonNo <= 0 AndAlso CType(x.EditedObject, RejectReason).ExistsInDatabase)))
         Dim newReject As RejectReasonForm
         If active.Count > 0 Then
             If MySettings.AllowShowMultipleNewForm Then
@@ -449,7 +449,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         ' This uses the same reuse rule as CreateNewBudget, keyed on TicketDepartmentNo.
-        Dim active = From f As TicketDepartmentForm In My.Application.OpenForms.OfType(Of TicketDepartmentForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse x.Status = TicketDepartmentForm.StatusForm.Add))
+        Dim active = From f As TicketDepartmentForm In My.Application.OpenForms.OfType(Of TicketDepartmentForm)().Where(Function(x) (x.EditedObject Is Nothing OrElse (CType(x.EditedObject, TicketDepartment).TicketDepartmentNo <= 0 AndAlso CType(x.EditedObject, TicketDepartment).ExistsInDatabase)))
         Dim NewTicketDepartment As TicketDepartmentForm
         If active.Count > 0 Then
             If MySettings.AllowShowMultipleNewForm Then

@@ -1412,6 +1412,7 @@ CREATE TABLE [dbo].[InvoiceTemplates] (
     [FileName] VarChar(MAX) NOT NULL,
     [IsDefault] Bit NOT NULL,
     [ReportName] VarChar(MAX),
+    [FormType] VarChar(50),
     CONSTRAINT [PK_InvoiceTemplates] PRIMARY KEY ([No])
 )
 GO
