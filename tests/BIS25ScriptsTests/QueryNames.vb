@@ -213,7 +213,7 @@ Public Class QueryNames
                       If Not result.ContainsKey(id) Then result(id) = New HashSet(Of String)
                       If name IsNot Nothing Then result(id).Add(name)
                   End Sub
-        Dim lookup As New Regex("\b(?:SelectInherit|SelectCteInherit|SelectAccount|GetXMLQuery|SelectInheritWithParams)\s*(?:\(Of [^()]*(?:\([^()]*\))?[^()]*\))?\s*\(\s*(\d+)\b")
+        Dim lookup As New Regex("\b(?:SelectInherit|SelectCteInherit|SelectAccount|GetXMLQuery|SelectInheritWithParams|CrossJoinCompanyProfile)\s*(?:\(Of [^()]*(?:\([^()]*\))?[^()]*\))?\s*\(\s*(\d+)\b")
         For Each file In {"001_ZENTAVIO", "002_BIS25", "003_IxroRel"}.SelectMany(Function(p) Directory.GetFiles(Path.Combine(root, p), "*.vb", SearchOption.AllDirectories))
             ' ExcludeQueryList (GlobalModule) names the queries the query lists hide; naming them there reads none.
             Dim text = Regex.Replace(IO.File.ReadAllText(file), "ExcludeQueryList As New List\(Of \w+\) From \{.*?\}", "", RegexOptions.Singleline)

@@ -297,9 +297,7 @@ Partial Public Class Query
 #Region "laporan fee payment methode"
     Public Function CreateFeePaymentMethode(FromDate As Date?, Todate As Date?) As DataTable
 
-        ' Unlike the other reports, this filter starts with AND instead of WHERE. It only forms
-        ' valid SQL if it follows a condition already present in query 178.
-        Dim Where = " AND " & DbTable.POSSales & "." & DbColumns.SalesNo & " <> 0"
+        Dim Where = " WHERE " & DbTable.POSSales & "." & DbColumns.SalesNo & " <> 0"
 
         If FromDate.HasValue Then
             Where = Where & " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
@@ -319,7 +317,7 @@ Partial Public Class Query
     ''' </summary>
     Public Function CreatePendapatanFeePaymentMethode(FromDate As Date?, Todate As Date?) As DataTable
 
-        Dim Where = " AND " & DbTable.POSSales & "." & DbColumns.SalesNo & " <> 0"
+        Dim Where = " WHERE " & DbTable.POSSales & "." & DbColumns.SalesNo & " <> 0"
 
         If FromDate.HasValue Then
             Where = Where & " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"

@@ -186,7 +186,7 @@ Partial Public Class Query
         End If
         temp = " WHERE " & DbTable.Customer & "." & DbColumns.CustomerNo & where & " and " & DbColumns.MustPay & " >0"
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(145, "", d)
+        SQLCOMMAND = CrossJoinCompanyProfile(145, temp, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
     End Function
 
@@ -204,7 +204,7 @@ Partial Public Class Query
         End If
         temp = " WHERE data." & DbColumns.CustomerNo & where & " and " & DbColumns.MustPay & " >0"
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(144, "", d)
+        SQLCOMMAND = CrossJoinCompanyProfile(144, temp, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
     End Function
 
