@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Text.RegularExpressions
-Imports System.Xml.Linq
 Imports Microsoft.SqlServer.TransactSql.ScriptDom
 
 ''' <summary>
@@ -233,10 +232,5 @@ Public Class QueryNames
     Public Shared Function Markers(root As String) As IEnumerable(Of String)
         Return {"001_ZENTAVIO", "002_BIS25", "003_IxroRel"}.SelectMany(Function(p) Directory.GetFiles(Path.Combine(root, p), "*.vb", SearchOption.AllDirectories)).
             SelectMany(Function(f) Regex.Matches(File.ReadAllText(f), "\.Replace\(""(@\w+)""").Cast(Of Match).Select(Function(m) m.Groups(1).Value)).Distinct
-    End Function
-
-    ''' <summary>The Query rows (ID, Name, QueryText) of a QueryList file, wherever they stand in it.</summary>
-    Public Shared Function Rows(file As String) As List(Of XElement)
-        Return XDocument.Load(file).Descendants("Query").Where(Function(q) q.Element("ID") IsNot Nothing).ToList
     End Function
 End Class
