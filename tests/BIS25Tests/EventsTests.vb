@@ -5,13 +5,6 @@ Imports Xunit
 ''' <summary>The events joined on AdjustmentForm and AdvanceReportForm (issue 11), raised on forms made as the program makes them.</summary>
 Public Class EventsTests
 
-    ''' <summary>A control of the form, which the designer keeps as a Friend member.</summary>
-    Private Shared Function Part(Of T)(owner As Object, name As String) As T
-        Dim flags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-        Dim p = owner.GetType().GetProperty(name, flags)
-        Return CType(If(p IsNot Nothing, p.GetValue(owner), owner.GetType().GetField(name, flags).GetValue(owner)), T)
-    End Function
-
     <Fact>
     Public Sub AdjustmentNumberShowsItsInfoLineAndPositiveShowsPrice()
         Using f As New BIS25.AdjustmentForm
@@ -59,3 +52,12 @@ Public Class EventsTests
     End Sub
 
 End Class
+
+Friend Module FormParts
+    ''' <summary>A control of the form, which the designer keeps as a Friend member.</summary>
+    Function Part(Of T)(owner As Object, name As String) As T
+        Dim flags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+        Dim p = owner.GetType().GetProperty(name, flags)
+        Return CType(If(p IsNot Nothing, p.GetValue(owner), owner.GetType().GetField(name, flags).GetValue(owner)), T)
+    End Function
+End Module

@@ -6,11 +6,6 @@ Imports Xunit
 Public Class SPTTahunanTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    Private Shared Function Part(Of T)(owner As Object, name As String) As T
-        Dim p = owner.GetType().GetProperty(name, Flags)
-        Return CType(If(p IsNot Nothing, p.GetValue(owner), owner.GetType().GetField(name, Flags).GetValue(owner)), T)
-    End Function
-
     Private Shared Sub Run(owner As Object, name As String)
         owner.GetType().GetMethod(name, Flags, Nothing, Type.EmptyTypes, Nothing).Invoke(owner, Nothing)
     End Sub
