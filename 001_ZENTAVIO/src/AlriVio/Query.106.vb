@@ -15,9 +15,9 @@ Partial Public Class Query : Inherits SQLFramework
             BeginTransaction(_TransactionIsoLevel)
             ' Both tables are read once, inside the transaction, before the loop. All matching is
             ' done in memory.
-            Dim AllProduct = SelectTable(Of Product)()
+            Dim AllProduct = SelectTable(Of Product)(Nothing)
 
-            Dim AllImportProduct = SelectTable(Of ImportProduct)()
+            Dim AllImportProduct = SelectTable(Of ImportProduct)(Nothing)
             Dim ImportNo = GenerateNo(DbTable.ImportProduct, DbColumns.ImportProductNo)
             Dim Now = DateAndTime.Now
             For i As Integer = 0 To AllOldProduct.Count - 1

@@ -35,7 +35,7 @@ Partial Public Class Query
         ' DateDiff counts month boundaries and ignores the day, and VB sizes the array by its
         ' upper bound. A start in January and an end in March gives DateDiff 2 and three periods.
         period = New String(CInt(DateDiff(DateInterval.Month, Startdate, EndDate))) {}
-        Dim DtBranch As List(Of Branch) = SelectTable(Of Branch)()
+        Dim DtBranch As List(Of Branch) = SelectTable(Of Branch)(Nothing)
         Dim LabaRugiImport As List(Of PrintAccount)()
         ' There is one slot per month for budget, head office and each branch, in that order.
         ' Three months with two branches gives 3 * 4 = 12 slots, indexes 0 to 11. The fill loop
@@ -146,7 +146,7 @@ Partial Public Class Query
         Dt = New DataTable
         Dt.Columns.Add(DbColumns.Keterangan)
         period = New String(CInt(DateDiff(DateInterval.Month, Startdate, EndDate))) {}
-        Dim DtBranch As List(Of Branch) = SelectTable(Of Branch)()
+        Dim DtBranch As List(Of Branch) = SelectTable(Of Branch)(Nothing)
         Dim LabaRugiImport As List(Of PrintAccount)()
         ' The slot layout is the same as in the comparison above. Selisih and Persen are computed
         ' per row and take no slots.
@@ -284,7 +284,7 @@ Partial Public Class Query
         If pusat = True Then
             Dt.Columns.Add("Pusat")
         End If
-        Dim Dtbranch As List(Of Branch) = SelectTable(Of Branch)()
+        Dim Dtbranch As List(Of Branch) = SelectTable(Of Branch)(Nothing)
         Dim TmpNeracaImp As List(Of PrintAccount)()
         ' Index i of this array matches Dtbranch(i); the fill loop below relies on that.
         ReDim TmpNeracaImp(Dtbranch.Count - 1)
@@ -354,7 +354,7 @@ Partial Public Class Query
         If pusat = True Then
             Dt.Columns.Add("Pusat")
         End If
-        Dim Dtbranch As List(Of Branch) = SelectTable(Of Branch)()
+        Dim Dtbranch As List(Of Branch) = SelectTable(Of Branch)(Nothing)
         Dim Releasing As List(Of PrintAccount)()
         ' Index i of this array matches Dtbranch(i); the fill loop below relies on that.
         ReDim Releasing(Dtbranch.Count - 1)
