@@ -25,9 +25,9 @@ Public Class ScriptsTests
 
     ''' <summary>Parsed as SQL Server 2008 (TSql100Parser), the oldest server the licence names (CustomerLicense.DbTypes.SQL2008).</summary>
     Private Shared Function Parse(name As String, sql As String) As TSqlScript
-        Dim errors As IList(Of ParseError) = Nothing
-        Dim script = CType(New TSql100Parser(True).Parse(New StringReader(sql), errors), TSqlScript)
-        Assert.True(errors.Count = 0, name & ": " & String.Join("; ", errors.Select(Function(e) $"line {e.Line}: {e.Message}")))
+        Dim errors As New List(Of String)
+        Dim script = QueryNames.Parse(sql, errors, name)
+        Assert.True(errors.Count = 0, String.Join("; ", errors))
         Return script
     End Function
 
