@@ -591,8 +591,8 @@ Partial Public Class Query
                 d.SalesDetailNo = NewPOSSales.SalesNo & "-" & (n + 1)
                 d.TotalQty = RoundDecimal(d.TotalQty, 4)
                 Dim SNs = If(ProductSN, New List(Of ProductSerialNumberInherit)).Where(Function(x) x.DetailNo = CameNo).ToList
-                Dim Product = SelectObject(Of Product)(DbColumns.ProductNo, d.ProductNo, If(NewPOSSales.UpdatePOSTypeNo = 3, _XLOCK, ""))
                 If NewPOSSales.POSSalesStatusNo = 1 Then
+                    Dim Product = SelectObject(Of Product)(DbColumns.ProductNo, d.ProductNo, If(NewPOSSales.UpdatePOSTypeNo = 3, _XLOCK, ""))
                     ' The line's voucher is used once more.
                     If d.VoucherNo IsNot Nothing Then
                         AddIncrementUpdate(DbTable.Voucher, DbColumns.TotalUsage, DbColumns.VoucherNo, d.VoucherNo.Value, 1)
