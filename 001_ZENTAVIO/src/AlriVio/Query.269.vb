@@ -31,18 +31,6 @@ Partial Public Class Query
         Return NewSN.ProductSerialNumberNo
     End Function
 
-    ''' <summary>
-    ''' The serial rule of SaveDOWithSP for goods going out: the serial is found by its ID and its
-    ''' stock checked against all the rows naming it; an unknown serial leaves the row without a
-    ''' number and unchecked. False when the stock is short.
-    ''' </summary>
-    Private Function OutgoingSerialNo(SN As ProductSerialNumberInherit, AllSN As List(Of ProductSerialNumberInherit), ByRef SerialNo As String) As Boolean
-        SN.Qty = RoundDecimal(SN.Qty, 4)
-        Dim Serial As ProductSerialNumber = SelectObject(Of ProductSerialNumber)(DbColumns.ProductSerialNumberID, SN.ProductSerialNumberID)
-        SerialNo = If(Serial Is Nothing, Nothing, Serial.ProductSerialNumberNo)
-        Return Serial Is Nothing OrElse PassQtyMinus(Serial, RoundDecimal(AllSN.Where(Function(S) S.ProductSerialNumberID = SN.ProductSerialNumberID).Sum(Function(S) S.Qty), 4))
-    End Function
-
     ''' <summary>The serial rows of one detail; none when the caller passed no list.</summary>
     Private Shared Function SerialsOf(SNs As List(Of ProductSerialNumberInherit), DetailNo As String) As List(Of ProductSerialNumberInherit)
         Return If(SNs, New List(Of ProductSerialNumberInherit)).Where(Function(S) S.DetailNo = DetailNo).ToList
@@ -172,15 +160,11 @@ Partial Public Class Query
             Dim Caption As String = "Retur Beli " & NewPR.PurchaseReturnID
             Dim Products = PrepareSaveDetails(NewPR.PurchaseReturnNo, "PurchaseReturnNo", "PurchaseReturnDetailNo", Details, "")
             If Not PassDetailsStock(Details, Products) Then Return RefuseStock(Caption)
-            Dim SNs As New List(Of PurchaseReturnSN)
             For Each D In Details
                 D.Price = RoundDecimal(D.Price, 4)
-                For Each SN In SerialsOf(ReturnSNs, D.PurchaseReturnDetailNo)
-                    Dim SerialNo As String = Nothing
-                    If Not OutgoingSerialNo(SN, ReturnSNs, SerialNo) Then Return RefuseStock(Caption)
-                    SNs.Add(New PurchaseReturnSN With {.PurchaseReturnNo = NewPR.PurchaseReturnNo, .PurchaseReturnDetailNo = D.PurchaseReturnDetailNo, .ProductSerialNumberNo = SerialNo, .Qty = SN.Qty})
-                Next
             Next
+            Dim SNs = BuildSNRows(Of PurchaseReturnSN)(NewPR.PurchaseReturnNo, DbColumns.PurchaseReturnNo, DbColumns.PurchaseReturnDetailNo, Details, ReturnSNs, True, "")
+            If SNs Is Nothing Then Return RefuseStock(Caption)
             If Not PrepareCombinations(NewPR.PurchaseReturnNo, "PurchaseReturnNo", Combinations, True) Then Return RefuseStock(Caption)
             InsertRows(Details, SNs, Combinations)
             AddInsertTransactionObject(NewPR)
@@ -212,14 +196,9 @@ Partial Public Class Query
             If Not PassDetailsStock(Details, PrepareSaveDetails(NewProduction.ProductionNo, "ProductionNo", "ProductionDetailNo", Details, "")) Then Return RefuseStock(Caption)
             PrepareSaveDetails(NewProduction.ProductionNo, "ProductionNo", "ProductionResultNo", Results, "")
             Dim LastSN As Integer = FirstFreeSerialNo()
-            Dim SNs As New List(Of ProductionSN), NewResultSNs As New List(Of ProductionResultSN)
-            For Each D In Details
-                For Each SN In SerialsOf(DetailSNs, D.ProductionDetailNo)
-                    Dim SerialNo As String = Nothing
-                    If Not OutgoingSerialNo(SN, DetailSNs, SerialNo) Then Return RefuseStock(Caption)
-                    SNs.Add(New ProductionSN With {.ProductionNo = NewProduction.ProductionNo, .ProductionDetailNo = D.ProductionDetailNo, .ProductSerialNumberNo = SerialNo, .Qty = SN.Qty})
-                Next
-            Next
+            Dim SNs = BuildSNRows(Of ProductionSN)(NewProduction.ProductionNo, DbColumns.ProductionNo, DbColumns.ProductionDetailNo, Details, DetailSNs, True, "")
+            If SNs Is Nothing Then Return RefuseStock(Caption)
+            Dim NewResultSNs As New List(Of ProductionResultSN)
             If Not PrepareCombinations(NewProduction.ProductionNo, "ProductionNo", DetailCombinations, True) Then Return RefuseStock(Caption)
             For Each R In Results
                 For Each SN In SerialsOf(ResultSNs, R.ProductionResultNo)
