@@ -134,12 +134,7 @@ Partial Public Class Query
             NumberRows(NewCP.CustomerPaymentNo, DbColumns.CustomerPaymentNo, NameOf(CustomerPaymentDiscount.CustomerPaymentDiscountDetailNo), Discounts)
             InsertRows(CPDetails, CPDPs, Discounts)
             AddInsertTransactionObject(NewCP)
-            If CPDPs IsNot Nothing Then
-                For Each DPNo In CPDPs.Select(Function(D) D.CustomerDownPaymentNo).Distinct
-                    Dim DP = SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, DPNo, _XLOCK)
-                    If DP IsNot Nothing Then UpdateCustomerDPLeft(DP)
-                Next
-            End If
+            If CPDPs IsNot Nothing Then RefreshCustomerDPs(CPDPs.Select(Function(D) D.CustomerDownPaymentNo))
             Dim Desc As String = "Pelunasan " & NewCP.TotalPaid.ToString(MySettings.CurrencyFormat)
             If CPDetails IsNot Nothing Then
                 For Each D In CPDetails
