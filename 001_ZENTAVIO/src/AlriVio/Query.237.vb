@@ -226,8 +226,8 @@ Partial Public Class Query
             Dim FIFOList = New List(Of COGSFIFO)
 
             ' All products and units are loaded without a filter and looked up in memory.
-            Dim AllProducts = Me.SelectTable(Of Product)()
-            Dim ProductUnits = Me.SelectTable(Of ProductUnit)()
+            Dim AllProducts = Me.SelectTable(Of Product)(Nothing)
+            Dim ProductUnits = Me.SelectTable(Of ProductUnit)(Nothing)
             Dim lsnList As New List(Of MaterialReleaseSN)
             Dim mrdcList As New List(Of MaterialReleaseDetailCombination)
 
