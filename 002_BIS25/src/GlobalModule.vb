@@ -1132,4 +1132,10 @@ Module GlobalModule
         ExecuteAbleName = applicationName
     End Sub
 
+    ''' <summary>A grid cell's number; an empty cell gives Nothing.</summary>
+    Public Function CellDecimal(ByVal value As Object) As Decimal?
+        If value Is Nothing OrElse value.ToString = "" Then Return Nothing
+        Return CDec(value)
+    End Function
+
 End Module

@@ -691,9 +691,4 @@ Partial Public Class SalesForm
         Next
         Return True
     End Function
-
-    Private Shared Function CellDecimal(ByVal value As Object) As Decimal?
-        If value Is Nothing OrElse value.ToString = "" Then Return Nothing
-        Return CDec(value)
-    End Function
 End Class

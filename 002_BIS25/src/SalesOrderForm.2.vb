@@ -797,9 +797,4 @@ Partial Public Class SalesOrderForm
         Next
         Return True
     End Function
-
-    Private Shared Function CellDecimal(ByVal value As Object) As Decimal?
-        If value Is Nothing OrElse value.ToString = "" Then Return Nothing
-        Return CDec(value)
-    End Function
 End Class

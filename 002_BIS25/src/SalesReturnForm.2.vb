@@ -491,9 +491,4 @@ Partial Public Class SalesReturnForm
         Next
         Return True
     End Function
-
-    Private Shared Function CellDecimal(ByVal value As Object) As Decimal?
-        If value Is Nothing OrElse value.ToString = "" Then Return Nothing
-        Return CDec(value)
-    End Function
 End Class
