@@ -222,9 +222,10 @@ Public Class ItemTransferInForm
         DescriptionMultiTypeTextBox.Text = obj.Description
         If obj.BranchNo.HasValue Then BranchMultiColumnComboBox.SelectedValue = obj.BranchNo.Value
         VDataGridView1.Rows.Clear()
+        Dim Transfers As List(Of ItemTransferOut) = ItemTransferOutMultiColumnComboBox.DataSource
         For Each d In details
             Dim od As ItemTransferOutDetail = SQL.SelectObject(Of ItemTransferOutDetail)(DbColumns.ItemTransferOutDetailNo, d.ItemTransferOutDetailNo, "")
-            Dim t As ItemTransferOut = SQL.SelectObject(Of ItemTransferOut)(DbColumns.ItemTransferOutNo, d.ItemTransferOutNo, "")
+            Dim t As ItemTransferOut = Transfers.FirstOrDefault(Function(x) x.ItemTransferOutNo = d.ItemTransferOutNo)
             If od Is Nothing OrElse t Is Nothing Then Continue For
             AddLine(t.ItemTransferOutID, od, od.TotalQty - od.QtyReceived + d.TotalQty)
             VDataGridView1.Rows(VDataGridView1.RowCount - 1).Cells(QtyColumn.Index).Value = d.Qty
