@@ -442,7 +442,7 @@ Partial Public Class POSSalesForm
             Dim Unit = If(Units, New List(Of ProductUnit)).FirstOrDefault(Function(u) u.UnitName = d.UnitName)
             d.ConvertionValue = If(Unit Is Nothing, 1D, Unit.ConvertionValue)
             d.TotalQty = d.Qty * d.ConvertionValue
-            d.Price = If(row.Cells(PriceColumn.Index).Value Is Nothing OrElse row.Cells(PriceColumn.Index).Value.ToString = "", 0D, CDec(row.Cells(PriceColumn.Index).Value))
+            d.Price = CellDecimal(row.Cells(PriceColumn.Index).Value).GetValueOrDefault
             d.Discount = If(row.Cells(DiscountColumn.Index).Value, "").ToString
             d.DiscountValue = If(row.Cells(DiscountValueColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(DiscountValueColumn.Index).Value))
             d.Total = If(row.Cells(SubTotalColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(SubTotalColumn.Index).Value))
@@ -450,7 +450,7 @@ Partial Public Class POSSalesForm
             Dim tax As Tax = TryCast(row.Cells(TaxValueColumn.Index).Tag, Tax)
             d.TaxNo = If(tax Is Nothing, Nothing, CType(tax.TaxNo, Integer?))
             d.PercentageTax = If(tax Is Nothing, Nothing, CType(tax.TaxValue, Decimal?))
-            d.TaxValue = If(row.Cells(TaxValueColumn.Index).Value Is Nothing OrElse row.Cells(TaxValueColumn.Index).Value.ToString = "", CType(Nothing, Decimal?), CDec(row.Cells(TaxValueColumn.Index).Value))
+            d.TaxValue = CellDecimal(row.Cells(TaxValueColumn.Index).Value)
             d.WarehouseNo = If(row.Cells(WarehouseColumn.Index).Value Is Nothing OrElse row.Cells(WarehouseColumn.Index).Value.ToString = "", Nothing, row.Cells(WarehouseColumn.Index).Value.ToString)
             d.TherapystNo = If(row.Cells(TherapystNoColumn.Index).Value Is Nothing OrElse row.Cells(TherapystNoColumn.Index).Value.ToString = "", CType(Nothing, Long?), CLng(row.Cells(TherapystNoColumn.Index).Value))
             d.VoucherNo = If(row.Cells(VoucherNoColumn.Index).Value Is Nothing OrElse row.Cells(VoucherNoColumn.Index).Value.ToString = "", CType(Nothing, Long?), CLng(row.Cells(VoucherNoColumn.Index).Value))

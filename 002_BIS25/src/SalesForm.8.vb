@@ -533,7 +533,7 @@ Partial Public Class SalesForm
         Dim cdps As New List(Of CustomerDownPayment)
         For Each row As DataGridViewRow In DPVDataGridView.Rows
             If row.IsNewRow OrElse row.Cells(DPNoColumn.Index).Value Is Nothing Then Continue For
-            Dim used As Decimal = If(row.Cells(DPUsedColumn.Index).Value Is Nothing OrElse row.Cells(DPUsedColumn.Index).Value.ToString = "", 0D, CDec(row.Cells(DPUsedColumn.Index).Value))
+            Dim used As Decimal = CellDecimal(row.Cells(DPUsedColumn.Index).Value).GetValueOrDefault
             dps.Add(New SalesDownPayment With {.SalesNo = NewSales.SalesNo, .CustomerDownPaymentNo = row.Cells(DPNoColumn.Index).Value.ToString, .DPUsed = used, .DPInput = used})
             Dim cdp As CustomerDownPayment = If(TryCast(row.Tag, CustomerDownPayment), SQL.SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, row.Cells(DPNoColumn.Index).Value.ToString, ""))
             If cdp IsNot Nothing Then cdps.Add(cdp)

@@ -764,8 +764,8 @@ Partial Public Class SalesOrderForm
             d.UnitName = If(row.Cells(UnitColumn.Index).Value, "").ToString
             d.Price = CDec(row.Cells(PriceColumn.Index).Value)
             d.Discount = If(row.Cells(DiscountColumn.Index).Value, "").ToString
-            d.DiscountValue = If(row.Cells(DiscountValueColumn.Index).Value Is Nothing OrElse row.Cells(DiscountValueColumn.Index).Value.ToString = "", 0D, CDec(row.Cells(DiscountValueColumn.Index).Value))
-            d.Total = If(row.Cells(SubTotalColumn.Index).Value Is Nothing OrElse row.Cells(SubTotalColumn.Index).Value.ToString = "", 0D, CDec(row.Cells(SubTotalColumn.Index).Value))
+            d.DiscountValue = CellDecimal(row.Cells(DiscountValueColumn.Index).Value).GetValueOrDefault
+            d.Total = CellDecimal(row.Cells(SubTotalColumn.Index).Value).GetValueOrDefault
             d.IsTaxable = IsTaxableCheckBox.Checked AndAlso CBool(If(row.Cells(IsTaxableColumn.Index).Value, False))
             d.WarehouseNo = If(row.Cells(WarehouseColumn.Index).Value Is Nothing, Nothing, row.Cells(WarehouseColumn.Index).Value.ToString)
             d.IsClosed = CBool(If(row.Cells(IsClosedColumn.Index).Value, False))
