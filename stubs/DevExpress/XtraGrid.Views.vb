@@ -882,18 +882,29 @@ Namespace DevExpress.XtraGrid.Views.Grid
             IO.File.WriteAllLines(path, ShownTable().Select(Function(r) String.Join(vbTab, r)), Text.Encoding.UTF8)
         End Sub
 
-        ' The stand-in writes no spreadsheet, PDF, HTML, MHT or RTF document: these write nothing.
         Public Sub ExportToXls(path As String)
+            Dim t = ShownTable()
+            XtraPrinting.TableExport.Xls(path, t(0), t.Skip(1))
         End Sub
         Public Sub ExportToXlsx(path As String)
+            Dim t = ShownTable()
+            XtraPrinting.TableExport.Xlsx(path, t(0), t.Skip(1))
         End Sub
         Public Sub ExportToPdf(path As String)
+            Dim t = ShownTable()
+            XtraPrinting.TableExport.Pdf(path, t(0), t.Skip(1))
         End Sub
         Public Sub ExportToHtml(path As String)
+            Dim t = ShownTable()
+            XtraPrinting.TableExport.Html(path, t(0), t.Skip(1))
         End Sub
         Public Sub ExportToMht(path As String)
+            Dim t = ShownTable()
+            XtraPrinting.TableExport.Mht(path, t(0), t.Skip(1))
         End Sub
         Public Sub ExportToRtf(path As String)
+            Dim t = ShownTable()
+            XtraPrinting.TableExport.Rtf(path, t(0), t.Skip(1))
         End Sub
 
     End Class

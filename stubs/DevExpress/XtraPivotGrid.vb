@@ -1,8 +1,8 @@
 ' Stand-in for DevExpress.XtraPivotGrid (PivotGridControl, its fields, options, hit information and
 ' pop-up menu). The control keeps its data source and fields as set, saves and restores them as
 ' this stand-in's own layout XML, and shows the plainest honest form of what it holds: the data
-' source's rows under the visible fields, unsummarised. Exports write those rows (CSV, text) or
-' nothing. A right click on a column or cell raises PopupMenuShowing for that field.
+' source's rows under the visible fields, unsummarised. Exports write those rows in each format.
+' A right click on a column or cell raises PopupMenuShowing for that field.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 Imports System.Drawing
@@ -392,18 +392,23 @@ Namespace DevExpress.XtraPivotGrid
             Dim lines = {String.Join(vbTab, VisibleFields().Select(Function(f) f.Caption))}.Concat(ShownRows().Select(Function(r) String.Join(vbTab, r)))
             File.WriteAllLines(path, lines, Encoding.UTF8)
         End Sub
-        ' The stand-in writes no spreadsheet, PDF, HTML, MHT or RTF document: these write nothing.
         Public Sub ExportToXls(path As String)
+            TableExport.Xls(path, VisibleFields().Select(Function(f) f.Caption), ShownRows())
         End Sub
         Public Sub ExportToXlsx(path As String)
+            TableExport.Xlsx(path, VisibleFields().Select(Function(f) f.Caption), ShownRows())
         End Sub
         Public Sub ExportToPdf(path As String)
+            TableExport.Pdf(path, VisibleFields().Select(Function(f) f.Caption), ShownRows())
         End Sub
         Public Sub ExportToHtml(path As String)
+            TableExport.Html(path, VisibleFields().Select(Function(f) f.Caption), ShownRows())
         End Sub
         Public Sub ExportToMht(path As String)
+            TableExport.Mht(path, VisibleFields().Select(Function(f) f.Caption), ShownRows())
         End Sub
         Public Sub ExportToRtf(path As String)
+            TableExport.Rtf(path, VisibleFields().Select(Function(f) f.Caption), ShownRows())
         End Sub
 #End Region
 
