@@ -505,8 +505,9 @@ Partial Public Class ImportForm2
     End Sub
 
     ''' <summary>
-    ''' Copies the POS sales picked in POSSalesTabPage to the chosen database as CopySales copies
-    ''' invoices, each through Sql2.SavePOSSales under its own number.
+    ''' Copies the POS sales picked in POSSalesTabPage to the chosen database, each through
+    ''' Sql2.SavePOSSales under its own number; as CopySupplierPayment, it refuses the database the
+    ''' program itself reads.
     ''' </summary>
     Private Sub CopyPOSSales()
         Dim [resume] As Boolean = False
@@ -516,7 +517,7 @@ Partial Public Class ImportForm2
                 DatabaseComboBox.Focus()
                 Exit Sub
             End If
-            If Not CurrentServer = ServerNameVTextbox.Text OrElse Not CurrentDatabase = DatabaseComboBox.Text Then
+            If CurrentServer = ServerNameVTextbox.Text AndAlso CurrentDatabase = DatabaseComboBox.Text Then
                 MessageBox.ShowImportFailedWarning()
                 Exit Sub
             End If
