@@ -420,6 +420,12 @@ Partial Public Class POSSalesForm
         NewSales.SalesmanNo = If(SalesmanMultiColumnComboBox.SelectedValue Is Nothing, Nothing, SalesmanMultiColumnComboBox.SelectedValue.ToString)
         NewSales.UpdateBy = SQL.LoginUser.UserName
         NewSales.UpdateOn = Now
+        ' A payment by voucher names its voucher by the ID in its card number, as a split payment does below.
+        NewSales.VoucherNo = Nothing
+        If NewSales.PaymentMethodNo = Query.EnumPaymentMethod.Voucher Then
+            NewSales.VoucherNo = VoucherNoOf(NewSales.CardNo)
+            If NewSales.VoucherNo Is Nothing Then Exit Sub
+        End If
 
         ' Lines are numbered after the sale in grid order; serials and combinations go with them.
         Dim details As New List(Of POSSalesDetail)
@@ -481,6 +487,11 @@ Partial Public Class POSSalesForm
             mp.Amount = If(row.Cells(PaidAmountColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(PaidAmountColumn.Index).Value))
             mp.FeeValue = If(row.Cells(FeeValueColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(FeeValueColumn.Index).Value))
             mp.Fee = If(row.Cells(PercentageFeeColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(PercentageFeeColumn.Index).Value))
+            mp.VoucherNo = Nothing
+            If mp.PaymentMethodNo = Query.EnumPaymentMethod.Voucher Then
+                mp.VoucherNo = VoucherNoOf(mp.CardNo)
+                If mp.VoucherNo Is Nothing Then Exit Sub
+            End If
             payments.Add(mp)
         Next
         Dim guest As POSSalesGuest = Nothing
@@ -534,4 +545,17 @@ Partial Public Class POSSalesForm
             Me.Close()
         End If
     End Sub
+
+    ''' <summary>
+    ''' The number of the voucher whose ID a payment by voucher gives as its card number. With no
+    ''' voucher of that ID it warns that the voucher must be given, and returns Nothing.
+    ''' </summary>
+    Private Function VoucherNoOf(VoucherID As String) As Long?
+        Dim v As Voucher = SQL.SelectObject(Of Voucher)(DbColumns.VoucherID, VoucherID, "")
+        If v Is Nothing Then
+            ShowVoucherCantNullWarning()
+            Return Nothing
+        End If
+        Return v.VoucherNo
+    End Function
 End Class

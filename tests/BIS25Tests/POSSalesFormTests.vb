@@ -28,6 +28,36 @@ Public Class POSSalesFormTests
     Private Shared ReadOnly GlobalModule As Type = GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule")
 
     <Fact>
+    Public Sub SaleByVoucherIsNotSavedWithoutTheVoucherItsCardNumberNames()
+        Dim SQL = CType(GlobalModule.GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
+        Dim User = SQL.LoginUser
+        SQL.LoginUser = New ZENTAVIO.User With {.UserName = "kasir"}
+        ' No SQL Server here: a connection of no server's type reads no rows and takes the machine's clock.
+        SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML
+        Try
+            Using f As New BIS25.POSSalesForm
+                f.Status = BIS25.POSSalesForm.StatusForm.Add
+                Dim customer = Part(Of ComboBox)(f, "SupplierMultiColumnComboBox")
+                customer.ValueMember = "CustomerNo"
+                customer.DataSource = New List(Of ZENTAVIO.Customer) From {New ZENTAVIO.Customer With {.CustomerNo = "C1", .CustomerName = "Umum"}}
+                Dim method = Part(Of ComboBox)(f, "MethodePaymenComboBox")
+                method.ValueMember = "PaymentMethodNo"
+                method.DataSource = New List(Of ZENTAVIO.PaymentMethod) From {New ZENTAVIO.PaymentMethod With {.PaymentMethodNo = ZENTAVIO.AlriVio.Query.EnumPaymentMethod.Voucher}}
+                f.CreateControl()
+                customer.SelectedIndex = 0
+                method.SelectedIndex = 0
+                Part(Of Control)(f, "CardNoMultiTypeTextBox").Text = "VC-404"
+
+                ' No voucher has that ID, so the sale is not taken to be saved without one.
+                Assert.Equal({"Voucher harus diinput"}, Messages(f, "SaveAndPay", False, False, False))
+            End Using
+        Finally
+            SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.SQLServer
+            SQL.LoginUser = User
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CopyPOSSalesGoesToAnotherDatabaseOfTheServer()
         GlobalModule.GetField("CurrentServer").SetValue(Nothing, "SRV")
         GlobalModule.GetField("CurrentDatabase").SetValue(Nothing, "Shop")
