@@ -526,7 +526,7 @@ Partial Public Class POSSalesForm
             If _EditedObject.IsCalcPoint Then Kept.Add(SQL.SelectObject(Of HistoryPoint)(DbColumns.POSSalesNo, _EditedObject.SalesNo, ""))
             Kept.AddRange(SQL.SelectTable(Of FreeVoucher)(DbColumns.POSSalesNo, _EditedObject.SalesNo))
             Kept.AddRange(SQL.SelectTable(Of VoucherHistory)(DbColumns.RefNo & "={0} AND " & DbColumns.SourceNo & "={1}", New Object() {_EditedObject.SalesNo.ToString, CByte(Query.EnumSource.POSSales)}))
-            If SQL.DeletePOSSales(_EditedObject, details.Select(Function(x) New POSSalesDetailInherit With {.SalesDetailNo = x.SalesDetailNo}).ToList, refs, oldxml, False) Then
+            If SQL.DeletePOSSales(_EditedObject, details.Select(Function(x) New POSSalesDetailInherit With {.SalesDetailNo = x.SalesDetailNo, .ProductNo = x.ProductNo, .TotalQty = x.TotalQty, .WarehouseNo = x.WarehouseNo}).ToList, refs, oldxml, False) Then
                 result = SQL.SavePOSSales(NewSales, details, AllSN, AllComb, tables, payments, guest, refs, oldxml, False, Kept.Where(Function(k) k IsNot Nothing).ToList)
             End If
         End If

@@ -140,9 +140,10 @@ Partial Public Class Query
 
                             ' The COGS reversal rule: when committing, every line is reversed.
                             ' Without a commit, every line is reversed when QuickCalc is set.
-                            ' Otherwise only lines whose SalesDetailNo is missing from UpdatedDet
-                            ' are reversed, so lines kept in the edited sale keep their COGS
-                            ' entries. If UpdatedDet is Nothing, nothing is reversed.
+                            ' Otherwise a line keeps its COGS entry, keyed by its SalesDetailNo,
+                            ' only while UpdatedDet holds that number with the same product,
+                            ' quantity and warehouse; any other line is reversed, so the save
+                            ' costs it again. If UpdatedDet is Nothing, nothing is reversed.
                             If IsCommit Then
                                 If Product.ProductTypeNo = 1 Then
                                     If _COGSMethod = EnumCOGSMethod.AVG Then
@@ -166,7 +167,7 @@ Partial Public Class Query
                                     Else
                                         If UpdatedDet IsNot Nothing Then
                                             Dim temp = UpdatedDet.Where(Function(x)
-                                                                            Return x.SalesDetailNo = i.SalesDetailNo
+                                                                            Return x.SalesDetailNo = i.SalesDetailNo AndAlso x.ProductNo = i.ProductNo AndAlso RoundDecimal(x.TotalQty, 4) = i.TotalQty AndAlso x.WarehouseNo = i.WarehouseNo
                                                                         End Function).
                                                                         Select(Function(x)
                                                                                    Return x
@@ -602,7 +603,7 @@ Partial Public Class Query
                         UpdateWarehouseItem(d.ProductNo, d.WarehouseNo, -d.TotalQty)
                         If NewPOSSales.UpdatePOSTypeNo = 3 Then
                             UpdateProductQty(d.ProductNo, -d.TotalQty)
-                            ' An edit's delete keeps the cost of the lines the sale still holds; only the others get one.
+                            ' An edit's delete keeps the cost of the lines the sale still holds unchanged under their number; only the others get one.
                             If _COGSMethod = EnumCOGSMethod.AVG AndAlso (IsCommit OrElse SelectObject(Of COGSAverage)(DbColumns.RefDetailNo, d.SalesDetailNo, "") Is Nothing) Then
                                 d.HargaBeli = RoundDecimal(CreateAVGCogs(COGSNo, -d.TotalQty, d.Total, d.ProductNo, NewPOSSales.SalesDate, NewPOSSales.SalesNo.ToString, NewPOSSales.SalesNo.ToString, d.SalesDetailNo, EnumSource.POSSales, Nothing, d.WarehouseNo, mResult, NewPOSSales.CustomerName, NewPOSSales.Description, NewPOSSales.CurrencyConvertion).COGS, 4)
                                 COGSNo += 1
