@@ -420,12 +420,6 @@ Partial Public Class POSSalesForm
         NewSales.SalesmanNo = If(SalesmanMultiColumnComboBox.SelectedValue Is Nothing, Nothing, SalesmanMultiColumnComboBox.SelectedValue.ToString)
         NewSales.UpdateBy = SQL.LoginUser.UserName
         NewSales.UpdateOn = Now
-        ' A payment by voucher names its voucher by the ID in its card number, as a split payment does below.
-        NewSales.VoucherNo = Nothing
-        If NewSales.PaymentMethodNo = Query.EnumPaymentMethod.Voucher Then
-            NewSales.VoucherNo = VoucherNoOf(NewSales.CardNo)
-            If NewSales.VoucherNo Is Nothing Then Exit Sub
-        End If
 
         ' Lines are numbered after the sale in grid order; serials and combinations go with them.
         Dim details As New List(Of POSSalesDetail)
@@ -511,6 +505,12 @@ Partial Public Class POSSalesForm
             NewSales.PaidAmount = pf.CategoryNameMultiTypeTextBox.TextToDecimal
             NewSales.CardNo = pf.CardNoMultiTypeTextBox.Text
             pf.Dispose()
+        End If
+        ' A payment by voucher names its voucher by the ID in its card number, as a split payment does above.
+        NewSales.VoucherNo = Nothing
+        If NewSales.PaymentMethodNo = Query.EnumPaymentMethod.Voucher Then
+            NewSales.VoucherNo = VoucherNoOf(NewSales.CardNo)
+            If NewSales.VoucherNo Is Nothing Then Exit Sub
         End If
 
         Dim refs As New List(Of RefProcess)

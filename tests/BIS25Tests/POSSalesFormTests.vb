@@ -47,6 +47,10 @@ Public Class POSSalesFormTests
                 customer.SelectedIndex = 0
                 method.SelectedIndex = 0
                 Part(Of Control)(f, "CardNoMultiTypeTextBox").Text = "VC-404"
+                Dim lines = Part(Of DataGridView)(f, "VDataGridView1")
+                Dim line = lines.Rows(lines.Rows.Add())
+                line.Cells("ProductNoColumn").Value = "P1"
+                line.Cells("QtyColumn").Value = 1D
 
                 ' No voucher has that ID, so the sale is not taken to be saved without one.
                 Assert.Equal({"Voucher harus diinput"}, Messages(f, "SaveAndPay", False, False, False))
