@@ -481,6 +481,11 @@ Partial Public Class POSSalesForm
             mp.Amount = If(row.Cells(PaidAmountColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(PaidAmountColumn.Index).Value))
             mp.FeeValue = If(row.Cells(FeeValueColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(FeeValueColumn.Index).Value))
             mp.Fee = If(row.Cells(PercentageFeeColumn.Index).Value Is Nothing, 0D, CDec(row.Cells(PercentageFeeColumn.Index).Value))
+            mp.VoucherNo = Nothing
+            If mp.PaymentMethodNo = Query.EnumPaymentMethod.Voucher Then
+                mp.VoucherNo = VoucherNoOf(mp.CardNo)
+                If mp.VoucherNo Is Nothing Then Exit Sub
+            End If
             payments.Add(mp)
         Next
         Dim guest As POSSalesGuest = Nothing
@@ -501,6 +506,12 @@ Partial Public Class POSSalesForm
             NewSales.CardNo = pf.CardNoMultiTypeTextBox.Text
             pf.Dispose()
         End If
+        ' A payment by voucher names its voucher by the ID in its card number, as a split payment does above.
+        NewSales.VoucherNo = Nothing
+        If NewSales.PaymentMethodNo = Query.EnumPaymentMethod.Voucher Then
+            NewSales.VoucherNo = VoucherNoOf(NewSales.CardNo)
+            If NewSales.VoucherNo Is Nothing Then Exit Sub
+        End If
 
         Dim refs As New List(Of RefProcess)
         Dim oldxml As XElement = Nothing
@@ -515,7 +526,7 @@ Partial Public Class POSSalesForm
             If _EditedObject.IsCalcPoint Then Kept.Add(SQL.SelectObject(Of HistoryPoint)(DbColumns.POSSalesNo, _EditedObject.SalesNo, ""))
             Kept.AddRange(SQL.SelectTable(Of FreeVoucher)(DbColumns.POSSalesNo, _EditedObject.SalesNo))
             Kept.AddRange(SQL.SelectTable(Of VoucherHistory)(DbColumns.RefNo & "={0} AND " & DbColumns.SourceNo & "={1}", New Object() {_EditedObject.SalesNo.ToString, CByte(Query.EnumSource.POSSales)}))
-            If SQL.DeletePOSSales(_EditedObject, details.Select(Function(x) New POSSalesDetailInherit With {.SalesDetailNo = x.SalesDetailNo}).ToList, refs, oldxml, False) Then
+            If SQL.DeletePOSSales(_EditedObject, details.Select(Function(x) New POSSalesDetailInherit With {.SalesDetailNo = x.SalesDetailNo, .ProductNo = x.ProductNo, .TotalQty = x.TotalQty, .WarehouseNo = x.WarehouseNo}).ToList, refs, oldxml, False) Then
                 result = SQL.SavePOSSales(NewSales, details, AllSN, AllComb, tables, payments, guest, refs, oldxml, False, Kept.Where(Function(k) k IsNot Nothing).ToList)
             End If
         End If
@@ -534,4 +545,17 @@ Partial Public Class POSSalesForm
             Me.Close()
         End If
     End Sub
+
+    ''' <summary>
+    ''' The number of the voucher whose ID a payment by voucher gives as its card number. With no
+    ''' voucher of that ID it warns that the voucher must be given, and returns Nothing.
+    ''' </summary>
+    Private Function VoucherNoOf(VoucherID As String) As Long?
+        Dim v As Voucher = SQL.SelectObject(Of Voucher)(DbColumns.VoucherID, VoucherID, "")
+        If v Is Nothing Then
+            ShowVoucherCantNullWarning()
+            Return Nothing
+        End If
+        Return v.VoucherNo
+    End Function
 End Class

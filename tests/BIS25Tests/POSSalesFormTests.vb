@@ -1,0 +1,80 @@
+Imports System.Reflection
+Imports Xunit
+
+''' <summary>POS sales as the program saves and copies them from its forms (issue 24), the forms made as the program makes
+''' them; their Load, which reads SQL Server, is left out, and what it would bind is handed to them.</summary>
+Public Class POSSalesFormTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>Runs the form's member, closing each message it shows and handing back their texts (Mono's message box
+    ''' keeps its text in msgbox_text).</summary>
+    Private Shared Function Messages(owner As Object, name As String, ParamArray args As Object()) As List(Of String)
+        Dim shown As New List(Of String)
+        Using closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                            Dim text = dialog.GetType().GetField("msgbox_text", Flags)
+                                            shown.Add(If(text Is Nothing, dialog.Text, CStr(text.GetValue(dialog))))
+                                            dialog.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            owner.GetType().GetMethod(name, Flags).Invoke(owner, args)
+        End Using
+        Return shown
+    End Function
+
+    ''' <summary>The program's GlobalModule (a Friend module), whose members its start and login set.</summary>
+    Private Shared ReadOnly GlobalModule As Type = GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule")
+
+    <Fact>
+    Public Sub SaleByVoucherIsNotSavedWithoutTheVoucherItsCardNumberNames()
+        Dim SQL = CType(GlobalModule.GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
+        Dim User = SQL.LoginUser
+        SQL.LoginUser = New ZENTAVIO.User With {.UserName = "kasir"}
+        ' No SQL Server here: a connection of no server's type reads no rows and takes the machine's clock.
+        SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML
+        Try
+            Using f As New BIS25.POSSalesForm
+                f.Status = BIS25.POSSalesForm.StatusForm.Add
+                Dim customer = Part(Of ComboBox)(f, "SupplierMultiColumnComboBox")
+                customer.ValueMember = "CustomerNo"
+                customer.DataSource = New List(Of ZENTAVIO.Customer) From {New ZENTAVIO.Customer With {.CustomerNo = "C1", .CustomerName = "Umum"}}
+                Dim method = Part(Of ComboBox)(f, "MethodePaymenComboBox")
+                method.ValueMember = "PaymentMethodNo"
+                method.DataSource = New List(Of ZENTAVIO.PaymentMethod) From {New ZENTAVIO.PaymentMethod With {.PaymentMethodNo = ZENTAVIO.AlriVio.Query.EnumPaymentMethod.Voucher}}
+                f.CreateControl()
+                customer.SelectedIndex = 0
+                method.SelectedIndex = 0
+                Part(Of Control)(f, "CardNoMultiTypeTextBox").Text = "VC-404"
+                Dim lines = Part(Of DataGridView)(f, "VDataGridView1")
+                Dim line = lines.Rows(lines.Rows.Add())
+                line.Cells("ProductNoColumn").Value = "P1"
+                line.Cells("QtyColumn").Value = 1D
+
+                ' No voucher has that ID, so the sale is not taken to be saved without one.
+                Assert.Equal({"Voucher harus diinput"}, Messages(f, "SaveAndPay", False, False, False))
+            End Using
+        Finally
+            SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.SQLServer
+            SQL.LoginUser = User
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CopyPOSSalesGoesToAnotherDatabaseOfTheServer()
+        GlobalModule.GetField("CurrentServer").SetValue(Nothing, "SRV")
+        GlobalModule.GetField("CurrentDatabase").SetValue(Nothing, "Shop")
+        Using f As New BIS25.ImportForm2
+            f.SelectedObject = New List(Of Object)
+            Part(Of Control)(f, "ServerNameVTextbox").Text = "SRV"
+            Dim databases = Part(Of ComboBox)(f, "DatabaseComboBox")
+            databases.Items.Add("Branch")
+            databases.SelectedIndex = 0
+            f.GetType().GetField("CS", Flags).SetValue(f, "Data Source=127.0.0.1,1;Initial Catalog=master;Connect Timeout=1")
+
+            Messages(f, "CopyPOSSales")
+            Assert.Contains("Initial Catalog=Branch", Part(Of ZENTAVIO.AlriVio.Query)(f, "Sql2").ConnectionString)
+        End Using
+    End Sub
+End Class
