@@ -323,6 +323,14 @@ Partial Public Class Query
 
             AddInsertTransactionObject(NewShipping)
 
+            Dim ListOfParam As New List(Of DbParameter)
+            Dim ShippingNoParam As New SqlParameter("@ShippingNo", NewShipping.ShippingNo)
+            ListOfParam.Add(ShippingNoParam)
+            ' The stored procedure runs only after the details, serial numbers, combinations and
+            ' header have been added, and it gets the shipping number as its only parameter. It
+            ' posts the shipping, so the check below reads the raised QtyShipped.
+            ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveShipping2WithSP, ListOfParam.ToArray, True)
+
             Dim SODNoIn = String.Join("','", ListSODetailNo.Select(Function(no) If(no, "").Replace("'", "''")).ToArray)
             Dim ListSOD As List(Of SalesDetail) = SelectTable(Of SalesDetail)(DbColumns.SalesDetailNo & " IN ('" & SODNoIn & "')")
             ' Sales details are read back after the shipping rows are queued. The save is refused
@@ -359,13 +367,6 @@ Partial Public Class Query
                     End If
                 End If
             End If
-
-            Dim ListOfParam As New List(Of DbParameter)
-            Dim ShippingNoParam As New SqlParameter("@ShippingNo", NewShipping.ShippingNo)
-            ListOfParam.Add(ShippingNoParam)
-            ' The stored procedure runs only after the details, serial numbers, combinations and
-            ' header have been added, and it gets the shipping number as its only parameter.
-            ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveShipping2WithSP, ListOfParam.ToArray, True)
 
             Commit()
 

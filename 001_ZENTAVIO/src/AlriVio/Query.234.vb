@@ -129,10 +129,8 @@ Namespace AlriVio
                     'inherit data serial number
                     If ProductSN IsNot Nothing Then
                         Dim CurrentLOPrd As Integer = 1
-                        ' Serial numbers are attached to this detail by matching SalesDetailNo,
-                        ' not ShippingDetailNo.
                         Dim NewLOQty As List(Of ProductSerialNumberInherit) = (From itl In ProductSN
-                                                        Where itl.DetailNo = ShippingDetail(i).SalesDetailNo
+                                                        Where itl.DetailNo = ShippingDetail(i).ShippingDetailNo
                                                         Select itl).ToList
 
                         For iTL = 0 To NewLOQty.Count - 1
@@ -173,6 +171,16 @@ Namespace AlriVio
                     AddInsertTransactionObject(NewCustomerLog)
                 End If
 
+                'execute the storeprocedure
+                Dim listOfParam As New List(Of DbParameter)
+                Dim salesNo As SqlClient.SqlParameter = New SqlClient.SqlParameter("@ShippingNo", NewShipping.ShippingNo)
+                listOfParam.Add(salesNo)
+
+                ' The procedure is keyed only by ShippingNo, so every row queued above must
+                ' already carry that number. It posts the shipping, so the check below reads
+                ' the raised QtyShipped.
+                ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveShippingWithSP, listOfParam.ToArray, True)
+
                 ' One query loads all referenced sales details; each number has its quotes
                 ' doubled.
                 Dim saldt As List(Of SalesDetail) = SelectTable(Of SalesDetail)(DbColumns.SalesDetailNo & " IN ('" & String.Join("','", (From n In AllSalesDetailNo Select Replace(n, "'", "''")).ToArray()) & "')")
@@ -196,16 +204,6 @@ Namespace AlriVio
                         Return False
                     End If
                 Next
-
-                'execute the storeprocedure
-                Dim listOfParam As New List(Of DbParameter)
-                Dim salesNo As SqlClient.SqlParameter = New SqlClient.SqlParameter("@ShippingNo", NewShipping.ShippingNo)
-                listOfParam.Add(salesNo)
-
-                ' The procedure is keyed only by ShippingNo, so every row queued above must
-                ' already carry that number.
-                ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveShippingWithSP, listOfParam.ToArray, True)
-
 
                 Commit()
                 Return True

@@ -440,6 +440,12 @@ Partial Public Class Query
 
             AddInsertTransactionObject(NewReceiving)
 
+            Dim ParamList As New List(Of System.Data.Common.DbParameter)
+            Dim RINOParam As New System.Data.SqlClient.SqlParameter("@ReceivingNo", NewReceiving.ReceivingNo)
+            ParamList.Add(RINOParam)
+            ExecuteNonQuery(CommandType.StoredProcedure, "SaveReceiving2WithSP",
+                                                ParamList.ToArray, True)
+
             ' Single quotes are doubled and Nothing becomes empty before joining. A and O'B give "
             ' IN ('A','O''B')".
             Dim PurDetNoString As String = String.Join("','", (From no In PurDetNoCheck2 Select If(no, "").Replace("'", "''")).ToArray)
@@ -465,12 +471,6 @@ Partial Public Class Query
                     Return False
                 End If
             Next
-
-            Dim ParamList As New List(Of System.Data.Common.DbParameter)
-            Dim RINOParam As New System.Data.SqlClient.SqlParameter("@ReceivingNo", NewReceiving.ReceivingNo)
-            ParamList.Add(RINOParam)
-            ExecuteNonQuery(CommandType.StoredProcedure, "SaveReceiving2WithSP",
-                                                ParamList.ToArray, True)
 
             Commit()
             Return True

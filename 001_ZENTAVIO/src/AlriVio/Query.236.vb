@@ -180,6 +180,13 @@ Partial Public Class Query
             ' The header is added after the detail and serial rows.
             AddInsertTransactionObject(NewReceiving)
 
+            Dim Params As New List(Of DbParameter)
+            Dim P As New SqlParameter("@ReceivingNo", NewReceiving.ReceivingNo)
+            Params.Add(P)
+
+            ' The procedure posts the receiving, so the quantity check below reads the raised
+            ' QtyReceived.
+            ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveReceivingWithSP, Params.ToArray, True)
 
             'pengecekan
             Dim PrcDetStr As String = String.Join("','", PurchaseDetailNo.Select(Function(y) If(y, "").Replace("'", "''")).ToArray)
@@ -208,13 +215,6 @@ Partial Public Class Query
                     Return False
                 End If
             Next
-
-            Dim Params As New List(Of DbParameter)
-            Dim P As New SqlParameter("@ReceivingNo", NewReceiving.ReceivingNo)
-            Params.Add(P)
-
-            ' The procedure runs only after every purchase line has passed the quantity check.
-            ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveReceivingWithSP, Params.ToArray, True)
 
             Commit()
 

@@ -281,6 +281,9 @@ CREATE PROCEDURE [dbo].[DeleteReceiving2WithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
+    EXEC [dbo].[SaveReceiving2WithSP] @ReceivingNo, -1;
+    DELETE FROM [dbo].[ReceivingDetailCombinations] WHERE [ReceivingNo] = @ReceivingNo;
+    DELETE FROM [dbo].[ReceivingSN] WHERE [ReceivingNo] = @ReceivingNo;
     DELETE FROM [dbo].[ReceivingDetails2] WHERE [ReceivingNo] = @ReceivingNo;
     DELETE FROM [dbo].[Receivings2] WHERE [ReceivingNo] = @ReceivingNo;
 END
@@ -293,6 +296,7 @@ CREATE PROCEDURE [dbo].[DeleteReceivingWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
+    EXEC [dbo].[SaveReceivingWithSP] @ReceivingNo, -1;
     DELETE FROM [dbo].[ReceivingDetailCombinations] WHERE [ReceivingNo] = @ReceivingNo;
     DELETE FROM [dbo].[ReceivingDetails] WHERE [ReceivingNo] = @ReceivingNo;
     DELETE FROM [dbo].[ReceivingSN] WHERE [ReceivingNo] = @ReceivingNo;
@@ -418,6 +422,9 @@ CREATE PROCEDURE [dbo].[DeleteShipping2WithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
+    EXEC [dbo].[SaveShipping2WithSP] @ShippingNo, -1;
+    DELETE FROM [dbo].[ShippingDetailCombinations] WHERE [ShippingNo] = @ShippingNo;
+    DELETE FROM [dbo].[ShippingSN] WHERE [ShippingNo] = @ShippingNo;
     DELETE FROM [dbo].[ShippingDetails2] WHERE [ShippingNo] = @ShippingNo;
     DELETE FROM [dbo].[Shippings2] WHERE [ShippingNo] = @ShippingNo;
 END
@@ -430,6 +437,7 @@ CREATE PROCEDURE [dbo].[DeleteShippingWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
+    EXEC [dbo].[SaveShippingWithSP] @ShippingNo, -1;
     DELETE FROM [dbo].[ShippingDetailCombinations] WHERE [ShippingNo] = @ShippingNo;
     DELETE FROM [dbo].[ShippingDetails] WHERE [ShippingNo] = @ShippingNo;
     DELETE FROM [dbo].[ShippingSN] WHERE [ShippingNo] = @ShippingNo;
@@ -1932,6 +1940,11 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Receivings2] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Receivings2'), BINARY BASE64, TYPE, ROOT('Root'));
+    DECLARE @Nos VarChar(MAX) = '';
+    SELECT @Nos = @Nos + RTRIM([ReceivingNo]) + ',' FROM [dbo].[Receivings2] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
+    EXEC [dbo].[SaveReceiving2WithSP] @Nos, -1;
+    DELETE FROM [dbo].[ReceivingDetailCombinations] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings2] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ReceivingSN] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings2] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ReceivingDetails2] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings2] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[Receivings2] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1953,6 +1966,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Receivings'), BINARY BASE64, TYPE, ROOT('Root'));
+    DECLARE @Nos VarChar(MAX) = '';
+    SELECT @Nos = @Nos + RTRIM([ReceivingNo]) + ',' FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
+    EXEC [dbo].[SaveReceivingWithSP] @Nos, -1;
     DELETE FROM [dbo].[ReceivingDetailCombinations] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ReceivingDetails] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ReceivingSN] WHERE [ReceivingNo] IN (SELECT [ReceivingNo] FROM [dbo].[Receivings] WHERE CHARINDEX(',' + RTRIM(CAST([ReceivingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -2410,6 +2426,11 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Shippings2] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('Shippings2'), BINARY BASE64, TYPE, ROOT('Root'));
+    DECLARE @Nos VarChar(MAX) = '';
+    SELECT @Nos = @Nos + RTRIM([ShippingNo]) + ',' FROM [dbo].[Shippings2] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    EXEC [dbo].[SaveShipping2WithSP] @Nos, -1;
+    DELETE FROM [dbo].[ShippingDetailCombinations] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings2] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    DELETE FROM [dbo].[ShippingSN] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings2] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[ShippingDetails2] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings2] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[Shippings2] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
@@ -2431,6 +2452,9 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('Shippings'), BINARY BASE64, TYPE, ROOT('Root'));
+    DECLARE @Nos VarChar(MAX) = '';
+    SELECT @Nos = @Nos + RTRIM([ShippingNo]) + ',' FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    EXEC [dbo].[SaveShippingWithSP] @Nos, -1;
     DELETE FROM [dbo].[ShippingDetailCombinations] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[ShippingDetails] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[ShippingSN] WHERE [ShippingNo] IN (SELECT [ShippingNo] FROM [dbo].[Shippings] WHERE (CHARINDEX(',' + RTRIM(CAST([ShippingNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ShippingID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
@@ -3210,24 +3234,108 @@ GO
 IF OBJECT_ID(N'[dbo].[SaveReceiving2WithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveReceiving2WithSP];
 GO
 CREATE PROCEDURE [dbo].[SaveReceiving2WithSP]
-    @ReceivingNo Char(10) = NULL
+    @ReceivingNo VarChar(MAX) = NULL,
+    @Sign Int = 1
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[Receivings2] [ReceivingNo] = @ReceivingNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Posts the Receivings2 listed (comma-separated numbers) from their saved rows as SaveReceiving2 does, or with @Sign -1 takes that back
+    -- before their rows go, as DeleteReceiving2 does. Each line's TotalQty is received: its purchase line's QtyReceived rises, its product's
+    -- and its purchase line's warehouse's fall; into another warehouse its Qty then moves from the purchase line's warehouse. Its
+    -- serials move the same by their Qty, its combinations' QtyReceived by theirs in the line's warehouse; a purchase is fully received once all its lines are.
+    MERGE [dbo].[WarehouseItems] AS t
+    USING (SELECT d.[ProductNo], m.[WarehouseNo], SUM(m.[Qty]) AS [Qty], SUM(m.[TotalQty]) AS [TotalQty]
+           FROM [dbo].[ReceivingDetails2] d JOIN [dbo].[PurchaseDetails] o ON o.[PurchaseDetailNo] = d.[PurchaseDetailNo]
+           CROSS APPLY (VALUES (o.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE -d.[Qty] END, d.[TotalQty]),
+                               (d.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE d.[Qty] END, 0)) AS m ([WarehouseNo], [Qty], [TotalQty])
+           WHERE CHARINDEX(',' + RTRIM(d.[ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0
+           GROUP BY d.[ProductNo], m.[WarehouseNo]) AS x ON t.[ProductNo] = x.[ProductNo] AND t.[WarehouseNo] = x.[WarehouseNo]
+    WHEN MATCHED THEN UPDATE SET [Qty] = t.[Qty] + @Sign * x.[Qty], [QtyReceived] = t.[QtyReceived] - @Sign * x.[TotalQty]
+    WHEN NOT MATCHED THEN INSERT ([WarehouseNo], [ProductNo], [QtyPO], [QtySO], [QtyRI], [QtyDO], [QtyTransfer], [QtyShipped], [QtyReceived], [Qty])
+        VALUES (x.[WarehouseNo], x.[ProductNo], 0, 0, 0, 0, 0, 0, -@Sign * x.[TotalQty], @Sign * x.[Qty]);
+    MERGE [dbo].[ProductSerialNumberWarehouse] AS t
+    USING (SELECT n.[ProductSerialNumberNo], m.[WarehouseNo], SUM(m.[Qty]) AS [Qty], SUM(m.[TotalQty]) AS [TotalQty]
+           FROM [dbo].[ReceivingSN] n JOIN [dbo].[ReceivingDetails2] d ON d.[ReceivingDetailNo] = n.[ReceivingDetailNo] JOIN [dbo].[PurchaseDetails] o ON o.[PurchaseDetailNo] = d.[PurchaseDetailNo]
+           CROSS APPLY (VALUES (o.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE -n.[Qty] END, n.[Qty]),
+                               (d.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE n.[Qty] END, 0)) AS m ([WarehouseNo], [Qty], [TotalQty])
+           WHERE CHARINDEX(',' + RTRIM(d.[ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0
+           GROUP BY n.[ProductSerialNumberNo], m.[WarehouseNo]) AS x ON t.[ProductSerialNumberNo] = x.[ProductSerialNumberNo] AND t.[WarehouseNo] = x.[WarehouseNo]
+    WHEN MATCHED THEN UPDATE SET [Qty] = t.[Qty] + @Sign * x.[Qty], [QtyReceived] = t.[QtyReceived] - @Sign * x.[TotalQty]
+    WHEN NOT MATCHED THEN INSERT ([ProductSerialNumberNo], [WarehouseNo], [QtyPO], [QtySO], [QtyRI], [QtyDO], [QtyTransfer], [QtyShipped], [QtyReceived], [Qty])
+        VALUES (x.[ProductSerialNumberNo], x.[WarehouseNo], 0, 0, 0, 0, 0, 0, -@Sign * x.[TotalQty], @Sign * x.[Qty]);
+    MERGE [dbo].[WarehouseItemsCombination] AS t
+    USING (SELECT c.[CombinationNo], d.[ProductNo], d.[WarehouseNo], SUM(c.[Qty]) AS [Qty]
+           FROM [dbo].[ReceivingDetailCombinations] c JOIN [dbo].[ReceivingDetails2] d ON d.[ReceivingDetailNo] = c.[ReceivingDetailNo]
+           WHERE CHARINDEX(',' + RTRIM(d.[ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0
+           GROUP BY c.[CombinationNo], d.[ProductNo], d.[WarehouseNo]) AS x ON t.[CombinationNo] = x.[CombinationNo] AND t.[WarehouseNo] = x.[WarehouseNo]
+    WHEN MATCHED THEN UPDATE SET [QtyReceived] = t.[QtyReceived] - @Sign * x.[Qty]
+    WHEN NOT MATCHED THEN INSERT ([CombinationNo], [ProductNo], [WarehouseNo], [QtyPO], [QtySO], [QtyRI], [QtyDO], [QtyTransfer], [QtyShipped], [QtyReceived], [Qty])
+        VALUES (x.[CombinationNo], x.[ProductNo], x.[WarehouseNo], 0, 0, 0, 0, 0, 0, -@Sign * x.[Qty], 0);
+    UPDATE [dbo].[ProductCombinations] SET [QtyReceived] = [ProductCombinations].[QtyReceived] - @Sign * x.[Qty]
+    FROM [dbo].[ProductCombinations] JOIN (SELECT c.[CombinationNo], SUM(c.[Qty]) AS [Qty] FROM [dbo].[ReceivingDetailCombinations] c JOIN [dbo].[ReceivingDetails2] d ON d.[ReceivingDetailNo] = c.[ReceivingDetailNo]
+        WHERE CHARINDEX(',' + RTRIM(d.[ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0 GROUP BY c.[CombinationNo]) AS x ON x.[CombinationNo] = [ProductCombinations].[CombinationNo];
+    UPDATE [dbo].[PurchaseDetailCombinations] SET [QtyReceived] = [PurchaseDetailCombinations].[QtyReceived] + @Sign * x.[Qty]
+    FROM [dbo].[PurchaseDetailCombinations] JOIN (SELECT d.[PurchaseDetailNo], c.[CombinationNo], SUM(c.[Qty]) AS [Qty] FROM [dbo].[ReceivingDetailCombinations] c JOIN [dbo].[ReceivingDetails2] d ON d.[ReceivingDetailNo] = c.[ReceivingDetailNo]
+        WHERE CHARINDEX(',' + RTRIM(d.[ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0 GROUP BY d.[PurchaseDetailNo], c.[CombinationNo]) AS x ON x.[PurchaseDetailNo] = [PurchaseDetailCombinations].[PurchaseDetailNo] AND x.[CombinationNo] = [PurchaseDetailCombinations].[CombinationNo];
+    UPDATE [dbo].[ProductSerialNumber] SET [QtyReceived] = [ProductSerialNumber].[QtyReceived] - @Sign * x.[Qty]
+    FROM [dbo].[ProductSerialNumber] JOIN (SELECT n.[ProductSerialNumberNo], SUM(n.[Qty]) AS [Qty] FROM [dbo].[ReceivingSN] n JOIN [dbo].[ReceivingDetails2] d ON d.[ReceivingDetailNo] = n.[ReceivingDetailNo]
+        WHERE CHARINDEX(',' + RTRIM(d.[ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0 GROUP BY n.[ProductSerialNumberNo]) AS x ON x.[ProductSerialNumberNo] = [ProductSerialNumber].[ProductSerialNumberNo];
+    UPDATE [dbo].[Products] SET [QtyReceived] = [Products].[QtyReceived] - @Sign * x.[Qty]
+    FROM [dbo].[Products] JOIN (SELECT [ProductNo], SUM([TotalQty]) AS [Qty] FROM [dbo].[ReceivingDetails2]
+        WHERE CHARINDEX(',' + RTRIM([ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0 GROUP BY [ProductNo]) AS x ON x.[ProductNo] = [Products].[ProductNo];
+    UPDATE [dbo].[PurchaseDetails] SET [QtyReceived] = [PurchaseDetails].[QtyReceived] + @Sign * x.[Qty]
+    FROM [dbo].[PurchaseDetails] JOIN (SELECT [PurchaseDetailNo], SUM([TotalQty]) AS [Qty] FROM [dbo].[ReceivingDetails2]
+        WHERE CHARINDEX(',' + RTRIM([ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0 GROUP BY [PurchaseDetailNo]) AS x ON x.[PurchaseDetailNo] = [PurchaseDetails].[PurchaseDetailNo];
+    UPDATE [dbo].[Purchases] SET [IsFullReceived] = x.[IsFullReceived]
+    FROM [dbo].[Purchases] JOIN (SELECT [PurchaseNo], MIN(CASE WHEN [QtyReceived] < [TotalQty] THEN 0 ELSE 1 END) AS [IsFullReceived] FROM [dbo].[PurchaseDetails]
+        WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[ReceivingDetails2] WHERE CHARINDEX(',' + RTRIM([ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0) GROUP BY [PurchaseNo]) AS x ON x.[PurchaseNo] = [Purchases].[PurchaseNo];
 END
 GO
 
 IF OBJECT_ID(N'[dbo].[SaveReceivingWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveReceivingWithSP];
 GO
 CREATE PROCEDURE [dbo].[SaveReceivingWithSP]
-    @ReceivingNo Char(10) = NULL
+    @ReceivingNo VarChar(MAX) = NULL,
+    @Sign Int = 1
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[Receivings] [ReceivingNo] = @ReceivingNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Posts the receivings listed (comma-separated numbers) from their saved rows as SaveReceiving does, or with @Sign -1 takes that back
+    -- before their rows go, as DeleteReceiving does. Each line's TotalQty is received: its purchase line's QtyReceived rises, its product's
+    -- and its purchase line's warehouse's fall; into another warehouse its Qty then moves from the purchase line's warehouse. Its
+    -- serials move the same by their Qty; a purchase is fully received once all its lines are.
+    MERGE [dbo].[WarehouseItems] AS t
+    USING (SELECT d.[ProductNo], m.[WarehouseNo], SUM(m.[Qty]) AS [Qty], SUM(m.[TotalQty]) AS [TotalQty]
+           FROM [dbo].[ReceivingDetails] d JOIN [dbo].[PurchaseDetails] o ON o.[PurchaseDetailNo] = d.[PurchaseDetailNo]
+           CROSS APPLY (VALUES (o.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE -d.[Qty] END, d.[TotalQty]),
+                               (d.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE d.[Qty] END, 0)) AS m ([WarehouseNo], [Qty], [TotalQty])
+           WHERE CHARINDEX(',' + RTRIM(d.[ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0
+           GROUP BY d.[ProductNo], m.[WarehouseNo]) AS x ON t.[ProductNo] = x.[ProductNo] AND t.[WarehouseNo] = x.[WarehouseNo]
+    WHEN MATCHED THEN UPDATE SET [Qty] = t.[Qty] + @Sign * x.[Qty], [QtyReceived] = t.[QtyReceived] - @Sign * x.[TotalQty]
+    WHEN NOT MATCHED THEN INSERT ([WarehouseNo], [ProductNo], [QtyPO], [QtySO], [QtyRI], [QtyDO], [QtyTransfer], [QtyShipped], [QtyReceived], [Qty])
+        VALUES (x.[WarehouseNo], x.[ProductNo], 0, 0, 0, 0, 0, 0, -@Sign * x.[TotalQty], @Sign * x.[Qty]);
+    MERGE [dbo].[ProductSerialNumberWarehouse] AS t
+    USING (SELECT n.[ProductSerialNumberNo], m.[WarehouseNo], SUM(m.[Qty]) AS [Qty], SUM(m.[TotalQty]) AS [TotalQty]
+           FROM [dbo].[ReceivingSN] n JOIN [dbo].[ReceivingDetails] d ON d.[ReceivingDetailNo] = n.[ReceivingDetailNo] JOIN [dbo].[PurchaseDetails] o ON o.[PurchaseDetailNo] = d.[PurchaseDetailNo]
+           CROSS APPLY (VALUES (o.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE -n.[Qty] END, n.[Qty]),
+                               (d.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE n.[Qty] END, 0)) AS m ([WarehouseNo], [Qty], [TotalQty])
+           WHERE CHARINDEX(',' + RTRIM(d.[ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0
+           GROUP BY n.[ProductSerialNumberNo], m.[WarehouseNo]) AS x ON t.[ProductSerialNumberNo] = x.[ProductSerialNumberNo] AND t.[WarehouseNo] = x.[WarehouseNo]
+    WHEN MATCHED THEN UPDATE SET [Qty] = t.[Qty] + @Sign * x.[Qty], [QtyReceived] = t.[QtyReceived] - @Sign * x.[TotalQty]
+    WHEN NOT MATCHED THEN INSERT ([ProductSerialNumberNo], [WarehouseNo], [QtyPO], [QtySO], [QtyRI], [QtyDO], [QtyTransfer], [QtyShipped], [QtyReceived], [Qty])
+        VALUES (x.[ProductSerialNumberNo], x.[WarehouseNo], 0, 0, 0, 0, 0, 0, -@Sign * x.[TotalQty], @Sign * x.[Qty]);
+    UPDATE [dbo].[ProductSerialNumber] SET [QtyReceived] = [ProductSerialNumber].[QtyReceived] - @Sign * x.[Qty]
+    FROM [dbo].[ProductSerialNumber] JOIN (SELECT n.[ProductSerialNumberNo], SUM(n.[Qty]) AS [Qty] FROM [dbo].[ReceivingSN] n JOIN [dbo].[ReceivingDetails] d ON d.[ReceivingDetailNo] = n.[ReceivingDetailNo]
+        WHERE CHARINDEX(',' + RTRIM(d.[ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0 GROUP BY n.[ProductSerialNumberNo]) AS x ON x.[ProductSerialNumberNo] = [ProductSerialNumber].[ProductSerialNumberNo];
+    UPDATE [dbo].[Products] SET [QtyReceived] = [Products].[QtyReceived] - @Sign * x.[Qty]
+    FROM [dbo].[Products] JOIN (SELECT [ProductNo], SUM([TotalQty]) AS [Qty] FROM [dbo].[ReceivingDetails]
+        WHERE CHARINDEX(',' + RTRIM([ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0 GROUP BY [ProductNo]) AS x ON x.[ProductNo] = [Products].[ProductNo];
+    UPDATE [dbo].[PurchaseDetails] SET [QtyReceived] = [PurchaseDetails].[QtyReceived] + @Sign * x.[Qty]
+    FROM [dbo].[PurchaseDetails] JOIN (SELECT [PurchaseDetailNo], SUM([TotalQty]) AS [Qty] FROM [dbo].[ReceivingDetails]
+        WHERE CHARINDEX(',' + RTRIM([ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0 GROUP BY [PurchaseDetailNo]) AS x ON x.[PurchaseDetailNo] = [PurchaseDetails].[PurchaseDetailNo];
+    UPDATE [dbo].[Purchases] SET [IsFullReceived] = x.[IsFullReceived]
+    FROM [dbo].[Purchases] JOIN (SELECT [PurchaseNo], MIN(CASE WHEN [QtyReceived] < [TotalQty] THEN 0 ELSE 1 END) AS [IsFullReceived] FROM [dbo].[PurchaseDetails]
+        WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[ReceivingDetails] WHERE CHARINDEX(',' + RTRIM([ReceivingNo]) + ',', ',' + RTRIM(@ReceivingNo) + ',') > 0) GROUP BY [PurchaseNo]) AS x ON x.[PurchaseNo] = [Purchases].[PurchaseNo];
 END
 GO
 
@@ -3296,24 +3404,108 @@ GO
 IF OBJECT_ID(N'[dbo].[SaveShipping2WithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveShipping2WithSP];
 GO
 CREATE PROCEDURE [dbo].[SaveShipping2WithSP]
-    @ShippingNo Char(10) = NULL
+    @ShippingNo VarChar(MAX) = NULL,
+    @Sign Int = 1
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[Shippings2] [ShippingNo] = @ShippingNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Posts the Shippings2 listed (comma-separated numbers) from their saved rows as SaveShipping2 does, or with @Sign -1 takes that back
+    -- before their rows go, as DeleteShipping2 does. Each line's TotalQty is shipped: its sales line's QtyShipped rises, its product's and
+    -- its sales line's warehouse's fall; from another warehouse its Qty first moves to the sales line's warehouse. Its serials move
+    -- the same by their Qty, its combinations' QtyShipped by theirs in the line's warehouse; a sale is fully shipped once all its lines are.
+    MERGE [dbo].[WarehouseItems] AS t
+    USING (SELECT d.[ProductNo], m.[WarehouseNo], SUM(m.[Qty]) AS [Qty], SUM(m.[TotalQty]) AS [TotalQty]
+           FROM [dbo].[ShippingDetails2] d JOIN [dbo].[SalesDetails] o ON o.[SalesDetailNo] = d.[SalesDetailNo]
+           CROSS APPLY (VALUES (o.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE d.[Qty] END, d.[TotalQty]),
+                               (d.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE -d.[Qty] END, 0)) AS m ([WarehouseNo], [Qty], [TotalQty])
+           WHERE CHARINDEX(',' + RTRIM(d.[ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0
+           GROUP BY d.[ProductNo], m.[WarehouseNo]) AS x ON t.[ProductNo] = x.[ProductNo] AND t.[WarehouseNo] = x.[WarehouseNo]
+    WHEN MATCHED THEN UPDATE SET [Qty] = t.[Qty] + @Sign * x.[Qty], [QtyShipped] = t.[QtyShipped] - @Sign * x.[TotalQty]
+    WHEN NOT MATCHED THEN INSERT ([WarehouseNo], [ProductNo], [QtyPO], [QtySO], [QtyRI], [QtyDO], [QtyTransfer], [QtyShipped], [QtyReceived], [Qty])
+        VALUES (x.[WarehouseNo], x.[ProductNo], 0, 0, 0, 0, 0, -@Sign * x.[TotalQty], 0, @Sign * x.[Qty]);
+    MERGE [dbo].[ProductSerialNumberWarehouse] AS t
+    USING (SELECT n.[ProductSerialNumberNo], m.[WarehouseNo], SUM(m.[Qty]) AS [Qty], SUM(m.[TotalQty]) AS [TotalQty]
+           FROM [dbo].[ShippingSN] n JOIN [dbo].[ShippingDetails2] d ON d.[ShippingDetailNo] = n.[ShippingDetailNo] JOIN [dbo].[SalesDetails] o ON o.[SalesDetailNo] = d.[SalesDetailNo]
+           CROSS APPLY (VALUES (o.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE n.[Qty] END, n.[Qty]),
+                               (d.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE -n.[Qty] END, 0)) AS m ([WarehouseNo], [Qty], [TotalQty])
+           WHERE CHARINDEX(',' + RTRIM(d.[ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0
+           GROUP BY n.[ProductSerialNumberNo], m.[WarehouseNo]) AS x ON t.[ProductSerialNumberNo] = x.[ProductSerialNumberNo] AND t.[WarehouseNo] = x.[WarehouseNo]
+    WHEN MATCHED THEN UPDATE SET [Qty] = t.[Qty] + @Sign * x.[Qty], [QtyShipped] = t.[QtyShipped] - @Sign * x.[TotalQty]
+    WHEN NOT MATCHED THEN INSERT ([ProductSerialNumberNo], [WarehouseNo], [QtyPO], [QtySO], [QtyRI], [QtyDO], [QtyTransfer], [QtyShipped], [QtyReceived], [Qty])
+        VALUES (x.[ProductSerialNumberNo], x.[WarehouseNo], 0, 0, 0, 0, 0, -@Sign * x.[TotalQty], 0, @Sign * x.[Qty]);
+    MERGE [dbo].[WarehouseItemsCombination] AS t
+    USING (SELECT c.[CombinationNo], d.[ProductNo], d.[WarehouseNo], SUM(c.[Qty]) AS [Qty]
+           FROM [dbo].[ShippingDetailCombinations] c JOIN [dbo].[ShippingDetails2] d ON d.[ShippingDetailNo] = c.[ShippingDetailNo]
+           WHERE CHARINDEX(',' + RTRIM(d.[ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0
+           GROUP BY c.[CombinationNo], d.[ProductNo], d.[WarehouseNo]) AS x ON t.[CombinationNo] = x.[CombinationNo] AND t.[WarehouseNo] = x.[WarehouseNo]
+    WHEN MATCHED THEN UPDATE SET [QtyShipped] = t.[QtyShipped] - @Sign * x.[Qty]
+    WHEN NOT MATCHED THEN INSERT ([CombinationNo], [ProductNo], [WarehouseNo], [QtyPO], [QtySO], [QtyRI], [QtyDO], [QtyTransfer], [QtyShipped], [QtyReceived], [Qty])
+        VALUES (x.[CombinationNo], x.[ProductNo], x.[WarehouseNo], 0, 0, 0, 0, 0, -@Sign * x.[Qty], 0, 0);
+    UPDATE [dbo].[ProductCombinations] SET [QtyShipped] = [ProductCombinations].[QtyShipped] - @Sign * x.[Qty]
+    FROM [dbo].[ProductCombinations] JOIN (SELECT c.[CombinationNo], SUM(c.[Qty]) AS [Qty] FROM [dbo].[ShippingDetailCombinations] c JOIN [dbo].[ShippingDetails2] d ON d.[ShippingDetailNo] = c.[ShippingDetailNo]
+        WHERE CHARINDEX(',' + RTRIM(d.[ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0 GROUP BY c.[CombinationNo]) AS x ON x.[CombinationNo] = [ProductCombinations].[CombinationNo];
+    UPDATE [dbo].[SalesDetailCombinations] SET [QtyShipped] = [SalesDetailCombinations].[QtyShipped] + @Sign * x.[Qty]
+    FROM [dbo].[SalesDetailCombinations] JOIN (SELECT d.[SalesDetailNo], c.[CombinationNo], SUM(c.[Qty]) AS [Qty] FROM [dbo].[ShippingDetailCombinations] c JOIN [dbo].[ShippingDetails2] d ON d.[ShippingDetailNo] = c.[ShippingDetailNo]
+        WHERE CHARINDEX(',' + RTRIM(d.[ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0 GROUP BY d.[SalesDetailNo], c.[CombinationNo]) AS x ON x.[SalesDetailNo] = [SalesDetailCombinations].[SalesDetailNo] AND x.[CombinationNo] = [SalesDetailCombinations].[CombinationNo];
+    UPDATE [dbo].[ProductSerialNumber] SET [QtyShipped] = [ProductSerialNumber].[QtyShipped] - @Sign * x.[Qty]
+    FROM [dbo].[ProductSerialNumber] JOIN (SELECT n.[ProductSerialNumberNo], SUM(n.[Qty]) AS [Qty] FROM [dbo].[ShippingSN] n JOIN [dbo].[ShippingDetails2] d ON d.[ShippingDetailNo] = n.[ShippingDetailNo]
+        WHERE CHARINDEX(',' + RTRIM(d.[ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0 GROUP BY n.[ProductSerialNumberNo]) AS x ON x.[ProductSerialNumberNo] = [ProductSerialNumber].[ProductSerialNumberNo];
+    UPDATE [dbo].[Products] SET [QtyShipped] = [Products].[QtyShipped] - @Sign * x.[Qty]
+    FROM [dbo].[Products] JOIN (SELECT [ProductNo], SUM([TotalQty]) AS [Qty] FROM [dbo].[ShippingDetails2]
+        WHERE CHARINDEX(',' + RTRIM([ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0 GROUP BY [ProductNo]) AS x ON x.[ProductNo] = [Products].[ProductNo];
+    UPDATE [dbo].[SalesDetails] SET [QtyShipped] = [SalesDetails].[QtyShipped] + @Sign * x.[Qty]
+    FROM [dbo].[SalesDetails] JOIN (SELECT [SalesDetailNo], SUM([TotalQty]) AS [Qty] FROM [dbo].[ShippingDetails2]
+        WHERE CHARINDEX(',' + RTRIM([ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0 GROUP BY [SalesDetailNo]) AS x ON x.[SalesDetailNo] = [SalesDetails].[SalesDetailNo];
+    UPDATE [dbo].[Sales] SET [IsFullShipped] = x.[IsFullShipped]
+    FROM [dbo].[Sales] JOIN (SELECT [SalesNo], MIN(CASE WHEN [QtyShipped] < [TotalQty] THEN 0 ELSE 1 END) AS [IsFullShipped] FROM [dbo].[SalesDetails]
+        WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[ShippingDetails2] WHERE CHARINDEX(',' + RTRIM([ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0) GROUP BY [SalesNo]) AS x ON x.[SalesNo] = [Sales].[SalesNo];
 END
 GO
 
 IF OBJECT_ID(N'[dbo].[SaveShippingWithSP]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[SaveShippingWithSP];
 GO
 CREATE PROCEDURE [dbo].[SaveShippingWithSP]
-    @ShippingNo Char(10) = NULL
+    @ShippingNo VarChar(MAX) = NULL,
+    @Sign Int = 1
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[Shippings] [ShippingNo] = @ShippingNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Posts the shippings listed (comma-separated numbers) from their saved rows as SaveShipping does, or with @Sign -1 takes that back
+    -- before their rows go, as DeleteShipping does. Each line's TotalQty is shipped: its sales line's QtyShipped rises, its product's and
+    -- its sales line's warehouse's fall; from another warehouse its Qty first moves to the sales line's warehouse. Its serials move
+    -- the same by their Qty; a sale is fully shipped once all its lines are.
+    MERGE [dbo].[WarehouseItems] AS t
+    USING (SELECT d.[ProductNo], m.[WarehouseNo], SUM(m.[Qty]) AS [Qty], SUM(m.[TotalQty]) AS [TotalQty]
+           FROM [dbo].[ShippingDetails] d JOIN [dbo].[SalesDetails] o ON o.[SalesDetailNo] = d.[SalesDetailNo]
+           CROSS APPLY (VALUES (o.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE d.[Qty] END, d.[TotalQty]),
+                               (d.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE -d.[Qty] END, 0)) AS m ([WarehouseNo], [Qty], [TotalQty])
+           WHERE CHARINDEX(',' + RTRIM(d.[ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0
+           GROUP BY d.[ProductNo], m.[WarehouseNo]) AS x ON t.[ProductNo] = x.[ProductNo] AND t.[WarehouseNo] = x.[WarehouseNo]
+    WHEN MATCHED THEN UPDATE SET [Qty] = t.[Qty] + @Sign * x.[Qty], [QtyShipped] = t.[QtyShipped] - @Sign * x.[TotalQty]
+    WHEN NOT MATCHED THEN INSERT ([WarehouseNo], [ProductNo], [QtyPO], [QtySO], [QtyRI], [QtyDO], [QtyTransfer], [QtyShipped], [QtyReceived], [Qty])
+        VALUES (x.[WarehouseNo], x.[ProductNo], 0, 0, 0, 0, 0, -@Sign * x.[TotalQty], 0, @Sign * x.[Qty]);
+    MERGE [dbo].[ProductSerialNumberWarehouse] AS t
+    USING (SELECT n.[ProductSerialNumberNo], m.[WarehouseNo], SUM(m.[Qty]) AS [Qty], SUM(m.[TotalQty]) AS [TotalQty]
+           FROM [dbo].[ShippingSN] n JOIN [dbo].[ShippingDetails] d ON d.[ShippingDetailNo] = n.[ShippingDetailNo] JOIN [dbo].[SalesDetails] o ON o.[SalesDetailNo] = d.[SalesDetailNo]
+           CROSS APPLY (VALUES (o.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE n.[Qty] END, n.[Qty]),
+                               (d.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE -n.[Qty] END, 0)) AS m ([WarehouseNo], [Qty], [TotalQty])
+           WHERE CHARINDEX(',' + RTRIM(d.[ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0
+           GROUP BY n.[ProductSerialNumberNo], m.[WarehouseNo]) AS x ON t.[ProductSerialNumberNo] = x.[ProductSerialNumberNo] AND t.[WarehouseNo] = x.[WarehouseNo]
+    WHEN MATCHED THEN UPDATE SET [Qty] = t.[Qty] + @Sign * x.[Qty], [QtyShipped] = t.[QtyShipped] - @Sign * x.[TotalQty]
+    WHEN NOT MATCHED THEN INSERT ([ProductSerialNumberNo], [WarehouseNo], [QtyPO], [QtySO], [QtyRI], [QtyDO], [QtyTransfer], [QtyShipped], [QtyReceived], [Qty])
+        VALUES (x.[ProductSerialNumberNo], x.[WarehouseNo], 0, 0, 0, 0, 0, -@Sign * x.[TotalQty], 0, @Sign * x.[Qty]);
+    UPDATE [dbo].[ProductSerialNumber] SET [QtyShipped] = [ProductSerialNumber].[QtyShipped] - @Sign * x.[Qty]
+    FROM [dbo].[ProductSerialNumber] JOIN (SELECT n.[ProductSerialNumberNo], SUM(n.[Qty]) AS [Qty] FROM [dbo].[ShippingSN] n JOIN [dbo].[ShippingDetails] d ON d.[ShippingDetailNo] = n.[ShippingDetailNo]
+        WHERE CHARINDEX(',' + RTRIM(d.[ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0 GROUP BY n.[ProductSerialNumberNo]) AS x ON x.[ProductSerialNumberNo] = [ProductSerialNumber].[ProductSerialNumberNo];
+    UPDATE [dbo].[Products] SET [QtyShipped] = [Products].[QtyShipped] - @Sign * x.[Qty]
+    FROM [dbo].[Products] JOIN (SELECT [ProductNo], SUM([TotalQty]) AS [Qty] FROM [dbo].[ShippingDetails]
+        WHERE CHARINDEX(',' + RTRIM([ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0 GROUP BY [ProductNo]) AS x ON x.[ProductNo] = [Products].[ProductNo];
+    UPDATE [dbo].[SalesDetails] SET [QtyShipped] = [SalesDetails].[QtyShipped] + @Sign * x.[Qty]
+    FROM [dbo].[SalesDetails] JOIN (SELECT [SalesDetailNo], SUM([TotalQty]) AS [Qty] FROM [dbo].[ShippingDetails]
+        WHERE CHARINDEX(',' + RTRIM([ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0 GROUP BY [SalesDetailNo]) AS x ON x.[SalesDetailNo] = [SalesDetails].[SalesDetailNo];
+    UPDATE [dbo].[Sales] SET [IsFullShipped] = x.[IsFullShipped]
+    FROM [dbo].[Sales] JOIN (SELECT [SalesNo], MIN(CASE WHEN [QtyShipped] < [TotalQty] THEN 0 ELSE 1 END) AS [IsFullShipped] FROM [dbo].[SalesDetails]
+        WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[ShippingDetails] WHERE CHARINDEX(',' + RTRIM([ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0) GROUP BY [SalesNo]) AS x ON x.[SalesNo] = [Sales].[SalesNo];
 END
 GO
 
