@@ -3104,8 +3104,21 @@ CREATE PROCEDURE [dbo].[SaveChangeSNWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- The caller has written the rows of [dbo].[ChangeSN] [ChangeSNNo] = @ChangeSNNo in this transaction; nothing further is posted here.
-    RETURN 0;
+    -- Each line of a new change, or of one whose date moved (@IsChangeDate; Query.SaveChangeSNWithSP then saved their OrderNo as 0),
+    -- and each line added without an OrderNo, is numbered after its serial's changes dated on or before it. Each serial then takes
+    -- the new ID of its latest change.
+    UPDATE [dbo].[ChangeSNDetail] SET [OrderNo] = x.[OrderNo]
+    FROM [dbo].[ChangeSNDetail] JOIN (SELECT d.[ChangeSNDetailNo], ROW_NUMBER() OVER (PARTITION BY d.[ProductSerialNumberNo] ORDER BY d.[ChangeSNDetailNo])
+            + ISNULL((SELECT MAX(p.[OrderNo]) FROM [dbo].[ChangeSNDetail] p JOIN [dbo].[ChangeSN] c ON c.[ChangeSNNo] = p.[ChangeSNNo]
+                      WHERE p.[ProductSerialNumberNo] = d.[ProductSerialNumberNo] AND p.[ChangeSNNo] <> @ChangeSNNo AND c.[ChangeSNDate] <= h.[ChangeSNDate]), 0) AS [OrderNo]
+        FROM [dbo].[ChangeSNDetail] d JOIN [dbo].[ChangeSN] h ON h.[ChangeSNNo] = d.[ChangeSNNo] WHERE d.[ChangeSNNo] = @ChangeSNNo AND (@IsChangeDate = 1 OR d.[OrderNo] = 0)) AS x
+        ON x.[ChangeSNDetailNo] = [ChangeSNDetail].[ChangeSNDetailNo];
+    UPDATE [dbo].[ProductSerialNumber] SET [ProductSerialNumberID] = x.[NewProductSerialNumberID]
+    FROM [dbo].[ProductSerialNumber] JOIN (SELECT d.[ProductSerialNumberNo], d.[NewProductSerialNumberID],
+            ROW_NUMBER() OVER (PARTITION BY d.[ProductSerialNumberNo] ORDER BY c.[ChangeSNDate] DESC, d.[OrderNo] DESC) AS [Turn]
+        FROM [dbo].[ChangeSNDetail] d JOIN [dbo].[ChangeSN] c ON c.[ChangeSNNo] = d.[ChangeSNNo]
+        WHERE d.[ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ChangeSNDetail] WHERE [ChangeSNNo] = @ChangeSNNo)) AS x
+        ON x.[ProductSerialNumberNo] = [ProductSerialNumber].[ProductSerialNumberNo] AND x.[Turn] = 1;
 END
 GO
 
