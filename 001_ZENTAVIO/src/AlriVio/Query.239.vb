@@ -96,8 +96,9 @@ Partial Public Class Query
                        Select p).FirstOrDefault
             Dim SuccessCount As Integer = DBParameterValueToInteger(exParam)
 
+            ' A list the procedure refuses (it deletes none) takes back no posting either.
             If IsCommit Then
-                Commit()
+                If SuccessCount > 0 Then Commit() Else RollBack()
             End If
 
             If Not ErrorText Is Nothing AndAlso ErrorText.Trim <> "" Then OnErrorOccured(Me, New ErrorInfo(1, ErrorText, ErrorInfo.ErrorType.Critical))
@@ -203,8 +204,9 @@ Partial Public Class Query
                        Select p).FirstOrDefault
             Dim SuccessCount As Integer = DBParameterValueToInteger(exParam)
 
+            ' A list the procedure refuses (it deletes none) takes back no posting either.
             If IsCommit Then
-                Commit()
+                If SuccessCount > 0 Then Commit() Else RollBack()
             End If
 
             If Not ErrorText Is Nothing AndAlso ErrorText.Trim <> "" Then OnErrorOccured(Me, New ErrorInfo(1, ErrorText, ErrorInfo.ErrorType.Critical))

@@ -331,6 +331,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a role that users still hold is refused whole, with DeleteRole's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Role ' + [RoleName] + ' tidak bisa dihapus karena terdapat di menu User' + CHAR(13) + CHAR(10)
+        FROM [dbo].[Roles] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0 AND [RoleNo] IN (SELECT [RoleNo] FROM [dbo].[Users]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Roles] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0 FOR XML RAW('Roles'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[AllowedRoles] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
     DELETE FROM [dbo].[RoleAccountAuthorizations] WHERE CHARINDEX(',' + RTRIM(CAST([RoleNo] AS VarChar(100))) + ',', ',' + @ListRoleNo + ',') > 0;
@@ -1807,6 +1816,24 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each purchase is held to DeletePurchaseWithSP's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Pembelian ' + RTRIM([PurchaseID]) + ' tidak bisa dihapus karena ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT b.[PurchaseID], CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseReturnDetails] r WHERE r.[PurchaseNo] = b.[PurchaseNo]) THEN 'terdapat di Retur Pembelian'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SupplierPaymentDetails] p WHERE p.[PurchaseNo] = b.[PurchaseNo]) THEN 'terdapat di Pelunasan Supplier'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ReceivingDetails] d WHERE d.[PurchaseNo] = b.[PurchaseNo])
+                    OR EXISTS (SELECT 1 FROM [dbo].[ReceivingDetails2] d WHERE d.[PurchaseNo] = b.[PurchaseNo]) THEN 'terdapat di Barang Masuk'
+                WHEN b.[TotalInstallment] > 1 AND ISNULL((SELECT SUM(i.[MustPay]) FROM [dbo].[PurchaseInstallments] i WHERE i.[PurchaseNo] = b.[PurchaseNo]), 0) <> b.[GrandTotal]
+                    THEN 'Cicilan Belum Habis' END AS [Reason]
+            FROM [dbo].[Purchases] b WHERE CHARINDEX(',' + RTRIM(CAST(b.[PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0 FOR XML RAW('Purchases'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[PurchaseDetailCombinations] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0);
     DELETE FROM [dbo].[PurchaseDetails] WHERE [PurchaseNo] IN (SELECT [PurchaseNo] FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0);
@@ -2159,6 +2186,25 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each sale is held to DeleteSalesWithSP's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Penjualan ' + RTRIM([SalesID]) + ' tidak bisa dihapus karena ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT s.[SalesID], CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesReturnDetails] r WHERE r.[SalesNo] = s.[SalesNo]) THEN 'terdapat di menu Retur Penjualan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[CustomerPaymentDetails] p WHERE p.[SalesNo] = s.[SalesNo]) THEN 'terdapat di menu Pelunasan Customer'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ShippingDetails] d WHERE d.[SalesNo] = s.[SalesNo])
+                    OR EXISTS (SELECT 1 FROM [dbo].[ShippingDetails2] d WHERE d.[SalesNo] = s.[SalesNo]) THEN 'terdapat di menu Shipping'
+                WHEN s.[TotalInstallment] > 1 AND ISNULL((SELECT SUM(i.[MustPay]) FROM [dbo].[SalesInstallments] i WHERE i.[SalesNo] = s.[SalesNo]), 0) <> s.[GrandTotal]
+                    THEN 'Cicilan Penjualan Belum Habis'
+                WHEN s.[RecurringSalesNo] IS NOT NULL THEN 'Penjualan Dalam Cicilan' END AS [Reason]
+            FROM [dbo].[Sales] s WHERE CHARINDEX(',' + RTRIM(CAST(s.[SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0 FOR XML RAW('Sales'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesDetailCombinations] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0);
     DELETE FROM [dbo].[SalesDetailVouchers] WHERE [SalesNo] IN (SELECT [SalesNo] FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0);
