@@ -79,8 +79,8 @@ Partial Public Class Query : Inherits SQLFramework
                 NewSupplierDP.DPLeft = NewSupplierDP.TotalDP - DPBalanceCheck - PurchaseDPBalanceCheck
                 ' The void branch sets DPUsed to 0 on these same rows; this restores it from
                 ' DPInput so an un-voided DP counts as used again.
-                AddUpdateQuery(DbTable.PurchaseDownPayment, DbColumns.DPUsed, DbColumns.DPInput, DbColumns.SupplierDownPaymentNo, NewSupplierDP.SupplierDownPaymentNo)
-                AddUpdateQuery(DbTable.SupplierPaymentDP, DbColumns.DPUsed, DbColumns.DPInput, DbColumns.SupplierDownPaymentNo, NewSupplierDP.SupplierDownPaymentNo)
+                AddUpdateQuery(DbTable.PurchaseDownPayment, DbColumns.DPUsed, SourceColumn:=DbColumns.DPInput, DbColumns.SupplierDownPaymentNo, NewSupplierDP.SupplierDownPaymentNo)
+                AddUpdateQuery(DbTable.SupplierPaymentDP, DbColumns.DPUsed, SourceColumn:=DbColumns.DPInput, DbColumns.SupplierDownPaymentNo, NewSupplierDP.SupplierDownPaymentNo)
                 Dim SDP As List(Of SupplierPaymentDP) = SelectTable(Of SupplierPaymentDP)(DbColumns.SupplierDownPaymentNo & "='" & Replace(NewSupplierDP.SupplierDownPaymentNo, "'", "''") & "'")
                 ' Queued only after DPLeft is set, so the saved record carries the recomputed
                 ' remainder.
@@ -329,8 +329,8 @@ Partial Public Class Query : Inherits SQLFramework
                 ' DPLeft 600.
                 NewCustomerDP.DPLeft = RoundDecimal(NewCustomerDP.TotalDP - DPBalanceCheck - SalesDPBalanceCheck)
                 ' The void branch zeroes DPUsed on these rows; this restores it from DPInput.
-                AddUpdateQuery(DbTable.SalesDownPayment, DbColumns.DPUsed, DbColumns.DPInput, DbColumns.CustomerDownPaymentNo, NewCustomerDP.CustomerDownPaymentNo)
-                AddUpdateQuery(DbTable.CustomerPaymentDP, DbColumns.DPUsed, DbColumns.DPInput, DbColumns.CustomerDownPaymentNo, NewCustomerDP.CustomerDownPaymentNo)
+                AddUpdateQuery(DbTable.SalesDownPayment, DbColumns.DPUsed, SourceColumn:=DbColumns.DPInput, DbColumns.CustomerDownPaymentNo, NewCustomerDP.CustomerDownPaymentNo)
+                AddUpdateQuery(DbTable.CustomerPaymentDP, DbColumns.DPUsed, SourceColumn:=DbColumns.DPInput, DbColumns.CustomerDownPaymentNo, NewCustomerDP.CustomerDownPaymentNo)
                 SPDP = SelectTable(Of CustomerPaymentDP)(DbColumns.CustomerDownPaymentNo & "='" & Replace(NewCustomerDP.CustomerDownPaymentNo, "'", "''") & "'")
                 AddInsertTransactionObject(NewCustomerDP)
                 Dim PaymentDetail As CustomerPaymentDetail

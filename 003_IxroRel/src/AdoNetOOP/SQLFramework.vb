@@ -2808,6 +2808,7 @@ skip:
         End With
     End Function
 
+    <System.Runtime.CompilerServices.OverloadResolutionPriority(-1)>
     Public Function AddUpdateQuery(ByVal TableName As String, ByVal SetColumn As String, ByVal SourceColumn As String, ByVal WhereColumn As String, ByVal WhereValue As Object) As Integer
         Dim str As String = "UPDATE @TableName SET @SetColumn=@SourceColumn WHERE @WhereColumn=@WhereValue"
         str = str.Replace("@TableName", TableName).Replace("@SetColumn", SetColumn).Replace("@SourceColumn", SourceColumn).Replace("@WhereColumn", WhereColumn)
