@@ -259,7 +259,16 @@ Partial Public Class Query
             OnErrorOccured(Me, New ErrorInfo(ErrorInfo.ErrorCode.Other, ex.Message, ErrorInfo.ErrorType.Critical))
         End Try
     End Sub
+    ''' <summary>
+    ''' Passes a change of an account's balance to its parent account and so on up to the top, so a
+    ''' header account's Balance is the sum of its children's.
+    ''' </summary>
     Private Sub UpdateParentAccount(AccountNo As String, Value As Object)
+        Dim Account As Account = SelectObject(Of Account)(DbColumns.AccountNo, AccountNo, "")
+        Do While Account IsNot Nothing AndAlso If(Account.ParentAccountNo, "").Trim <> ""
+            AddIncrementUpdate(DbTable.Account, DbColumns.Balance, DbColumns.AccountNo, Account.ParentAccountNo, Value)
+            Account = SelectObject(Of Account)(DbColumns.AccountNo, Account.ParentAccountNo, "")
+        Loop
     End Sub
     Public Function GetSNPurchasePriceBySNNo(SNNo As String) As Decimal
         Dim Price As Decimal = 0
