@@ -108,7 +108,7 @@ Partial Public Class Query
         End If
         ' For example, with rate 1: GrandTotal 1000, paid 200, down payment 100, freight 30 and
         ' costing 20 give 750.
-        Dim APTotal As Decimal = RoundDecimal(((Purchase.GrandTotal - BankCurrAmount - TotalDP) + FreightExpense + CostingExpense) * Purchase.CurrencyConvertion, 4)
+        Dim APTotal As Decimal = RoundDecimal(((Purchase.GrandTotal - Purchase.PaidAmount - TotalDP) + FreightExpense + CostingExpense) * Purchase.CurrencyConvertion, 4)
         ' A negative AP total means more was paid than is owed, so it is posted in the other
         ' amount column.
         If APTotal >= 0 Then

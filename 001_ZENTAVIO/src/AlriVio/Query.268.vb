@@ -8,8 +8,9 @@ Partial Public Class Query
     ''' <summary>
     ''' Rebuilds the journal lines of one sale, as CreatePurchaseAccountHistory does for a purchase:
     ''' each line credits its sales account and, at its COGS price, moves the goods from inventory to
-    ''' COGS; the header credits tax and freight, debits the discount, the bank for the amount paid
-    ''' and the receivable for the rest. Existing history for the sale is deleted first.
+    ''' COGS; the header credits tax and freight, debits the discount, the down payments used, the
+    ''' bank for the amount paid and the receivable for the rest. Existing history for the sale is
+    ''' deleted first.
     ''' </summary>
     Private Sub CreateSalesAccountHistory(ByVal Sales As Sales)
         If Sales Is Nothing Then Return
@@ -38,6 +39,20 @@ Partial Public Class Query
         Dim FreightCurr As Decimal = RoundDecimal(Sales.Freight * Rate, 4)
         CreateAccountHistory(Sales.FreightAccountNo, Sales.SalesNo, Sales.SalesID, Sales.SalesDate, CurrRow, Nothing, Nothing, Nothing, Nothing, EnumSource.Sales, Nothing, Nothing, Nothing, 0, FreightCurr, Rate, listAcc, Nothing, Sales.BranchNo)
         Receivable = Receivable - DiscountCurr + TaxCurr + FreightCurr
+
+        ' Each down payment used is taken off its DP account at its own rate and off the receivable
+        ' at the sale's, as CreatePurchaseAccountHistory does; the gap between the rates goes to the
+        ' realize account.
+        Dim DPCurrDifference As Decimal = 0
+        For Each DP As SalesDownPayment In SelectTable(Of SalesDownPayment)(DbColumns.SalesNo, Sales.SalesNo, "")
+            Dim CustomerDP As CustomerDownPayment = SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, DP.CustomerDownPaymentNo, "")
+            If CustomerDP Is Nothing OrElse DP.DPUsed <= 0 Then Continue For
+            Dim DPCurr As Decimal = RoundDecimal(DP.DPUsed * CustomerDP.CurrencyConvertion, 4)
+            CreateAccountHistory(CustomerDP.DPAccountNo, Sales.SalesNo, Sales.SalesID, Sales.SalesDate, CurrRow, Sales.CustomerNo, Nothing, Nothing, Nothing, EnumSource.Sales, Nothing, Nothing, Nothing, DPCurr, 0, Rate, listAcc, Nothing, Sales.BranchNo)
+            Receivable -= RoundDecimal(DP.DPUsed * Rate, 4)
+            DPCurrDifference += DPCurr - RoundDecimal(DP.DPUsed * Rate, 4)
+        Next
+        CreateAccountHistory(Sales.RealizeAccountNo, Sales.SalesNo, Sales.SalesID, Sales.SalesDate, CurrRow, Nothing, Nothing, Nothing, Nothing, EnumSource.Sales, Nothing, Nothing, Nothing, 0, DPCurrDifference, Rate, listAcc, Nothing, Sales.BranchNo)
 
         Dim BankCurr As Decimal = 0
         If Sales.PaidAmount > 0 Then

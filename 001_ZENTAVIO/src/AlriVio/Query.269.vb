@@ -104,10 +104,15 @@ Partial Public Class Query
                                        SupplierDownPayments As List(Of SupplierDownPayment), Combinations As List(Of PurchaseDetailCombination), ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
             BeginSaveLog(IsCommit, NewPurchase.PurchaseNo, NewPurchase.PurchaseID, EnumSource.Purchase, "Faktur Beli", OldObject)
-            PrepareSaveDetails(NewPurchase.PurchaseNo, "PurchaseNo", "PurchaseDetailNo", Details, "")
+            Dim Products = PrepareSaveDetails(NewPurchase.PurchaseNo, "PurchaseNo", "PurchaseDetailNo", Details, "")
             Dim LastSN As Integer = FirstFreeSerialNo()
             Dim SNs As New List(Of PurchaseSN), PurchaseVouchers As New List(Of PurchaseVoucher)
+            ' The journal's inventory accounts come from the lines' products and its tax account from the purchase's tax.
+            Dim PurchaseTax As Tax = If(NewPurchase.TaxNo Is Nothing, Nothing, SelectObject(Of Tax)(DbColumns.TaxNo, NewPurchase.TaxNo.Value, ""))
+            If PurchaseTax IsNot Nothing Then NewPurchase.PurchaseTaxAccountNo = PurchaseTax.PurchaseTaxAccountNo
             For Each D In Details
+                Dim P As Product = Products.FirstOrDefault(Function(X) X.ProductNo = D.ProductNo)
+                If P IsNot Nothing Then D.InventoryAccountNo = P.InventoryAccountNo
                 D.Price = RoundDecimal(D.Price, 4)
                 D.QtyReturn = RoundDecimal(SelectRecord("Sum", DbTable.PurchaseReturnDetail, DbColumns.TotalQty, DbColumns.PurchaseDetailNo, D.PurchaseDetailNo), 4)
                 For Each SN In SerialsOf(PurchaseSNs, D.PurchaseDetailNo)

@@ -29,6 +29,18 @@ Partial Public Class Query
                Not PrepareCombinations(NewSales.SalesNo, DbColumns.SalesNo, Combinations, True) Then
                 Return RefuseStock("Penjualan " & NewSales.SalesID)
             End If
+            ' The journal's accounts come from each line's product and from the sale's tax (or, with a
+            ' tax a line, the first line's), as the adjustment save takes its lines' from the product.
+            For Each D In SalesDetails
+                Dim P As Product = Products.FirstOrDefault(Function(X) X.ProductNo = D.ProductNo)
+                If P Is Nothing Then Continue For
+                D.SalesAccountNo = P.SalesAccountNo
+                D.COGSAccountNo = P.COGSAccountNo
+                D.InventoryAccountNo = P.InventoryAccountNo
+            Next
+            Dim TaxNo As Integer? = If(NewSales.TaxNo, SalesDetails.Select(Function(D) D.TaxNo).FirstOrDefault(Function(No) No IsNot Nothing))
+            Dim SalesTax As Tax = If(TaxNo Is Nothing, Nothing, SelectObject(Of Tax)(DbColumns.TaxNo, TaxNo.Value, ""))
+            If SalesTax IsNot Nothing Then NewSales.SalesTaxAccountNo = SalesTax.SalesTaxAccountNo
             Dim SalesVouchers As New List(Of SalesDetailVoucher)
             If Vouchers IsNot Nothing Then
                 SalesVouchers = (From V In Vouchers Select New SalesDetailVoucher With {.SalesDetailNo = V.DetailNo, .VoucherNo = V.VoucherNo, .SalesNo = NewSales.SalesNo}).ToList
