@@ -250,16 +250,24 @@ Partial Public Class Query
     End Sub
 
     ''' <summary>
-    ''' Posts a saved purchase (Sign 1): the lines not received by a receipt come into stock at their
-    ''' total in the book's currency, and RecalculatePurchase works out TotalPaid, MustPay and the
-    ''' status and writes the journal (CreatePurchaseAccountHistory); the supplier's balance rises by
+    ''' Posts a saved purchase (Sign 1): the lines not received by a receipt come into stock at what
+    ''' CreatePurchaseAccountHistory debits to inventory for them (InventoryTotal: the total with its
+    ''' even share of the costing and misc expenses, less the purchase's discount on it, at the
+    ''' purchase's rate, and the shipping applied to the item), and RecalculatePurchase works out
+    ''' TotalPaid, MustPay and the status and writes that journal; the supplier's balance rises by
     ''' what the purchase leaves owing. Sign -1 takes the stock, cost, balance and journal back. Returns the supplier down payments the purchase uses.
     ''' </summary>
     Private Function PostPurchase(PurchaseNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess)) As List(Of String)
         Dim P As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, PurchaseNo, "")
         If P Is Nothing Then Return New List(Of String)
+        Dim Expenses = SelectTable(Of PurchaseExpense)(DbColumns.PurchaseNo, PurchaseNo, "")
+        Dim Lines As Integer = SelectTable(Of PurchaseDetail)(DbColumns.PurchaseNo, PurchaseNo, "").Count
+        Dim Share As Decimal = If(Lines = 0, 0D, RoundDecimal((RoundDecimal(Expenses.Where(Function(E) E.IsCosting).Sum(Function(E) E.TotalPrice), 4) +
+                                                               RoundDecimal(Expenses.Where(Function(E) E.IsMiscExpense).Sum(Function(E) E.TotalPrice), 4)) / Lines, 4))
         PostStock(Of PurchaseDetail, PurchaseSN, PurchaseDetailCombination)(EnumSource.Purchase, P.PurchaseNo, P.PurchaseID, P.PurchaseDate, DbColumns.PurchaseNo, DbColumns.PurchaseDetailNo, 1, Sign,
-                                                                       Function(D) RoundDecimal(CDec(D.Total) * P.CurrencyConvertion, 4), mResult, Function(D) Not String.IsNullOrEmpty(D.ReceiptDetailNo))
+                                                                       Function(D) RoundDecimal((RoundDecimal(CDec(D.Total), 4) + Share - GetDiscountValue(P.Discount, RoundDecimal(CDec(D.Total), 4))) * P.CurrencyConvertion, 4) +
+                                                                                   If(CBool(D.IsApplyToItem), CDec(D.TotalShippingCost), 0D),
+                                                                       mResult, Function(D) Not String.IsNullOrEmpty(D.ReceiptDetailNo))
         AddIncrementUpdate(DbTable.Supplier, DbColumns.Balance, DbColumns.SupplierNo, P.SupplierNo, Sign * RoundDecimal(P.GrandTotal - P.PaidAmount - P.DP, 4))
         If Sign > 0 Then RecalculatePurchase(PurchaseNo) Else DeleteAccountHistory(PurchaseNo)
         Return SelectTable(Of PurchaseDownPayment)(DbColumns.PurchaseNo, PurchaseNo, "").Select(Function(D) D.SupplierDownPaymentNo).ToList
