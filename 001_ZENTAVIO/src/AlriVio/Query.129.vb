@@ -310,9 +310,10 @@ Partial Public Class Query
             AdjDetail = ListAdjustmentDetail(i)
             AdjDetail.Total = RoundDecimal(AdjDetail.Total, 4)
             AdjustmentDetailTotal = AdjDetail.Total
-            ' For any costing method except AVG, the amount is the sum of COGSFifo.TotalOut for
-            ' this detail, not the detail's own Total.
-            If _COGSMethod <> EnumCOGSMethod.AVG Then
+            ' For any costing method except AVG, a minus adjustment's amount is the sum of
+            ' COGSFifo.TotalOut for this detail, not the detail's own Total; a plus one comes in at
+            ' its Total.
+            If _COGSMethod <> EnumCOGSMethod.AVG AndAlso Not Adjustment.IsPositive Then
                 AdjustmentDetailTotal = CDec(SelectRecord("SUM", _
                                                      DbTable.COGSFifo, _
                                                      DbColumns.TotalOut, _

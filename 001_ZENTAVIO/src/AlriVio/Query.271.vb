@@ -313,13 +313,26 @@ Partial Public Class Query
         If Sign > 0 Then CreatePurchaseReturnHistory(R, False, Nothing, R.CurrencyConvertion) Else DeleteAccountHistory(PRNo)
     End Sub
 
-    ''' <summary>An adjustment's lines come into stock at their total (plus) or leave it at their cost (minus), and CreateAdjustmentAccountHistory writes the journal (Sign 1); Sign -1 takes it back.</summary>
+    ''' <summary>
+    ''' An adjustment's lines come into stock at their total (plus) or leave it at their cost
+    ''' (minus), which becomes a minus line's Total as UpdateCOGSByTransactioNo prices it, and
+    ''' CreateAdjustmentAccountHistory writes the journal (Sign 1); Sign -1 takes it back.
+    ''' </summary>
     Private Sub PostAdjustment(AdjNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
         Dim A As Adjustment = SelectObject(Of Adjustment)(DbColumns.AdjustmentNo, AdjNo, "")
         If A Is Nothing Then Exit Sub
-        PostStock(Of AdjustmentDetail, AdjustmentSN, AdjustmentDetailCombination)(If(A.IsPositive, EnumSource.AdjPlus, EnumSource.AdjMin), A.AdjustmentNo, A.AdjustmentID, A.AdjustmentDate, DbColumns.AdjustmentNo, DbColumns.AdjustmentDetailNo,
-                                                                             If(A.IsPositive, 1, -1), Sign, Function(X) CDec(X.Total), mResult)
-        If Sign > 0 Then CreateAdjustmentAccountHistory(A) Else DeleteAccountHistory(AdjNo)
+        Dim Costs = PostStock(Of AdjustmentDetail, AdjustmentSN, AdjustmentDetailCombination)(If(A.IsPositive, EnumSource.AdjPlus, EnumSource.AdjMin), A.AdjustmentNo, A.AdjustmentID, A.AdjustmentDate, DbColumns.AdjustmentNo, DbColumns.AdjustmentDetailNo,
+                                                                                         If(A.IsPositive, 1, -1), Sign, Function(X) CDec(X.Total), mResult)
+        If Sign < 0 Then
+            DeleteAccountHistory(AdjNo)
+            Exit Sub
+        End If
+        If Not A.IsPositive Then
+            For Each C In Costs
+                AddUpdateQuery(DbTable.AdjustmentDetail, DbColumns.Total, DbColumns.AdjustmentDetailNo, C.Key, C.Value)
+            Next
+        End If
+        CreateAdjustmentAccountHistory(A)
     End Sub
 
     ''' <summary>A warehouse transfer's lines leave its From warehouse and come into its To warehouse (Sign 1), or go back (Sign -1); the product's own quantity and cost stay.</summary>
