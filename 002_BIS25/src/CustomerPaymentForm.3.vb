@@ -603,7 +603,7 @@ Partial Public Class CustomerPaymentForm
             If TypeOf row.Cells(DPColumn.Index).Tag Is List(Of CustomerPaymentDP) Then
                 For Each p In CType(row.Cells(DPColumn.Index).Tag, List(Of CustomerPaymentDP))
                     dps.Add(New CustomerPaymentDP With {.CustomerPaymentNo = NewCP.CustomerPaymentNo, .CustomerDownPaymentNo = p.CustomerDownPaymentNo,
-                                                        .SalesNo = d.SalesNo, .DPUsed = p.DPUsed, .DPInput = p.DPInput})
+                                                        .SalesNo = d.SalesNo, .DPUsed = p.DPUsed, .DPInput = p.DPUsed})
                 Next
             End If
             If TypeOf row.Cells(Disc2Column.Index).Tag Is List(Of CustomerPaymentDiscount) Then

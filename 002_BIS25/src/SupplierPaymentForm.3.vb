@@ -600,12 +600,12 @@ Partial Public Class SupplierPaymentForm
     _GlobalDP.Clear()
     _GlobalDP.AddRange(SQL.SelectTable(Of SupplierDownPayment)(DbColumns.SupplierNo & "={0}", New Object() {obj.SupplierNo}))
     DPVDataGridView.Rows.Clear()
-    For Each no In dps.Select(Function(x) x.SupplierDownPaymentNo).Distinct
+    For Each no In dps.Where(Function(x) x.PurchaseNo Is Nothing).Select(Function(x) x.SupplierDownPaymentNo).Distinct
       Dim sdp As SupplierDownPayment = _GlobalDP.FirstOrDefault(Function(x) x.SupplierDownPaymentNo = no)
       If sdp Is Nothing Then Continue For
       Dim idx As Integer = DPVDataGridView.Rows.Add
       UpdateDPRow(idx, sdp)
-      DPVDataGridView.Rows(idx).Cells(DPUsedColumn.Index).Value = dps.Where(Function(x) x.SupplierDownPaymentNo = no).Sum(Function(x) x.DPUsed).ToString(GlobalModule.DecimalFormat)
+      DPVDataGridView.Rows(idx).Cells(DPUsedColumn.Index).Value = dps.Where(Function(x) x.PurchaseNo Is Nothing AndAlso x.SupplierDownPaymentNo = no).Sum(Function(x) x.DPUsed).ToString(GlobalModule.DecimalFormat)
     Next
     CalculateDP()
     CalculateReturn()
@@ -709,6 +709,7 @@ Partial Public Class SupplierPaymentForm
           dp.SupplierPaymentNo = obj.SupplierPaymentNo
           dp.PurchaseNo = d.PurchaseNo
           dp.SupplierPaymentDPNo = obj.SupplierPaymentNo & "-" & (dps.Count + 1).ToString("0000")
+          dp.DPInput = dp.DPUsed
           dps.Add(dp)
         Next
       End If
@@ -730,6 +731,12 @@ Partial Public Class SupplierPaymentForm
       d.PurchaseReturnNo = CStr(row.Cells(ReturnNoDataGridViewTextBoxColumn.Index).Value)
       d.Amount = If(IsNumeric(row.Cells(TotalReturnVDataGridViewMultiTypeTextBoxColumn.Index).Value), CDec(row.Cells(TotalReturnVDataGridViewMultiTypeTextBoxColumn.Index).Value), 0D)
       details.Add(d)
+    Next
+    ' Down payments of the DP grid are used by the payment as a whole, as the customer payment saves them.
+    For Each row As DataGridViewRow In DPVDataGridView.Rows
+      If row.IsNewRow OrElse row.Cells(DPNoColumn.Index).Value Is Nothing OrElse Not IsNumeric(row.Cells(DPUsedColumn.Index).Value) OrElse CDec(row.Cells(DPUsedColumn.Index).Value) = 0 Then Continue For
+      dps.Add(New SupplierPaymentDP With {.SupplierPaymentDPNo = obj.SupplierPaymentNo & "-" & (dps.Count + 1).ToString("0000"), .SupplierPaymentNo = obj.SupplierPaymentNo,
+                                          .SupplierDownPaymentNo = row.Cells(DPNoColumn.Index).Value.ToString, .DPUsed = CDec(row.Cells(DPUsedColumn.Index).Value), .DPInput = CDec(row.Cells(DPUsedColumn.Index).Value)})
     Next
     If details.Count = 0 Then
       MessageBox.ShowInvoiceDetailWarning()

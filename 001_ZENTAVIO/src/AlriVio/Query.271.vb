@@ -136,60 +136,107 @@ Partial Public Class Query
     End Sub
 
     ''' <summary>
-    ''' The journal and balance of a customer payment, as DeleteCustomerPayment takes them back: its
-    ''' account takes the cash paid, the term discount account the term discount and each down
-    ''' payment used its DP account; each invoice's receivable is credited with all three. The
-    ''' customer's balance falls by them and its DP by the down payments used. Sign -1 takes it back.
-    ''' A voided cheque posts nothing.
+    ''' The journal and balance of a customer payment, as DeleteCustomerPayment takes them back. Each
+    ''' invoice line pays its invoice its amount, term discount, down payments and other discounts,
+    ''' and its receivable is credited with all four; an installment line takes them off its
+    ''' installment's MustPay. What the lines pay is met, as the form's remainder to pay
+    ''' (CalcSisa) counts it, by the down payments of the DP grid (rows with no invoice), by the
+    ''' returns taken (each return is marked processed and its journal written, and its receivable
+    ''' debited here) and by the cash on the payment's account; the term discount, other discount
+    ''' and DP accounts are debited. The customer's balance falls by what the invoices are paid and
+    ''' its DP by the down payments used. Sign -1 takes it back. A voided cheque posts nothing.
     ''' </summary>
     Private Sub PostCustomerPayment(CP As CustomerPayment, Sign As Integer)
         DeleteAccountHistory(CP.CustomerPaymentNo)
         If CP.IsChequeVoid Then Exit Sub
-        Dim Details = SelectTable(Of CustomerPaymentDetail)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).ToList
+        Dim All = SelectTable(Of CustomerPaymentDetail)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
+        Dim Details = All.Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).ToList
+        Dim Returns = All.Where(Function(D) Not String.IsNullOrEmpty(D.SalesReturnNo)).ToList
         Dim DPs = SelectTable(Of CustomerPaymentDP)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
-        Dim Cash As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP), 4)
-        UpdateBalanceAndDP(DbTable.Customer, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Cash, DbColumns.CustomerNo, CP.CustomerNo)
+        Dim Paid As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount), 4)
+        UpdateBalanceAndDP(DbTable.Customer, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Paid, DbColumns.CustomerNo, CP.CustomerNo)
+        For Each D In Details.Where(Function(X) Not String.IsNullOrEmpty(X.SalesInstallmentNo))
+            AddIncrementUpdate(DbTable.SalesInstallment, DbColumns.MustPay, DbColumns.SalesInstallmentNo, D.SalesInstallmentNo, -Sign * RoundDecimal(D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount, 4))
+        Next
+        For Each D In Returns
+            AddUpdateQuery(DbTable.SalesReturn, DbColumns.IsProcess, DbColumns.SalesReturnNo, D.SalesReturnNo, Sign > 0)
+            If Sign < 0 Then DeleteAccountHistory(D.SalesReturnNo)
+        Next
         If Sign < 0 Then Exit Sub
         Dim Rate As Decimal = CP.CurrencyConvertion, Idx As Integer = 1, Lines As New List(Of AccountHistory)
+        Dim Cash As Decimal = Details.Sum(Function(D) D.Amount) - DPs.Where(Function(D) String.IsNullOrEmpty(D.SalesNo)).Sum(Function(D) D.DPInput) - Returns.Sum(Function(D) D.Amount)
         CreateAccountHistory(CP.AccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, CP.ChequeNo, CP.ChequeDate, CP.ReconciledDate, EnumSource.CustomerPayment, , , CP.Description,
-                             RoundDecimal(Details.Sum(Function(D) D.Amount) * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+                             RoundDecimal(Cash * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
         CreateAccountHistory(CP.SalesTermDiscountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
                              RoundDecimal(Details.Sum(Function(D) D.TermDiscountValue) * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        For Each Discount In SelectTable(Of CustomerPaymentDiscount)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
+            CreateAccountHistory(Discount.DiscountAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                                 RoundDecimal(Discount.Amount * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        Next
         For Each DP In DPs
             Dim Down As CustomerDownPayment = SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, DP.CustomerDownPaymentNo, "")
             If Down IsNot Nothing Then CreateAccountHistory(Down.DPAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
                                                             RoundDecimal(DP.DPInput * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
         Next
+        For Each D In Returns
+            Dim SR As SalesReturn = SelectObject(Of SalesReturn)(DbColumns.SalesReturnNo, D.SalesReturnNo, "")
+            CreateSalesReturnHistory(SR, True, Nothing, SR.CurrencyConvertion)
+            CreateAccountHistory(SR.ARAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                                 RoundDecimal(D.Amount * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        Next
         For Each D In Details
             Dim SI As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, "")
             CreateAccountHistory(SI.ARAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
-                                 0, RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP) * Rate, 4), Rate, Lines, , CP.BranchNo)
+                                 0, RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount) * Rate, 4), Rate, Lines, , CP.BranchNo)
         Next
     End Sub
 
-    ''' <summary>The supplier side of PostCustomerPayment, as DeleteSupplierPayment takes it back: each purchase's payable is debited and the cash, term discount and DP accounts credited.</summary>
+    ''' <summary>
+    ''' The supplier side of PostCustomerPayment, as DeleteSupplierPayment takes it back: each
+    ''' purchase's payable is debited with what its line pays, and the cash (what the DP grid's down
+    ''' payments and the purchase returns taken leave to pay), term discount, other discount and DP
+    ''' accounts and each return's payable are credited; each return taken is marked processed and
+    ''' its journal written.
+    ''' </summary>
     Private Sub PostSupplierPayment(SP As SupplierPayment, Sign As Integer)
         DeleteAccountHistory(SP.SupplierPaymentNo)
         If SP.IsChequeVoid Then Exit Sub
-        Dim Details = SelectTable(Of SupplierPaymentDetail)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseNo)).ToList
+        Dim All = SelectTable(Of SupplierPaymentDetail)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "")
+        Dim Details = All.Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseNo)).ToList
+        Dim Returns = All.Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseReturnNo)).ToList
         Dim DPs = SelectTable(Of SupplierPaymentDP)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "")
-        Dim Cash As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP), 4)
-        UpdateBalanceAndDP(DbTable.Supplier, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Cash, DbColumns.SupplierNo, SP.SupplierNo)
+        Dim Paid As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount), 4)
+        UpdateBalanceAndDP(DbTable.Supplier, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Paid, DbColumns.SupplierNo, SP.SupplierNo)
+        For Each D In Returns
+            AddUpdateQuery(DbTable.PurchaseReturn, DbColumns.IsProcess, DbColumns.PurchaseReturnNo, D.PurchaseReturnNo, Sign > 0)
+            If Sign < 0 Then DeleteAccountHistory(D.PurchaseReturnNo)
+        Next
         If Sign < 0 Then Exit Sub
         Dim Rate As Decimal = SP.CurrencyConvertion, Idx As Integer = 1, Lines As New List(Of AccountHistory)
+        Dim Cash As Decimal = Details.Sum(Function(D) D.Amount) - DPs.Where(Function(D) String.IsNullOrEmpty(D.PurchaseNo)).Sum(Function(D) D.DPInput) - Returns.Sum(Function(D) D.Amount)
         CreateAccountHistory(SP.AccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, SP.ChequeNo, SP.ChequeDate, SP.ReconciledDate, EnumSource.SupplierPayment, , , SP.Description,
-                             0, RoundDecimal(Details.Sum(Function(D) D.Amount) * Rate, 4), Rate, Lines, , SP.BranchNo)
+                             0, RoundDecimal(Cash * Rate, 4), Rate, Lines, , SP.BranchNo)
         CreateAccountHistory(SP.PurchaseTermDiscountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
                              0, RoundDecimal(Details.Sum(Function(D) D.TermDiscountValue) * Rate, 4), Rate, Lines, , SP.BranchNo)
+        For Each Discount In SelectTable(Of SupplierPaymentDiscount)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "")
+            CreateAccountHistory(Discount.DiscountAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
+                                 0, RoundDecimal(Discount.Amount * Rate, 4), Rate, Lines, , SP.BranchNo)
+        Next
         For Each DP In DPs
             Dim Down As SupplierDownPayment = SelectObject(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, DP.SupplierDownPaymentNo, "")
             If Down IsNot Nothing Then CreateAccountHistory(Down.DPAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
                                                             0, RoundDecimal(DP.DPInput * Rate, 4), Rate, Lines, , SP.BranchNo)
         Next
+        For Each D In Returns
+            Dim PR As PurchaseReturn = SelectObject(Of PurchaseReturn)(DbColumns.PurchaseReturnNo, D.PurchaseReturnNo, "")
+            CreatePurchaseReturnHistory(PR, True, Nothing, PR.CurrencyConvertion)
+            CreateAccountHistory(PR.APAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
+                                 0, RoundDecimal(D.Amount * Rate, 4), Rate, Lines, , SP.BranchNo)
+        Next
         For Each D In Details
             Dim PI As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, D.PurchaseNo, "")
             CreateAccountHistory(PI.APAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
-                                 RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP) * Rate, 4), 0, Rate, Lines, , SP.BranchNo)
+                                 RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount) * Rate, 4), 0, Rate, Lines, , SP.BranchNo)
         Next
     End Sub
 

@@ -224,7 +224,7 @@ Partial Public Class Query
     End Function
     Private Sub RecalculatePurchase(PurchaseNo As String, Optional DPInput As Decimal = 0)
         Dim pur = SelectObject(Of Purchase)(DbColumns.PurchaseNo, PurchaseNo, _XLOCK)
-        Dim TotalAmount = New Decimal(SelectRecord("SUM", DbTable.SupplierPaymentDetail, String.Concat(DbColumns.Amount, "+", DbColumns.TotalDP, "+", DbColumns.TermDiscountValue), DbColumns.PurchaseNo, pur.PurchaseNo))
+        Dim TotalAmount = New Decimal(SelectRecord("SUM", DbTable.SupplierPaymentDetail, String.Concat(DbColumns.Amount, "+", DbColumns.TotalDP, "+", DbColumns.TermDiscountValue, "+", DbColumns.TotalOtherDiscount), DbColumns.PurchaseNo, pur.PurchaseNo))
         TotalAmount = RoundDecimal(TotalAmount, 4)
         pur.DP = RoundDecimal(pur.DP + DPInput, 4)
         pur.TotalPaid = RoundDecimal(pur.PaidAmount + pur.DP + pur.TotalReturn + TotalAmount, 4)
@@ -240,7 +240,7 @@ Partial Public Class Query
         sales.TotalReturn = RoundDecimal(sales.TotalReturn, 4)
         sales.GrandTotal = RoundDecimal(sales.GrandTotal, 4)
         sales.DP = RoundDecimal(sales.DP, 4)
-        Dim TotalAmount = RoundDecimal(New Decimal(SelectRecord("SUM", DbTable.CustomerPaymentDetail, String.Concat(DbColumns.Amount, "+", DbColumns.TotalDP, "+", DbColumns.TermDiscountValue), DbColumns.SalesNo, sales.SalesNo)), 4)
+        Dim TotalAmount = RoundDecimal(New Decimal(SelectRecord("SUM", DbTable.CustomerPaymentDetail, String.Concat(DbColumns.Amount, "+", DbColumns.TotalDP, "+", DbColumns.TermDiscountValue, "+", DbColumns.TotalOtherDiscount), DbColumns.SalesNo, sales.SalesNo)), 4)
         sales.DP = sales.DP + DPInput
         sales.TotalPaid = RoundDecimal(sales.PaidAmount + sales.DP + sales.TotalReturn + TotalAmount, 4)
         sales.MustPay = sales.GrandTotal - sales.TotalPaid
