@@ -29,8 +29,9 @@ Partial Public Class Query
                Not PrepareCombinations(NewSales.SalesNo, DbColumns.SalesNo, Combinations, True) Then
                 Return RefuseStock("Penjualan " & NewSales.SalesID)
             End If
-            ' The journal's accounts come from each line's product and from the sale's tax (or, with a
-            ' tax a line, the first line's), as the adjustment save takes its lines' from the product.
+            ' The journal's accounts come from each line's product and from the sale's tax (or, where
+            ' each line has its own tax, the first taxed line's), as the adjustment save takes its
+            ' lines' from the product.
             For Each D In SalesDetails
                 Dim P As Product = Products.FirstOrDefault(Function(X) X.ProductNo = D.ProductNo)
                 If P Is Nothing Then Continue For
