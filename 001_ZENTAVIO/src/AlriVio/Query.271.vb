@@ -136,60 +136,107 @@ Partial Public Class Query
     End Sub
 
     ''' <summary>
-    ''' The journal and balance of a customer payment, as DeleteCustomerPayment takes them back: its
-    ''' account takes the cash paid, the term discount account the term discount and each down
-    ''' payment used its DP account; each invoice's receivable is credited with all three. The
-    ''' customer's balance falls by them and its DP by the down payments used. Sign -1 takes it back.
-    ''' A voided cheque posts nothing.
+    ''' The journal and balance of a customer payment, as DeleteCustomerPayment takes them back. Each
+    ''' invoice line pays its invoice its amount, term discount, down payments and other discounts,
+    ''' and its receivable is credited with all four; an installment line takes them off its
+    ''' installment's MustPay. What the lines pay is met, as the form's remainder to pay
+    ''' (CalcSisa) counts it, by the down payments of the DP grid (rows with no invoice), by the
+    ''' returns taken (each return is marked processed and its journal written, and its receivable
+    ''' debited here) and by the cash on the payment's account; the term discount, other discount
+    ''' and DP accounts are debited. The customer's balance falls by what the invoices are paid and
+    ''' its DP by the down payments used. Sign -1 takes it back. A voided cheque posts nothing.
     ''' </summary>
     Private Sub PostCustomerPayment(CP As CustomerPayment, Sign As Integer)
         DeleteAccountHistory(CP.CustomerPaymentNo)
         If CP.IsChequeVoid Then Exit Sub
-        Dim Details = SelectTable(Of CustomerPaymentDetail)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).ToList
+        Dim All = SelectTable(Of CustomerPaymentDetail)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
+        Dim Details = All.Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).ToList
+        Dim Returns = All.Where(Function(D) Not String.IsNullOrEmpty(D.SalesReturnNo)).ToList
         Dim DPs = SelectTable(Of CustomerPaymentDP)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
-        Dim Cash As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP), 4)
-        UpdateBalanceAndDP(DbTable.Customer, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Cash, DbColumns.CustomerNo, CP.CustomerNo)
+        Dim Paid As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount), 4)
+        UpdateBalanceAndDP(DbTable.Customer, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Paid, DbColumns.CustomerNo, CP.CustomerNo)
+        For Each D In Details.Where(Function(X) Not String.IsNullOrEmpty(X.SalesInstallmentNo))
+            AddIncrementUpdate(DbTable.SalesInstallment, DbColumns.MustPay, DbColumns.SalesInstallmentNo, D.SalesInstallmentNo, -Sign * RoundDecimal(D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount, 4))
+        Next
+        For Each D In Returns
+            AddUpdateQuery(DbTable.SalesReturn, DbColumns.IsProcess, DbColumns.SalesReturnNo, D.SalesReturnNo, Sign > 0)
+            If Sign < 0 Then DeleteAccountHistory(D.SalesReturnNo)
+        Next
         If Sign < 0 Then Exit Sub
         Dim Rate As Decimal = CP.CurrencyConvertion, Idx As Integer = 1, Lines As New List(Of AccountHistory)
+        Dim Cash As Decimal = Details.Sum(Function(D) D.Amount) - DPs.Where(Function(D) String.IsNullOrEmpty(D.SalesNo)).Sum(Function(D) D.DPInput) - Returns.Sum(Function(D) D.Amount)
         CreateAccountHistory(CP.AccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, CP.ChequeNo, CP.ChequeDate, CP.ReconciledDate, EnumSource.CustomerPayment, , , CP.Description,
-                             RoundDecimal(Details.Sum(Function(D) D.Amount) * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+                             RoundDecimal(Cash * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
         CreateAccountHistory(CP.SalesTermDiscountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
                              RoundDecimal(Details.Sum(Function(D) D.TermDiscountValue) * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        For Each Discount In SelectTable(Of CustomerPaymentDiscount)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
+            CreateAccountHistory(Discount.DiscountAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                                 RoundDecimal(Discount.Amount * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        Next
         For Each DP In DPs
             Dim Down As CustomerDownPayment = SelectObject(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, DP.CustomerDownPaymentNo, "")
             If Down IsNot Nothing Then CreateAccountHistory(Down.DPAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
                                                             RoundDecimal(DP.DPInput * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
         Next
+        For Each D In Returns
+            Dim SR As SalesReturn = SelectObject(Of SalesReturn)(DbColumns.SalesReturnNo, D.SalesReturnNo, "")
+            CreateSalesReturnHistory(SR, True, Nothing, SR.CurrencyConvertion)
+            CreateAccountHistory(SR.ARAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                                 RoundDecimal(D.Amount * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        Next
         For Each D In Details
             Dim SI As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, "")
             CreateAccountHistory(SI.ARAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
-                                 0, RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP) * Rate, 4), Rate, Lines, , CP.BranchNo)
+                                 0, RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount) * Rate, 4), Rate, Lines, , CP.BranchNo)
         Next
     End Sub
 
-    ''' <summary>The supplier side of PostCustomerPayment, as DeleteSupplierPayment takes it back: each purchase's payable is debited and the cash, term discount and DP accounts credited.</summary>
+    ''' <summary>
+    ''' The supplier side of PostCustomerPayment, as DeleteSupplierPayment takes it back: each
+    ''' purchase's payable is debited with what its line pays, and the cash (what the DP grid's down
+    ''' payments and the purchase returns taken leave to pay), term discount, other discount and DP
+    ''' accounts and each return's payable are credited; each return taken is marked processed and
+    ''' its journal written.
+    ''' </summary>
     Private Sub PostSupplierPayment(SP As SupplierPayment, Sign As Integer)
         DeleteAccountHistory(SP.SupplierPaymentNo)
         If SP.IsChequeVoid Then Exit Sub
-        Dim Details = SelectTable(Of SupplierPaymentDetail)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "").Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseNo)).ToList
+        Dim All = SelectTable(Of SupplierPaymentDetail)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "")
+        Dim Details = All.Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseNo)).ToList
+        Dim Returns = All.Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseReturnNo)).ToList
         Dim DPs = SelectTable(Of SupplierPaymentDP)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "")
-        Dim Cash As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP), 4)
-        UpdateBalanceAndDP(DbTable.Supplier, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Cash, DbColumns.SupplierNo, SP.SupplierNo)
+        Dim Paid As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount), 4)
+        UpdateBalanceAndDP(DbTable.Supplier, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Paid, DbColumns.SupplierNo, SP.SupplierNo)
+        For Each D In Returns
+            AddUpdateQuery(DbTable.PurchaseReturn, DbColumns.IsProcess, DbColumns.PurchaseReturnNo, D.PurchaseReturnNo, Sign > 0)
+            If Sign < 0 Then DeleteAccountHistory(D.PurchaseReturnNo)
+        Next
         If Sign < 0 Then Exit Sub
         Dim Rate As Decimal = SP.CurrencyConvertion, Idx As Integer = 1, Lines As New List(Of AccountHistory)
+        Dim Cash As Decimal = Details.Sum(Function(D) D.Amount) - DPs.Where(Function(D) String.IsNullOrEmpty(D.PurchaseNo)).Sum(Function(D) D.DPInput) - Returns.Sum(Function(D) D.Amount)
         CreateAccountHistory(SP.AccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, SP.ChequeNo, SP.ChequeDate, SP.ReconciledDate, EnumSource.SupplierPayment, , , SP.Description,
-                             0, RoundDecimal(Details.Sum(Function(D) D.Amount) * Rate, 4), Rate, Lines, , SP.BranchNo)
+                             0, RoundDecimal(Cash * Rate, 4), Rate, Lines, , SP.BranchNo)
         CreateAccountHistory(SP.PurchaseTermDiscountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
                              0, RoundDecimal(Details.Sum(Function(D) D.TermDiscountValue) * Rate, 4), Rate, Lines, , SP.BranchNo)
+        For Each Discount In SelectTable(Of SupplierPaymentDiscount)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "")
+            CreateAccountHistory(Discount.DiscountAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
+                                 0, RoundDecimal(Discount.Amount * Rate, 4), Rate, Lines, , SP.BranchNo)
+        Next
         For Each DP In DPs
             Dim Down As SupplierDownPayment = SelectObject(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, DP.SupplierDownPaymentNo, "")
             If Down IsNot Nothing Then CreateAccountHistory(Down.DPAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
                                                             0, RoundDecimal(DP.DPInput * Rate, 4), Rate, Lines, , SP.BranchNo)
         Next
+        For Each D In Returns
+            Dim PR As PurchaseReturn = SelectObject(Of PurchaseReturn)(DbColumns.PurchaseReturnNo, D.PurchaseReturnNo, "")
+            CreatePurchaseReturnHistory(PR, True, Nothing, PR.CurrencyConvertion)
+            CreateAccountHistory(PR.APAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
+                                 0, RoundDecimal(D.Amount * Rate, 4), Rate, Lines, , SP.BranchNo)
+        Next
         For Each D In Details
             Dim PI As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, D.PurchaseNo, "")
             CreateAccountHistory(PI.APAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
-                                 RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP) * Rate, 4), 0, Rate, Lines, , SP.BranchNo)
+                                 RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount) * Rate, 4), 0, Rate, Lines, , SP.BranchNo)
         Next
     End Sub
 
@@ -250,16 +297,24 @@ Partial Public Class Query
     End Sub
 
     ''' <summary>
-    ''' Posts a saved purchase (Sign 1): the lines not received by a receipt come into stock at their
-    ''' total in the book's currency, and RecalculatePurchase works out TotalPaid, MustPay and the
-    ''' status and writes the journal (CreatePurchaseAccountHistory); the supplier's balance rises by
+    ''' Posts a saved purchase (Sign 1): the lines not received by a receipt come into stock at what
+    ''' CreatePurchaseAccountHistory debits to inventory for them (InventoryTotal: the total with its
+    ''' even share of the costing and misc expenses, less the purchase's discount on it, at the
+    ''' purchase's rate, and the shipping applied to the item), and RecalculatePurchase works out
+    ''' TotalPaid, MustPay and the status and writes that journal; the supplier's balance rises by
     ''' what the purchase leaves owing. Sign -1 takes the stock, cost, balance and journal back. Returns the supplier down payments the purchase uses.
     ''' </summary>
     Private Function PostPurchase(PurchaseNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess)) As List(Of String)
         Dim P As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, PurchaseNo, "")
         If P Is Nothing Then Return New List(Of String)
+        Dim Expenses = SelectTable(Of PurchaseExpense)(DbColumns.PurchaseNo, PurchaseNo, "")
+        Dim Lines As Integer = SelectTable(Of PurchaseDetail)(DbColumns.PurchaseNo, PurchaseNo, "").Count
+        Dim Share As Decimal = If(Lines = 0, 0D, RoundDecimal((RoundDecimal(Expenses.Where(Function(E) E.IsCosting).Sum(Function(E) E.TotalPrice), 4) +
+                                                               RoundDecimal(Expenses.Where(Function(E) E.IsMiscExpense).Sum(Function(E) E.TotalPrice), 4)) / Lines, 4))
         PostStock(Of PurchaseDetail, PurchaseSN, PurchaseDetailCombination)(EnumSource.Purchase, P.PurchaseNo, P.PurchaseID, P.PurchaseDate, DbColumns.PurchaseNo, DbColumns.PurchaseDetailNo, 1, Sign,
-                                                                       Function(D) RoundDecimal(CDec(D.Total) * P.CurrencyConvertion, 4), mResult, Function(D) Not String.IsNullOrEmpty(D.ReceiptDetailNo))
+                                                                       Function(D) RoundDecimal((RoundDecimal(CDec(D.Total), 4) + Share - GetDiscountValue(P.Discount, RoundDecimal(CDec(D.Total), 4))) * P.CurrencyConvertion, 4) +
+                                                                                   If(CBool(D.IsApplyToItem), CDec(D.TotalShippingCost), 0D),
+                                                                       mResult, Function(D) Not String.IsNullOrEmpty(D.ReceiptDetailNo))
         AddIncrementUpdate(DbTable.Supplier, DbColumns.Balance, DbColumns.SupplierNo, P.SupplierNo, Sign * RoundDecimal(P.GrandTotal - P.PaidAmount - P.DP, 4))
         If Sign > 0 Then RecalculatePurchase(PurchaseNo) Else DeleteAccountHistory(PurchaseNo)
         Return SelectTable(Of PurchaseDownPayment)(DbColumns.PurchaseNo, PurchaseNo, "").Select(Function(D) D.SupplierDownPaymentNo).ToList
@@ -305,13 +360,26 @@ Partial Public Class Query
         If Sign > 0 Then CreatePurchaseReturnHistory(R, False, Nothing, R.CurrencyConvertion) Else DeleteAccountHistory(PRNo)
     End Sub
 
-    ''' <summary>An adjustment's lines come into stock at their total (plus) or leave it at their cost (minus), and CreateAdjustmentAccountHistory writes the journal (Sign 1); Sign -1 takes it back.</summary>
+    ''' <summary>
+    ''' An adjustment's lines come into stock at their total (plus) or leave it at their cost
+    ''' (minus), which becomes a minus line's Total as UpdateCOGSByTransactioNo prices it, and
+    ''' CreateAdjustmentAccountHistory writes the journal (Sign 1); Sign -1 takes it back.
+    ''' </summary>
     Private Sub PostAdjustment(AdjNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
         Dim A As Adjustment = SelectObject(Of Adjustment)(DbColumns.AdjustmentNo, AdjNo, "")
         If A Is Nothing Then Exit Sub
-        PostStock(Of AdjustmentDetail, AdjustmentSN, AdjustmentDetailCombination)(If(A.IsPositive, EnumSource.AdjPlus, EnumSource.AdjMin), A.AdjustmentNo, A.AdjustmentID, A.AdjustmentDate, DbColumns.AdjustmentNo, DbColumns.AdjustmentDetailNo,
-                                                                             If(A.IsPositive, 1, -1), Sign, Function(X) CDec(X.Total), mResult)
-        If Sign > 0 Then CreateAdjustmentAccountHistory(A) Else DeleteAccountHistory(AdjNo)
+        Dim Costs = PostStock(Of AdjustmentDetail, AdjustmentSN, AdjustmentDetailCombination)(If(A.IsPositive, EnumSource.AdjPlus, EnumSource.AdjMin), A.AdjustmentNo, A.AdjustmentID, A.AdjustmentDate, DbColumns.AdjustmentNo, DbColumns.AdjustmentDetailNo,
+                                                                                         If(A.IsPositive, 1, -1), Sign, Function(X) CDec(X.Total), mResult)
+        If Sign < 0 Then
+            DeleteAccountHistory(AdjNo)
+            Exit Sub
+        End If
+        If Not A.IsPositive Then
+            For Each C In Costs
+                AddUpdateQuery(DbTable.AdjustmentDetail, DbColumns.Total, DbColumns.AdjustmentDetailNo, C.Key, C.Value)
+            Next
+        End If
+        CreateAdjustmentAccountHistory(A)
     End Sub
 
     ''' <summary>A warehouse transfer's lines leave its From warehouse and come into its To warehouse (Sign 1), or go back (Sign -1); the product's own quantity and cost stay.</summary>
