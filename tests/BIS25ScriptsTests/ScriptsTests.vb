@@ -248,4 +248,71 @@ Public Class ScriptsTests
         Assert.Equal(IxroRel.Cryptography.TripleDES.Encrypt("admin"), row("Password"))
         Assert.Equal({"1", "1", "0"}, {row("RoleNo"), row("LoginTypeNo"), row("IsSuspended")})
     End Sub
+
+    ''' <summary>
+    ''' A new database holds the fixed lookup tables the program reads and nothing writes: MasterDefault gives each one row
+    ''' per value of the enum that numbers it (read from the built assemblies), from 1 up to its last kind where the members
+    ''' after it are list filters (EnumAccountType.AllWithNoParent, EnumProductType.All), each named as a member of that value.
+    ''' </summary>
+    <Fact>
+    Public Sub ANewDatabaseHasARowForEachMemberOfTheEnumsNumberingItsLookupTables()
+        Dim lookups As (Table As String, Numbers As String, LastKind As String)() = {
+            ("AccountTypes", "ZENTAVIO.AlriVio.Query+EnumAccountType, ZENTAVIO", "PendapatanLainLain"),
+            ("Actions", "ZENTAVIO.AlriVio.Query+EnumActionType, ZENTAVIO", Nothing),
+            ("ColumnDataType", "ZENTAVIO.AlriVio.Query+ColumnDataType, ZENTAVIO", Nothing),
+            ("ContactSources", "ZENTAVIO.AlriVio.Query+EnumContactSource, ZENTAVIO", Nothing),
+            ("DepreciationMethods", "ZENTAVIO.AlriVio.Query+EnumDepreciationMethod, ZENTAVIO", Nothing),
+            ("EFakturPajakKeluarDocumentTypes", "ZENTAVIO.AlriVio.Query+EnumEFakturPajakKeluarDocumentType, ZENTAVIO", Nothing),
+            ("EFakturPajakMasukDocumentTypes", "ZENTAVIO.AlriVio.Query+EnumEFakturPajakMasukDocumentType, ZENTAVIO", Nothing),
+            ("FeedbackTypes", "ZENTAVIO.POSFramework.POSQuery+EnumFeedbackType, ZENTAVIO", Nothing),
+            ("FilterAccountMethod", "ZENTAVIO.AlriVio.Query+EnumFilterAccountMethods, ZENTAVIO", Nothing),
+            ("FilterJVMethods", "ZENTAVIO.AlriVio.Query+EnumFilterJVMethod, ZENTAVIO", Nothing),
+            ("FilterMethods", "ZENTAVIO.AlriVio.Query+EnumFilterMethods, ZENTAVIO", Nothing),
+            ("FilterReportMethods", "ZENTAVIO.AlriVio.Query+EnumFilterReportMethods, ZENTAVIO", Nothing),
+            ("FilterSalesMethods", "ZENTAVIO.AlriVio.Query+EnumFilterSalesMethod, ZENTAVIO", Nothing),
+            ("Folders", "ZENTAVIO.AlriVio.Query+EnumFolder, ZENTAVIO", Nothing),
+            ("FormulaTypes", "BIS25.GlobalModule+EnumFormulaTypes, BIS25", Nothing),
+            ("InputType", "ZENTAVIO.AlriVio.Query+EnumInputType, ZENTAVIO", Nothing),
+            ("InventoryPartTypes", "ZENTAVIO.AlriVio.Query+EnumInvenoryPartType, ZENTAVIO", Nothing),
+            ("InvoiceStatus", "ZENTAVIO.AlriVio.Query+EnumInvoiceStatus, ZENTAVIO", Nothing),
+            ("LoginTypes", "ZENTAVIO.AlriVio.Query+EnumLoginTypeNo, ZENTAVIO", Nothing),
+            ("MessageTypes", "ZENTAVIO.AlriVio.Query+EnumMessageTypes, ZENTAVIO", Nothing),
+            ("NewsSourceTypes", "ZENTAVIO.AlriVio.Query+EnumNewSourceType, ZENTAVIO", Nothing),
+            ("OrderStatus", "ZENTAVIO.AlriVio.Query+EnumOrderStatus, ZENTAVIO", Nothing),
+            ("OrderTypes", "ZENTAVIO.AlriVio.Query+EnumOrderTypes, ZENTAVIO", Nothing),
+            ("OverPlafonTypes", "ZENTAVIO.AlriVio.Query+EnumOverPlavonType, ZENTAVIO", Nothing),
+            ("POSOrderStatus", "ZENTAVIO.AlriVio.Query+EnumPOSOrderStatus, ZENTAVIO", Nothing),
+            ("POSSalesStatus", "ZENTAVIO.AlriVio.Query+EnumPOSSalesStatus, ZENTAVIO", Nothing),
+            ("PrintPosTypes", "ZENTAVIO.AlriVio.Query+EnumPOSPrintTypes, ZENTAVIO", Nothing),
+            ("Priority", "ZENTAVIO.AlriVio.Query+EnumPriority, ZENTAVIO", Nothing),
+            ("ProductTypes", "ZENTAVIO.AlriVio.Query+EnumProductType, ZENTAVIO", "Group"),
+            ("ReminderTypes", "ZENTAVIO.AlriVio.Query+EnumReminderTypes, ZENTAVIO", Nothing),
+            ("ResponseStates", "ZENTAVIO.AlriVio.Query+EnumResponState, ZENTAVIO", Nothing),
+            ("ServiceStatus", "ZENTAVIO.AlriVio.Query+ServiceStatus, ZENTAVIO", Nothing),
+            ("ServiceWorkOrderStatus", "ZENTAVIO.AlriVio.Query+EnumServiceWorkOrderStatus, ZENTAVIO", Nothing),
+            ("Sources", "ZENTAVIO.AlriVio.Query+EnumSource, ZENTAVIO", Nothing),
+            ("TableTypes", "ZENTAVIO.POSFramework.POSQuery+EnumTableType, ZENTAVIO", Nothing),
+            ("TaxCalcTypes", "ZENTAVIO.AlriVio.Query+EnumTaxCalcType, ZENTAVIO", Nothing),
+            ("TicketStatus", "ZENTAVIO.AlriVio.Query+EnumTicketStatus, ZENTAVIO", Nothing),
+            ("UpdatePOSTypes", "ZENTAVIO.AlriVio.Query+EnumUpdatePOSType, ZENTAVIO", Nothing),
+            ("UserSource", "ZENTAVIO.AlriVio.Query+EnumUserSourceNo, ZENTAVIO", Nothing),
+            ("VoucherKinds", "ZENTAVIO.AlriVio.Query+EnumVoucherKind, ZENTAVIO", Nothing),
+            ("WorkOrderStatus", "ZENTAVIO.AlriVio.Query+WOStatus, ZENTAVIO", Nothing)}
+        Dim seeded As New Dictionary(Of String, IList(Of RowValue))
+        For Each insert In All(Of InsertStatement)(Parse("MasterDefault", Scripts()("MasterDefault")))
+            Dim rows = All(Of InlineDerivedTable)(insert).SingleOrDefault
+            If rows IsNot Nothing Then seeded(CType(insert.InsertSpecification.Target, NamedTableReference).SchemaObject.BaseIdentifier.Value) = rows.RowValues
+        Next
+        For Each lookup In lookups
+            Dim numbers = Type.GetType(lookup.Numbers, True)
+            Dim members = [Enum].GetNames(numbers).ToLookup(Function(n) Convert.ToInt32([Enum].Parse(numbers, n)))
+            Dim last = If(lookup.LastKind Is Nothing, Integer.MaxValue, Convert.ToInt32([Enum].Parse(numbers, lookup.LastKind)))
+            Assert.True(seeded.ContainsKey(lookup.Table), "no rows for " & lookup.Table)
+            Dim rows = seeded(lookup.Table).Select(Function(r) (No:=CInt(CType(r.ColumnValues(0), IntegerLiteral).Value), Name:=CType(r.ColumnValues(1), StringLiteral).Value)).ToList
+            Assert.Equal(members.Select(Function(m) m.Key).Where(Function(v) v >= 1 AndAlso v <= last).OrderBy(Function(v) v), rows.Select(Function(r) r.No).OrderBy(Function(v) v))
+            For Each row In rows
+                Assert.True(members(row.No).Any(Function(m) row.Name.Replace(" ", "").StartsWith(m.Replace("_", ""), StringComparison.OrdinalIgnoreCase)), $"{lookup.Table} {row.No}: {row.Name}")
+            Next
+        Next
+    End Sub
 End Class
