@@ -28,7 +28,7 @@ Partial Public Class Query
     ''' </summary>
     Public Function UpdateDatabase(Query As String, NextVersion As String, bgWorkder As BackgroundWorker) As Boolean
         Try
-            Dim server As New Server(New ServerConnection(New Microsoft.Data.SqlClient.SqlConnection(ConnectionString)))
+            Dim server As New Server(New ServerConnection(New Microsoft.Data.SqlClient.SqlConnection(SmoConnectionString)))
             Dim db As Database = server.Databases(Database)
 
             'backupDB"
@@ -132,7 +132,7 @@ Partial Public Class Query
     ''' </summary>
     Public Function UpdateDatabase(Query As String, FileName As String) As Boolean
         Try
-            Dim server As New Server(New ServerConnection(New Microsoft.Data.SqlClient.SqlConnection(ConnectionString)))
+            Dim server As New Server(New ServerConnection(New Microsoft.Data.SqlClient.SqlConnection(SmoConnectionString)))
             Dim db As Database = server.Databases(Database)
 
             'backupDB"
@@ -182,7 +182,7 @@ Partial Public Class Query
     ''' </summary>
     Public Function UpdateDatabase(Query As String, NextDBVersion As String, FileName As String) As Boolean
         Try
-            Dim server As New Server(New ServerConnection(New Microsoft.Data.SqlClient.SqlConnection(ConnectionString)))
+            Dim server As New Server(New ServerConnection(New Microsoft.Data.SqlClient.SqlConnection(SmoConnectionString)))
             Dim db As Database = server.Databases(Database)
 
             'backupDB"

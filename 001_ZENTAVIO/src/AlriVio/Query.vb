@@ -206,6 +206,17 @@ Namespace AlriVio
 
 #Region "methods"
         ''' <summary>
+        ''' ConnectionString for the Microsoft.Data.SqlClient connection SMO runs on: it encrypts only where the string asks
+        ''' for it, as System.Data.SqlClient does for the same string (Microsoft.Data.SqlClient alone would encrypt and
+        ''' check the server's certificate).
+        ''' </summary>
+        Public ReadOnly Property SmoConnectionString As String
+            Get
+                Return New Microsoft.Data.SqlClient.SqlConnectionStringBuilder(ConnectionString) With {.Encrypt = New System.Data.SqlClient.SqlConnectionStringBuilder(ConnectionString).Encrypt}.ConnectionString
+            End Get
+        End Property
+
+        ''' <summary>
         ''' Runs the whole script as one transaction on the existing connection, so it commits
         ''' entirely or not at all. Failures are reported through ErrorOccured as Critical and turn
         ''' into a False return; nothing is rethrown.
@@ -214,7 +225,7 @@ Namespace AlriVio
             Try
 
                 Dim db As Microsoft.SqlServer.Management.Smo.Database
-                Dim oServer As New Microsoft.SqlServer.Management.Smo.Server(New Microsoft.SqlServer.Management.Common.ServerConnection(New Microsoft.Data.SqlClient.SqlConnection(Me.ConnectionString)))
+                Dim oServer As New Microsoft.SqlServer.Management.Smo.Server(New Microsoft.SqlServer.Management.Common.ServerConnection(New Microsoft.Data.SqlClient.SqlConnection(SmoConnectionString)))
                 db = oServer.Databases(Database)
 
                 Try
