@@ -188,7 +188,7 @@ Partial Public Class Query
         ' Adds NULL payment ID and date columns in front of "From". This gives the cash half the
         ' same column count as the paid-invoice half it is combined with by UNION.
         XMLQueryKhususAVG = XMLQueryKhususAVG.Insert(PosWhere - 1, ",NULL AS " & DbColumns.CustomerPaymentID & ",NULL AS " & DbColumns.CustomerPaymentDate & " ")
-        XMLQueryKhususAVG = CrossJoinCompanyProfile(XMLQueryKhususAVG, "From")
+        XMLQueryKhususAVG = CrossJoinCompanyProfile(XMLQueryKhususAVG, "From", Nothing)
 
         ' Starts again from the caller's filter so the payment-date and payment-amount conditions
         ' stay out of the cash half. That half is filtered by sales date and by having a bank
@@ -233,7 +233,7 @@ Partial Public Class Query
 
         Dim XMLQuerySpecificFIFO As String
         XMLQuerySpecificFIFO = GetXMLQuery(EnumXMLQueryFileName.RptLabaRugiFakturLunasFIFO)
-        XMLQuerySpecificFIFO = CrossJoinCompanyProfile(XMLQuerySpecificFIFO, "from dbo." & DbTable.SalesDetail)
+        XMLQuerySpecificFIFO = CrossJoinCompanyProfile(XMLQuerySpecificFIFO, "from dbo." & DbTable.SalesDetail, Nothing)
         Dim PosWhere = InStr(XMLQuerySpecificFIFO, "Group By", CompareMethod.Text)
         XMLQuerySpecificFIFO = XMLQuerySpecificFIFO.Insert(PosWhere - 1, w)
 
@@ -244,7 +244,7 @@ Partial Public Class Query
         ' eight-letter "LabaRugi". Example: a match at position 10 inserts at index 18. If the
         ' word is missing, the insert lands at index 8.
         XMLQueryKhususFIFO = XMLQueryKhususFIFO.Insert(PosWhere + 8, ",NULL AS " & DbColumns.CustomerPaymentID & ",NULL AS " & DbColumns.CustomerPaymentDate & " ")
-        XMLQueryKhususFIFO = CrossJoinCompanyProfile(XMLQueryKhususFIFO, "from dbo." & DbTable.Sales)
+        XMLQueryKhususFIFO = CrossJoinCompanyProfile(XMLQueryKhususFIFO, "from dbo." & DbTable.Sales, Nothing)
 
         ' Unlike the AVG report, the cash half here gets no QtyReturn filter, so IncludeRetur only
         ' affects the paid-invoice half.
