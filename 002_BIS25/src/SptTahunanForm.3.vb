@@ -328,8 +328,11 @@ Partial Public Class SPTTahunanForm
 		Dim l1771I = SptRows(Of ZENTAVIO.SPT1771I)(no).OrderBy(Function(r) r.SPT1771INo).ToList
 		DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows.Clear()
 		For Each x In l1771I
-			FillRow(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL, {NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL, UraianColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL, Kosong2ColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL},
+			Dim idx As Integer = FillRow(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL, {NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL, UraianColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL, Kosong2ColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL},
 					{x.No, x.Uraian, x.SubNo})
+			' The row's stored figure, kept as Perhitungan1771I keeps one (with the settings RowEnter shows for a
+			' row with none), so Print and Save give it back until the row is worked out again.
+			datanya.Add(New ZENTAVIO.SPT1771I With {.No = Kunci1771I(idx), .Nilai = x.Nilai, .TotalNilaiBarisDikali = 1, .AtauBarisDiIsiNilaiValue = 0})
 		Next
 		If l1771I.Count > 0 Then
 			KondisiNilaiComboBox1771i.SelectedIndex = If(l1771I(0).KondisiNilai = 1, 0, 1)
@@ -342,6 +345,8 @@ Partial Public Class SPTTahunanForm
 			Dim accNo As String = x.AccountNo
 			Dim acc = AccountObj.FirstOrDefault(Function(a) a.AccountNo = accNo)
 			FillRow(DataGridViewAkunAkun21771i, {NoAkunDataGridViewAkunAkun21771i, NamaAkunDataGridViewAkunAkun21771i}, {x.AccountNo, If(acc Is Nothing, "", acc.AccountName)})
+			' Its stored name and balance, on the shown row's key as KananButton1771i adds a chosen account.
+			datanya.Add(New ZENTAVIO.SPT1771IAccount With {.AccountNo = accNo & barisTag.ToString, .AccName = x.AccName, .AccValue = x.AccValue})
 		Next
 		Dim l1771II = SptRows(Of ZENTAVIO.SPT1771II)(no).OrderBy(Function(r) r.SPT1771IINo).ToList
 		PerincianHargaPokokDataGridView.Rows.Clear()
