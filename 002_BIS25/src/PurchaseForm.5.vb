@@ -669,13 +669,16 @@ Partial Public Class PurchaseForm
             If row.IsNewRow OrElse row.Cells(AccountNoColumn.Index).Value Is Nothing Then Continue For
             Dim amount As Decimal = If(IsNumeric(row.Cells(ExpenseAmountColumn.Index).Value), CDec(row.Cells(ExpenseAmountColumn.Index).Value), 0D)
             Dim toItem As Boolean = CBool(row.Cells(IsApplyToItemColumn.Index).Value), toSupplier As Boolean = CBool(row.Cells(IsApplyToSupplierColumn.Index).Value)
-            ' The purchase journal (CreatePurchaseAccountHistory) posts TotalPrice: freight owed to the supplier only,
-            ' misc expense into the items only, costing into the items and owed to the supplier.
+            ' The purchase journal (CreatePurchaseAccountHistory) posts TotalPrice: misc expense (to items only) and costing
+            ' (both flags, which the grand total leaves out and the journal adds to the payable) go into the items, as
+            ' TypeExpense Expense and both flags do in the cost repost; other rows, in the grand total, go to their own
+            ' account. None is DiskonExpense, which the journal would add to the payable a second time.
             expenses.Add(New PurchaseExpense With {.PurchaseExpenseNo = item.PurchaseNo & "-" & (expenses.Count + 1).ToString("0000"), .PurchaseNo = item.PurchaseNo,
                                                    .AccountNo = row.Cells(AccountNoColumn.Index).Value.ToString,
                                                    .Amount = amount, .TotalPrice = amount,
                                                    .IsApplyToItem = toItem, .IsApplyToSupplier = toSupplier,
-                                                   .DiskonExpense = toSupplier AndAlso Not toItem, .IsMiscExpense = toItem AndAlso Not toSupplier, .IsCosting = toItem AndAlso toSupplier})
+                                                   .IsMiscExpense = toItem AndAlso Not toSupplier, .IsCosting = toItem AndAlso toSupplier,
+                                                   .TypeExpense = If(toItem AndAlso Not toSupplier, Query.EnumTypeExpense.Expense, 0)})
         Next
 
         ' Paying now records the cash or bank account and the amount; what is left stays owed.

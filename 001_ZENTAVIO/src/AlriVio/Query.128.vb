@@ -40,6 +40,12 @@ Partial Public Class Query
                                           .Where(Function(element) element.IsCosting = True) _
                                           .Sum(Function(element) element.TotalPrice), 4)
             ExpenseDifference = RoundDecimal(listExpense.Sum(Function(element) element.PPNBarang), 4)
+            ' A row that goes into no item (neither misc nor costing) is debited to its own account;
+            ' the payable holds it through the grand total, or on top of it as a DiskonExpense.
+            For Each Expense As PurchaseExpense In listExpense
+                If Expense.IsMiscExpense OrElse Expense.IsCosting Then Continue For
+                CreateAccountHistory(Expense.AccountNo, Purchase.PurchaseNo, Purchase.PurchaseID, Purchase.PurchaseDate, CurrRow, Nothing, Nothing, PurchaseDate, PurchaseDate, EnumSource.PembelianAset, Nothing, Nothing, Nothing, RoundDecimal(Expense.TotalPrice * Purchase.CurrencyConvertion, 4), 0, Purchase.CurrencyConvertion, listAcc, Nothing, Nothing)
+            Next
         End If
         ' Costing and misc expenses are split evenly per detail row, not by line value. For
         ' example, 100 + 50 over 3 rows gives 50 per row. With no detail rows this division throws
