@@ -165,7 +165,15 @@ Partial Public Class Query
             Dim Caption As String = "Retur Beli " & NewPR.PurchaseReturnID
             Dim Products = PrepareSaveDetails(NewPR.PurchaseReturnNo, "PurchaseReturnNo", "PurchaseReturnDetailNo", Details, "")
             If Not PassDetailsStock(Details, Products) Then Return RefuseStock(Caption)
+            ' The journal's accounts (CreatePurchaseReturnHistory) come from the lines' products and the return's tax.
+            Dim ReturnTax As Tax = If(NewPR.TaxNo Is Nothing, Nothing, SelectObject(Of Tax)(DbColumns.TaxNo, NewPR.TaxNo.Value, ""))
+            If ReturnTax IsNot Nothing Then NewPR.PurchaseTaxAccountNo = ReturnTax.PurchaseTaxAccountNo
             For Each D In Details
+                Dim P As Product = Products.FirstOrDefault(Function(X) X.ProductNo = D.ProductNo)
+                If P IsNot Nothing Then
+                    D.InventoryAccountNo = P.InventoryAccountNo
+                    D.COGSAccountNo = P.COGSAccountNo
+                End If
                 D.Price = RoundDecimal(D.Price, 4)
             Next
             Dim SNs = BuildSNRows(Of PurchaseReturnSN)(NewPR.PurchaseReturnNo, DbColumns.PurchaseReturnNo, DbColumns.PurchaseReturnDetailNo, Details, ReturnSNs, True, "")

@@ -116,7 +116,22 @@ Partial Public Class Query
         Try
             BeginSaveLog(IsCommit, NewSR.SalesReturnNo, NewSR.SalesReturnID, EnumSource.SalesReturn, "Retur Jual", OldObject)
             Dim Desc As String = "Retur Penjualan"
-            PrepareSaveDetails(NewSR.SalesReturnNo, DbColumns.SalesReturnNo, DbColumns.SalesReturnDetailNo, SRDetails, Desc)
+            Dim Products = PrepareSaveDetails(NewSR.SalesReturnNo, DbColumns.SalesReturnNo, DbColumns.SalesReturnDetailNo, SRDetails, Desc)
+            ' The journal's accounts (CreateSalesReturnHistory) come from each line's product and its
+            ' sale's receivable, and from the return's tax, as SaveSalesWithSP fills a sale's.
+            For Each D In SRDetails
+                Dim P As Product = Products.FirstOrDefault(Function(X) X.ProductNo = D.ProductNo)
+                If P IsNot Nothing Then
+                    D.SalesReturnAccountNo = P.SalesReturnAccountNo
+                    D.SalesItemDiscountAccountNo = P.SalesItemDiscountAccountNo
+                    D.InventoryAccountNo = P.InventoryAccountNo
+                    D.COGSAccountNo = P.COGSAccountNo
+                End If
+                Dim Sale As Sales = If(String.IsNullOrEmpty(D.SalesNo), Nothing, SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, ""))
+                If Sale IsNot Nothing Then D.ARAccountNo = Sale.ARAccountNo
+            Next
+            Dim ReturnTax As Tax = If(NewSR.TaxNo Is Nothing, Nothing, SelectObject(Of Tax)(DbColumns.TaxNo, NewSR.TaxNo.Value, ""))
+            If ReturnTax IsNot Nothing Then NewSR.SalesTaxAccountNo = ReturnTax.SalesTaxAccountNo
             Dim SNs = BuildSNRows(Of SalesReturnSN)(NewSR.SalesReturnNo, DbColumns.SalesReturnNo, DbColumns.SalesReturnDetailNo, SRDetails, SRSN, False, Desc)
             PrepareCombinations(NewSR.SalesReturnNo, DbColumns.SalesReturnNo, Combinations, False)
             InsertRows(SRDetails, SNs, Combinations)
