@@ -69,19 +69,11 @@ Namespace AlriVio
                     ' spaces is looked up, yet still falls through to the customer total below.
                     If item.SalesNo IsNot Nothing AndAlso item.SalesNo.Trim() <> "" Then
                         CreateAccountHistory(item.ARAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, 0D, RoundDecimal(RoundDecimal(item.Price, 4) * RoundDecimal(item.Qty, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
-                    Else
-                        ' Lines without a sale add their cost, not their price, to the total
-                        ' credited to the return's own receivable account with the customer
-                        ' number.
-                        TotalPiutang = TotalPiutang + RoundDecimal(COGSPrice, 4)
                     End If
                 End If
             Next
 
             If Not [SalesReturn].IsPending OrElse IsForceCreate Then
-                If TotalPiutang > 0D Then
-                    CreateAccountHistory([SalesReturn].ARAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, [SalesReturn].CustomerNo, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, 0D, TotalPiutang, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
-                End If
                 Dim Tax As Decimal = 0
 
                 If [SalesReturn].TaxValue IsNot Nothing Then
@@ -106,6 +98,12 @@ Namespace AlriVio
                         CreateAccountHistory([SalesReturn].RealizeAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, 0D, System.Math.Abs(RealizeValue), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
                     End If
                 End If
+
+                ' The return's own receivable, with the customer number, is credited with what the
+                ' lines above leave: the lines without a sale at their price, less the discounts,
+                ' plus the tax (a negative rest is posted as a debit), so the journal balances.
+                TotalPiutang = RoundDecimal(lstAccountHistory.Sum(Function(H) H.Debit - H.Credit), 4)
+                CreateAccountHistory([SalesReturn].ARAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, [SalesReturn].CustomerNo, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, 0D, TotalPiutang, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
             End If
 
             Return lstAccountHistory

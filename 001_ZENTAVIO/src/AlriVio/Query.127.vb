@@ -69,8 +69,6 @@ Partial Public Class Query
         Next
 
         If Not PurchaseReturn.IsPending Or IsForceCreate Then
-            CreateAccountHistory(PurchaseReturn.APAccountNo, PurchaseReturn.PurchaseReturnNo, PurchaseReturn.PurchaseReturnID, PurchaseReturn.PurchaseReturnDate, idxVal, PurchaseReturn.SupplierNo, Nothing, Nothing, Nothing, CSource, Nothing, Nothing, PurchaseReturn.Description, PurchaseReturn.TotalReturn, 0, PurchaseReturn.CurrencyConvertion, listHist, Nothing, Nothing)
-
             Dim TaxValue As Decimal = 0
             If PurchaseReturn.TaxValue IsNot Nothing Then
                 ' The rounded tax is written back onto the PurchaseReturn object as well.
@@ -88,6 +86,11 @@ Partial Public Class Query
                     CreateAccountHistory(PurchaseReturn.RealizeAccountNo, PurchaseReturn.PurchaseReturnNo, PurchaseReturn.PurchaseReturnID, PurchaseReturn.PurchaseReturnDate, idxVal, Nothing, Nothing, Nothing, Nothing, CSource, Nothing, Nothing, PurchaseReturn.Description, 0, Math.Abs(TotalAVG), PurchaseReturn.CurrencyConvertion, listHist, Nothing, Nothing)
                 End If
             End If
+
+            ' The payable is debited with what the lines above leave, so the journal balances: the
+            ' goods at their purchases' rates (the return's rate less the gap) and the tax.
+            Dim APTotal As Decimal = RoundDecimal(listHist.Sum(Function(H) H.Credit - H.Debit), 4)
+            CreateAccountHistory(PurchaseReturn.APAccountNo, PurchaseReturn.PurchaseReturnNo, PurchaseReturn.PurchaseReturnID, PurchaseReturn.PurchaseReturnDate, idxVal, PurchaseReturn.SupplierNo, Nothing, Nothing, Nothing, CSource, Nothing, Nothing, PurchaseReturn.Description, APTotal, 0, PurchaseReturn.CurrencyConvertion, listHist, Nothing, Nothing)
         End If
 
         'Return
