@@ -479,10 +479,12 @@ Partial Public Class Query
     ''' of its stock leaves now, as DeletePOSSales reads UpdatePOSTypeNo: with 3 the POS moved it
     ''' all and took its cost, with 2 it moved the warehouse only, otherwise nothing. The journal is
     ''' a sale's, as CreateSalesAccountHistory writes it: each line credits its product's sales
-    ''' account and its tax, and moves its cost from inventory to COGS; the discount is debited, the
-    ''' service tax credited to the income account and the delivery to its account, the grand total
-    ''' debited to the bank, and the card fee moved from the bank to the fee account. The sale is
-    ''' then marked 3, all moved, so DeletePOSSales takes back its stock and cost with its journal.
+    ''' account and moves its cost from inventory to COGS; the two order discounts are debited, the
+    ''' tax, the service and the delivery credited, the grand total less the card fee debited to the
+    ''' bank and the fee to the fee account, and what that leaves goes to the customer's receivable.
+    ''' An account the sale lacks is taken from its customer, payment method, tax or the settings.
+    ''' The sale is then marked 3, all moved, so DeletePOSSales takes back its stock and cost with
+    ''' its journal.
     ''' </summary>
     Private Sub PostPOSSales(S As POSSales, ByRef mResult As List(Of RefProcess))
         Dim Costs As New Dictionary(Of String, Decimal)
@@ -490,11 +492,11 @@ Partial Public Class Query
             Costs = PostStock(Of POSSalesDetail, POSSN, Object)(EnumSource.POSSales, S.SalesNo, S.SalesNo, S.SalesDate, DbColumns.SalesNo, DbColumns.SalesDetailNo, -1, 1, Function(D) CDec(D.Total), mResult, , , , S.UpdatePOSTypeNo <> 2)
         End If
         Dim Idx As Integer = 1, Lines As New List(Of AccountHistory), Rate As Decimal = S.CurrencyConvertion
-        For Each D In SelectTable(Of POSSalesDetail)(DbColumns.SalesNo, S.SalesNo, "")
+        Dim Details As List(Of POSSalesDetail) = SelectTable(Of POSSalesDetail)(DbColumns.SalesNo, S.SalesNo, "")
+        For Each D In Details
             Dim P As Product = SelectObject(Of Product)(DbColumns.ProductNo, D.ProductNo, "")
             If P Is Nothing Then Continue For
             CreateAccountHistory(P.SalesAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , 0, RoundDecimal(D.Total * Rate, 4), Rate, Lines, , S.BranchNo)
-            CreateAccountHistory(D.SalesTaxAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , 0, RoundDecimal(D.TaxValue * Rate, 4), Rate, Lines, , S.BranchNo)
             Dim Cost As Decimal = 0
             If Costs.ContainsKey(D.SalesDetailNo) Then
                 Cost = Costs(D.SalesDetailNo)
@@ -507,11 +509,24 @@ Partial Public Class Query
             CreateAccountHistory(P.COGSAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , Cost, 0, 1, Lines, , S.BranchNo)
             CreateAccountHistory(P.InventoryAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, Cost, 1, Lines, , S.BranchNo)
         Next
-        CreateAccountHistory(S.SalesDiscountAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , RoundDecimal(S.DiscountValue * Rate, 4), 0, Rate, Lines, , S.BranchNo)
-        CreateAccountHistory(S.IncomeAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.ServiceTaxValue * Rate, 4), Rate, Lines, , S.BranchNo)
-        CreateAccountHistory(S.DeliveryAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.DeliveryCost * Rate, 4), Rate, Lines, , S.BranchNo)
-        CreateAccountHistory(S.BankAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , RoundDecimal((S.GrandTotal - S.FeeValue) * Rate, 4), 0, Rate, Lines, , S.BranchNo)
-        CreateAccountHistory(S.FeeAccountNo, S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , RoundDecimal(S.FeeValue * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        Dim Cust As Customer = If(SelectObject(Of Customer)(DbColumns.CustomerNo, If(S.CustomerNo, CObj(DBNull.Value)), ""), New Customer)
+        Dim Method As PaymentMethod = If(SelectObject(Of PaymentMethod)(DbColumns.PaymentMethodNo, If(S.PaymentMethodNo, CObj(DBNull.Value)), ""), New PaymentMethod)
+        ' The tax is the sale's, taken after the order discount (or, where each line has its own tax, the first taxed line's account).
+        Dim TaxNo As Integer? = If(S.TaxNo, Details.Select(Function(D) D.TaxNo).FirstOrDefault(Function(No) No IsNot Nothing))
+        Dim SalesTax As Tax = If(SelectObject(Of Tax)(DbColumns.TaxNo, If(TaxNo, CObj(DBNull.Value)), ""), New Tax)
+        Dim ServiceTax As Tax = If(SelectObject(Of Tax)(DbColumns.TaxNo, If(S.ServiceTaxNo, CObj(DBNull.Value)), ""), New Tax)
+        CreateAccountHistory(If(S.SalesDiscountAccountNo, If(Cust.SalesDiscountAccountNo, GetSetting(EnumSettings.SalesDiscountAccount))), S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , RoundDecimal((S.DiscountValue.GetValueOrDefault + S.Discount2) * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(If(SalesTax.SalesTaxAccountNo, GetSetting(EnumSettings.TaxAccount)), S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.TaxValue.GetValueOrDefault * Rate, 4), Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(If(ServiceTax.SalesTaxAccountNo, If(S.IncomeAccountNo, Method.IncomeAccountNo)), S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.ServiceTaxValue.GetValueOrDefault * Rate, 4), Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(If(S.DeliveryAccountNo, GetSetting(EnumSettings.DeliveryAccount)), S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.DeliveryCost.GetValueOrDefault * Rate, 4), Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(If(S.BankAccountNo, Method.BankAccountNo), S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , RoundDecimal((S.GrandTotal - S.FeeValue) * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(If(S.FeeAccountNo, Method.FeeAccountNo), S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , RoundDecimal(S.FeeValue * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        ' What the payment leaves owing (a credit where it paid more) is the customer's, as a sale's receivable.
+        Dim Receivable As Decimal = 0
+        For Each L In Lines
+            Receivable += L.Credit - L.Debit
+        Next
+        CreateAccountHistory(If(Cust.ARAccountNo, GetSetting(EnumSettings.AkunAR)), S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , Math.Max(Receivable, 0), Math.Max(-Receivable, 0), Rate, Lines, , S.BranchNo)
         AddUpdateQuery(DbTable.POSSales, DbColumns.IsClosed, DbColumns.UpdatePOSTypeNo, DbColumns.SalesNo, S.SalesNo, True, 3)
     End Sub
 
