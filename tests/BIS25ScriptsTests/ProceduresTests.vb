@@ -15,31 +15,63 @@ Public Class ProceduresTests
 
     ''' <summary>
     ''' A list delete refuses what its single delete refuses: each table the single delete's checks (from the method's
-    ''' start to Until) count or sum is read by the procedure before its first DELETE, and the procedure can return there.
+    ''' start to Until) count or sum, and each column they read off the document, is read by the procedure before its
+    ''' first DELETE, and the procedure can return there.
     ''' </summary>
     <Theory>
     <InlineData("Query.230.vb", "Function DeleteSalesWithSP(ByVal EditedSales As Sales", "CheckDeleteAuthorization", "MultiDeleteSales")>
     <InlineData("Query.231.vb", "Function DeletePurchaseWithSP(EditedPI As Purchase", "Dim _DB", "MultiDeletePurchase")>
     <InlineData("Query.129.vb", "Function DeleteRole(", "CheckDeleteAuthorization", "DeleteRoleWithSP")>
+    <InlineData("Query.113.vb", "Function DeleteProduct(", "If EditedProduct.ProductTypeNo = 1", "MultiDeleteProductWithSP")>
+    <InlineData("Query.107.vb", "Function DeleteCustomer(", "CheckDeleteAuthorization", "MultiDeleteCustomerWithSP")>
+    <InlineData("Query.100.vb", "Function DeleteRejectReason(", "CheckDeleteAuthorization", "MultiDeleteRejectReasonWithSP")>
+    <InlineData("Query.107.vb", "Function DeleteProspectiveCustomer(", "CheckDeleteAuthorization", "MultiDeleteProspectiveCustomerWithSP")>
+    <InlineData("Query.120.vb", "Function DeleteItemTransferOut(", "CheckDeleteAuthorization", "MultiDeleteItemTransferOutWithSP")>
+    <InlineData("Query.233.vb", "Function DeleteCustomerDPWithSP(", "CheckDeleteAuthorization", "MultiDeleteCustomerDPWithSP")>
+    <InlineData("Query.108.vb", "Function DeleteTicketCategory(", "CheckDeleteAuthorization", "MultiDeleteTicketCategoryWithSP")>
+    <InlineData("Query.108.vb", "Function DeleteTicket(", "CheckDeleteAuthorization", "MultiDeleteTicketWithSP")>
+    <InlineData("Query.103.vb", "Function DeleteFixedAssetType(", "CheckDeleteAuthorization", "MultiDeleteFixedAssetTypeWithSP")>
+    <InlineData("Query.108.vb", "Function DeleteGroup(", "CheckDeleteAuthorization", "MultiDeleteGroupWithSP")>
+    <InlineData("Query.107.vb", "Function DeleteContact(", "CheckDeleteAuthorization", "MultiDeleteContactWithSP")>
+    <InlineData("Query.237.vb", "Function DeleteWorkOrderWithSP(", "CheckDeleteAuthorization", "MultiDeleteWorkOrderWithSP")>
+    <InlineData("Query.111.vb", "Function DeleteConvertionCost(", "CheckDeleteAuthorization", "MultiDeleteConvertionCostWithSP")>
+    <InlineData("Query.234.vb", "Function DeleteSupplierDPWithSP(", "CheckDeleteAuthorization", "MultiDeleteSupplierDPWithSP")>
+    <InlineData("Query.234.vb", "Function DeletePurchaseRequisitionWithSP(", "CheckDeleteAuthorization", "MultiDeletePurchaseRequisitionWithSP")>
+    <InlineData("Query.235.vb", "Function DeletePOWithSP(", "CheckDeleteAuthorization", "MultiDeletePOWithSP")>
+    <InlineData("Query.235.vb", "Function DeleteRIWithSP(", "CheckDeleteAuthorization", "MultiDeleteRIWithSP")>
+    <InlineData("Query.231.vb", "Function DeletePurchaseReturnWithSP(", "CheckDeleteAuthorization", "MultiDeletePurchaseReturnWithSP")>
+    <InlineData("Query.232.vb", "Function DeleteSalesQuoatationWithSP(", "CheckDeleteAuthorization", "MultiDeleteSalesQuotationWithSP")>
+    <InlineData("Query.230.vb", "Function DeleteSOWithSP(", "CheckDeleteAuthorization", "MultiDeleteSOWithSP")>
+    <InlineData("Query.232.vb", "Function DeleteDOWithSP(", "CheckDeleteAuthorization", "MultiDeleteDOWithSP")>
+    <InlineData("Query.230.vb", "Function DeleteSalesReturnWithSP(", "CheckDeleteAuthorization", "MultiDeleteSalesReturnWithSP")>
+    <InlineData("QueryMain.vb", "Function DeleteUser(", "CheckDeleteAuthorization", "MultiDeleteUserWithSP")>
+    <InlineData("Query.108.vb", "Function DeleteTicketDepartment(", "CheckDeleteAuthorization", "MultiDeleteTicketDepartmentWithSP")>
     Public Sub ListDeleteChecksWhatTheSingleDeleteChecksBeforeItDeletes(file As String, method As String, [until] As String, procedure As String)
         Dim source = IO.File.ReadAllText(Path.Combine(Mappings.Root, "001_ZENTAVIO", "src", "AlriVio", file))
         Dim start = source.IndexOf(method)
         Dim checks = source.Substring(start, source.IndexOf([until], start) - start)
         Dim counted = Regex.Matches(checks, "SelectRecord\(""\w+"", DbTable\.(\w+)").Cast(Of Match).
             Select(Function(m) CStr(GetType(ZENTAVIO.AlriVio.DbTable).GetField(m.Groups(1).Value).GetValue(Nothing))).ToList
-        Assert.NotEmpty(counted)
+        Dim edited = Regex.Match(checks, "\(\s*(?:ByVal\s+)?(\w+)\s+As").Groups(1).Value
+        Dim fields = Regex.Matches(checks, "\b" & edited & "\.(\w+)").Cast(Of Match).Select(Function(m) m.Groups(1).Value).Distinct.ToList
+        Assert.NotEmpty(fields)
 
         Dim errors As New List(Of String)
         Dim script = QueryNames.Parse(IO.File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "My", "Resources", "CreateSPScript.sql")), errors)
         Dim body = script.Batches.SelectMany(Function(b) b.Statements).OfType(Of CreateProcedureStatement).
             Single(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value = procedure)
+        Dim statements = body.StatementList.Statements.OfType(Of BeginEndBlockStatement).Single.StatementList.Statements
         Dim before As New Collector
-        For Each statement In body.StatementList.Statements.TakeWhile(Function(s) Not TypeOf s Is DeleteStatement)
+        For Each statement In statements.TakeWhile(Function(s) Not TypeOf s Is DeleteStatement)
             statement.Accept(before)
         Next
         Dim read = before.Fragments.OfType(Of NamedTableReference).Select(Function(t) t.SchemaObject.BaseIdentifier.Value).ToList
         For Each table In counted
             Assert.True(read.Contains(table, StringComparer.OrdinalIgnoreCase), $"{procedure} deletes before it reads {table}")
+        Next
+        Dim columns = before.Fragments.OfType(Of ColumnReferenceExpression).Select(Function(c) c.MultiPartIdentifier.Identifiers.Last.Value).ToList
+        For Each field In fields
+            Assert.True(columns.Contains(field, StringComparer.OrdinalIgnoreCase), $"{procedure} deletes before it reads {field}")
         Next
         Assert.NotEmpty(before.Fragments.OfType(Of ReturnStatement))
     End Sub

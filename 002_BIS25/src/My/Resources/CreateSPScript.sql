@@ -955,6 +955,22 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each contact is held to DeleteContact's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Supplier ' + [ContactName] + ' tidak bisa dihapus karena terdapat di menu ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT c.[ContactName], CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Suppliers] d WHERE d.[SupplierNo] = c.[RefNo]) THEN 'supplier'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Customers] d WHERE d.[CustomerNo] = c.[RefNo]) THEN 'pelanggan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Salesman] d WHERE d.[SalesmanNo] = c.[RefNo]) THEN 'salesman'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Collectors] d WHERE d.[CollectorNo] = c.[RefNo]) THEN 'kolektor' END AS [Reason]
+            FROM [dbo].[Contacts] c WHERE CHARINDEX(',' + RTRIM(CAST(c.[ContactNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Contacts] WHERE CHARINDEX(',' + RTRIM(CAST([ContactNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Contacts'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ContactGroups] WHERE [ContactNo] IN (SELECT [ContactNo] FROM [dbo].[Contacts] WHERE CHARINDEX(',' + RTRIM(CAST([ContactNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[Contacts] WHERE CHARINDEX(',' + RTRIM(CAST([ContactNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
@@ -976,6 +992,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each conversion cost is held to DeleteConvertionCost's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Convertion Cost ' + [ConvertionCostID] + ' tidak bisa dihapus karena terdapat di ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT c.[ConvertionCostID], CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[BillOfMaterialCost] d WHERE d.[ConvertionCostNo] = c.[ConvertionCostNo]) THEN 'BOM'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[WorkOrderCost] d WHERE d.[ConvertionCostNo] = c.[ConvertionCostNo]) THEN 'WO' END AS [Reason]
+            FROM [dbo].[ConvertionCost] c WHERE CHARINDEX(',' + RTRIM(CAST(c.[ConvertionCostNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[ConvertionCost] WHERE CHARINDEX(',' + RTRIM(CAST([ConvertionCostNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ConvertionCost'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ConvertionCost] WHERE CHARINDEX(',' + RTRIM(CAST([ConvertionCostNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1056,6 +1086,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each down payment is held to DeleteCustomerDPWithSP's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'DP ' + [CustomerDownPaymentID] + ' tidak bisa dihapus karena ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT d.[CustomerDownPaymentID], CASE
+                WHEN d.[ReconciledDate] IS NOT NULL THEN 'sudah di rekonsiliasi'
+                WHEN d.[IsChequeVoid] = 0 AND d.[DPLeft] <> d.[TotalDP] THEN 'sudah digunakan' END AS [Reason]
+            FROM [dbo].[CustomerDownPayments] d WHERE CHARINDEX(',' + RTRIM(CAST(d.[CustomerDownPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[CustomerDownPayments] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerDownPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('CustomerDownPayments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[CustomerDownPayments] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerDownPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1120,6 +1164,25 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each customer is held to DeleteCustomer's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Pelanggan ' + [CustomerName] + ' tidak bisa dihapus karena ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT c.[CustomerName], CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Sales] d WHERE d.[CustomerNo] = c.[CustomerNo]) THEN 'terdapat di menu penjualan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[POSSales] d WHERE d.[CustomerNo] = c.[CustomerNo]) THEN 'terdapat di menu POS Sales'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[DeliveryOrders] d WHERE d.[CustomerNo] = c.[CustomerNo]) THEN 'terdapat di menu DO'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesOrder] d WHERE d.[CustomerNo] = c.[CustomerNo]) THEN 'terdapat di menu SO'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesReturns] d WHERE d.[CustomerNo] = c.[CustomerNo]) THEN 'terdapat di retur jual'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[CustomerPayments] d WHERE d.[CustomerNo] = c.[CustomerNo]) THEN 'terdapat di menu pelunasan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[CustomerDownPayments] d WHERE d.[CustomerNo] = c.[CustomerNo]) THEN 'terdapat di menu DP' END AS [Reason]
+            FROM [dbo].[Customers] c WHERE CHARINDEX(',' + RTRIM(CAST(c.[CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Customers'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[CustomerDetails] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[CustomerFingers] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -1144,6 +1207,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each delivery order is held to DeleteDOWithSP's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'DO ' + [DeliveryOrderID] + ' tidak bisa dihapus karena terdapat di menu ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT o.[DeliveryOrderID], CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesDetails] d WHERE d.[DeliveryOrderNo] = o.[DeliveryOrderNo]) THEN 'Penjualan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesReturnDetails] d WHERE d.[DeliveryOrderNo] = o.[DeliveryOrderNo]) THEN 'Retur jual' END AS [Reason]
+            FROM [dbo].[DeliveryOrders] o WHERE (CHARINDEX(',' + RTRIM(CAST(o.[DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST(o.[DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0)) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[DeliveryOrders] WHERE (CHARINDEX(',' + RTRIM(CAST([DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('DeliveryOrders'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[DeliveryOrderDetailCombinations] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE (CHARINDEX(',' + RTRIM(CAST([DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[DeliveryOrderDetails] WHERE [DeliveryOrderNo] IN (SELECT [DeliveryOrderNo] FROM [dbo].[DeliveryOrders] WHERE (CHARINDEX(',' + RTRIM(CAST([DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
@@ -1209,6 +1286,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding an asset type that assets name is refused whole, with DeleteFixedAssetType's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Jenis Asset ' + [FixedAssetTypeName] + ' tidak bisa dihapus karena sudah terdapat di menu asset' + CHAR(13) + CHAR(10)
+        FROM [dbo].[FixedAssetTypes] WHERE CHARINDEX(',' + RTRIM(CAST([FixedAssetTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [FixedAssetTypeNo] IN (SELECT [FixedAssetTypeNo] FROM [dbo].[FixedAssets]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[FixedAssetTypes] WHERE CHARINDEX(',' + RTRIM(CAST([FixedAssetTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('FixedAssetTypes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[FixedAssetTypes] WHERE CHARINDEX(',' + RTRIM(CAST([FixedAssetTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1250,6 +1336,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a group that contacts are in is refused whole, with DeleteGroup's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Grup ' + [GroupName] + ' tidak bisa dihapus karena terdapat di menu contact' + CHAR(13) + CHAR(10)
+        FROM [dbo].[Groups] WHERE CHARINDEX(',' + RTRIM(CAST([GroupNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [GroupNo] IN (SELECT [GroupNo] FROM [dbo].[ContactGroups]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Groups] WHERE CHARINDEX(',' + RTRIM(CAST([GroupNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Groups'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Groups] WHERE CHARINDEX(',' + RTRIM(CAST([GroupNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1313,6 +1408,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a transfer out that an item transfer in takes is refused whole, with DeleteItemTransferOut's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [ItemTransferOutID] + ' tidak bisa dihapus karena sudah terdapat di menu barang masuk' + CHAR(13) + CHAR(10)
+        FROM [dbo].[ItemTransferOut] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferOutNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferInDetails]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[ItemTransferOut] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferOutNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ItemTransferOut'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ItemTransferOutDetailCombinations] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferOutNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ItemTransferOutDetails] WHERE [ItemTransferOutNo] IN (SELECT [ItemTransferOutNo] FROM [dbo].[ItemTransferOut] WHERE CHARINDEX(',' + RTRIM(CAST([ItemTransferOutNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -1592,6 +1696,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each purchase order is held to DeletePOWithSP's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [PurchaseOrderID] + ' tidak bisa dihapus karena sudah terdapat di menu ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT o.[PurchaseOrderID], CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ReceivedItemDetails] d WHERE d.[PurchaseOrderNo] = o.[PurchaseOrderNo]) THEN 'Penerimaan Barang'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseDetails] d WHERE d.[PurchaseOrderNo] = o.[PurchaseOrderNo]) THEN 'Pembeliaan' END AS [Reason]
+            FROM [dbo].[PurchaseOrder] o WHERE CHARINDEX(',' + RTRIM(CAST(o.[PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[PurchaseOrder] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('PurchaseOrder'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[PurchaseOrderDetailCombinations] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[PurchaseOrderDetails] WHERE [PurchaseOrderNo] IN (SELECT [PurchaseOrderNo] FROM [dbo].[PurchaseOrder] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -1726,6 +1844,39 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each product is held to DeleteProduct's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each; a product in a WO's materials, which DeleteProduct
+    -- refuses without a message, is given the WO one.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [ProductName] + ' tidak bisa dihapus karena ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT p.[ProductName], CASE
+                WHEN p.[TotalChild] > 0 THEN 'Memiliki Sub'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[POSSalesDetails] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di POS Sales'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ProductDetails] d WHERE d.[ItemNo] = p.[ProductNo]) THEN 'terdapat di produk grup'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[WarehouseTransferDetails] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di mutasi'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[COGSAverage] d WHERE d.[ProductNo] = p.[ProductNo])
+                    OR EXISTS (SELECT 1 FROM [dbo].[COGSFIFO] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di transaksi'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ShippingDetails] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di menu shipping'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ReceivingDetails] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di receiving'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[WorkOrderDetails] d WHERE d.[ProductNo] = p.[ProductNo])
+                    OR EXISTS (SELECT 1 FROM [dbo].[WorkOrderMaterials] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di WO'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[MaterialReleaseDetails] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di menu material release'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[MaterialResultDetails] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di material result'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ItemTransferInDetails] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di barang masuk'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ItemTransferOutDetails] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di barang keluar'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ProductionDetails] d WHERE d.[ProductNo] = p.[ProductNo])
+                    OR EXISTS (SELECT 1 FROM [dbo].[ProductionResults] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di produksi'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[BillOfMaterials] d WHERE d.[ProductNo] = p.[ProductNo])
+                    OR EXISTS (SELECT 1 FROM [dbo].[BillOfMaterialDetails] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di BOM'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ProductSerialNumber] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di SN'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Tickets] d WHERE d.[ProductNo] = p.[ProductNo]) THEN 'terdapat di Ticket' END AS [Reason]
+            FROM [dbo].[Products] p WHERE CHARINDEX(',' + RTRIM(CAST(p.[ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Products'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ProductCombinationDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ProductCombinationHistories] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -1775,6 +1926,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a prospective customer that salesman attendances name is refused whole, with DeleteProspectiveCustomer's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Prospective Pelanggan ' + [ProspectiveCustomerName] + ' tidak bisa dihapus karena terdapat di menu Salesman Attendance' + CHAR(13) + CHAR(10)
+        FROM [dbo].[ProspectiveCustomers] WHERE CHARINDEX(',' + RTRIM(CAST([ProspectiveCustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [ProspectiveCustomerNo] IN (SELECT [ProspectiveCustomerNo] FROM [dbo].[SalesmanAttendences]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[ProspectiveCustomers] WHERE CHARINDEX(',' + RTRIM(CAST([ProspectiveCustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ProspectiveCustomers'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ProspectiveCustomers] WHERE CHARINDEX(',' + RTRIM(CAST([ProspectiveCustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1881,6 +2041,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a requisition that a PO takes is refused whole, with DeletePurchaseRequisitionWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Permintaan Pembelian ' + [PurchaseRequisitionID] + ' tidak bisa dihapus karena terdapat di PO' + CHAR(13) + CHAR(10)
+        FROM [dbo].[PurchaseRequisitions] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseRequisitionNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [PurchaseRequisitionNo] IN (SELECT [PurchaseRequisitionNo] FROM [dbo].[PurchaseOrderDetails]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[PurchaseRequisitions] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseRequisitionNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('PurchaseRequisitions'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[PurchaseRequisitionDetails] WHERE [PurchaseRequisitionNo] IN (SELECT [PurchaseRequisitionNo] FROM [dbo].[PurchaseRequisitions] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseRequisitionNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[PurchaseRequisitions] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseRequisitionNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
@@ -1903,6 +2072,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a purchase return that a supplier payment takes is refused whole, with DeletePurchaseReturnWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Retur Pembelian ' + [PurchaseReturnID] + ' tidak bisa dihapus karena terdapat di Pelunasan Supplier' + CHAR(13) + CHAR(10)
+        FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[SupplierPaymentDetails]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('PurchaseReturns'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[PurchaseReturnDetailCombinations] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[PurchaseReturnDetails] WHERE [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -2059,6 +2237,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a reject reason that salesman attendances name is refused whole, with DeleteRejectReason's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Reject Reason ' + [RejectReasonName] + ' tidak bisa dihapus karena terdapat di menu Salesman Attendance' + CHAR(13) + CHAR(10)
+        FROM [dbo].[RejectReasons] WHERE CHARINDEX(',' + RTRIM(CAST([RejectReasonNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [RejectReasonNo] IN (SELECT [RejectReasonNo] FROM [dbo].[SalesmanAttendences]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[RejectReasons] WHERE CHARINDEX(',' + RTRIM(CAST([RejectReasonNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('RejectReasons'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[RejectReasons] WHERE CHARINDEX(',' + RTRIM(CAST([RejectReasonNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -2099,6 +2286,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each receipt is held to DeleteRIWithSP's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Penerimaan Barang ' + [ReceiptID] + ' tidak bisa dihapus karena terdapat di menu ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT r.[ReceiptID], CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseDetails] d WHERE d.[ReceiptNo] = r.[ReceiptNo]) THEN 'Pembelian'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseReturnDetails] d WHERE d.[ReceiptNo] = r.[ReceiptNo]) THEN 'Retur Pembelian' END AS [Reason]
+            FROM [dbo].[ReceivedItems] r WHERE CHARINDEX(',' + RTRIM(CAST(r.[ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[ReceivedItems] WHERE CHARINDEX(',' + RTRIM(CAST([ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ReceivedItems'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ReceivedItemDetailCombinations] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE CHARINDEX(',' + RTRIM(CAST([ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ReceivedItemDetails] WHERE [ReceiptNo] IN (SELECT [ReceiptNo] FROM [dbo].[ReceivedItems] WHERE CHARINDEX(',' + RTRIM(CAST([ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -2294,6 +2495,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a quotation that a sales order takes is refused whole, with DeleteSalesQuoatationWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Penawaran Penjualan ' + [SalesQuotationID] + ' tidak bisa dihapus karena terdapat di menu SO' + CHAR(13) + CHAR(10)
+        FROM [dbo].[SalesQuotations] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesQuotationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesQuotationID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AND [SalesQuotationNo] IN (SELECT [SalesQuotationNo] FROM [dbo].[SalesOrderDetails]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[SalesQuotations] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesQuotationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesQuotationID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('SalesQuotations'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesQuotationDetails] WHERE [SalesQuotationNo] IN (SELECT [SalesQuotationNo] FROM [dbo].[SalesQuotations] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesQuotationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesQuotationID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[SalesQuotations] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesQuotationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesQuotationID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -2316,6 +2526,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a sales return that a customer payment takes is refused whole, with DeleteSalesReturnWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Retur Jual ' + [SalesReturnID] + ' tidak bisa dihapus karena terdapat di menu Pelunasan Customer' + CHAR(13) + CHAR(10)
+        FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[CustomerPaymentDetails]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SalesReturns'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesReturnDetailCombinations] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[SalesReturnDetails] WHERE [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -2523,6 +2742,21 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each sales order is held to DeleteSOWithSP's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Sales Order ' + [SalesOrderID] + ' tidak bisa dihapus karena terdapat di menu ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT s.[SalesOrderID], CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseOrderDetails] d WHERE d.[SalesOrderNo] = s.[SalesOrderNo]) THEN 'Purchase Order'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[DeliveryOrderDetails] d WHERE d.[SalesOrderNo] = s.[SalesOrderNo]) THEN 'Delivery Order'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesDetails] d WHERE d.[SalesOrderNo] = s.[SalesOrderNo]) THEN 'Penjualan' END AS [Reason]
+            FROM [dbo].[SalesOrder] s WHERE (CHARINDEX(',' + RTRIM(CAST(s.[SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST(s.[SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0)) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('SalesOrder'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesOrderDetailCombinations] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[SalesOrderDetails] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
@@ -2585,6 +2819,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each down payment is held to DeleteSupplierDPWithSP's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'DP ' + [SupplierDownPaymentID] + ' tidak bisa dihapus karena ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT d.[SupplierDownPaymentID], CASE
+                WHEN d.[ReconciledDate] IS NOT NULL THEN 'sudah di rekonsiliasi'
+                WHEN d.[IsChequeVoid] = 0 AND d.[DPLeft] <> d.[TotalDP] THEN 'sudah di pakai' END AS [Reason]
+            FROM [dbo].[SupplierDownPayments] d WHERE CHARINDEX(',' + RTRIM(CAST(d.[SupplierDownPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[SupplierDownPayments] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierDownPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SupplierDownPayments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SupplierDownPayments] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierDownPaymentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -2889,6 +3137,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a ticket category that tickets name is refused whole, with DeleteTicketCategory's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Kategori Tiket ' + [TicketCategoryName] + ' tidak bisa dihapus karena terdapat di menu tiket' + CHAR(13) + CHAR(10)
+        FROM [dbo].[TicketCategories] WHERE CHARINDEX(',' + RTRIM(CAST([TicketCategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [TicketCategoryNo] IN (SELECT [TicketCategoryNo] FROM [dbo].[Tickets]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[TicketCategories] WHERE CHARINDEX(',' + RTRIM(CAST([TicketCategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('TicketCategories'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TicketCategories] WHERE CHARINDEX(',' + RTRIM(CAST([TicketCategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -2909,6 +3166,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a department that tickets are to or from is refused whole, with DeleteTicketDepartment's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Ticket Department ' + [TicketDepartmentName] + ' tidak bisa dihapus karena terdapat di menu ticket department' + CHAR(13) + CHAR(10)
+        FROM [dbo].[TicketDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([TicketDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND ([TicketDepartmentNo] IN (SELECT [ToTicketDepartmentNo] FROM [dbo].[TicketDepartmentTo]) OR [TicketDepartmentNo] IN (SELECT [FromTicketDepartmentNo] FROM [dbo].[TicketFromDepartment]));
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[TicketDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([TicketDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('TicketDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TicketDepartmentDetails] WHERE [TicketDepartmentNo] IN (SELECT [TicketDepartmentNo] FROM [dbo].[TicketDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([TicketDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[TicketDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([TicketDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
@@ -2930,6 +3196,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a ticket that a service work order names is refused whole, with DeleteTicket's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Ticket : ' + [TicketID] + ' Tidak Dapat DIhapus Karena Terdapat di menu Service Work Order' + CHAR(13) + CHAR(10)
+        FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[ServiceWorkOrders]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Tickets'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TicketFavourites] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[TicketFiles] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -2977,6 +3252,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a user that tickets are to or from is refused whole, with DeleteUser's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'User ' + [UserName] + ' tidak bisa dihapus karena terdapat di menu Ticket' + CHAR(13) + CHAR(10)
+        FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND ([UserName] IN (SELECT [ToUsername] FROM [dbo].[TicketTo]) OR [UserName] IN (SELECT [FromUsername] FROM [dbo].[TicketFromUser]));
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Users'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[UserAttendances] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[UserFingers] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -3086,6 +3370,15 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a work order already in process is refused whole, with DeleteWorkOrderWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'WO No ' + [WorkOrderID] + ' tidak bisa dihapus karena sudah di proses' + CHAR(13) + CHAR(10)
+        FROM [dbo].[WorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([WorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [WorkOrderStatusNo] <> 1;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[WorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([WorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('WorkOrders'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[WorkOrderCost] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([WorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[WorkOrderDetails] WHERE [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[WorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([WorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
