@@ -242,7 +242,10 @@ Partial Public Class Query
             OldObject = DBParameterValueToXElement(dbParam)
             dbParam = (From p In param Where p.ParameterName = ParamSuccessCount Select p).FirstOrDefault
             Dim successCount As Int32 = DBParameterValueToInteger(dbParam)
-            If IsCommit Then Commit()
+            ' A list the procedure refuses (it deletes none) takes back no posting either.
+            If IsCommit Then
+                If successCount > 0 Then Commit() Else RollBack()
+            End If
             If errorText IsNot Nothing AndAlso errorText.Trim <> "" Then
                 OnErrorOccured(Me, New ErrorInfo(MessageGeneratorCode.RH00001, errorText, ErrorInfo.ErrorType.Critical))
             End If

@@ -290,8 +290,9 @@ Partial Public Class Query
             DBParam = (From O As DbParameter In arParam Where O.ParameterName = ParamSuccessCount).FirstOrDefault
             SuccessCount = Me.DBParameterValueToInteger(DBParam)
             ' Commit runs only when IsCommit is True, and before the error text is checked.
+            ' A list the procedure refuses (it deletes none) takes back no posting either.
             If IsCommit Then
-                Me.Commit()
+                If SuccessCount > 0 Then Me.Commit() Else Me.RollBack()
             End If
 
             If (Not IsNothing(DBErrorMessage)) AndAlso DBErrorMessage.Trim <> "" Then

@@ -74,9 +74,10 @@ Partial Public Class Query
                      Where (p.ParameterName = ParamSuccessCount)
                      Select p).FirstOrDefault
             Dim DeleteCount As Integer = Me.DBParameterValueToInteger(DVParam)
-            ' The commit runs before the error text is checked, so a non-empty error text does not
-            ' stop this commit.
-            If IsCommit Then Me.Commit()
+            ' A list the procedure refuses (it deletes none) takes back no posting either.
+            If IsCommit Then
+                If DeleteCount > 0 Then Me.Commit() Else Me.RollBack()
+            End If
             ' The guard covers both a Nothing and a blank value from the conversion, so only real
             ' text raises a Critical error.
             If ErrMessage IsNot Nothing AndAlso ErrMessage.Trim <> "" Then OnErrorOccured(Me, New ErrorInfo(1, ErrMessage, ErrorInfo.ErrorType.Critical))
@@ -311,7 +312,10 @@ Partial Public Class Query
                      Where (p.ParameterName = ParamSuccessCount)
                      Select p).FirstOrDefault
             Dim DeleteCount As Integer = Me.DBParameterValueToInteger(DVParam)
-            If IsCommit Then Me.Commit()
+            ' A list the procedure refuses (it deletes none) takes back no posting either.
+            If IsCommit Then
+                If DeleteCount > 0 Then Me.Commit() Else Me.RollBack()
+            End If
             If ErrMessage IsNot Nothing AndAlso ErrMessage.Trim <> "" Then OnErrorOccured(Me, New ErrorInfo(1, ErrMessage, ErrorInfo.ErrorType.Critical))
 
             If DeleteCount > 0 Then

@@ -254,10 +254,9 @@ Namespace AlriVio
 
                 Dim successparam As DbParameter = (From data As DbParameter In cmdparams Where data.ParameterName = ParamSuccessCount Select data).FirstOrDefault
                 Dim recordDeleted As Integer = DBParameterValueToInteger(successparam)
-                ' The commit happens even when the procedure returns an error message. That
-                ' message is reported afterwards.
+                ' A list the procedure refuses (it deletes none) takes back no posting either.
                 If IsCommit Then
-                    Me.Commit()
+                    If recordDeleted > 0 Then Me.Commit() Else Me.RollBack()
                 End If
                 If message?.Trim <> "" Then
                     OnErrorOccured(Me, New ErrorInfo(1, message, ErrorInfo.ErrorType.Critical))

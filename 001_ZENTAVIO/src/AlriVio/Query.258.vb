@@ -91,7 +91,10 @@ Partial Public Class Query
             Dim SuccessCount As Integer = DBParameterValueToInteger(ResultParam)
             ' Commit comes after all outputs have been read. With IsCommit False, the transaction
             ' opened above is neither committed nor rolled back here.
-            If IsCommit Then Commit()
+            ' A list the procedure refuses (it deletes none) takes back no posting either.
+            If IsCommit Then
+                If SuccessCount > 0 Then Commit() Else RollBack()
+            End If
             ' The error text is raised after Commit, so records the procedure did delete stay
             ' deleted. The return value then depends only on SuccessCount.
             If ErrorText IsNot Nothing AndAlso ErrorText.Trim() <> "" Then OnErrorOccured(Me, New ErrorInfo(1, ErrorText, ErrorInfo.ErrorType.Critical))
