@@ -5,14 +5,6 @@ Imports Xunit
 
 ''' <summary>BIS25's procedures held, as parsed, to the rules of the Query methods beside them.</summary>
 Public Class ProceduresTests
-    Private Class Collector
-        Inherits TSqlFragmentVisitor
-        Public ReadOnly Fragments As New List(Of TSqlFragment)
-        Public Overloads Overrides Sub Visit(fragment As TSqlFragment)
-            Fragments.Add(fragment)
-        End Sub
-    End Class
-
     ''' <summary>
     ''' A list delete refuses what its single delete refuses: each table the single delete's checks (from the method's
     ''' start to Until) count or sum, and each column they read off the document, is read by the procedure before its
@@ -61,7 +53,7 @@ Public Class ProceduresTests
         Dim body = script.Batches.SelectMany(Function(b) b.Statements).OfType(Of CreateProcedureStatement).
             Single(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value = procedure)
         Dim statements = body.StatementList.Statements.OfType(Of BeginEndBlockStatement).Single.StatementList.Statements
-        Dim before As New Collector
+        Dim before As New ScriptsTests.Collector
         For Each statement In statements.TakeWhile(Function(s) Not TypeOf s Is DeleteStatement)
             statement.Accept(before)
         Next

@@ -31,7 +31,7 @@ Public Class ScriptsTests
         Return script
     End Function
 
-    Private Class Collector
+    Friend Class Collector
         Inherits TSqlFragmentVisitor
         Public ReadOnly Fragments As New List(Of TSqlFragment)
         Public Overloads Overrides Sub Visit(fragment As TSqlFragment)
