@@ -78,6 +78,14 @@ Partial Public Class Query
                                             Where x.ReconciledDate Is Nothing
                                             Select x).ToList()
 
+            Dim OtherDeposit = obj.OfType(Of OtherDeposit)().ToList()
+            Dim ReconciledOtherDeposit = (From x In OtherDeposit
+                                          Where x.ReconciledDate IsNot Nothing
+                                          Select x).ToList()
+            Dim UnReconciledOtherDeposit = (From x In OtherDeposit
+                                            Where x.ReconciledDate Is Nothing
+                                            Select x).ToList()
+
             Dim JournalVoucherDetail = obj.OfType(Of JournalVoucherDetail)().ToList()
             Dim ReconciledJournalVoucherDetail = (From x In JournalVoucherDetail
                                                   Where x.ReconciledDate IsNot Nothing
@@ -201,6 +209,20 @@ Partial Public Class Query
                             Select sm.OtherPaymentNo).ToList()
                 Dim strOtherPaymentsNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
                 sb.Append(String.Format(UpdateNotReconcile + Condition, DbTable.OtherPayments, DbColumns.ReconciledDate, DBNull.Value, DbColumns.OtherPaymentNo, strOtherPaymentsNo))
+            End If
+
+            ' - Other Deposit
+            If ReconciledOtherDeposit IsNot Nothing AndAlso ReconciledOtherDeposit.Count > 0 Then
+                Dim List = (From sm In ReconciledOtherDeposit
+                            Select sm.OtherDepositNo).ToList()
+                Dim strOtherDepositNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
+                sb.Append(String.Format(UpdateReconcile + Condition, DbTable.OtherDeposits, DbColumns.ReconciledDate, ReconcileDate, DbColumns.OtherDepositNo, strOtherDepositNo))
+            End If
+            If UnReconciledOtherDeposit IsNot Nothing AndAlso UnReconciledOtherDeposit.Count > 0 Then
+                Dim List = (From sm In UnReconciledOtherDeposit
+                            Select sm.OtherDepositNo).ToList()
+                Dim strOtherDepositNo = (String.Join("','", List.Select(Function(v) If(v, "").Replace("'", "''")).ToArray()))
+                sb.Append(String.Format(UpdateNotReconcile + Condition, DbTable.OtherDeposits, DbColumns.ReconciledDate, DBNull.Value, DbColumns.OtherDepositNo, strOtherDepositNo))
             End If
 
             ' - Journal Voucher Detail
