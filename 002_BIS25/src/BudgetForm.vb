@@ -74,6 +74,7 @@ Public Class BudgetForm
         NextButton.Enabled = SaveButton.Enabled
         BudgetNoMultiTypeTextBox.Text = obj.BudgetID
         DescriptionMultiTypeTextBox.Text = obj.Description
+        ConsolidationCheckBox.Checked = obj.IsConsolidation
 
         ' With no branch on the budget, the logged-in user's branch is shown instead.
         If obj.BranchNo IsNot Nothing Then
@@ -268,6 +269,7 @@ Public Class BudgetForm
             End If
             obj.BudgetID = CType(BudgetNoMultiTypeTextBox.Text, String)
             obj.Description = CType(DescriptionMultiTypeTextBox.Text, String)
+            obj.IsConsolidation = ConsolidationCheckBox.Checked
             obj.UpdateBy = SQL.LoginUser.UserName
             obj.UpdateOn = Now()
             ' The branch in the combo box always overrides the login branch set above.
