@@ -165,7 +165,7 @@ Partial Public Class CustomQuery
         value = 0D
         CreateGroup(16, 2, "Jumlah Aktiva Tetap", StartDate, EndDate, subtotal, PrintList, True)
         CreateGroup(17, 2, "Other Asset", StartDate, EndDate, 0D, PrintList)
-        GetAccount(17, 3, StartDate, EndDate, Query.EnumAccountType.Other, PrintList, value, all, False, Isproduction)
+        GetAccount(17, 3, StartDate, EndDate, Query.EnumAccountType.AktivaLainnya, PrintList, value, all, False, Isproduction)
         CreateGroup(18, 2, "Jumlah Aktiva Lainnya", StartDate, EndDate, value, PrintList, True)
         CreateGroup(19, 1, "Jumlah Aktiva", StartDate, EndDate, Total, PrintList, True)
         Total += value
