@@ -524,13 +524,22 @@ Partial Public Class CustomQuery
     End Sub
 
     ''' <summary>
-    ''' Stock value on a day from the average-cost history: for each product its last COGSAverage row
-    ''' on or before that day, valued as SelectAvgHistory values a row (TotalBalance, else QtyLeft * COGS,
-    ''' and 0 for a negative QtyLeft).
+    ''' Stock value on a day from the cost history of the COGS method in use. Under FIFO and LIFO: for
+    ''' each product its last COGSFIFO row on or before that day, valued at its TotalValue (the running
+    ''' stock value CreateCOGSFifo and CalculateFifo keep, as SelectLastFIFOHistory reads it). Under
+    ''' average cost: its last COGSAverage row, valued as SelectAvgHistory values a row (TotalBalance,
+    ''' else QtyLeft * COGS, and 0 for a negative QtyLeft).
     ''' </summary>
     Private Function GetCOgs(OnDate As Date) As Decimal
         Using con As New BisDataContext(_SQLCon)
             con.ObjectTrackingEnabled = False
+            If COGSMethode = Query.EnumCOGSMethod.FIFO Or COGSMethode = Query.EnumCOGSMethod.LIFO Then
+                Dim LastFIFORows = (From p In con.COGSFIFOs
+                                    Where p.RefDate.Date <= OnDate.Date
+                                    Group p By p.ProductNo Into g = Group
+                                    Select g.OrderByDescending(Function(r) r.RefDate).ThenByDescending(Function(r) r.OrderNo).FirstOrDefault).ToList
+                Return LastFIFORows.Sum(Function(r) r.TotalValue)
+            End If
             Dim LastRows = (From p In con.COGSAverages
                             Where p.RefDate.Date <= OnDate.Date
                             Group p By p.ProductNo Into g = Group
