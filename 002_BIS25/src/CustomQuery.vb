@@ -165,7 +165,7 @@ Partial Public Class CustomQuery
         value = 0D
         CreateGroup(16, 2, "Jumlah Aktiva Tetap", StartDate, EndDate, subtotal, PrintList, True)
         CreateGroup(17, 2, "Other Asset", StartDate, EndDate, 0D, PrintList)
-        GetAccount(17, 3, StartDate, EndDate, Query.EnumAccountType.Other, PrintList, value, all, False, Isproduction)
+        GetAccount(17, 3, StartDate, EndDate, Query.EnumAccountType.AktivaLainnya, PrintList, value, all, False, Isproduction)
         CreateGroup(18, 2, "Jumlah Aktiva Lainnya", StartDate, EndDate, value, PrintList, True)
         CreateGroup(19, 1, "Jumlah Aktiva", StartDate, EndDate, Total, PrintList, True)
         Total += value
@@ -524,13 +524,22 @@ Partial Public Class CustomQuery
     End Sub
 
     ''' <summary>
-    ''' Stock value on a day from the average-cost history: for each product its last COGSAverage row
-    ''' on or before that day, valued as SelectAvgHistory values a row (TotalBalance, else QtyLeft * COGS,
-    ''' and 0 for a negative QtyLeft).
+    ''' Stock value on a day from the cost history of the COGS method in use. Under FIFO and LIFO: for
+    ''' each product its last COGSFIFO row on or before that day, valued at its TotalValue (the running
+    ''' stock value CreateCOGSFifo and CalculateFifo keep, as SelectLastFIFOHistory reads it). Under
+    ''' average cost: its last COGSAverage row, valued as SelectAvgHistory values a row (TotalBalance,
+    ''' else QtyLeft * COGS, and 0 for a negative QtyLeft).
     ''' </summary>
     Private Function GetCOgs(OnDate As Date) As Decimal
         Using con As New BisDataContext(_SQLCon)
             con.ObjectTrackingEnabled = False
+            If COGSMethode = Query.EnumCOGSMethod.FIFO Or COGSMethode = Query.EnumCOGSMethod.LIFO Then
+                Dim LastFIFORows = (From p In con.COGSFIFOs
+                                    Where p.RefDate.Date <= OnDate.Date
+                                    Group p By p.ProductNo Into g = Group
+                                    Select g.OrderByDescending(Function(r) r.RefDate).ThenByDescending(Function(r) r.OrderNo).FirstOrDefault).ToList
+                Return LastFIFORows.Sum(Function(r) r.TotalValue)
+            End If
             Dim LastRows = (From p In con.COGSAverages
                             Where p.RefDate.Date <= OnDate.Date
                             Group p By p.ProductNo Into g = Group
