@@ -38,7 +38,7 @@ Public Class AuthorizationForm
 
         'Code Utama
         Try
-            TripleDES.Key = "YOUR_TRIPLEDES_KEY"
+            TripleDES.Key = LoginForm.PasswordKey
             TripleDES.IV = ""
 
             Dim password As String = TripleDES.Encrypt(Me.PasswordMultiTypeTextBox.Text)

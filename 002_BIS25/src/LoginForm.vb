@@ -7,6 +7,9 @@ Imports System.Data.SqlClient
 
 
 Public Class LoginForm
+  ''' <summary>The TripleDES key the users' passwords are stored and checked with.</summary>
+  Friend Const PasswordKey As String = "YOUR_ENCRYPTION_KEY"
+
 	Sub SetbuttonBackColor()
 		OKButton.BackColor = MainForm.ThemeColor
 		CloseButton.BackColor = MainForm.ThemeColor
@@ -98,7 +101,7 @@ Public Class LoginForm
 		Else
 
       Try
-        Cryptography.TripleDES.Key = "YOUR_ENCRYPTION_KEY"
+        Cryptography.TripleDES.Key = PasswordKey
         Cryptography.TripleDES.IV = ""
         Dim pwd As String = Cryptography.TripleDES.Encrypt(PasswordMultiTypeTextBox.Text)
         SQL.SetLockTimeOut()

@@ -242,7 +242,7 @@ Public Class ScriptsTests
         Dim values = CType(insert.InsertSpecification.InsertSource, ValuesInsertSource).RowValues.Single.ColumnValues
         Dim row = insert.InsertSpecification.Columns.Select(Function(c, i) (c.MultiPartIdentifier.Identifiers.Last.Value, CType(values(i), Literal).Value)).
             ToDictionary(Function(c) c.Item1, Function(c) c.Item2)
-        IxroRel.Cryptography.TripleDES.Key = Regex.Match(File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "LoginForm.vb")), "TripleDES\.Key = ""([^""]*)""").Groups(1).Value
+        IxroRel.Cryptography.TripleDES.Key = Regex.Match(File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "LoginForm.vb")), "PasswordKey As String = ""([^""]*)""").Groups(1).Value
         IxroRel.Cryptography.TripleDES.IV = ""
         Assert.Equal("admin", row("UserName"))
         Assert.Equal(IxroRel.Cryptography.TripleDES.Encrypt("admin"), row("Password"))

@@ -8,7 +8,7 @@ Public Class POSSalesFormTests
 
     ''' <summary>Runs the form's member, closing each message it shows and handing back their texts (Mono's message box
     ''' keeps its text in msgbox_text).</summary>
-    Private Shared Function Messages(owner As Object, name As String, ParamArray args As Object()) As List(Of String)
+    Friend Shared Function Messages(owner As Object, name As String, ParamArray args As Object()) As List(Of String)
         Dim shown As New List(Of String)
         Using closer As New Timer With {.Interval = 200}
             AddHandler closer.Tick, Sub()
