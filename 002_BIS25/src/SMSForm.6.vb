@@ -3,10 +3,11 @@ Partial Public Class SMSForm
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' Replaces the placeholder tags in isiPesan with the details of the contact matched by noHP,
-    ''' choosing the lookup by _Tipe. Each tag is the Tag text of a menu item, so every item used
-    ''' here must have a non-empty Tag, or ToString or Replace throws. A lookup that finds nothing
-    ''' gives Nothing, and String.Replace with a Nothing value removes the tag.
+    ''' Replaces the placeholder tags in isiPesan with the details of the contact whose number the
+    ''' list put in the To box (noHP), choosing the lookup by _Tipe. Each tag is the Tag text of a
+    ''' menu item, so every item used here must have a non-empty Tag, or ToString or Replace throws.
+    ''' A lookup that finds nothing gives Nothing, and String.Replace with a Nothing value removes
+    ''' the tag.
     ''' </summary>
     Private Sub setIsiPesan(noHP As String, AllObj As List(Of Object), Optional AllColRefValues As List(Of ZENTAVIO.ColumnReferencesValue) = Nothing)
         ' With contacts loaded, only the contact branches run, so a daily-sales type changes
@@ -14,9 +15,9 @@ Partial Public Class SMSForm
         ' empty.
         If Not _ObjKontak Is Nothing AndAlso _ObjKontak.Count > 0 Then
             If _Tipe = EnumTipe.ProspectiveCustomer Then
-                ' Prospects are matched by ProspectiveCustomerName against noHP. prosList is read
-                ' below with no Nothing check, so noHP must name a prospect in _ObjKontak.
-                Dim prosList = _ObjKontak.OfType(Of ZENTAVIO.ProspectiveCustomer).Where(Function(p) p.ProspectiveCustomerName = noHP).Select(Function(p) p).FirstOrDefault()
+                ' Prospects are matched by the number the list put in the To box: the first of HP,
+                ' HP2 and HP3 that is not blank. prosList is read below with no Nothing check.
+                Dim prosList = _ObjKontak.OfType(Of ZENTAVIO.ProspectiveCustomer).Where(Function(p) If({p.HP, p.HP2, p.HP3}.FirstOrDefault(Function(n) n IsNot Nothing AndAlso n.Trim <> ""), "").Trim = noHP).Select(Function(p) p).FirstOrDefault()
                 ' Region and salesman names come from AllObj, not _ObjKontak. If neither matches,
                 ' the tags are removed.
                 Dim Wilayah = AllObj.OfType(Of ZENTAVIO.Region).Where(Function(p) p.RegionNo = prosList.RegionNo).Select(Function(p) p.RegionName).FirstOrDefault()
@@ -34,9 +35,9 @@ Partial Public Class SMSForm
 
                 End With
             ElseIf _Tipe = EnumTipe.Customer Then
-                ' Customers are also matched by name. Suppliers, collectors, technicians and
-                ' salespeople are matched by their ID.
-                Dim CustList = _ObjKontak.OfType(Of ZENTAVIO.Customer).Where(Function(p) p.CustomerName = noHP).Select(Function(p) p).FirstOrDefault()
+                ' Customers are matched by the same number as prospects. Suppliers, collectors,
+                ' technicians and salespeople by their HP, the number the list put for them.
+                Dim CustList = _ObjKontak.OfType(Of ZENTAVIO.Customer).Where(Function(p) If({p.HP, p.HP2, p.HP3}.FirstOrDefault(Function(n) n IsNot Nothing AndAlso n.Trim <> ""), "").Trim = noHP).Select(Function(p) p).FirstOrDefault()
                 ' The referral customer is looked up among the Customer objects in AllObj. When
                 ' there is no referral match, the tag is removed.
                 Dim sReffNo = AllObj.OfType(Of ZENTAVIO.Customer).Where(Function(p) p.CustomerNo = CustList.ParentCustomerNo).Select(Function(p) p.CustomerName).FirstOrDefault()
@@ -97,9 +98,8 @@ Partial Public Class SMSForm
                     Next
                 End If
             ElseIf _Tipe = EnumTipe.Supplier Then
-                ' SupList is read below with no Nothing check, so noHP must match a SupplierID in
-                ' _ObjKontak.
-                Dim SupList = _ObjKontak.OfType(Of ZENTAVIO.Supplier).Where(Function(p) p.SupplierID = noHP).Select(Function(p) p).FirstOrDefault()
+                ' SupList is read below with no Nothing check.
+                Dim SupList = _ObjKontak.OfType(Of ZENTAVIO.Supplier).Where(Function(p) If(p.HP, "").Trim = noHP).Select(Function(p) p).FirstOrDefault()
                 Dim SuptypeName = AllObj.OfType(Of ZENTAVIO.SupplierType).Where(Function(p) p.SupplierTypeNo = SupList.SupplierTypeNo).Select(Function(p) p.SupplierTypeName).FirstOrDefault()
                 Dim TermName = AllObj.OfType(Of ZENTAVIO.Term).Where(Function(p) p.TermNo = SupList.TermNo).Select(Function(p) p.TermName).FirstOrDefault()
                 Dim MataUangName = AllObj.OfType(Of ZENTAVIO.Currency).Where(Function(p) p.CurrencyNo = SupList.CurrencyNo).Select(Function(p) p.CurrencyName).FirstOrDefault()
@@ -144,7 +144,7 @@ Partial Public Class SMSForm
                 End If
 
             ElseIf _Tipe = EnumTipe.Collector Then
-                Dim CollList = _ObjKontak.OfType(Of ZENTAVIO.Collector).Where(Function(p) p.CollectorID = noHP).Select(Function(p) p).FirstOrDefault()
+                Dim CollList = _ObjKontak.OfType(Of ZENTAVIO.Collector).Where(Function(p) If(p.HP, "").Trim = noHP).Select(Function(p) p).FirstOrDefault()
                 ' When no collector matches, each collector tag is blanked. The raw placeholders
                 ' then never reach the message.
                 If Not CollList Is Nothing Then
@@ -163,7 +163,7 @@ Partial Public Class SMSForm
                 End If
 
             ElseIf _Tipe = EnumTipe.Technician Then
-                Dim TechList = _ObjKontak.OfType(Of ZENTAVIO.Technician).Where(Function(p) p.TechnicianID = noHP).Select(Function(p) p).FirstOrDefault()
+                Dim TechList = _ObjKontak.OfType(Of ZENTAVIO.Technician).Where(Function(p) If(p.HP, "").Trim = noHP).Select(Function(p) p).FirstOrDefault()
                 If Not TechList Is Nothing Then
                     ' The whole TechnicianType is selected so the Replace below can fall back to
                     ' "" when no type matches.
@@ -182,7 +182,7 @@ Partial Public Class SMSForm
                 End If
 
             ElseIf _Tipe = EnumTipe.Salesman Then
-                Dim SalesList = _ObjKontak.OfType(Of ZENTAVIO.Salesman).Where(Function(p) p.SalesmanID = noHP).Select(Function(p) p).FirstOrDefault()
+                Dim SalesList = _ObjKontak.OfType(Of ZENTAVIO.Salesman).Where(Function(p) If(p.HP, "").Trim = noHP).Select(Function(p) p).FirstOrDefault()
                 If Not SalesList Is Nothing Then
                     Dim SalesParentSalesman As ZENTAVIO.Salesman = Nothing
                     Dim SalesTeamTXT As ZENTAVIO.SalesTeam = Nothing

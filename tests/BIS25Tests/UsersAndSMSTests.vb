@@ -1,7 +1,10 @@
+Imports System.Reflection
 Imports Xunit
 
 ''' <summary>Supervisor authorization and SMS from the lists (issue 38), driven through the forms without a server.</summary>
 Public Class UsersAndSMSTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
     <Fact>
     Public Sub SupervisorPasswordIsEncryptedUnderTheKeyLoginChecksWith()
         ' No SQL Server here: each form's lookup fails and its message is closed, after the form has set its key.
@@ -18,5 +21,27 @@ Public Class UsersAndSMSTests
         End Using
         ' The supervisor's password is matched as login stores it, and ChangePassForm and UserForm still encrypt so after it.
         Assert.True(IxroRel.Cryptography.TripleDES.Encrypt("admin") = loginPassword, "AuthorizationForm encrypts under another key than LoginForm")
+    End Sub
+
+    <Fact>
+    Public Sub SMSPlaceholdersAreFilledFromTheProspectWhoseNumberTheListPutInTheToBox()
+        ' SMSForm's field initializer and Load read SQL Server: the form gets its base's constructor and its designer's
+        ' controls, and the placeholders its Load would tag.
+        Dim f = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(BIS25.SMSForm)), BIS25.SMSForm)
+        GetType(DevExpress.XtraEditors.XtraForm).GetConstructor(Type.EmptyTypes).Invoke(f, Nothing)
+        GetType(BIS25.SMSForm).GetMethod("InitializeComponent", Flags).Invoke(f, Nothing)
+        Using f
+            For Each item As ToolStripItem In Part(Of ToolStripDropDownButton)(f, "ProspectivePelangganToolStripDropDownButton").DropDownItems
+                item.Tag = "@" & item.Name
+            Next
+            f.Tipe = BIS25.SMSForm.EnumTipe.ProspectiveCustomer
+            ' The list puts a prospect's first number that is not blank in the To box: HP, else HP2, else HP3.
+            f.ObjKontak = New List(Of Object) From {
+                New ZENTAVIO.ProspectiveCustomer With {.ProspectiveCustomerName = "Ani", .HP = "081100000001"},
+                New ZENTAVIO.ProspectiveCustomer With {.ProspectiveCustomerName = "Budi", .HP = " ", .HP2 = "081200000002"}}
+            GetType(BIS25.SMSForm).GetField("isiPesan", Flags).SetValue(f, "Halo @NamaPelangganToolStripMenuItem")
+            GetType(BIS25.SMSForm).GetMethod("setIsiPesan", Flags).Invoke(f, {"081200000002", New List(Of Object), Nothing})
+            Assert.Equal("Halo Budi", GetType(BIS25.SMSForm).GetField("isiPesan", Flags).GetValue(f))
+        End Using
     End Sub
 End Class
