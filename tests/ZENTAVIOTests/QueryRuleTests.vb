@@ -39,4 +39,19 @@ Public Class QueryRuleTests
     Public Sub EachSettingIsStoredUnderItsName(Setting As Query.EnumSettings, Expected As String)
         Assert.Equal(Expected, SQL.GetSettingName(Setting))
     End Sub
+
+    <Fact>
+    Public Sub TicketSMSToStaffLooksUpTheRecipientsItsDestinationNames()
+        ' No SQL Server here: each lookup of the recipients fails, and the failure is reported.
+        Dim lookups As New List(Of String)
+        AddHandler SQL.ErrorOccured, Sub(s, e) lookups.Add(e.ErrorInfo)
+        Dim send = GetType(Query).GetMethod("SentSMStoUser", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        send.Invoke(SQL, {New ZENTAVIO.Ticket With {.TicketDestinationNo = Query.EnumTicketDestinationNo.User}, Nothing,
+                          New List(Of ZENTAVIO.TicketTo) From {New ZENTAVIO.TicketTo With {.ToUsername = "budi"}}, "Halo"})
+        Assert.Single(lookups)
+        send.Invoke(SQL, {New ZENTAVIO.Ticket With {.TicketDestinationNo = Query.EnumTicketDestinationNo.Department},
+                          New List(Of ZENTAVIO.TicketDepartmentTo) From {New ZENTAVIO.TicketDepartmentTo With {.ToTicketDepartmentNo = 3}}, Nothing, "Halo"})
+        Assert.Equal(2, lookups.Count)
+        Assert.All(lookups, Sub(m) Assert.Contains("ConnectionString", m))
+    End Sub
 End Class

@@ -23,12 +23,12 @@ Partial Public Class Query
 
             Dim ListUser As New List(Of User)
             Dim Recipients As String = ""
-            If Ticket.TicketDestinationNo = Query.EnumTicketDestinationNo.Department Or Ticket.TicketDestinationNo = Query.EnumTicketDestinationNo.Both Then
+            If Ticket.TicketDestinationNo = Query.EnumTicketDestinationNo.User Or Ticket.TicketDestinationNo = Query.EnumTicketDestinationNo.Both Then
                 If SentToUser IsNot Nothing AndAlso SentToUser.Count > 0 Then
                     ListUser.AddRange((From c In SentToUser Select New User With {.UserName = c.ToUsername}))
                 End If
             End If
-            If Ticket.TicketDestinationNo = Query.EnumTicketDestinationNo.User Or Ticket.TicketDestinationNo = Query.EnumTicketDestinationNo.Both Then
+            If Ticket.TicketDestinationNo = Query.EnumTicketDestinationNo.Department Or Ticket.TicketDestinationNo = Query.EnumTicketDestinationNo.Both Then
                 If SentToDept IsNot Nothing AndAlso SentToDept.Count > 0 Then
                     Dim EnumDeptNo = (From c In SentToDept Select c.ToTicketDepartmentNo)
                     If EnumDeptNo IsNot Nothing AndAlso EnumDeptNo.Count > 0 Then
