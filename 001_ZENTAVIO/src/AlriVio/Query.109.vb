@@ -305,13 +305,18 @@ Selese:
 
                 If Not users Is Nothing AndAlso users.Count > 0 Then
 
-                    Dim ListTechnicianEmail = ""
                     Dim ListTechnicianID = ""
                     Dim ListCollectorID = ""
 
                     Dim AllTechnicianEmail As IEnumerable(Of String) = users.Where(Function(x) x.Email IsNot Nothing AndAlso x.Email.Trim <> "").Select(Function(x) x.Email)
                     If Not AllTechnicianEmail Is Nothing AndAlso AllTechnicianEmail.Count > 0 Then
-                        ListTechnicianEmail = String.Join("','", AllTechnicianEmail)
+                        ' Each user with an e-mail gets a message of their own, as each technician
+                        ' and collector below does.
+                        For Each e As String In AllTechnicianEmail
+                            Dim Lista As New List(Of String)
+                            Lista.AddRange(e.Trim.Split(_EmailSeparator).ToList)
+                            SendMail(Lista, ListBcc, ListTo, Subject, Message, Nothing, True, Async)
+                        Next
                     End If
 
                     Dim AllTechnicianID As IEnumerable(Of String) = users.Where(Function(x) x.UserSourceNo IsNot Nothing AndAlso x.UserSourceNo = EnumSource.Technician AndAlso x.UserRefNo IsNot Nothing AndAlso x.UserRefNo.Trim <> "").Select(Function(x) x.UserRefNo)
