@@ -111,7 +111,7 @@ Namespace AlriVio
                 ' The stored serial number replaces the ticket's value before the ticket is queued
                 ' for insert, so the saved row carries it.
                 If NewTicket.ProductSerialNumberID IsNot Nothing AndAlso NewTicket.ProductSerialNumberID <> "" Then
-                    Dim mProductSerialNumber = SelectTable(Of ProductSerialNumber)(DbColumns.ProductSerialNumberID, DbColumns.ProductNo, NewTicket.ProductSerialNumberID, NewTicket.ProductSerialNumberNo, "")
+                    Dim mProductSerialNumber = SelectTable(Of ProductSerialNumber)(DbColumns.ProductSerialNumberID, DbColumns.ProductNo, NewTicket.ProductSerialNumberID, NewTicket.ProductNo, "")
                     If Not mProductSerialNumber Is Nothing Then
                         NewTicket.ProductSerialNumberNo = mProductSerialNumber.ProductSerialNumberNo
                     End If
