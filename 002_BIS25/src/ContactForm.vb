@@ -84,7 +84,6 @@ Public Class ContactForm
         Dim contact As New Contact
         If _state = StatusForm.Add Then
             contact.ContactNo = SQL.GenerateNo(DbTable.Contacts, DbColumns.ContactNo)
-            contact.ContactSourceNo = 1
         Else
             Dim ThisContact = SQL.SelectObject(Of Contact)(DbColumns.ContactNo, _EditedObject.ContactNo)
             If ThisContact Is Nothing Then
@@ -107,19 +106,25 @@ Public Class ContactForm
 
         contact.ContactName = ContactNameNameMultiTypeTextBox.Text
         contact.PhoneNumber = TeleponMultiTypeTextBox.Text
+        contact.ContactSourceNo = CByte(SourceMultiColumnComboBox.SelectedValue)
 
         ' count starts at 1 so that sources other than 2 to 5 skip the reference check. For those
-        ' four sources, 0 means the Ref No is not an existing ID in that table.
+        ' four sources, 0 means the Ref No is not an existing ID in that table; else RefNo keeps
+        ' that record's number, which Load turns back into its ID.
         Dim count As Double = 1
 
         If CInt(SourceMultiColumnComboBox.SelectedValue) = 2 Then
             count = SQL.SelectRecord("COUNT", DbTable.Customer, "*", DbColumns.CustomerID, RefMultiTypeTextBox.Text)
+            contact.RefNo = SQL.SelectObject(Of Customer)(DbColumns.CustomerID, RefMultiTypeTextBox.Text)?.CustomerNo
         ElseIf CInt(SourceMultiColumnComboBox.SelectedValue) = 5 Then
             count = SQL.SelectRecord("COUNT", DbTable.Collector, "*", DbColumns.CollectorID, RefMultiTypeTextBox.Text)
+            contact.RefNo = SQL.SelectObject(Of Collector)(DbColumns.CollectorID, RefMultiTypeTextBox.Text)?.CollectorNo
         ElseIf CInt(SourceMultiColumnComboBox.SelectedValue) = 3 Then
             count = SQL.SelectRecord("COUNT", DbTable.Supplier, "*", DbColumns.SupplierID, RefMultiTypeTextBox.Text)
+            contact.RefNo = SQL.SelectObject(Of Supplier)(DbColumns.SupplierID, RefMultiTypeTextBox.Text)?.SupplierNo
         ElseIf CInt(SourceMultiColumnComboBox.SelectedValue) = 4 Then
             count = SQL.SelectRecord("COUNT", DbTable.Salesman, "*", DbColumns.SalesmanID, RefMultiTypeTextBox.Text)
+            contact.RefNo = SQL.SelectObject(Of Salesman)(DbColumns.SalesmanID, RefMultiTypeTextBox.Text)?.SalesmanNo
         End If
 
         If count = 0 Then

@@ -101,7 +101,7 @@ Partial Public Class Query
                 ' Only the first matching default contact is updated. When none is found, a new
                 ' default contact is created with a generated ContactNo.
                 Dim ContactList As List(Of Contact) = SelectTable(Of Contact)(DbColumns.RefNo & "='" & CStr(NewCustomer.ProspectiveCustomerNo) & "' AND " &
-                                                                          DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Customer, -1, "")
+                                                                          DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.ProspectiveCustomer, -1, "")
                 If ContactList.Count() = 0 Then
                     Dim Item As New Contact
                     Item.ContactName = NewCustomer.ProspectiveCustomerName
@@ -155,9 +155,9 @@ Partial Public Class Query
             AddDeleteTransactionObject(EditedCustomer)
             If IsCommit Then
                 'hapus kontak nya
-                Dim ContactList As List(Of Contact) = SelectTable(Of Contact)(DbColumns.RefNo & "='" & CStr(EditedCustomer.ProspectiveCustomerNo) & "' AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Customer, -1, "")
+                Dim ContactList As List(Of Contact) = SelectTable(Of Contact)(DbColumns.RefNo & "='" & CStr(EditedCustomer.ProspectiveCustomerNo) & "' AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.ProspectiveCustomer, -1, "")
                 If ContactList.Count > 0 Then
-                    AddDeleteQuery(DbTable.Contacts, DbColumns.RefNo & "='" & CStr(EditedCustomer.ProspectiveCustomerNo) & "' AND " & DbColumns.ContactSourceNo & "=" & CStr(EnumContactSource.Customer))
+                    AddDeleteQuery(DbTable.Contacts, DbColumns.RefNo & "='" & CStr(EditedCustomer.ProspectiveCustomerNo) & "' AND " & DbColumns.ContactSourceNo & "=" & CStr(EnumContactSource.ProspectiveCustomer))
                     Dim QueryCondition As String = ""
                     Dim strs As IEnumerable(Of String) = From Contact In ContactList Select CStr(Contact.ContactNo)
                     ' Contact numbers become a comma list, e.g. 12 and 40 give "12,40". The
