@@ -50,9 +50,9 @@ Namespace AlriVio
                         End If
                     End If
                     ' Every factor is rounded to 4 places before multiplying, and the product is
-                    ' rounded again. For example, cost 1.23456 × qty 2 × rate 1 gives 1.2346 × 2 =
-                    ' 2.4692.
-                    Dim COGSPrice = RoundDecimal(RoundDecimal(item.COGSPrice, 4) * RoundDecimal(item.TotalQty, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4)
+                    ' rounded again. For example, cost 1.23456 × qty 2 gives 1.2346 × 2 = 2.4692.
+                    ' The cost is the book's already (the sale line's), as the stock takes it back.
+                    Dim COGSPrice = RoundDecimal(RoundDecimal(item.COGSPrice, 4) * RoundDecimal(item.TotalQty, 4), 4)
                     Dim TotalPrice = RoundDecimal(RoundDecimal(item.TotalQty, 4) * RoundDecimal(item.Price, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4) - COGSPrice
 
                     ' Quantity, price and cost cancel apart from the rates, so this adds TotalQty

@@ -118,7 +118,9 @@ Partial Public Class Query
             Dim Desc As String = "Retur Penjualan"
             Dim Products = PrepareSaveDetails(NewSR.SalesReturnNo, DbColumns.SalesReturnNo, DbColumns.SalesReturnDetailNo, SRDetails, Desc)
             ' The journal's accounts (CreateSalesReturnHistory) come from each line's product and its
-            ' sale's receivable, and from the return's tax, as SaveSalesWithSP fills a sale's.
+            ' sale's receivable, and from the return's tax, as SaveSalesWithSP fills a sale's. A line
+            ' comes back at the cost it left at: its sale line's COGSPrice, or without a sale line the
+            ' product's cost now (AVGPrice, which FIFO keeps too).
             For Each D In SRDetails
                 Dim P As Product = Products.FirstOrDefault(Function(X) X.ProductNo = D.ProductNo)
                 If P IsNot Nothing Then
@@ -126,9 +128,12 @@ Partial Public Class Query
                     D.SalesItemDiscountAccountNo = P.SalesItemDiscountAccountNo
                     D.InventoryAccountNo = P.InventoryAccountNo
                     D.COGSAccountNo = P.COGSAccountNo
+                    D.COGSPrice = P.AVGPrice
                 End If
                 Dim Sale As Sales = If(String.IsNullOrEmpty(D.SalesNo), Nothing, SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, ""))
                 If Sale IsNot Nothing Then D.ARAccountNo = Sale.ARAccountNo
+                Dim SaleLine As SalesDetail = If(String.IsNullOrEmpty(D.SalesDetailNo), Nothing, SelectObject(Of SalesDetail)(DbColumns.SalesDetailNo, D.SalesDetailNo, ""))
+                If SaleLine IsNot Nothing Then D.COGSPrice = SaleLine.COGSPrice
             Next
             Dim ReturnTax As Tax = If(NewSR.TaxNo Is Nothing, Nothing, SelectObject(Of Tax)(DbColumns.TaxNo, NewSR.TaxNo.Value, ""))
             If ReturnTax IsNot Nothing Then NewSR.SalesTaxAccountNo = ReturnTax.SalesTaxAccountNo

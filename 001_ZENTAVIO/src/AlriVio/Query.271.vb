@@ -337,9 +337,10 @@ Partial Public Class Query
     End Sub
 
     ''' <summary>
-    ''' A sales return's goods come back into stock at their cost price, ApplySalesReturn moves its
-    ''' invoices and customer, and CreateSalesReturnHistory writes its journal (Sign 1); Sign -1
-    ''' takes all of it back.
+    ''' A sales return's goods come back into stock at the cost they left at (the COGSPrice the
+    ''' return save gives each line: its sale line's, or the product's), ApplySalesReturn moves its
+    ''' invoices and customer, and CreateSalesReturnHistory writes its journal, debiting inventory
+    ''' and crediting COGS with that cost (Sign 1); Sign -1 takes all of it back.
     ''' </summary>
     Private Sub PostSalesReturn(SRNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
         Dim R As SalesReturn = SelectObject(Of SalesReturn)(DbColumns.SalesReturnNo, SRNo, "")
