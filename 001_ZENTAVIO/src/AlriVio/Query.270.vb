@@ -165,6 +165,15 @@ Partial Public Class Query
             NumberRows(NewCP.CustomerPaymentNo, DbColumns.CustomerPaymentNo, DbColumns.CustomerPaymentDetailNo, CPDetails)
             NumberRows(NewCP.CustomerPaymentNo, DbColumns.CustomerPaymentNo, DbColumns.CustomerPaymentDPNo, CPDPs)
             NumberRows(NewCP.CustomerPaymentNo, DbColumns.CustomerPaymentNo, NameOf(CustomerPaymentDiscount.CustomerPaymentDiscountDetailNo), Discounts)
+            ' An installment line pays its fine first, as the form counts it into what is owed: what
+            ' the installment has left of it (FineLeft) and the new fine, less the fine discount.
+            ' That part is FinePaid; the rest of the amount pays the installment.
+            If CPDetails IsNot Nothing Then
+                For Each D In CPDetails.Where(Function(X) Not String.IsNullOrEmpty(X.SalesInstallmentNo))
+                    Dim SI As SalesInstallment = SelectObject(Of SalesInstallment)(DbColumns.SalesInstallmentNo, D.SalesInstallmentNo, "")
+                    If SI IsNot Nothing Then D.FinePaid = Math.Max(0D, Math.Min(D.Amount, RoundDecimal(SI.FineLeft + D.Fine - D.FineDiscount, 4)))
+                Next
+            End If
             InsertRows(CPDetails, CPDPs, Discounts)
             AddInsertTransactionObject(NewCP)
             If CPDPs IsNot Nothing Then RefreshCustomerDPs(CPDPs.Select(Function(D) D.CustomerDownPaymentNo))

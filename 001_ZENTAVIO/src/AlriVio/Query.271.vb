@@ -137,14 +137,18 @@ Partial Public Class Query
 
     ''' <summary>
     ''' The journal and balance of a customer payment, as DeleteCustomerPayment takes them back. Each
-    ''' invoice line pays its invoice its amount, term discount, down payments and other discounts,
-    ''' and its receivable is credited with all four; an installment line takes them off its
-    ''' installment's MustPay. What the lines pay is met, as the form's remainder to pay
-    ''' (CalcSisa) counts it, by the down payments of the DP grid (rows with no invoice), by the
-    ''' returns taken (each return is marked processed and its journal written, and its receivable
-    ''' debited here) and by the cash on the payment's account; the term discount, other discount
-    ''' and DP accounts are debited. The customer's balance falls by what the invoices are paid and
-    ''' its DP by the down payments used. Sign -1 takes it back. A voided cheque posts nothing.
+    ''' invoice line pays its invoice its amount (less the fine it pays, FinePaid), term discount,
+    ''' down payments and other discounts, and its receivable is credited with all four; an
+    ''' installment line takes them off its installment's MustPay, and its FineLeft gains the new
+    ''' fine and loses the fine discount and FinePaid (which SaveCustomerPaymentWithSP works out).
+    ''' The fine paid and the fine discount are credited to the fine account and the fine discount
+    ''' debited to its own. What the
+    ''' lines pay is met, as the form's remainder to pay (CalcSisa) counts it, by the down payments of
+    ''' the DP grid (rows with no invoice), by the returns taken (each return is marked processed and
+    ''' its journal written, and its receivable debited here) and by the cash on the payment's
+    ''' account; the term discount, other discount and DP accounts are debited. The customer's
+    ''' balance falls by what the invoices are paid (not their fines) and its DP by the down payments
+    ''' used. Sign -1 takes it back. A voided cheque posts nothing.
     ''' </summary>
     Private Sub PostCustomerPayment(CP As CustomerPayment, Sign As Integer)
         DeleteAccountHistory(CP.CustomerPaymentNo)
@@ -153,10 +157,11 @@ Partial Public Class Query
         Dim Details = All.Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).ToList
         Dim Returns = All.Where(Function(D) Not String.IsNullOrEmpty(D.SalesReturnNo)).ToList
         Dim DPs = SelectTable(Of CustomerPaymentDP)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
-        Dim Paid As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount), 4)
+        Dim Paid As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount - D.FinePaid + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount), 4)
         UpdateBalanceAndDP(DbTable.Customer, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Paid, DbColumns.CustomerNo, CP.CustomerNo)
         For Each D In Details.Where(Function(X) Not String.IsNullOrEmpty(X.SalesInstallmentNo))
-            AddIncrementUpdate(DbTable.SalesInstallment, DbColumns.MustPay, DbColumns.SalesInstallmentNo, D.SalesInstallmentNo, -Sign * RoundDecimal(D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount, 4))
+            AddIncrementUpdate(DbTable.SalesInstallment, DbColumns.MustPay, DbColumns.SalesInstallmentNo, D.SalesInstallmentNo, -Sign * RoundDecimal(D.Amount - D.FinePaid + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount, 4))
+            AddIncrementUpdate(DbTable.SalesInstallment, NameOf(SalesInstallment.FineLeft), DbColumns.SalesInstallmentNo, D.SalesInstallmentNo, Sign * RoundDecimal(D.Fine - D.FineDiscount - D.FinePaid, 4))
         Next
         For Each D In Returns
             AddUpdateQuery(DbTable.SalesReturn, DbColumns.IsProcess, DbColumns.SalesReturnNo, D.SalesReturnNo, Sign > 0)
@@ -169,6 +174,10 @@ Partial Public Class Query
                              RoundDecimal(Cash * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
         CreateAccountHistory(CP.SalesTermDiscountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
                              RoundDecimal(Details.Sum(Function(D) D.TermDiscountValue) * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        CreateAccountHistory(CP.FineDiscountAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                             RoundDecimal(Details.Sum(Function(D) D.FineDiscount) * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        CreateAccountHistory(CP.FineAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                             0, RoundDecimal(Details.Sum(Function(D) D.FinePaid + D.FineDiscount) * Rate, 4), Rate, Lines, , CP.BranchNo)
         For Each Discount In SelectTable(Of CustomerPaymentDiscount)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
             CreateAccountHistory(Discount.DiscountAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
                                  RoundDecimal(Discount.Amount * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
@@ -187,7 +196,7 @@ Partial Public Class Query
         For Each D In Details
             Dim SI As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, "")
             CreateAccountHistory(SI.ARAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
-                                 0, RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount) * Rate, 4), Rate, Lines, , CP.BranchNo)
+                                 0, RoundDecimal((D.Amount - D.FinePaid + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount) * Rate, 4), Rate, Lines, , CP.BranchNo)
         Next
     End Sub
 

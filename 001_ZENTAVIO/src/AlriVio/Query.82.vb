@@ -240,7 +240,7 @@ Partial Public Class Query
         sales.TotalReturn = RoundDecimal(sales.TotalReturn, 4)
         sales.GrandTotal = RoundDecimal(sales.GrandTotal, 4)
         sales.DP = RoundDecimal(sales.DP, 4)
-        Dim TotalAmount = RoundDecimal(New Decimal(SelectRecord("SUM", DbTable.CustomerPaymentDetail, String.Concat(DbColumns.Amount, "+", DbColumns.TotalDP, "+", DbColumns.TermDiscountValue, "+", DbColumns.TotalOtherDiscount), DbColumns.SalesNo, sales.SalesNo)), 4)
+        Dim TotalAmount = RoundDecimal(New Decimal(SelectRecord("SUM", DbTable.CustomerPaymentDetail, String.Concat(DbColumns.Amount, "+", DbColumns.TotalDP, "+", DbColumns.TermDiscountValue, "+", DbColumns.TotalOtherDiscount, "-", NameOf(CustomerPaymentDetail.FinePaid)), DbColumns.SalesNo, sales.SalesNo)), 4)
         sales.DP = sales.DP + DPInput
         sales.TotalPaid = RoundDecimal(sales.PaidAmount + sales.DP + sales.TotalReturn + TotalAmount, 4)
         sales.MustPay = sales.GrandTotal - sales.TotalPaid
