@@ -148,7 +148,10 @@ Partial Public Class Query
     ''' its journal written, and its receivable debited here) and by the cash on the payment's
     ''' account; the term discount, other discount and DP accounts are debited. The customer's
     ''' balance falls by what the invoices are paid (not their fines) and its DP by the down payments
-    ''' used. Sign -1 takes it back. A voided cheque posts nothing.
+    ''' used. Each invoice's receivable (and each return's) is cleared at its own rate, and what that
+    ''' leaves against the payment's rate goes to the payment's realize account, as
+    ''' CreateSalesAccountHistory posts a sale's down payments. Sign -1 takes it back. A voided
+    ''' cheque posts nothing.
     ''' </summary>
     Private Sub PostCustomerPayment(CP As CustomerPayment, Sign As Integer)
         DeleteAccountHistory(CP.CustomerPaymentNo)
@@ -187,17 +190,25 @@ Partial Public Class Query
             If Down IsNot Nothing Then CreateAccountHistory(Down.DPAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
                                                             RoundDecimal(DP.DPInput * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
         Next
+        Dim Realize As Decimal = 0
         For Each D In Returns
             Dim SR As SalesReturn = SelectObject(Of SalesReturn)(DbColumns.SalesReturnNo, D.SalesReturnNo, "")
             CreateSalesReturnHistory(SR, True, Nothing, SR.CurrencyConvertion)
+            Dim AtReturn As Decimal = RoundDecimal(D.Amount * SR.CurrencyConvertion, 4)
+            Realize -= RoundDecimal(D.Amount * Rate, 4) - AtReturn
             CreateAccountHistory(SR.ARAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
-                                 RoundDecimal(D.Amount * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+                                 AtReturn, 0, Rate, Lines, , CP.BranchNo)
         Next
         For Each D In Details
             Dim SI As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, "")
+            Dim LinePaid As Decimal = D.Amount - D.FinePaid + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount
+            Dim AtInvoice As Decimal = RoundDecimal(LinePaid * SI.CurrencyConvertion, 4)
+            Realize += RoundDecimal(LinePaid * Rate, 4) - AtInvoice
             CreateAccountHistory(SI.ARAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
-                                 0, RoundDecimal((D.Amount - D.FinePaid + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount) * Rate, 4), Rate, Lines, , CP.BranchNo)
+                                 0, AtInvoice, Rate, Lines, , CP.BranchNo)
         Next
+        CreateAccountHistory(CP.RealizeAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                             0, Realize, Rate, Lines, , CP.BranchNo)
     End Sub
 
     ''' <summary>
@@ -205,7 +216,8 @@ Partial Public Class Query
     ''' purchase's payable is debited with what its line pays, and the cash (what the DP grid's down
     ''' payments and the purchase returns taken leave to pay), term discount, other discount and DP
     ''' accounts and each return's payable are credited; each return taken is marked processed and
-    ''' its journal written.
+    ''' its journal written. Each purchase's payable (and each return's) is cleared at its own rate,
+    ''' and what that leaves against the payment's rate goes to the payment's realize account.
     ''' </summary>
     Private Sub PostSupplierPayment(SP As SupplierPayment, Sign As Integer)
         DeleteAccountHistory(SP.SupplierPaymentNo)
@@ -236,17 +248,25 @@ Partial Public Class Query
             If Down IsNot Nothing Then CreateAccountHistory(Down.DPAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
                                                             0, RoundDecimal(DP.DPInput * Rate, 4), Rate, Lines, , SP.BranchNo)
         Next
+        Dim Realize As Decimal = 0
         For Each D In Returns
             Dim PR As PurchaseReturn = SelectObject(Of PurchaseReturn)(DbColumns.PurchaseReturnNo, D.PurchaseReturnNo, "")
             CreatePurchaseReturnHistory(PR, True, Nothing, PR.CurrencyConvertion)
+            Dim AtReturn As Decimal = RoundDecimal(D.Amount * PR.CurrencyConvertion, 4)
+            Realize -= RoundDecimal(D.Amount * Rate, 4) - AtReturn
             CreateAccountHistory(PR.APAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
-                                 0, RoundDecimal(D.Amount * Rate, 4), Rate, Lines, , SP.BranchNo)
+                                 0, AtReturn, Rate, Lines, , SP.BranchNo)
         Next
         For Each D In Details
             Dim PI As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, D.PurchaseNo, "")
+            Dim LinePaid As Decimal = D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount
+            Dim AtInvoice As Decimal = RoundDecimal(LinePaid * PI.CurrencyConvertion, 4)
+            Realize += RoundDecimal(LinePaid * Rate, 4) - AtInvoice
             CreateAccountHistory(PI.APAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
-                                 RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount) * Rate, 4), 0, Rate, Lines, , SP.BranchNo)
+                                 AtInvoice, 0, Rate, Lines, , SP.BranchNo)
         Next
+        CreateAccountHistory(SP.RealizeAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
+                             Realize, 0, Rate, Lines, , SP.BranchNo)
     End Sub
 
     ''' <summary>DPLeft of a supplier's down payment, as UpdateCustomerDPLeft works out a customer's: the total less what purchases and supplier payments have used; a voided cheque leaves nothing.</summary>
