@@ -287,7 +287,8 @@ Partial Public Class Query
     ''' their cost, a line from a delivery order takes the cost its delivery line got, and
     ''' RecalculateSales works out TotalPaid, MustPay and the status and writes the journal
     ''' (CreateSalesAccountHistory); the customer's balance rises by what the sale leaves owing, as a
-    ''' payment or a return lowers it. Sign -1 takes the stock, cost, balance and journal back before
+    ''' payment or a return lowers it, and its DP total falls by the down payments the sale uses, as
+    ''' their DPLeft does. Sign -1 takes the stock, cost, balance, DP and journal back before
     ''' the rows are deleted, and with AutoCalcPoin the points the sale gave. Returns the customer
     ''' down payments the sale uses, whose DPLeft is worked out again once its rows have changed.
     ''' </summary>
@@ -296,7 +297,8 @@ Partial Public Class Query
         If S Is Nothing Then Return New List(Of String)
         PostStock(Of SalesDetail, SalesSN, SalesDetailCombination)(EnumSource.Sales, S.SalesNo, S.SalesID, S.SalesDate, DbColumns.SalesNo, DbColumns.SalesDetailNo, -1, Sign,
                                                                   Function(D) CDec(D.Total), mResult, Function(D) Not String.IsNullOrEmpty(D.DeliveryOrderDetailNo), , DbTable.SalesDetail)
-        AddIncrementUpdate(DbTable.Customer, DbColumns.Balance, DbColumns.CustomerNo, S.CustomerNo, Sign * RoundDecimal(S.GrandTotal - S.PaidAmount - S.DP, 4))
+        Dim DPs = SelectTable(Of SalesDownPayment)(DbColumns.SalesNo, SalesNo, "")
+        UpdateBalanceAndDP(DbTable.Customer, -Sign * DPs.Sum(Function(D) D.DPInput), Sign * RoundDecimal(S.GrandTotal - S.PaidAmount - S.DP, 4), DbColumns.CustomerNo, S.CustomerNo)
         If Sign > 0 Then
             For Each D In SelectTable(Of SalesDetail)(DbColumns.SalesNo, SalesNo, "").Where(Function(X) Not String.IsNullOrEmpty(X.DeliveryOrderDetailNo))
                 Dim DOD As DeliveryOrderDetail = SelectObject(Of DeliveryOrderDetail)(DbColumns.DeliveryOrderDetailNo, D.DeliveryOrderDetailNo, "")
@@ -307,7 +309,7 @@ Partial Public Class Query
             DeleteAccountHistory(SalesNo)
             If _AutoCalcPoin Then DeletePoinHistory(SalesNo)
         End If
-        Return SelectTable(Of SalesDownPayment)(DbColumns.SalesNo, SalesNo, "").Select(Function(D) D.CustomerDownPaymentNo).ToList
+        Return DPs.Select(Function(D) D.CustomerDownPaymentNo).ToList
     End Function
 
     ''' <summary>Works out again the DPLeft of each customer down payment named, once the rows that use it have changed.</summary>
@@ -331,7 +333,9 @@ Partial Public Class Query
     ''' even share of the costing and misc expenses, less the purchase's discount on it, at the
     ''' purchase's rate, and the shipping applied to the item), and RecalculatePurchase works out
     ''' TotalPaid, MustPay and the status and writes that journal; the supplier's balance rises by
-    ''' what the purchase leaves owing. Sign -1 takes the stock, cost, balance and journal back. Returns the supplier down payments the purchase uses.
+    ''' what the purchase leaves owing and its DP total falls by the down payments the purchase uses.
+    ''' Sign -1 takes the stock, cost, balance, DP and journal back. Returns the supplier down
+    ''' payments the purchase uses.
     ''' </summary>
     Private Function PostPurchase(PurchaseNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess)) As List(Of String)
         Dim P As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, PurchaseNo, "")
@@ -344,9 +348,10 @@ Partial Public Class Query
                                                                        Function(D) RoundDecimal((RoundDecimal(CDec(D.Total), 4) + Share - GetDiscountValue(P.Discount, RoundDecimal(CDec(D.Total), 4))) * P.CurrencyConvertion, 4) +
                                                                                    If(CBool(D.IsApplyToItem), CDec(D.TotalShippingCost), 0D),
                                                                        mResult, Function(D) Not String.IsNullOrEmpty(D.ReceiptDetailNo))
-        AddIncrementUpdate(DbTable.Supplier, DbColumns.Balance, DbColumns.SupplierNo, P.SupplierNo, Sign * RoundDecimal(P.GrandTotal - P.PaidAmount - P.DP, 4))
+        Dim DPs = SelectTable(Of PurchaseDownPayment)(DbColumns.PurchaseNo, PurchaseNo, "")
+        UpdateBalanceAndDP(DbTable.Supplier, -Sign * DPs.Sum(Function(D) D.DPInput), Sign * RoundDecimal(P.GrandTotal - P.PaidAmount - P.DP, 4), DbColumns.SupplierNo, P.SupplierNo)
         If Sign > 0 Then RecalculatePurchase(PurchaseNo) Else DeleteAccountHistory(PurchaseNo)
-        Return SelectTable(Of PurchaseDownPayment)(DbColumns.PurchaseNo, PurchaseNo, "").Select(Function(D) D.SupplierDownPaymentNo).ToList
+        Return DPs.Select(Function(D) D.SupplierDownPaymentNo).ToList
     End Function
 
     ''' <summary>A delivery order's lines leave stock and get their cost (Sign 1), or come back (Sign -1).</summary>
