@@ -280,17 +280,16 @@ Public Class AccountForm
           End If
         End If
       End If
-      Dim objs As New List(Of Account)
       Dim issuccess As Boolean = False
       If _State = StatusForm.Add Then
         issuccess = SQL.SaveAccount(obj, Nothing, True)
       Else
         Dim xmlLog As XElement = Nothing
-        objs.Add(_EditedObject)
         ' Editing deletes the stored row first and then saves obj again as a whole record. xmlLog
         ' is passed from the delete call to SaveAccount, and False marks this as an edit rather
-        ' than an insert.
-        SQL.DeleteAccountWithSP(objs, xmlLog, False)
+        ' than an insert. DeleteAccount, SaveAccount's mirror, takes the balance and the child off
+        ' the old parents and keeps the account's journal; SaveAccount puts them on the new ones.
+        SQL.DeleteAccount(_EditedObject, xmlLog, False)
         issuccess = SQL.SaveAccount(obj, xmlLog, False)
       End If
       If issuccess Then

@@ -325,14 +325,14 @@ Partial Public Class Query
                     NewAccount.LevelNo = ParentAccount.LevelNo + 1
                     AddIncrementUpdate(DbTable.Account, DbColumns.TotalChild, DbColumns.AccountNo, NewAccount.ParentAccountNo, 1)
                 End If
-                ' Only a positive balance is propagated to the parent totals. A zero or negative
-                ' balance leaves them unchanged.
-                If NewAccount.Balance > 0 Then
-                    UpdateParentAccount(NewAccount.AccountNo, NewAccount.Balance)
-                End If
             End If
 
             AddInsertTransactionObject(NewAccount)
+            ' The balance, a credit (negative) one too, goes up the parent chain once the row is
+            ' there for UpdateParentAccount to find.
+            If NewAccount.Balance <> 0 Then
+                UpdateParentAccount(NewAccount.AccountNo, NewAccount.Balance)
+            End If
 
             Commit()
             Return True
@@ -391,17 +391,17 @@ Partial Public Class Query
         Try
             BeginTransaction(_TransactionIsoLevel)
             OldObject = Me.GetOldObjectXML(EditedAccount.AccountNo, EnumSource.Account)
-            AddDeleteTransactionObject(EditedAccount)
             If EditedAccount.ParentAccountNo IsNot Nothing Then
-                ' This mirrors SaveAccount: the parent loses one child, and a positive balance is
-                ' subtracted again. For example, a balance of 500 added on save is applied as -500
-                ' here.
+                ' This mirrors SaveAccount: the parent loses one child, and the balance is
+                ' subtracted again, while the row is still there for UpdateParentAccount to find.
+                ' For example, a balance of 500 added on save is applied as -500 here.
                 AddIncrementUpdate(DbTable.Account, DbColumns.TotalChild, DbColumns.AccountNo, EditedAccount.ParentAccountNo, -1)
 
-                If EditedAccount.Balance > 0 Then
+                If EditedAccount.Balance <> 0 Then
                     UpdateParentAccount(EditedAccount.AccountNo, -EditedAccount.Balance)
                 End If
             End If
+            AddDeleteTransactionObject(EditedAccount)
             If IsCommit Then
                 InsertLog(EnumActionType.Delete, EditedAccount.AccountNo, EditedAccount.AccountID, EnumSource.Account, "Akun", , OldObject)
                 Commit()
