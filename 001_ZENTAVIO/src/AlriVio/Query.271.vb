@@ -142,16 +142,15 @@ Partial Public Class Query
     ''' installment line takes them off its installment's MustPay, and its FineLeft gains the new
     ''' fine and loses the fine discount and FinePaid (which SaveCustomerPaymentWithSP works out).
     ''' The fine paid and the fine discount are credited to the fine account and the fine discount
-    ''' debited to its own. What the
-    ''' lines pay is met, as the form's remainder to pay (CalcSisa) counts it, by the down payments of
-    ''' the DP grid (rows with no invoice), by the returns taken (each return is marked processed and
-    ''' its journal written, and its receivable debited here) and by the cash on the payment's
-    ''' account; the term discount, other discount and DP accounts are debited. The customer's
-    ''' balance falls by what the invoices are paid (not their fines) and its DP by the down payments
-    ''' used. Each invoice's receivable (and each return's) is cleared at its own rate, and what that
-    ''' leaves against the payment's rate goes to the payment's realize account, as
-    ''' CreateSalesAccountHistory posts a sale's down payments. Sign -1 takes it back. A voided
-    ''' cheque posts nothing.
+    ''' debited to its own. What the lines pay is met, as the form's remainder to pay (CalcSisa)
+    ''' counts it, by the down payments of the DP grid (rows with no invoice), by the returns taken
+    ''' (each return is marked processed and its journal written, and its receivable debited here)
+    ''' and by the cash on the payment's account; the term discount, other discount and DP accounts
+    ''' are debited. The customer's balance falls by what the invoices are paid (not their fines)
+    ''' and its DP by the down payments used. Each invoice's receivable (and each return's) is
+    ''' cleared at its own rate, and what that leaves against the payment's rate goes to the
+    ''' payment's realize account, as CreateSalesAccountHistory posts a sale's down payments.
+    ''' Sign -1 takes it back. A voided cheque posts nothing.
     ''' </summary>
     Private Sub PostCustomerPayment(CP As CustomerPayment, Sign As Integer)
         DeleteAccountHistory(CP.CustomerPaymentNo)
