@@ -137,14 +137,20 @@ Partial Public Class Query
 
     ''' <summary>
     ''' The journal and balance of a customer payment, as DeleteCustomerPayment takes them back. Each
-    ''' invoice line pays its invoice its amount, term discount, down payments and other discounts,
-    ''' and its receivable is credited with all four; an installment line takes them off its
-    ''' installment's MustPay. What the lines pay is met, as the form's remainder to pay
-    ''' (CalcSisa) counts it, by the down payments of the DP grid (rows with no invoice), by the
-    ''' returns taken (each return is marked processed and its journal written, and its receivable
-    ''' debited here) and by the cash on the payment's account; the term discount, other discount
-    ''' and DP accounts are debited. The customer's balance falls by what the invoices are paid and
-    ''' its DP by the down payments used. Sign -1 takes it back. A voided cheque posts nothing.
+    ''' invoice line pays its invoice its amount (less the fine it pays, FinePaid), term discount,
+    ''' down payments and other discounts, and its receivable is credited with all four; an
+    ''' installment line takes them off its installment's MustPay, and its FineLeft gains the new
+    ''' fine and loses the fine discount and FinePaid (which SaveCustomerPaymentWithSP works out).
+    ''' The fine paid and the fine discount are credited to the fine account and the fine discount
+    ''' debited to its own. What the lines pay is met, as the form's remainder to pay (CalcSisa)
+    ''' counts it, by the down payments of the DP grid (rows with no invoice), by the returns taken
+    ''' (each return is marked processed and its journal written, and its receivable debited here)
+    ''' and by the cash on the payment's account; the term discount, other discount and DP accounts
+    ''' are debited. The customer's balance falls by what the invoices are paid (not their fines)
+    ''' and its DP by the down payments used. Each invoice's receivable (and each return's) is
+    ''' cleared at its own rate, and what that leaves against the payment's rate goes to the
+    ''' payment's realize account, as CreateSalesAccountHistory posts a sale's down payments.
+    ''' Sign -1 takes it back. A voided cheque posts nothing.
     ''' </summary>
     Private Sub PostCustomerPayment(CP As CustomerPayment, Sign As Integer)
         DeleteAccountHistory(CP.CustomerPaymentNo)
@@ -153,10 +159,11 @@ Partial Public Class Query
         Dim Details = All.Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).ToList
         Dim Returns = All.Where(Function(D) Not String.IsNullOrEmpty(D.SalesReturnNo)).ToList
         Dim DPs = SelectTable(Of CustomerPaymentDP)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
-        Dim Paid As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount), 4)
+        Dim Paid As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount - D.FinePaid + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount), 4)
         UpdateBalanceAndDP(DbTable.Customer, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Paid, DbColumns.CustomerNo, CP.CustomerNo)
         For Each D In Details.Where(Function(X) Not String.IsNullOrEmpty(X.SalesInstallmentNo))
-            AddIncrementUpdate(DbTable.SalesInstallment, DbColumns.MustPay, DbColumns.SalesInstallmentNo, D.SalesInstallmentNo, -Sign * RoundDecimal(D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount, 4))
+            AddIncrementUpdate(DbTable.SalesInstallment, DbColumns.MustPay, DbColumns.SalesInstallmentNo, D.SalesInstallmentNo, -Sign * RoundDecimal(D.Amount - D.FinePaid + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount, 4))
+            AddIncrementUpdate(DbTable.SalesInstallment, NameOf(SalesInstallment.FineLeft), DbColumns.SalesInstallmentNo, D.SalesInstallmentNo, Sign * RoundDecimal(D.Fine - D.FineDiscount - D.FinePaid, 4))
         Next
         For Each D In Returns
             AddUpdateQuery(DbTable.SalesReturn, DbColumns.IsProcess, DbColumns.SalesReturnNo, D.SalesReturnNo, Sign > 0)
@@ -169,6 +176,10 @@ Partial Public Class Query
                              RoundDecimal(Cash * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
         CreateAccountHistory(CP.SalesTermDiscountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
                              RoundDecimal(Details.Sum(Function(D) D.TermDiscountValue) * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        CreateAccountHistory(CP.FineDiscountAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                             RoundDecimal(Details.Sum(Function(D) D.FineDiscount) * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+        CreateAccountHistory(CP.FineAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                             0, RoundDecimal(Details.Sum(Function(D) D.FinePaid + D.FineDiscount) * Rate, 4), Rate, Lines, , CP.BranchNo)
         For Each Discount In SelectTable(Of CustomerPaymentDiscount)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
             CreateAccountHistory(Discount.DiscountAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
                                  RoundDecimal(Discount.Amount * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
@@ -178,17 +189,25 @@ Partial Public Class Query
             If Down IsNot Nothing Then CreateAccountHistory(Down.DPAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
                                                             RoundDecimal(DP.DPInput * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
         Next
+        Dim Realize As Decimal = 0
         For Each D In Returns
             Dim SR As SalesReturn = SelectObject(Of SalesReturn)(DbColumns.SalesReturnNo, D.SalesReturnNo, "")
             CreateSalesReturnHistory(SR, True, Nothing, SR.CurrencyConvertion)
+            Dim AtReturn As Decimal = RoundDecimal(D.Amount * SR.CurrencyConvertion, 4)
+            Realize -= RoundDecimal(D.Amount * Rate, 4) - AtReturn
             CreateAccountHistory(SR.ARAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
-                                 RoundDecimal(D.Amount * Rate, 4), 0, Rate, Lines, , CP.BranchNo)
+                                 AtReturn, 0, Rate, Lines, , CP.BranchNo)
         Next
         For Each D In Details
             Dim SI As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, "")
+            Dim LinePaid As Decimal = D.Amount - D.FinePaid + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount
+            Dim AtInvoice As Decimal = RoundDecimal(LinePaid * SI.CurrencyConvertion, 4)
+            Realize += RoundDecimal(LinePaid * Rate, 4) - AtInvoice
             CreateAccountHistory(SI.ARAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
-                                 0, RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount) * Rate, 4), Rate, Lines, , CP.BranchNo)
+                                 0, AtInvoice, Rate, Lines, , CP.BranchNo)
         Next
+        CreateAccountHistory(CP.RealizeAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
+                             0, Realize, Rate, Lines, , CP.BranchNo)
     End Sub
 
     ''' <summary>
@@ -196,7 +215,8 @@ Partial Public Class Query
     ''' purchase's payable is debited with what its line pays, and the cash (what the DP grid's down
     ''' payments and the purchase returns taken leave to pay), term discount, other discount and DP
     ''' accounts and each return's payable are credited; each return taken is marked processed and
-    ''' its journal written.
+    ''' its journal written. Each purchase's payable (and each return's) is cleared at its own rate,
+    ''' and what that leaves against the payment's rate goes to the payment's realize account.
     ''' </summary>
     Private Sub PostSupplierPayment(SP As SupplierPayment, Sign As Integer)
         DeleteAccountHistory(SP.SupplierPaymentNo)
@@ -227,17 +247,25 @@ Partial Public Class Query
             If Down IsNot Nothing Then CreateAccountHistory(Down.DPAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
                                                             0, RoundDecimal(DP.DPInput * Rate, 4), Rate, Lines, , SP.BranchNo)
         Next
+        Dim Realize As Decimal = 0
         For Each D In Returns
             Dim PR As PurchaseReturn = SelectObject(Of PurchaseReturn)(DbColumns.PurchaseReturnNo, D.PurchaseReturnNo, "")
             CreatePurchaseReturnHistory(PR, True, Nothing, PR.CurrencyConvertion)
+            Dim AtReturn As Decimal = RoundDecimal(D.Amount * PR.CurrencyConvertion, 4)
+            Realize -= RoundDecimal(D.Amount * Rate, 4) - AtReturn
             CreateAccountHistory(PR.APAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
-                                 0, RoundDecimal(D.Amount * Rate, 4), Rate, Lines, , SP.BranchNo)
+                                 0, AtReturn, Rate, Lines, , SP.BranchNo)
         Next
         For Each D In Details
             Dim PI As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, D.PurchaseNo, "")
+            Dim LinePaid As Decimal = D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount
+            Dim AtInvoice As Decimal = RoundDecimal(LinePaid * PI.CurrencyConvertion, 4)
+            Realize += RoundDecimal(LinePaid * Rate, 4) - AtInvoice
             CreateAccountHistory(PI.APAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
-                                 RoundDecimal((D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount) * Rate, 4), 0, Rate, Lines, , SP.BranchNo)
+                                 AtInvoice, 0, Rate, Lines, , SP.BranchNo)
         Next
+        CreateAccountHistory(SP.RealizeAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
+                             Realize, 0, Rate, Lines, , SP.BranchNo)
     End Sub
 
     ''' <summary>DPLeft of a supplier's down payment, as UpdateCustomerDPLeft works out a customer's: the total less what purchases and supplier payments have used; a voided cheque leaves nothing.</summary>
@@ -258,7 +286,8 @@ Partial Public Class Query
     ''' their cost, a line from a delivery order takes the cost its delivery line got, and
     ''' RecalculateSales works out TotalPaid, MustPay and the status and writes the journal
     ''' (CreateSalesAccountHistory); the customer's balance rises by what the sale leaves owing, as a
-    ''' payment or a return lowers it. Sign -1 takes the stock, cost, balance and journal back before
+    ''' payment or a return lowers it, and its DP total falls by the down payments the sale uses, as
+    ''' their DPLeft does. Sign -1 takes the stock, cost, balance, DP and journal back before
     ''' the rows are deleted, and with AutoCalcPoin the points the sale gave. Returns the customer
     ''' down payments the sale uses, whose DPLeft is worked out again once its rows have changed.
     ''' </summary>
@@ -267,7 +296,8 @@ Partial Public Class Query
         If S Is Nothing Then Return New List(Of String)
         PostStock(Of SalesDetail, SalesSN, SalesDetailCombination)(EnumSource.Sales, S.SalesNo, S.SalesID, S.SalesDate, DbColumns.SalesNo, DbColumns.SalesDetailNo, -1, Sign,
                                                                   Function(D) CDec(D.Total), mResult, Function(D) Not String.IsNullOrEmpty(D.DeliveryOrderDetailNo), , DbTable.SalesDetail)
-        AddIncrementUpdate(DbTable.Customer, DbColumns.Balance, DbColumns.CustomerNo, S.CustomerNo, Sign * RoundDecimal(S.GrandTotal - S.PaidAmount - S.DP, 4))
+        Dim DPs = SelectTable(Of SalesDownPayment)(DbColumns.SalesNo, SalesNo, "")
+        UpdateBalanceAndDP(DbTable.Customer, -Sign * DPs.Sum(Function(D) D.DPInput), Sign * RoundDecimal(S.GrandTotal - S.PaidAmount - S.DP, 4), DbColumns.CustomerNo, S.CustomerNo)
         If Sign > 0 Then
             For Each D In SelectTable(Of SalesDetail)(DbColumns.SalesNo, SalesNo, "").Where(Function(X) Not String.IsNullOrEmpty(X.DeliveryOrderDetailNo))
                 Dim DOD As DeliveryOrderDetail = SelectObject(Of DeliveryOrderDetail)(DbColumns.DeliveryOrderDetailNo, D.DeliveryOrderDetailNo, "")
@@ -278,7 +308,7 @@ Partial Public Class Query
             DeleteAccountHistory(SalesNo)
             If _AutoCalcPoin Then DeletePoinHistory(SalesNo)
         End If
-        Return SelectTable(Of SalesDownPayment)(DbColumns.SalesNo, SalesNo, "").Select(Function(D) D.CustomerDownPaymentNo).ToList
+        Return DPs.Select(Function(D) D.CustomerDownPaymentNo).ToList
     End Function
 
     ''' <summary>Works out again the DPLeft of each customer down payment named, once the rows that use it have changed.</summary>
@@ -302,7 +332,9 @@ Partial Public Class Query
     ''' even share of the costing and misc expenses, less the purchase's discount on it, at the
     ''' purchase's rate, and the shipping applied to the item), and RecalculatePurchase works out
     ''' TotalPaid, MustPay and the status and writes that journal; the supplier's balance rises by
-    ''' what the purchase leaves owing. Sign -1 takes the stock, cost, balance and journal back. Returns the supplier down payments the purchase uses.
+    ''' what the purchase leaves owing and its DP total falls by the down payments the purchase uses.
+    ''' Sign -1 takes the stock, cost, balance, DP and journal back. Returns the supplier down
+    ''' payments the purchase uses.
     ''' </summary>
     Private Function PostPurchase(PurchaseNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess)) As List(Of String)
         Dim P As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, PurchaseNo, "")
@@ -315,9 +347,10 @@ Partial Public Class Query
                                                                        Function(D) RoundDecimal((RoundDecimal(CDec(D.Total), 4) + Share - GetDiscountValue(P.Discount, RoundDecimal(CDec(D.Total), 4))) * P.CurrencyConvertion, 4) +
                                                                                    If(CBool(D.IsApplyToItem), CDec(D.TotalShippingCost), 0D),
                                                                        mResult, Function(D) Not String.IsNullOrEmpty(D.ReceiptDetailNo))
-        AddIncrementUpdate(DbTable.Supplier, DbColumns.Balance, DbColumns.SupplierNo, P.SupplierNo, Sign * RoundDecimal(P.GrandTotal - P.PaidAmount - P.DP, 4))
+        Dim DPs = SelectTable(Of PurchaseDownPayment)(DbColumns.PurchaseNo, PurchaseNo, "")
+        UpdateBalanceAndDP(DbTable.Supplier, -Sign * DPs.Sum(Function(D) D.DPInput), Sign * RoundDecimal(P.GrandTotal - P.PaidAmount - P.DP, 4), DbColumns.SupplierNo, P.SupplierNo)
         If Sign > 0 Then RecalculatePurchase(PurchaseNo) Else DeleteAccountHistory(PurchaseNo)
-        Return SelectTable(Of PurchaseDownPayment)(DbColumns.PurchaseNo, PurchaseNo, "").Select(Function(D) D.SupplierDownPaymentNo).ToList
+        Return DPs.Select(Function(D) D.SupplierDownPaymentNo).ToList
     End Function
 
     ''' <summary>A delivery order's lines leave stock and get their cost (Sign 1), or come back (Sign -1).</summary>
@@ -337,9 +370,10 @@ Partial Public Class Query
     End Sub
 
     ''' <summary>
-    ''' A sales return's goods come back into stock at their cost price, ApplySalesReturn moves its
-    ''' invoices and customer, and CreateSalesReturnHistory writes its journal (Sign 1); Sign -1
-    ''' takes all of it back.
+    ''' A sales return's goods come back into stock at the cost they left at (the COGSPrice the
+    ''' return save gives each line: its sale line's, or the product's), ApplySalesReturn moves its
+    ''' invoices and customer, and CreateSalesReturnHistory writes its journal, debiting inventory
+    ''' and crediting COGS with that cost (Sign 1); Sign -1 takes all of it back.
     ''' </summary>
     Private Sub PostSalesReturn(SRNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
         Dim R As SalesReturn = SelectObject(Of SalesReturn)(DbColumns.SalesReturnNo, SRNo, "")
