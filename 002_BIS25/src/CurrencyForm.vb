@@ -115,10 +115,10 @@ Public Class CurrencyForm
         ElseIf _State = StatusForm.Add Then
             ' A new currency starts with the default accounts from the settings.
             SetStringSetting(DPAccountNoMultiColumnComboBox, EnumSettings.DPSalesAccount, False)
-            SetStringSetting(SalesReturnAccountMultiColumnComboBox, EnumSettings.SalesReturnAccount, False)
+            SetStringSetting(SalesReturnAccountMultiColumnComboBox, EnumSettings.AkunReturJual, False)
             SetStringSetting(ForeignExchangeAccountMultiColumnComboBox, EnumSettings.ForeignExchangesAccount, False)
 
-            SetStringSetting(SalesDiscountMultiColumnComboBox, EnumSettings.SalesDiscountAccount, False)
+            SetStringSetting(SalesDiscountMultiColumnComboBox, EnumSettings.AkunDiscPenjualan, False)
             SetStringSetting(PaymentMultiColumnComboBox, EnumSettings.PaymentDiscountAccount, False)
 
             SetStringSetting(ARAccountMultiColumnComboBox, EnumSettings.ARAccount, False)

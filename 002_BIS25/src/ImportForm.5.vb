@@ -306,7 +306,7 @@ Partial Public Class ImportForm
                         objProduct.SalesReturnAccountNo = SQL.GetSetting(Query.EnumSettings.SalesReturnAccount)
                         objProduct.SalesItemDiscountAccountNo = SQL.GetSetting(Query.EnumSettings.SalesItemDiscountAccount)
                         objProduct.COGSAccountNo = SQL.GetSetting(Query.EnumSettings.COGSAccount)
-                        objProduct.PurchaseReturnAccountNo = SQL.GetSetting(Query.EnumSettings.PurchaseReturnAccount)
+                        objProduct.PurchaseReturnAccountNo = SQL.GetSetting(Query.EnumSettings.AkunReturPembelian)
                         objProduct.UnBilledGoodsAccountNo = SQL.GetSetting(Query.EnumSettings.UnBillGoodsAccount)
                         objProduct.GoodsInTransitAccountNo = SQL.GetSetting(Query.EnumSettings.GoodsInTransitAccount)
                         objProduct.IsSuspended = False
@@ -476,7 +476,7 @@ Partial Public Class ImportForm
                         ' Level 1 is the level that product imports fill with the sales price.
                         objCustomer.SalesPriceLevel = 1
                         objCustomer.DPAccountNo = SQL.GetSetting(Query.EnumSettings.DownPaymentAccountSales)
-                        objCustomer.SalesDiscountAccountNo = SQL.GetSetting(Query.EnumSettings.SalesDiscountAccount)
+                        objCustomer.SalesDiscountAccountNo = SQL.GetSetting(Query.EnumSettings.AkunDiscPenjualan)
                         objCustomer.SalesReturnAccountNo = SQL.GetSetting(Query.EnumSettings.CustomerSalesReturnAccount)
                         objCustomer.ForeignExchangeAccountNo = SQL.GetSetting(Query.EnumSettings.ForeignExchangeAccount)
                         objCustomer.PaymentDiscountAccountNo = SQL.GetSetting(Query.EnumSettings.PaymentDiscountAccount)

@@ -79,24 +79,24 @@ Partial Public Class SettingForm
         CreateSettingQuery(SQuery, EnumSettings.SalesAccountNo, SalesAccountMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.SalesReturnAccountNo, SalesReturnAccountMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.CustomerAccountNo, DefaultCustomerComboBox.SelectedValue)
-        CreateSettingQuery(SQuery, EnumSettings.SelisihKursAccountNoSetting, AkunSelisihKursComboBox.SelectedValue)
+        CreateSettingQuery(SQuery, EnumSettings.DefaultPOSAkunSelisihKurs, AkunSelisihKursComboBox.SelectedValue)
 
         CreateSettingQuery(SQuery, EnumSettings.SalesDiscountAccountNo, SalesDiscountAccountMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.GoodsInTransitAccountNo, GoodsInTransitAccountMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.COGSAccountNo, COGSAccountMultiColumnComboBox.SelectedValue)
-        CreateSettingQuery(SQuery, EnumSettings.PurchaseReturnAccountNo, PurchaseReturnAccountMultiColumnComboBox.SelectedValue)
+        CreateSettingQuery(SQuery, EnumSettings.AkunReturPembelian, PurchaseReturnAccountMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.UnBilledGoodsAccountNo, UnBilledGoodsAccountMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.BebanAccountNo, BebanMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.DPAccountNo, DPAccountNoMultiColumnComboBox.SelectedValue)
-        CreateSettingQuery(SQuery, EnumSettings.PurchaseDPAccountNo, MultiColumnComboBox2.SelectedValue)
+        CreateSettingQuery(SQuery, EnumSettings.AkunReturJual, MultiColumnComboBox2.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.ForeignExchangeAccountNo, ForeignExchangeAccountMultiColumnComboBox.SelectedValue)
-        CreateSettingQuery(SQuery, EnumSettings.SalesDiscountAccountNo, SalesDiscountMultiColumnComboBox.SelectedValue)
+        CreateSettingQuery(SQuery, EnumSettings.AkunDiscPenjualan, SalesDiscountMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.PaymentAccountTypeAccountNo, PaymentMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.ARAccountNo, ARAccountMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.FineAccountNo, FineAccountMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.FineDiscountAccountNo, FineDiscountAccountMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.PurchaseAccountNo, PurchaseAccountMultiColumnComboBox.SelectedValue)
-        CreateSettingQuery(SQuery, EnumSettings.PurchaseReceivedItemAccountNo, MultiColumnComboBox1.SelectedValue)
+        CreateSettingQuery(SQuery, EnumSettings.AkunReturBeli, MultiColumnComboBox1.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.PurchaseDiscountAccountNo, PurchaseDiscountAccountMultiColumnComboBox.SelectedValue)
         CreateSettingQuery(SQuery, EnumSettings.PurchaseDownPaymentAccountNo, PurchaseDPMultiColumnComboBox.SelectedValue)
 
@@ -123,7 +123,7 @@ Partial Public Class SettingForm
         ' This 0-based value matches the check at the end of the method: 0 selects automatic
         ' journals and 1 selects real transactions.
         CreateSettingQuery(SQuery, EnumSettings.Perhitungan, PerhitunganComboBox.SelectedIndex)
-        CreateSettingQuery(SQuery, EnumSettings.PembulatanBerantai, YesRadioButton.Checked)
+        CreateSettingQuery(SQuery, EnumSettings.PriorityPurchase, YesRadioButton.Checked)
 
 
         ' SALES
@@ -145,7 +145,7 @@ Partial Public Class SettingForm
         CreateSettingQuery(SQuery, EnumSettings.PurchaseQuotationFormat, PurchaseQuotationFormatNoTextBox.Text)
         CreateSettingQuery(SQuery, EnumSettings.PurchaseOrderFormat, PurchaseOrderFormatNoTextBox.Text)
         CreateSettingQuery(SQuery, EnumSettings.ReceivedItemFormat, ReceivedItemFormatNoTextBox.Text)
-        CreateSettingQuery(SQuery, EnumSettings.ReceivingFormat, ReceivedItemFormatNoTextBox.Text)
+        CreateSettingQuery(SQuery, EnumSettings.ReceivingFormat, ReceivingFormatNoTextBox.Text)
         CreateSettingQuery(SQuery, EnumSettings.SupplierPaymentFormat, SupplierPaymentFormatNoTextBox.Text)
         CreateSettingQuery(SQuery, EnumSettings.SupplierDownPaymentFormat, SupplierDPFormatNoTextBox.Text)
 
@@ -213,7 +213,7 @@ Partial Public Class SettingForm
         CreateSettingQuery(SQuery, EnumSettings.TicketEmailTemplate, TicketMailHtmlRichTextbox.GetHtmlText)
         CreateSettingQuery(SQuery, EnumSettings.SMSTicketTemplate, SMSTicketRichTextBox.Text)
         CreateSettingQuery(SQuery, EnumSettings.TicketResponseEmailTemplate, TicketResponseTemplateHtmlRichTextbox.GetHtmlText)
-        CreateSettingQuery(SQuery, EnumSettings.SWOEmailTemplate, SWOMailHtmlRichTextbox.HtmlRichEditControl.Text.ToString)
+        CreateSettingQuery(SQuery, EnumSettings.SWOEmailTemplate, SWOMailHtmlRichTextbox.GetHtmlText)
         CreateSettingQuery(SQuery, EnumSettings.SWOFromTicketEmailTemplate, SWOMailFromTicketHtmlRichTextbox.GetHtmlText)
         CreateSettingQuery(SQuery, EnumSettings.CancelPOSMustSameUser, CancelPOSMustSameUserCheckBox.Checked)
         CreateSettingQuery(SQuery, EnumSettings.BirthDaySMSTemplate, BirthdaySMSRichTextBox.Text.ToString)
@@ -272,13 +272,13 @@ Partial Public Class SettingForm
 
         CreateSettingQuery(SQuery, EnumSettings.AllowMinus, If(AllowMinusCheckBox.Checked, 1, 0))
 
-        ' ImageStorage is "0" for local and "1" for online. The upload and image URLs are written
-        ' only for online storage. If neither radio button is checked, no ImageStorage row is
+        ' LoadPictureOnline is "0" for local and "1" for online. The upload and image URLs are written
+        ' only for online storage. If neither radio button is checked, no LoadPictureOnline row is
         ' written. The local image folder is likewise saved only when LocalRadioButton is checked.
         If LocalRadioButton.Checked Then
-            CreateSettingQuery(SQuery, EnumSettings.ImageStorage, "0")
+            CreateSettingQuery(SQuery, EnumSettings.LoadPictureOnline, "0")
         ElseIf OnlineRadioButton.Checked Then
-            CreateSettingQuery(SQuery, EnumSettings.ImageStorage, "1")
+            CreateSettingQuery(SQuery, EnumSettings.LoadPictureOnline, "1")
             CreateSettingQuery(SQuery, EnumSettings.UploadImageURL, UploadImageURLTextBox.Text)
             CreateSettingQuery(SQuery, EnumSettings.ImageURL, ImageURLTextBox.Text)
 

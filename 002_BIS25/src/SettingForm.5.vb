@@ -151,26 +151,26 @@ Partial Public Class SettingForm
         Call SetStringSetting(SalesDiscountAccountMultiColumnComboBox, EnumSettings.SalesDiscountAccount, False)
         Call SetStringSetting(GoodsInTransitAccountMultiColumnComboBox, EnumSettings.GoodsInTransitAccount, False)
         Call SetStringSetting(COGSAccountMultiColumnComboBox, EnumSettings.COGSAccount, False)
-        Call SetStringSetting(PurchaseReturnAccountMultiColumnComboBox, EnumSettings.PurchaseReturnAccount, False)
+        Call SetStringSetting(PurchaseReturnAccountMultiColumnComboBox, EnumSettings.AkunReturPembelian, False)
         Call SetStringSetting(UnBilledGoodsAccountMultiColumnComboBox, EnumSettings.UnBilledGoodsAccount, False)
         Call SetStringSetting(BebanMultiColumnComboBox, EnumSettings.BebanAccount, False)
         Call SetStringSetting(ProductionAccountMultiColumnComboBox, EnumSettings.ProductionAccount, False)
         Call SetStringSetting(QtyMinusAccountNoMultiColumnComboBox, EnumSettings.QtyMinusAccount, False)
 
         Call SetStringSetting(DefaultCustomerComboBox, EnumSettings.DefaultCustomer, False)
-        Call SetStringSetting(AkunSelisihKursComboBox, EnumSettings.AkunSelisihKurs, False)
+        Call SetStringSetting(AkunSelisihKursComboBox, EnumSettings.DefaultPOSAkunSelisihKurs, False)
 
         Call SetStringSetting(DPAccountNoMultiColumnComboBox, EnumSettings.DPAccount, False)
-        Call SetStringSetting(MultiColumnComboBox2, EnumSettings.TaxAccount, False)
+        Call SetStringSetting(MultiColumnComboBox2, EnumSettings.AkunReturJual, False)
         Call SetStringSetting(ForeignExchangeAccountMultiColumnComboBox, EnumSettings.ForeignExchangeAccount, False)
 
-        Call SetStringSetting(SalesDiscountMultiColumnComboBox, EnumSettings.SalesDiscountAccount, False)
+        Call SetStringSetting(SalesDiscountMultiColumnComboBox, EnumSettings.AkunDiscPenjualan, False)
         Call SetStringSetting(PaymentMultiColumnComboBox, EnumSettings.PaymentAccount, False)
         Call SetStringSetting(ARAccountMultiColumnComboBox, EnumSettings.ARAccount, False)
         Call SetStringSetting(FineAccountMultiColumnComboBox, EnumSettings.FineAccount, False)
         Call SetStringSetting(FineDiscountAccountMultiColumnComboBox, EnumSettings.PurchaseFineDiscountAccount, False)
         Call SetStringSetting(PurchaseAccountMultiColumnComboBox, EnumSettings.PurchaseAccount, False)
-        Call SetStringSetting(MultiColumnComboBox1, EnumSettings.PurchaseTaxAccount, False)
+        Call SetStringSetting(MultiColumnComboBox1, EnumSettings.AkunReturBeli, False)
         Call SetStringSetting(PurchaseDiscountAccountMultiColumnComboBox, EnumSettings.PurchaseDiscountAccount, False)
         Call SetStringSetting(PurchaseDPMultiColumnComboBox, EnumSettings.PurchaseDPAccount, False)
 
@@ -351,7 +351,7 @@ Partial Public Class SettingForm
 
         Dim settingsQuery As IEnumerable(Of Setting)
         settingsQuery = From mr As Setting In SQL.AllSettings
-                        Where mr.ID = EnumSettings.AllowNegativeStock
+                        Where mr.ID = EnumSettings.PriorityPurchase
                         Select mr
 
         ' Count runs the query and ToList(0) runs it again. If AllSettings holds two rows with the
@@ -653,14 +653,14 @@ Partial Public Class SettingForm
         End If
 
         settingsQuery = From mr As Setting In SQL.AllSettings
-                        Where mr.ID = EnumSettings.LicenseStatus
+                        Where mr.ID = EnumSettings.LoadPictureOnline
                         Select mr
 
         If settingsQuery.Count > 0 Then
 
             Dim settingRow As Setting = settingsQuery.ToList(0)
             If settingRow.SettingValue <> "" Then
-                ' A True license status selects Online. False, blank, or a missing row all select
+                ' A True LoadPictureOnline selects Online. False, blank, or a missing row all select
                 ' Local, so exactly one of the two radio buttons ends up checked.
                 If CBool(settingRow.SettingValue) Then
                     OnlineRadioButton.Checked = True
