@@ -20,16 +20,17 @@ Partial Public Class Query
         ' setting with no row leaves its field unchanged.
         _AllSettings = SelectTable(Of Setting)(Nothing)
 
-        Dim AllSettings = From All In _AllSettings Where All.SettingName = "COGS Method" Select All
+        Dim AllSettings = From All In _AllSettings Where All.SettingName = GetSettingName(EnumSettings.CogsMethod) Select All
         If AllSettings.Count > 0 Then
             ' SettingValue is text that is converted implicitly to the enum or Boolean target. A
             ' value that cannot be converted throws here.
             _COGSMethod = AllSettings.ToList()(0).SettingValue
         End If
 
-        AllSettings = From All In _AllSettings Where All.SettingName = "Transaction Type" Select All
+        AllSettings = From All In _AllSettings Where All.SettingName = GetSettingName(EnumSettings.IsPerpetual) Select All
         If AllSettings.Count > 0 Then
-            _TransactionType = AllSettings.ToList()(0).SettingValue
+            ' Settings stores its combo's index: 0 automatic journals, 1 real, as SettingForm sets it after a save.
+            _TransactionType = If(CInt(AllSettings.ToList()(0).SettingValue) = 0, TransactionTypes.Automaticjurnal, TransactionTypes.Real)
         End If
 
         AllSettings = From All In _AllSettings Where All.SettingName = GetSettingName(EnumSettings.Recalc) Select All
@@ -37,7 +38,7 @@ Partial Public Class Query
             _RecalcOnSave = AllSettings.ToList()(0).SettingValue
         End If
 
-        AllSettings = From All In _AllSettings Where All.SettingName = "Default HO Customer" Select All
+        AllSettings = From All In _AllSettings Where All.SettingName = GetSettingName(EnumSettings.DefaultPOSCustomer) Select All
         If AllSettings.Count > 0 Then
             _DefaultPOSCustomer = AllSettings.ToList()(0).SettingValue
         End If
