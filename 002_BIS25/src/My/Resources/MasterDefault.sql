@@ -161,6 +161,13 @@ SELECT v.[No], v.[Name] FROM (VALUES (1, 'Adj Plus'), (2, 'Adj Min'), (3, 'Purch
     (119, 'News'), (120, 'Journal Template'), (121, 'E Faktur'), (122, 'SPT Tahunan'), (123, 'Ticket Favourite'), (124, 'Job Type'),
     (125, 'Absensi'), (126, 'Desktop'), (127, 'List'), (128, 'Voucher')) v ([No], [Name])
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[Sources] t WHERE t.[SourceNo] = v.[No]);
+-- The settings the program converts to a number or reads as a row without a default (Settings' verification method,
+-- price level, finger count and tax calculation, MainForm's Shipping and Receiving models, the confirmation default),
+-- by EnumSettings number, as the Settings screen first shows them (its first choice) and under GetSettingName's names.
+INSERT INTO [dbo].[Settings] ([SettingNo], [SettingName], [SettingValue])
+SELECT v.[No], v.[Name], v.[Value] FROM (VALUES (54, '', '1'), (55, '', '1'), (60, '', '1'), (61, '', '1'), (65, '', '1'), (86, '', '1'),
+    (110, ' Confirmation Default', '0')) v ([No], [Name], [Value])
+WHERE NOT EXISTS (SELECT 1 FROM [dbo].[Settings] t WHERE t.[SettingNo] = v.[No]);
 INSERT INTO [dbo].[TableTypes] ([TableTypeNo], [TableTypeName])
 SELECT v.[No], v.[Name] FROM (VALUES (1, 'Table'), (2, 'Chair'), (3, 'Sekat'), (4, 'Cashier'), (5, 'Door'), (6, 'Tangga')) v ([No], [Name])
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[TableTypes] t WHERE t.[TableTypeNo] = v.[No]);
