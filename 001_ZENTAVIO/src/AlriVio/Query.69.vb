@@ -495,13 +495,13 @@ Partial Public Class Query
 
     ''' <summary>
     ''' Except for All, the result holds only accounts with TotalChild = 0, and the criteria pass
-    ''' through ReplaceAccountIn. Kas_Bank and AccountReceivable build the same criteria with no
+    ''' through ReplaceAccountIn. AllWithNoParent and AkunPiutang build the same criteria with no
     ''' type filter. Other values also filter AccountTypeNo by Tipe.
     ''' </summary>
     Public Function ReplaceAccountInForBinding(ByVal Tipe As Byte) As List(Of Account)
         Dim LsResult As New List(Of Account)
         Dim Criteria As String = ""
-        If Tipe = EnumAccountType.KasBank Then
+        If Tipe = EnumAccountType.AllWithNoParent Then
             LsResult = SelectTable(Of Account)(ReplaceAccountIn(DbColumns.TotalChild & "=0"), -1, "")
         ElseIf Tipe = EnumAccountType.All Then
             LsResult = SelectTable(Of Account)()
