@@ -170,7 +170,7 @@ Partial Public Class RoleForm
         PilihKategoriLaporanDataGridViewCheckBoxColumn.DataPropertyName = DbColumns.IsChecked
         PilihAccountTypeCheckBoxColumn.DataPropertyName = DbColumns.IsChecked
         AccountTypeINDColumn.DataPropertyName = DbColumns.AccountTypeNameIDN
-        AccountTypeColumn.DataPropertyName = DbColumns.AccountTypeNameEN
+        AccountTypeColumn.DataPropertyName = NameOf(RoleAccountTypeInherit.AccountTypeName)
 
         ReminderTypeNoColumn.DataPropertyName = DbColumns.IsChecked
         ReminderTypeNameColumn.DataPropertyName = DbColumns.ReminderName
