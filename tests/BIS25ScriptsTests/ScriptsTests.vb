@@ -122,6 +122,24 @@ Public Class ScriptsTests
         Assert.True(names.Problems.Count = 0, String.Join(vbLf, names.Problems))
     End Sub
 
+    ''' <summary>
+    ''' The paid-invoice profit reports (AdvanceReportForm, CreateLabaRugiFakturLunasAVG/FIFOReport) count each paid sale once:
+    ''' they join it to one of its payment lines, the one a TOP 1 subquery picks, so its lines' figures are summed once.
+    ''' </summary>
+    <Theory>
+    <InlineData(109)>
+    <InlineData(110)>
+    Public Sub PaidInvoiceReportsJoinEachSaleToOneOfItsPaymentLines(id As Integer)
+        Dim text = New ZENTAVIO.AlriVio.Query(Path.Combine(Mappings.Root, "002_BIS25", "src")).QueryListDataset.Tables(0).Rows.Find(id).Item(2).ToString
+        Dim join = All(Of QualifiedJoin)(Parse("ID " & id, text.Replace("#lock#", ""))).
+            Single(Function(j) TryCast(j.SecondTableReference, NamedTableReference)?.SchemaObject.BaseIdentifier.Value = "CustomerPaymentDetails")
+        Dim condition = TryCast(join.SearchCondition, BooleanComparisonExpression)
+        Dim picked = TryCast(condition?.SecondExpression, ScalarSubquery)
+        Assert.True(picked IsNot Nothing, $"ID {id} joins every payment line of a sale")
+        Assert.Equal("CustomerPaymentDetailNo", CType(condition.FirstExpression, ColumnReferenceExpression).MultiPartIdentifier.Identifiers.Last.Value)
+        Assert.Equal("1", CType(CType(picked.QueryExpression, QuerySpecification).TopRowFilter.Expression, IntegerLiteral).Value)
+    End Sub
+
     <Fact>
     Public Sub CreateSPScriptHoldsEveryCalledProcedureWithTheParametersItsCallersPass()
         Dim created = All(Of ProcedureStatementBody)(Parse("CreateSPScript", Scripts()("CreateSPScript"))).
