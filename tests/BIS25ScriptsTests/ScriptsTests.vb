@@ -270,7 +270,8 @@ Public Class ScriptsTests
     ''' <summary>
     ''' A new database holds the fixed lookup tables the program reads and nothing writes: MasterDefault gives each one row
     ''' per value of the enum that numbers it (read from the built assemblies), from 1 up to its last kind where the members
-    ''' after it are list filters (EnumAccountType.AllWithNoParent, EnumProductType.All), each named as a member of that value.
+    ''' after it are list filters (EnumAccountType.AllWithNoParent, EnumProductType.All), each named as a member of that value;
+    ''' and the payment methods the code gives fixed meanings (cash 1, the discount methods 2 and 3: EnumPaymentMethod up to Poin).
     ''' </summary>
     <Fact>
     Public Sub ANewDatabaseHasARowForEachMemberOfTheEnumsNumberingItsLookupTables()
@@ -299,6 +300,7 @@ Public Class ScriptsTests
             ("OrderStatus", "ZENTAVIO.AlriVio.Query+EnumOrderStatus, ZENTAVIO", Nothing),
             ("OrderTypes", "ZENTAVIO.AlriVio.Query+EnumOrderTypes, ZENTAVIO", Nothing),
             ("OverPlafonTypes", "ZENTAVIO.AlriVio.Query+EnumOverPlavonType, ZENTAVIO", Nothing),
+            ("PaymentMethods", "ZENTAVIO.AlriVio.Query+EnumPaymentMethod, ZENTAVIO", "Poin"),
             ("POSOrderStatus", "ZENTAVIO.AlriVio.Query+EnumPOSOrderStatus, ZENTAVIO", Nothing),
             ("POSSalesStatus", "ZENTAVIO.AlriVio.Query+EnumPOSSalesStatus, ZENTAVIO", Nothing),
             ("PrintPosTypes", "ZENTAVIO.AlriVio.Query+EnumPOSPrintTypes, ZENTAVIO", Nothing),
