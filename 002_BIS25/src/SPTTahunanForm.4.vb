@@ -421,6 +421,7 @@ Partial Public Class SPTTahunanForm
         Next
 
         listOf1771I = New List(Of SPT1771I)
+        listOf1771IAccount = New List(Of SPT1771IAccount)
         Dim idx1771I = 1
         For Each row As DataGridViewRow In DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows
             If row.IsNewRow Then
@@ -433,7 +434,8 @@ Partial Public Class SPTTahunanForm
                 .KondisiNilai = If(KondisiNilaiComboBox1771i.SelectedIndex = 0, 1, 2)
                 .SelisihPenyusutan = If(SelisihPenyusulanAmortisasiFiskalComboBox1771i.SelectedIndex = 0, 3, 4)
                 .AtauBarisDiIsiNilai = AtauBarisIniDiisiDngnNilaiCheckBox1771i.Checked
-                .AtauBarisDiIsiNilaiValue = If(TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text <> "", CDec(TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text), 0)
+                .AtauBarisDiIsiNilaiValue = If(AtauBaris1771IMultiTypeTextBox.Text <> "", CDec(AtauBaris1771IMultiTypeTextBox.Text), 1)
+                .TotalNilaiBarisDikali = If(TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text <> "", CDec(TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text), 1)
                 ' Uraian and SubNo must be filled in every kept row, because they are read
                 ' with .ToString without a fallback.
                 .SubNo = row.Cells(Kosong2ColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString
@@ -441,27 +443,14 @@ Partial Public Class SPTTahunanForm
                 .SPT1771INo = .SPTNo & "-" & idx1771I.ToString("0000")
                 .Nilai = Nilai1771I(row.Index)
             End With
+            ' The accounts chosen for this row (its keys in datanya, as RowEnter lists them), each once, under the row's
+            ' SPT1771INo, so LoadData gives them back on it.
+            For Each akun In AccountObj
+                Dim dipilih = datanya.OfType(Of SPT1771IAccount).LastOrDefault(Function(c) c.AccountNo = akun.AccountNo & row.Index.ToString)
+                If dipilih IsNot Nothing Then listOf1771IAccount.Add(New SPT1771IAccount With {.AccountNo = akun.AccountNo, .SPTNo = savedObject.SPTNo, .SPT1771INo = sptTemp.SPT1771INo, .AccName = dipilih.AccName, .AccValue = dipilih.AccValue})
+            Next
             idx1771I = idx1771I + 1
             listOf1771I.Add(sptTemp)
-        Next
-
-        listOf1771IAccount = New List(Of SPT1771IAccount)
-        Dim idx1771IAccount = 1
-        For Each row As DataGridViewRow In DataGridViewAkunAkun21771i.Rows
-            If row.IsNewRow Then
-                Continue For
-            End If
-            Dim sptTemp As New SPT1771IAccount
-            With sptTemp
-                .AccountNo = If(row.Cells(NoAkunDataGridViewAkunAkun21771i.Index).Value IsNot Nothing, row.Cells(NoAkunDataGridViewAkunAkun21771i.Index).Value.ToString, "0")
-                .SPTNo = savedObject.SPTNo
-                .SPT1771INo = .SPTNo & "-" & idx1771IAccount.ToString("0000")
-                ' The name and balance Perhitungan1771I put on the account chosen for the shown row.
-                Dim dipilih = datanya.OfType(Of SPT1771IAccount).LastOrDefault(Function(c) c.AccountNo = sptTemp.AccountNo & barisTag.ToString)
-                If dipilih IsNot Nothing Then .AccName = dipilih.AccName : .AccValue = dipilih.AccValue
-            End With
-            idx1771IAccount = idx1771IAccount + 1
-            listOf1771IAccount.Add(sptTemp)
         Next
 
         listOf1771II = New List(Of SPT1771II)

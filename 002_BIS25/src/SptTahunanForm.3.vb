@@ -330,23 +330,28 @@ Partial Public Class SPTTahunanForm
 		For Each x In l1771I
 			Dim idx As Integer = FillRow(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL, {NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL, UraianColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL, Kosong2ColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL},
 					{x.No, x.Uraian, x.SubNo})
-			' The row's stored figure, kept as Perhitungan1771I keeps one (with the settings RowEnter shows for a
-			' row with none), so Print and Save give it back until the row is worked out again.
-			datanya.Add(New ZENTAVIO.SPT1771I With {.No = Kunci1771I(idx), .Nilai = x.Nilai, .TotalNilaiBarisDikali = 1, .AtauBarisDiIsiNilaiValue = 0})
+			' The row's stored figure and settings, kept as Perhitungan1771I and Simpan1771I keep them, so RowEnter shows
+			' them and Print and Save give them back until the row is worked out again.
+			datanya.Add(New ZENTAVIO.SPT1771I With {.No = Kunci1771I(idx), .Nilai = x.Nilai, .KondisiNilai = x.KondisiNilai, .SelisihPenyusutan = x.SelisihPenyusutan,
+					.AtauBarisDiIsiNilai = x.AtauBarisDiIsiNilai, .AtauBarisDiIsiNilaiValue = x.AtauBarisDiIsiNilaiValue, .TotalNilaiBarisDikali = x.TotalNilaiBarisDikali})
 		Next
 		If l1771I.Count > 0 Then
 			KondisiNilaiComboBox1771i.SelectedIndex = If(l1771I(0).KondisiNilai = 1, 0, 1)
 			SelisihPenyusulanAmortisasiFiskalComboBox1771i.SelectedIndex = If(l1771I(0).SelisihPenyusutan = 3, 0, 1)
 			AtauBarisIniDiisiDngnNilaiCheckBox1771i.Checked = l1771I(0).AtauBarisDiIsiNilai
-			TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text = l1771I(0).AtauBarisDiIsiNilaiValue.ToString
+			AtauBaris1771IMultiTypeTextBox.Text = l1771I(0).AtauBarisDiIsiNilaiValue.ToString
+			TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text = l1771I(0).TotalNilaiBarisDikali.ToString
 		End If
 		DataGridViewAkunAkun21771i.Rows.Clear()
 		For Each x In SptRows(Of ZENTAVIO.SPT1771IAccount)(no).OrderBy(Function(r) r.SPT1771INo)
 			Dim accNo As String = x.AccountNo
 			Dim acc = AccountObj.FirstOrDefault(Function(a) a.AccountNo = accNo)
-			FillRow(DataGridViewAkunAkun21771i, {NoAkunDataGridViewAkunAkun21771i, NamaAkunDataGridViewAkunAkun21771i}, {x.AccountNo, If(acc Is Nothing, "", acc.AccountName)})
-			' Its stored name and balance, on the shown row's key as KananButton1771i adds a chosen account.
-			datanya.Add(New ZENTAVIO.SPT1771IAccount With {.AccountNo = accNo & barisTag.ToString, .AccName = x.AccName, .AccValue = x.AccValue})
+			' The fiscal row it was chosen for: the stored row whose SPT1771INo it carries, as Save writes it.
+			Dim rowNo As String = x.SPT1771INo
+			Dim baris As Integer = l1771I.FindIndex(Function(r) r.SPT1771INo = rowNo)
+			If baris = barisTag Then FillRow(DataGridViewAkunAkun21771i, {NoAkunDataGridViewAkunAkun21771i, NamaAkunDataGridViewAkunAkun21771i}, {x.AccountNo, If(acc Is Nothing, "", acc.AccountName)})
+			' Its stored name and balance, on its row's key as KananButton1771i adds a chosen account.
+			datanya.Add(New ZENTAVIO.SPT1771IAccount With {.AccountNo = accNo & baris.ToString, .AccName = x.AccName, .AccValue = x.AccValue})
 		Next
 		Dim l1771II = SptRows(Of ZENTAVIO.SPT1771II)(no).OrderBy(Function(r) r.SPT1771IINo).ToList
 		PerincianHargaPokokDataGridView.Rows.Clear()

@@ -69,4 +69,22 @@ Public Class SPTTahunanTests
             Assert.Equal(75D, datanya.OfType(Of ZENTAVIO.SPT1771I).Last.Nilai.Value)
         End Using
     End Sub
+
+    ''' <summary>Save's lists (SptDetails) keep each 1771-I row's chosen accounts under that row's SPT1771INo, where LoadData
+    ''' finds the row to give them back on, and the row's multiplier under its own name.</summary>
+    <Fact>
+    Public Sub SavedAccountsNameTheRowTheyWereChosenFor()
+        Using f As New BIS25.SPTTahunanForm
+            f.GetType().GetField("AccountObj", Flags).SetValue(f, New List(Of ZENTAVIO.Account) From {
+                New ZENTAVIO.Account With {.AccountNo = "K1", .Balance = 1000},
+                New ZENTAVIO.Account With {.AccountNo = "H1", .Balance = 300}})
+            Run(f, "Spt1771I")
+            Figure(f, 1, "H1")
+            Part(Of Control)(f, "TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i").Text = "2"
+            Figure(f, 3, "K1")
+            f.GetType().GetMethod("SptDetails", Flags).Invoke(f, New Object() {New ZENTAVIO.SPT With {.SPTNo = "S"}})
+            Assert.Equal({"H1 S-0002", "K1 S-0004"}, Part(Of List(Of ZENTAVIO.SPT1771IAccount))(f, "listOf1771IAccount").Select(Function(a) a.AccountNo & " " & a.SPT1771INo))
+            Assert.Equal(2D, Part(Of List(Of ZENTAVIO.SPT1771I))(f, "listOf1771I")(0).TotalNilaiBarisDikali)
+        End Using
+    End Sub
 End Class
