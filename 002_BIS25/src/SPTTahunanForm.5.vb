@@ -61,8 +61,11 @@ Partial Public Class SPTTahunanForm
             DataGridViewAkunAkun21771i.Rows.Add()
             DataGridViewAkunAkun21771i.Rows(n).Cells(NoAkunDataGridViewAkunAkun21771i.Index).Value = baris.Cells(NoAkunColumnDataGridViewAkunAkun1771I.Index).Value
             DataGridViewAkunAkun21771i.Rows(n).Cells(NamaAkunDataGridViewAkunAkun21771i.Index).Value = baris.Cells(NamaAkunColumnDataGridViewAkunAkun1771I.Index).Value
+            ' Kept on the shown row's key as KananButton1771i keeps a chosen account, so RowEnter and Save find it.
+            datanya.Add(New ZENTAVIO.SPT1771IAccount With {.AccountNo = baris.Cells(NoAkunColumnDataGridViewAkunAkun1771I.Index).Value.ToString & barisTag.ToString})
             n += 1
         Next
+        Perhitungan1771I()
         DataGridViewAkunAkun1771I.DataSource = GlobalModule.SQL.CreateAccountSPTTahunan1771ii(AccountObj, TipeAkun1771IComboBox.SelectedValue, AccountObjBaru)
     End Sub
 
