@@ -122,6 +122,24 @@ Public Class ScriptsTests
         Assert.True(names.Problems.Count = 0, String.Join(vbLf, names.Problems))
     End Sub
 
+    ''' <summary>
+    ''' The paid-invoice profit reports (AdvanceReportForm, CreateLabaRugiFakturLunasAVG/FIFOReport) count each paid sale once:
+    ''' they join it to one of its payment lines, the one a TOP 1 subquery picks, so its lines' figures are summed once.
+    ''' </summary>
+    <Theory>
+    <InlineData(109)>
+    <InlineData(110)>
+    Public Sub PaidInvoiceReportsJoinEachSaleToOneOfItsPaymentLines(id As Integer)
+        Dim text = New ZENTAVIO.AlriVio.Query(Path.Combine(Mappings.Root, "002_BIS25", "src")).QueryListDataset.Tables(0).Rows.Find(id).Item(2).ToString
+        Dim join = All(Of QualifiedJoin)(Parse("ID " & id, text.Replace("#lock#", ""))).
+            Single(Function(j) TryCast(j.SecondTableReference, NamedTableReference)?.SchemaObject.BaseIdentifier.Value = "CustomerPaymentDetails")
+        Dim condition = TryCast(join.SearchCondition, BooleanComparisonExpression)
+        Dim picked = TryCast(condition?.SecondExpression, ScalarSubquery)
+        Assert.True(picked IsNot Nothing, $"ID {id} joins every payment line of a sale")
+        Assert.Equal("CustomerPaymentDetailNo", CType(condition.FirstExpression, ColumnReferenceExpression).MultiPartIdentifier.Identifiers.Last.Value)
+        Assert.Equal("1", CType(CType(picked.QueryExpression, QuerySpecification).TopRowFilter.Expression, IntegerLiteral).Value)
+    End Sub
+
     <Fact>
     Public Sub CreateSPScriptHoldsEveryCalledProcedureWithTheParametersItsCallersPass()
         Dim created = All(Of ProcedureStatementBody)(Parse("CreateSPScript", Scripts()("CreateSPScript"))).
@@ -252,7 +270,8 @@ Public Class ScriptsTests
     ''' <summary>
     ''' A new database holds the fixed lookup tables the program reads and nothing writes: MasterDefault gives each one row
     ''' per value of the enum that numbers it (read from the built assemblies), from 1 up to its last kind where the members
-    ''' after it are list filters (EnumAccountType.AllWithNoParent, EnumProductType.All), each named as a member of that value.
+    ''' after it are list filters (EnumAccountType.AllWithNoParent, EnumProductType.All), each named as a member of that value;
+    ''' and the payment methods the code gives fixed meanings (cash 1, the discount methods 2 and 3: EnumPaymentMethod up to Poin).
     ''' </summary>
     <Fact>
     Public Sub ANewDatabaseHasARowForEachMemberOfTheEnumsNumberingItsLookupTables()
@@ -281,6 +300,7 @@ Public Class ScriptsTests
             ("OrderStatus", "ZENTAVIO.AlriVio.Query+EnumOrderStatus, ZENTAVIO", Nothing),
             ("OrderTypes", "ZENTAVIO.AlriVio.Query+EnumOrderTypes, ZENTAVIO", Nothing),
             ("OverPlafonTypes", "ZENTAVIO.AlriVio.Query+EnumOverPlavonType, ZENTAVIO", Nothing),
+            ("PaymentMethods", "ZENTAVIO.AlriVio.Query+EnumPaymentMethod, ZENTAVIO", "Poin"),
             ("POSOrderStatus", "ZENTAVIO.AlriVio.Query+EnumPOSOrderStatus, ZENTAVIO", Nothing),
             ("POSSalesStatus", "ZENTAVIO.AlriVio.Query+EnumPOSSalesStatus, ZENTAVIO", Nothing),
             ("PrintPosTypes", "ZENTAVIO.AlriVio.Query+EnumPOSPrintTypes, ZENTAVIO", Nothing),

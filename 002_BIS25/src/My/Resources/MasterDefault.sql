@@ -189,3 +189,14 @@ WHERE NOT EXISTS (SELECT 1 FROM [dbo].[VoucherKinds] t WHERE t.[VoucherKindNo] =
 INSERT INTO [dbo].[WorkOrderStatus] ([WorkOrderStatusNo], [WorkOrderStatusName])
 SELECT v.[No], v.[Name] FROM (VALUES (1, 'Waiting List'), (2, 'On Progress'), (3, 'Closed'), (4, 'Posted')) v ([No], [Name])
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[WorkOrderStatus] t WHERE t.[WorkOrderStatusNo] = v.[No]);
+-- The payment methods the code numbers (EnumPaymentMethod): 1 cash, which credit sales leave out (Binding.BindPaymentMethodComboBox),
+-- and the discount methods 2 voucher and 3 points; all three system rows, as PaymentMethodeForm keeps them. Their accounts are
+-- chosen in PaymentMethodeForm.
+INSERT INTO [dbo].[PaymentMethods] ([PaymentMethodNo], [PaymentMethodName], [Fee], [DiscountPercentage], [DiscountValue], [IsSystem],
+    [IsSuspend], [HasDiscount], [MinimumPurchase], [MaximumPurchase], [IsDiscount], [ActualFee])
+SELECT v.[No], v.[Name], 0, '', 0, 1, 0, 0, 0, 0, v.[IsDiscount], 0 FROM (VALUES (1, 'Cash', 0), (2, 'Voucher', 1), (3, 'Poin', 1)) v ([No], [Name], [IsDiscount])
+WHERE NOT EXISTS (SELECT 1 FROM [dbo].[PaymentMethods] t WHERE t.[PaymentMethodNo] = v.[No]);
+-- Role 1 holds every reminder type, as it holds every right (CreateReminder lists only the types of the role's RoleReminders).
+INSERT INTO [dbo].[RoleReminders] ([RoleNo], [ReminderTypeNo])
+SELECT 1, t.[ReminderTypeNo] FROM [dbo].[ReminderTypes] t
+WHERE NOT EXISTS (SELECT 1 FROM [dbo].[RoleReminders] r WHERE r.[RoleNo] = 1 AND r.[ReminderTypeNo] = t.[ReminderTypeNo]);
