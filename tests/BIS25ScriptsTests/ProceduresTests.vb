@@ -48,11 +48,7 @@ Public Class ProceduresTests
         Dim fields = Regex.Matches(checks, "\b" & edited & "\.(\w+)").Cast(Of Match).Select(Function(m) m.Groups(1).Value).Distinct.ToList
         Assert.NotEmpty(fields)
 
-        Dim errors As New List(Of String)
-        Dim script = QueryNames.Parse(IO.File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "My", "Resources", "CreateSPScript.sql")), errors)
-        Dim body = script.Batches.SelectMany(Function(b) b.Statements).OfType(Of CreateProcedureStatement).
-            Single(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value = procedure)
-        Dim statements = body.StatementList.Statements.OfType(Of BeginEndBlockStatement).Single.StatementList.Statements
+        Dim statements = Procedures.Single(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value = procedure).StatementList.Statements.OfType(Of BeginEndBlockStatement).Single.StatementList.Statements
         Dim before As New ScriptsTests.Collector
         For Each statement In statements.TakeWhile(Function(s) Not TypeOf s Is DeleteStatement)
             statement.Accept(before)
@@ -67,4 +63,42 @@ Public Class ProceduresTests
         Next
         Assert.NotEmpty(before.Fragments.OfType(Of ReturnStatement))
     End Sub
+
+    ''' <summary>Procedures delete from the tables, not from the views the table script makes over them (SQL Server refuses most).</summary>
+    <Fact>
+    Public Sub ProceduresDeleteFromTablesOnly()
+        Dim errors As New List(Of String)
+        Dim tables = QueryNames.Parse(IO.File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "My", "Resources", "CreateTableScript.sql")), errors).
+            Batches.SelectMany(Function(b) b.Statements).OfType(Of CreateTableStatement).Select(Function(t) t.SchemaObjectName.BaseIdentifier.Value).ToList
+        For Each body In Procedures()
+            For Each delete In Inside(body).OfType(Of DeleteSpecification)
+                Assert.True(tables.Contains(Name(delete.Target), StringComparer.OrdinalIgnoreCase), $"{body.ProcedureReference.Name.BaseIdentifier.Value} deletes from {Name(delete.Target)}, no table")
+            Next
+        Next
+    End Sub
+
+    ''' <summary>A method of 001_ZENTAVIO's AlriVio folder, from its name to its End Function.</summary>
+    Private Shared Function Method(file As String, name As String) As String
+        Dim source = IO.File.ReadAllText(Path.Combine(Mappings.Root, "001_ZENTAVIO", "src", "AlriVio", file))
+        Dim start = source.IndexOf(name)
+        Return source.Substring(start, source.IndexOf("End Function", start) - start)
+    End Function
+
+    ''' <summary>CreateSPScript's procedures, parsed.</summary>
+    Private Shared Function Procedures() As List(Of CreateProcedureStatement)
+        Dim errors As New List(Of String)
+        Dim script = QueryNames.Parse(IO.File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "My", "Resources", "CreateSPScript.sql")), errors)
+        Return script.Batches.SelectMany(Function(b) b.Statements).OfType(Of CreateProcedureStatement).ToList
+    End Function
+
+    ''' <summary>Every fragment within one.</summary>
+    Private Shared Function Inside(fragment As TSqlFragment) As List(Of TSqlFragment)
+        Dim c As New ScriptsTests.Collector
+        fragment.Accept(c)
+        Return c.Fragments
+    End Function
+
+    Private Shared Function Name(target As TableReference) As String
+        Return CType(target, NamedTableReference).SchemaObject.BaseIdentifier.Value
+    End Function
 End Class

@@ -463,7 +463,6 @@ BEGIN
     SET NOCOUNT ON;
     DELETE FROM [dbo].[SalesOrderDetailCombinations] WHERE [SalesOrderNo] = @SalesOrderNo;
     DELETE FROM [dbo].[SalesOrderDetails] WHERE [SalesOrderNo] = @SalesOrderNo;
-    DELETE FROM [dbo].[SalesOrderDetailsInherit] WHERE [SalesOrderNo] = @SalesOrderNo;
     DELETE FROM [dbo].[SalesOrderSN] WHERE [SalesOrderNo] = @SalesOrderNo;
     DELETE FROM [dbo].[SalesOrder] WHERE [SalesOrderNo] = @SalesOrderNo;
 END
@@ -2760,7 +2759,6 @@ BEGIN
     SET @XML = (SELECT * FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('SalesOrder'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesOrderDetailCombinations] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[SalesOrderDetails] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
-    DELETE FROM [dbo].[SalesOrderDetailsInherit] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[SalesOrderSN] WHERE [SalesOrderNo] IN (SELECT [SalesOrderNo] FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
