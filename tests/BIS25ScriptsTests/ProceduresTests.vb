@@ -38,6 +38,8 @@ Public Class ProceduresTests
     <InlineData("Query.230.vb", "Function DeleteSalesReturnWithSP(", "CheckDeleteAuthorization", "MultiDeleteSalesReturnWithSP")>
     <InlineData("QueryMain.vb", "Function DeleteUser(", "CheckDeleteAuthorization", "MultiDeleteUserWithSP")>
     <InlineData("Query.108.vb", "Function DeleteTicketDepartment(", "CheckDeleteAuthorization", "MultiDeleteTicketDepartmentWithSP")>
+    <InlineData("Query.114.vb", "Function DeleteAccount(", "CheckDeleteAuthorization", "MultiDeleteAccountWithSP")>
+    <InlineData("Query.123.vb", "Function DeleteVoucher(", "CheckDeleteAuthorization", "MultiDeleteVoucherWithSP")>
     Public Sub ListDeleteChecksWhatTheSingleDeleteChecksBeforeItDeletes(file As String, method As String, [until] As String, procedure As String)
         Dim source = IO.File.ReadAllText(Path.Combine(Mappings.Root, "001_ZENTAVIO", "src", "AlriVio", file))
         Dim start = source.IndexOf(method)
@@ -57,11 +59,63 @@ Public Class ProceduresTests
         For Each table In counted
             Assert.True(read.Contains(table, StringComparer.OrdinalIgnoreCase), $"{procedure} deletes before it reads {table}")
         Next
-        Dim columns = before.Fragments.OfType(Of ColumnReferenceExpression).Select(Function(c) c.MultiPartIdentifier.Identifiers.Last.Value).ToList
+        Dim columns = before.Fragments.OfType(Of ColumnReferenceExpression).Where(Function(c) c.MultiPartIdentifier IsNot Nothing).Select(Function(c) c.MultiPartIdentifier.Identifiers.Last.Value).ToList
         For Each field In fields
             Assert.True(columns.Contains(field, StringComparer.OrdinalIgnoreCase), $"{procedure} deletes before it reads {field}")
         Next
         Assert.NotEmpty(before.Fragments.OfType(Of ReturnStatement))
+    End Sub
+
+    ''' <summary>
+    ''' A list delete deletes and takes back what its single delete does: each table the single delete deletes from
+    ''' (AddDeleteQuery) the procedure deletes from, naming the column whose value the single delete passes, and only
+    ''' with @IsCommit where the single delete does so only when IsCommit is True; it deletes from no other table but
+    ''' the record's own (its last DELETE); and each count the single delete takes back (AddIncrementUpdate, and
+    ''' UpdateParentAccount's balances above an account) it updates.
+    ''' </summary>
+    <Theory>
+    <InlineData("Query.114.vb", "Function DeleteAccount(", "MultiDeleteAccountWithSP")>
+    <InlineData("QueryMain.vb", "Function DeleteUser(", "MultiDeleteUserWithSP")>
+    <InlineData("Query.143.vb", "Function DeleteServiceWorkOrder(", "MultiDeleteServiceWorkOrderWithSP")>
+    <InlineData("Query.123.vb", "Function DeleteVoucher(", "MultiDeleteVoucherWithSP")>
+    <InlineData("Query.105.vb", "Function DeleteHistoryPoint(", "MultiDeleteHistoryPointWithSP")>
+    <InlineData("Query.108.vb", "Function DeleteTicket(", "MultiDeleteTicketWithSP")>
+    Public Sub ListDeleteDeletesAndTakesBackWhatTheSingleDeleteDoes(file As String, method As String, procedure As String)
+        Dim field = Function(type As Type, name As String) CStr(type.GetField(name).GetValue(Nothing))
+        Dim expected As New List(Of String)
+        Dim keys As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        Dim updated As New List(Of String)
+        Dim commitBlocks As New Stack(Of Boolean)
+        For Each line In ProceduresTests.Method(file, method).Split(ControlChars.Lf).Select(Function(l) l.Trim).Where(Function(l) Not l.StartsWith("'"))
+            If Regex.IsMatch(line, "^If\b.*\bThen$") Then commitBlocks.Push(Regex.IsMatch(line, "^If \(?IsCommit\)? Then$"))
+            If line.StartsWith("End If") Then commitBlocks.Pop()
+            Dim deleted = Regex.Match(line, "AddDeleteQuery\(DbTable\.(\w+), DbColumns\.\w+, .*\.(\w+)\)$")
+            If deleted.Success Then
+                Dim table = field(GetType(ZENTAVIO.AlriVio.DbTable), deleted.Groups(1).Value)
+                expected.Add(table & If(commitBlocks.Contains(True), " with @IsCommit", ""))
+                keys(table) = deleted.Groups(2).Value
+            End If
+            For Each m As Match In Regex.Matches(line, "AddIncrementUpdate\(DbTable\.(\w+), DbColumns\.(\w+)|UpdateParentAccount\(")
+                updated.Add(If(m.Groups(1).Success, field(GetType(ZENTAVIO.AlriVio.DbTable), m.Groups(1).Value) & "." & field(GetType(ZENTAVIO.AlriVio.DbColumns), m.Groups(2).Value),
+                               ZENTAVIO.AlriVio.DbTable.Account & "." & ZENTAVIO.AlriVio.DbColumns.Balance))
+            Next
+        Next
+
+        Dim body = Procedures.Single(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value = procedure)
+        Dim deletes = Inside(body).OfType(Of DeleteSpecification).ToList
+        Dim withCommit = Inside(body).OfType(Of IfStatement).Where(Function(i) Inside(i.Predicate).OfType(Of VariableReference).Any(Function(v) v.Name = "@IsCommit")).
+            SelectMany(Function(i) Inside(i.ThenStatement).OfType(Of DeleteSpecification)).ToList
+        Dim found = deletes.Take(deletes.Count - 1).Select(Function(d) Name(d.Target) & If(withCommit.Contains(d), " with @IsCommit", ""))
+        Assert.Equal(expected.OrderBy(Function(t) t, StringComparer.OrdinalIgnoreCase), found.OrderBy(Function(t) t, StringComparer.OrdinalIgnoreCase), StringComparer.OrdinalIgnoreCase)
+        For Each key In keys
+            Dim columns = Inside(deletes.First(Function(d) String.Equals(Name(d.Target), key.Key, StringComparison.OrdinalIgnoreCase))).OfType(Of ColumnReferenceExpression)
+            Assert.True(columns.Any(Function(c) String.Equals(c.MultiPartIdentifier.Identifiers.Last.Value, key.Value, StringComparison.OrdinalIgnoreCase)), $"{procedure} deletes {key.Key} by another column than {key.Value}")
+        Next
+        Dim sets = Inside(body).OfType(Of UpdateSpecification).SelectMany(Function(u) u.SetClauses.OfType(Of AssignmentSetClause).
+            Select(Function(c) Name(u.Target) & "." & c.Column.MultiPartIdentifier.Identifiers.Last.Value)).ToList
+        For Each column In updated
+            Assert.True(sets.Contains(column, StringComparer.OrdinalIgnoreCase), $"{procedure} takes back no {column}")
+        Next
     End Sub
 
     ''' <summary>Procedures delete from the tables, not from the views the table script makes over them (SQL Server refuses most).</summary>
@@ -74,6 +128,17 @@ Public Class ProceduresTests
             For Each delete In Inside(body).OfType(Of DeleteSpecification)
                 Assert.True(tables.Contains(Name(delete.Target), StringComparer.OrdinalIgnoreCase), $"{body.ProcedureReference.Name.BaseIdentifier.Value} deletes from {Name(delete.Target)}, no table")
             Next
+        Next
+    End Sub
+
+    ''' <summary>SaveUser hands SaveUserWithSP, which writes the row of @UserName, the fields of the user it saves.</summary>
+    <Fact>
+    Public Sub SaveUserWritesTheRowOfTheUserItSaves()
+        Dim passed = Regex.Matches(Method("QueryMain.vb", "Function SaveUser("), "New SqlParameter\(""@(\w+)"", ([\w.]+)\)").Cast(Of Match).
+            Where(Function(m) Not m.Groups(2).Value.StartsWith("SqlDbType.")).ToList
+        Assert.Contains(passed, Function(m) m.Groups(1).Value = "UserName")
+        For Each m In passed
+            Assert.StartsWith("NewUser." & m.Groups(1).Value, m.Groups(2).Value)
         Next
     End Sub
 

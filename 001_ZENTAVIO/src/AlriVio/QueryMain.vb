@@ -33,10 +33,8 @@ Partial Public Class Query
                 AddInsertTransactionObject(NewUser)
             Else
                 Dim parameters As New List(Of DbParameter)
-                ' @UserName carries the logged-in user's name, not NewUser.UserName. It is an
-                ' empty string when no one is logged in.
-                Dim str As String = If(LoginUser IsNot Nothing, LoginUser.UserName, "")
-                Dim param As New SqlParameter("@UserName", str)
+                ' @UserName is the row SaveUserWithSP writes: the user saved here.
+                Dim param As New SqlParameter("@UserName", NewUser.UserName)
 
                 parameters.Add(param)
 

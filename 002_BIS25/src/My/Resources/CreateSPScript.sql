@@ -701,8 +701,38 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding an account that DeleteAccount refuses (in the journal, a journal template or an SPT, or a
+    -- parent) is refused whole, with its message for each. The journal stays: an edit deletes the account and saves it again.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [AccountName] + ' tidak bisa dihapus karena ' + [Reason] + CHAR(13) + CHAR(10)
+        FROM (SELECT a.[AccountName], CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[AccountHistories] h WHERE h.[AccountNo] = a.[AccountNo]) THEN 'terdapat di history'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[JournalTemplateDetails] j WHERE j.[AccountNo] = a.[AccountNo]) THEN 'terdapat di Jurnal Template'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SPT1771IAccount] s WHERE s.[AccountNo] = a.[AccountNo])
+                    OR EXISTS (SELECT 1 FROM [dbo].[SPT1771IIAccount] s WHERE s.[AccountNo] = a.[AccountNo])
+                    OR EXISTS (SELECT 1 FROM [dbo].[SPTKoreksiFiskal] s WHERE s.[AccountNo] = a.[AccountNo]) THEN 'terdapat di SPT'
+                WHEN a.[TotalChild] > 0 THEN 'merupakan induk dari akun yang lain' END AS [Reason]
+            FROM [dbo].[Accounts] a WHERE CHARINDEX(',' + RTRIM(CAST(a.[AccountNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Reason] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Accounts] WHERE CHARINDEX(',' + RTRIM(CAST([AccountNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Accounts'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[AccountHistories] WHERE [AccountNo] IN (SELECT [AccountNo] FROM [dbo].[Accounts] WHERE CHARINDEX(',' + RTRIM(CAST([AccountNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    -- As DeleteAccount takes back what SaveAccount gave: each parent loses a child, and a positive balance leaves the parent and
+    -- every account above it (UpdateParentAccount).
+    UPDATE [dbo].[Accounts] SET [TotalChild] = [Accounts].[TotalChild] - x.[Children]
+    FROM [dbo].[Accounts] JOIN (SELECT [ParentAccountNo], COUNT(*) AS [Children] FROM [dbo].[Accounts]
+        WHERE CHARINDEX(',' + RTRIM(CAST([AccountNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [ParentAccountNo] IS NOT NULL
+        GROUP BY [ParentAccountNo]) AS x ON x.[ParentAccountNo] = [Accounts].[AccountNo];
+    WITH [Above] ([AccountNo], [Amount]) AS (
+        SELECT [ParentAccountNo], [Balance] FROM [dbo].[Accounts]
+        WHERE CHARINDEX(',' + RTRIM(CAST([AccountNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [ParentAccountNo] IS NOT NULL AND [Balance] > 0
+        UNION ALL
+        SELECT p.[ParentAccountNo], b.[Amount] FROM [Above] b JOIN [dbo].[Accounts] p ON p.[AccountNo] = b.[AccountNo] WHERE p.[ParentAccountNo] IS NOT NULL)
+    UPDATE [dbo].[Accounts] SET [Balance] = [Accounts].[Balance] - x.[Amount]
+    FROM [dbo].[Accounts] JOIN (SELECT [AccountNo], SUM([Amount]) AS [Amount] FROM [Above] GROUP BY [AccountNo]) AS x ON x.[AccountNo] = [Accounts].[AccountNo];
     DELETE FROM [dbo].[Accounts] WHERE CHARINDEX(',' + RTRIM(CAST([AccountNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1365,6 +1395,10 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[HistoryPoint] WHERE CHARINDEX(',' + RTRIM(CAST([HistoryPointNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('HistoryPoint'), BINARY BASE64, TYPE, ROOT('Root'));
+    -- As DeleteHistoryPoint: each entry's points leave its customer's TotalPoint, where SaveHistoryPoint put them.
+    UPDATE [dbo].[Customers] SET [TotalPoint] = [Customers].[TotalPoint] - x.[Point]
+    FROM [dbo].[Customers] JOIN (SELECT [CustomerNo], SUM([Point]) AS [Point] FROM [dbo].[HistoryPoint]
+        WHERE CHARINDEX(',' + RTRIM(CAST([HistoryPointNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 GROUP BY [CustomerNo]) AS x ON x.[CustomerNo] = [Customers].[CustomerNo];
     DELETE FROM [dbo].[HistoryPoint] WHERE CHARINDEX(',' + RTRIM(CAST([HistoryPointNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2640,15 +2674,19 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ServiceWorkOrders'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ServiceWorkOrderCalling] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[ServiceWorkOrderComments] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[ServiceWorkOrderConfirmations] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[ServiceWorkOrderDetails] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    -- As DeleteServiceWorkOrder: the lines, items, their serials and combinations, calling, confirmations and reminders go only
+    -- with @IsCommit (an edit saves the header, files and technicians again and keeps the rest); comments stay.
+    IF @IsCommit = 1
+    BEGIN
+        DELETE FROM [dbo].[ServiceWorkOrderCalling] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+        DELETE FROM [dbo].[ServiceWorkOrderConfirmations] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+        DELETE FROM [dbo].[ServiceWorkOrderDetails] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+        DELETE FROM [dbo].[ServiceWorkOrderItemDetails] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+        DELETE FROM [dbo].[ServiceWorkOrderReminders] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+        DELETE FROM [dbo].[ServiceWorkOrderItemCombinations] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+        DELETE FROM [dbo].[ServiceWorkOrderItemSN] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    END
     DELETE FROM [dbo].[ServiceWorkOrderFiles] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[ServiceWorkOrderItemCombinations] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[ServiceWorkOrderItemDetails] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[ServiceWorkOrderItemSN] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[ServiceWorkOrderReminders] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ServiceWorkOrderTechnicians] WHERE [ServiceWorkOrderNo] IN (SELECT [ServiceWorkOrderNo] FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ServiceWorkOrders] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceWorkOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -3208,9 +3246,15 @@ BEGIN
     DELETE FROM [dbo].[TicketFiles] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[TicketFromDepartment] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[TicketFromUser] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[TicketReponses] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[TicketResponseFiles] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[TicketTo] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[TicketDepartmentTo] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    -- As DeleteTicket: the replies go only with @IsCommit (an edit keeps them), and their files, which hold the reply's number
+    -- in TicketNo (TicketResponForm), with them.
+    IF @IsCommit = 1
+    BEGIN
+        DELETE FROM [dbo].[TicketResponseFiles] WHERE [TicketNo] IN (SELECT CAST([TicketReplyNo] AS VarChar(20)) FROM [dbo].[TicketReponses] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+        DELETE FROM [dbo].[TicketReponses] WHERE [TicketNo] IN (SELECT [TicketNo] FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    END
     DELETE FROM [dbo].[Tickets] WHERE CHARINDEX(',' + RTRIM(CAST([TicketNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -3260,10 +3304,12 @@ BEGIN
         RETURN;
     END
     SET @XML = (SELECT * FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Users'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[UserAttendances] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    -- As DeleteUser: fingers and ticket favourites go; the log only with @IsCommit (an edit deletes the user and saves it
+    -- again); attendances and sessions stay.
     DELETE FROM [dbo].[UserFingers] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[UserLogs] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[UserSessions] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[TicketFavourites] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    IF @IsCommit = 1
+        DELETE FROM [dbo].[UserLogs] WHERE [UserName] IN (SELECT [UserName] FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[Users] WHERE CHARINDEX(',' + RTRIM(CAST([UserName] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -3303,7 +3349,26 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit each voucher is held to DeleteVoucher's rules; a list holding one it refuses is refused whole, and
+    -- @ErrorText gives the single delete's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN v.[IsUsed] = 1 OR RTRIM(ISNULL(v.[RefNo], '')) <> '' THEN 'Voucher ' + v.[VoucherID] + ' tidak bisa dihapus karena Sudah Digunakan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[FreeVouchers] f WHERE f.[VoucherNo] = v.[VoucherNo]) THEN 'Voucher ' + v.[VoucherID] + ' tidak bisa dihapus karena Terdapat di Free Voucher '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[VoucherHistories] h WHERE h.[VoucherNo] = v.[VoucherNo])
+                    THEN 'Jumlah vocher yang digunakan sudah melebihi batas maksimum pemakaian voucher yang dibuat' END AS [Message]
+            FROM [dbo].[Vouchers] v WHERE CHARINDEX(',' + RTRIM(CAST(v.[VoucherID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Vouchers] WHERE CHARINDEX(',' + RTRIM(CAST([VoucherID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Vouchers'), BINARY BASE64, TYPE, ROOT('Root'));
+    DELETE FROM [dbo].[VoucherCategories] WHERE [VoucherNo] IN (SELECT [VoucherNo] FROM [dbo].[Vouchers] WHERE CHARINDEX(',' + RTRIM(CAST([VoucherID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[VoucherProducts] WHERE [VoucherNo] IN (SELECT [VoucherNo] FROM [dbo].[Vouchers] WHERE CHARINDEX(',' + RTRIM(CAST([VoucherID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[VoucherBranches] WHERE [VoucherNo] IN (SELECT [VoucherNo] FROM [dbo].[Vouchers] WHERE CHARINDEX(',' + RTRIM(CAST([VoucherID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[Vouchers] WHERE CHARINDEX(',' + RTRIM(CAST([VoucherID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
