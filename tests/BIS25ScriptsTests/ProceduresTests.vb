@@ -40,6 +40,8 @@ Public Class ProceduresTests
     <InlineData("Query.108.vb", "Function DeleteTicketDepartment(", "CheckDeleteAuthorization", "MultiDeleteTicketDepartmentWithSP")>
     <InlineData("Query.114.vb", "Function DeleteAccount(", "CheckDeleteAuthorization", "MultiDeleteAccountWithSP")>
     <InlineData("Query.123.vb", "Function DeleteVoucher(", "CheckDeleteAuthorization", "MultiDeleteVoucherWithSP")>
+    <InlineData("Query.111.vb", "Function DeleteBillOfMaterial(", "BeginTransaction", "MultiDeleteBillOfMaterialWithSP")>
+    <InlineData("Query.112.vb", "Function DeleteMaterialRelease(", "CheckDeleteAuthorization", "MultiDeleteMaterialRelease")>
     Public Sub ListDeleteChecksWhatTheSingleDeleteChecksBeforeItDeletes(file As String, method As String, [until] As String, procedure As String)
         Dim source = IO.File.ReadAllText(Path.Combine(Mappings.Root, "001_ZENTAVIO", "src", "AlriVio", file))
         Dim start = source.IndexOf(method)

@@ -80,18 +80,16 @@ Partial Public Class Query
             OldObject = DBParameterValueToXElement(dbParam)
             dbParam = (From p In SQLQueryParams Where (p.ParameterName = ParamSuccessCount) Select p).FirstOrDefault
             Dim SuccessCount As Integer = DBParameterValueToInteger(dbParam)
-            ' Commit runs even when the procedure returned error text. That text is reported
-            ' afterwards and does not undo the work.
+            ' A list the procedure refuses (it deletes none) takes back no posting either.
             If IsCommit Then
-                Commit()
+                If SuccessCount > 0 Then Commit() Else RollBack()
             End If
             ' Error text is reported on trial runs too. Text that is only whitespace is ignored.
             If errorText IsNot Nothing AndAlso errorText.Trim <> "" Then
                 OnErrorOccured(Me, New ErrorInfo(1, errorText, ErrorInfo.ErrorType.Critical))
             End If
 
-            ' The return value depends only on the count. A call can report error text and still
-            ' return True if some records were deleted.
+            ' The return value depends only on the count.
             If (SuccessCount > 0) Then
                 If IsCommit Then OnErrorOccured(Me, New ErrorInfo(1, SuccessCount & " Data Berhasil Di Hapus", ErrorInfo.ErrorType.Information))
                 Return True

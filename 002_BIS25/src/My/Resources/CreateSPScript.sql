@@ -818,6 +818,13 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a bill that a production uses is refused whole, as DeleteBillOfMaterial refuses it (without
+    -- a message of its own).
+    IF @IsCommit = 1 AND EXISTS (SELECT 1 FROM [dbo].[ProductionDetails] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[BillOfMaterials] WHERE CHARINDEX(',' + RTRIM(CAST([BillOfMaterialNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0))
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[BillOfMaterials] WHERE CHARINDEX(',' + RTRIM(CAST([BillOfMaterialNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('BillOfMaterials'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[BillOfMaterialCost] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[BillOfMaterials] WHERE CHARINDEX(',' + RTRIM(CAST([BillOfMaterialNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[BillOfMaterialDetails] WHERE [BillOfMaterialNo] IN (SELECT [BillOfMaterialNo] FROM [dbo].[BillOfMaterials] WHERE CHARINDEX(',' + RTRIM(CAST([BillOfMaterialNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -1595,6 +1602,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a release whose work order has a material result is refused whole, with
+    -- DeleteMaterialRelease's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Material Release ' + [MaterialReleaseID] + ' tidak bisa dihapus karena terdapat di Material Result' + CHAR(13) + CHAR(10)
+        FROM [dbo].[MaterialReleases] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialReleaseNo] AS VarChar(100))) + ',', ',' + @MaterialReleaseNo + ',') > 0 AND [WorkOrderNo] IN (SELECT [WorkOrderNo] FROM [dbo].[MaterialResults]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[MaterialReleases] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialReleaseNo] AS VarChar(100))) + ',', ',' + @MaterialReleaseNo + ',') > 0 FOR XML RAW('MaterialReleases'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[MaterialReleaseDetailCombinations] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialReleaseNo] AS VarChar(100))) + ',', ',' + @MaterialReleaseNo + ',') > 0);
     DELETE FROM [dbo].[MaterialReleaseDetails] WHERE [MaterialReleaseNo] IN (SELECT [MaterialReleaseNo] FROM [dbo].[MaterialReleases] WHERE CHARINDEX(',' + RTRIM(CAST([MaterialReleaseNo] AS VarChar(100))) + ',', ',' + @MaterialReleaseNo + ',') > 0);
