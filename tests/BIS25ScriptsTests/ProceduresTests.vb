@@ -120,6 +120,21 @@ Public Class ProceduresTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' A list delete whose single delete takes back stock or a journal in the program takes it back with the same steps
+    ''' before its procedure runs, and keeps it only when the procedure deletes (a refused list rolls it back).
+    ''' </summary>
+    <Theory>
+    <InlineData("Query.252.vb", "Function DeleteFixedAssetWithSP(", "DeleteAccountHistory(")>
+    <InlineData("Query.254.vb", "Function DeleteRecurringWithSP(", "DeleteAccountHistory(")>
+    <InlineData("Query.240.vb", "Function DeleteMaterialReleaseWithSP(", "PostMaterialRelease(")>
+    Public Sub ListDeleteTakesBackBeforeItsProcedureWhatTheSingleDeleteTakesBack(file As String, method As String, takeBack As String)
+        Dim text = ProceduresTests.Method(file, method)
+        Dim procedure = text.IndexOf("DBStoreProcedure.")
+        Assert.InRange(text.IndexOf(takeBack), 0, procedure)
+        Assert.Matches("If \w+ > 0 Then Commit\(\) Else RollBack\(\)", text.Substring(procedure))
+    End Sub
+
     ''' <summary>Procedures delete from the tables, not from the views the table script makes over them (SQL Server refuses most).</summary>
     <Fact>
     Public Sub ProceduresDeleteFromTablesOnly()

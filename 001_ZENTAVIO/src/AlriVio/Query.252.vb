@@ -155,6 +155,10 @@ Partial Public Class Query
             param.Direction = ParameterDirection.Output
             Params.Add(param)
 
+            ' As DeleteFixedAsset: each asset's journal (its purchase and posted depreciation) is taken back.
+            For Each FA In EditedFA
+                DeleteAccountHistory(FA.FixedAssetNo)
+            Next
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteFixedAssetWithSP, Params.ToArray, True)
 
             Dim ErrorParam As DbParameter = (From p As DbParameter In Params
@@ -175,8 +179,9 @@ Partial Public Class Query
                                              Select p).FirstOrDefault
 
             Dim SuccessCount As Integer = DBParameterValueToInteger(CountParam)
+            ' A list the procedure deletes none of takes back no journal either.
             If IsCommit Then
-                Commit()
+                If SuccessCount > 0 Then Commit() Else RollBack()
             End If
             If ErrorMsg IsNot Nothing AndAlso ErrorMsg.Trim() <> "" Then
                 OnErrorOccured(Me, New ErrorInfo(1, ErrorMsg, ErrorInfo.ErrorType.Critical))

@@ -262,7 +262,7 @@ Partial Public Class Query
 #Region "Recurring"
     ''' <summary>
     ''' Follows the same steps and rules as DeleteServiceHistoryWithSP for recurring entries, using
-    ''' the Recurring delete right and its own procedure.
+    ''' the Recurring delete right and its own procedure; it takes back each entry's journal first.
     ''' </summary>
     Public Function DeleteRecurringWithSP(EditedRecurring As List(Of Recurring), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
@@ -313,8 +313,12 @@ Partial Public Class Query
             objParam.Direction = ParameterDirection.Output
             listOfParam.Add(objParam)
 
-            ' Only the rights module and this procedure differ from the other delete methods. A
-            ' change to the shared steps has to be made in all five.
+            ' As DeleteRecurring: each entry's posted journal is taken back.
+            For Each R In EditedRecurring
+                DeleteAccountHistory(R.RecurringNo)
+            Next
+            ' Besides that journal, only the rights module and this procedure differ from the other delete
+            ' methods. A change to the shared steps has to be made in all five.
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteRecurringWithSP, listOfParam.ToArray, True)
 
             Dim ErrorParam = (From c As DbParameter In listOfParam
@@ -334,10 +338,9 @@ Partial Public Class Query
                           Select c).FirstOrDefault
             nSuccessCount = DBParameterValueToInteger(ErrorParam)
 
-            ' Commit comes before the error text check here too, so procedure error text is
-            ' reported but does not block the commit.
+            ' A list the procedure deletes none of takes back no journal either.
             If IsCommit = True Then
-                Commit()
+                If nSuccessCount > 0 Then Commit() Else RollBack()
             End If
 
             If Not ErrorString Is Nothing AndAlso Not ErrorString.Trim = "" Then
