@@ -125,6 +125,8 @@ Public Class ProceduresTests
     ''' before its procedure runs, and keeps it only when the procedure deletes (a refused list rolls it back).
     ''' </summary>
     <Theory>
+    <InlineData("Query.251.vb", "Function DeleteItemTransferOutWithSP(", "TakeBackItemTransferOut(")>
+    <InlineData("Query.249.vb", "Function DeleteItemTransferInWithSP(", "TakeBackItemTransferIn(")>
     <InlineData("Query.252.vb", "Function DeleteFixedAssetWithSP(", "DeleteAccountHistory(")>
     <InlineData("Query.254.vb", "Function DeleteRecurringWithSP(", "DeleteAccountHistory(")>
     <InlineData("Query.240.vb", "Function DeleteMaterialReleaseWithSP(", "PostMaterialRelease(")>

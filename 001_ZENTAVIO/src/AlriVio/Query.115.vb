@@ -178,67 +178,12 @@ Partial Public Class Query
             BeginTransaction(Me._TransactionIsoLevel)
             ' The old state is read before any change so the delete log can carry it.
             OldObject = GetOldObjectXML(EditedItemTransferIn.ItemTransferInNo, EnumSource.ItemTransferIn)
-            Dim ListItemTransferOutNo As New List(Of String)
-            ' Single quotes are doubled because the number is placed inside a quoted SQL literal.
-            Dim ObjItemTransferInDetail As List(Of ItemTransferInDetail) = SelectTable(Of ItemTransferInDetail)(DbColumns.ItemTransferInNo & "='" & Replace(EditedItemTransferIn.ItemTransferInNo, "'", "''") & "'")
-            Dim ObjItemTransferInDetailCombination As List(Of ItemTransferInDetailCombination) = SelectTable(Of ItemTransferInDetailCombination)(DbColumns.ItemTransferInNo & "='" & Replace(EditedItemTransferIn.ItemTransferInNo, "'", "''") & "'")
-            For i As Integer = 0 To ObjItemTransferInDetail.Count - 1
-                Dim h As ItemTransferInDetail = ObjItemTransferInDetail(i)
-                Dim prd = SelectObject(Of Product)(DbColumns.ProductNo, h.ProductNo)
-                Dim ObjItemTransferOut = SelectObject(Of ItemTransferOut)(DbColumns.ItemTransferOutNo, h.ItemTransferOutNo)
-                h.Qty = RoundDecimal(h.Qty, 4)
-                ' TotalQty is recomputed from Qty and the stored factor, so the reversal matches
-                ' the amount the save booked.
-                h.TotalQty = RoundDecimal(h.Qty * h.ConvertionValue, 4)
-                ' One entry per line, so a shared outgoing document gets its status updated once
-                ' for each of its lines.
-                ListItemTransferOutNo.Add(h.ItemTransferOutNo)
-                If prd.ProductTypeNo = EnumProductType.BarangDagang Then
-                    UpdateProductQty(h.ProductNo, , , , h.TotalQty)
-                    UpdateWarehouseItem(h.ProductNo, EditedItemTransferIn.WarehouseNo, -h.TotalQty)
-                    'Keluar dari transit
-                    UpdateWarehouseItem(h.ProductNo, ObjItemTransferOut.FromWarehouseNo, h.TotalQty, , , h.TotalQty)
-                ElseIf prd.ProductTypeNo = EnumProductType.ConsignAtCustomer Then
-                    UpdateProductQty(h.ProductNo, , , , h.TotalQty)
-                    UpdateWarehouseItem(h.ProductNo, ObjItemTransferOut.FromWarehouseNo, , , , h.TotalQty)
-                End If
-                'increment
-                AddIncrementUpdate(DbTable.ItemTransferOutDetail, DbColumns.QtyReceived, DbColumns.ItemTransferOutDetailNo, h.ItemTransferOutDetailNo, -h.TotalQty)
-                'Update SN Qty
-                If prd.ProductControlTypeNo = EnumProductControlType.SNAndQty Or prd.ProductControlTypeNo = EnumProductControlType.SNOnly Then
-                    Dim ObjProductSN As List(Of ItemTransferInSN) = SelectTable(Of ItemTransferInSN)(DbColumns.ItemTransferInDetailNo & "='" & Replace(h.ItemTransferInDetailNo, "'", "''") & "'")
-                    For j As Integer = 0 To ObjProductSN.Count - 1
-                        Dim sn As ItemTransferInSN = ObjProductSN(j)
-                        Dim sT As Decimal
-                        sn.Qty = RoundDecimal(sn.Qty, 4)
-                        sT = sn.Qty * h.ConvertionValue
-                        sT = RoundDecimal(sT, 4)
-                        UpdateProductSNWarehouse(sn.ProductSerialNumberNo, EditedItemTransferIn.WarehouseNo, -sT)
-                        UpdateProductSNWarehouse(sn.ProductSerialNumberNo, ObjItemTransferOut.FromWarehouseNo, sT, , , sT)
-                        UpdateSNQty(sn.ProductSerialNumberNo, , , , sT)
-                    Next
-                End If
-                'Update Combination qty
-                If Not ObjItemTransferInDetailCombination Is Nothing Then
-                    Dim ObjItemTransferInDetailCombToUpdate As List(Of ItemTransferInDetailCombination) = (From m In ObjItemTransferInDetailCombination
-                                                                                                           Where m.ItemTransferInDetailNo = h.ItemTransferInDetailNo
-                                                                                                           Select m).ToList
-                    For j As Integer = 0 To ObjItemTransferInDetailCombToUpdate.Count - 1
-                        Dim jj = ObjItemTransferInDetailCombToUpdate(j)
-                        ' Combinations are matched here by incoming detail number and adjusted
-                        ' only in the receiving warehouse.
-                        UpdateCombinationQty(jj.CombinationNo, h.ProductNo, , , , , , jj.Qty, , , EditedItemTransferIn.WarehouseNo)
-                    Next
-                End If
-            Next
+            TakeBackItemTransferIn(EditedItemTransferIn)
             ' Child rows are queued for deletion before the header row.
             AddDeleteQuery(DbTable.ItemTransferInSN, DbColumns.ItemTransferInNo, EditedItemTransferIn.ItemTransferInNo)
             AddDeleteQuery(DbTable.ItemTransferInDetailCombination, DbColumns.ItemTransferInNo, EditedItemTransferIn.ItemTransferInNo)
             AddDeleteQuery(DbTable.ItemTransferInDetail, DbColumns.ItemTransferInNo, EditedItemTransferIn.ItemTransferInNo)
             AddDeleteTransactionObject(EditedItemTransferIn)
-            For j As Integer = 0 To ListItemTransferOutNo.Count - 1
-                UpdateItemTransferOutStatus(ListItemTransferOutNo.Item(j))
-            Next
             If IsCommit Then
                 InsertLog(EnumActionType.Delete, EditedItemTransferIn.ItemTransferInNo, EditedItemTransferIn.ItemTransferInID, EnumSource.ItemTransferIn, "Barang Masuk", , OldObject)
                 Commit()
@@ -249,6 +194,71 @@ Partial Public Class Query
             OnErrorOccured(Me, New ErrorInfo(ErrorInfo.ErrorTypes.DeleteItemTransferIn, ex.Message, ErrorInfo.ErrorType.Critical))
         End Try
     End Function
+
+    ''' <summary>
+    ''' Takes a transfer-in back with every sign flipped, before its rows are deleted: the stock moves
+    ''' back into transit, the outgoing lines lose the QtyReceived it gave them and their transfers'
+    ''' status is worked out again. Used by DeleteItemTransferIn, and for each transfer of the list
+    ''' delete DeleteItemTransferInWithSP.
+    ''' </summary>
+    Private Sub TakeBackItemTransferIn(ByVal EditedItemTransferIn As ItemTransferIn)
+        Dim ListItemTransferOutNo As New List(Of String)
+        ' Single quotes are doubled because the number is placed inside a quoted SQL literal.
+        Dim ObjItemTransferInDetail As List(Of ItemTransferInDetail) = SelectTable(Of ItemTransferInDetail)(DbColumns.ItemTransferInNo & "='" & Replace(EditedItemTransferIn.ItemTransferInNo, "'", "''") & "'")
+        Dim ObjItemTransferInDetailCombination As List(Of ItemTransferInDetailCombination) = SelectTable(Of ItemTransferInDetailCombination)(DbColumns.ItemTransferInNo & "='" & Replace(EditedItemTransferIn.ItemTransferInNo, "'", "''") & "'")
+        For i As Integer = 0 To ObjItemTransferInDetail.Count - 1
+            Dim h As ItemTransferInDetail = ObjItemTransferInDetail(i)
+            Dim prd = SelectObject(Of Product)(DbColumns.ProductNo, h.ProductNo)
+            Dim ObjItemTransferOut = SelectObject(Of ItemTransferOut)(DbColumns.ItemTransferOutNo, h.ItemTransferOutNo)
+            h.Qty = RoundDecimal(h.Qty, 4)
+            ' TotalQty is recomputed from Qty and the stored factor, so the reversal matches
+            ' the amount the save booked.
+            h.TotalQty = RoundDecimal(h.Qty * h.ConvertionValue, 4)
+            ' One entry per line, so a shared outgoing document gets its status updated once
+            ' for each of its lines.
+            ListItemTransferOutNo.Add(h.ItemTransferOutNo)
+            If prd.ProductTypeNo = EnumProductType.BarangDagang Then
+                UpdateProductQty(h.ProductNo, , , , h.TotalQty)
+                UpdateWarehouseItem(h.ProductNo, EditedItemTransferIn.WarehouseNo, -h.TotalQty)
+                'Keluar dari transit
+                UpdateWarehouseItem(h.ProductNo, ObjItemTransferOut.FromWarehouseNo, h.TotalQty, , , h.TotalQty)
+            ElseIf prd.ProductTypeNo = EnumProductType.ConsignAtCustomer Then
+                UpdateProductQty(h.ProductNo, , , , h.TotalQty)
+                UpdateWarehouseItem(h.ProductNo, ObjItemTransferOut.FromWarehouseNo, , , , h.TotalQty)
+            End If
+            'increment
+            AddIncrementUpdate(DbTable.ItemTransferOutDetail, DbColumns.QtyReceived, DbColumns.ItemTransferOutDetailNo, h.ItemTransferOutDetailNo, -h.TotalQty)
+            'Update SN Qty
+            If prd.ProductControlTypeNo = EnumProductControlType.SNAndQty Or prd.ProductControlTypeNo = EnumProductControlType.SNOnly Then
+                Dim ObjProductSN As List(Of ItemTransferInSN) = SelectTable(Of ItemTransferInSN)(DbColumns.ItemTransferInDetailNo & "='" & Replace(h.ItemTransferInDetailNo, "'", "''") & "'")
+                For j As Integer = 0 To ObjProductSN.Count - 1
+                    Dim sn As ItemTransferInSN = ObjProductSN(j)
+                    Dim sT As Decimal
+                    sn.Qty = RoundDecimal(sn.Qty, 4)
+                    sT = sn.Qty * h.ConvertionValue
+                    sT = RoundDecimal(sT, 4)
+                    UpdateProductSNWarehouse(sn.ProductSerialNumberNo, EditedItemTransferIn.WarehouseNo, -sT)
+                    UpdateProductSNWarehouse(sn.ProductSerialNumberNo, ObjItemTransferOut.FromWarehouseNo, sT, , , sT)
+                    UpdateSNQty(sn.ProductSerialNumberNo, , , , sT)
+                Next
+            End If
+            'Update Combination qty
+            If Not ObjItemTransferInDetailCombination Is Nothing Then
+                Dim ObjItemTransferInDetailCombToUpdate As List(Of ItemTransferInDetailCombination) = (From m In ObjItemTransferInDetailCombination
+                                                                                                       Where m.ItemTransferInDetailNo = h.ItemTransferInDetailNo
+                                                                                                       Select m).ToList
+                For j As Integer = 0 To ObjItemTransferInDetailCombToUpdate.Count - 1
+                    Dim jj = ObjItemTransferInDetailCombToUpdate(j)
+                    ' Combinations are matched here by incoming detail number and adjusted
+                    ' only in the receiving warehouse.
+                    UpdateCombinationQty(jj.CombinationNo, h.ProductNo, , , , , , jj.Qty, , , EditedItemTransferIn.WarehouseNo)
+                Next
+            End If
+        Next
+        For j As Integer = 0 To ListItemTransferOutNo.Count - 1
+            UpdateItemTransferOutStatus(ListItemTransferOutNo.Item(j))
+        Next
+    End Sub
 
 #End Region
 

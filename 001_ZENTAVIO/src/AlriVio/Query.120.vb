@@ -55,44 +55,7 @@ Partial Public Class Query
             ' Captured before anything is changed, so the log gets the state from before the
             ' delete.
             OldObject = Me.GetOldObjectXML(EditedItemTransferOut.ItemTransferOutNo, EnumSource.ItemTransferOut)
-            Dim ItemTransferOutDetails As List(Of ItemTransferOutDetail) = SelectItemTransferOutDetailByItemTransferOutNo(EditedItemTransferOut.ItemTransferOutNo, True)
-            ' Single quotes are doubled for the SQL literal, and a Nothing number becomes an empty
-            ' string.
-            Dim Combinations As List(Of ItemTransferOutDetailCombination) = SelectTable(Of ItemTransferOutDetailCombination)(DbColumns.ItemTransferOutNo & "='" & If(EditedItemTransferOut.ItemTransferOutNo, "").Replace("'", "''") & "'", -1, "")
-            For Each edi As ItemTransferOutDetail In ItemTransferOutDetails
-                edi.Qty = RoundDecimal(edi.Qty, 4)
-                ' The total is recomputed from Qty rather than read back from the row, e.g. Qty
-                ' 2.5 with ConvertionValue 12 gives 30.
-                edi.TotalQty = RoundDecimal(edi.Qty * edi.ConvertionValue, 4)
-
-                Dim Product As Product = Me.SelectObject(Of Product)(DbColumns.ProductNo, edi.ProductNo, "")
-                ' Both stores get the negated base-unit total in the same (fourth) quantity slot.
-                UpdateProductQty(edi.ProductNo, 0, 0, 0, -edi.TotalQty, 0, 0, 0, 0, Nothing, Nothing)
-                UpdateWarehouseItem(edi.ProductNo, EditedItemTransferOut.FromWarehouseNo, 0, 0, 0, -edi.TotalQty, 0, 0, 0, 0)
-
-                ' Serial-number rows are adjusted only for control types 2 and 3.
-                If Product.ProductControlTypeNo = 2 Or Product.ProductControlTypeNo = 3 Then
-                    Dim ProductSNs As List(Of ItemTransferOutSN) = SelectTable(Of ItemTransferOutSN)(DbColumns.ItemTransferOutDetailNo & "='" & If(edi.ItemTransferOutDetailNo, "").Replace("'", "''") & "'", -1, "")
-                    For Each ProductSN As ItemTransferOutSN In ProductSNs
-                        ProductSN.Qty = RoundDecimal(ProductSN.Qty, 4)
-
-                        ' Serial quantities are kept in the detail's unit and converted to base
-                        ' units here.
-                        Dim realQty As Decimal = RoundDecimal(ProductSN.Qty * edi.ConvertionValue, 4)
-                        UpdateProductSNWarehouse(ProductSN.ProductSerialNumberNo, EditedItemTransferOut.FromWarehouseNo, 0, 0, 0, -realQty, 0, 0, 0, 0)
-                        UpdateSNQty(ProductSN.ProductSerialNumberNo, 0, 0, 0, -realQty, 0, 0, 0, 0, Nothing, Nothing)
-                    Next
-                End If
-                If (Not Combinations Is Nothing) Then
-                    Dim DetailCombinations As List(Of ItemTransferOutDetailCombination) = (From row In Combinations Where row.ItemTransferOutDetailNo = edi.ItemTransferOutDetailNo Select row).ToList
-                    For Each comb As ItemTransferOutDetailCombination In DetailCombinations
-                        ' Combination quantities go in unconverted, in the seventh slot, against
-                        ' the source warehouse.
-                        UpdateCombinationQty(comb.CombinationNo, edi.ProductNo, 0, 0, 0, 0, 0, -comb.Qty, 0, 0, EditedItemTransferOut.FromWarehouseNo, Nothing, Nothing)
-                    Next
-                End If
-
-            Next
+            TakeBackItemTransferOut(EditedItemTransferOut)
 
             ' Serial and combination rows are queued before the detail rows, and the header is
             ' queued last.
@@ -114,6 +77,52 @@ Partial Public Class Query
             OnErrorOccured(Me, New ErrorInfo(46, ex.Message, ErrorInfo.ErrorType.Critical))
         End Try
     End Function
+
+    ''' <summary>
+    ''' Takes an outgoing transfer's quantities back out of product, warehouse, serial and combination
+    ''' totals before its rows are deleted: by DeleteItemTransferOut, and for each transfer of the list
+    ''' delete DeleteItemTransferOutWithSP.
+    ''' </summary>
+    Private Sub TakeBackItemTransferOut(ByVal EditedItemTransferOut As ItemTransferOut)
+        Dim ItemTransferOutDetails As List(Of ItemTransferOutDetail) = SelectItemTransferOutDetailByItemTransferOutNo(EditedItemTransferOut.ItemTransferOutNo, True)
+        ' Single quotes are doubled for the SQL literal, and a Nothing number becomes an empty
+        ' string.
+        Dim Combinations As List(Of ItemTransferOutDetailCombination) = SelectTable(Of ItemTransferOutDetailCombination)(DbColumns.ItemTransferOutNo & "='" & If(EditedItemTransferOut.ItemTransferOutNo, "").Replace("'", "''") & "'", -1, "")
+        For Each edi As ItemTransferOutDetail In ItemTransferOutDetails
+            edi.Qty = RoundDecimal(edi.Qty, 4)
+            ' The total is recomputed from Qty rather than read back from the row, e.g. Qty
+            ' 2.5 with ConvertionValue 12 gives 30.
+            edi.TotalQty = RoundDecimal(edi.Qty * edi.ConvertionValue, 4)
+
+            Dim Product As Product = Me.SelectObject(Of Product)(DbColumns.ProductNo, edi.ProductNo, "")
+            ' Both stores get the negated base-unit total in the same (fourth) quantity slot.
+            UpdateProductQty(edi.ProductNo, 0, 0, 0, -edi.TotalQty, 0, 0, 0, 0, Nothing, Nothing)
+            UpdateWarehouseItem(edi.ProductNo, EditedItemTransferOut.FromWarehouseNo, 0, 0, 0, -edi.TotalQty, 0, 0, 0, 0)
+
+            ' Serial-number rows are adjusted only for control types 2 and 3.
+            If Product.ProductControlTypeNo = 2 Or Product.ProductControlTypeNo = 3 Then
+                Dim ProductSNs As List(Of ItemTransferOutSN) = SelectTable(Of ItemTransferOutSN)(DbColumns.ItemTransferOutDetailNo & "='" & If(edi.ItemTransferOutDetailNo, "").Replace("'", "''") & "'", -1, "")
+                For Each ProductSN As ItemTransferOutSN In ProductSNs
+                    ProductSN.Qty = RoundDecimal(ProductSN.Qty, 4)
+
+                    ' Serial quantities are kept in the detail's unit and converted to base
+                    ' units here.
+                    Dim realQty As Decimal = RoundDecimal(ProductSN.Qty * edi.ConvertionValue, 4)
+                    UpdateProductSNWarehouse(ProductSN.ProductSerialNumberNo, EditedItemTransferOut.FromWarehouseNo, 0, 0, 0, -realQty, 0, 0, 0, 0)
+                    UpdateSNQty(ProductSN.ProductSerialNumberNo, 0, 0, 0, -realQty, 0, 0, 0, 0, Nothing, Nothing)
+                Next
+            End If
+            If (Not Combinations Is Nothing) Then
+                Dim DetailCombinations As List(Of ItemTransferOutDetailCombination) = (From row In Combinations Where row.ItemTransferOutDetailNo = edi.ItemTransferOutDetailNo Select row).ToList
+                For Each comb As ItemTransferOutDetailCombination In DetailCombinations
+                    ' Combination quantities go in unconverted, in the seventh slot, against
+                    ' the source warehouse.
+                    UpdateCombinationQty(comb.CombinationNo, edi.ProductNo, 0, 0, 0, 0, 0, -comb.Qty, 0, 0, EditedItemTransferOut.FromWarehouseNo, Nothing, Nothing)
+                Next
+            End If
+
+        Next
+    End Sub
 #End Region
 
 #Region "WarehouseTransfer"

@@ -38,6 +38,10 @@ Partial Public Class Query
             Param = New SqlClient.SqlParameter(XMLParameter, SqlDbType.Xml) : Param.Direction = ParameterDirection.Output : ListSqlParam.Add(Param)
             Param = New SqlClient.SqlParameter(ParamSuccessCount, SqlDbType.Int) : Param.Value = 0 : Param.Direction = ParameterDirection.Output : ListSqlParam.Add(Param)
 
+            ' As DeleteItemTransferIn: each transfer's stock goes back into transit and its outgoing lines lose what it received.
+            For Each T In EditedItemTransferIn
+                TakeBackItemTransferIn(T)
+            Next
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteItemTransferInWithSP, ListSqlParam.ToArray, True)
 
             Dim Temp As DbParameter
@@ -60,7 +64,10 @@ Partial Public Class Query
             Dim iResult As Integer
             iResult = DBParameterValueToInteger(Temp)
 
-            If IsCommit Then Commit()
+            ' A list the procedure deletes none of takes back no stock either.
+            If IsCommit Then
+                If iResult > 0 Then Commit() Else RollBack()
+            End If
 
             If Not Message Is Nothing AndAlso Not Message.Trim = "" Then
                 OnErrorOccured(Me, New ErrorInfo(1, Message, ErrorInfo.ErrorType.Critical))

@@ -10,10 +10,10 @@ Partial Public Class Query
 
 
     ''' <summary>
-    ''' Deletes the given outgoing item transfers in one stored procedure call and returns True when
-    ''' at least one was deleted. OldObject receives the XML the procedure returns. With IsCommit
-    ''' False, the authorization check, Commit and all outcome messages are skipped, so only the
-    ''' return value and OldObject carry the result. After an exception the Catch falls through and
+    ''' Deletes the given outgoing item transfers in one stored procedure call, their stock taken back
+    ''' first as DeleteItemTransferOut does, and returns True when at least one was deleted. OldObject
+    ''' receives the XML the procedure returns. With IsCommit False, the authorization check, Commit and
+    ''' all outcome messages are skipped, so only the return value and OldObject carry the result. After an exception the Catch falls through and
     ''' the function returns False.
     ''' </summary>
     Public Function DeleteItemTransferOutWithSP(ByVal EditedItemTransferOut As List(Of ItemTransferOut), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
@@ -64,6 +64,10 @@ Partial Public Class Query
             objParam.Direction = ParameterDirection.Output
             param.Add(objParam)
 
+            ' As DeleteItemTransferOut: each transfer's quantities are taken back out of the stock totals.
+            For Each T In EditedItemTransferOut
+                TakeBackItemTransferOut(T)
+            Next
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteItemTransferOutWithSP, param.ToArray, True)
 
             Dim dbParam As DbParameter = (From p In param Where p.ParameterName = _ErrorParamText Select p).FirstOrDefault
@@ -73,9 +77,11 @@ Partial Public Class Query
             OldObject = DBParameterValueToXElement(dbParam)
             dbParam = (From p In param Where p.ParameterName = ParamSuccessCount Select p).FirstOrDefault
             Dim successCount As Int32 = DBParameterValueToInteger(dbParam)
-            If IsCommit Then Commit()
-            ' Error text is reported even when rows were deleted. A partly failed batch can raise
-            ' this Critical message and the success message and still return True.
+            ' A list the procedure refuses (it deletes none) takes back no stock either.
+            If IsCommit Then
+                If successCount > 0 Then Commit() Else RollBack()
+            End If
+            ' Error text is reported on its own; a list the procedure refuses deletes none.
             If errorText IsNot Nothing AndAlso errorText.Trim <> "" Then
                 OnErrorOccured(Me, New ErrorInfo(MessageGeneratorCode.RH00001, errorText, ErrorInfo.ErrorType.Critical))
             End If
