@@ -70,7 +70,7 @@ Public Class ProceduresTests
 
     ''' <summary>
     ''' A list delete deletes and takes back what its single delete does: each table the single delete deletes from
-    ''' (AddDeleteQuery) the procedure deletes from, naming the column whose value the single delete passes, and only
+    ''' (AddDeleteQuery, or a DELETE statement it queues) the procedure deletes from, naming the column whose value the single delete passes, and only
     ''' with @IsCommit where the single delete does so only when IsCommit is True; it deletes from no other table but
     ''' the record's own (its last DELETE); and each count the single delete takes back (AddIncrementUpdate, and
     ''' UpdateParentAccount's balances above an account) it updates.
@@ -82,6 +82,7 @@ Public Class ProceduresTests
     <InlineData("Query.123.vb", "Function DeleteVoucher(", "MultiDeleteVoucherWithSP")>
     <InlineData("Query.105.vb", "Function DeleteHistoryPoint(", "MultiDeleteHistoryPointWithSP")>
     <InlineData("Query.108.vb", "Function DeleteTicket(", "MultiDeleteTicketWithSP")>
+    <InlineData("Query.113.vb", "Function DeleteProduct(", "MultiDeleteProductWithSP")>
     Public Sub ListDeleteDeletesAndTakesBackWhatTheSingleDeleteDoes(file As String, method As String, procedure As String)
         Dim field = Function(type As Type, name As String) CStr(type.GetField(name).GetValue(Nothing))
         Dim expected As New List(Of String)
@@ -91,11 +92,11 @@ Public Class ProceduresTests
         For Each line In ProceduresTests.Method(file, method).Split(ControlChars.Lf).Select(Function(l) l.Trim).Where(Function(l) Not l.StartsWith("'"))
             If Regex.IsMatch(line, "^If\b.*\bThen$") Then commitBlocks.Push(Regex.IsMatch(line, "^If \(?IsCommit\)? Then$"))
             If line.StartsWith("End If") Then commitBlocks.Pop()
-            Dim deleted = Regex.Match(line, "AddDeleteQuery\(DbTable\.(\w+), DbColumns\.\w+, .*\.(\w+)\)$")
+            Dim deleted = Regex.Match(line, "AddDeleteQuery\(DbTable\.(?<table>\w+), DbColumns\.\w+, .*\.(?<key>\w+)\)$|WHERE \{1\}=\{2\}"", DbTable\.(?<table>\w+), DbColumns\.(?<key>\w+),")
             If deleted.Success Then
-                Dim table = field(GetType(ZENTAVIO.AlriVio.DbTable), deleted.Groups(1).Value)
+                Dim table = field(GetType(ZENTAVIO.AlriVio.DbTable), deleted.Groups("table").Value)
                 expected.Add(table & If(commitBlocks.Contains(True), " with @IsCommit", ""))
-                keys(table) = deleted.Groups(2).Value
+                keys(table) = If(line.Contains("AddDeleteQuery("), deleted.Groups("key").Value, field(GetType(ZENTAVIO.AlriVio.DbColumns), deleted.Groups("key").Value))
             End If
             For Each m As Match In Regex.Matches(line, "AddIncrementUpdate\(DbTable\.(\w+), DbColumns\.(\w+)|UpdateParentAccount\(")
                 updated.Add(If(m.Groups(1).Success, field(GetType(ZENTAVIO.AlriVio.DbTable), m.Groups(1).Value) & "." & field(GetType(ZENTAVIO.AlriVio.DbColumns), m.Groups(2).Value),

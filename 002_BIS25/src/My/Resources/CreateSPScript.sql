@@ -1928,14 +1928,25 @@ BEGIN
         RETURN;
     END
     SET @XML = (SELECT * FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Products'), BINARY BASE64, TYPE, ROOT('Root'));
+    -- As DeleteProduct: each parent loses the child SaveProduct gave it; the combination history stays (an edit deletes the
+    -- product and saves it again), the warehouse rows go only with @IsCommit.
+    UPDATE [dbo].[Products] SET [TotalChild] = [Products].[TotalChild] - x.[Children]
+    FROM [dbo].[Products] JOIN (SELECT [ParentProductNo], COUNT([ProductNo]) AS [Children] FROM [dbo].[Products]
+        WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [ParentProductNo] IS NOT NULL GROUP BY [ParentProductNo]) AS x ON x.[ParentProductNo] = [Products].[ProductNo];
     DELETE FROM [dbo].[ProductCombinationDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[ProductCombinationHistories] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ProductCombinations] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ProductCustomerTypes] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ProductDetails] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ProductLanguages] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ProductPhotos] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ProductUnits] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[SalesPriceLevels] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ColumnReferencesValues] WHERE [RefNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    IF @IsCommit = 1
+    BEGIN
+        DELETE FROM [dbo].[WarehouseItems] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+        DELETE FROM [dbo].[WarehouseItemsCombination] WHERE [ProductNo] IN (SELECT [ProductNo] FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    END
     DELETE FROM [dbo].[Products] WHERE CHARINDEX(',' + RTRIM(CAST([ProductNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
