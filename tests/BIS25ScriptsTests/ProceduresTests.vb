@@ -70,10 +70,10 @@ Public Class ProceduresTests
 
     ''' <summary>
     ''' A list delete deletes and takes back what its single delete does: each table the single delete deletes from
-    ''' (AddDeleteQuery, or a DELETE statement it queues) the procedure deletes from, naming the column whose value the single delete passes, and only
-    ''' with @IsCommit where the single delete does so only when IsCommit is True; it deletes from no other table but
-    ''' the record's own (its last DELETE); and each count the single delete takes back (AddIncrementUpdate, and
-    ''' UpdateParentAccount's balances above an account) it updates.
+    ''' (AddDeleteQuery, or a DELETE it queues) the procedure deletes from, naming the column whose value the single
+    ''' delete passes, and only with @IsCommit where the single delete does so only when IsCommit is True; it deletes
+    ''' from no other table but the record's own (its last DELETE); and each count the single delete takes back
+    ''' (AddIncrementUpdate, and UpdateParentAccount's balances above an account) it updates.
     ''' </summary>
     <Theory>
     <InlineData("Query.114.vb", "Function DeleteAccount(", "MultiDeleteAccountWithSP")>
