@@ -31,6 +31,15 @@ Public Class QueryRuleTests
         Assert.Equal(" WHERE b=2", SQL.PutAndOrWhere("ORDER BY a", "b=2"))
     End Sub
 
+    ''' <summary>A document number whose counter comes first (issue 31): the counter is its # marks alone, the rest of the
+    ''' format stays. No server here: a connection of no server's type reads no earlier number and takes the machine's clock.</summary>
+    <Fact>
+    Public Sub CounterBeforeTheRestOfTheFormatIsItsMarksAlone()
+        Dim Numbers As New Query() With {.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML, .AllSettings = New List(Of ZENTAVIO.Setting) From {
+            New ZENTAVIO.Setting With {.SettingNo = Query.EnumSettings.SalesNoFormat, .SettingValue = "@###/INV/@mm/@yy"}}}
+        Assert.Equal("001/INV/" & Date.Now.ToString("MM") & "/" & Date.Now.ToString("yy"), Numbers.GenerateID(DbTable.Sales, DbColumns.SalesID, ""))
+    End Sub
+
     <Theory>
     <InlineData(Query.EnumSettings.Recalc, "Recalculate")>
     <InlineData(Query.EnumSettings.AkunHPP, "Akun HPP")>

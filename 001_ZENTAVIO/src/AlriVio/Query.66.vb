@@ -26,14 +26,10 @@ Partial Public Class Query
             If arrFormat(i).Contains("#") Then
                 ''// generate Number here
                 If LastID = "" Then
-                    Dim Num As String = "0"
-                    For j As Integer = 1 To arrFormat(i).Length - 1
-                        Num += "0"
-                    Next
-                    ' The counter width is the length of the whole segment after "@". Any text
-                    ' after the # marks, up to the next "@", is counted in the width and replaced
-                    ' along with them.
-                    ID = ID.Replace("@" & arrFormat(i), 1.ToString(Num))
+                    ' The counter is the # marks after "@", one digit each; the text after them, up
+                    ' to the next "@", stays. "@###/INV/" gives "001/INV/".
+                    Dim Counter As String = arrFormat(i).Substring(0, arrFormat(i).LastIndexOf("#") + 1)
+                    ID = ID.Replace("@" & Counter, 1.ToString(Counter.Replace("#", "0")))
                 End If
             ElseIf InStr(arrFormat(i), "code", vbTextCompare) > 0 Then
                 ''// Get the initial code here
@@ -241,11 +237,12 @@ Partial Public Class Query
         Dim sNewID = strTransFormat
         For i As Integer = 0 To arrFormat.Length - 1
 
-            ' The counter segment is removed, so sNewID becomes the fixed prefix for the LIKE
-            ' search. For example, "INV/@MM/@#####" in month 7 gives "INV/07/".
+            ' The counter's # marks become the LIKE wildcard, so sNewID matches the IDs of this
+            ' format wherever the counter stands. For example, "INV/@MM/@#####" in month 7 gives
+            ' "INV/07/%", "@###/INV/@MM" gives "%/INV/07".
             If arrFormat(i).Contains("#") Then
                 ''// generate Number here
-                sNewID = sNewID.Replace("@" & arrFormat(i), "")
+                sNewID = sNewID.Replace("@" & arrFormat(i).Substring(0, arrFormat(i).LastIndexOf("#") + 1), "%")
             ElseIf InStr(arrFormat(i), "code", vbTextCompare) > 0 Then
                 ''// Get the initial code here
                 sNewID = sNewID.Replace("@code", LoginUser.InitialCode)
@@ -324,8 +321,10 @@ Partial Public Class Query
         Else
             Dim LastID = dt.Rows(0).Item(0).ToString
             ' The prefix is copied from the stored ID, not rebuilt from the format. A changed
-            ' format or code only shows once no earlier row matches.
-            Return ParseCode(LastID)
+            ' format or code only shows once no earlier row matches. The counter is the digits
+            ' before the text the format puts after it: "001/INV/07" gives "002/INV/07".
+            Dim Suffix As Integer = If(sNewID.Contains("%"), sNewID.Length - sNewID.IndexOf("%") - 1, 0)
+            Return ParseCode(LastID.Substring(0, LastID.Length - Suffix)) & LastID.Substring(LastID.Length - Suffix)
         End If
 
     End Function
