@@ -41,8 +41,7 @@ Partial Public Class DeliveryOrderForm
                     theData = SQL.SelectLoadDetailUsingSP(EnumSelectStoreProcedure.SpGetModifiedSOBasedOnDOData, SONo, "")
 
                     Dim SOD As List(Of SalesOrderDetail) = theData.OfType(Of SalesOrderDetail).ToList
-                    SOD = SOD.Where(Function(row As SalesOrderDetail) row.ReplaceFromNo Is Nothing).Select(Function(row) row).ToList
-                    Dim SODReplace As List(Of SalesOrderDetail) = SOD.Where(Function(row As SalesOrderDetail) row.ReplaceFromNo IsNot Nothing).Select(Function(row) row).ToList
+                    Dim SODReplace As List(Of SalesOrderDetail) = SOD.Where(Function(row As SalesOrderDetail) row.ReplaceFromNo Is Nothing).Select(Function(row) row).ToList
                     ' Quotes in the order number are doubled so it stays a single SQL string
                     ' literal.
                     Dim SO As DataTable = SQL.SelectInherit(220, " WHERE " & DbTable.SalesOrder & "." & DbColumns.SalesOrderNo & "='" & SONo.Replace("'", "''") & "'", False)

@@ -347,7 +347,7 @@ Partial Public Class SalesForm
                 Dim dt = dd.OfType(Of SalesOrderDetail).ToList
                 ' Only lines with quantity still to ship are imported.
                 dt = dt.Where(Function(hh) hh.QtyShipped < hh.Qty).Select(Function(hh) hh).ToList
-                Dim newDetail = dt.Where(Function(hh) hh.Qty > hh.QtyShipped).Select(Function(hh) hh).ToList
+                Dim newDetail = dt.Where(Function(hh) hh.Qty > hh.QtyShipped AndAlso hh.ParentSalesOrderDetailNo Is Nothing).Select(Function(hh) hh).ToList
                 ' Apostrophes are doubled so the order number stays inside the SQL string literal.
                 Dim dtcomb = SQL.SelectInherit(220, " WHERE " & DbTable.SalesOrder & "." & DbColumns.SalesOrderNo & "='" & sPo.Replace("'", "''") & "'", False)
                 Dim SNs = dd.OfType(Of ProductSerialNumberInherit).ToList()
@@ -358,13 +358,13 @@ Partial Public Class SalesForm
                 Dim PO = dd.OfType(Of SalesOrder).FirstOrDefault
                 For Each dets In newDetail
                     Dim iPODet = dets
-                    ' Each line is first added as a parent row.
+                    ' Each top line is first added as a parent row.
                     Dim newrow = LoadSODetail(dets, dtcomb, SNs, listproduct, listdetprod, listproductunit, PO, True)
                     Dim prodDet = listdetprod
-                    ' Every line of this order with the same product is then added again as a
-                    ' child row. Each child is tied to the parent through the product details that
+                    ' The order's lines under it are then added as its child rows, as the order
+                    ' holds them. Each child is tied to the parent through the product details that
                     ' list this product as a component.
-                    Dim listDetail = dt.Where(Function(hh) hh.ProductNo = iPODet.ProductNo).Select(Function(hh) hh).ToList
+                    Dim listDetail = dt.Where(Function(hh) hh.ParentSalesOrderDetailNo = iPODet.SalesOrderDetailNo).Select(Function(hh) hh).ToList
                     prodDet = prodDet.Where(Function(hh) hh.ItemNo = iPODet.ProductNo).Select(Function(hh) hh).ToList
 
                     For Each PODet In listDetail
