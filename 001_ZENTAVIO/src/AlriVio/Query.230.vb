@@ -151,6 +151,7 @@ Partial Public Class Query
             ParamSp = New SqlParameter("@SalesOrderNo", EditedSO.SalesOrderNo)
             Paramssp.Add(ParamSp)
 
+            ApplySalesOrderSources(EditedSO.SalesOrderNo, -1)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteSOWithSP, Paramssp.ToArray, True)
 
             If IsCommit Then
@@ -274,6 +275,7 @@ Partial Public Class Query
             Paramssp.Add(ParamSp)
 
             Dim UsedDPs As List(Of String) = PostSales(EditedSales.SalesNo, -1, mResult)
+            ApplySalesSources(EditedSales.SalesNo, -1)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteSalesWithSP, Paramssp.ToArray, True)
             RefreshCustomerDPs(UsedDPs)
 

@@ -247,6 +247,7 @@ Partial Public Class Query
             Parameters.Add(DOParam)
 
             PostDO(NewDO.DeliveryOrderNo, 1, Nothing)
+            ApplyDOSources(NewDO.DeliveryOrderNo, 1)
             ' The stored procedure runs last, after the details, serials, combinations, header and
             ' customer log have been queued.
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveDOWithSP, Parameters.ToArray, True)
@@ -301,6 +302,7 @@ Partial Public Class Query
 
             Parameters.Add(DOParam)
             PostDO(EditedDO.DeliveryOrderNo, -1, Nothing)
+            ApplyDOSources(EditedDO.DeliveryOrderNo, -1)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteDOWithSP, Parameters.ToArray, True)
 
             ' Without IsCommit, neither the audit log nor the commit happens here.

@@ -368,7 +368,7 @@ Namespace AlriVio
         ''' <summary>
         ''' Same unit rules as shipping, except that an unknown unit is replaced by the base unit.
         ''' Order totals and the closed flag are recomputed from the database before the bulk
-        ''' insert. Errors raise error 47.
+        ''' insert, and the status from the lines (UpdatePQStatus). Errors raise error 47.
         ''' </summary>
         Public Function SavePurchaseRequisitionWithSP(ByVal NewPO As PurchaseRequisition, ByVal PODetails As List(Of PurchaseRequisitionDetail), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
             If IsCommit Then
@@ -461,6 +461,7 @@ Namespace AlriVio
                 ' Inserted after the loop, once every row has its factor, totals and closed flag.
                 If PODetails IsNot Nothing AndAlso PODetails.Count > 0 Then BulkInsertObject(PODetails.ToArray)
 
+                UpdatePQStatus(NewPO, False)
                 AddInsertTransactionObject(NewPO)
 
                 'execute the storeprocedure

@@ -54,6 +54,7 @@ Partial Public Class Query
                 Dim ParamList As New List(Of System.Data.Common.DbParameter)
                 Dim PONoParam As New System.Data.SqlClient.SqlParameter("@PONo", EditedPO.PurchaseOrderNo)
                 ParamList.Add(PONoParam)
+                ApplyPOSources(EditedPO.PurchaseOrderNo, -1)
                 ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeletePOWithSP,
                                                    ParamList.ToArray, True)
                 ' When IsCommit is False, no log entry is written and no commit is made here.
@@ -253,6 +254,7 @@ Partial Public Class Query
             Dim RINOParam As New System.Data.SqlClient.SqlParameter("@RINo", NewRI.ReceiptNo)
             ParamList.Add(RINOParam)
             PostRI(NewRI.ReceiptNo, 1, Nothing)
+            ApplyRISources(NewRI.ReceiptNo, 1)
             ' The stored procedure gets only the receipt number, so it reads the rows written
             ' above in this same transaction.
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SaveRIWithSP,
@@ -301,6 +303,7 @@ Partial Public Class Query
                 Dim RINoParam As New System.Data.SqlClient.SqlParameter("@RINo", EditedRI.ReceiptNo)
                 ParamList.Add(RINoParam)
                 PostRI(EditedRI.ReceiptNo, -1, Nothing)
+                ApplyRISources(EditedRI.ReceiptNo, -1)
                 ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteRIWithSP,
                                                    ParamList.ToArray, True)
 

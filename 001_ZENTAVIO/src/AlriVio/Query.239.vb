@@ -75,6 +75,7 @@ Partial Public Class Query
             Dim UsedDPs As New List(Of String)
             For Each S In EditedSales
                 UsedDPs.AddRange(PostSales(S.SalesNo, -1, mResult))
+                ApplySalesSources(S.SalesNo, -1)
             Next
             Me.ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteSales, [ParamArray].ToArray, True)
             RefreshCustomerDPs(UsedDPs)
@@ -183,6 +184,7 @@ Partial Public Class Query
             Dim UsedDPs As New List(Of String)
             For Each P In EditedPI
                 UsedDPs.AddRange(PostPurchase(P.PurchaseNo, -1, mResult))
+                ApplyPurchaseSources(P.PurchaseNo, -1)
             Next
             Me.ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeletePurchase, [ParamArray].ToArray, True)
             RefreshSupplierDPs(UsedDPs)

@@ -461,6 +461,7 @@ Partial Public Class Query
             prmParamSuccessCount.Direction = ParameterDirection.Output
             arParam.Add(prmParamSuccessCount)
 
+            EditedPO.ForEach(Sub(P) ApplyPOSources(P.PurchaseOrderNo, -1))
             Me.ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeletePOWithSP, arParam.ToArray, True)
 
             Dim DBParam As DbParameter
@@ -475,9 +476,10 @@ Partial Public Class Query
 
             DBParam = (From O As DbParameter In arParam Where O.ParameterName = ParamSuccessCount).FirstOrDefault
             SuccessCount = Me.DBParameterValueToInteger(DBParam)
-            ' Commit runs only when IsCommit is True, and before the error text is checked.
+            ' Commit runs only when IsCommit is True, and before the error text is checked; a list the
+            ' procedure refuses (it deletes none) takes back nothing from its requisitions either.
             If IsCommit Then
-                Me.Commit()
+                If SuccessCount > 0 Then Me.Commit() Else Me.RollBack()
             End If
 
             If (Not IsNothing(DBErrorMessage)) AndAlso DBErrorMessage.Trim <> "" Then

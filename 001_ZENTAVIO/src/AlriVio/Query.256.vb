@@ -54,6 +54,7 @@ Partial Public Class Query
 
             ' Execute the stored procedure; ignore any results (none expected).
             EditedRI.ForEach(Sub(R) PostRI(R.ReceiptNo, -1, Nothing))
+            EditedRI.ForEach(Sub(R) ApplyRISources(R.ReceiptNo, -1))
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteRIWithSP, Parameters.ToArray, True)
 
             Dim DVParam As DbParameter

@@ -159,6 +159,7 @@ Namespace AlriVio
                 param.Value = 0
                 param.Direction = ParameterDirection.Output
                 cmdparams.Add(param)
+                EditedSO.ForEach(Sub(S) ApplySalesOrderSources(S.SalesOrderNo, -1))
                 ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteSOWithSP, cmdparams.ToArray, True)
                 Dim errorParam As DbParameter = (From data As DbParameter In cmdparams Where data.ParameterName = _ErrorParamText Select data).FirstOrDefault
                 Dim message As String = ""
@@ -169,10 +170,10 @@ Namespace AlriVio
 
                 Dim successparam As DbParameter = (From data As DbParameter In cmdparams Where data.ParameterName = ParamSuccessCount Select data).FirstOrDefault
                 Dim recordDeleted As Integer = DBParameterValueToInteger(successparam)
-                ' The commit happens even when the procedure returns an error message. That
-                ' message is reported afterwards.
+                ' A list the procedure refuses (it deletes none) takes back nothing from its quotations
+                ' either; the message is reported afterwards.
                 If IsCommit Then
-                    Me.Commit()
+                    If recordDeleted > 0 Then Me.Commit() Else Me.RollBack()
                 End If
                 If message?.Trim <> "" Then
                     OnErrorOccured(Me, New ErrorInfo(1, message, ErrorInfo.ErrorType.Critical))
@@ -244,6 +245,7 @@ Namespace AlriVio
                 param.Direction = ParameterDirection.Output
                 cmdparams.Add(param)
                 EditedDO.ForEach(Sub(D) PostDO(D.DeliveryOrderNo, -1, Nothing))
+                EditedDO.ForEach(Sub(D) ApplyDOSources(D.DeliveryOrderNo, -1))
                 ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteDOWithSP, cmdparams.ToArray, True)
                 Dim errorParam As DbParameter = (From data As DbParameter In cmdparams Where data.ParameterName = _ErrorParamText Select data).FirstOrDefault
                 Dim message As String = ""

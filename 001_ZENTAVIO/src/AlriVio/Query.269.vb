@@ -43,8 +43,10 @@ Partial Public Class Query
 
     ''' <summary>
     ''' Saves a purchase order as SaveRIWithSP saves a receipt: details numbered, unit factors and
-    ''' totals set, the received quantity read back from the receipt lines, serials kept as
-    ''' PurchaseOrderSN rows, combinations tied to the order, then SavePOWithSP.
+    ''' totals set, the received quantity read back from the receipt lines and the purchase lines
+    ''' taken straight from the order, serials kept as PurchaseOrderSN rows, combinations tied to
+    ''' the order, the status from its lines (UpdatePOStatus), the requisition lines it takes
+    ''' carried on, then SavePOWithSP.
     ''' </summary>
     Public Function SavePOWithSP(NewPO As PurchaseOrder, PODetails As List(Of PurchaseOrderDetail), POSN As List(Of ProductSerialNumberInherit), Combinations As List(Of PurchaseOrderDetailCombination), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
@@ -54,7 +56,8 @@ Partial Public Class Query
             Dim SNs As New List(Of PurchaseOrderSN)
             For Each D In PODetails
                 D.Price = RoundDecimal(D.Price, 4)
-                D.QtyReceived = RoundDecimal(SelectRecord("Sum", DbTable.ReceivedItemDetail, DbColumns.TotalQty, DbColumns.PurchaseOrderDetailNo, D.PurchaseOrderDetailNo), 4)
+                D.QtyReceived = RoundDecimal(SelectRecord("Sum", DbTable.ReceivedItemDetail, DbColumns.TotalQty, DbColumns.PurchaseOrderDetailNo, D.PurchaseOrderDetailNo) +
+                                             SelectRecord("Sum", DbTable.PurchaseDetail, DbColumns.TotalQty, DbColumns.PurchaseOrderDetailNo, D.PurchaseOrderDetailNo), 4)
                 For Each SN In SerialsOf(POSN, D.PurchaseOrderDetailNo)
                     SNs.Add(New PurchaseOrderSN With {.PurchaseOrderNo = NewPO.PurchaseOrderNo, .PurchaseOrderDetailNo = D.PurchaseOrderDetailNo,
                             .ProductSerialNumberNo = IncomingSerialNo(SN, D.ProductNo, NewPO.PurchaseOrderNo, LastSN), .Qty = SN.Qty})
@@ -62,7 +65,9 @@ Partial Public Class Query
             Next
             PrepareCombinations(NewPO.PurchaseOrderNo, "PurchaseOrderNo", Combinations, False)
             InsertRows(PODetails, SNs, Combinations)
+            UpdatePOStatus(NewPO, False)
             AddInsertTransactionObject(NewPO)
+            ApplyPOSources(NewPO.PurchaseOrderNo, 1)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SavePOWithSP, {New SqlParameter("@PONo", NewPO.PurchaseOrderNo)}, True)
             Commit()
             Return True
@@ -137,6 +142,7 @@ Partial Public Class Query
             InsertRows(Details, SNs, PurchaseVouchers, Combinations, DownPayments, Installments, Expenses)
             AddInsertTransactionObject(NewPurchase)
             RefreshSupplierDPs(PostPurchase(NewPurchase.PurchaseNo, 1, mResult))
+            ApplyPurchaseSources(NewPurchase.PurchaseNo, 1)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.SavePurchaseWithSP,
                             {New SqlParameter("@PurchaseNo", NewPurchase.PurchaseNo), New SqlParameter("@QuickCalc", QuickCalc), New SqlParameter("@IsCommit", IsCommit)}, True)
             Commit()
@@ -261,6 +267,62 @@ Partial Public Class Query
             OnErrorOccured(Me, New ErrorInfo(ErrorInfo.ErrorCode.TransactionFailed, ex.Message, ErrorInfo.ErrorType.Critical))
         End Try
     End Function
+
+    ''' <summary>
+    ''' What a purchase order's lines write back to the requisition lines they were taken from
+    ''' (Sign 1, once its rows are written), or take back before its rows are deleted (Sign -1):
+    ''' each line's TotalQty goes to its requisition line's QtyOrder (UpdateRequisitionDetail),
+    ''' then each requisition's status is worked out again.
+    ''' </summary>
+    Private Sub ApplyPOSources(PONo As String, Sign As Integer)
+        Dim PRList As New List(Of String)
+        For Each D In SelectTable(Of PurchaseOrderDetail)(DbColumns.PurchaseOrderNo, PONo, "")
+            UpdateRequisitionDetail(D.PurchaseRequisitionDetailNo, D.PurchaseRequisitionNo, Sign * D.TotalQty, PRList, True)
+        Next
+        For Each No In PRList
+            UpdatePQStatus(SelectObject(Of PurchaseRequisition)(DbColumns.PurchaseRequisitionNo, No, ""), True)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' What a receipt's lines write back to the purchase order lines they were taken from, as
+    ''' SaveRI and DeleteRI do: each line's TotalQty is received on its order line (UpdatePODetail,
+    ''' which carries it on to the requisition line's QtyReceived), then each order's status is
+    ''' worked out again. Sign as ApplyPOSources.
+    ''' </summary>
+    Private Sub ApplyRISources(RINo As String, Sign As Integer)
+        Dim POList As New List(Of String), PRList As New List(Of String)
+        For Each D In SelectTable(Of ReceivedItemDetail)(DbColumns.ReceiptNo, RINo, "")
+            If Not String.IsNullOrEmpty(D.PurchaseOrderDetailNo) Then UpdatePODetail(SelectObject(Of PurchaseOrderDetail)(DbColumns.PurchaseOrderDetailNo, D.PurchaseOrderDetailNo, ""), D.PurchaseOrderNo, Sign * D.TotalQty, POList, PRList)
+        Next
+        For Each No In POList
+            UpdatePOStatus(SelectObject(Of PurchaseOrder)(DbColumns.PurchaseOrderNo, No, ""), True)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' What a purchase's lines write back: a line taken from a purchase order line is received
+    ''' there as a receipt does (UpdatePODetail), a line taken from a receipt line adds its TotalQty
+    ''' to that line's QtyInvoice as UpdateRIDetail does; then each order's status and each
+    ''' receipt's closed flag are worked out again. The receipt has already brought the goods into
+    ''' stock (PostRI) and PostPurchase leaves such lines alone, so no stock moves here. Sign as
+    ''' ApplyPOSources.
+    ''' </summary>
+    Private Sub ApplyPurchaseSources(PurchaseNo As String, Sign As Integer)
+        Dim POList As New List(Of String), PRList As New List(Of String), RIList As New List(Of String)
+        For Each D In SelectTable(Of PurchaseDetail)(DbColumns.PurchaseNo, PurchaseNo, "")
+            If Not String.IsNullOrEmpty(D.PurchaseOrderDetailNo) Then UpdatePODetail(SelectObject(Of PurchaseOrderDetail)(DbColumns.PurchaseOrderDetailNo, D.PurchaseOrderDetailNo, ""), D.PurchaseOrderNo, Sign * D.TotalQty, POList, PRList)
+            If String.IsNullOrEmpty(D.ReceiptDetailNo) Then Continue For
+            AddIncrementUpdate(DbTable.ReceivedItemDetail, DbColumns.QtyInvoice, DbColumns.ReceiptDetailNo, D.ReceiptDetailNo, Sign * RoundDecimal(D.TotalQty, 4))
+            If Not RIList.Contains(D.ReceiptNo) Then RIList.Add(D.ReceiptNo)
+        Next
+        For Each No In POList
+            UpdatePOStatus(SelectObject(Of PurchaseOrder)(DbColumns.PurchaseOrderNo, No, ""), True)
+        Next
+        For Each No In RIList
+            UpdateRIStatus(No)
+        Next
+    End Sub
 #End Region
 
 #Region "Account history"

@@ -53,6 +53,7 @@ Partial Public Class Query
             If UpdateCustomerDP AndAlso CustomerDPs IsNot Nothing Then CustomerDPs.ForEach(AddressOf UpdateCustomerDPLeft)
             QueueCustomerLog(IsCommit, NewSales.CustomerNo, NewSales.SalesNo, NewSales.SalesID, NewSales.SalesDate, EnumSource.Sales, Desc, NewSales.Description)
             RefreshCustomerDPs(PostSales(NewSales.SalesNo, 1, mResult))
+            ApplySalesSources(NewSales.SalesNo, 1)
 
             ExecuteSaveProcedure(DBStoreProcedure.SaveSalesWithSP, New SqlParameter("@SalesNo", NewSales.SalesNo), New SqlParameter("@QuickCalc", QuickCalc),
                                  New SqlParameter("@IsCommit", IsCommit), New SqlParameter("@AutoCalcPoin", _AutoCalcPoin))
@@ -65,7 +66,8 @@ Partial Public Class Query
 
     ''' <summary>
     ''' Saves a sales order with its details, serials and combinations, as SaveDOWithSP does,
-    ''' without a stock check: an order takes nothing out of stock.
+    ''' without a stock check: an order takes nothing out of stock. Its status comes from its lines
+    ''' (UpdateSOStatus), and the quotation lines it takes are carried on.
     ''' </summary>
     Public Function SaveSOWithSP(NewSO As SalesOrder, SODetails As List(Of SalesOrderDetail), SOSN As List(Of ProductSerialNumberInherit),
                                  Combinations As List(Of SalesOrderDetailCombination), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
@@ -76,7 +78,9 @@ Partial Public Class Query
             Dim SNs = BuildSNRows(Of SalesOrderSN)(NewSO.SalesOrderNo, DbColumns.SalesOrderNo, DbColumns.SalesOrderDetailNo, SODetails, SOSN, False, Desc)
             PrepareCombinations(NewSO.SalesOrderNo, DbColumns.SalesOrderNo, Combinations, False)
             InsertRows(SODetails, SNs, Combinations)
+            UpdateSOStatus(NewSO, False)
             AddInsertTransactionObject(NewSO)
+            ApplySalesOrderSources(NewSO.SalesOrderNo, 1)
             QueueCustomerLog(IsCommit, NewSO.CustomerNo, NewSO.SalesOrderNo, NewSO.SalesOrderID, NewSO.OrderDate, EnumSource.SalesOrder, Desc, NewSO.Description)
 
             ExecuteSaveProcedure(DBStoreProcedure.SaveSalesOrderWithSP, New SqlParameter("@SalesOrderNo", NewSO.SalesOrderNo))
@@ -89,13 +93,20 @@ Partial Public Class Query
 
     ''' <summary>
     ''' Saves a sales quotation and its details, as the order save does, with no serials or stock.
+    ''' What the orders took of each line is read back from their lines, as the requisition save
+    ''' reads QtyOrder, and the status comes from the lines (UpdateSQStatus).
     ''' </summary>
     Public Function SaveSalesQuotationWithSp(NewSQ As SalesQuotation, SQDetails As List(Of SalesQuotationDetail), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
             BeginSaveLog(IsCommit, NewSQ.SalesQuotationNo, NewSQ.SalesQuotationID, EnumSource.SalesQuotation, "Sales Quotation", OldObject)
             Dim Desc As String = "Penawaran Penjualan"
             PrepareSaveDetails(NewSQ.SalesQuotationNo, DbColumns.SalesQuotationNo, DbColumns.SalesQuotationDetailNo, SQDetails, Desc)
+            For Each D In SQDetails
+                D.QtyProceeded = RoundDecimal(SelectRecord("Sum", DbTable.SalesOrderDetail, DbColumns.TotalQty, DbColumns.SalesQuotationDetailNo, D.SalesQuotationDetailNo), 4)
+                D.IsClosed = D.QtyProceeded >= D.TotalQty
+            Next
             InsertRows(SQDetails)
+            UpdateSQStatus(NewSQ, False)
             AddInsertTransactionObject(NewSQ)
             QueueCustomerLog(IsCommit, NewSQ.CustomerNo, NewSQ.SalesQuotationNo, NewSQ.SalesQuotationID, NewSQ.QuoteDate, EnumSource.SalesQuotation, Desc, NewSQ.Description)
 
@@ -402,6 +413,61 @@ Partial Public Class Query
                             {New SqlParameter("@RefNo", RefNo), New SqlParameter("@SourceNo", CInt(Source))}, True)
         End If
         AddInsertTransactionObject(InsertCustomerLog(CustomerNo, RefNo, RefID, Dates, Source, Desc))
+    End Sub
+
+    ''' <summary>
+    ''' What a sales order's lines write back to the quotation lines they were taken from (Sign 1,
+    ''' once its rows are written), or take back before its rows are deleted (Sign -1), as DeleteSO
+    ''' does: each line's TotalQty goes to its quotation line's QtyProceeded, then each quotation's
+    ''' status is worked out again.
+    ''' </summary>
+    Private Sub ApplySalesOrderSources(SONo As String, Sign As Integer)
+        Dim SQList As New List(Of String)
+        For Each D In SelectTable(Of SalesOrderDetail)(DbColumns.SalesOrderNo, SONo, "")
+            UpdateQuotationDetail(D.SalesQuotationDetailNo, D.SalesQuotationNo, Sign * D.TotalQty, SQList)
+        Next
+        For Each No In SQList
+            UpdateSQStatus(SelectObject(Of SalesQuotation)(DbColumns.SalesQuotationNo, No, ""), True)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' What a delivery order's lines write back to the sales order lines they were taken from, as
+    ''' SaveDO and DeleteDO do: each line's TotalQty is shipped on its order line (UpdateSODetail),
+    ''' then each order's status is worked out again. Sign as ApplySalesOrderSources.
+    ''' </summary>
+    Private Sub ApplyDOSources(DONo As String, Sign As Integer)
+        Dim SOList As New List(Of String), RQList As New List(Of String)
+        For Each D In SelectTable(Of DeliveryOrderDetail)(DbColumns.DeliveryOrderNo, DONo, "")
+            If Not String.IsNullOrEmpty(D.SalesOrderDetailNo) Then UpdateSODetail(SelectObject(Of SalesOrderDetail)(DbColumns.SalesOrderDetailNo, D.SalesOrderDetailNo, ""), D.SalesOrderNo, Sign * D.TotalQty, SOList, RQList)
+        Next
+        For Each No In SOList
+            UpdateSOStatus(SelectObject(Of SalesOrder)(DbColumns.SalesOrderNo, No, ""), True)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' What an invoice's lines write back to the documents they were taken from: a line taken
+    ''' from a sales order line ships its TotalQty there as a delivery does (UpdateSODetail), a
+    ''' line taken from a delivery line adds it to that line's QtyInvoice as UpdateDODetail does;
+    ''' then each order's status and each delivery's closed flag are worked out again. The
+    ''' delivery has already taken the goods out of stock (PostDO) and PostSales leaves such lines
+    ''' alone, so no stock moves here. Sign as ApplySalesOrderSources.
+    ''' </summary>
+    Private Sub ApplySalesSources(SalesNo As String, Sign As Integer)
+        Dim SOList As New List(Of String), RQList As New List(Of String), DOList As New List(Of String)
+        For Each D In SelectTable(Of SalesDetail)(DbColumns.SalesNo, SalesNo, "")
+            If Not String.IsNullOrEmpty(D.SalesOrderDetailNo) Then UpdateSODetail(SelectObject(Of SalesOrderDetail)(DbColumns.SalesOrderDetailNo, D.SalesOrderDetailNo, ""), D.SalesOrderNo, Sign * D.TotalQty, SOList, RQList)
+            If String.IsNullOrEmpty(D.DeliveryOrderDetailNo) Then Continue For
+            AddIncrementUpdate(DbTable.DeliveryOrderDetail, DbColumns.QtyInvoice, DbColumns.DeliveryOrderDetailNo, D.DeliveryOrderDetailNo, Sign * RoundDecimal(D.TotalQty, 4))
+            If Not DOList.Contains(D.DeliveryOrderNo) Then DOList.Add(D.DeliveryOrderNo)
+        Next
+        For Each No In SOList
+            UpdateSOStatus(SelectObject(Of SalesOrder)(DbColumns.SalesOrderNo, No, ""), True)
+        Next
+        For Each No In DOList
+            UpdateDOStatus(No)
+        Next
     End Sub
 
     ''' <summary>The save's procedure runs last, after every row has been written, and the transaction commits.</summary>
