@@ -506,6 +506,9 @@ Partial Public Class SalesForm
         NewSales.GrandTotal = GrandTotalMultiTypeTextBox.TextToDecimal
         NewSales.DP = DPMultiTypeTextBox.TextToDecimal
         NewSales.RecurringValue = If(RecurringValueMultiTypeTextBox.Text.Trim = "", CType(Nothing, Integer?), RecurringValueMultiTypeTextBox.TextToInteger)
+        ' A recurring invoice starts on its date and comes due RecurringValue days later, as its lines do.
+        NewSales.StartRecurringDate = If(NewSales.RecurringValue.HasValue, NewSales.SalesDate, CType(Nothing, Date?))
+        NewSales.RecurringDate = If(NewSales.RecurringValue.HasValue, NewSales.SalesDate.AddDays(NewSales.RecurringValue.Value), CType(Nothing, Date?))
         NewSales.TotalInstallment = Math.Max(1, CicilanVDataGridView.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
         If ValidateCheckBox.Visible AndAlso ValidateCheckBox.Checked <> NewSales.HasValidate Then
             NewSales.HasValidate = ValidateCheckBox.Checked
@@ -573,6 +576,11 @@ Partial Public Class SalesForm
         If Not result Then
             ShowSaveFailed()
             Exit Sub
+        End If
+        ' An invoice made from a recurring one is that one's next invoice, so its reminder is done.
+        If _RecurringSales IsNot Nothing AndAlso _RecurringSales.RecurringSalesNo Is Nothing Then
+            SQL.AddUpdateQuery(DbTable.Sales, DbColumns.RecurringSalesNo, DbColumns.SalesNo, _RecurringSales.SalesNo, NewSales.SalesNo)
+            _RecurringSales.RecurringSalesNo = NewSales.SalesNo
         End If
         If IsPrint Then Print(False, Type, Nothing, NewSales.SalesNo)
         If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then

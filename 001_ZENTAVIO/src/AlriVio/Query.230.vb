@@ -276,6 +276,8 @@ Partial Public Class Query
 
             Dim UsedDPs As List(Of String) = PostSales(EditedSales.SalesNo, -1, mResult)
             ApplySalesSources(EditedSales.SalesNo, -1)
+            ' A deleted invoice is no longer the next one of the recurring invoice it was made from.
+            If IsCommit Then AddUpdateQuery(DbTable.Sales, DbColumns.RecurringSalesNo, DbColumns.RecurringSalesNo, EditedSales.SalesNo, DBNull.Value)
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.DeleteSalesWithSP, Paramssp.ToArray, True)
             RefreshCustomerDPs(UsedDPs)
 

@@ -76,6 +76,7 @@ Partial Public Class Query
             For Each S In EditedSales
                 UsedDPs.AddRange(PostSales(S.SalesNo, -1, mResult))
                 ApplySalesSources(S.SalesNo, -1)
+                If IsCommit Then AddUpdateQuery(DbTable.Sales, DbColumns.RecurringSalesNo, DbColumns.RecurringSalesNo, S.SalesNo, DBNull.Value)
             Next
             Me.ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteSales, [ParamArray].ToArray, True)
             RefreshCustomerDPs(UsedDPs)
