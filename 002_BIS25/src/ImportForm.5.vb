@@ -233,8 +233,7 @@ Partial Public Class ImportForm
                             objProduct.WarehouseNo = currentRow.Item(Me.AllColumnDefinition(4).SourceColumnName)
                         End If
                         ' Matches a warehouse by name or number, both trimmed and
-                        ' case-insensitive. This step only checks that one exists; WarehouseNo
-                        ' keeps the value as read.
+                        ' case-insensitive; WarehouseNo then holds the number of the one matched.
                         Dim checkWarehouse = From p In warehouseTable
                                             Where p.WarehouseName.Trim.ToUpper = objProduct.WarehouseNo.Trim.ToUpper Or p.WarehouseNo.Trim.ToUpper = objProduct.WarehouseNo.Trim.ToUpper
                                             Select p
@@ -245,6 +244,7 @@ Partial Public Class ImportForm
                             BackgroundWorker1.ReportProgress(dt.Rows.Count, "ERROR")
                             Exit Sub
                         End If
+                        objProduct.WarehouseNo = checkWarehouse(0).WarehouseNo
                         ' The number is generated before the reference values and price levels are
                         ' built, because both copy ProductNo.
                         objProduct.ProductNo = SQL.GenerateNo(DbTable.Product, DbColumns.ProductNo, PrimaryColumns.StrProductNo, 10)
