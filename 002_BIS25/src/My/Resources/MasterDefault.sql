@@ -200,3 +200,8 @@ WHERE NOT EXISTS (SELECT 1 FROM [dbo].[PaymentMethods] t WHERE t.[PaymentMethodN
 INSERT INTO [dbo].[RoleReminders] ([RoleNo], [ReminderTypeNo])
 SELECT 1, t.[ReminderTypeNo] FROM [dbo].[ReminderTypes] t
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[RoleReminders] r WHERE r.[RoleNo] = 1 AND r.[ReminderTypeNo] = t.[ReminderTypeNo]);
+-- Term 0, the TermNo a new customer or supplier starts with, which the customer and supplier imports check against Terms;
+-- TermsForm numbers the user's terms from 1. A COD term and a system row, which DeleteTerm refuses to delete.
+INSERT INTO [dbo].[Terms] ([TermNo], [TermName], [PaidWithin], [PaymentDiscount], [NetDays], [IsCOD], [IsSystem])
+SELECT 0, 'COD', 0, '0', 0, 1, 1
+WHERE NOT EXISTS (SELECT 1 FROM [dbo].[Terms] t WHERE t.[TermNo] = 0);
