@@ -226,17 +226,12 @@ Partial Public Class POSSalesForm
                 DeliveryCost = DeliveryCostMultiTypeTextBox.TextToDecimal
             End If
 
-            Dim Val As Boolean = False
-
             If Not DiscountValueMultiTypeTextBox.Focused Then
                 DiscountValueMultiTypeTextBox.Text = DiscountValue.ToString(DecimalFormat)
-                Val = True
             End If
 
-            If Not Val Then
-                GrandTotalMultiTypeTextBox.Text = (GrandTotalMultiTypeTextBox.TextToDecimal + Tax + ServiceTax).ToString(DecimalFormat)
-                GrandTotalMultiTypeTextBox.Text = (GrandTotalMultiTypeTextBox.TextToDecimal + DeliveryCost).ToString(DecimalFormat)
-            End If
+            GrandTotalMultiTypeTextBox.Text = (GrandTotalMultiTypeTextBox.TextToDecimal + Tax + ServiceTax).ToString(DecimalFormat)
+            GrandTotalMultiTypeTextBox.Text = (GrandTotalMultiTypeTextBox.TextToDecimal + DeliveryCost).ToString(DecimalFormat)
 
         Else
             ' With no rows, Bayar and Kembalian are both still 0, so the subtotal and grand total

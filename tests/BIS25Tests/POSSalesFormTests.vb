@@ -62,6 +62,30 @@ Public Class POSSalesFormTests
     End Sub
 
     <Fact>
+    Public Sub TotalHoldsTheTaxWithTheCursorOutOfTheDiscountBox()
+        Using f As New BIS25.POSSalesForm
+            Dim customer = Part(Of ComboBox)(f, "SupplierMultiColumnComboBox")
+            customer.ValueMember = "CustomerNo"
+            customer.DataSource = New List(Of ZENTAVIO.Customer) From {New ZENTAVIO.Customer With {.CustomerNo = "C1", .TaxCalcTypeNo = 1}}
+            f.CreateControl()
+            customer.SelectedIndex = 0
+            Part(Of CheckBox)(f, "IsTaxableCheckBox").Checked = True
+            Part(Of Control)(f, "TaxMultiTypeTextBox").Text = "10"
+            Dim lines = Part(Of DataGridView)(f, "VDataGridView1")
+            Dim line = lines.Rows(lines.Rows.Add())
+            line.Cells("PriceColumn").Value = 150D
+            line.Cells("QtyColumn").Value = 1D
+            line.Cells("IsTaxableColumn").Value = True
+            f.GetType().GetMethod("VDataGridView1_CellEndEdit", Flags).Invoke(f, {lines, New DataGridViewCellEventArgs(lines.Columns("QtyColumn").Index, 0)})
+
+            ' 15 typed in the discount-value box, the cursor back in the grid: 150 - 15 + 13.5 tax.
+            Part(Of Control)(f, "DiscountValueMultiTypeTextBox").Text = "15"
+            Assert.Equal("13.5", Part(Of Control)(f, "TaxValueMultiTypeTextBox").Text)
+            Assert.Equal("148.5", Part(Of Control)(f, "GrandTotalMultiTypeTextBox").Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CopyPOSSalesGoesToAnotherDatabaseOfTheServer()
         GlobalModule.GetField("CurrentServer").SetValue(Nothing, "SRV")
         GlobalModule.GetField("CurrentDatabase").SetValue(Nothing, "Shop")
