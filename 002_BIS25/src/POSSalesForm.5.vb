@@ -245,6 +245,7 @@ Partial Public Class POSSalesForm
                 TaxValueMultiTypeTextBox.Text = ""
             End If
         End If
+        ServiceTaxValueMultiTypeTextBox.Text = ServiceTax.ToString(DecimalFormat)
 
         ' Runs after both branches, so it reads the final grand total text.
         CalculateKembalian()
