@@ -138,6 +138,28 @@ Public Class ProceduresTests
         Assert.Matches("If \w+ > 0 Then Commit\(\) Else RollBack\(\)", text.Substring(procedure))
     End Sub
 
+    ''' <summary>
+    ''' Deleting serial changes, one or a list, gives each of their serials back the ID it had before them: before its
+    ''' first DELETE the procedure sets ProductSerialNumberID from the changes' new and old IDs, taking the latest change
+    ''' first in the order SaveChangeSNWithSP takes it.
+    ''' </summary>
+    <Theory>
+    <InlineData("DeleteChangeSNWithSP")>
+    <InlineData("MultiDeleteChangeSNWithSP")>
+    Public Sub SerialChangeDeleteGivesTheSerialsBackTheirFormerID(procedure As String)
+        Dim update = Function(p As String) Statements(p).TakeWhile(Function(s) Not TypeOf s Is DeleteStatement).OfType(Of UpdateStatement).
+            Single(Function(u) Name(u.UpdateSpecification.Target) = "ProductSerialNumber")
+        Dim order = Function(u As UpdateStatement) Inside(u).OfType(Of ExpressionWithSortOrder).
+            Select(Function(o) CType(o.Expression, ColumnReferenceExpression).MultiPartIdentifier.Identifiers.Last.Value & " " & o.SortOrder.ToString).ToList
+        Dim latest = order(update("SaveChangeSNWithSP"))
+        Dim taken = update(procedure)
+        Assert.Equal(latest, order(taken).Take(latest.Count))
+        Assert.Equal("ProductSerialNumberID", CType(taken.UpdateSpecification.SetClauses.Single, AssignmentSetClause).Column.MultiPartIdentifier.Identifiers.Last.Value)
+        Dim read = Inside(taken).OfType(Of ColumnReferenceExpression).Select(Function(c) c.MultiPartIdentifier.Identifiers.Last.Value).ToList
+        Assert.Contains("NewProductSerialNumberID", read)
+        Assert.Contains("OldProductSerialNumberID", read)
+    End Sub
+
     ''' <summary>Procedures delete from the tables, not from the views the table script makes over them (SQL Server refuses most).</summary>
     <Fact>
     Public Sub ProceduresDeleteFromTablesOnly()
@@ -174,6 +196,11 @@ Public Class ProceduresTests
         Dim errors As New List(Of String)
         Dim script = QueryNames.Parse(IO.File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "My", "Resources", "CreateSPScript.sql")), errors)
         Return script.Batches.SelectMany(Function(b) b.Statements).OfType(Of CreateProcedureStatement).ToList
+    End Function
+
+    ''' <summary>The statements of one procedure's BEGIN ... END.</summary>
+    Private Shared Function Statements(procedure As String) As IList(Of TSqlStatement)
+        Return Procedures.Single(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value = procedure).StatementList.Statements.OfType(Of BeginEndBlockStatement).Single.StatementList.Statements
     End Function
 
     ''' <summary>Every fragment within one.</summary>

@@ -110,6 +110,16 @@ CREATE PROCEDURE [dbo].[DeleteChangeSNWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
+    -- Each serial of the change takes the new ID of its latest other change, in SaveChangeSNWithSP's order, else the old ID
+    -- of its first change: deleting its latest change gives it back the ID it had before that change.
+    UPDATE [dbo].[ProductSerialNumber] SET [ProductSerialNumberID] = ISNULL(x.[NewProductSerialNumberID], x.[OldProductSerialNumberID])
+    FROM [dbo].[ProductSerialNumber] JOIN (SELECT s.[ProductSerialNumberNo],
+            (SELECT TOP 1 d.[NewProductSerialNumberID] FROM [dbo].[ChangeSNDetail] d JOIN [dbo].[ChangeSN] c ON c.[ChangeSNNo] = d.[ChangeSNNo]
+             WHERE d.[ProductSerialNumberNo] = s.[ProductSerialNumberNo] AND d.[ChangeSNNo] <> @ChangeSNNo ORDER BY c.[ChangeSNDate] DESC, d.[OrderNo] DESC) AS [NewProductSerialNumberID],
+            (SELECT TOP 1 d.[OldProductSerialNumberID] FROM [dbo].[ChangeSNDetail] d JOIN [dbo].[ChangeSN] c ON c.[ChangeSNNo] = d.[ChangeSNNo]
+             WHERE d.[ProductSerialNumberNo] = s.[ProductSerialNumberNo] ORDER BY c.[ChangeSNDate], d.[OrderNo]) AS [OldProductSerialNumberID]
+        FROM (SELECT DISTINCT [ProductSerialNumberNo] FROM [dbo].[ChangeSNDetail] WHERE [ChangeSNNo] = @ChangeSNNo) AS s) AS x
+        ON x.[ProductSerialNumberNo] = [ProductSerialNumber].[ProductSerialNumberNo];
     DELETE FROM [dbo].[ChangeSNDetail] WHERE [ChangeSNNo] = @ChangeSNNo;
     DELETE FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] = @ChangeSNNo;
 END
@@ -931,6 +941,15 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[ChangeSN] WHERE CHARINDEX(',' + RTRIM(CAST([ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ChangeSN'), BINARY BASE64, TYPE, ROOT('Root'));
+    -- Each serial of the listed changes takes the new ID of its latest change not listed, else its first old ID, as in DeleteChangeSNWithSP.
+    UPDATE [dbo].[ProductSerialNumber] SET [ProductSerialNumberID] = ISNULL(x.[NewProductSerialNumberID], x.[OldProductSerialNumberID])
+    FROM [dbo].[ProductSerialNumber] JOIN (SELECT s.[ProductSerialNumberNo],
+            (SELECT TOP 1 d.[NewProductSerialNumberID] FROM [dbo].[ChangeSNDetail] d JOIN [dbo].[ChangeSN] c ON c.[ChangeSNNo] = d.[ChangeSNNo]
+             WHERE d.[ProductSerialNumberNo] = s.[ProductSerialNumberNo] AND CHARINDEX(',' + RTRIM(CAST(d.[ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') = 0 ORDER BY c.[ChangeSNDate] DESC, d.[OrderNo] DESC) AS [NewProductSerialNumberID],
+            (SELECT TOP 1 d.[OldProductSerialNumberID] FROM [dbo].[ChangeSNDetail] d JOIN [dbo].[ChangeSN] c ON c.[ChangeSNNo] = d.[ChangeSNNo]
+             WHERE d.[ProductSerialNumberNo] = s.[ProductSerialNumberNo] ORDER BY c.[ChangeSNDate], d.[OrderNo]) AS [OldProductSerialNumberID]
+        FROM (SELECT DISTINCT [ProductSerialNumberNo] FROM [dbo].[ChangeSNDetail] WHERE CHARINDEX(',' + RTRIM(CAST([ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS s) AS x
+        ON x.[ProductSerialNumberNo] = [ProductSerialNumber].[ProductSerialNumberNo];
     DELETE FROM [dbo].[ChangeSNDetail] WHERE [ChangeSNNo] IN (SELECT [ChangeSNNo] FROM [dbo].[ChangeSN] WHERE CHARINDEX(',' + RTRIM(CAST([ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ChangeSN] WHERE CHARINDEX(',' + RTRIM(CAST([ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
