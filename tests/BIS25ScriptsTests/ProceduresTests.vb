@@ -69,6 +69,38 @@ Public Class ProceduresTests
     End Sub
 
     ''' <summary>
+    ''' With @IsCommit a list delete refuses, before its first DELETE, a list holding a document that another user has
+    ''' validated, as its single delete refuses it: under IF @IsCommit it reads HasValidate and ValidateBy against
+    ''' @UserName and gives the single delete's message, its text and the document's columns it names.
+    ''' </summary>
+    <Theory>
+    <InlineData("Query.230.vb", "Function DeleteSOWithSP(", "MultiDeleteSOWithSP")>
+    <InlineData("Query.230.vb", "Function DeleteSalesWithSP(", "MultiDeleteSales")>
+    <InlineData("Query.230.vb", "Function DeleteSalesReturnWithSP(", "MultiDeleteSalesReturnWithSP")>
+    <InlineData("Query.231.vb", "Function DeletePurchaseWithSP(", "MultiDeletePurchase")>
+    <InlineData("Query.231.vb", "Function DeletePurchaseReturnWithSP(", "MultiDeletePurchaseReturnWithSP")>
+    <InlineData("Query.232.vb", "Function DeleteDOWithSP(", "MultiDeleteDOWithSP")>
+    <InlineData("Query.232.vb", "Function DeleteSalesQuoatationWithSP(", "MultiDeleteSalesQuotationWithSP")>
+    <InlineData("Query.235.vb", "Function DeletePOWithSP(", "MultiDeletePOWithSP")>
+    <InlineData("Query.235.vb", "Function DeleteRIWithSP(", "MultiDeleteRIWithSP")>
+    Public Sub ListDeleteRefusesWhatTheSingleDeleteRefusesAsValidatedByAnother(file As String, method As String, procedure As String)
+        Dim text = ProceduresTests.Method(file, method)
+        Assert.Matches("(\w+)\.HasValidate AndAlso (Not \1\.ValidateBy = |\1\.ValidateBy <> )_LoginUser\.UserName", text)
+        Dim message = Regex.Match(text, "ErrorInfo\([\w.]+, (.*sudah divalidasi""), ErrorInfo\.ErrorType").Groups(1).Value
+
+        Dim refusing = Statements(procedure).TakeWhile(Function(s) Not TypeOf s Is DeleteStatement).OfType(Of IfStatement).
+            Where(Function(i) Inside(i.Predicate).OfType(Of VariableReference).Any(Function(v) v.Name = "@IsCommit")).SelectMany(Function(i) Inside(i.ThenStatement)).ToList
+        Dim columns = refusing.OfType(Of ColumnReferenceExpression).Where(Function(c) c.MultiPartIdentifier IsNot Nothing).Select(Function(c) c.MultiPartIdentifier.Identifiers.Last.Value).ToList
+        Dim texts = refusing.OfType(Of StringLiteral).Select(Function(l) l.Value).ToList
+        For Each part In message.Split({" & "}, StringSplitOptions.None)
+            If part.StartsWith("""") Then Assert.Contains(part.Trim(""""c), texts) Else Assert.Contains(part.Substring(part.IndexOf(".") + 1), columns)
+        Next
+        Assert.Contains("HasValidate", columns)
+        Assert.Contains("ValidateBy", columns)
+        Assert.Contains(refusing.OfType(Of VariableReference), Function(v) v.Name = "@UserName")
+    End Sub
+
+    ''' <summary>
     ''' A list delete deletes and takes back what its single delete does: each table the single delete deletes from
     ''' (AddDeleteQuery, or a DELETE it queues) the procedure deletes from, naming the column whose value the single
     ''' delete passes, and only with @IsCommit where the single delete does so only when IsCommit is True; it deletes

@@ -1271,6 +1271,10 @@ BEGIN
                 WHEN EXISTS (SELECT 1 FROM [dbo].[SalesReturnDetails] d WHERE d.[DeliveryOrderNo] = o.[DeliveryOrderNo]) THEN 'Retur jual' END AS [Reason]
             FROM [dbo].[DeliveryOrders] o WHERE (CHARINDEX(',' + RTRIM(CAST(o.[DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST(o.[DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0)) AS x
         WHERE [Reason] IS NOT NULL;
+    -- With @IsCommit a list holding a delivery order validated by another user is refused whole too, with DeleteDOWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[DeliveryOrders] WHERE (CHARINDEX(',' + RTRIM(CAST([DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -1774,6 +1778,10 @@ BEGIN
                 WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseDetails] d WHERE d.[PurchaseOrderNo] = o.[PurchaseOrderNo]) THEN 'Pembeliaan' END AS [Reason]
             FROM [dbo].[PurchaseOrder] o WHERE CHARINDEX(',' + RTRIM(CAST(o.[PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
         WHERE [Reason] IS NOT NULL;
+    -- With @IsCommit a list holding a purchase order validated by another user is refused whole too, with DeletePOWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [PurchaseOrderID] + ' tidak bisa disimpan dihapus sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[PurchaseOrder] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2069,6 +2077,10 @@ BEGIN
                     THEN 'Cicilan Belum Habis' END AS [Reason]
             FROM [dbo].[Purchases] b WHERE CHARINDEX(',' + RTRIM(CAST(b.[PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0) AS x
         WHERE [Reason] IS NOT NULL;
+    -- With @IsCommit a list holding a purchase validated by another user is refused whole too, with DeletePurchaseWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0 AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2156,6 +2168,10 @@ BEGIN
     IF @IsCommit = 1
         SELECT @ErrorText = @ErrorText + 'Retur Pembelian ' + [PurchaseReturnID] + ' tidak bisa dihapus karena terdapat di Pelunasan Supplier' + CHAR(13) + CHAR(10)
         FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[SupplierPaymentDetails]);
+    -- With @IsCommit a list holding a purchase return validated by another user is refused whole too, with DeletePurchaseReturnWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2375,6 +2391,10 @@ BEGIN
                 WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseReturnDetails] d WHERE d.[ReceiptNo] = r.[ReceiptNo]) THEN 'Retur Pembelian' END AS [Reason]
             FROM [dbo].[ReceivedItems] r WHERE CHARINDEX(',' + RTRIM(CAST(r.[ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
         WHERE [Reason] IS NOT NULL;
+    -- With @IsCommit a list holding a receipt validated by another user is refused whole too, with DeleteRIWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[ReceivedItems] WHERE CHARINDEX(',' + RTRIM(CAST([ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2481,6 +2501,10 @@ BEGIN
                 WHEN s.[RecurringSalesNo] IS NOT NULL THEN 'Penjualan Dalam Cicilan' END AS [Reason]
             FROM [dbo].[Sales] s WHERE CHARINDEX(',' + RTRIM(CAST(s.[SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0) AS x
         WHERE [Reason] IS NOT NULL;
+    -- With @IsCommit a list holding a sale validated by another user is refused whole too, with DeleteSalesWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0 AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2579,6 +2603,10 @@ BEGIN
     IF @IsCommit = 1
         SELECT @ErrorText = @ErrorText + 'Penawaran Penjualan ' + [SalesQuotationID] + ' tidak bisa dihapus karena terdapat di menu SO' + CHAR(13) + CHAR(10)
         FROM [dbo].[SalesQuotations] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesQuotationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesQuotationID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AND [SalesQuotationNo] IN (SELECT [SalesQuotationNo] FROM [dbo].[SalesOrderDetails]);
+    -- With @IsCommit a list holding a quotation validated by another user is refused whole too, with DeleteSalesQuoatationWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[SalesQuotations] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesQuotationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesQuotationID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2610,6 +2638,10 @@ BEGIN
     IF @IsCommit = 1
         SELECT @ErrorText = @ErrorText + 'Retur Jual ' + [SalesReturnID] + ' tidak bisa dihapus karena terdapat di menu Pelunasan Customer' + CHAR(13) + CHAR(10)
         FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[CustomerPaymentDetails]);
+    -- With @IsCommit a list holding a sales return validated by another user is refused whole too, with DeleteSalesReturnWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2836,6 +2868,10 @@ BEGIN
                 WHEN EXISTS (SELECT 1 FROM [dbo].[SalesDetails] d WHERE d.[SalesOrderNo] = s.[SalesOrderNo]) THEN 'Penjualan' END AS [Reason]
             FROM [dbo].[SalesOrder] s WHERE (CHARINDEX(',' + RTRIM(CAST(s.[SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST(s.[SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0)) AS x
         WHERE [Reason] IS NOT NULL;
+    -- With @IsCommit a list holding a sales order validated by another user is refused whole too, with DeleteSOWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
