@@ -110,6 +110,16 @@ CREATE PROCEDURE [dbo].[DeleteChangeSNWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
+    -- Each serial of the change takes the new ID of its latest other change, in SaveChangeSNWithSP's order, else the old ID
+    -- of its first change: deleting its latest change gives it back the ID it had before that change.
+    UPDATE [dbo].[ProductSerialNumber] SET [ProductSerialNumberID] = ISNULL(x.[NewProductSerialNumberID], x.[OldProductSerialNumberID])
+    FROM [dbo].[ProductSerialNumber] JOIN (SELECT s.[ProductSerialNumberNo],
+            (SELECT TOP 1 d.[NewProductSerialNumberID] FROM [dbo].[ChangeSNDetail] d JOIN [dbo].[ChangeSN] c ON c.[ChangeSNNo] = d.[ChangeSNNo]
+             WHERE d.[ProductSerialNumberNo] = s.[ProductSerialNumberNo] AND d.[ChangeSNNo] <> @ChangeSNNo ORDER BY c.[ChangeSNDate] DESC, d.[OrderNo] DESC) AS [NewProductSerialNumberID],
+            (SELECT TOP 1 d.[OldProductSerialNumberID] FROM [dbo].[ChangeSNDetail] d JOIN [dbo].[ChangeSN] c ON c.[ChangeSNNo] = d.[ChangeSNNo]
+             WHERE d.[ProductSerialNumberNo] = s.[ProductSerialNumberNo] ORDER BY c.[ChangeSNDate], d.[OrderNo]) AS [OldProductSerialNumberID]
+        FROM (SELECT DISTINCT [ProductSerialNumberNo] FROM [dbo].[ChangeSNDetail] WHERE [ChangeSNNo] = @ChangeSNNo) AS s) AS x
+        ON x.[ProductSerialNumberNo] = [ProductSerialNumber].[ProductSerialNumberNo];
     DELETE FROM [dbo].[ChangeSNDetail] WHERE [ChangeSNNo] = @ChangeSNNo;
     DELETE FROM [dbo].[ChangeSN] WHERE [ChangeSNNo] = @ChangeSNNo;
 END
@@ -931,6 +941,15 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[ChangeSN] WHERE CHARINDEX(',' + RTRIM(CAST([ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ChangeSN'), BINARY BASE64, TYPE, ROOT('Root'));
+    -- Each serial of the listed changes takes the new ID of its latest change not listed, else its first old ID, as in DeleteChangeSNWithSP.
+    UPDATE [dbo].[ProductSerialNumber] SET [ProductSerialNumberID] = ISNULL(x.[NewProductSerialNumberID], x.[OldProductSerialNumberID])
+    FROM [dbo].[ProductSerialNumber] JOIN (SELECT s.[ProductSerialNumberNo],
+            (SELECT TOP 1 d.[NewProductSerialNumberID] FROM [dbo].[ChangeSNDetail] d JOIN [dbo].[ChangeSN] c ON c.[ChangeSNNo] = d.[ChangeSNNo]
+             WHERE d.[ProductSerialNumberNo] = s.[ProductSerialNumberNo] AND CHARINDEX(',' + RTRIM(CAST(d.[ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') = 0 ORDER BY c.[ChangeSNDate] DESC, d.[OrderNo] DESC) AS [NewProductSerialNumberID],
+            (SELECT TOP 1 d.[OldProductSerialNumberID] FROM [dbo].[ChangeSNDetail] d JOIN [dbo].[ChangeSN] c ON c.[ChangeSNNo] = d.[ChangeSNNo]
+             WHERE d.[ProductSerialNumberNo] = s.[ProductSerialNumberNo] ORDER BY c.[ChangeSNDate], d.[OrderNo]) AS [OldProductSerialNumberID]
+        FROM (SELECT DISTINCT [ProductSerialNumberNo] FROM [dbo].[ChangeSNDetail] WHERE CHARINDEX(',' + RTRIM(CAST([ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS s) AS x
+        ON x.[ProductSerialNumberNo] = [ProductSerialNumber].[ProductSerialNumberNo];
     DELETE FROM [dbo].[ChangeSNDetail] WHERE [ChangeSNNo] IN (SELECT [ChangeSNNo] FROM [dbo].[ChangeSN] WHERE CHARINDEX(',' + RTRIM(CAST([ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ChangeSN] WHERE CHARINDEX(',' + RTRIM(CAST([ChangeSNNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1252,6 +1271,10 @@ BEGIN
                 WHEN EXISTS (SELECT 1 FROM [dbo].[SalesReturnDetails] d WHERE d.[DeliveryOrderNo] = o.[DeliveryOrderNo]) THEN 'Retur jual' END AS [Reason]
             FROM [dbo].[DeliveryOrders] o WHERE (CHARINDEX(',' + RTRIM(CAST(o.[DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST(o.[DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0)) AS x
         WHERE [Reason] IS NOT NULL;
+    -- With @IsCommit a list holding a delivery order validated by another user is refused whole too, with DeleteDOWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[DeliveryOrders] WHERE (CHARINDEX(',' + RTRIM(CAST([DeliveryOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([DeliveryOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -1755,6 +1778,10 @@ BEGIN
                 WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseDetails] d WHERE d.[PurchaseOrderNo] = o.[PurchaseOrderNo]) THEN 'Pembeliaan' END AS [Reason]
             FROM [dbo].[PurchaseOrder] o WHERE CHARINDEX(',' + RTRIM(CAST(o.[PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
         WHERE [Reason] IS NOT NULL;
+    -- With @IsCommit a list holding a purchase order validated by another user is refused whole too, with DeletePOWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [PurchaseOrderID] + ' tidak bisa disimpan dihapus sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[PurchaseOrder] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2050,6 +2077,10 @@ BEGIN
                     THEN 'Cicilan Belum Habis' END AS [Reason]
             FROM [dbo].[Purchases] b WHERE CHARINDEX(',' + RTRIM(CAST(b.[PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0) AS x
         WHERE [Reason] IS NOT NULL;
+    -- With @IsCommit a list holding a purchase validated by another user is refused whole too, with DeletePurchaseWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[Purchases] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseNo] AS VarChar(100))) + ',', ',' + @PurchaseNo + ',') > 0 AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2137,6 +2168,10 @@ BEGIN
     IF @IsCommit = 1
         SELECT @ErrorText = @ErrorText + 'Retur Pembelian ' + [PurchaseReturnID] + ' tidak bisa dihapus karena terdapat di Pelunasan Supplier' + CHAR(13) + CHAR(10)
         FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [PurchaseReturnNo] IN (SELECT [PurchaseReturnNo] FROM [dbo].[SupplierPaymentDetails]);
+    -- With @IsCommit a list holding a purchase return validated by another user is refused whole too, with DeletePurchaseReturnWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[PurchaseReturns] WHERE CHARINDEX(',' + RTRIM(CAST([PurchaseReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2356,6 +2391,10 @@ BEGIN
                 WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseReturnDetails] d WHERE d.[ReceiptNo] = r.[ReceiptNo]) THEN 'Retur Pembelian' END AS [Reason]
             FROM [dbo].[ReceivedItems] r WHERE CHARINDEX(',' + RTRIM(CAST(r.[ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
         WHERE [Reason] IS NOT NULL;
+    -- With @IsCommit a list holding a receipt validated by another user is refused whole too, with DeleteRIWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[ReceivedItems] WHERE CHARINDEX(',' + RTRIM(CAST([ReceiptNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2462,6 +2501,10 @@ BEGIN
                 WHEN s.[RecurringSalesNo] IS NOT NULL THEN 'Penjualan Dalam Cicilan' END AS [Reason]
             FROM [dbo].[Sales] s WHERE CHARINDEX(',' + RTRIM(CAST(s.[SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0) AS x
         WHERE [Reason] IS NOT NULL;
+    -- With @IsCommit a list holding a sale validated by another user is refused whole too, with DeleteSalesWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[Sales] WHERE CHARINDEX(',' + RTRIM(CAST([SalesNo] AS VarChar(100))) + ',', ',' + @SalesNo + ',') > 0 AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2560,6 +2603,10 @@ BEGIN
     IF @IsCommit = 1
         SELECT @ErrorText = @ErrorText + 'Penawaran Penjualan ' + [SalesQuotationID] + ' tidak bisa dihapus karena terdapat di menu SO' + CHAR(13) + CHAR(10)
         FROM [dbo].[SalesQuotations] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesQuotationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesQuotationID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AND [SalesQuotationNo] IN (SELECT [SalesQuotationNo] FROM [dbo].[SalesOrderDetails]);
+    -- With @IsCommit a list holding a quotation validated by another user is refused whole too, with DeleteSalesQuoatationWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[SalesQuotations] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesQuotationNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesQuotationID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2591,6 +2638,10 @@ BEGIN
     IF @IsCommit = 1
         SELECT @ErrorText = @ErrorText + 'Retur Jual ' + [SalesReturnID] + ' tidak bisa dihapus karena terdapat di menu Pelunasan Customer' + CHAR(13) + CHAR(10)
         FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [SalesReturnNo] IN (SELECT [SalesReturnNo] FROM [dbo].[CustomerPaymentDetails]);
+    -- With @IsCommit a list holding a sales return validated by another user is refused whole too, with DeleteSalesReturnWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[SalesReturns] WHERE CHARINDEX(',' + RTRIM(CAST([SalesReturnNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
@@ -2817,6 +2868,10 @@ BEGIN
                 WHEN EXISTS (SELECT 1 FROM [dbo].[SalesDetails] d WHERE d.[SalesOrderNo] = s.[SalesOrderNo]) THEN 'Penjualan' END AS [Reason]
             FROM [dbo].[SalesOrder] s WHERE (CHARINDEX(',' + RTRIM(CAST(s.[SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST(s.[SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0)) AS x
         WHERE [Reason] IS NOT NULL;
+    -- With @IsCommit a list holding a sales order validated by another user is refused whole too, with DeleteSOWithSP's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Data sudah divalidasi' + CHAR(13) + CHAR(10)
+        FROM [dbo].[SalesOrder] WHERE (CHARINDEX(',' + RTRIM(CAST([SalesOrderNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([SalesOrderID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AND [HasValidate] = 1 AND ISNULL([ValidateBy], '') <> @UserName;
     IF @ErrorText <> ''
     BEGIN
         SET @SuccessCount = 0;
