@@ -759,6 +759,15 @@ Partial Public Class FilterReportForm
 
                         frmRpt.SubReport1 = subReport1
                         frmRpt.SubReport2 = subReport2
+                    Case ReportTypes.HPPManufactureReport
+                        ' The two supporting layouts GetReportFilename has found go to the report
+                        ' as its sub-reports, the cost of goods manufactured first.
+                        Dim subReport1 As New XtraReport
+                        subReport1.LoadLayout(MySettings.ReportFolder & "\COGMSubReport.repx")
+                        Dim subReport2 As New XtraReport
+                        subReport2.LoadLayout(MySettings.ReportFolder & "\COGMExpenseSubReport.repx")
+                        frmRpt.SubReport1 = subReport1
+                        frmRpt.SubReport2 = subReport2
                 End Select
 
                 frmRpt.ReportPath = reportPathName
@@ -799,7 +808,7 @@ Partial Public Class FilterReportForm
     ''' Both pickers follow the date box together. The report cases read the picker values only
     ''' while the box is checked.
     ''' </summary>
-    Private Sub DateCheckBox_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub DateCheckBox_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles DateCheckBox.CheckedChanged
         FromDateTimePicker.Enabled = DateCheckBox.Checked
         ToDateTimePicker.Enabled = DateCheckBox.Checked
     End Sub

@@ -132,7 +132,7 @@ Public Class FilterReportForm2
             ' The ticket is looked up again from the typed text. The object that BrowseButton
             ' stores in Tag is not used here.
             Dim o = SQL.SelectTable(Of ZENTAVIO.Ticket)(ZENTAVIO.AlriVio.DbColumns.TicketID, FilterMultiTypeTextBox.Text, "")
-            frm.SelectObject = o
+            frm.SelectObject = New List(Of Object)(o)
         End If
         If My.Computer.FileSystem.FileExists(ReportFileName) = False Then
             SetStatusReady()
