@@ -27,7 +27,7 @@ Partial Public Class FilterReportForm
 
     End Sub
 
-    Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
         Me.Close()
     End Sub
 

@@ -30,9 +30,9 @@ Partial Public Class FilterReportForm
 
         SetButtonBackColor()
 
-        ' Only the branch that matches _Report.ReportNo runs. A report number with no Case keeps
-        ' every control in its designer state and leaves chkCombo unbound. Any property a branch
-        ' does not touch also keeps its designer value. For example, some branches set
+        ' Only the branch that matches _Report.ReportNo runs. A report number with no Case of its
+        ' own picks nothing: Select and Check All are off and chkCombo stays unbound. Any property
+        ' a branch does not touch keeps its designer value. For example, some branches set
         ' BrowseButton.Enabled explicitly while others only set Visible.
         Select Case _Report.ReportNo
             Case ReportNumber.BIS26ReportKinerjaTeknisi
@@ -826,6 +826,254 @@ Partial Public Class FilterReportForm
                 ' _PeriodType is assigned only in this branch. Every other report keeps whatever
                 ' value the field already held when the form loads.
                 _PeriodType = ReportForm.EnumPeriodType.MonthAndYear
+            ' The reports numbered as ReportTypes numbers them: each picks the kind of record BrowseButton_Click
+            ' browses for its number, and the list holds that kind.
+            Case 9, 12, 18, 19, 20, 21, 27, 30, 33, 53, 58, 70, 80, 95, 103, 104, 105, 123, 126, 130, 132, 194, 205, 207, 208, 223, 224, 226, 231, 234, 239, 249, 256, 261, 314, 318, 323, ReportTypes.Product
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ProductName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ProductNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Product)()
+            Case 73, 84, 108, 109, 250, 252, 321
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.BrandName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.BrandNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Brand)()
+            Case 24, 43, 62, 67, 77, 101, 102, 124, 164, 248, 253, 259, 263, 320, 331, 332, 333, 334
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.WarehouseName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.WarehouseNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Warehouse)()
+            Case 44, 83
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ProductSerialNumberID
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ProductSerialNumberNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of ProductSerialNumber)()
+            Case 5, 8, 54, 72, 82, 197, 228, 235, 254, 258
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.SalesmanName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.SalesmanNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Salesman)()
+            Case 55, 198
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.CollectorName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.CollectorNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Collector)()
+            Case 4, 7, 10, 11, 13, 23, 25, 37, 38, 45, 46, 61, 66, 68, 78, 91, 93, 96, 99, 100, 106, 107, 114, 115, 159, 160, 192, 196, 199, 201, 211, 212, 213, 214, 215, 216, 225, 232, 257, 288, 316, 322
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.CustomerName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.CustomerNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Customer)()
+            Case 14, 15, 16, 17, 22, 26, 31, 32, 35, 36, 47, 48, 60, 90, 92, 94, 97, 191, 233, 262
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.SupplierName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.SupplierNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Supplier)()
+            Case 1, 63, 210
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.AccountName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.AccountNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Account)()
+            Case 28, 39, 40, 41, 42, 51, 52
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.AccountName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.AccountNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Account)(BISFramework.DbColumns.AccountTypeNo & "=" & CByte(EnumAccountType.KasBank), -1, "")
+            Case 119, 125, 229
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.BillOfMaterialTitle
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.BillOfMaterialNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of BillOfMaterial)()
+            Case 75, 86, 89, 98, 317
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.CategoryName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.CategoryNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Category)()
+            Case 116, 120, 129, 131, 135, 137, 138, 143, 147, 149, 150
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.WorkOrderTitle
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.WorkOrderNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of WorkOrder)()
+            Case 157, 158
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ShippingID
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ShippingNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Shippings2)()
+            Case 154, 155
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ShippingID
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ShippingNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Shipping)()
+            Case 221
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.TherapystName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.TherapystNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Therapyst)()
+            Case 49
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.FixedAssetTypeName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.FixedAssetTypeNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of FixedAssetType)()
+            Case 218
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.AreaName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.AreaNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Area)()
+            Case 329, 330
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.BranchName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.BranchNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Branch)()
+            Case 69, 79
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.SalesID
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.SalesNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Sales)()
+            Case 64, 65, 71, 81
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.RegionName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.RegionNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Region)()
+            Case 74, 85, 111
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.CustomerTypeName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.CustomerTypeNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of CustomerType)()
+            Case 76, 87, 88
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.SalesTeamName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.SalesTeamNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of SalesTeam)()
+            Case 59
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.PaymentMethodName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.PaymentMethodNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of PaymentMethod)()
+            Case 220
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.RoomName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.RoomNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Room)()
+            Case 110
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.SupplierTypeName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.SupplierTypeNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of SupplierType)()
+            Case 195
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.CurrencyName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.CurrencyNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Currency)()
+            Case 189, 190, 238
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.SalesOrderID
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.SalesOrderNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of SalesOrder)()
+            Case 182, 186
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.SalesQuotationID
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.SalesQuotationNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of SalesQuotation)()
+            Case 187, 188
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.PurchaseOrderID
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.PurchaseOrderNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of PurchaseOrder)()
+            Case 181, 185
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.PurchaseRequisitionID
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.PurchaseRequisitionNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of PurchaseRequisition)()
+            Case 153, 156
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ShipmentName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ShipmentNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Shipment)()
+            Case 144
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ProductName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ProductNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Product)(BISFramework.DbColumns.ProductTypeNo, CType(EnumProductType.Inventory, Byte), "")
+            Case 151, 152
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ProductionID
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ProductionNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Production)()
+            Case 122, 145
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ProductionDepartmentName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ProductionDepartmentNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of ProductionDepartment)()
+            Case 136, 142, 230
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.WorkOrderDetailTitle
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.WorkOrderDetailNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of WorkOrderDetail)()
+            Case 146
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ConvertionCostName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ConvertionCostNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of ConvertionCost)()
+            Case 118, 128, 134
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.MaterialResultTitle
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.MaterialResultNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of MaterialResult)()
+            Case 117, 127, 133
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.MaterialReleaseTitle
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.MaterialReleaseNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of MaterialRelease)()
+            Case 121
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.WorkOrderStatusName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.WorkOrderStatusNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of WorkOrderStatus)()
+            Case 237
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.TicketID
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.TicketNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Ticket)()
+            Case 244
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.TechnicianName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.TechnicianNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Technician)()
+            Case 247, 319
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.CombinationName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.CombinationNo
+                Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.ProductCombinationView, "", False)
+                chkCombo.VCheckedListBox1.DataSource = (From c In dt.AsEnumerable()
+                                                        Select New ProductCombinationValue() With {.CombinationName = c.Item(BISFramework.DbColumns.CombinationName), .CombinationNo = c.Item(BISFramework.DbColumns.CombinationNo)}).ToList
+            Case 313
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.UserName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.UserName
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of User)()
+            ' These take a day count, as GetReportFilename and PrintOrPreview require for them, and pick nothing.
+            Case ReportTypes.LaporanBarangIndentYangAkanSampai, ReportTypes.LaporanBarangIndentYangLewatHari, ReportTypes.LaporanTiketYangLewatHari,
+                    ReportTypes.LaporanServiceWorkOrderSelesai, ReportTypes.LaporanServiceWorkOrderYangLewatHari, ReportTypes.CashBank, ReportTypes.ReceivableAging
+                SelectButton.Enabled = False
+                CheckAllCheckBox.Enabled = False
+                DayMultiTypeTextBox.Visible = True
+                DayLabel.Visible = True
+                DayMultiTypeTextBox.Enabled = True
+                DayMultiTypeTextBox.ReadOnly = False
+                DayMultiTypeTextBox.Text = "3"
+            ' The sales order confirmation takes the condition and percentage GetReportFilename requires, and picks nothing.
+            Case ReportTypes.LaporanKonfirmasiPO
+                SelectButton.Enabled = False
+                CheckAllCheckBox.Enabled = False
+                Label3.Visible = True
+                ConditionComboBox.Visible = True
+                ConditionComboBox.Enabled = True
+                PersenMultiTypeTextBox.Visible = True
+                PersenMultiTypeTextBox.Enabled = True
+                ConditionComboBox.SelectedIndex = 0
+            ' Every other report picks nothing, so there is nothing to select or browse.
+            Case Else
+                SelectButton.Enabled = False
+                CheckAllCheckBox.Enabled = False
         End Select
 
         ' The popup is built after the Select Case so that it wraps chkCombo with whatever list

@@ -27,7 +27,7 @@ Partial Public Class FilterReportForm
     ''' the list entries whose key equals the key of a picked record. Cancelling or closing the
     ''' picker leaves the existing ticks as they were.
     ''' </summary>
-    Private Sub BrowseButton_Click(sender As Object, e As EventArgs)
+    Private Sub BrowseButton_Click(sender As Object, e As EventArgs) Handles BrowseButton.Click
 
         Dim BrowseForm As New BrowseForm2
         ' Select Case runs only the first Case whose list contains the number, so a report number

@@ -10,7 +10,7 @@ Partial Public Class FilterReportForm
 #Region "Date"
 #Region "Report"
 
-    Private Sub FromDateTimePicker_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FromDateTimePicker_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FromDateTimePicker.ValueChanged
         Select Case _Report.ReportNo
             Case 234, 168, 171, 170, 173, 166, 183, 163, 169, 172, 3, 63
                 ' For these reports, changing the start date resets the range to that one day.
@@ -19,7 +19,7 @@ Partial Public Class FilterReportForm
 
     End Sub
 
-    Private Sub ToDateTimePicker_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToDateTimePicker_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToDateTimePicker.ValueChanged
         Select Case _Report.ReportNo
             Case 234
                 ' For report 234, the end date always follows the start date, so that report
