@@ -315,4 +315,61 @@ Public Class ScriptsTests
             Next
         Next
     End Sub
+
+    ''' <summary>
+    ''' The Report tab's catalogue: each report a filter form opens (one FilterReportForm finds a layout for, or one
+    ''' ReportTabPage hands to a MultiFilterReportForm, which loads the layout named after the report) has its Reports row in
+    ''' MasterDefault, its layout in the Report folder the build copies beside the program, and a Case in
+    ''' ReportForm.SetDataSource that calls a data-layer builder; a row without a layout is one FilterReportForm lays out
+    ''' itself. The reports named below have a layout but no builder for their rows (README), so no row.
+    ''' </summary>
+    <Fact>
+    Public Sub EachReportAFilterFormOpensHasItsCatalogueRowLayoutAndBuilder()
+        Dim source = Path.Combine(Mappings.Root, "002_BIS25", "src")
+        Dim copied = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Report")
+        Dim types = Type.GetType("ZENTAVIO.AlriVio.Query+ReportTypes, ZENTAVIO", True)
+        Dim number = Function(name As String) Convert.ToInt32([Enum].Parse(types, name, True))
+        Dim code = Function(name As String) File.ReadAllText(Path.Combine(source, name))
+        Dim members = Function(text As String) Regex.Matches(text, "ReportTypes\.(\w+)").Cast(Of Match).Select(Function(m) number(m.Groups(1).Value))
+        For Each form In Directory.GetFiles(source, "*FilterReport*.vb")
+            For Each m As Match In Regex.Matches(File.ReadAllText(form), "(?:ReportFileName\(|ReportFolder & )""\\?([\w.]+)""")
+                Assert.True(File.Exists(Path.Combine(copied, m.Groups(1).Value)), "no layout " & m.Groups(1).Value)
+            Next
+        Next
+        Dim opened As New Dictionary(Of Integer, String)
+        Dim mapping = code("FilterReportForm.3.vb")
+        For Each c As Match In Regex.Matches(mapping.Remove(mapping.IndexOf("GetSubReportFilename")), "Case \(?(ReportTypes\.[\w, .]+?)\)?\r?\n(?:(?!Case ).)*?ReportFileName\(""([\w.]+)""", RegexOptions.Singleline)
+            For Each n In members(c.Groups(1).Value).Where(Function(r) Not opened.ContainsKey(r))
+                opened(n) = c.Groups(2).Value
+            Next
+        Next
+        Dim tab = code("ReportTabPage.vb")
+        For Each c As Match In Regex.Matches(tab.Substring(tab.IndexOf("Sub RowCellDoubleClick")), "(= ReportTypes\.\w+(?: Or [^\n]*)?) Then\s+If frm IsNot Nothing Then\s+Dim newfilter As New (\w+)")
+            If code(c.Groups(2).Value & ".vb").Contains("Inherits MultiFilterReportForm") Then
+                For Each n In members(c.Groups(1).Value) : opened(n) = [Enum].ToObject(types, n).ToString & ".repx" : Next
+            End If
+        Next
+        Dim catalogue = All(Of InsertStatement)(Parse("MasterDefault", Scripts()("MasterDefault"))).
+            Where(Function(i) CType(i.InsertSpecification.Target, NamedTableReference).SchemaObject.BaseIdentifier.Value = "Reports").
+            SelectMany(Function(i) All(Of InlineDerivedTable)(i).Single.RowValues).
+            ToDictionary(Function(r) CInt(CType(r.ColumnValues(0), IntegerLiteral).Value), Function(r) CType(r.ColumnValues(3), StringLiteral).Value)
+        Dim body = code("ReportForm.vb")
+        body = body.Substring(body.IndexOf("Sub SetDataSource"))
+        Dim built = Regex.Matches(body.Remove(body.IndexOf("End Sub")), "Case (ReportTypes\.[\w, .]+)((?:(?!Case ).)*)", RegexOptions.Singleline).Cast(Of Match).
+            Where(Function(c) c.Groups(2).Value.Contains("SQL.Create")).SelectMany(Function(c) members(c.Groups(1).Value)).ToList
+        Dim laidOutByTheForm = members(String.Join(" ", Regex.Matches(code("FilterReportForm.4.vb"), "Case CInt\(ReportTypes\.\w+\)").Cast(Of Match).Select(Function(m) m.Value))).ToList
+        Dim noBuilder = {"LaporanPiutangByTipe", "AnggotaMemberReport", "PenyusutanbyWODetailReport", "LaporanSalesmanAttendence",
+            "LaporanSelisihPerubahanStatus", "LaporanSelisihPerubahanStatusSelesai", "BarangPalingLakuByCategoryReport",
+            "BarangPalingLakuByWarehouseReport", "BarangPalingLakuReport", "GuestVisitReport", "PembayaranCustomerSupplierDetailReport",
+            "PembayaranCustomerSupplierReport", "ResultCostReport", "TandaTerimaGudangReport", "TandaTerimaPembelianReport"}.Select(number).ToList
+        Assert.True(opened.Count > 280, opened.Count & " reports")
+        For Each report In opened.Where(Function(r) Not noBuilder.Contains(r.Key))
+            Assert.True(catalogue.ContainsKey(report.Key), $"report {report.Key}: no Reports row")
+            Assert.True(File.Exists(Path.Combine(copied, report.Value)), $"report {report.Key}: no layout {report.Value}")
+            Assert.True(built.Contains(report.Key), $"report {report.Key}: SetDataSource calls no builder")
+        Next
+        For Each row In catalogue
+            Assert.True(If(row.Value = "", laidOutByTheForm.Contains(row.Key), opened.ContainsKey(row.Key) AndAlso opened(row.Key) = row.Value), $"Reports row {row.Key} {row.Value}")
+        Next
+    End Sub
 End Class
