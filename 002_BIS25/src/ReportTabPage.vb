@@ -114,8 +114,8 @@ Public Class ReportTabPage
                 & row.ReportCategoryNo
 
             If SQL.LoginRole.FilterReportMethodNo = 1 Then
-                Dim data1 As DataTable = SQL.SelectInherit(ModuleItemTypes.ReportNo, Where, False)
-                Dim data2 As DataTable = SQL.SelectInherit(ModuleItemTypes.CustomReportNo, Where, False)
+                Dim data1 As DataTable = SQL.SelectInherit(EnumSelectInheritType.ReportInherit, Where, False)
+                Dim data2 As DataTable = SQL.SelectInherit(EnumSelectInheritType.CustomReportInherit, Where, False)
                 ' DataTable.Merge adds the custom reports to the standard ones. Rows are matched
                 ' by primary key when the table has one, and columns that only data2 has are added
                 ' to data1.
@@ -130,7 +130,7 @@ Public Class ReportTabPage
                     ' category restriction then comes only from the RowFilter applied below.
                     Where = " WHERE " & SQL.ReportIn
 
-                    data4 = SQL.SelectInherit(ModuleItemTypes.ReportNo, Where, False)
+                    data4 = SQL.SelectInherit(EnumSelectInheritType.ReportInherit, Where, False)
 
                     If SQL.CustomReportIn <> "" Then
                         Where &= " OR " & SQL.CustomReportIn
@@ -138,19 +138,19 @@ Public Class ReportTabPage
                         ' report passes if it matches either ReportIn or CustomReportIn. When
                         ' CustomReportIn is empty, method 2 loads no custom reports and data5
                         ' stays Nothing.
-                        data5 = SQL.SelectInherit(ModuleItemTypes.CustomReportNo, Where, False)
+                        data5 = SQL.SelectInherit(EnumSelectInheritType.CustomReportInherit, Where, False)
                     End If
 
                 Else
                     If SQL.LoginRole.FilterReportMethodNo = 3 Then
-                        data4 = SQL.SelectInherit(ModuleItemTypes.ReportNo, Where, False)
+                        data4 = SQL.SelectInherit(EnumSelectInheritType.ReportInherit, Where, False)
 
                     ElseIf SQL.LoginRole.FilterReportMethodNo = 4 Then
                         Where &= " OR " & SQL.ReportIn
                         ' For method 4 the Where already holds the category condition and ReportIn
                         ' is joined with OR. The query can therefore return reports from other
                         ' categories, and the RowFilter below removes them again.
-                        data4 = SQL.SelectInherit(ModuleItemTypes.ReportNo, Where, False)
+                        data4 = SQL.SelectInherit(EnumSelectInheritType.ReportInherit, Where, False)
                     End If
                 End If
 
