@@ -1,0 +1,161 @@
+Imports System.Data.Linq
+Imports System.Reflection
+Imports System.Text.RegularExpressions
+Imports HarmonyLib
+Imports Xunit
+Imports ZENTAVIO
+
+''' <summary>A sales return's cost and an installment's fine (issue 33), posted by the saves their screens call. No SQL Server
+''' here: Harmony patches stand in for it. Rows (the fixtures and what the save inserts) are kept in a list; a select gets copies
+''' of the rows of its table that its WHERE names (Col=value, Col IN (...)), an increment is added to the rows it names, and
+''' the other writes are taken as done.</summary>
+Public Class PostingTests
+    Private Shared Rows As List(Of Object)
+
+    ''' <summary>SQLFramework.AddInsertTransactionObject and BulkInsertObject: the rows join the list.</summary>
+    Private Shared Function Insert(__args As Object(), ByRef __result As Integer) As Boolean
+        If TypeOf __args(0) Is Object() Then Rows.AddRange(CType(__args(0), Object())) Else Rows.Add(__args(0))
+        __result = 1
+        Return False
+    End Function
+
+    ''' <summary>SQLFramework.AddIncrementUpdate (Column += Value where WhereColumn = WhereValue).</summary>
+    Private Shared Function Increment(TableName As String, ColumnName As String, WhereColumn As String, WhereValue As Object, Value As Object, ByRef __result As Integer) As Boolean
+        For Each R In Matching("FROM " & TableName & " WHERE " & WhereColumn & "=@Value", Function(Name) WhereValue)
+            Dim P = R.GetType.GetProperty(ColumnName)
+            P.SetValue(R, CDec(P.GetValue(R)) + CDec(Value))
+        Next
+        __result = 1
+        Return False
+    End Function
+
+    ''' <summary>SQLFramework.AddUpdateTransactionObject and SqlCommand.ExecuteNonQuery (the other writes).</summary>
+    Private Shared Function Done(ByRef __result As Integer) As Boolean
+        __result = 1
+        Return False
+    End Function
+
+    ''' <summary>Query.GetLastCOGSAvg, a LINQ query: no earlier cost row.</summary>
+    Private Shared Function NoRow() As Boolean
+        Return False
+    End Function
+
+    ''' <summary>SQLFramework.Fill, which SelectObject reads: the rows as a table.</summary>
+    Private Shared Function Fill(cmdText As String, commandParameters As Common.DbParameter(), ByRef __result As DataTable) As Boolean
+        __result = New DataTable
+        Dim Found = Matching(cmdText, Function(Name) commandParameters.First(Function(P) P.ParameterName = Name).Value)
+        If Found.Count = 0 Then Return False
+        Dim Columns = ColumnsOf(Found(0).GetType)
+        For Each C In Columns
+            __result.Columns.Add(C.Name, GetType(Object))
+        Next
+        For Each R In Found
+            __result.Rows.Add(Columns.Select(Function(C) If(C.GetValue(R), DBNull.Value)).ToArray)
+        Next
+        Return False
+    End Function
+
+    ''' <summary>DataContext.ExecuteMethodCall, which DataContext.ExecuteQuery(Of T) and so every SelectTable hands its query and
+    ''' values to: copies of the rows as a List(Of T).</summary>
+    Private Shared Function Query(methodInfo As MethodInfo, parameters As Object(), ByRef __result As IExecuteResult) As Boolean
+        Dim T As Type = methodInfo.GetGenericArguments()(0)
+        Dim Values = CType(parameters(1), Object())
+        Dim List = CType(Activator.CreateInstance(GetType(List(Of )).MakeGenericType(T)), IList)
+        For Each R In Matching(CStr(parameters(0)), Function(Name) Values(CInt(Name.Trim("{"c, "}"c))))
+            Dim Copy = Activator.CreateInstance(T)
+            For Each C In ColumnsOf(T)
+                C.SetValue(Copy, C.GetValue(R))
+            Next
+            List.Add(Copy)
+        Next
+        __result = New Result(List)
+        Return False
+    End Function
+
+    Private Class Result
+        Implements IExecuteResult
+        Public ReadOnly Property ReturnValue As Object Implements IExecuteResult.ReturnValue
+        Public Sub New(Value As Object)
+            ReturnValue = Value
+        End Sub
+        Public Function GetParameterValue(parameterIndex As Integer) As Object Implements IExecuteResult.GetParameterValue
+            Return Nothing
+        End Function
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+
+    Private Shared Function ColumnsOf(T As Type) As PropertyInfo()
+        Return T.GetProperties.Where(Function(P) P.IsDefined(GetType(Mapping.ColumnAttribute), True)).ToArray
+    End Function
+
+    ''' <summary>The rows of the table a SELECT reads whose columns hold what its WHERE asks (Col=value, Col IN (...)); other
+    ''' conditions are not looked at. Parameter gives the value of a {0} or @Name.</summary>
+    Private Shared Function Matching(Sql As String, Parameter As Func(Of String, Object)) As List(Of Object)
+        Dim M = Regex.Match(Sql, "from\s+(?:dbo\.)?(\w+)(?:.*?\bwhere\b(.*))?", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        Dim Found = Rows.Where(Function(R) String.Equals(IxroRel.Linq.LinQQueryBuilder.GetTableName(R.GetType), M.Groups(1).Value, StringComparison.OrdinalIgnoreCase)).ToList
+        For Each C As Match In Regex.Matches(M.Groups(2).Value, "(\w+)\s*(?:=|\bin\b)\s*('[^']*'|[{@][\w}]+|\([^)]*\)|[\w.]+)", RegexOptions.IgnoreCase)
+            Dim Token = C.Groups(2).Value, Column = C.Groups(1).Value
+            Dim Wanted = If("{@".Contains(Token(0)), {CStr(Parameter(Token))}, Token.Trim("("c, ")"c).Split(","c).Select(Function(V) V.Trim.Trim("'"c)).ToArray)
+            Found = Found.Where(Function(R) R.GetType.GetProperty(Column) IsNot Nothing AndAlso Wanted.Contains(CStr(R.GetType.GetProperty(Column).GetValue(R)))).ToList
+        Next
+        Return Found
+    End Function
+
+    ''' <summary>Runs Save on a Query whose reads and writes go to the stand-ins, holding Fixtures, and gives the journal that
+    ''' the save wrote for RefNo, which must balance.</summary>
+    Private Shared Function Post(Fixtures As Object(), Save As Func(Of AlriVio.Query, Boolean), RefNo As String) As String
+        Rows = New List(Of Object)(Fixtures)
+        Dim SQL As New AlriVio.Query() With {.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML}
+        Dim Errors As New List(Of String)
+        AddHandler SQL.ErrorOccured, Sub(s, e) Errors.Add(e.ErrorInfo)
+        Dim Framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+        Dim Patches As New Harmony("BIS25Tests.Posting")
+        Try
+            Patches.Patch(AccessTools.Method(Framework, "AddInsertTransactionObject"), New HarmonyMethod(GetType(PostingTests), NameOf(Insert)))
+            Patches.Patch(AccessTools.Method(Framework, "BulkInsertObject"), New HarmonyMethod(GetType(PostingTests), NameOf(Insert)))
+            Patches.Patch(AccessTools.Method(Framework, "AddIncrementUpdate", {GetType(String), GetType(String), GetType(String), GetType(Object), GetType(Object)}), New HarmonyMethod(GetType(PostingTests), NameOf(Increment)))
+            Patches.Patch(AccessTools.Method(Framework, "Fill"), New HarmonyMethod(GetType(PostingTests), NameOf(Fill)))
+            Patches.Patch(AccessTools.Method(GetType(DataContext), "ExecuteMethodCall"), New HarmonyMethod(GetType(PostingTests), NameOf(Query)))
+            Patches.Patch(AccessTools.Method(Framework, "AddUpdateTransactionObject", {GetType(Object)}), New HarmonyMethod(GetType(PostingTests), NameOf(Done)))
+            Patches.Patch(AccessTools.Method(GetType(System.Data.SqlClient.SqlCommand), "ExecuteNonQuery"), New HarmonyMethod(GetType(PostingTests), NameOf(Done)))
+            Patches.Patch(AccessTools.Method(GetType(AlriVio.Query), "GetLastCOGSAvg"), New HarmonyMethod(GetType(PostingTests), NameOf(NoRow)))
+            Assert.True(Save(SQL), String.Join(vbLf, Errors))
+        Finally
+            Patches.UnpatchAll("BIS25Tests.Posting")
+        End Try
+        Dim Lines = Rows.OfType(Of AccountHistory).Where(Function(H) H.RefNo = RefNo).ToList
+        Assert.Equal(Lines.Sum(Function(H) H.Debit), Lines.Sum(Function(H) H.Credit))
+        Return String.Join(", ", Lines.Select(Function(H) H.AccountNo & If(H.Debit <> 0, " Dr ", " Cr ") & (H.Debit + H.Credit).ToString("0.##")))
+    End Function
+
+    ''' <summary>Returning 1 unit sold at 100 that left at a cost of 60 (the product's average is 64 by now): the line and the
+    ''' stock's cost row take it back at 60, and the journal debits inventory and credits COGS with it.</summary>
+    <Fact>
+    Public Sub SalesReturnComesBackAtTheCostItLeftAt()
+        Dim Line As New SalesReturnDetail With {.SalesNo = "S1", .SalesDetailNo = "S1-1", .ProductNo = "P1", .Qty = 1, .UnitName = "PCS", .Price = 100, .Total = 100, .WarehouseNo = "W1"}
+        Dim Journal = Post({New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1, .AVGPrice = 64, .InventoryAccountNo = "Inventory", .COGSAccountNo = "COGS", .SalesReturnAccountNo = "Return"},
+                            New Sales With {.SalesNo = "S1", .ARAccountNo = "Receivable", .CurrencyConvertion = 1, .GrandTotal = 100},
+                            New SalesDetail With {.SalesDetailNo = "S1-1", .SalesNo = "S1", .ProductNo = "P1", .TotalQty = 1, .Price = 100, .COGSPrice = 60}},
+                           Function(SQL) SQL.SaveSalesReturnWithSP(New SalesReturn With {.SalesReturnNo = "SR1", .SalesReturnID = "SR-1", .CustomerNo = "C1", .SalesReturnDate = #1/5/2026#,
+                                                                   .CurrencyConvertion = 1, .TotalReturn = 100}, New List(Of SalesReturnDetail) From {Line}, Nothing, Nothing, Nothing, Nothing, True), "SR1")
+        Assert.Equal(60D, Line.COGSPrice)
+        Assert.Equal(60D, Rows.OfType(Of COGSAverage).Single(Function(C) C.RefNo = "SR1").TotalIn)
+        Assert.Equal("Inventory Dr 60, COGS Cr 60, Return Dr 100, Receivable Cr 100", Journal)
+    End Sub
+
+    ''' <summary>An installment of 100 with a fine of 5 left on it, paid as 105: the 5 pays the fine, on the fine account, and
+    ''' 100 the installment, off the receivable and its MustPay; its FineLeft falls to 0.</summary>
+    <Fact>
+    Public Sub InstallmentFineIsPostedApartFromTheInstallment()
+        Dim Installment As New SalesInstallment With {.SalesInstallmentNo = "SI1", .SalesNo = "S1", .Amount = 100, .MustPay = 100, .FineLeft = 5}
+        Dim Journal = Post({New Sales With {.SalesNo = "S1", .ARAccountNo = "Receivable", .CurrencyConvertion = 1, .GrandTotal = 100, .DiscountValue = 0, .TaxValue = 0}, Installment},
+                           Function(SQL) SQL.SaveCustomerPaymentWithSP(New CustomerPayment With {.CustomerPaymentNo = "CP1", .CustomerPaymentID = "CP-1", .CustomerNo = "C1",
+                                                                       .CustomerPaymentDate = #1/5/2026#, .CurrencyConvertion = 1, .AccountNo = "Cash", .FineAccountNo = "Fine", .TotalPaid = 105},
+                                                                       New List(Of CustomerPaymentDetail) From {New CustomerPaymentDetail With {.SalesNo = "S1", .SalesInstallmentNo = "SI1", .Amount = 105}},
+                                                                       Nothing, Nothing, Nothing, True), "CP1")
+        Assert.Equal("Cash Dr 105, Fine Cr 5, Receivable Cr 100", Journal)
+        Assert.Equal(0D, Installment.MustPay)
+        Assert.Equal(0D, Installment.FineLeft)
+    End Sub
+End Class
