@@ -149,7 +149,7 @@ Public Class PostingTests
     <Fact>
     Public Sub InstallmentFineIsPostedApartFromTheInstallment()
         Dim Installment As New SalesInstallment With {.SalesInstallmentNo = "SI1", .SalesNo = "S1", .Amount = 100, .MustPay = 100, .FineLeft = 5}
-        Dim Journal = Post({New Sales With {.SalesNo = "S1", .ARAccountNo = "Receivable", .CurrencyConvertion = 1, .GrandTotal = 100, .DiscountValue = 0, .TaxValue = 0}, Installment},
+        Dim Journal = Post({New Sales With {.SalesNo = "S1", .ARAccountNo = "Receivable", .CurrencyConvertion = 1, .GrandTotal = 100}, Installment},
                            Function(SQL) SQL.SaveCustomerPaymentWithSP(New CustomerPayment With {.CustomerPaymentNo = "CP1", .CustomerPaymentID = "CP-1", .CustomerNo = "C1",
                                                                        .CustomerPaymentDate = #1/5/2026#, .CurrencyConvertion = 1, .AccountNo = "Cash", .FineAccountNo = "Fine", .TotalPaid = 105},
                                                                        New List(Of CustomerPaymentDetail) From {New CustomerPaymentDetail With {.SalesNo = "S1", .SalesInstallmentNo = "SI1", .Amount = 105}},

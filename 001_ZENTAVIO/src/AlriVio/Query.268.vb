@@ -32,9 +32,9 @@ Partial Public Class Query
             End If
         Next
 
-        Dim DiscountCurr As Decimal = RoundDecimal(Sales.DiscountValue * Rate, 4)
+        Dim DiscountCurr As Decimal = RoundDecimal(Sales.DiscountValue.GetValueOrDefault * Rate, 4)
         CreateAccountHistory(Sales.SalesDiscountAccountNo, Sales.SalesNo, Sales.SalesID, Sales.SalesDate, CurrRow, Nothing, Nothing, Nothing, Nothing, EnumSource.Sales, Nothing, Nothing, Nothing, DiscountCurr, 0, Rate, listAcc, Nothing, Sales.BranchNo)
-        Dim TaxCurr As Decimal = RoundDecimal(Sales.TaxValue * Rate, 4)
+        Dim TaxCurr As Decimal = RoundDecimal(Sales.TaxValue.GetValueOrDefault * Rate, 4)
         CreateAccountHistory(Sales.SalesTaxAccountNo, Sales.SalesNo, Sales.SalesID, Sales.SalesDate, CurrRow, Nothing, Nothing, Nothing, Nothing, EnumSource.Sales, Nothing, Nothing, Nothing, 0, TaxCurr, Rate, listAcc, Nothing, Sales.BranchNo)
         Dim FreightCurr As Decimal = RoundDecimal(Sales.Freight * Rate, 4)
         CreateAccountHistory(Sales.FreightAccountNo, Sales.SalesNo, Sales.SalesID, Sales.SalesDate, CurrRow, Nothing, Nothing, Nothing, Nothing, EnumSource.Sales, Nothing, Nothing, Nothing, 0, FreightCurr, Rate, listAcc, Nothing, Sales.BranchNo)
