@@ -102,8 +102,10 @@ Partial Public Class Query
             Dim GrandTotal As Decimal = 0
             Dim lastSNHistoryDetSeq As Integer = 1
             Dim newMaterialResultDetailUpdate As New List(Of MaterialResultDetail)
+            ' The work order lines the result's lines come from, whose products give the production
+            ' account the release debited.
             Dim ListDetail = From D In NewMaterialResultDetail
-                             Select D.MaterialResultDetailNo
+                             Select D.WorkOrderDetailNo
             Dim UpdatedDetailNo As String = ""
             ' Single quotes are doubled and the numbers are joined for an IN list. For example, A
             ' and B'C become A','B''C, which is then wrapped as IN ('A','B''C'). A null number
