@@ -205,7 +205,15 @@ Partial Public Class WorkOrderForm
 
                 End If
                 ' Materials and costs of all lines are collected into one flat list each, for a
-                ' single save call.
+                ' single save call, each under its work order and this line's number.
+                For Each Mat In preMaterials
+                    Mat.WorkOrderNo = WoDet.WorkOrderNo
+                    Mat.WorkOrderDetailNo = WoDet.WorkOrderDetailNo
+                Next
+                For Each WoCost In preCosts
+                    WoCost.WorkOrderNo = WoDet.WorkOrderNo
+                    WoCost.WorkOrderDetailNo = WoDet.WorkOrderDetailNo
+                Next
                 matWo.AddRange(preMaterials.Select(Function(value) (value)).ToList)
                 preWorkOrderCost.AddRange(preCosts.Select(Function(value) (value)).ToList)
 
