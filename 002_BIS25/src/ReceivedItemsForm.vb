@@ -1404,9 +1404,14 @@ Public Class ReceivedItemsForm
             d.WarehouseNo = If(row.Cells(WarehouseColumn.Index).Value Is Nothing, Nothing, row.Cells(WarehouseColumn.Index).Value.ToString)
             d.QtyInvoice = If(IsNumeric(row.Cells(QtyInvoicedColumn.Index).Value), CDec(row.Cells(QtyInvoicedColumn.Index).Value), 0D)
             d.QtyReturn = If(IsNumeric(row.Cells(QtyReturnColumn.Index).Value), CDec(row.Cells(QtyReturnColumn.Index).Value), 0D)
+            d.CurrencyConvertion = 1D
             If row.Cells(PurchaseOrderNoColumn.Index).Value IsNot Nothing AndAlso row.Cells(PurchaseOrderNoColumn.Index).Value.ToString.Trim <> "" Then
                 d.PurchaseOrderNo = row.Cells(PurchaseOrderNoColumn.Index).Value.ToString
                 d.PurchaseOrderDetailNo = CStr(row.Cells(PurchaseOrderDetailNoColumn.Index).Value)
+                ' A line from an order is priced in the order's currency, so it comes in at the order's rate,
+                ' as a purchase does at its own (a typed line is priced in the book's currency).
+                Dim PO As PurchaseOrder = SQL.SelectObject(Of PurchaseOrder)(DbColumns.PurchaseOrderNo, d.PurchaseOrderNo, "")
+                If PO IsNot Nothing AndAlso PO.CurrencyConvertion <> 0 Then d.CurrencyConvertion = PO.CurrencyConvertion
             End If
             Dim p As Product = TryCast(row.Cells(ProductIDColumn.Index).Tag, Product)
             If p IsNot Nothing AndAlso row.Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
