@@ -99,7 +99,10 @@ Partial Public Class Query
 
     ''' <summary>
     ''' Reposts a production, recalculates its production cost and stores that cost in both the
-    ''' database and the object.
+    ''' database and the object. Its journal credits each material's inventory account with its
+    ''' value and each expense applied to the item to its own account, debits the other accounts,
+    ''' and debits each result's inventory account with its value, the last result taking what
+    ''' the lines above leave, so the journal balances.
     ''' </summary>
     Private Sub CreateProductionAccountHistory(Production As Production)
         DeleteAccountHistory(Production.ProductionNo)
@@ -118,16 +121,17 @@ Partial Public Class Query
                 TotalInvPD = SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalOut, DbColumns.RefDetailNo, PD.ProductionDetailNo)
             End If
             TotalCOGS += TotalInvPD
+            CreateAccountHistory(PD.InventoryAccountNo, Production.ProductionNo, Production.ProductionID, Production.ProductionDate, idxVal, Nothing, Nothing, Nothing, Nothing, EnumSource.Production, Nothing, Nothing, Nothing, 0, RoundDecimal(TotalInvPD, 4), 1, listHist, Nothing, Nothing)
         Next
         AddUpdateQuery(DbTable.Production, DbColumns.TotalProduction, DbColumns.ProductionNo, Production.ProductionNo, TotalCOGS)
         Production.TotalProduction = TotalCOGS
 
         Dim ListExpense = SelectTable(Of ProductionExpense)($"{DbColumns.ProductionNo}='{SqlLiteralText(Production.ProductionNo)}'")
         For Each PE In ListExpense
-            ' Expenses applied to the item are not posted to their own account here.
-            If PE.IsApplyToItem = False Then
+            ' Expenses applied to the item go into the results' value, so their own account is credited.
+            If PE.IsApplyToItem Then
                 ' The rate 1 means the amounts are already in base currency.
-                CreateAccountHistory(PE.AccountNo, Production.ProductionNo, Production.ProductionID, Production.ProductionDate, idxVal, Nothing, Nothing, Nothing, Nothing, EnumSource.Production, Nothing, Nothing, Nothing, PE.Amount, 0, 1, listHist, Nothing, Nothing)
+                CreateAccountHistory(PE.AccountNo, Production.ProductionNo, Production.ProductionID, Production.ProductionDate, idxVal, Nothing, Nothing, Nothing, Nothing, EnumSource.Production, Nothing, Nothing, Nothing, 0, PE.Amount, 1, listHist, Nothing, Nothing)
             End If
         Next
 
@@ -144,8 +148,10 @@ Partial Public Class Query
             If _COGSMethod = EnumCOGSMethod.AVG Then
                 TotalInvPD = PR.COGSPrice * PR.TotalQty
             ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-                TotalInvPD = SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalOut, DbColumns.RefDetailNo, PR.ProductionResultNo)
+                TotalInvPD = SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalIn, DbColumns.RefDetailNo, PR.ProductionResultNo)
             End If
+            If PR Is ListResult.Last Then TotalInvPD = listHist.Sum(Function(H) H.Credit - H.Debit)
+            CreateAccountHistory(PR.InventoryAccountNo, Production.ProductionNo, Production.ProductionID, Production.ProductionDate, idxVal, Nothing, Nothing, Nothing, Nothing, EnumSource.Production, Nothing, Nothing, Nothing, RoundDecimal(TotalInvPD, 4), 0, 1, listHist, Nothing, Nothing)
         Next
     End Sub
 

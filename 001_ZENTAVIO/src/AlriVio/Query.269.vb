@@ -206,14 +206,22 @@ Partial Public Class Query
         Try
             BeginSaveLog(IsCommit, NewProduction.ProductionNo, NewProduction.ProductionID, EnumSource.Production, "Production", OldObject)
             Dim Caption As String = "Produksi " & NewProduction.ProductionID
-            If Not PassDetailsStock(Details, PrepareSaveDetails(NewProduction.ProductionNo, "ProductionNo", "ProductionDetailNo", Details, "")) Then Return RefuseStock(Caption)
-            PrepareSaveDetails(NewProduction.ProductionNo, "ProductionNo", "ProductionResultNo", Results, "")
+            Dim Products = PrepareSaveDetails(NewProduction.ProductionNo, "ProductionNo", "ProductionDetailNo", Details, "")
+            If Not PassDetailsStock(Details, Products) Then Return RefuseStock(Caption)
+            Products.AddRange(PrepareSaveDetails(NewProduction.ProductionNo, "ProductionNo", "ProductionResultNo", Results, ""))
+            ' The journal's inventory accounts (CreateProductionAccountHistory) come from the lines' products.
+            For Each D In Details
+                Dim P As Product = Products.FirstOrDefault(Function(X) X.ProductNo = D.ProductNo)
+                If P IsNot Nothing Then D.InventoryAccountNo = P.InventoryAccountNo
+            Next
             Dim LastSN As Integer = FirstFreeSerialNo()
             Dim SNs = BuildSNRows(Of ProductionSN)(NewProduction.ProductionNo, DbColumns.ProductionNo, DbColumns.ProductionDetailNo, Details, DetailSNs, True, "")
             If SNs Is Nothing Then Return RefuseStock(Caption)
             Dim NewResultSNs As New List(Of ProductionResultSN)
             If Not PrepareCombinations(NewProduction.ProductionNo, "ProductionNo", DetailCombinations, True) Then Return RefuseStock(Caption)
             For Each R In Results
+                Dim P As Product = Products.FirstOrDefault(Function(X) X.ProductNo = R.ProductNo)
+                If P IsNot Nothing Then R.InventoryAccountNo = P.InventoryAccountNo
                 For Each SN In SerialsOf(ResultSNs, R.ProductionResultNo)
                     NewResultSNs.Add(New ProductionResultSN With {.ProductionNo = NewProduction.ProductionNo, .ProductionResultNo = R.ProductionResultNo,
                                      .ProductSerialNumberNo = IncomingSerialNo(SN, R.ProductNo, NewProduction.ProductionNo, LastSN), .Qty = SN.Qty})

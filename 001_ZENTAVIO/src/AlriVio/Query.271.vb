@@ -458,15 +458,17 @@ Partial Public Class Query
 
     ''' <summary>
     ''' A production's materials leave stock at their cost (kept as their COGSPrice) and its results
-    ''' come in sharing, by quantity, that cost and the expenses applied to the item;
-    ''' CreateProductionAccountHistory writes the journal (Sign 1). Sign -1 takes it all back.
+    ''' come in sharing, by quantity, that cost and the expenses applied to the item, less what its
+    ''' other accounts take (as the recalculation values them); CreateProductionAccountHistory
+    ''' writes the journal (Sign 1). Sign -1 takes it all back.
     ''' </summary>
     Private Sub PostProduction(ProductionNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
         Dim P As Production = SelectObject(Of Production)(DbColumns.ProductionNo, ProductionNo, "")
         If P Is Nothing Then Exit Sub
         Dim Used = PostStock(Of ProductionDetail, ProductionSN, ProductionDetailCombination)(EnumSource.Production, P.ProductionNo, P.ProductionID, P.ProductionDate, DbColumns.ProductionNo, DbColumns.ProductionDetailNo, -1, Sign,
                                                                                        Function(X) 0D, mResult, , , DbTable.ProductionDetail)
-        Dim Cost As Decimal = Used.Values.Sum + SelectTable(Of ProductionExpense)(DbColumns.ProductionNo, ProductionNo, "").Where(Function(E) E.IsApplyToItem).Sum(Function(E) E.Amount)
+        Dim Cost As Decimal = Used.Values.Sum + SelectTable(Of ProductionExpense)(DbColumns.ProductionNo, ProductionNo, "").Where(Function(E) E.IsApplyToItem).Sum(Function(E) E.Amount) -
+                              SelectTable(Of ProductionResultAccount)(DbColumns.ProductionNo, ProductionNo, "").Sum(Function(A) A.Amount)
         Dim Made As Decimal = SelectTable(Of ProductionResult)(DbColumns.ProductionNo, ProductionNo, "").Sum(Function(R) R.TotalQty)
         PostStock(Of ProductionResult, ProductionResultSN, ProductionResultCombination)(EnumSource.Production, P.ProductionNo, P.ProductionID, P.ProductionDate, DbColumns.ProductionNo, DbColumns.ProductionResultNo, 1, Sign,
                                                                                    Function(X) If(Made = 0, 0D, RoundDecimal(Cost * CDec(X.TotalQty) / Made, 4)), mResult, , , DbTable.ProductionResult)
