@@ -99,7 +99,8 @@ Partial Public Class WorkOrderForm
             WorkOrder.WorkOrderTitle = WorkOrderTitleMultiTypeTextBox.Text
             WorkOrder.StartDate = StartDateTimePicker.Value.Date
             WorkOrder.ExpectedDate = ExpectedDateTimePicker.Value.Date
-            WorkOrder.WorkOrderStatusNo = 1
+            ' A new order waits; an edited one keeps the status its releases and results gave it.
+            If _State = StatusForm.Add Then WorkOrder.WorkOrderStatusNo = 1
             If PersonInChargeMultiTypeTextBox.Text.Trim <> "" Then
                 WorkOrder.PersonInCharge = PersonInChargeMultiTypeTextBox.Text
 

@@ -477,14 +477,21 @@ Partial Public Class Query
 
     ''' <summary>
     ''' A material release's lines leave stock at their cost, kept as their COGSPrice and Total, and
-    ''' CreateMaterialReleaseAccountHistory moves it to production and works out the results on its
-    ''' work order again (CalculateMaterialResult) (Sign 1). Sign -1 takes it back.
+    ''' CreateMaterialReleaseAccountHistory moves it to production; each result already on its work
+    ''' order's lines is posted again at its new share of what is released, its journal and its cost
+    ''' rows alike (Sign 1). The work order's materials take what is released (QtyTaken) and its
+    ''' lines and status follow, as DeleteMaterialRelease takes them back. Sign -1 takes it back.
     ''' </summary>
     Private Sub PostMaterialRelease(ReleaseNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
         Dim R As MaterialRelease = SelectObject(Of MaterialRelease)(DbColumns.MaterialReleaseNo, ReleaseNo, "")
         If R Is Nothing Then Exit Sub
         Dim Costs = PostStock(Of MaterialReleaseDetail, MaterialReleaseSN, MaterialReleaseDetailCombination)(EnumSource.MaterialRelease, R.MaterialReleaseNo, R.MaterialReleaseID, R.ReleaseDate, DbColumns.MaterialReleaseNo, DbColumns.MaterialReleaseDetailNo, -1, Sign,
                                                                                                        Function(X) 0D, mResult, , , DbTable.MaterialReleaseDetail)
+        For Each D In SelectTable(Of MaterialReleaseDetail)(DbColumns.MaterialReleaseNo, ReleaseNo, "")
+            AddIncrementUpdate(DbTable.WorkOrderMaterial, DbColumns.QtyTaken, DbColumns.WorkOrderDetailNo, DbColumns.ProductNo, D.WorkOrderDetailNo, D.ProductNo, Sign * RoundDecimal(D.TotalQty, 4))
+            UpdateWODetailStatus(D.WorkOrderDetailNo, False)
+        Next
+        UpdateWOStatus(R.WorkOrderNo)
         If Sign < 0 Then
             DeleteAccountHistory(ReleaseNo)
             Exit Sub
@@ -494,20 +501,33 @@ Partial Public Class Query
         Next
         Dim Results As New List(Of MaterialResult)
         CreateMaterialReleaseAccountHistory(R, Results)
-        CalculateMaterialResult(Results)
+        For Each MR In Results
+            PostMaterialResult(MR.MaterialResultNo, -1, mResult, False)
+            PostMaterialResult(MR.MaterialResultNo, 1, mResult, False)
+        Next
     End Sub
 
     ''' <summary>
     ''' A material result's lines take their share (Portion) of what was released to their work order
     ''' line and come into stock at it, and CreateMaterialResultAccountHistory moves it from
-    ''' production to inventory (Sign 1). Sign -1 takes it back.
+    ''' production to inventory (Sign 1). With MoveWorkOrder its work order's lines close as their
+    ''' results reach their quantity and its status follows. Sign -1 takes it back; as
+    ''' DeleteMaterialResult does, the result's lines go first, so its work order's lines reopen
+    ''' without them.
     ''' </summary>
-    Private Sub PostMaterialResult(ResultNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
+    Private Sub PostMaterialResult(ResultNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess), Optional MoveWorkOrder As Boolean = True)
         Dim R As MaterialResult = SelectObject(Of MaterialResult)(DbColumns.MaterialResultNo, ResultNo, "")
         If R Is Nothing Then Exit Sub
         If Sign > 0 Then CreateMaterialResultAccountHistory(R, True) Else DeleteAccountHistory(ResultNo)
         PostStock(Of MaterialResultDetail, MaterialResultSN, MaterialResultDetailCombination)(EnumSource.MaterialResult, R.MaterialResultNo, R.MaterialResultID, R.ResultDate, DbColumns.MaterialResultNo, DbColumns.MaterialResultDetailNo, 1, Sign,
                                                                                          Function(X) CDec(X.Total), mResult, , , DbTable.MaterialResultDetail)
+        If Not MoveWorkOrder Then Exit Sub
+        Dim Lines = SelectTable(Of MaterialResultDetail)(DbColumns.MaterialResultNo, ResultNo, "")
+        If Sign < 0 Then AddDeleteQuery(DbTable.MaterialResultDetail, DbColumns.MaterialResultNo, ResultNo)
+        For Each D In Lines
+            UpdateWODetailStatus(D.WorkOrderDetailNo, Sign < 0)
+        Next
+        UpdateWOStatus(R.WorkOrderNo)
     End Sub
 
     ''' <summary>
