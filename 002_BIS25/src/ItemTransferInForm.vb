@@ -172,6 +172,8 @@ Public Class ItemTransferInForm
                     .Cells(DetailNoColumn.Index).Tag = SQL.SelectSerialNumberByItemTransferOutDetailNo(d.ItemTransferOutDetailNo)
                     .Cells(QtyColumn.Index).ReadOnly = True
                 End If
+                ' A combination product, like a serial-numbered one, is received whole, with the combinations sent on the line.
+                If prod.ProductControlTypeNo = EnumProductControlType.Combination Then .Cells(QtyColumn.Index).ReadOnly = True
             End If
             ' A component of a package follows its package line.
             .Cells(QtyColumn.Index).ReadOnly = .Cells(QtyColumn.Index).ReadOnly OrElse d.ParentItemTransferOutDetailNo IsNot Nothing
@@ -292,6 +294,7 @@ Public Class ItemTransferInForm
         ' Package lines are numbered first so their components can name them as parent.
         Dim details As New List(Of ItemTransferInDetail)
         Dim AllSN As New List(Of ProductSerialNumberInherit)
+        Dim AllComb As New List(Of ItemTransferInDetailCombination)
         Dim InNoOfOut As New Dictionary(Of String, String)
         Dim rows = VDataGridView1.Rows.Cast(Of DataGridViewRow).OrderBy(Function(r) If(CType(r.Cells(ItemTransferOutNoColumn.Index).Tag, ItemTransferOutDetail).ParentItemTransferOutDetailNo Is Nothing, 0, 1)).ToList
         For Each row In rows
@@ -321,6 +324,9 @@ Public Class ItemTransferInForm
             InNoOfOut(od.ItemTransferOutDetailNo) = d.ItemTransferInDetailNo
             Dim sn As List(Of ProductSerialNumberInherit) = TryCast(row.Cells(DetailNoColumn.Index).Tag, List(Of ProductSerialNumberInherit))
             If sn IsNot Nothing Then AllSN.AddRange(sn)
+            For Each c In SQL.SelectTable(Of ItemTransferOutDetailCombination)(DbColumns.ItemTransferOutDetailNo, od.ItemTransferOutDetailNo)
+                AllComb.Add(New ItemTransferInDetailCombination With {.ItemTransferInDetailNo = d.ItemTransferInDetailNo, .CombinationNo = c.CombinationNo, .Qty = c.Qty})
+            Next
             details.Add(d)
         Next
         If details.Count = 0 Then
@@ -331,10 +337,10 @@ Public Class ItemTransferInForm
         Dim oldxml As XElement = Nothing
         Dim result As Boolean
         If _State = StatusForm.Add Then
-            result = SQL.SaveItemTransferIn(NewTI, details, AllSN, New List(Of ItemTransferInDetailCombination), oldxml, True)
+            result = SQL.SaveItemTransferIn(NewTI, details, AllSN, AllComb, oldxml, True)
         Else
             SQL.DeleteItemTransferInWithSP(New List(Of ItemTransferIn) From {EditedObject}, oldxml, False)
-            result = SQL.SaveItemTransferIn(NewTI, details, AllSN, New List(Of ItemTransferInDetailCombination), oldxml, False)
+            result = SQL.SaveItemTransferIn(NewTI, details, AllSN, AllComb, oldxml, False)
         End If
         If Not result Then
             ShowSaveFailed()

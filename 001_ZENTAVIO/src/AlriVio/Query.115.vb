@@ -114,7 +114,8 @@ Partial Public Class Query
                         jj.Qty = RoundDecimal(jj.Qty, 4)
                         jj.ItemTransferInNo = NewItemTransferIn.ItemTransferInNo
                         AddInsertTransactionObject(jj)
-                        UpdateCombinationQty(jj.CombinationNo, h.ProductNo, , , , , , -jj.Qty, , , NewItemTransferIn.WarehouseNo)
+                        ' As the line's stock: it comes into the receiving warehouse and leaves the sending one and its transit.
+                        UpdateCombinationQty(jj.CombinationNo, h.ProductNo, jj.Qty, , , , , , , , NewItemTransferIn.WarehouseNo)
                         UpdateCombinationQty(jj.CombinationNo, h.ProductNo, -jj.Qty, , , , , -jj.Qty, , , ObjItemTransferOut.FromWarehouseNo)
                     Next
                 End If
