@@ -114,7 +114,8 @@ Partial Public Class Query
                         jj.Qty = RoundDecimal(jj.Qty, 4)
                         jj.ItemTransferInNo = NewItemTransferIn.ItemTransferInNo
                         AddInsertTransactionObject(jj)
-                        UpdateCombinationQty(jj.CombinationNo, h.ProductNo, , , , , , -jj.Qty, , , NewItemTransferIn.WarehouseNo)
+                        ' As the line's stock: it comes into the receiving warehouse and leaves the sending one and its transit.
+                        UpdateCombinationQty(jj.CombinationNo, h.ProductNo, jj.Qty, , , , , , , , NewItemTransferIn.WarehouseNo)
                         UpdateCombinationQty(jj.CombinationNo, h.ProductNo, -jj.Qty, , , , , -jj.Qty, , , ObjItemTransferOut.FromWarehouseNo)
                     Next
                 End If
@@ -249,9 +250,10 @@ Partial Public Class Query
                                                                                                        Select m).ToList
                 For j As Integer = 0 To ObjItemTransferInDetailCombToUpdate.Count - 1
                     Dim jj = ObjItemTransferInDetailCombToUpdate(j)
-                    ' Combinations are matched here by incoming detail number and adjusted
-                    ' only in the receiving warehouse.
-                    UpdateCombinationQty(jj.CombinationNo, h.ProductNo, , , , , , jj.Qty, , , EditedItemTransferIn.WarehouseNo)
+                    ' Combinations are matched here by incoming detail number and go back as the save moved them,
+                    ' as the serials above do: out of the receiving warehouse, into the sending one and its transit.
+                    UpdateCombinationQty(jj.CombinationNo, h.ProductNo, -jj.Qty, , , , , , , , EditedItemTransferIn.WarehouseNo)
+                    UpdateCombinationQty(jj.CombinationNo, h.ProductNo, jj.Qty, , , , , jj.Qty, , , ObjItemTransferOut.FromWarehouseNo)
                 Next
             End If
         Next

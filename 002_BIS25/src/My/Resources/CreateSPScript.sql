@@ -3649,7 +3649,7 @@ CREATE PROCEDURE [dbo].[SaveMaterialReleaseWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- Query.SaveMaterialReleaseWithSP posts the release before it calls here (PostMaterialRelease: stock, cost rows, CreateMaterialReleaseAccountHistory, CalculateMaterialResult).
+    -- Query.SaveMaterialReleaseWithSP posts the release before it calls here (PostMaterialRelease: stock, cost rows, the work order's QtyTaken, lines and status, CreateMaterialReleaseAccountHistory, and the work order's results posted again at their new share).
 END
 GO
 
@@ -3662,7 +3662,7 @@ CREATE PROCEDURE [dbo].[SaveMaterialResultWithSP]
 AS
 BEGIN
     SET NOCOUNT ON;
-    -- Query.SaveMaterialResultWithSP posts the result before it calls here (PostMaterialResult: CreateMaterialResultAccountHistory, stock, cost rows).
+    -- Query.SaveMaterialResultWithSP posts the result before it calls here (PostMaterialResult: CreateMaterialResultAccountHistory, stock, cost rows, the work order's lines and status).
 END
 GO
 
