@@ -54,6 +54,21 @@ Partial Public Class Query
             QueueCustomerLog(IsCommit, NewSales.CustomerNo, NewSales.SalesNo, NewSales.SalesID, NewSales.SalesDate, EnumSource.Sales, Desc, NewSales.Description)
             RefreshCustomerDPs(PostSales(NewSales.SalesNo, 1, mResult))
             ApplySalesSources(NewSales.SalesNo, 1)
+            ' With AutoCalcPoin the customer earns the whole points the point formula gives for the sale, as one history
+            ' row under its SalesNo, which PostSales(-1) takes back (DeletePoinHistory) when the sale is deleted or edited.
+            Dim PointFormula As String = If(_AutoCalcPoin, GetSetting(EnumSettings.PointFormula), "")
+            If PointFormula.Trim <> "" Then
+                Dim Cust As Customer = SelectObject(Of Customer)(DbColumns.CustomerNo, NewSales.CustomerNo, "")
+                PointFormula = ReplaceFormula(PointFormula, FormulaFunctionName.GrandTotal, NewSales.GrandTotal)
+                PointFormula = ReplaceFormula(PointFormula, FormulaFunctionName.SubTotal, NewSales.SubTotal)
+                PointFormula = ReplaceFormula(PointFormula, FormulaFunctionName.Tax, If(NewSales.TaxValue, 0))
+                PointFormula = ReplaceFormula(PointFormula, FormulaFunctionName.Jam, NewSales.CreatedOn.Hour)
+                PointFormula = ReplaceFormula(PointFormula, FormulaFunctionName.CustomerNo, Cust.CustomerID)
+                PointFormula = ReplaceFormula(PointFormula, FormulaFunctionName.CustomerTypeNo, CDbl(Cust.CustomerTypeNo))
+                ' A formula that gives no number earns nothing, as the collector commission's gives 0.
+                Dim Point = _CalcEngine.Evaluate(PointFormula)
+                If IsNumeric(Point) AndAlso Math.Floor(CDbl(Point)) > 0 Then CreatePoinHistory(NewSales.CustomerNo, EnumTransactionPoint.ViaSystem, True, CInt(Math.Floor(CDbl(Point))), , NewSales.SalesNo)
+            End If
 
             ExecuteSaveProcedure(DBStoreProcedure.SaveSalesWithSP, New SqlParameter("@SalesNo", NewSales.SalesNo), New SqlParameter("@QuickCalc", QuickCalc),
                                  New SqlParameter("@IsCommit", IsCommit), New SqlParameter("@AutoCalcPoin", _AutoCalcPoin))
