@@ -23,7 +23,7 @@ Public Class PostingTests
     Private Shared Function Increment(TableName As String, ColumnName As String, WhereColumn As String, WhereValue As Object, Value As Object, ByRef __result As Integer) As Boolean
         For Each R In Matching("FROM " & TableName & " WHERE " & WhereColumn & "=@Value", Function(Name) WhereValue)
             Dim P = R.GetType.GetProperty(ColumnName)
-            P.SetValue(R, CDec(P.GetValue(R)) + CDec(Value))
+            P.SetValue(R, Convert.ChangeType(CDec(P.GetValue(R)) + CDec(Value), If(Nullable.GetUnderlyingType(P.PropertyType), P.PropertyType)))
         Next
         __result = 1
         Return False
@@ -157,5 +157,25 @@ Public Class PostingTests
         Assert.Equal("Cash Dr 105, Fine Cr 5, Receivable Cr 100", Journal)
         Assert.Equal(0D, Installment.MustPay)
         Assert.Equal(0D, Installment.FineLeft)
+    End Sub
+
+    ''' <summary>A member buying 150 with the point formula MyGrandTotal()/10: the sale writes one history row of 15 points under
+    ''' its number (the row DeletePoinHistory takes back on its delete), and raises the customer's TotalPoint by 15.</summary>
+    <Fact>
+    Public Sub SaleEarnsThePointsOfThePointFormula()
+        Dim Member As New Customer With {.CustomerNo = "C1", .CustomerID = "M-1", .MemberNo = "M1"}
+        Post({New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1, .Qty = 5, .AVGPrice = 60, .SalesAccountNo = "Sales", .InventoryAccountNo = "Inventory", .COGSAccountNo = "COGS"},
+              Member, New Setting With {.SettingNo = AlriVio.Query.EnumSettings.PointFormula, .SettingValue = "MyGrandTotal()/10"}},
+             Function(SQL)
+                 SQL.LoginUser = New User With {.UserName = "admin"}
+                 Return SQL.SaveSalesWithSP(New Sales With {.SalesNo = "S1", .SalesID = "S-1", .CustomerNo = "C1", .SalesDate = #1/5/2026#, .ARAccountNo = "Receivable",
+                                            .CurrencyConvertion = 1, .SubTotal = 150, .GrandTotal = 150},
+                                            New List(Of SalesDetail) From {New SalesDetail With {.ProductNo = "P1", .Qty = 1, .Price = 150, .Total = 150, .WarehouseNo = "W1"}},
+                                            Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, False, Nothing, Nothing, Nothing, Nothing, True)
+             End Function, "S1")
+        Dim Point = Rows.OfType(Of HistoryPoint).Single
+        Assert.Equal("S1", Point.SalesNo)
+        Assert.Equal(15, Point.Point)
+        Assert.Equal(15, Member.TotalPoint)
     End Sub
 End Class
