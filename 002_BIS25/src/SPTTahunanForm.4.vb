@@ -442,6 +442,17 @@ Partial Public Class SPTTahunanForm
                 .SPTNo = savedObject.SPTNo
                 .SPT1771INo = .SPTNo & "-" & idx1771I.ToString("0000")
                 .Nilai = Nilai1771I(row.Index)
+                ' A row other than the one shown keeps its own settings: its latest record in datanya, as RowEnter
+                ' shows them (the boxes hold the shown row's).
+                Dim RowKey = Kunci1771I(row.Index)
+                Dim Kept = datanya.OfType(Of SPT1771I).LastOrDefault(Function(c) c.No = RowKey)
+                If Kept IsNot Nothing AndAlso row.Index <> barisTag Then
+                    .KondisiNilai = Kept.KondisiNilai
+                    .SelisihPenyusutan = Kept.SelisihPenyusutan
+                    .AtauBarisDiIsiNilai = Kept.AtauBarisDiIsiNilai
+                    .AtauBarisDiIsiNilaiValue = Kept.AtauBarisDiIsiNilaiValue
+                    .TotalNilaiBarisDikali = Kept.TotalNilaiBarisDikali
+                End If
             End With
             ' The accounts chosen for this row (its keys in datanya, as RowEnter lists them), each once, under the row's
             ' SPT1771INo, so LoadData gives them back on it.

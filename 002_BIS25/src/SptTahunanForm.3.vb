@@ -324,7 +324,7 @@ Partial Public Class SPTTahunanForm
 					{x.No, x.NamaDanNPWP, x.JenisPenghasilan, x.Jumlah, x.PajakPenghasilan, x.NomorBukti})
 		Next
 
-		' The 1771-I and 1771-II settings are stored on every row, so the first row gives them back.
+		' Each 1771-I row keeps its own settings; the boxes show the first row's, and the 1771-II settings, stored on every row.
 		Dim l1771I = SptRows(Of ZENTAVIO.SPT1771I)(no).OrderBy(Function(r) r.SPT1771INo).ToList
 		DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows.Clear()
 		For Each x In l1771I

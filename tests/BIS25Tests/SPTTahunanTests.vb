@@ -71,7 +71,7 @@ Public Class SPTTahunanTests
     End Sub
 
     ''' <summary>Save's lists (SptDetails) keep each 1771-I row's chosen accounts under that row's SPT1771INo, where LoadData
-    ''' finds the row to give them back on, and the row's multiplier under its own name.</summary>
+    ''' finds the row to give them back on, and each row's multiplier under its own name.</summary>
     <Fact>
     Public Sub SavedAccountsNameTheRowTheyWereChosenFor()
         Using f As New BIS25.SPTTahunanForm
@@ -84,7 +84,8 @@ Public Class SPTTahunanTests
             Figure(f, 3, "K1")
             f.GetType().GetMethod("SptDetails", Flags).Invoke(f, New Object() {New ZENTAVIO.SPT With {.SPTNo = "S"}})
             Assert.Equal({"H1 S-0002", "K1 S-0004"}, Part(Of List(Of ZENTAVIO.SPT1771IAccount))(f, "listOf1771IAccount").Select(Function(a) a.AccountNo & " " & a.SPT1771INo))
-            Assert.Equal(2D, Part(Of List(Of ZENTAVIO.SPT1771I))(f, "listOf1771I")(0).TotalNilaiBarisDikali)
+            ' Row 2 keeps the multiplier it was worked out with; the others take the boxes, which show row 4's.
+            Assert.Equal({2D, 1D, 2D, 2D}, Part(Of List(Of ZENTAVIO.SPT1771I))(f, "listOf1771I").Take(4).Select(Function(r) r.TotalNilaiBarisDikali))
         End Using
     End Sub
 End Class
