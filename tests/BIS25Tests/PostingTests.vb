@@ -5,8 +5,8 @@ Imports HarmonyLib
 Imports Xunit
 Imports ZENTAVIO
 
-''' <summary>A sales return's cost and an installment's fine (issue 33), posted by the saves their screens call. No SQL Server
-''' here: Harmony patches stand in for it. Rows (the fixtures and what the save inserts) are kept in a list; a select gets copies
+''' <summary>A sales return's cost and an installment's fine (issue 33) and a POS sale's payments (issue 35), posted by the saves
+''' their screens call. No SQL Server here: Harmony patches stand in for it. Rows (the fixtures and what the save inserts) are kept in a list; a select gets copies
 ''' of the rows of its table that its WHERE names (Col=value, Col IN (...)), an increment is added to the rows it names, and
 ''' the other writes are taken as done.</summary>
 Public Class PostingTests
@@ -37,6 +37,12 @@ Public Class PostingTests
 
     ''' <summary>Query.GetLastCOGSAvg, a LINQ query: no earlier cost row.</summary>
     Private Shared Function NoRow() As Boolean
+        Return False
+    End Function
+
+    ''' <summary>SQLFramework.SelectTable(Of POSSales)(Where), a LINQ to SQL query: the POS sales among the rows that Where takes.</summary>
+    Private Shared Function POSSalesWhere(Where As Func(Of POSSales, Boolean), ByRef __result As List(Of POSSales)) As Boolean
+        __result = Rows.OfType(Of POSSales).Where(Where).ToList
         Return False
     End Function
 
@@ -96,7 +102,7 @@ Public Class PostingTests
         Dim Found = Rows.Where(Function(R) String.Equals(IxroRel.Linq.LinQQueryBuilder.GetTableName(R.GetType), M.Groups(1).Value, StringComparison.OrdinalIgnoreCase)).ToList
         For Each C As Match In Regex.Matches(M.Groups(2).Value, "(\w+)\s*(?:=|\bin\b)\s*('[^']*'|[{@][\w}]+|\([^)]*\)|[\w.]+)", RegexOptions.IgnoreCase)
             Dim Token = C.Groups(2).Value, Column = C.Groups(1).Value
-            Dim Wanted = If("{@".Contains(Token(0)), {CStr(Parameter(Token))}, Token.Trim("("c, ")"c).Split(","c).Select(Function(V) V.Trim.Trim("'"c)).ToArray)
+            Dim Wanted = If("{@".Contains(Token(0)), {Convert.ToString(Parameter(Token))}, Token.Trim("("c, ")"c).Split(","c).Select(Function(V) V.Trim.Trim("'"c)).ToArray)
             Found = Found.Where(Function(R) R.GetType.GetProperty(Column) IsNot Nothing AndAlso Wanted.Contains(CStr(R.GetType.GetProperty(Column).GetValue(R)))).ToList
         Next
         Return Found
@@ -120,6 +126,7 @@ Public Class PostingTests
             Patches.Patch(AccessTools.Method(Framework, "AddUpdateTransactionObject", {GetType(Object)}), New HarmonyMethod(GetType(PostingTests), NameOf(Done)))
             Patches.Patch(AccessTools.Method(GetType(System.Data.SqlClient.SqlCommand), "ExecuteNonQuery"), New HarmonyMethod(GetType(PostingTests), NameOf(Done)))
             Patches.Patch(AccessTools.Method(GetType(AlriVio.Query), "GetLastCOGSAvg"), New HarmonyMethod(GetType(PostingTests), NameOf(NoRow)))
+            Patches.Patch(Framework.GetMethods.Single(Function(M) M.Name = "SelectTable" AndAlso M.GetParameters.Length = 1 AndAlso M.GetParameters()(0).ParameterType.Name.StartsWith("Func")).MakeGenericMethod(GetType(POSSales)), New HarmonyMethod(GetType(PostingTests), NameOf(POSSalesWhere)))
             Assert.True(Save(SQL), String.Join(vbLf, Errors))
         Finally
             Patches.UnpatchAll("BIS25Tests.Posting")
@@ -157,5 +164,19 @@ Public Class PostingTests
         Assert.Equal("Cash Dr 105, Fine Cr 5, Receivable Cr 100", Journal)
         Assert.Equal(0D, Installment.MustPay)
         Assert.Equal(0D, Installment.FineLeft)
+    End Sub
+
+    ''' <summary>Exporting a POS sale of 150 paid 90 in cash and 50 by card with a fee of 2 (a split payment), 10 left unpaid:
+    ''' the cash and the card each reach their own method's bank, the card's fee its fee account, and the 10 stays owing.</summary>
+    <Fact>
+    Public Sub POSExportDebitsEachPaymentToItsOwnMethod()
+        Dim Journal = Post({New POSSales With {.SalesNo = 1, .SalesDate = #1/5/2026#, .CustomerNo = "C1", .PaymentMethodNo = 1, .CurrencyConvertion = 1, .UpdatePOSTypeNo = 3,
+                                              .POSSalesStatusNo = AlriVio.Query.EnumPOSSalesStatus.NoVoid, .SubTotal = 150, .GrandTotal = 150, .PaidAmount = 90, .TotalPaid = 140, .ChangeAmount = -10},
+                            New POSSalesDetail With {.SalesNo = 1, .SalesDetailNo = "1-1", .ProductNo = "P1", .Total = 150}, New Product With {.ProductNo = "P1", .SalesAccountNo = "Sales"},
+                            New Customer With {.CustomerNo = "C1", .ARAccountNo = "Receivable"}, New PaymentMethod With {.PaymentMethodNo = 1, .BankAccountNo = "Cash"},
+                            New PaymentMethod With {.PaymentMethodNo = 3, .BankAccountNo = "Card", .FeeAccountNo = "CardFee"},
+                            New POSMultiPayment With {.SalesNo = 1, .POSPaymentNo = "1-1", .PaymentMethodNo = 3, .Amount = 50, .FeeValue = 2}},
+                           Function(SQL) SQL.EksportPOSWithSP(), "1")
+        Assert.Equal("Sales Cr 150, Cash Dr 90, Card Dr 48, CardFee Dr 2, Receivable Dr 10", Journal)
     End Sub
 End Class

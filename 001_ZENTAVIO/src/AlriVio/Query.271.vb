@@ -536,9 +536,11 @@ Partial Public Class Query
     ''' all and took its cost, with 2 it moved the warehouse only, otherwise nothing. The journal is
     ''' a sale's, as CreateSalesAccountHistory writes it: each line credits its product's sales
     ''' account and moves its cost from inventory to COGS; the two order discounts are debited, the
-    ''' tax, the service and the delivery credited, the grand total less the card fee debited to the
-    ''' bank and the fee to the fee account, and what that leaves goes to the customer's receivable.
-    ''' An account the sale lacks is taken from its customer, payment method, tax or the settings.
+    ''' tax, the service and the delivery credited; each payment, the sale's own (what it paid less
+    ''' the change it gave) and each split payment, is debited less its fee to its method's bank and
+    ''' its fee to the fee account, and what that leaves goes to the customer's receivable. An
+    ''' account the sale or a split payment lacks is taken from its customer, payment method, tax or
+    ''' the settings.
     ''' The sale is then marked 3, all moved, so DeletePOSSales takes back its stock and cost with
     ''' its journal.
     ''' </summary>
@@ -575,8 +577,13 @@ Partial Public Class Query
         CreateAccountHistory(If(SalesTax.SalesTaxAccountNo, GetSetting(EnumSettings.TaxAccount)), S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.TaxValue.GetValueOrDefault * Rate, 4), Rate, Lines, , S.BranchNo)
         CreateAccountHistory(If(ServiceTax.SalesTaxAccountNo, If(S.IncomeAccountNo, Method.IncomeAccountNo)), S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.ServiceTaxValue.GetValueOrDefault * Rate, 4), Rate, Lines, , S.BranchNo)
         CreateAccountHistory(If(S.DeliveryAccountNo, GetSetting(EnumSettings.DeliveryAccount)), S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , 0, RoundDecimal(S.DeliveryCost.GetValueOrDefault * Rate, 4), Rate, Lines, , S.BranchNo)
-        CreateAccountHistory(If(S.BankAccountNo, Method.BankAccountNo), S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , RoundDecimal((S.GrandTotal - S.FeeValue) * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        CreateAccountHistory(If(S.BankAccountNo, Method.BankAccountNo), S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , RoundDecimal((S.PaidAmount - Math.Max(S.ChangeAmount, 0) - S.FeeValue) * Rate, 4), 0, Rate, Lines, , S.BranchNo)
         CreateAccountHistory(If(S.FeeAccountNo, Method.FeeAccountNo), S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , RoundDecimal(S.FeeValue * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        For Each Payment In SelectTable(Of POSMultiPayment)(DbColumns.SalesNo, S.SalesNo, "")
+            Dim PaidBy As PaymentMethod = If(SelectObject(Of PaymentMethod)(DbColumns.PaymentMethodNo, Payment.PaymentMethodNo, ""), New PaymentMethod)
+            CreateAccountHistory(If(Payment.BankAccountNo, PaidBy.BankAccountNo), S.SalesNo, S.SalesNo, S.SalesDate, Idx, S.CustomerNo, , , , EnumSource.POSSales, , , , RoundDecimal((Payment.Amount - Payment.FeeValue) * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+            CreateAccountHistory(If(Payment.FeeAccountNo, PaidBy.FeeAccountNo), S.SalesNo, S.SalesNo, S.SalesDate, Idx, , , , , EnumSource.POSSales, , , , RoundDecimal(Payment.FeeValue * Rate, 4), 0, Rate, Lines, , S.BranchNo)
+        Next
         ' What the payment leaves owing (a credit where it paid more) is the customer's, as a sale's receivable.
         Dim Receivable As Decimal = 0
         For Each L In Lines
