@@ -822,9 +822,10 @@ Partial Public Class Query
     Public Enum TransactionTypes
         Perpetual = 1
         Periodic = 2
-        ' Names the callers use for the members above
-        Automaticjurnal = Perpetual
-        Real = Periodic
+        ' Names the callers use for the members above: SettingForm's Perhitungan combo gives Automaticjurnal for its
+        ' first item, Periodik, and Real for Perpetual
+        Automaticjurnal = Periodic
+        Real = Perpetual
     End Enum
     ''' <summary>
     ''' Byte-based selector with two values. 0 and anything above 2 match no member and must be

@@ -29,7 +29,7 @@ Partial Public Class Query
 
         AllSettings = From All In _AllSettings Where All.SettingName = GetSettingName(EnumSettings.IsPerpetual) Select All
         If AllSettings.Count > 0 Then
-            ' Settings stores its combo's index: 0 automatic journals, 1 real, as SettingForm sets it after a save.
+            ' Settings stores its combo's index: 0 Periodik, 1 Perpetual, taken as SettingForm takes it after a save.
             _TransactionType = If(CInt(AllSettings.ToList()(0).SettingValue) = 0, TransactionTypes.Automaticjurnal, TransactionTypes.Real)
         End If
 
