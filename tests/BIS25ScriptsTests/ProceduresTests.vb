@@ -102,7 +102,8 @@ Public Class ProceduresTests
 
     ''' <summary>
     ''' A list delete deletes and takes back what its single delete does: each table the single delete deletes from
-    ''' (AddDeleteQuery, or a DELETE it queues) the procedure deletes from, naming the column whose value the single
+    ''' (AddDeleteQuery, or a DELETE it queues, also in a Delete… of its file that it hands the record, as
+    ''' DeleteContactList) the procedure deletes from, naming the column whose value, or whose condition, the single
     ''' delete passes, and only with @IsCommit where the single delete does so only when IsCommit is True; it deletes
     ''' from no other table but the record's own (its last DELETE); and each count the single delete takes back
     ''' (AddIncrementUpdate, and UpdateParentAccount's balances above an account) it updates.
@@ -115,20 +116,36 @@ Public Class ProceduresTests
     <InlineData("Query.105.vb", "Function DeleteHistoryPoint(", "MultiDeleteHistoryPointWithSP")>
     <InlineData("Query.108.vb", "Function DeleteTicket(", "MultiDeleteTicketWithSP")>
     <InlineData("Query.113.vb", "Function DeleteProduct(", "MultiDeleteProductWithSP")>
+    <InlineData("Query.107.vb", "Function DeleteCustomer(", "MultiDeleteCustomerWithSP")>
+    <InlineData("Query.104.vb", "Function DeleteSupplier(", "MultiDeleteSupplierWithSP")>
+    <InlineData("Query.104.vb", "Function DeleteSalesman(", "MultiDeleteSalesmanWithSP")>
+    <InlineData("Query.105.vb", "Function DeleteCollector(", "MultiDeleteCollectorWithSP")>
+    <InlineData("Query.107.vb", "Function DeleteProspectiveCustomer(", "MultiDeleteProspectiveCustomerWithSP")>
+    <InlineData("Query.110.vb", "Function DeleteCategory(", "MultiDeleteCategoryWithSP")>
+    <InlineData("Query.100.vb", "Function DeleteSalesmanAttendance(", "MultiDeleteSalesmanAttendanceWithSP")>
+    <InlineData("Query.140.vb", "Function DeleteRoom(", "MultiDeleteRoomWithSP")>
+    <InlineData("Query.105.vb", "Function DeleteWarehouse(", "MultiDeleteWarehouseWithSP")>
+    <InlineData("Query.130.vb", "Function DeleteProductSerialNumber(", "MultiDeleteProductSerialNumberWithSP")>
+    <InlineData("Query.143.vb", "Function DeleteServiceHistory(", "MultiDeleteServiceHistoryWithSP")>
     Public Sub ListDeleteDeletesAndTakesBackWhatTheSingleDeleteDoes(file As String, method As String, procedure As String)
         Dim field = Function(type As Type, name As String) CStr(type.GetField(name).GetValue(Nothing))
         Dim expected As New List(Of String)
         Dim keys As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Dim updated As New List(Of String)
         Dim commitBlocks As New Stack(Of Boolean)
-        For Each line In ProceduresTests.Method(file, method).Split(ControlChars.Lf).Select(Function(l) l.Trim).Where(Function(l) Not l.StartsWith("'"))
+        Dim source = IO.File.ReadAllText(Path.Combine(Mappings.Root, "001_ZENTAVIO", "src", "AlriVio", file))
+        Dim text = Regex.Replace(ProceduresTests.Method(file, method), "(?m)^\s*(Delete\w+)\(Edited\w+\)[ \t\r]*$",
+            Function(c) If(source.Contains("Function " & c.Groups(1).Value & "("), ProceduresTests.Method(file, "Function " & c.Groups(1).Value & "("), c.Value))
+        For Each line In text.Split(ControlChars.Lf).Select(Function(l) l.Trim).Where(Function(l) Not l.StartsWith("'"))
             If Regex.IsMatch(line, "^If\b.*\bThen$") Then commitBlocks.Push(Regex.IsMatch(line, "^If \(?IsCommit\)? Then$"))
             If line.StartsWith("End If") Then commitBlocks.Pop()
-            Dim deleted = Regex.Match(line, "AddDeleteQuery\(DbTable\.(?<table>\w+), DbColumns\.\w+, .*\.(?<key>\w+)\)$|WHERE \{1\}=\{2\}"", DbTable\.(?<table>\w+), DbColumns\.(?<key>\w+),")
+            Dim deleted = Regex.Match(line, "AddDeleteQuery\(DbTable\.(?<table>\w+), DbColumns\.\w+, .*\.(?<key>\w+)\)$|WHERE \{1\}=\{2\}"", DbTable\.(?<table>\w+), DbColumns\.(?<column>\w+),|" &
+                                      "AddDeleteQuery\(DbTable\.(?<table>\w+), (?:DbColumns\.(?<column>\w+) &|\w+\)$)")
             If deleted.Success Then
                 Dim table = field(GetType(ZENTAVIO.AlriVio.DbTable), deleted.Groups("table").Value)
                 expected.Add(table & If(commitBlocks.Contains(True), " with @IsCommit", ""))
-                keys(table) = If(line.Contains("AddDeleteQuery("), deleted.Groups("key").Value, field(GetType(ZENTAVIO.AlriVio.DbColumns), deleted.Groups("key").Value))
+                If deleted.Groups("key").Success Then keys(table) = deleted.Groups("key").Value
+                If deleted.Groups("column").Success Then keys(table) = field(GetType(ZENTAVIO.AlriVio.DbColumns), deleted.Groups("column").Value)
             End If
             For Each m As Match In Regex.Matches(line, "AddIncrementUpdate\(DbTable\.(\w+), DbColumns\.(\w+)|UpdateParentAccount\(")
                 updated.Add(If(m.Groups(1).Success, field(GetType(ZENTAVIO.AlriVio.DbTable), m.Groups(1).Value) & "." & field(GetType(ZENTAVIO.AlriVio.DbColumns), m.Groups(2).Value),

@@ -202,6 +202,8 @@ Partial Public Class Query
             SQLQueryParams.Add(Param)
             Param = New System.Data.SqlClient.SqlParameter("@IsCommit", IsCommit)
             SQLQueryParams.Add(Param)
+            Param = New System.Data.SqlClient.SqlParameter("@ContactSourceNo", CByte(EnumContactSource.Supplier))
+            SQLQueryParams.Add(Param)
             Dim loginUserName As String = If(LoginUser IsNot Nothing, LoginUser.UserName, "")
             Param = New System.Data.SqlClient.SqlParameter("@UserName", loginUserName)
             SQLQueryParams.Add(Param)

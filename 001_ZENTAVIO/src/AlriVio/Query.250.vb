@@ -211,6 +211,8 @@ Namespace AlriVio
 
                 param = New SqlParameter("@IsCommit", IsCommit)
                 qparam.Add(param)
+                param = New SqlParameter("@ContactSourceNo", CByte(EnumContactSource.Customer))
+                qparam.Add(param)
 
                 param = New SqlParameter("@IsMembershipSystem", IsMembershipSystem)
                 qparam.Add(param)
@@ -422,6 +424,8 @@ Namespace AlriVio
                 qparam.Add(param)
 
                 param = New SqlParameter("@IsCommit", IsCommit)
+                qparam.Add(param)
+                param = New SqlParameter("@ContactSourceNo", CByte(EnumContactSource.ProspectiveCustomer))
                 qparam.Add(param)
 
                 Dim UserName As String = If(LoginUser IsNot Nothing, LoginUser.UserName, "")

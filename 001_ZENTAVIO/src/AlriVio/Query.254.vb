@@ -59,6 +59,10 @@ Partial Public Class Query
 
             objParam = New SqlParameter("@IsCommit", IsCommit)
             listOfParam.Add(objParam)
+            objParam = New SqlParameter("@ReplacedStatusNo", CByte(ServiceStatus.Diganti))
+            listOfParam.Add(objParam)
+            objParam = New SqlParameter("@ReceivedStatusNo", CByte(ServiceStatus.Diterima))
+            listOfParam.Add(objParam)
 
             ' Without a logged-in user the procedure gets an empty user name.
             Dim UserName As String = If(LoginUser Is Nothing, "", LoginUser.UserName)

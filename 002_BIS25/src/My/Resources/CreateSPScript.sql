@@ -921,6 +921,10 @@ BEGIN
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Categories] WHERE CHARINDEX(',' + RTRIM(CAST([CategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Categories'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[CategoryLanguages] WHERE [CategoryNo] IN (SELECT [CategoryNo] FROM [dbo].[Categories] WHERE CHARINDEX(',' + RTRIM(CAST([CategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    -- As DeleteCategory: each parent loses a child.
+    UPDATE [dbo].[Categories] SET [TotalChild] = [Categories].[TotalChild] - x.[Children]
+    FROM [dbo].[Categories] JOIN (SELECT [ParentCategoryNo], COUNT(*) AS [Children] FROM [dbo].[Categories]
+        WHERE CHARINDEX(',' + RTRIM(CAST([CategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [ParentCategoryNo] IS NOT NULL GROUP BY [ParentCategoryNo]) AS x ON x.[ParentCategoryNo] = [Categories].[CategoryNo];
     DELETE FROM [dbo].[Categories] WHERE CHARINDEX(',' + RTRIM(CAST([CategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -982,6 +986,7 @@ CREATE PROCEDURE [dbo].[MultiDeleteCollectorWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
+    @ContactSourceNo TinyInt = NULL,
     @UserName VarChar(100) = NULL,
     @ErrorText VarChar(MAX) = NULL OUTPUT,
     @XML Xml = NULL OUTPUT,
@@ -991,6 +996,12 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Collectors] WHERE CHARINDEX(',' + RTRIM(CAST([CollectorNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Collectors'), BINARY BASE64, TYPE, ROOT('Root'));
+    -- As DeleteCollector: with @IsCommit the contacts of @ContactSourceNo and their groups go.
+    IF @IsCommit = 1
+    BEGIN
+        DELETE FROM [dbo].[ContactGroups] WHERE [ContactNo] IN (SELECT [ContactNo] FROM [dbo].[Contacts] WHERE [ContactSourceNo] = @ContactSourceNo AND [RefNo] IN (SELECT [CollectorNo] FROM [dbo].[Collectors] WHERE CHARINDEX(',' + RTRIM(CAST([CollectorNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+        DELETE FROM [dbo].[Contacts] WHERE [ContactSourceNo] = @ContactSourceNo AND [RefNo] IN (SELECT [CollectorNo] FROM [dbo].[Collectors] WHERE CHARINDEX(',' + RTRIM(CAST([CollectorNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    END
     DELETE FROM [dbo].[Collectors] WHERE CHARINDEX(',' + RTRIM(CAST([CollectorNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1211,6 +1222,7 @@ CREATE PROCEDURE [dbo].[MultiDeleteCustomerWithSP]
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
     @IsMembershipSystem Bit = NULL,
+    @ContactSourceNo TinyInt = NULL,
     @UserName VarChar(100) = NULL,
     @ErrorText VarChar(MAX) = NULL OUTPUT,
     @XML Xml = NULL OUTPUT,
@@ -1239,10 +1251,20 @@ BEGIN
         RETURN;
     END
     SET @XML = (SELECT * FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Customers'), BINARY BASE64, TYPE, ROOT('Root'));
+    -- As DeleteCustomer: the details and custom column values go, the fingers with @IsMembershipSystem; with @IsCommit the
+    -- fingers, log, point history and contact list (the contacts of @ContactSourceNo and their groups) go too. Wallets stay.
     DELETE FROM [dbo].[CustomerDetails] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[CustomerFingers] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[CustomerLogs] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[CustomerWallets] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ColumnReferencesValues] WHERE [RefNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    IF @IsMembershipSystem = 1
+        DELETE FROM [dbo].[CustomerFingers] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    IF @IsCommit = 1
+    BEGIN
+        DELETE FROM [dbo].[CustomerFingers] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+        DELETE FROM [dbo].[CustomerLogs] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+        DELETE FROM [dbo].[HistoryPoint] WHERE [CustomerNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+        DELETE FROM [dbo].[ContactGroups] WHERE [ContactNo] IN (SELECT [ContactNo] FROM [dbo].[Contacts] WHERE [ContactSourceNo] = @ContactSourceNo AND [RefNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+        DELETE FROM [dbo].[Contacts] WHERE [ContactSourceNo] = @ContactSourceNo AND [RefNo] IN (SELECT [CustomerNo] FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    END
     DELETE FROM [dbo].[Customers] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -1900,8 +1922,10 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[ProductSerialNumber] WHERE (CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('ProductSerialNumber'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[ProductSerialNumberDetails] WHERE [ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ProductSerialNumber] WHERE (CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
-    DELETE FROM [dbo].[ProductSerialNumberWarehouse] WHERE [ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ProductSerialNumber] WHERE (CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+    -- As DeleteProductSerialNumber: the serial's warehouse rows go only with @IsCommit (an edit deletes the serial and saves
+    -- it again); its detail rows stay.
+    IF @IsCommit = 1
+        DELETE FROM [dbo].[ProductSerialNumberWarehouse] WHERE [ProductSerialNumberNo] IN (SELECT [ProductSerialNumberNo] FROM [dbo].[ProductSerialNumber] WHERE (CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
     DELETE FROM [dbo].[ProductSerialNumber] WHERE (CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2006,6 +2030,7 @@ CREATE PROCEDURE [dbo].[MultiDeleteProspectiveCustomerWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
+    @ContactSourceNo TinyInt = NULL,
     @UserName VarChar(100) = NULL,
     @ErrorText VarChar(MAX) = NULL OUTPUT,
     @XML Xml = NULL OUTPUT,
@@ -2024,6 +2049,12 @@ BEGIN
         RETURN;
     END
     SET @XML = (SELECT * FROM [dbo].[ProspectiveCustomers] WHERE CHARINDEX(',' + RTRIM(CAST([ProspectiveCustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ProspectiveCustomers'), BINARY BASE64, TYPE, ROOT('Root'));
+    -- As DeleteProspectiveCustomer: with @IsCommit the contacts of @ContactSourceNo and their groups go.
+    IF @IsCommit = 1
+    BEGIN
+        DELETE FROM [dbo].[ContactGroups] WHERE [ContactNo] IN (SELECT [ContactNo] FROM [dbo].[Contacts] WHERE [ContactSourceNo] = @ContactSourceNo AND [RefNo] IN (SELECT CAST([ProspectiveCustomerNo] AS VarChar(100)) FROM [dbo].[ProspectiveCustomers] WHERE CHARINDEX(',' + RTRIM(CAST([ProspectiveCustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+        DELETE FROM [dbo].[Contacts] WHERE [ContactSourceNo] = @ContactSourceNo AND [RefNo] IN (SELECT CAST([ProspectiveCustomerNo] AS VarChar(100)) FROM [dbo].[ProspectiveCustomers] WHERE CHARINDEX(',' + RTRIM(CAST([ProspectiveCustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    END
     DELETE FROM [dbo].[ProspectiveCustomers] WHERE CHARINDEX(',' + RTRIM(CAST([ProspectiveCustomerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2464,8 +2495,8 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Rooms] WHERE CHARINDEX(',' + RTRIM(CAST([RoomNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Rooms'), BINARY BASE64, TYPE, ROOT('Root'));
+    -- As DeleteRoom: the price levels go, the cleaning history stays.
     DELETE FROM [dbo].[RoomAdditionalPriceLevels] WHERE [RoomNo] IN (SELECT [RoomNo] FROM [dbo].[Rooms] WHERE CHARINDEX(',' + RTRIM(CAST([RoomNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[RoomCleaningHistories] WHERE [RoomNo] IN (SELECT [RoomNo] FROM [dbo].[Rooms] WHERE CHARINDEX(',' + RTRIM(CAST([RoomNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[Rooms] WHERE CHARINDEX(',' + RTRIM(CAST([RoomNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2540,6 +2571,8 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[SalesmanAttendences] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SalesmanAttendences'), BINARY BASE64, TYPE, ROOT('Root'));
+    -- As DeleteSalesmanAttendance: the attendance's products go with it.
+    DELETE FROM [dbo].[SalesmanAttendenceProducts] WHERE [SalesmanAttendanceNo] IN (SELECT [No] FROM [dbo].[SalesmanAttendences] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[SalesmanAttendences] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2551,6 +2584,7 @@ CREATE PROCEDURE [dbo].[MultiDeleteSalesmanWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
+    @ContactSourceNo TinyInt = NULL,
     @UserName VarChar(100) = NULL,
     @ErrorText VarChar(MAX) = NULL OUTPUT,
     @XML Xml = NULL OUTPUT,
@@ -2560,6 +2594,16 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Salesman] WHERE CHARINDEX(',' + RTRIM(CAST([SalesmanNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Salesman'), BINARY BASE64, TYPE, ROOT('Root'));
+    -- As DeleteSalesman: each parent loses a child.
+    UPDATE [dbo].[Salesman] SET [TotalChild] = [Salesman].[TotalChild] - x.[Children]
+    FROM [dbo].[Salesman] JOIN (SELECT [SalesmanParentNo], COUNT(*) AS [Children] FROM [dbo].[Salesman]
+        WHERE CHARINDEX(',' + RTRIM(CAST([SalesmanNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [SalesmanParentNo] IS NOT NULL GROUP BY [SalesmanParentNo]) AS x ON x.[SalesmanParentNo] = [Salesman].[SalesmanNo];
+    -- With @IsCommit the contacts of @ContactSourceNo and their groups go.
+    IF @IsCommit = 1
+    BEGIN
+        DELETE FROM [dbo].[ContactGroups] WHERE [ContactNo] IN (SELECT [ContactNo] FROM [dbo].[Contacts] WHERE [ContactSourceNo] = @ContactSourceNo AND [RefNo] IN (SELECT [SalesmanNo] FROM [dbo].[Salesman] WHERE CHARINDEX(',' + RTRIM(CAST([SalesmanNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+        DELETE FROM [dbo].[Contacts] WHERE [ContactSourceNo] = @ContactSourceNo AND [RefNo] IN (SELECT [SalesmanNo] FROM [dbo].[Salesman] WHERE CHARINDEX(',' + RTRIM(CAST([SalesmanNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    END
     DELETE FROM [dbo].[Salesman] WHERE CHARINDEX(',' + RTRIM(CAST([SalesmanNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -2703,6 +2747,8 @@ CREATE PROCEDURE [dbo].[MultiDeleteServiceHistoryWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
+    @ReplacedStatusNo TinyInt = NULL,
+    @ReceivedStatusNo TinyInt = NULL,
     @UserName VarChar(100) = NULL,
     @ErrorText VarChar(MAX) = NULL OUTPUT,
     @XML Xml = NULL OUTPUT,
@@ -2712,6 +2758,22 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[ServiceHistory] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceHistoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ServiceHistory'), BINARY BASE64, TYPE, ROOT('Root'));
+    -- As DeleteServiceHistory: a history that replaced the product (@ReplacedStatusNo) takes back the stock its save moved, the
+    -- exchange product back into its scrap warehouse and the serviced product out of its stock warehouse; each service goes back
+    -- to @ReceivedStatusNo.
+    UPDATE [dbo].[Products] SET [Qty] = [Products].[Qty] + x.[Qty]
+    FROM [dbo].[Products] JOIN (SELECT [ProductNo], SUM([Qty]) AS [Qty] FROM (
+            SELECT h.[ExchangeProductNo] AS [ProductNo], 1 AS [Qty] FROM [dbo].[ServiceHistory] h WHERE CHARINDEX(',' + RTRIM(CAST(h.[ServiceHistoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND h.[ServiceStatusNo] = @ReplacedStatusNo
+            UNION ALL
+            SELECT s.[ProductNo], -1 FROM [dbo].[ServiceHistory] h JOIN [dbo].[Services] s ON s.[ServiceNo] = h.[ServiceNo] WHERE CHARINDEX(',' + RTRIM(CAST(h.[ServiceHistoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND h.[ServiceStatusNo] = @ReplacedStatusNo) AS m
+        GROUP BY [ProductNo]) AS x ON x.[ProductNo] = [Products].[ProductNo];
+    UPDATE [dbo].[WarehouseItems] SET [Qty] = [WarehouseItems].[Qty] + x.[Qty]
+    FROM [dbo].[WarehouseItems] JOIN (SELECT [WarehouseNo], [ProductNo], SUM([Qty]) AS [Qty] FROM (
+            SELECT h.[ScrapWarehouseNo] AS [WarehouseNo], h.[ExchangeProductNo] AS [ProductNo], 1 AS [Qty] FROM [dbo].[ServiceHistory] h WHERE CHARINDEX(',' + RTRIM(CAST(h.[ServiceHistoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND h.[ServiceStatusNo] = @ReplacedStatusNo
+            UNION ALL
+            SELECT h.[StockWarehouseNo], s.[ProductNo], -1 FROM [dbo].[ServiceHistory] h JOIN [dbo].[Services] s ON s.[ServiceNo] = h.[ServiceNo] WHERE CHARINDEX(',' + RTRIM(CAST(h.[ServiceHistoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND h.[ServiceStatusNo] = @ReplacedStatusNo) AS m
+        GROUP BY [WarehouseNo], [ProductNo]) AS x ON x.[WarehouseNo] = [WarehouseItems].[WarehouseNo] AND x.[ProductNo] = [WarehouseItems].[ProductNo];
+    UPDATE [dbo].[Services] SET [ServiceStatusNo] = @ReceivedStatusNo WHERE [ServiceNo] IN (SELECT [ServiceNo] FROM [dbo].[ServiceHistory] h WHERE CHARINDEX(',' + RTRIM(CAST(h.[ServiceHistoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ServiceHistoryDetails] WHERE [ServiceHistoryNo] IN (SELECT [ServiceHistoryNo] FROM [dbo].[ServiceHistory] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceHistoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[ServiceHistory] WHERE CHARINDEX(',' + RTRIM(CAST([ServiceHistoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -3007,6 +3069,7 @@ CREATE PROCEDURE [dbo].[MultiDeleteSupplierWithSP]
     @ListNo VarChar(MAX) = NULL,
     @QuickCalc Bit = NULL,
     @IsCommit Bit = NULL,
+    @ContactSourceNo TinyInt = NULL,
     @UserName VarChar(100) = NULL,
     @ErrorText VarChar(MAX) = NULL OUTPUT,
     @XML Xml = NULL OUTPUT,
@@ -3016,7 +3079,15 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Suppliers] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Suppliers'), BINARY BASE64, TYPE, ROOT('Root'));
+    -- As DeleteSupplier: the banks and custom column values go; with @IsCommit the contacts of @ContactSourceNo and
+    -- their groups too.
     DELETE FROM [dbo].[SupplierBanks] WHERE [SupplierNo] IN (SELECT [SupplierNo] FROM [dbo].[Suppliers] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    DELETE FROM [dbo].[ColumnReferencesValues] WHERE [RefNo] IN (SELECT [SupplierNo] FROM [dbo].[Suppliers] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    IF @IsCommit = 1
+    BEGIN
+        DELETE FROM [dbo].[ContactGroups] WHERE [ContactNo] IN (SELECT [ContactNo] FROM [dbo].[Contacts] WHERE [ContactSourceNo] = @ContactSourceNo AND [RefNo] IN (SELECT [SupplierNo] FROM [dbo].[Suppliers] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0));
+        DELETE FROM [dbo].[Contacts] WHERE [ContactSourceNo] = @ContactSourceNo AND [RefNo] IN (SELECT [SupplierNo] FROM [dbo].[Suppliers] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    END
     DELETE FROM [dbo].[Suppliers] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
@@ -3495,8 +3566,7 @@ BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
     SET @XML = (SELECT * FROM [dbo].[Warehouses] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Warehouses'), BINARY BASE64, TYPE, ROOT('Root'));
-    DELETE FROM [dbo].[WarehouseItems] WHERE [WarehouseNo] IN (SELECT [WarehouseNo] FROM [dbo].[Warehouses] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
-    DELETE FROM [dbo].[WarehouseItemsCombination] WHERE [WarehouseNo] IN (SELECT [WarehouseNo] FROM [dbo].[Warehouses] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
+    -- As DeleteWarehouse: the warehouse's items and combinations stay (an edit deletes the warehouse and saves it again).
     DELETE FROM [dbo].[Warehouses] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
 END
