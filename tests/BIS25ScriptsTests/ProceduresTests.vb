@@ -42,6 +42,41 @@ Public Class ProceduresTests
     <InlineData("Query.123.vb", "Function DeleteVoucher(", "CheckDeleteAuthorization", "MultiDeleteVoucherWithSP")>
     <InlineData("Query.111.vb", "Function DeleteBillOfMaterial(", "BeginTransaction", "MultiDeleteBillOfMaterialWithSP")>
     <InlineData("Query.112.vb", "Function DeleteMaterialRelease(", "CheckDeleteAuthorization", "MultiDeleteMaterialRelease")>
+    <InlineData("Query.141.vb", "Function DeleteArea(", "CheckDeleteAuthorization", "MultiDeleteAreaWithSP")>
+    <InlineData("Query.102.vb", "Function DeleteAttribute(", "CheckDeleteAuthorization", "MultiDeleteAttributeWithSP")>
+    <InlineData("Query.141.vb", "Function DeleteBranch(", "CheckDeleteAuthorization", "MultiDeleteBranchWithSP")>
+    <InlineData("Query.143.vb", "Function DeleteBrand(", "CheckDeleteAuthorization", "MultiDeleteBrandWithSP")>
+    <InlineData("Query.110.vb", "Function DeleteCategory(", "CheckDeleteAuthorization", "MultiDeleteCategoryWithSP")>
+    <InlineData("Query.141.vb", "Function DeleteCity(", "CheckDeleteAuthorization", "MultiDeleteCityWithSP")>
+    <InlineData("Query.105.vb", "Function DeleteCollector(", "CheckDeleteAuthorization", "MultiDeleteCollectorWithSP")>
+    <InlineData("Query.108.vb", "Function DeleteCostCenter(", "CheckDeleteAuthorization", "MultiDeleteCostCenterWithSP")>
+    <InlineData("Query.141.vb", "Function DeleteCountry(", "CheckDeleteAuthorization", "MultiDeleteCountryWithSP")>
+    <InlineData("Query.108.vb", "Function DeleteCurrency(", "CheckDeleteAuthorization", "MultiDeleteCurrencyWithSP")>
+    <InlineData("Query.106.vb", "Function DeleteCustomerType(", "CheckDeleteAuthorization", "MultiDeleteCustomerTypeWithSP")>
+    <InlineData("Query.141.vb", "Function DeleteFeedback(", "CheckDeleteAuthorization", "MultiDeleteFeedbackWithSP")>
+    <InlineData("Query.141.vb", "Function DeleteLoker(", "CheckDeleteAuthorization", "MultiDeleteLokerWithSP")>
+    <InlineData("Query.123.vb", "Function DeleteLotterySchedule(", "CheckDeleteAuthorization", "MultiDeleteLotteryScheduleWithSP")>
+    <InlineData("Query.106.vb", "Function DeletePaymentMethode(", "CheckDeleteAuthorization", "MultiDeletePaymentMethodeWithSP")>
+    <InlineData("Query.123.vb", "Function DeletePrize(", "CheckDeleteAuthorization", "MultiDeletePrizeWithSP")>
+    <InlineData("Query.111.vb", "Function DeleteProductiomDepartment(", "CheckDeleteAuthorization", "MultiDeleteProductiomDepartmentWithSP")>
+    <InlineData("Query.130.vb", "Function DeleteProductSerialNumber(", "CheckDeleteAuthorization", "MultiDeleteProductSerialNumberWithSP")>
+    <InlineData("Query.141.vb", "Function DeleteProvince(", "CheckDeleteAuthorization", "MultiDeleteProvinceWithSP")>
+    <InlineData("Query.142.vb", "Function DeleteQueueDepartment(", "CheckDeleteAuthorization", "MultiDeleteQueueDepartmentWithSP")>
+    <InlineData("Query.141.vb", "Function DeleteRegion(", "CheckDeleteAuthorization", "MultiDeleteRegionWithSP")>
+    <InlineData("Query.140.vb", "Function DeleteRoom(", "CheckDeleteAuthorization", "MultiDeleteRoomWithSP")>
+    <InlineData("Query.104.vb", "Function DeleteSalesman(", "CheckDeleteAuthorization", "MultiDeleteSalesmanWithSP")>
+    <InlineData("Query.105.vb", "Function DeleteSalesTeam(", "CheckDeleteAuthorization", "MultiDeleteSalesTeamWithSP")>
+    <InlineData("Query.106.vb", "Function DeleteShipment(", "CheckDeleteAuthorization", "MultiDeleteShipmentWithSP")>
+    <InlineData("Query.107.vb", "Function DeleteSupplierType(", "CheckDeleteAuthorization", "MultiDeleteSupplierTypeWithSP")>
+    <InlineData("Query.104.vb", "Function DeleteSupplier(", "CheckDeleteAuthorization", "MultiDeleteSupplierWithSP")>
+    <InlineData("Query.144.vb", "Function DeleteTable(", "CheckDeleteAuthorization", "MultiDeleteTableWithSP")>
+    <InlineData("Query.105.vb", "Function DeleteTax(", "CheckDeleteAuthorization", "MultiDeleteTaxWithSP")>
+    <InlineData("Query.142.vb", "Function DeleteTechnician(", "CheckDeleteAuthorization", "MultiDeleteTechnicianWithSP")>
+    <InlineData("Query.106.vb", "Function DeleteTerm(", "CheckDeleteAuthorization", "MultiDeleteTermWithSP")>
+    <InlineData("Query.144.vb", "Function DeleteTherapist(", "CheckDeleteAuthorization", "MultiDeleteTherapistWithSP")>
+    <InlineData("Query.106.vb", "Function DeleteTransactionPointType(", "CheckDeleteAuthorization", "MultiDeleteTransactionPointTypeWihtSP")>
+    <InlineData("Query.108.vb", "Function DeleteVoucherType(", "CheckDeleteAuthorization", "MultiDeleteVoucherTypeWithSP")>
+    <InlineData("Query.105.vb", "Function DeleteWarehouse(", "CheckDeleteAuthorization", "MultiDeleteWarehouseWithSP")>
     Public Sub ListDeleteChecksWhatTheSingleDeleteChecksBeforeItDeletes(file As String, method As String, [until] As String, procedure As String)
         Dim source = IO.File.ReadAllText(Path.Combine(Mappings.Root, "001_ZENTAVIO", "src", "AlriVio", file))
         Dim start = source.IndexOf(method)

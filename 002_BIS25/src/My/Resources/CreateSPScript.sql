@@ -787,6 +787,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteArea refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Tables] d WHERE d.[AreaNo] = a.[AreaNo]) THEN 'Area ' + ISNULL(a.[AreaName], '') + ' tidak bisa dihapus karena terdapat di menu tabel'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Roles] d WHERE d.[DefaultAreaNo] = a.[AreaNo]) THEN 'Area ' + ISNULL(a.[AreaName], '') + ' tidak bisa dihapus karena terdapat di menu role'
+                END AS [Message]
+            FROM [dbo].[Area] a WHERE CHARINDEX(',' + RTRIM(CAST([AreaNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Area] WHERE CHARINDEX(',' + RTRIM(CAST([AreaNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Area'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Area] WHERE CHARINDEX(',' + RTRIM(CAST([AreaNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -807,6 +821,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteAttribute refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ProductCombinationDetails] d WHERE d.[AttributeNo] = a.[AttributeNo]) THEN 'Attribute ' + ISNULL(a.[AttributeName], '') + ' tidak bisa dihapus karena sudah terdapat di menu Barang Dan Jasa'
+                END AS [Message]
+            FROM [dbo].[Attributes] a WHERE CHARINDEX(',' + RTRIM(CAST([AttributeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Attributes] WHERE CHARINDEX(',' + RTRIM(CAST([AttributeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Attributes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[AttributeDetails] WHERE [AttributeNo] IN (SELECT [AttributeNo] FROM [dbo].[Attributes] WHERE CHARINDEX(',' + RTRIM(CAST([AttributeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[Attributes] WHERE CHARINDEX(',' + RTRIM(CAST([AttributeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
@@ -857,6 +884,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteBranch refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ImportAccountHistories] d WHERE d.[BranchNo] = a.[BranchNo]) THEN 'Cabang ' + ISNULL(a.[BranchName], '') + ' tidak bisa dihapus karena terdapat di menu Import Account History'
+                END AS [Message]
+            FROM [dbo].[Branches] a WHERE CHARINDEX(',' + RTRIM(CAST([BranchNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Branches] WHERE CHARINDEX(',' + RTRIM(CAST([BranchNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Branches'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Branches] WHERE CHARINDEX(',' + RTRIM(CAST([BranchNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -877,6 +917,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteBrand refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Products] d WHERE d.[BrandNo] = a.[BrandNo]) THEN 'Brand ' + ISNULL(a.[BrandName], '') + ' tidak bisa dihapus karena terdapat di menu Product'
+                END AS [Message]
+            FROM [dbo].[Brands] a WHERE CHARINDEX(',' + RTRIM(CAST([BrandNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Brands] WHERE CHARINDEX(',' + RTRIM(CAST([BrandNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Brands'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Brands] WHERE CHARINDEX(',' + RTRIM(CAST([BrandNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -919,6 +972,21 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteCategory refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Products] d WHERE d.[CategoryNo] = a.[CategoryNo]) THEN 'Kategori ' + ISNULL(a.[CategoryName], '') + ' tidak bisa dihapus karena terdapat di menu produk'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PaymentMethodDiscountCategories] d WHERE d.[CategoryNo] = a.[CategoryNo]) THEN 'Kategori ' + ISNULL(a.[CategoryName], '') + ' tidak bisa dihapus karena terdapat di menu kategori metode pembayaran'
+                WHEN a.[TotalChild] > 0 THEN 'Kategori ' + ISNULL(a.[CategoryName], '') + ' tidak bisa dihapus karena merupakan induk kategori lainnya'
+                END AS [Message]
+            FROM [dbo].[Categories] a WHERE CHARINDEX(',' + RTRIM(CAST([CategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Categories] WHERE CHARINDEX(',' + RTRIM(CAST([CategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Categories'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[CategoryLanguages] WHERE [CategoryNo] IN (SELECT [CategoryNo] FROM [dbo].[Categories] WHERE CHARINDEX(',' + RTRIM(CAST([CategoryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     -- As DeleteCategory: each parent loses a child.
@@ -974,6 +1042,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteCity refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Branches] d WHERE d.[CityNo] = a.[CityNo]) THEN 'Kota ' + ISNULL(a.[CityName], '') + ' tidak bisa dihapus karena terdapat di menu Cabang'
+                END AS [Message]
+            FROM [dbo].[Cities] a WHERE CHARINDEX(',' + RTRIM(CAST([CityNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Cities] WHERE CHARINDEX(',' + RTRIM(CAST([CityNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Cities'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Cities] WHERE CHARINDEX(',' + RTRIM(CAST([CityNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -995,6 +1076,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteCollector refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[CustomerPayments] d WHERE d.[CollectorNo] = a.[CollectorNo]) THEN 'Kolektor ' + ISNULL(a.[CollectorName], '') + ' tidak bisa dihapus karena sudah terdapat di menu pelunasan'
+                END AS [Message]
+            FROM [dbo].[Collectors] a WHERE CHARINDEX(',' + RTRIM(CAST([CollectorNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Collectors] WHERE CHARINDEX(',' + RTRIM(CAST([CollectorNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Collectors'), BINARY BASE64, TYPE, ROOT('Root'));
     -- As DeleteCollector: with @IsCommit the contacts of @ContactSourceNo and their groups go.
     IF @IsCommit = 1
@@ -1092,6 +1186,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteCostCenter refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[AccountHistories] d WHERE d.[CostCenterNo] = a.[CostCenterNo]) THEN 'Cost Center ' + ISNULL(a.[CostCenterName], '') + ' tidak bisa dihapus karena terdapat di menu account history'
+                END AS [Message]
+            FROM [dbo].[CostCenters] a WHERE CHARINDEX(',' + RTRIM(CAST([CostCenterNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[CostCenters] WHERE CHARINDEX(',' + RTRIM(CAST([CostCenterNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('CostCenters'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[CostCenters] WHERE CHARINDEX(',' + RTRIM(CAST([CostCenterNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1112,6 +1219,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteCountry refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Branches] d WHERE d.[CountryNo] = a.[CountryNo]) THEN 'Negara ' + ISNULL(a.[CountryName], '') + ' tidak bisa dihapus karena terdapat di menu Cabang'
+                END AS [Message]
+            FROM [dbo].[Countries] a WHERE CHARINDEX(',' + RTRIM(CAST([CountryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Countries] WHERE CHARINDEX(',' + RTRIM(CAST([CountryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Countries'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Countries] WHERE CHARINDEX(',' + RTRIM(CAST([CountryNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1132,6 +1252,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteCurrency refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Suppliers] d WHERE d.[CurrencyNo] = a.[CurrencyNo]) THEN 'Mata uang ' + ISNULL(a.[CurrencyName], '') + ' tidak bisa dihapus karena terdapat di menu supplier'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Customers] d WHERE d.[CurrencyNo] = a.[CurrencyNo]) THEN 'Mata uang ' + ISNULL(a.[CurrencyName], '') + ' tidak bisa dihapus karena terdapat di menu pelanggan'
+                END AS [Message]
+            FROM [dbo].[Currency] a WHERE CHARINDEX(',' + RTRIM(CAST([CurrencyNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Currency] WHERE CHARINDEX(',' + RTRIM(CAST([CurrencyNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Currency'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Currency] WHERE CHARINDEX(',' + RTRIM(CAST([CurrencyNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1209,6 +1343,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteCustomerType refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Customers] d WHERE d.[CustomerTypeNo] = a.[CustomerTypeNo]) THEN 'Customer ' + ISNULL(a.[CustomerTypeName], '') + ' tidak bisa dihapus karena terdapat di menu Tipe Pelanggan'
+                END AS [Message]
+            FROM [dbo].[CustomerTypes] a WHERE CHARINDEX(',' + RTRIM(CAST([CustomerTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[CustomerTypes] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('CustomerTypes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[CustomerTypes] WHERE CHARINDEX(',' + RTRIM(CAST([CustomerTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1347,6 +1494,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteFeedback refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[POSFeedbacks] d WHERE d.[FeedbackNo] = a.[FeedbackNo]) THEN 'Feedback ' + ISNULL(a.[FeedbackName], '') + ' tidak bisa dihapus karena terdapat di menu POS Feedback'
+                END AS [Message]
+            FROM [dbo].[Feedbacks] a WHERE CHARINDEX(',' + RTRIM(CAST([FeedbackNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Feedbacks] WHERE CHARINDEX(',' + RTRIM(CAST([FeedbackNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Feedbacks'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Feedbacks] WHERE CHARINDEX(',' + RTRIM(CAST([FeedbackNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1606,6 +1766,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteLoker refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[POSSales] d WHERE d.[LokerNo] = a.[LokerNo]) THEN 'Loker ' + ISNULL(a.[LokerName], '') + ' tidak bisa dihapus karena terdapat di menu POS Penjualan'
+                END AS [Message]
+            FROM [dbo].[Loker] a WHERE CHARINDEX(',' + RTRIM(CAST([LokerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Loker] WHERE CHARINDEX(',' + RTRIM(CAST([LokerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Loker'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Loker] WHERE CHARINDEX(',' + RTRIM(CAST([LokerNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1626,6 +1799,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteLotterySchedule refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Lottery] d WHERE d.[LotteryScheduleNo] = a.[No]) THEN 'Jadwal Undian ' + ISNULL(CAST(a.[No] AS VarChar(100)), '') + ' tidak bisa dihapus karena terdapat di menu Undian'
+                END AS [Message]
+            FROM [dbo].[LotterySchedules] a WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[LotterySchedules] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('LotterySchedules'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[LotterySchedules] WHERE CHARINDEX(',' + RTRIM(CAST([No] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1770,6 +1956,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeletePaymentMethode refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[POSSales] d WHERE d.[PaymentMethodNo] = a.[PaymentMethodNo]) THEN 'Metode Pembayaran ' + ISNULL(a.[PaymentMethodName], '') + ' tidak bisa dihapus karena terdapat di menu POS Sales'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[POSMultiPayments] d WHERE d.[PaymentMethodNo] = a.[PaymentMethodNo]) THEN 'Metode Pembayaran ' + ISNULL(a.[PaymentMethodName], '') + ' tidak bisa dihapus karena terdapat di menu POS Sales'
+                END AS [Message]
+            FROM [dbo].[PaymentMethods] a WHERE CHARINDEX(',' + RTRIM(CAST([PaymentMethodNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[PaymentMethods] WHERE CHARINDEX(',' + RTRIM(CAST([PaymentMethodNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('PaymentMethods'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[PaymentMethodDiscountCategories] WHERE [PaymentMethodNo] IN (SELECT [PaymentMethodNo] FROM [dbo].[PaymentMethods] WHERE CHARINDEX(',' + RTRIM(CAST([PaymentMethodNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     DELETE FROM [dbo].[PaymentMethods] WHERE CHARINDEX(',' + RTRIM(CAST([PaymentMethodNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
@@ -1852,6 +2052,13 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeletePrize refuses is refused whole, as DeletePrize refuses it (without
+    -- a message of its own).
+    IF @IsCommit = 1 AND EXISTS (SELECT 1 FROM [dbo].[Prizes] a WHERE (CHARINDEX(',' + RTRIM(CAST([PrizeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AND (EXISTS (SELECT 1 FROM [dbo].[LotteryWinners] d WHERE d.[PrizeNo] = a.[PrizeNo])))
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Prizes] WHERE CHARINDEX(',' + RTRIM(CAST([PrizeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Prizes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Prizes] WHERE CHARINDEX(',' + RTRIM(CAST([PrizeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1872,6 +2079,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteProductiomDepartment refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[WorkOrders] d WHERE d.[ProductionDepartmentNo] = a.[ProductionDepartmentNo]) THEN 'Production Department ' + ISNULL(a.[ProductionDepartmentName], '') + ' tidak bisa dihapus karena terdapat di WO'
+                END AS [Message]
+            FROM [dbo].[ProductionDepartments] a WHERE CHARINDEX(',' + RTRIM(CAST([ProductionDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[ProductionDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('ProductionDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[ProductionDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([ProductionDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -1921,6 +2141,36 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteProductSerialNumber refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[AdjustmentSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Penyesuaian'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[DeliveryOrderSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Delivery Order'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ItemTransferInSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Kiriman Masuk'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ItemTransferOutSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Kiriman Keluar '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[POSSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu POS '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ProductionResultSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Produksi '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ProductionSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Produksi '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseOrderSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu PO '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseReturnSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Retur Beli '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Pembelian '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ReceivedItemSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Penerimaan Barang '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ReceivingSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Barang Masuk '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesOrderSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu SO '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesReturnSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Retur Jual '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Penjualan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ShippingSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Shipping'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[WarehouseTransferSN] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Mutasi '
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ChangeSNDetail] d WHERE d.[ProductSerialNumberNo] = a.[ProductSerialNumberNo]) THEN 'Product Serial Number ' + ISNULL(a.[ProductSerialNumberID], '') + ' Tidak Dapat dihapus Karena Terdapat di menu Perubahaan SN'
+                END AS [Message]
+            FROM [dbo].[ProductSerialNumber] a WHERE (CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0)) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[ProductSerialNumber] WHERE (CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([ProductSerialNumberID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('ProductSerialNumber'), BINARY BASE64, TYPE, ROOT('Root'));
     -- As DeleteProductSerialNumber: the serial's warehouse rows go only with @IsCommit (an edit deletes the serial and saves
     -- it again); its detail rows stay.
@@ -2074,6 +2324,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteProvince refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Branches] d WHERE d.[ProvinceNo] = a.[ProvinceNo]) THEN 'Provinsi ' + ISNULL(a.[ProvinceName], '') + ' tidak bisa dihapus karena terdapat di Cabang'
+                END AS [Message]
+            FROM [dbo].[Provinces] a WHERE CHARINDEX(',' + RTRIM(CAST([ProvinceNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Provinces] WHERE CHARINDEX(',' + RTRIM(CAST([ProvinceNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Provinces'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Provinces] WHERE CHARINDEX(',' + RTRIM(CAST([ProvinceNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -2231,6 +2494,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteQueueDepartment refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Queue] d WHERE d.[QueueDepartmentNo] = a.[QueueDepartmentNo]) THEN 'Antrian Department ' + ISNULL(a.[QueueDepartmentName], '') + ' tidak bisa dihapus karena terdapat di Antrian'
+                END AS [Message]
+            FROM [dbo].[QueueDepartments] a WHERE CHARINDEX(',' + RTRIM(CAST([QueueDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[QueueDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([QueueDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('QueueDepartments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[QueueDepartments] WHERE CHARINDEX(',' + RTRIM(CAST([QueueDepartmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -2344,6 +2620,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteRegion refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Customers] d WHERE d.[RegionNo] = a.[RegionNo]) THEN 'Wilayah ' + ISNULL(a.[RegionName], '') + ' tidak bisa dihapus karena terdapat di menu Pelanggan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ProspectiveCustomers] d WHERE d.[RegionNo] = a.[RegionNo]) THEN 'Wilayah ' + ISNULL(a.[RegionName], '') + ' tidak bisa dihapus karena terdapat di menu Prospective Pelanggan'
+                END AS [Message]
+            FROM [dbo].[Regions] a WHERE (CHARINDEX(',' + RTRIM(CAST([RegionNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([RegionID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0)) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Regions] WHERE (CHARINDEX(',' + RTRIM(CAST([RegionNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([RegionID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) FOR XML RAW('Regions'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Regions] WHERE (CHARINDEX(',' + RTRIM(CAST([RegionNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 OR CHARINDEX(',' + RTRIM(CAST([RegionID] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
     SET @SuccessCount = @@ROWCOUNT;
@@ -2494,6 +2784,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteRoom refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[POSSales] d WHERE d.[RoomNo] = a.[RoomNo]) THEN 'Ruangan ' + ISNULL(a.[RoomName], '') + ' tidak bisa dihapus karena terdapat di menu POS Sales'
+                END AS [Message]
+            FROM [dbo].[Rooms] a WHERE CHARINDEX(',' + RTRIM(CAST([RoomNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Rooms] WHERE CHARINDEX(',' + RTRIM(CAST([RoomNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Rooms'), BINARY BASE64, TYPE, ROOT('Root'));
     -- As DeleteRoom: the price levels go, the cleaning history stays.
     DELETE FROM [dbo].[RoomAdditionalPriceLevels] WHERE [RoomNo] IN (SELECT [RoomNo] FROM [dbo].[Rooms] WHERE CHARINDEX(',' + RTRIM(CAST([RoomNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0);
@@ -2593,6 +2896,23 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteSalesman refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Sales] d WHERE d.[SalesmanNo] = a.[SalesmanNo]) THEN 'Salesman ' + ISNULL(a.[SalesmanName], '') + ' tidak bisa dihapus karena sudah terdapat di menu penjualan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Customers] d WHERE d.[SalesmanNo] = a.[SalesmanNo]) THEN 'Salesman ' + ISNULL(a.[SalesmanName], '') + ' tidak bisa dihapus karena sudah terdapat di menu pelanggan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesmanAttendences] d WHERE d.[SalesmanNo] = a.[SalesmanNo]) THEN 'Salesman ' + ISNULL(a.[SalesmanName], '') + ' tidak bisa dihapus karena sudah terdapat di menu salesman attendance'
+                WHEN a.[TotalChild] > 0 THEN 'Salesman ' + ISNULL(a.[SalesmanName], '') + ' tidak bisa dihapus karena merupakan induk salesman lainnya'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ProspectiveCustomers] d WHERE d.[SalesmanNo] = a.[SalesmanNo]) THEN 'Salesman ' + ISNULL(a.[SalesmanName], '') + ' tidak bisa dihapus karena sudah terdapat di menu prospective customer'
+                END AS [Message]
+            FROM [dbo].[Salesman] a WHERE CHARINDEX(',' + RTRIM(CAST([SalesmanNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Salesman] WHERE CHARINDEX(',' + RTRIM(CAST([SalesmanNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Salesman'), BINARY BASE64, TYPE, ROOT('Root'));
     -- As DeleteSalesman: each parent loses a child.
     UPDATE [dbo].[Salesman] SET [TotalChild] = [Salesman].[TotalChild] - x.[Children]
@@ -2714,6 +3034,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteSalesTeam refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Salesman] d WHERE d.[SalesTeamNo] = a.[SalesTeamNo]) THEN 'Sales Team ' + ISNULL(a.[SalesTeamName], '') + ' tidak bisa dihapus karena sudah terdapat di menu salesman'
+                END AS [Message]
+            FROM [dbo].[SalesTeams] a WHERE CHARINDEX(',' + RTRIM(CAST([SalesTeamNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[SalesTeams] WHERE CHARINDEX(',' + RTRIM(CAST([SalesTeamNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SalesTeams'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SalesTeams] WHERE CHARINDEX(',' + RTRIM(CAST([SalesTeamNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -2848,6 +3181,24 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteShipment refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseOrder] d WHERE d.[ShipmentNo] = a.[ShipmentNo]) THEN 'Shipment ' + ISNULL(a.[ShipmentName], '') + ' tidak bisa dihapus karena terdapat di menu PO'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Purchases] d WHERE d.[ShipmentNo] = a.[ShipmentNo]) THEN 'Shipment ' + ISNULL(a.[ShipmentName], '') + ' tidak bisa dihapus karena terdapat di menu Pembelian'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ReceivedItems] d WHERE d.[ShipmentNo] = a.[ShipmentNo]) THEN 'Shipment ' + ISNULL(a.[ShipmentName], '') + ' tidak bisa dihapus karena terdapat di menu Penerimaan Barang'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesOrder] d WHERE d.[ShipmentNo] = a.[ShipmentNo]) THEN 'Shipment ' + ISNULL(a.[ShipmentName], '') + ' tidak bisa dihapus karena terdapat di menu SO'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[DeliveryOrders] d WHERE d.[ShipmentNo] = a.[ShipmentNo]) THEN 'Shipment ' + ISNULL(a.[ShipmentName], '') + ' tidak bisa dihapus karena terdapat di menu DO'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Sales] d WHERE d.[ShipmentNo] = a.[ShipmentNo]) THEN 'Shipment ' + ISNULL(a.[ShipmentName], '') + ' tidak bisa dihapus karena terdapat di menu Penjualan'
+                END AS [Message]
+            FROM [dbo].[Shipments] a WHERE CHARINDEX(',' + RTRIM(CAST([ShipmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Shipments] WHERE CHARINDEX(',' + RTRIM(CAST([ShipmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Shipments'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Shipments] WHERE CHARINDEX(',' + RTRIM(CAST([ShipmentNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -3057,6 +3408,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteSupplierType refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Suppliers] d WHERE d.[SupplierTypeNo] = a.[SupplierTypeNo]) THEN 'Tipe Supplier ' + ISNULL(a.[SupplierTypeName], '') + ' tidak bisa dihapus karena terdapat di menu Supplier'
+                END AS [Message]
+            FROM [dbo].[SupplierTypes] a WHERE CHARINDEX(',' + RTRIM(CAST([SupplierTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[SupplierTypes] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('SupplierTypes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[SupplierTypes] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -3078,6 +3442,24 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteSupplier refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Purchases] d WHERE d.[SupplierNo] = a.[SupplierNo]) THEN 'Supplier ' + ISNULL(a.[SupplierName], '') + ' tidak bisa dihapus karena sudah terdapat di menu pembelian'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ReceivedItems] d WHERE d.[SupplierNo] = a.[SupplierNo]) THEN 'Supplier ' + ISNULL(a.[SupplierName], '') + ' tidak bisa dihapus karena sudah terdapat di menu penerimaan barang'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseOrder] d WHERE d.[SupplierNo] = a.[SupplierNo]) THEN 'Supplier ' + ISNULL(a.[SupplierName], '') + ' tidak bisa dihapus karena sudah terdapat di menu PO'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseReturns] d WHERE d.[SupplierNo] = a.[SupplierNo]) THEN 'Supplier ' + ISNULL(a.[SupplierName], '') + ' tidak bisa dihapus karena sudah terdapat di menu retur beli'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SupplierPayments] d WHERE d.[SupplierNo] = a.[SupplierNo]) THEN 'Supplier ' + ISNULL(a.[SupplierName], '') + ' tidak bisa dihapus karena sudah terdapat di menu pembayaran supplier'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SupplierDownPayments] d WHERE d.[SupplierNo] = a.[SupplierNo]) THEN 'Supplier ' + ISNULL(a.[SupplierName], '') + ' tidak bisa dihapus karena sudah terdapat di menu DP Pembelian'
+                END AS [Message]
+            FROM [dbo].[Suppliers] a WHERE CHARINDEX(',' + RTRIM(CAST([SupplierNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Suppliers] WHERE CHARINDEX(',' + RTRIM(CAST([SupplierNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Suppliers'), BINARY BASE64, TYPE, ROOT('Root'));
     -- As DeleteSupplier: the banks and custom column values go; with @IsCommit the contacts of @ContactSourceNo and
     -- their groups too.
@@ -3147,6 +3529,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteTable refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[POSSales] d WHERE d.[TableNo] = a.[TableNo]) THEN 'Meja ' + ISNULL(a.[TableName], '') + ' tidak bisa dihapus karena terdapat di menu POS Sales'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[POSTables] d WHERE d.[TableNo] = a.[TableNo]) THEN 'Meja ' + ISNULL(a.[TableName], '') + ' tidak bisa dihapus karena terdapat di menu POS Table'
+                END AS [Message]
+            FROM [dbo].[Tables] a WHERE CHARINDEX(',' + RTRIM(CAST([TableNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Tables] WHERE CHARINDEX(',' + RTRIM(CAST([TableNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Tables'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Tables] WHERE CHARINDEX(',' + RTRIM(CAST([TableNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -3167,6 +3563,24 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteTax refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseOrder] d WHERE d.[TaxNo] = a.[TaxNo]) THEN 'Tax ' + ISNULL(a.[TaxName], '') + ' tidak bisa dihapus karena sudah terdapat di menu PO'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Purchases] d WHERE d.[TaxNo] = a.[TaxNo]) THEN 'Tax ' + ISNULL(a.[TaxName], '') + ' tidak bisa dihapus karena sudah terdapat di menu Pembelian'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesOrder] d WHERE d.[TaxNo] = a.[TaxNo]) THEN 'Tax ' + ISNULL(a.[TaxName], '') + ' tidak bisa dihapus karena sudah terdapat di menu SO'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Sales] d WHERE d.[TaxNo] = a.[TaxNo]) THEN 'Tax ' + ISNULL(a.[TaxName], '') + ' tidak bisa dihapus karena sudah terdapat di menu Penjualan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Suppliers] d WHERE d.[TaxNo] = a.[TaxNo]) THEN 'Tax ' + ISNULL(a.[TaxName], '') + ' tidak bisa dihapus karena sudah terdapat di menu Supplier'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Customers] d WHERE d.[TaxNo] = a.[TaxNo]) THEN 'Tax ' + ISNULL(a.[TaxName], '') + ' tidak bisa dihapus karena sudah terdapat di menu Pelanggan'
+                END AS [Message]
+            FROM [dbo].[Taxs] a WHERE CHARINDEX(',' + RTRIM(CAST([TaxNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Taxs] WHERE CHARINDEX(',' + RTRIM(CAST([TaxNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Taxs'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Taxs] WHERE CHARINDEX(',' + RTRIM(CAST([TaxNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -3227,6 +3641,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteTechnician refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ServiceWorkOrders] d WHERE d.[TechnicianNo] = a.[TechnicianNo]) THEN 'Teknisi ' + ISNULL(a.[TechnicianName], '') + ' Tidak Dapat Dihapus Karena Terdapat di Menu Work Oder Service'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ServiceWorkOrderTechnicians] d WHERE d.[TechnicianNo] = a.[TechnicianNo]) THEN 'Teknisi ' + ISNULL(a.[TechnicianName], '') + ' Tidak Dapat Dihapus Karena Terdapat di Menu Work Oder Service'
+                END AS [Message]
+            FROM [dbo].[Technicians] a WHERE CHARINDEX(',' + RTRIM(CAST([TechnicianNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Technicians] WHERE CHARINDEX(',' + RTRIM(CAST([TechnicianNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Technicians'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Technicians] WHERE CHARINDEX(',' + RTRIM(CAST([TechnicianNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -3267,6 +3695,25 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteTerm refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN a.[IsSystem] = 1 THEN 'Terms ' + ISNULL(a.[TermName], '') + ' tidak bisa dihapus karena merupakan data sistem'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseOrder] d WHERE d.[TermNo] = a.[TermNo]) THEN 'Terms ' + ISNULL(a.[TermName], '') + ' tidak bisa dihapus karena terdapat di menu PO'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Purchases] d WHERE d.[TermNo] = a.[TermNo]) THEN 'Terms ' + ISNULL(a.[TermName], '') + ' tidak bisa dihapus karena terdapat di menu Pembelian'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesOrder] d WHERE d.[TermNo] = a.[TermNo]) THEN 'Terms ' + ISNULL(a.[TermName], '') + ' tidak bisa dihapus karena terdapat di menu SO'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Sales] d WHERE d.[TermNo] = a.[TermNo]) THEN 'Terms ' + ISNULL(a.[TermName], '') + ' tidak bisa dihapus karena terdapat di menu Penjualan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Suppliers] d WHERE d.[TermNo] = a.[TermNo]) THEN 'Terms ' + ISNULL(a.[TermName], '') + ' tidak bisa dihapus karena terdapat di menu Supplier'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Customers] d WHERE d.[TermNo] = a.[TermNo]) THEN 'Terms ' + ISNULL(a.[TermName], '') + ' tidak bisa dihapus karena terdapat di menu Pelanggan'
+                END AS [Message]
+            FROM [dbo].[Terms] a WHERE CHARINDEX(',' + RTRIM(CAST([TermNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Terms] WHERE CHARINDEX(',' + RTRIM(CAST([TermNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Terms'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Terms] WHERE CHARINDEX(',' + RTRIM(CAST([TermNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -3287,6 +3734,20 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteTherapist refuses is refused whole, with its message for each. The POS
+    -- lines name their therapist in TherapystNo (DeleteTherapist counts them by RoomNo, a slip).
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[POSSalesDetails] d WHERE d.[TherapystNo] = a.[TherapystNo]) THEN 'Therapist ' + ISNULL(a.[TherapystName], '') + ' tidak bisa dihapus karena terdapat di menu POS Sales'
+                END AS [Message]
+            FROM [dbo].[Therapysts] a WHERE CHARINDEX(',' + RTRIM(CAST([TherapystNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Therapysts] WHERE CHARINDEX(',' + RTRIM(CAST([TherapystNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Therapysts'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Therapysts] WHERE CHARINDEX(',' + RTRIM(CAST([TherapystNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -3428,6 +3889,26 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteTransactionPointType refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[HistoryPoint] d WHERE d.[TransactionPointTypeNo] = a.[TransactionPointTypeNo]) THEN 'Tipe Poin ' + ISNULL(a.[TransactionPointTypeName], '') + ' tidak bisa dihapus karena sudah ada history'
+                WHEN a.[IsSystem] = 1 THEN 'Tipe Poin ' + ISNULL(a.[TransactionPointTypeName], '') + ' tidak bisa dihapus karena merupakan data sistem'
+                END AS [Message]
+            FROM [dbo].[TransactionPointTypes] a WHERE CHARINDEX(',' + RTRIM(CAST([TransactionPointTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
+    -- Without @IsCommit a list holding a system type is kept whole, as DeleteTransactionPointType keeps it (without a message).
+    IF @IsCommit = 0 AND EXISTS (SELECT 1 FROM [dbo].[TransactionPointTypes] WHERE CHARINDEX(',' + RTRIM(CAST([TransactionPointTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 AND [IsSystem] = 1)
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[TransactionPointTypes] WHERE CHARINDEX(',' + RTRIM(CAST([TransactionPointTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('TransactionPointTypes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[TransactionPointTypes] WHERE CHARINDEX(',' + RTRIM(CAST([TransactionPointTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -3483,6 +3964,19 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteVoucherType refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Vouchers] d WHERE d.[VoucherTypeNo] = a.[VoucherTypeNo]) THEN 'Tipe Voucher ' + ISNULL(a.[VoucherTypeName], '') + ' tidak bisa dihapus karena terdapat di menu voucher'
+                END AS [Message]
+            FROM [dbo].[VoucherTypes] a WHERE CHARINDEX(',' + RTRIM(CAST([VoucherTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[VoucherTypes] WHERE CHARINDEX(',' + RTRIM(CAST([VoucherTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('VoucherTypes'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[VoucherTypes] WHERE CHARINDEX(',' + RTRIM(CAST([VoucherTypeNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
@@ -3565,6 +4059,29 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a record that DeleteWarehouse refuses is refused whole, with its message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + [Message] + CHAR(13) + CHAR(10)
+        FROM (SELECT CASE
+                WHEN EXISTS (SELECT 1 FROM [dbo].[PurchaseDetails] d WHERE d.[WarehouseNo] = a.[WarehouseNo]) THEN 'Gudang ' + ISNULL(a.[WarehouseName], '') + ' tidak bisa dihapus karena sudah terdapat di menu pembelian'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ReceivedItemDetails] d WHERE d.[WarehouseNo] = a.[WarehouseNo]) THEN 'Gudang ' + ISNULL(a.[WarehouseName], '') + ' tidak bisa dihapus karena sudah terdapat di menu penerimaan barang'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[DeliveryOrderDetails] d WHERE d.[WarehouseNo] = a.[WarehouseNo]) THEN 'Gudang ' + ISNULL(a.[WarehouseName], '') + ' tidak bisa dihapus karena sudah terdapat di menu DO'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[SalesDetails] d WHERE d.[WarehouseNo] = a.[WarehouseNo]) THEN 'Gudang ' + ISNULL(a.[WarehouseName], '') + ' tidak bisa dihapus karena sudah terdapat di menu penjualan'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[WarehouseTransfers] d WHERE d.[FromWarehouseNo] = a.[WarehouseNo]) THEN 'Gudang ' + ISNULL(a.[WarehouseName], '') + ' tidak bisa dihapus karena sudah terdapat di menu mutasi'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[WarehouseTransfers] d WHERE d.[ToWarehouseNo] = a.[WarehouseNo]) THEN 'Gudang ' + ISNULL(a.[WarehouseName], '') + ' tidak bisa dihapus karena sudah terdapat di menu mutasi'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ItemTransferIn] d WHERE d.[WarehouseNo] = a.[WarehouseNo]) THEN 'Gudang ' + ISNULL(a.[WarehouseName], '') + ' tidak bisa dihapus karena sudah terdapat di menu barang masuk'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ItemTransferOut] d WHERE d.[ToWarehouseNo] = a.[WarehouseNo]) THEN 'Gudang ' + ISNULL(a.[WarehouseName], '') + ' tidak bisa dihapus karena sudah terdapat di menu barang keluar'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[ItemTransferOut] d WHERE d.[FromWarehouseNo] = a.[WarehouseNo]) THEN 'Gudang ' + ISNULL(a.[WarehouseName], '') + ' tidak bisa dihapus karena sudah terdapat di menu barang keluar'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Roles] d WHERE d.[DefaultWarehouseNo] = a.[WarehouseNo]) THEN 'Gudang ' + ISNULL(a.[WarehouseName], '') + ' tidak bisa dihapus karena sudah terdapat di menu role'
+                WHEN EXISTS (SELECT 1 FROM [dbo].[Users] d WHERE d.[WarehouseNo] = a.[WarehouseNo]) THEN 'Gudang ' + ISNULL(a.[WarehouseName], '') + ' tidak bisa dihapus karena sudah terdapat di menu user'
+                END AS [Message]
+            FROM [dbo].[Warehouses] a WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0) AS x
+        WHERE [Message] IS NOT NULL;
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Warehouses] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Warehouses'), BINARY BASE64, TYPE, ROOT('Root'));
     -- As DeleteWarehouse: the warehouse's items and combinations stay (an edit deletes the warehouse and saves it again).
     DELETE FROM [dbo].[Warehouses] WHERE CHARINDEX(',' + RTRIM(CAST([WarehouseNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
