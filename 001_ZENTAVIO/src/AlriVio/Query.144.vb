@@ -26,7 +26,7 @@ Partial Public Class Query
         If IsCommit Then
             Dim _count As Double = 0
             ' Any count above zero blocks the delete.
-            _count = SelectRecord("Count", DbTable.POSSalesDetail & _NOLOCK, DbColumns.TherapystNo, DbColumns.RoomNo, EditedTherapist.TherapystNo)
+            _count = SelectRecord("Count", DbTable.POSSalesDetail & _NOLOCK, DbColumns.TherapystNo, DbColumns.TherapystNo, EditedTherapist.TherapystNo)
             If _count > 0 Then
                 OnErrorOccured(Me, New ErrorInfo(1, "Therapist " & EditedTherapist.TherapystName & " tidak bisa dihapus karena terdapat di menu POS Sales", ErrorInfo.ErrorType.Critical))
                 Return False
