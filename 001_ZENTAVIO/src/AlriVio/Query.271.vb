@@ -135,6 +135,17 @@ Partial Public Class Query
                              If(IsCustomer, Value, 0D), If(IsCustomer, 0D, Value), DP.CurrencyConvertion)
     End Sub
 
+    ''' <summary>What a customer payment line pays its invoice: its amount less the fine it pays, its term discount,
+    ''' down payments and other discounts.</summary>
+    Private Function PaidOnInvoice(D As CustomerPaymentDetail) As Decimal
+        Return D.Amount - D.FinePaid + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount
+    End Function
+
+    ''' <summary>What a supplier payment line pays its purchase: its amount, term discount, down payments and other discounts.</summary>
+    Private Function PaidOnInvoice(D As SupplierPaymentDetail) As Decimal
+        Return D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount
+    End Function
+
     ''' <summary>
     ''' The journal and balance of a customer payment, as DeleteCustomerPayment takes them back. Each
     ''' invoice line pays its invoice its amount (less the fine it pays, FinePaid), term discount,
@@ -159,10 +170,10 @@ Partial Public Class Query
         Dim Details = All.Where(Function(D) Not String.IsNullOrEmpty(D.SalesNo)).ToList
         Dim Returns = All.Where(Function(D) Not String.IsNullOrEmpty(D.SalesReturnNo)).ToList
         Dim DPs = SelectTable(Of CustomerPaymentDP)(DbColumns.CustomerPaymentNo, CP.CustomerPaymentNo, "")
-        Dim Paid As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount - D.FinePaid + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount), 4)
+        Dim Paid As Decimal = RoundDecimal(Details.Sum(Function(D) PaidOnInvoice(D)), 4)
         UpdateBalanceAndDP(DbTable.Customer, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Paid, DbColumns.CustomerNo, CP.CustomerNo)
         For Each D In Details.Where(Function(X) Not String.IsNullOrEmpty(X.SalesInstallmentNo))
-            AddIncrementUpdate(DbTable.SalesInstallment, DbColumns.MustPay, DbColumns.SalesInstallmentNo, D.SalesInstallmentNo, -Sign * RoundDecimal(D.Amount - D.FinePaid + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount, 4))
+            AddIncrementUpdate(DbTable.SalesInstallment, DbColumns.MustPay, DbColumns.SalesInstallmentNo, D.SalesInstallmentNo, -Sign * RoundDecimal(PaidOnInvoice(D), 4))
             AddIncrementUpdate(DbTable.SalesInstallment, NameOf(SalesInstallment.FineLeft), DbColumns.SalesInstallmentNo, D.SalesInstallmentNo, Sign * RoundDecimal(D.Fine - D.FineDiscount - D.FinePaid, 4))
         Next
         For Each D In Returns
@@ -200,7 +211,7 @@ Partial Public Class Query
         Next
         For Each D In Details
             Dim SI As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, "")
-            Dim LinePaid As Decimal = D.Amount - D.FinePaid + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount
+            Dim LinePaid As Decimal = PaidOnInvoice(D)
             Dim AtInvoice As Decimal = RoundDecimal(LinePaid * SI.CurrencyConvertion, 4)
             Realize += RoundDecimal(LinePaid * Rate, 4) - AtInvoice
             CreateAccountHistory(SI.ARAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Idx, CP.CustomerNo, , , , EnumSource.CustomerPayment, , , CP.Description,
@@ -225,7 +236,7 @@ Partial Public Class Query
         Dim Details = All.Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseNo)).ToList
         Dim Returns = All.Where(Function(D) Not String.IsNullOrEmpty(D.PurchaseReturnNo)).ToList
         Dim DPs = SelectTable(Of SupplierPaymentDP)(DbColumns.SupplierPaymentNo, SP.SupplierPaymentNo, "")
-        Dim Paid As Decimal = RoundDecimal(Details.Sum(Function(D) D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount), 4)
+        Dim Paid As Decimal = RoundDecimal(Details.Sum(Function(D) PaidOnInvoice(D)), 4)
         UpdateBalanceAndDP(DbTable.Supplier, -Sign * DPs.Sum(Function(D) D.DPInput), -Sign * Paid, DbColumns.SupplierNo, SP.SupplierNo)
         For Each D In Returns
             AddUpdateQuery(DbTable.PurchaseReturn, DbColumns.IsProcess, DbColumns.PurchaseReturnNo, D.PurchaseReturnNo, Sign > 0)
@@ -258,7 +269,7 @@ Partial Public Class Query
         Next
         For Each D In Details
             Dim PI As Purchase = SelectObject(Of Purchase)(DbColumns.PurchaseNo, D.PurchaseNo, "")
-            Dim LinePaid As Decimal = D.Amount + D.TermDiscountValue + D.TotalDP + D.TotalOtherDiscount
+            Dim LinePaid As Decimal = PaidOnInvoice(D)
             Dim AtInvoice As Decimal = RoundDecimal(LinePaid * PI.CurrencyConvertion, 4)
             Realize += RoundDecimal(LinePaid * Rate, 4) - AtInvoice
             CreateAccountHistory(PI.APAccountNo, SP.SupplierPaymentNo, SP.SupplierPaymentID, SP.SupplierPaymentDate, Idx, SP.SupplierNo, , , , EnumSource.SupplierPayment, , , SP.Description,
