@@ -6,7 +6,7 @@ Partial Public Class MainForm
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' Appends the fixed catalogue of 122 entries, numbered 1 to 122 in the order they are added.
+    ''' Appends the fixed catalogue of 172 entries, numbered 1 to 172 in the order they are added.
     ''' It never clears the list, so a second call on the same list adds every number again and each
     ''' one then appears twice. On an empty list, the entry numbered n ends up at index n - 1, for
     ''' example number 10 at index 9. Items already in the list shift that by their count.
@@ -17,8 +17,8 @@ Partial Public Class MainForm
         ' same instance each time, and every entry would then show the last number and name
         ' assigned.
         newData = New OtherModule
-        ' Numbers are set by hand, run 1 to 122 without gaps or repeats, and rise in the order of
-        ' the Add calls. Adding a new entry at the end with 123 keeps that pattern. Inserting one
+        ' Numbers are set by hand, run 1 to 172 without gaps or repeats, and rise in the order of
+        ' the Add calls. Adding a new entry at the end with 173 keeps that pattern. Inserting one
         ' in the middle means renumbering everything after it.
         newData.OtherModuleNo = 1
         newData.OtherModuleName = "Rekonsiliasi"
@@ -641,10 +641,259 @@ Partial Public Class MainForm
         newData.OtherModuleName = "Disable Setup Kolom Supplier"
         AllOtherModule.Add(newData)
 
-        ' 122 is currently the highest number, so the next entry added takes 123.
         newData = New OtherModule
         newData.OtherModuleNo = 122
         newData.OtherModuleName = "Menu Service Work Order Proses"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 123
+        newData.OtherModuleName = "Izinkan Batal"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 124
+        newData.OtherModuleName = "Boleh Bayar POS Cafe"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 125
+        newData.OtherModuleName = "Boleh Preview Print Data Yang Sudah Validasi"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 126
+        newData.OtherModuleName = "Menu Sales Price Schedule"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 127
+        newData.OtherModuleName = "Menu Purchase Price Schedule"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 128
+        newData.OtherModuleName = "Dashboard"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 129
+        newData.OtherModuleName = "Tampilkan Modal Pada Produk"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 130
+        newData.OtherModuleName = "Resend Password"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 131
+        newData.OtherModuleName = "Resend Password SMS"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 132
+        newData.OtherModuleName = "Allow Change Branch In Jurnal"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 133
+        newData.OtherModuleName = "Allow Change Branch In Budget"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 134
+        newData.OtherModuleName = "Allow Change Branch In Adjustment"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 135
+        newData.OtherModuleName = "Allow Change Branch In Sales Order"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 136
+        newData.OtherModuleName = "Allow Change Branch In Delivery Order"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 137
+        newData.OtherModuleName = "Allow Change Branch In Sales"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 138
+        newData.OtherModuleName = "Allow Change Branch In Sales Return"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 139
+        newData.OtherModuleName = "Allow Change Branch In Customer Payment"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 140
+        newData.OtherModuleName = "Allow Change Branch In Purchase Order"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 141
+        newData.OtherModuleName = "Allow Change Branch In Received Item"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 142
+        newData.OtherModuleName = "Allow Change Branch In Purchase"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 143
+        newData.OtherModuleName = "Allow Change Branch In Purchase Return"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 144
+        newData.OtherModuleName = "Allow Change Branch In Supplier Payment"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 145
+        newData.OtherModuleName = "Allow Change Branch In Other Payment"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 146
+        newData.OtherModuleName = "Allow Change Branch In Other Deposit"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 147
+        newData.OtherModuleName = "Allow Change Branch In Work Order"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 148
+        newData.OtherModuleName = "Allow Change Branch In Fixed Asset"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 149
+        newData.OtherModuleName = "Allow Change Branch In Production"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 150
+        newData.OtherModuleName = "Allow Change Branch In Material Release"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 151
+        newData.OtherModuleName = "Allow Change Branch In Material Result"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 152
+        newData.OtherModuleName = "Allow Change Branch In Item Transfer In"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 153
+        newData.OtherModuleName = "Allow Change Branch In Item Transfer Out"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 154
+        newData.OtherModuleName = "Allow Change Branch In Supplier Down Payment"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 155
+        newData.OtherModuleName = "Allow Change Branch In Customer Down Payment"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 156
+        newData.OtherModuleName = "Allow Print Edit Validated Object Not By User"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 157
+        newData.OtherModuleName = "Change Customer DP"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 158
+        newData.OtherModuleName = "Customer Assignment"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 159
+        newData.OtherModuleName = "Customer Items"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 160
+        newData.OtherModuleName = "Edit Sales Return"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 161
+        newData.OtherModuleName = "Expired"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 162
+        newData.OtherModuleName = "Fast Form"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 163
+        newData.OtherModuleName = "Forced Transaction"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 164
+        newData.OtherModuleName = "Form Non Cabang"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 165
+        newData.OtherModuleName = "Invoice Form Save Print Only"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 166
+        newData.OtherModuleName = "Kolektor Assignment"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 167
+        newData.OtherModuleName = "Salesman Assignment"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 168
+        newData.OtherModuleName = "Sales Order Tracking"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 169
+        newData.OtherModuleName = "Service Work Order Item Out"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 170
+        newData.OtherModuleName = "Tabel Rekening Bank Begin Balance"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 171
+        newData.OtherModuleName = "User"
+        AllOtherModule.Add(newData)
+
+        newData = New OtherModule
+        newData.OtherModuleNo = 172
+        newData.OtherModuleName = "Product Combination"
         AllOtherModule.Add(newData)
     End Sub
 

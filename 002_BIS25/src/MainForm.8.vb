@@ -17,7 +17,7 @@ Partial Public Class MainForm
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' Registers the fixed module catalogue as numbers 1 to 107, each used once. AddModule selects
+    ''' Registers the fixed module catalogue as numbers 1 to 139, each used once. AddModule selects
     ''' entries by ModuleNo, not by position, so renumbering or reusing a number changes which rows
     ''' get inserted into the database.
     ''' </summary>
@@ -453,6 +453,134 @@ Partial Public Class MainForm
         m.ModuleNo = 107
         m.ModuleName = "Attribute"
         AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 108
+        m.ModuleName = "Printer"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 109
+        m.ModuleName = "Advance Report"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 110
+        m.ModuleName = "Change SN"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 111
+        m.ModuleName = "Journal Template"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 112
+        m.ModuleName = "EFaktur"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 113
+        m.ModuleName = "SPT Tahunan"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 114
+        m.ModuleName = "Bank"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 115
+        m.ModuleName = "Bank Account"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 116
+        m.ModuleName = "Building Tower"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 117
+        m.ModuleName = "Category Akun"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 118
+        m.ModuleName = "Custom Report No"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 119
+        m.ModuleName = "Employee"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 120
+        m.ModuleName = "Travel"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 121
+        m.ModuleName = "Service Report"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 122
+        m.ModuleName = "Data Log"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 123
+        m.ModuleName = "Transaksi Reservasi"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 124
+        m.ModuleName = "Group External"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 125
+        m.ModuleName = "Log"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 126
+        m.ModuleName = "Message"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 127
+        m.ModuleName = "Message Tab Page"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 128
+        m.ModuleName = "POS Atm"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 129
+        m.ModuleName = "Process List"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 130
+        m.ModuleName = "Product Detail"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 131
+        m.ModuleName = "Purchase Price Schedule"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 132
+        m.ModuleName = "Quarter"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 133
+        m.ModuleName = "Query"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 134
+        m.ModuleName = "Receiving Item"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 135
+        m.ModuleName = "Report No"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 136
+        m.ModuleName = "Rma List"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 137
+        m.ModuleName = "Salary Number Changes"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 138
+        m.ModuleName = "TAKSTAT"
+        AllModules.Add(m)
+        m = New [Module]
+        m.ModuleNo = 139
+        m.ModuleName = "Technician Group"
+        AllModules.Add(m)
     End Sub
     ''' <summary>
     ''' Builds the add-on module groups as lists of numbers. Each list is local, so none of these
@@ -510,11 +638,11 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Saves modules to the database by number. For example, {106, 107} inserts only "Technician
-    ''' Field Report" and "Attribute". Numbers outside 1 to 107 match nothing and are ignored.
+    ''' Field Report" and "Attribute". Numbers outside 1 to 139 match nothing and are ignored.
     ''' </summary>
     Private Sub AddModule(ModuleNo() As Integer)
         ' Rebuilds the catalogue so the filter below has entries to match against. Because
-        ' ListModule appends, every call to AddModule grows AllModules by another 107 entries.
+        ' ListModule appends, every call to AddModule grows AllModules by another 139 entries.
         ListModule()
 
         ' Nothing means every module in the catalogue is bulk inserted.

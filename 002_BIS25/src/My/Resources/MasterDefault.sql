@@ -1,17 +1,17 @@
 -- The rows the program needs to start on an empty database; adds only what is missing, so the sync runs can apply it
 -- again. The modules themselves come with the licence (LicenceValidate).
 -- Role 1 sees everything (Query.Login reads its filters, IsAllRole and ShowAllAdvanceReport); it holds every right on each module
--- number of the program's catalogue (MainForm.ListModule 1-107, MainForm.ListOtherModule 1-122).
+-- number of the program's catalogue (MainForm.ListModule 1-139, MainForm.ListOtherModule 1-172).
 IF NOT EXISTS (SELECT 1 FROM [dbo].[Roles] WHERE [RoleNo] = 1)
     INSERT INTO [dbo].[Roles] ([RoleNo], [RoleName], [IsAllSMSReport], [IsChatAllUser], [FilterProductMethodNo], [FilterCustomerMethodNo],
         [FilterSupplierMethodNo], [FilterReportMethodNo], [FilterAccountMethodNo], [FilterSalesMethodNo], [ShowAllAdvanceReport], [FilterJVMethodNo], [IsAllRole])
     VALUES (1, 'Administrator', 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1);
-WITH n AS (SELECT 1 AS [No] UNION ALL SELECT [No] + 1 FROM n WHERE [No] < 107)
+WITH n AS (SELECT 1 AS [No] UNION ALL SELECT [No] + 1 FROM n WHERE [No] < 139)
 INSERT INTO [dbo].[RoleModules] ([RoleNo], [ModuleNo], [IsInsertAllowed], [IsUpdatedAllowed], [IsDeleteAllowed], [IsViewAllowed])
 SELECT 1, n.[No], 1, 1, 1, 1 FROM n
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[RoleModules] r WHERE r.[RoleNo] = 1 AND r.[ModuleNo] = n.[No])
 OPTION (MAXRECURSION 1000);
-WITH n AS (SELECT 1 AS [No] UNION ALL SELECT [No] + 1 FROM n WHERE [No] < 122)
+WITH n AS (SELECT 1 AS [No] UNION ALL SELECT [No] + 1 FROM n WHERE [No] < 172)
 INSERT INTO [dbo].[RoleOtherModules] ([RoleNo], [OtherModuleNo], [IsAllowed])
 SELECT 1, n.[No], 1 FROM n
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[RoleOtherModules] r WHERE r.[RoleNo] = 1 AND r.[OtherModuleNo] = n.[No])
@@ -189,6 +189,20 @@ WHERE NOT EXISTS (SELECT 1 FROM [dbo].[VoucherKinds] t WHERE t.[VoucherKindNo] =
 INSERT INTO [dbo].[WorkOrderStatus] ([WorkOrderStatusNo], [WorkOrderStatusName])
 SELECT v.[No], v.[Name] FROM (VALUES (1, 'Waiting List'), (2, 'On Progress'), (3, 'Closed'), (4, 'Posted')) v ([No], [Name])
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[WorkOrderStatus] t WHERE t.[WorkOrderStatusNo] = v.[No]);
+-- The statuses a room, table, therapist and locker is given (EnumRoomStatus, EnumTableStatus, EnumTherapystStatus,
+-- EnumLokerStatus), each with the colour its status tab paints it in.
+INSERT INTO [dbo].[LokerStatus] ([LokerStatusNo], [LokerStatusName], [Red], [Green], [Blue])
+SELECT v.[No], v.[Name], v.[Red], v.[Green], v.[Blue] FROM (VALUES (1, 'Available', 0, 192, 0), (2, 'In Use', 255, 0, 0), (3, 'Non Available', 128, 128, 128)) v ([No], [Name], [Red], [Green], [Blue])
+WHERE NOT EXISTS (SELECT 1 FROM [dbo].[LokerStatus] t WHERE t.[LokerStatusNo] = v.[No]);
+INSERT INTO [dbo].[RoomStatus] ([RoomStatusNo], [RoomStatusName], [Red], [Green], [Blue])
+SELECT v.[No], v.[Name], v.[Red], v.[Green], v.[Blue] FROM (VALUES (1, 'Available', 0, 192, 0), (2, 'Reserve', 255, 255, 0), (3, 'In Order', 255, 128, 0), (4, 'Out Of Order', 128, 128, 128), (5, 'In Use', 255, 0, 0), (6, 'On Clean', 0, 128, 255)) v ([No], [Name], [Red], [Green], [Blue])
+WHERE NOT EXISTS (SELECT 1 FROM [dbo].[RoomStatus] t WHERE t.[RoomStatusNo] = v.[No]);
+INSERT INTO [dbo].[TableStatus] ([TableStatusNo], [TableStatusName], [Red], [Green], [Blue])
+SELECT v.[No], v.[Name], v.[Red], v.[Green], v.[Blue] FROM (VALUES (1, 'Available', 0, 192, 0), (2, 'Reserve', 255, 255, 0), (3, 'In Order', 255, 128, 0), (4, 'Out Of Order', 128, 128, 128), (5, 'Merged', 128, 0, 255), (6, 'Bill', 0, 128, 255)) v ([No], [Name], [Red], [Green], [Blue])
+WHERE NOT EXISTS (SELECT 1 FROM [dbo].[TableStatus] t WHERE t.[TableStatusNo] = v.[No]);
+INSERT INTO [dbo].[TherapystStatus] ([TherapystStatusNo], [TherapystStatusName], [Red], [Green], [Blue])
+SELECT v.[No], v.[Name], v.[Red], v.[Green], v.[Blue] FROM (VALUES (1, 'Available', 0, 192, 0), (2, 'Ready', 0, 128, 255), (3, 'Not Available', 128, 128, 128), (4, 'On Job', 255, 0, 0), (5, 'On Book', 255, 255, 0)) v ([No], [Name], [Red], [Green], [Blue])
+WHERE NOT EXISTS (SELECT 1 FROM [dbo].[TherapystStatus] t WHERE t.[TherapystStatusNo] = v.[No]);
 -- The payment methods the code numbers (EnumPaymentMethod): 1 cash, which credit sales leave out (Binding.BindPaymentMethodComboBox),
 -- and the discount methods 2 voucher and 3 points; all three system rows, as PaymentMethodeForm keeps them. Their accounts are
 -- chosen in PaymentMethodeForm.
