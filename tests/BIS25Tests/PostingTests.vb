@@ -199,4 +199,26 @@ Public Class PostingTests
                            Function(SQL) SQL.EksportPOSWithSP(), "1")
         Assert.Equal("Sales Cr 150, Cash Dr 90, Card Dr 48, CardFee Dr 2, Receivable Dr 10", Journal)
     End Sub
+
+    ''' <summary>Lottery job: a sale of 150 on 5 January with the lottery formula MyGrandTotal()/50, while schedule 7 runs through
+    ''' January, gives its customer 3 tickets under its number and that schedule, each with its own number and code, expiring
+    ''' when the schedule's lottery ends.</summary>
+    <Fact>
+    Public Sub SaleIssuesTheTicketsOfTheLotteryFormulaUnderTheRunningSchedule()
+        Post({New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1, .Qty = 5, .AVGPrice = 60, .SalesAccountNo = "Sales", .InventoryAccountNo = "Inventory", .COGSAccountNo = "COGS"},
+              New Customer With {.CustomerNo = "C1", .CustomerID = "M-1"}, New Setting With {.SettingNo = AlriVio.Query.EnumSettings.LotteryFormula, .SettingValue = "MyGrandTotal()/50"},
+              New LotterySchedule With {.No = 7, .FromDate = #1/1/2026#, .ToDate = #1/31/2026#, .EndOfLottery = #2/15/2026#}},
+             Function(SQL)
+                 SQL.LoginUser = New User With {.UserName = "admin"}
+                 Return SQL.SaveSalesWithSP(New Sales With {.SalesNo = "S1", .SalesID = "S-1", .CustomerNo = "C1", .SalesDate = #1/5/2026#, .ARAccountNo = "Receivable",
+                                            .CurrencyConvertion = 1, .SubTotal = 150, .GrandTotal = 150},
+                                            New List(Of SalesDetail) From {New SalesDetail With {.ProductNo = "P1", .Qty = 1, .Price = 150, .Total = 150, .WarehouseNo = "W1"}},
+                                            Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, False, Nothing, Nothing, Nothing, Nothing, True)
+             End Function, "S1")
+        Dim Tickets = Rows.OfType(Of Lottery).ToList
+        Assert.Equal(3, Tickets.Count)
+        Assert.All(Tickets, Sub(T) Assert.Equal({"S1", "C1", "7", "2026-02-15"}, {T.SalesNo, T.CustomerNo, CStr(T.LotteryScheduleNo), T.ExpiredDate.Value.ToString("yyyy-MM-dd")}))
+        Assert.Equal(3, Tickets.Select(Function(T) T.LotteryNo).Distinct.Count)
+        Assert.Equal(3, Tickets.Select(Function(T) T.LotteryID).Distinct.Count)
+    End Sub
 End Class

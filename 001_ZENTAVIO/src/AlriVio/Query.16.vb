@@ -44,6 +44,7 @@ Partial Public Class Query
             temp.ExpiredDate = lotsche.EndOfLottery
             temp.IsUsed = False
             temp.LotteryID = ch
+            temp.LotteryScheduleNo = lotsche.No
             temp.POSSalesNo = POSSalesNo
             temp.SalesNo = SalesNo
             temp.UsedDate = Nothing

@@ -58,16 +58,16 @@ Partial Public Class Query
             ' row under its SalesNo, which PostSales(-1) takes back (DeletePoinHistory) when the sale is deleted or edited.
             Dim PointFormula As String = If(_AutoCalcPoin, GetSetting(EnumSettings.PointFormula), "")
             If PointFormula.Trim <> "" Then
-                Dim Cust As Customer = SelectObject(Of Customer)(DbColumns.CustomerNo, NewSales.CustomerNo, "")
-                PointFormula = ReplaceFormula(PointFormula, FormulaFunctionName.GrandTotal, NewSales.GrandTotal)
-                PointFormula = ReplaceFormula(PointFormula, FormulaFunctionName.SubTotal, NewSales.SubTotal)
-                PointFormula = ReplaceFormula(PointFormula, FormulaFunctionName.Tax, If(NewSales.TaxValue, 0))
-                PointFormula = ReplaceFormula(PointFormula, FormulaFunctionName.Jam, NewSales.CreatedOn.Hour)
-                PointFormula = ReplaceFormula(PointFormula, FormulaFunctionName.CustomerNo, Cust.CustomerID)
-                PointFormula = ReplaceFormula(PointFormula, FormulaFunctionName.CustomerTypeNo, CDbl(Cust.CustomerTypeNo))
-                ' A formula that gives no number earns nothing, as the collector commission's gives 0.
-                Dim Point = _CalcEngine.Evaluate(PointFormula)
-                If IsNumeric(Point) AndAlso Math.Floor(CDbl(Point)) > 0 Then CreatePoinHistory(NewSales.CustomerNo, EnumTransactionPoint.ViaSystem, True, CInt(Math.Floor(CDbl(Point))), , NewSales.SalesNo)
+                Dim Point = SalesFormulaValue(PointFormula, NewSales)
+                If Point > 0 Then CreatePoinHistory(NewSales.CustomerNo, EnumTransactionPoint.ViaSystem, True, Point, , NewSales.SalesNo)
+            End If
+            ' The customer gets the lottery tickets the lottery formula gives for the sale, under the schedule running on its date.
+            Dim LotteryFormula As String = GetSetting(EnumSettings.LotteryFormula)
+            Dim Schedule As LotterySchedule = If(LotteryFormula.Trim = "", Nothing, SelectTable(Of LotterySchedule)(DbColumns.FromDate & "<={0} AND " & DbColumns.ToDate & ">={0}", New Object() {NewSales.SalesDate}).FirstOrDefault)
+            If Schedule IsNot Nothing Then
+                For Each Ticket In GenerateLottery(SalesFormulaValue(LotteryFormula, NewSales), NewSales.CustomerNo, Nothing, NewSales.SalesNo, Schedule)
+                    AddInsertTransactionObject(Ticket)
+                Next
             End If
 
             ExecuteSaveProcedure(DBStoreProcedure.SaveSalesWithSP, New SqlParameter("@SalesNo", NewSales.SalesNo), New SqlParameter("@QuickCalc", QuickCalc),
@@ -77,6 +77,20 @@ Partial Public Class Query
             RollBack()
             OnErrorOccured(Me, New ErrorInfo(55, ex.Message, ErrorInfo.ErrorType.Critical))
         End Try
+    End Function
+
+    ''' <summary>The whole number a sale's point or lottery formula gives for the sale and its customer; a formula that gives no
+    ''' number gives 0, as the collector commission's does.</summary>
+    Private Function SalesFormulaValue(Formula As String, NewSales As Sales) As Integer
+        Dim Cust As Customer = SelectObject(Of Customer)(DbColumns.CustomerNo, NewSales.CustomerNo, "")
+        Formula = ReplaceFormula(Formula, FormulaFunctionName.GrandTotal, NewSales.GrandTotal)
+        Formula = ReplaceFormula(Formula, FormulaFunctionName.SubTotal, NewSales.SubTotal)
+        Formula = ReplaceFormula(Formula, FormulaFunctionName.Tax, If(NewSales.TaxValue, 0))
+        Formula = ReplaceFormula(Formula, FormulaFunctionName.Jam, NewSales.CreatedOn.Hour)
+        Formula = ReplaceFormula(Formula, FormulaFunctionName.CustomerNo, Cust.CustomerID)
+        Formula = ReplaceFormula(Formula, FormulaFunctionName.CustomerTypeNo, CDbl(Cust.CustomerTypeNo))
+        Dim Value = _CalcEngine.Evaluate(Formula)
+        Return If(IsNumeric(Value), CInt(Math.Max(Math.Floor(CDbl(Value)), 0)), 0)
     End Function
 
     ''' <summary>
