@@ -257,11 +257,11 @@ Public Class POSSalesTabPage
     End Sub
 
     Private Sub SetVoidToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SetVoidToolStripMenuItem.Click
-        ' Voiding needs a right-clicked sale and the separate PosVoid right, not the delete or
+        ' Voiding needs a right-clicked sale and the Set Void POS Sales right, not the delete or
         ' edit rights. Cancelling the remark dialog or answering No leaves the sale untouched. The
         ' remark is trimmed before it is saved.
         If _PosSales IsNot Nothing Then
-            If SQL.HasOtherModule(ModuleItemTypes.PosVoid, ObjectTypes._Module) Then
+            If SQL.HasOtherModule(OtherModuleItemTypes.SetVoidPOSSales, ObjectTypes._Module) Then
                 Dim f As New RemarksForm
                 If f.ShowDialog = Windows.Forms.DialogResult.OK Then
                     If MsgBox("Apakah anda yakin?", MsgBoxStyle.YesNo, GlobalModule.MessageboxTitle) = MsgBoxResult.Yes Then
