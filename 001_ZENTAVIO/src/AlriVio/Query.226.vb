@@ -285,7 +285,7 @@ Partial Public Class Query
             mSQLOrder = mSQLOrder & " and " & DbColumns.HistoryPointDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.HistoryPointDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
 
-        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.HistoryPointInherit, , )
+        mSQLStr = CrossJoinCompanyProfile(EnumSelectInheritType.HistoryPointInherit, mSQLOrder, )
         Return Me.Fill(CommandType.Text, mSQLStr)
     End Function
     Public Function CreateKartuStokFIFOReport(FromDate As Date?, ToDate As Date?, product As List(Of Product)) As DataTable
