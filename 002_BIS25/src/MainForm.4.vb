@@ -878,6 +878,11 @@ Partial Public Class MainForm
         DashboardToolStripMenuItem.Enabled = IsEnabled
         DashboardToolStripMenuItem.Visible = IsEnabled
 
+        OtherModuleID = OtherModuleItemTypes.CheckInOut
+        IsEnabled = SQL.HasOtherModule(OtherModuleID, ObjectTypes.User)
+        CheckInToolStripMenuItem.Enabled = IsEnabled
+        CheckInToolStripMenuItem.Visible = IsEnabled
+
         OtherModuleID = 4
         IsEnabled = SQL.HasOtherModule(OtherModuleID, ObjectTypes.User)
         ' Visible of TutupPeriodeToolStripMenuItem is assigned again further down from the
