@@ -74,6 +74,7 @@ Public Class CheckInForm
                     .Cells(ProductNoColumn.Index).Value = salesDetail.ProductNo
                     .Cells(ProductNameColumn.Index).Value = salesDetail.ProductName
                     .Cells(SalesDetailNoColumn.Index).Value = salesDetail.SalesDetailNo
+                    .Cells(DurationColumn.Index).Value = LineDuration(salesDetail.ProductNo, salesDetail.TotalQty)
 
                     ' The therapist list is queried once per row, and each combo cell gets its own
                     ' data source.
@@ -103,6 +104,7 @@ Public Class CheckInForm
                     .Cells(ProductNoColumn.Index).Value = salesDetail.ProductNo
                     .Cells(ProductNameColumn.Index).Value = salesDetail.ProductName
                     .Cells(SalesDetailNoColumn.Index).Value = salesDetail.SalesDetailNo
+                    .Cells(DurationColumn.Index).Value = LineDuration(salesDetail.ProductNo, salesDetail.TotalQty)
 
                     Dim Lst = SQL.SelectTable(Of Therapyst)()
 
@@ -116,6 +118,22 @@ Public Class CheckInForm
             End If
         End If
     End Sub
+
+    ''' <summary>The minutes a timed line takes: its product's Duration for each unit it sells.</summary>
+    Private Function LineDuration(ProductNo As String, TotalQty As Decimal) As Integer
+        Dim Product As Product = SQL.SelectObject(Of Product)(DbColumns.ProductNo, ProductNo, "")
+        If Product Is Nothing OrElse Not Product.Duration.HasValue Then Return 0
+        Return CInt(Product.Duration.Value * TotalQty)
+    End Function
+
+    ''' <summary>The minutes of the lines checked in, which the sale's TotalDuration takes and its finish time is counted from.</summary>
+    Private Function TotalDuration() As Integer
+        Dim Total As Integer = 0
+        For Each dgvr As DataGridViewRow In VDataGridView1.Rows
+            If Not dgvr.IsNewRow Then Total += CInt(dgvr.Cells(DurationColumn.Index).Value)
+        Next
+        Return Total
+    End Function
 
     Private Sub CheckInForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
@@ -187,6 +205,7 @@ Public Class CheckInForm
                     editedSales.DateIn = Now
                     ' The finish time is the check-in time plus TotalDuration minutes. For
                     ' example, 10:00 plus 90 gives 11:30.
+                    editedSales.TotalDuration = TotalDuration()
                     editedSales.EstimatedDateOut = editedSales.DateIn.Value.AddMinutes(editedSales.TotalDuration)
                     editedSales.UpdateBy = SQL.LoginUser.UserName
                     editedSales.UpdateOn = editedSales.DateIn.Value
@@ -219,6 +238,7 @@ Public Class CheckInForm
                     Dim editedPOS = SQL.SelectObject(Of POSSales)(DbColumns.SalesNo, _EditedPOS.SalesNo)
                     editedPOS.RoomNo = RoomMultiColumnComboBox.SelectedValue
                     editedPOS.DateIn = Now
+                    editedPOS.TotalDuration = TotalDuration()
                     editedPOS.EstimatedDateOut = editedPOS.DateIn.Value.AddMinutes(editedPOS.TotalDuration)
                     editedPOS.UpdateBy = SQL.LoginUser.UserName
                     editedPOS.UpdateOn = editedPOS.DateIn.Value
