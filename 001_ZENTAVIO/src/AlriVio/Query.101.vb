@@ -32,7 +32,7 @@ Partial Public Class Query
             ' Doubling single quotes keeps a quote in the customer number from ending the SQL
             ' string literal.
             filter &= " and " & DbTable.Sales & "." & DbColumns.CustomerNo & "='" & Replace(obj.CustomerNo, "'", "''") & "' and " &
-                DbColumns.ProductTypeNo & "=" & CType(EnumProductType.Group, Byte)
+                DbColumns.ProductTypeNo & "=" & CType(EnumProductType.Service, Byte)
             ' When an online connection is passed, every query goes to it and it is opened and
             ' closed around each use. Otherwise this instance's own connection is used.
             If Not OnlineServerConnection Is Nothing Then
@@ -169,7 +169,7 @@ Partial Public Class Query
             DbColumns.StartRecurringDate & ")<=0 and " &
             DbTable.Customer & "." & DbColumns.IsSuspended & "=0 "
         filter &= " and " & DbTable.Sales & "." & DbColumns.CustomerNo & "='" & Replace(obj.CustomerNo, "'", "''") & "' and " &
-            DbColumns.ProductTypeNo & "=" & CType(EnumProductType.Group, Byte)
+            DbColumns.ProductTypeNo & "=" & CType(EnumProductType.Service, Byte)
         ' Only the online path catches errors. On the local path, exceptions from SelectInherit
         ' reach the caller.
         If Not OnlineServerConnection Is Nothing Then
