@@ -164,8 +164,9 @@ WHERE NOT EXISTS (SELECT 1 FROM [dbo].[Sources] t WHERE t.[SourceNo] = v.[No]);
 -- The settings the program converts to a number or reads as a row without a default (Settings' verification method,
 -- price level, finger count and tax calculation, MainForm's Shipping and Receiving models, the confirmation default),
 -- by EnumSettings number, as the Settings screen first shows them (its first choice) and under GetSettingName's names.
+-- Setting 1, the costing method, is seeded as average cost (3), the method login starts from, under the name login reads.
 INSERT INTO [dbo].[Settings] ([SettingNo], [SettingName], [SettingValue])
-SELECT v.[No], v.[Name], v.[Value] FROM (VALUES (54, '', '1'), (55, '', '1'), (60, '', '1'), (61, '', '1'), (65, '', '1'), (86, '', '1'),
+SELECT v.[No], v.[Name], v.[Value] FROM (VALUES (1, 'COGSMethod', '3'), (54, '', '1'), (55, '', '1'), (60, '', '1'), (61, '', '1'), (65, '', '1'), (86, '', '1'),
     (110, ' Confirmation Default', '0')) v ([No], [Name], [Value])
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[Settings] t WHERE t.[SettingNo] = v.[No]);
 INSERT INTO [dbo].[TableTypes] ([TableTypeNo], [TableTypeName])
@@ -480,4 +481,9 @@ SELECT v.[No], v.[Name], v.[CategoryNo], v.[FileName] FROM (VALUES
     (536, 'Warehouse Transfer From Report', 4, 'WarehouseTransferFromReport.repx'),
     (537, 'Warehouse Transfer SN Report', 4, 'WarehouseTransferSNReport.repx'),
     (538, 'Warehouse Transfer To Report', 4, 'WarehouseTransferToReport.repx')) v ([No], [Name], [CategoryNo], [FileName])
+WHERE NOT EXISTS (SELECT 1 FROM [dbo].[Reports] t WHERE t.[ReportNo] = v.[No]);
+-- The account list, which the Report tab (ReportTabPage) opens as its query tab (QueryTabPage) for its row of ReportNo
+-- ListofAccount (413), not through a filter form: no layout.
+INSERT INTO [dbo].[Reports] ([ReportNo], [ReportName], [ReportCategoryNo], [FileName])
+SELECT v.[No], v.[Name], v.[CategoryNo], v.[FileName] FROM (VALUES (413, 'List of Account', 1, '')) v ([No], [Name], [CategoryNo], [FileName])
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[Reports] t WHERE t.[ReportNo] = v.[No]);
