@@ -372,12 +372,12 @@ Partial Public Class Query
                                                                                       Function(X) 0D, mResult, , , DbTable.DeliveryOrderDetail)
     End Sub
 
-    ''' <summary>A receipt's lines come into stock at their price in the book's currency (Sign 1), or go back out (Sign -1).</summary>
+    ''' <summary>A receipt's lines come into stock at their price in the book's currency (Sign 1), or go back out (Sign -1); the price is per base unit, so a line is valued on its TotalQty.</summary>
     Private Sub PostRI(RINo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
         Dim R As ReceivedItem = SelectObject(Of ReceivedItem)(DbColumns.ReceiptNo, RINo, "")
         If R Is Nothing Then Exit Sub
         PostStock(Of ReceivedItemDetail, ReceivedItemSN, ReceivedItemDetailCombination)(EnumSource.RI, R.ReceiptNo, R.ReceiptID, R.ReceivedDate, DbColumns.ReceiptNo, DbColumns.ReceiptDetailNo, 1, Sign,
-                                                                                   Function(X) RoundDecimal(CDec(X.Price) * CDec(X.Qty) * CDec(X.CurrencyConvertion), 4), mResult)
+                                                                                   Function(X) RoundDecimal(CDec(X.Price) * CDec(X.TotalQty) * CDec(X.CurrencyConvertion), 4), mResult)
     End Sub
 
     ''' <summary>
@@ -491,7 +491,8 @@ Partial Public Class Query
     ''' CreateMaterialReleaseAccountHistory moves it to production; each result already on its work
     ''' order's lines is posted again at its new share of what is released, its journal and its cost
     ''' rows alike (Sign 1). The work order's materials take what is released (QtyTaken) and its
-    ''' lines and status follow, as DeleteMaterialRelease takes them back. Sign -1 takes it back.
+    ''' lines and status follow, as DeleteMaterialRelease takes them back; a line or work order that
+    ''' is gone (deleted, or its lines saved again under new numbers) is skipped. Sign -1 takes it back.
     ''' </summary>
     Private Sub PostMaterialRelease(ReleaseNo As String, Sign As Integer, ByRef mResult As List(Of RefProcess))
         Dim R As MaterialRelease = SelectObject(Of MaterialRelease)(DbColumns.MaterialReleaseNo, ReleaseNo, "")
@@ -500,9 +501,9 @@ Partial Public Class Query
                                                                                                        Function(X) 0D, mResult, , , DbTable.MaterialReleaseDetail)
         For Each D In SelectTable(Of MaterialReleaseDetail)(DbColumns.MaterialReleaseNo, ReleaseNo, "")
             AddIncrementUpdate(DbTable.WorkOrderMaterial, DbColumns.QtyTaken, DbColumns.WorkOrderDetailNo, DbColumns.ProductNo, D.WorkOrderDetailNo, D.ProductNo, Sign * RoundDecimal(D.TotalQty, 4))
-            UpdateWODetailStatus(D.WorkOrderDetailNo, False)
+            If SelectObject(Of WorkOrderDetail)(DbColumns.WorkOrderDetailNo, D.WorkOrderDetailNo, "") IsNot Nothing Then UpdateWODetailStatus(D.WorkOrderDetailNo, False)
         Next
-        UpdateWOStatus(R.WorkOrderNo)
+        If SelectObject(Of WorkOrder)(DbColumns.WorkOrderNo, R.WorkOrderNo, "") IsNot Nothing Then UpdateWOStatus(R.WorkOrderNo)
         If Sign < 0 Then
             DeleteAccountHistory(ReleaseNo)
             Exit Sub
@@ -522,7 +523,7 @@ Partial Public Class Query
     ''' A material result's lines take their share (Portion) of what was released to their work order
     ''' line and come into stock at it, and CreateMaterialResultAccountHistory moves it from
     ''' production to inventory (Sign 1). With MoveWorkOrder its work order's lines close as their
-    ''' results reach their quantity and its status follows. Sign -1 takes it back; as
+    ''' results reach their quantity and its status follows, those still there. Sign -1 takes it back; as
     ''' DeleteMaterialResult does, the result's lines go first, so its work order's lines reopen
     ''' without them.
     ''' </summary>
@@ -536,9 +537,9 @@ Partial Public Class Query
         Dim Lines = SelectTable(Of MaterialResultDetail)(DbColumns.MaterialResultNo, ResultNo, "")
         If Sign < 0 Then AddDeleteQuery(DbTable.MaterialResultDetail, DbColumns.MaterialResultNo, ResultNo)
         For Each D In Lines
-            UpdateWODetailStatus(D.WorkOrderDetailNo, Sign < 0)
+            If SelectObject(Of WorkOrderDetail)(DbColumns.WorkOrderDetailNo, D.WorkOrderDetailNo, "") IsNot Nothing Then UpdateWODetailStatus(D.WorkOrderDetailNo, Sign < 0)
         Next
-        UpdateWOStatus(R.WorkOrderNo)
+        If SelectObject(Of WorkOrder)(DbColumns.WorkOrderNo, R.WorkOrderNo, "") IsNot Nothing Then UpdateWOStatus(R.WorkOrderNo)
     End Sub
 
     ''' <summary>
