@@ -167,7 +167,7 @@ Partial Public Class CustomQuery
         CreateGroup(17, 2, "Other Asset", StartDate, EndDate, 0D, PrintList)
         GetAccount(17, 3, StartDate, EndDate, Query.EnumAccountType.AktivaLainnya, PrintList, value, all, False, Isproduction)
         CreateGroup(18, 2, "Jumlah Aktiva Lainnya", StartDate, EndDate, value, PrintList, True)
-        CreateGroup(19, 1, "Jumlah Aktiva", StartDate, EndDate, Total, PrintList, True)
+        CreateGroup(19, 1, "Jumlah Aktiva", StartDate, EndDate, Total + value, PrintList, True)
         Total += value
         value = 0D
         subtotal = 0D
