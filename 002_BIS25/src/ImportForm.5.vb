@@ -630,8 +630,8 @@ Partial Public Class ImportForm
                         objSupplier.TaxNo = Nothing
                         objSupplier.DPAccountNo = SQL.GetSetting(Query.EnumSettings.DownPaymentAccountPurchase)
                         objSupplier.PurchaseAccountNo = SQL.GetSetting(Query.EnumSettings.PurchaseAccount)
-                        objSupplier.PurchaseDiscountAccountNo = SQL.GetSetting(Query.EnumSettings.PurchaseAccount)
-                        objSupplier.PurchaseReturnAccountNo = SQL.GetSetting(Query.EnumSettings.PurchaseAccount)
+                        objSupplier.PurchaseDiscountAccountNo = SQL.GetSetting(Query.EnumSettings.PurchaseDiscountAccount)
+                        objSupplier.PurchaseReturnAccountNo = SQL.GetSetting(Query.EnumSettings.PurchaseReturnAccount)
                         objSupplier.ForeignExchangeAccountNo = SQL.GetSetting(Query.EnumSettings.ForeignExchangeAccount)
                         objSupplier.Description = ""
                         Dim listSupplierBank As List(Of SupplierBank) = SQL.SelectTable(Of SupplierBank)(DbColumns.SupplierNo, objSupplier.SupplierNo, "")
