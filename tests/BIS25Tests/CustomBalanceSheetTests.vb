@@ -25,7 +25,7 @@ Public Class CustomBalanceSheetTests
         Try
             Patches.Patch(AccessTools.Method(GetType(BIS25.CustomQuery), "GetAccount"), New HarmonyMethod(GetType(CustomBalanceSheetTests), NameOf(Account)))
             Patches.Patch(AccessTools.Method(GetType(ZENTAVIO.AlriVio.Query), "CountLabaRugi"), New HarmonyMethod(GetType(CustomBalanceSheetTests), NameOf(NoProfit)))
-            Dim SQL As New BIS25.CustomQuery("") With {.TheCompanyProfile = New ZENTAVIO.CompanyProfile}
+            Dim SQL As New BIS25.CustomQuery(IO.Path.GetDirectoryName(GetType(BIS25.CustomQuery).Assembly.Location)) With {.TheCompanyProfile = New ZENTAVIO.CompanyProfile}
             Sheet = SQL.CreateNeracaSaldoV2(#1/1/2026#, #1/31/2026#, True, False)
         Finally
             Patches.UnpatchAll("BIS25Tests.CustomBalanceSheet")
