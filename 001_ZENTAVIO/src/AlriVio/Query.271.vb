@@ -318,6 +318,7 @@ Partial Public Class Query
         Else
             DeleteAccountHistory(SalesNo)
             If _AutoCalcPoin Then DeletePoinHistory(SalesNo)
+            AddDeleteQuery(DbTable.Lottery, DbColumns.SalesNo, SalesNo)
         End If
         Return DPs.Select(Function(D) D.CustomerDownPaymentNo).ToList
     End Function
