@@ -43,7 +43,7 @@ Partial Public Class Query
             Replace("@TableTransactionOrder", DbTable.TransactionOrder)
         Dim ListParam(0) As SqlParameter
         ListParam(0) = New SqlParameter("@WhereValue", TransactionOrderNo.RefDate)
-        ' The FIFO rows are read before the delete below, because their RefNo values are needed
+        ' The FIFO rows are read before the delete below, because their FIFONo values are needed
         ' afterwards to find the in/out detail rows.
         Dim listData = SelectData(Of COGSFIFO)(query.Replace("@WhereValue", "'" + TransactionOrderNo.RefDate.ToString("yyyy-MM-dd") + "'"))
 
@@ -60,12 +60,11 @@ Partial Public Class Query
         If listData.Count > 0 Then
 
 
-            ' Apostrophes are doubled so that each RefNo stays one literal; O'B becomes 'O''B'.
-            Dim ListIdName = (From A In listData Select "'" + Replace(CStr(A.RefNo), "'", "''") + "'").ToArray()
+            Dim ListIdName = (From A In listData Select CStr(A.FIFONo)).ToArray()
             ListRefNo = String.Join(",", ListIdName)
             ListRefNo = " IN (" + ListRefNo + ")"
 
-            ' Detail rows are removed when a deleted FIFO RefNo appears as either their FIFOInNo
+            ' Detail rows are removed when a deleted FIFONo appears as either their FIFOInNo
             ' or their FIFOOutNo.
             query = "DELETE From @TableCogsAverage Where @ColRefNo " + ListRefNo
             query = query.Replace("@TableCogsAverage", DbTable.COGSFifoOutDetail).
