@@ -359,8 +359,8 @@ Partial Public Class Query
                 ElseIf trans.SourceNo = EnumSource.Production Then
                     Dim dvv As Production = (From p In Conn.Productions Where p.ProductionNo = trans.RefNo).FirstOrDefault
                     If dvv IsNot Nothing Then
-                        ' Journal-only mode does nothing for productions.
                         If OnlyJournal Then
+                            CreateProductionAccountHistory(dvv)
                         Else
                             Dim dvw = (From p In Conn.ProductionDetails Where p.ProductionNo = trans.RefNo).ToList
                             ' This is the running cost of all inventory materials consumed. It is
@@ -393,7 +393,11 @@ Partial Public Class Query
                             dvv.TotalProduction = TotalMaterialCost
 
                             Dim dvx = (From p In Conn.ProductionResults Where p.ProductionNo = trans.RefNo).ToList
-                            Dim totalproduct = ((dvv.TotalProduction + dvv.TotalExpense) - dvv.TotalOtherAccount)
+                            ' What the results share, as the production's save shares it: the materials' cost and
+                            ' the expenses applied to the item, less what the other accounts take.
+                            Dim ProductionCost As Decimal = TotalMaterialCost + SelectTable(Of ProductionExpense)(DbColumns.ProductionNo, dvv.ProductionNo, "").Where(Function(E) E.IsApplyToItem).Sum(Function(E) E.Amount) -
+                                                            SelectTable(Of ProductionResultAccount)(DbColumns.ProductionNo, dvv.ProductionNo, "").Sum(Function(A) A.Amount)
+                            Dim totalproduct = ProductionCost
                             Dim totalWeight = (From p In dvx Select p.TotalQty).Sum()
 
                             ' Result lines use SelectObject and not the data context, but they
@@ -407,7 +411,7 @@ Partial Public Class Query
                                 If Product.Weight IsNot Nothing Then ProductCalc = it.TotalQty * Product.Weight
                                 totalproduct = 0
                                 ' Materials are matched to a result by bill of material first,
-                                ' then by work order detail, otherwise by IsApplyToItem.
+                                ' then by work order detail, otherwise all of them.
                                 ' totalproduct and totalWeight are limited to that group.
                                 If (it.BillOfMaterialNo IsNot Nothing) AndAlso (it.BillOfMaterialNo.Trim <> "") Then
                                     If _COGSMethod = EnumCOGSMethod.AVG Then
@@ -447,22 +451,11 @@ Partial Public Class Query
                                     End If
                                     totalWeight = (From p In dvx Where p.WorkOrderDetailNo = it.WorkOrderDetailNo).Sum(Function(p) p.TotalQty)
                                 Else
-                                    If _COGSMethod = EnumCOGSMethod.AVG Then
-                                        ' With no bill of material or work order, every material
-                                        ' marked IsApplyToItem is shared among results marked the
-                                        ' same way.
-                                        totalproduct = (From p In dvw Where p.IsApplyToItem).Sum(Function(p) p.Total)
-                                    ElseIf (_COGSMethod = EnumCOGSMethod.FIFO) Or
-                        (_COGSMethod = EnumCOGSMethod.LIFO) Then
-                                        Dim listDetail = (From p In dvw Where p.IsApplyToItem).ToList
-                                        If listDetail.Count > 0 Then
-                                            Dim listString = (From p In listDetail Select If(p.ProductionDetailNo, "").Replace("'", "''"))
-                                            Dim strDetailNo = String.Join("','", listString.ToArray)
-                                            strDetailNo = " IN ('" + strDetailNo + "')"
-                                            totalproduct = New Decimal(SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalOut, DbColumns.RefDetailNo & strDetailNo))
-                                        End If
-                                    End If
-                                    totalWeight = (From p In dvx Where p.IsApplyToItem).Sum(Function(p) p.TotalQty)
+                                    ' With no bill of material or work order, every result shares
+                                    ' the production's cost by its quantity, as the save shares it.
+                                    totalproduct = ProductionCost
+                                    totalWeight = (From p In dvx Select p.TotalQty).Sum()
+                                    ProductCalc = it.TotalQty
                                 End If
 
                                 Dim COGSPrice = 0D
@@ -491,6 +484,7 @@ Partial Public Class Query
                             ' The header is saved only after all materials and results, so
                             ' TotalProduction holds the recalculated material cost.
                             AddUpdateTransactionObject(dvv)
+                            CreateProductionAccountHistory(dvv)
                         End If
                     Else
                         ' Bisa jadi dihapus
