@@ -22,7 +22,7 @@ Partial Public Class ImportForm2
         Dim success As Boolean = False
 
         ' A local database target skips both checks. Another company database must be picked and
-        ' must match CurrentServer and CurrentDatabase; otherwise the method returns before any
+        ' must not be CurrentServer and CurrentDatabase; otherwise the method returns before any
         ' connection opens.
         If LocalDBRadioButton.Checked = False Then
             If DatabaseComboBox.SelectedIndex <= -1 Then
@@ -31,7 +31,7 @@ Partial Public Class ImportForm2
                 Return
             End If
 
-            If CurrentServer <> ServerNameVTextbox.Text OrElse CurrentDatabase <> DatabaseComboBox.Text Then
+            If CurrentServer = ServerNameVTextbox.Text AndAlso CurrentDatabase = DatabaseComboBox.Text Then
                 MessageBox.ShowImportFailedWarning()
                 Return
             End If
@@ -221,7 +221,7 @@ Partial Public Class ImportForm2
                 Return
             End If
 
-            If CurrentServer <> ServerNameVTextbox.Text OrElse CurrentDatabase <> DatabaseComboBox.Text Then
+            If CurrentServer = ServerNameVTextbox.Text AndAlso CurrentDatabase = DatabaseComboBox.Text Then
                 MessageBox.ShowImportFailedWarning()
                 Return
             End If

@@ -25,10 +25,9 @@ Partial Public Class ImportForm2
                 DatabaseComboBox.Focus()
                 Exit Sub
             End If
-            ' Copying goes on only when the typed server and the chosen database both equal
-            ' CurrentServer and CurrentDatabase. Any difference stops here, before the target
-            ' connection is opened.
-            If CurrentServer <> ServerNameVTextbox.Text OrElse CurrentDatabase <> DatabaseComboBox.Text Then
+            ' Copying into the same server and database the form is reading from is refused here,
+            ' before the target connection is opened.
+            If CurrentServer = ServerNameVTextbox.Text AndAlso CurrentDatabase = DatabaseComboBox.Text Then
                 MessageBox.ShowImportFailedWarning()
                 Exit Sub
             End If
@@ -245,7 +244,7 @@ XYZ:
                 DatabaseComboBox.Focus()
                 Exit Sub
             End If
-            If CurrentServer <> ServerNameVTextbox.Text OrElse CurrentDatabase <> DatabaseComboBox.Text Then
+            If CurrentServer = ServerNameVTextbox.Text AndAlso CurrentDatabase = DatabaseComboBox.Text Then
                 MessageBox.ShowImportFailedWarning()
                 Exit Sub
             End If

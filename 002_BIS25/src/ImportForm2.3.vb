@@ -14,10 +14,9 @@ Partial Public Class ImportForm2
                 DatabaseComboBox.Focus()
                 Exit Sub
             End If
-            ' Unless the local file is the target, the copy goes on only when the typed server and
-            ' the chosen database both equal CurrentServer and CurrentDatabase; otherwise it stops
-            ' before any status or cursor change.
-            If Not CurrentServer = ServerNameVTextbox.Text OrElse Not CurrentDatabase = DatabaseComboBox.Text Then
+            ' Unless the local file is the target, copying into the same server and database the
+            ' form is reading from is refused, before any status or cursor change.
+            If CurrentServer = ServerNameVTextbox.Text AndAlso CurrentDatabase = DatabaseComboBox.Text Then
                 MessageBox.ShowImportFailedWarning()
                 Exit Sub
             End If
@@ -154,7 +153,7 @@ Partial Public Class ImportForm2
                 DatabaseComboBox.Focus()
                 Exit Sub
             End If
-            If Not CurrentServer = ServerNameVTextbox.Text OrElse Not CurrentDatabase = DatabaseComboBox.Text Then
+            If CurrentServer = ServerNameVTextbox.Text AndAlso CurrentDatabase = DatabaseComboBox.Text Then
                 MessageBox.ShowImportFailedWarning()
                 Exit Sub
             End If
@@ -249,7 +248,7 @@ Partial Public Class ImportForm2
                 DatabaseComboBox.Focus()
                 Exit Sub
             End If
-            If Not CurrentServer = ServerNameVTextbox.Text OrElse Not CurrentDatabase = DatabaseComboBox.Text Then
+            If CurrentServer = ServerNameVTextbox.Text AndAlso CurrentDatabase = DatabaseComboBox.Text Then
                 MessageBox.ShowImportFailedWarning()
                 Exit Sub
             End If

@@ -33,9 +33,9 @@ Partial Public Class ImportForm2
                 DatabaseComboBox.Focus()
                 Exit Sub
             End If
-            ' A target other than the current server and database is refused before anything is
-            ' read or written.
-            If CurrentServer <> ServerNameVTextbox.Text OrElse CurrentDatabase <> DatabaseComboBox.Text Then
+            ' Copying into the same server and database the form is reading from is refused before
+            ' anything is read or written.
+            If CurrentServer = ServerNameVTextbox.Text AndAlso CurrentDatabase = DatabaseComboBox.Text Then
                 MessageBox.ShowImportFailedWarning()
                 Exit Sub
             End If
@@ -201,8 +201,8 @@ Partial Public Class ImportForm2
                 DatabaseComboBox.Focus()
                 Exit Sub
             End If
-            ' A target other than the current server and database is refused.
-            If CurrentServer <> ServerNameVTextbox.Text OrElse CurrentDatabase <> DatabaseComboBox.Text Then
+            ' Copying into the same server and database the form is reading from is refused.
+            If CurrentServer = ServerNameVTextbox.Text AndAlso CurrentDatabase = DatabaseComboBox.Text Then
                 MessageBox.ShowImportFailedWarning()
                 Exit Sub
             End If
