@@ -48,8 +48,8 @@ Partial Public Class ImportForm2
             Dim ListNo = Areceiving.Select(Function(a) Replace(a.SupplierPaymentNo, "'", "''"))
             Dim SupplierPaymentNo = String.Join("','", ListNo.ToArray)
             Dim SQLquery = String.Format("Select * from {0} where {1} IN('{2}'); ", BISFramework.DbTable.SupplierPayment, BISFramework.DbColumns.SupplierPaymentNo, SupplierPaymentNo)
-            Dim SQLquery1 = String.Format("Select * from {0} where {1} IN('{2}'); ", BISFramework.DbTable.SupplierPaymentDetail, BISFramework.DbColumns.SupplierPaymentDetailNo, SupplierPaymentNo)
-            Dim SQLquery2 = String.Format("Select * from {0} where {1} IN('{2}'); ", BISFramework.DbTable.SupplierPaymentDP, BISFramework.DbColumns.SupplierPaymentDPNo, SupplierPaymentNo)
+            Dim SQLquery1 = String.Format("Select * from {0} where {1} IN('{2}'); ", BISFramework.DbTable.SupplierPaymentDetail, BISFramework.DbColumns.SupplierPaymentNo, SupplierPaymentNo)
+            Dim SQLquery2 = String.Format("Select * from {0} where {1} IN('{2}'); ", BISFramework.DbTable.SupplierPaymentDP, BISFramework.DbColumns.SupplierPaymentNo, SupplierPaymentNo)
             Dim SQLquery3 = String.Format("Select * from {0} where {1} IN('{2}'); ", BISFramework.DbTable.SupplierPaymentDiscount, BISFramework.DbColumns.SupplierPaymentNo, SupplierPaymentNo)
             ' The four SELECTs go to the source connection as one batch. Rows of all four types
             ' come back in one list and are split by type below. Writes go only through Sql2.
@@ -126,7 +126,7 @@ Partial Public Class ImportForm2
             Dim ListNo = Areceiving.Select(Function(a) Replace(a.ReceivingNo, "'", "''"))
             Dim ReceivingNo = String.Join("','", ListNo.ToArray)
             Dim SQLquery = String.Format("Select * from {0} where {1} IN('{2}'); ", BISFramework.DbTable.Receiving, BISFramework.DbColumns.ReceivingNo, ReceivingNo)
-            Dim SQLquery1 = String.Format("Select * from {0} where {1} IN('{2}'); ", BISFramework.DbTable.ReceivingDetail, BISFramework.DbColumns.ReceivingDetailNo, ReceivingNo)
+            Dim SQLquery1 = String.Format("Select * from {0} where {1} IN('{2}'); ", BISFramework.DbTable.ReceivingDetail, BISFramework.DbColumns.ReceivingNo, ReceivingNo)
             Dim SQLquery2 = String.Format("Select * from {0} where {1} IN('{2}'); ", BISFramework.DbTable.ReceivingSN, BISFramework.DbColumns.ReceivingNo, ReceivingNo)
             Dim SQLquery3 = String.Format("Select * from {0} where {1} IN('{2}'); ", BISFramework.DbTable.ReceivingDetailCombination, BISFramework.DbColumns.ReceivingNo, ReceivingNo)
             Dim hasil = SQL.SelectTable(Of Receiving, ReceivingDetail, ReceivingSN, ReceivingDetailCombination)(SQLquery & SQLquery1 & SQLquery2 & SQLquery3)
