@@ -301,7 +301,7 @@ Partial Public Class SyncForm
                 ' pass Nothing.
                 ListX = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of User, Role, RoleAccount, RoleAccountAuthorization, RoleAccountType, RoleAccountVerification, RoleAdvanceReport, RoleBranch, RoleCategory)("")
                 ListY = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of RoleChat, RoleCustomer, RoleCustomerType, RoleCustomModule, RoleCustomReport, RoleKitchenCategory, RoleModule, RoleOtherModule, RoleOtherSetting, RoleProduct)("")
-                ListZ = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of RoleReminder, RoleReport, RoleReportCategory, RoleSMs, RoleSupplier, RoleSupplierType)("")
+                ListZ = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of RoleReminder, RoleReport, RoleReportCategory, RoleSMs, RoleSupplier, RoleSupplierType, RoleCustomOtherModule)("")
                 ' AddRange appends in place, so ListX ends up in the order User and the first role
                 ' tables, then ListY's tables, then ListZ's tables.
                 ListX.AddRange(ListY)

@@ -151,6 +151,7 @@ Namespace AlriVio
         Public Shared ReadOnly RoleOtherModule As String = LinQQueryBuilder.GetTableName(GetType(RoleOtherModule))
         Public Shared ReadOnly RoleCustomModule As String = LinQQueryBuilder.GetTableName(GetType(RoleCustomModule))
         Public Shared ReadOnly RoleCustomOtherModule As String = LinQQueryBuilder.GetTableName(GetType(RoleCustomOtherModule))
+        Public Shared ReadOnly RoleSMS As String = LinQQueryBuilder.GetTableName(GetType(RoleSMs))
         ''' <summary>
         ''' Module is a reserved word in Visual Basic, so the type name has to be written in
         ''' brackets here or the line does not compile. The brackets only escape the keyword; they
