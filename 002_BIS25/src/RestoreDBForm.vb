@@ -137,8 +137,11 @@ Public Class RestoreDBForm
         If CreateNewRadioButton.Checked Then
 
 
-            Using cn As New SqlConnection(MasterConnectionString)
-                SQL.ConnectionString = MasterConnectionString
+            ' The stored user name and password are encrypted; PrepareConnection puts them in plain,
+            ' as CreateDBForm does, before the connection to master opens.
+            SQL.ConnectionString = MasterConnectionString
+            SQL.PrepareConnection()
+            Using cn As New SqlConnection(SQL.ConnectionString)
                 Try
                     cn.Open()
                     Dim FI As New FileInfo(LocationVTextbox.Text.Trim)
