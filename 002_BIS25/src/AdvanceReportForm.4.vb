@@ -163,7 +163,7 @@ Partial Public Class AdvanceReportForm
         ' The row is read again from the database. If no row comes back, _EditedObject becomes
         ' Nothing and no layout is loaded.
         If _State = StatusForm.Edit Then
-            Dim ALLData As List(Of AdvanceReport) = SQL.SelectTable(Of AdvanceReport)(DbColumns.AdvanceReportNo, _EditedObject.AdvanceReportNo, "")
+            Dim ALLData As List(Of AdvanceReport) = SQL.SelectTable(Of AdvanceReport)(DbColumns.AdvanceReportNo, CObj(_EditedObject.AdvanceReportNo), "")
             If Not ALLData Is Nothing AndAlso ALLData.Count > 0 Then _EditedObject = ALLData(0) Else _EditedObject = Nothing
             If Not _EditedObject Is Nothing Then LoadData((_EditedObject))
         ElseIf _State = StatusForm.View Then

@@ -73,7 +73,7 @@ Partial Public Class AdvanceReportForm
         ElseIf _State = StatusForm.Edit Then
             ' The edited record is re-read from the database and cloned, so fields this form does
             ' not touch keep their stored values.
-            Dim vList = SQL.SelectTable(Of AdvanceReport)(DbColumns.AdvanceReportNo, _EditedObject.AdvanceReportNo, "")
+            Dim vList = SQL.SelectTable(Of AdvanceReport)(DbColumns.AdvanceReportNo, CObj(_EditedObject.AdvanceReportNo), "")
             If vList?.Count > 0 Then
                 _EditedObject = vList(0)
                 _NewObject = CType(Objects.Reflection.Clone(vList(0)), AdvanceReport)

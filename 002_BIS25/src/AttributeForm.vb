@@ -124,7 +124,7 @@ Public Class AttributeForm
             AttributeNameMultiTypeTextBox.Text = .AttributeName
         End With
 
-        Dim objLst = SQL.SelectTable(Of ZENTAVIO.AttributeDetail)(DbColumns.AttributeNo, obj.AttributeNo, "")
+        Dim objLst = SQL.SelectTable(Of ZENTAVIO.AttributeDetail)(DbColumns.AttributeNo, CObj(obj.AttributeNo), "")
         If objLst IsNot Nothing AndAlso objLst.Count > 0 Then
             For Each objDetail As ZENTAVIO.AttributeDetail In objLst
                 Dim index = VDataGridView1.Rows.Add()

@@ -463,7 +463,7 @@ Public Class BrowseForm
         ElseIf _Types = BrowseTypes.Branch Then
             GridControl1.DataSource = SQL.SelectTable(Of Branch)(Nothing)
         ElseIf _Types = BrowseTypes.Category Then
-            GridControl1.DataSource = SQL.SelectTable(Of Category)(DbColumns.TotalChild, 0, "")
+            GridControl1.DataSource = SQL.SelectTable(Of Category)(DbColumns.TotalChild, CObj(0), "")
         ElseIf _Types = BrowseTypes.JournalTemplate Then
             GridControl1.DataSource = SQL.SelectTable(Of JournalTemplate)(Nothing)
         End If

@@ -16,6 +16,15 @@ Partial Public Class ImportForm
         AllMappingColumns.Add(New MappingColumn With {.No = 2, .MappingColumnName = "Gunakan Nilai Default"})
     End Sub
 
+    ''' <summary>The source under which the products being imported (inventory, non-inventory or service) keep their custom columns.</summary>
+    Private ReadOnly Property ProductSource As Byte
+        Get
+            If _State = StatusForm.NonInventory Then Return EnumSource.NonInventoryProduct
+            If _State = StatusForm.Jasa Then Return EnumSource.ServiceProduct
+            Return EnumSource.InventoryProduct
+        End Get
+    End Property
+
 #End Region
 
     ''' <summary>
@@ -103,7 +112,7 @@ Partial Public Class ImportForm
 
         ' Every definition starts with SourceColumnNo 0 until the user picks a source column in
         ' the grid. AllowNull False marks a field that must be filled.
-        If _State = StatusForm.InventoryProduct Then
+        If _State = StatusForm.InventoryProduct OrElse _State = StatusForm.NonInventory OrElse _State = StatusForm.Jasa Then
             Dim ColumnDefinition As ColumnDefinition
             ColumnDefinition = New ColumnDefinition
             ColumnDefinition.DefinitionColumnName = "Kode Produk"
@@ -139,10 +148,10 @@ Partial Public Class ImportForm
             ColumnDefinition.AllowNull = False
             AllColumnDefinition.Add(ColumnDefinition)
 
-            ' Inventory products get extra user-defined fields from ColumnReference rows with
-            ' SourceNo 35, after the five fixed fields. These fields all allow null, unlike the
-            ' fixed ones.
-            Dim Data = SQL.SelectTable(Of ZENTAVIO.ColumnReference)(DbColumns.SourceNo, 35, "")
+            ' Products get extra user-defined fields from the ColumnReference rows of their source
+            ' (ProductSource), after the five fixed fields. These fields all allow null, unlike the
+            ' fixed ones. The value goes as an Object, so the column-and-value form is the one called.
+            Dim Data = SQL.SelectTable(Of ZENTAVIO.ColumnReference)(DbColumns.SourceNo, CObj(ProductSource), "")
 
             For i As Integer = 0 To Data.Count - 1
                 ColumnDefinition = New ColumnDefinition

@@ -149,7 +149,7 @@ Partial Public Class ImportForm
                 ' line.
                 SQL.InsertLog(Query.EnumActionType.Import, Nothing, Nothing, Nothing, "Import data dengan jumlah data " & dt.Rows.Count, Nothing, Nothing)
                 IsFailed = False
-            ElseIf _State = StatusForm.InventoryProduct Then
+            ElseIf _State = StatusForm.InventoryProduct OrElse _State = StatusForm.NonInventory OrElse _State = StatusForm.Jasa Then
                 Try
                     SQL.BeginTransaction(SQL.TransactionIsoLevel)
                     Dim CurrentDate As Date = Now()
@@ -261,7 +261,7 @@ Partial Public Class ImportForm
                                 Dim reference As New ColumnReferencesValue
                                 reference.OrderNo = orderNo
                                 reference.RefNo = objProduct.ProductNo
-                                reference.SourceNo = EnumSource.InventoryProduct
+                                reference.SourceNo = ProductSource
                                 If Me.AllColumnDefinition(i).SourceColumnNo = 1 Then
                                 Else
                                     If Me.AllColumnDefinition(i).SourceColumnNo = 2 Then
@@ -294,10 +294,10 @@ Partial Public Class ImportForm
                         objProduct.SMSID = ""
                         objProduct.DefaultUnit = ""
                         objProduct.DefaultUnit = objProduct.Unit
-                        objProduct.ProductTypeNo = ProductForm.ProductTypes.Inventory    'Persediaan
+                        ' The three product states are numbered as ProductForm.ProductTypes (1 to 3).
+                        objProduct.ProductTypeNo = CByte(_State)
                         objProduct.UpdateBy = SQL.LoginUser.UserName
                         objProduct.UpdateOn = objProduct.CreatedOn
-                        objProduct.ProductTypeNo = ProductForm.ProductTypes.Inventory
                         objProduct.CommissionValue = 0
                         objProduct.CategoryNo = Nothing
                         objProduct.PercentageCommission = 0

@@ -448,7 +448,7 @@ Public Class ProductTabPage
     End Sub
 
     ''' <summary>
-    ''' Only Inventory sets a status on the import form, and the other types keep its default. After
+    ''' Each product type opens the import form in its own status (inventory, non-inventory, service). After
     ''' OK the global refresh for the type runs rather than this form's RefreshData. The form is
     ''' disposed explicitly because a form shown with ShowDialog is not disposed on close.
     ''' </summary>
@@ -456,6 +456,10 @@ Public Class ProductTabPage
         Dim form As New ImportForm
         If _Types = ProductTypes.Inventory Then
             form.Status = ImportForm.StatusForm.InventoryProduct
+        ElseIf _Types = ProductTypes.NonInventory Then
+            form.Status = ImportForm.StatusForm.NonInventory
+        ElseIf _Types = ProductTypes.Services Then
+            form.Status = ImportForm.StatusForm.Jasa
         End If
         If form.ShowDialog = Windows.Forms.DialogResult.OK Then
             If _Types = ProductTypes.Inventory Then

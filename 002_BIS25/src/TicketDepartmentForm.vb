@@ -93,7 +93,7 @@ Public Class TicketDepartmentForm
             NextButton.Enabled = SaveButton.Enabled
             CategoryNameMultiTypeTextBox.Text = _EditedObject.TicketDepartmentName
             Dim ListUser As List(Of User) = SQL.SelectTable(Of User)(Nothing)
-            Dim ListSelectedUser As List(Of TicketDepartmentDetail) = SQL.SelectTable(Of TicketDepartmentDetail)(DbColumns.TicketDepartmentNo, EditedObject.TicketDepartmentNo, "")
+            Dim ListSelectedUser As List(Of TicketDepartmentDetail) = SQL.SelectTable(Of TicketDepartmentDetail)(DbColumns.TicketDepartmentNo, CObj(EditedObject.TicketDepartmentNo), "")
             For i As Integer = 0 To ListUser.Count - 1
                 Dim user As User = ListUser(i)
                 ' Row index i is used as a grid row handle. This works only while the grid's

@@ -202,7 +202,7 @@ Partial Public Class Query
             Dim ada As List(Of RoleModule)
             ' The rows read from the source are changed in place and inserted as new rows. Only
             ' inserts are issued, so the source role's stored rows are never modified.
-            ada = SelectTable(Of RoleModule)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+            ada = SelectTable(Of RoleModule)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
             ' A Nothing or empty result skips the bulk insert. Every table below follows this same
             ' pattern.
             If ada IsNot Nothing AndAlso ada.Count > 0 Then
@@ -212,7 +212,7 @@ Partial Public Class Query
                 BulkInsertObject(ada.ToArray)
             End If
             Dim aadacustommodule As List(Of RoleCustomModule)
-            aadacustommodule = SelectTable(Of RoleCustomModule)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+            aadacustommodule = SelectTable(Of RoleCustomModule)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
             If aadacustommodule IsNot Nothing AndAlso aadacustommodule.Count > 0 Then
                 For Each aa As RoleCustomModule In aadacustommodule
                     aa.RoleNo = NewRole.RoleNo
@@ -221,14 +221,14 @@ Partial Public Class Query
             End If
             Dim adaothermodule As List(Of RoleOtherModule)
             Dim adacustomothermodule As List(Of RoleCustomOtherModule)
-            adaothermodule = SelectTable(Of RoleOtherModule)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+            adaothermodule = SelectTable(Of RoleOtherModule)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
             If adaothermodule IsNot Nothing AndAlso adaothermodule.Count > 0 Then
                 For Each aa As RoleOtherModule In adaothermodule
                     aa.RoleNo = NewRole.RoleNo
                 Next
                 BulkInsertObject(adaothermodule.ToArray)
             End If
-            adacustomothermodule = SelectTable(Of RoleCustomOtherModule)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+            adacustomothermodule = SelectTable(Of RoleCustomOtherModule)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
             If adacustomothermodule IsNot Nothing AndAlso adacustomothermodule.Count > 0 Then
                 For Each aa As RoleCustomOtherModule In adacustomothermodule
                     aa.RoleNo = NewRole.RoleNo
@@ -246,7 +246,7 @@ Partial Public Class Query
                 ' new role's may be skipped.
                 Dim adareporttable As List(Of RoleReport)
                 Dim adacustomtable As List(Of RoleCustomReport)
-                adareporttable = SelectTable(Of RoleReport)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adareporttable = SelectTable(Of RoleReport)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adareporttable IsNot Nothing AndAlso adareporttable.Count > 0 Then
                     For Each aa As RoleReport In adareporttable
                         aa.RoleNo = NewRole.RoleNo
@@ -254,7 +254,7 @@ Partial Public Class Query
                     BulkInsertObject(adareporttable.ToArray)
                 End If
 
-                adacustomtable = SelectTable(Of RoleCustomReport)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adacustomtable = SelectTable(Of RoleCustomReport)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adacustomtable IsNot Nothing AndAlso adacustomtable.Count > 0 Then
                     For Each aa As RoleCustomReport In adacustomtable
                         aa.RoleNo = NewRole.RoleNo
@@ -263,7 +263,7 @@ Partial Public Class Query
                 End If
 
                 Dim adareportcategorytable As List(Of RoleReportCategory)
-                adareportcategorytable = SelectTable(Of RoleReportCategory)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adareportcategorytable = SelectTable(Of RoleReportCategory)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adareportcategorytable IsNot Nothing AndAlso adareportcategorytable.Count > 0 Then
                     For Each aa As RoleReportCategory In adareportcategorytable
                         aa.RoleNo = NewRole.RoleNo
@@ -275,7 +275,7 @@ Partial Public Class Query
             'Chat
             If Not NewRole.IsChatAllUser Then 'kl chatallusr true g ush insert data
                 Dim adachattable As List(Of RoleChat)
-                adachattable = SelectTable(Of RoleChat)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adachattable = SelectTable(Of RoleChat)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adachattable IsNot Nothing AndAlso adachattable.Count > 0 Then
                     For Each aa As RoleChat In adachattable
                         aa.RoleNo = NewRole.RoleNo
@@ -289,7 +289,7 @@ Partial Public Class Query
                 ' FilterCustomerMethodNo copies nothing. Supplier and product filters use the same
                 ' 3/2 split.
                 Dim adacustomertypetable As List(Of RoleCustomerType)
-                adacustomertypetable = SelectTable(Of RoleCustomerType)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adacustomertypetable = SelectTable(Of RoleCustomerType)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adacustomertypetable IsNot Nothing AndAlso adacustomertypetable.Count > 0 Then
                     For Each aa As RoleCustomerType In adacustomertypetable
                         aa.RoleNo = NewRole.RoleNo
@@ -298,7 +298,7 @@ Partial Public Class Query
                 End If
             ElseIf NewRole.FilterCustomerMethodNo = 2 Then 'Customer
                 Dim adacustomertable As List(Of RoleCustomer)
-                adacustomertable = SelectTable(Of RoleCustomer)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adacustomertable = SelectTable(Of RoleCustomer)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adacustomertable IsNot Nothing AndAlso adacustomertable.Count > 0 Then
                     For Each aa As RoleCustomer In adacustomertable
                         aa.RoleNo = NewRole.RoleNo
@@ -310,7 +310,7 @@ Partial Public Class Query
             'Supplier
             If NewRole.FilterSupplierMethodNo = 3 Then 'TipeSupplier
                 Dim adasuppliertypetable As List(Of RoleSupplierType)
-                adasuppliertypetable = SelectTable(Of RoleSupplierType)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adasuppliertypetable = SelectTable(Of RoleSupplierType)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adasuppliertypetable IsNot Nothing AndAlso adasuppliertypetable.Count > 0 Then
                     For Each aa As RoleSupplierType In adasuppliertypetable
                         aa.RoleNo = NewRole.RoleNo
@@ -319,7 +319,7 @@ Partial Public Class Query
                 End If
             ElseIf NewRole.FilterSupplierMethodNo = 2 Then 'Supplier
                 Dim adasuppliertable As List(Of RoleSupplier)
-                adasuppliertable = SelectTable(Of RoleSupplier)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adasuppliertable = SelectTable(Of RoleSupplier)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adasuppliertable IsNot Nothing AndAlso adasuppliertable.Count > 0 Then
                     For Each aa As RoleSupplier In adasuppliertable
                         aa.RoleNo = NewRole.RoleNo
@@ -331,7 +331,7 @@ Partial Public Class Query
             'Product
             If NewRole.FilterProductMethodNo = 3 Then 'Category
                 Dim adacategorytable As List(Of RoleCategory)
-                adacategorytable = SelectTable(Of RoleCategory)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adacategorytable = SelectTable(Of RoleCategory)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adacategorytable IsNot Nothing AndAlso adacategorytable.Count > 0 Then
                     For Each aa As RoleCategory In adacategorytable
                         aa.RoleNo = NewRole.RoleNo
@@ -340,7 +340,7 @@ Partial Public Class Query
                 End If
             ElseIf NewRole.FilterProductMethodNo = 2 Then 'Produk
                 Dim adaproducttable As List(Of RoleProduct)
-                adaproducttable = SelectTable(Of RoleProduct)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adaproducttable = SelectTable(Of RoleProduct)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adaproducttable IsNot Nothing AndAlso adaproducttable.Count > 0 Then
                     For Each aa As RoleProduct In adaproducttable
                         aa.RoleNo = NewRole.RoleNo
@@ -354,7 +354,7 @@ Partial Public Class Query
                 ' For accounts, 2 copies accounts, 3 copies account types, and 4 copies both.
                 ' Other values copy neither.
                 Dim adaaccounttable As List(Of RoleAccount)
-                adaaccounttable = SelectTable(Of RoleAccount)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adaaccounttable = SelectTable(Of RoleAccount)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adaaccounttable IsNot Nothing AndAlso adaaccounttable.Count > 0 Then
                     For Each aa As RoleAccount In adaaccounttable
                         aa.RoleNo = NewRole.RoleNo
@@ -363,7 +363,7 @@ Partial Public Class Query
                 End If
             ElseIf NewRole.FilterAccountMethodNo = 3 Then 'Accounttype
                 Dim adaaccounttypetable As List(Of RoleAccountType)
-                adaaccounttypetable = SelectTable(Of RoleAccountType)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adaaccounttypetable = SelectTable(Of RoleAccountType)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adaaccounttypetable IsNot Nothing AndAlso adaaccounttypetable.Count > 0 Then
                     For Each aa As RoleAccountType In adaaccounttypetable
                         aa.RoleNo = NewRole.RoleNo
@@ -373,7 +373,7 @@ Partial Public Class Query
             ElseIf NewRole.FilterAccountMethodNo = 4 Then 'Both
                 Dim adaaccounttable As List(Of RoleAccount)
                 Dim adaaccounttypetable As List(Of RoleAccountType)
-                adaaccounttable = SelectTable(Of RoleAccount)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adaaccounttable = SelectTable(Of RoleAccount)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adaaccounttable IsNot Nothing AndAlso adaaccounttable.Count > 0 Then
                     For Each aa As RoleAccount In adaaccounttable
                         aa.RoleNo = NewRole.RoleNo
@@ -381,7 +381,7 @@ Partial Public Class Query
                     BulkInsertObject(adaaccounttable.ToArray)
                 End If
 
-                adaaccounttypetable = SelectTable(Of RoleAccountType)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+                adaaccounttypetable = SelectTable(Of RoleAccountType)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
                 If adaaccounttypetable IsNot Nothing AndAlso adaaccounttypetable.Count > 0 Then
                     For Each aa As RoleAccountType In adaaccounttypetable
                         aa.RoleNo = NewRole.RoleNo
@@ -394,7 +394,7 @@ Partial Public Class Query
             ' Authorization, verification, kitchen category and other-setting rows are copied
             ' whatever the filter settings are.
             Dim adaaccounttable2 As List(Of RoleAccountAuthorization)
-            adaaccounttable2 = SelectTable(Of RoleAccountAuthorization)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+            adaaccounttable2 = SelectTable(Of RoleAccountAuthorization)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
             If adaaccounttable2 IsNot Nothing AndAlso adaaccounttable2.Count > 0 Then
                 For Each aa As RoleAccountAuthorization In adaaccounttable2
                     aa.RoleNo = NewRole.RoleNo
@@ -403,7 +403,7 @@ Partial Public Class Query
             End If
 
             Dim adaaccounttable3 As List(Of RoleAccountVerification)
-            adaaccounttable3 = SelectTable(Of RoleAccountVerification)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+            adaaccounttable3 = SelectTable(Of RoleAccountVerification)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
             If adaaccounttable3 IsNot Nothing AndAlso adaaccounttable3.Count > 0 Then
                 For Each aa As RoleAccountVerification In adaaccounttable3
                     aa.RoleNo = NewRole.RoleNo
@@ -412,7 +412,7 @@ Partial Public Class Query
             End If
 
             Dim adakitchencategorytable As List(Of RoleKitchenCategory)
-            adakitchencategorytable = SelectTable(Of RoleKitchenCategory)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+            adakitchencategorytable = SelectTable(Of RoleKitchenCategory)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
             If adakitchencategorytable IsNot Nothing AndAlso adakitchencategorytable.Count > 0 Then
                 For Each aa As RoleKitchenCategory In adakitchencategorytable
                     aa.RoleNo = NewRole.RoleNo
@@ -421,7 +421,7 @@ Partial Public Class Query
             End If
 
             Dim adarolesettingtable As List(Of RoleOtherSetting)
-            adarolesettingtable = SelectTable(Of RoleOtherSetting)(DbColumns.RoleNo, SourceRole.RoleNo, "")
+            adarolesettingtable = SelectTable(Of RoleOtherSetting)(DbColumns.RoleNo, CObj(SourceRole.RoleNo), "")
             If adarolesettingtable IsNot Nothing AndAlso adarolesettingtable.Count > 0 Then
                 For Each aa As RoleOtherSetting In adarolesettingtable
                     aa.RoleNo = NewRole.RoleNo
