@@ -181,7 +181,7 @@ Partial Public Class eFakturForm
                 Dim listdet = (From d In listcustNoai Where d.SalesNo = dt.SalesNo Select d).ToList
                 If listdet Is Nothing Then Continue For
                 For Each dd In listdet
-                    Dim prod = (From f In listproduct Where f.ProductID = dd.ProductNo Select f).FirstOrDefault
+                    Dim prod = (From f In listproduct Where f.ProductNo = dd.ProductNo Select f).FirstOrDefault
                     'Isi Per Item
                     sw.Write("OF" & Delimiter)
                     sw.Write(prod.ProductID & Delimiter) 'Kode Barang
