@@ -199,4 +199,94 @@ Public Class PostingTests
                            Function(SQL) SQL.EksportPOSWithSP(), "1")
         Assert.Equal("Sales Cr 150, Cash Dr 90, Card Dr 48, CardFee Dr 2, Receivable Dr 10", Journal)
     End Sub
+
+    ''' <summary>SqlProvider's IProvider.Execute, to which a BisDataContext's LINQ queries hand their expression: the expression run
+    ''' over the rows, each table it reads standing for the rows of its type.</summary>
+    Private Shared Function Linq(query As Expressions.Expression, ByRef __result As IExecuteResult) As Boolean
+        __result = New Result(Expressions.Expression.Lambda(New OverRows().Visit(query)).Compile().DynamicInvoke())
+        Return False
+    End Function
+
+    Private Class OverRows
+        Inherits Expressions.ExpressionVisitor
+        Protected Overrides Function VisitConstant(node As Expressions.ConstantExpression) As Expressions.Expression
+            If Not TypeOf node.Value Is ITable Then Return node
+            Dim T = CType(node.Value, IQueryable).ElementType
+            Dim Typed = GetType(Enumerable).GetMethod("OfType").MakeGenericMethod(T).Invoke(Nothing, {Rows})
+            Return Expressions.Expression.Constant(Queryable.AsQueryable(CType(Typed, IEnumerable)), GetType(IQueryable(Of )).MakeGenericType(T))
+        End Function
+    End Class
+
+    Private Shared Sent As List(Of String)
+
+    ''' <summary>SQLFramework.ExecuteNonQuery: its text is kept.</summary>
+    Private Shared Sub Sending(cmdText As String)
+        Sent.Add(cmdText)
+    End Sub
+
+    ''' <summary>SQLFramework.SelectData(Of COGSFIFO)(SelectQuery), which reads the cost rows a rebuild deletes: the COGSFIFO rows.</summary>
+    Private Shared Function FifoRows(ByRef __result As List(Of COGSFIFO)) As Boolean
+        __result = Rows.OfType(Of COGSFIFO).ToList
+        Return False
+    End Function
+
+    ''' <summary>Runs the period close's cost rebuild (UpdateCOGSByTransactioNo) from Order under Method over Fixtures, its LINQ
+    ''' queries reading the rows, and gives the journal it wrote for RefNo; Sent holds the SQL it ran.</summary>
+    Private Shared Function Rebuild(Fixtures As Object(), Method As AlriVio.Query.EnumCOGSMethod, Order As TransactionOrder, OnlyJournal As Boolean, RefNo As String) As String
+        Sent = New List(Of String)
+        Dim Framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+        Dim Patches As New Harmony("BIS25Tests.Rebuild")
+        Try
+            Patches.Patch(AccessTools.Method(AccessTools.TypeByName("System.Data.Linq.SqlClient.SqlProvider"), "System.Data.Linq.Provider.IProvider.Execute"), New HarmonyMethod(GetType(PostingTests), NameOf(Linq)))
+            Patches.Patch(AccessTools.Method(Framework, "ExecuteNonQuery", {GetType(CommandType), GetType(String), GetType(Common.DbParameter()), GetType(Boolean)}), New HarmonyMethod(GetType(PostingTests), NameOf(Sending)))
+            Patches.Patch(Framework.GetMethods.Single(Function(M) M.Name = "SelectData" AndAlso M.GetParameters.Length = 1).MakeGenericMethod(GetType(COGSFIFO)), New HarmonyMethod(GetType(PostingTests), NameOf(FifoRows)))
+            Return Post(Fixtures, Function(SQL)
+                                      SQL.COGSMethode = Method
+                                      SQL.UpdateCOGSByTransactioNo(Order, OnlyJournal)
+                                      Return True
+                                  End Function, RefNo)
+        Finally
+            Patches.UnpatchAll("BIS25Tests.Rebuild")
+        End Try
+    End Function
+
+    ''' <summary>Closing a period under FIFO deletes the cost rows from its first order on and the out-detail rows drawn on them:
+    ''' those whose FIFOInNo or FIFOOutNo is a deleted row's FIFONo (a number), not its document number.</summary>
+    <Fact>
+    Public Sub PeriodCloseUnderFifoDeletesTheOutDetailsOfTheCostRowsByTheirFifoNo()
+        Rebuild({New COGSFIFO With {.FIFONo = 7, .RefNo = "SL00000001"}}, AlriVio.Query.EnumCOGSMethod.FIFO, New TransactionOrder With {.RefDate = #1/5/2026#}, False, "SL00000001")
+        Dim Details = Sent.Where(Function(S) S.Contains(AlriVio.DbTable.COGSFifoOutDetail)).ToList
+        Assert.Equal(2, Details.Count)
+        Assert.All(Details, Sub(S) Assert.EndsWith(" IN (7)", S))
+    End Sub
+
+    ''' <summary>A production of 2 units of M1 with no bill of material or work order, 30 of labour applied to the item, giving 1 and
+    ''' 2 units of G1 (the rows ProductionForm saves).</summary>
+    Private Shared Function Production(MaterialCost As Decimal, ResultCost As Decimal) As Object()
+        Return {New TransactionOrder With {.RefDate = #1/5/2026#, .OrderNo = 1, .SourceNo = AlriVio.Query.EnumSource.Production, .RefNo = "PR1"},
+                New Production With {.ProductionNo = "PR1", .ProductionID = "PR-1", .ProductionDate = #1/5/2026#, .TotalExpense = 30},
+                New ProductionDetail With {.ProductionDetailNo = "PR1-1", .ProductionNo = "PR1", .ProductNo = "M1", .TotalQty = 2, .COGSPrice = MaterialCost, .WarehouseNo = "W1", .InventoryAccountNo = "Material"},
+                New ProductionExpense With {.ProductionExpenseNo = "PR1-0001", .ProductionNo = "PR1", .AccountNo = "Labour", .Amount = 30, .IsApplyToItem = True},
+                New ProductionResult With {.ProductionResultNo = "PR1-R1", .ProductionNo = "PR1", .ProductNo = "G1", .TotalQty = 1, .COGSPrice = ResultCost, .WarehouseNo = "W1", .InventoryAccountNo = "Goods"},
+                New ProductionResult With {.ProductionResultNo = "PR1-R2", .ProductionNo = "PR1", .ProductNo = "G1", .TotalQty = 2, .COGSPrice = ResultCost, .WarehouseNo = "W1", .InventoryAccountNo = "Goods"},
+                New Product With {.ProductNo = "M1", .ProductTypeNo = 1}, New Product With {.ProductNo = "G1", .ProductTypeNo = 1}}
+    End Function
+
+    ''' <summary>Closing a period rebuilds the production's costs as its save shares them: with no bill of material or work order,
+    ''' the results share by quantity the materials' cost (none here, as no stock came in before) and the labour applied to the
+    ''' item, 10 and 20; and its journal, deleted with every document's, is written again.</summary>
+    <Fact>
+    Public Sub PeriodCloseSharesAProductionsCostOverItsResultsAndPostsItsJournal()
+        Dim Journal = Rebuild(Production(0, 0), AlriVio.Query.EnumCOGSMethod.AVG, New TransactionOrder With {.RefDate = #1/5/2026#}, False, "PR1")
+        Assert.Equal({10D, 20D}, Rows.OfType(Of COGSAverage).Where(Function(C) C.QtyIn > 0).Select(Function(C) C.TotalIn))
+        Assert.Equal("Labour Cr 30, Goods Dr 30", Journal)
+    End Sub
+
+    ''' <summary>Closing a period for the journals only writes a production's journal again from its stored costs: the material
+    ''' (2 at 5) and the labour credited, the results' inventory debited (10 and, the last taking what is left, 30).</summary>
+    <Fact>
+    Public Sub PeriodCloseForJournalsOnlyPostsAProductionsJournalAgain()
+        Dim Journal = Rebuild(Production(5, 10), AlriVio.Query.EnumCOGSMethod.AVG, New TransactionOrder With {.RefDate = #1/5/2026#}, True, "PR1")
+        Assert.Equal("Material Cr 10, Labour Cr 30, Goods Dr 40", Journal)
+    End Sub
 End Class
