@@ -1,0 +1,73 @@
+Imports System.Data.Linq
+Imports System.IO
+Imports System.Reflection
+Imports HarmonyLib
+Imports Xunit
+Imports ZENTAVIO
+
+''' <summary>eFaktur's Pajak Keluaran CSV (eFakturForm) as the program writes it, the form made as the program makes it; its
+''' Load, which reads SQL Server, is left out, and the grid columns the export reads are bound as Load binds them. What the export reads from SQL Server
+''' is taken from the rows below.</summary>
+Public Class EFakturTests
+    Private Shared ReadOnly Rows As Object() = {New Customer With {.CustomerNo = "C1", .CustomerName = "Toko A"},
+                                                New SalesDetail With {.SalesNo = "S1", .SalesDetailNo = "S1-1", .ProductNo = "P1", .Qty = 2}}
+
+    ''' <summary>DataContext.ExecuteMethodCall, which each SelectTable(Where) hands its query to: the rows of its type.</summary>
+    Private Shared Function Query(methodInfo As MethodInfo, ByRef __result As IExecuteResult) As Boolean
+        Dim T = methodInfo.GetGenericArguments()(0)
+        Dim List = CType(Activator.CreateInstance(GetType(List(Of )).MakeGenericType(T)), IList)
+        For Each R In Rows.Where(Function(X) T.IsInstanceOfType(X))
+            List.Add(R)
+        Next
+        __result = New Result(List)
+        Return False
+    End Function
+
+    Private Class Result
+        Implements IExecuteResult
+        Public ReadOnly Property ReturnValue As Object Implements IExecuteResult.ReturnValue
+        Public Sub New(Value As Object)
+            ReturnValue = Value
+        End Sub
+        Public Function GetParameterValue(parameterIndex As Integer) As Object Implements IExecuteResult.GetParameterValue
+            Return Nothing
+        End Function
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+
+    ''' <summary>SQLFramework.SelectTable(Of Product)(), a LINQ to SQL query: the product sold, whose code differs from its number.</summary>
+    Private Shared Function Products(ByRef __result As List(Of Product)) As Boolean
+        __result = New List(Of Product) From {New Product With {.ProductNo = "P1", .ProductID = "KODE-1", .ProductName = "Kursi", .SalesPrice = 100}}
+        Return False
+    End Function
+
+    ''' <summary>A sale of 2 of product P1 (code KODE-1) gets its OF line, with the product's code and name.</summary>
+    <Fact>
+    Public Sub EachSaleLineIsWrittenWithItsProduct()
+        Dim Framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+        Dim Patches As New Harmony("BIS25Tests.EFaktur")
+        Dim Csv = Path.GetTempFileName()
+        Try
+            Patches.Patch(AccessTools.Method(GetType(DataContext), "ExecuteMethodCall"), New HarmonyMethod(GetType(EFakturTests), NameOf(Query)))
+            Patches.Patch(Framework.GetMethods.Single(Function(M) M.Name = "SelectTable" AndAlso M.GetParameters.Length = 1 AndAlso M.GetParameters()(0).ParameterType.Name.StartsWith("Func")).MakeGenericMethod(GetType(Product)), New HarmonyMethod(GetType(EFakturTests), NameOf(Products)))
+            Using f As New BIS25.eFakturForm
+                Part(Of DataGridViewColumn)(f, "TanggalFakturColumn").DataPropertyName = AlriVio.DbColumns.FakturPajakDate
+                Part(Of DataGridViewColumn)(f, "CustomerNameColumnDatagrid1").DataPropertyName = AlriVio.DbColumns.CustomerName
+                Part(Of DataGridViewColumn)(f, "PPNColumn").DataPropertyName = AlriVio.DbColumns.PPNPajakKeluaran
+                Dim Grid = Part(Of DataGridView)(f, "VDataGridView1")
+                Grid.AutoGenerateColumns = False
+                Grid.DataSource = New List(Of AlriVio.PajakKeluaranInherit) From {New AlriVio.PajakKeluaranInherit With {.SalesNo = "S1", .CustomerNo = "C1", .CustomerName = "Toko A", .FakturPajakDate = #1/5/2026#, .PPNPajakKeluaran = 20}}
+                f.CreateControl()
+                Part(Of DateTimePicker)(f, "DariDatetimePicker").Value = #1/5/2026#
+                Part(Of SaveFileDialog)(f, "SaveFileDialog1").FileName = Csv
+                POSSalesFormTests.Messages(f, "EksportPajakKeluaran")
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.EFaktur")
+        End Try
+        Dim Lines = File.ReadAllLines(Csv)
+        File.Delete(Csv)
+        Assert.Contains(Lines, Function(L) L.StartsWith("OF;KODE-1;Kursi;100;2;"))
+    End Sub
+End Class
