@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports HarmonyLib
 Imports Xunit
 
-''' <summary>A sales order taken over on the delivery order and invoice screens (issue 31), the forms made as the program
+''' <summary>A sales order taken over on the delivery order and invoice screens (each order line brought over once, the lines that replace it after it), the forms made as the program
 ''' makes them. The order picked in MultiSelectForm and the rows the program's procedure reads for it from SQL Server stand
 ''' in by Harmony patches: the dialog answers OK with the order, Query.SelectLoadDetailUsingSP hands over its rows.</summary>
 Public Class DocumentFlowTests

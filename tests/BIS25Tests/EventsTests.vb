@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports DevExpress.XtraCharts
 Imports Xunit
 
-''' <summary>The events joined on AdjustmentForm and AdvanceReportForm (issue 11), raised on forms made as the program makes them.</summary>
+''' <summary>The events joined on AdjustmentForm and AdvanceReportForm (each doing what its name calls for), raised on forms made as the program makes them.</summary>
 Public Class EventsTests
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Xunit
 
-''' <summary>POS sales as the program saves and copies them from its forms (issue 24), the forms made as the program makes
+''' <summary>POS sales as the program saves and copies them from its forms (a sale's lines and payments kept as entered), the forms made as the program makes
 ''' them; their Load, which reads SQL Server, is left out, and what it would bind is handed to them.</summary>
 Public Class POSSalesFormTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic

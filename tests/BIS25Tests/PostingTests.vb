@@ -5,7 +5,7 @@ Imports HarmonyLib
 Imports Xunit
 Imports ZENTAVIO
 
-''' <summary>A sales return's cost and an installment's fine (issue 33) and a POS sale's payments (issue 35), posted by the saves
+''' <summary>A sales return's cost, an installment's fine, a sale's points and a POS sale's payments, posted by the saves
 ''' their screens call. No SQL Server here: Harmony patches stand in for it. Rows (the fixtures and what the save inserts) are
 ''' kept in a list; a select gets copies of the rows of its table that its WHERE names (Col=value, Col IN (...)), an increment
 ''' is added to the rows it names, and the other writes are taken as done.</summary>

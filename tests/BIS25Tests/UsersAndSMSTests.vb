@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Xunit
 
-''' <summary>Supervisor authorization and SMS from the lists (issue 38), driven through the forms without a server.</summary>
+''' <summary>Supervisor authorization and SMS from the lists (the key login checks with, the prospect's own placeholders), driven through the forms without a server.</summary>
 Public Class UsersAndSMSTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>A work order as WorkOrderForm saves it (issue 34), the form made as the program makes it; its Load, which reads
+''' <summary>A work order as WorkOrderForm saves it (each material and cost under its line), the form made as the program makes it; its Load, which reads
 ''' SQL Server, is left out, and the program's connection goes to a listener on this machine.</summary>
 Public Class WorkOrderFormTests
     <Fact>

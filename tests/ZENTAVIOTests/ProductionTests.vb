@@ -2,7 +2,7 @@ Imports Xunit
 Imports ZENTAVIO
 Imports ZENTAVIO.AlriVio
 
-''' <summary>Material results as Query saves them (issue 34), read from what it asks a listener on this machine.</summary>
+''' <summary>Material results as Query saves them (the production account of their work order lines), read from what it asks a listener on this machine.</summary>
 Public Class ProductionTests
     <Fact>
     Public Sub MaterialResultTakesItsProductionAccountFromTheWorkOrderLinesItsLinesComeFrom()

@@ -31,7 +31,7 @@ Public Class QueryRuleTests
         Assert.Equal(" WHERE b=2", SQL.PutAndOrWhere("ORDER BY a", "b=2"))
     End Sub
 
-    ''' <summary>A document number whose counter comes first (issue 31): the counter is its # marks alone, the rest of the
+    ''' <summary>A document number whose counter comes first (GenerateID): the counter is its # marks alone, the rest of the
     ''' format stays. No server here: a connection of no server's type reads no earlier number and takes the machine's clock.</summary>
     <Fact>
     Public Sub CounterBeforeTheRestOfTheFormatIsItsMarksAlone()
