@@ -10,7 +10,7 @@ Imports ZENTAVIO
 ''' kept in a list; a select gets copies of the rows of its table that its WHERE names (Col=value, Col IN (...)), an increment
 ''' is added to the rows it names, and the other writes are taken as done.</summary>
 Public Class PostingTests
-    Private Shared Rows As List(Of Object)
+    Friend Shared Rows As List(Of Object)
 
     ''' <summary>SQLFramework.AddInsertTransactionObject and BulkInsertObject: the rows join the list.</summary>
     Private Shared Function Insert(__args As Object(), ByRef __result As Integer) As Boolean
@@ -110,7 +110,7 @@ Public Class PostingTests
 
     ''' <summary>Runs Save on a Query whose reads and writes go to the stand-ins, holding Fixtures, and gives the journal that
     ''' the save wrote for RefNo, which must balance.</summary>
-    Private Shared Function Post(Fixtures As Object(), Save As Func(Of AlriVio.Query, Boolean), RefNo As String) As String
+    Friend Shared Function Post(Fixtures As Object(), Save As Func(Of AlriVio.Query, Boolean), RefNo As String) As String
         Rows = New List(Of Object)(Fixtures)
         Dim SQL As New AlriVio.Query() With {.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML}
         Dim Errors As New List(Of String)

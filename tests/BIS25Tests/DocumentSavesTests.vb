@@ -1,0 +1,151 @@
+Imports System.Reflection
+Imports HarmonyLib
+Imports Xunit
+Imports ZENTAVIO
+
+''' <summary>Documents taken over from one another, as the saves and deletes of their screens write them: a document takes
+''' its status from its lines, and writes back to the lines it was taken from what its deletes take back, each before its
+''' procedure. No SQL Server here: PostingTests' stand-ins hold the rows, and a further patch takes note, in order, of what
+''' the save writes (rows inserted and updated, increments, the counts it asks, the procedures it runs with their
+''' parameters, and its commit or roll back).</summary>
+Public Class DocumentSavesTests
+    Private Shared Written As List(Of Object)
+
+    Private Shared Sub Wrote(__args As Object(), __originalMethod As MethodBase)
+        If __args.Length = 0 Then
+            Written.Add(__originalMethod.Name)
+        ElseIf TypeOf __args(0) Is CommandType Then
+            Written.Add(__args(1))
+            If __args(2) IsNot Nothing Then Written.AddRange(CType(__args(2), Object()))
+        ElseIf TypeOf __args(0) Is Object() Then
+            Written.AddRange(CType(__args(0), Object()))
+        ElseIf TypeOf __args(0) Is String Then
+            Written.Add(String.Join(" ", __args))
+        Else
+            Written.Add(__args(0))
+        End If
+    End Sub
+
+    ''' <summary>SQLFramework.ExecuteScalar: what SQL Server gives an aggregate over no rows (NULL).</summary>
+    Private Shared Function NoRows(ByRef __result As Object) As Boolean
+        __result = DBNull.Value
+        Return False
+    End Function
+
+    ''' <summary>Runs Save through PostingTests.Post on Fixtures and gives what it wrote, in order.</summary>
+    Friend Shared Function Run(Fixtures As Object(), Save As Func(Of AlriVio.Query, Boolean)) As List(Of Object)
+        Written = New List(Of Object)
+        Dim Framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+        Dim Patches As New Harmony("BIS25Tests.DocumentSaves")
+        Try
+            For Each M In {"AddInsertTransactionObject", "BulkInsertObject", "ExecuteScalar", "ExecuteNonQuery", "Commit", "RollBack"}
+                Patches.Patch(AccessTools.Method(Framework, M), postfix:=New HarmonyMethod(GetType(DocumentSavesTests), NameOf(Wrote)))
+            Next
+            Patches.Patch(AccessTools.Method(Framework, "ExecuteScalar"), New HarmonyMethod(GetType(DocumentSavesTests), NameOf(NoRows)))
+            Patches.Patch(AccessTools.Method(Framework, "AddUpdateTransactionObject", {GetType(Object)}), postfix:=New HarmonyMethod(GetType(DocumentSavesTests), NameOf(Wrote)))
+            Patches.Patch(AccessTools.Method(Framework, "AddIncrementUpdate", {GetType(String), GetType(String), GetType(String), GetType(Object), GetType(Object)}), postfix:=New HarmonyMethod(GetType(DocumentSavesTests), NameOf(Wrote)))
+            PostingTests.Post(Fixtures, Save, "")
+        Finally
+            Patches.UnpatchAll("BIS25Tests.DocumentSaves")
+        End Try
+        Return Written
+    End Function
+
+    ''' <summary>The last row of type T written before Procedure ran.</summary>
+    Private Shared Function Before(Of T)(Written As List(Of Object), Procedure As String) As T
+        Return Written.Take(Written.IndexOf(Procedure)).OfType(Of T).Last
+    End Function
+
+    ''' <summary>The count of Table's rows for the status, asked after the lines are written and before the header is.</summary>
+    Private Shared Sub CountedBetween(Of TLine, THeader)(Written As List(Of Object), Table As String)
+        Dim Count = Written.FindIndex(Function(o) TypeOf o Is String AndAlso CStr(o).StartsWith("Select Count(*) from " & Table & " "))
+        Assert.InRange(Count, Written.FindIndex(Function(o) TypeOf o Is TLine) + 1, Written.FindIndex(Function(o) TypeOf o Is THeader) - 1)
+    End Sub
+
+    ''' <summary>A new order, quotation or requisition takes its status from its lines (UpdateSOStatus and the rest) once
+    ''' they are written and before its header is, so the screens that take it over list it.</summary>
+    <Fact>
+    Public Sub SavedDocumentTakesItsStatusFromItsLines()
+        Dim Product As New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1}
+        CountedBetween(Of SalesOrderDetail, SalesOrder)(Run({}, Function(SQL) SQL.SaveSOWithSP(New SalesOrder With {.SalesOrderNo = "SO1", .SalesOrderID = "SO-1"},
+            New List(Of SalesOrderDetail) From {New SalesOrderDetail With {.ProductNo = "P1", .UnitName = "", .Qty = 5, .ConvertionValue = 1, .TotalQty = 5}}, Nothing, Nothing, Nothing, True)), AlriVio.DbTable.SalesOrderDetail)
+        CountedBetween(Of SalesQuotationDetail, SalesQuotation)(Run({}, Function(SQL) SQL.SaveSalesQuotationWithSp(New SalesQuotation With {.SalesQuotationNo = "SQ1", .SalesQuotationID = "SQ-1"},
+            New List(Of SalesQuotationDetail) From {New SalesQuotationDetail With {.ProductNo = "P1", .UnitName = "", .Qty = 5, .ConvertionValue = 1, .TotalQty = 5}}, Nothing, True)), AlriVio.DbTable.SalesQuotationDetail)
+        CountedBetween(Of PurchaseOrderDetail, PurchaseOrder)(Run({Product}, Function(SQL) SQL.SavePOWithSP(New PurchaseOrder With {.PurchaseOrderNo = "PO1", .PurchaseOrderID = "PO-1"},
+            New List(Of PurchaseOrderDetail) From {New PurchaseOrderDetail With {.ProductNo = "P1", .UnitName = "", .Qty = 5, .ConvertionValue = 1, .TotalQty = 5}}, Nothing, Nothing, Nothing, True)), AlriVio.DbTable.PurchaseOrderDetail)
+        CountedBetween(Of PurchaseRequisitionDetail, PurchaseRequisition)(Run({Product}, Function(SQL) SQL.SavePurchaseRequisitionWithSP(New PurchaseRequisition With {.PurchaseRequisitionNo = "PR1", .PurchaseRequisitionID = "PR-1"},
+            New List(Of PurchaseRequisitionDetail) From {New PurchaseRequisitionDetail With {.ProductNo = "P1", .UnitName = "", .Qty = 5, .ConvertionValue = 1, .TotalQty = 5}}, Nothing, True)), AlriVio.DbTable.PurchaseRequisitionDetail)
+    End Sub
+
+    ''' <summary>A sales order carries its lines' quantities on to the quotation lines they were taken from (Sign 1), and its
+    ''' deletes, single and list, take them back (Sign -1), each before its procedure.</summary>
+    <Fact>
+    Public Sub SalesOrderCarriesOnItsQuotationLinesAndItsDeletesTakeThemBack()
+        Dim Quote = Function(Proceeded As Decimal) New Object() {New SalesQuotationDetail With {.SalesQuotationNo = "SQ1", .SalesQuotationDetailNo = "SQD1", .TotalQty = 5, .QtyProceeded = Proceeded},
+                                                                 New SalesQuotation With {.SalesQuotationNo = "SQ1"}}
+        Dim Order As New SalesOrder With {.SalesOrderNo = "SO1", .SalesOrderID = "SO-1", .CustomerNo = "C1"}
+        Dim Line As New SalesOrderDetail With {.ProductNo = "P1", .UnitName = "", .Qty = 5, .ConvertionValue = 1, .TotalQty = 5, .SalesQuotationNo = "SQ1", .SalesQuotationDetailNo = "SQD1"}
+        Assert.Equal(5D, Before(Of SalesQuotationDetail)(Run(Quote(0), Function(SQL) SQL.SaveSOWithSP(Order, New List(Of SalesOrderDetail) From {Line}, Nothing, Nothing, Nothing, True)), "SaveSalesOrderWithSP").QtyProceeded)
+        Assert.Equal(0D, Before(Of SalesQuotationDetail)(Run(Quote(5).Append(Line).ToArray, Function(SQL) SQL.DeleteSOWithSP(Order, Nothing, False)), "DeleteSOWithSP").QtyProceeded)
+        Assert.Equal(0D, Before(Of SalesQuotationDetail)(Run(Quote(5).Append(Line).ToArray, Function(SQL) Not SQL.DeleteSOWithSP(New List(Of SalesOrder) From {Order}, Nothing, False)), "MultiDeleteSOWithSP").QtyProceeded)
+    End Sub
+
+    ''' <summary>A sales order line as a delivery or invoice finds it, Shipped of its 5 already shipped.</summary>
+    Private Shared Function OrderLine(Shipped As Decimal) As Object()
+        Return {New SalesOrderDetail With {.SalesOrderNo = "SO1", .SalesOrderDetailNo = "SOD1", .ProductNo = "P1", .TotalQty = 5, .QtyShipped = Shipped},
+                New SalesOrder With {.SalesOrderNo = "SO1"}, New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1}}
+    End Function
+
+    ''' <summary>A purchase order line as a receipt or purchase finds it, Received of its 5 already received.</summary>
+    Private Shared Function PurchaseOrderLine(Received As Decimal) As Object()
+        Return {New PurchaseOrderDetail With {.PurchaseOrderNo = "PO1", .PurchaseOrderDetailNo = "POD1", .ProductNo = "P1", .TotalQty = 5, .QtyReceived = Received},
+                New PurchaseOrder With {.PurchaseOrderNo = "PO1"}, New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1}}
+    End Function
+
+    ''' <summary>A delivery ships its lines on the sales order lines they were taken from, and its deletes take that back.</summary>
+    <Fact>
+    Public Sub DeliveryShipsItsOrderLinesAndItsDeletesTakeThemBack()
+        Dim Delivery As New DeliveryOrder With {.DeliveryOrderNo = "DO1", .DeliveryOrderID = "DO-1", .CustomerNo = "C1"}
+        Dim Line As New DeliveryOrderDetail With {.DeliveryOrderNo = "DO1", .ProductNo = "P1", .UnitName = "", .Qty = 5, .ConvertionValue = 1, .TotalQty = 5, .SalesOrderNo = "SO1", .SalesOrderDetailNo = "SOD1", .WarehouseNo = "W1"}
+        Assert.Equal(5D, Before(Of SalesOrderDetail)(Run(OrderLine(0), Function(SQL) SQL.SaveDOWithSP(Delivery, New List(Of DeliveryOrderDetail) From {Line}, Nothing, Nothing, Nothing, True)), "SaveDOWithSP").QtyShipped)
+        Assert.Equal(0D, Before(Of SalesOrderDetail)(Run(OrderLine(5).Append(Line).ToArray, Function(SQL) SQL.DeleteDOWithSP(Delivery, Nothing, False)), "DeleteDOWithSP").QtyShipped)
+        Assert.Equal(0D, Before(Of SalesOrderDetail)(Run(OrderLine(5).Append(Line).ToArray, Function(SQL) Not SQL.DeleteDOWithSP(New List(Of DeliveryOrder) From {Delivery}, Nothing, False)), "MultiDeleteDOWithSP").QtyShipped)
+    End Sub
+
+    ''' <summary>An invoice ships its lines taken from sales order lines there, as a delivery does, and its deletes take that back.</summary>
+    <Fact>
+    Public Sub InvoiceShipsItsOrderLinesAndItsDeletesTakeThemBack()
+        Dim Invoice As New Sales With {.SalesNo = "S1", .SalesID = "S-1", .CustomerNo = "C1", .SalesDate = #1/5/2026#, .CurrencyConvertion = 1}
+        Dim Line As New SalesDetail With {.ProductNo = "P1", .UnitName = "", .Qty = 5, .ConvertionValue = 1, .TotalQty = 5, .SalesOrderNo = "SO1", .SalesOrderDetailNo = "SOD1", .WarehouseNo = "W1"}
+        Assert.Equal(5D, Before(Of SalesOrderDetail)(Run(OrderLine(0), Function(SQL) SQL.SaveSalesWithSP(Invoice, New List(Of SalesDetail) From {Line},
+            Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, False, Nothing, Nothing, Nothing, Nothing, True)), "SaveSalesWithSP").QtyShipped)
+        Assert.Equal(0D, Before(Of SalesOrderDetail)(Run(OrderLine(5).Append(Line).ToArray, Function(SQL) SQL.DeleteSalesWithSP(Invoice, Nothing, Nothing, Nothing, False)), "DeleteSalesWithSP").QtyShipped)
+        Assert.Equal(0D, Before(Of SalesOrderDetail)(Run(OrderLine(5).Append(Line).ToArray, Function(SQL) Not SQL.DeleteSalesWithSP(New List(Of Sales) From {Invoice}, Nothing, Nothing, Nothing, False)), "MultiDeleteSales").QtyShipped)
+    End Sub
+
+    ''' <summary>A purchase order orders its lines on the requisition lines they were taken from, and its list delete takes that back.</summary>
+    <Fact>
+    Public Sub PurchaseOrderOrdersItsRequisitionLinesAndItsListDeleteTakesThemBack()
+        Dim Requisition = Function(Ordered As Decimal) New Object() {New PurchaseRequisitionDetail With {.PurchaseRequisitionNo = "PR1", .PurchaseRequisitionDetailNo = "PRD1", .TotalQty = 5, .QtyOrder = Ordered},
+            New PurchaseRequisition With {.PurchaseRequisitionNo = "PR1"}, New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1}}
+        Dim Order As New PurchaseOrder With {.PurchaseOrderNo = "PO1", .PurchaseOrderID = "PO-1", .SupplierNo = "V1"}
+        Dim Line As New PurchaseOrderDetail With {.ProductNo = "P1", .UnitName = "", .Qty = 5, .ConvertionValue = 1, .TotalQty = 5, .PurchaseRequisitionNo = "PR1", .PurchaseRequisitionDetailNo = "PRD1"}
+        Assert.Equal(5D, Before(Of PurchaseRequisitionDetail)(Run(Requisition(0), Function(SQL) SQL.SavePOWithSP(Order, New List(Of PurchaseOrderDetail) From {Line}, Nothing, Nothing, Nothing, True)), "SavePOWithSP").QtyOrder)
+        Assert.Equal(0D, Before(Of PurchaseRequisitionDetail)(Run(Requisition(5).Append(Line).ToArray, Function(SQL) Not SQL.DeletePOWithSP(New List(Of PurchaseOrder) From {Order}, Nothing, False)), "MultiDeletePOWithSP").QtyOrder)
+    End Sub
+
+    ''' <summary>A receipt and a purchase receive their lines on the purchase order lines they were taken from, and their list
+    ''' deletes take that back.</summary>
+    <Fact>
+    Public Sub ReceiptAndPurchaseReceiveTheirOrderLinesAndTheirListDeletesTakeThemBack()
+        Dim Receipt As New ReceivedItem With {.ReceiptNo = "RI1", .ReceiptID = "RI-1", .SupplierNo = "V1"}
+        Dim ReceiptLine As New ReceivedItemDetail With {.ReceiptNo = "RI1", .ProductNo = "P1", .UnitName = "", .Qty = 5, .ConvertionValue = 1, .TotalQty = 5, .PurchaseOrderNo = "PO1", .PurchaseOrderDetailNo = "POD1", .WarehouseNo = "W1"}
+        Assert.Equal(5D, Before(Of PurchaseOrderDetail)(Run(PurchaseOrderLine(0), Function(SQL) SQL.SaveRIWithSP(Receipt, New List(Of ReceivedItemDetail) From {ReceiptLine}, Nothing, Nothing, Nothing, True)), "SaveRIWithSP").QtyReceived)
+        Assert.Equal(0D, Before(Of PurchaseOrderDetail)(Run(PurchaseOrderLine(5).Append(ReceiptLine).ToArray, Function(SQL) Not SQL.DeleteRIWithSP(New List(Of ReceivedItem) From {Receipt}, Nothing, False)), "MultiDeleteRIWithSP").QtyReceived)
+        Dim Purchase As New Purchase With {.PurchaseNo = "PI1", .PurchaseID = "PI-1", .SupplierNo = "V1", .PurchaseDate = #1/5/2026#, .CurrencyConvertion = 1}
+        Dim PurchaseLine As New PurchaseDetail With {.ProductNo = "P1", .UnitName = "", .Qty = 5, .ConvertionValue = 1, .TotalQty = 5, .PurchaseOrderNo = "PO1", .PurchaseOrderDetailNo = "POD1", .WarehouseNo = "W1"}
+        Assert.Equal(5D, Before(Of PurchaseOrderDetail)(Run(PurchaseOrderLine(0), Function(SQL) SQL.SavePurchaseWithSP(Purchase, New List(Of PurchaseDetail) From {PurchaseLine},
+            Nothing, Nothing, Nothing, Nothing, Nothing, False, Nothing, Nothing, Nothing, Nothing, True)), "SavePurchaseWithSP").QtyReceived)
+        Assert.Equal(0D, Before(Of PurchaseOrderDetail)(Run(PurchaseOrderLine(5).Append(PurchaseLine).ToArray, Function(SQL) Not SQL.DeletePurchaseWithSP(New List(Of Purchase) From {Purchase}, Nothing, Nothing, Nothing, False)), "MultiDeletePurchase").QtyReceived)
+    End Sub
+End Class
