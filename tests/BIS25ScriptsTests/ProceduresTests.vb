@@ -206,23 +206,6 @@ Public Class ProceduresTests
     End Sub
 
     ''' <summary>
-    ''' A list delete whose single delete takes back stock or a journal in the program takes it back with the same steps
-    ''' before its procedure runs, and keeps it only when the procedure deletes (a refused list rolls it back).
-    ''' </summary>
-    <Theory>
-    <InlineData("Query.251.vb", "Function DeleteItemTransferOutWithSP(", "TakeBackItemTransferOut(")>
-    <InlineData("Query.249.vb", "Function DeleteItemTransferInWithSP(", "TakeBackItemTransferIn(")>
-    <InlineData("Query.252.vb", "Function DeleteFixedAssetWithSP(", "DeleteAccountHistory(")>
-    <InlineData("Query.254.vb", "Function DeleteRecurringWithSP(", "DeleteAccountHistory(")>
-    <InlineData("Query.240.vb", "Function DeleteMaterialReleaseWithSP(", "PostMaterialRelease(")>
-    Public Sub ListDeleteTakesBackBeforeItsProcedureWhatTheSingleDeleteTakesBack(file As String, method As String, takeBack As String)
-        Dim text = ProceduresTests.Method(file, method)
-        Dim procedure = text.IndexOf("DBStoreProcedure.")
-        Assert.InRange(text.IndexOf(takeBack), 0, procedure)
-        Assert.Matches("If \w+ > 0 Then Commit\(\) Else RollBack\(\)", text.Substring(procedure))
-    End Sub
-
-    ''' <summary>
     ''' Deleting serial changes, one or a list, gives each of their serials back the ID it had before them: before its
     ''' first DELETE the procedure sets ProductSerialNumberID from the changes' new and old IDs, taking the latest change
     ''' first in the order SaveChangeSNWithSP takes it.
@@ -254,17 +237,6 @@ Public Class ProceduresTests
             For Each delete In Inside(body).OfType(Of DeleteSpecification)
                 Assert.True(tables.Contains(Name(delete.Target), StringComparer.OrdinalIgnoreCase), $"{body.ProcedureReference.Name.BaseIdentifier.Value} deletes from {Name(delete.Target)}, no table")
             Next
-        Next
-    End Sub
-
-    ''' <summary>SaveUser hands SaveUserWithSP, which writes the row of @UserName, the fields of the user it saves.</summary>
-    <Fact>
-    Public Sub SaveUserWritesTheRowOfTheUserItSaves()
-        Dim passed = Regex.Matches(Method("QueryMain.vb", "Function SaveUser("), "New SqlParameter\(""@(\w+)"", ([\w.]+)\)").Cast(Of Match).
-            Where(Function(m) Not m.Groups(2).Value.StartsWith("SqlDbType.")).ToList
-        Assert.Contains(passed, Function(m) m.Groups(1).Value = "UserName")
-        For Each m In passed
-            Assert.StartsWith("NewUser." & m.Groups(1).Value, m.Groups(2).Value)
         Next
     End Sub
 

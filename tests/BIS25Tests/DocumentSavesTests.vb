@@ -26,6 +26,11 @@ Public Class DocumentSavesTests
         End If
     End Sub
 
+    Private Shared Sub Sent(__instance As System.Data.SqlClient.SqlCommand)
+        Written.Add(__instance.CommandText)
+        Written.AddRange(__instance.Parameters.Cast(Of Object))
+    End Sub
+
     ''' <summary>SQLFramework.ExecuteScalar: what SQL Server gives an aggregate over no rows (NULL).</summary>
     Private Shared Function NoRows(ByRef __result As Object) As Boolean
         __result = DBNull.Value
@@ -44,6 +49,7 @@ Public Class DocumentSavesTests
             Patches.Patch(AccessTools.Method(Framework, "ExecuteScalar"), New HarmonyMethod(GetType(DocumentSavesTests), NameOf(NoRows)))
             Patches.Patch(AccessTools.Method(Framework, "AddUpdateTransactionObject", {GetType(Object)}), postfix:=New HarmonyMethod(GetType(DocumentSavesTests), NameOf(Wrote)))
             Patches.Patch(AccessTools.Method(Framework, "AddIncrementUpdate", {GetType(String), GetType(String), GetType(String), GetType(Object), GetType(Object)}), postfix:=New HarmonyMethod(GetType(DocumentSavesTests), NameOf(Wrote)))
+            Patches.Patch(AccessTools.Method(GetType(System.Data.SqlClient.SqlCommand), "ExecuteNonQuery"), postfix:=New HarmonyMethod(GetType(DocumentSavesTests), NameOf(Sent)))
             PostingTests.Post(Fixtures, Save, "")
         Finally
             Patches.UnpatchAll("BIS25Tests.DocumentSaves")

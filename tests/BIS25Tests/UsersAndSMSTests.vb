@@ -44,4 +44,18 @@ Public Class UsersAndSMSTests
             Assert.Equal("Halo Budi", GetType(BIS25.SMSForm).GetField("isiPesan", Flags).GetValue(f))
         End Using
     End Sub
+
+    ''' <summary>SaveUser with a desktop layout hands SaveUserWithSP, which writes the row of @UserName, the fields of the
+    ''' user it saves. Run through DocumentSavesTests' stand-ins, which take note of the procedure's parameters.</summary>
+    <Fact>
+    Public Sub SaveUserHandsItsProcedureTheFieldsOfTheUserItSaves()
+        Dim NewUser As New ZENTAVIO.User With {.UserName = "budi", .Password = "rahasia", .RoleNo = 2, .LoginTypeNo = 1, .Pin = "1234", .UserRefNo = "S1",
+            .InitialCode = "BD", .WarehouseNo = "W1", .UUID = "U1", .RegID = "R1", .Desktop = New Xml.Linq.XElement("Desktop")}
+        Dim Written = DocumentSavesTests.Run({}, Function(SQL) SQL.SaveUser(NewUser, Nothing, Nothing, Nothing, True))
+        Dim Passed = Written.Skip(Written.IndexOf("SaveUserWithSP") + 1).TakeWhile(Function(o) TypeOf o Is Data.Common.DbParameter).Cast(Of Data.Common.DbParameter).ToList
+        Assert.Contains(Passed, Function(P) P.ParameterName = "@UserName")
+        For Each P In Passed
+            Assert.Equal(Convert.ToString(GetType(ZENTAVIO.User).GetProperty(P.ParameterName.Substring(1)).GetValue(NewUser)), Convert.ToString(P.Value))
+        Next
+    End Sub
 End Class
