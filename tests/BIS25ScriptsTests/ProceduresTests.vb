@@ -6,129 +6,131 @@ Imports Xunit
 ''' <summary>BIS25's procedures held, as parsed, to the rules of the Query methods beside them.</summary>
 Public Class ProceduresTests
     ''' <summary>
-    ''' A list delete refuses what its single delete refuses: each table the single delete's checks (from the method's
-    ''' start to Until) count or sum, and each column they read off the document, is read by the procedure before its
-    ''' first DELETE, and the procedure can return there.
+    ''' A list delete refuses what its single delete refuses: each table the single delete's checks count or sum
+    ''' (Counted), and each column they read off the record (Fields), is read by the procedure before its first DELETE,
+    ''' and the procedure can return there.
     ''' </summary>
     <Theory>
-    <InlineData("Query.230.vb", "Function DeleteSalesWithSP(ByVal EditedSales As Sales", "CheckDeleteAuthorization", "MultiDeleteSales")>
-    <InlineData("Query.231.vb", "Function DeletePurchaseWithSP(EditedPI As Purchase", "Dim _DB", "MultiDeletePurchase")>
-    <InlineData("Query.129.vb", "Function DeleteRole(", "CheckDeleteAuthorization", "DeleteRoleWithSP")>
-    <InlineData("Query.113.vb", "Function DeleteProduct(", "If EditedProduct.ProductTypeNo = 1", "MultiDeleteProductWithSP")>
-    <InlineData("Query.107.vb", "Function DeleteCustomer(", "CheckDeleteAuthorization", "MultiDeleteCustomerWithSP")>
-    <InlineData("Query.100.vb", "Function DeleteRejectReason(", "CheckDeleteAuthorization", "MultiDeleteRejectReasonWithSP")>
-    <InlineData("Query.107.vb", "Function DeleteProspectiveCustomer(", "CheckDeleteAuthorization", "MultiDeleteProspectiveCustomerWithSP")>
-    <InlineData("Query.120.vb", "Function DeleteItemTransferOut(", "CheckDeleteAuthorization", "MultiDeleteItemTransferOutWithSP")>
-    <InlineData("Query.233.vb", "Function DeleteCustomerDPWithSP(", "CheckDeleteAuthorization", "MultiDeleteCustomerDPWithSP")>
-    <InlineData("Query.108.vb", "Function DeleteTicketCategory(", "CheckDeleteAuthorization", "MultiDeleteTicketCategoryWithSP")>
-    <InlineData("Query.108.vb", "Function DeleteTicket(", "CheckDeleteAuthorization", "MultiDeleteTicketWithSP")>
-    <InlineData("Query.103.vb", "Function DeleteFixedAssetType(", "CheckDeleteAuthorization", "MultiDeleteFixedAssetTypeWithSP")>
-    <InlineData("Query.108.vb", "Function DeleteGroup(", "CheckDeleteAuthorization", "MultiDeleteGroupWithSP")>
-    <InlineData("Query.107.vb", "Function DeleteContact(", "CheckDeleteAuthorization", "MultiDeleteContactWithSP")>
-    <InlineData("Query.237.vb", "Function DeleteWorkOrderWithSP(", "CheckDeleteAuthorization", "MultiDeleteWorkOrderWithSP")>
-    <InlineData("Query.111.vb", "Function DeleteConvertionCost(", "CheckDeleteAuthorization", "MultiDeleteConvertionCostWithSP")>
-    <InlineData("Query.234.vb", "Function DeleteSupplierDPWithSP(", "CheckDeleteAuthorization", "MultiDeleteSupplierDPWithSP")>
-    <InlineData("Query.234.vb", "Function DeletePurchaseRequisitionWithSP(", "CheckDeleteAuthorization", "MultiDeletePurchaseRequisitionWithSP")>
-    <InlineData("Query.235.vb", "Function DeletePOWithSP(", "CheckDeleteAuthorization", "MultiDeletePOWithSP")>
-    <InlineData("Query.235.vb", "Function DeleteRIWithSP(", "CheckDeleteAuthorization", "MultiDeleteRIWithSP")>
-    <InlineData("Query.231.vb", "Function DeletePurchaseReturnWithSP(", "CheckDeleteAuthorization", "MultiDeletePurchaseReturnWithSP")>
-    <InlineData("Query.232.vb", "Function DeleteSalesQuoatationWithSP(", "CheckDeleteAuthorization", "MultiDeleteSalesQuotationWithSP")>
-    <InlineData("Query.230.vb", "Function DeleteSOWithSP(", "CheckDeleteAuthorization", "MultiDeleteSOWithSP")>
-    <InlineData("Query.232.vb", "Function DeleteDOWithSP(", "CheckDeleteAuthorization", "MultiDeleteDOWithSP")>
-    <InlineData("Query.230.vb", "Function DeleteSalesReturnWithSP(", "CheckDeleteAuthorization", "MultiDeleteSalesReturnWithSP")>
-    <InlineData("QueryMain.vb", "Function DeleteUser(", "CheckDeleteAuthorization", "MultiDeleteUserWithSP")>
-    <InlineData("Query.108.vb", "Function DeleteTicketDepartment(", "CheckDeleteAuthorization", "MultiDeleteTicketDepartmentWithSP")>
-    <InlineData("Query.114.vb", "Function DeleteAccount(", "CheckDeleteAuthorization", "MultiDeleteAccountWithSP")>
-    <InlineData("Query.123.vb", "Function DeleteVoucher(", "CheckDeleteAuthorization", "MultiDeleteVoucherWithSP")>
-    <InlineData("Query.111.vb", "Function DeleteBillOfMaterial(", "BeginTransaction", "MultiDeleteBillOfMaterialWithSP")>
-    <InlineData("Query.112.vb", "Function DeleteMaterialRelease(", "CheckDeleteAuthorization", "MultiDeleteMaterialRelease")>
-    <InlineData("Query.141.vb", "Function DeleteArea(", "CheckDeleteAuthorization", "MultiDeleteAreaWithSP")>
-    <InlineData("Query.102.vb", "Function DeleteAttribute(", "CheckDeleteAuthorization", "MultiDeleteAttributeWithSP")>
-    <InlineData("Query.141.vb", "Function DeleteBranch(", "CheckDeleteAuthorization", "MultiDeleteBranchWithSP")>
-    <InlineData("Query.143.vb", "Function DeleteBrand(", "CheckDeleteAuthorization", "MultiDeleteBrandWithSP")>
-    <InlineData("Query.110.vb", "Function DeleteCategory(", "CheckDeleteAuthorization", "MultiDeleteCategoryWithSP")>
-    <InlineData("Query.141.vb", "Function DeleteCity(", "CheckDeleteAuthorization", "MultiDeleteCityWithSP")>
-    <InlineData("Query.105.vb", "Function DeleteCollector(", "CheckDeleteAuthorization", "MultiDeleteCollectorWithSP")>
-    <InlineData("Query.108.vb", "Function DeleteCostCenter(", "CheckDeleteAuthorization", "MultiDeleteCostCenterWithSP")>
-    <InlineData("Query.141.vb", "Function DeleteCountry(", "CheckDeleteAuthorization", "MultiDeleteCountryWithSP")>
-    <InlineData("Query.108.vb", "Function DeleteCurrency(", "CheckDeleteAuthorization", "MultiDeleteCurrencyWithSP")>
-    <InlineData("Query.106.vb", "Function DeleteCustomerType(", "CheckDeleteAuthorization", "MultiDeleteCustomerTypeWithSP")>
-    <InlineData("Query.141.vb", "Function DeleteFeedback(", "CheckDeleteAuthorization", "MultiDeleteFeedbackWithSP")>
-    <InlineData("Query.141.vb", "Function DeleteLoker(", "CheckDeleteAuthorization", "MultiDeleteLokerWithSP")>
-    <InlineData("Query.123.vb", "Function DeleteLotterySchedule(", "CheckDeleteAuthorization", "MultiDeleteLotteryScheduleWithSP")>
-    <InlineData("Query.106.vb", "Function DeletePaymentMethode(", "CheckDeleteAuthorization", "MultiDeletePaymentMethodeWithSP")>
-    <InlineData("Query.123.vb", "Function DeletePrize(", "CheckDeleteAuthorization", "MultiDeletePrizeWithSP")>
-    <InlineData("Query.111.vb", "Function DeleteProductiomDepartment(", "CheckDeleteAuthorization", "MultiDeleteProductiomDepartmentWithSP")>
-    <InlineData("Query.130.vb", "Function DeleteProductSerialNumber(", "CheckDeleteAuthorization", "MultiDeleteProductSerialNumberWithSP")>
-    <InlineData("Query.141.vb", "Function DeleteProvince(", "CheckDeleteAuthorization", "MultiDeleteProvinceWithSP")>
-    <InlineData("Query.142.vb", "Function DeleteQueueDepartment(", "CheckDeleteAuthorization", "MultiDeleteQueueDepartmentWithSP")>
-    <InlineData("Query.141.vb", "Function DeleteRegion(", "CheckDeleteAuthorization", "MultiDeleteRegionWithSP")>
-    <InlineData("Query.140.vb", "Function DeleteRoom(", "CheckDeleteAuthorization", "MultiDeleteRoomWithSP")>
-    <InlineData("Query.104.vb", "Function DeleteSalesman(", "CheckDeleteAuthorization", "MultiDeleteSalesmanWithSP")>
-    <InlineData("Query.105.vb", "Function DeleteSalesTeam(", "CheckDeleteAuthorization", "MultiDeleteSalesTeamWithSP")>
-    <InlineData("Query.106.vb", "Function DeleteShipment(", "CheckDeleteAuthorization", "MultiDeleteShipmentWithSP")>
-    <InlineData("Query.107.vb", "Function DeleteSupplierType(", "CheckDeleteAuthorization", "MultiDeleteSupplierTypeWithSP")>
-    <InlineData("Query.104.vb", "Function DeleteSupplier(", "CheckDeleteAuthorization", "MultiDeleteSupplierWithSP")>
-    <InlineData("Query.144.vb", "Function DeleteTable(", "CheckDeleteAuthorization", "MultiDeleteTableWithSP")>
-    <InlineData("Query.105.vb", "Function DeleteTax(", "CheckDeleteAuthorization", "MultiDeleteTaxWithSP")>
-    <InlineData("Query.142.vb", "Function DeleteTechnician(", "CheckDeleteAuthorization", "MultiDeleteTechnicianWithSP")>
-    <InlineData("Query.106.vb", "Function DeleteTerm(", "CheckDeleteAuthorization", "MultiDeleteTermWithSP")>
-    <InlineData("Query.144.vb", "Function DeleteTherapist(", "CheckDeleteAuthorization", "MultiDeleteTherapistWithSP")>
-    <InlineData("Query.106.vb", "Function DeleteTransactionPointType(", "CheckDeleteAuthorization", "MultiDeleteTransactionPointTypeWihtSP")>
-    <InlineData("Query.108.vb", "Function DeleteVoucherType(", "CheckDeleteAuthorization", "MultiDeleteVoucherTypeWithSP")>
-    <InlineData("Query.105.vb", "Function DeleteWarehouse(", "CheckDeleteAuthorization", "MultiDeleteWarehouseWithSP")>
-    Public Sub ListDeleteChecksWhatTheSingleDeleteChecksBeforeItDeletes(file As String, method As String, [until] As String, procedure As String)
-        Dim source = IO.File.ReadAllText(Path.Combine(Mappings.Root, "001_ZENTAVIO", "src", "AlriVio", file))
-        Dim start = source.IndexOf(method)
-        Dim checks = source.Substring(start, source.IndexOf([until], start) - start)
-        Dim counted = Regex.Matches(checks, "SelectRecord\(""\w+"", DbTable\.(\w+)").Cast(Of Match).
-            Select(Function(m) CStr(GetType(ZENTAVIO.AlriVio.DbTable).GetField(m.Groups(1).Value).GetValue(Nothing))).ToList
-        Dim edited = Regex.Match(checks, "\(\s*(?:ByVal\s+)?(\w+)\s+As").Groups(1).Value
-        Dim fields = Regex.Matches(checks, "\b" & edited & "\.(\w+)").Cast(Of Match).Select(Function(m) m.Groups(1).Value).Distinct.ToList
-        Assert.NotEmpty(fields)
-
+    <InlineData("DeleteSalesWithSP", "MultiDeleteSales", "SalesReturnDetails,CustomerPaymentDetails,ShippingDetails,ShippingDetails2,SalesInstallments", "SalesNo,SalesID,TotalInstallment,GrandTotal,RecurringSalesNo")>
+    <InlineData("DeletePurchaseWithSP", "MultiDeletePurchase", "PurchaseReturnDetails,SupplierPaymentDetails,ReceivingDetails,ReceivingDetails2,PurchaseInstallments", "PurchaseNo,PurchaseID,TotalInstallment,GrandTotal")>
+    <InlineData("DeleteRole", "DeleteRoleWithSP", "Users", "RoleNo,RoleName")>
+    <InlineData("DeleteProduct", "MultiDeleteProductWithSP", "POSSalesDetails,ProductDetails,WarehouseTransferDetails,COGSAverage,COGSFIFO,ShippingDetails,ReceivingDetails,WorkOrderDetails,WorkOrderMaterials,MaterialReleaseDetails,MaterialResultDetails,ItemTransferInDetails,ItemTransferOutDetails,ProductionDetails,ProductionResults,BillOfMaterials,BillOfMaterialDetails,ProductSerialNumber,Tickets", "TotalChild,ProductName,ProductNo")>
+    <InlineData("DeleteCustomer", "MultiDeleteCustomerWithSP", "Sales,POSSales,DeliveryOrders,SalesOrder,SalesReturns,CustomerPayments,CustomerDownPayments", "CustomerNo,CustomerName")>
+    <InlineData("DeleteRejectReason", "MultiDeleteRejectReasonWithSP", "SalesmanAttendences", "RejectReasonNo,RejectReasonName")>
+    <InlineData("DeleteProspectiveCustomer", "MultiDeleteProspectiveCustomerWithSP", "SalesmanAttendences", "ProspectiveCustomerNo,ProspectiveCustomerName")>
+    <InlineData("DeleteItemTransferOut", "MultiDeleteItemTransferOutWithSP", "ItemTransferInDetails", "ItemTransferOutNo,ItemTransferOutID")>
+    <InlineData("DeleteCustomerDPWithSP", "MultiDeleteCustomerDPWithSP", "", "ReconciledDate,CustomerDownPaymentID,IsChequeVoid,DPLeft,TotalDP")>
+    <InlineData("DeleteTicketCategory", "MultiDeleteTicketCategoryWithSP", "Tickets", "TicketCategoryNo,TicketCategoryName")>
+    <InlineData("DeleteTicket", "MultiDeleteTicketWithSP", "ServiceWorkOrders", "TicketNo,TicketID")>
+    <InlineData("DeleteFixedAssetType", "MultiDeleteFixedAssetTypeWithSP", "FixedAssets", "FixedAssetTypeNo,FixedAssetTypeName")>
+    <InlineData("DeleteGroup", "MultiDeleteGroupWithSP", "ContactGroups", "GroupNo,GroupName")>
+    <InlineData("DeleteContact", "MultiDeleteContactWithSP", "Suppliers,Customers,Salesman,Collectors", "RefNo,ContactName")>
+    <InlineData("DeleteWorkOrderWithSP", "MultiDeleteWorkOrderWithSP", "", "WorkOrderStatusNo,WorkOrderID")>
+    <InlineData("DeleteConvertionCost", "MultiDeleteConvertionCostWithSP", "BillOfMaterialCost,WorkOrderCost", "ConvertionCostNo,ConvertionCostID")>
+    <InlineData("DeleteSupplierDPWithSP", "MultiDeleteSupplierDPWithSP", "", "ReconciledDate,SupplierDownPaymentID,IsChequeVoid,DPLeft,TotalDP")>
+    <InlineData("DeletePurchaseRequisitionWithSP", "MultiDeletePurchaseRequisitionWithSP", "PurchaseOrderDetails", "PurchaseRequisitionNo,PurchaseRequisitionID")>
+    <InlineData("DeletePOWithSP", "MultiDeletePOWithSP", "ReceivedItemDetails,PurchaseDetails", "PurchaseOrderNo,PurchaseOrderID")>
+    <InlineData("DeleteRIWithSP", "MultiDeleteRIWithSP", "PurchaseDetails,PurchaseReturnDetails", "ReceiptNo,ReceiptID")>
+    <InlineData("DeletePurchaseReturnWithSP", "MultiDeletePurchaseReturnWithSP", "SupplierPaymentDetails", "PurchaseReturnNo,PurchaseReturnID")>
+    <InlineData("DeleteSalesQuoatationWithSP", "MultiDeleteSalesQuotationWithSP", "SalesOrderDetails", "SalesQuotationNo,SalesQuotationID")>
+    <InlineData("DeleteSOWithSP", "MultiDeleteSOWithSP", "PurchaseOrderDetails,DeliveryOrderDetails,SalesDetails", "SalesOrderNo,SalesOrderID")>
+    <InlineData("DeleteDOWithSP", "MultiDeleteDOWithSP", "SalesDetails,SalesReturnDetails", "DeliveryOrderNo,DeliveryOrderID")>
+    <InlineData("DeleteSalesReturnWithSP", "MultiDeleteSalesReturnWithSP", "CustomerPaymentDetails", "SalesReturnNo,SalesReturnID")>
+    <InlineData("DeleteUser", "MultiDeleteUserWithSP", "TicketTo,TicketFromUser", "UserName")>
+    <InlineData("DeleteTicketDepartment", "MultiDeleteTicketDepartmentWithSP", "TicketDepartmentTo,TicketFromDepartment", "TicketDepartmentNo,TicketDepartmentName")>
+    <InlineData("DeleteAccount", "MultiDeleteAccountWithSP", "AccountHistories,JournalTemplateDetails,SPT1771IAccount,SPT1771IIAccount,SPTKoreksiFiskal", "AccountNo,AccountName,TotalChild")>
+    <InlineData("DeleteVoucher", "MultiDeleteVoucherWithSP", "FreeVouchers,VoucherHistories", "IsUsed,VoucherID,RefNo,VoucherNo")>
+    <InlineData("DeleteBillOfMaterial", "MultiDeleteBillOfMaterialWithSP", "ProductionDetails", "BillOfMaterialNo")>
+    <InlineData("DeleteMaterialRelease", "MultiDeleteMaterialRelease", "MaterialResults", "WorkOrderNo,MaterialReleaseID")>
+    <InlineData("DeleteArea", "MultiDeleteAreaWithSP", "Tables,Roles", "AreaNo,AreaName")>
+    <InlineData("DeleteAttribute", "MultiDeleteAttributeWithSP", "ProductCombinationDetails", "AttributeNo,AttributeName")>
+    <InlineData("DeleteBranch", "MultiDeleteBranchWithSP", "ImportAccountHistories", "BranchNo,BranchName")>
+    <InlineData("DeleteBrand", "MultiDeleteBrandWithSP", "Products", "BrandNo,BrandName")>
+    <InlineData("DeleteCategory", "MultiDeleteCategoryWithSP", "Products,PaymentMethodDiscountCategories", "CategoryNo,CategoryName,TotalChild")>
+    <InlineData("DeleteCity", "MultiDeleteCityWithSP", "Branches", "CityNo,CityName")>
+    <InlineData("DeleteCollector", "MultiDeleteCollectorWithSP", "CustomerPayments", "CollectorNo,CollectorName")>
+    <InlineData("DeleteCostCenter", "MultiDeleteCostCenterWithSP", "AccountHistories", "CostCenterNo,CostCenterName")>
+    <InlineData("DeleteCountry", "MultiDeleteCountryWithSP", "Branches", "CountryNo,CountryName")>
+    <InlineData("DeleteCurrency", "MultiDeleteCurrencyWithSP", "Suppliers,Customers", "CurrencyNo,CurrencyName")>
+    <InlineData("DeleteCustomerType", "MultiDeleteCustomerTypeWithSP", "Customers", "CustomerTypeNo,CustomerTypeName")>
+    <InlineData("DeleteFeedback", "MultiDeleteFeedbackWithSP", "POSFeedbacks", "FeedbackNo,FeedbackName")>
+    <InlineData("DeleteLoker", "MultiDeleteLokerWithSP", "POSSales", "LokerNo,LokerName")>
+    <InlineData("DeleteLotterySchedule", "MultiDeleteLotteryScheduleWithSP", "Lottery", "No")>
+    <InlineData("DeletePaymentMethode", "MultiDeletePaymentMethodeWithSP", "POSSales,POSMultiPayments", "PaymentMethodNo,PaymentMethodName")>
+    <InlineData("DeletePrize", "MultiDeletePrizeWithSP", "LotteryWinners", "PrizeNo")>
+    <InlineData("DeleteProductiomDepartment", "MultiDeleteProductiomDepartmentWithSP", "WorkOrders", "ProductionDepartmentNo,ProductionDepartmentName")>
+    <InlineData("DeleteProductSerialNumber", "MultiDeleteProductSerialNumberWithSP", "AdjustmentSN,DeliveryOrderSN,ItemTransferInSN,ItemTransferOutSN,POSSN,ProductionResultSN,ProductionSN,PurchaseOrderSN,PurchaseReturnSN,PurchaseSN,ReceivedItemSN,ReceivingSN,SalesOrderSN,SalesReturnSN,SalesSN,ShippingSN,WarehouseTransferSN,ChangeSNDetail", "ProductSerialNumberNo,ProductSerialNumberID")>
+    <InlineData("DeleteProvince", "MultiDeleteProvinceWithSP", "Branches", "ProvinceNo,ProvinceName")>
+    <InlineData("DeleteQueueDepartment", "MultiDeleteQueueDepartmentWithSP", "Queue", "QueueDepartmentNo,QueueDepartmentName")>
+    <InlineData("DeleteRegion", "MultiDeleteRegionWithSP", "Customers,ProspectiveCustomers", "RegionNo,RegionName")>
+    <InlineData("DeleteRoom", "MultiDeleteRoomWithSP", "POSSales", "RoomNo,RoomName")>
+    <InlineData("DeleteSalesman", "MultiDeleteSalesmanWithSP", "Sales,Customers,SalesmanAttendences,ProspectiveCustomers", "SalesmanNo,SalesmanName,TotalChild")>
+    <InlineData("DeleteSalesTeam", "MultiDeleteSalesTeamWithSP", "Salesman", "SalesTeamNo,SalesTeamName")>
+    <InlineData("DeleteShipment", "MultiDeleteShipmentWithSP", "PurchaseOrder,Purchases,ReceivedItems,SalesOrder,DeliveryOrders,Sales", "ShipmentNo,ShipmentName")>
+    <InlineData("DeleteSupplierType", "MultiDeleteSupplierTypeWithSP", "Suppliers", "SupplierTypeNo,SupplierTypeName")>
+    <InlineData("DeleteSupplier", "MultiDeleteSupplierWithSP", "Purchases,ReceivedItems,PurchaseOrder,PurchaseReturns,SupplierPayments,SupplierDownPayments", "SupplierNo,SupplierName")>
+    <InlineData("DeleteTable", "MultiDeleteTableWithSP", "POSSales,POSTables", "TableNo,TableName")>
+    <InlineData("DeleteTax", "MultiDeleteTaxWithSP", "PurchaseOrder,Purchases,SalesOrder,Sales,Suppliers,Customers", "TaxNo,TaxName")>
+    <InlineData("DeleteTechnician", "MultiDeleteTechnicianWithSP", "ServiceWorkOrders,ServiceWorkOrderTechnicians", "TechnicianNo,TechnicianName")>
+    <InlineData("DeleteTerm", "MultiDeleteTermWithSP", "PurchaseOrder,Purchases,SalesOrder,Sales,Suppliers,Customers", "IsSystem,TermName,TermNo")>
+    <InlineData("DeleteTherapist", "MultiDeleteTherapistWithSP", "POSSalesDetails", "TherapystNo,TherapystName")>
+    <InlineData("DeleteTransactionPointType", "MultiDeleteTransactionPointTypeWihtSP", "HistoryPoint", "TransactionPointTypeNo,TransactionPointTypeName,IsSystem")>
+    <InlineData("DeleteVoucherType", "MultiDeleteVoucherTypeWithSP", "Vouchers", "VoucherTypeNo,VoucherTypeName")>
+    <InlineData("DeleteWarehouse", "MultiDeleteWarehouseWithSP", "PurchaseDetails,ReceivedItemDetails,DeliveryOrderDetails,SalesDetails,WarehouseTransfers,WarehouseTransfers,ItemTransferIn,ItemTransferOut,ItemTransferOut,Roles,Users", "WarehouseNo,WarehouseName")>
+    Public Sub ListDeleteChecksWhatTheSingleDeleteChecksBeforeItDeletes(singleDelete As String, procedure As String, counted As String, fields As String)
         Dim statements = Procedures.Single(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value = procedure).StatementList.Statements.OfType(Of BeginEndBlockStatement).Single.StatementList.Statements
         Dim before As New ScriptsTests.Collector
         For Each statement In statements.TakeWhile(Function(s) Not TypeOf s Is DeleteStatement)
             statement.Accept(before)
         Next
         Dim read = before.Fragments.OfType(Of NamedTableReference).Select(Function(t) t.SchemaObject.BaseIdentifier.Value).ToList
-        For Each table In counted
-            Assert.True(read.Contains(table, StringComparer.OrdinalIgnoreCase), $"{procedure} deletes before it reads {table}")
+        For Each table In counted.Split({","c}, StringSplitOptions.RemoveEmptyEntries)
+            Assert.True(read.Contains(table, StringComparer.OrdinalIgnoreCase), $"{procedure} deletes before it reads {table}, which {singleDelete} counts")
         Next
         Dim columns = before.Fragments.OfType(Of ColumnReferenceExpression).Where(Function(c) c.MultiPartIdentifier IsNot Nothing).Select(Function(c) c.MultiPartIdentifier.Identifiers.Last.Value).ToList
-        For Each field In fields
-            Assert.True(columns.Contains(field, StringComparer.OrdinalIgnoreCase), $"{procedure} deletes before it reads {field}")
+        For Each field In fields.Split(","c)
+            Assert.True(columns.Contains(field, StringComparer.OrdinalIgnoreCase), $"{procedure} deletes before it reads {field}, which {singleDelete} reads")
         Next
         Assert.NotEmpty(before.Fragments.OfType(Of ReturnStatement))
     End Sub
 
     ''' <summary>
     ''' With @IsCommit a list delete refuses, before its first DELETE, a list holding a document that another user has
-    ''' validated, as its single delete refuses it: under IF @IsCommit it reads HasValidate and ValidateBy against
-    ''' @UserName and gives the single delete's message, its text and the document's columns it names.
+    ''' validated, as its single delete refuses it: the single delete, run as admin on such a document, refuses it before
+    ''' it touches the database, and under IF @IsCommit the procedure reads HasValidate and ValidateBy against @UserName
+    ''' and gives that message, its text and the document's columns it names (each text field of the document holds its own name).
     ''' </summary>
     <Theory>
-    <InlineData("Query.230.vb", "Function DeleteSOWithSP(", "MultiDeleteSOWithSP")>
-    <InlineData("Query.230.vb", "Function DeleteSalesWithSP(", "MultiDeleteSales")>
-    <InlineData("Query.230.vb", "Function DeleteSalesReturnWithSP(", "MultiDeleteSalesReturnWithSP")>
-    <InlineData("Query.231.vb", "Function DeletePurchaseWithSP(", "MultiDeletePurchase")>
-    <InlineData("Query.231.vb", "Function DeletePurchaseReturnWithSP(", "MultiDeletePurchaseReturnWithSP")>
-    <InlineData("Query.232.vb", "Function DeleteDOWithSP(", "MultiDeleteDOWithSP")>
-    <InlineData("Query.232.vb", "Function DeleteSalesQuoatationWithSP(", "MultiDeleteSalesQuotationWithSP")>
-    <InlineData("Query.235.vb", "Function DeletePOWithSP(", "MultiDeletePOWithSP")>
-    <InlineData("Query.235.vb", "Function DeleteRIWithSP(", "MultiDeleteRIWithSP")>
-    Public Sub ListDeleteRefusesWhatTheSingleDeleteRefusesAsValidatedByAnother(file As String, method As String, procedure As String)
-        Dim text = ProceduresTests.Method(file, method)
-        Assert.Matches("(\w+)\.HasValidate AndAlso (Not \1\.ValidateBy = |\1\.ValidateBy <> )_LoginUser\.UserName", text)
-        Dim message = Regex.Match(text, "ErrorInfo\([\w.]+, (.*sudah divalidasi""), ErrorInfo\.ErrorType").Groups(1).Value
+    <InlineData("DeleteSOWithSP", "MultiDeleteSOWithSP")>
+    <InlineData("DeleteSalesWithSP", "MultiDeleteSales")>
+    <InlineData("DeleteSalesReturnWithSP", "MultiDeleteSalesReturnWithSP")>
+    <InlineData("DeletePurchaseWithSP", "MultiDeletePurchase")>
+    <InlineData("DeletePurchaseReturnWithSP", "MultiDeletePurchaseReturnWithSP")>
+    <InlineData("DeleteDOWithSP", "MultiDeleteDOWithSP")>
+    <InlineData("DeleteSalesQuoatationWithSP", "MultiDeleteSalesQuotationWithSP")>
+    <InlineData("DeletePOWithSP", "MultiDeletePOWithSP")>
+    <InlineData("DeleteRIWithSP", "MultiDeleteRIWithSP")>
+    Public Sub ListDeleteRefusesWhatTheSingleDeleteRefusesAsValidatedByAnother(singleDelete As String, procedure As String)
+        Dim SQL As New ZENTAVIO.AlriVio.Query() With {.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML, .LoginUser = New ZENTAVIO.User With {.UserName = "admin"}}
+        Dim messages As New List(Of String)
+        AddHandler SQL.ErrorOccured, Sub(s, e) messages.Add(e.ErrorInfo)
+        Dim delete = GetType(ZENTAVIO.AlriVio.Query).GetMethods.Single(Function(m) m.Name = singleDelete AndAlso Not m.GetParameters()(0).ParameterType.IsGenericType)
+        Dim document = Activator.CreateInstance(delete.GetParameters()(0).ParameterType)
+        Dim named = document.GetType.GetProperties.Where(Function(p) p.PropertyType Is GetType(String) AndAlso p.CanWrite).Select(Function(p) p.Name).ToList
+        For Each p In named
+            document.GetType.GetProperty(p).SetValue(document, p)
+        Next
+        document.GetType.GetProperty("HasValidate").SetValue(document, True)
+        document.GetType.GetProperty("ValidateBy").SetValue(document, "budi")
+        Assert.False(CBool(delete.Invoke(SQL, delete.GetParameters.Select(Function(p) If(p.Position = 0, document, If(p.Name = "IsCommit", CObj(False), Nothing))).ToArray)))
+        Dim message = messages.Single(Function(m) m.Contains("sudah divalidasi"))
 
         Dim refusing = Statements(procedure).TakeWhile(Function(s) Not TypeOf s Is DeleteStatement).OfType(Of IfStatement).
             Where(Function(i) Inside(i.Predicate).OfType(Of VariableReference).Any(Function(v) v.Name = "@IsCommit")).SelectMany(Function(i) Inside(i.ThenStatement)).ToList
         Dim columns = refusing.OfType(Of ColumnReferenceExpression).Where(Function(c) c.MultiPartIdentifier IsNot Nothing).Select(Function(c) c.MultiPartIdentifier.Identifiers.Last.Value).ToList
         Dim texts = refusing.OfType(Of StringLiteral).Select(Function(l) l.Value).ToList
-        For Each part In message.Split({" & "}, StringSplitOptions.None)
-            If part.StartsWith("""") Then Assert.Contains(part.Trim(""""c), texts) Else Assert.Contains(part.Substring(part.IndexOf(".") + 1), columns)
+        For Each part In Regex.Split(message, "\b(" & String.Join("|", named) & ")\b").Where(Function(p) p <> "")
+            If named.Contains(part) Then Assert.Contains(part, columns) Else Assert.Contains(part, texts)
         Next
         Assert.Contains("HasValidate", columns)
         Assert.Contains("ValidateBy", columns)
@@ -137,71 +139,46 @@ Public Class ProceduresTests
 
     ''' <summary>
     ''' A list delete deletes and takes back what its single delete does: each table the single delete deletes from
-    ''' (AddDeleteQuery, or a DELETE it queues, also in a Delete… of its file that it hands the record, as
-    ''' DeleteContactList) the procedure deletes from, naming the column whose value, or whose condition, the single
-    ''' delete passes, and only with @IsCommit where the single delete does so only when IsCommit is True; it deletes
-    ''' from no other table but the record's own (its last DELETE); and each count the single delete takes back
-    ''' (AddIncrementUpdate, and UpdateParentAccount's balances above an account) it updates.
+    ''' (Deleted, "with @IsCommit" where it does so only when IsCommit is True) the procedure deletes from, as its
+    ''' single delete only with @IsCommit, naming the column (Keys, Table=Column) whose value, or whose condition, the
+    ''' single delete passes; it deletes from no other table but the record's own (its last DELETE); and each count the
+    ''' single delete takes back (Updated, Table.Column, UpdateParentAccount's balances above an account among them) it updates.
     ''' </summary>
     <Theory>
-    <InlineData("Query.114.vb", "Function DeleteAccount(", "MultiDeleteAccountWithSP")>
-    <InlineData("QueryMain.vb", "Function DeleteUser(", "MultiDeleteUserWithSP")>
-    <InlineData("Query.143.vb", "Function DeleteServiceWorkOrder(", "MultiDeleteServiceWorkOrderWithSP")>
-    <InlineData("Query.123.vb", "Function DeleteVoucher(", "MultiDeleteVoucherWithSP")>
-    <InlineData("Query.105.vb", "Function DeleteHistoryPoint(", "MultiDeleteHistoryPointWithSP")>
-    <InlineData("Query.108.vb", "Function DeleteTicket(", "MultiDeleteTicketWithSP")>
-    <InlineData("Query.113.vb", "Function DeleteProduct(", "MultiDeleteProductWithSP")>
-    <InlineData("Query.107.vb", "Function DeleteCustomer(", "MultiDeleteCustomerWithSP")>
-    <InlineData("Query.104.vb", "Function DeleteSupplier(", "MultiDeleteSupplierWithSP")>
-    <InlineData("Query.104.vb", "Function DeleteSalesman(", "MultiDeleteSalesmanWithSP")>
-    <InlineData("Query.105.vb", "Function DeleteCollector(", "MultiDeleteCollectorWithSP")>
-    <InlineData("Query.107.vb", "Function DeleteProspectiveCustomer(", "MultiDeleteProspectiveCustomerWithSP")>
-    <InlineData("Query.110.vb", "Function DeleteCategory(", "MultiDeleteCategoryWithSP")>
-    <InlineData("Query.100.vb", "Function DeleteSalesmanAttendance(", "MultiDeleteSalesmanAttendanceWithSP")>
-    <InlineData("Query.140.vb", "Function DeleteRoom(", "MultiDeleteRoomWithSP")>
-    <InlineData("Query.105.vb", "Function DeleteWarehouse(", "MultiDeleteWarehouseWithSP")>
-    <InlineData("Query.130.vb", "Function DeleteProductSerialNumber(", "MultiDeleteProductSerialNumberWithSP")>
-    <InlineData("Query.143.vb", "Function DeleteServiceHistory(", "MultiDeleteServiceHistoryWithSP")>
-    Public Sub ListDeleteDeletesAndTakesBackWhatTheSingleDeleteDoes(file As String, method As String, procedure As String)
-        Dim field = Function(type As Type, name As String) CStr(type.GetField(name).GetValue(Nothing))
-        Dim expected As New List(Of String)
-        Dim keys As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-        Dim updated As New List(Of String)
-        Dim commitBlocks As New Stack(Of Boolean)
-        Dim source = IO.File.ReadAllText(Path.Combine(Mappings.Root, "001_ZENTAVIO", "src", "AlriVio", file))
-        Dim text = Regex.Replace(ProceduresTests.Method(file, method), "(?m)^\s*(Delete\w+)\(Edited\w+\)[ \t\r]*$",
-            Function(c) If(source.Contains("Function " & c.Groups(1).Value & "("), ProceduresTests.Method(file, "Function " & c.Groups(1).Value & "("), c.Value))
-        For Each line In text.Split(ControlChars.Lf).Select(Function(l) l.Trim).Where(Function(l) Not l.StartsWith("'"))
-            If Regex.IsMatch(line, "^If\b.*\bThen$") Then commitBlocks.Push(Regex.IsMatch(line, "^If \(?IsCommit\)? Then$"))
-            If line.StartsWith("End If") Then commitBlocks.Pop()
-            Dim deleted = Regex.Match(line, "AddDeleteQuery\(DbTable\.(?<table>\w+), DbColumns\.\w+, .*\.(?<key>\w+)\)$|WHERE \{1\}=\{2\}"", DbTable\.(?<table>\w+), DbColumns\.(?<column>\w+),|" &
-                                      "AddDeleteQuery\(DbTable\.(?<table>\w+), (?:DbColumns\.(?<column>\w+) &|\w+\)$)")
-            If deleted.Success Then
-                Dim table = field(GetType(ZENTAVIO.AlriVio.DbTable), deleted.Groups("table").Value)
-                expected.Add(table & If(commitBlocks.Contains(True), " with @IsCommit", ""))
-                If deleted.Groups("key").Success Then keys(table) = deleted.Groups("key").Value
-                If deleted.Groups("column").Success Then keys(table) = field(GetType(ZENTAVIO.AlriVio.DbColumns), deleted.Groups("column").Value)
-            End If
-            For Each m As Match In Regex.Matches(line, "AddIncrementUpdate\(DbTable\.(\w+), DbColumns\.(\w+)|UpdateParentAccount\(")
-                updated.Add(If(m.Groups(1).Success, field(GetType(ZENTAVIO.AlriVio.DbTable), m.Groups(1).Value) & "." & field(GetType(ZENTAVIO.AlriVio.DbColumns), m.Groups(2).Value),
-                               ZENTAVIO.AlriVio.DbTable.Account & "." & ZENTAVIO.AlriVio.DbColumns.Balance))
-            Next
-        Next
-
+    <InlineData("DeleteAccount", "MultiDeleteAccountWithSP", "", "", "Accounts.TotalChild,Accounts.Balance")>
+    <InlineData("DeleteUser", "MultiDeleteUserWithSP", "UserFingers,TicketFavourites,UserLogs with @IsCommit", "UserFingers=UserName,TicketFavourites=UserName,UserLogs=UserName", "")>
+    <InlineData("DeleteServiceWorkOrder", "MultiDeleteServiceWorkOrderWithSP", "ServiceWorkOrderCalling with @IsCommit,ServiceWorkOrderConfirmations with @IsCommit,ServiceWorkOrderDetails with @IsCommit,ServiceWorkOrderItemDetails with @IsCommit,ServiceWorkOrderReminders with @IsCommit,ServiceWorkOrderItemCombinations with @IsCommit,ServiceWorkOrderItemSN with @IsCommit,ServiceWorkOrderFiles,ServiceWorkOrderTechnicians", "ServiceWorkOrderCalling=ServiceWorkOrderNo,ServiceWorkOrderConfirmations=ServiceWorkOrderNo,ServiceWorkOrderDetails=ServiceWorkOrderNo,ServiceWorkOrderItemDetails=ServiceWorkOrderNo,ServiceWorkOrderReminders=ServiceWorkOrderNo,ServiceWorkOrderItemCombinations=ServiceWorkOrderNo,ServiceWorkOrderItemSN=ServiceWorkOrderNo,ServiceWorkOrderFiles=ServiceWorkOrderNo,ServiceWorkOrderTechnicians=ServiceWorkOrderNo", "")>
+    <InlineData("DeleteVoucher", "MultiDeleteVoucherWithSP", "VoucherCategories,VoucherProducts,VoucherBranches", "VoucherCategories=VoucherNo,VoucherProducts=VoucherNo,VoucherBranches=VoucherNo", "")>
+    <InlineData("DeleteHistoryPoint", "MultiDeleteHistoryPointWithSP", "", "", "Customers.TotalPoint")>
+    <InlineData("DeleteTicket", "MultiDeleteTicketWithSP", "TicketFiles,TicketTo,TicketDepartmentTo,TicketFromUser,TicketFromDepartment,TicketFavourites,TicketReponses with @IsCommit,TicketResponseFiles with @IsCommit", "TicketFiles=TicketNo,TicketTo=TicketNo,TicketDepartmentTo=TicketNo,TicketFromUser=TicketNo,TicketFromDepartment=TicketNo,TicketFavourites=TicketNo,TicketReponses=TicketNo,TicketResponseFiles=TicketReplyNo", "")>
+    <InlineData("DeleteProduct", "MultiDeleteProductWithSP", "ProductCombinations,ProductCombinationDetails,SalesPriceLevels,ProductUnits,ProductPhotos,ProductDetails,ProductLanguages,ColumnReferencesValues,ProductCustomerTypes,WarehouseItems with @IsCommit,WarehouseItemsCombination with @IsCommit", "ProductCombinations=ProductNo,ProductCombinationDetails=ProductNo,SalesPriceLevels=ProductNo,ProductUnits=ProductNo,ProductPhotos=ProductNo,ProductDetails=ProductNo,ProductLanguages=ProductNo,ColumnReferencesValues=RefNo,ProductCustomerTypes=ProductNo,WarehouseItems=ProductNo,WarehouseItemsCombination=ProductNo", "Products.TotalChild")>
+    <InlineData("DeleteCustomer", "MultiDeleteCustomerWithSP", "CustomerDetails,ColumnReferencesValues,CustomerFingers,CustomerFingers with @IsCommit,CustomerLogs with @IsCommit,HistoryPoint with @IsCommit,Contacts with @IsCommit,ContactGroups with @IsCommit", "CustomerDetails=CustomerNo,ColumnReferencesValues=CustomerNo,CustomerFingers=CustomerNo,CustomerLogs=CustomerNo,HistoryPoint=CustomerNo,Contacts=RefNo", "")>
+    <InlineData("DeleteSupplier", "MultiDeleteSupplierWithSP", "SupplierBanks,ColumnReferencesValues,Contacts with @IsCommit,ContactGroups with @IsCommit", "SupplierBanks=SupplierNo,ColumnReferencesValues=SupplierNo,Contacts=RefNo", "")>
+    <InlineData("DeleteSalesman", "MultiDeleteSalesmanWithSP", "Contacts with @IsCommit,ContactGroups with @IsCommit", "Contacts=RefNo", "Salesman.TotalChild")>
+    <InlineData("DeleteCollector", "MultiDeleteCollectorWithSP", "Contacts with @IsCommit,ContactGroups with @IsCommit", "Contacts=RefNo", "")>
+    <InlineData("DeleteProspectiveCustomer", "MultiDeleteProspectiveCustomerWithSP", "Contacts with @IsCommit,ContactGroups with @IsCommit", "Contacts=RefNo", "")>
+    <InlineData("DeleteCategory", "MultiDeleteCategoryWithSP", "CategoryLanguages", "CategoryLanguages=CategoryNo", "Categories.TotalChild")>
+    <InlineData("DeleteSalesmanAttendance", "MultiDeleteSalesmanAttendanceWithSP", "SalesmanAttendenceProducts", "SalesmanAttendenceProducts=No", "")>
+    <InlineData("DeleteRoom", "MultiDeleteRoomWithSP", "RoomAdditionalPriceLevels", "RoomAdditionalPriceLevels=RoomNo", "")>
+    <InlineData("DeleteWarehouse", "MultiDeleteWarehouseWithSP", "", "", "")>
+    <InlineData("DeleteProductSerialNumber", "MultiDeleteProductSerialNumberWithSP", "ProductSerialNumberWarehouse with @IsCommit", "ProductSerialNumberWarehouse=ProductSerialNumberNo", "")>
+    <InlineData("DeleteServiceHistory", "MultiDeleteServiceHistoryWithSP", "ServiceHistoryDetails", "ServiceHistoryDetails=ServiceHistoryNo", "Products.Qty,WarehouseItems.Qty,Products.Qty,WarehouseItems.Qty")>
+    Public Sub ListDeleteDeletesAndTakesBackWhatTheSingleDeleteDoes(singleDelete As String, procedure As String, deleted As String, keys As String, updated As String)
+        Dim expected = deleted.Split({","c}, StringSplitOptions.RemoveEmptyEntries)
         Dim body = Procedures.Single(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value = procedure)
         Dim deletes = Inside(body).OfType(Of DeleteSpecification).ToList
         Dim withCommit = Inside(body).OfType(Of IfStatement).Where(Function(i) Inside(i.Predicate).OfType(Of VariableReference).Any(Function(v) v.Name = "@IsCommit")).
             SelectMany(Function(i) Inside(i.ThenStatement).OfType(Of DeleteSpecification)).ToList
         Dim found = deletes.Take(deletes.Count - 1).Select(Function(d) Name(d.Target) & If(withCommit.Contains(d), " with @IsCommit", ""))
         Assert.Equal(expected.OrderBy(Function(t) t, StringComparer.OrdinalIgnoreCase), found.OrderBy(Function(t) t, StringComparer.OrdinalIgnoreCase), StringComparer.OrdinalIgnoreCase)
-        For Each key In keys
-            Dim columns = Inside(deletes.First(Function(d) String.Equals(Name(d.Target), key.Key, StringComparison.OrdinalIgnoreCase))).OfType(Of ColumnReferenceExpression)
-            Assert.True(columns.Any(Function(c) String.Equals(c.MultiPartIdentifier.Identifiers.Last.Value, key.Value, StringComparison.OrdinalIgnoreCase)), $"{procedure} deletes {key.Key} by another column than {key.Value}")
+        For Each key In keys.Split({","c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(k) k.Split("="c))
+            Dim columns = Inside(deletes.First(Function(d) String.Equals(Name(d.Target), key(0), StringComparison.OrdinalIgnoreCase))).OfType(Of ColumnReferenceExpression)
+            Assert.True(columns.Any(Function(c) String.Equals(c.MultiPartIdentifier.Identifiers.Last.Value, key(1), StringComparison.OrdinalIgnoreCase)), $"{procedure} deletes {key(0)} by another column than {key(1)}, as {singleDelete} does")
         Next
         Dim sets = Inside(body).OfType(Of UpdateSpecification).SelectMany(Function(u) u.SetClauses.OfType(Of AssignmentSetClause).
             Select(Function(c) Name(u.Target) & "." & c.Column.MultiPartIdentifier.Identifiers.Last.Value)).ToList
-        For Each column In updated
-            Assert.True(sets.Contains(column, StringComparer.OrdinalIgnoreCase), $"{procedure} takes back no {column}")
+        For Each column In updated.Split({","c}, StringSplitOptions.RemoveEmptyEntries)
+            Assert.True(sets.Contains(column, StringComparer.OrdinalIgnoreCase), $"{procedure} takes back no {column}, which {singleDelete} takes back")
         Next
     End Sub
 
@@ -239,13 +216,6 @@ Public Class ProceduresTests
             Next
         Next
     End Sub
-
-    ''' <summary>A method of 001_ZENTAVIO's AlriVio folder, from its name to its End Function.</summary>
-    Private Shared Function Method(file As String, name As String) As String
-        Dim source = IO.File.ReadAllText(Path.Combine(Mappings.Root, "001_ZENTAVIO", "src", "AlriVio", file))
-        Dim start = source.IndexOf(name)
-        Return source.Substring(start, source.IndexOf("End Function", start) - start)
-    End Function
 
     ''' <summary>CreateSPScript's procedures, parsed.</summary>
     Private Shared Function Procedures() As List(Of CreateProcedureStatement)
