@@ -24,7 +24,7 @@ Public Class CustomTrialBalanceTests
         Try
             Patches.Patch(AccessTools.Method(GetType(BIS25.CustomQuery), "GetAccount"), New HarmonyMethod(GetType(CustomTrialBalanceTests), NameOf(Section)))
             Patches.Patch(AccessTools.Method(GetType(ZENTAVIO.AlriVio.Query), "CountLabaRugi"), New HarmonyMethod(GetType(CustomTrialBalanceTests), NameOf(NoEarnings)))
-            Dim SQL As New BIS25.CustomQuery("") With {.TheCompanyProfile = New ZENTAVIO.CompanyProfile}
+            Dim SQL As New BIS25.CustomQuery(AppDomain.CurrentDomain.BaseDirectory) With {.TheCompanyProfile = New ZENTAVIO.CompanyProfile}
             Assert.NotEmpty(SQL.CreateNeracaSaldoV2(#4/1/2026#, #4/30/2026#, True, False))
         Finally
             Patches.UnpatchAll("BIS25Tests.CustomTrialBalance")
