@@ -11,6 +11,7 @@ Imports ZENTAVIO
 Public Class DocumentSavesTests
     Private Shared Written As List(Of Object)
 
+    ''' <summary>SQLFramework's writes, counts, procedures, commit and roll back, after PostingTests' stand-ins: noted in order.</summary>
     Private Shared Sub Wrote(__args As Object(), __originalMethod As MethodBase)
         If __args.Length = 0 Then
             Written.Add(__originalMethod.Name)
@@ -26,6 +27,7 @@ Public Class DocumentSavesTests
         End If
     End Sub
 
+    ''' <summary>SqlCommand.ExecuteNonQuery, which Query's own UPDATEs call: the text and its parameters noted.</summary>
     Private Shared Sub Sent(__instance As System.Data.SqlClient.SqlCommand)
         Written.Add(__instance.CommandText)
         Written.AddRange(__instance.Parameters.Cast(Of Object))
