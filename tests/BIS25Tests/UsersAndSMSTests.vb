@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Xunit
 
-''' <summary>Supervisor authorization and SMS from the lists (issue 38), driven through the forms without a server.</summary>
+''' <summary>Supervisor authorization and SMS from the lists (the key login checks with, the prospect's own placeholders), driven through the forms without a server.</summary>
 Public Class UsersAndSMSTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
@@ -43,5 +43,19 @@ Public Class UsersAndSMSTests
             GetType(BIS25.SMSForm).GetMethod("setIsiPesan", Flags).Invoke(f, {"081200000002", New List(Of Object), Nothing})
             Assert.Equal("Halo Budi", GetType(BIS25.SMSForm).GetField("isiPesan", Flags).GetValue(f))
         End Using
+    End Sub
+
+    ''' <summary>SaveUser with a desktop layout hands SaveUserWithSP, which writes the row of @UserName, the fields of the
+    ''' user it saves. Run through DocumentSavesTests' stand-ins, which take note of the procedure's parameters.</summary>
+    <Fact>
+    Public Sub SaveUserHandsItsProcedureTheFieldsOfTheUserItSaves()
+        Dim NewUser As New ZENTAVIO.User With {.UserName = "budi", .Password = "rahasia", .RoleNo = 2, .LoginTypeNo = 1, .Pin = "1234", .UserRefNo = "S1",
+            .InitialCode = "BD", .WarehouseNo = "W1", .UUID = "U1", .RegID = "R1", .Desktop = New Xml.Linq.XElement("Desktop")}
+        Dim Written = DocumentSavesTests.Run({}, Function(SQL) SQL.SaveUser(NewUser, Nothing, Nothing, Nothing, True))
+        Dim Passed = Written.Skip(Written.IndexOf("SaveUserWithSP") + 1).TakeWhile(Function(o) TypeOf o Is Data.Common.DbParameter).Cast(Of Data.Common.DbParameter).ToList
+        Assert.Contains(Passed, Function(P) P.ParameterName = "@UserName")
+        For Each P In Passed
+            Assert.Equal(Convert.ToString(GetType(ZENTAVIO.User).GetProperty(P.ParameterName.Substring(1)).GetValue(NewUser)), Convert.ToString(P.Value))
+        Next
     End Sub
 End Class
