@@ -477,14 +477,19 @@ Partial Public Class Query
 #Region "Reminder"
     ''' <summary>
     ''' The reminders of the types the login role holds, each titled with its type's name and No
-    ''' holding the type: purchases (Hutang) and sales (Piutang) due by today and not paid off,
-    ''' cheques of customer and supplier payments due by today and neither cleared nor void (Giro),
-    ''' recurring sales due whose next invoice is neither made nor cancelled (RecurringInvoice), and
-    ''' customers whose birthday is today (Birthdate).
+    ''' holding the type, due by today plus the reminder days (MySettings.ReminderDay): purchases
+    ''' (Hutang) and sales (Piutang) not paid off, cheques of customer and supplier payments neither
+    ''' cleared nor void (Giro), recurring sales whose next invoice is neither made nor cancelled
+    ''' (RecurringInvoice), customers whose birthday falls from today to then (Birthdate), cash and
+    ''' bank entries not reconciled (Reconcile), work orders still waiting or in progress (WOStatus),
+    ''' tickets not closed (Ticket), the follow-up reminders Generate Faktur writes for service work
+    ''' orders still waiting to be called (ServiceWorkOrder), and the member packages (service lines
+    ''' of a member's sale) that run out (MemberExpired).
     ''' </summary>
     Public Function CreateReminder() As List(Of Reminder)
         Dim Types = If(_LoginRoleReminder, New List(Of RoleReminder)).Select(Function(R) CType(R.ReminderTypeNo, EnumReminderTypes)).ToList
-        Dim Until As Date = Date.Today
+        Dim Until As Date = Date.Today.AddDays(MySettings.ReminderDay)
+        Dim BirthDays = Enumerable.Range(0, Math.Max(MySettings.ReminderDay, 0) + 1).Select(Function(I) Date.Today.AddDays(I).Month * 100 + Date.Today.AddDays(I).Day).ToList
         Return ReadContext(
             Function(C)
                 Dim Result As New List(Of Reminder)
@@ -512,8 +517,33 @@ Partial Public Class Query
                                     Select New Reminder With {.No = EnumReminderTypes.RecurringInvoice, .RefNo = S.SalesNo, .RefID = S.SalesID, .Name = Cu.CustomerName, .Amount = S.GrandTotal, .DueDate = S.RecurringDate.Value, .Description = S.Description})
                 End If
                 If Types.Contains(EnumReminderTypes.Birthdate) Then
-                    Result.AddRange(From Cu In C.Customers Where Cu.BirthDate.Value.Month = Until.Month AndAlso Cu.BirthDate.Value.Day = Until.Day
+                    Result.AddRange(From Cu In C.Customers Where Cu.BirthDate IsNot Nothing AndAlso BirthDays.Contains(Cu.BirthDate.Value.Month * 100 + Cu.BirthDate.Value.Day)
                                     Select New Reminder With {.No = EnumReminderTypes.Birthdate, .RefNo = Cu.CustomerNo, .RefID = Cu.CustomerID, .Name = Cu.CustomerName, .DueDate = Cu.BirthDate.Value})
+                End If
+                If Types.Contains(EnumReminderTypes.Reconcile) Then
+                    Result.AddRange(From H In C.AccountHistories Join A In C.Accounts On H.AccountNo Equals A.AccountNo
+                                    Where A.AccountTypeNo = EnumAccountType.KasBank AndAlso H.ReconciledDate Is Nothing AndAlso If(H.ChequeDate, H.RefDate) <= Until Order By H.RefDate
+                                    Select New Reminder With {.No = EnumReminderTypes.Reconcile, .RefNo = H.RefNo, .RefID = H.RefID, .Name = A.AccountName, .Amount = H.Debit - H.Credit, .DueDate = If(H.ChequeDate, H.RefDate), .Description = H.Description})
+                End If
+                If Types.Contains(EnumReminderTypes.WOStatus) Then
+                    Result.AddRange(From W In C.WorkOrders Join S In C.WorkOrderStatus On W.WorkOrderStatusNo Equals S.WorkOrderStatusNo
+                                    Where W.WorkOrderStatusNo < 3 AndAlso W.ExpectedDate <= Until Order By W.ExpectedDate
+                                    Select New Reminder With {.No = EnumReminderTypes.WOStatus, .RefNo = W.WorkOrderNo, .RefID = W.WorkOrderID, .Name = W.WorkOrderTitle, .DueDate = W.ExpectedDate, .Description = S.WorkOrderStatusName})
+                End If
+                If Types.Contains(EnumReminderTypes.Ticket) Then
+                    Result.AddRange(From T In C.Tickets Join Cu In C.Customers On T.CustomerNo Equals Cu.CustomerNo
+                                    Where T.TicketStatusNo <> EnumTicketStatus.Closed AndAlso T.ExpiredDate <= Until Order By T.ExpiredDate
+                                    Select New Reminder With {.No = EnumReminderTypes.Ticket, .RefNo = T.TicketNo, .RefID = T.TicketID, .Name = Cu.CustomerName, .DueDate = T.ExpiredDate.Value, .Description = T.TicketSubject})
+                End If
+                If Types.Contains(EnumReminderTypes.ServiceWorkOrder) Then
+                    Result.AddRange(From R In C.ServiceWorkOrderReminders Join W In C.ServiceWorkOrders On R.ServiceWorkOrderNo Equals W.ServiceWorkOrderNo Join Cu In C.Customers On W.CustomerNo Equals Cu.CustomerNo
+                                    Where W.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Calling AndAlso R.RemiderDate <= Until Order By R.RemiderDate
+                                    Select New Reminder With {.No = EnumReminderTypes.ServiceWorkOrder, .RefNo = W.ServiceWorkOrderNo, .RefID = W.ServiceWorkOrderID, .Name = Cu.CustomerName, .Amount = If(W.TotalPrice, 0D), .DueDate = R.RemiderDate, .Description = W.ServiceWorkOrderTitle})
+                End If
+                If Types.Contains(EnumReminderTypes.MemberExpired) Then
+                    Result.AddRange(From D In C.SalesDetails Join S In C.Sales On D.SalesNo Equals S.SalesNo Join Cu In C.Customers On S.CustomerNo Equals Cu.CustomerNo Join P In C.Products On D.ProductNo Equals P.ProductNo
+                                    Where P.ProductTypeNo = EnumProductType.Service AndAlso Cu.MemberNo IsNot Nothing AndAlso Cu.MemberNo <> "" AndAlso D.RecurringDate <= Until Order By D.RecurringDate
+                                    Select New Reminder With {.No = EnumReminderTypes.MemberExpired, .RefNo = S.SalesNo, .RefID = S.SalesID, .Name = Cu.CustomerName, .DueDate = D.RecurringDate.Value, .Description = P.ProductName})
                 End If
                 Dim Names = C.ReminderTypes.ToDictionary(Function(T) T.ReminderTypeNo, Function(T) T.ReminderName)
                 For Each R In Result
