@@ -20,7 +20,7 @@ Public Class ProspectiveCustomerTabPage
         If GridControl1.IsHandleCreated Then
             If Not (IsInitializing) Then SetStatusLoading()
             Dim filter As String = ""
-            If SQL.LoginUser.UserSourceNo = EnumSource.Salesman Then
+            If SQL.LoginUser.UserSourceNo = EnumUserSourceNo.Salesman Then
                 If SQL.LoginUser.UserRefNo IsNot Nothing Then
                     ' Doubling single quotes keeps the salesman reference inside the SQL string
                     ' literal. A Salesman login only sees its own prospects, and a login without

@@ -319,12 +319,12 @@ Selese:
                         Next
                     End If
 
-                    Dim AllTechnicianID As IEnumerable(Of String) = users.Where(Function(x) x.UserSourceNo IsNot Nothing AndAlso x.UserSourceNo = EnumSource.Technician AndAlso x.UserRefNo IsNot Nothing AndAlso x.UserRefNo.Trim <> "").Select(Function(x) x.UserRefNo)
+                    Dim AllTechnicianID As IEnumerable(Of String) = users.Where(Function(x) x.UserSourceNo IsNot Nothing AndAlso x.UserSourceNo = EnumUserSourceNo.Teknisi AndAlso x.UserRefNo IsNot Nothing AndAlso x.UserRefNo.Trim <> "").Select(Function(x) x.UserRefNo)
                     If Not AllTechnicianID Is Nothing AndAlso AllTechnicianID.Count > 0 Then
                         ListTechnicianID = String.Join("','", AllTechnicianID.Select(Function(v) v.Replace("'", "''")))
                     End If
 
-                    Dim AllCollectorID As IEnumerable(Of String) = users.Where(Function(x) x.UserSourceNo IsNot Nothing AndAlso x.UserSourceNo = EnumSource.Collector AndAlso x.UserRefNo IsNot Nothing AndAlso x.UserRefNo.Trim <> "").Select(Function(x) x.UserRefNo)
+                    Dim AllCollectorID As IEnumerable(Of String) = users.Where(Function(x) x.UserSourceNo IsNot Nothing AndAlso x.UserSourceNo = EnumUserSourceNo.Kolektor AndAlso x.UserRefNo IsNot Nothing AndAlso x.UserRefNo.Trim <> "").Select(Function(x) x.UserRefNo)
                     If Not AllCollectorID Is Nothing AndAlso AllCollectorID.Count > 0 Then
                         ListCollectorID = String.Join("','", AllCollectorID.Select(Function(v) v.Replace("'", "''")))
                     End If

@@ -58,11 +58,11 @@ Partial Public Class Query
                 Dim TempvalueT As String = ""
                 ' The reference numbers of technician users are matched against TechnicianNo,
                 ' and those of collector users against CollectorNo.
-                Dim ArrayString2 = (From Td In ListDetailUser Where Td.UserSourceNo IsNot Nothing AndAlso Td.UserSourceNo = EnumSource.Technician Select If(Td.UserRefNo, "").Replace("'", "''")).ToArray
+                Dim ArrayString2 = (From Td In ListDetailUser Where Td.UserSourceNo IsNot Nothing AndAlso Td.UserSourceNo = EnumUserSourceNo.Teknisi Select If(Td.UserRefNo, "").Replace("'", "''")).ToArray
                 If ArrayString2 IsNot Nothing AndAlso ArrayString2.Count > 0 Then
                     Tempvalue2 = String.Join("','", ArrayString2)
                 End If
-                Dim ArrayString3 = (From Td In ListDetailUser Where Td.UserSourceNo IsNot Nothing AndAlso Td.UserSourceNo = EnumSource.Collector Select If(Td.UserRefNo, "").Replace("'", "''")).ToArray
+                Dim ArrayString3 = (From Td In ListDetailUser Where Td.UserSourceNo IsNot Nothing AndAlso Td.UserSourceNo = EnumUserSourceNo.Kolektor Select If(Td.UserRefNo, "").Replace("'", "''")).ToArray
                 If ArrayString3 IsNot Nothing AndAlso ArrayString3.Count > 0 Then
                     TempvalueT = String.Join("','", ArrayString3)
                 End If

@@ -568,7 +568,7 @@ Partial Public Class Query
             ' Both the source kind and the reference number are needed to find the contact. A user
             ' missing either, or with a source outside these five, ends in the no-email error.
             If DataUser.UserSourceNo IsNot Nothing AndAlso DataUser.UserRefNo IsNot Nothing Then
-                If DataUser.UserSourceNo = EnumSource.Customer Then
+                If DataUser.UserSourceNo = EnumUserSourceNo.Pelanggan Then
                     Dim Customer As Customer = SelectObject(Of Customer)(DbColumns.CustomerNo, DataUser.UserRefNo, "")
                     If Customer IsNot Nothing AndAlso Customer.Email IsNot Nothing AndAlso Customer.Email.Trim <> "" Then
                         listTo.Add(Customer.Email)
@@ -577,28 +577,28 @@ Partial Public Class Query
                         SendMail(listTo, listCc, listBcc, SubjectText, name, Nothing, True, Async)
                         IsSend = True
                     End If
-                ElseIf DataUser.UserSourceNo = EnumSource.Collector Then
+                ElseIf DataUser.UserSourceNo = EnumUserSourceNo.Kolektor Then
                     Dim Coll As Collector = SelectObject(Of Collector)(DbColumns.CollectorNo, DataUser.UserRefNo, "")
                     If Coll IsNot Nothing AndAlso Coll.Email IsNot Nothing AndAlso Coll.Email.Trim <> "" Then
                         listTo.Add(Coll.Email)
                         SendMail(listTo, listCc, listBcc, SubjectText, name, Nothing, True, Async)
                         IsSend = True
                     End If
-                ElseIf DataUser.UserSourceNo = EnumSource.Salesman Then
+                ElseIf DataUser.UserSourceNo = EnumUserSourceNo.Salesman Then
                     Dim Salesman As Salesman = SelectObject(Of Salesman)(DbColumns.SalesmanNo, DataUser.UserRefNo, "")
                     If Salesman IsNot Nothing AndAlso Salesman.Email IsNot Nothing AndAlso Salesman.Email.Trim <> "" Then
                         listTo.Add(Salesman.Email)
                         SendMail(listTo, listCc, listBcc, SubjectText, name, Nothing, True, Async)
                         IsSend = True
                     End If
-                ElseIf DataUser.UserSourceNo = EnumSource.Supplier Then
+                ElseIf DataUser.UserSourceNo = EnumUserSourceNo.Supplier Then
                     Dim Supplier As Supplier = SelectObject(Of Supplier)(DbColumns.SupplierNo, DataUser.UserRefNo, "")
                     If Supplier IsNot Nothing AndAlso Supplier.Email IsNot Nothing AndAlso Supplier.Email.Trim <> "" Then
                         listTo.Add(Supplier.Email)
                         SendMail(listTo, listCc, listBcc, SubjectText, name, Nothing, True, Async)
                         IsSend = True
                     End If
-                ElseIf DataUser.UserSourceNo = EnumSource.Technician Then
+                ElseIf DataUser.UserSourceNo = EnumUserSourceNo.Teknisi Then
                     Dim Technician As Technician = SelectObject(Of Technician)(DbColumns.TechnicianNo, DataUser.UserRefNo, "")
                     If Technician IsNot Nothing AndAlso Technician.Email IsNot Nothing AndAlso Technician.Email.Trim <> "" Then
                         listTo.Add(Technician.Email)

@@ -51,7 +51,7 @@ Partial Public Class Query
 
             ' A source not listed here, or a Nothing UserRefNo, sends nothing and ends in the
             ' missing-number error below.
-            If DataUser.UserSourceNo = Query.EnumSource.Customer AndAlso Not DataUser.UserRefNo Is Nothing Then
+            If DataUser.UserSourceNo = Query.EnumUserSourceNo.Pelanggan AndAlso Not DataUser.UserRefNo Is Nothing Then
                 Dim dbData As Customer
                 dbData = Me.SelectObject(Of Customer)(DbColumns.CustomerNo, DataUser.UserRefNo, "")
                 If Not dbData Is Nothing Then
@@ -72,7 +72,7 @@ Partial Public Class Query
                     End If
                 End If
 
-            ElseIf DataUser.UserSourceNo = Query.EnumSource.Collector AndAlso Not DataUser.UserRefNo Is Nothing Then
+            ElseIf DataUser.UserSourceNo = Query.EnumUserSourceNo.Kolektor AndAlso Not DataUser.UserRefNo Is Nothing Then
                 Dim dbData As Collector
                 dbData = Me.SelectObject(Of Collector)(DbColumns.CollectorNo, DataUser.UserRefNo, "")
                 If Not dbData Is Nothing Then
@@ -86,7 +86,7 @@ Partial Public Class Query
                     End If
                 End If
 
-            ElseIf DataUser.UserSourceNo = Query.EnumSource.Salesman AndAlso Not DataUser.UserRefNo Is Nothing Then
+            ElseIf DataUser.UserSourceNo = Query.EnumUserSourceNo.Salesman AndAlso Not DataUser.UserRefNo Is Nothing Then
                 Dim dbData As Salesman
                 dbData = Me.SelectObject(Of Salesman)(DbColumns.SalesmanNo, DataUser.UserRefNo, "")
                 If Not dbData Is Nothing Then
@@ -100,7 +100,7 @@ Partial Public Class Query
                     End If
                 End If
 
-            ElseIf DataUser.UserSourceNo = Query.EnumSource.Supplier AndAlso Not DataUser.UserRefNo Is Nothing Then
+            ElseIf DataUser.UserSourceNo = Query.EnumUserSourceNo.Supplier AndAlso Not DataUser.UserRefNo Is Nothing Then
                 Dim dbData As Supplier
                 dbData = Me.SelectObject(Of Supplier)(DbColumns.SupplierNo, DataUser.UserRefNo, "")
                 If Not dbData Is Nothing Then
@@ -118,7 +118,7 @@ Partial Public Class Query
                     End If
                 End If
 
-            ElseIf DataUser.UserSourceNo = Query.EnumSource.Technician AndAlso Not DataUser.UserRefNo Is Nothing Then
+            ElseIf DataUser.UserSourceNo = Query.EnumUserSourceNo.Teknisi AndAlso Not DataUser.UserRefNo Is Nothing Then
                 Dim dbData As Technician
                 dbData = Me.SelectObject(Of Technician)(DbColumns.TechnicianNo, DataUser.UserRefNo, "")
                 If Not dbData Is Nothing Then

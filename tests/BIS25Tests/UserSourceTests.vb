@@ -1,0 +1,63 @@
+Imports System.Data.Linq
+Imports System.Reflection
+Imports HarmonyLib
+Imports Xunit
+Imports ZENTAVIO.AlriVio
+
+''' <summary>A user's source as SalesmanForm, CollectorForm and UserForm write it (the UserSource rows, EnumUserSourceNo), read
+''' by the resend of a password by SMS. No SQL Server here: Harmony patches stand in for it, finding no rows and keeping the
+''' lookups Query asks for.</summary>
+Public Class UserSourceTests
+    Private Shared ReadOnly Asked As New List(Of String)
+
+    ''' <summary>SQLFramework.Fill, which SelectObject reads: the query with its values, and no row.</summary>
+    Private Shared Function Fill(cmdText As String, commandParameters As Common.DbParameter(), ByRef __result As DataTable) As Boolean
+        Asked.Add(cmdText & " " & String.Join(",", commandParameters.Select(Function(P) Convert.ToString(P.Value))))
+        __result = New DataTable
+        Return False
+    End Function
+
+    ''' <summary>DataContext.ExecuteMethodCall, which every SelectTable hands its query to: an empty List(Of T).</summary>
+    Private Shared Function NoRows(methodInfo As MethodInfo, ByRef __result As IExecuteResult) As Boolean
+        __result = New Result(Activator.CreateInstance(GetType(List(Of )).MakeGenericType(methodInfo.GetGenericArguments()(0))))
+        Return False
+    End Function
+
+    Private Class Result
+        Implements IExecuteResult
+        Public ReadOnly Property ReturnValue As Object Implements IExecuteResult.ReturnValue
+        Public Sub New(Value As Object)
+            ReturnValue = Value
+        End Sub
+        Public Function GetParameterValue(parameterIndex As Integer) As Object Implements IExecuteResult.GetParameterValue
+            Return Nothing
+        End Function
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+
+    <Theory>
+    <InlineData(Query.EnumUserSourceNo.Pelanggan, GetType(ZENTAVIO.Customer))>
+    <InlineData(Query.EnumUserSourceNo.Kolektor, GetType(ZENTAVIO.Collector))>
+    <InlineData(Query.EnumUserSourceNo.Teknisi, GetType(ZENTAVIO.Technician))>
+    Public Sub ResendPasswordBySMSLooksUpTheNumberOfTheUsersSource(Source As Query.EnumUserSourceNo, Contact As Type)
+        Dim SQL As New Query() With {.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML, .AllSettings = New List(Of ZENTAVIO.Setting) From {
+            New ZENTAVIO.Setting With {.SettingNo = Query.EnumSettings.SMSAPI, .SettingValue = "http://localhost/sms"},
+            New ZENTAVIO.Setting With {.SettingNo = Query.EnumSettings.SMSUserName, .SettingValue = "u"},
+            New ZENTAVIO.Setting With {.SettingNo = Query.EnumSettings.SMSPassword, .SettingValue = "p"}}}
+        Dim Errors As New List(Of String)
+        AddHandler SQL.ErrorOccured, Sub(s, e) Errors.Add(e.ErrorInfo)
+        Asked.Clear()
+        Dim Patches As New Harmony("BIS25Tests.UserSource")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Fill"), New HarmonyMethod(GetType(UserSourceTests), NameOf(Fill)))
+            Patches.Patch(AccessTools.Method(GetType(DataContext), "ExecuteMethodCall"), New HarmonyMethod(GetType(UserSourceTests), NameOf(NoRows)))
+            Assert.False(SQL.ResendPasswordSMS(New ZENTAVIO.User With {.UserName = "budi", .UserSourceNo = Source, .UserRefNo = "R1"}, False))
+        Finally
+            Patches.UnpatchAll("BIS25Tests.UserSource")
+        End Try
+        ' The contact is looked up by the user's reference; it has no number here.
+        Assert.Contains(Asked, Function(A) A.Contains("From " & IxroRel.Linq.LinQQueryBuilder.GetTableName(Contact) & " ") AndAlso A.EndsWith(" R1"))
+        Assert.Equal({"User Tidak Memiliki No HP"}, Errors)
+    End Sub
+End Class
