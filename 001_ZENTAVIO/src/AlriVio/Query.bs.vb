@@ -1883,8 +1883,9 @@ Partial Public Class Query
         Wasted = 10
         Preparing = 11
         Indent = 12
-        Closed_RepaidNo = 13
-        Closed_ReplacedNo = 14
+        ' The statuses Generate Faktur is offered on, under which the order keeps its invoice
+        Closed_RepaidNo = Finish
+        Closed_ReplacedNo = Cancel
     End Enum
 
     Public Enum EnumSalesCalculationMethods As Byte
