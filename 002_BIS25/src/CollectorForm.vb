@@ -69,7 +69,7 @@ Public Class CollectorForm
     End Sub
 
     Private Sub LoadObject(ByVal obj As Collector)
-        SaveButton.Enabled = SQL.CanUpdate(DbTable.Collector, ObjectTypes.Localized)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Collector, ObjectTypes.Localized)
         NextButton.Enabled = SaveButton.Enabled
 
         If obj Is Nothing Then Exit Sub
