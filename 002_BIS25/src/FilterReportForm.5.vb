@@ -28,7 +28,7 @@ Partial Public Class FilterReportForm
             ' "Sales.repx". Nothing is stored when the designer closes with no file name.
             If Not designerForm.ReportDesigner1.ActiveDesignPanel.FileName Is Nothing AndAlso designerForm.ReportDesigner1.ActiveDesignPanel.FileName.Trim <> "" Then
                 Dim flname As String = IO.Path.GetFileName(designerForm.ReportDesigner1.ActiveDesignPanel.FileName)
-                SQL.UpdateReportFileName(_Report.ReportType, flname)
+                SQL.UpdateReportFileName(_Report.ReportNo, flname)
             End If
         End If
         ' The designer is disposed only after its design panel's file name has been read.
