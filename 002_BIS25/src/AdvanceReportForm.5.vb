@@ -228,6 +228,8 @@ Partial Public Class AdvanceReportForm
         Else
             Fn = TempReportName
         End If
+        ' A new install has no AdvanceReport folder until Save or this makes it.
+        My.Computer.FileSystem.CreateDirectory(AdvanceReportFolder)
 
         If File.Exists(Fn) Then
             rep.LoadLayout(Fn)
