@@ -315,12 +315,14 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Shown fires once, after the window is first displayed, so these screens open on top of a
-    ''' visible main window rather than during load.
+    ''' visible main window rather than during load. The message watcher starts with the logged-in
+    ''' session; logging out cancels it.
     ''' </summary>
     Private Sub MainForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ShowDesktop()
         DataReminder()
         DataIklan()
+        If Not WatcherBackgroundWorker.IsBusy Then WatcherBackgroundWorker.RunWorkerAsync()
     End Sub
 
     ''' <summary>
