@@ -401,7 +401,7 @@ Partial Class AdvanceReportForm
                             Condition = SQL.PutAndOrWhere(Condition, DbColumns.UsageDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.UsageDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
 
                         Case EnumBISQueries.WorkOrder
-                            Condition = SQL.PutAndOrWhere(Condition, DbColumns.ProductionDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ProductionDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
+                            Condition = SQL.PutAndOrWhere(Condition, DbColumns.StartDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.StartDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
 
                         Case EnumBISQueries.ProductionRequest
                             Condition = SQL.PutAndOrWhere(Condition, DbColumns.StartDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.StartDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
