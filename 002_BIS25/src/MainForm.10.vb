@@ -322,7 +322,7 @@ Partial Public Class MainForm
         ShowDesktop()
         DataReminder()
         DataIklan()
-        If Not WatcherBackgroundWorker.IsBusy Then WatcherBackgroundWorker.RunWorkerAsync()
+        WatcherBackgroundWorker.RunWorkerAsync()
     End Sub
 
     ''' <summary>
