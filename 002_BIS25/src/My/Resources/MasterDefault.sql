@@ -75,6 +75,9 @@ WHERE NOT EXISTS (SELECT 1 FROM [dbo].[FilterSalesMethods] t WHERE t.[FilterSale
 INSERT INTO [dbo].[Folders] ([FolderNo], [FolderName], [IsSystemFolder])
 SELECT v.[No], v.[Name], 1 FROM (VALUES (1, 'Inbox'), (2, 'Folders'), (3, 'Templates'), (4, 'Draft'), (5, 'Sent Items'), (6, 'Reports')) v ([No], [Name])
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[Folders] t WHERE t.[FolderNo] = v.[No]);
+INSERT INTO [dbo].[FollowUpBy] ([FollowUpByNo], [FollowUpByName])
+SELECT v.[No], v.[Name] FROM (VALUES (1, 'Telepon'), (2, 'SMS'), (3, 'Email'), (4, 'Kunjungan')) v ([No], [Name])
+WHERE NOT EXISTS (SELECT 1 FROM [dbo].[FollowUpBy] t WHERE t.[FollowUpByNo] = v.[No]);
 INSERT INTO [dbo].[FormulaTypes] ([FormulaTypeNo], [FormulaTypeName])
 SELECT v.[No], v.[Name] FROM (VALUES (1, 'Term And Condition'), (2, 'Set Item Disc'), (3, 'Set Detail Total Item'), (4, 'Set Item Disc Value'), (5, 'Set Item Price'),
     (6, 'Set Disc'), (7, 'Set Item Add')) v ([No], [Name])
@@ -133,8 +136,7 @@ SELECT v.[No], v.[Name] FROM (VALUES (1, 'Diterima'), (2, 'Batal'), (3, 'Di Perb
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[ServiceStatus] t WHERE t.[ServiceStatusNo] = v.[No]);
 INSERT INTO [dbo].[ServiceWorkOrderStatus] ([ServiceWorkOrderStatusNo], [ServiceWorkOrderStatusName], [ISSend])
 SELECT v.[No], v.[Name], 0 FROM (VALUES (1, 'Baru'), (2, 'Process'), (3, 'Waiting Customer Information'), (4, 'On Progress'), (5, 'Reject'), (6, 'Finish'), (7, 'Cancel'),
-    (8, 'Calling'), (9, 'Called'), (10, 'Wasted'), (11, 'Preparing'), (12, 'Indent'), (13, 'Closed Repaid No'),
-    (14, 'Closed Replaced No')) v ([No], [Name])
+    (8, 'Calling'), (9, 'Called'), (10, 'Wasted'), (11, 'Preparing'), (12, 'Indent')) v ([No], [Name])
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[ServiceWorkOrderStatus] t WHERE t.[ServiceWorkOrderStatusNo] = v.[No]);
 INSERT INTO [dbo].[Sources] ([SourceNo], [SourceName])
 SELECT v.[No], v.[Name] FROM (VALUES (1, 'Adj Plus'), (2, 'Adj Min'), (3, 'Purchase'), (4, 'Sales'), (5, 'Purchase Return'), (6, 'Sales Return'),
