@@ -31,336 +31,333 @@ Partial Public Class FilterReportForm
             ' ones.
             Select Case _Report.ReportNo
                 Case ReportTypes.LaporanPerbandinganBiayaDanPenjualan
-                    ReportFilename = ReportFileName("LaporanPerbandinganBiayaDanPenjualan.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPerbandinganBiayaDanPenjualan.repx")
                 Case ReportTypes.LaporanPerbandinganBiaya
-                    ReportFilename = ReportFileName("LaporanPerbandinganBiaya.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPerbandinganBiaya.repx")
                 Case ReportTypes.LaporanSelisihPerubahanStatus
-                    ReportFilename = ReportFileName("LaporanSelisihPerubahanStatus.repx")
+                    ReportFilename = Me.ReportFileName("LaporanSelisihPerubahanStatus.repx")
                 Case ReportTypes.LaporanRekapPenjualanByProduk
-                    ReportFilename = ReportFileName("LaporanRekapPenjualanByProduk.repx")
+                    ReportFilename = Me.ReportFileName("LaporanRekapPenjualanByProduk.repx")
                 Case ReportTypes.LaporanPiutangPelanggan
-                    ReportFilename = ReportFileName("LaporanPiutangPelanggan.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPiutangPelanggan.repx")
                 Case ReportTypes.LaporanSelisihPerubahanStatusSelesai
-                    ReportFilename = ReportFileName("LaporanSelisihPerubahanStatusSelesai.repx")
+                    ReportFilename = Me.ReportFileName("LaporanSelisihPerubahanStatusSelesai.repx")
                 Case ReportTypes.LaporanServiceWorkOrderSelesai
-                    ReportFilename = ReportFileName("LaporanServiceWorkOrderSelesai.repx")
+                    ReportFilename = Me.ReportFileName("LaporanServiceWorkOrderSelesai.repx")
                 Case ReportTypes.LaporanPenjualanByWilayah
-                    ReportFilename = ReportFileName("LaporanPenjualanByWilayah.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPenjualanByWilayah.repx")
                 Case ReportTypes.NilaiSaldoAkunReport
-                    ReportFilename = ReportFileName("NilaiSaldoAkunReport.repx")
+                    ReportFilename = Me.ReportFileName("NilaiSaldoAkunReport.repx")
                 Case ReportTypes.BarangBelumSampaiDigudangReport
-                    ReportFilename = ReportFileName("BarangBelumSampaiDigudangReport.repx")
+                    ReportFilename = Me.ReportFileName("BarangBelumSampaiDigudangReport.repx")
                 Case ReportTypes.BarangBelumDiambilReport
-                    ReportFilename = ReportFileName("BarangBelumDiambilReport.repx")
+                    ReportFilename = Me.ReportFileName("BarangBelumDiambilReport.repx")
 
                 Case ReportTypes.POSSales
-                    ReportFilename = ReportFileName("POSSales.repx")
+                    ReportFilename = Me.ReportFileName("POSSales.repx")
                 Case ReportTypes.POSSalesDetailVoid
-                    ReportFilename = ReportFileName("POSSalesDetailVoid.repx")
+                    ReportFilename = Me.ReportFileName("POSSalesDetailVoid.repx")
                 Case ReportTypes.POSSalesArea
-                    ReportFilename = ReportFileName("POSSalesArea.repx")
+                    ReportFilename = Me.ReportFileName("POSSalesArea.repx")
                 Case ReportTypes.POSSalesRoomMinCharge
-                    ReportFilename = ReportFileName("POSSalesRoomMinCharge.repx")
+                    ReportFilename = Me.ReportFileName("POSSalesRoomMinCharge.repx")
                 Case ReportTypes.POSSalesDetailTherapyst
-                    ReportFilename = ReportFileName("POSSalesDetailTherapyst.repx")
+                    ReportFilename = Me.ReportFileName("POSSalesDetailTherapyst.repx")
 
                 Case ReportTypes.LotteryWinnerReport
-                    ReportFilename = ReportFileName("LotteryWinnerReport.repx")
+                    ReportFilename = Me.ReportFileName("LotteryWinnerReport.repx")
                 Case ReportTypes.LotteryNotUsedReport
-                    ReportFilename = ReportFileName("LotteryNotUsedReport.repx")
+                    ReportFilename = Me.ReportFileName("LotteryNotUsedReport.repx")
                 Case ReportTypes.LotteryUsedReport
-                    ReportFilename = ReportFileName("LotteryUsedReport.repx")
+                    ReportFilename = Me.ReportFileName("LotteryUsedReport.repx")
                 Case ReportTypes.LotteryReport
-                    ReportFilename = ReportFileName("LotteryReport.repx")
+                    ReportFilename = Me.ReportFileName("LotteryReport.repx")
 
                 Case ReportTypes.POSSalesVoid
-                    ReportFilename = ReportFileName("POSSalesVoid.repx")
+                    ReportFilename = Me.ReportFileName("POSSalesVoid.repx")
                 Case ReportTypes.POSSalesReport
-                    ReportFilename = ReportFileName("POSSalesReport.repx")
+                    ReportFilename = Me.ReportFileName("POSSalesReport.repx")
 
 
                 Case ReportTypes.KomisiSalesmanReport
-                    ReportFilename = ReportFileName("KomisiSalesmanReport.repx")
+                    ReportFilename = Me.ReportFileName("KomisiSalesmanReport.repx")
 
                 Case ReportTypes.FeeMethodePaymentReport
-                    ReportFilename = ReportFileName("FeeMethodePaymentReport.repx")
+                    ReportFilename = Me.ReportFileName("FeeMethodePaymentReport.repx")
                 Case ReportTypes.PendapatanFeeMethodePaymentReport
-                    ReportFilename = ReportFileName("PendapatanFeeMethodePaymentReport.repx")
+                    ReportFilename = Me.ReportFileName("PendapatanFeeMethodePaymentReport.repx")
 
                 Case ReportTypes.KomisiCollectorReport
-                    ReportFilename = ReportFileName("KomisiCollectorReport.repx")
+                    ReportFilename = Me.ReportFileName("KomisiCollectorReport.repx")
                 Case ReportTypes.QueueReport
-                    ReportFilename = ReportFileName("QueueReport.repx")
+                    ReportFilename = Me.ReportFileName("QueueReport.repx")
 
                 Case ReportTypes.LabaRugiReport
-                    ReportFilename = ReportFileName("LabaRugiReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiReport.repx")
                 Case ReportTypes.AktivaTetapReport
-                    ReportFilename = ReportFileName("AktivaTetapReport.repx")
+                    ReportFilename = Me.ReportFileName("AktivaTetapReport.repx")
 
                 Case ReportTypes.VoucherDiambilReport
-                    ReportFilename = ReportFileName("VoucherDiambilReport.repx")
+                    ReportFilename = Me.ReportFileName("VoucherDiambilReport.repx")
                 Case ReportTypes.DetailPenyesuaianReport
-                    ReportFilename = ReportFileName("DetailPenyesuaianReport.repx")
+                    ReportFilename = Me.ReportFileName("DetailPenyesuaianReport.repx")
                 Case ReportTypes.PenyesuaianBarangReport
-                    ReportFilename = ReportFileName("PenyesuaianBarangReport.repx")
+                    ReportFilename = Me.ReportFileName("PenyesuaianBarangReport.repx")
 
                 Case ReportTypes.AkunHistoriReport
-                    ReportFilename = ReportFileName("AkunHistoriReport.repx")
-                Case ReportTypes.StokDiGudangReport
-                    ' Stock per warehouse and balance per warehouse share one layout file, so a
-                    ' change to BarangPerGudangReport.repx shows in both reports.
-                    ReportFilename = ReportFileName("BarangPerGudangReport.repx")
-                Case ReportTypes.SaldoPerGudangReport
-                    ReportFilename = ReportFileName("BarangPerGudangReport.repx")
+                    ReportFilename = Me.ReportFileName("AkunHistoriReport.repx")
+                Case ReportTypes.StokDiGudangReport, ReportTypes.SaldoPerGudangReport
+                    ' Stock per warehouse and balance per warehouse are one report, with one layout file.
+                    ReportFilename = Me.ReportFileName("BarangPerGudangReport.repx")
                 Case ReportTypes.PiutangReport
-                    ReportFilename = ReportFileName("PiutangReport.repx")
+                    ReportFilename = Me.ReportFileName("PiutangReport.repx")
                 Case ReportTypes.HutangReport
-                    ReportFilename = ReportFileName("HutangReport.repx")
+                    ReportFilename = Me.ReportFileName("HutangReport.repx")
                 Case ReportTypes.VoucherSisaReport
-                    ReportFilename = ReportFileName("VoucherSisaReport.repx")
+                    ReportFilename = Me.ReportFileName("VoucherSisaReport.repx")
                 Case ReportTypes.SerialNumberReport
                     ' File names do not always follow the enum member name, here and in several
                     ' Cases below. When a layout file is renamed, change the string, not the enum
                     ' member.
-                    ReportFilename = ReportFileName("ProdukSerialNumberReport.repx")
+                    ReportFilename = Me.ReportFileName("ProdukSerialNumberReport.repx")
                 ' Several report types share one layout here and in many Cases below. A layout
                 ' file listed for more than one type has to suit every type that uses it.
                 ' TandaTerimaGudangReport, further down, also uses PenjualanReport.repx, so a
                 ' change to that file affects four reports.
                 Case ReportTypes.DPPelangganReport, ReportTypes.POSSalesByDateReport, ReportTypes.PenjualanReport
-                    ReportFilename = ReportFileName("PenjualanReport.repx")
+                    ReportFilename = Me.ReportFileName("PenjualanReport.repx")
                 Case ReportTypes.DPPelangganDetailReport, ReportTypes.POSSalesByProductReport, ReportTypes.PenjualanDetailReport
-                    ReportFilename = ReportFileName("PenjualanDetailReport.repx")
+                    ReportFilename = Me.ReportFileName("PenjualanDetailReport.repx")
                 Case ReportTypes.TandaTerimaGudangReport
-                    ReportFilename = ReportFileName("PenjualanReport.repx")
+                    ReportFilename = Me.ReportFileName("PenjualanReport.repx")
                 Case ReportTypes.DPCustomerReport
-                    ReportFilename = ReportFileName("DPCustomerReport.repx")
+                    ReportFilename = Me.ReportFileName("DPCustomerReport.repx")
                 Case ReportTypes.DPPemasokReport
-                    ReportFilename = ReportFileName("DPPemasokReport.repx")
+                    ReportFilename = Me.ReportFileName("DPPemasokReport.repx")
                 Case ReportTypes.PembayaranCustomerSupplierReport, ReportTypes.PembelianReport, ReportTypes.TandaTerimaPembelianReport
-                    ReportFilename = ReportFileName("PembelianReport.repx")
+                    ReportFilename = Me.ReportFileName("PembelianReport.repx")
                 Case ReportTypes.PembayaranCustomerSupplierDetailReport, ReportTypes.PembelianDetailReport
-                    ReportFilename = ReportFileName("DetailPembelianReport.repx")
+                    ReportFilename = Me.ReportFileName("DetailPembelianReport.repx")
                 Case ReportTypes.ReturPembelianReport
-                    ReportFilename = ReportFileName("ReturPembelianReport.repx")
+                    ReportFilename = Me.ReportFileName("ReturPembelianReport.repx")
                 Case ReportTypes.ReturPenjualanReport
-                    ReportFilename = ReportFileName("ReturPenjualanReport.repx")
+                    ReportFilename = Me.ReportFileName("ReturPenjualanReport.repx")
                 Case ReportTypes.ReturPembelianDetailReport, ReportTypes.ReturPembelianDetailReport2
-                    ReportFilename = ReportFileName("DetailReturPembelianReport.repx")
+                    ReportFilename = Me.ReportFileName("DetailReturPembelianReport.repx")
                 Case ReportTypes.ReturPenjualanDetailReport, ReportTypes.ReturPenjualanDetailReport2
-                    ReportFilename = ReportFileName("DetailReturPenjualanReport.repx")
+                    ReportFilename = Me.ReportFileName("DetailReturPenjualanReport.repx")
                 Case ReportTypes.PembayaranLainReport
-                    ReportFilename = ReportFileName("PembayaranLainReport.repx")
+                    ReportFilename = Me.ReportFileName("PembayaranLainReport.repx")
                 Case ReportTypes.PembayaranPelangganReport
-                    ReportFilename = ReportFileName("PembayaranPelangganReport.repx")
+                    ReportFilename = Me.ReportFileName("PembayaranPelangganReport.repx")
                 Case ReportTypes.PembayaranPemasokReport
-                    ReportFilename = ReportFileName("PembayaranPemasokReport.repx")
+                    ReportFilename = Me.ReportFileName("PembayaranPemasokReport.repx")
                 Case ReportTypes.ProdukReport
-                    ReportFilename = ReportFileName("ProdukReport.repx")
+                    ReportFilename = Me.ReportFileName("ProdukReport.repx")
                 Case ReportTypes.ProdukByCategoryReport
-                    ReportFilename = ReportFileName("ProdukByCategoryReport.repx")
+                    ReportFilename = Me.ReportFileName("ProdukByCategoryReport.repx")
                 Case ReportTypes.DetailPembayaranLainReport
-                    ReportFilename = ReportFileName("DetailPembayaranLainReport.repx")
+                    ReportFilename = Me.ReportFileName("DetailPembayaranLainReport.repx")
                 Case ReportTypes.DetailPembayaranPelangganReport
-                    ReportFilename = ReportFileName("DetailPembayaranPelangganReport.repx")
+                    ReportFilename = Me.ReportFileName("DetailPembayaranPelangganReport.repx")
                 Case ReportTypes.DetailPembayaranPemasokReport
-                    ReportFilename = ReportFileName("DetailPembayaranPemasokReport.repx")
+                    ReportFilename = Me.ReportFileName("DetailPembayaranPemasokReport.repx")
                 Case ReportTypes.PendapatanLainReport
-                    ReportFilename = ReportFileName("PendapatanLainReport.repx")
+                    ReportFilename = Me.ReportFileName("PendapatanLainReport.repx")
                 Case ReportTypes.DetailPendapatanLainReport
-                    ReportFilename = ReportFileName("DetailPendapatanLainReport.repx")
+                    ReportFilename = Me.ReportFileName("DetailPendapatanLainReport.repx")
                 Case ReportTypes.DOReport
-                    ReportFilename = ReportFileName("DOReport.repx")
+                    ReportFilename = Me.ReportFileName("DOReport.repx")
                 Case ReportTypes.DetailDOReport
-                    ReportFilename = ReportFileName("DetailDOReport.repx")
+                    ReportFilename = Me.ReportFileName("DetailDOReport.repx")
                 Case ReportTypes.RIReport
-                    ReportFilename = ReportFileName("RIReport.repx")
+                    ReportFilename = Me.ReportFileName("RIReport.repx")
                 Case ReportTypes.DetailRIReport
-                    ReportFilename = ReportFileName("DetailRIReport.repx")
+                    ReportFilename = Me.ReportFileName("DetailRIReport.repx")
                 Case ReportTypes.SerialNumberPerGudangReport
-                    ReportFilename = ReportFileName("SerialNumberPerGudangReport.repx")
+                    ReportFilename = Me.ReportFileName("SerialNumberPerGudangReport.repx")
                 Case ReportTypes.HistoriSerialNumberReport
-                    ReportFilename = ReportFileName("HistoriSerialNumberReport.repx")
+                    ReportFilename = Me.ReportFileName("HistoriSerialNumberReport.repx")
                 Case ReportTypes.HistoryStokFIFOAVG
                     ' Only AVG selects the average-cost layout. Every other COGSMethode value
                     ' falls through to the FIFO layout.
                     If SQL.COGSMethode = EnumCOGSMethod.AVG Then
-                        ReportFilename = ReportFileName("HistoryStokAVG.repx")
+                        ReportFilename = Me.ReportFileName("HistoryStokAVG.repx")
                     Else
-                        ReportFilename = ReportFileName("HistoryStokFIFO.repx")
+                        ReportFilename = Me.ReportFileName("HistoryStokFIFO.repx")
                     End If
                 Case ReportTypes.DetailJurnalUmumReport
-                    ReportFilename = ReportFileName("DetailJurnalUmumReport.repx")
+                    ReportFilename = Me.ReportFileName("DetailJurnalUmumReport.repx")
                 Case ReportTypes.NeracaSaldoReport
-                    ReportFilename = ReportFileName("NeracaSaldoReport.repx")
+                    ReportFilename = Me.ReportFileName("NeracaSaldoReport.repx")
                 Case ReportTypes.BukuBankReport
-                    ReportFilename = ReportFileName("BukuBankReport.repx")
+                    ReportFilename = Me.ReportFileName("BukuBankReport.repx")
                 Case ReportTypes.RekonsiliasiBankReport, ReportTypes.EditRekonsiliasiBankReport
-                    ReportFilename = ReportFileName("RekonsiliasiBankReport.repx")
+                    ReportFilename = Me.ReportFileName("RekonsiliasiBankReport.repx")
                 Case ReportTypes.BarangPalingLakuReport, ReportTypes.BarangPalingLakuByWarehouseReport
-                    ReportFilename = ReportFileName("BarangPalingLakuReport.repx")
+                    ReportFilename = Me.ReportFileName("BarangPalingLakuReport.repx")
                 Case ReportTypes.VoucherTerpakaiReport
-                    ReportFilename = ReportFileName("VoucherTerpakaiReport.repx")
+                    ReportFilename = Me.ReportFileName("VoucherTerpakaiReport.repx")
                 Case ReportTypes.VoucherBelumTerpakaiReport
-                    ReportFilename = ReportFileName("VoucherBelumTerpakaiReport.repx")
+                    ReportFilename = Me.ReportFileName("VoucherBelumTerpakaiReport.repx")
                 Case ReportTypes.VoucherTerjualReport
-                    ReportFilename = ReportFileName("VoucherTerjualReport.repx")
+                    ReportFilename = Me.ReportFileName("VoucherTerjualReport.repx")
                 Case ReportTypes.GrafikPenjualanReport
-                    ReportFilename = ReportFileName("GrafikPenjualanReport.repx")
+                    ReportFilename = Me.ReportFileName("GrafikPenjualanReport.repx")
                 Case ReportTypes.GrafikPointHistoryReport
-                    ReportFilename = ReportFileName("LaporanHistoryPointReport.repx")
+                    ReportFilename = Me.ReportFileName("LaporanHistoryPointReport.repx")
                 Case ReportTypes.GrafikPenjualanBulananReport
-                    ReportFilename = ReportFileName("GrafikPenjualanBulananReport.repx")
+                    ReportFilename = Me.ReportFileName("GrafikPenjualanBulananReport.repx")
                 Case ReportTypes.GrafikPenjualanTahunanReport
-                    ReportFilename = ReportFileName("GrafikPenjualanTahunanReport.repx")
+                    ReportFilename = Me.ReportFileName("GrafikPenjualanTahunanReport.repx")
                 Case ReportTypes.LabaRugiFakturReport, ReportTypes.LabaRugiByFakturReport
-                    ReportFilename = ReportFileName("LabaRugiFakturReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiFakturReport.repx")
                 Case ReportTypes.LabaRugiWarehouseReport, ReportTypes.LabaRugiByWarehouseReport
-                    ReportFilename = ReportFileName("LabaRugiGudangReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiGudangReport.repx")
                 ' LabaRugiReport2 reuses the LabaRugiReport.repx layout chosen for LabaRugiReport
                 ' above, so both change together.
                 Case ReportTypes.LabaRugiReport2
-                    ReportFilename = ReportFileName("LabaRugiReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiReport.repx")
                 Case ReportTypes.LabaRugiBranchReport
-                    ReportFilename = ReportFileName("LabaRugiBranchReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiBranchReport.repx")
                 Case ReportTypes.LabaRugiCustomerReport, ReportTypes.LabaRugiByCustomerReport
-                    ReportFilename = ReportFileName("LabaRugiCustomerReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiCustomerReport.repx")
                 Case ReportTypes.LabaRugiProductReport, ReportTypes.LabaRugiByProductReport
-                    ReportFilename = ReportFileName("LabaRugiProdukReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiProdukReport.repx")
                 Case ReportTypes.LabaRugiSalesmanReport, ReportTypes.LabaRugiBySalesmanReport
-                    ReportFilename = ReportFileName("LabaRugiSalesmanReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiSalesmanReport.repx")
                 Case ReportTypes.LabaRugiAreaReport, ReportTypes.LabaRugiByAreaReport
-                    ReportFilename = ReportFileName("LabaRugiWilayahReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiWilayahReport.repx")
                 Case ReportTypes.LabaRugiBrandReport, ReportTypes.LabaRugiByBrandReport
-                    ReportFilename = ReportFileName("LabaRugiBrandReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiBrandReport.repx")
                 Case ReportTypes.LabaRugiCategoryReport, ReportTypes.LabaRugiByCategoryReport
-                    ReportFilename = ReportFileName("LabaRugiCategoryReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiCategoryReport.repx")
                 Case ReportTypes.LabaRugiCustomerTypeReport, ReportTypes.LabaRugiByCustomerTypeReport
-                    ReportFilename = ReportFileName("LabaRugiCustomerTypeReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiCustomerTypeReport.repx")
                 Case ReportTypes.LabaRugiSalesTeamReport, ReportTypes.LabaRugiBySalesTeamReport
-                    ReportFilename = ReportFileName("LabaRugiSalesTeamReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiSalesTeamReport.repx")
                 Case ReportTypes.LabaRugiSNProdukReport
-                    ReportFilename = ReportFileName("LabaRugiSNProdukReport.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiSNProdukReport.repx")
                 Case (ReportTypes.PenjualanBySalesTeamReport)
-                    ReportFilename = ReportFileName("PenjualanBySalesTeamReport.repx")
+                    ReportFilename = Me.ReportFileName("PenjualanBySalesTeamReport.repx")
 
                 Case (ReportTypes.BarangPalingLakuByCategoryReport)
-                    ReportFilename = ReportFileName("BarangPalingLakuByCategoryReport.repx")
+                    ReportFilename = Me.ReportFileName("BarangPalingLakuByCategoryReport.repx")
 
                 Case (ReportTypes.DetailPembelianReport_BelumSelesai)
-                    ReportFilename = ReportFileName("DetailReturBeliBelumSelesaiReport.repx")
+                    ReportFilename = Me.ReportFileName("DetailReturBeliBelumSelesaiReport.repx")
 
                 Case (ReportTypes.StokDiGudangByCategoryReport)
-                    ReportFilename = ReportFileName("BarangPerGudangByCategoryReport.repx")
+                    ReportFilename = Me.ReportFileName("BarangPerGudangByCategoryReport.repx")
 
                 Case ReportTypes.SalesDetailSN
-                    ReportFilename = ReportFileName("SalesDetailSN.repx")
+                    ReportFilename = Me.ReportFileName("SalesDetailSN.repx")
                 Case ReportTypes.PurchaseDetailSN
-                    ReportFilename = ReportFileName("PurchaseDetailSN.repx")
+                    ReportFilename = Me.ReportFileName("PurchaseDetailSN.repx")
                 Case ReportTypes.SalesReturnDetailSN
-                    ReportFilename = ReportFileName("SalesReturnDetailSN.repx")
+                    ReportFilename = Me.ReportFileName("SalesReturnDetailSN.repx")
                 Case ReportTypes.PurchaseReturnDetailSN
-                    ReportFilename = ReportFileName("PurchaseReturnDetailSN.repx")
+                    ReportFilename = Me.ReportFileName("PurchaseReturnDetailSN.repx")
                 Case ReportTypes.DODetailSN
-                    ReportFilename = ReportFileName("DODetailSN.repx")
+                    ReportFilename = Me.ReportFileName("DODetailSN.repx")
                 Case ReportTypes.AdjustmentDetailSN
-                    ReportFilename = ReportFileName("AdjustmentDetailSN.repx")
+                    ReportFilename = Me.ReportFileName("AdjustmentDetailSN.repx")
                 Case ReportTypes.ReceiveDetailSN
-                    ReportFilename = ReportFileName("ReceiveDetailSN.repx")
+                    ReportFilename = Me.ReportFileName("ReceiveDetailSN.repx")
                 Case (ReportTypes.LabaRugiFakturLunasAVG)
-                    ReportFilename = ReportFileName("LabaRugiFakturLunasAVG.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiFakturLunasAVG.repx")
 
                 Case (ReportTypes.LabaRugiFakturLunasFIFO)
-                    ReportFilename = ReportFileName("LabaRugiFakturLunasFIFO.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiFakturLunasFIFO.repx")
                 Case ReportTypes.LabaRugiFakturLunasAVGTanpaRetur
-                    ReportFilename = ReportFileName("LabaRugiFakturLunasAVGTanpaRetur.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiFakturLunasAVGTanpaRetur.repx")
                 Case ReportTypes.LabaRugiFakturLunasFIFOTanpaRetur
-                    ReportFilename = ReportFileName("LabaRugiFakturLunasFIFOTanpaRetur.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiFakturLunasFIFOTanpaRetur.repx")
                 Case ReportTypes.WarehouseTransferFromReport
-                    ReportFilename = ReportFileName("WarehouseTransferFromReport.repx")
+                    ReportFilename = Me.ReportFileName("WarehouseTransferFromReport.repx")
                 Case ReportTypes.WarehouseTransferToReport
-                    ReportFilename = ReportFileName("WarehouseTransferToReport.repx")
+                    ReportFilename = Me.ReportFileName("WarehouseTransferToReport.repx")
                 Case (ReportTypes.LaporanBelumSerialNumberBelumSampaiTC)
-                    ReportFilename = ReportFileName("ItemTransferSNBelumSampaiKeGudangReport.repx")
+                    ReportFilename = Me.ReportFileName("ItemTransferSNBelumSampaiKeGudangReport.repx")
 
                 Case (ReportTypes.LaporanBelumSerialNumberTerimaTC)
-                    ReportFilename = ReportFileName("ItemTransferSNTelahDiterimaGudangReport.repx")
+                    ReportFilename = Me.ReportFileName("ItemTransferSNTelahDiterimaGudangReport.repx")
                 Case ReportTypes.BarangTelahDiterimaGudangReport
-                    ReportFilename = ReportFileName("BarangTelahDiterimaGudangReport.repx")
+                    ReportFilename = Me.ReportFileName("BarangTelahDiterimaGudangReport.repx")
                 Case ReportTypes.WarehouseTransferSNReport
-                    ReportFilename = ReportFileName("WarehouseTransferSNReport.repx")
+                    ReportFilename = Me.ReportFileName("WarehouseTransferSNReport.repx")
 
                 Case ReportTypes.StokByBrandReport
-                    ReportFilename = ReportFileName("StockByBrandReport.repx")
+                    ReportFilename = Me.ReportFileName("StockByBrandReport.repx")
                 Case ReportTypes.StokBarangPerGudangByBrandReport
-                    ReportFilename = ReportFileName("WarehouseItemByBrandReport.repx")
+                    ReportFilename = Me.ReportFileName("WarehouseItemByBrandReport.repx")
                 Case ReportTypes.LaporanHutangByTipe
-                    ReportFilename = ReportFileName("LaporanHutangByTipe.repx")
+                    ReportFilename = Me.ReportFileName("LaporanHutangByTipe.repx")
                 Case ReportTypes.LaporanPiutangByTipe
-                    ReportFilename = ReportFileName("LaporanPiutangByTipe.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPiutangByTipe.repx")
                 Case ReportTypes.BirthDayReport
-                    ReportFilename = ReportFileName("BirthDayReport.repx")
+                    ReportFilename = Me.ReportFileName("BirthDayReport.repx")
                 Case ReportTypes.MemberBaruReport
-                    ReportFilename = ReportFileName("MemberBaruReport.repx")
+                    ReportFilename = Me.ReportFileName("MemberBaruReport.repx")
                 Case ReportTypes.AnggotaMemberReport
-                    ReportFilename = ReportFileName("AnggotaMemberReport.repx")
+                    ReportFilename = Me.ReportFileName("AnggotaMemberReport.repx")
                 Case ReportTypes.PaketMemberBerjalanReport
-                    ReportFilename = ReportFileName("PaketMemberBerjalanReport.repx")
+                    ReportFilename = Me.ReportFileName("PaketMemberBerjalanReport.repx")
                 Case (ReportTypes.WorkOrderDetailReport)
-                    ReportFilename = ReportFileName("WorkOrderDetailReport.repx")
+                    ReportFilename = Me.ReportFileName("WorkOrderDetailReport.repx")
                 Case ReportTypes.WorkOrderReport
-                    ReportFilename = ReportFileName("WorkOrderReport.repx")
+                    ReportFilename = Me.ReportFileName("WorkOrderReport.repx")
                 Case (ReportTypes.WorkOrderDetailbyProductReport)
-                    ReportFilename = ReportFileName("WorkOrderDetailbyProductReport.repx")
+                    ReportFilename = Me.ReportFileName("WorkOrderDetailbyProductReport.repx")
                 Case (ReportTypes.WorkOrderDetailbyWarehouseReport)
-                    ReportFilename = ReportFileName("WorkOrderDetailbyWarehouseReport.repx")
+                    ReportFilename = Me.ReportFileName("WorkOrderDetailbyWarehouseReport.repx")
                 Case (ReportTypes.WorkOrderbyStatusReport)
-                    ReportFilename = ReportFileName("WorkOrderbyStatusReport.repx")
+                    ReportFilename = Me.ReportFileName("WorkOrderbyStatusReport.repx")
                 Case (ReportTypes.WorkOrderbyDepartmentReport)
-                    ReportFilename = ReportFileName("WorkOrderbyDepartmentReport.repx")
+                    ReportFilename = Me.ReportFileName("WorkOrderbyDepartmentReport.repx")
                 Case ReportTypes.MaterialReleaseDetailReport
-                    ReportFilename = ReportFileName("MaterialReleaseDetailReport.repx")
+                    ReportFilename = Me.ReportFileName("MaterialReleaseDetailReport.repx")
                 Case ReportTypes.MaterialReleaseDetailSNReport
-                    ReportFilename = ReportFileName("MaterialReleaseDetailSNReport.repx")
+                    ReportFilename = Me.ReportFileName("MaterialReleaseDetailSNReport.repx")
                 Case (ReportTypes.MaterialReleaseReport)
-                    ReportFilename = ReportFileName("MaterialReleaseReport.repx")
+                    ReportFilename = Me.ReportFileName("MaterialReleaseReport.repx")
                 Case (ReportTypes.MaterialReleasebyWorkOrderReport)
-                    ReportFilename = ReportFileName("MaterialReleasebyWorkOrderReport.repx")
+                    ReportFilename = Me.ReportFileName("MaterialReleasebyWorkOrderReport.repx")
                 Case (ReportTypes.MaterialReleaseDetailbyProductReport)
-                    ReportFilename = ReportFileName("MaterialReleaseDetailbyProductReport.repx")
+                    ReportFilename = Me.ReportFileName("MaterialReleaseDetailbyProductReport.repx")
 
                 Case ReportTypes.POSSalesProduct
-                    ReportFilename = ReportFileName("POSSalesProduct.repx")
+                    ReportFilename = Me.ReportFileName("POSSalesProduct.repx")
 
                 Case ReportTypes.BillofMaterialReport
-                    ReportFilename = ReportFileName("BillofMaterialReport.repx")
+                    ReportFilename = Me.ReportFileName("BillofMaterialReport.repx")
                 Case ReportTypes.BillofMaterialbyProductReport
-                    ReportFilename = ReportFileName("BillofMaterialbyProductReport.repx")
+                    ReportFilename = Me.ReportFileName("BillofMaterialbyProductReport.repx")
                 Case ReportTypes.BillofMaterialDetailReport
-                    ReportFilename = ReportFileName("BillofMaterialDetailReport.repx")
+                    ReportFilename = Me.ReportFileName("BillofMaterialDetailReport.repx")
 
                 Case ReportTypes.BillofMaterialDetailWithModalReport
-                    ReportFilename = ReportFileName("BillofMaterialDetailWithModalReport.repx")
+                    ReportFilename = Me.ReportFileName("BillofMaterialDetailWithModalReport.repx")
 
                 Case ReportTypes.MaterialResultReport
-                    ReportFilename = ReportFileName("MaterialResultReport.repx")
+                    ReportFilename = Me.ReportFileName("MaterialResultReport.repx")
                 Case (ReportTypes.ProductResultDetailSNReport)
-                    ReportFilename = ReportFileName("ProductResultDetailSNReport.repx")
+                    ReportFilename = Me.ReportFileName("ProductResultDetailSNReport.repx")
                 Case (ReportTypes.ProductResultbyWorkOrderReport)
-                    ReportFilename = ReportFileName("ProductResultbyWorkOrderReport.repx")
+                    ReportFilename = Me.ReportFileName("ProductResultbyWorkOrderReport.repx")
                 Case (ReportTypes.ProductResultDetailbyProductReport)
-                    ReportFilename = ReportFileName("ProductResultDetailbyProductReport.repx")
+                    ReportFilename = Me.ReportFileName("ProductResultDetailbyProductReport.repx")
 
                 Case ReportTypes.ProductResultDetailReport
-                    ReportFilename = ReportFileName("ProductResultDetailReport.repx")
+                    ReportFilename = Me.ReportFileName("ProductResultDetailReport.repx")
                 Case ReportTypes.WIPbyWorkOrderReport
-                    ReportFilename = ReportFileName("WIPbyWorkOrderReport.repx")
+                    ReportFilename = Me.ReportFileName("WIPbyWorkOrderReport.repx")
                 Case ReportTypes.WIPbyWorkOrderDetailReport
-                    ReportFilename = ReportFileName("WIPbyWorkOrderDetailReport.repx")
+                    ReportFilename = Me.ReportFileName("WIPbyWorkOrderDetailReport.repx")
                 Case (ReportTypes.WIPInventorybyWorkOrderReport)
-                    ReportFilename = ReportFileName("WIPInventorybyWorkOrderReport.repx")
+                    ReportFilename = Me.ReportFileName("WIPInventorybyWorkOrderReport.repx")
                 Case (ReportTypes.WIPInventoryReport)
-                    ReportFilename = ReportFileName("WIPInventoryReport.repx")
+                    ReportFilename = Me.ReportFileName("WIPInventoryReport.repx")
                 Case ReportTypes.HPPManufactureReport
                     ' These paths are built by plain concatenation with MySettings.ReportFolder
                     ' rather than through ReportFileName, so they are looked for only in that
@@ -387,105 +384,105 @@ Partial Public Class FilterReportForm
                     ' method is called. True picks the layout named withoutcost; False picks the
                     ' other one.
                     If WIPincludewocost = True Then
-                        ReportFilename = ReportFileName("CostofGoodsManufacturewithoutcost.repx")
+                        ReportFilename = Me.ReportFileName("CostofGoodsManufacturewithoutcost.repx")
                     Else
-                        ReportFilename = ReportFileName("CostofGoodsManufacture.repx")
+                        ReportFilename = Me.ReportFileName("CostofGoodsManufacture.repx")
                     End If
                 Case ReportTypes.MaterialResourceScheduleReport
-                    ReportFilename = ReportFileName("MaterialResourceScheduleReport.repx")
+                    ReportFilename = Me.ReportFileName("MaterialResourceScheduleReport.repx")
                 Case ReportTypes.ProductionRequestScheduleReport
-                    ReportFilename = ReportFileName("ProductionRequestScheduleReport.repx")
+                    ReportFilename = Me.ReportFileName("ProductionRequestScheduleReport.repx")
                 Case ReportTypes.StandardAndActualCostReport
-                    ReportFilename = ReportFileName("StandardAndActualCostReport.repx")
+                    ReportFilename = Me.ReportFileName("StandardAndActualCostReport.repx")
                 Case ReportTypes.LaporanStandardAndActuallCostWithModalReport
-                    ReportFilename = ReportFileName("StandardAndActualCostWithModalReport.repx")
+                    ReportFilename = Me.ReportFileName("StandardAndActualCostWithModalReport.repx")
                 Case ReportTypes.ReleaseAndResultbyWorkOrderReport
-                    ReportFilename = ReportFileName("ReleaseAndResultbyWorkOrderReport.repx")
+                    ReportFilename = Me.ReportFileName("ReleaseAndResultbyWorkOrderReport.repx")
                 Case ReportTypes.ProductAndMaterialStatusReport
-                    ReportFilename = ReportFileName("ProductAndMaterialStatusReport.repx")
+                    ReportFilename = Me.ReportFileName("ProductAndMaterialStatusReport.repx")
                 Case ReportTypes.ProductionDepartmentListReport
-                    ReportFilename = ReportFileName("ProductionDepartmentListReport.repx")
+                    ReportFilename = Me.ReportFileName("ProductionDepartmentListReport.repx")
                 Case ReportTypes.ConvertionCostListReport
-                    ReportFilename = ReportFileName("ConvertionCostListReport.repx")
+                    ReportFilename = Me.ReportFileName("ConvertionCostListReport.repx")
                 Case ReportTypes.VariantProductionbyWOReport
-                    ReportFilename = ReportFileName("VariantProductionbyWOReport.repx")
+                    ReportFilename = Me.ReportFileName("VariantProductionbyWOReport.repx")
                 Case ReportTypes.VarianceofProductionReport
-                    ReportFilename = ReportFileName("VarianceofProductionReport.repx")
+                    ReportFilename = Me.ReportFileName("VarianceofProductionReport.repx")
                 Case ReportTypes.HPPbyWODetReport
-                    ReportFilename = ReportFileName("HargaPokokbyWODetReport.repx")
+                    ReportFilename = Me.ReportFileName("HargaPokokbyWODetReport.repx")
                 Case ReportTypes.PenyusutanbyWODetailReport
-                    ReportFilename = ReportFileName("PenyusutanbyWODetail.repx")
+                    ReportFilename = Me.ReportFileName("PenyusutanbyWODetail.repx")
                 Case ReportTypes.ProductionCostReport
-                    ReportFilename = ReportFileName("HargaPokokbyProduction.repx")
+                    ReportFilename = Me.ReportFileName("HargaPokokbyProduction.repx")
                 Case ReportTypes.ResultCostReport
-                    ReportFilename = ReportFileName("HargaPokokbyProductionResult.repx")
+                    ReportFilename = Me.ReportFileName("HargaPokokbyProductionResult.repx")
                 Case ReportTypes.TripReportbyShipment
-                    ReportFilename = ReportFileName("TripReportbyShipment.repx")
+                    ReportFilename = Me.ReportFileName("TripReportbyShipment.repx")
                 Case ReportTypes.TripbyShipping1Report
-                    ReportFilename = ReportFileName("TripbyShipping1Report.repx")
+                    ReportFilename = Me.ReportFileName("TripbyShipping1Report.repx")
                 Case ReportTypes.TripbyShippingSN1Report
-                    ReportFilename = ReportFileName("TripbyShippingSN1Report.repx")
+                    ReportFilename = Me.ReportFileName("TripbyShippingSN1Report.repx")
                 Case ReportTypes.TripbyShipment2Report
-                    ReportFilename = ReportFileName("TripbyShipment2Report.repx")
+                    ReportFilename = Me.ReportFileName("TripbyShipment2Report.repx")
                 Case ReportTypes.TripbyShipping2Report
-                    ReportFilename = ReportFileName("TripbyShipping2Report.repx")
+                    ReportFilename = Me.ReportFileName("TripbyShipping2Report.repx")
                 Case ReportTypes.TripbyShippingSN2Report
-                    ReportFilename = ReportFileName("TripbyShippingSN2Report.repx")
+                    ReportFilename = Me.ReportFileName("TripbyShippingSN2Report.repx")
 
                 Case ReportTypes.AnalisaUmurPiutangReport
-                    ReportFilename = ReportFileName("AnalisaUmurPiutangReport.repx")
+                    ReportFilename = Me.ReportFileName("AnalisaUmurPiutangReport.repx")
                 Case ReportTypes.AnalisaUmurPiutangbySalesReport
-                    ReportFilename = ReportFileName("AnalisaUmurPiutangbySalesReport.repx")
+                    ReportFilename = Me.ReportFileName("AnalisaUmurPiutangbySalesReport.repx")
                 Case ReportTypes.PurchaseRequisitionBelumDiprosesReport
-                    ReportFilename = ReportFileName("PurchaseRequisitionBelumDiprosesReport.repx")
+                    ReportFilename = Me.ReportFileName("PurchaseRequisitionBelumDiprosesReport.repx")
                 Case ReportTypes.SalesQuotationBelumDiprosesReport
-                    ReportFilename = ReportFileName("SalesQuotationBelumDiprosesReport.repx")
+                    ReportFilename = Me.ReportFileName("SalesQuotationBelumDiprosesReport.repx")
                 Case ReportTypes.PurchaseRequisitionDiprosesReport
-                    ReportFilename = ReportFileName("PurchaseRequisitionDiprosesReport.repx")
+                    ReportFilename = Me.ReportFileName("PurchaseRequisitionDiprosesReport.repx")
                 Case ReportTypes.SalesQuotationDiprosesReport
-                    ReportFilename = ReportFileName("SalesQuotationDiprosesReport.repx")
+                    ReportFilename = Me.ReportFileName("SalesQuotationDiprosesReport.repx")
                 Case ReportTypes.PurchaseOrderBelumDiprosesReport
-                    ReportFilename = ReportFileName("PurchaseOrderBelumDiprosesReport.repx")
+                    ReportFilename = Me.ReportFileName("PurchaseOrderBelumDiprosesReport.repx")
                 Case ReportTypes.PurchaseOrderDiprosesReport
-                    ReportFilename = ReportFileName("PurchaseOrderDiprosesReport.repx")
+                    ReportFilename = Me.ReportFileName("PurchaseOrderDiprosesReport.repx")
                 Case ReportTypes.SalesOrderBelumDiprosesReport
-                    ReportFilename = ReportFileName("SalesOrderBelumDiprosesReport.repx")
+                    ReportFilename = Me.ReportFileName("SalesOrderBelumDiprosesReport.repx")
                 Case ReportTypes.SalesOrderDiprosesReport
-                    ReportFilename = ReportFileName("SalesOrderDiprosesReport.repx")
+                    ReportFilename = Me.ReportFileName("SalesOrderDiprosesReport.repx")
                 Case ReportTypes.DaftarPajakKeluaranReport
-                    ReportFilename = ReportFileName("DaftarPajakKeluaranReport.repx")
+                    ReportFilename = Me.ReportFileName("DaftarPajakKeluaranReport.repx")
                 Case ReportTypes.DaftarPajakMasukanReport
-                    ReportFilename = ReportFileName("DaftarPajakMasukanReport.repx")
+                    ReportFilename = Me.ReportFileName("DaftarPajakMasukanReport.repx")
                 Case ReportTypes.RekapPajakReport
-                    ReportFilename = ReportFileName("RekapPajakReport.repx")
+                    ReportFilename = Me.ReportFileName("RekapPajakReport.repx")
                 Case ReportTypes.PriceListReport
-                    ReportFilename = ReportFileName("PriceListReport.repx")
+                    ReportFilename = Me.ReportFileName("PriceListReport.repx")
                 Case ReportTypes.PenjualanReportbyMataUang
-                    ReportFilename = ReportFileName("PenjualanReportbyMataUang.repx")
+                    ReportFilename = Me.ReportFileName("PenjualanReportbyMataUang.repx")
                 Case ReportTypes.LabaRugiPelanggan2Report
-                    ReportFilename = ReportFileName("LabaRugiPelanggan2Report.repx")
+                    ReportFilename = Me.ReportFileName("LabaRugiPelanggan2Report.repx")
                 Case ReportTypes.SalesmanCommissionReport
-                    ReportFilename = ReportFileName("SalesmanCommissionReport.repx")
+                    ReportFilename = Me.ReportFileName("SalesmanCommissionReport.repx")
                 Case ReportTypes.CollectorCommissionReport
-                    ReportFilename = ReportFileName("CollectorCommissionReport.repx")
+                    ReportFilename = Me.ReportFileName("CollectorCommissionReport.repx")
                 Case ReportTypes.GuestVisitReport
-                    ReportFilename = ReportFileName("GuestVisitReport.repx")
+                    ReportFilename = Me.ReportFileName("GuestVisitReport.repx")
                 Case ReportTypes.FeedBackReport
-                    ReportFilename = ReportFileName("FeedBackReport.repx")
+                    ReportFilename = Me.ReportFileName("FeedBackReport.repx")
                 Case ReportTypes.LaporanKunjunganSalesman
-                    ReportFilename = ReportFileName("LaporanKunjunganSalesman.repx")
+                    ReportFilename = Me.ReportFileName("LaporanKunjunganSalesman.repx")
                 Case ReportTypes.LaporanGiroYangBelumCair
-                    ReportFilename = ReportFileName("LaporanGiroYangBelumCairReport.repx")
+                    ReportFilename = Me.ReportFileName("LaporanGiroYangBelumCairReport.repx")
                 Case ReportTypes.LaporanGiroYangBelumCairPerPelanggan
-                    ReportFilename = ReportFileName("LaporanGiroYangBelumCairByPelangganReport.repx")
+                    ReportFilename = Me.ReportFileName("LaporanGiroYangBelumCairByPelangganReport.repx")
                 Case ReportTypes.POSRoomOverCheckOut
-                    ReportFilename = ReportFileName("POSRoomOverCheckout.repx")
+                    ReportFilename = Me.ReportFileName("POSRoomOverCheckout.repx")
 
                 Case ReportTypes.LaporanProductGroup
-                    ReportFilename = ReportFileName("LaporanProductGroup.repx")
+                    ReportFilename = Me.ReportFileName("LaporanProductGroup.repx")
 
                 Case ReportTypes.LaporanProductGroupWithModal
-                    ReportFilename = ReportFileName("LaporanProductGroupWithModal.repx")
+                    ReportFilename = Me.ReportFileName("LaporanProductGroupWithModal.repx")
 
                 Case ReportTypes.LaporanKonfirmasiPO
                     ' This report needs both the condition and the percentage. If either one is
@@ -500,37 +497,37 @@ Partial Public Class FilterReportForm
                         MessageBox.ChoosePercentageCondition()
                         Return ""
                     End If
-                    ReportFilename = ReportFileName("SalesOrderReport2ByPercentage.repx")
+                    ReportFilename = Me.ReportFileName("SalesOrderReport2ByPercentage.repx")
 
                 Case ReportTypes.LaporanStockSN
-                    ReportFilename = ReportFileName("LaporanStockSN.repx")
+                    ReportFilename = Me.ReportFileName("LaporanStockSN.repx")
 
                 Case ReportTypes.LaporanSalesmanAttendence
-                    ReportFilename = ReportFileName("LaporanSalesmanAttendence.repx")
+                    ReportFilename = Me.ReportFileName("LaporanSalesmanAttendence.repx")
 
                 Case ReportTypes.LaporanProductKonversi
-                    ReportFilename = ReportFileName("LaporanProductKonversi.repx")
+                    ReportFilename = Me.ReportFileName("LaporanProductKonversi.repx")
 
                 Case ReportTypes.LaporanPenjualanDetailGroupByProduct
-                    ReportFilename = ReportFileName("LaporanPenjualanDetailGroupByProduct.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPenjualanDetailGroupByProduct.repx")
 
                 Case ReportTypes.LaporanPembelianGroupBySupplier
-                    ReportFilename = ReportFileName("LaporanPembelianGroupBySupplier.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPembelianGroupBySupplier.repx")
 
                 Case ReportTypes.LaporanPosisiStok
-                    ReportFilename = ReportFileName("LaporanPosisiStok.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPosisiStok.repx")
 
                 Case ReportTypes.LaporanRekapPenjualanPerHari
-                    ReportFilename = ReportFileName("LaporanRekapPenjualanPerHari.repx")
+                    ReportFilename = Me.ReportFileName("LaporanRekapPenjualanPerHari.repx")
 
                 Case ReportTypes.TicketHistoryReport
-                    ReportFilename = ReportFileName("TicketHistoryReport.repx")
+                    ReportFilename = Me.ReportFileName("TicketHistoryReport.repx")
 
                 Case ReportTypes.LaporanHistorySO
-                    ReportFilename = ReportFileName("LaporanHistorySO.repx")
+                    ReportFilename = Me.ReportFileName("LaporanHistorySO.repx")
 
                 Case ReportTypes.LaporanBarangIndent
-                    ReportFilename = ReportFileName("LaporanBarangIndent.repx")
+                    ReportFilename = Me.ReportFileName("LaporanBarangIndent.repx")
 
                 Case ReportTypes.LaporanBarangIndentYangAkanSampai
                     ' A day count is required for this indent report. Blank or whitespace-only
@@ -540,7 +537,7 @@ Partial Public Class FilterReportForm
                         MessageBox.ShowNumberDaysWarning()
                         Return ""
                     End If
-                    ReportFilename = ReportFileName("LaporanBarangIndentYangAkanSampai.repx")
+                    ReportFilename = Me.ReportFileName("LaporanBarangIndentYangAkanSampai.repx")
                 Case ReportTypes.LaporanBarangIndentYangLewatHari
                     ' This uses the same day-count rule as the report above; keep the two checks
                     ' in step.
@@ -548,106 +545,106 @@ Partial Public Class FilterReportForm
                         MessageBox.ShowNumberDaysWarning()
                         Return ""
                     End If
-                    ReportFilename = ReportFileName("LaporanBarangIndentYangLewatHari.repx")
+                    ReportFilename = Me.ReportFileName("LaporanBarangIndentYangLewatHari.repx")
 
                 Case ReportTypes.LaporanTiketYangLewatHari
-                    ReportFilename = ReportFileName("LaporanTiketYangLewatHari.repx")
+                    ReportFilename = Me.ReportFileName("LaporanTiketYangLewatHari.repx")
 
                 Case ReportTypes.LaporanServiceWorkOrderYangLewatHari
-                    ReportFilename = ReportFileName("LaporanServiceWorkOrderYangLewatHari.repx")
+                    ReportFilename = Me.ReportFileName("LaporanServiceWorkOrderYangLewatHari.repx")
 
                 ' Both technician field report types use this single layout file.
                 Case ReportTypes.LaporanTechnicianFieldReport, ReportTypes.LaporanTechnicianFieldReport2
-                    ReportFilename = ReportFileName("LaporanTechnicianFieldReport.repx")
+                    ReportFilename = Me.ReportFileName("LaporanTechnicianFieldReport.repx")
 
                 Case ReportTypes.LaporanPenjualanDetailByKolomLain
-                    ReportFilename = ReportFileName("LaporanPenjualanDetailByKolomLain.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPenjualanDetailByKolomLain.repx")
 
                 Case ReportTypes.LaporanStockByKolomLain
-                    ReportFilename = ReportFileName("LaporanStockByKolomLain.repx")
+                    ReportFilename = Me.ReportFileName("LaporanStockByKolomLain.repx")
 
 
                 Case ReportTypes.LaporanStokKombinasiByAttribute
-                    ReportFilename = ReportFileName("LaporanStokKombinasiByAttribute.repx")
+                    ReportFilename = Me.ReportFileName("LaporanStokKombinasiByAttribute.repx")
 
                 Case ReportTypes.LaporanStokKombinasiByGudang
-                    ReportFilename = ReportFileName("LaporanStokKombinasiByGudang.repx")
+                    ReportFilename = Me.ReportFileName("LaporanStokKombinasiByGudang.repx")
 
                 Case ReportTypes.LaporanStockKombinasi
-                    ReportFilename = ReportFileName("LaporanStockKombinasi.repx")
+                    ReportFilename = Me.ReportFileName("LaporanStockKombinasi.repx")
 
 
                 Case ReportTypes.LaporanStockKombinasiPivot
-                    ReportFilename = ReportFileName("LaporanStockKombinasiPivot.repx")
+                    ReportFilename = Me.ReportFileName("LaporanStockKombinasiPivot.repx")
 
 
                 Case ReportTypes.LaporanStokKombinasiByAttributePivot
-                    ReportFilename = ReportFileName("LaporanStokKombinasiByAttributePivot.repx")
+                    ReportFilename = Me.ReportFileName("LaporanStokKombinasiByAttributePivot.repx")
 
 
                 Case ReportTypes.LaporanStokKombinasiByGudangPivot
-                    ReportFilename = ReportFileName("LaporanStokKombinasiByGudangPivot.repx")
+                    ReportFilename = Me.ReportFileName("LaporanStokKombinasiByGudangPivot.repx")
 
                 Case ReportTypes.LaporanStokKombinasiByMerekPivot
-                    ReportFilename = ReportFileName("LaporanStokKombinasiByMerekPivot.repx")
+                    ReportFilename = Me.ReportFileName("LaporanStokKombinasiByMerekPivot.repx")
 
                 Case ReportTypes.LaporanStokKombinasiByMerek
-                    ReportFilename = ReportFileName("LaporanStokKombinasiByMerek.repx")
+                    ReportFilename = Me.ReportFileName("LaporanStokKombinasiByMerek.repx")
 
 
                 Case ReportTypes.LaporanPOSDetailByGudang
-                    ReportFilename = ReportFileName("LaporanPOSDetailByGudang.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPOSDetailByGudang.repx")
 
                 Case ReportTypes.LaporanPOSDetailByMerek
-                    ReportFilename = ReportFileName("LaporanPOSDetailByMerek.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPOSDetailByMerek.repx")
 
                 Case ReportTypes.LaporanPOSDetailBySalesman
-                    ReportFilename = ReportFileName("LaporanPOSDetailBySalesman.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPOSDetailBySalesman.repx")
 
                 Case ReportTypes.LaporanPenjualanDetailKombinasiByCustomer
-                    ReportFilename = ReportFileName("LaporanPenjualanDetailKombinasiByCustomer.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPenjualanDetailKombinasiByCustomer.repx")
 
 
                 Case ReportTypes.LaporanPenjualanDetailKombinasiByProduct
-                    ReportFilename = ReportFileName("LaporanPenjualanDetailKombinasiByProduct.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPenjualanDetailKombinasiByProduct.repx")
 
                 Case ReportTypes.LaporanPenjualanDetailKombinasiBySalesman
-                    ReportFilename = ReportFileName("LaporanPenjualanDetailKombinasiBySalesman.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPenjualanDetailKombinasiBySalesman.repx")
 
 
                 Case ReportTypes.LaporanPenjualanDetailKombinasiByWareHouse
-                    ReportFilename = ReportFileName("LaporanPenjualanDetailKombinasiByWareHouse.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPenjualanDetailKombinasiByWareHouse.repx")
 
 
                 Case ReportTypes.LaporanPembelianDetailKombinasiByProduct
-                    ReportFilename = ReportFileName("LaporanPembelianDetailKombinasiByProduct.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPembelianDetailKombinasiByProduct.repx")
 
 
                 Case ReportTypes.LaporanPembelianDetailKombinasiBySupplier
-                    ReportFilename = ReportFileName("LaporanPembelianDetailKombinasiBySupplier.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPembelianDetailKombinasiBySupplier.repx")
 
 
                 Case ReportTypes.LaporanPembelianDetailKombinasiByWareHouse
-                    ReportFilename = ReportFileName("LaporanPembelianDetailKombinasiByWareHouse.repx")
+                    ReportFilename = Me.ReportFileName("LaporanPembelianDetailKombinasiByWareHouse.repx")
 
                 Case ReportTypes.GiroBelumRekonsiliasiDanBelumJatuhTempo
-                    ReportFilename = ReportFileName("GiroBelumRekonsiliasiDanBelumJatuhTempo.repx")
+                    ReportFilename = Me.ReportFileName("GiroBelumRekonsiliasiDanBelumJatuhTempo.repx")
 
                 Case ReportTypes.QueueCurrentReport
-                    ReportFilename = ReportFileName("QueueCurrentReport.repx")
+                    ReportFilename = Me.ReportFileName("QueueCurrentReport.repx")
 
                 Case ReportTypes.LaporanRekapStock
-                    ReportFilename = ReportFileName("LaporanRekapStock.repx")
+                    ReportFilename = Me.ReportFileName("LaporanRekapStock.repx")
 
                 Case ReportTypes.TicketHistoryWithDetail
-                    ReportFilename = ReportFileName("TicketHistoryWithDetail.repx")
+                    ReportFilename = Me.ReportFileName("TicketHistoryWithDetail.repx")
 
                 ' The two warehouse-movement types share one layout, as do the SN pair below.
                 Case ReportTypes.LaporanMutasiGudang, ReportTypes.LaporanMutasiGudang2
-                    ReportFilename = ReportFileName("LaporanMutasiGudang.repx")
+                    ReportFilename = Me.ReportFileName("LaporanMutasiGudang.repx")
 
                 Case ReportTypes.LaporanMutasiGudangSN, ReportTypes.LaporanMutasiGudangSN2
-                    ReportFilename = ReportFileName("LaporanMutasiGudangSN.repx")
+                    ReportFilename = Me.ReportFileName("LaporanMutasiGudangSN.repx")
             End Select
         End If
         ' Every early Return "" leaves the function before this point. Reaching here yields either
@@ -668,9 +665,9 @@ Partial Public Class FilterReportForm
         Select Case _Report.ReportType
             Case 316
                 If SubReportNo = 1 Then
-                    ReportFilename = ReportFileName("LaporanServiceWorkOrderConfirmation.repx")
+                    ReportFilename = Me.ReportFileName("LaporanServiceWorkOrderConfirmation.repx")
                 ElseIf SubReportNo = 2 Then
-                    ReportFilename = ReportFileName("LaporanTechnicianFieldReportSubReportVer.repx")
+                    ReportFilename = Me.ReportFileName("LaporanTechnicianFieldReportSubReportVer.repx")
                 End If
         End Select
         Return ReportFilename

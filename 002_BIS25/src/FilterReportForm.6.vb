@@ -826,9 +826,22 @@ Partial Public Class FilterReportForm
                 ' _PeriodType is assigned only in this branch. Every other report keeps whatever
                 ' value the field already held when the form loads.
                 _PeriodType = ReportForm.EnumPeriodType.MonthAndYear
+            ' The sales order confirmation takes the condition and percentage GetReportFilename requires, and the
+            ' customers its builder reads; it comes before the customer reports, whose list holds its number.
+            Case ReportTypes.LaporanKonfirmasiPO
+                BrowseButton.Visible = True
+                chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.CustomerName
+                chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.CustomerNo
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Customer)()
+                Label3.Visible = True
+                ConditionComboBox.Visible = True
+                ConditionComboBox.Enabled = True
+                PersenMultiTypeTextBox.Visible = True
+                PersenMultiTypeTextBox.Enabled = True
+                ConditionComboBox.SelectedIndex = 0
             ' The reports numbered as ReportTypes numbers them: each picks the kind of record BrowseButton_Click
             ' browses for its number, and the list holds that kind.
-            Case 9, 12, 18, 19, 20, 21, 27, 30, 33, 53, 58, 70, 80, 95, 103, 104, 105, 123, 126, 130, 132, 194, 205, 207, 208, 223, 224, 226, 231, 234, 239, 249, 256, 261, 314, 318, 323, ReportTypes.Product
+            Case 9, 12, 18, 19, 20, 21, 27, 30, 33, 53, 58, 70, 80, 95, 103, 104, 105, 123, 126, 130, 132, 194, 205, 207, 208, 223, 224, 226, 231, 234, 239, 249, 256, 261, 314, 318, 323, ReportTypes.Product, ReportTypes.ProdukReport
                 BrowseButton.Visible = True
                 chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ProductName
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ProductNo
@@ -858,12 +871,13 @@ Partial Public Class FilterReportForm
                 chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.CollectorName
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.CollectorNo
                 chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Collector)()
-            Case 4, 7, 10, 11, 13, 23, 25, 37, 38, 45, 46, 61, 66, 68, 78, 91, 93, 96, 99, 100, 106, 107, 114, 115, 159, 160, 192, 196, 199, 201, 211, 212, 213, 214, 215, 216, 225, 232, 257, 288, 316, 322
+            Case 4, 7, 10, 11, 13, 23, 25, 37, 38, 45, 46, 61, 66, 68, 78, 91, 93, 96, 99, 100, 106, 107, 114, 115, 159, 160, 192, 196, 199, 201, 211, 212, 213, 214, 215, 216, 225, 232, 257, 288, 316, 322,
+                 ReportTypes.DPPelangganDetailReport, ReportTypes.DPPelangganReport, ReportTypes.ReturPenjualanDetailReport2
                 BrowseButton.Visible = True
                 chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.CustomerName
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.CustomerNo
                 chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Customer)()
-            Case 14, 15, 16, 17, 22, 26, 31, 32, 35, 36, 47, 48, 60, 90, 92, 94, 97, 191, 233, 262
+            Case 14, 15, 16, 17, 22, 26, 31, 32, 35, 36, 47, 48, 60, 90, 92, 94, 97, 191, 233, 262, ReportTypes.ReturPembelianDetailReport2
                 BrowseButton.Visible = True
                 chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.SupplierName
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.SupplierNo
@@ -883,7 +897,7 @@ Partial Public Class FilterReportForm
                 chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.BillOfMaterialTitle
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.BillOfMaterialNo
                 chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of BillOfMaterial)()
-            Case 75, 86, 89, 98, 317
+            Case 75, 86, 89, 98, 317, ReportTypes.ProdukByCategoryReport
                 BrowseButton.Visible = True
                 chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.CategoryName
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.CategoryNo
@@ -918,7 +932,7 @@ Partial Public Class FilterReportForm
                 chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.AreaName
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.AreaNo
                 chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Area)()
-            Case 329, 330
+            Case 329, 330, ReportTypes.LabaRugiBranchReport
                 BrowseButton.Visible = True
                 chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.BranchName
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.BranchNo
@@ -1045,7 +1059,7 @@ Partial Public Class FilterReportForm
                 Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.ProductCombinationView, "", False)
                 chkCombo.VCheckedListBox1.DataSource = (From c In dt.AsEnumerable()
                                                         Select New ProductCombinationValue() With {.CombinationName = c.Item(BISFramework.DbColumns.CombinationName), .CombinationNo = c.Item(BISFramework.DbColumns.CombinationNo)}).ToList
-            Case 313
+            Case 313, ReportTypes.QueueCurrentReport
                 BrowseButton.Visible = True
                 chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.UserName
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.UserName
@@ -1060,16 +1074,6 @@ Partial Public Class FilterReportForm
                 DayMultiTypeTextBox.Enabled = True
                 DayMultiTypeTextBox.ReadOnly = False
                 DayMultiTypeTextBox.Text = "3"
-            ' The sales order confirmation takes the condition and percentage GetReportFilename requires, and picks nothing.
-            Case ReportTypes.LaporanKonfirmasiPO
-                SelectButton.Enabled = False
-                CheckAllCheckBox.Enabled = False
-                Label3.Visible = True
-                ConditionComboBox.Visible = True
-                ConditionComboBox.Enabled = True
-                PersenMultiTypeTextBox.Visible = True
-                PersenMultiTypeTextBox.Enabled = True
-                ConditionComboBox.SelectedIndex = 0
             ' Every other report picks nothing, so there is nothing to select or browse.
             Case Else
                 SelectButton.Enabled = False

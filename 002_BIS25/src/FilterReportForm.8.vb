@@ -35,7 +35,7 @@ Partial Public Class FilterReportForm
         ' two separate Cases (24, 43 and the rest, and 331 to 334) with identical bodies, so a
         ' change to one has to be copied to the other.
         Select Case _Report.ReportNo
-            Case 9, 12, 18, 19, 20, 21, 27, 30, 33, 53, 58, 70, 80, 95, 103, 104, 105, 123, 126, 130, 132, 194, 205, 207, 208, 223, 224, 226, 231, 234, 239, 249, 256, 261, 314, 318, 323
+            Case 9, 12, 18, 19, 20, 21, 27, 30, 33, 53, 58, 70, 80, 95, 103, 104, 105, 123, 126, 130, 132, 194, 205, 207, 208, 223, 224, 226, 231, 234, 239, 249, 256, 261, 314, 318, 323, ReportTypes.Product, ReportTypes.ProdukReport
                 ' BrowseType has to be set before ShowDialog. The picker kind and the list element
                 ' type declared below must describe the same records, or the keys will never
                 ' match.
@@ -270,7 +270,8 @@ Partial Public Class FilterReportForm
                 End If
             ' Customer reports, the longest list of report numbers, need an IList(Of Customer) and
             ' match on CustomerNo.
-            Case 4, 7, 10, 11, 13, 23, 25, 37, 38, 45, 46, 61, 66, 68, 78, 91, 93, 96, 99, 100, 106, 107, 114, 115, 159, 160, 192, 196, 199, 201, 211, 212, 213, 214, 215, 216, 225, 232, 257, 288, 316, 322
+            Case 4, 7, 10, 11, 13, 23, 25, 37, 38, 45, 46, 61, 66, 68, 78, 91, 93, 96, 99, 100, 106, 107, 114, 115, 159, 160, 192, 196, 199, 201, 211, 212, 213, 214, 215, 216, 225, 232, 257, 288, 316, 322,
+                 ReportTypes.DPPelangganDetailReport, ReportTypes.DPPelangganReport, ReportTypes.ReturPenjualanDetailReport2
                 BrowseForm.BrowseType = BrowseForm2.BrowseTypes.Customer
                 If BrowseForm.ShowDialog = DialogResult.OK Then
 
@@ -301,7 +302,7 @@ Partial Public Class FilterReportForm
                     End With
                 End If
             ' Supplier reports need an IList(Of Supplier) and match on SupplierNo.
-            Case 14, 15, 16, 17, 22, 26, 31, 32, 35, 36, 47, 48, 60, 90, 92, 94, 97, 191, 233, 262
+            Case 14, 15, 16, 17, 22, 26, 31, 32, 35, 36, 47, 48, 60, 90, 92, 94, 97, 191, 233, 262, ReportTypes.ReturPembelianDetailReport2
                 BrowseForm.BrowseType = BrowseForm2.BrowseTypes.Supplier
                 If BrowseForm.ShowDialog = DialogResult.OK Then
 
@@ -433,7 +434,7 @@ Partial Public Class FilterReportForm
                     End With
                 End If
             ' Category reports need an IList(Of Category) and match on CategoryNo.
-            Case 75, 86, 89, 98, 317
+            Case 75, 86, 89, 98, 317, ReportTypes.ProdukByCategoryReport
                 BrowseForm.BrowseType = BrowseForm2.BrowseTypes.Category
                 If BrowseForm.ShowDialog = DialogResult.OK Then
 
@@ -655,7 +656,7 @@ Partial Public Class FilterReportForm
                     End With
                 End If
             ' Branch reports 329 and 330 need an IList(Of Branch) and match on BranchNo.
-            Case 329, 330
+            Case 329, 330, ReportTypes.LabaRugiBranchReport
                 BrowseForm.BrowseType = BrowseForm2.BrowseTypes.Branch
                 If BrowseForm.ShowDialog = DialogResult.OK Then
 
@@ -1483,7 +1484,7 @@ Partial Public Class FilterReportForm
             ' Users are the only kind matched on a name rather than a number. UserName equality
             ' decides the match and UserName is the value ticked, so two list entries with the
             ' same UserName cannot be told apart here.
-            Case 313
+            Case 313, ReportTypes.QueueCurrentReport
                 BrowseForm.BrowseType = BrowseForm2.BrowseTypes.User
                 If BrowseForm.ShowDialog = DialogResult.OK Then
 

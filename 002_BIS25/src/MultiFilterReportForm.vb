@@ -141,7 +141,8 @@ Public Class MultiFilterReportForm
 
     ''' <summary>
     ''' The custom layout named by FileName wins when that file exists. Otherwise the report folder's
-    ''' layout named after the report type is used, as the family's default layouts are named.
+    ''' layout named after the report type is used, as the family's default layouts are named; a
+    ''' number that stands under several names has its layout under one of them.
     ''' </summary>
     Private Function GetReportFilename() As String
         Dim ReportPath As String = ""
@@ -150,6 +151,9 @@ Public Class MultiFilterReportForm
         End If
         If Not My.Computer.FileSystem.FileExists(ReportPath) Then
             ReportPath = ReportFileName(_Report.ToString() & ".repx")
+            For Each Name As String In [Enum].GetNames(GetType(ZENTAVIO.AlriVio.Query.ReportTypes))
+                If CInt([Enum].Parse(GetType(ZENTAVIO.AlriVio.Query.ReportTypes), Name)) = _Report AndAlso My.Computer.FileSystem.FileExists(ReportFileName(Name & ".repx")) Then ReportPath = ReportFileName(Name & ".repx")
+            Next
         End If
         Return ReportPath
     End Function
