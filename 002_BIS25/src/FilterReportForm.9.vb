@@ -46,7 +46,7 @@ Partial Public Class FilterReportForm
             rep.PageWidth = pageW
         End If
         If rep.Bands(BandKind.ReportHeader) Is Nothing Then
-            rep.Bands.Add(New PageHeaderBand())
+            rep.Bands.Add(New ReportHeaderBand())
         End If
         If rep.Bands(BandKind.Detail) Is Nothing Then
             rep.Bands.Add(New DetailBand())
