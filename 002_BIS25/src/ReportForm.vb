@@ -106,7 +106,7 @@ Partial Public Class ReportForm
         Select Case ReportType
             Case ReportTypes.PenjualanReport
                 rows = SQL.CreatePenjualanReport(FromDate, ToDate, SelectedAccount.OfType(Of Customer).ToList)
-            Case ReportTypes.SalesDetail, ReportTypes.SalesDetail2, ReportTypes.SalesDetail3, ReportTypes.SalesDetail3Uang, ReportTypes.SalesDetailByInvoice
+            Case ReportTypes.SalesDetail, ReportTypes.SalesDetail2, ReportTypes.SalesDetail3, ReportTypes.SalesDetail3Uang, ReportTypes.SalesDetailByInvoice, ReportTypes.POSSalesByInvoice_Details
                 rows = SQL.CreateLaporanPenjualanDetailMultiFilter(FromDate, ToDate, New List(Of Warehouse), New List(Of Salesman), SelectObject.OfType(Of Customer).ToList, SelectedObject2.OfType(Of Product).ToList, whereparameter)
             Case ReportTypes.ReturPenjualanReport
                 rows = SQL.CreateReturPenjualanReport(FromDate, ToDate, SelectedAccount.OfType(Of Customer).ToList)
@@ -313,7 +313,14 @@ Partial Public Class ReportForm
             Case ReportTypes.LaporanPosisiStok
                 rows = SQL.CreateLaporanPosisiStock(FromDate, SelectedAccount.OfType(Of Product).ToList)
             Case ReportTypes.LaporanKunjunganSalesman
-                rows = SQL.CreateKunjunganReport(FromDate, ToDate, SelectedAccount.OfType(Of Customer).ToList)
+                ' The visits of the customers the picked salesmen serve.
+                Dim customers As New List(Of Customer)
+                For Each served As Customer In SQL.SelectTable(Of Customer)()
+                    For Each picked As Salesman In SelectedAccount.OfType(Of Salesman)
+                        If served.SalesmanNo = picked.SalesmanNo Then customers.Add(served)
+                    Next
+                Next
+                rows = SQL.CreateKunjunganReport(FromDate, ToDate, customers)
             Case ReportTypes.LaporanRekapPenjualanPerHari
                 rows = SQL.CreateLaporanRekapPenjualanHarian(FromDate, ToDate)
             Case ReportTypes.TicketHistoryReport
@@ -330,8 +337,6 @@ Partial Public Class ReportForm
                 rows = SQL.CreateLaporanTicketLewatHariKerja(NumberofDays, True)
             Case ReportTypes.LaporanTechnicianFieldReport, ReportTypes.LaporanTechnicianFieldReport2
                 rows = SQL.CreateLaporanTechnicianFieldReport(FromDate, ToDate, SelectedAccount.OfType(Of Technician).ToList)
-            Case ReportTypes.LaporanStockByKolomLain
-                If FromDate.HasValue Then rows = SQL.CreateLaporanRekapStock(FromDate.Value, ToDate.Value)
             Case ReportTypes.LaporanStokKombinasiByGudang, ReportTypes.LaporanStokKombinasiByGudangPivot
                 rows = SQL.CreateLaporanStokKombinasiByGudang(SelectedAccount.OfType(Of Warehouse).ToList)
             Case ReportTypes.LaporanStokKombinasiByMerek, ReportTypes.LaporanStokKombinasiByMerekPivot
@@ -402,8 +407,10 @@ Partial Public Class ReportForm
                 rows = SQL.CreateDetailRIReport(FromDate, ToDate, SelectedAccount.OfType(Of Supplier).ToList)
             Case ReportTypes.DODetailSN
                 rows = SQL.CreateDetailDOSNReport(FromDate, ToDate, SelectedAccount.OfType(Of Customer).ToList)
-            Case ReportTypes.EditRekonsiliasiBankReport, ReportTypes.RekonsiliasiBankReport
-                rows = SQL.CreateBelumRekonsiliasiReport(FromDate, ToDate, Not IsReconciled, SelectedAccount.OfType(Of Account).ToList)
+            Case ReportTypes.RekonsiliasiBankReport
+                rows = SQL.CreateBelumRekonsiliasiReport(FromDate, ToDate, True, SelectedAccount.OfType(Of Account).ToList)
+            Case ReportTypes.EditRekonsiliasiBankReport
+                rows = SQL.CreateBelumRekonsiliasiReport(FromDate, ToDate, False, SelectedAccount.OfType(Of Account).ToList)
             Case ReportTypes.FeeMethodePaymentReport
                 rows = SQL.CreateFeePaymentMethode(FromDate, ToDate)
             Case ReportTypes.GrafikPointHistoryReport
@@ -454,8 +461,6 @@ Partial Public Class ReportForm
                 rows = SQL.CreateMutasiDetailSNReport(FromDate, ToDate, SelectedAccount.OfType(Of Warehouse).ToList, New List(Of Warehouse))
             Case ReportTypes.LaporanMutasiGudangSN2
                 rows = SQL.CreateMutasiDetailSNReport(FromDate, ToDate, New List(Of Warehouse), SelectedAccount.OfType(Of Warehouse).ToList)
-            Case ReportTypes.LaporanPenjualanDetailByKolomLain
-                rows = SQL.CreateLaporanPOSDetailByKolomLain(FromDate, ToDate, New List(Of Warehouse), New List(Of Product), New List(Of Brand), New List(Of Salesman), "")
             Case ReportTypes.LaporanPiutangPelanggan
                 rows = SQL.CreatePiutangCustomerByRegionReport(FromDate, ToDate, SelectedAccount.OfType(Of ZENTAVIO.Region).ToList)
             Case ReportTypes.LaporanProductKonversi
@@ -492,12 +497,10 @@ Partial Public Class ReportForm
                 rows = SQL.CreateProductionDetailReportMultiFilter(FromDate, ToDate, SelectObject.OfType(Of Production).ToList, SelectedObject2.OfType(Of Product).ToList, whereparameter)
             Case ReportTypes.POSRoomOverCheckOut
                 rows = SQL.CreateSPAOverCheckout(FromDate, ToDate)
-            Case ReportTypes.POSSalesByInvoice_Details
-                rows = SQL.CreateLaporanPOSDetailMultiFilter(FromDate, ToDate, New List(Of Brand), New List(Of Warehouse), New List(Of Salesman), SelectObject.OfType(Of Customer).ToList, whereparameter, EnumPOSSalesStatus.NoVoid)
+            Case ReportTypes.POSSalesRecap
+                rows = SQL.CreatePOSSalesMultiFilterReport(FromDate, ToDate, SelectObject.OfType(Of Salesman).ToList, SelectedObject2.OfType(Of Area).ToList, SelectedObject3.OfType(Of PaymentMethod).ToList, EnumPOSSalesStatus.NoVoid)
             Case ReportTypes.POSSalesDetailTherapyst
                 rows = SQL.CreatePOSSalesDetailTherapystReport(FromDate, ToDate, SelectedAccount.OfType(Of Therapyst).ToList, EnumPOSSalesStatus.NoVoid)
-            Case ReportTypes.POSSalesRecap
-                rows = SQL.CreatePOSSalesMultiFilterReport(FromDate, ToDate, New List(Of Salesman), New List(Of Area), New List(Of PaymentMethod), EnumPOSSalesStatus.NoVoid)
             Case ReportTypes.POSSalesRoomMinCharge
                 rows = SQL.CreateRoomNotMinCharge(FromDate, ToDate, SelectedAccount.OfType(Of Room).ToList)
             Case ReportTypes.ProductionCostReport
