@@ -1,0 +1,117 @@
+Imports System.Reflection
+Imports Xunit
+Imports ReportTypes = ZENTAVIO.AlriVio.Query.ReportTypes
+
+''' <summary>The Report tab's filter forms and ReportForm.SetDataSource: each report opens its pick list, hands its builder
+''' the picks, and the statements FilterReportForm lays out itself are drawn. The forms are made as the program makes them;
+''' the program's connection goes to a listener on this machine, which answers as SQL Server does with no rows and keeps
+''' the queries the builders send.</summary>
+Public Class ReportPickListTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+    Private Shared ReadOnly GlobalModule As Type = GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule")
+
+    ''' <summary>Runs Work with the program's connection pointed at a listener, and hands back the queries it sent. The
+    ''' builders run on the connection the program opens at login (Open); a form's lists open their own.</summary>
+    Private Shared Function QueriesSent(Work As Action, Optional Open As Boolean = True) As List(Of String)
+        Dim SQL = CType(GlobalModule.GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
+        Dim Connection = SQL.ConnectionString, Encrypted = SQL.UseEncryption
+        Dim Server As New SqlServerListener(Nothing)
+        SQL.UseEncryption = False
+        SQL.ConnectionString = Server.ConnectionString
+        Try
+            If Open Then SQL.Open()
+            Work()
+        Finally
+            If Open Then SQL.Close()
+            SQL.ConnectionString = Connection
+            SQL.UseEncryption = Encrypted
+        End Try
+        Return Server.Queries()
+    End Function
+
+    ''' <summary>Shows the form, closing each dialog it shows while it loads, and hands back their texts.</summary>
+    Private Shared Function Opened(f As Form) As List(Of String)
+        Dim Shown As New List(Of String)
+        Using Closer As New Timer With {.Interval = 200}
+            AddHandler Closer.Tick, Sub()
+                                        For Each Dialog In Application.OpenForms.Cast(Of Form)().Where(Function(d) d.Modal).ToList()
+                                            Dim Text = Dialog.GetType().GetField("msgbox_text", Flags)
+                                            Shown.Add(If(Text Is Nothing, Dialog.Text, CStr(Text.GetValue(Dialog))))
+                                            Dialog.Close()
+                                        Next
+                                    End Sub
+            Closer.Start()
+            f.Show()
+        End Using
+        Return Shown
+    End Function
+
+    ''' <summary>The account history (a name from 335 on, now the general ledger's number): its filter form lists the
+    ''' accounts, and the accounts ticked there reach CreateGLHistoryReport through SetDataSource.</summary>
+    <Fact>
+    Public Sub AccountHistoryHandsItsBuilderTheAccountsPicked()
+        Dim Shown As New List(Of String)
+        Dim Lists As New List(Of String), Queries As New List(Of String)
+        Using f As New BIS25.FilterReportForm With {.Report = New BIS25.ReportView With {.ReportNo = ReportTypes.AkunHistoriReport}}
+            Lists = QueriesSent(Sub() Shown.AddRange(Opened(f)), False)
+            ' The account the user ticks: its list is dropped down with Select, and Check All ticks what it lists.
+            Dim Picks = Part(Of IxroRel.Control.vCheckedListBox)(Part(Of BIS25.CheckedListBoxUserControl)(f, "ChkCombo"), "VCheckedListBox1")
+            Picks.DataSource = New List(Of ZENTAVIO.Account) From {New ZENTAVIO.Account With {.AccountNo = "1-1100", .AccountName = "Kas"}}
+            Part(Of Button)(f, "SelectButton").PerformClick()
+            Application.DoEvents()
+            Part(Of CheckBox)(f, "CheckAllCheckBox").Checked = True
+            Part(Of CheckBox)(f, "DateCheckBox").Checked = False
+            Queries = QueriesSent(Sub() Shown.AddRange(POSSalesFormTests.Messages(f, "PrintOrPreview", False, True, False)))
+        End Using
+        Assert.Empty(Shown)
+        Assert.Contains(Lists, Function(q) q.Contains("FROM [dbo].[Accounts]"))
+        Assert.Contains(Queries, Function(q) q.Contains("IN ('1-1100')"))
+    End Sub
+
+    ''' <summary>A statement drawn on a blank report (the multi-period, budget and consolidation statements): DynamicReport
+    ''' adds the report header it puts the column headers in, and the rows print under them.</summary>
+    <Fact>
+    Public Sub StatementOnABlankReportShowsItsHeadersAndRows()
+        Dim Table As New DataTable("Neraca")
+        Table.Columns.Add("AccountName")
+        Table.Columns.Add("Total")
+        Table.Rows.Add("Kas", "100")
+        Dim Report As New DevExpress.XtraReports.UI.XtraReport With {.DataSource = Table}
+        Using f As New BIS25.FilterReportForm
+            GetType(BIS25.FilterReportForm).GetMethod("DynamicReport", Flags).Invoke(f, New Object() {Report, False})
+        End Using
+        Assert.Equal({"AccountName" & vbTab & "Total", "Kas" & vbTab & "100"}, Report.ToText().Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries))
+    End Sub
+
+    ''' <summary>The sales report by other columns, opened by its catalogue number, gets the form that sets its filters:
+    ''' FilterReportKolomLainForm reads its lists, the warehouses first (the listener answers that one alone).</summary>
+    <Fact>
+    Public Sub SalesByOtherColumnsOpensTheFormThatListsItsPicks()
+        Dim Queries = QueriesSent(Sub()
+                                      Using f As New BIS25.FilterReportKolomLainForm With {.ReportType = ReportTypes.LaporanPenjualanByKolomLain}
+                                          Opened(f)
+                                          f.Close()
+                                      End Using
+                                  End Sub, False)
+        Assert.Contains(Queries, Function(q) q.Contains("FROM [dbo].[Warehouses]"))
+    End Sub
+
+    ''' <summary>Each builder gets the picks its report's form sets: the salesman visit report reads the customers the
+    ''' picked salesmen serve, for their visits; the POS sales recap takes the salesmen picked on its dialog.</summary>
+    <Fact>
+    Public Sub SalesmanVisitsAndPOSRecapTakeTheSalesmenPicked()
+        Dim Picked As New List(Of Object) From {New ZENTAVIO.Salesman With {.SalesmanNo = "S-7"}}
+        Dim Sent As New List(Of String)
+        ' The listener answers one connection, so each report runs against its own.
+        For Each Kind In {ReportTypes.POSSalesRecap, ReportTypes.LaporanKunjunganSalesman}
+            Sent.AddRange(QueriesSent(Sub()
+                                          Using f As New BIS25.ReportForm With {.ReportType = Kind, .SelectedAccount = Picked, .SelectObject = Picked}
+                                              Part(Of DevExpress.XtraPrinting.Preview.DocumentViewer)(f, "DocumentViewer1").DocumentSource = New DevExpress.XtraReports.UI.XtraReport
+                                              f.SetDataSource()
+                                          End Using
+                                      End Sub))
+        Next
+        Assert.Contains(Sent, Function(q) q.Contains("FROM [dbo].[Customers]"))
+        Assert.Contains(Sent, Function(q) q.Contains("POSSales") AndAlso q.Contains("IN ('S-7')"))
+    End Sub
+End Class
