@@ -111,7 +111,7 @@ Partial Public Class FilterReportForm
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ProductNo
                 ' The product list is limited to rows whose ProductTypeNo equals
                 ' EnumProductType.Inventory, passed as a Byte.
-                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Product)(BISFramework.DbColumns.ProductTypeNo, CType(EnumProductType.Inventory, Byte), "")
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Product)(BISFramework.DbColumns.ProductTypeNo, CObj(CType(EnumProductType.Inventory, Byte)), "")
                 DateCheckBox.Enabled = False
                 DateCheckBox.Checked = False
                 FromDateTimePicker.Enabled = False
@@ -599,7 +599,7 @@ Partial Public Class FilterReportForm
                 ' The enum value passes through Integer and is narrowed to Byte when assigned. It
                 ' must stay within 0 to 255, or the assignment throws OverflowException.
                 Dim x As Byte = CInt(EnumProductType.Inventory)
-                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Product)(BISFramework.DbColumns.ProductTypeNo, x, "")
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Product)(BISFramework.DbColumns.ProductTypeNo, CObj(x), "")
 
                 DateCheckBox.Enabled = False
 
@@ -1006,7 +1006,7 @@ Partial Public Class FilterReportForm
                 BrowseButton.Visible = True
                 chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ProductName
                 chkCombo.VCheckedListBox1.ValueMember = BISFramework.DbColumns.ProductNo
-                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Product)(BISFramework.DbColumns.ProductTypeNo, CType(EnumProductType.Inventory, Byte), "")
+                chkCombo.VCheckedListBox1.DataSource = SQL.SelectTable(Of Product)(BISFramework.DbColumns.ProductTypeNo, CObj(CType(EnumProductType.Inventory, Byte)), "")
             Case 151, 152
                 BrowseButton.Visible = True
                 chkCombo.VCheckedListBox1.DisplayMember = BISFramework.DbColumns.ProductionID

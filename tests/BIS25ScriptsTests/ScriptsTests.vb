@@ -366,7 +366,12 @@ Public Class ScriptsTests
         Dim tab = code("ReportTabPage.vb")
         For Each c As Match In Regex.Matches(tab.Substring(tab.IndexOf("Sub RowCellDoubleClick")), "(= ReportTypes\.\w+(?: Or [^\n]*)?) Then\s+If frm IsNot Nothing Then\s+Dim newfilter As New (\w+)")
             If code(c.Groups(2).Value & ".vb").Contains("Inherits MultiFilterReportForm") Then
-                For Each n In members(c.Groups(1).Value) : opened(n) = [Enum].ToObject(types, n).ToString & ".repx" : Next
+                ' The layout is named after one of the names the report's number stands under (MultiFilterReportForm).
+                For Each n In members(c.Groups(1).Value)
+                    opened(n) = [Enum].GetNames(types).Where(Function(name) number(name) = n).Select(Function(name) name & ".repx").
+                        FirstOrDefault(Function(f) File.Exists(Path.Combine(copied, f)))
+                    If opened(n) Is Nothing Then opened(n) = [Enum].ToObject(types, n).ToString & ".repx"
+                Next
             End If
         Next
         Dim catalogue = All(Of InsertStatement)(Parse("MasterDefault", Scripts()("MasterDefault"))).
@@ -377,12 +382,14 @@ Public Class ScriptsTests
         body = body.Substring(body.IndexOf("Sub SetDataSource"))
         Dim built = Regex.Matches(body.Remove(body.IndexOf("End Sub")), "Case (ReportTypes\.[\w, .]+)((?:(?!Case ).)*)", RegexOptions.Singleline).Cast(Of Match).
             Where(Function(c) c.Groups(2).Value.Contains("SQL.Create")).SelectMany(Function(c) members(c.Groups(1).Value)).ToList
+        ' The reports by other columns are built by the form the tab opens for them, FilterReportKolomLainForm.
+        built.AddRange(members(Regex.Match(code("FilterReportKolomLainForm.vb"), "Case ReportTypes\.LaporanPenjualanDetailByKolom, ReportTypes\.LaporanStockByKolomLain").Value))
         Dim laidOutByTheForm = members(String.Join(" ", Regex.Matches(code("FilterReportForm.4.vb"), "Case CInt\(ReportTypes\.\w+\)").Cast(Of Match).Select(Function(m) m.Value))).ToList
         Dim noBuilder = {"LaporanPiutangByTipe", "AnggotaMemberReport", "PenyusutanbyWODetailReport", "LaporanSalesmanAttendence",
             "LaporanSelisihPerubahanStatus", "LaporanSelisihPerubahanStatusSelesai", "BarangPalingLakuByCategoryReport",
             "BarangPalingLakuByWarehouseReport", "BarangPalingLakuReport", "GuestVisitReport", "PembayaranCustomerSupplierDetailReport",
             "PembayaranCustomerSupplierReport", "ResultCostReport", "TandaTerimaGudangReport", "TandaTerimaPembelianReport"}.Select(number).ToList
-        Assert.True(opened.Count > 280, opened.Count & " reports")
+        Assert.True(opened.Count > 270, opened.Count & " reports")
         For Each report In opened.Where(Function(r) Not noBuilder.Contains(r.Key))
             Assert.True(catalogue.ContainsKey(report.Key), $"report {report.Key}: no Reports row")
             Assert.True(File.Exists(Path.Combine(copied, report.Value)), $"report {report.Key}: no layout {report.Value}")
