@@ -970,6 +970,7 @@ Partial Public Class Query
         Adjustment = Penyesuaian
         Anggaran = AccountBudget
         AssetTypes = JenisAsset
+        Bank = Printer
         Berita = News
         Branch = Cabang
         Budget = AccountBudget
@@ -998,6 +999,7 @@ Partial Public Class Query
         FixedAssetType = JenisAsset
         FixedAssetTypeTabPage = JenisAsset
         FormAdjustment = Penyesuaian
+        GroupExternal = Roles
         IQueueDepartmentTabPage = AntrianDepartment
         InformasiPesanan = POSRequestInfo
         Inventory = Persediaan
@@ -1026,6 +1028,7 @@ Partial Public Class Query
         OtherPayment = PembayaranLainnya
         OtherPaymentDetail = PembayaranLainnya
         POSRequest = POSRequestInfo
+        ProductDetail = ProductGroup
         PURDownPayment = DPPembelian
         PaymentDownPayment = Pembayaran
         PaymentMethodeTabPage = PaymentMethode
@@ -1046,6 +1049,7 @@ Partial Public Class Query
         PurchaseRequest = PermintaanPembelian
         PurchaseRequisition = PermintaanPembelian
         PurchaseReturn = ReturBeli
+        Quarter = ChangeSN
         Queue = Antrian
         QueueDepartment = AntrianDepartment
         ReceivedItemTab = PenerimaanBarang
@@ -1059,6 +1063,7 @@ Partial Public Class Query
         Role = Roles
         RolePermission = Roles
         Room = Rooms
+        SalaryNumberChanges = ChangeSN
         Sales = FakturJual
         SalesDetail = FakturJual
         SalesDownPayment = DPPenjualan
@@ -1110,7 +1115,6 @@ Partial Public Class Query
         frmTaxes = Pajak
         frmTerms = SyaratPembayaran
         tblTemplate = Template
-        Bank = 114
         BankAccount = 115
         buildingtower = 116
         CategoryAkun = 117
@@ -1120,20 +1124,16 @@ Partial Public Class Query
         f03_ServiceReport = 121
         frmDataLog = 122
         frmTransaksiReservasi = 123
-        GroupExternal = 124
         Log = 125
         Message = 126
         MessageTabPage = 127
         POSAtm = 128
         ProcessList = 129
-        ProductDetail = 130
         PurchasePriceSchedule = 131
-        Quarter = 132
         Query = 133
         ReceivingItem = 134
         ReportNo = 135
         RmaList = 136
-        SalaryNumberChanges = 137
         TAKSTAT = 138
         TechnicianGroup = 139
     End Enum
