@@ -394,7 +394,7 @@ Partial Public Class BISGlobalFunction
 
         If billOfMaterialForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of BillofMaterialForm)() Where p.EditedObject.BillOfMaterialNo = billOfMaterialForm.BillOfMaterialNo Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of BillofMaterialForm)() Where p.EditedObject IsNot Nothing AndAlso p.EditedObject.BillOfMaterialNo = billOfMaterialForm.BillOfMaterialNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As BillofMaterialForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p

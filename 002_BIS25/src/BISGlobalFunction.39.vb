@@ -196,7 +196,7 @@ Partial Public Class BISGlobalFunction
             ' The match requires the exact runtime type and an equal PrinterNo, and only the first
             ' match is reused.
             Dim Exist = From c In My.Application.OpenForms.OfType(Of PrinterForm)()
-                        Where c.EditedObject.GetType Is EditObj.GetType And
+                        Where c.EditedObject IsNot Nothing AndAlso c.EditedObject.GetType Is EditObj.GetType AndAlso
                         CType(c.EditedObject, ZENTAVIO.Printer).PrinterNo = EditObj.PrinterNo
                         Select c
 
@@ -247,7 +247,7 @@ Partial Public Class BISGlobalFunction
             ' The match requires the exact runtime type and an equal AreaNo, and only the first
             ' match is reused.
             Dim Exist = From c In My.Application.OpenForms.OfType(Of AreaForm)()
-                        Where c.EditedObject.GetType Is EditObj.GetType And
+                        Where c.EditedObject IsNot Nothing AndAlso c.EditedObject.GetType Is EditObj.GetType AndAlso
                         CType(c.EditedObject, ZENTAVIO.Area).AreaNo = EditObj.AreaNo
                         Select c
 
@@ -300,7 +300,7 @@ Partial Public Class BISGlobalFunction
             ' a type derived from BIS.JournalTemplate. The others require EditObj's exact runtime
             ' type.
             Dim Exist = From c In My.Application.OpenForms.OfType(Of JournalTemplateForm)()
-                        Where TypeOf c.EditedObject Is ZENTAVIO.JournalTemplate And
+                        Where TypeOf c.EditedObject Is ZENTAVIO.JournalTemplate AndAlso
                         CType(c.EditedObject, ZENTAVIO.JournalTemplate).JournalTemplateNo = EditObj.JournalTemplateNo
                         Select c
 
@@ -351,7 +351,7 @@ Partial Public Class BISGlobalFunction
             ' The match requires the exact runtime type and an equal ChangeSNNo, and only the
             ' first match is reused.
             Dim Exist = From c In My.Application.OpenForms.OfType(Of ChangeSNForm)()
-                        Where c.EditedObject.GetType Is EditObj.GetType And
+                        Where c.EditedObject IsNot Nothing AndAlso c.EditedObject.GetType Is EditObj.GetType AndAlso
                         CType(c.EditedObject, ZENTAVIO.ChangeSN).ChangeSNNo = EditObj.ChangeSNNo
                         Select c
 
@@ -571,7 +571,7 @@ Partial Public Class BISGlobalFunction
             ' The match requires the exact runtime type and an equal RegionNo, and only the first
             ' match is reused.
             Dim Exist = From c In My.Application.OpenForms.OfType(Of RegionForm)()
-                        Where c.EditedObject.GetType Is EditObj.GetType And
+                        Where c.EditedObject IsNot Nothing AndAlso c.EditedObject.GetType Is EditObj.GetType AndAlso
                         CType(c.EditedObject, ZENTAVIO.Region).RegionNo = EditObj.RegionNo
                         Select c
 

@@ -41,7 +41,7 @@ Partial Public Class BISGlobalFunction
         If custToEdit IsNot Nothing Then
             ' At most one editor per CustomerNo: an open form for the same number is reused rather
             ' than a second one being created.
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of CustomerForm)() Where frm.EditedObject.CustomerNo = custToEdit.CustomerNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of CustomerForm)() Where frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.CustomerNo = custToEdit.CustomerNo Select frm
             ' The query is deferred, so Count here and ToList below each enumerate OpenForms
             ' again.
             If xforms.Count > 0 Then
@@ -49,7 +49,7 @@ Partial Public Class BISGlobalFunction
                 Dim xform = xforms.ToList()(0)
                 ' Whether the form is docked is judged by caption: any tab page whose Text equals
                 ' the form's Text counts as hosting it.
-                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
+                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
                 If xtps.Count > 0 Then
                     ' A docked form is activated through the tab control, and then SelectForm is
                     ' applied to the form itself.
@@ -92,7 +92,7 @@ Partial Public Class BISGlobalFunction
             Dim xforms = From frm In My.Application.OpenForms.OfType(Of ProspectiveCustomerForm)() Where frm.EditedObject.ProspectiveCustomerNo = custToEdit.ProspectiveCustomerNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
-                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
+                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
                 If xtps.Count > 0 Then
                     MainForm.TabControl1.SelectForm(xform)
                     SelectForm(xform)
@@ -128,7 +128,7 @@ Partial Public Class BISGlobalFunction
             Dim xforms = From frm In My.Application.OpenForms.OfType(Of SalesmanAttendencesForm)() Where frm.EditedObject.No = SalesmanAttToEdit.No Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
-                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
+                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
                 If xtps.Count > 0 Then
                     MainForm.TabControl1.SelectForm(xform)
                     SelectForm(xform)
@@ -164,7 +164,7 @@ Partial Public Class BISGlobalFunction
             Dim xforms = From frm In My.Application.OpenForms.OfType(Of LokerForm)() Where frm.EditedObject.LokerNo = lokerToEdit.LokerNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
-                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
+                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
                 If xtps.Count > 0 Then
                     MainForm.TabControl1.SelectForm(xform)
                     SelectForm(xform)
@@ -201,7 +201,7 @@ Partial Public Class BISGlobalFunction
             Dim xforms = From frm In My.Application.OpenForms.OfType(Of eFakturForm)() Where frm.EditedObject.SPTNo = efakturToEdit.SPTNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
-                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
+                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
                 If xtps.Count > 0 Then
                     MainForm.TabControl1.SelectForm(xform)
                     SelectForm(xform)
@@ -238,7 +238,7 @@ Partial Public Class BISGlobalFunction
             Dim xforms = From frm In My.Application.OpenForms.OfType(Of FeedbackForm)() Where frm.EditedObject.FeedbackNo = FeedbackToEdit.FeedbackNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
-                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
+                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
                 If xtps.Count > 0 Then
                     MainForm.TabControl1.SelectForm(xform)
                     SelectForm(xform)
@@ -275,7 +275,7 @@ Partial Public Class BISGlobalFunction
             Dim xforms = From frm In My.Application.OpenForms.OfType(Of RecurringForm)() Where frm.EditedObject.RecurringNo = RecurringToEdit.RecurringNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
-                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
+                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
                 If xtps.Count > 0 Then
                     MainForm.TabControl1.SelectForm(xform)
                     SelectForm(xform)
@@ -309,10 +309,10 @@ Partial Public Class BISGlobalFunction
             CustomerTypeToEdit = SQL.ConvertToObject(Of CustomerType)(CType(dr, DataRow))
         End If
         If CustomerTypeToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of CustomerTypeForm)() Where frm.EditedObject.CustomerTypeNo = CustomerTypeToEdit.CustomerTypeNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of CustomerTypeForm)() Where frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.CustomerTypeNo = CustomerTypeToEdit.CustomerTypeNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
-                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
+                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
                 If xtps.Count > 0 Then
                     MainForm.TabControl1.SelectForm(xform)
                     SelectForm(xform)
@@ -352,7 +352,7 @@ Partial Public Class BISGlobalFunction
             Dim xforms = From frm In My.Application.OpenForms.OfType(Of PaymentMethodeForm)() Where frm.EditedObject.PaymentMethodNo = PaymentMethodeToEdit.PaymentMethodNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
-                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
+                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
                 If xtps.Count > 0 Then
                     MainForm.TabControl1.SelectForm(xform)
                     SelectForm(xform)
@@ -389,10 +389,10 @@ Partial Public Class BISGlobalFunction
         If ProductToEdit IsNot Nothing Then
             ' An open product form is reused whatever its FormType, since only ProductNo is
             ' compared.
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of ProductForm)() Where frm.EditedObject.ProductNo = ProductToEdit.ProductNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of ProductForm)() Where frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.ProductNo = ProductToEdit.ProductNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
-                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
+                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
                 If xtps.Count > 0 Then
                     MainForm.TabControl1.SelectForm(xform)
                 Else
@@ -450,7 +450,7 @@ Partial Public Class BISGlobalFunction
             Dim xforms = From frm In My.Application.OpenForms.OfType(Of SupplierPaymentForm)() Where frm.EditedObject.SupplierPaymentNo = SupplierPaymentToEdit.SupplierPaymentNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
-                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, XtraTabPage).Text = xform.Text Select frm
+                Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
                 If xtps.Count > 0 Then
                     MainForm.TabControl1.SelectForm(xform)
                     SelectForm(xform)
