@@ -347,11 +347,11 @@ Partial Public Class ProductForm
         Binding.BindWarehouseToComboBox(WarehouseMultiColumnComboBox, (From p In List
                                                                        Where TypeOf p Is Warehouse
                                                                        Select CType(p, Warehouse)).ToList)
-        ' On entry to Edit, _EditedObject holds the product ID as text. It is replaced by the
-        ' matching Product only when one is found; otherwise it keeps the ID and no fields are
+        ' On entry to Edit, _EditedObject holds the product from the list. It is replaced by the
+        ' stored Product of the same ProductNo only when one is found; otherwise no fields are
         ' loaded.
         If _State = StatusForm.Edit Then
-            Dim SalesData = (From p In ListProduct Where p.ProductID = _EditedObject.ToString Select p).FirstOrDefault
+            Dim SalesData = (From p In ListProduct Where p.ProductNo = _EditedObject.ProductNo Select p).FirstOrDefault
             If SalesData IsNot Nothing Then
                 _EditedObject = SalesData
                 LoadData(SalesData)
