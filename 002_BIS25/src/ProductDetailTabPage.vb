@@ -36,7 +36,7 @@ Public Class ProductDetailTabPage
             inquery = SQL.ProductInQuery(inquery)
             ' Rebinding replaces the data source, so the search text has to be applied again right
             ' after. QuickFilter also updates the row count.
-            GridControl1.DataSource = SQL.SelectProduct(EnumProductType.Product, True, inquery, Nothing, Nothing, False)
+            GridControl1.DataSource = SQL.SelectProduct(EnumProductType.Group, True, inquery, Nothing, Nothing, False)
             QuickFilter()
             If Not IsInitializing Then
                 SetStatusReady()
