@@ -16,8 +16,7 @@ Partial Public Class ProductPhoto
     End Sub
 
     ''' <summary>
-    ''' ProductNo is the only key, so each product has at most one photo row. Inserting a second
-    ''' photo for the same product collides on the key.
+    ''' ProductNo and FileName are the key, so a product has one row for each of its photos.
     ''' </summary>
     <Column(Storage:="_ProductNo", DbType:="Char(10) NOT NULL", CanBeNull:=false, IsPrimaryKey:=true)> _
     Public Property ProductNo() As String
@@ -38,7 +37,7 @@ Partial Public Class ProductPhoto
     ''' letter case still counts as a change. Values are limited to 250 characters and may not be
     ''' null.
     ''' </summary>
-    <Column(Storage:="_FileName", DbType:="VarChar(250) NOT NULL", CanBeNull:=false)> _
+    <Column(Storage:="_FileName", DbType:="VarChar(250) NOT NULL", CanBeNull:=false, IsPrimaryKey:=true)> _
     Public Property FileName() As String
         Get
             Return Me._FileName

@@ -2545,7 +2545,7 @@ GO
 CREATE TABLE [dbo].[ProductPhotos] (
     [ProductNo] Char(10) NOT NULL,
     [FileName] VarChar(250) NOT NULL,
-    CONSTRAINT [PK_ProductPhotos] PRIMARY KEY ([ProductNo])
+    CONSTRAINT [PK_ProductPhotos] PRIMARY KEY ([ProductNo], [FileName])
 )
 GO
 
