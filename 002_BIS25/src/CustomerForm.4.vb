@@ -551,7 +551,7 @@ Partial Public Class CustomerForm
             details.Add(New ZENTAVIO.CustomerDetail With {.CustomerDetailNo = obj.CustomerNo & "-" & (details.Count + 1).ToString("0000"),
                                                            .CustomerNo = obj.CustomerNo,
                                                            .FirstName = CStr(row.Cells(FirstNameColumn.Index).Value),
-                                                           .LastName = CStr(row.Cells(LastNameColumn.Index).Value),
+                                                           .LastName = If(CStr(row.Cells(LastNameColumn.Index).Value), ""),
                                                            .PostitionName = CStr(row.Cells(PositionNameColumn.Index).Value),
                                                            .ContactBisnis1 = CStr(row.Cells(ContactBisnis1Column.Index).Value),
                                                            .ContactBisnis2 = CStr(row.Cells(ContactBisnis2Column.Index).Value),

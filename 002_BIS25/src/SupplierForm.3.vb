@@ -563,9 +563,9 @@ Partial Public Class SupplierForm
             If row.IsNewRow OrElse row.Cells(BankNoColumn.Index).Value Is Nothing Then Continue For
             banks.Add(New SupplierBank With {.SupplierNo = obj.SupplierNo,
                                               .BankNo = CInt(row.Cells(BankNoColumn.Index).Value),
-                                              .BankAccountNo = CStr(row.Cells(BankAccountNoColumn.Index).Value),
-                                              .BankBranch = CStr(row.Cells(BankBranchNameColumn.Index).Value),
-                                              .BankAccountName = CStr(row.Cells(BankAccountNameColumn.Index).Value)})
+                                              .BankAccountNo = If(CStr(row.Cells(BankAccountNoColumn.Index).Value), ""),
+                                              .BankBranch = If(CStr(row.Cells(BankBranchNameColumn.Index).Value), ""),
+                                              .BankAccountName = If(CStr(row.Cells(BankAccountNameColumn.Index).Value), "")})
         Next
 
         Dim values As List(Of ColumnReferencesValue) = BISGlobalFunction.GetColumnReferencesValues(KolomLainPanel, _TabSource, obj.SupplierNo)
