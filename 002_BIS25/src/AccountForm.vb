@@ -361,9 +361,10 @@ Public Class AccountForm
         End If
         qry = qry + "SELECT * FROM " + DbTable.Account + " WHERE " + SQL.AccountTypeIn
       End If
-      Dim objs As List(Of Account) = SQL.SelectData(Of Account)(qry)
-      ' An empty result applies no restriction. Otherwise the found account is loaded only when it
-      ' is among the filtered rows.
+      Dim objs As List(Of Account) = If(qry = "", New List(Of Account), SQL.SelectData(Of Account)(qry))
+      ' A role without account filters reads nothing, and an empty result applies no
+      ' restriction. Otherwise the found account is loaded only when it is among the filtered
+      ' rows.
       If objs.Count > 0 Then
         Dim datas = From p In objs Where p.AccountNo = fn.AccountNo Select p
         If datas.Count > 0 Then
