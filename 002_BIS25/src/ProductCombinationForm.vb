@@ -100,9 +100,9 @@ Public Class ProductCombinationForm
     Public Sub CheckAvailableData(idx As Integer)
         With DataGridView1.Rows(idx)
             If Dt IsNot Nothing AndAlso Dt.Count > 0 Then
-                ' The match is exact string equality on both joined keys. A combination is found
-                ' only if its details were stored in the same attribute order the grid builds.
-                Dim obj = (From t In Dt Where t.AttributeDetailCombination = CStr(.Cells(CombinationAttributeDetailNoColumn.Index).Value) And t.AttributeCombination = CStr(.Cells(CombinationAttributeNoColumn.Index).Value) Select t)
+                ' Both joined keys must hold the same numbers, in whatever order the details were
+                ' stored; the grid builds them in attribute order.
+                Dim obj = (From t In Dt Where SameParts(t.AttributeDetailCombination, CStr(.Cells(CombinationAttributeDetailNoColumn.Index).Value)) And SameParts(t.AttributeCombination, CStr(.Cells(CombinationAttributeNoColumn.Index).Value)) Select t)
                 If obj IsNot Nothing AndAlso obj.Count > 0 Then
                     .Cells(CheckBoxColumnColumn.Index).Value = True
                     Dim CombinationValue = obj(0)
@@ -125,6 +125,16 @@ Public Class ProductCombinationForm
             End If
         End With
     End Sub
+    ''' <summary>
+    ''' True when two keys joined with Connector hold the same parts, in any order.
+    ''' </summary>
+    Private Function SameParts(ByVal Key1 As String, ByVal Key2 As String) As Boolean
+        Dim Parts1() As String = Split(Key1, Connector)
+        Dim Parts2() As String = Split(Key2, Connector)
+        Array.Sort(Parts1)
+        Array.Sort(Parts2)
+        Return Join(Parts1, Connector) = Join(Parts2, Connector)
+    End Function
     ''' <summary>
     ''' Builds every row for combinations that start with a value of attribute index, taking one
     ''' value from each of any set of later attributes, always in attribute order. With attributes
@@ -204,8 +214,10 @@ Public Class ProductCombinationForm
     Private Sub Save()
 
         ' The returned lists are rebuilt from ticked rows only, so a combination that is unticked
-        ' here is dropped from the result.
+        ' here is dropped from the result. A saved combination keeps its stored row (its stock,
+        ' quantities and last price).
         Objects = New List(Of ProductCombinationDetail)
+        Dim Saved As List(Of ZENTAVIO.ProductCombination) = If(_ProductCombination, New List(Of ZENTAVIO.ProductCombination))
         _ProductCombination = New List(Of ZENTAVIO.ProductCombination)
         Dim No As Int64 = SQL.GenerateNo(ZENTAVIO.AlriVio.DbTable.ProductCombinationDetail, DbColumns.CombinationNo)
         For Each Row As DataGridViewRow In DataGridView1.Rows
@@ -226,6 +238,8 @@ Public Class ProductCombinationForm
                 No += 1
             Else
                 CombinationDetail.CombinationNo = CInt(Row.Cells(CombinationColumnNo.Index).Value)
+                Dim Stored = (From c In Saved Where c.CombinationNo = CombinationDetail.CombinationNo Select c).FirstOrDefault
+                If Stored IsNot Nothing Then ProductCombine = Stored
             End If
 
             ' The i-th detail number pairs with the i-th attribute number, so both hidden strings

@@ -1,0 +1,58 @@
+Imports System.Reflection
+Imports HarmonyLib
+Imports Xunit
+Imports ZENTAVIO
+
+''' <summary>Editing a product's combinations: a saved combination shows ticked whatever order its values were stored in,
+''' and comes back from the form with its stock, quantities and last price.</summary>
+Public Class ProductCombinationsTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>SQLFramework.SelectTable(Of Attribute, AttributeDetail), which the form's Load reads: colour (red, and
+    ''' blue added later) and size (large).</summary>
+    Private Shared Function Attributes(ByRef __result As List(Of Object)) As Boolean
+        __result = New List(Of Object) From {New ZENTAVIO.Attribute With {.AttributeNo = 1}, New ZENTAVIO.Attribute With {.AttributeNo = 2},
+            New AttributeDetail With {.AttributeNo = 1, .AttributeDetailNo = 10, .AttributeValue = "Red"},
+            New AttributeDetail With {.AttributeNo = 1, .AttributeDetailNo = 30, .AttributeValue = "Blue"},
+            New AttributeDetail With {.AttributeNo = 2, .AttributeDetailNo = 20, .AttributeValue = "L"}}
+        Return False
+    End Function
+
+    ''' <summary>SQLFramework.Fill, the combinations used by transactions: none.</summary>
+    Private Shared Function NoneUsed(ByRef __result As DataTable) As Boolean
+        __result = New DataTable
+        __result.Columns.Add("CombinationNo", GetType(Long))
+        Return False
+    End Function
+
+    ''' <summary>Query.GenerateNo(table, column), the next combination number.</summary>
+    Private Shared Function NextNo(ByRef __result As Long) As Boolean
+        __result = 100
+        Return False
+    End Function
+
+    <Fact>
+    Public Sub SavedCombinationStaysTickedAndKeepsItsStock()
+        ProductEditTests.ProgramSQL()
+        Dim Patches As New Harmony("BIS25Tests.ProductCombinations")
+        Try
+            Patches.Patch(GetType(IxroRel.AdoNetOOP.SQLFramework).GetMethods.Single(Function(M) M.Name = "SelectTable" AndAlso M.GetGenericArguments.Length = 2).MakeGenericMethod(GetType(ZENTAVIO.Attribute), GetType(AttributeDetail)),
+                          New HarmonyMethod(GetType(ProductCombinationsTests), NameOf(Attributes)))
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Fill"), New HarmonyMethod(GetType(ProductCombinationsTests), NameOf(NoneUsed)))
+            Patches.Patch(AccessTools.Method(GetType(AlriVio.Query), "GenerateNo", {GetType(String), GetType(String)}), New HarmonyMethod(GetType(ProductCombinationsTests), NameOf(NextNo)))
+            ' Red-L, saved as combination 7 with its size row stored first, holding 5 in stock last sold at 9.
+            Using f As New BIS25.ProductCombinationForm With {
+                .Objects = New List(Of ProductCombinationDetail) From {New ProductCombinationDetail With {.CombinationNo = 7, .AttributeNo = 2, .AttributeDetailNo = 20},
+                                                                       New ProductCombinationDetail With {.CombinationNo = 7, .AttributeNo = 1, .AttributeDetailNo = 10}},
+                .ProductCombination = New List(Of ProductCombination) From {New ProductCombination With {.CombinationNo = 7, .Qty = 5, .QtySO = 2, .LastSalesPrice = 9}}}
+                GetType(BIS25.ProductCombinationForm).GetMethod("CategoryForm_Load", Flags).Invoke(f, {f, EventArgs.Empty})
+                GetType(BIS25.ProductCombinationForm).GetMethod("Save", Flags).Invoke(f, Nothing)
+                Dim Saved = Assert.Single(f.ProductCombination)
+                Assert.Equal({7L, 5D, 2D, 9D}, {Saved.CombinationNo, Saved.Qty, Saved.QtySO, Saved.LastSalesPrice})
+                Assert.Equal({10, 20}, f.Objects.Select(Function(D) D.AttributeDetailNo).OrderBy(Function(N) N))
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.ProductCombinations")
+        End Try
+    End Sub
+End Class
