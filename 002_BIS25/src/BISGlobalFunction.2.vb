@@ -183,6 +183,8 @@ Partial Public Class BISGlobalFunction
     Public Shared Sub SaveLayout(ByVal Grid As DevExpress.XtraGrid.Views.Grid.GridView, ByVal LayoutName As String)
         ' Saves every view option to the layout, not just the column layout.
         Grid.OptionsLayout.StoreAllOptions = True
+        ' A new install has no Layout folder until the first layout is saved.
+        My.Computer.FileSystem.CreateDirectory(LayoutFolder)
         Grid.SaveLayoutToXml(LayoutName)
         BIS25.MessageBox.LayoutSaveSuccess()
     End Sub
