@@ -40,12 +40,6 @@ Public Class PostingTests
         Return False
     End Function
 
-    ''' <summary>SQLFramework.SelectTable(Of POSSales)(Where), a LINQ to SQL query: the POS sales among the rows that Where takes.</summary>
-    Private Shared Function POSSalesWhere(Where As Func(Of POSSales, Boolean), ByRef __result As List(Of POSSales)) As Boolean
-        __result = Rows.OfType(Of POSSales).Where(Where).ToList
-        Return False
-    End Function
-
     ''' <summary>SQLFramework.Fill, which SelectObject reads: the rows as a table.</summary>
     Private Shared Function Fill(cmdText As String, commandParameters As Common.DbParameter(), ByRef __result As DataTable) As Boolean
         __result = New DataTable
@@ -126,7 +120,7 @@ Public Class PostingTests
             Patches.Patch(AccessTools.Method(Framework, "AddUpdateTransactionObject", {GetType(Object)}), New HarmonyMethod(GetType(PostingTests), NameOf(Done)))
             Patches.Patch(AccessTools.Method(GetType(System.Data.SqlClient.SqlCommand), "ExecuteNonQuery"), New HarmonyMethod(GetType(PostingTests), NameOf(Done)))
             Patches.Patch(AccessTools.Method(GetType(AlriVio.Query), "GetLastCOGSAvg"), New HarmonyMethod(GetType(PostingTests), NameOf(NoRow)))
-            Patches.Patch(Framework.GetMethods.Single(Function(M) M.Name = "SelectTable" AndAlso M.GetParameters.Length = 1 AndAlso M.GetParameters()(0).ParameterType.Name.StartsWith("Func")).MakeGenericMethod(GetType(POSSales)), New HarmonyMethod(GetType(PostingTests), NameOf(POSSalesWhere)))
+            Patches.Patch(AccessTools.Method(AccessTools.TypeByName("System.Data.Linq.SqlClient.SqlProvider"), "System.Data.Linq.Provider.IProvider.Execute"), New HarmonyMethod(GetType(PostingTests), NameOf(Linq)))
             Assert.True(Save(SQL), String.Join(vbLf, Errors))
         Finally
             Patches.UnpatchAll("BIS25Tests.Posting")
@@ -246,10 +240,19 @@ Public Class PostingTests
         Sent.Add(cmdText)
     End Sub
 
-    ''' <summary>SQLFramework.SelectData(Of COGSFIFO)(SelectQuery), which reads the cost rows a rebuild deletes: the COGSFIFO rows.</summary>
-    Private Shared Function FifoRows(ByRef __result As List(Of COGSFIFO)) As Boolean
-        __result = Rows.OfType(Of COGSFIFO).ToList
-        Return False
+    ''' <summary>The DataSet from which SQLFramework.SelectData(Of COGSFIFO)(SelectQuery) reads, on a database of type XML, the cost
+    ''' rows a rebuild deletes: the COGSFIFO rows of Fixtures as their table.</summary>
+    Private Shared Function FifoRows(Fixtures As Object()) As DataSet
+        Dim Tables As New DataSet
+        Dim Table = Tables.Tables.Add(IxroRel.Linq.LinQDataset.GetTableName(GetType(COGSFIFO)))
+        Dim Columns = ColumnsOf(GetType(COGSFIFO))
+        For Each C In Columns
+            Table.Columns.Add(C.Name, If(Nullable.GetUnderlyingType(C.PropertyType), C.PropertyType))
+        Next
+        For Each R In Fixtures.OfType(Of COGSFIFO)
+            Table.Rows.Add(Columns.Select(Function(C) If(C.GetValue(R), DBNull.Value)).ToArray)
+        Next
+        Return Tables
     End Function
 
     ''' <summary>Runs the period close's cost rebuild (UpdateCOGSByTransactioNo) from Order under Method over Fixtures, its LINQ
@@ -258,17 +261,18 @@ Public Class PostingTests
         Sent = New List(Of String)
         Dim Framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
         Dim Patches As New Harmony("BIS25Tests.Rebuild")
+        Dim Tables = IxroRel.Linq.LinQDataset.Dataset
         Try
-            Patches.Patch(AccessTools.Method(AccessTools.TypeByName("System.Data.Linq.SqlClient.SqlProvider"), "System.Data.Linq.Provider.IProvider.Execute"), New HarmonyMethod(GetType(PostingTests), NameOf(Linq)))
             Patches.Patch(AccessTools.Method(Framework, "ExecuteNonQuery", {GetType(CommandType), GetType(String), GetType(Common.DbParameter()), GetType(Boolean)}), New HarmonyMethod(GetType(PostingTests), NameOf(Sending)))
-            Patches.Patch(Framework.GetMethods.Single(Function(M) M.Name = "SelectData" AndAlso M.GetParameters.Length = 1).MakeGenericMethod(GetType(COGSFIFO)), New HarmonyMethod(GetType(PostingTests), NameOf(FifoRows)))
             Return Post(Fixtures, Function(SQL)
+                                      SQL.Dataset = FifoRows(Fixtures)
                                       SQL.COGSMethode = Method
                                       SQL.UpdateCOGSByTransactioNo(Order, OnlyJournal)
                                       Return True
                                   End Function, RefNo)
         Finally
             Patches.UnpatchAll("BIS25Tests.Rebuild")
+            IxroRel.Linq.LinQDataset.Dataset = Tables
         End Try
     End Function
 
