@@ -21,17 +21,12 @@ Public Class DocumentFlowTests
         Return False
     End Function
 
-    Private Shared Function NoSerials(ByRef __result As List(Of ZENTAVIO.ProductSerialNumberDetail)) As Boolean
-        __result = New List(Of ZENTAVIO.ProductSerialNumberDetail)
-        Return False
-    End Function
-
-    ''' <summary>The delivery order form, whose fields read every serial's details from SQL Server as it is made: here none.</summary>
+    ''' <summary>The delivery order form, whose fields read every serial's details from SQL Server as it is made (SelectTable(Of
+    ''' ProductSerialNumberDetail)(Where), a LINQ to SQL query): here none.</summary>
     Private Shared Function NewDeliveryOrderForm() As BIS25.DeliveryOrderForm
         Dim Patches As New Harmony("BIS25Tests.DocumentFlow.New")
-        Dim Reader = GetType(IxroRel.AdoNetOOP.SQLFramework).GetMethods().Single(Function(m) m.Name = "SelectTable" AndAlso m.GetGenericArguments.Length = 1 AndAlso
-            m.GetParameters.Length = 1 AndAlso m.GetParameters(0).ParameterType.Name.StartsWith("Func")).MakeGenericMethod(GetType(ZENTAVIO.ProductSerialNumberDetail))
-        Patches.Patch(Reader, New HarmonyMethod(GetType(DocumentFlowTests), NameOf(NoSerials)))
+        PostingTests.Rows = New List(Of Object)
+        Patches.Patch(AccessTools.Method(AccessTools.TypeByName("System.Data.Linq.SqlClient.SqlProvider"), "System.Data.Linq.Provider.IProvider.Execute"), New HarmonyMethod(GetType(PostingTests), NameOf(PostingTests.Linq)))
         Try
             Return New BIS25.DeliveryOrderForm
         Finally

@@ -36,9 +36,10 @@ Public Class EFakturTests
         End Sub
     End Class
 
-    ''' <summary>SQLFramework.SelectTable(Of Product)(), a LINQ to SQL query: the product sold, whose code differs from its number.</summary>
-    Private Shared Function Products(ByRef __result As List(Of Product)) As Boolean
-        __result = New List(Of Product) From {New Product With {.ProductNo = "P1", .ProductID = "KODE-1", .ProductName = "Kursi", .SalesPrice = 100}}
+    ''' <summary>SqlProvider's IProvider.Execute, to which SQLFramework.SelectTable(Of Product)(), a LINQ to SQL query, hands its
+    ''' table: the product sold, whose code differs from its number.</summary>
+    Private Shared Function Products(ByRef __result As IExecuteResult) As Boolean
+        __result = New Result(New List(Of Product) From {New Product With {.ProductNo = "P1", .ProductID = "KODE-1", .ProductName = "Kursi", .SalesPrice = 100}})
         Return False
     End Function
 
@@ -50,7 +51,7 @@ Public Class EFakturTests
         Dim Csv = Path.GetTempFileName()
         Try
             Patches.Patch(AccessTools.Method(GetType(DataContext), "ExecuteMethodCall"), New HarmonyMethod(GetType(EFakturTests), NameOf(Query)))
-            Patches.Patch(Framework.GetMethods.Single(Function(M) M.Name = "SelectTable" AndAlso M.GetParameters.Length = 1 AndAlso M.GetParameters()(0).ParameterType.Name.StartsWith("Func")).MakeGenericMethod(GetType(Product)), New HarmonyMethod(GetType(EFakturTests), NameOf(Products)))
+            Patches.Patch(AccessTools.Method(AccessTools.TypeByName("System.Data.Linq.SqlClient.SqlProvider"), "System.Data.Linq.Provider.IProvider.Execute"), New HarmonyMethod(GetType(EFakturTests), NameOf(Products)))
             Using f As New BIS25.eFakturForm
                 Part(Of DataGridViewColumn)(f, "TanggalFakturColumn").DataPropertyName = AlriVio.DbColumns.FakturPajakDate
                 Part(Of DataGridViewColumn)(f, "CustomerNameColumnDatagrid1").DataPropertyName = AlriVio.DbColumns.CustomerName

@@ -218,7 +218,7 @@ Public Class PostingTests
 
     ''' <summary>SqlProvider's IProvider.Execute, to which a BisDataContext's LINQ queries hand their expression: the expression run
     ''' over the rows, each table it reads standing for the rows of its type.</summary>
-    Private Shared Function Linq(query As Expressions.Expression, ByRef __result As IExecuteResult) As Boolean
+    Friend Shared Function Linq(query As Expressions.Expression, ByRef __result As IExecuteResult) As Boolean
         __result = New Result(Expressions.Expression.Lambda(New OverRows().Visit(query)).Compile().DynamicInvoke())
         Return False
     End Function

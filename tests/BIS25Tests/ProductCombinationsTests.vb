@@ -8,14 +8,13 @@ Imports ZENTAVIO
 Public Class ProductCombinationsTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    ''' <summary>SQLFramework.SelectTable(Of Attribute, AttributeDetail), which the form's Load reads: colour (red, and
-    ''' blue added later) and size (large).</summary>
-    Private Shared Function Attributes(ByRef __result As List(Of Object)) As Boolean
-        __result = New List(Of Object) From {New ZENTAVIO.Attribute With {.AttributeNo = 1}, New ZENTAVIO.Attribute With {.AttributeNo = 2},
+    ''' <summary>The rows SQLFramework.SelectTable(Of Attribute, AttributeDetail), which the form's Load reads, gets: colour (red,
+    ''' and blue added later) and size (large).</summary>
+    Private Shared Function Attributes() As List(Of Object)
+        Return New List(Of Object) From {New ZENTAVIO.Attribute With {.AttributeNo = 1}, New ZENTAVIO.Attribute With {.AttributeNo = 2},
             New AttributeDetail With {.AttributeNo = 1, .AttributeDetailNo = 10, .AttributeValue = "Red"},
             New AttributeDetail With {.AttributeNo = 1, .AttributeDetailNo = 30, .AttributeValue = "Blue"},
             New AttributeDetail With {.AttributeNo = 2, .AttributeDetailNo = 20, .AttributeValue = "L"}}
-        Return False
     End Function
 
     ''' <summary>SQLFramework.Fill, the combinations used by transactions: none.</summary>
@@ -36,8 +35,7 @@ Public Class ProductCombinationsTests
         ProductEditTests.ProgramSQL()
         Dim Patches As New Harmony("BIS25Tests.ProductCombinations")
         Try
-            Patches.Patch(GetType(IxroRel.AdoNetOOP.SQLFramework).GetMethods.Single(Function(M) M.Name = "SelectTable" AndAlso M.GetGenericArguments.Length = 2).MakeGenericMethod(GetType(ZENTAVIO.Attribute), GetType(AttributeDetail)),
-                          New HarmonyMethod(GetType(ProductCombinationsTests), NameOf(Attributes)))
+            SyncTests.Reading(Patches, Attributes())
             Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Fill"), New HarmonyMethod(GetType(ProductCombinationsTests), NameOf(NoneUsed)))
             Patches.Patch(AccessTools.Method(GetType(AlriVio.Query), "GenerateNo", {GetType(String), GetType(String)}), New HarmonyMethod(GetType(ProductCombinationsTests), NameOf(NextNo)))
             ' Red-L, saved as combination 7 with its size row stored first, holding 5 in stock last sold at 9.

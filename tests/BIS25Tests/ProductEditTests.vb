@@ -9,12 +9,6 @@ Public Class ProductEditTests
     Private Shared Stored As List(Of Object)
     Private Shared Loaded As List(Of Product)
 
-    ''' <summary>SQLFramework.SelectTable(Of eight tables), which ProductForm's Load reads: the stored rows.</summary>
-    Private Shared Function StoredRows(ByRef __result As List(Of Object)) As Boolean
-        __result = Stored
-        Return False
-    End Function
-
     ''' <summary>DataContext.ExecuteMethodCall, which each SelectTable(Of T) hands its query to: the stored rows of T.</summary>
     Private Shared Function StoredOfType(methodInfo As MethodInfo, ByRef __result As System.Data.Linq.IExecuteResult) As Boolean
         Dim T = methodInfo.GetGenericArguments()(0)
@@ -65,8 +59,8 @@ Public Class ProductEditTests
         Loaded = New List(Of Product)
         Dim Patches As New Harmony("BIS25Tests.ProductEdit")
         Try
-            Patches.Patch(GetType(IxroRel.AdoNetOOP.SQLFramework).GetMethods.Single(Function(M) M.Name = "SelectTable" AndAlso M.GetGenericArguments.Length = 8).MakeGenericMethod(GetType(Account), GetType(Tax), GetType(Brand), GetType(InventoryPartType), GetType(Product), GetType(Category), GetType(Warehouse), GetType(CustomerType)),
-                          New HarmonyMethod(GetType(ProductEditTests), NameOf(StoredRows)))
+            ' SQLFramework.SelectTable(Of eight tables), which ProductForm's Load reads: the stored rows.
+            SyncTests.Reading(Patches, Stored)
             Patches.Patch(AccessTools.Method(GetType(System.Data.Linq.DataContext), "ExecuteMethodCall"), New HarmonyMethod(GetType(ProductEditTests), NameOf(StoredOfType)))
             Patches.Patch(AccessTools.Method(GetType(BIS25.ProductForm), "LoadData"), New HarmonyMethod(GetType(ProductEditTests), NameOf(LoadData)))
             ' The list hands the editor the product of the row, as EditProductForm does.

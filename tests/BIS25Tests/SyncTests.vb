@@ -8,12 +8,6 @@ Imports ZENTAVIO
 Public Class SyncTests
     Private Shared Written As List(Of String)
 
-    ''' <summary>SQLFramework.SelectTable(Of User, Role) on the target: it already holds role 2, synced before.</summary>
-    Private Shared Function SyncedBefore(ByRef __result As List(Of Object)) As Boolean
-        __result = New List(Of Object) From {New Role With {.RoleNo = 2}}
-        Return False
-    End Function
-
     ''' <summary>SQLFramework.AddDeleteQuery(TableName, ColumnName, Value) on the target.</summary>
     Private Shared Function Deleting(TableName As String, ByRef __result As Integer) As Boolean
         Written.Add("DELETE " & TableName)
@@ -39,7 +33,7 @@ Public Class SyncTests
         Dim Patches As New Harmony("BIS25Tests.Sync")
         Written = New List(Of String)
         Try
-            Patches.Patch(Framework.GetMethods.Single(Function(M) M.Name = "SelectTable" AndAlso M.GetGenericArguments.Length = 2).MakeGenericMethod(GetType(User), GetType(Role)), New HarmonyMethod(GetType(SyncTests), NameOf(SyncedBefore)))
+            Reading(Patches, New List(Of Object) From {New Role With {.RoleNo = 2}})
             Patches.Patch(AccessTools.Method(Framework, "AddDeleteQuery", {GetType(String), GetType(String), GetType(Object)}), New HarmonyMethod(GetType(SyncTests), NameOf(Deleting)))
             Patches.Patch(AccessTools.Method(Framework, "BulkInsertObject"), New HarmonyMethod(GetType(SyncTests), NameOf(Inserting)))
             For Each Name In {"Open", "AddInsertTransactionObject", "AddDeleteTransactionObject", "Commit", "RollBack"}
@@ -87,5 +81,38 @@ Public Class SyncTests
             SQL.UseEncryption = Encrypted
         End Try
         Assert.Contains(Server.Queries(), Function(Q) Q.Contains("SELECT * FROM " & IxroRel.Linq.LinQQueryBuilder.GetTableName(GetType(RoleCustomOtherModule)) & ";"))
+    End Sub
+
+    Private Shared Read As List(Of Object)
+
+    ''' <summary>SqlCommand.ExecuteReader, on which a SelectTable of several tables runs its selects: a reader of no server.</summary>
+    Private Shared Function NoServer(ByRef __result As SqlClient.SqlDataReader) As Boolean
+        __result = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(SqlClient.SqlDataReader)), SqlClient.SqlDataReader)
+        Return False
+    End Function
+
+    ''' <summary>SQLFramework.Translate, which reads the rows of each table a multiple select gets: the rows of Read.</summary>
+    Private Shared Function ReadRows(ByRef __result As Data.Linq.IMultipleResults) As Boolean
+        __result = New Results
+        Return False
+    End Function
+
+    Private Class Results
+        Implements Data.Linq.IMultipleResults
+        Public ReadOnly Property ReturnValue As Object Implements Data.Linq.IFunctionResult.ReturnValue
+        Public Function GetResult(Of TElement)() As IEnumerable(Of TElement) Implements Data.Linq.IMultipleResults.GetResult
+            Return Read.OfType(Of TElement).ToList
+        End Function
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+
+    ''' <summary>Has each SelectTable of several tables (SelectTable(Of T1, T2, ...)) read the rows of its tables from Rows, its
+    ''' reader closed as no server's.</summary>
+    Friend Shared Sub Reading(Patches As Harmony, Rows As List(Of Object))
+        Read = Rows
+        Patches.Patch(AccessTools.Method(GetType(SqlClient.SqlCommand), "ExecuteReader", Type.EmptyTypes), New HarmonyMethod(GetType(SyncTests), NameOf(NoServer)))
+        Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Translate"), New HarmonyMethod(GetType(SyncTests), NameOf(ReadRows)))
+        Patches.Patch(AccessTools.Method(GetType(SqlClient.SqlDataReader), "Close"), New HarmonyMethod(GetType(SyncTests), NameOf(Skip)))
     End Sub
 End Class
