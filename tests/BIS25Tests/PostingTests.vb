@@ -216,8 +216,8 @@ Public Class PostingTests
         Assert.Equal(3, Tickets.Select(Function(T) T.LotteryID).Distinct.Count)
     End Sub
 
-    ''' <summary>SqlProvider's IProvider.Execute, to which a BisDataContext's LINQ queries hand their expression: the expression run
-    ''' over the rows, each table it reads standing for the rows of its type.</summary>
+    ''' <summary>SqlProvider's IProvider.Execute, to which a BisDataContext's LINQ queries, and SQLFramework.SelectTable(Of T)(Where)
+    ''' its table, hand their expression: the expression run over the rows, each table it reads standing for the rows of its type.</summary>
     Friend Shared Function Linq(query As Expressions.Expression, ByRef __result As IExecuteResult) As Boolean
         __result = New Result(Expressions.Expression.Lambda(New OverRows().Visit(query)).Compile().DynamicInvoke())
         Return False
