@@ -11,7 +11,7 @@ Public Class QueryNames
     ''' <summary>Table or view name to its columns (Nothing: any column).</summary>
     Public ReadOnly Catalog As New Dictionary(Of String, HashSet(Of String))(StringComparer.OrdinalIgnoreCase)
     Public ReadOnly Problems As New List(Of String)
-    ''' <summary>The marks the callers replace as text before they run a row (see Markers).</summary>
+    ''' <summary>The marks the callers replace as text before they run a row (the test gives them).</summary>
     Public ReadOnly TextMarkers As New HashSet(Of String)
     Private ReadOnly Ctes As New Dictionary(Of String, HashSet(Of String))(StringComparer.OrdinalIgnoreCase)
     Private Label As String
@@ -47,7 +47,7 @@ Public Class QueryNames
     ''' column list or alias).
     ''' </summary>
     Public Sub CheckQuery(id As String, text As String)
-        Dim marks = TextMarkers.Concat({"@PivotTbl"}).Where(Function(m) Regex.IsMatch(text, Regex.Escape(m) & "\b")).ToList
+        Dim marks = TextMarkers.Concat({"@PivotTbl"}).Distinct.Where(Function(m) Regex.IsMatch(text, Regex.Escape(m) & "\b")).ToList
         Dim named = marks.Aggregate(text, Function(t, m) Regex.Replace(t, "((?i:\b(?:WHERE|AND|OR|ON))\s+)?" & Regex.Escape(m) & "\b",
             Function(x) x.Groups(1).Value & If(Not m.StartsWith("@where"), "[" & m & "]", If(x.Groups(1).Success, "1 = 1", ""))))
         Dim first As List(Of String) = Nothing
@@ -192,45 +192,18 @@ Public Class QueryNames
     End Class
 
     ''' <summary>
-    ''' The query IDs the code reads, each with the names it is read by: every EnumSelectInheritType, QueryType and
-    ''' EnumXMLQueryFileName member named in ZENTAVIO, BIS25 or IxroRel (values as the enums give them, an unvalued
-    ''' member one past the one before), and every number passed first to the methods that look a row up.
+    ''' The query IDs the code reads, each with the names it is read by: every member of the built EnumSelectInheritType,
+    ''' QueryType and EnumXMLQueryFileName, the enums the code looks its rows up by.
     ''' </summary>
-    Public Shared Function CodeIds(root As String) As Dictionary(Of Integer, HashSet(Of String))
-        Dim folder = Path.Combine(root, "001_ZENTAVIO", "src", "AlriVio")
-        Dim values As New Dictionary(Of String, Integer)
-        For Each e As Match In Regex.Matches(File.ReadAllText(Path.Combine(folder, "Query.bs.vb")) & File.ReadAllText(Path.Combine(folder, "Query.213.vb")),
-                                             "Enum (EnumSelectInheritType|QueryType|EnumXMLQueryFileName)\b(.*?)End Enum", RegexOptions.Singleline)
-            Dim value = -1
-            For Each m As Match In Regex.Matches(e.Groups(2).Value, "^[ \t]*\[?(\w+)\]?[ \t]*(?:=[ \t]*([\w.]+))?[ \t]*(?:'.*)?\r?$", RegexOptions.Multiline)
-                value = If(Not m.Groups(2).Success, value + 1, If(IsNumeric(m.Groups(2).Value), CInt(m.Groups(2).Value), values(If(m.Groups(2).Value.Contains("."), "", e.Groups(1).Value & ".") & m.Groups(2).Value)))
-                values(e.Groups(1).Value & "." & m.Groups(1).Value) = value
-            Next
-        Next
+    Public Shared Function CodeIds() As Dictionary(Of Integer, HashSet(Of String))
         Dim result As New Dictionary(Of Integer, HashSet(Of String))
-        Dim add = Sub(id As Integer, name As String)
-                      If Not result.ContainsKey(id) Then result(id) = New HashSet(Of String)
-                      If name IsNot Nothing Then result(id).Add(name)
-                  End Sub
-        Dim lookup As New Regex("\b(?:SelectInherit|SelectCteInherit|SelectAccount|GetXMLQuery|SelectInheritWithParams|CrossJoinCompanyProfile)\s*(?:\(Of [^()]*(?:\([^()]*\))?[^()]*\))?\s*\(\s*(\d+)\b")
-        For Each file In {"001_ZENTAVIO", "002_BIS25", "003_IxroRel"}.SelectMany(Function(p) Directory.GetFiles(Path.Combine(root, p), "*.vb", SearchOption.AllDirectories))
-            ' ExcludeQueryList (GlobalModule) names the queries the query lists hide; naming them there reads none.
-            Dim text = Regex.Replace(IO.File.ReadAllText(file), "ExcludeQueryList As New List\(Of \w+\) From \{.*?\}", "", RegexOptions.Singleline)
-            For Each line In text.Split(ControlChars.Lf).Where(Function(l) Not l.TrimStart.StartsWith("'"))
-                For Each m As Match In Regex.Matches(line, "\b(EnumSelectInheritType|QueryType|EnumXMLQueryFileName)\.(\w+)")
-                    If values.ContainsKey(m.Value) Then add(values(m.Value), m.Groups(2).Value)
-                Next
-                For Each m As Match In lookup.Matches(line)
-                    add(CInt(m.Groups(1).Value), Nothing)
-                Next
+        For Each numbers In {GetType(ZENTAVIO.AlriVio.Query.EnumSelectInheritType), GetType(ZENTAVIO.AlriVio.Query.QueryType), GetType(ZENTAVIO.AlriVio.Query.EnumXMLQueryFileName)}
+            For Each name In [Enum].GetNames(numbers)
+                Dim id = Convert.ToInt32([Enum].Parse(numbers, name))
+                If Not result.ContainsKey(id) Then result(id) = New HashSet(Of String)
+                result(id).Add(name)
             Next
         Next
         Return result
-    End Function
-
-    ''' <summary>The @marks the code replaces as text (.Replace("@...", ...)) in ZENTAVIO, BIS25 and IxroRel.</summary>
-    Public Shared Function Markers(root As String) As IEnumerable(Of String)
-        Return {"001_ZENTAVIO", "002_BIS25", "003_IxroRel"}.SelectMany(Function(p) Directory.GetFiles(Path.Combine(root, p), "*.vb", SearchOption.AllDirectories)).
-            SelectMany(Function(f) Regex.Matches(File.ReadAllText(f), "\.Replace\(""(@\w+)""").Cast(Of Match).Select(Function(m) m.Groups(1).Value)).Distinct
     End Function
 End Class

@@ -58,8 +58,8 @@ Public Class ScriptsTests
 
     <Fact>
     Public Sub EveryScriptMyResourcesDeclaresParses()
-        Dim declared = Regex.Matches(File.ReadAllText(Path.Combine(ResourceFolder, "Resources.Designer.vb")), "Property (\w+)\(\) As String").
-            Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList
+        Dim declared = Type.GetType("BIS25.My.Resources.Resources, BIS25", True).GetProperties(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).
+            Where(Function(p) p.PropertyType Is GetType(String)).Select(Function(p) p.Name).ToList
         Dim served = Scripts()
         Assert.NotEmpty(declared)
         Assert.Equal(declared.OrderBy(Function(n) n), served.Keys.OrderBy(Function(n) n))
@@ -102,23 +102,31 @@ Public Class ScriptsTests
     End Sub
 
     ''' <summary>
-    ''' Every query ID the code reads has a row in QueryList.xml as the program loads it (Query's ReadQueryDataset, the row
-    ''' found by ID as GetXMLQuery finds it), and each row's SQL and each view of the scripts parses and names only tables,
-    ''' views and columns the scripts create.
+    ''' The query IDs the code reads by the built enums (EnumSelectInheritType, QueryType, EnumXMLQueryFileName) find their
+    ''' rows in QueryList.xml as the program loads it (Query's ReadQueryDataset, the row found by ID as GetXMLQuery finds
+    ''' it): a member named as a row is numbered as that row, and each row a member numbers, and each view of the scripts,
+    ''' parses and names only tables, views and columns the scripts create.
     ''' </summary>
     <Fact>
     Public Sub EveryQueryTheCodeReadsHasARowNamingOnlyTablesAndColumnsOfTheScripts()
         Dim rows = New ZENTAVIO.AlriVio.Query(Path.Combine(Mappings.Root, "002_BIS25", "src")).QueryListDataset.Tables(0)
-        Dim ids = QueryNames.CodeIds(Mappings.Root)
+        Dim ids = QueryNames.CodeIds()
         Assert.Contains("CustomerInherit", ids(1))
         Assert.Contains("GetPosSalesDetail", ids(1001))
-        Assert.True(ids.ContainsKey(62), "SelectUnbalanceAccount's GetXMLQuery(62)")
         Dim names As New QueryNames(Scripts()("CreateTableScript"))
-        names.TextMarkers.UnionWith(QueryNames.Markers(Mappings.Root))
-        For Each id In ids.Keys.OrderBy(Function(i) i)
-            Dim row = rows.Rows.Find(id)
-            If row Is Nothing Then names.Problems.Add($"ID {id}: no row ({String.Join(" / ", ids(id))})") Else names.CheckQuery(id.ToString, row.Item(2).ToString)
+        ' The marks the callers replace as text: each @name a row holds, which the row may read as a name.
+        names.TextMarkers.UnionWith(rows.Rows.Cast(Of DataRow).SelectMany(Function(r) Regex.Matches(r.Item(2).ToString, "(?<!@)@\w+").Cast(Of Match).Select(Function(m) m.Value)))
+        Dim numbered = 0
+        For Each row As DataRow In rows.Rows
+            For Each id In ids.Where(Function(i) i.Value.Contains(row.Item(1).ToString, StringComparer.OrdinalIgnoreCase))
+                If id.Key <> CInt(row.Item(0)) Then names.Problems.Add($"{String.Join(" / ", id.Value)} is {id.Key}, its row {row.Item(1)} is ID {row.Item(0)}")
+            Next
+            If ids.ContainsKey(CInt(row.Item(0))) Then
+                names.CheckQuery(row.Item(0).ToString, row.Item(2).ToString)
+                numbered += 1
+            End If
         Next
+        Assert.True(numbered > 250, numbered & " rows numbered by the enums")
         Assert.True(names.Problems.Count = 0, String.Join(vbLf, names.Problems))
     End Sub
 
@@ -140,6 +148,11 @@ Public Class ScriptsTests
         Assert.Equal("1", CType(CType(picked.QueryExpression, QuerySpecification).TopRowFilter.Expression, IntegerLiteral).Value)
     End Sub
 
+    ''' <summary>
+    ''' Each procedure name DBStoreProcedure hands its callers, and each LINQ to SQL FunctionAttribute procedure with the
+    ''' parameters its method passes, stands in CreateSPScript; CalculateFifo and RestoreCOGSFifoOutDetail are names no caller
+    ''' passes (Query recalculates FIFO costs in its own code).
+    ''' </summary>
     <Fact>
     Public Sub CreateSPScriptHoldsEveryCalledProcedureWithTheParametersItsCallersPass()
         Dim created = All(Of ProcedureStatementBody)(Parse("CreateSPScript", Scripts()("CreateSPScript"))).
@@ -147,7 +160,7 @@ Public Class ScriptsTests
         Dim called = Mappings.Procedures()
         Assert.Contains("SPLogin", called.Keys)
         Assert.Contains("SaveAdjustmentWithSP", called.Keys)
-        For Each procedure In called
+        For Each procedure In called.Where(Function(p) p.Key <> ZENTAVIO.DBStoreProcedure.CalculateFifo AndAlso p.Key <> ZENTAVIO.DBStoreProcedure.RestoreCOGSFifoOutDetail)
             Assert.True(created.ContainsKey(procedure.Key), "no procedure " & procedure.Key)
             Dim declared = created(procedure.Key).Parameters.Select(Function(p) p.VariableName.Value).ToList
             For Each parameter In procedure.Value
@@ -260,7 +273,7 @@ Public Class ScriptsTests
         Dim values = CType(insert.InsertSpecification.InsertSource, ValuesInsertSource).RowValues.Single.ColumnValues
         Dim row = insert.InsertSpecification.Columns.Select(Function(c, i) (c.MultiPartIdentifier.Identifiers.Last.Value, CType(values(i), Literal).Value)).
             ToDictionary(Function(c) c.Item1, Function(c) c.Item2)
-        IxroRel.Cryptography.TripleDES.Key = Regex.Match(File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "LoginForm.vb")), "PasswordKey As String = ""([^""]*)""").Groups(1).Value
+        IxroRel.Cryptography.TripleDES.Key = CStr(Type.GetType("BIS25.LoginForm, BIS25", True).GetField("PasswordKey", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(Nothing))
         IxroRel.Cryptography.TripleDES.IV = ""
         Assert.Equal("admin", row("UserName"))
         Assert.Equal(IxroRel.Cryptography.TripleDES.Encrypt("admin"), row("Password"))

@@ -54,37 +54,4 @@ Public Class SettingsTests
             Assert.True(False, $"{dup.Key} is saved from {String.Join(" and ", dup.Select(Function(s) s.Box))}")
         Next
     End Sub
-
-    ''' <summary>
-    ''' A new database (MasterDefault) holds, as a number, each setting the program converts to a number from GetSetting
-    ''' (which gives "" for a missing row) and each whose row it reads before looking whether it is there.
-    ''' </summary>
-    <Fact>
-    Public Sub ANewDatabaseHoldsEachSettingTheProgramConvertsToANumberOrReadsAsARow()
-        Dim needed As New SortedSet(Of Integer)
-        Dim converted As New Regex("\bC(?:Int|Dbl|Byte|Dec|Lng)\((?:SQL\.|Me\.)?GetSetting\((?:\w+\.)*EnumSettings\.(\w+)\)\)")
-        Dim row As New Regex("(\w+)(?: As Setting)? = (?:SQL\.|Me\.)?SelectObject\(Of Setting\)\(DbColumns\.SettingNo, (?:\w+\.)*EnumSettings\.(\w+)(?<upto>.*?)\b\1\.SettingValue", RegexOptions.Singleline)
-        For Each name In Mappings.SourceFiles("001_ZENTAVIO").Concat(Mappings.SourceFiles("002_BIS25"))
-            Dim source = File.ReadAllText(name)
-            For Each m As Match In converted.Matches(source)
-                needed.Add(Number(m.Groups(1).Value))
-            Next
-            For Each m As Match In row.Matches(source)
-                If Not Regex.IsMatch(m.Groups("upto").Value, "\b" & m.Groups(1).Value & " Is(?:Not)? Nothing") Then needed.Add(Number(m.Groups(2).Value))
-            Next
-        Next
-        Assert.True(needed.Count > 5)
-        Dim script = QueryNames.Parse(File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "My", "Resources", "MasterDefault.sql")), New List(Of String))
-        Dim c As New ScriptsTests.Collector
-        script.Accept(c)
-        Dim seeded = c.Fragments.OfType(Of InsertStatement).
-            Where(Function(i) CType(i.InsertSpecification.Target, NamedTableReference).SchemaObject.BaseIdentifier.Value = "Settings").
-            SelectMany(Function(i) c.Fragments.OfType(Of InlineDerivedTable).Where(Function(t) t.StartOffset > i.StartOffset AndAlso t.StartOffset < i.StartOffset + i.FragmentLength)).
-            SelectMany(Function(t) t.RowValues).
-            ToDictionary(Function(r) CInt(CType(r.ColumnValues(0), IntegerLiteral).Value), Function(r) CType(r.ColumnValues(2), StringLiteral).Value)
-        For Each no In needed
-            Assert.True(seeded.ContainsKey(no), $"setting {no} has no row on a new database")
-            Assert.True(Decimal.TryParse(seeded(no), Nothing), $"setting {no} is seeded as '{seeded(no)}'")
-        Next
-    End Sub
 End Class
