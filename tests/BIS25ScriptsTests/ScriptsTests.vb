@@ -201,27 +201,76 @@ Public Class ScriptsTests
         Assert.True(reads.Problems.Count = 0, String.Join(vbLf, reads.Problems))
     End Sub
 
-    ''' <summary>Query.SelectLoadDetailUsingSP reads each FunctionAttribute procedure's result sets in turn as entity types.</summary>
+    ''' <summary>
+    ''' Stands in for SQL Server behind a LINQ to SQL procedure call (DataContext.ExecuteMethodCall): the procedure called,
+    ''' and its result sets, one row each, noting the entity type the caller reads from each in turn.
+    ''' </summary>
+    Private Class ResultSets
+        Implements Data.Linq.IMultipleResults, Data.Linq.IExecuteResult
+        Public Shared Procedure As String
+        Public Shared ReadOnly Read As New List(Of Type)
+
+        Private Shared Function Called(methodInfo As Reflection.MethodInfo, ByRef __result As Data.Linq.IExecuteResult) As Boolean
+            Procedure = Reflection.CustomAttributeExtensions.GetCustomAttribute(Of Data.Linq.Mapping.FunctionAttribute)(methodInfo).Name.Split("."c).Last.Trim
+            __result = New ResultSets
+            Return False
+        End Function
+
+        Public Function GetResult(Of TElement)() As IEnumerable(Of TElement) Implements Data.Linq.IMultipleResults.GetResult
+            Read.Add(GetType(TElement))
+            Return {Activator.CreateInstance(Of TElement)()}
+        End Function
+
+        Public ReadOnly Property ReturnValue As Object Implements Data.Linq.IMultipleResults.ReturnValue, Data.Linq.IExecuteResult.ReturnValue
+            Get
+                Return Me
+            End Get
+        End Property
+
+        Public Function GetParameterValue(parameterIndex As Integer) As Object Implements Data.Linq.IExecuteResult.GetParameterValue
+            Return Nothing
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+
+        ''' <summary>Runs Query.SelectLoadDetailUsingSP for load, the procedure call standing in as above.</summary>
+        Public Shared Sub Run(load As ZENTAVIO.AlriVio.Query.EnumSelectStoreProcedure)
+            Procedure = Nothing
+            Read.Clear()
+            Dim patches As New HarmonyLib.Harmony("BIS25ScriptsTests.ResultSets")
+            Try
+                patches.Patch(HarmonyLib.AccessTools.Method(GetType(Data.Linq.DataContext), "ExecuteMethodCall"), New HarmonyLib.HarmonyMethod(GetType(ResultSets), NameOf(Called)))
+                Dim SQL As New ZENTAVIO.AlriVio.Query("Data Source=127.0.0.1,1;User ID=u;Password=p", Path.Combine(Mappings.Root, "002_BIS25", "src"))
+                SQL.SelectLoadDetailUsingSP(load, "1")
+            Finally
+                patches.UnpatchAll("BIS25ScriptsTests.ResultSets")
+            End Try
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Query.SelectLoadDetailUsingSP reads each load procedure's result sets in turn as entity types: run for each load, the
+    ''' tables of the types it reads stand in the order the procedure's SELECTs return them.
+    ''' </summary>
     <Fact>
     Public Sub LoadProceduresReturnTheResultSetsTheirCallerReadsInItsOrder()
         Dim procedures = All(Of ProcedureStatementBody)(Parse("CreateSPScript", Scripts()("CreateSPScript"))).
             ToDictionary(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value.Trim(), StringComparer.OrdinalIgnoreCase)
-        Dim methods As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Dim classes As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-        Mappings.Procedures(methods)
         Mappings.Tables(classes)
-        Dim reader = File.ReadAllText(Path.Combine(Mappings.Root, "001_ZENTAVIO", "src", "AlriVio", "Query.4.vb"))
-        Dim branches = Regex.Matches(reader, "DC\.(\w+MultiResult)\(").Cast(Of Match).ToList
-        Assert.NotEmpty(branches)
-        For i = 0 To branches.Count - 1
-            Dim upTo = If(i + 1 < branches.Count, branches(i + 1).Index, reader.Length)
-            Dim read = Regex.Matches(reader.Substring(branches(i).Index, upTo - branches(i).Index), "GetResult\(Of \[?(\w+)\]?\)").
-                Cast(Of Match).Select(Function(m) classes(m.Groups(1).Value)).ToList
-            Dim procedure = procedures(methods(branches(i).Groups(1).Value))
-            Dim selected = All(Of SelectStatement)(procedure).
+        Dim ran As New List(Of String)
+        For Each load In [Enum].GetValues(GetType(ZENTAVIO.AlriVio.Query.EnumSelectStoreProcedure)).Cast(Of ZENTAVIO.AlriVio.Query.EnumSelectStoreProcedure)
+            ResultSets.Run(load)
+            If ResultSets.Procedure Is Nothing Then Continue For
+            ran.Add(ResultSets.Procedure)
+            Dim read = ResultSets.Read.Select(Function(t) classes(t.Name)).ToList
+            Dim selected = All(Of SelectStatement)(procedures(ResultSets.Procedure)).
                 Select(Function(q) CType(CType(q.QueryExpression, QuerySpecification).FromClause.TableReferences.Single, NamedTableReference).SchemaObject.BaseIdentifier.Value).ToList
-            Assert.Equal(read, selected, StringComparer.OrdinalIgnoreCase)
+            Assert.True(read.SequenceEqual(selected, StringComparer.OrdinalIgnoreCase), $"{load} reads {String.Join(", ", read)} from {ResultSets.Procedure}, which returns {String.Join(", ", selected)}")
         Next
+        Assert.Contains("SPLogin", ran)
+        Assert.Contains("SPLoadAdjustment", ran)
     End Sub
 
     ''' <summary>The callers put names and paths in place of these marks as text before they run the script.</summary>
