@@ -299,11 +299,64 @@ Public Class ScriptsTests
         If resource = "AttachScript" Then Assert.Equal(AttachMode.Attach, All(Of CreateDatabaseStatement)(tree).Single.AttachMode)
     End Sub
 
+    ''' <summary>
+    ''' Stands in for SQL Server behind CreateDBForm's OK: the database is made, the scripts run, and each SqlFramework
+    ''' ExecuteNonQuery is noted with the names of the parameters it passes.
+    ''' </summary>
+    Private Class NewDatabase
+        Public Shared ReadOnly Sent As New List(Of Tuple(Of String, List(Of String)))
+
+        Private Shared Function Skip() As Boolean
+            Return False
+        End Function
+
+        Private Shared Function Done(ByRef __result As Boolean) As Boolean
+            __result = True
+            Return False
+        End Function
+
+        Private Shared Function Sending(cmdText As String, commandParameters As Data.Common.DbParameter(), ByRef __result As Integer) As Boolean
+            Sent.Add(Tuple.Create(cmdText, If(commandParameters, {}).Select(Function(p) p.ParameterName).ToList))
+            Return False
+        End Function
+
+        Private Shared Function Shown(Prompt As Object) As Boolean
+            Throw New InvalidOperationException("CreateDBForm says: " & CStr(Prompt))
+        End Function
+
+        ''' <summary>Fills in CreateDBForm and clicks OK.</summary>
+        Public Shared Sub Run()
+            Sent.Clear()
+            Dim framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+            Dim patches As New HarmonyLib.Harmony("BIS25ScriptsTests.NewDatabase")
+            Try
+                For Each name In {"PrepareConnection", "Open", "Commit"}
+                    patches.Patch(HarmonyLib.AccessTools.Method(framework, name), New HarmonyLib.HarmonyMethod(GetType(NewDatabase), NameOf(Skip)))
+                Next
+                patches.Patch(HarmonyLib.AccessTools.Method(framework, "CreateDatabase"), New HarmonyLib.HarmonyMethod(GetType(NewDatabase), NameOf(Done)))
+                patches.Patch(HarmonyLib.AccessTools.Method(framework, "BeginTransaction", Type.EmptyTypes), New HarmonyLib.HarmonyMethod(GetType(NewDatabase), NameOf(Done)))
+                patches.Patch(HarmonyLib.AccessTools.Method(GetType(ZENTAVIO.AlriVio.Query), "ExecuteSQLStatement"), New HarmonyLib.HarmonyMethod(GetType(NewDatabase), NameOf(Done)))
+                patches.Patch(HarmonyLib.AccessTools.Method(framework, "ExecuteNonQuery", {GetType(CommandType), GetType(String), GetType(Data.Common.DbParameter()), GetType(Boolean)}), New HarmonyLib.HarmonyMethod(GetType(NewDatabase), NameOf(Sending)))
+                patches.Patch(HarmonyLib.AccessTools.Method(GetType(Microsoft.VisualBasic.Interaction), "MsgBox"), New HarmonyLib.HarmonyMethod(GetType(NewDatabase), NameOf(Shown)))
+                Dim form = Activator.CreateInstance(Type.GetType("BIS25.CreateDBForm, BIS25", True))
+                Dim box = Function(name As String) CType(HarmonyLib.AccessTools.Field(form.GetType, "_" & name).GetValue(form), Windows.Forms.Control)
+                box("ServerNameVTextbox").Text = "127.0.0.1"
+                box("PortVTextbox").Text = "1433"
+                box("LocationVTextbox").Text = Path.Combine(Path.GetTempPath, "Shop.mdf")
+                HarmonyLib.AccessTools.Method(form.GetType, "OKButton_Click").Invoke(form, {Nothing, EventArgs.Empty})
+            Finally
+                patches.UnpatchAll("BIS25ScriptsTests.NewDatabase")
+            End Try
+        End Sub
+    End Class
+
+    ''' <summary>CreateDBForm runs LicenceValidate on a new database with its parameters; the script reads only those.</summary>
     <Fact>
     Public Sub LicenceValidateReadsOnlyTheParametersItsCallersPass()
         Dim tree = Parse("LicenceValidate", Scripts()("LicenceValidate"))
-        Dim passed = Regex.Matches(File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "CreateDBForm.vb")), "New SqlParameter\(""(@\w+)""").
-            Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList
+        NewDatabase.Run()
+        Dim served = New Resources.ResourceManager("BIS25.Resources", Type.GetType("BIS25.CreateDBForm, BIS25", True).Assembly).GetString("LicenceValidate")
+        Dim passed = NewDatabase.Sent.Single(Function(s) s.Item1 = served).Item2
         Dim declared = All(Of DeclareVariableElement)(tree).Select(Function(d) d.VariableName.Value).ToList
         Dim used = All(Of VariableReference)(tree).Select(Function(v) v.Name).Distinct.ToList
         Assert.Contains("@License", passed)
