@@ -1,3 +1,4 @@
+Imports HarmonyLib
 Imports System.IO
 Imports System.Text.RegularExpressions
 Imports System.Xml.Linq
@@ -452,47 +453,141 @@ Public Class ScriptsTests
     End Sub
 
     ''' <summary>
-    ''' The Report tab's catalogue: each report a filter form opens (one FilterReportForm finds a layout for, or one
-    ''' ReportTabPage hands to a MultiFilterReportForm, which loads the layout named after the report) has its Reports row in
-    ''' MasterDefault, its layout in the Report folder the build copies beside the program, and a Case in
-    ''' ReportForm.SetDataSource that calls a data-layer builder; a row without a layout is one FilterReportForm lays out
-    ''' itself. The reports named below have a layout but no builder for their rows (README), so no row.
+    ''' Stands in for the screens and SQL Server behind the Report tab: the focused catalogue row the tab opens, the filter
+    ''' dialog it shows (noted, then cancelled), the data-layer builder ReportForm.SetDataSource calls (noted, then stopped)
+    ''' and any message (a failure).
+    ''' </summary>
+    Private Class Reports
+        Public Shared Row As DataRowView
+        Public Shared Dialog As Type
+        Public Shared Built As String
+
+        Private Class Stopped
+            Inherits Exception
+        End Class
+
+        Private Shared Function Focused(ByRef __result As Object) As Boolean
+            __result = Row
+            Return False
+        End Function
+
+        Private Shared Function Showing(__instance As Windows.Forms.Form, ByRef __result As Windows.Forms.DialogResult) As Boolean
+            Dialog = __instance.GetType
+            __result = Windows.Forms.DialogResult.Cancel
+            Return False
+        End Function
+
+        Private Shared Function Building(__originalMethod As Reflection.MethodBase) As Boolean
+            Built = __originalMethod.Name
+            Throw New Stopped
+        End Function
+
+        Private Shared Function Shown() As Boolean
+            Throw New InvalidOperationException("a message is shown")
+        End Function
+
+        ''' <summary>Each report number to what the program does with it: the layout file a filter form opens ("" for none),
+        ''' the dialog the Report tab shows for it, and the builder SetDataSource calls for it (Nothing for none).</summary>
+        Public Shared Function Run(numbers As IEnumerable(Of Integer)) As Dictionary(Of Integer, (Layouts As List(Of String), Dialog As Type, Builder As String))
+            Dim result As New Dictionary(Of Integer, (Layouts As List(Of String), Dialog As Type, Builder As String))
+            Dim program = Type.GetType("BIS25.ReportTabPage, BIS25", True).Assembly
+            Dim SQL = AccessTools.Property(program.GetType("BIS25.GlobalModule", True), "SQL").GetValue(Nothing)
+            Dim patches As New HarmonyLib.Harmony("BIS25ScriptsTests.Reports")
+            Try
+                patches.Patch(AccessTools.Method(GetType(DevExpress.XtraGrid.Views.Base.ColumnView), "GetFocusedRow"), New HarmonyMethod(GetType(Reports), NameOf(Focused)))
+                patches.Patch(AccessTools.Method(GetType(Windows.Forms.Form), "ShowDialog", Type.EmptyTypes), New HarmonyMethod(GetType(Reports), NameOf(Showing)))
+                patches.Patch(AccessTools.Method(GetType(Microsoft.VisualBasic.Interaction), "MsgBox"), New HarmonyMethod(GetType(Reports), NameOf(Shown)))
+                For Each show In GetType(Windows.Forms.MessageBox).GetMethods.Where(Function(m) m.Name = "Show")
+                    patches.Patch(show, New HarmonyMethod(GetType(Reports), NameOf(Shown)))
+                Next
+                Dim layer As Type = SQL.GetType
+                Do While layer IsNot GetType(Object)
+                    For Each builder In layer.GetMethods(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.DeclaredOnly).
+                        Where(Function(m) m.Name.StartsWith("Create") AndAlso Not m.ContainsGenericParameters AndAlso Not m.IsAbstract)
+                        patches.Patch(builder, New HarmonyMethod(GetType(Reports), NameOf(Building)))
+                    Next
+                    layer = layer.BaseType
+                Loop
+                ZENTAVIO.AlriVio.MySettings.ReportFolder = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Report")
+                Dim tab = Runtime.Serialization.FormatterServices.GetUninitializedObject(program.GetType("BIS25.ReportTabPage", True))
+                AccessTools.Field(tab.GetType, "_GridView2").SetValue(tab, New DevExpress.XtraGrid.Views.Grid.GridView)
+                Dim catalogue As New DataTable
+                For Each column In {"ReportType", "ReportNo", "FileName"}
+                    catalogue.Columns.Add(column, If(column = "FileName", GetType(String), GetType(Integer)))
+                Next
+                For Each number In numbers
+                    ' GetReportFilename, as PrintOrPreview calls it, with the inputs some reports ask for filled in, under either
+                    ' WIPincludewocost (which picks one of two layouts for the production cost report).
+                    Dim layouts As New List(Of String)
+                    For Each withoutCost In {False, True}
+                        AccessTools.Field(program.GetType("BIS25.GlobalModule", True), "WIPincludewocost").SetValue(Nothing, withoutCost)
+                        Dim filter = CType(Activator.CreateInstance(program.GetType("BIS25.FilterReportForm", True)), Windows.Forms.Form)
+                        AccessTools.Property(filter.GetType, "Report").SetValue(filter, New BIS25.ReportView With {.ReportNo = number})
+                        For Each box In {"DayMultiTypeTextBox", "PersenMultiTypeTextBox"}
+                            CType(AccessTools.Field(filter.GetType, "_" & box).GetValue(filter), Windows.Forms.Control).Text = "30"
+                        Next
+                        CType(AccessTools.Field(filter.GetType, "_ConditionComboBox").GetValue(filter), Windows.Forms.ComboBox).SelectedIndex = 0
+                        Dim layout = CStr(AccessTools.Method(filter.GetType, "GetReportFilename").Invoke(filter, {number}))
+                        filter.Dispose()
+                        If layout <> "" AndAlso Not layouts.Contains(layout.Substring(layout.LastIndexOf("\"c) + 1)) Then layouts.Add(layout.Substring(layout.LastIndexOf("\"c) + 1))
+                    Next
+                    AccessTools.Field(program.GetType("BIS25.GlobalModule", True), "WIPincludewocost").SetValue(Nothing, False)
+                    ' The Report tab's double click on the report's catalogue row.
+                    catalogue.Rows.Clear()
+                    catalogue.Rows.Add(ZENTAVIO.AlriVio.Query.ModuleItemTypes.Query, number, "")
+                    Row = catalogue.DefaultView(0)
+                    Dialog = Nothing
+                    AccessTools.Method(tab.GetType, "RowCellDoubleClick").Invoke(tab, {New DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs(Windows.Forms.MouseButtons.Left, 2, 0, 0, 0, 0, Nothing)})
+                    ' ReportForm.SetDataSource for the report.
+                    Dim view = CType(Activator.CreateInstance(program.GetType("BIS25.ReportForm", True)), Windows.Forms.Form)
+                    Dim viewer As Object = AccessTools.Field(view.GetType, "_DocumentViewer1").GetValue(view)
+                    viewer.DocumentSource = New DevExpress.XtraReports.UI.XtraReport
+                    AccessTools.Property(view.GetType, "ReportType").SetValue(view, number)
+                    AccessTools.Property(view.GetType, "FromDate").SetValue(view, New Date?(Today.AddMonths(-1)))
+                    AccessTools.Property(view.GetType, "ToDate").SetValue(view, New Date?(Today))
+                    Built = Nothing
+                    Try
+                        AccessTools.Method(view.GetType, "SetDataSource").Invoke(view, Nothing)
+                    Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is Stopped
+                    End Try
+                    view.Dispose()
+                    result(number) = (layouts, Dialog, Built)
+                Next
+            Finally
+                patches.UnpatchAll("BIS25ScriptsTests.Reports")
+            End Try
+            Return result
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The Report tab's catalogue, each report run as the program opens it: each report a filter form opens (one
+    ''' FilterReportForm finds a layout for, or one the Report tab hands to a MultiFilterReportForm, which loads the layout
+    ''' named after the report) has its Reports row in MasterDefault, its layout in the Report folder the build copies beside
+    ''' the program, and a builder ReportForm.SetDataSource calls; a row without a layout is one the tab hands to
+    ''' FilterReportForm, which finds it no layout. The reports named below have a layout but no builder for their rows
+    ''' (README), so no row.
     ''' </summary>
     <Fact>
     Public Sub EachReportAFilterFormOpensHasItsCatalogueRowLayoutAndBuilder()
-        Dim source = Path.Combine(Mappings.Root, "002_BIS25", "src")
         Dim copied = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Report")
-        Dim types = Type.GetType("ZENTAVIO.AlriVio.Query+ReportTypes, ZENTAVIO", True)
+        Dim types = GetType(ZENTAVIO.AlriVio.Query.ReportTypes)
         Dim number = Function(name As String) Convert.ToInt32([Enum].Parse(types, name, True))
-        Dim code = Function(name As String) File.ReadAllText(Path.Combine(source, name))
-        Dim members = Function(text As String) Regex.Matches(text, "ReportTypes\.(\w+)").Cast(Of Match).Select(Function(m) number(m.Groups(1).Value))
-        For Each form In Directory.GetFiles(source, "*FilterReport*.vb")
-            For Each m As Match In Regex.Matches(File.ReadAllText(form), "(?:ReportFileName\(|ReportFolder & )""\\?([\w.]+)""")
-                Assert.True(File.Exists(Path.Combine(copied, m.Groups(1).Value)), "no layout " & m.Groups(1).Value)
-            Next
-        Next
-        Dim opened As New Dictionary(Of Integer, String)
-        Dim mapping = code("FilterReportForm.3.vb")
-        For Each c As Match In Regex.Matches(mapping.Remove(mapping.IndexOf("GetSubReportFilename")), "Case \(?(ReportTypes\.[\w, .]+?)\)?\r?\n(?:(?!Case ).)*?ReportFileName\(""([\w.]+)""", RegexOptions.Singleline)
-            For Each n In members(c.Groups(1).Value).Where(Function(r) Not opened.ContainsKey(r))
-                opened(n) = c.Groups(2).Value
-            Next
-        Next
-        Dim tab = code("ReportTabPage.vb")
-        For Each c As Match In Regex.Matches(tab.Substring(tab.IndexOf("Sub RowCellDoubleClick")), "(= ReportTypes\.\w+(?: Or [^\n]*)?) Then\s+If frm IsNot Nothing Then\s+Dim newfilter As New (\w+)")
-            If code(c.Groups(2).Value & ".vb").Contains("Inherits MultiFilterReportForm") Then
-                For Each n In members(c.Groups(1).Value) : opened(n) = [Enum].ToObject(types, n).ToString & ".repx" : Next
+        Dim numbers = [Enum].GetValues(types).Cast(Of Object).Select(Function(n) Convert.ToInt32(n)).Distinct.Where(Function(n) n <> number("ListofAccount")).ToList
+        Dim runs = Reports.Run(numbers)
+        Dim multiFilter = Type.GetType("BIS25.MultiFilterReportForm, BIS25", True)
+        Dim opened As New Dictionary(Of Integer, List(Of String))
+        For Each run In runs
+            If run.Value.Dialog IsNot Nothing AndAlso multiFilter.IsAssignableFrom(run.Value.Dialog) Then
+                opened(run.Key) = New List(Of String) From {[Enum].ToObject(types, run.Key).ToString & ".repx"}
+            ElseIf run.Value.Layouts.Count > 0 Then
+                opened(run.Key) = run.Value.Layouts
             End If
         Next
         Dim catalogue = All(Of InsertStatement)(Parse("MasterDefault", Scripts()("MasterDefault"))).
             Where(Function(i) CType(i.InsertSpecification.Target, NamedTableReference).SchemaObject.BaseIdentifier.Value = "Reports").
             SelectMany(Function(i) All(Of InlineDerivedTable)(i).Single.RowValues).
             ToDictionary(Function(r) CInt(CType(r.ColumnValues(0), IntegerLiteral).Value), Function(r) CType(r.ColumnValues(3), StringLiteral).Value)
-        Dim body = code("ReportForm.vb")
-        body = body.Substring(body.IndexOf("Sub SetDataSource"))
-        Dim built = Regex.Matches(body.Remove(body.IndexOf("End Sub")), "Case (ReportTypes\.[\w, .]+)((?:(?!Case ).)*)", RegexOptions.Singleline).Cast(Of Match).
-            Where(Function(c) c.Groups(2).Value.Contains("SQL.Create")).SelectMany(Function(c) members(c.Groups(1).Value)).ToList
-        Dim laidOutByTheForm = members(String.Join(" ", Regex.Matches(code("FilterReportForm.4.vb"), "Case CInt\(ReportTypes\.\w+\)").Cast(Of Match).Select(Function(m) m.Value))).ToList
         Dim noBuilder = {"LaporanPiutangByTipe", "AnggotaMemberReport", "PenyusutanbyWODetailReport", "LaporanSalesmanAttendence",
             "LaporanSelisihPerubahanStatus", "LaporanSelisihPerubahanStatusSelesai", "BarangPalingLakuByCategoryReport",
             "BarangPalingLakuByWarehouseReport", "BarangPalingLakuReport", "GuestVisitReport", "PembayaranCustomerSupplierDetailReport",
@@ -500,11 +595,14 @@ Public Class ScriptsTests
         Assert.True(opened.Count > 280, opened.Count & " reports")
         For Each report In opened.Where(Function(r) Not noBuilder.Contains(r.Key))
             Assert.True(catalogue.ContainsKey(report.Key), $"report {report.Key}: no Reports row")
-            Assert.True(File.Exists(Path.Combine(copied, report.Value)), $"report {report.Key}: no layout {report.Value}")
-            Assert.True(built.Contains(report.Key), $"report {report.Key}: SetDataSource calls no builder")
+            For Each layoutFile In report.Value
+                Assert.True(File.Exists(Path.Combine(copied, layoutFile)), $"report {report.Key}: no layout {layoutFile}")
+            Next
+            Assert.True(runs(report.Key).Builder IsNot Nothing, $"report {report.Key}: SetDataSource calls no builder")
         Next
+        Dim filterForm = Type.GetType("BIS25.FilterReportForm, BIS25", True)
         For Each row In catalogue.Where(Function(r) r.Key <> number("ListofAccount"))
-            Assert.True(If(row.Value = "", laidOutByTheForm.Contains(row.Key), opened.ContainsKey(row.Key) AndAlso opened(row.Key) = row.Value), $"Reports row {row.Key} {row.Value}")
+            Assert.True(If(row.Value = "", runs(row.Key).Dialog Is filterForm AndAlso runs(row.Key).Layouts.Count = 0, opened.ContainsKey(row.Key) AndAlso opened(row.Key).Contains(row.Value)), $"Reports row {row.Key} {row.Value}")
         Next
     End Sub
 End Class
