@@ -1,4 +1,5 @@
 Imports HarmonyLib
+Imports Microsoft.SqlServer.TransactSql.ScriptDom
 Imports Xunit
 Imports ZENTAVIO
 Imports ZENTAVIO.AlriVio
@@ -131,5 +132,21 @@ Public Class SettingsTests
                 Return 0
             End Function)
         Assert.True(problems.Count = 0, String.Join(vbLf, problems))
+    End Sub
+    ''' <summary>
+    ''' A new database (MasterDefault's Settings rows, no other) opens the Settings screen and saves it: each setting the
+    ''' screen converts to a number from GetSetting (which gives "" for a missing row) is seeded as one.
+    ''' </summary>
+    <Fact>
+    Public Sub ANewDatabaseHoldsEachSettingTheSettingsScreenConvertsToANumber()
+        Dim script = QueryNames.Parse(IO.File.ReadAllText(IO.Path.Combine(Mappings.Root, "002_BIS25", "src", "My", "Resources", "MasterDefault.sql")), New List(Of String))
+        Dim c As New ScriptsTests.Collector
+        script.Accept(c)
+        Dim seeded = c.Fragments.OfType(Of InsertStatement).
+            Where(Function(i) CType(i.InsertSpecification.Target, NamedTableReference).SchemaObject.BaseIdentifier.Value = "Settings").
+            SelectMany(Function(i) c.Fragments.OfType(Of InlineDerivedTable).Where(Function(t) t.StartOffset > i.StartOffset AndAlso t.StartOffset < i.StartOffset + i.FragmentLength)).
+            SelectMany(Function(t) t.RowValues).
+            ToDictionary(Function(r) CInt(CType(r.ColumnValues(0), IntegerLiteral).Value), Function(r) CType(r.ColumnValues(2), StringLiteral).Value)
+        Assert.True(Run(Function() LoadAndSave(seeded)).Count > 100)
     End Sub
 End Class
