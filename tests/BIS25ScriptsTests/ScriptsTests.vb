@@ -150,15 +150,110 @@ Public Class ScriptsTests
     End Sub
 
     ''' <summary>
+    ''' Stands in for SQL Server behind the data layer's saves and deletes: each procedure one sends is noted with the names
+    ''' of the parameters it passes, and stops that call; a transaction does nothing, any other command sends nothing, and a
+    ''' connection or a message is a failure of that call.
+    ''' </summary>
+    Private Class ProcedureCalls
+        Public Shared ReadOnly Passed As New Dictionary(Of String, HashSet(Of String))(StringComparer.OrdinalIgnoreCase)
+
+        Private Class Sent
+            Inherits Exception
+        End Class
+
+        Private Shared Function Sending(cmdType As CommandType, cmdText As String, commandParameters As Data.Common.DbParameter(), ByRef __result As Integer) As Boolean
+            If cmdType <> CommandType.StoredProcedure Then Return False
+            If Not Passed.ContainsKey(cmdText) Then Passed(cmdText) = New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+            Passed(cmdText).UnionWith(If(commandParameters, {}).Select(Function(p) p.ParameterName))
+            Throw New Sent
+        End Function
+
+        Private Shared Function Done(ByRef __result As Boolean) As Boolean
+            __result = True
+            Return False
+        End Function
+
+        Private Shared Function Skip() As Boolean
+            Return False
+        End Function
+
+        Private Shared Function Shown() As Boolean
+            Throw New InvalidOperationException("a message is shown")
+        End Function
+
+        Private Shared Function Connecting() As Boolean
+            Throw New InvalidOperationException("no SQL Server here")
+        End Function
+
+        ''' <summary>An argument of the given type: one new record in a list, a new record, "1", 1, True, today, or Nothing.</summary>
+        Private Shared Function Argument(type As Type) As Object
+            If type.IsByRef Then type = type.GetElementType
+            If type Is GetType(String) Then Return "1"
+            If type Is GetType(Boolean) Then Return True
+            If type Is GetType(Date) Then Return Today
+            If type.IsEnum Then Return [Enum].GetValues(type).GetValue(0)
+            If type.IsPrimitive OrElse type Is GetType(Decimal) Then Return Convert.ChangeType(1, type)
+            If Nullable.GetUnderlyingType(type) IsNot Nothing Then Return Argument(Nullable.GetUnderlyingType(type))
+            If type.IsGenericType AndAlso type.GetGenericTypeDefinition Is GetType(List(Of )) AndAlso type.GetGenericArguments()(0).GetConstructor(Type.EmptyTypes) IsNot Nothing Then
+                Dim list = CType(Activator.CreateInstance(type), IList)
+                list.Add(Activator.CreateInstance(type.GetGenericArguments()(0)))
+                Return list
+            End If
+            If type.IsClass AndAlso type.Namespace = "ZENTAVIO" AndAlso type.GetConstructor(Type.EmptyTypes) IsNot Nothing Then Return Activator.CreateInstance(type)
+            Return Nothing
+        End Function
+
+        ''' <summary>Runs each public save and delete of Query (Save..., Delete..., MultiDelete...) on one new record, every module allowed.</summary>
+        Public Shared Sub Run()
+            Passed.Clear()
+            Dim framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+            Dim patches As New HarmonyLib.Harmony("BIS25ScriptsTests.ProcedureCalls")
+            Try
+                patches.Patch(AccessTools.Method(framework, "ExecuteNonQuery", {GetType(CommandType), GetType(String), GetType(Data.Common.DbParameter()), GetType(Boolean)}), New HarmonyMethod(GetType(ProcedureCalls), NameOf(Sending)))
+                patches.Patch(AccessTools.Method(framework, "BeginTransaction", Type.EmptyTypes), New HarmonyMethod(GetType(ProcedureCalls), NameOf(Done)))
+                patches.Patch(AccessTools.Method(framework, "BeginTransaction", {GetType(System.Data.IsolationLevel)}), New HarmonyMethod(GetType(ProcedureCalls), NameOf(Done)))
+                For Each name In {"Commit", "RollBack"}
+                    patches.Patch(AccessTools.Method(framework, name), New HarmonyMethod(GetType(ProcedureCalls), NameOf(Skip)))
+                Next
+                patches.Patch(AccessTools.Method(GetType(Microsoft.VisualBasic.Interaction), "MsgBox"), New HarmonyMethod(GetType(ProcedureCalls), NameOf(Shown)))
+                For Each show In GetType(Windows.Forms.MessageBox).GetMethods.Where(Function(m) m.Name = "Show")
+                    patches.Patch(show, New HarmonyMethod(GetType(ProcedureCalls), NameOf(Shown)))
+                Next
+                patches.Patch(AccessTools.Method(GetType(System.Data.SqlClient.SqlConnection), "Open"), New HarmonyMethod(GetType(ProcedureCalls), NameOf(Connecting)))
+                Dim SQL As New ZENTAVIO.AlriVio.Query("Data Source=127.0.0.1,1;User ID=u;Password=p", Path.Combine(Mappings.Root, "002_BIS25", "src"))
+                Dim modules = [Enum].GetValues(GetType(ZENTAVIO.AlriVio.Query.ModuleItemTypes)).Cast(Of Integer).Distinct.ToList
+                SQL.LoginUser = New ZENTAVIO.User With {.UserName = "admin"}
+                SQL.AllModule = modules.Select(Function(m) New ZENTAVIO.Module With {.ModuleNo = m}).ToList
+                SQL.LoginRoleModule = modules.Select(Function(m) New ZENTAVIO.RoleModule With {.ModuleNo = m, .IsDeleteAllowed = ZENTAVIO.AlriVio.Query.AuthorizeType.Allow}).ToList
+                For Each method In GetType(ZENTAVIO.AlriVio.Query).GetMethods(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.DeclaredOnly).
+                    Where(Function(m) (m.Name.StartsWith("Save") OrElse m.Name.StartsWith("Delete") OrElse m.Name.StartsWith("MultiDelete")) AndAlso Not m.ContainsGenericParameters).OrderBy(Function(m) m.ToString)
+                    Try
+                        method.Invoke(SQL, method.GetParameters.Select(Function(p) Argument(p.ParameterType)).ToArray)
+                    Catch ex As Exception
+                    End Try
+                Next
+            Finally
+                patches.UnpatchAll("BIS25ScriptsTests.ProcedureCalls")
+            End Try
+        End Sub
+    End Class
+
+    ''' <summary>
     ''' Each procedure name DBStoreProcedure hands its callers, and each LINQ to SQL FunctionAttribute procedure with the
-    ''' parameters its method passes, stands in CreateSPScript; CalculateFifo and RestoreCOGSFifoOutDetail are names no caller
-    ''' passes (Query recalculates FIFO costs in its own code).
+    ''' parameters its method passes, stands in CreateSPScript, with the parameters each of Query's saves and deletes passes
+    ''' when run on one new record (those that reach their procedure without reading the database first); CalculateFifo and
+    ''' RestoreCOGSFifoOutDetail are names no caller passes (Query recalculates FIFO costs in its own code).
     ''' </summary>
     <Fact>
     Public Sub CreateSPScriptHoldsEveryCalledProcedureWithTheParametersItsCallersPass()
         Dim created = All(Of ProcedureStatementBody)(Parse("CreateSPScript", Scripts()("CreateSPScript"))).
             ToDictionary(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value.Trim(), StringComparer.OrdinalIgnoreCase)
         Dim called = Mappings.Procedures()
+        ProcedureCalls.Run()
+        Assert.True(ProcedureCalls.Passed.Count > 100, ProcedureCalls.Passed.Count & " procedures sent")
+        For Each sent In ProcedureCalls.Passed.Where(Function(p) called.ContainsKey(p.Key))
+            called(sent.Key).UnionWith(sent.Value)
+        Next
         Assert.Contains("SPLogin", called.Keys)
         Assert.Contains("SaveAdjustmentWithSP", called.Keys)
         For Each procedure In called.Where(Function(p) p.Key <> ZENTAVIO.DBStoreProcedure.CalculateFifo AndAlso p.Key <> ZENTAVIO.DBStoreProcedure.RestoreCOGSFifoOutDetail)
