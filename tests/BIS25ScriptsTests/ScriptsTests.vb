@@ -555,6 +555,7 @@ Public Class ScriptsTests
     Private Class Reports
         Public Shared Row As DataRowView
         Public Shared Dialog As Type
+        Public Shared DialogLayout As String
         Public Shared Built As String
 
         Private Class Stopped
@@ -568,6 +569,10 @@ Public Class ScriptsTests
 
         Private Shared Function Showing(__instance As Windows.Forms.Form, ByRef __result As Windows.Forms.DialogResult) As Boolean
             Dialog = __instance.GetType
+            If Type.GetType("BIS25.MultiFilterReportForm, BIS25", True).IsAssignableFrom(Dialog) Then
+                Dim layout = CStr(AccessTools.Method(Dialog, "GetReportFilename").Invoke(__instance, Nothing))
+                DialogLayout = layout.Substring(layout.LastIndexOf("\"c) + 1)
+            End If
             __result = Windows.Forms.DialogResult.Cancel
             Return False
         End Function
@@ -581,8 +586,9 @@ Public Class ScriptsTests
             Throw New InvalidOperationException("a message is shown")
         End Function
 
-        ''' <summary>Each report number to what the program does with it: the layout file a filter form opens ("" for none),
-        ''' the dialog the Report tab shows for it, and the builder SetDataSource calls for it (Nothing for none).</summary>
+        ''' <summary>Each report number to what the program does with it: the layout files a filter form opens for it (the
+        ''' MultiFilterReportForm the Report tab shows, or else FilterReportForm), the dialog the Report tab shows for it,
+        ''' and the builder SetDataSource calls for it (Nothing for none).</summary>
         Public Shared Function Run(numbers As IEnumerable(Of Integer)) As Dictionary(Of Integer, (Layouts As List(Of String), Dialog As Type, Builder As String))
             Dim result As New Dictionary(Of Integer, (Layouts As List(Of String), Dialog As Type, Builder As String))
             Dim program = Type.GetType("BIS25.ReportTabPage, BIS25", True).Assembly
@@ -632,6 +638,7 @@ Public Class ScriptsTests
                     catalogue.Rows.Add(ZENTAVIO.AlriVio.Query.ModuleItemTypes.Query, number, "")
                     Row = catalogue.DefaultView(0)
                     Dialog = Nothing
+                    DialogLayout = Nothing
                     AccessTools.Method(tab.GetType, "RowCellDoubleClick").Invoke(tab, {New DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs(Windows.Forms.MouseButtons.Left, 2, 0, 0, 0, 0, Nothing)})
                     ' ReportForm.SetDataSource for the report.
                     Dim view = CType(Activator.CreateInstance(program.GetType("BIS25.ReportForm", True)), Windows.Forms.Form)
@@ -646,6 +653,7 @@ Public Class ScriptsTests
                     Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is Stopped
                     End Try
                     view.Dispose()
+                    If DialogLayout IsNot Nothing Then layouts = New List(Of String) From {DialogLayout}
                     result(number) = (layouts, Dialog, Built)
                 Next
             Finally
@@ -670,15 +678,7 @@ Public Class ScriptsTests
         Dim number = Function(name As String) Convert.ToInt32([Enum].Parse(types, name, True))
         Dim numbers = [Enum].GetValues(types).Cast(Of Object).Select(Function(n) Convert.ToInt32(n)).Distinct.Where(Function(n) n <> number("ListofAccount")).ToList
         Dim runs = Reports.Run(numbers)
-        Dim multiFilter = Type.GetType("BIS25.MultiFilterReportForm, BIS25", True)
-        Dim opened As New Dictionary(Of Integer, List(Of String))
-        For Each run In runs
-            If run.Value.Dialog IsNot Nothing AndAlso multiFilter.IsAssignableFrom(run.Value.Dialog) Then
-                opened(run.Key) = New List(Of String) From {[Enum].ToObject(types, run.Key).ToString & ".repx"}
-            ElseIf run.Value.Layouts.Count > 0 Then
-                opened(run.Key) = run.Value.Layouts
-            End If
-        Next
+        Dim opened = runs.Where(Function(r) r.Value.Layouts.Count > 0).ToDictionary(Function(r) r.Key, Function(r) r.Value.Layouts)
         Dim catalogue = All(Of InsertStatement)(Parse("MasterDefault", Scripts()("MasterDefault"))).
             Where(Function(i) CType(i.InsertSpecification.Target, NamedTableReference).SchemaObject.BaseIdentifier.Value = "Reports").
             SelectMany(Function(i) All(Of InlineDerivedTable)(i).Single.RowValues).
