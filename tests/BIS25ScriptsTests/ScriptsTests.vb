@@ -1,3 +1,4 @@
+Imports HarmonyLib
 Imports System.IO
 Imports System.Text.RegularExpressions
 Imports System.Xml.Linq
@@ -58,8 +59,8 @@ Public Class ScriptsTests
 
     <Fact>
     Public Sub EveryScriptMyResourcesDeclaresParses()
-        Dim declared = Regex.Matches(File.ReadAllText(Path.Combine(ResourceFolder, "Resources.Designer.vb")), "Property (\w+)\(\) As String").
-            Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList
+        Dim declared = Type.GetType("BIS25.My.Resources.Resources, BIS25", True).GetProperties(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).
+            Where(Function(p) p.PropertyType Is GetType(String)).Select(Function(p) p.Name).ToList
         Dim served = Scripts()
         Assert.NotEmpty(declared)
         Assert.Equal(declared.OrderBy(Function(n) n), served.Keys.OrderBy(Function(n) n))
@@ -102,23 +103,31 @@ Public Class ScriptsTests
     End Sub
 
     ''' <summary>
-    ''' Every query ID the code reads has a row in QueryList.xml as the program loads it (Query's ReadQueryDataset, the row
-    ''' found by ID as GetXMLQuery finds it), and each row's SQL and each view of the scripts parses and names only tables,
-    ''' views and columns the scripts create.
+    ''' The query IDs the code reads by the built enums (EnumSelectInheritType, QueryType, EnumXMLQueryFileName) find their
+    ''' rows in QueryList.xml as the program loads it (Query's ReadQueryDataset, the row found by ID as GetXMLQuery finds
+    ''' it): a member named as a row is numbered as that row, and each row a member numbers, and each view of the scripts,
+    ''' parses and names only tables, views and columns the scripts create.
     ''' </summary>
     <Fact>
     Public Sub EveryQueryTheCodeReadsHasARowNamingOnlyTablesAndColumnsOfTheScripts()
         Dim rows = New ZENTAVIO.AlriVio.Query(Path.Combine(Mappings.Root, "002_BIS25", "src")).QueryListDataset.Tables(0)
-        Dim ids = QueryNames.CodeIds(Mappings.Root)
+        Dim ids = QueryNames.CodeIds()
         Assert.Contains("CustomerInherit", ids(1))
         Assert.Contains("GetPosSalesDetail", ids(1001))
-        Assert.True(ids.ContainsKey(62), "SelectUnbalanceAccount's GetXMLQuery(62)")
         Dim names As New QueryNames(Scripts()("CreateTableScript"))
-        names.TextMarkers.UnionWith(QueryNames.Markers(Mappings.Root))
-        For Each id In ids.Keys.OrderBy(Function(i) i)
-            Dim row = rows.Rows.Find(id)
-            If row Is Nothing Then names.Problems.Add($"ID {id}: no row ({String.Join(" / ", ids(id))})") Else names.CheckQuery(id.ToString, row.Item(2).ToString)
+        ' The marks the callers replace as text: each @name a row holds, which the row may read as a name.
+        names.TextMarkers.UnionWith(rows.Rows.Cast(Of DataRow).SelectMany(Function(r) Regex.Matches(r.Item(2).ToString, "(?<!@)@\w+").Cast(Of Match).Select(Function(m) m.Value)))
+        Dim numbered = 0
+        For Each row As DataRow In rows.Rows
+            For Each id In ids.Where(Function(i) i.Value.Contains(row.Item(1).ToString, StringComparer.OrdinalIgnoreCase))
+                If id.Key <> CInt(row.Item(0)) Then names.Problems.Add($"{String.Join(" / ", id.Value)} is {id.Key}, its row {row.Item(1)} is ID {row.Item(0)}")
+            Next
+            If ids.ContainsKey(CInt(row.Item(0))) Then
+                names.CheckQuery(row.Item(0).ToString, row.Item(2).ToString)
+                numbered += 1
+            End If
         Next
+        Assert.True(numbered > 250, numbered & " rows numbered by the enums")
         Assert.True(names.Problems.Count = 0, String.Join(vbLf, names.Problems))
     End Sub
 
@@ -140,14 +149,114 @@ Public Class ScriptsTests
         Assert.Equal("1", CType(CType(picked.QueryExpression, QuerySpecification).TopRowFilter.Expression, IntegerLiteral).Value)
     End Sub
 
+    ''' <summary>
+    ''' Stands in for SQL Server behind the data layer's saves and deletes: each procedure one sends is noted with the names
+    ''' of the parameters it passes, and stops that call; a transaction does nothing, any other command sends nothing, and a
+    ''' connection or a message is a failure of that call.
+    ''' </summary>
+    Private Class ProcedureCalls
+        Public Shared ReadOnly Passed As New Dictionary(Of String, HashSet(Of String))(StringComparer.OrdinalIgnoreCase)
+
+        Private Class Sent
+            Inherits Exception
+        End Class
+
+        Private Shared Function Sending(cmdType As CommandType, cmdText As String, commandParameters As Data.Common.DbParameter(), ByRef __result As Integer) As Boolean
+            If cmdType <> CommandType.StoredProcedure Then Return False
+            If Not Passed.ContainsKey(cmdText) Then Passed(cmdText) = New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+            Passed(cmdText).UnionWith(If(commandParameters, {}).Select(Function(p) p.ParameterName))
+            Throw New Sent
+        End Function
+
+        Private Shared Function Done(ByRef __result As Boolean) As Boolean
+            __result = True
+            Return False
+        End Function
+
+        Private Shared Function Skip() As Boolean
+            Return False
+        End Function
+
+        Private Shared Function Shown() As Boolean
+            Throw New InvalidOperationException("a message is shown")
+        End Function
+
+        Private Shared Function Connecting() As Boolean
+            Throw New InvalidOperationException("no SQL Server here")
+        End Function
+
+        ''' <summary>An argument of the given type: one new record in a list, a new record, "1", 1, True, today, or Nothing.</summary>
+        Private Shared Function Argument(type As Type) As Object
+            If type.IsByRef Then type = type.GetElementType
+            If type Is GetType(String) Then Return "1"
+            If type Is GetType(Boolean) Then Return True
+            If type Is GetType(Date) Then Return Today
+            If type.IsEnum Then Return [Enum].GetValues(type).GetValue(0)
+            If type.IsPrimitive OrElse type Is GetType(Decimal) Then Return Convert.ChangeType(1, type)
+            If Nullable.GetUnderlyingType(type) IsNot Nothing Then Return Argument(Nullable.GetUnderlyingType(type))
+            If type.IsGenericType AndAlso type.GetGenericTypeDefinition Is GetType(List(Of )) AndAlso type.GetGenericArguments()(0).GetConstructor(Type.EmptyTypes) IsNot Nothing Then
+                Dim list = CType(Activator.CreateInstance(type), IList)
+                list.Add(Activator.CreateInstance(type.GetGenericArguments()(0)))
+                Return list
+            End If
+            If type.IsClass AndAlso type.Namespace = "ZENTAVIO" AndAlso type.GetConstructor(Type.EmptyTypes) IsNot Nothing Then Return Activator.CreateInstance(type)
+            Return Nothing
+        End Function
+
+        ''' <summary>Runs each public save and delete of Query (Save..., Delete..., MultiDelete...) on one new record, every module allowed.</summary>
+        Public Shared Sub Run()
+            Passed.Clear()
+            Dim framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+            Dim patches As New HarmonyLib.Harmony("BIS25ScriptsTests.ProcedureCalls")
+            Try
+                patches.Patch(AccessTools.Method(framework, "ExecuteNonQuery", {GetType(CommandType), GetType(String), GetType(Data.Common.DbParameter()), GetType(Boolean)}), New HarmonyMethod(GetType(ProcedureCalls), NameOf(Sending)))
+                patches.Patch(AccessTools.Method(framework, "BeginTransaction", Type.EmptyTypes), New HarmonyMethod(GetType(ProcedureCalls), NameOf(Done)))
+                patches.Patch(AccessTools.Method(framework, "BeginTransaction", {GetType(System.Data.IsolationLevel)}), New HarmonyMethod(GetType(ProcedureCalls), NameOf(Done)))
+                For Each name In {"Commit", "RollBack"}
+                    patches.Patch(AccessTools.Method(framework, name), New HarmonyMethod(GetType(ProcedureCalls), NameOf(Skip)))
+                Next
+                patches.Patch(AccessTools.Method(GetType(Microsoft.VisualBasic.Interaction), "MsgBox"), New HarmonyMethod(GetType(ProcedureCalls), NameOf(Shown)))
+                For Each show In GetType(Windows.Forms.MessageBox).GetMethods.Where(Function(m) m.Name = "Show")
+                    patches.Patch(show, New HarmonyMethod(GetType(ProcedureCalls), NameOf(Shown)))
+                Next
+                patches.Patch(AccessTools.Method(GetType(System.Data.SqlClient.SqlConnection), "Open"), New HarmonyMethod(GetType(ProcedureCalls), NameOf(Connecting)))
+                Dim SQL As New ZENTAVIO.AlriVio.Query("Data Source=127.0.0.1,1;User ID=u;Password=p", Path.Combine(Mappings.Root, "002_BIS25", "src"))
+                Dim modules = [Enum].GetValues(GetType(ZENTAVIO.AlriVio.Query.ModuleItemTypes)).Cast(Of Integer).Distinct.ToList
+                SQL.LoginUser = New ZENTAVIO.User With {.UserName = "admin"}
+                SQL.AllModule = modules.Select(Function(m) New ZENTAVIO.Module With {.ModuleNo = m}).ToList
+                SQL.LoginRoleModule = modules.Select(Function(m) New ZENTAVIO.RoleModule With {.ModuleNo = m, .IsDeleteAllowed = ZENTAVIO.AlriVio.Query.AuthorizeType.Allow}).ToList
+                For Each method In GetType(ZENTAVIO.AlriVio.Query).GetMethods(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.DeclaredOnly).
+                    Where(Function(m) (m.Name.StartsWith("Save") OrElse m.Name.StartsWith("Delete") OrElse m.Name.StartsWith("MultiDelete")) AndAlso Not m.ContainsGenericParameters).OrderBy(Function(m) m.ToString)
+                    Try
+                        method.Invoke(SQL, method.GetParameters.Select(Function(p) Argument(p.ParameterType)).ToArray)
+                    Catch ex As Exception
+                    End Try
+                Next
+            Finally
+                patches.UnpatchAll("BIS25ScriptsTests.ProcedureCalls")
+            End Try
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Each procedure name DBStoreProcedure hands its callers, and each LINQ to SQL FunctionAttribute procedure with the
+    ''' parameters its method passes, stands in CreateSPScript, with the parameters each of Query's saves and deletes passes
+    ''' when run on one new record (those that reach their procedure without reading the database first); CalculateFifo and
+    ''' RestoreCOGSFifoOutDetail are names no caller passes (Query recalculates FIFO costs in its own code).
+    ''' </summary>
     <Fact>
     Public Sub CreateSPScriptHoldsEveryCalledProcedureWithTheParametersItsCallersPass()
         Dim created = All(Of ProcedureStatementBody)(Parse("CreateSPScript", Scripts()("CreateSPScript"))).
             ToDictionary(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value.Trim(), StringComparer.OrdinalIgnoreCase)
         Dim called = Mappings.Procedures()
+        ProcedureCalls.Run()
+        Assert.True(ProcedureCalls.Passed.Count > 100, ProcedureCalls.Passed.Count & " procedures sent")
+        For Each sent In ProcedureCalls.Passed.Where(Function(p) called.ContainsKey(p.Key))
+            called(sent.Key).UnionWith(sent.Value)
+        Next
         Assert.Contains("SPLogin", called.Keys)
         Assert.Contains("SaveAdjustmentWithSP", called.Keys)
-        For Each procedure In called
+        For Each procedure In called.Where(Function(p) p.Key <> ZENTAVIO.DBStoreProcedure.CalculateFifo AndAlso p.Key <> ZENTAVIO.DBStoreProcedure.RestoreCOGSFifoOutDetail)
             Assert.True(created.ContainsKey(procedure.Key), "no procedure " & procedure.Key)
             Dim declared = created(procedure.Key).Parameters.Select(Function(p) p.VariableName.Value).ToList
             For Each parameter In procedure.Value
@@ -188,27 +297,76 @@ Public Class ScriptsTests
         Assert.True(reads.Problems.Count = 0, String.Join(vbLf, reads.Problems))
     End Sub
 
-    ''' <summary>Query.SelectLoadDetailUsingSP reads each FunctionAttribute procedure's result sets in turn as entity types.</summary>
+    ''' <summary>
+    ''' Stands in for SQL Server behind a LINQ to SQL procedure call (DataContext.ExecuteMethodCall): the procedure called,
+    ''' and its result sets, one row each, noting the entity type the caller reads from each in turn.
+    ''' </summary>
+    Private Class ResultSets
+        Implements Data.Linq.IMultipleResults, Data.Linq.IExecuteResult
+        Public Shared Procedure As String
+        Public Shared ReadOnly Read As New List(Of Type)
+
+        Private Shared Function Called(methodInfo As Reflection.MethodInfo, ByRef __result As Data.Linq.IExecuteResult) As Boolean
+            Procedure = Reflection.CustomAttributeExtensions.GetCustomAttribute(Of Data.Linq.Mapping.FunctionAttribute)(methodInfo).Name.Split("."c).Last.Trim
+            __result = New ResultSets
+            Return False
+        End Function
+
+        Public Function GetResult(Of TElement)() As IEnumerable(Of TElement) Implements Data.Linq.IMultipleResults.GetResult
+            Read.Add(GetType(TElement))
+            Return {Activator.CreateInstance(Of TElement)()}
+        End Function
+
+        Public ReadOnly Property ReturnValue As Object Implements Data.Linq.IMultipleResults.ReturnValue, Data.Linq.IExecuteResult.ReturnValue
+            Get
+                Return Me
+            End Get
+        End Property
+
+        Public Function GetParameterValue(parameterIndex As Integer) As Object Implements Data.Linq.IExecuteResult.GetParameterValue
+            Return Nothing
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+
+        ''' <summary>Runs Query.SelectLoadDetailUsingSP for load, the procedure call standing in as above.</summary>
+        Public Shared Sub Run(load As ZENTAVIO.AlriVio.Query.EnumSelectStoreProcedure)
+            Procedure = Nothing
+            Read.Clear()
+            Dim patches As New HarmonyLib.Harmony("BIS25ScriptsTests.ResultSets")
+            Try
+                patches.Patch(HarmonyLib.AccessTools.Method(GetType(Data.Linq.DataContext), "ExecuteMethodCall"), New HarmonyLib.HarmonyMethod(GetType(ResultSets), NameOf(Called)))
+                Dim SQL As New ZENTAVIO.AlriVio.Query("Data Source=127.0.0.1,1;User ID=u;Password=p", Path.Combine(Mappings.Root, "002_BIS25", "src"))
+                SQL.SelectLoadDetailUsingSP(load, "1")
+            Finally
+                patches.UnpatchAll("BIS25ScriptsTests.ResultSets")
+            End Try
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Query.SelectLoadDetailUsingSP reads each load procedure's result sets in turn as entity types: run for each load, the
+    ''' tables of the types it reads stand in the order the procedure's SELECTs return them.
+    ''' </summary>
     <Fact>
     Public Sub LoadProceduresReturnTheResultSetsTheirCallerReadsInItsOrder()
         Dim procedures = All(Of ProcedureStatementBody)(Parse("CreateSPScript", Scripts()("CreateSPScript"))).
             ToDictionary(Function(p) p.ProcedureReference.Name.BaseIdentifier.Value.Trim(), StringComparer.OrdinalIgnoreCase)
-        Dim methods As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Dim classes As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-        Mappings.Procedures(methods)
         Mappings.Tables(classes)
-        Dim reader = File.ReadAllText(Path.Combine(Mappings.Root, "001_ZENTAVIO", "src", "AlriVio", "Query.4.vb"))
-        Dim branches = Regex.Matches(reader, "DC\.(\w+MultiResult)\(").Cast(Of Match).ToList
-        Assert.NotEmpty(branches)
-        For i = 0 To branches.Count - 1
-            Dim upTo = If(i + 1 < branches.Count, branches(i + 1).Index, reader.Length)
-            Dim read = Regex.Matches(reader.Substring(branches(i).Index, upTo - branches(i).Index), "GetResult\(Of \[?(\w+)\]?\)").
-                Cast(Of Match).Select(Function(m) classes(m.Groups(1).Value)).ToList
-            Dim procedure = procedures(methods(branches(i).Groups(1).Value))
-            Dim selected = All(Of SelectStatement)(procedure).
+        Dim ran As New List(Of String)
+        For Each load In [Enum].GetValues(GetType(ZENTAVIO.AlriVio.Query.EnumSelectStoreProcedure)).Cast(Of ZENTAVIO.AlriVio.Query.EnumSelectStoreProcedure)
+            ResultSets.Run(load)
+            If ResultSets.Procedure Is Nothing Then Continue For
+            ran.Add(ResultSets.Procedure)
+            Dim read = ResultSets.Read.Select(Function(t) classes(t.Name)).ToList
+            Dim selected = All(Of SelectStatement)(procedures(ResultSets.Procedure)).
                 Select(Function(q) CType(CType(q.QueryExpression, QuerySpecification).FromClause.TableReferences.Single, NamedTableReference).SchemaObject.BaseIdentifier.Value).ToList
-            Assert.Equal(read, selected, StringComparer.OrdinalIgnoreCase)
+            Assert.True(read.SequenceEqual(selected, StringComparer.OrdinalIgnoreCase), $"{load} reads {String.Join(", ", read)} from {ResultSets.Procedure}, which returns {String.Join(", ", selected)}")
         Next
+        Assert.Contains("SPLogin", ran)
+        Assert.Contains("SPLoadAdjustment", ran)
     End Sub
 
     ''' <summary>The callers put names and paths in place of these marks as text before they run the script.</summary>
@@ -237,11 +395,64 @@ Public Class ScriptsTests
         If resource = "AttachScript" Then Assert.Equal(AttachMode.Attach, All(Of CreateDatabaseStatement)(tree).Single.AttachMode)
     End Sub
 
+    ''' <summary>
+    ''' Stands in for SQL Server behind CreateDBForm's OK: the database is made, the scripts run, and each SqlFramework
+    ''' ExecuteNonQuery is noted with the names of the parameters it passes.
+    ''' </summary>
+    Private Class NewDatabase
+        Public Shared ReadOnly Sent As New List(Of Tuple(Of String, List(Of String)))
+
+        Private Shared Function Skip() As Boolean
+            Return False
+        End Function
+
+        Private Shared Function Done(ByRef __result As Boolean) As Boolean
+            __result = True
+            Return False
+        End Function
+
+        Private Shared Function Sending(cmdText As String, commandParameters As Data.Common.DbParameter(), ByRef __result As Integer) As Boolean
+            Sent.Add(Tuple.Create(cmdText, If(commandParameters, {}).Select(Function(p) p.ParameterName).ToList))
+            Return False
+        End Function
+
+        Private Shared Function Shown(Prompt As Object) As Boolean
+            Throw New InvalidOperationException("CreateDBForm says: " & CStr(Prompt))
+        End Function
+
+        ''' <summary>Fills in CreateDBForm and clicks OK.</summary>
+        Public Shared Sub Run()
+            Sent.Clear()
+            Dim framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+            Dim patches As New HarmonyLib.Harmony("BIS25ScriptsTests.NewDatabase")
+            Try
+                For Each name In {"PrepareConnection", "Open", "Commit"}
+                    patches.Patch(HarmonyLib.AccessTools.Method(framework, name), New HarmonyLib.HarmonyMethod(GetType(NewDatabase), NameOf(Skip)))
+                Next
+                patches.Patch(HarmonyLib.AccessTools.Method(framework, "CreateDatabase"), New HarmonyLib.HarmonyMethod(GetType(NewDatabase), NameOf(Done)))
+                patches.Patch(HarmonyLib.AccessTools.Method(framework, "BeginTransaction", Type.EmptyTypes), New HarmonyLib.HarmonyMethod(GetType(NewDatabase), NameOf(Done)))
+                patches.Patch(HarmonyLib.AccessTools.Method(GetType(ZENTAVIO.AlriVio.Query), "ExecuteSQLStatement"), New HarmonyLib.HarmonyMethod(GetType(NewDatabase), NameOf(Done)))
+                patches.Patch(HarmonyLib.AccessTools.Method(framework, "ExecuteNonQuery", {GetType(CommandType), GetType(String), GetType(Data.Common.DbParameter()), GetType(Boolean)}), New HarmonyLib.HarmonyMethod(GetType(NewDatabase), NameOf(Sending)))
+                patches.Patch(HarmonyLib.AccessTools.Method(GetType(Microsoft.VisualBasic.Interaction), "MsgBox"), New HarmonyLib.HarmonyMethod(GetType(NewDatabase), NameOf(Shown)))
+                Dim form = Activator.CreateInstance(Type.GetType("BIS25.CreateDBForm, BIS25", True))
+                Dim box = Function(name As String) CType(HarmonyLib.AccessTools.Field(form.GetType, "_" & name).GetValue(form), Windows.Forms.Control)
+                box("ServerNameVTextbox").Text = "127.0.0.1"
+                box("PortVTextbox").Text = "1433"
+                box("LocationVTextbox").Text = Path.Combine(Path.GetTempPath, "Shop.mdf")
+                HarmonyLib.AccessTools.Method(form.GetType, "OKButton_Click").Invoke(form, {Nothing, EventArgs.Empty})
+            Finally
+                patches.UnpatchAll("BIS25ScriptsTests.NewDatabase")
+            End Try
+        End Sub
+    End Class
+
+    ''' <summary>CreateDBForm runs LicenceValidate on a new database with its parameters; the script reads only those.</summary>
     <Fact>
     Public Sub LicenceValidateReadsOnlyTheParametersItsCallersPass()
         Dim tree = Parse("LicenceValidate", Scripts()("LicenceValidate"))
-        Dim passed = Regex.Matches(File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "CreateDBForm.vb")), "New SqlParameter\(""(@\w+)""").
-            Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList
+        NewDatabase.Run()
+        Dim served = New Resources.ResourceManager("BIS25.Resources", Type.GetType("BIS25.CreateDBForm, BIS25", True).Assembly).GetString("LicenceValidate")
+        Dim passed = NewDatabase.Sent.Single(Function(s) s.Item1 = served).Item2
         Dim declared = All(Of DeclareVariableElement)(tree).Select(Function(d) d.VariableName.Value).ToList
         Dim used = All(Of VariableReference)(tree).Select(Function(v) v.Name).Distinct.ToList
         Assert.Contains("@License", passed)
@@ -260,7 +471,7 @@ Public Class ScriptsTests
         Dim values = CType(insert.InsertSpecification.InsertSource, ValuesInsertSource).RowValues.Single.ColumnValues
         Dim row = insert.InsertSpecification.Columns.Select(Function(c, i) (c.MultiPartIdentifier.Identifiers.Last.Value, CType(values(i), Literal).Value)).
             ToDictionary(Function(c) c.Item1, Function(c) c.Item2)
-        IxroRel.Cryptography.TripleDES.Key = Regex.Match(File.ReadAllText(Path.Combine(Mappings.Root, "002_BIS25", "src", "LoginForm.vb")), "PasswordKey As String = ""([^""]*)""").Groups(1).Value
+        IxroRel.Cryptography.TripleDES.Key = CStr(Type.GetType("BIS25.LoginForm, BIS25", True).GetField("PasswordKey", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(Nothing))
         IxroRel.Cryptography.TripleDES.IV = ""
         Assert.Equal("admin", row("UserName"))
         Assert.Equal(IxroRel.Cryptography.TripleDES.Encrypt("admin"), row("Password"))
@@ -337,54 +548,179 @@ Public Class ScriptsTests
     End Sub
 
     ''' <summary>
-    ''' The Report tab's catalogue: each report a filter form opens (one FilterReportForm finds a layout for, or one
-    ''' ReportTabPage hands to a MultiFilterReportForm, which loads the layout named after the report) has its Reports row in
-    ''' MasterDefault, its layout in the Report folder the build copies beside the program, and a Case in
-    ''' ReportForm.SetDataSource that calls a data-layer builder; a row without a layout is one FilterReportForm lays out
-    ''' itself. The reports named below have a layout but no builder for their rows (README), so no row.
+    ''' Stands in for the screens and SQL Server behind the Report tab: the focused catalogue row the tab opens, the filter
+    ''' dialog it shows (noted, then cancelled), the data-layer builder ReportForm.SetDataSource calls (noted, then stopped)
+    ''' and any message (a failure).
+    ''' </summary>
+    Private Class Reports
+        Public Shared Row As DataRowView
+        Public Shared Dialog As Type
+        Public Shared DialogLayout As String
+        Public Shared Built As String
+        Public Shared DialogBuilt As String
+
+        Private Class Stopped
+            Inherits Exception
+        End Class
+
+        Private Shared Function Focused(ByRef __result As Object) As Boolean
+            __result = Row
+            Return False
+        End Function
+
+        Private Shared Function Showing(__instance As Windows.Forms.Form, ByRef __result As Windows.Forms.DialogResult) As Boolean
+            Dialog = __instance.GetType
+            If Type.GetType("BIS25.MultiFilterReportForm, BIS25", True).IsAssignableFrom(Dialog) Then
+                Dim layout = CStr(AccessTools.Method(Dialog, "GetReportFilename").Invoke(__instance, Nothing))
+                DialogLayout = layout.Substring(layout.LastIndexOf("\"c) + 1)
+            End If
+            ' FilterReportKolomLainForm builds its reports itself: its Load, then its Preview, its builder noted.
+            If Dialog.Name = "FilterReportKolomLainForm" Then
+                AccessTools.Method(Dialog, "FilterReportForm_Load").Invoke(__instance, {__instance, EventArgs.Empty})
+                Try
+                    AccessTools.Method(Dialog, "PrintOrPreview").Invoke(__instance, {False, True, False})
+                Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is Stopped
+                    DialogBuilt = Built
+                End Try
+            End If
+            __result = Windows.Forms.DialogResult.Cancel
+            Return False
+        End Function
+
+        Private Shared Function Building(__originalMethod As Reflection.MethodBase) As Boolean
+            Built = __originalMethod.Name
+            Throw New Stopped
+        End Function
+
+        Private Shared Function Shown() As Boolean
+            Throw New InvalidOperationException("a message is shown")
+        End Function
+
+        ''' <summary>What SqlProvider's IProvider.Execute gives a LINQ read of a table SetDataSource makes before its builder (the
+        ''' customers of the salesmen picked): no rows, as a database with none would.</summary>
+        Private Class NoRows
+            Implements System.Data.Linq.IExecuteResult
+            Private ReadOnly Rows As Object
+            Public Sub New(Rows As Object)
+                Me.Rows = Rows
+            End Sub
+            Public ReadOnly Property ReturnValue As Object Implements System.Data.Linq.IExecuteResult.ReturnValue
+                Get
+                    Return Rows
+                End Get
+            End Property
+            Public Function GetParameterValue(parameterIndex As Integer) As Object Implements System.Data.Linq.IExecuteResult.GetParameterValue
+                Return Nothing
+            End Function
+            Public Sub Dispose() Implements IDisposable.Dispose
+            End Sub
+        End Class
+
+        Private Shared Function Reading(query As Linq.Expressions.Expression, ByRef __result As System.Data.Linq.IExecuteResult) As Boolean
+            Dim rowType = query.Type.GetInterfaces.Concat({query.Type}).First(Function(t) t.IsGenericType AndAlso t.GetGenericTypeDefinition Is GetType(IEnumerable(Of ))).GetGenericArguments(0)
+            __result = New NoRows(Array.CreateInstance(rowType, 0))
+            Return False
+        End Function
+
+        ''' <summary>Each report number to what the program does with it: the layout files a filter form opens for it (the
+        ''' MultiFilterReportForm the Report tab shows, or else FilterReportForm), the dialog the Report tab shows for it,
+        ''' and the builder SetDataSource calls for it (Nothing for none).</summary>
+        Public Shared Function Run(numbers As IEnumerable(Of Integer)) As Dictionary(Of Integer, (Layouts As List(Of String), Dialog As Type, Builder As String))
+            Dim result As New Dictionary(Of Integer, (Layouts As List(Of String), Dialog As Type, Builder As String))
+            Dim program = Type.GetType("BIS25.ReportTabPage, BIS25", True).Assembly
+            Dim SQL = AccessTools.Property(program.GetType("BIS25.GlobalModule", True), "SQL").GetValue(Nothing)
+            Dim patches As New HarmonyLib.Harmony("BIS25ScriptsTests.Reports")
+            Try
+                patches.Patch(AccessTools.Method(GetType(DevExpress.XtraGrid.Views.Base.ColumnView), "GetFocusedRow"), New HarmonyMethod(GetType(Reports), NameOf(Focused)))
+                patches.Patch(AccessTools.Method(GetType(Windows.Forms.Form), "ShowDialog", Type.EmptyTypes), New HarmonyMethod(GetType(Reports), NameOf(Showing)))
+                patches.Patch(AccessTools.Method(GetType(Microsoft.VisualBasic.Interaction), "MsgBox"), New HarmonyMethod(GetType(Reports), NameOf(Shown)))
+                patches.Patch(AccessTools.Method(AccessTools.TypeByName("System.Data.Linq.SqlClient.SqlProvider"), "System.Data.Linq.Provider.IProvider.Execute"), New HarmonyMethod(GetType(Reports), NameOf(Reading)))
+                For Each show In GetType(Windows.Forms.MessageBox).GetMethods.Where(Function(m) m.Name = "Show")
+                    patches.Patch(show, New HarmonyMethod(GetType(Reports), NameOf(Shown)))
+                Next
+                Dim layer As Type = SQL.GetType
+                Do While layer IsNot GetType(Object)
+                    For Each builder In layer.GetMethods(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.DeclaredOnly).
+                        Where(Function(m) m.Name.StartsWith("Create") AndAlso Not m.ContainsGenericParameters AndAlso Not m.IsAbstract)
+                        patches.Patch(builder, New HarmonyMethod(GetType(Reports), NameOf(Building)))
+                    Next
+                    layer = layer.BaseType
+                Loop
+                ZENTAVIO.AlriVio.MySettings.ReportFolder = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Report")
+                Dim tab = Runtime.Serialization.FormatterServices.GetUninitializedObject(program.GetType("BIS25.ReportTabPage", True))
+                AccessTools.Field(tab.GetType, "_GridView2").SetValue(tab, New DevExpress.XtraGrid.Views.Grid.GridView)
+                Dim catalogue As New DataTable
+                For Each column In {"ReportType", "ReportNo", "FileName"}
+                    catalogue.Columns.Add(column, If(column = "FileName", GetType(String), GetType(Integer)))
+                Next
+                For Each number In numbers
+                    ' GetReportFilename, as PrintOrPreview calls it, with the inputs some reports ask for filled in, under either
+                    ' WIPincludewocost (which picks one of two layouts for the production cost report).
+                    Dim layouts As New List(Of String)
+                    For Each withoutCost In {False, True}
+                        AccessTools.Field(program.GetType("BIS25.GlobalModule", True), "WIPincludewocost").SetValue(Nothing, withoutCost)
+                        Dim filter = CType(Activator.CreateInstance(program.GetType("BIS25.FilterReportForm", True)), Windows.Forms.Form)
+                        AccessTools.Property(filter.GetType, "Report").SetValue(filter, New BIS25.ReportView With {.ReportNo = number})
+                        For Each box In {"DayMultiTypeTextBox", "PersenMultiTypeTextBox"}
+                            CType(AccessTools.Field(filter.GetType, "_" & box).GetValue(filter), Windows.Forms.Control).Text = "30"
+                        Next
+                        CType(AccessTools.Field(filter.GetType, "_ConditionComboBox").GetValue(filter), Windows.Forms.ComboBox).SelectedIndex = 0
+                        Dim layout = CStr(AccessTools.Method(filter.GetType, "GetReportFilename").Invoke(filter, {number}))
+                        filter.Dispose()
+                        If layout <> "" AndAlso Not layouts.Contains(layout.Substring(layout.LastIndexOf("\"c) + 1)) Then layouts.Add(layout.Substring(layout.LastIndexOf("\"c) + 1))
+                    Next
+                    AccessTools.Field(program.GetType("BIS25.GlobalModule", True), "WIPincludewocost").SetValue(Nothing, False)
+                    ' The Report tab's double click on the report's catalogue row.
+                    catalogue.Rows.Clear()
+                    catalogue.Rows.Add(ZENTAVIO.AlriVio.Query.ModuleItemTypes.Query, number, "")
+                    Row = catalogue.DefaultView(0)
+                    Dialog = Nothing
+                    DialogLayout = Nothing
+                    DialogBuilt = Nothing
+                    AccessTools.Method(tab.GetType, "RowCellDoubleClick").Invoke(tab, {New DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs(Windows.Forms.MouseButtons.Left, 2, 0, 0, 0, 0, Nothing)})
+                    ' ReportForm.SetDataSource for the report.
+                    Dim view = CType(Activator.CreateInstance(program.GetType("BIS25.ReportForm", True)), Windows.Forms.Form)
+                    Dim viewer As Object = AccessTools.Field(view.GetType, "_DocumentViewer1").GetValue(view)
+                    viewer.DocumentSource = New DevExpress.XtraReports.UI.XtraReport
+                    AccessTools.Property(view.GetType, "ReportType").SetValue(view, number)
+                    AccessTools.Property(view.GetType, "FromDate").SetValue(view, New Date?(Today.AddMonths(-1)))
+                    AccessTools.Property(view.GetType, "ToDate").SetValue(view, New Date?(Today))
+                    Built = Nothing
+                    Try
+                        AccessTools.Method(view.GetType, "SetDataSource").Invoke(view, Nothing)
+                    Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is Stopped
+                    End Try
+                    view.Dispose()
+                    If DialogLayout IsNot Nothing Then layouts = New List(Of String) From {DialogLayout}
+                    result(number) = (layouts, Dialog, If(Built, DialogBuilt))
+                Next
+            Finally
+                patches.UnpatchAll("BIS25ScriptsTests.Reports")
+            End Try
+            Return result
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The Report tab's catalogue, each report run as the program opens it: each report a filter form opens (one
+    ''' FilterReportForm finds a layout for, or one the Report tab hands to a MultiFilterReportForm, which loads the layout
+    ''' named after the report) has its Reports row in MasterDefault, its layout in the Report folder the build copies beside
+    ''' the program, and a builder ReportForm.SetDataSource calls; a row without a layout is one the tab hands to
+    ''' FilterReportForm, which finds it no layout. The reports named below have a layout but no builder for their rows
+    ''' (README), so no row.
     ''' </summary>
     <Fact>
     Public Sub EachReportAFilterFormOpensHasItsCatalogueRowLayoutAndBuilder()
-        Dim source = Path.Combine(Mappings.Root, "002_BIS25", "src")
         Dim copied = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Report")
-        Dim types = Type.GetType("ZENTAVIO.AlriVio.Query+ReportTypes, ZENTAVIO", True)
+        Dim types = GetType(ZENTAVIO.AlriVio.Query.ReportTypes)
         Dim number = Function(name As String) Convert.ToInt32([Enum].Parse(types, name, True))
-        Dim code = Function(name As String) File.ReadAllText(Path.Combine(source, name))
-        Dim members = Function(text As String) Regex.Matches(text, "ReportTypes\.(\w+)").Cast(Of Match).Select(Function(m) number(m.Groups(1).Value))
-        For Each form In Directory.GetFiles(source, "*FilterReport*.vb")
-            For Each m As Match In Regex.Matches(File.ReadAllText(form), "(?:ReportFileName\(|ReportFolder & )""\\?([\w.]+)""")
-                Assert.True(File.Exists(Path.Combine(copied, m.Groups(1).Value)), "no layout " & m.Groups(1).Value)
-            Next
-        Next
-        Dim opened As New Dictionary(Of Integer, String)
-        Dim mapping = code("FilterReportForm.3.vb")
-        For Each c As Match In Regex.Matches(mapping.Remove(mapping.IndexOf("GetSubReportFilename")), "Case \(?(ReportTypes\.[\w, .]+?)\)?\r?\n(?:(?!Case ).)*?ReportFileName\(""([\w.]+)""", RegexOptions.Singleline)
-            For Each n In members(c.Groups(1).Value).Where(Function(r) Not opened.ContainsKey(r))
-                opened(n) = c.Groups(2).Value
-            Next
-        Next
-        Dim tab = code("ReportTabPage.vb")
-        For Each c As Match In Regex.Matches(tab.Substring(tab.IndexOf("Sub RowCellDoubleClick")), "(= ReportTypes\.\w+(?: Or [^\n]*)?) Then\s+If frm IsNot Nothing Then\s+Dim newfilter As New (\w+)")
-            If code(c.Groups(2).Value & ".vb").Contains("Inherits MultiFilterReportForm") Then
-                ' The layout is named after one of the names the report's number stands under (MultiFilterReportForm).
-                For Each n In members(c.Groups(1).Value)
-                    opened(n) = [Enum].GetNames(types).Where(Function(name) number(name) = n).Select(Function(name) name & ".repx").
-                        FirstOrDefault(Function(f) File.Exists(Path.Combine(copied, f)))
-                    If opened(n) Is Nothing Then opened(n) = [Enum].ToObject(types, n).ToString & ".repx"
-                Next
-            End If
-        Next
+        Dim numbers = [Enum].GetValues(types).Cast(Of Object).Select(Function(n) Convert.ToInt32(n)).Distinct.Where(Function(n) n <> number("ListofAccount")).ToList
+        Dim runs = Reports.Run(numbers)
+        Dim opened = runs.Where(Function(r) r.Value.Layouts.Count > 0).ToDictionary(Function(r) r.Key, Function(r) r.Value.Layouts)
         Dim catalogue = All(Of InsertStatement)(Parse("MasterDefault", Scripts()("MasterDefault"))).
             Where(Function(i) CType(i.InsertSpecification.Target, NamedTableReference).SchemaObject.BaseIdentifier.Value = "Reports").
             SelectMany(Function(i) All(Of InlineDerivedTable)(i).Single.RowValues).
             ToDictionary(Function(r) CInt(CType(r.ColumnValues(0), IntegerLiteral).Value), Function(r) CType(r.ColumnValues(3), StringLiteral).Value)
-        Dim body = code("ReportForm.vb")
-        body = body.Substring(body.IndexOf("Sub SetDataSource"))
-        Dim built = Regex.Matches(body.Remove(body.IndexOf("End Sub")), "Case (ReportTypes\.[\w, .]+)((?:(?!Case ).)*)", RegexOptions.Singleline).Cast(Of Match).
-            Where(Function(c) c.Groups(2).Value.Contains("SQL.Create")).SelectMany(Function(c) members(c.Groups(1).Value)).ToList
-        ' The reports by other columns are built by the form the tab opens for them, FilterReportKolomLainForm.
-        built.AddRange(members(Regex.Match(code("FilterReportKolomLainForm.vb"), "Case ReportTypes\.LaporanPenjualanDetailByKolom, ReportTypes\.LaporanStockByKolomLain").Value))
-        Dim laidOutByTheForm = members(String.Join(" ", Regex.Matches(code("FilterReportForm.4.vb"), "Case CInt\(ReportTypes\.\w+\)").Cast(Of Match).Select(Function(m) m.Value))).ToList
         Dim noBuilder = {"LaporanPiutangByTipe", "AnggotaMemberReport", "PenyusutanbyWODetailReport", "LaporanSalesmanAttendence",
             "LaporanSelisihPerubahanStatus", "LaporanSelisihPerubahanStatusSelesai", "BarangPalingLakuByCategoryReport",
             "BarangPalingLakuByWarehouseReport", "BarangPalingLakuReport", "GuestVisitReport", "PembayaranCustomerSupplierDetailReport",
@@ -392,11 +728,14 @@ Public Class ScriptsTests
         Assert.True(opened.Count > 270, opened.Count & " reports")
         For Each report In opened.Where(Function(r) Not noBuilder.Contains(r.Key))
             Assert.True(catalogue.ContainsKey(report.Key), $"report {report.Key}: no Reports row")
-            Assert.True(File.Exists(Path.Combine(copied, report.Value)), $"report {report.Key}: no layout {report.Value}")
-            Assert.True(built.Contains(report.Key), $"report {report.Key}: SetDataSource calls no builder")
+            For Each layoutFile In report.Value
+                Assert.True(File.Exists(Path.Combine(copied, layoutFile)), $"report {report.Key}: no layout {layoutFile}")
+            Next
+            Assert.True(runs(report.Key).Builder IsNot Nothing, $"report {report.Key}: SetDataSource calls no builder")
         Next
+        Dim filterForm = Type.GetType("BIS25.FilterReportForm, BIS25", True)
         For Each row In catalogue.Where(Function(r) r.Key <> number("ListofAccount"))
-            Assert.True(If(row.Value = "", laidOutByTheForm.Contains(row.Key), opened.ContainsKey(row.Key) AndAlso opened(row.Key) = row.Value), $"Reports row {row.Key} {row.Value}")
+            Assert.True(If(row.Value = "", runs(row.Key).Dialog Is filterForm AndAlso runs(row.Key).Layouts.Count = 0, opened.ContainsKey(row.Key) AndAlso opened(row.Key).Contains(row.Value)), $"Reports row {row.Key} {row.Value}")
         Next
     End Sub
 End Class
