@@ -19,27 +19,15 @@ Public Class EFakturTests
         For Each R In Rows.Where(Function(X) T.IsInstanceOfType(X))
             List.Add(R)
         Next
-        __result = New Result(List)
+        __result = New PostingTests.Result(List)
         Return False
     End Function
 
-    Private Class Result
-        Implements IExecuteResult
-        Public ReadOnly Property ReturnValue As Object Implements IExecuteResult.ReturnValue
-        Public Sub New(Value As Object)
-            ReturnValue = Value
-        End Sub
-        Public Function GetParameterValue(parameterIndex As Integer) As Object Implements IExecuteResult.GetParameterValue
-            Return Nothing
-        End Function
-        Public Sub Dispose() Implements IDisposable.Dispose
-        End Sub
-    End Class
 
     ''' <summary>SqlProvider's IProvider.Execute, to which SQLFramework.SelectTable(Of Product)(), a LINQ to SQL query, hands its
     ''' table: the product sold, whose code differs from its number.</summary>
     Private Shared Function Products(ByRef __result As IExecuteResult) As Boolean
-        __result = New Result(New List(Of Product) From {New Product With {.ProductNo = "P1", .ProductID = "KODE-1", .ProductName = "Kursi", .SalesPrice = 100}})
+        __result = New PostingTests.Result(New List(Of Product) From {New Product With {.ProductNo = "P1", .ProductID = "KODE-1", .ProductName = "Kursi", .SalesPrice = 100}})
         Return False
     End Function
 

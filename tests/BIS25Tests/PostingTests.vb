@@ -72,7 +72,7 @@ Public Class PostingTests
         Return False
     End Function
 
-    Private Class Result
+    Friend Class Result
         Implements IExecuteResult
         Public ReadOnly Property ReturnValue As Object Implements IExecuteResult.ReturnValue
         Public Sub New(Value As Object)

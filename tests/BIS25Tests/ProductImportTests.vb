@@ -12,22 +12,10 @@ Public Class ProductImportTests
     ''' comes back.</summary>
     Private Shared Function Query(methodInfo As MethodInfo, parameters As Object(), ByRef __result As IExecuteResult) As Boolean
         Asked.Add(CStr(parameters(0)) & " " & String.Join(",", CType(parameters(1), Object())))
-        __result = New NoRows(Activator.CreateInstance(GetType(List(Of )).MakeGenericType(methodInfo.GetGenericArguments()(0))))
+        __result = New PostingTests.Result(Activator.CreateInstance(GetType(List(Of )).MakeGenericType(methodInfo.GetGenericArguments()(0))))
         Return False
     End Function
 
-    Private Class NoRows
-        Implements IExecuteResult
-        Public ReadOnly Property ReturnValue As Object Implements IExecuteResult.ReturnValue
-        Public Sub New(Value As Object)
-            ReturnValue = Value
-        End Sub
-        Public Function GetParameterValue(parameterIndex As Integer) As Object Implements IExecuteResult.GetParameterValue
-            Return Nothing
-        End Function
-        Public Sub Dispose() Implements IDisposable.Dispose
-        End Sub
-    End Class
 
     ''' <summary>Opens the import in Status and gives the fields of its mapping grid; Asked holds what it read.</summary>
     Private Shared Function Open(Status As BIS25.ImportForm.StatusForm) As List(Of String)

@@ -19,22 +19,10 @@ Public Class UserSourceTests
 
     ''' <summary>DataContext.ExecuteMethodCall, which every SelectTable hands its query to: an empty List(Of T).</summary>
     Private Shared Function NoRows(methodInfo As MethodInfo, ByRef __result As IExecuteResult) As Boolean
-        __result = New Result(Activator.CreateInstance(GetType(List(Of )).MakeGenericType(methodInfo.GetGenericArguments()(0))))
+        __result = New PostingTests.Result(Activator.CreateInstance(GetType(List(Of )).MakeGenericType(methodInfo.GetGenericArguments()(0))))
         Return False
     End Function
 
-    Private Class Result
-        Implements IExecuteResult
-        Public ReadOnly Property ReturnValue As Object Implements IExecuteResult.ReturnValue
-        Public Sub New(Value As Object)
-            ReturnValue = Value
-        End Sub
-        Public Function GetParameterValue(parameterIndex As Integer) As Object Implements IExecuteResult.GetParameterValue
-            Return Nothing
-        End Function
-        Public Sub Dispose() Implements IDisposable.Dispose
-        End Sub
-    End Class
 
     <Theory>
     <InlineData(Query.EnumUserSourceNo.Pelanggan, GetType(ZENTAVIO.Customer))>
