@@ -192,7 +192,8 @@ Partial Public Class SalesForm
 
     ''' <summary>
     ''' Recurring value is the sum of Hari times quantity, in whole numbers. For example, rows of 30
-    ''' days x 2 and 15 days x 1 give 75. A blank quantity counts as 0.
+    ''' days x 2 and 15 days x 1 give 75. A blank quantity counts as 0. Lines that give no days
+    ''' leave it blank: the invoice does not recur.
     ''' </summary>
     Private Sub CalculateRecurring()
         Dim total As Integer = 0
@@ -205,7 +206,7 @@ Partial Public Class SalesForm
                 End If
                 total += CInt(VDataGridView1.Item(HariColumn.Name, row).Value) * dblQty
             Next
-            RecurringValueMultiTypeTextBox.Text = total.ToString
+            RecurringValueMultiTypeTextBox.Text = If(total = 0, "", total.ToString)
         End If
 
     End Sub
