@@ -42,7 +42,7 @@ Partial Public Class Query
         End If
         WhereWarehouse = ""
         If WhereBrandsInText <> "" Then
-            WhereWarehouse = DbTable.POSSales & "." & DbColumns.AreaNo & " IN ('" & WhereBrandsInText & "')"
+            WhereWarehouse = DbTable.Table & "." & DbColumns.AreaNo & " IN ('" & WhereBrandsInText & "')"
             WhereStatus = PutAndOrWhere(WhereStatus, WhereWarehouse)
         End If
         ' WhereBrandsInText is shared by every filter and must be reset before each one. Otherwise
