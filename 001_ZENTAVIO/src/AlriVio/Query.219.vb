@@ -521,7 +521,7 @@ Partial Public Class Query
 
         If Supplier.Count > 0 Then
             Dim CustList As IEnumerable(Of String) = From List In Supplier
-                                                     Select List.SupplierTypeNo
+                                                     Select CStr(List.SupplierTypeNo)
 
             CriteriaCollection = String.Join("','", CustList.Select(Function(v) EscapeSqlQuotes(v)).ToArray())
             CriteriaCollection = " IN ('" & CriteriaCollection & "')"
@@ -529,7 +529,7 @@ Partial Public Class Query
             Return New DataTable
         End If
 
-        LimitCriteria = " WHERE " & DbTable.Supplier & "." & DbColumns.SupplierNo & CriteriaCollection
+        LimitCriteria = " WHERE " & DbTable.Supplier & "." & DbColumns.SupplierTypeNo & CriteriaCollection
 
         LimitCriteria = LimitCriteria
         Where = CrossJoinCompanyProfile(2, LimitCriteria, Nothing)
