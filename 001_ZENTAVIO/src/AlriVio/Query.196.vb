@@ -126,12 +126,10 @@ Namespace AlriVio
             Else
             End If
             If FromDate.HasValue Then
-                If BelumReconciled.HasValue Then
-                    If BelumReconciled.Value = False Then
-                        Where = Where & " AND " & DbColumns.ReconciledDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ReconciledDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
-                    Else
-                        Where = Where & " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
-                    End If
+                If BelumReconciled.HasValue AndAlso BelumReconciled.Value = False Then
+                    Where = Where & " AND " & DbColumns.ReconciledDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ReconciledDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
+                Else
+                    Where = Where & " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
                 End If
             Else
             End If
