@@ -114,4 +114,28 @@ Public Class ReportPickListTests
         Assert.Contains(Sent, Function(q) q.Contains("FROM [dbo].[Customers]"))
         Assert.Contains(Sent, Function(q) q.Contains("POSSales") AndAlso q.Contains("IN ('S-7')"))
     End Sub
+
+    ''' <summary>Each builder filters on what its report's query holds: the POS sales recap on the area of the sale's table
+    ''' (query 40 reaches Area through Tables), payables by supplier type on the suppliers' type, and the bank book on the
+    ''' accounts' entries of the period picked.</summary>
+    <Fact>
+    Public Sub POSRecapPayablesByTypeAndBankBookFilterOnWhatTheirQueriesHold()
+        Dim Forms As New List(Of BIS25.ReportForm) From {
+            New BIS25.ReportForm With {.ReportType = ReportTypes.POSSalesRecap, .SelectedObject2 = New List(Of Object) From {New ZENTAVIO.Area With {.AreaNo = 3}}},
+            New BIS25.ReportForm With {.ReportType = ReportTypes.LaporanHutangByTipe, .SelectedAccount = New List(Of Object) From {New ZENTAVIO.SupplierType With {.SupplierTypeNo = 2}}},
+            New BIS25.ReportForm With {.ReportType = ReportTypes.BukuBankReport, .FromDate = #12/1/2026#, .ToDate = #12/31/2026#,
+                                       .SelectedAccount = New List(Of Object) From {New ZENTAVIO.Account With {.AccountNo = "1-1100"}}}}
+        Dim Sent As New List(Of String)
+        ' The listener answers one connection, so each report runs against its own.
+        For Each f In Forms
+            Sent.AddRange(QueriesSent(Sub()
+                                          Part(Of DevExpress.XtraPrinting.Preview.DocumentViewer)(f, "DocumentViewer1").DocumentSource = New DevExpress.XtraReports.UI.XtraReport
+                                          f.SetDataSource()
+                                          f.Dispose()
+                                      End Sub))
+        Next
+        Assert.Equal({True, True, True}, {Sent.Exists(Function(q) q.Contains("Tables.AreaNo IN ('3')")),
+                                          Sent.Exists(Function(q) q.Contains("Suppliers.SupplierTypeNo IN ('2')")),
+                                          Sent.Exists(Function(q) q.Contains("RefDate>='2026-12-01' AND RefDate<='2026-12-31'"))})
+    End Sub
 End Class
