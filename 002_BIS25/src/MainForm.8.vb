@@ -17,7 +17,7 @@ Partial Public Class MainForm
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' Registers the fixed module catalogue as numbers 1 to 139, each used once. AddModule selects
+    ''' Registers the module catalogue as 126 numbers up to 139, each used once. AddModule selects
     ''' entries by ModuleNo, not by position, so renumbering or reusing a number changes which rows
     ''' get inserted into the database.
     ''' </summary>
@@ -478,28 +478,8 @@ Partial Public Class MainForm
         m.ModuleName = "SPT Tahunan"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 114
-        m.ModuleName = "Bank"
-        AllModules.Add(m)
-        m = New [Module]
-        m.ModuleNo = 115
-        m.ModuleName = "Bank Account"
-        AllModules.Add(m)
-        m = New [Module]
-        m.ModuleNo = 116
-        m.ModuleName = "Building Tower"
-        AllModules.Add(m)
-        m = New [Module]
-        m.ModuleNo = 117
-        m.ModuleName = "Category Akun"
-        AllModules.Add(m)
-        m = New [Module]
         m.ModuleNo = 118
         m.ModuleName = "Custom Report No"
-        AllModules.Add(m)
-        m = New [Module]
-        m.ModuleNo = 119
-        m.ModuleName = "Employee"
         AllModules.Add(m)
         m = New [Module]
         m.ModuleNo = 120
@@ -508,18 +488,6 @@ Partial Public Class MainForm
         m = New [Module]
         m.ModuleNo = 121
         m.ModuleName = "Service Report"
-        AllModules.Add(m)
-        m = New [Module]
-        m.ModuleNo = 122
-        m.ModuleName = "Data Log"
-        AllModules.Add(m)
-        m = New [Module]
-        m.ModuleNo = 123
-        m.ModuleName = "Transaksi Reservasi"
-        AllModules.Add(m)
-        m = New [Module]
-        m.ModuleNo = 124
-        m.ModuleName = "Group External"
         AllModules.Add(m)
         m = New [Module]
         m.ModuleNo = 125
@@ -538,20 +506,8 @@ Partial Public Class MainForm
         m.ModuleName = "POS Atm"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 129
-        m.ModuleName = "Process List"
-        AllModules.Add(m)
-        m = New [Module]
-        m.ModuleNo = 130
-        m.ModuleName = "Product Detail"
-        AllModules.Add(m)
-        m = New [Module]
         m.ModuleNo = 131
         m.ModuleName = "Purchase Price Schedule"
-        AllModules.Add(m)
-        m = New [Module]
-        m.ModuleNo = 132
-        m.ModuleName = "Quarter"
         AllModules.Add(m)
         m = New [Module]
         m.ModuleNo = 133
@@ -568,14 +524,6 @@ Partial Public Class MainForm
         m = New [Module]
         m.ModuleNo = 136
         m.ModuleName = "Rma List"
-        AllModules.Add(m)
-        m = New [Module]
-        m.ModuleNo = 137
-        m.ModuleName = "Salary Number Changes"
-        AllModules.Add(m)
-        m = New [Module]
-        m.ModuleNo = 138
-        m.ModuleName = "TAKSTAT"
         AllModules.Add(m)
         m = New [Module]
         m.ModuleNo = 139
@@ -642,7 +590,7 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub AddModule(ModuleNo() As Integer)
         ' Rebuilds the catalogue so the filter below has entries to match against. Because
-        ' ListModule appends, every call to AddModule grows AllModules by another 139 entries.
+        ' ListModule appends, every call to AddModule grows AllModules by another 126 entries.
         ListModule()
 
         ' Nothing means every module in the catalogue is bulk inserted.

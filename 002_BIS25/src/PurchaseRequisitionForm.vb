@@ -347,7 +347,7 @@ Public Class PurchaseRequisitionForm
             Exit Sub
         End If
 
-        If SQL.CanUpdate(ObjectTypes.PurchaseRequisition, ObjectTypes.Permanently) Then
+        If SQL.CanUpdate(ModuleItemTypes.PurchaseRequest, ObjectTypes.Permanently) Then
             If obj.HasValidate Then
                 If obj.ValidateBy.ToUpper() = SQL.LoginUser.UserName.ToUpper() Then
                     SaveButton.Enabled = True

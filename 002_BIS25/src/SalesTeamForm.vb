@@ -93,7 +93,7 @@ Public Class SalesTeamForm
         SetFormIcon(Me)
         If _State = StatusForm.Edit Then
 
-            SaveButton.Enabled = SQL.CanUpdate(ObjectTypes.SalesTeam, Query.ObjectTypes.Master)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Team, Query.ObjectTypes.Master)
             NextButton.Enabled = SaveButton.Enabled
 
             If Not _EditedObject Is Nothing Then

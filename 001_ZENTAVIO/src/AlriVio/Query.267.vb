@@ -973,12 +973,14 @@ Partial Public Class Query
         Anggaran = AccountBudget
         AssetTypes = JenisAsset
         Bank = Printer
+        BankAccount = AccountBudget
         Berita = News
         Branch = Cabang
         Budget = AccountBudget
         CashPayment = PembayaranLainnya
         CashReceipt = PenerimaanLainnya
         Category = Kategori
+        CategoryAkun = CostCenter
         CategoryM = Kategori
         ChartOfAccount = Akun
         City = Kota
@@ -996,6 +998,7 @@ Partial Public Class Query
         DeliveryOrder = DOPenjualan
         Department = AntrianDepartment
         EFakturPajak = EFaktur
+        Employee = ConvertionCost
         FeedbackRating = Feedback
         FixedAsset = Asset
         FixedAssetType = JenisAsset
@@ -1040,6 +1043,7 @@ Partial Public Class Query
         Point = HistoryPoint
         PosVoid = POSSales
         Prize = Hadiah
+        ProcessList = MaterialRelease
         ProductSerialNumber = SN
         Province = Provinsi
         ProvinceMenu = Provinsi
@@ -1088,6 +1092,7 @@ Partial Public Class Query
         SupplierPayment = Pembayaran
         SupplierType = TipeSupplier
         SupplierTypes = TipeSupplier
+        TAKSTAT = TherapystStatus
         Table_He_Meja = Table
         Tax = Pajak
         Taxes = Pajak
@@ -1111,32 +1116,27 @@ Partial Public Class Query
         WorkOrderView = WorkOrder
         billofmaterialtabpage = BillOfMaterial
         bkLokerStatus = LockerStatus
+        buildingtower = Area
         frmCurrencies = MataUang
+        frmDataLog = HistoryPoint
         frmPOSSales = POSSales
         frmSupplierTypes = TipeSupplier
         frmTaxes = Pajak
         frmTerms = SyaratPembayaran
+        frmTransaksiReservasi = TableReservation
         tblTemplate = Template
-        BankAccount = 115
-        buildingtower = 116
-        CategoryAkun = 117
         CustomReportNo = 118
-        Employee = 119
         f01_Travel = 120
         f03_ServiceReport = 121
-        frmDataLog = 122
-        frmTransaksiReservasi = 123
         Log = 125
         Message = 126
         MessageTabPage = 127
         POSAtm = 128
-        ProcessList = 129
         PurchasePriceSchedule = 131
         Query = 133
         ReceivingItem = 134
         ReportNo = 135
         RmaList = 136
-        TAKSTAT = 138
         TechnicianGroup = 139
     End Enum
     ''' <summary>
