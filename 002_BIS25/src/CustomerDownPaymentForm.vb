@@ -202,7 +202,7 @@ Public Class CustomerDownPaymentForm
     End Sub
 
     Private Sub LoadData(ByVal obj As CustomerDownPayment)
-        SaveButton.Enabled = SQL.CanUpdate(OtherModuleItemTypes.ChangeCustomerDP, ObjectTypes.OtherModule)
+        SaveButton.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.ChangeCustomerDP, ObjectTypes.OtherModule)
         NextButton.Enabled = SaveButton.Enabled
         SavePrintToolStripMenuItem.Enabled = SaveButton.Enabled
         InfoLabel.Visible = True
