@@ -113,13 +113,13 @@ Partial Public Class BISGlobalFunction
     End Sub
     ''' <summary>
     ''' Opens the consolidation tab. Access depends on one HasOtherModule check against
-    ''' OtherModuleItemTypes.USER. There is no CanView step as in the other Data methods, so
+    ''' OtherModuleItemTypes.Konsolidasi. There is no CanView step as in the other Data methods, so
     ''' changing that module value changes who can open this tab.
     ''' </summary>
     Public Shared Sub DataKonolidasi()
         SetStatusLoading()
 
-        Dim moduleid As OtherModuleItemTypes = OtherModuleItemTypes.USER
+        Dim moduleid As OtherModuleItemTypes = OtherModuleItemTypes.Konsolidasi
 
         If Not SQL.HasOtherModule(moduleid, ObjectTypes.Form) Then
             SetStatusReady()
