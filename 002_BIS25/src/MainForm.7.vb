@@ -891,6 +891,7 @@ Partial Public Class MainForm
         newData.OtherModuleName = "User"
         AllOtherModule.Add(newData)
 
+        ' 172 is currently the highest number, so the next entry added takes 173.
         newData = New OtherModule
         newData.OtherModuleNo = 172
         newData.OtherModuleName = "Product Combination"
