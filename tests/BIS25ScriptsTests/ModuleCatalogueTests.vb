@@ -33,11 +33,12 @@ Public Class ModuleCatalogueTests
             Select(Function(r) r.ColumnValues).ToList
     End Function
 
-    ''' <summary>The numbers MasterDefault's counting CTE gives role 1 in table: 1 up to the bound of its WHERE.</summary>
+    ''' <summary>The numbers MasterDefault's counting CTE gives role 1 in table: 1 up to the bound of its WHERE, less its NOT IN.</summary>
     Private Shared Function GrantedToRoleOne(table As String) As IEnumerable(Of Integer)
         Dim insert = Inserts("MasterDefault").Single(Function(i) Target(i) = table)
         Dim bound = All(Of BooleanComparisonExpression)(insert.WithCtesAndXmlNamespaces).Single
-        Return Enumerable.Range(1, CInt(CType(bound.SecondExpression, IntegerLiteral).Value))
+        Dim left = All(Of InPredicate)(insert).Where(Function(p) p.NotDefined).SelectMany(Function(p) p.Values).Select(Function(v) CInt(CType(v, IntegerLiteral).Value))
+        Return Enumerable.Range(1, CInt(CType(bound.SecondExpression, IntegerLiteral).Value)).Except(left)
     End Function
 
     ''' <summary>Runs MainForm's catalogue list (ListModule or ListOtherModule) into an empty list and gives its numbers.</summary>
@@ -53,24 +54,43 @@ Public Class ModuleCatalogueTests
 
     ''' <summary>
     ''' Module job: every number HasModule and HasOtherModule are asked for (each value of ModuleItemTypes and
-    ''' OtherModuleItemTypes) stands in the licence's catalogue (LicenceValidate's Modules and OtherModules), role 1 holds
-    ''' it (MasterDefault's RoleModules and RoleOtherModules) and MainForm lists it, so the role screen can give it.
+    ''' OtherModuleItemTypes) stands in the licence's catalogue (LicenceValidate's Modules and OtherModules) and MainForm lists
+    ''' it, so the role screen can give it; role 1 (MasterDefault's RoleModules and RoleOtherModules) holds only catalogued
+    ''' numbers, and every module.
     ''' </summary>
     <Theory>
-    <InlineData("ZENTAVIO.AlriVio.Query+ModuleItemTypes, ZENTAVIO", "Modules", "RoleModules", "ListModule", "AllModules", "ModuleNo")>
-    <InlineData("ZENTAVIO.AlriVio.Query+OtherModuleItemTypes, ZENTAVIO", "OtherModules", "RoleOtherModules", "ListOtherModule", "AllOtherModule", "OtherModuleNo")>
-    Public Sub EveryModuleNumberTheProgramGatesOnIsCataloguedHeldByRoleOneAndListed(gates As String, catalogue As String, roleTable As String, method As String, field As String, number As String)
+    <InlineData("ZENTAVIO.AlriVio.Query+ModuleItemTypes, ZENTAVIO", "Modules", "RoleModules", "ListModule", "AllModules", "ModuleNo", True)>
+    <InlineData("ZENTAVIO.AlriVio.Query+OtherModuleItemTypes, ZENTAVIO", "OtherModules", "RoleOtherModules", "ListOtherModule", "AllOtherModule", "OtherModuleNo", False)>
+    Public Sub EveryModuleNumberTheProgramGatesOnIsCataloguedHeldByRoleOneAndListed(gates As String, catalogue As String, roleTable As String, method As String, field As String, number As String, allHeld As Boolean)
         Dim numbers = [Enum].GetValues(Type.GetType(gates, True)).Cast(Of Object).Select(Function(v) Convert.ToInt32(v)).Distinct.OrderBy(Function(n) n).ToList
         Dim catalogued = Rows("LicenceValidate", catalogue).Select(Function(r) CInt(CType(r(0), IntegerLiteral).Value)).ToList
         Dim granted = GrantedToRoleOne(roleTable).ToList
         Dim list = Listed(method, field, number)
         Assert.Equal(catalogued.Distinct.Count, catalogued.Count)
         Assert.Equal(list.Distinct.Count, list.Count)
+        Assert.Empty(granted.Except(catalogued))
         For Each n In numbers
             Assert.True(catalogued.Contains(n), $"{catalogue}: no module {n}")
-            Assert.True(granted.Contains(n), $"{roleTable}: role 1 lacks {n}")
+            Assert.True(granted.Contains(n) OrElse Not allHeld, $"{roleTable}: role 1 lacks {n}")
             Assert.True(list.Contains(n), $"MainForm.{method} lacks {n}")
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Administrator job: role 1, holding the other modules MasterDefault gives it from the catalogue LicenceValidate writes, may
+    ''' change a purchase requisition's date and preview and print it (PurchaseRequisitionForm's Load, on the program's Query).
+    ''' </summary>
+    <Fact>
+    Public Sub RoleOneMayChangeADocumentsDateAndPreviewIt()
+        Dim SQL = CType(GetType(BIS25.MainForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
+        SQL.AllOtherModule = Rows("LicenceValidate", "OtherModules").Select(Function(r) New ZENTAVIO.OtherModule With {.OtherModuleNo = CInt(CType(r(0), IntegerLiteral).Value)}).ToList
+        SQL.LoginRoleOtherModule = GrantedToRoleOne("RoleOtherModules").Select(Function(n) New ZENTAVIO.RoleOtherModule With {.RoleNo = 1, .OtherModuleNo = n, .IsAllowed = True}).ToList
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Using f As New BIS25.PurchaseRequisitionForm With {.Status = BIS25.PurchaseRequisitionForm.StatusForm.Edit}
+            f.GetType.GetMethod("PurchaseRequisitionForm_Load", flags).Invoke(f, {f, EventArgs.Empty})
+            Assert.True(CType(f.GetType.GetProperty("RequisitionDateTimePicker", flags).GetValue(f), Control).Enabled, "date")
+            Assert.True(CType(f.GetType.GetProperty("PreviewToolStripMenuItem", flags).GetValue(f), ToolStripItem).Enabled, "preview")
+        End Using
     End Sub
 
     ''' <summary>
