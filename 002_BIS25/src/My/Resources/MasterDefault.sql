@@ -10,13 +10,15 @@ IF NOT EXISTS (SELECT 1 FROM [dbo].[Roles] WHERE [RoleNo] = 1)
 WITH n AS (SELECT 1 AS [No] UNION ALL SELECT [No] + 1 FROM n WHERE [No] < 139)
 INSERT INTO [dbo].[RoleModules] ([RoleNo], [ModuleNo], [IsInsertAllowed], [IsUpdatedAllowed], [IsDeleteAllowed], [IsViewAllowed])
 SELECT 1, n.[No], 1, 1, 1, 1 FROM n
-WHERE n.[No] NOT IN (114, 115, 116, 117, 119, 122, 123, 124, 129, 130, 132, 137, 138) AND NOT EXISTS (SELECT 1 FROM [dbo].[RoleModules] r WHERE r.[RoleNo] = 1 AND r.[ModuleNo] = n.[No])
+WHERE n.[No] NOT IN (114, 115, 116, 117, 119, 122, 123, 124, 129, 130, 132, 137, 138)
+    AND NOT EXISTS (SELECT 1 FROM [dbo].[RoleModules] r WHERE r.[RoleNo] = 1 AND r.[ModuleNo] = n.[No])
 OPTION (MAXRECURSION 1000);
 WITH n AS (SELECT 1 AS [No] UNION ALL SELECT [No] + 1 FROM n WHERE [No] < 172)
 INSERT INTO [dbo].[RoleOtherModules] ([RoleNo], [OtherModuleNo], [IsAllowed])
 SELECT 1, n.[No], 1 FROM n
 WHERE n.[No] NOT IN (19, 20, 37, 38, 39, 40, 41, 42, 43, 44, 45, 46, 47, 48, 49, 50, 51, 52, 53, 54, 55, 56, 57, 58, 59, 60, 61, 62, 63,
-    66, 67, 68, 70, 71, 72, 73, 86, 119, 120, 121, 159, 160, 161, 162, 163, 164, 165, 168, 169, 170) AND NOT EXISTS (SELECT 1 FROM [dbo].[RoleOtherModules] r WHERE r.[RoleNo] = 1 AND r.[OtherModuleNo] = n.[No])
+    66, 67, 68, 70, 71, 72, 73, 86, 119, 120, 121, 159, 160, 161, 162, 163, 164, 165, 168, 169, 170)
+    AND NOT EXISTS (SELECT 1 FROM [dbo].[RoleOtherModules] r WHERE r.[RoleNo] = 1 AND r.[OtherModuleNo] = n.[No])
 OPTION (MAXRECURSION 1000);
 IF NOT EXISTS (SELECT 1 FROM [dbo].[CompanyProfile])
     INSERT INTO [dbo].[CompanyProfile] ([ID], [CompanyName]) VALUES (1, '');
