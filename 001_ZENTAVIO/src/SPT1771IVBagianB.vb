@@ -5,25 +5,25 @@ Imports System.Data.Linq.Mapping
 Public Class SPT1771IVBagianB
     Implements INotifyPropertyChanging, INotifyPropertyChanged
     Private Shared emptyChangingEventArgs As PropertyChangingEventArgs = New PropertyChangingEventArgs(String.Empty)
-    Private _SPT1771IVBagianB As String
+    Private _fgv As String
     Private _SPTNo As String
     Private _No As String
     Private _JenisPenghasilan As String
     Private _PenghasilanBruto As Decimal
 
     ''' <summary>
-    ''' Storage makes LINQ to SQL read and write _SPT1771IVBagianB directly, so loading a row raises
+    ''' Storage makes LINQ to SQL read and write _fgv directly, so loading a row raises
     ''' no change events. This is the sole key column and must be set before insert.
     ''' </summary>
-    <Column(Storage:="_SPT1771IVBagianB", DbType:="Char(15) NOT NULL", CanBeNull:=False, IsPrimaryKey:=True)>
+    <Column(Storage:="_fgv", DbType:="Char(15) NOT NULL", CanBeNull:=False, IsPrimaryKey:=True)>
     Public Property fgv As String
         Get
-            Return Me._SPT1771IVBagianB
+            Return Me._fgv
         End Get
         Set(value As String)
-            If (String.Equals(Me._SPT1771IVBagianB, value) = False) Then
+            If (String.Equals(Me._fgv, value) = False) Then
                 Me.SendPropertyChanging()
-                Me._SPT1771IVBagianB = value
+                Me._fgv = value
                 Me.SendPropertyChanged("SPT1771IVBagianB")
             End If
         End Set

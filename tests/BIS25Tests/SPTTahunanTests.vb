@@ -89,3 +89,45 @@ Public Class SPTTahunanTests
         End Using
     End Sub
 End Class
+
+''' <summary>The annual tax return's save (Query.SaveSPTTahunan) as it runs on SQL Server, whose transaction and commands
+''' Harmony patches stand in for: the INSERT each list's rows get names the columns that LINQ to SQL reads those rows by.</summary>
+Public Class SPTTahunanSaveTests
+    Private Shared ReadOnly Inserts As New List(Of String)
+
+    ''' <summary>SQLFramework.BeginTransaction and Commit: taken as done.</summary>
+    Private Shared Function Done() As Boolean
+        Return False
+    End Function
+
+    ''' <summary>SqlCommand.ExecuteNonQuery: the statement noted, one row written.</summary>
+    Private Shared Function Sent(__instance As System.Data.SqlClient.SqlCommand, ByRef __result As Integer) As Boolean
+        Inserts.Add(__instance.CommandText)
+        __result = 1
+        Return False
+    End Function
+
+    <Fact>
+    Public Sub SavedRowsAreInsertedUnderTheColumnsTheyAreReadBy()
+        Dim SQL As New ZENTAVIO.AlriVio.Query() With {.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.SQLServer}
+        Dim Errors As New List(Of String)
+        AddHandler SQL.ErrorOccured, Sub(s, e) Errors.Add(e.ErrorInfo)
+        Dim Framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+        Dim Patches As New HarmonyLib.Harmony("BIS25Tests.SPTTahunanSave")
+        Inserts.Clear()
+        Try
+            Patches.Patch(HarmonyLib.AccessTools.Method(Framework, "BeginTransaction", {GetType(IsolationLevel)}), New HarmonyLib.HarmonyMethod(GetType(SPTTahunanSaveTests), NameOf(Done)))
+            Patches.Patch(HarmonyLib.AccessTools.Method(Framework, "Commit"), New HarmonyLib.HarmonyMethod(GetType(SPTTahunanSaveTests), NameOf(Done)))
+            Patches.Patch(HarmonyLib.AccessTools.Method(GetType(System.Data.SqlClient.SqlCommand), "ExecuteNonQuery"), New HarmonyLib.HarmonyMethod(GetType(SPTTahunanSaveTests), NameOf(Sent)))
+            Assert.True(SQL.SaveSPTTahunan(New ZENTAVIO.SPT With {.SPTNo = "S"}, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
+                                           New List(Of ZENTAVIO.SPT1771IVBagianB) From {New ZENTAVIO.SPT1771IVBagianB With {.fgv = "S-0001", .SPTNo = "S", .No = "1"}},
+                                           Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True), String.Join(vbLf, Errors))
+        Finally
+            Patches.UnpatchAll("BIS25Tests.SPTTahunanSave")
+        End Try
+        Dim Read = New System.Data.Linq.Mapping.AttributeMappingSource().GetModel(GetType(System.Data.Linq.DataContext)).GetMetaType(GetType(ZENTAVIO.SPT1771IVBagianB))
+        Dim Insert = Inserts.Single(Function(Q) Q.Contains("SPT1771IVBagianB"))
+        Dim Columns = Insert.Substring(Insert.IndexOf("(") + 1, Insert.IndexOf(")") - Insert.IndexOf("(") - 1).Split(","c).Select(Function(C) C.Trim("["c, "]"c, " "c))
+        Assert.Equal(Read.PersistentDataMembers.Select(Function(M) M.MappedName).OrderBy(Function(N) N), Columns.OrderBy(Function(N) N))
+    End Sub
+End Class
