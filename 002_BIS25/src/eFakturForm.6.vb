@@ -346,7 +346,11 @@ err:
                 sw.Write("FM" & Delimiter)
                 sw.Write("1" & Delimiter)
                 sw.Write("0" & Delimiter)
-                sw.Write(row.Cells(Me.NoFakturColumnDatagrid1.Index).Value.ToString & Delimiter) 'Nomer Faktur Pajak
+                If row.Cells(Me.NoFakturColumnDatagrid2.Index).Value Is Nothing Then
+                    sw.Write("" & Delimiter) 'Nomer Faktur Pajak
+                Else
+                    sw.Write(row.Cells(Me.NoFakturColumnDatagrid2.Index).Value.ToString & Delimiter) 'Nomer Faktur Pajak
+                End If
                 sw.Write(Me.DariDatetimePicker.Value.Month.ToString & Delimiter) 'Masa Pajak
                 sw.Write(Me.DariDatetimePicker.Value.Year.ToString & Delimiter) 'Tahun Pajak
                 sw.Write(row.Cells(Me.TanggalFakturColumn.Index).Value.ToString & Delimiter) 'tanggal faktur

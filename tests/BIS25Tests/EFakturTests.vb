@@ -10,7 +10,8 @@ Imports ZENTAVIO
 ''' is taken from the rows below.</summary>
 Public Class EFakturTests
     Private Shared ReadOnly Rows As Object() = {New Customer With {.CustomerNo = "C1", .CustomerName = "Toko A"},
-                                                New SalesDetail With {.SalesNo = "S1", .SalesDetailNo = "S1-1", .ProductNo = "P1", .Qty = 2}}
+                                                New SalesDetail With {.SalesNo = "S1", .SalesDetailNo = "S1-1", .ProductNo = "P1", .Qty = 2},
+                                                New Supplier With {.SupplierNo = "V1", .SupplierName = "Toko B", .Address = "Jl. B"}}
 
     ''' <summary>DataContext.ExecuteMethodCall, which each SelectTable(Where) hands its query to: the rows of its type.</summary>
     Private Shared Function Query(methodInfo As MethodInfo, ByRef __result As IExecuteResult) As Boolean
@@ -58,5 +59,33 @@ Public Class EFakturTests
         Dim Lines = File.ReadAllLines(Csv)
         File.Delete(Csv)
         Assert.Contains(Lines, Function(L) L.StartsWith("OF;KODE-1;Kursi;100;2;"))
+    End Sub
+
+    ''' <summary>A purchase of January whose tax invoice number is not yet saved gets its FM line, the number left empty.</summary>
+    <Fact>
+    Public Sub EachPurchaseIsWrittenBeforeItsTaxInvoiceNumberIsSaved()
+        Dim Patches As New Harmony("BIS25Tests.EFaktur")
+        Dim Csv = Path.GetTempFileName()
+        Try
+            Patches.Patch(AccessTools.Method(GetType(DataContext), "ExecuteMethodCall"), New HarmonyMethod(GetType(EFakturTests), NameOf(Query)))
+            Using f As New BIS25.eFakturForm
+                Part(Of DataGridViewColumn)(f, "NoFakturColumnDatagrid2").DataPropertyName = AlriVio.DbColumns.EFakturPajakMasukNo
+                Part(Of DataGridViewColumn)(f, "TglFakturColumnDatagrid2").DataPropertyName = AlriVio.DbColumns.FakturPajakDate
+                Part(Of DataGridViewColumn)(f, "PemasokColumnDatagrid2").DataPropertyName = AlriVio.DbColumns.Pemasok
+                Part(Of DataGridViewColumn)(f, "PPNColumnDatagrid2").DataPropertyName = AlriVio.DbColumns.PPNPajakMasukan
+                Dim Grid = Part(Of DataGridView)(f, "VDataGridView2")
+                Grid.AutoGenerateColumns = False
+                Grid.DataSource = New List(Of AlriVio.PajakMasukanInherit) From {New AlriVio.PajakMasukanInherit With {.SupplierNo = "V1", .Pemasok = "Toko B", .FakturPajakDate = #1/5/2026#, .PPNPajakMasukan = 10}}
+                f.CreateControl()
+                Part(Of DateTimePicker)(f, "DariDatetimePicker").Value = #1/5/2026#
+                Part(Of SaveFileDialog)(f, "SaveFileDialog1").FileName = Csv
+                POSSalesFormTests.Messages(f, "EksportPajakMasukan")
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.EFaktur")
+        End Try
+        Dim Lines = File.ReadAllLines(Csv)
+        File.Delete(Csv)
+        Assert.Contains(Lines, Function(L) L.StartsWith("FM;1;0;;1;2026;") AndAlso L.Contains(";Toko B;Jl. B;;10;"))
     End Sub
 End Class
