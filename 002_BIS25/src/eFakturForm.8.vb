@@ -260,7 +260,7 @@ Partial Public Class eFakturForm
             AB.NPWP = NPWPMultiTypeTextBox.Text
             AB.Masa = DariDatetimePicker.Value.Month.ToString & " - " & KeDatetimePicker.Value.Month.ToString & " - " & DariDatetimePicker.Value.Year.ToString
             For Each dr As DataGridViewRow In VDataGridView1.Rows
-                If Not CBool(dr.Cells(Pajak1ColumnDatagrid2.Index).Value) Or CBool(dr.Cells(AbaikanColumn.Index).Value) Then Continue For
+                If Not CBool(dr.Cells(Pajak1ColumnDatagrid1.Index).Value) Or CBool(dr.Cells(AbaikanColumn.Index).Value) Then Continue For
                 ' Each kept row adds to exactly one bucket: IA when I1 to I3 are set, otherwise
                 ' the IB1 group.
                 If CBool(dr.Cells(I1Column.Index).Value) Or CBool(dr.Cells(I2Column.Index).Value) Or CBool(dr.Cells(I3Column.Index).Value) Then 'Masukan
@@ -270,10 +270,10 @@ Partial Public Class eFakturForm
                     AB.DPP_IB1 += CDec(If(dr.Cells(DPPolumn.Index).Value Is Nothing, 0, dr.Cells(DPPolumn.Index).Value))
 
                     'PPN IB 
-                    AB.PPN_IB1 += CDec(If(dr.Cells(PPNColumnDatagrid2.Index).Value Is Nothing, 0, dr.Cells(PPNColumnDatagrid2.Index).Value))
+                    AB.PPN_IB1 += CDec(If(dr.Cells(PPNColumn.Index).Value Is Nothing, 0, dr.Cells(PPNColumn.Index).Value))
 
                     'PPnBM IB 
-                    AB.PPnBM_IB1 += CDec(If(dr.Cells(PPNBMColumnDatagrid2.Index).Value Is Nothing, 0, dr.Cells(PPNBMColumnDatagrid2.Index).Value))
+                    AB.PPnBM_IB1 += CDec(If(dr.Cells(DPPBMColumn.Index).Value Is Nothing, 0, dr.Cells(DPPBMColumn.Index).Value))
                 End If
 
                 ' Independently of the IA/IB1 choice, a row adds to at most one IC group. The
@@ -284,40 +284,40 @@ Partial Public Class eFakturForm
                     AB.DPP_IC1 += CDec(If(dr.Cells(DPPolumn.Index).Value Is Nothing, 0, dr.Cells(DPPolumn.Index).Value))
 
                     'PPN IC 1
-                    AB.PPN_IC1 += CDec(If(dr.Cells(PPNColumnDatagrid2.Index).Value Is Nothing, 0, dr.Cells(PPNColumnDatagrid2.Index).Value))
+                    AB.PPN_IC1 += CDec(If(dr.Cells(PPNColumn.Index).Value Is Nothing, 0, dr.Cells(PPNColumn.Index).Value))
 
                     'PPnBM IC 1
-                    AB.PPnBM_IC1 += CDec(If(dr.Cells(PPNBMColumnDatagrid2.Index).Value Is Nothing, 0, dr.Cells(PPNBMColumnDatagrid2.Index).Value))
+                    AB.PPnBM_IC1 += CDec(If(dr.Cells(DPPBMColumn.Index).Value Is Nothing, 0, dr.Cells(DPPBMColumn.Index).Value))
 
                 ElseIf CBool(dr.Cells(II2Column.Index).Value) Or CBool(dr.Cells(II3Column.Index).Value) Then
                     'DPP IC 2
                     AB.DPP_IC2 += CDec(If(dr.Cells(DPPolumn.Index).Value Is Nothing, 0, dr.Cells(DPPolumn.Index).Value))
 
                     'PPN IC 2
-                    AB.PPN_IC2 += CDec(If(dr.Cells(PPNColumnDatagrid2.Index).Value Is Nothing, 0, dr.Cells(PPNColumnDatagrid2.Index).Value))
+                    AB.PPN_IC2 += CDec(If(dr.Cells(PPNColumn.Index).Value Is Nothing, 0, dr.Cells(PPNColumn.Index).Value))
 
                     'PPnBM IC 2
-                    AB.PPnBM_IC2 += CDec(If(dr.Cells(PPNBMColumnDatagrid2.Index).Value Is Nothing, 0, dr.Cells(PPNBMColumnDatagrid2.Index).Value))
+                    AB.PPnBM_IC2 += CDec(If(dr.Cells(DPPBMColumn.Index).Value Is Nothing, 0, dr.Cells(DPPBMColumn.Index).Value))
 
                 ElseIf dr.Cells(II7Column.Index).Value Then
                     'DPP IC 3
                     AB.DPP_IC3 += CDec(If(dr.Cells(DPPolumn.Index).Value Is Nothing, 0, dr.Cells(DPPolumn.Index).Value))
 
                     'PPN IC 3
-                    AB.PPN_IC3 += CDec(If(dr.Cells(PPNColumnDatagrid2.Index).Value Is Nothing, 0, dr.Cells(PPNColumnDatagrid2.Index).Value))
+                    AB.PPN_IC3 += CDec(If(dr.Cells(PPNColumn.Index).Value Is Nothing, 0, dr.Cells(PPNColumn.Index).Value))
 
                     'PPnBM IC 3 
-                    AB.PPnBM_IC3 += CDec(If(dr.Cells(PPNBMColumnDatagrid2.Index).Value Is Nothing, 0, dr.Cells(PPNBMColumnDatagrid2.Index).Value))
+                    AB.PPnBM_IC3 += CDec(If(dr.Cells(DPPBMColumn.Index).Value Is Nothing, 0, dr.Cells(DPPBMColumn.Index).Value))
 
                 ElseIf dr.Cells(II8Column.Index).Value Then
                     'DPP IC 4
                     AB.DPP_IC4 += CDec(If(dr.Cells(DPPolumn.Index).Value Is Nothing, 0, dr.Cells(DPPolumn.Index).Value))
 
                     'PPN IC 4 
-                    AB.PPN_IC4 += CDec(If(dr.Cells(PPNColumnDatagrid2.Index).Value Is Nothing, 0, dr.Cells(PPNColumnDatagrid2.Index).Value))
+                    AB.PPN_IC4 += CDec(If(dr.Cells(PPNColumn.Index).Value Is Nothing, 0, dr.Cells(PPNColumn.Index).Value))
 
                     'PPnBM IC 4
-                    AB.PPnBM_IC4 += CDec(If(dr.Cells(PPNBMColumnDatagrid2.Index).Value Is Nothing, 0, dr.Cells(PPNBMColumnDatagrid2.Index).Value))
+                    AB.PPnBM_IC4 += CDec(If(dr.Cells(DPPBMColumn.Index).Value Is Nothing, 0, dr.Cells(DPPBMColumn.Index).Value))
 
                 End If
 

@@ -88,4 +88,41 @@ Public Class EFakturTests
         File.Delete(Csv)
         Assert.Contains(Lines, Function(L) L.StartsWith("FM;1;0;;1;2026;") AndAlso L.Contains(";Toko B;Jl. B;;10;"))
     End Sub
+
+    Private Shared Shown As Form
+
+    ''' <summary>BISGlobalFunction.ShowForm: the report tab the preview opens, kept and not shown.</summary>
+    Private Shared Function Show(frm As Form) As Boolean
+        Shown = frm
+        Return False
+    End Function
+
+    ''' <summary>XtraReport.LoadLayout(path): no layout file here; the report keeps its data source.</summary>
+    Private Shared Function NoLayout() As Boolean
+        Return False
+    End Function
+
+    ''' <summary>The 1111 AB preview (its menu item) sums the output tax of a taxed sale of PPN 20 into I.B1.</summary>
+    <Fact>
+    Public Sub PreviewABSumsTheOutputTaxOfTheSales()
+        Dim Patches As New Harmony("BIS25Tests.EFakturAB")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(BIS25.BISGlobalFunction), "ShowForm"), New HarmonyMethod(GetType(EFakturTests), NameOf(Show)))
+            Patches.Patch(AccessTools.Method(GetType(DevExpress.XtraReports.UI.XtraReport), "LoadLayout", {GetType(String)}), New HarmonyMethod(GetType(EFakturTests), NameOf(NoLayout)))
+            Using f As New BIS25.eFakturForm
+                Part(Of DataGridViewColumn)(f, "Pajak1ColumnDatagrid1").DataPropertyName = AlriVio.DbColumns.Pajak1
+                Part(Of DataGridViewColumn)(f, "PPNColumn").DataPropertyName = AlriVio.DbColumns.PPNPajakKeluaran
+                Dim Grid = Part(Of DataGridView)(f, "VDataGridView1")
+                Grid.AutoGenerateColumns = False
+                Grid.DataSource = New List(Of AlriVio.PajakKeluaranInherit) From {New AlriVio.PajakKeluaranInherit With {.SalesNo = "S1", .Pajak1 = True, .PPNPajakKeluaran = 20}}
+                f.CreateControl()
+                f.GetType().GetMethod("ABToolStripMenuItem_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.EFakturAB")
+        End Try
+        Dim Report = CType(Part(Of DevExpress.XtraPrinting.Preview.DocumentViewer)(Shown, "DocumentViewer1").DocumentSource, DevExpress.XtraReports.UI.XtraReport)
+        Assert.Equal(20D, CType(Report.DataSource, List(Of BIS25.PrintEFaktur)).Single.PPN_IB1)
+        Shown.Dispose()
+    End Sub
 End Class
