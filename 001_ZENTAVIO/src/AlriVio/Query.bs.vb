@@ -1559,8 +1559,9 @@ Partial Public Class Query
         SelectCustomerPaymentData
         ' Named by their callers; numbered after the members above.
         LaporanKomisiSalesman
-        ' Names the callers use for the members above (the advance report's date filter names each query it offers by the
-        ' report it stands for, the query carrying the date column it filters on), then the callers' members that none above stands for
+        ' Names the callers use for the members above (the advance report's date filter names each
+        ' query it offers by the report it stands for, the query carrying the date column it filters
+        ' on), then the callers' members that none above stands for
         PurchaseReturnDetail = PurchaseReturnDetailInherit
         ReleaseAndResultbyWorkOrder = ReleaseAndResultbyWorkOrderReport
         SalesReturnDetail = SalesReturnDetailInherit
