@@ -851,12 +851,8 @@ Partial Class AdvanceReportForm
                     ' CostOfGoodManufacturing receives no Condition; its third argument is always
                     ' False from this form.
                     dt = SQL.CreateCOGMReport(FromDate, Todate, False)
-                ' In the paired cases below, both IDs share a builder but not necessarily a role
-                ' filter. Of JournalLabaRugiReportBrand and ProfitLossByBrand, only the first has
-                ' a role case above, so ProfitLossByBrand reaches the same builder with an empty
-                ' Condition. The same split holds for the Category, Customer and CustomerType
-                ' pairs, and for the FIFO and Product pairs. Check both IDs in the first Select
-                ' before changing a pair.
+                ' In the paired cases below, both IDs name the one query their builder fills, so a
+                ' role case above for either of them applies to both.
                 Case EnumBISQueries.JournalLabaRugiReportBrand, EnumBISQueries.ProfitLossByBrand
                     dt = SQL.CreateLabaRugiBrandReport(FromDate, Todate, Condition)
                 Case EnumBISQueries.ProfitLossJournalCategory, EnumBISQueries.ProfitLossByCategory

@@ -143,7 +143,8 @@ Module GlobalModule
         EnumSelectInheritType.DeliveryPeminjamanApproval, EnumSelectInheritType.DeliveryOutApproval, EnumSelectInheritType.DeliveryPeminjamanReturApproval, EnumSelectInheritType.DeliveryReturApproval, EnumSelectInheritType.DeliveryAdjustmentOutApproval, EnumSelectInheritType.DeliveryMutationOutApproval, EnumSelectInheritType.DeliveryAdjustmentInApproval,
         EnumSelectInheritType.DeliveryMutationInApproval,
         EnumSelectInheritType.ReceiveItemApproval, EnumSelectInheritType.ReceiveItemCancelApproval, EnumSelectInheritType.ReceivePeminjamanApproval, EnumSelectInheritType.ReceivePeminjamanReturApproval, EnumSelectInheritType.ReceiveReturApproval, EnumSelectInheritType.ReceiveAdjustmentInApproval, EnumSelectInheritType.ReceiveAdjustmentOutApproval, EnumSelectInheritType.ReceiveMutationInApproval,
-        EnumSelectInheritType.ReceiveMutationOutApproval, EnumSelectInheritType.SalesInvoiceApproval, EnumSelectInheritType.ReceiveWorkOrder
+        EnumSelectInheritType.ReceiveMutationOutApproval, EnumSelectInheritType.SalesInvoiceApproval, EnumSelectInheritType.ReceiveWorkOrder,
+        EnumSelectInheritType.WIPInventoryView, EnumSelectInheritType.ConsolidationProductPivot, EnumSelectInheritType.LaporanRekapStockFIFOInherit, QueryType.GetPosCombinations, QueryType.CalculatedMaterialData, QueryType.CalculatedProductData
     }
     Public MessageboxTitle As String = "BIS"
 #End Region
