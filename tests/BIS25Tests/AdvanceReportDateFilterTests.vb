@@ -1,10 +1,12 @@
+Imports System.Text.RegularExpressions
 Imports HarmonyLib
 Imports Xunit
 Imports ZENTAVIO.AlriVio
 
 ''' <summary>The advance report's date range (AdvanceReportForm.RefreshData) on a query the report offers: the rows are limited
 ''' to the range on the query's date column. The form is made as the program makes it; its Load, which reads SQL Server, is left
-''' out, and a Harmony patch keeps the condition the report asks Query.SelectInherit for.</summary>
+''' out, and a Harmony patch keeps the condition the report asks Query.SelectInherit for (or, for the builders, the role filter
+''' and the offered queries' marks, the statement it hands SQLFramework.Fill).</summary>
 Public Class AdvanceReportDateFilterTests
     Private Shared Asked As String
 
@@ -40,5 +42,92 @@ Public Class AdvanceReportDateFilterTests
         End Try
         Dim From = #1/1/2026#.ToString(MySettings.InternationalDateFormat), Until = #1/31/2026#.ToString(MySettings.InternationalDateFormat)
         Assert.Equal($" WHERE {Column} >= '{From}' AND {Column} <= '{Until}'", Asked)
+    End Sub
+
+    Private Shared Sent As List(Of String)
+
+    ''' <summary>SQLFramework.Fill, which SelectInherit and the report builders hand their statement to: noted, no rows.</summary>
+    Private Shared Function Filled(cmdText As String, ByRef __result As DataTable) As Boolean
+        Sent.Add(cmdText)
+        __result = New DataTable
+        Return False
+    End Function
+
+    ''' <summary>The statements RefreshData sends for QueryID over January 2026, for a user of Role.</summary>
+    Private Shared Function Statements(QueryID As Integer, Role As ZENTAVIO.Role) As List(Of String)
+        Dim SQL = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), Query)
+        Dim Saved = SQL.LoginRole, User = SQL.LoginUser, Settings = SQL.AllSettings
+        SQL.LoginRole = Role
+        SQL.LoginUser = New ZENTAVIO.User With {.UserName = "kasir"}
+        SQL.AllSettings = New List(Of ZENTAVIO.Setting) From {New ZENTAVIO.Setting With {.SettingNo = Query.EnumSettings.CogsMethod, .SettingValue = CStr(CInt(Query.EnumCOGSMethod.AVG))}}
+        Sent = New List(Of String)
+        Dim Patches As New Harmony("BIS25Tests.AdvanceReportStatements")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Fill"), New HarmonyMethod(GetType(AdvanceReportDateFilterTests), NameOf(Filled)))
+            Using f As New BIS25.AdvanceReportForm
+                Dim Handle = Part(Of Control)(f, "GridControl1").Handle
+                f.QueryID = CType(QueryID, Query.EnumSelectInheritType)
+                f.FromDate = #1/1/2026#
+                f.Todate = #1/31/2026#
+                f.RefreshData()
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.AdvanceReportStatements")
+            SQL.LoginRole = Saved
+            SQL.LoginUser = User
+            SQL.AllSettings = Settings
+        End Try
+        Return Sent
+    End Function
+
+    Private Shared ReadOnly AllData As New ZENTAVIO.Role With {.FilterSalesMethodNo = 1, .FilterCustomerMethodNo = 1, .FilterProductMethodNo = 1, .FilterSupplierMethodNo = 1, .FilterAccountMethodNo = 1}
+
+    ''' <summary>A profit and loss query the report offers is built by its builder for the date range.</summary>
+    <Theory>
+    <InlineData(Query.EnumSelectInheritType.LabaRugiBrandQuery)>
+    <InlineData(Query.EnumSelectInheritType.LabaRugiSN)>
+    <InlineData(Query.EnumSelectInheritType.LabaRugiBranchQuery)>
+    Public Sub ProfitLossQueryIsLimitedToTheDateRange(QueryID As Query.EnumSelectInheritType)
+        Assert.Contains(">='" & #1/1/2026#.ToString(MySettings.InternationalDateFormat) & "'", Statements(QueryID, AllData).Single)
+    End Sub
+
+    ''' <summary>Each query the advance report tab offers (AdvanceReportTabPage.RefreshData2) reaches SQL Server with its
+    ''' @where and pivot marks filled.</summary>
+    <Fact>
+    Public Sub OfferedQueriesAreSentWithTheirMarksFilled()
+        Dim Offered As DataTable
+        Using Tab As New BIS25.AdvanceReportTabPage
+            Dim Handle = Part(Of Control)(Tab, "GridControl1").Handle
+            Tab.RefreshData2()
+            Offered = CType(Part(Of DevExpress.XtraGrid.GridControl)(Tab, "GridControl1").DataSource, DataTable)
+        End Using
+        Dim Marks As New Regex("@(where|pivot)\w*", RegexOptions.IgnoreCase)
+        Dim Unfilled As New List(Of String)
+        For Each Row As DataRow In Offered.Rows
+            If Not Marks.IsMatch(Row.Item(2).ToString) Then Continue For
+            If Statements(CInt(Row.Item(0)), AllData).Any(Function(S) Marks.IsMatch(S)) Then Unfilled.Add(Row.Item(1).ToString)
+        Next
+        Assert.Empty(Unfilled)
+    End Sub
+
+    ''' <summary>For a user whose role limits products, customers and sales, the role filter on an offered query names only
+    ''' tables that query reads, and keeps the restriction named (a sales return line's customer).</summary>
+    <Theory>
+    <InlineData(Query.EnumSelectInheritType.SalesReturnDetailInherit, "Customers")>
+    <InlineData(Query.EnumSelectInheritType.CustomerPaymentInherit, "Customers")>
+    <InlineData(Query.EnumSelectInheritType.ItemTransferInInherit, "")>
+    <InlineData(Query.EnumSelectInheritType.WorkOrderView, "")>
+    <InlineData(Query.EnumSelectInheritType.MaterialResultView, "")>
+    <InlineData(Query.EnumSelectInheritType.ChangeSNDetailInherit, "")>
+    <InlineData(Query.EnumSelectInheritType.TicketHistoryView, "")>
+    Public Sub RoleFilterNamesOnlyTablesTheQueryReads(QueryID As Query.EnumSelectInheritType, Restricted As String)
+        Dim Limited As New ZENTAVIO.Role With {.FilterSalesMethodNo = 2, .FilterCustomerMethodNo = 3, .FilterProductMethodNo = 2, .FilterSupplierMethodNo = 1, .FilterAccountMethodNo = 1}
+        Dim Text = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), Query).GetXMLQuery(QueryID)
+        Dim Condition = Statements(QueryID, Limited).Single.Substring(Text.Length)
+        Dim Read = Regex.Matches(Text, "(?:FROM|JOIN)\s+(?:dbo\.)?(\w+)", RegexOptions.IgnoreCase).Cast(Of Match).Select(Function(M) M.Groups(1).Value.ToLower)
+        For Each Named As Match In Regex.Matches(Condition, "(\w+)\.\s*\w+")
+            Assert.Contains(Named.Groups(1).Value.ToLower, Read)
+        Next
+        If Restricted <> "" Then Assert.Contains(Restricted & ".", Condition)
     End Sub
 End Class
