@@ -82,12 +82,13 @@ Public Class AdvanceReportDateFilterTests
 
     Private Shared ReadOnly AllData As New ZENTAVIO.Role With {.FilterSalesMethodNo = 1, .FilterCustomerMethodNo = 1, .FilterProductMethodNo = 1, .FilterSupplierMethodNo = 1, .FilterAccountMethodNo = 1}
 
-    ''' <summary>A profit and loss query the report offers is built by its builder for the date range.</summary>
+    ''' <summary>A profit and loss query the report offers asks for a date range, and is built by its builder for it.</summary>
     <Theory>
     <InlineData(Query.EnumSelectInheritType.LabaRugiBrandQuery)>
     <InlineData(Query.EnumSelectInheritType.LabaRugiSN)>
     <InlineData(Query.EnumSelectInheritType.LabaRugiBranchQuery)>
     Public Sub ProfitLossQueryIsLimitedToTheDateRange(QueryID As Query.EnumSelectInheritType)
+        Assert.True(BIS25.BISGlobalFunction.NeedDateFilter(QueryID))
         Assert.Contains(">='" & #1/1/2026#.ToString(MySettings.InternationalDateFormat) & "'", Statements(QueryID, AllData).Single)
     End Sub
 
