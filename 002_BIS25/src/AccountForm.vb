@@ -287,8 +287,9 @@ Public Class AccountForm
         Dim xmlLog As XElement = Nothing
         ' Editing deletes the stored row first and then saves obj again as a whole record. xmlLog
         ' is passed from the delete call to SaveAccount, and False marks this as an edit rather
-        ' than an insert. DeleteAccount, SaveAccount's mirror, takes the balance and the child off
-        ' the old parents and keeps the account's journal; SaveAccount puts them on the new ones.
+        ' than an insert.
+        ' DeleteAccount, SaveAccount's mirror, takes the balance and the child off the old parents
+        ' and keeps the account's journal; SaveAccount puts them on the new ones.
         SQL.DeleteAccount(_EditedObject, xmlLog, False)
         issuccess = SQL.SaveAccount(obj, xmlLog, False)
       End If
@@ -362,9 +363,9 @@ Public Class AccountForm
         qry = qry + "SELECT * FROM " + DbTable.Account + " WHERE " + SQL.AccountTypeIn
       End If
       Dim objs As List(Of Account) = If(qry = "", New List(Of Account), SQL.SelectData(Of Account)(qry))
-      ' A role without account filters reads nothing, and an empty result applies no
-      ' restriction. Otherwise the found account is loaded only when it is among the filtered
-      ' rows.
+      ' A role without account filters reads nothing.
+      ' An empty result applies no restriction. Otherwise the found account is loaded only when it
+      ' is among the filtered rows.
       If objs.Count > 0 Then
         Dim datas = From p In objs Where p.AccountNo = fn.AccountNo Select p
         If datas.Count > 0 Then

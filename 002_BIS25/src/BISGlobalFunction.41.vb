@@ -51,9 +51,10 @@ Partial Public Class BISGlobalFunction
                 ' If several forms match, the first one in OpenForms order is used.
                 Dim editedForm = listForm.ToList()(0)
 
-                ' A page of the main tab strip is matched to the form through the Name of the form it
-                ' hosts.
-                Dim Ts = (From tss As TabPage In MainForm.TabControl1.TabPages.Cast(Of TabPage)() Where tss.Form.Name = editedForm.Name Select tss)
+                ' TabPages is read through Object, so Form is resolved by late binding. Every
+                ' tab page must expose a Form property, or this query throws when it is
+                ' enumerated. A page is matched to the form through the form's Name.
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
 
                 ' A matching tab means the form is hosted inside MainForm. Otherwise it is a
                 ' separate window.
@@ -106,7 +107,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As TabPage In MainForm.TabControl1.TabPages.Cast(Of TabPage)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -151,7 +152,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As TabPage In MainForm.TabControl1.TabPages.Cast(Of TabPage)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -198,7 +199,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As TabPage In MainForm.TabControl1.TabPages.Cast(Of TabPage)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -243,7 +244,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As TabPage In MainForm.TabControl1.TabPages.Cast(Of TabPage)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -288,7 +289,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As TabPage In MainForm.TabControl1.TabPages.Cast(Of TabPage)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -333,7 +334,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As TabPage In MainForm.TabControl1.TabPages.Cast(Of TabPage)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -377,7 +378,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As TabPage In MainForm.TabControl1.TabPages.Cast(Of TabPage)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -421,7 +422,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As TabPage In MainForm.TabControl1.TabPages.Cast(Of TabPage)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -466,7 +467,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As TabPage In MainForm.TabControl1.TabPages.Cast(Of TabPage)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -513,7 +514,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As TabPage In MainForm.TabControl1.TabPages.Cast(Of TabPage)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)

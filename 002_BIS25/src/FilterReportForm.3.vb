@@ -106,8 +106,11 @@ Partial Public Class FilterReportForm
 
                 Case ReportTypes.AkunHistoriReport
                     ReportFilename = Me.ReportFileName("AkunHistoriReport.repx")
-                Case ReportTypes.StokDiGudangReport, ReportTypes.SaldoPerGudangReport
-                    ' Stock per warehouse and balance per warehouse are one report, with one layout file.
+                Case ReportTypes.StokDiGudangReport
+                    ' Stock per warehouse and balance per warehouse share one layout file, so a
+                    ' change to BarangPerGudangReport.repx shows in both reports.
+                    ReportFilename = Me.ReportFileName("BarangPerGudangReport.repx")
+                Case ReportTypes.SaldoPerGudangReport
                     ReportFilename = Me.ReportFileName("BarangPerGudangReport.repx")
                 Case ReportTypes.PiutangReport
                     ReportFilename = Me.ReportFileName("PiutangReport.repx")

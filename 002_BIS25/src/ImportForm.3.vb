@@ -16,7 +16,10 @@ Partial Public Class ImportForm
         AllMappingColumns.Add(New MappingColumn With {.No = 2, .MappingColumnName = "Gunakan Nilai Default"})
     End Sub
 
-    ''' <summary>The source under which the products being imported (inventory, non-inventory or service) keep their custom columns.</summary>
+    ''' <summary>
+    ''' The source under which the products being imported (inventory, non-inventory or service)
+    ''' keep their custom columns.
+    ''' </summary>
     Private ReadOnly Property ProductSource As Byte
         Get
             If _State = StatusForm.NonInventory Then Return EnumSource.NonInventoryProduct
@@ -148,9 +151,9 @@ Partial Public Class ImportForm
             ColumnDefinition.AllowNull = False
             AllColumnDefinition.Add(ColumnDefinition)
 
-            ' Products get extra user-defined fields from the ColumnReference rows of their source
-            ' (ProductSource), after the five fixed fields. These fields all allow null, unlike the
-            ' fixed ones. The value goes as an Object, so the column-and-value form is the one called.
+            ' Products get extra user-defined fields from ColumnReference rows with SourceNo
+            ' ProductSource, after the five fixed fields. These fields all allow null, unlike the
+            ' fixed ones.
             Dim Data = SQL.SelectTable(Of ZENTAVIO.ColumnReference)(DbColumns.SourceNo, CObj(ProductSource), "")
 
             For i As Integer = 0 To Data.Count - 1

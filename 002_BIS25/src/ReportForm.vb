@@ -314,12 +314,7 @@ Partial Public Class ReportForm
                 rows = SQL.CreateLaporanPosisiStock(FromDate, SelectedAccount.OfType(Of Product).ToList)
             Case ReportTypes.LaporanKunjunganSalesman
                 ' The visits of the customers the picked salesmen serve.
-                Dim customers As New List(Of Customer)
-                For Each served As Customer In SQL.SelectTable(Of Customer)()
-                    For Each picked As Salesman In SelectedAccount.OfType(Of Salesman)
-                        If served.SalesmanNo = picked.SalesmanNo Then customers.Add(served)
-                    Next
-                Next
+                Dim customers = (From served In SQL.SelectTable(Of Customer)() Join picked In SelectedAccount.OfType(Of Salesman) On served.SalesmanNo Equals picked.SalesmanNo Select served).ToList
                 rows = SQL.CreateKunjunganReport(FromDate, ToDate, customers)
             Case ReportTypes.LaporanRekapPenjualanPerHari
                 rows = SQL.CreateLaporanRekapPenjualanHarian(FromDate, ToDate)
@@ -497,10 +492,10 @@ Partial Public Class ReportForm
                 rows = SQL.CreateProductionDetailReportMultiFilter(FromDate, ToDate, SelectObject.OfType(Of Production).ToList, SelectedObject2.OfType(Of Product).ToList, whereparameter)
             Case ReportTypes.POSRoomOverCheckOut
                 rows = SQL.CreateSPAOverCheckout(FromDate, ToDate)
-            Case ReportTypes.POSSalesRecap
-                rows = SQL.CreatePOSSalesMultiFilterReport(FromDate, ToDate, SelectObject.OfType(Of Salesman).ToList, SelectedObject2.OfType(Of Area).ToList, SelectedObject3.OfType(Of PaymentMethod).ToList, EnumPOSSalesStatus.NoVoid)
             Case ReportTypes.POSSalesDetailTherapyst
                 rows = SQL.CreatePOSSalesDetailTherapystReport(FromDate, ToDate, SelectedAccount.OfType(Of Therapyst).ToList, EnumPOSSalesStatus.NoVoid)
+            Case ReportTypes.POSSalesRecap
+                rows = SQL.CreatePOSSalesMultiFilterReport(FromDate, ToDate, SelectObject.OfType(Of Salesman).ToList, SelectedObject2.OfType(Of Area).ToList, SelectedObject3.OfType(Of PaymentMethod).ToList, EnumPOSSalesStatus.NoVoid)
             Case ReportTypes.POSSalesRoomMinCharge
                 rows = SQL.CreateRoomNotMinCharge(FromDate, ToDate, SelectedAccount.OfType(Of Room).ToList)
             Case ReportTypes.ProductionCostReport

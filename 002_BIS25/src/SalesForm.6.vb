@@ -537,11 +537,13 @@ Partial Public Class SalesForm
         If p.Length IsNot Nothing Then row.Cells(LengthColumn.Index).Value = p.Length
         If p.Width IsNot Nothing Then row.Cells(WidthColumn.Index).Value = p.Width
         If p.Height IsNot Nothing Then row.Cells(HeightColumn.Index).Value = p.Height
-        ' A member package (a service with active days and a ticket limit) runs ActiveDays for each unit from the sale's date.
+        ' A member package (a service with active days and a ticket limit) runs ActiveDays for each
+        ' unit from the sale's date.
         row.Cells(HariColumn.Index).Value = p.ActiveDays
         row.Cells(RecurringValueColumn.Index).Value = p.ActiveDays
         row.Cells(MaxTicketColumn.Index).Value = p.MaxTicket
-        ' A multi-tax customer's line is taxed at its product's own tax, which CalculateRow reads here.
+        ' A multi-tax customer's line is taxed at its product's own tax, which CalculateRow reads
+        ' here.
         row.Cells(TaxValueColumn.Index).Tag = If(p.TaxNo Is Nothing, Nothing, SQL.SelectObject(Of Tax)(DbColumns.TaxNo, p.TaxNo))
         ' The product's own unit is offered first with conversion 1, ahead of its extra units.
         If p.Unit Is Nothing Then p.Unit = ""
