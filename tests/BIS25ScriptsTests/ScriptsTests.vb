@@ -110,10 +110,10 @@ Public Class ScriptsTests
     ''' </summary>
     <Fact>
     Public Sub EveryQueryTheCodeReadsHasARowNamingOnlyTablesAndColumnsOfTheScripts()
-        Dim rows = New ZENTAVIO.AlriVio.Query(Path.Combine(Mappings.Root, "002_BIS25", "src")).QueryListDataset.Tables(0)
+        Dim program = New ZENTAVIO.AlriVio.Query(Path.Combine(Mappings.Root, "002_BIS25", "src"))
+        Dim rows = program.QueryListDataset.Tables(0)
         Dim ids = QueryNames.CodeIds()
-        Assert.Contains("CustomerInherit", ids(1))
-        Assert.Contains("GetPosSalesDetail", ids(1001))
+        Assert.StartsWith("SELECT Customers.*", program.GetXMLQuery(ZENTAVIO.AlriVio.Query.EnumSelectInheritType.CustomerInherit))
         Dim names As New QueryNames(Scripts()("CreateTableScript"))
         ' The marks the callers replace as text: each @name a row holds, which the row may read as a name.
         names.TextMarkers.UnionWith(rows.Rows.Cast(Of DataRow).SelectMany(Function(r) Regex.Matches(r.Item(2).ToString, "(?<!@)@\w+").Cast(Of Match).Select(Function(m) m.Value)))
@@ -462,19 +462,48 @@ Public Class ScriptsTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Stands in for SQL Server behind LoginForm's OK: Query.Login notes the user name and password it is handed and finds
+    ''' no user, no lock time-out is sent, and no message is shown.
+    ''' </summary>
+    Private Class SignIn
+        Public Shared Handed As String()
+
+        Private Shared Function Login(UserName As String, Password As String, ByRef __result As Boolean) As Boolean
+            Handed = {UserName, Password}
+            Return False
+        End Function
+
+        Private Shared Function Skip() As Boolean
+            Return False
+        End Function
+    End Class
+
     <Fact>
     Public Sub ANewDatabaseHasAUserLoginFormSignsIn()
-        ' MasterDefault seeds the user the README names; LoginForm encrypts the typed password under its key and SPLogin
-        ' matches it to the stored one.
+        ' MasterDefault seeds the user the README names; LoginForm, given that name and password, hands Query.Login what
+        ' SPLogin matches against the stored row.
         Dim insert = All(Of InsertStatement)(Parse("MasterDefault", Scripts()("MasterDefault"))).
             Single(Function(i) CType(i.InsertSpecification.Target, NamedTableReference).SchemaObject.BaseIdentifier.Value = "Users")
         Dim values = CType(insert.InsertSpecification.InsertSource, ValuesInsertSource).RowValues.Single.ColumnValues
         Dim row = insert.InsertSpecification.Columns.Select(Function(c, i) (c.MultiPartIdentifier.Identifiers.Last.Value, CType(values(i), Literal).Value)).
             ToDictionary(Function(c) c.Item1, Function(c) c.Item2)
-        IxroRel.Cryptography.TripleDES.Key = CStr(Type.GetType("BIS25.LoginForm, BIS25", True).GetField("PasswordKey", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(Nothing))
-        IxroRel.Cryptography.TripleDES.IV = ""
-        Assert.Equal("admin", row("UserName"))
-        Assert.Equal(IxroRel.Cryptography.TripleDES.Encrypt("admin"), row("Password"))
+        Dim patches As New Harmony("BIS25ScriptsTests.SignIn")
+        SignIn.Handed = Nothing
+        Try
+            patches.Patch(AccessTools.Method(GetType(ZENTAVIO.AlriVio.Query), "Login"), New HarmonyMethod(GetType(SignIn), "Login"))
+            patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "SetLockTimeOut"), New HarmonyMethod(GetType(SignIn), "Skip"))
+            patches.Patch(AccessTools.Method(GetType(Microsoft.VisualBasic.Interaction), "MsgBox"), New HarmonyMethod(GetType(SignIn), "Skip"))
+            Using login = CType(Activator.CreateInstance(Type.GetType("BIS25.LoginForm, BIS25", True)), Windows.Forms.Form)
+                For Each box In {"UserNameVTextbox", "PasswordMultiTypeTextBox"}
+                    CType(AccessTools.Field(login.GetType, "_" & box).GetValue(login), Windows.Forms.Control).Text = "admin"
+                Next
+                AccessTools.Method(login.GetType, "OKButton_Click").Invoke(login, {Nothing, EventArgs.Empty})
+            End Using
+        Finally
+            patches.UnpatchAll("BIS25ScriptsTests.SignIn")
+        End Try
+        Assert.Equal({row("UserName"), row("Password")}, SignIn.Handed)
         Assert.Equal({"1", "1", "0"}, {row("RoleNo"), row("LoginTypeNo"), row("IsSuspended")})
     End Sub
 

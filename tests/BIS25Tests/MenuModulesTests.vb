@@ -1,23 +1,44 @@
+Imports System.Reflection
 Imports Xunit
 Imports ZENTAVIO
-Imports Modules = ZENTAVIO.AlriVio.Query.ModuleItemTypes
 
-''' <summary>Menus and list tabs: a role given the module a screen's handler checks sees the menu that opens the screen and
-''' its list tab's New, Edit and Delete.</summary>
+''' <summary>Menus and list tabs: after MainForm's SetPrivilegesMenu a role given the module a screen's list tab checks sees
+''' the menu that opens the screen, its New and its list entry; a role without it sees none of them.</summary>
 Public Class MenuModulesTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
     <Fact>
     Public Sub MenusAndListTabsCheckTheModuleTheirScreensHandlersCheck()
-        ' The role holds only the modules the handlers check: ChangeSN, Printer, Roles and ProductDetail.
-        Dim Granted = {Modules.ChangeSN, Modules.Printer, Modules.Roles, Modules.ProductDetail}
-        Dim SQL As New AlriVio.Query() With {
-            .AllModule = Granted.Select(Function(M) New [Module] With {.ModuleNo = M}).ToList,
-            .LoginRoleModule = Granted.Select(Function(M) New RoleModule With {.ModuleNo = M, .IsInsertAllowed = True, .IsViewAllowed = True}).ToList}
-        ' The list tabs' modules, as MainForm's list menus open them.
-        Dim Tab = Function(T As Type) CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(T), BIS25.TabPageInterface).thisModule
-        ' SetPrivilegesMenu's serial-change, role and product group menus, and the serial-change and printer lists.
-        For Each Checked In {Modules.SalaryNumberChanges, Modules.GroupExternal, Modules.ProductGroup, Tab(GetType(BIS25.ChangeSNTabPage)), Tab(GetType(BIS25.PrinterTabPage))}
-            Assert.True(SQL.HasModule(Checked, AlriVio.Query.ObjectTypes.User) AndAlso SQL.CanInsert(Checked, AlriVio.Query.ObjectTypes.User) AndAlso SQL.CanView(Checked, AlriVio.Query.ObjectTypes.User), Checked.ToString & " (" & CInt(Checked) & ") is not a module the screen's handler checks")
-        Next
+        Dim Forms = GetType(BIS25.MainForm).Assembly.GetType("BIS25.My.MyProject").GetProperty("Forms", Flags).GetValue(Nothing)
+        Dim Main = CType(Forms.GetType.GetProperty("MainForm", Flags).GetValue(Forms), BIS25.MainForm)
+        Dim SQL = CType(GetType(BIS25.MainForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), AlriVio.Query)
+        Dim Item = Function(Name As String) CType(GetType(BIS25.MainForm).GetProperty(Name, Flags).GetValue(Main), ToolStripItem)
+        ' The serial-change, role, printer and product group menus (parent, New, list), with the list tab the list opens.
+        Dim Menus = {({"PerubahanSNToolStripMenuItem", "PerubahanSNBaruToolStripMenuItem", "DataPerubahanSNToolStripMenuItem"}, GetType(BIS25.ChangeSNTabPage)),
+            ({"RoleToolStripMenuItem", "RoleBaruToolStripMenuItem", "DaftarRoleToolStripMenuItem"}, GetType(BIS25.RoleTabPage)),
+            ({"PrinterToolStripMenuItem", "PrinterBaruToolStripMenuItem", "DaftarPrinterToolStripMenuItem"}, GetType(BIS25.PrinterTabPage)),
+            ({"ProductGroupToolStripMenuItem", "KelompokProductToolStripMenuItem", "DataKelompokProductToolStripMenuItem"}, GetType(BIS25.ProductDetailTabPage))}
+        Dim Licensed = SQL.AllModule, Held = SQL.LoginRoleModule, Others = SQL.AllOtherModule, OthersHeld = SQL.LoginRoleOtherModule
+        SQL.AllOtherModule = New List(Of OtherModule)
+        SQL.LoginRoleOtherModule = New List(Of RoleOtherModule)
+        Try
+            For Each Menu In Menus
+                Dim Checked = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(Menu.Item2), BIS25.TabPageInterface).thisModule
+                SQL.AllModule = New List(Of ZENTAVIO.Module) From {New ZENTAVIO.Module With {.ModuleNo = Checked}}
+                For Each Granted In {True, False}
+                    SQL.LoginRoleModule = New List(Of RoleModule)
+                    If Granted Then SQL.LoginRoleModule.Add(New RoleModule With {.ModuleNo = Checked, .IsInsertAllowed = True, .IsViewAllowed = True})
+                    Main.SetPrivilegesMenu()
+                    For Each Name In Menu.Item1
+                        Assert.True(Item(Name).Enabled = Granted, $"{Name} with module {Checked} ({CInt(Checked)}) {If(Granted, "given", "not given")}")
+                    Next
+                Next
+            Next
+        Finally
+            SQL.AllModule = Licensed
+            SQL.LoginRoleModule = Held
+            SQL.AllOtherModule = Others
+            SQL.LoginRoleOtherModule = OthersHeld
+        End Try
     End Sub
 End Class
