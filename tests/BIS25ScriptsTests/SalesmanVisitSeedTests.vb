@@ -78,6 +78,7 @@ Public Class SalesmanVisitSeedTests
             Next
         Next
         Dim SQL = CType(Type.GetType("BIS25.GlobalModule, BIS25", True).GetProperty("SQL").GetValue(Nothing), AlriVio.Query)
+        Dim Before = (SQL.LoginUser, SQL.AllModule, SQL.LoginRoleModule, SQL.DatabaseType)
         SQL.LoginUser = New User With {.UserName = "admin"}
         SQL.AllModule = New List(Of ZENTAVIO.Module)
         SQL.LoginRoleModule = New List(Of RoleModule)
@@ -96,9 +97,10 @@ Public Class SalesmanVisitSeedTests
             Using Form
                 AccessTools.Property(Form.GetType, "Status").SetValue(Form, 0)
                 Form.Show()
-                ' The salesman, the prospect, the texts and the response a visit needs, and the first follow-up choice.
+                ' The salesman, the prospect, the texts and the response a visit needs, and the last follow-up choice.
                 For Each Picked In {"SalesmanMultiColumnComboBox", "CustomerMultiColumnComboBox", "ResponNoMultiColumnComboBox", "FollowUpNoMultiColumnComboBox"}
-                    CType(Part(Picked), Windows.Forms.ComboBox).SelectedIndex = 0
+                    Dim Box = CType(Part(Picked), Windows.Forms.ComboBox)
+                    Box.SelectedIndex = Box.Items.Count - 1
                 Next
                 For Each Box In {"TitleMultiTypeTextBox", "OfferingMultiTypeTextBox", "ResponseMultiTypeTextBox"}
                     Part(Box).Text = "Demo"
@@ -107,8 +109,12 @@ Public Class SalesmanVisitSeedTests
             End Using
         Finally
             Patches.UnpatchAll("BIS25ScriptsTests.SalesmanVisit")
+            SQL.LoginUser = Before.LoginUser
+            SQL.AllModule = Before.AllModule
+            SQL.LoginRoleModule = Before.LoginRoleModule
+            SQL.DatabaseType = Before.DatabaseType
         End Try
         Assert.True(Saved IsNot Nothing, "no visit saved")
-        Assert.Equal(Rows.OfType(Of FollowUpBy).First.FollowUpByNo, Saved.FollowUpByNo)
+        Assert.Equal(Rows.OfType(Of FollowUpBy).Last.FollowUpByNo, Saved.FollowUpByNo)
     End Sub
 End Class
