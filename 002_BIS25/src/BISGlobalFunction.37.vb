@@ -49,7 +49,7 @@ Partial Public Class BISGlobalFunction
             ' Open editors are matched on the entity key, not on the object reference. An entity
             ' converted fresh from a grid row is a different instance from the one an open editor
             ' holds, yet it still finds that editor.
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of POSSalesForm)() Where p.EditedObject.SalesNo = posSalesForm.SalesNo Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of POSSalesForm)() Where p.EditedObject IsNot Nothing AndAlso p.EditedObject.SalesNo = posSalesForm.SalesNo Select p
             If tForm.Count > 0 Then
                 ' If several open editors share the ID, only the first one found is brought
                 ' forward.
@@ -104,7 +104,7 @@ Partial Public Class BISGlobalFunction
 
             ' Matching on the entity key finds an open editor even when the entity here is a new copy
             ' made from a row.
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of PurchaseForm)() Where p.EditedObject.PurchaseNo = purchaseForm.PurchaseNo Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of PurchaseForm)() Where p.EditedObject IsNot Nothing AndAlso p.EditedObject.PurchaseNo = purchaseForm.PurchaseNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As PurchaseForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -146,7 +146,7 @@ Partial Public Class BISGlobalFunction
 
         If purchaseReturnForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of PurchaseReturnForm)() Where p.EditedObject.PurchaseReturnNo = purchaseReturnForm.PurchaseReturnNo Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of PurchaseReturnForm)() Where p.EditedObject IsNot Nothing AndAlso p.EditedObject.PurchaseReturnNo = purchaseReturnForm.PurchaseReturnNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As PurchaseReturnForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -186,7 +186,7 @@ Partial Public Class BISGlobalFunction
 
         If salesReturnForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of SalesReturnForm)() Where p.EditedObject.SalesReturnNo = salesReturnForm.SalesReturnNo Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of SalesReturnForm)() Where p.EditedObject IsNot Nothing AndAlso p.EditedObject.SalesReturnNo = salesReturnForm.SalesReturnNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As SalesReturnForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -228,7 +228,7 @@ Partial Public Class BISGlobalFunction
         End If
 
         If deliveryOrderForm IsNot Nothing Then
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of DeliveryOrderForm)() Where p.EditedObject.DeliveryOrderNo = deliveryOrderForm.DeliveryOrderNo Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of DeliveryOrderForm)() Where p.EditedObject IsNot Nothing AndAlso p.EditedObject.DeliveryOrderNo = deliveryOrderForm.DeliveryOrderNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As DeliveryOrderForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -269,7 +269,7 @@ Partial Public Class BISGlobalFunction
 
         If purchaseRequisitionForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of PurchaseRequisitionForm)() Where p.EditedObject.PurchaseRequisitionNo = purchaseRequisitionForm.PurchaseRequisitionNo Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of PurchaseRequisitionForm)() Where p.EditedObject IsNot Nothing AndAlso p.EditedObject.PurchaseRequisitionNo = purchaseRequisitionForm.PurchaseRequisitionNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As PurchaseRequisitionForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -310,7 +310,7 @@ Partial Public Class BISGlobalFunction
 
         If salesOrderForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of SalesOrderForm)() Where p.EditedObject.SalesOrderNo = salesOrderForm.SalesOrderNo Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of SalesOrderForm)() Where p.EditedObject IsNot Nothing AndAlso p.EditedObject.SalesOrderNo = salesOrderForm.SalesOrderNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As SalesOrderForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -352,7 +352,7 @@ Partial Public Class BISGlobalFunction
 
         If salesQuotationForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of SalesQuotationForm)() Where p.EditedObject.SalesQuotationNo = salesQuotationForm.SalesQuotationNo Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of SalesQuotationForm)() Where p.EditedObject IsNot Nothing AndAlso p.EditedObject.SalesQuotationNo = salesQuotationForm.SalesQuotationNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As SalesQuotationForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -435,7 +435,7 @@ Partial Public Class BISGlobalFunction
 
         If materialReleaseForm IsNot Nothing Then
 
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of MaterialReleaseForm)() Where p.EditedObject.MaterialReleaseNo = materialReleaseForm.MaterialReleaseNo Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of MaterialReleaseForm)() Where p.EditedObject IsNot Nothing AndAlso p.EditedObject.MaterialReleaseNo = materialReleaseForm.MaterialReleaseNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As MaterialReleaseForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p
@@ -478,7 +478,7 @@ Partial Public Class BISGlobalFunction
 
             ' Only forms of type MaterialResultForm are searched, so an editor of another document
             ' type with the same numeric ID is never matched.
-            Dim tForm = From p In My.Application.OpenForms.OfType(Of MaterialResultForm)() Where p.EditedObject.MaterialResultNo = materialResultForm.MaterialResultNo Select p
+            Dim tForm = From p In My.Application.OpenForms.OfType(Of MaterialResultForm)() Where p.EditedObject IsNot Nothing AndAlso p.EditedObject.MaterialResultNo = materialResultForm.MaterialResultNo Select p
             If tForm.Count > 0 Then
                 Dim tmpForm As MaterialResultForm = tForm.ToList.Item(0)
                 Dim q = From p In My.Forms.MainForm.TabControl1.TabPages Where p Is tmpForm.Parent Select p

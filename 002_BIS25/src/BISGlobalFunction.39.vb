@@ -94,7 +94,7 @@ Partial Public Class BISGlobalFunction
             ' The match requires the exact runtime type and an equal RoomNo, and only the first
             ' match is reused.
             Dim Exist = From c In My.Application.OpenForms.OfType(Of RoomForm)()
-                        Where c.EditedObject.GetType Is EditObj.GetType And
+                        Where c.EditedObject IsNot Nothing AndAlso c.EditedObject.GetType Is EditObj.GetType AndAlso
                         CType(c.EditedObject, ZENTAVIO.Room).RoomNo = EditObj.RoomNo
                         Select c
 
@@ -145,7 +145,7 @@ Partial Public Class BISGlobalFunction
             ' The match requires the exact runtime type and an equal NewsNo, and only the first
             ' match is reused.
             Dim Exist = From c In My.Application.OpenForms.OfType(Of NewsForm)()
-                        Where c.EditedObject.GetType Is EditObj.GetType And
+                        Where c.EditedObject IsNot Nothing AndAlso c.EditedObject.GetType Is EditObj.GetType AndAlso
                         CType(c.EditedObject, ZENTAVIO.News).NewsNo = EditObj.NewsNo
                         Select c
 
@@ -469,7 +469,7 @@ Partial Public Class BISGlobalFunction
             ' The match requires the exact runtime type and an equal ContactNo, and only the first
             ' match is reused.
             Dim Exist = From c In My.Application.OpenForms.OfType(Of ContactForm)()
-                        Where c.EditedObject.GetType Is EditObj.GetType And
+                        Where c.EditedObject IsNot Nothing AndAlso c.EditedObject.GetType Is EditObj.GetType AndAlso
                         CType(c.EditedObject, ZENTAVIO.Contact).ContactNo = EditObj.ContactNo
                         Select c
 
@@ -520,7 +520,7 @@ Partial Public Class BISGlobalFunction
             ' The match requires the exact runtime type and an equal GroupNo, and only the first
             ' match is reused.
             Dim Exist = From c In My.Application.OpenForms.OfType(Of GroupForm)()
-                        Where c.EditedObject.GetType Is EditObj.GetType And
+                        Where c.EditedObject IsNot Nothing AndAlso c.EditedObject.GetType Is EditObj.GetType AndAlso
                         CType(c.EditedObject, ZENTAVIO.Group).GroupNo = EditObj.GroupNo
                         Select c
 
@@ -623,7 +623,7 @@ Partial Public Class BISGlobalFunction
             ' The match requires the exact runtime type and an equal TechnicianTypeNo, and only
             ' the first match is reused.
             Dim Exist = From c In My.Application.OpenForms.OfType(Of TechnicianTypeForm)()
-                        Where c.EditedObject.GetType Is EditObj.GetType And
+                        Where c.EditedObject IsNot Nothing AndAlso c.EditedObject.GetType Is EditObj.GetType AndAlso
                         CType(c.EditedObject, ZENTAVIO.TechnicianType).TechnicianTypeNo = EditObj.TechnicianTypeNo
                         Select c
 

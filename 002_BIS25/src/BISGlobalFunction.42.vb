@@ -89,7 +89,7 @@ Partial Public Class BISGlobalFunction
             custToEdit = SQL.ConvertToObject(Of ProspectiveCustomer)(CType(dr, DataRow))
         End If
         If custToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of ProspectiveCustomerForm)() Where frm.EditedObject.ProspectiveCustomerNo = custToEdit.ProspectiveCustomerNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of ProspectiveCustomerForm)() Where frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.ProspectiveCustomerNo = custToEdit.ProspectiveCustomerNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
@@ -125,7 +125,7 @@ Partial Public Class BISGlobalFunction
             SalesmanAttToEdit = SQL.ConvertToObject(Of SalesmanAttendence)(CType(dr, DataRow))
         End If
         If SalesmanAttToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of SalesmanAttendencesForm)() Where frm.EditedObject.No = SalesmanAttToEdit.No Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of SalesmanAttendencesForm)() Where frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.No = SalesmanAttToEdit.No Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
@@ -161,7 +161,7 @@ Partial Public Class BISGlobalFunction
             lokerToEdit = SQL.ConvertToObject(Of Loker)(CType(dr, DataRow))
         End If
         If lokerToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of LokerForm)() Where frm.EditedObject.LokerNo = lokerToEdit.LokerNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of LokerForm)() Where frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.LokerNo = lokerToEdit.LokerNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
@@ -198,7 +198,7 @@ Partial Public Class BISGlobalFunction
             efakturToEdit = SQL.ConvertToObject(Of EFaktur)(CType(dr, DataRow))
         End If
         If efakturToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of eFakturForm)() Where frm.EditedObject.SPTNo = efakturToEdit.SPTNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of eFakturForm)() Where frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.SPTNo = efakturToEdit.SPTNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
@@ -235,7 +235,7 @@ Partial Public Class BISGlobalFunction
             FeedbackToEdit = SQL.ConvertToObject(Of Feedback)(CType(dr, DataRow))
         End If
         If FeedbackToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of FeedbackForm)() Where frm.EditedObject.FeedbackNo = FeedbackToEdit.FeedbackNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of FeedbackForm)() Where frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.FeedbackNo = FeedbackToEdit.FeedbackNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
@@ -272,7 +272,7 @@ Partial Public Class BISGlobalFunction
             RecurringToEdit = SQL.ConvertToObject(Of Recurring)(CType(dr, DataRow))
         End If
         If RecurringToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of RecurringForm)() Where frm.EditedObject.RecurringNo = RecurringToEdit.RecurringNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of RecurringForm)() Where frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.RecurringNo = RecurringToEdit.RecurringNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
@@ -349,7 +349,7 @@ Partial Public Class BISGlobalFunction
         If PaymentMethodeToEdit IsNot Nothing Then
             ' The argument is a PaymentMethod, but the form type searched for is
             ' PaymentMethodeForm.
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of PaymentMethodeForm)() Where frm.EditedObject.PaymentMethodNo = PaymentMethodeToEdit.PaymentMethodNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of PaymentMethodeForm)() Where frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.PaymentMethodNo = PaymentMethodeToEdit.PaymentMethodNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
@@ -447,7 +447,7 @@ Partial Public Class BISGlobalFunction
             SupplierPaymentToEdit = SQL.ConvertToObject(Of SupplierPayment)(CType(dr, DataRow))
         End If
         If SupplierPaymentToEdit IsNot Nothing Then
-            Dim xforms = From frm In My.Application.OpenForms.OfType(Of SupplierPaymentForm)() Where frm.EditedObject.SupplierPaymentNo = SupplierPaymentToEdit.SupplierPaymentNo Select frm
+            Dim xforms = From frm In My.Application.OpenForms.OfType(Of SupplierPaymentForm)() Where frm.EditedObject IsNot Nothing AndAlso frm.EditedObject.SupplierPaymentNo = SupplierPaymentToEdit.SupplierPaymentNo Select frm
             If xforms.Count > 0 Then
                 Dim xform = xforms.ToList()(0)
                 Dim xtps = From frm In MainForm.TabControl1.TabPages Where CType(frm, TabPage).Text = xform.Text Select frm
