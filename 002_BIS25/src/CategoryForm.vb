@@ -132,7 +132,7 @@ Public Class CategoryForm
             Else
                 POSPrintTypeMultiColumnComboBox.SelectedIndex = -1
             End If
-            Dim CategoryLanguageList = SQL.SelectTable(Of CategoryLanguage)(DbColumns.CategoryNo, _EditedObject.CategoryNo, "")
+            Dim CategoryLanguageList = SQL.SelectTable(Of CategoryLanguage)(DbColumns.CategoryNo, CObj(_EditedObject.CategoryNo), "")
             Dim LanguageList = SQL.SelectTable(Of Language)()
 
             ' Adds one row per language, including languages with no translation, so every

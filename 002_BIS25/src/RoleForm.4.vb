@@ -56,7 +56,7 @@ Partial Public Class RoleForm
             VDataGridView2.DataSource = GlobalModule.SQL.CreateRoleReport()
             VDataGridView14.DataSource = GlobalModule.SQL.CreateRoleReportCategory()
         Else
-            Dim roleReportList = GlobalModule.SQL.CreateRoleReportUpdate(_EditedObject.RoleNo, GlobalModule.SQL.SelectTable(Of RoleReport)(DbColumns.RoleNo, CObj(_EditedObject.RoleNo), ""), GlobalModule.SQL.SelectTable(Of RoleCustomReport)(DbColumns.RoleNo, _EditedObject.RoleNo, ""))
+            Dim roleReportList = GlobalModule.SQL.CreateRoleReportUpdate(_EditedObject.RoleNo, GlobalModule.SQL.SelectTable(Of RoleReport)(DbColumns.RoleNo, CObj(_EditedObject.RoleNo), ""), GlobalModule.SQL.SelectTable(Of RoleCustomReport)(DbColumns.RoleNo, CObj(_EditedObject.RoleNo), ""))
             VDataGridView2.DataSource = roleReportList.ToList
 
             Dim roleReportCategoryList = GlobalModule.SQL.CreateRoleReportCategoryUpdate(_EditedObject.RoleNo)

@@ -110,7 +110,7 @@ Public Class ItemParentCategoryValue
         ' TotalChild controls whether the query runs at all. A category with TotalChild 0 is not
         ' searched, even if other rows name it as their parent.
         If currentparentcategory.TotalChild > 0 Then
-            cattemporary = _query.SelectTable(Of Category)(DbColumns.ParentCategoryNo, currentparentcategory.CategoryNo, "")
+            cattemporary = _query.SelectTable(Of Category)(DbColumns.ParentCategoryNo, CObj(currentparentcategory.CategoryNo), "")
 
             If Not cattemporary Is Nothing Then
                 listofchild.AddRange(cattemporary)
