@@ -991,13 +991,13 @@ Partial Public Class Query
         StockOpname = 12
         ' Named by their callers; numbered after the members above.
         AddToCart
-        Created
         Deleted
         Import
         Reconciled
         Transaction
         ' Names the callers use for the members above
         Edit = Update
+        Created = Insert
     End Enum
 
     ''' <summary>
