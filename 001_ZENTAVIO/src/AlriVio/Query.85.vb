@@ -64,6 +64,12 @@ Partial Public Class Query
             ListRefNo = String.Join(",", ListIdName)
             ListRefNo = " IN (" + ListRefNo + ")"
 
+            ' The deleted rows' draws on layers dated before the close date, which stay, are given
+            ' back to those layers, as the rows are posted again from them.
+            For Each dr In SelectTable(Of COGSFIFOOutDetail)(DbColumns.FIFOOutNo + ListRefNo)
+                If Not ListIdName.Contains(CStr(dr.FIFOInNo)) Then ReturnFifoQty(dr)
+            Next
+
             ' Detail rows are removed when a deleted FIFONo appears as either their FIFOInNo
             ' or their FIFOOutNo.
             query = "DELETE From @TableCogsAverage Where @ColRefNo " + ListRefNo

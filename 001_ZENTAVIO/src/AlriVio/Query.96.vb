@@ -252,6 +252,23 @@ Partial Public Class Query
     End Function
 
     ''' <summary>
+    ''' Gives the quantity that a draw detail took back to its layer's QtyLeft. A negative QtyAfter
+    ''' means the draw exceeded available stock, and only Qty + QtyAfter actually left the layer.
+    ''' For example, Qty 10 with QtyAfter -6 returns 4; nothing is returned when the sum is zero or
+    ''' less.
+    ''' </summary>
+    Private Sub ReturnFifoQty(ByVal dr As COGSFIFOOutDetail)
+        dr.Qty = RoundDecimal(dr.Qty, 4)
+        If dr.QtyAfter < 0 Then
+            If dr.Qty + dr.QtyAfter > 0 Then
+                AddIncrementUpdate(DbTable.COGSFifo, DbColumns.QtyLeft, DbColumns.FIFONo, dr.FIFOInNo, dr.Qty + dr.QtyAfter)
+            End If
+        Else
+            AddIncrementUpdate(DbTable.COGSFifo, DbColumns.QtyLeft, DbColumns.FIFONo, dr.FIFOInNo, dr.Qty)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Removes the FIFO record for a detail line, gives the consumed quantities back to the layers,
     ''' then recalculates the chain from the neighbouring record.
     ''' </summary>
@@ -268,19 +285,7 @@ Partial Public Class Query
                 If InFifo.Count > 0 Then
                     AddDeleteQuery(DbTable.COGSFifoOutDetail, DbColumns.FIFOInNo, TCo.FIFONo)
                     For i = 0 To InFifo.Count - 1
-                        Dim dr = InFifo(i)
-                        dr.Qty = RoundDecimal(dr.Qty, 4)
-                        ' A negative QtyAfter means the draw exceeded available stock, and only
-                        ' Qty + QtyAfter actually left the layer. For example, Qty 10 with
-                        ' QtyAfter -6 returns 4; nothing is returned when the sum is zero or less.
-                        If dr.QtyAfter < 0 Then
-                            If dr.Qty + dr.QtyAfter > 0 Then
-                                AddIncrementUpdate(DbTable.COGSFifo, DbColumns.QtyLeft, DbColumns.FIFONo, dr.FIFOInNo, dr.Qty + dr.QtyAfter)
-                            End If
-                        Else
-                            AddIncrementUpdate(DbTable.COGSFifo, DbColumns.QtyLeft, DbColumns.FIFONo, dr.FIFOInNo, dr.Qty)
-                        End If
-
+                        ReturnFifoQty(InFifo(i))
                     Next
                 End If
             Else
@@ -288,16 +293,7 @@ Partial Public Class Query
                 If OutFifo.Count > 0 Then
                     AddDeleteQuery(DbTable.COGSFifoOutDetail, DbColumns.FIFOOutNo, TCo.FIFONo)
                     For i = 0 To OutFifo.Count - 1
-                        Dim dr = OutFifo(i)
-                        dr.Qty = RoundDecimal(dr.Qty, 4)
-                        If dr.QtyAfter < 0 Then
-                            If dr.Qty + dr.QtyAfter > 0 Then
-                                AddIncrementUpdate(DbTable.COGSFifo, DbColumns.QtyLeft, DbColumns.FIFONo, dr.FIFOInNo, dr.Qty + dr.QtyAfter)
-                            End If
-                        Else
-                            AddIncrementUpdate(DbTable.COGSFifo, DbColumns.QtyLeft, DbColumns.FIFONo, dr.FIFOInNo, dr.Qty)
-                        End If
-
+                        ReturnFifoQty(OutFifo(i))
                     Next
                 End If
             End If
