@@ -326,18 +326,19 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Polls for messages for as long as the worker runs; the loop has no exit condition. Any
-    ''' exception in a pass is swallowed and the next pass starts immediately.
+    ''' Polls for messages, a pass a second, until the worker is asked to cancel. Any exception in
+    ''' a pass is swallowed; each pass closes its own connection.
     ''' </summary>
     Private Sub WatcherBackgroundWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles WatcherBackgroundWorker.DoWork
-        While (True)
+        While Not WatcherBackgroundWorker.CancellationPending
+            Dim SQL As Query = Nothing
             Try
                 ' The lock keeps this pass from overlapping other code that locks the same object
                 ' while reading unread messages.
                 SyncLock LockReadNewMessage
                     ' This local Query shadows the shared SQL object, so the background thread
                     ' uses its own connection instead of the UI's.
-                    Dim SQL As New Query(ConnectionString)
+                    SQL = New Query(ConnectionString, My.Application.Info.DirectoryPath)
                     SQL.Open()
                     ' Loads every message whose HasRead column is 0. The same rows come back on
                     ' the next pass unless something marks them read.
@@ -362,7 +363,10 @@ Partial Public Class MainForm
                 End SyncLock
             Catch ex As Exception
 
+            Finally
+                If SQL IsNot Nothing Then SQL.Close()
             End Try
+            Thread.Sleep(1000)
         End While
     End Sub
 

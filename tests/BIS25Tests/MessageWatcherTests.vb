@@ -1,40 +1,76 @@
+Imports System.Data.Linq
 Imports System.Reflection
 Imports HarmonyLib
 Imports Xunit
 
 ''' <summary>The message watcher of the logged-in session (MainForm.WatcherBackgroundWorker), which shows unread messages: the main
-''' window starts it once it is shown after login. The main window is made as the program makes it; what Shown opens from SQL
-''' Server (desktop, reminders, news) and the watcher's polling of it are left out by Harmony patches.</summary>
+''' window starts it once it is shown after login, and closing the window asks it to cancel. The main window is made as the
+''' program makes it; what Shown opens from SQL Server (desktop, reminders, news) is left out, and the watcher's passes run on
+''' Harmony patches that stand in for SQL Server: its connection opens and closes, and its queries read no rows.</summary>
 Public Class MessageWatcherTests
-    Private Shared ReadOnly Polled As New Threading.ManualResetEventSlim
+    Private Shared Opened, Closed As Integer
+    Private Shared ReadOnly PassClosed As New Threading.ManualResetEventSlim
 
     ''' <summary>BISGlobalFunction.ShowDesktop, DataReminder and DataIklan: left out.</summary>
     Private Shared Function LeftOut() As Boolean
         Return False
     End Function
 
-    ''' <summary>MainForm.WatcherBackgroundWorker_DoWork: its polling has begun.</summary>
-    Private Shared Function Poll() As Boolean
-        Polled.Set()
+    ''' <summary>SQLFramework.Open: the connection is taken as opened.</summary>
+    Private Shared Function Open() As Boolean
+        Threading.Interlocked.Increment(Opened)
         Return False
     End Function
 
+    ''' <summary>SQLFramework.Close: the connection is taken as closed.</summary>
+    Private Shared Function Close() As Boolean
+        Threading.Interlocked.Increment(Closed)
+        PassClosed.Set()
+        Return False
+    End Function
+
+    ''' <summary>DataContext.ExecuteMethodCall, which the watcher's SelectTable queries reach: no rows.</summary>
+    Private Shared Function NoRows(methodInfo As MethodInfo, ByRef __result As IExecuteResult) As Boolean
+        __result = New PostingTests.Result(Activator.CreateInstance(GetType(List(Of )).MakeGenericType(methodInfo.GetGenericArguments()(0))))
+        Return False
+    End Function
+
+    ''' <summary>A pass opens its connection and closes it; the passes pause between them, and end when the worker is asked to
+    ''' cancel, as closing the main window asks.</summary>
     <Fact>
-    Public Sub ShownMainWindowStartsTheMessageWatcher()
+    Public Sub ShownMainWindowWatchesMessagesUntilCancelled()
         Dim Patches As New Harmony("BIS25Tests.MessageWatcher")
         Dim Flags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-        Polled.Reset()
+        Dim SQL = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
+        Dim User = SQL.LoginUser
+        SQL.LoginUser = New ZENTAVIO.User With {.UserName = "admin"}
+        Opened = 0
+        Closed = 0
+        PassClosed.Reset()
         Try
             For Each Name In {"ShowDesktop", "DataReminder", "DataIklan"}
                 Patches.Patch(AccessTools.Method(GetType(BIS25.BISGlobalFunction), Name), New HarmonyMethod(GetType(MessageWatcherTests), NameOf(LeftOut)))
             Next
-            Patches.Patch(AccessTools.Method(GetType(BIS25.MainForm), "WatcherBackgroundWorker_DoWork"), New HarmonyMethod(GetType(MessageWatcherTests), NameOf(Poll)))
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Open"), New HarmonyMethod(GetType(MessageWatcherTests), NameOf(Open)))
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Close"), New HarmonyMethod(GetType(MessageWatcherTests), NameOf(Close)))
+            Patches.Patch(AccessTools.Method(GetType(DataContext), "ExecuteMethodCall"), New HarmonyMethod(GetType(MessageWatcherTests), NameOf(NoRows)))
             Using f As New BIS25.MainForm
+                Dim Watcher = CType(GetType(BIS25.MainForm).GetProperty("WatcherBackgroundWorker", Flags).GetValue(f), ComponentModel.BackgroundWorker)
                 GetType(BIS25.MainForm).GetMethod("MainForm_Shown", Flags).Invoke(f, {f, EventArgs.Empty})
-                Assert.True(Polled.Wait(5000))
+                Assert.True(PassClosed.Wait(5000), "no pass closed its connection")
+                Threading.Thread.Sleep(500)
+                Watcher.CancelAsync()
+                Dim Waited = Stopwatch.StartNew
+                While Watcher.IsBusy AndAlso Waited.ElapsedMilliseconds < 5000
+                    Application.DoEvents()
+                End While
+                Assert.False(Watcher.IsBusy, "the watcher runs on after CancelAsync")
+                Assert.InRange(Opened, 1, 2)
+                Assert.Equal(Opened, Closed)
             End Using
         Finally
             Patches.UnpatchAll("BIS25Tests.MessageWatcher")
+            SQL.LoginUser = User
         End Try
     End Sub
 End Class
