@@ -119,20 +119,25 @@ Public Class CheckInForm
         End If
     End Sub
 
-    ''' <summary>The minutes a timed line takes: its product's Duration for each unit it sells.</summary>
-    Private Function LineDuration(ProductNo As String, TotalQty As Decimal) As Integer
+    ''' <summary>
+    ''' The minutes a timed line takes: its product's Duration for each unit it sells.
+    ''' </summary>
+    Private Function LineDuration(ProductNo As String, TotalQty As Decimal) As Decimal
         Dim Product As Product = SQL.SelectObject(Of Product)(DbColumns.ProductNo, ProductNo, "")
         If Product Is Nothing OrElse Not Product.Duration.HasValue Then Return 0
-        Return CInt(Product.Duration.Value * TotalQty)
+        Return Product.Duration.Value * TotalQty
     End Function
 
-    ''' <summary>The minutes of the lines checked in, which the sale's TotalDuration takes and its finish time is counted from.</summary>
+    ''' <summary>
+    ''' The whole minutes of the lines checked in, as the check-in list (SelectCheckInDaily) totals
+    ''' them, which the sale's TotalDuration takes and its finish time is counted from.
+    ''' </summary>
     Private Function TotalDuration() As Integer
-        Dim Total As Integer = 0
+        Dim Total As Decimal = 0
         For Each dgvr As DataGridViewRow In VDataGridView1.Rows
-            If Not dgvr.IsNewRow Then Total += CInt(dgvr.Cells(DurationColumn.Index).Value)
+            If Not dgvr.IsNewRow Then Total += CDec(dgvr.Cells(DurationColumn.Index).Value)
         Next
-        Return Total
+        Return CInt(Math.Truncate(Total))
     End Function
 
     Private Sub CheckInForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
@@ -225,6 +230,7 @@ Public Class CheckInForm
                             If Not SQL.IsTherapystAvailable(CLng(.Cells(TherapystColumn.Index).Value)) Then
                                 ShowTherapistNotAvailable()
                                 SQL.RollBack()
+                                Exit Sub
                             End If
                             ' Writes the chosen TherapystNo onto the detail row whose
                             ' SalesDetailNo is held in the hidden column.

@@ -32,4 +32,24 @@ Public Class CheckInListTests
                 TypeOf c.SecondExpression Is IntegerLiteral AndAlso CType(c.SecondExpression, IntegerLiteral).Value = timed)
         Next
     End Sub
+
+    ''' <summary>
+    ''' The check-in and check-out lists (SelectCheckInDaily, SelectCheckOutDaily) join a sale's SalesNo (Char(10)) and a POS
+    ''' sale's (BigInt) in one UNION ALL: the POS branch gives its number as characters, so SQL Server does not take the sales
+    ''' numbers to bigint, which 'SL000000001' is not.
+    ''' </summary>
+    <Fact>
+    Public Sub BothBranchesGiveTheSalesNumberAsCharacters()
+        Dim Characters = {SqlDataTypeOption.Char, SqlDataTypeOption.VarChar, SqlDataTypeOption.NChar, SqlDataTypeOption.NVarChar}
+        For Each name In {"SelectCheckInDaily", "SelectCheckOutDaily"}
+            Dim id = Convert.ToInt32([Enum].Parse(Type.GetType("ZENTAVIO.AlriVio.Query+EnumSelectInheritType, ZENTAVIO", True), name))
+            Dim text = New ZENTAVIO.AlriVio.Query(Path.Combine(Mappings.Root, "002_BIS25", "src")).QueryListDataset.Tables(0).Rows.Find(id).Item(2).ToString
+            Dim errors As New List(Of String)
+            Dim union = CType(CType(QueryNames.Parse(text, errors, name).Batches.Single.Statements.Single, SelectStatement).QueryExpression, BinaryQueryExpression)
+            Dim pos = CType(CType(union.SecondQueryExpression, QuerySpecification).SelectElements(1), SelectScalarExpression)
+            Dim cast = Assert.IsType(Of CastCall)(pos.Expression)
+            Assert.Equal("SalesNo", pos.ColumnName.Value)
+            Assert.Contains(CType(cast.DataType, SqlDataTypeReference).SqlDataTypeOption, Characters)
+        Next
+    End Sub
 End Class

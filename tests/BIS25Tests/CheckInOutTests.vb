@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports HarmonyLib
 Imports Xunit
 
 ''' <summary>SPA check-in/check-out job: MainForm's menu, as SetPrivilegesMenu sets it after the login from the role's rights, set
@@ -33,5 +34,78 @@ Public Class CheckInOutTests
                 GetType(ZENTAVIO.AlriVio.Query).GetField(List.Key, Flags).SetValue(SQL, List.Value)
             Next
         End Try
+    End Sub
+
+    Private Shared Checked As List(Of ZENTAVIO.Sales)
+    Private Shared Therapists As List(Of String)
+
+    ''' <summary>SQLFramework.AddUpdateTransactionObject(Old, New): the sale written is kept.</summary>
+    Private Shared Function KeepSale(NewObj As Object, ByRef __result As Integer) As Boolean
+        If TypeOf NewObj Is ZENTAVIO.Sales Then Checked.Add(CType(NewObj, ZENTAVIO.Sales))
+        __result = 1
+        Return False
+    End Function
+
+    ''' <summary>SQLFramework.AddUpdateQuery(Table, Column, WhereColumn, WhereValue, Value): the therapist written is kept.</summary>
+    Private Shared Function KeepTherapist(ColumnName As String, WhereValue As Object, Value As Object, ByRef __result As Integer) As Boolean
+        If ColumnName = ZENTAVIO.AlriVio.DbColumns.TherapystNo Then Therapists.Add(WhereValue.ToString & "=" & Value.ToString)
+        __result = 1
+        Return False
+    End Function
+
+    ''' <summary>Checks sale S1 in to room 1 with therapist 9 on CheckInForm, loaded as the program loads it, on PostingTests'
+    ''' stand-ins for SQL Server holding Busy; gives the messages shown and whether the form closed as checked in.</summary>
+    Private Shared Function CheckIn(ParamArray Busy As Object()) As String
+        Dim SQL = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
+        Dim User = SQL.LoginUser
+        Dim Patches As New Harmony("BIS25Tests.CheckIn")
+        Dim Framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+        Dim Shown As New List(Of String)
+        Dim Result As DialogResult
+        Checked = New List(Of ZENTAVIO.Sales)
+        Therapists = New List(Of String)
+        SQL.LoginUser = New ZENTAVIO.User With {.UserName = "kasir"}
+        ' No SQL Server here: a connection of no server's type opens no transaction.
+        SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML
+        Try
+            Patches.Patch(AccessTools.Method(Framework, "AddUpdateTransactionObject", {GetType(Object), GetType(Object)}), New HarmonyMethod(GetType(CheckInOutTests), NameOf(KeepSale)))
+            Patches.Patch(AccessTools.Method(Framework, "AddUpdateQuery", {GetType(String), GetType(String), GetType(String), GetType(Object), GetType(Object)}), New HarmonyMethod(GetType(CheckInOutTests), NameOf(KeepTherapist)))
+            Dim Fixtures As New List(Of Object) From {New ZENTAVIO.Sales With {.SalesNo = "S1"}, New ZENTAVIO.Room With {.RoomNo = 1, .RoomName = "Melati"},
+                New ZENTAVIO.SalesDetail With {.SalesNo = "S1", .SalesDetailNo = "S1-1", .ProductNo = "P1", .TotalQty = 1.5D},
+                New ZENTAVIO.Product With {.ProductNo = "P1", .ProductTypeNo = 3, .ProductControlTypeNo = 4, .Duration = 45},
+                New ZENTAVIO.Therapyst With {.TherapystNo = 9, .TherapystName = "Ayu"}}
+            Fixtures.AddRange(Busy)
+            PostingTests.Post(Fixtures.ToArray, Function(Unused)
+                                                    Using f As New BIS25.CheckInForm With {.EditedSales = New ZENTAVIO.Sales With {.SalesNo = "S1"}}
+                                                        f.GetType.GetMethod("CheckInForm_Load", Flags).Invoke(f, {f, EventArgs.Empty})
+                                                        f.CreateControl()
+                                                        Part(Of ComboBox)(f, "RoomMultiColumnComboBox").SelectedIndex = 0
+                                                        Dim Lines = Part(Of DataGridView)(f, "VDataGridView1")
+                                                        Lines.Rows(0).Cells("TherapystColumn").Value = 9L
+                                                        Shown.AddRange(POSSalesFormTests.Messages(f, "CheckButton_Click", f, EventArgs.Empty))
+                                                        Result = f.DialogResult
+                                                    End Using
+                                                    Return True
+                                                End Function, "")
+        Finally
+            Patches.UnpatchAll("BIS25Tests.CheckIn")
+            SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.SQLServer
+            SQL.LoginUser = User
+        End Try
+        Return String.Join(", ", Shown) & If(Result = DialogResult.OK, " checked in", " kept open")
+    End Function
+
+    ''' <summary>A line of 1.5 units of a 45-minute service: the sale is checked in for 67 minutes, the whole minutes that the
+    ''' check-in list counts for it, its therapist written. With the therapist busy in another stay, the check-in is rolled back
+    ''' and the form stays open, no therapist written.</summary>
+    <Fact>
+    Public Sub CheckInTakesTheListsMinutesAndStopsAtABusyTherapist()
+        Assert.Equal(" checked in", CheckIn())
+        Assert.Equal({67}, Checked.Select(Function(S) S.TotalDuration))
+        Assert.Equal({"S1-1=9"}, Therapists)
+        Dim Message = CheckIn(New ZENTAVIO.Sales With {.SalesNo = "S2", .DateIn = #1/5/2026#, .RoomNo = 2},
+                              New ZENTAVIO.SalesDetail With {.SalesNo = "S2", .SalesDetailNo = "S2-1", .TherapystNo = 9})
+        Assert.EndsWith(" kept open", Message)
+        Assert.Empty(Therapists)
     End Sub
 End Class
