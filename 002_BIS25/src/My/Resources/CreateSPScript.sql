@@ -2032,6 +2032,16 @@ AS
 BEGIN
     SET NOCOUNT ON;
     SET @ErrorText = '';
+    -- With @IsCommit a list holding a printer that categories still point at is refused whole, with DeletePrinter's message for each.
+    IF @IsCommit = 1
+        SELECT @ErrorText = @ErrorText + 'Printer ' + CAST(a.[PrinterNo] AS VarChar(100)) + ' tidak bisa dihapus karena Terdapat di Category ' + CHAR(13) + CHAR(10)
+        FROM [dbo].[Printers] a WHERE CHARINDEX(',' + RTRIM(CAST(a.[PrinterNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0
+        AND EXISTS (SELECT 1 FROM [dbo].[Categories] d WHERE d.[PrinterNo] = a.[PrinterNo]);
+    IF @ErrorText <> ''
+    BEGIN
+        SET @SuccessCount = 0;
+        RETURN;
+    END
     SET @XML = (SELECT * FROM [dbo].[Printers] WHERE CHARINDEX(',' + RTRIM(CAST([PrinterNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0 FOR XML RAW('Printers'), BINARY BASE64, TYPE, ROOT('Root'));
     DELETE FROM [dbo].[Printers] WHERE CHARINDEX(',' + RTRIM(CAST([PrinterNo] AS VarChar(100))) + ',', ',' + @ListNo + ',') > 0;
     SET @SuccessCount = @@ROWCOUNT;
