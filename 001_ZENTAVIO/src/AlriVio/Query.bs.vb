@@ -991,7 +991,7 @@ Partial Public Class Query
         StockOpname = 12
         ' Named by their callers; numbered after the members above.
         AddToCart
-        Deleted
+        Deleted = 15
         Import
         Reconciled
         Transaction
