@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Text.RegularExpressions
 Imports IxroRel.AdoNetOOP
 
 Public Class UpgradeProgressForm
@@ -95,10 +96,15 @@ Public Class UpgradeProgressForm
                             Threading.Thread.Sleep(50)
 
 
-                            cmdString = ""
+                            ' The table script and then the default rows go into the new database, the
+                            ' script a batch at a time, split on its GO separators.
+                            GroupCon.ChangeDatabase(newDbName)
                             BackgroundWorker1.ReportProgress(1, "Buat Temp Tabel...")
-                            Adp.SelectCommand.CommandText = cmdString
-                            Adp.SelectCommand.ExecuteNonQuery()
+                            For Each cmdString In Regex.Split(My.Resources.CreateTableScript, "^\s*GO\s*$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
+                                If cmdString.Trim = "" Then Continue For
+                                Adp.SelectCommand.CommandText = cmdString
+                                Adp.SelectCommand.ExecuteNonQuery()
+                            Next
                             BackgroundWorker1.ReportProgress(100, "Temp tabel selesai")
                             Threading.Thread.Sleep(50)
 
