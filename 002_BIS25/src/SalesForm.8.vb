@@ -577,6 +577,7 @@ Partial Public Class SalesForm
             ShowSaveFailed()
             Exit Sub
         End If
+        _EditedObject = NewSales
         ' An invoice made from a recurring one is that one's next invoice, so its reminder is done.
         If _RecurringSales IsNot Nothing AndAlso _RecurringSales.RecurringSalesNo Is Nothing Then
             SQL.AddUpdateQuery(DbTable.Sales, DbColumns.RecurringSalesNo, DbColumns.SalesNo, _RecurringSales.SalesNo, NewSales.SalesNo)
