@@ -338,7 +338,7 @@ Partial Public Class MainForm
                 SyncLock LockReadNewMessage
                     ' This local Query shadows the shared SQL object, so the background thread
                     ' uses its own connection instead of the UI's.
-                    SQL = New Query(ConnectionString, My.Application.Info.DirectoryPath)
+                    SQL = New Query With {.ConnectionString = ConnectionString}
                     SQL.Open()
                     ' Loads every message whose HasRead column is 0. The same rows come back on
                     ' the next pass unless something marks them read.

@@ -8,7 +8,8 @@ Imports Xunit
 ''' program makes it; what Shown opens from SQL Server (desktop, reminders, news) is left out, and the watcher's passes run on
 ''' Harmony patches that stand in for SQL Server: its connection opens and closes, and its queries read no rows.</summary>
 Public Class MessageWatcherTests
-    Private Shared Opened, Closed As Integer
+    Private Shared Opened As Integer
+    Private Shared ReadOnly OpenQueries As New HashSet(Of Object)
     Private Shared ReadOnly PassClosed As New Threading.ManualResetEventSlim
 
     ''' <summary>BISGlobalFunction.ShowDesktop, DataReminder and DataIklan: left out.</summary>
@@ -16,16 +17,20 @@ Public Class MessageWatcherTests
         Return False
     End Function
 
-    ''' <summary>SQLFramework.Open: the connection is taken as opened.</summary>
-    Private Shared Function Open() As Boolean
-        Threading.Interlocked.Increment(Opened)
+    ''' <summary>SQLFramework.Open: the Query's connection is taken as opened.</summary>
+    Private Shared Function Open(__instance As Object) As Boolean
+        SyncLock OpenQueries
+            Opened += 1
+            OpenQueries.Add(__instance)
+        End SyncLock
         Return False
     End Function
 
-    ''' <summary>SQLFramework.Close: the connection is taken as closed.</summary>
-    Private Shared Function Close() As Boolean
-        Threading.Interlocked.Increment(Closed)
-        PassClosed.Set()
+    ''' <summary>SQLFramework.Close: the Query's connection is taken as closed.</summary>
+    Private Shared Function Close(__instance As Object) As Boolean
+        SyncLock OpenQueries
+            If OpenQueries.Remove(__instance) Then PassClosed.Set()
+        End SyncLock
         Return False
     End Function
 
@@ -45,7 +50,7 @@ Public Class MessageWatcherTests
         Dim User = SQL.LoginUser
         SQL.LoginUser = New ZENTAVIO.User With {.UserName = "admin"}
         Opened = 0
-        Closed = 0
+        OpenQueries.Clear()
         PassClosed.Reset()
         Try
             For Each Name In {"ShowDesktop", "DataReminder", "DataIklan"}
@@ -66,7 +71,7 @@ Public Class MessageWatcherTests
                 End While
                 Assert.False(Watcher.IsBusy, "the watcher runs on after CancelAsync")
                 Assert.InRange(Opened, 1, 2)
-                Assert.Equal(Opened, Closed)
+                Assert.Empty(OpenQueries)
             End Using
         Finally
             Patches.UnpatchAll("BIS25Tests.MessageWatcher")
