@@ -331,13 +331,13 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub WatcherBackgroundWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles WatcherBackgroundWorker.DoWork
         While Not WatcherBackgroundWorker.CancellationPending
+            ' This local Query shadows the shared SQL object, so the background thread
+            ' uses its own connection instead of the UI's.
             Dim SQL As Query = Nothing
             Try
                 ' The lock keeps this pass from overlapping other code that locks the same object
                 ' while reading unread messages.
                 SyncLock LockReadNewMessage
-                    ' This local Query shadows the shared SQL object, so the background thread
-                    ' uses its own connection instead of the UI's.
                     SQL = New Query With {.ConnectionString = ConnectionString}
                     SQL.Open()
                     ' Loads every message whose HasRead column is 0. The same rows come back on
