@@ -41,7 +41,7 @@ WHERE NOT EXISTS (SELECT 1 FROM [dbo].[AccountTypes] t WHERE t.[AccountTypeNo] =
 INSERT INTO [dbo].[Actions] ([ActionNo], [ActionName])
 SELECT v.[No], v.[Name] FROM (VALUES (1, 'Login'), (2, 'Log Out'), (3, 'Insert'), (4, 'Update'), (5, 'Delete'), (6, 'Ubah Setting'), (7, 'Ubah Password'),
     (8, 'Authorize'), (9, 'Login Failed'), (10, 'Delete User Log'), (11, 'Resend Password'), (12, 'Stock Opname'), (13, 'Add To Cart'),
-    (14, 'Created'), (15, 'Deleted'), (16, 'Import'), (17, 'Reconciled'), (18, 'Transaction')) v ([No], [Name])
+    (15, 'Deleted'), (16, 'Import'), (17, 'Reconciled'), (18, 'Transaction')) v ([No], [Name])
 WHERE NOT EXISTS (SELECT 1 FROM [dbo].[Actions] t WHERE t.[ActionNo] = v.[No]);
 INSERT INTO [dbo].[ColumnDataType] ([ColumnDataTypeNo], [ColumnDataTypeName])
 SELECT v.[No], v.[Name] FROM (VALUES (1, 'Varchar'), (2, 'Numeric'), (3, 'Dates')) v ([No], [Name])
