@@ -111,10 +111,13 @@ Public Class AdvanceReportDateFilterTests
         Assert.Empty(Unfilled)
     End Sub
 
-    ''' <summary>For a user whose role limits products, customers and sales, the role filter on an offered query names only
-    ''' tables that query reads, and keeps the restriction named (a sales return line's customer).</summary>
+    ''' <summary>For a user whose role limits products, customers, suppliers and sales, the role filter on an offered query
+    ''' names only tables that query reads, and keeps the restriction named (a sales return line's customer).</summary>
     <Theory>
     <InlineData(Query.EnumSelectInheritType.SalesReturnDetailInherit, "Customers")>
+    <InlineData(Query.EnumSelectInheritType.SalesDetailInherit, "Customers")>
+    <InlineData(Query.EnumSelectInheritType.ReceivedItemDetailInherit, "Suppliers")>
+    <InlineData(Query.EnumSelectInheritType.ServiceWorkOrderInherit, "Products")>
     <InlineData(Query.EnumSelectInheritType.CustomerPaymentInherit, "Customers")>
     <InlineData(Query.EnumSelectInheritType.ItemTransferInInherit, "")>
     <InlineData(Query.EnumSelectInheritType.WorkOrderView, "")>
@@ -122,7 +125,7 @@ Public Class AdvanceReportDateFilterTests
     <InlineData(Query.EnumSelectInheritType.ChangeSNDetailInherit, "")>
     <InlineData(Query.EnumSelectInheritType.TicketHistoryView, "")>
     Public Sub RoleFilterNamesOnlyTablesTheQueryReads(QueryID As Query.EnumSelectInheritType, Restricted As String)
-        Dim Limited As New ZENTAVIO.Role With {.FilterSalesMethodNo = 2, .FilterCustomerMethodNo = 3, .FilterProductMethodNo = 2, .FilterSupplierMethodNo = 1, .FilterAccountMethodNo = 1}
+        Dim Limited As New ZENTAVIO.Role With {.FilterSalesMethodNo = 2, .FilterCustomerMethodNo = 3, .FilterProductMethodNo = 2, .FilterSupplierMethodNo = 3, .FilterAccountMethodNo = 1}
         Dim Text = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), Query).GetXMLQuery(QueryID)
         Dim Condition = Statements(QueryID, Limited).Single.Substring(Text.Length)
         Dim Read = Regex.Matches(Text, "(?:FROM|JOIN)\s+(?:dbo\.)?(\w+)", RegexOptions.IgnoreCase).Cast(Of Match).Select(Function(M) M.Groups(1).Value.ToLower)

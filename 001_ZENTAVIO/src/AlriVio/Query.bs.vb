@@ -1597,10 +1597,10 @@ Partial Public Class Query
         EmployeeAccessoriesListing = SalesPriceScheduleInherit
         EmployeeInfoListing = PurchasePriceScheduleInherit
         ExpenseOutstanding = 366
-        GoodsReceivedAnalysis = ReceivedItemDetailInherit
+        GoodsReceivedAnalysis = 367
         GoodsReceivedBySupplier = ReceivedItemInherit
         GoodsReceivedDetail = ReceivedItemDetailInherit
-        GoodsReceivedListing = ReceivedItemDetailInherit
+        GoodsReceivedListing = 370
         Inventory = WarehouseTransferInherit
         ItemAdjustmentListing = MaterialReleaseView
         ItemTransferInListing = 373
@@ -1710,7 +1710,7 @@ Partial Public Class Query
         SalesDetailProduct = SalesDetailInherit
         SalesDetailProductHistory = SalesDetailInherit
         SalesDetailRevenue = ItemTransferOutDetailSNView
-        SalesDetailSalesman = SalesDetailInherit
+        SalesDetailSalesman = 480
         SalesInvoice = 481
         SalesMonitoring = ItemTransferOutDetailInherit
         SalesOrderAnalysis = SalesOrderDetailView
@@ -1730,9 +1730,9 @@ Partial Public Class Query
         ServiceHistoryListing = 497
         ServiceInfoListing = 498
         ServiceVehicleBalance = 499
-        ServiceVehicleHistoryListing = ServiceWorkOrderInherit
+        ServiceVehicleHistoryListing = 500
         ServiceVehicleListing = UserLogView
-        ServiceWorkOrderListing = ServiceWorkOrderInherit
+        ServiceWorkOrderListing = 502
         ShippingListing = ShippingInherit
         SNBilling = SalesSNView
         SNKardex = SalesSNView
@@ -1759,7 +1759,7 @@ Partial Public Class Query
         SupplierPointBalance = 526
         SupplierPointHistoryListing = SupplierPaymentDetailInehrit
         TermPayable = HistoryPointInherit
-        TermReceivable = SalesDetailInherit
+        TermReceivable = 529
         TransferIndentRequest = ItemTransferOutDetailSNView
         TrialBalance = 531
         UnClosedServiceBalance = 532
