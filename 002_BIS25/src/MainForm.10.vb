@@ -338,7 +338,9 @@ Partial Public Class MainForm
                 ' The lock keeps this pass from overlapping other code that locks the same object
                 ' while reading unread messages.
                 SyncLock LockReadNewMessage
-                    SQL = New Query With {.ConnectionString = ConnectionString}
+                    ' The session's connection string, whose user name and password its Query put in
+                    ' plain when it opened; the settings keep them encrypted.
+                    SQL = New Query With {.ConnectionString = GlobalModule.SQL.ConnectionString}
                     SQL.Open()
                     ' Loads every message whose HasRead column is 0. The same rows come back on
                     ' the next pass unless something marks them read.

@@ -8,7 +8,7 @@ Imports Xunit
 ''' program makes it; what Shown opens from SQL Server (desktop, reminders, news) is left out, and the watcher's passes run on
 ''' Harmony patches that stand in for SQL Server: its connection opens and closes, and its queries read no rows.</summary>
 Public Class MessageWatcherTests
-    Private Shared Opened As Integer
+    Private Shared ReadOnly OpenedWith As New List(Of String)
     Private Shared ReadOnly OpenQueries As New HashSet(Of Object)
     Private Shared ReadOnly PassClosed As New Threading.ManualResetEventSlim
 
@@ -17,10 +17,10 @@ Public Class MessageWatcherTests
         Return False
     End Function
 
-    ''' <summary>SQLFramework.Open: the Query's connection is taken as opened.</summary>
-    Private Shared Function Open(__instance As Object) As Boolean
+    ''' <summary>SQLFramework.Open: the Query's connection is taken as opened with its connection string.</summary>
+    Private Shared Function Open(__instance As IxroRel.AdoNetOOP.SQLFramework) As Boolean
         SyncLock OpenQueries
-            Opened += 1
+            OpenedWith.Add(__instance.ConnectionString)
             OpenQueries.Add(__instance)
         End SyncLock
         Return False
@@ -41,18 +41,32 @@ Public Class MessageWatcherTests
     End Function
 
     ''' <summary>A pass opens its connection and closes it; the passes pause between them, and end when the worker is asked to
-    ''' cancel, as closing the main window asks.</summary>
+    ''' cancel, as closing the main window asks. The settings keep the user name and password encrypted, so a pass logs in with
+    ''' the session's connection string, which the session's Query put in plain when it opened.</summary>
     <Fact>
     Public Sub ShownMainWindowWatchesMessagesUntilCancelled()
         Dim Patches As New Harmony("BIS25Tests.MessageWatcher")
         Dim Flags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-        Dim SQL = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
+        Dim GlobalModule = GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule")
+        Dim SQL = CType(GlobalModule.GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
         Dim User = SQL.LoginUser
+        Dim Kept = {GlobalModule.GetField("ConnectionString").GetValue(Nothing), SQL.ConnectionString, SQL.EncryptedUserName, SQL.EncryptedPassword, IxroRel.Cryptography.TripleDES.Key, IxroRel.Cryptography.TripleDES.IV}
+        Dim Encrypted = SQL.UseEncryption
         SQL.LoginUser = New ZENTAVIO.User With {.UserName = "admin"}
-        Opened = 0
+        OpenedWith.Clear()
         OpenQueries.Clear()
         PassClosed.Reset()
         Try
+            ' The key PrepareConnection decrypts under.
+            IxroRel.Cryptography.TripleDES.Key = "YOUR_ENCRYPTION_KEY"
+            IxroRel.Cryptography.TripleDES.IV = ""
+            SQL.EncryptedUserName = IxroRel.Cryptography.TripleDES.Encrypt("watcher")
+            SQL.EncryptedPassword = IxroRel.Cryptography.TripleDES.Encrypt("secret")
+            SQL.UseEncryption = True
+            SQL.ConnectionString = "Data Source=db01; Initial Catalog=Shop ;uid=" & SQL.EncryptedUserName & ";pwd=" & SQL.EncryptedPassword & ";"
+            GlobalModule.GetField("ConnectionString").SetValue(Nothing, SQL.ConnectionString)
+            ' As the session's Open does at login.
+            SQL.PrepareConnection()
             For Each Name In {"ShowDesktop", "DataReminder", "DataIklan"}
                 Patches.Patch(AccessTools.Method(GetType(BIS25.BISGlobalFunction), Name), New HarmonyMethod(GetType(MessageWatcherTests), NameOf(LeftOut)))
             Next
@@ -70,12 +84,20 @@ Public Class MessageWatcherTests
                     Application.DoEvents()
                 End While
                 Assert.False(Watcher.IsBusy, "the watcher runs on after CancelAsync")
-                Assert.InRange(Opened, 1, 2)
+                Assert.InRange(OpenedWith.Count, 1, 2)
+                Assert.Equal("Data Source=db01; Initial Catalog=Shop ;uid=watcher;pwd=secret;", OpenedWith(0))
                 Assert.Empty(OpenQueries)
             End Using
         Finally
             Patches.UnpatchAll("BIS25Tests.MessageWatcher")
             SQL.LoginUser = User
+            GlobalModule.GetField("ConnectionString").SetValue(Nothing, Kept(0))
+            SQL.ConnectionString = Kept(1)
+            SQL.EncryptedUserName = Kept(2)
+            SQL.EncryptedPassword = Kept(3)
+            SQL.UseEncryption = Encrypted
+            IxroRel.Cryptography.TripleDES.Key = Kept(4)
+            IxroRel.Cryptography.TripleDES.IV = Kept(5)
         End Try
     End Sub
 End Class
