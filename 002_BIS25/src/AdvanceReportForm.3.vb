@@ -76,7 +76,10 @@ Partial Class AdvanceReportForm
                 Case EnumBISQueries.PIPR
                     Condition = FilterDataRole(True, False, False, False, False, False)
                 Case EnumBISQueries.WorkOrder
+                    ' Its query reads Products only inside its derived table, so the role's products are
+                    ' picked from Products and matched on the lines' ProductNo.
                     Condition = FilterDataRole(True, False, False, False, False, False)
+                    If Condition <> "" Then Condition = " WHERE " & DbColumns.ProductNo & " IN (SELECT " & DbColumns.ProductNo & " FROM " & DbTable.Product & Condition & ")"
                 Case EnumBISQueries.TermPayable
                     Condition = FilterDataRole(False, True, False, False, False, False)
                 Case EnumBISQueries.ItemTransferInTransit
@@ -368,7 +371,7 @@ Partial Class AdvanceReportForm
                         Case EnumBISQueries.OutstandingDownPayment
                             Condition = SQL.PutAndOrWhere(Condition, DbColumns.DownPaymentDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.DownPaymentDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
 
-                        Case EnumBISQueries.ServiceInfoListing
+                        Case EnumBISQueries.ServiceInfoListing, EnumBISQueries.TicketHistoryView
                             ' ServiceInfoListing casts RefDate to Date, while the other reports
                             ' that filter on RefDate compare it uncast.
                             Condition = SQL.PutAndOrWhere(Condition, "Cast( " & DbColumns.RefDate & " As Date ) >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND Cast(" & DbColumns.RefDate & " AS Date) <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
@@ -819,7 +822,7 @@ Partial Class AdvanceReportForm
                             ' condition.
                             Condition = SQL.PutAndOrWhere(Condition, " ( " & DbColumns.FromDate & ">='" & FromDate.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.FromDate & "<='" & Todate.Value.ToString("yyyy-MM-dd") & "' ) OR (" & DbColumns.ToDate & ">='" & FromDate.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.ToDate & "<='" & Todate.Value.ToString("yyyy-MM-dd") & "')")
 
-                        Case EnumBISQueries.ChangeSNListing
+                        Case EnumBISQueries.ChangeSNListing, EnumBISQueries.ChangeSNDetailInherit
                             ' A single-column range, also formatted with the fixed "yyyy-MM-dd"
                             ' pattern rather than the settings format. ChangeSNListing has a role
                             ' case, and this clause is wrapped in parentheses.

@@ -20,6 +20,8 @@ Public Class AdvanceReportDateFilterTests
     <Theory>
     <InlineData(Query.EnumSelectInheritType.SalesInherit, "SalesDate")>
     <InlineData(Query.EnumSelectInheritType.WorkOrderInherit, "StartDate")>
+    <InlineData(Query.EnumSelectInheritType.TicketHistoryView, "RefDate")>
+    <InlineData(Query.EnumSelectInheritType.ChangeSNDetailInherit, "ChangeSNDate")>
     Public Sub ReportOfAQueryIsLimitedToTheDateRangeOnItsDateColumn(QueryID As Query.EnumSelectInheritType, Column As String)
         Dim SQL = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), Query)
         Dim Role = SQL.LoginRole
@@ -41,7 +43,7 @@ Public Class AdvanceReportDateFilterTests
             SQL.LoginRole = Role
         End Try
         Dim From = #1/1/2026#.ToString(MySettings.InternationalDateFormat), Until = #1/31/2026#.ToString(MySettings.InternationalDateFormat)
-        Assert.Equal($" WHERE {Column} >= '{From}' AND {Column} <= '{Until}'", Asked)
+        Assert.Matches($"(?i)^ WHERE\W+(Cast\W+)?{Column}\W*(AS Date\W+)?>= ?'{From}' AND\W+(Cast\W+)?{Column}\W*(AS Date\W+)?<= ?'{Until}'\W*$", Asked)
     End Sub
 
     Private Shared Sent As List(Of String)
@@ -112,12 +114,14 @@ Public Class AdvanceReportDateFilterTests
     End Sub
 
     ''' <summary>For a user whose role limits products, customers, suppliers and sales, the role filter on an offered query
-    ''' names only tables that query reads, and keeps the restriction named (a sales return line's customer).</summary>
+    ''' names only tables in reach (those the query's own FROM names, a derived table by its alias, or the filter's own
+    ''' subquery reads), and keeps the restriction named (a sales return line's customer).</summary>
     <Theory>
     <InlineData(Query.EnumSelectInheritType.SalesReturnDetailInherit, "Customers")>
     <InlineData(Query.EnumSelectInheritType.SalesDetailInherit, "Customers")>
     <InlineData(Query.EnumSelectInheritType.ReceivedItemDetailInherit, "Suppliers")>
     <InlineData(Query.EnumSelectInheritType.ServiceWorkOrderInherit, "Products")>
+    <InlineData(Query.EnumSelectInheritType.WorkOrderInherit, "Products")>
     <InlineData(Query.EnumSelectInheritType.CustomerPaymentInherit, "Customers")>
     <InlineData(Query.EnumSelectInheritType.ItemTransferInInherit, "")>
     <InlineData(Query.EnumSelectInheritType.WorkOrderView, "")>
@@ -128,7 +132,11 @@ Public Class AdvanceReportDateFilterTests
         Dim Limited As New ZENTAVIO.Role With {.FilterSalesMethodNo = 2, .FilterCustomerMethodNo = 3, .FilterProductMethodNo = 2, .FilterSupplierMethodNo = 3, .FilterAccountMethodNo = 1}
         Dim Text = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), Query).GetXMLQuery(QueryID)
         Dim Condition = Statements(QueryID, Limited).Single.Substring(Text.Length)
-        Dim Read = Regex.Matches(Text, "(?:FROM|JOIN)\s+(?:dbo\.)?(\w+)", RegexOptions.IgnoreCase).Cast(Of Match).Select(Function(M) M.Groups(1).Value.ToLower)
+        Dim Outer = Text
+        Do While Regex.IsMatch(Outer, "\([^()]*\)")
+            Outer = Regex.Replace(Outer, "\([^()]*\)", "")
+        Loop
+        Dim Read = Regex.Matches(Outer & Condition, "(?:FROM|JOIN)\s+(?:dbo\.)?(?:AS\s+)?(\w+)", RegexOptions.IgnoreCase).Cast(Of Match).Select(Function(M) M.Groups(1).Value.ToLower)
         For Each Named As Match In Regex.Matches(Condition, "(\w+)\.\s*\w+")
             Assert.Contains(Named.Groups(1).Value.ToLower, Read)
         Next
