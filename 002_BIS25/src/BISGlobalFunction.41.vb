@@ -51,10 +51,10 @@ Partial Public Class BISGlobalFunction
                 ' If several forms match, the first one in OpenForms order is used.
                 Dim editedForm = listForm.ToList()(0)
 
-                ' TabPages is read through Object, so Form is resolved by late binding. Every
-                ' tab page must expose a Form property, or this query throws when it is
+                ' TabPages is read through Object, so UcName is resolved by late binding. Every
+                ' tab page must expose a UcName property, or this query throws when it is
                 ' enumerated. A page is matched to the form through the form's Name.
-                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.UcName = editedForm.Name Select tss)
 
                 ' A matching tab means the form is hosted inside MainForm. Otherwise it is a
                 ' separate window.
@@ -107,7 +107,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.UcName = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -152,7 +152,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.UcName = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -199,7 +199,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.UcName = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -244,7 +244,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.UcName = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -289,7 +289,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.UcName = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -334,7 +334,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.UcName = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -378,7 +378,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.UcName = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -422,7 +422,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.UcName = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -467,7 +467,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.UcName = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)
@@ -514,7 +514,7 @@ Partial Public Class BISGlobalFunction
 
                 Dim editedForm = listForm.ToList()(0)
 
-                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.Form.Name = editedForm.Name Select tss)
+                Dim Ts = (From tss As Object In MainForm.TabControl1.TabPages.Cast(Of Object)() Where tss.UcName = editedForm.Name Select tss)
 
                 If Ts.Count > 0 Then
                     MainForm.TabControl1.SelectForm(editedForm)

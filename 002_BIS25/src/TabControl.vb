@@ -129,6 +129,15 @@ Public Class TabPage
     End Property
 
     ''' <summary>
+    ''' The Name of the hosted form, which the edit helpers match an open editor's page by.
+    ''' </summary>
+    Public ReadOnly Property UcName As String
+        Get
+            Return _Form.Name
+        End Get
+    End Property
+
+    ''' <summary>
     ''' The TabSource of the hosted form, for forms that have one; otherwise Nothing.
     ''' </summary>
     Public ReadOnly Property TabSource As Object Implements ITabStripPage.TabSource
