@@ -144,8 +144,8 @@ Partial Public Class ProductForm
         SetStringSetting(UnBilledGoodsAccountMultiColumnComboBox, EnumSettings.DefaultUnBilledGoodsAccount, False)
         SetStringSetting(ProductionAccountMultiColumnComboBox, EnumSettings.DefaultBahanBakuAccount, False)
         SetStringSetting(QtyMinusAccountNoMultiColumnComboBox, EnumSettings.DefaultAccountStockMinus, False)
-        ' The setup button is enabled only when the bill of material module is not present.
-        SetupButton.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.BillOfMaterial, ObjectTypes.Program)
+        ' The setup button is enabled only when the role does not hold Disable Setup Kolom Product.
+        SetupButton.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.DisableSetupKolomProduct, ObjectTypes.Program)
 
         BalanceMultiTypeTextBox.Text = "0"
         OpeningQtyMultiTypeTextBox.Text = "0"

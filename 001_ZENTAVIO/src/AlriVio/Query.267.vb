@@ -1334,7 +1334,7 @@ Partial Public Class Query
         CloseTicket = BolehClose
         ClosingPerioded = LockDPCustomerDate
         CollectorUser = TampilkanUserPadaCollector
-        CustomerAssignment = 158
+        CustomerAssignment = BolehSetCustomerDefaultRole
         CustomerItems = 159
         CustomerMembership = Membership
         DonotHaveReprintSales = TidakBolehRePrint
@@ -1353,7 +1353,7 @@ Partial Public Class Query
         InvoiceFormSavePrintOnly = 165
         InvoicePreview = LockPreview
         ItemTransferAddDate = LockItemTrfOutDate
-        KolektorAssignment = 166
+        KolektorAssignment = BolehSetCollectorDefaultRole
         MaterialReleaseAuthorizePreview = LockPreview
         MaterialReleaseBranchEnabled = AllowChangeBranchInMaterialResult
         MaterialReleaseChangeBranch = AllowChangeBranchInMaterialRelease
@@ -1378,7 +1378,7 @@ Partial Public Class Query
         ReprintReceiving2 = TidakBolehRePrint
         ResponseTicket = BolehRespon
         Sales = TidakBolehRePrint
-        SalesmanAssignment = 167
+        SalesmanAssignment = BolehSetSalesmanDefaultRole
         SalesOrderTracking = 168
         ServiceWorkOrderItemOut = 169
         SetServisWorkOrderStatus = AllowServiceWorkOrderStatusSetting
@@ -1388,7 +1388,7 @@ Partial Public Class Query
         TabelRekeningBankBeginBalance = 170
         TotalPrintinInvoice = TidakBolehRePrint
         TutupBuku = TutupPeriode
-        USER = 171
+        USER = TampilkanUserPadaSalesman
         ProductCombination = 172
         Validation = AllowValidatePurchaseRequisition
     End Enum
