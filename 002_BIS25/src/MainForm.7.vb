@@ -6,10 +6,10 @@ Partial Public Class MainForm
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' Appends the fixed catalogue of 172 entries, numbered 1 to 172 in the order they are added.
+    ''' Appends the fixed catalogue of 168 entries, numbered up to 172 in the order they are added.
     ''' It never clears the list, so a second call on the same list adds every number again and each
-    ''' one then appears twice. On an empty list, the entry numbered n ends up at index n - 1, for
-    ''' example number 10 at index 9. Items already in the list shift that by their count.
+    ''' one then appears twice. On an empty list, the entry numbered n up to 157 ends up at index
+    ''' n - 1, for example number 10 at index 9. Items already in the list shift that by their count.
     ''' </summary>
     Private Sub ListOtherModule()
         Dim newData As OtherModule
@@ -17,9 +17,9 @@ Partial Public Class MainForm
         ' same instance each time, and every entry would then show the last number and name
         ' assigned.
         newData = New OtherModule
-        ' Numbers are set by hand, run 1 to 172 without gaps or repeats, and rise in the order of
-        ' the Add calls. Adding a new entry at the end with 173 keeps that pattern. Inserting one
-        ' in the middle means renumbering everything after it.
+        ' Numbers are set by hand, run 1 to 172 without repeats (158, 166, 167 and 171 left out), and
+        ' rise in the order of the Add calls. Adding a new entry at the end with 173 keeps that
+        ' pattern. Inserting one in the middle means renumbering everything after it.
         newData.OtherModuleNo = 1
         newData.OtherModuleName = "Rekonsiliasi"
         AllOtherModule.Add(newData)
@@ -822,11 +822,6 @@ Partial Public Class MainForm
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 158
-        newData.OtherModuleName = "Customer Assignment"
-        AllOtherModule.Add(newData)
-
-        newData = New OtherModule
         newData.OtherModuleNo = 159
         newData.OtherModuleName = "Customer Items"
         AllOtherModule.Add(newData)
@@ -862,16 +857,6 @@ Partial Public Class MainForm
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 166
-        newData.OtherModuleName = "Kolektor Assignment"
-        AllOtherModule.Add(newData)
-
-        newData = New OtherModule
-        newData.OtherModuleNo = 167
-        newData.OtherModuleName = "Salesman Assignment"
-        AllOtherModule.Add(newData)
-
-        newData = New OtherModule
         newData.OtherModuleNo = 168
         newData.OtherModuleName = "Sales Order Tracking"
         AllOtherModule.Add(newData)
@@ -884,11 +869,6 @@ Partial Public Class MainForm
         newData = New OtherModule
         newData.OtherModuleNo = 170
         newData.OtherModuleName = "Tabel Rekening Bank Begin Balance"
-        AllOtherModule.Add(newData)
-
-        newData = New OtherModule
-        newData.OtherModuleNo = 171
-        newData.OtherModuleName = "User"
         AllOtherModule.Add(newData)
 
         ' 172 is currently the highest number, so the next entry added takes 173.

@@ -306,7 +306,6 @@ BEGIN
         (155, 'Allow Change Branch In Customer Down Payment'),
         (156, 'Allow Print Edit Validated Object Not By User'),
         (157, 'Change Customer DP'),
-        (158, 'Customer Assignment'),
         (159, 'Customer Items'),
         (160, 'Edit Sales Return'),
         (161, 'Expired'),
@@ -314,12 +313,9 @@ BEGIN
         (163, 'Forced Transaction'),
         (164, 'Form Non Cabang'),
         (165, 'Invoice Form Save Print Only'),
-        (166, 'Kolektor Assignment'),
-        (167, 'Salesman Assignment'),
         (168, 'Sales Order Tracking'),
         (169, 'Service Work Order Item Out'),
         (170, 'Tabel Rekening Bank Begin Balance'),
-        (171, 'User'),
         (172, 'Product Combination')
     ) AS v ([OtherModuleNo], [OtherModuleName])
     WHERE NOT EXISTS (SELECT 1 FROM [dbo].[OtherModules] m WHERE m.[OtherModuleNo] = v.[OtherModuleNo]);

@@ -2,7 +2,7 @@
 -- again. The modules themselves come with the licence (LicenceValidate).
 -- Role 1 sees everything (Query.Login reads its filters, IsAllRole and ShowAllAdvanceReport); it holds every right on each module
 -- of the program's catalogue (MainForm.ListModule, up to 139) and each other module that lets its holder do more (of
--- MainForm.ListOtherModule 1-172, not those that lock a date, preview, print, column setup or list, nor those nothing reads).
+-- MainForm.ListOtherModule up to 172, not those that lock a date, preview, print, column setup or list, nor those nothing reads).
 IF NOT EXISTS (SELECT 1 FROM [dbo].[Roles] WHERE [RoleNo] = 1)
     INSERT INTO [dbo].[Roles] ([RoleNo], [RoleName], [IsAllSMSReport], [IsChatAllUser], [FilterProductMethodNo], [FilterCustomerMethodNo],
         [FilterSupplierMethodNo], [FilterReportMethodNo], [FilterAccountMethodNo], [FilterSalesMethodNo], [ShowAllAdvanceReport], [FilterJVMethodNo], [IsAllRole])
@@ -17,7 +17,7 @@ WITH n AS (SELECT 1 AS [No] UNION ALL SELECT [No] + 1 FROM n WHERE [No] < 172)
 INSERT INTO [dbo].[RoleOtherModules] ([RoleNo], [OtherModuleNo], [IsAllowed])
 SELECT 1, n.[No], 1 FROM n
 WHERE n.[No] NOT IN (19, 20, 37, 38, 39, 40, 41, 42, 43, 44, 45, 46, 47, 48, 49, 50, 51, 52, 53, 54, 55, 56, 57, 58, 59, 60, 61, 62, 63,
-    66, 67, 68, 70, 71, 72, 73, 86, 119, 120, 121, 159, 160, 161, 162, 163, 164, 165, 168, 169, 170)
+    66, 67, 68, 70, 71, 72, 73, 86, 119, 120, 121, 158, 159, 160, 161, 162, 163, 164, 165, 166, 167, 168, 169, 170, 171)
     AND NOT EXISTS (SELECT 1 FROM [dbo].[RoleOtherModules] r WHERE r.[RoleNo] = 1 AND r.[OtherModuleNo] = n.[No])
 OPTION (MAXRECURSION 1000);
 IF NOT EXISTS (SELECT 1 FROM [dbo].[CompanyProfile])
