@@ -51,10 +51,8 @@ Public Class ProductEditTests
         Return SQL
     End Function
 
-    <Fact>
-    Public Sub EditingAProductLoadsTheStoredProductOfItsNumber()
-        ProgramSQL()
-        Dim Row As New Product With {.ProductNo = "PRD-2", .ProductID = "P-2", .ProductName = "Kopi"}
+    ''' <summary>ProductForm opened to edit Row as the list opens it, its reads answered by the stored rows.</summary>
+    Friend Shared Function Opened(Row As Product) As BIS25.ProductForm
         Stored = New List(Of Object) From {New Product With {.ProductNo = "PRD-1", .ProductID = "P-1"}, Row, New POSOrderStatus With {.POSOrderStatusNo = 1}}
         Loaded = New List(Of Product)
         Dim Patches As New Harmony("BIS25Tests.ProductEdit")
@@ -64,13 +62,21 @@ Public Class ProductEditTests
             Patches.Patch(AccessTools.Method(GetType(System.Data.Linq.DataContext), "ExecuteMethodCall"), New HarmonyMethod(GetType(ProductEditTests), NameOf(StoredOfType)))
             Patches.Patch(AccessTools.Method(GetType(BIS25.ProductForm), "LoadData"), New HarmonyMethod(GetType(ProductEditTests), NameOf(LoadData)))
             ' The list hands the editor the product of the row, as EditProductForm does.
-            Using f As New BIS25.ProductForm With {.Status = BIS25.ProductForm.StatusForm.Edit, .EditedObject = New Product With {.ProductNo = "PRD-2", .ProductID = "P-2"}}
-                GetType(BIS25.ProductForm).GetMethod("ProductForm_Load", Flags).Invoke(f, {f, EventArgs.Empty})
-                Assert.Equal({Row}, Loaded)
-                Assert.Same(Row, f.EditedObject)
-            End Using
+            Dim f As New BIS25.ProductForm With {.Status = BIS25.ProductForm.StatusForm.Edit, .EditedObject = New Product With {.ProductNo = Row.ProductNo, .ProductID = Row.ProductID}}
+            GetType(BIS25.ProductForm).GetMethod("ProductForm_Load", Flags).Invoke(f, {f, EventArgs.Empty})
+            Return f
         Finally
             Patches.UnpatchAll("BIS25Tests.ProductEdit")
         End Try
+    End Function
+
+    <Fact>
+    Public Sub EditingAProductLoadsTheStoredProductOfItsNumber()
+        ProgramSQL()
+        Dim Row As New Product With {.ProductNo = "PRD-2", .ProductID = "P-2", .ProductName = "Kopi"}
+        Using f = Opened(Row)
+            Assert.Equal({Row}, Loaded)
+            Assert.Same(Row, f.EditedObject)
+        End Using
     End Sub
 End Class

@@ -110,4 +110,53 @@ Public Class RoleRightsTests
         End Try
         Assert.Equal({"ConsolidateTabPage"}, Shown)
     End Sub
+
+    ''' <summary>Default role job: a role holding Boleh Set Salesman / Collector / Customer Default Role (and no module) finds
+    ''' Set As Salesman / Kolektor / Customer Default Role on the role list.</summary>
+    <Fact>
+    Public Sub ARoleHoldingBolehSetDefaultRoleFindsSetAsDefaultRoleOnTheRoleList()
+        Role({}, {OtherModules.BolehSetSalesmanDefaultRole, OtherModules.BolehSetCollectorDefaultRole, OtherModules.BolehSetCustomerDefaultRole})
+        Dim Patches As New Harmony("BIS25Tests.RoleRights")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(BIS25.RoleTabPage), "RefreshData"), New HarmonyMethod(GetType(RoleRightsTests), NameOf(Skip)))
+            Using Page As New BIS25.RoleTabPage
+                Page.GetType.GetMethod("CategoryTabPage_Load", Flags).Invoke(Page, {Page, EventArgs.Empty})
+                For Each Name In {"SetAsSalsemanDefaultRoleToolStripMenuItem", "SetAsKolektorDefaultRoleToolStripMenuItem", "SetAsCustomerDefaultRoleToolStripMenuItem"}
+                    Assert.True(Part(Of ToolStripMenuItem)(Page, Name).Available, Name)
+                Next
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.RoleRights")
+        End Try
+    End Sub
+
+    ''' <summary>Salesman job: a role holding Tampilkan User Pada Salesman sees the user tab of a salesman it opens.</summary>
+    <Fact>
+    Public Sub ARoleHoldingTampilkanUserPadaSalesmanSeesTheSalesmansUserTab()
+        Role({}, {OtherModules.TampilkanUserPadaSalesman})
+        Dim Patches As New Harmony("BIS25Tests.RoleRights")
+        Try
+            ' The sales team and salesman pick lists, which read SQL Server: left empty.
+            Patches.Patch(AccessTools.Method(GetType(BIS25.Binding), "BindSalesTeamToComboBox"), New HarmonyMethod(GetType(RoleRightsTests), NameOf(Skip)))
+            Patches.Patch(AccessTools.Method(GetType(BIS25.Binding), "BindSalesmanToComboBox"), New HarmonyMethod(GetType(RoleRightsTests), NameOf(Skip)))
+            Using f As New BIS25.SalesmanForm With {.Status = BIS25.SalesmanForm.StatusForm.View}
+                f.GetType.GetMethod("SalesmanForm_Load", Flags).Invoke(f, {f, EventArgs.Empty})
+                Assert.True(Part(Of DevExpress.XtraTab.XtraTabPage)(f, "UserXtraTabPage").PageVisible)
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.RoleRights")
+        End Try
+    End Sub
+
+    ''' <summary>Product column job: a product opened by a role holding Disable Setup Kolom Product has Setup Kolom locked;
+    ''' one opened by a role that may not reprint (Tidak Boleh Re-Print) has it.</summary>
+    <Fact>
+    Public Sub SetupKolomOfAProductIsLockedByDisableSetupKolomProduct()
+        For Each Held In {OtherModules.DisableSetupKolomProduct, OtherModules.TidakBolehRePrint}
+            Role({}, {Held})
+            Using f = ProductEditTests.Opened(New Product With {.ProductNo = "PRD-1", .ProductID = "P-1"})
+                Assert.True(Part(Of Button)(f, "SetupButton").Enabled = (Held = OtherModules.TidakBolehRePrint), $"holding {Held}")
+            End Using
+        Next
+    End Sub
 End Class
