@@ -116,13 +116,17 @@ Public Class ReportPickListTests
     End Sub
 
     ''' <summary>Each builder filters on what its report's query holds: the POS sales recap on the area of the sale's table
-    ''' (query 40 reaches Area through Tables), payables by supplier type on the suppliers' type, and the bank book on the
-    ''' accounts' entries of the period picked.</summary>
+    ''' (query 40 reaches Area through Tables), payables by supplier type on the suppliers' type, the bank book on the
+    ''' accounts' entries of the period picked, and the stock by brand reports (per warehouse and overall) on the products'
+    ''' brand.</summary>
     <Fact>
-    Public Sub POSRecapPayablesByTypeAndBankBookFilterOnWhatTheirQueriesHold()
+    Public Sub POSRecapPayablesByTypeBankBookAndStockByBrandFilterOnWhatTheirQueriesHold()
+        Dim Brands As New List(Of Object) From {New ZENTAVIO.Brand With {.BrandNo = 4}}
         Dim Forms As New List(Of BIS25.ReportForm) From {
             New BIS25.ReportForm With {.ReportType = ReportTypes.POSSalesRecap, .SelectedObject2 = New List(Of Object) From {New ZENTAVIO.Area With {.AreaNo = 3}}},
             New BIS25.ReportForm With {.ReportType = ReportTypes.LaporanHutangByTipe, .SelectedAccount = New List(Of Object) From {New ZENTAVIO.SupplierType With {.SupplierTypeNo = 2}}},
+            New BIS25.ReportForm With {.ReportType = ReportTypes.StokBarangPerGudangByBrandReport, .SelectedAccount = Brands},
+            New BIS25.ReportForm With {.ReportType = ReportTypes.StokByBrandReport, .SelectedAccount = Brands},
             New BIS25.ReportForm With {.ReportType = ReportTypes.BukuBankReport, .FromDate = #12/1/2026#, .ToDate = #12/31/2026#,
                                        .SelectedAccount = New List(Of Object) From {New ZENTAVIO.Account With {.AccountNo = "1-1100"}}}}
         Dim Sent As New List(Of String)
@@ -134,8 +138,10 @@ Public Class ReportPickListTests
                                           f.Dispose()
                                       End Sub))
         Next
-        Assert.Equal({True, True, True}, {Sent.Exists(Function(q) q.Contains("Tables.AreaNo IN ('3')")),
-                                          Sent.Exists(Function(q) q.Contains("Suppliers.SupplierTypeNo IN ('2')")),
-                                          Sent.Exists(Function(q) q.Contains("RefDate>='2026-12-01' AND RefDate<='2026-12-31'"))})
+        Assert.Equal({True, True, True, True, True}, {Sent.Exists(Function(q) q.Contains("Tables.AreaNo IN ('3')")),
+                                                      Sent.Exists(Function(q) q.Contains("Suppliers.SupplierTypeNo IN ('2')")),
+                                                      Sent.Exists(Function(q) q.Contains("Products.BrandNo IN (4)")),
+                                                      Sent.Exists(Function(q) q.Contains("Products.BrandNo IN ('4')")),
+                                                      Sent.Exists(Function(q) q.Contains("RefDate>='2026-12-01' AND RefDate<='2026-12-31'"))})
     End Sub
 End Class

@@ -468,7 +468,7 @@ Partial Public Class Query
 
         If obj.Count > 0 Then
             Dim CustList As IEnumerable(Of String) = From List In obj
-                                                     Select List.BrandNo
+                                                     Select CStr(List.BrandNo)
 
             ' Unlike CreateStockByBrandReport, the brand numbers go into the IN list unquoted and
             ' unchanged. Brands 1, 2 and 3 give " IN (1,2,3)".
@@ -493,7 +493,7 @@ Partial Public Class Query
 
         If obj.Count > 0 Then
             Dim CustList As IEnumerable(Of String) = From List In obj
-                                                     Select List.BrandNo
+                                                     Select CStr(List.BrandNo)
 
             ' Brand numbers are quoted and quote-doubled here. Brands 1 and 2 give " IN
             ' ('1','2')".
