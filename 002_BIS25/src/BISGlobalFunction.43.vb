@@ -138,7 +138,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of TechnicianForm)()
             Where _
                 (f.Status = TechnicianForm.StatusForm.Edit OrElse f.Status = TechnicianForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.Technician).TechnicianNo = o.TechnicianNo
+                f.EditedObject IsNot Nothing AndAlso f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.Technician).TechnicianNo = o.TechnicianNo
             Select f
 
             If forms.Count > 0 Then
@@ -276,7 +276,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of OtherPaymentForm)()
             Where _
                 (f.Status = OtherPaymentForm.StatusForm.Edit OrElse f.Status = OtherPaymentForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.OtherPayment).OtherPaymentNo = o.OtherPaymentNo
+                f.EditedObject IsNot Nothing AndAlso f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.OtherPayment).OtherPaymentNo = o.OtherPaymentNo
             Select f
 
             If forms.Count > 0 Then
@@ -414,7 +414,7 @@ Partial Public Class BISGlobalFunction
             Dim forms = From f In My.Application.OpenForms.OfType(Of JournalVoucherForm)()
             Where _
                 (f.Status = JournalVoucherForm.StatusForm.Edit OrElse f.Status = JournalVoucherForm.StatusForm.View) AndAlso
-                f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.JournalVoucher).JournalVoucherNo = o.JournalVoucherNo
+                f.EditedObject IsNot Nothing AndAlso f.EditedObject.GetType Is o.GetType AndAlso DirectCast(f.EditedObject, ZENTAVIO.JournalVoucher).JournalVoucherNo = o.JournalVoucherNo
             Select f
 
             If forms.Count > 0 Then
