@@ -29,10 +29,13 @@ Public Class RecurringInvoiceTests
         combo.SelectedIndex = 0
     End Sub
 
-    ''' <summary>An invoice of one ordinary service, which gives no days: saved with no RecurringValue or RecurringDate, it is
-    ''' not among the Recurring Invoice reminders.</summary>
-    <Fact>
-    Public Sub AnInvoiceWhoseLinesGiveNoDaysIsNoRecurringInvoice()
+    ''' <summary>An invoice of one service: an ordinary one gives no days, so the invoice is saved with no RecurringValue or
+    ''' RecurringDate and is not among the Recurring Invoice reminders; a package of 30 active days, sold 30 days ago, gives
+    ''' the invoice a RecurringDate of today, and the reminder lists it on that date.</summary>
+    <Theory>
+    <InlineData(0)>
+    <InlineData(30)>
+    Public Sub AnInvoiceRecursOnlyWhenItsLinesGiveDays(Days As Integer)
         Dim SQL = ProductEditTests.ProgramSQL()
         Dim User = SQL.LoginUser
         SQL.LoginUser = New ZENTAVIO.User With {.UserName = "admin"}
@@ -48,12 +51,13 @@ Public Class RecurringInvoiceTests
                 f.CreateControl()
                 f.Status = BIS25.SalesForm.StatusForm.Add
                 Part(Of Control)(f, "SalesNoMultiTypeTextBox").Text = "INV-1"
+                Part(Of DateTimePicker)(f, "PurchaseDateTimePicker").Value = Date.Today.AddDays(-Days)
                 Choose(f, "CustomerMultiColumnComboBox", "CustomerNo", New ZENTAVIO.Customer With {.CustomerNo = "C1", .CustomerName = "Umum"})
                 Choose(f, "ARAccountMultiColumnComboBox", "AccountNo", New ZENTAVIO.Account With {.AccountNo = "1-1200", .AccountName = "Piutang"})
                 Dim Grid = Part(Of DataGridView)(f, "VDataGridView1")
                 Dim RowIdx = Grid.Rows.Add()
                 Dim Service As New ZENTAVIO.Product With {.ProductNo = "P2", .ProductID = "JASA", .ProductName = "Jasa Pasang", .Unit = "", .ProductTypeNo = 3,
-                                                          .ProductControlTypeNo = 1, .SalesPrice = 100}
+                                                          .ProductControlTypeNo = 1, .SalesPrice = 100, .ActiveDays = If(Days = 0, CType(Nothing, Integer?), Days)}
                 GetType(BIS25.SalesForm).GetMethod("UpdateRow", Flags).Invoke(f, {RowIdx, Service, Nothing, Nothing, New List(Of ZENTAVIO.ProductUnit), True})
                 Grid.Rows(RowIdx).Cells("QtyColumn").Value = 1
                 Grid.Rows(RowIdx).Cells("PriceColumn").Value = 100
@@ -71,7 +75,12 @@ Public Class RecurringInvoiceTests
             SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.SQLServer
             SQL.LoginUser = User
         End Try
-        Assert.Empty(Reminders)
-        Assert.Equal(New Object() {Nothing, Nothing}, New Object() {Saved.RecurringValue, Saved.RecurringDate})
+        If Days = 0 Then
+            Assert.Empty(Reminders)
+            Assert.Equal(New Object() {Nothing, Nothing}, New Object() {Saved.RecurringValue, Saved.RecurringDate})
+        Else
+            Assert.Equal(Date.Today, Saved.RecurringDate.Value.Date)
+            Assert.Equal({"INV-1 " & Saved.RecurringDate.Value.ToString("s")}, Reminders.Select(Function(r) r.RefID & " " & r.DueDate.ToString("s")))
+        End If
     End Sub
 End Class
