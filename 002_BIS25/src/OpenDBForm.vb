@@ -250,6 +250,8 @@ Public Class OpenDBForm
             SQL.Open()
             CheckUpdate()
             SQL.Close()
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+            Me.Close()
         End If
 
     End Sub
