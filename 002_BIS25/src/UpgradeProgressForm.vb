@@ -38,7 +38,7 @@ Public Class UpgradeProgressForm
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Using GroupCon As New SqlConnection(ConnectionString)
+        Using GroupCon As New SqlConnection(SQL.ConnectionString)
             Try
                 GroupCon.Open()
                 Dim folderBackup As String = GlobalModule.BISDocument
