@@ -421,6 +421,10 @@ Module GlobalModule
 
     Public Sub AddExceptionTable()
         ExceptionTable.Clear()
+        ' The tables the default rows fill and the user adds to or changes: the upgrade keeps their old rows in place of the
+        ' defaults (UpgradeProgressForm).
+        ExceptionTable.AddRange({DbTable.Users, DbTable.Roles, DbTable.RoleModule, DbTable.RoleOtherModule, DbTable.RoleReminder,
+                                 DbTable.CompanyProfile, DbTable.Setting, DbTable.Terms, DbTable.PaymentMethods, DbTable.Report})
     End Sub
 
 #Region "SQL Event Handler"

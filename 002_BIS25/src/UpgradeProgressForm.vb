@@ -96,14 +96,17 @@ Public Class UpgradeProgressForm
                             Threading.Thread.Sleep(50)
 
 
-                            ' The table script and then the default rows go into the new database, the
-                            ' script a batch at a time, split on its GO separators.
+                            ' The table and procedure scripts and then the default rows go into the new
+                            ' database, as CreateDBForm makes them, each script a batch at a time, split on
+                            ' its GO separators.
                             GroupCon.ChangeDatabase(newDbName)
                             BackgroundWorker1.ReportProgress(1, "Buat Temp Tabel...")
-                            For Each cmdString In Regex.Split(My.Resources.CreateTableScript, "^\s*GO\s*$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
-                                If cmdString.Trim = "" Then Continue For
-                                Adp.SelectCommand.CommandText = cmdString
-                                Adp.SelectCommand.ExecuteNonQuery()
+                            For Each Script In {My.Resources.CreateTableScript, My.Resources.CreateSPScript}
+                                For Each cmdString In Regex.Split(Script, "^\s*GO\s*$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
+                                    If cmdString.Trim = "" Then Continue For
+                                    Adp.SelectCommand.CommandText = cmdString
+                                    Adp.SelectCommand.ExecuteNonQuery()
+                                Next
                             Next
                             BackgroundWorker1.ReportProgress(100, "Temp tabel selesai")
                             Threading.Thread.Sleep(50)
@@ -164,11 +167,13 @@ Public Class UpgradeProgressForm
                                 Dim listTableNeedToClear = From p In ExceptionTable
                                                            Where p.ToUpper = TableName.ToUpper
                                                            Select p
-                                ' Clearing only empties the in-memory copy, not the server table.
-                                ' The row count then reads zero, so the table takes the copy path
-                                ' below.
-                                If listTableNeedToClear.Count > 0 Then
+                                ' A table the user adds to or changes that the old database holds loses
+                                ' its default rows, in memory and in the new database. The row count then
+                                ' reads zero, so the table takes the old rows on the copy path below.
+                                If listTableNeedToClear.Count > 0 AndAlso DestDs.Tables.IndexOf(TableName) > -1 Then
                                     SourceDs.Tables(TableName).Clear()
+                                    Adp.SelectCommand.CommandText = "DELETE FROM [" & TableName.Replace("]", "]]") & "]"
+                                    Adp.SelectCommand.ExecuteNonQuery()
                                 End If
 
                                 ' Only tables that are empty in the new database get the old rows.
@@ -180,7 +185,9 @@ Public Class UpgradeProgressForm
                                     ' A table that has no counterpart in the old database is left
                                     ' as the scripts created it.
                                     If DestDs.Tables.IndexOf(TableName) > -1 Then
-                                        Using bulkCopy As New SqlBulkCopy(GroupCon)
+                                        ' Identity keys (POSSales.SalesNo and the like) keep their old
+                                        ' numbers, which the rows of other tables point at.
+                                        Using bulkCopy As New SqlBulkCopy(GroupCon, SqlBulkCopyOptions.KeepIdentity, Nothing)
                                             For k As Integer = 0 To SourceDs.Tables(TableName).Columns.Count - 1
                                                 Dim Cmd As New SqlCommandBuilder(Adp)
                                                 Dim columnDest As String = SourceDs.Tables(TableName).Columns(k).ColumnName
