@@ -172,7 +172,7 @@ Public Class UpgradeProgressForm
                                 ' reads zero, so the table takes the old rows on the copy path below.
                                 If listTableNeedToClear.Count > 0 AndAlso DestDs.Tables.IndexOf(TableName) > -1 Then
                                     SourceDs.Tables(TableName).Clear()
-                                    Adp.SelectCommand.CommandText = "DELETE FROM [" & TableName.Replace("]", "]]") & "]"
+                                    Adp.SelectCommand.CommandText = "DELETE FROM [" & TableName & "]"
                                     Adp.SelectCommand.ExecuteNonQuery()
                                 End If
 

@@ -66,7 +66,7 @@ Public Class ScriptsTests
         Assert.Equal(declared.OrderBy(Function(n) n), served.Keys.OrderBy(Function(n) n))
         For Each script In served
             Dim tree = Parse(script.Key, script.Value)
-            ' All but the two run through SMO (CreateDBForm and DatabaseForm) go to SqlCommand, which knows no GO.
+            ' All but the two run through SMO (CreateDBForm and DatabaseForm) or split on GO (UpgradeProgressForm) go to SqlCommand, which knows no GO.
             If script.Key <> "CreateTableScript" AndAlso script.Key <> "CreateSPScript" Then
                 Assert.True(tree.Batches.Count = 1, script.Key & " must be one batch")
             End If
