@@ -10,13 +10,11 @@ Public Class EditorTabPageTests
         Dim Currency As New ZENTAVIO.Currency With {.CurrencyNo = 1}
         Dim Role As New ZENTAVIO.Role With {.RoleNo = 2}
         Dim EditedCurrency = EditFromListTests.Designed(Of BIS25.CurrencyForm)()
-        Dim OtherPage = EditFromListTests.Designed(Of BIS25.UserForm)()
         Dim EditedRole = EditFromListTests.Designed(Of BIS25.RoleForm)()
         EditedCurrency.EditedObject = Currency
         EditedRole.EditedObject = Role
         Try
             Strip.TabPages.Add(EditedCurrency)
-            Strip.TabPages.Add(OtherPage)
             EditedRole.Show()
             EditedRole.Hide()
             BIS25.BISGlobalFunction.EditCurrencyForm(Currency)
@@ -26,7 +24,6 @@ Public Class EditorTabPageTests
             Assert.True(EditedRole.Visible)
         Finally
             EditedCurrency.Close()
-            OtherPage.Close()
             EditedRole.Close()
         End Try
     End Sub
