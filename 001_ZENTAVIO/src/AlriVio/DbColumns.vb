@@ -715,7 +715,7 @@ Namespace AlriVio
     Public Shared ReadOnly WalletTypeName As String = "WalletTypeName"
     Public Shared ReadOnly TransactionTypeNo As String = "TransactionTypeNo"
     Public Shared ReadOnly BalanceBefore As String = "BalanceBefore"
-    Public Shared ReadOnly BalanceAfter As String = "WalletTypeNo"
+    Public Shared ReadOnly BalanceAfter As String = "BalanceAfter"
     Public Shared ReadOnly MinAmount As String = "MinAmount"
     Public Shared ReadOnly MaxAmount As String = "MaxAmount"
     Public Shared ReadOnly BranchNo As String = "BranchNo"
