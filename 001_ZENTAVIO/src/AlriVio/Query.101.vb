@@ -40,12 +40,13 @@ Partial Public Class Query
 
                 OnlineServerConnection.Open()
 
-                DtPackageTicket = OnlineServerConnection.SelectInherit(QueryType.GetPackageTicket, filter, False)
+                Try
+                    DtPackageTicket = OnlineServerConnection.SelectInherit(QueryType.GetPackageTicket, filter, False)
 
-                lastvisit = OnlineServerConnection.GetLastVisit(obj)
-
-
-                OnlineServerConnection.Close()
+                    lastvisit = OnlineServerConnection.GetLastVisit(obj)
+                Finally
+                    OnlineServerConnection.Close()
+                End Try
             Else
                 DtPackageTicket = SelectInherit(QueryType.GetPackageTicket, filter, False)
                 lastvisit = GetLastVisit(obj)
@@ -91,17 +92,19 @@ Partial Public Class Query
 
                         OnlineServerConnection.Open()
 
-                        ' Counts every ticket of the customer dated from the package start through
-                        ' its expiry, both inclusive. The dates are written using
-                        ' MySettings.DateFormat.
-                        mark =
-                                OnlineServerConnection.SelectRecord("COUNT", DbTable.Ticket, "*",
-                                   DbColumns.CustomerNo & "='" & Replace(obj.CustomerNo, "'", "''") & "' AND " & DbColumns.TicketDate &
-                                   ">='" & StartDate.ToString(MySettings.DateFormat) & "' AND " & DbColumns.TicketDate &
-                                   "<='" &
-                                   EndDate.ToString(MySettings.DateFormat) & "'")
-
-                        OnlineServerConnection.Close()
+                        Try
+                            ' Counts every ticket of the customer dated from the package start through
+                            ' its expiry, both inclusive. The dates are written using
+                            ' MySettings.DateFormat.
+                            mark =
+                                    OnlineServerConnection.SelectRecord("COUNT", DbTable.Ticket, "*",
+                                       DbColumns.CustomerNo & "='" & Replace(obj.CustomerNo, "'", "''") & "' AND " & DbColumns.TicketDate &
+                                       ">='" & StartDate.ToString(MySettings.DateFormat) & "' AND " & DbColumns.TicketDate &
+                                       "<='" &
+                                       EndDate.ToString(MySettings.DateFormat) & "'")
+                        Finally
+                            OnlineServerConnection.Close()
+                        End Try
                     Else
                         mark =
                                 SelectRecord("COUNT", DbTable.Ticket, "*",
@@ -176,9 +179,11 @@ Partial Public Class Query
             Try
                 OnlineServerConnection.Open()
 
-                rValue = OnlineServerConnection.SelectInherit(QueryType.GetPackageTicket, filter, False)
-
-                OnlineServerConnection.Close()
+                Try
+                    rValue = OnlineServerConnection.SelectInherit(QueryType.GetPackageTicket, filter, False)
+                Finally
+                    OnlineServerConnection.Close()
+                End Try
             Catch ex As Exception
                 OnErrorOccured(Me, New ErrorInfo(ErrorInfo.Errors.DBError, ex.Message, ErrorInfo.ErrorType.Critical))
                 Return New DataTable
@@ -387,7 +392,7 @@ Partial Public Class Query
     ''' <returns>DataTable</returns>
     Function SelectInherit(ID As Integer, Optional WhereQuery As String = "", Optional ReplaceNoLock As Boolean = False) As DataTable
 
-        Dim str As String = GetXMLQuery(ID)
+        Dim str As String = GetXMLQuery(ID, ReplaceNoLock)
         If str = "" Then Return Nothing
         ' WhereQuery is appended after any pivot joins with no separator. It must therefore bring
         ' its own leading keyword and spacing.
