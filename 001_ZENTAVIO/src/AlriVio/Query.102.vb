@@ -292,7 +292,7 @@ Partial Public Class Query
                 Item.TransactionPointTypeNo = TransactionPointTypeNo
                 Item.UpdateBy = Item.CreatedBy
                 Item.UpdateOn = Item.CreatedOn
-                Item.HistoryPointNo = HistoryPointNo
+                Item.HistoryPointNo = HistoryPointNo + i
                 AddInsertTransactionObject(Item)
             Next
 
