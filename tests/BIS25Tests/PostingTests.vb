@@ -160,6 +160,23 @@ Public Class PostingTests
         Assert.Equal(0D, Installment.FineLeft)
     End Sub
 
+    ''' <summary>A fixed asset of 100 bought from cash, when the asset account needs an authorization for more than 50 and the
+    ''' user cancels it: the save is refused, and no half of its acquisition journal is written.</summary>
+    <Fact>
+    Public Sub FixedAssetWhoseAcquisitionIsNotAuthorizedIsNotSaved()
+        Dim Saved As Boolean = True
+        Dim Journal = Post({},
+                           Function(SQL)
+                               SQL.LoginRoleAccountVerification = New List(Of RoleAccountVerification) From {New RoleAccountVerification With {.AccountNo = "Asset", .Amount = 50}}
+                               AddHandler SQL.AuthorizeNeeded, Sub(sender, e) e.Cancel = True
+                               Saved = SQL.SaveFixedAsset(New FixedAsset With {.FixedAssetNo = "FA1", .FixedAssetID = "FA-1", .AcquisitionDate = #1/5/2026#, .Total = 100,
+                                                                           .AssetAccountNo = "Asset", .CashBankAccountNo = "Cash"}, New List(Of FixedAssetDetail), Nothing, True)
+                               Return True
+                           End Function, "FA1")
+        Assert.False(Saved)
+        Assert.Equal("", Journal)
+    End Sub
+
     ''' <summary>A member buying 150 with the point formula MyGrandTotal()/10: the sale writes one history row of 15 points under
     ''' its number (the row DeletePoinHistory takes back on its delete), and raises the customer's TotalPoint by 15.</summary>
     <Fact>

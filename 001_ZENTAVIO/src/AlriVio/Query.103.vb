@@ -482,8 +482,14 @@ Namespace AlriVio
                 ' debited with Total and the cash or bank account is credited with it, at rate 1,
                 ' so no conversion applies.
                 If FA.AssetAccountNo IsNot Nothing AndAlso FA.CashBankAccountNo IsNot Nothing Then
-                    CreateAccountHistory(FA.AssetAccountNo, FA.FixedAssetNo, FA.FixedAssetID, FA.AcquisitionDate, No, Nothing, Nothing, Nothing, Nothing, EnumSource.FA, Nothing, Nothing, FA.Description, FA.Total, 0, 1, Nothing, Nothing, FA.BranchNo)
-                    CreateAccountHistory(FA.CashBankAccountNo, FA.FixedAssetNo, FA.FixedAssetID, FA.AcquisitionDate, No, Nothing, Nothing, Nothing, Nothing, EnumSource.FA, Nothing, Nothing, FA.Description, 0, FA.Total, 1, Nothing, Nothing, FA.BranchNo)
+                    If Not CreateAccountHistory(FA.AssetAccountNo, FA.FixedAssetNo, FA.FixedAssetID, FA.AcquisitionDate, No, Nothing, Nothing, Nothing, Nothing, EnumSource.FA, Nothing, Nothing, FA.Description, FA.Total, 0, 1, Nothing, Nothing, FA.BranchNo) Then
+                        RollBack()
+                        Return False
+                    End If
+                    If Not CreateAccountHistory(FA.CashBankAccountNo, FA.FixedAssetNo, FA.FixedAssetID, FA.AcquisitionDate, No, Nothing, Nothing, Nothing, Nothing, EnumSource.FA, Nothing, Nothing, FA.Description, 0, FA.Total, 1, Nothing, Nothing, FA.BranchNo) Then
+                        RollBack()
+                        Return False
+                    End If
                 End If
                 ' Due dates are compared with the server clock, not the client clock.
                 Dim ServerDate As Date = GetServerDateTime()
