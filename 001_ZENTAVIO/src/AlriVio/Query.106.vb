@@ -40,7 +40,7 @@ Partial Public Class Query : Inherits SQLFramework
                 If ExistingImportProduct.Count > 0 Then
                     AddDeleteTransactionObject(ExistingImportProduct.ToList(0))
                 End If
-                Dim PrevProductNo As Integer?
+                Dim PrevProductNo As Integer? = OldProduct.CategoryNo
                 Dim NewImportProduct As New ImportProduct
                 NewImportProduct.ImportProductNo = ImportNo
                 NewImportProduct.BranchNo = BranchNo
