@@ -69,10 +69,9 @@ Partial Public Class Query
         End Using
 
         If ListObj.Count > 0 Then
-            ' The list is sorted descending, so this index takes the earliest RefDate and, within
-            ' it, the lowest OrderNo.
-            Dim LastObj As ItemHistory = ListObj(ListObj.Count - 1)
-            LastObj.Total = LastObj.COGS * LastObj.QtyLeft
+            ' The list is sorted descending, so this index takes the latest RefDate and, within
+            ' it, the highest OrderNo.
+            Dim LastObj As ItemHistory = ListObj(0)
             LastObj.SourceName = "Per Tanggal " & FromDate.ToString("dd-MMMM-yyyy")
             ' Movement fields are cleared so the row carries only the remaining quantity as a
             ' balance.
