@@ -290,6 +290,7 @@ Namespace AlriVio
                 Dim RowsWorkOrderMaterial As Double = 0
                 RowsWorkOrderMaterial = SelectRecord("Count", DbTable.WorkOrderMaterial & _NOLOCK, DbColumns.ProductNo, DbColumns.ProductNo, EditedProduct.ProductNo)
                 If RowsWorkOrderMaterial > 0 Then
+                    OnErrorOccured(Me, New ErrorInfo(ErrorCodes.BusinessLogicError, EditedProduct.ProductName + " tidak bisa dihapus karena terdapat di material WO", ErrorInfo.ErrorType.Critical))
                     Return False
                 End If
 
