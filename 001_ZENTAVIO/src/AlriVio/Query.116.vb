@@ -148,8 +148,8 @@ Partial Public Class Query
                     If SalesDetail.WarehouseNo = .WarehouseNo Then
                         Me.UpdateWarehouseItem(.ProductNo, ShippingDetail(j).WarehouseNo, 0, 0, 0, 0, -.TotalQty, 0, 0, 0)
                     Else
-                        Me.UpdateWarehouseItem(.ProductNo, SalesDetail.WarehouseNo, .Qty, 0, 0, 0, -.TotalQty, 0, 0, 0)
-                        Me.UpdateWarehouseItem(.ProductNo, .WarehouseNo, -.Qty, 0, 0, 0, 0, 0, 0, 0)
+                        Me.UpdateWarehouseItem(.ProductNo, SalesDetail.WarehouseNo, .TotalQty, 0, 0, 0, -.TotalQty, 0, 0, 0)
+                        Me.UpdateWarehouseItem(.ProductNo, .WarehouseNo, -.TotalQty, 0, 0, 0, 0, 0, 0, 0)
                     End If
                     AddInsertTransactionObject(ShippingDetail(j))
                 End With
