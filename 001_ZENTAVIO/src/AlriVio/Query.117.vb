@@ -72,6 +72,7 @@ Partial Public Class Query
             ' over item lines from the previous order.
             Dim BaseCustomerLogDescription As String = CustomerLogDescription
             Dim ItemDescription As String = ""
+            Dim CustomerLogsCleared As Boolean = False
             For i As Integer = 0 To ShippingDetail.Count - 1
                 Dim ShippingD = ShippingDetail(i)
                 ShippingD.Qty = RoundDecimal(ShippingD.Qty, 4)
@@ -83,21 +84,25 @@ Partial Public Class Query
                 ' run is written after the loop.
                 If ItemDescription <> "" Then
                     If ItemDescription <> ShippingD.SalesNo Then
-                        If Not Sales Is Nothing Then
+                        Dim PrevSales = SelectObject(Of Sales)(DbColumns.SalesNo, ItemDescription, "")
+                        If Not PrevSales Is Nothing Then
 
 
                             If NewShipping.Description IsNot Nothing Then
                                 CustomerLogDescription &= vbCrLf & "catatan : " & NewShipping.Description
                             End If
                             If IsCommit Then
-                                Dim CustomerLog = InsertCustomerLog(Sales.CustomerNo, NewShipping.ShippingNo, NewShipping.ShippingID, NewShipping.ShippingDate, EnumSource.Shipping, CustomerLogDescription)
+                                Dim CustomerLog = InsertCustomerLog(PrevSales.CustomerNo, NewShipping.ShippingNo, NewShipping.ShippingID, NewShipping.ShippingDate, EnumSource.Shipping, CustomerLogDescription)
                                 AddInsertTransactionObject(CustomerLog)
                             Else
-                                Dim CustomerLog = InsertCustomerLog(Sales.CustomerNo, NewShipping.ShippingNo, NewShipping.ShippingID, NewShipping.ShippingDate, EnumSource.Shipping, CustomerLogDescription)
+                                Dim CustomerLog = InsertCustomerLog(PrevSales.CustomerNo, NewShipping.ShippingNo, NewShipping.ShippingID, NewShipping.ShippingDate, EnumSource.Shipping, CustomerLogDescription)
                                 ' When updating, the existing Shipping-source logs for this
-                                ' shipping number are queued for deletion before the new log is
-                                ' inserted.
-                                AddDeleteQuery(DbTable.CustomerLogs, DbColumns.RefNo & " = '" & Replace(NewShipping.ShippingNo, "'", "''") & "' AND " & DbColumns.SourceNo & " = " & ModuleItemTypes.Shipping)
+                                ' shipping number are queued for deletion once, before the first
+                                ' new log is inserted.
+                                If Not CustomerLogsCleared Then
+                                    AddDeleteQuery(DbTable.CustomerLogs, DbColumns.RefNo & " = '" & Replace(NewShipping.ShippingNo, "'", "''") & "' AND " & DbColumns.SourceNo & " = " & ModuleItemTypes.Shipping)
+                                    CustomerLogsCleared = True
+                                End If
                                 AddInsertTransactionObject(CustomerLog)
                             End If
                         End If
@@ -227,8 +232,8 @@ Partial Public Class Query
                 If SalesD.WarehouseNo = ShippingD.WarehouseNo Then
                     UpdateWarehouseItem(ShippingD.ProductNo, ShippingD.WarehouseNo, 0, 0, 0, 0, -ShippingD.TotalQty, 0, 0, 0)
                 Else
-                    UpdateWarehouseItem(ShippingD.ProductNo, SalesD.WarehouseNo, ShippingD.Qty, 0, 0, 0, -ShippingD.TotalQty, 0, 0, 0)
-                    UpdateWarehouseItem(ShippingD.ProductNo, ShippingD.WarehouseNo, -ShippingD.Qty, 0, 0, 0, 0, 0, 0, 0)
+                    UpdateWarehouseItem(ShippingD.ProductNo, SalesD.WarehouseNo, ShippingD.TotalQty, 0, 0, 0, -ShippingD.TotalQty, 0, 0, 0)
+                    UpdateWarehouseItem(ShippingD.ProductNo, ShippingD.WarehouseNo, -ShippingD.TotalQty, 0, 0, 0, 0, 0, 0, 0)
                 End If
                 AddInsertTransactionObject(ShippingD)
                 ItemDescription = ShippingD.SalesNo
@@ -272,7 +277,10 @@ Partial Public Class Query
                         AddInsertTransactionObject(CustomerLog)
                     Else
                         Dim CustomerLog = InsertCustomerLog(Sales.CustomerNo, NewShipping.ShippingNo, NewShipping.ShippingID, NewShipping.ShippingDate, EnumSource.Shipping, CustomerLogDescription)
-                        AddDeleteQuery(DbTable.CustomerLogs, DbColumns.RefNo & " = '" & Replace(NewShipping.ShippingNo, "'", "''") & "' AND " & DbColumns.SourceNo & " = " & ModuleItemTypes.Shipping)
+                        If Not CustomerLogsCleared Then
+                            AddDeleteQuery(DbTable.CustomerLogs, DbColumns.RefNo & " = '" & Replace(NewShipping.ShippingNo, "'", "''") & "' AND " & DbColumns.SourceNo & " = " & ModuleItemTypes.Shipping)
+                            CustomerLogsCleared = True
+                        End If
                         AddInsertTransactionObject(CustomerLog)
                     End If
                 End If
@@ -329,8 +337,8 @@ Partial Public Class Query
                 If SalesD.WarehouseNo = ShippingD.WarehouseNo Then
                     UpdateWarehouseItem(ShippingD.ProductNo, ShippingD.WarehouseNo, 0, 0, 0, 0, ShippingD.TotalQty, 0, 0, 0)
                 Else
-                    UpdateWarehouseItem(ShippingD.ProductNo, SalesD.WarehouseNo, -ShippingD.Qty, 0, 0, 0, ShippingD.TotalQty, 0, 0, 0)
-                    UpdateWarehouseItem(ShippingD.ProductNo, ShippingD.WarehouseNo, ShippingD.Qty, 0, 0, 0, 0, 0, 0, 0)
+                    UpdateWarehouseItem(ShippingD.ProductNo, SalesD.WarehouseNo, -ShippingD.TotalQty, 0, 0, 0, ShippingD.TotalQty, 0, 0, 0)
+                    UpdateWarehouseItem(ShippingD.ProductNo, ShippingD.WarehouseNo, ShippingD.TotalQty, 0, 0, 0, 0, 0, 0, 0)
                 End If
                 AddIncrementUpdate(DbTable.SalesDetail, DbColumns.QtyShipped, DbColumns.SalesDetailNo, ShippingD.SalesDetailNo, -ShippingD.TotalQty)
                 Dim Prod = SelectObject(Of Product)(DbColumns.ProductNo, ShippingD.ProductNo, "")

@@ -47,12 +47,12 @@ Partial Public Class Query
                 If SalesDetail.WarehouseNo = SD.WarehouseNo Then
                     UpdateWarehouseItem(SD.ProductNo, SD.WarehouseNo, 0, 0, 0, 0, SD.TotalQty, 0, 0, 0)
                 Else
-                    ' When the shipping warehouse differs from the sales line's warehouse, Qty
-                    ' moves back between them in the line's own unit, while TotalQty, in base
-                    ' units, goes only to the sales warehouse. For example, Qty 2 with
-                    ' ConvertionValue 12 moves 2 and restores 24.
-                    UpdateWarehouseItem(SD.ProductNo, SalesDetail.WarehouseNo, -SD.Qty, 0, 0, 0, SD.TotalQty, 0, 0, 0)
-                    UpdateWarehouseItem(SD.ProductNo, SD.WarehouseNo, SD.Qty, 0, 0, 0, 0, 0, 0, 0)
+                    ' When the shipping warehouse differs from the sales line's warehouse,
+                    ' TotalQty, in base units, moves back between them and is restored to the
+                    ' sales warehouse. For example, Qty 2 with ConvertionValue 12 moves and
+                    ' restores 24.
+                    UpdateWarehouseItem(SD.ProductNo, SalesDetail.WarehouseNo, -SD.TotalQty, 0, 0, 0, SD.TotalQty, 0, 0, 0)
+                    UpdateWarehouseItem(SD.ProductNo, SD.WarehouseNo, SD.TotalQty, 0, 0, 0, 0, 0, 0, 0)
                 End If
 
                 ' A negative increment undoes the shipped quantity on the sales line, in base

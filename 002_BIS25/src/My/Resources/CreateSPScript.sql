@@ -4506,13 +4506,13 @@ BEGIN
     SET NOCOUNT ON;
     -- Posts the Shippings2 listed (comma-separated numbers) from their saved rows as SaveShipping2 does, or with @Sign -1 takes that back
     -- before their rows go, as DeleteShipping2 does. Each line's TotalQty is shipped: its sales line's QtyShipped rises, its product's and
-    -- its sales line's warehouse's fall; from another warehouse its Qty first moves to the sales line's warehouse. Its serials move
+    -- its sales line's warehouse's fall; from another warehouse its TotalQty first moves to the sales line's warehouse. Its serials move
     -- the same by their Qty, its combinations' QtyShipped by theirs in the line's warehouse; a sale is fully shipped once all its lines are.
     MERGE [dbo].[WarehouseItems] AS t
     USING (SELECT d.[ProductNo], m.[WarehouseNo], SUM(m.[Qty]) AS [Qty], SUM(m.[TotalQty]) AS [TotalQty]
            FROM [dbo].[ShippingDetails2] d JOIN [dbo].[SalesDetails] o ON o.[SalesDetailNo] = d.[SalesDetailNo]
-           CROSS APPLY (VALUES (o.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE d.[Qty] END, d.[TotalQty]),
-                               (d.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE -d.[Qty] END, 0)) AS m ([WarehouseNo], [Qty], [TotalQty])
+           CROSS APPLY (VALUES (o.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE d.[TotalQty] END, d.[TotalQty]),
+                               (d.[WarehouseNo], CASE WHEN o.[WarehouseNo] = d.[WarehouseNo] THEN 0 ELSE -d.[TotalQty] END, 0)) AS m ([WarehouseNo], [Qty], [TotalQty])
            WHERE CHARINDEX(',' + RTRIM(d.[ShippingNo]) + ',', ',' + RTRIM(@ShippingNo) + ',') > 0
            GROUP BY d.[ProductNo], m.[WarehouseNo]) AS x ON t.[ProductNo] = x.[ProductNo] AND t.[WarehouseNo] = x.[WarehouseNo]
     WHEN MATCHED THEN UPDATE SET [Qty] = t.[Qty] + @Sign * x.[Qty], [QtyShipped] = t.[QtyShipped] - @Sign * x.[TotalQty]
