@@ -197,6 +197,16 @@ Public Class PostingTests
         Assert.Equal(15, Member.TotalPoint)
     End Sub
 
+    ''' <summary>A down payment of 100 paid in cash, with no cheque number (as ImportForm2.4 copies one from another database):
+    ''' it is saved, crediting the DP account and debiting the cash account.</summary>
+    <Fact>
+    Public Sub DownPaymentWithoutChequeNumberIsPosted()
+        Dim Journal = Post({New Customer With {.CustomerNo = "C1"}},
+                           Function(SQL) SQL.SaveCustomerDPWithSP(New CustomerDownPayment With {.CustomerDownPaymentNo = "DP1", .CustomerDownPaymentID = "DP-1", .CustomerNo = "C1",
+                                                                  .DownPaymentDate = #1/5/2026#, .CurrencyConvertion = 1, .TotalDP = 100, .DPAccountNo = "DP", .BankAccountNo = "Cash"}, Nothing, True), "DP1")
+        Assert.Equal("DP Cr 100, Cash Dr 100", Journal)
+    End Sub
+
     ''' <summary>Exporting a POS sale of 150 paid 90 in cash and 50 by card with a fee of 2 (a split payment), 10 left unpaid:
     ''' the cash and the card each reach their own method's bank, the card's fee its fee account, and the 10 stays owing.</summary>
     <Fact>

@@ -406,10 +406,9 @@ Partial Public Class Query : Inherits SQLFramework
                 Next
                 AddInsertTransactionObject(NewCustomerDP)
             End If
-            ' ChequeNo is trimmed below, so it must not be Nothing. Otherwise the call throws and
-            ' the whole save rolls back.
+            ' ChequeNo may be Nothing; it is trimmed and added to the text only when present.
             Dim DPID As String = "memberi DP senilai " & NewCustomerDP.CurrencyConvertion & NewCustomerDP.TotalDP.ToString(MySettings.CurrencyFormat)
-            If NewCustomerDP.ChequeNo.Trim <> "" Then
+            If NewCustomerDP.ChequeNo IsNot Nothing AndAlso NewCustomerDP.ChequeNo.Trim <> "" Then
                 DPID += " dengan check No" & NewCustomerDP.ChequeNo
             End If
             If NewCustomerDP.Description IsNot Nothing Then

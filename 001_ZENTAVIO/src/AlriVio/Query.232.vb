@@ -409,8 +409,8 @@ Partial Public Class Query
 
             Dim Desc As String = "memberi DP senilai " & NewCustomerDP.CurrencyConvertion & NewCustomerDP.TotalDP.ToString(MySettings.CurrencyFormat)
 
-            ' ChequeNo must not be Nothing. Otherwise Trim throws and the save is rolled back.
-            If NewCustomerDP.ChequeNo.Trim <> "" Then
+            ' ChequeNo may be Nothing; it is trimmed and added to the text only when present.
+            If NewCustomerDP.ChequeNo IsNot Nothing AndAlso NewCustomerDP.ChequeNo.Trim <> "" Then
 
                 Desc &= " dengan check No" & NewCustomerDP.ChequeNo
             End If
