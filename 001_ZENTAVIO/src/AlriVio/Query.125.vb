@@ -167,7 +167,9 @@ Partial Public Class Query
                             ' When the PO warehouse differs, the change is split into one call per
                             ' warehouse. Otherwise a single call carries both amounts. DeleteRI
                             ' mirrors these calls with the signs flipped.
-                            If RID.WarehouseNo <> PODetail.WarehouseNo Then
+                            If PODetail Is Nothing Then
+                                UpdateCombinationQty(RIDC.CombinationNo, RID.ProductNo, RIDC.Qty, 0, 0, RIDC.Qty, 0, 0, 0, 0, RID.WarehouseNo, Nothing, Nothing)
+                            ElseIf RID.WarehouseNo <> PODetail.WarehouseNo Then
                                 UpdateCombinationQty(RIDC.CombinationNo, RID.ProductNo, RIDC.Qty, 0, 0, RIDC.Qty, 0, 0, 0, 0, RID.WarehouseNo, Nothing, Nothing)
                                 UpdateCombinationQty(RIDC.CombinationNo, RID.ProductNo, 0, -RIDC.Qty, 0, 0, 0, 0, 0, 0, PODetail.WarehouseNo, Nothing, Nothing)
                             Else
@@ -273,7 +275,9 @@ Partial Public Class Query
                         Dim RIDC As ReceivedItemDetailCombination = RIDCList(j)
                         If RID.PurchaseOrderDetailNo IsNot Nothing AndAlso RID.PurchaseOrderDetailNo <> "" Then
                             AddIncrementUpdate(DbTable.PurchaseOrderDetailCombination, DbColumns.QtyReceived, DbColumns.PurchaseOrderDetailNo, DbColumns.CombinationNo, RID.PurchaseOrderDetailNo, RIDC.CombinationNo, -RIDC.Qty)
-                            If PODetail.WarehouseNo <> RID.WarehouseNo Then
+                            If PODetail Is Nothing Then
+                                UpdateCombinationQty(RIDC.CombinationNo, RID.ProductNo, -RIDC.Qty, 0, 0, -RIDC.Qty, 0, 0, 0, 0, RID.WarehouseNo, Nothing, Nothing)
+                            ElseIf PODetail.WarehouseNo <> RID.WarehouseNo Then
                                 UpdateCombinationQty(RIDC.CombinationNo, RID.ProductNo, -RIDC.Qty, 0, 0, -RIDC.Qty, 0, 0, 0, 0, RID.WarehouseNo, Nothing, Nothing)
                                 UpdateCombinationQty(RIDC.CombinationNo, RID.ProductNo, 0, RIDC.Qty, 0, 0, 0, 0, 0, 0, PODetail.WarehouseNo, Nothing, Nothing)
                             Else
