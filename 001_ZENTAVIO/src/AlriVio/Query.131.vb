@@ -207,9 +207,11 @@ Namespace AlriVio
                         For i = 0 To templateListOnCall.Count - 1
                             Dim obj = templateListOnCall(i)
                             If i = 0 Then
-                                ' Only the first OnCallNo template is changed here; later OnCallNo
-                                ' templates keep the IsDefault value they came in with.
+                                ' The first OnCallNo template becomes the default; later OnCallNo
+                                ' templates are cleared.
                                 obj.IsDefault = True
+                            Else
+                                obj.IsDefault = False
                             End If
                             obj.No = No
                             No += 1
@@ -583,15 +585,15 @@ Namespace AlriVio
                     BulkInsertObject(TemplateList.ToArray)
                 End If
 
-                ' Commit and RollBack test UsingTransaction alone, not IsCommit. A Nothing or
+                ' Commit and RollBack run only when this method opened the transaction. A Nothing or
                 ' empty list also reaches this commit.
-                If UsingTransaction Then
+                If IsCommit AndAlso UsingTransaction Then
                     Commit()
                 End If
 
                 Return True
             Catch ex As Exception
-                If UsingTransaction Then
+                If IsCommit AndAlso UsingTransaction Then
                     RollBack()
                 End If
 
