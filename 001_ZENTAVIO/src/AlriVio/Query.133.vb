@@ -158,7 +158,7 @@ Partial Public Class Query
                     End If
                     Dim Role As RoleOtherSetting = SelectObject(Of RoleOtherSetting)("SELECT * FROM " & DbTable.RoleOtherSetting & " WHERE " & DbColumns.RoleNo & "=" & userValidate.RoleNo & " AND " & DbColumns.OtherSettingNo & "=" & CType(otherSetting, Integer))
                     If Role IsNot Nothing Then
-                        If Not Role.SettingValue.Trim = "" AndAlso IsNumeric(Role.SettingValue) AndAlso Not Role.SettingValue2.Trim = "" AndAlso IsNumeric(Role.SettingValue2) Then
+                        If Role.SettingValue IsNot Nothing AndAlso Not Role.SettingValue.Trim = "" AndAlso IsNumeric(Role.SettingValue) AndAlso Role.SettingValue2 IsNot Nothing AndAlso Not Role.SettingValue2.Trim = "" AndAlso IsNumeric(Role.SettingValue2) Then
                             LimitFrom = CType(Role.SettingValue, Decimal)
                             LimitTo = CType(Role.SettingValue2, Decimal)
                             If LimitFrom = 0 AndAlso LimitTo = 0 Then
@@ -256,7 +256,7 @@ Partial Public Class Query
                             RoleOverplafon = SelectObject(Of RoleOtherSetting)("SELECT * FROM " & DbTable.RoleOtherSetting & " WHERE " & DbColumns.RoleNo & "=" & userValidate.RoleNo & " AND " & DbColumns.OtherSettingNo & "=" & 2)
                             If RoleOverplafon IsNot Nothing Then
                                 Dim BalanceLimitTo As Decimal
-                                If Not RoleOverplafon.SettingValue.Trim = "" AndAlso IsNumeric(RoleOverplafon.SettingValue) Then
+                                If RoleOverplafon.SettingValue IsNot Nothing AndAlso Not RoleOverplafon.SettingValue.Trim = "" AndAlso IsNumeric(RoleOverplafon.SettingValue) Then
                                     BalanceLimitTo = CType(RoleOverplafon.SettingValue, Decimal)
                                     If Balance > BalanceLimitTo Then
                                         CountAuthor += 1
@@ -286,7 +286,7 @@ Partial Public Class Query
 
         Else
             'tidak ada batasan
-            Return False
+            Return True
         End If
 
         Return False
@@ -333,6 +333,7 @@ Partial Public Class Query
                 Do
                     Dim arg As New AuthorizeNeededEventArgs()
                     OnAuthorizeNeeded(Me, arg)
+                    If arg.Cancel = True Then Return False
                     If arg.VerifiedUser IsNot Nothing Then
                         Dim userValidate As User = Nothing
                         Dim listUser As List(Of User) = Me.SelectTable(Of User)(DbColumns.UserName, arg.VerifiedUser.UserName, "")
@@ -347,10 +348,10 @@ Partial Public Class Query
 
                         InsertLog(EnumActionType.Authorize, CType(obj, Sales).SalesNo, CType(obj, Sales).SalesID, EnumSource.Sales, "Sales", userValidate, Nothing)
 
-                        RoleOverplafon = SelectObject(Of RoleOtherSetting)(DbColumns.RoleNo & "=" & userValidate.RoleNo & " AND " & DbColumns.OtherSettingNo & "=" & 2)
+                        RoleOverplafon = SelectObject(Of RoleOtherSetting)("SELECT * FROM " & DbTable.RoleOtherSetting & " WHERE " & DbColumns.RoleNo & "={0} AND " & DbColumns.OtherSettingNo & "={1}", New Object() {userValidate.RoleNo, 2})
                         If RoleOverplafon IsNot Nothing Then
                             Dim BalanceLimitTo As Decimal
-                            If Not RoleOverplafon.SettingValue.Trim = "" AndAlso IsNumeric(RoleOverplafon.SettingValue) Then
+                            If RoleOverplafon.SettingValue IsNot Nothing AndAlso Not RoleOverplafon.SettingValue.Trim = "" AndAlso IsNumeric(RoleOverplafon.SettingValue) Then
                                 BalanceLimitTo = CType(RoleOverplafon.SettingValue, Decimal)
                                 If Balance > BalanceLimitTo Then
                                     CountAuthor += 1
@@ -376,7 +377,7 @@ Partial Public Class Query
 
         Else
             'tidak ada batasan
-            Return False
+            Return True
         End If
 
         Return False
