@@ -145,6 +145,36 @@ Public Class PostingTests
         Assert.Equal("Inventory Dr 60, COGS Cr 60, Return Dr 100, Receivable Cr 100", Journal)
     End Sub
 
+    Private Shared Updated As List(Of Object)
+
+    ''' <summary>After SQLFramework.AddUpdateTransactionObject: the row it was given is kept.</summary>
+    Private Shared Sub Updating(NewObj As Object)
+        Updated.Add(NewObj)
+    End Sub
+
+    ''' <summary>Returning a line of 100 from a sale of 100 at the return's discount of 10%: the return is worth 90, so the
+    ''' invoice's TotalReturn rises by 90 and 10 is left for it to be paid.</summary>
+    <Fact>
+    Public Sub SalesReturnTakesItsValueLessItsDiscountOffTheInvoice()
+        Updated = New List(Of Object)
+        Dim Patches As New Harmony("BIS25Tests.Posting.Updates")
+        Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "AddUpdateTransactionObject", {GetType(Object)}), postfix:=New HarmonyMethod(GetType(PostingTests), NameOf(Updating)))
+        Try
+            Post({New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1, .AVGPrice = 60, .InventoryAccountNo = "Inventory", .COGSAccountNo = "COGS", .SalesReturnAccountNo = "Return"},
+                  New Sales With {.SalesNo = "S1", .ARAccountNo = "Receivable", .CurrencyConvertion = 1, .GrandTotal = 100, .MustPay = 100},
+                  New SalesDetail With {.SalesDetailNo = "S1-1", .SalesNo = "S1", .ProductNo = "P1", .TotalQty = 1, .Price = 100, .COGSPrice = 60}},
+                 Function(SQL) SQL.SaveSalesReturnWithSP(New SalesReturn With {.SalesReturnNo = "SR1", .SalesReturnID = "SR-1", .CustomerNo = "C1", .SalesReturnDate = #1/5/2026#,
+                                                         .CurrencyConvertion = 1, .SubTotal = 100, .Discount = "10", .DiscountValue = 10, .TotalReturn = 90},
+                                                         New List(Of SalesReturnDetail) From {New SalesReturnDetail With {.SalesNo = "S1", .SalesDetailNo = "S1-1", .ProductNo = "P1", .Qty = 1,
+                                                         .UnitName = "PCS", .Price = 100, .Total = 100, .WarehouseNo = "W1"}}, Nothing, Nothing, Nothing, Nothing, True), "SR1")
+        Finally
+            Patches.UnpatchAll("BIS25Tests.Posting.Updates")
+        End Try
+        Dim Invoice = Updated.OfType(Of Sales).Single
+        Assert.Equal(90D, Invoice.TotalReturn)
+        Assert.Equal(10D, Invoice.MustPay)
+    End Sub
+
     ''' <summary>An installment of 100 with a fine of 5 left on it, paid as 105: the 5 pays the fine, on the fine account, and
     ''' 100 the installment, off the receivable and its MustPay; its FineLeft falls to 0.</summary>
     <Fact>

@@ -76,8 +76,8 @@ Partial Public Class Query
 					Dim oP As Product = Me.SelectObject(Of Product)(DbColumns.ProductNo, PRD.ProductNo, Me._XLOCK)
 
 					' The delivery-order update above used the stored TotalQty. From here on,
-					' stock figures use Qty rounded to 4 places.
-					PRD.TotalQty = Me.RoundDecimal(PRD.Qty, 4)
+					' stock figures use Qty times ConvertionValue, rounded to 4 places.
+					PRD.TotalQty = Me.RoundDecimal(PRD.Qty * PRD.ConvertionValue, 4)
 
 					' Only ProductTypeNo 1 moves warehouse and product quantities, and only it has
 					' cost entries.
@@ -100,7 +100,7 @@ Partial Public Class Query
 							PRD.Total = Me.RoundDecimal(PRD.Total, 4)
 
 							'Update SI > Mustpay, InvoiceStatusNo, TotalReturn
-							SI.TotalReturn = SI.TotalReturn - PRD.Total - totalSRDisc
+							SI.TotalReturn = SI.TotalReturn - PRD.Total + totalSRDisc
 							SI.MustPay = SI.GrandTotal - SI.TotalPaid - SI.TotalReturn
 							SI.InvoiceStatusNo = Me.SetSalesInvoiceStatus(SI)
 
@@ -154,7 +154,7 @@ Partial Public Class Query
 						' Without a delivery order, serial stock is only reduced. With one, the
 						' same converted quantity is also put back into the third quantity
 						' argument.
-						If PRD.DeliveryOrderDetailNo Is Nothing Then
+						If PRD.DeliveryOrderDetailNo Is Nothing OrElse PRD.DeliveryOrderDetailNo.Trim = "" Then
 
 							UpdateSNQty(PRDSN.ProductSerialNumberNo, -QtyMinPRDSN, 0D, 0D, 0D, 0D, 0D, 0D, 0D, Nothing, Nothing)
 							Me.UpdateProductSNWarehouse(PRDSN.ProductSerialNumberNo, PRD.WarehouseNo, -QtyMinPRDSN, 0D, 0D, 0D, 0D, 0D, 0D, 0D)

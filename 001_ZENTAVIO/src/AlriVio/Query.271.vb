@@ -85,7 +85,7 @@ Partial Public Class Query
             AddIncrementUpdate(DbTable.SalesDetail, DbColumns.QtyReturn, DbColumns.SalesDetailNo, D.SalesDetailNo, Sign * RoundDecimal(D.TotalQty, 4))
             If SR.IsPending Then Continue For
             Dim SI As Sales = SelectObject(Of Sales)(DbColumns.SalesNo, D.SalesNo, _XLOCK)
-            SI.TotalReturn = RoundDecimal(SI.TotalReturn + Sign * (RoundDecimal(D.Total, 4) + RoundDecimal(GetDiscountValue(SR.Discount, D.Total), 4)), 4)
+            SI.TotalReturn = RoundDecimal(SI.TotalReturn + Sign * (RoundDecimal(D.Total, 4) - RoundDecimal(GetDiscountValue(SR.Discount, D.Total), 4)), 4)
             SI.MustPay = RoundDecimal(SI.GrandTotal - SI.TotalPaid - SI.TotalReturn, 4)
             SI.InvoiceStatusNo = SetSalesInvoiceStatus(SI)
             AddUpdateTransactionObject(SI)
