@@ -61,7 +61,7 @@ Partial Public Class Query
                         Sales.TotalReturn = RoundDecimal(Sales.TotalReturn)
                         If PaymentDetail.SalesInstallmentNo IsNot Nothing Then
                             Dim ReturnDT As DataTable
-                            Dim SalesInstallment As SalesInstallment = SelectObject(Of SalesInstallment)(DbColumns.SalesInstallmentNo, PaymentDetail.SalesInstallmentNo, "")
+                            Dim SalesInstallment As SalesInstallment = SelectObject(Of SalesInstallment)(DbColumns.SalesInstallmentNo, PaymentDetail.SalesInstallmentNo, _XLOCK)
                             SalesInstallment.Fine = RoundDecimal(SalesInstallment.Fine)
                             SalesInstallment.FineLeft = RoundDecimal(SalesInstallment.FineLeft)
                             SalesInstallment.MustPay = RoundDecimal(SalesInstallment.MustPay)
