@@ -117,7 +117,7 @@ Partial Public Class Query
             ' share one batch.
             Dim Condition As String = "Where {3} IN ('{4}'); "
             ' Used with the WHERE clause, so {3} and {4} index into the same argument list.
-            Dim UpdateReconcile As String = "Update {0} SET {1} = '{2}' "
+            Dim UpdateReconcile As String = "Update {0} SET {1} = @ReconcileDate "
             ' Has no {2} placeholder, so the DBNull.Value passed alongside it is never written.
             ' The column is set by the literal NULL.
             Dim UpdateNotReconcile = "Update {0} SET {1} = NULL "
@@ -272,7 +272,7 @@ Partial Public Class Query
             If sb IsNot Nothing AndAlso sb.ToString().Trim() <> "" Then
                 ' All updates run as a single command, so a failure in any statement rolls back
                 ' the whole set.
-                ExecuteNonQuery(CommandType.Text, sb.ToString(), Nothing, True)
+                ExecuteNonQuery(CommandType.Text, sb.ToString(), {New SqlParameter("@ReconcileDate", ReconcileDate)}, True)
             End If
 
             ' Reached only if every statement succeeded, so partial reconciliation is never
