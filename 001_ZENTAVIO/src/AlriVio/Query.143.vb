@@ -188,9 +188,8 @@ Partial Public Class Query
                 tmpCut.Address = NewService.Address
                 tmpCut.HP = NewService.HP
                 tmpCut.HP2 = NewService.HP2
-                ' NewService.Email must not be Nothing here. Trim would throw, and the whole work
-                ' order save would roll back.
-                tmpCut.Email = NewService.Email.Trim
+                ' A Nothing NewService.Email is copied as Nothing; any other value is trimmed.
+                tmpCut.Email = If(NewService.Email IsNot Nothing, NewService.Email.Trim, Nothing)
                 AddUpdateTransactionObject(tmpCut)
 
                 ' The contact list is deleted and saved again so it matches the address and phone
