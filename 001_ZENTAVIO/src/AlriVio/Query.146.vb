@@ -26,7 +26,7 @@ Partial Public Class Query
                         From b In Group _
                         Where p.RoleNo <> RoleNo AndAlso b.RoleNo = RoleNo _
                         Order By p.RoleName _
-                        Select New AllowedRoleInherit() With {.AllowedRoleNo = p.RoleNo, .RoleName = p.RoleName, .IsChecked = If(b Is Nothing, False, True)}
+                        Select New AllowedRoleInherit() With {.AllowedRoleNo = p.RoleNo, .RoleName = p.RoleName, .IsChecked = If(b Is Nothing, False, True), .RoleNo = RoleNo}
 
 
                 listRoles = q1.ToList
