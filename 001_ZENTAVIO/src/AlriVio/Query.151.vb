@@ -16,23 +16,25 @@ Partial Public Class Query
                 ' RoleData is an in-memory list, so each SupplierNo of this role is sent as a
                 ' separate SQL parameter.
                 Dim ExistingData = (From p In Context.Suppliers
-                                      Where ((From q In RoleData Where q.RoleNo = RoleNo).Select(Function(q) q.SupplierNo).Contains(p.SupplierNo)) = False
+                                      Where ((From q In RoleData Where q.RoleNo = RoleNo).Select(Function(q) q.SupplierNo).Contains(p.SupplierNo)) = True
                                       Order By p.SupplierName Select p).ToList
 
 
                 ' Keeping only non-Nothing j turns the group join into an inner join. A supplier
-                ' matching several RoleData rows appears once per match, and SupplierNo and RoleNo
-                ' stay unset.
+                ' matching several RoleData rows of this role appears once, with SupplierNo and
+                ' RoleNo set.
                 Response =
                     (From ld In (From p In ExistingData
-                                Group Join q In RoleData On p.SupplierNo Equals q.SupplierNo
+                                Group Join q In (From x In RoleData Where x.RoleNo = RoleNo) On p.SupplierNo Equals q.SupplierNo
                                 Into r = Group
-                                From j In r.DefaultIfEmpty()
+                                Let j = r.FirstOrDefault()
                                 Select p, r, j)
                         Where ld.j IsNot Nothing).OrderBy(Function(p) p.p.SupplierName).Select(Function(p) New RoleSupplierInherit With {
                                                                                                     .IsChecked = True, _
                                                                                                     .SupplierName = p.p.SupplierName, _
-                                                                                                    .SupplierID = p.p.SupplierID
+                                                                                                    .SupplierID = p.p.SupplierID, _
+                                                                                                    .SupplierNo = p.p.SupplierNo, _
+                                                                                                    .RoleNo = RoleNo
                 }).ToList
 
                 Dim NewData = (From p In Context.Suppliers
