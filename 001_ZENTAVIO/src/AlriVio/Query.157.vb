@@ -35,7 +35,7 @@ Partial Public Class Query
                                   From q In pq.DefaultIfEmpty
                                   Where q.RoleNo = RoleNo
                                   Order By p.CustomerName
-                                  Select New RoleCustomerInherit With {.CustomerNo = p.CustomerNo, .CustomerName = p.CustomerName}).ToList
+                                  Select New RoleCustomerInherit With {.IsChecked = True, .CustomerID = p.CustomerID, .CustomerNo = p.CustomerNo, .CustomerName = p.CustomerName}).ToList
 
                 Dim dataSeDbNoRoleCust = (From p In zentavioDB.Customers
                                           Where (From q In RoleData
