@@ -106,8 +106,10 @@ Partial Public Class Query
                                         AndAlso p.IsUsed = False _
                                         AndAlso p.IsTaken = False _
                                         AndAlso p.ExpiredDate.HasValue = False _
+                                        AndAlso p.StartDate <= Now.Date _
                                         AndAlso p.Amount <= NilaiVoucher
                                      Order By p.Amount Descending).Select(Function(p) p).ToList
+                            voucha = voucha.Where(Function(p) Not lstvoucher.Any(Function(v) v.VoucherNo = p.VoucherNo)).ToList
                             If voucha.Count > 0 Then
                                 Do While True
                                     If nilaiVcheck >= voucha(0).Amount Then
