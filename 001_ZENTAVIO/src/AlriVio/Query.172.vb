@@ -40,7 +40,8 @@ Partial Public Class Query
                                        .AccountTypeNo = p.AccountTypeNo,
                                        .AccountTypeNameIDN = p.AccountTypeNameIDN,
                                        .AccountTypeName = p.AccountTypeNameEN,
-                                       .IsChecked = If(b Is Nothing, Nothing, True)
+                                       .IsChecked = If(b Is Nothing, Nothing, True),
+                                       .RoleNo = RoleNo
                                    }
                 obj = query.ToList
 
