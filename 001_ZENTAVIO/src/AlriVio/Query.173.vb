@@ -27,7 +27,7 @@ Partial Public Class Query
                     From x In roleaccountviwenjoy.DefaultIfEmpty
                     Where x.RoleNo = RoleNo
                     Order By p.AccountTypeNo
-                    Select New RoleAccountTypeInherit With {.IsChecked = False, .AccountTypeNameIDN = p.AccountTypeNameIDN, .AccountTypeName = p.AccountTypeNameEN, .AccountTypeNo = p.AccountTypeNo, .RoleNo = RoleNo}).ToList
+                    Select New RoleAccountTypeInherit With {.IsChecked = True, .AccountTypeNameIDN = p.AccountTypeNameIDN, .AccountTypeName = p.AccountTypeNameEN, .AccountTypeNo = p.AccountTypeNo, .RoleNo = RoleNo}).ToList
                 Dim ListAccountType02 = context.AccountTypes.Where(Function(p) (From q In Roledata Where q.RoleNo = RoleNo Select q.AccountTypeNo).Contains(p.AccountTypeNo) = False).OrderBy(Function(p) p.AccountTypeNo)
 
                 Dim results2 As List(Of RoleAccountTypeInherit) = (From p In ListAccountType02
