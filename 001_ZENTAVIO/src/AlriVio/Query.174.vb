@@ -36,7 +36,7 @@ Namespace AlriVio
                                  From b In grp1
                                  Where b.RoleNo = RoleNo
                                  Order By p.AccountID
-                                 Select New RoleAccountAuthorizationInherit With {.AccountNo = p.AccountNo, .AccountID = p.AccountID, .AccountName = p.AccountName, .IsChecked = If(b Is Nothing, False, True), .MinAmount = b.MinAmount, .MaxAmount = b.MaxAmount}).ToList
+                                 Select New RoleAccountAuthorizationInherit With {.AccountNo = p.AccountNo, .AccountID = p.AccountID, .AccountName = p.AccountName, .IsChecked = If(b Is Nothing, False, True), .MinAmount = b.MinAmount, .MaxAmount = b.MaxAmount, .RoleNo = RoleNo}).ToList
                         QResult = Q
 
                         ' The same account filter as the first query, minus the accounts granted
