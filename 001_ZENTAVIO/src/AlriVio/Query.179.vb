@@ -38,7 +38,7 @@ Partial Public Class Query
                                 From q In RoleChats.DefaultIfEmpty
                                 Where q.RoleNo = RoleNo
                                 Order By p.UserName
-                                Select New RoleChatInherit With {.NamaUser = p.UserName, .UserName = p.UserName, .RoleNo = RoleNo}).ToList
+                                Select New RoleChatInherit With {.IsChecked = True, .NamaUser = p.UserName, .UserName = p.UserName, .RoleNo = RoleNo}).ToList
 
                 ' All other users, marked unchecked.
                 Dim NewUser = (From p In BCx.Users
