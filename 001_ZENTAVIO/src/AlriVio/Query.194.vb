@@ -25,7 +25,7 @@ Partial Public Class Query
                     HasilQ = (From p In Conx.Vouchers
                               From h In Conx.CompanyProfiles
                               Where p.IsTaken = True AndAlso p.ExpiredDate.HasValue AndAlso p.ExpiredDate.Value.Date >= FromDate.Value.Date AndAlso p.ExpiredDate.Value.Date <= Todate.Value.Date
-                              Select New PrintVoucher With {.Amount = p.Amount.Value,
+                              Select New PrintVoucher With {.Amount = If(p.Amount.HasValue, p.Amount.Value, 0),
                               .ExpiredDate = p.ExpiredDate.Value.ToString,
                               .VoucherId = p.VoucherID,
                               .CompanyAddress = h.Address,
