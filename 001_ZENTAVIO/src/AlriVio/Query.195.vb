@@ -232,8 +232,8 @@ Namespace AlriVio
             GetAccount(1, 2, StartDate.Value, EndDate.Value, EnumAccountType.Beban, report, TotalCost, False, True, True, False, BranchList)
 
             ' Inventory used = opening + in - closing, e.g. 100 + 50 - 30 = 120. With no rows in
-            ' dt, Compute returns DBNull and CDec throws.
-            TotalPersediaanCOGM = CDec(dt.Compute("sum(SaldoAwal)", "")) + CDec(dt.Compute("sum(SaldoIn)", "")) - CDec(dt.Compute("sum(SaldoAkhir)", ""))
+            ' dt, the inventory used is zero.
+            TotalPersediaanCOGM = If(dt.Rows.Count > 0, CDec(dt.Compute("sum(SaldoAwal)", "")) + CDec(dt.Compute("sum(SaldoIn)", "")) - CDec(dt.Compute("sum(SaldoAkhir)", "")), 0D)
 
             TotalCost = TotalCost + TotalPersediaanCOGM
 
