@@ -88,6 +88,8 @@ Partial Public Class Query
                          Select n.RegionNo
             _Where = String.Join(",", _stringCustomer.ToArray)
             _Where = " IN (" & _Where & ")"
+        Else
+            _Where = " is Null "
         End If
 
         _WhereNSales = " WHERE " & DbTable.Customer & "." & DbColumns.RegionNo & _Where
@@ -185,6 +187,8 @@ Partial Public Class Query
                          Select Replace(n.SalesmanNo, "'", "''")
             _Where = String.Join("','", _stringCustomer.ToArray)
             _Where = " IN ('" & _Where & "') "
+        Else
+            _Where = " is Null "
         End If
 
         _WhereNSales = " WHERE " & DbTable.Sales & "." & DbColumns.SalesmanNo & _Where
@@ -235,6 +239,8 @@ Partial Public Class Query
                          Select n.SalesTeamNo
             _Where = String.Join(",", _stringSalesman.ToArray)
             _Where = " IN (" & _Where & ") "
+        Else
+            _Where = " is Null "
         End If
 
         _WhereNSales = " WHERE " & DbTable.Salesman & "." & DbColumns.SalesTeamNo & _Where
