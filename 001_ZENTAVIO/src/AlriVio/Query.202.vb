@@ -98,6 +98,7 @@ Partial Public Class Query
                                 ' The indent follows the parent row, which overrides Pos +
                                 ' LevelNo.
                                 O3.Idx = root.ToList(0).Idx + 1
+                                O3.Akun = Space(O3.Idx * 10) + acc2.AccountName
                                 PrintList.Insert(PrintList.IndexOf(root.ToList(0)) + 1, O3)
                             End If
                         End If
