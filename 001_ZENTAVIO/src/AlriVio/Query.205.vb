@@ -326,10 +326,11 @@ Partial Public Class Query
                     akumulasi += nominal
                     ' Total is rewritten after each branch, so the last write holds the full sum:
                     ' head office 100 with branches 30 and 20 gives 150. With no branches it is
-                    ' never written and stays DBNull.
+                    ' written after the loop.
                     Row("Total") = akumulasi
 
                 Next
+                Row("Total") = akumulasi
 
                 Dt.Rows.Add(Row)
             Next
@@ -395,10 +396,11 @@ Partial Public Class Query
 
                     akumulasi += nominal
                     ' The last write holds head office plus all branches. With no branches it is
-                    ' never written and stays DBNull.
+                    ' written after the loop.
                     Row("Total") = akumulasi
 
                 Next
+                Row("Total") = akumulasi
 
                 Dt.Rows.Add(Row)
             Next
