@@ -52,8 +52,12 @@ Partial Public Class Query
                 Dim q = From p In db.Accounts _
                         Where p.AccountTypeNo = CByte(AccountType) AndAlso p.LevelNo > AkunHeader.LevelNo _
                         Order By p.LevelNo Select p
+                Dim subNos As New HashSet(Of String)
+                subNos.Add(AkunHeader.AccountNo)
                 For j = 0 To q.Count - 1
                     Dim Akun1 As Account = q.ToList(j)
+                    If Not Akun1.ParentAccountNo Is Nothing AndAlso Not subNos.Contains(Akun1.ParentAccountNo) Then Continue For
+                    subNos.Add(Akun1.AccountNo)
                     ' Posting accounts that have a parent are skipped here. Headers and parentless
                     ' leaves get a bold row.
                     If Akun1.TotalChild = 0 And Not Akun1.ParentAccountNo Is Nothing Then
