@@ -212,9 +212,10 @@ Namespace AlriVio
                     PrintAcc.CompanyPhone = Phone
                     PrintAcc.CompanyWebsite = Website
                     PrintList.Add(PrintAcc)
+                    Dim firstIdx As Integer = PrintList.Count - 1
 
-                    ' This takes every deeper account of the type, ordered by level, not only
-                    ' accounts under acc.
+                    ' Every deeper account of the type, ordered by level; those not under acc are
+                    ' skipped below.
                     Dim ListAccountChild = (From p In Bdc.Accounts
                                             Where p.AccountTypeNo = AccountType AndAlso p.LevelNo > acc.LevelNo
                                             Order By p.LevelNo
@@ -225,6 +226,7 @@ Namespace AlriVio
 
                         ' Leaves that have a parent are skipped here; the second pass places them.
                         If Child.TotalChild = 0 And Child.ParentAccountNo IsNot Nothing Then Continue For
+                        If Not (From t In PrintList.Skip(firstIdx) Where t.NoAkun = Child.ParentAccountNo Select t).Any Then Continue For
                         PrintAcc = New PrintAccount
                         ' The indent is ten spaces per level. LevelNo 1 gives Idx 2, which is 20
                         ' spaces.

@@ -40,6 +40,7 @@ Namespace AlriVio
                     parentAccount.ParentAccount = accountRow.ParentAccountNo
                     parentAccount.IsBold = True
                     PrintList.Add(parentAccount)
+                    Dim firstIdx As Integer = PrintList.Count - 1
                     Dim qry As IQueryable(Of Account) = (From p As Account In db.Accounts
                                                          Where p.AccountTypeNo = AccountType AndAlso
                                                       p.LevelNo > accountRow.LevelNo
@@ -53,6 +54,9 @@ Namespace AlriVio
                         If accRow.TotalChild = 0 And accRow.ParentAccountNo IsNot Nothing Then
                             Continue For
 
+                        End If
+                        If Not (From t In PrintList.Skip(firstIdx) Where t.NoAkun = accRow.ParentAccountNo Select t).Any Then
+                            Continue For
                         End If
                         Dim Account As New PrintAccount
                         Account.Idx = accRow.LevelNo + 1
