@@ -280,6 +280,7 @@ Namespace AlriVio
 
             'Pendapatan Operational
             CreateGroup(8, 1, "Pendapatan Operasional", StartDate, EndDate, total, report, True, "")
+            Dim operasional As Decimal = total
 
             'Pendapatan Dan Biaya Lain
             CreateGroup(9, 1, "Pendapatan Dan Biaya Lain", StartDate, EndDate, 0, report, False, "")
@@ -301,9 +302,9 @@ Namespace AlriVio
             value = 0D
 
             'Total Pendapatan Dan Pengeluaran Lain Lain
-            CreateGroup(14, 1, "Total Pendapatan dan Pengeluaran Lain Lain", StartDate, EndDate, total, report, True, "")
+            CreateGroup(14, 1, "Total Pendapatan dan Pengeluaran Lain Lain", StartDate, EndDate, total - operasional, report, True, "")
 
-            ' Net before tax repeats the running total shown for group 14.
+            ' Net before tax is the running total.
             CreateGroup(15, 1, "L/R Bersih (Sebelum Pajak)", StartDate, EndDate, total, report, True, "")
 
 

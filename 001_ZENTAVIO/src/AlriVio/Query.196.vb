@@ -34,6 +34,7 @@ Namespace AlriVio
             TotalDebet = 0
 
             CreateGroup(8, 1, "Pendapatan Operasional", StartDate, EndDate, TotalKredit, result, True, "")
+            Dim Operasional As Decimal = TotalKredit
             CreateGroup(9, 1, "Pendapatan Dan Biaya Lain", StartDate, EndDate, 0, result, False, "")
 
             CreateGroup(10, 2, "Pendapatan Lain Lain", StartDate, EndDate, 0, result, False, "")
@@ -48,7 +49,7 @@ Namespace AlriVio
             TotalKredit += TotalDebet
             TotalDebet = 0
 
-            CreateGroup(14, 1, "Total Pendapatan dan Pengeluaran Lain Lain", StartDate, EndDate, TotalKredit, result, True, "")
+            CreateGroup(14, 1, "Total Pendapatan dan Pengeluaran Lain Lain", StartDate, EndDate, TotalKredit - Operasional, result, True, "")
 
             CreateGroup(15, 1, "L/R Bersih (Sebelum Pajak)", StartDate, EndDate, TotalKredit, result, True, "")
             Dim Setting As Setting = SelectObject(Of Setting)(DbColumns.SettingNo, 7, "")

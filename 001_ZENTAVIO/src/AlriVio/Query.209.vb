@@ -46,6 +46,7 @@ Partial Public Class Query
         grandTotal += currTotal
         currTotal = 0
         CreateGroup(8, 1, "Pendapatan Operasional", StartDate, EndDate, grandTotal, list, True, "")
+        Dim operasionalTotal As Decimal = grandTotal
         CreateGroup(9, 1, "Pendapatan Dan Biaya Lain", StartDate, EndDate, 0, list, False, "")
         CreateGroup(10, 2, "Pendapatan Lain Lain", StartDate, EndDate, 0, list, False, "")
         GetAccountLRImport(10, 3, StartDate, EndDate, EnumAccountType.PendapatanLainLain, list, currTotal, BranchNo, True)
@@ -59,7 +60,7 @@ Partial Public Class Query
         grandTotal += currTotal
         currTotal = 0
 
-        CreateGroup(14, 1, "Total Pendapatan dan Pengeluaran Lain Lain", StartDate, EndDate, grandTotal, list, True, "")
+        CreateGroup(14, 1, "Total Pendapatan dan Pengeluaran Lain Lain", StartDate, EndDate, grandTotal - operasionalTotal, list, True, "")
         CreateGroup(15, 1, "L/R Bersih (Sebelum Pajak)", StartDate, EndDate, grandTotal, list, True, "")
         Dim settingBeforeTax = SelectObject(Of Setting)(DbColumns.SettingNo, 7, "")
         If settingBeforeTax IsNot Nothing Then
@@ -175,6 +176,7 @@ Partial Public Class Query
         '8.Jumlah Aktiva Lancar
         CreateGroup(11, 2, "Jumlah Aktiva Lancar", StartDate, EndDate, (tmpTotal + currTotal), list, True, "")
         tmpTotal += currTotal 'tambahkan ke total
+        Dim aktivaLancarTotal As Decimal = tmpTotal
         currTotal = 0
 
         '9.Aktiva Tetap
@@ -202,7 +204,7 @@ Partial Public Class Query
         currTotal = 0
 
         '14.Jumlah Aktiva Tetap
-        CreateGroup(16, 2, "Jumlah Aktiva Tetap", StartDate, EndDate, tmpTotal, list, True, "")
+        CreateGroup(16, 2, "Jumlah Aktiva Tetap", StartDate, EndDate, tmpTotal - aktivaLancarTotal, list, True, "")
 
         '15.Other Asset
         CreateGroup(17, 2, "Other Asset", StartDate, EndDate, 0, list, False, "")
@@ -211,7 +213,7 @@ Partial Public Class Query
         CreateGroup(18, 2, "Jumlah Aktiva Lainnya", StartDate, EndDate, currTotal, list, True, "")
 
         '16.Jumlah Aktiva
-        CreateGroup(19, 1, "Jumlah Aktiva", StartDate, EndDate, tmpTotal, list, True, "")
+        CreateGroup(19, 1, "Jumlah Aktiva", StartDate, EndDate, tmpTotal + currTotal, list, True, "")
 
         'PENAMBAHAN
         tmpTotal += currTotal
@@ -261,6 +263,7 @@ Partial Public Class Query
 
         '25.Jumlah Kewajiban
         CreateGroup(30, 2, "Jumlah Kewajiban", StartDate, EndDate, tmpTotal, list, True, "")
+        Dim kewajibanTotal As Decimal = tmpTotal
         '26.Ekuitas
         CreateGroup(31, 1, "Ekuitas", StartDate, EndDate, 0, list, False, "")
         GetAccountNeracaImport(31, 2, StartDate, EndDate, EnumAccountType.Ekuitas, list, currTotal, branchno, True)
@@ -282,7 +285,7 @@ Partial Public Class Query
         currTotal = 0
 
         '27.Jumlah Ekuitas
-        CreateGroup(32, 1, "Jumlah Ekuitas", StartDate, EndDate, tmpTotal, list, True, "")
+        CreateGroup(32, 1, "Jumlah Ekuitas", StartDate, EndDate, tmpTotal - kewajibanTotal, list, True, "")
         tmpTotal += currTotal
         currTotal = 0
 
