@@ -197,6 +197,7 @@ Partial Public Class CustomQuery
         Total += value
         value = 0D
         CreateGroup(30, 2, "Jumlah Kewajiban", StartDate, EndDate, Total, PrintList, True)
+        subtotal = Total
         CreateGroup(31, 1, "Ekuitas", StartDate, EndDate, 0D, PrintList)
         GetAccount(31, 2, StartDate, EndDate, Query.EnumAccountType.Ekuitas, PrintList, value, all, False, Isproduction, True)
         Total += value
@@ -218,7 +219,7 @@ Partial Public Class CustomQuery
         PrintList = CountLabaRugi(31, 3, "Laba Rugi Berjalan", New Date(StartDate.Year, StartDate.Month, 1), EndDate, PrintList, value, Isproduction, Nothing)
         Total += value
         value = 0D
-        CreateGroup(32, 1, "Jumlah Ekuitas", StartDate, EndDate, Total, PrintList, True)
+        CreateGroup(32, 1, "Jumlah Ekuitas", StartDate, EndDate, Total - subtotal, PrintList, True)
         Total += value
         value = 0D
         CreateGroup(33, 1, "Jumlah Kewajiban dan Ekuitas", StartDate, EndDate, Total, PrintList, True)

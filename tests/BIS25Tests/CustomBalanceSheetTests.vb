@@ -33,4 +33,26 @@ Public Class CustomBalanceSheetTests
         Dim Value = Function(Name As String) Sheet.Single(Function(P) P.GroupName = Name).Value
         Assert.Equal(Value("Jumlah Aktiva Lancar") + Value("Jumlah Aktiva Tetap") + Value("Jumlah Aktiva Lainnya"), Value("Jumlah Aktiva"))
     End Sub
+
+    ''' <summary>The equity total holds equity alone, the liabilities' total left out, on the custom sheet and on the head office
+    ''' one (Query.CreateNeracaSaldo2, whose Query.GetAccount stands in the same way).</summary>
+    <Fact>
+    Public Sub EquityTotalLeavesTheLiabilitiesOut()
+        Dim Patches As New Harmony("BIS25Tests.CustomBalanceSheet")
+        Dim Sheets As New List(Of List(Of ZENTAVIO.AlriVio.PrintAccount))
+        Try
+            Patches.Patch(AccessTools.Method(GetType(BIS25.CustomQuery), "GetAccount"), New HarmonyMethod(GetType(CustomBalanceSheetTests), NameOf(Account)))
+            Patches.Patch(AccessTools.Method(GetType(ZENTAVIO.AlriVio.Query), "GetAccount"), New HarmonyMethod(GetType(CustomBalanceSheetTests), NameOf(Account)))
+            Patches.Patch(AccessTools.Method(GetType(ZENTAVIO.AlriVio.Query), "CountLabaRugi"), New HarmonyMethod(GetType(CustomBalanceSheetTests), NameOf(NoProfit)))
+            Dim SQL As New BIS25.CustomQuery(IO.Path.GetDirectoryName(GetType(BIS25.CustomQuery).Assembly.Location)) With {.TheCompanyProfile = New ZENTAVIO.CompanyProfile}
+            Sheets.Add(SQL.CreateNeracaSaldoV2(#1/1/2026#, #1/31/2026#, True, False))
+            Sheets.Add(SQL.CreateNeracaSaldo2(#1/1/2026#, #1/31/2026#, True, False))
+        Finally
+            Patches.UnpatchAll("BIS25Tests.CustomBalanceSheet")
+        End Try
+        For Each Sheet In Sheets
+            Dim Value = Function(Name As String) Sheet.Single(Function(P) P.GroupName = Name).Value
+            Assert.Equal(Value("Jumlah Kewajiban dan Ekuitas") - Value("Jumlah Kewajiban"), Value("Jumlah Ekuitas"))
+        Next
+    End Sub
 End Class

@@ -110,6 +110,7 @@ Partial Public Class Query
 
         ' TotalAll now also includes long-term liabilities.
         CreateGroup(30, 2, "Jumlah Kewajiban", StartDate, EndDate, TotalAll, TempList, True, "")
+        SubTotal = TotalAll
         CreateGroup(31, 1, "Ekuitas", StartDate, EndDate, 0, TempList, False, "")
         GetAccount(31, 2, StartDate, EndDate, EnumAccountType.Ekuitas, TempList, Balance, all, False, Isproduction, True, Nothing)
 
@@ -142,7 +143,7 @@ Partial Public Class Query
         TotalAll += Balance
         Balance = 0
 
-        CreateGroup(32, 1, "Jumlah Ekuitas", StartDate, EndDate, TotalAll, TempList, True, "")
+        CreateGroup(32, 1, "Jumlah Ekuitas", StartDate, EndDate, TotalAll - SubTotal, TempList, True, "")
 
         TotalAll += Balance
         Balance = 0
@@ -240,6 +241,7 @@ Partial Public Class Query
         Balance = 0
 
         CreateGroup(30, 2, "Jumlah Kewajiban", StartDate, EndDate, TotalAll, TempList, True, "")
+        SubTotal = TotalAll
         CreateGroup(31, 1, "Ekuitas", StartDate, EndDate, 0, TempList, False, "")
         GetAccountAnggaran(31, 2, StartDate, EndDate, EnumAccountType.Ekuitas, TempList, Balance, consolidation, False, True)
 
@@ -264,7 +266,7 @@ Partial Public Class Query
         TotalAll += Balance
         Balance = 0
 
-        CreateGroup(32, 1, "Jumlah Ekuitas", StartDate, EndDate, TotalAll, TempList, True, "")
+        CreateGroup(32, 1, "Jumlah Ekuitas", StartDate, EndDate, TotalAll - SubTotal, TempList, True, "")
 
         TotalAll += Balance
         Balance = 0
