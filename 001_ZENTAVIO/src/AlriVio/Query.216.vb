@@ -41,7 +41,7 @@ Partial Public Class Query
                                 p.ExpiredDate.Value.Date <= Todate.Value.Date
                                 From h In con.CompanyProfiles
                                 Select New PrintVoucher With {
-                    .Amount = p.Amount.Value,
+                    .Amount = If(p.Amount.HasValue, p.Amount.Value, 0D),
                     .ExpiredDate = p.ExpiredDate.Value.ToString,
                     .VoucherId = p.VoucherID,
                     .CompanyAddress = h.Address,
