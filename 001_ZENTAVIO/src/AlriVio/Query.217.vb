@@ -361,12 +361,12 @@ FromDate As Date?, Todate As Date?, WareHouse As List(Of Warehouse), Salesman As
                                         DbTable.Customer & "." & DbColumns.CurrencyNo & criteria)
         End If
 
-        ' The date range is appended with a literal " AND " rather than through PutAndOrWhere.
+        ' The date range is added through PutAndOrWhere like the other conditions.
         ' Whenever FromDate has a value, Todate must have one too.
         If FromDate IsNot Nothing Then
-            basicFilter += " AND " & DbColumns.SalesDate & ">='" & _
+            basicFilter = PutAndOrWhere(basicFilter, DbColumns.SalesDate & ">='" & _
             FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & _
-            DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
+            DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
         Else
             basicFilter = basicFilter
         End If
