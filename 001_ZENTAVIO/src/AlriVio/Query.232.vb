@@ -68,7 +68,7 @@ Partial Public Class Query
                     ' list are skipped, so with DO01-1 present the next free detail becomes
                     ' DO01-2. The whole list is checked each time, so resetting i further down
                     ' costs only extra loops, never a duplicate.
-                    If .DeliveryOrderNo Is Nothing OrElse .DeliveryOrderDetailNo = "" Then
+                    If .DeliveryOrderDetailNo Is Nothing OrElse .DeliveryOrderDetailNo = "" Then
                         Do
                             Dim DeliveryDetailNo As String = String.Concat(NewDO.DeliveryOrderNo, "-", i.ToString)
                             Dim ExistedDeliveryNo = From DODetail In DODetails Where DODetail.DeliveryOrderDetailNo = DeliveryDetailNo Select DODetail
