@@ -156,4 +156,32 @@ Public Class DocumentSavesTests
             Nothing, Nothing, Nothing, Nothing, Nothing, False, Nothing, Nothing, Nothing, Nothing, True)), "SavePurchaseWithSP").QtyReceived)
         Assert.Equal(0D, Before(Of PurchaseOrderDetail)(Run(PurchaseOrderLine(5).Append(PurchaseLine).ToArray, Function(SQL) Not SQL.DeletePurchaseWithSP(New List(Of Purchase) From {Purchase}, Nothing, Nothing, Nothing, False)), "MultiDeletePurchase").QtyReceived)
     End Sub
+
+    ''' <summary>A shipping of one line each from two sales of two customers logs each sale's lines under that sale's own customer.</summary>
+    <Fact>
+    Public Sub ShippingLogsEachSaleUnderItsOwnCustomer()
+        Dim Fixtures As Object() = {New Sales With {.SalesNo = "S1", .SalesID = "S-1", .CustomerNo = "C1"}, New Sales With {.SalesNo = "S2", .SalesID = "S-2", .CustomerNo = "C2"},
+                                    New SalesDetail With {.SalesNo = "S1", .SalesDetailNo = "SD1", .TotalQty = 5}, New SalesDetail With {.SalesNo = "S2", .SalesDetailNo = "SD2", .TotalQty = 5},
+                                    New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1}}
+        Dim Lines As New List(Of ShippingDetails2) From {New ShippingDetails2 With {.ShippingDetailNo = "SH1-1", .ProductNo = "P1", .UnitName = "", .Qty = 1, .SalesNo = "S1", .SalesDetailNo = "SD1"},
+                                                         New ShippingDetails2 With {.ShippingDetailNo = "SH1-2", .ProductNo = "P1", .UnitName = "", .Qty = 1, .SalesNo = "S2", .SalesDetailNo = "SD2"}}
+        Dim Written = Run(Fixtures, Function(SQL) SQL.SaveShipping2WithSP(New Shippings2 With {.ShippingNo = "SH1", .ShippingID = "SH-1", .ShippingDate = #1/5/2026#}, Lines, Nothing, Nothing, Nothing, True))
+        Assert.Equal({"C1", "C2"}, Written.OfType(Of CustomerLog).Select(Function(L) L.CustomerNo).ToArray)
+    End Sub
+
+    ''' <summary>With no stock allowed below zero, a shipping of 1 BOX of 12 PCS is refused when only 10 PCS are in stock.</summary>
+    <Fact>
+    Public Sub ShippingChecksStockInTheBaseUnit()
+        Dim Refused As String = ""
+        Run({New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1, .ProductControlTypeNo = 1, .Qty = 10}, New ProductUnit With {.ProductNo = "P1", .UnitName = "BOX", .ConvertionValue = 12},
+             New Sales With {.SalesNo = "S1", .SalesID = "S-1", .CustomerNo = "C1"}, New SalesDetail With {.SalesNo = "S1", .SalesDetailNo = "SD1", .TotalQty = 12}},
+            Function(SQL)
+                SQL.AllowQtyMinus = False
+                AddHandler SQL.ErrorOccured, Sub(s, e) Refused = e.ErrorInfo
+                SQL.SaveShipping2WithSP(New Shippings2 With {.ShippingNo = "SH1", .ShippingID = "SH-1", .ShippingDate = #1/5/2026#}, New List(Of ShippingDetails2) From {
+                                        New ShippingDetails2 With {.ShippingDetailNo = "SH1-1", .ProductNo = "P1", .UnitName = "BOX", .Qty = 1, .SalesNo = "S1", .SalesDetailNo = "SD1"}}, Nothing, Nothing, Nothing, True)
+                Return True
+            End Function)
+        Assert.Equal("Shipping No SH-1 tidak bisa disimpan karena stok sudah 0", Refused)
+    End Sub
 End Class

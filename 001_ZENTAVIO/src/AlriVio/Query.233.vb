@@ -111,6 +111,7 @@ Partial Public Class Query
             End If
             Dim TempDesc As String = MasterDesc
             Dim TempSONo As String = ""
+            Dim CustLogsDeleted As Boolean = False
             Dim SONoIn As String = ""
             Dim ListOfSONo = From data In ShippingDetail
                     Select data.SalesNo
@@ -132,9 +133,9 @@ Partial Public Class Query
 
             Dim ProductSNIn As String = ""
             Dim ListCurrentStockSN As New List(Of ProductSerialNumber)
-            If ListSN IsNot Nothing AndAlso ListSN.Count > 0 Then
-                If _AllowQtyMinus Then
-                    Dim ListofProductSN = From data In ListSN
+            If ProductSN IsNot Nothing AndAlso ProductSN.Count > 0 Then
+                If Not _AllowQtyMinus Then
+                    Dim ListofProductSN = From data In ProductSN
                         Select data.ProductSerialNumberNo
                     ProductSNIn = String.Join("','", ListofProductSN.Select(Function(no) If(no, "").Replace("'", "''")).ToArray)
                     ListCurrentStockSN = SelectTable(Of ProductSerialNumber)(DbColumns.ProductSerialNumberNo & " IN ('" & ProductSNIn & "')")
@@ -158,20 +159,25 @@ Partial Public Class Query
                 ' appears in two separate runs, it gets one log per run.
                 If TempSONo <> "" Then
                     If TempSONo <> ShipD.SalesNo Then
-                        If sod IsNot Nothing Then
+                        Dim PrevSO As Sales = (From Data As Sales In ListOfSOs
+                                               Where Data.SalesNo = TempSONo).FirstOrDefault
+                        If PrevSO IsNot Nothing Then
                             If NewShipping.Description IsNot Nothing Then
                                 MasterDesc &= vbCrLf & "catatan : " & NewShipping.Description
                             End If
                             If IsCommit Then
-                                Me.AddInsertTransactionObject(InsertCustomerLog(sod.CustomerNo, NewShipping.ShippingNo, NewShipping.ShippingID, NewShipping.ShippingDate, EnumSource.Shipping, MasterDesc))
+                                Me.AddInsertTransactionObject(InsertCustomerLog(PrevSO.CustomerNo, NewShipping.ShippingNo, NewShipping.ShippingID, NewShipping.ShippingDate, EnumSource.Shipping, MasterDesc))
                             Else
-                                Dim CustLog As CustomerLog = InsertCustomerLog(sod.CustomerNo, NewShipping.ShippingNo, NewShipping.ShippingID, NewShipping.ShippingDate, EnumSource.Shipping, MasterDesc)
+                                Dim CustLog As CustomerLog = InsertCustomerLog(PrevSO.CustomerNo, NewShipping.ShippingNo, NewShipping.ShippingID, NewShipping.ShippingDate, EnumSource.Shipping, MasterDesc)
                                 ' On a re-save, existing customer logs for this shipping number
-                                ' and source are deleted before the new one is queued, so saving
-                                ' again replaces the log instead of adding one. Single quotes are
+                                ' and source are deleted once, before the first new one is queued,
+                                ' so saving again replaces the logs instead of adding to them. Single quotes are
                                 ' doubled so the number stays inside the SQL literal.
-                                AddDeleteQuery(DbTable.CustomerLogs, DbColumns.RefNo & " = '" & If(NewShipping.ShippingNo, "").Replace("'", "''") & "' AND " &
+                                If Not CustLogsDeleted Then
+                                    AddDeleteQuery(DbTable.CustomerLogs, DbColumns.RefNo & " = '" & If(NewShipping.ShippingNo, "").Replace("'", "''") & "' AND " &
                                                     DbColumns.SourceNo & " = " & EnumSource.Shipping)
+                                    CustLogsDeleted = True
+                                End If
                                 Me.AddInsertTransactionObject(CustLog)
                             End If
                         End If
@@ -193,7 +199,7 @@ Partial Public Class Query
                 ' An empty unit falls back to the product's base unit with factor 1. Matching the
                 ' base unit is case-insensitive, but the lookup among alternative units below is
                 ' case-sensitive. An unknown unit also gets factor 1.
-                If ShipD.UnitName.Trim = "" Then
+                If ShipD.UnitName Is Nothing OrElse ShipD.UnitName.Trim = "" Then
                     ShipD.UnitName = ShipProduct.Unit
                     ShipD.ConvertionValue = 1
                 Else
@@ -210,11 +216,11 @@ Partial Public Class Query
                     End If
                 End If
 
-                ' The stock check uses the sum of Qty over every detail with this product, not
-                ' just this line. For example, lines of 5 and 3 for the same product are checked
-                ' as 8.
-                Dim QtyShipped As Decimal = (From data As ShippingDetails2 In ShippingDetail
-                                        Where data.ProductNo = ShipD.ProductNo).Sum(Function(data) data.Qty)
+                ' The stock check uses the base-unit sum over this line and every earlier detail
+                ' with this product, so the last such line is checked against the full total.
+                ' For example, lines of 5 and 3 for the same product are checked as 8.
+                Dim QtyShipped As Decimal = (From data As ShippingDetails2 In ShippingDetail.Take(ShipIndex + 1)
+                                        Where data.ProductNo = ShipD.ProductNo).Sum(Function(data) data.Qty * data.ConvertionValue)
                 QtyShipped = RoundDecimal(QtyShipped)
                 ' If there is not enough stock, all queued work is rolled back and the whole
                 ' shipping is refused, not just this line.
@@ -240,7 +246,7 @@ Partial Public Class Query
                 ' ConvertionValue 12 gives 36.
                 ShipD.TotalQty = RoundDecimal(ShipD.Qty * ShipD.ConvertionValue)
                 MasterDesc &= vbCrLf & " Shipping Product : " & ShipD.ProductName & " Jumlah Qty : " & ShipD.TotalQty.ToString(MySettings.CurrencyFormat)
-                If ShipD.UnitName.Trim <> "" AndAlso ShipD.UnitName IsNot Nothing Then
+                If ShipD.UnitName IsNot Nothing AndAlso ShipD.UnitName.Trim <> "" Then
                     MasterDesc &= " " & ShipD.UnitName
                 End If
                 If sod IsNot Nothing Then
@@ -361,8 +367,11 @@ Partial Public Class Query
                         Me.AddInsertTransactionObject(InsertCustomerLog(sO.CustomerNo, NewShipping.ShippingNo, NewShipping.ShippingID, NewShipping.ShippingDate, EnumSource.Shipping, MasterDesc))
                     Else
                         Dim CustLog As CustomerLog = InsertCustomerLog(sO.CustomerNo, NewShipping.ShippingNo, NewShipping.ShippingID, NewShipping.ShippingDate, EnumSource.Shipping, MasterDesc)
-                        AddDeleteQuery(DbTable.CustomerLogs, DbColumns.RefNo & " = '" & If(NewShipping.ShippingNo, "").Replace("'", "''") & "' AND " &
+                        If Not CustLogsDeleted Then
+                            AddDeleteQuery(DbTable.CustomerLogs, DbColumns.RefNo & " = '" & If(NewShipping.ShippingNo, "").Replace("'", "''") & "' AND " &
                                             DbColumns.SourceNo & " = " & EnumSource.Shipping)
+                            CustLogsDeleted = True
+                        End If
                         Me.AddInsertTransactionObject(CustLog)
                     End If
                 End If
