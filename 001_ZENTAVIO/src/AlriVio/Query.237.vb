@@ -293,11 +293,13 @@ Partial Public Class Query
                 Dim ReleaseTotal As Decimal = Me.RoundDecimal(rd.COGSPrice * rd.TotalQty, 4)
 
                 ' For FIFO and LIFO, the line total is the TotalOut summed from COGSFifo for this
-                ' detail. grandt only grows here, so GrandTotal is 0 for other methods.
+                ' detail. For the average method, COGSPrice times TotalQty is added to grandt.
                 If _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
                     ReleaseTotal = CDec(SelectRecord("SUM", DbTable.COGSFifo, DbColumns.TotalOut, DbColumns.RefDetailNo, rd.MaterialReleaseDetailNo))
                     rd.Total = Me.RoundDecimal(ReleaseTotal, 4)
                     grandt = grandt + Me.RoundDecimal(rd.Total, 4)
+                ElseIf _COGSMethod = EnumCOGSMethod.AVG Then
+                    grandt = grandt + Me.RoundDecimal(ReleaseTotal, 4)
                 End If
                 ' Serial numbers are handled only for product type 1.
                 If Product.ProductTypeNo = 1 AndAlso Not MRSN Is Nothing Then
