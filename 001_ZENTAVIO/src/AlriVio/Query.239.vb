@@ -20,6 +20,10 @@ Partial Public Class Query
 
         Dim result As Boolean
 
+        If IsCommit AndAlso Not CheckDeleteAuthorization(ModuleItemTypes.FakturJual, Nothing) Then
+            Return False
+        End If
+
         Try
             BeginTransaction()
             Dim listStrParam As IEnumerable(Of String)
