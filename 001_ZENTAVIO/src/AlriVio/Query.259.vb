@@ -144,31 +144,37 @@ Namespace AlriVio
             'Get the request stream.
             Dim dataStream As Stream = request.GetRequestStream()
 
-            ' Write the data to the request stream.
-            dataStream.Write(byteArray, 0, byteArray.Length)
-            dataStream.Close()
+            Try
+                ' Write the data to the request stream.
+                dataStream.Write(byteArray, 0, byteArray.Length)
+            Finally
+                dataStream.Close()
+            End Try
 
             ' A non-success HTTP status makes GetResponse throw. Nothing here catches it, so it
             ' reaches the caller.
-            Dim response As Net.WebResponse = request.GetResponse()
-            dataStream = response.GetResponseStream()
-            Dim reader As New IO.StreamReader(dataStream)
+            Using response As Net.WebResponse = request.GetResponse()
+                dataStream = response.GetResponseStream()
+                Using reader As New IO.StreamReader(dataStream)
 
-            sTmp = reader.ReadToEnd
-            ' Renames every quoted "error" token, values included, to "errors". A key of "errors"
-            ' is left alone because the closing quote does not follow directly.
-            sTmp = sTmp.Replace("""error""", """errors""")
-            Dim oJson As JsonClass = JsonStringToObject(Of JsonClass)(sTmp)
-            ' When none of the three expected fields was filled, the raw reply text goes into
-            ' errors so the caller still sees what the server returned.
-            If oJson.errors Is Nothing AndAlso oJson.Message Is Nothing AndAlso oJson.Success Is Nothing Then
-                oJson.errors = sTmp
-            End If
-            reader.Close()
-            dataStream.Close()
-            response.Close()
+                    sTmp = reader.ReadToEnd
+                    ' Renames every quoted "error" token, values included, to "errors". A key of "errors"
+                    ' is left alone because the closing quote does not follow directly.
+                    sTmp = sTmp.Replace("""error""", """errors""")
+                    Dim oJson As JsonClass = JsonStringToObject(Of JsonClass)(sTmp)
+                    If oJson Is Nothing Then oJson = New JsonClass
+                    ' When none of the three expected fields was filled, the raw reply text goes into
+                    ' errors so the caller still sees what the server returned.
+                    If oJson.errors Is Nothing AndAlso oJson.Message Is Nothing AndAlso oJson.Success Is Nothing Then
+                        oJson.errors = sTmp
+                    End If
+                    reader.Close()
+                    dataStream.Close()
+                    response.Close()
 
-            Return oJson
+                    Return oJson
+                End Using
+            End Using
         End Function
 
     End Class
