@@ -30,10 +30,10 @@ Partial Public Class Query
 
         retval = FixedAssets.ToList
 
-        ' Contains over the in-memory list is sent to SQL as one parameter per asset number, so
-        ' the query grows with the number of assets already found.
+        ' Assets already found are excluded by checking SPTAktivaTetaps on the server, so the
+        ' query does not grow with the number of assets already found.
         Dim qNotAdded = From p In _db.FixedAssets
-                        Where Not retval.Select(Function(x) x.FixedAssetNo).Contains(p.FixedAssetNo)
+                        Where Not _db.SPTAktivaTetaps.Any(Function(s) s.FixedAssetNo = p.FixedAssetNo)
                         Select New AktivaTetapInherit With {
                             .FixedAssetNo = p.FixedAssetNo,
                             .FixedAssetName = p.FixedAssetName
@@ -220,7 +220,7 @@ Partial Public Class Query
                                           .II4 = p.p.II4,
                                           .II6 = p.p.II6,
                                           .II9 = p.p.II9,
-                                          .III1 = p.p.III3,
+                                          .III1 = p.p.III1,
                                           .III2 = p.p.III2,
                                           .III3 = p.p.III3,
                                           .III4 = p.p.III4,
@@ -262,7 +262,7 @@ Partial Public Class Query
                                            .II4 = p.b.II4,
                                            .II6 = p.b.II6,
                                            .II9 = p.b.II9,
-                                           .III1 = p.b.III3,
+                                           .III1 = p.b.III1,
                                            .III2 = p.b.III2,
                                            .III3 = p.b.III3,
                                            .III4 = p.b.III4,
