@@ -19,7 +19,7 @@ Partial Public Class Query
                 Order By p.ReportName
                 Select New RoleReportInherit With {.ReportNo = p.ReportNo, _
                                                   .ReportName = p.ReportName, _
-                                                  .ReportCategoryName = rc.ReportCategoryName, _
+                                                  .ReportCategoryName = If(rc Is Nothing, Nothing, rc.ReportCategoryName), _
                                                   .ReportType = ReportType.CustomReport, _
                                                   .IsChecked = If(q Is Nothing, 0, 1)}).ToList
     End Function
@@ -32,9 +32,9 @@ Partial Public Class Query
     Public Function ListRoleReportCategory() As List(Of RoleReportCategoryInherit)
         Return (From roc In ListRoleReportCategory(False) Group Join rc In ListReportCategories On roc.ReportCategoryNo Equals _
                     rc.ReportCategoryNo Into roca = Group From rc In roca.DefaultIfEmpty
-                    Order By rc.ReportCategoryName
+                    Order By If(rc Is Nothing, Nothing, rc.ReportCategoryName)
                     Select New RoleReportCategoryInherit With {.ReportCategoryNo = roc.ReportCategoryNo, _
-                    .ReportCategoryName = rc.ReportCategoryName, .RoleNo = roc.RoleNo, _
+                    .ReportCategoryName = If(rc Is Nothing, Nothing, rc.ReportCategoryName), .RoleNo = roc.RoleNo, _
                     .IsChecked = If(rc Is Nothing, 0, 1)}).ToList()
     End Function
 
