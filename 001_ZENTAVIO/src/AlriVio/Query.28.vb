@@ -58,7 +58,7 @@ Partial Public Class Query
             SQLDB.Transaction = _Transac
             SQLDB.CommandTimeout = _TimeOut
             Msg = (From p In SQLDB.Messages
-                   Where p.MessageTime >= FromDate.Date And p.MessageTime <= Todate.Date).ToList
+                   Where p.MessageTime >= FromDate.Date And p.MessageTime < Todate.Date.AddDays(1)).ToList
 
             Scope.Complete()
         End Using
