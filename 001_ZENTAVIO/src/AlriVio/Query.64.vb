@@ -33,9 +33,9 @@ Partial Public Class Query
                     ' Sales without a BranchNo are never returned in this mode.
                     SalesList = (From p In Context.Sales Where p.MustPay <> 0D AndAlso p.CustomerNo = CustomerNo AndAlso p.BranchNo.HasValue AndAlso CType(_LoginBranch, IEnumerable(Of RoleBranch)).Select(Function(x) x.BranchNo).Contains(p.BranchNo.Value) Select p).ToList
 
-                    ' Each sale is repeated once per instalment that still has an amount or fine
-                    ' left, and a sale with no instalment rows is left out.
-                    Dim table = (From p In Context.Sales Group Join q In Context.SalesInstallments On p.SalesNo Equals q.SalesNo Into grp1 = Group From a In grp1 Where p.MustPay = 0D AndAlso (a.MustPay > 0 Or a.FineLeft > 0) AndAlso p.CustomerNo = CustomerNo AndAlso p.BranchNo.HasValue AndAlso CType(_LoginBranch, IEnumerable(Of RoleBranch)).Select(Function(x) x.BranchNo).Contains(p.BranchNo.Value) Select p).ToList
+                    ' Each sale is listed once, however many instalments still have an amount or
+                    ' fine left, and a sale with no instalment rows is left out.
+                    Dim table = (From p In Context.Sales Group Join q In Context.SalesInstallments On p.SalesNo Equals q.SalesNo Into grp1 = Group From a In grp1 Where p.MustPay = 0D AndAlso (a.MustPay > 0 Or a.FineLeft > 0) AndAlso p.CustomerNo = CustomerNo AndAlso p.BranchNo.HasValue AndAlso CType(_LoginBranch, IEnumerable(Of RoleBranch)).Select(Function(x) x.BranchNo).Contains(p.BranchNo.Value) Select p).ToList.GroupBy(Function(s) s.SalesNo).Select(Function(g) g.First()).ToList
 
                     ' The two queries split on the sale's own MustPay (nonzero here, zero in the
                     ' instalment query), so no sale can come from both.
@@ -43,13 +43,13 @@ Partial Public Class Query
                 ElseIf LoginRole.FilterSalesMethodNo = 2 Then
                     SalesList = (From p In Context.Sales Where p.MustPay <> 0D AndAlso p.CustomerNo = CustomerNo AndAlso p.CreatedBy = LoginUser.UserName).ToList
 
-                    Dim table = (From p In Context.Sales Group Join q In Context.SalesInstallments On p.SalesNo Equals q.SalesNo Into grp1 = Group From a In grp1 Where p.MustPay = 0D AndAlso (a.MustPay > 0 Or a.FineLeft > 0) AndAlso p.CustomerNo = CustomerNo AndAlso p.CreatedBy = LoginUser.UserName Select p).ToList
+                    Dim table = (From p In Context.Sales Group Join q In Context.SalesInstallments On p.SalesNo Equals q.SalesNo Into grp1 = Group From a In grp1 Where p.MustPay = 0D AndAlso (a.MustPay > 0 Or a.FineLeft > 0) AndAlso p.CustomerNo = CustomerNo AndAlso p.CreatedBy = LoginUser.UserName Select p).ToList.GroupBy(Function(s) s.SalesNo).Select(Function(g) g.First()).ToList
 
                     SalesList = SalesList.Union(table).ToList
                 Else
                     SalesList = (From p In Context.Sales Where p.MustPay <> 0D AndAlso p.CustomerNo = CustomerNo Select p).ToList
 
-                    Dim table = (From p In Context.Sales Group Join q In Context.SalesInstallments On p.SalesNo Equals q.SalesNo Into grp1 = Group From a In grp1 Where p.MustPay = 0D AndAlso (a.MustPay > 0 Or a.FineLeft > 0) AndAlso p.CustomerNo = CustomerNo Select p).ToList
+                    Dim table = (From p In Context.Sales Group Join q In Context.SalesInstallments On p.SalesNo Equals q.SalesNo Into grp1 = Group From a In grp1 Where p.MustPay = 0D AndAlso (a.MustPay > 0 Or a.FineLeft > 0) AndAlso p.CustomerNo = CustomerNo Select p).ToList.GroupBy(Function(s) s.SalesNo).Select(Function(g) g.First()).ToList
 
                     SalesList = SalesList.Union(table).ToList
                 End If
