@@ -49,7 +49,7 @@ Partial Public Class Query
                         End If
                     Next
 
-                    ID = ID.Replace("@" & cu, CurDate.ToString(cu))
+                    ID = ID.Replace("@" & cu, CurDate.ToString(cu.ToLower))
                 End If
                 If InStr(arrFormat(i), "mm", vbTextCompare) > 0 Then
                     Dim cu As String = ""
@@ -75,7 +75,7 @@ Partial Public Class Query
                         End If
                     Next
 
-                    ID = ID.Replace("@" & cu, CurDate.ToString(cu))
+                    ID = ID.Replace("@" & cu, CurDate.ToString(cu.ToLower))
                 End If
 
             End If
@@ -261,7 +261,7 @@ Partial Public Class Query
                         End If
                     Next
 
-                    sNewID = sNewID.Replace("@" & cu, CurDate.ToString(cu))
+                    sNewID = sNewID.Replace("@" & cu, CurDate.ToString(cu.ToLower))
                 End If
                 If InStr(arrFormat(i), "mm", vbTextCompare) > 0 Then
                     Dim cu As String = ""
@@ -285,7 +285,7 @@ Partial Public Class Query
                         End If
                     Next
 
-                    sNewID = sNewID.Replace("@" & cu, CurDate.ToString(cu))
+                    sNewID = sNewID.Replace("@" & cu, CurDate.ToString(cu.ToLower))
                 End If
                 ' Only a date part turns on the prefix filter. A format with just the code and the
                 ' counter falls back to the latest row of the whole table, whatever its prefix.
