@@ -207,6 +207,13 @@ Partial Public Class Query
     ''' reported. Synchronous failures throw to the caller.
     ''' </summary>
     Private Sub SmtpComplete(sender As Object, e As AsyncCompletedEventArgs)
+        Dim Client As SmtpClient = TryCast(sender, SmtpClient)
+        If Not Client Is Nothing Then
+            RemoveHandler Client.SendCompleted, AddressOf SmtpComplete
+            Client.Dispose()
+        End If
+        Dim SentMessage As MailMessage = TryCast(e.UserState, MailMessage)
+        If Not SentMessage Is Nothing Then SentMessage.Dispose()
         If Not e.Error Is Nothing Then
             OnErrorOccured(Me, New ErrorInfo(ErrorNumber:=MessageError.UserError, ErrorDescription:=e.Error.Message, ErrorType:=ErrorInfo.ErrorType.Critical))
         End If
@@ -270,9 +277,22 @@ Partial Public Class Query
         End If
 
         If Async = True Then
-            SmtpClient.SendAsync(Message, Nothing)
+            Try
+                SmtpClient.SendAsync(Message, Message)
+            Catch
+                RemoveHandler SmtpClient.SendCompleted, AddressOf SmtpComplete
+                Message.Dispose()
+                SmtpClient.Dispose()
+                Throw
+            End Try
         Else
-            SmtpClient.Send(Message)
+            Try
+                SmtpClient.Send(Message)
+            Finally
+                RemoveHandler SmtpClient.SendCompleted, AddressOf SmtpComplete
+                Message.Dispose()
+                SmtpClient.Dispose()
+            End Try
         End If
     End Sub
     ''' <summary>
