@@ -64,7 +64,7 @@ Partial Public Class Query : Inherits SQLFramework
                                        AndAlso dNow.Date >= p.FromDate.Date _
                                        AndAlso dNow.Date <= p.ToDate.Date
                                        Select p).ToList
-                    allNews = (allNews.Union(newsForUser)).ToList
+                    allNews = allNews.Concat(newsForUser).GroupBy(Function(n) n.NewsNo).Select(Function(g) g.First()).ToList
                 End If
                 ' Without Complete the scope is rolled back when it is disposed.
                 Scope.Complete()
