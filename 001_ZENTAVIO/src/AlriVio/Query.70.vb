@@ -28,7 +28,7 @@ Partial Public Class Query
                 If AccountTypeIn <> "" Then
                     SqlSentence += " OR " + AccountTypeIn + ")"
                 Else
-                    SqlSentence += " AND " + DbTable.Account + "." + DbColumns.AccountTypeNo + " = '')"
+                    SqlSentence += If(AccountIn <> "", ")", " AND " + DbTable.Account + "." + DbColumns.AccountTypeNo + " = '')")
                 End If
             ElseIf LoginRole.FilterAccountMethodNo = 2 Then
                 If AccountIn <> "" Then
