@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports HarmonyLib
 Imports Xunit
 Imports ZENTAVIO.AlriVio
 
@@ -21,6 +22,33 @@ Public Class CollectorFormTests
         Finally
             SQL.AllModule = Modules
             SQL.LoginRoleModule = Rights
+        End Try
+    End Sub
+
+    ''' <summary>Fill, which the commission's reads (Query.CalculateCollectorCommission on QueryList.xml) go to: the collector's
+    ''' payments, one of 100 not yet reconciled whose invoice still owes 50; no down payment.</summary>
+    Private Shared Function Payments(cmdText As String, ByRef __result As DataTable) As Boolean
+        __result = New DataTable
+        __result.Columns.Add(DbColumns.CustomerPaymentNo, GetType(String))
+        __result.Columns.Add(DbColumns.ReconciledDate, GetType(Date))
+        __result.Columns.Add(DbColumns.Amount, GetType(Decimal))
+        __result.Columns.Add(DbColumns.MustPay, GetType(Decimal))
+        __result.Columns.Add(DbColumns.IsChequeVoid, GetType(Boolean))
+        If Not cmdText.Contains(DbColumns.DPUsed) Then __result.Rows.Add("CP1", DBNull.Value, 100D, 50D, False)
+        Return False
+    End Function
+
+    ''' <summary>A collector on 10 % of what he collects, whose one payment of 100 has settled no invoice yet: his commission is 10.</summary>
+    <Fact>
+    Public Sub CommissionIsPaidOnPaymentsThatSettleNoInvoiceYet()
+        Dim SQL As New Query(AppDomain.CurrentDomain.BaseDirectory)
+        Dim Patches As New Harmony("BIS25Tests.CollectorCommission")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Fill", {GetType(CommandType), GetType(String), GetType(Common.DbParameter()), GetType(Boolean)}),
+                          New HarmonyMethod(GetType(CollectorFormTests), NameOf(Payments)))
+            Assert.Equal(10D, SQL.CalculateCollectorCommission(New ZENTAVIO.Collector With {.CollectorNo = "K1", .Commission = "10"}, #1/1/2026#, #1/31/2026#))
+        Finally
+            Patches.UnpatchAll("BIS25Tests.CollectorCommission")
         End Try
     End Sub
 End Class

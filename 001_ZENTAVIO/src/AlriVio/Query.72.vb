@@ -46,7 +46,8 @@ Partial Public Class Query : Inherits SQLFramework
         Dim TotalCustomerPayment As Decimal = 0
         If dtCustomerPayment IsNot Nothing AndAlso dtCustomerPayment.Rows.Count > 0 Then
             TotalCustomerPayment = dtCustomerPayment.Compute("SUM(" & DbColumns.Amount & ")", "")
-            TotalLunas = dtCustomerPayment.Compute("SUM(" & DbColumns.Amount & ")", DbColumns.MustPay & " <= 0 ")
+            Dim LunasSum As Object = dtCustomerPayment.Compute("SUM(" & DbColumns.Amount & ")", DbColumns.MustPay & " <= 0 ")
+            If Not IsDBNull(LunasSum) Then TotalLunas = LunasSum
         End If
 
         Dim validCustomerPayment = From row In dtCustomerPayment
@@ -60,8 +61,10 @@ Partial Public Class Query : Inherits SQLFramework
         Dim TotalValidCustomerPayment As Decimal = 0
         If validCustomerPayment.Count > 0 Then
 
-            TotalValidCustomerPayment = dtCustomerPayment.Compute("SUM(" & DbColumns.Amount & ")", DbColumns.ReconciledDate & " IS NOT NULL")
-            TotalPembayaranSettle = dtCustomerPayment.Compute("SUM(" & DbColumns.Amount & ")", DbColumns.ReconciledDate & " IS NOT NULL AND " & DbColumns.IsChequeVoid & " = FALSE ")
+            Dim ValidSum As Object = dtCustomerPayment.Compute("SUM(" & DbColumns.Amount & ")", DbColumns.ReconciledDate & " IS NOT NULL")
+            If Not IsDBNull(ValidSum) Then TotalValidCustomerPayment = ValidSum
+            Dim SettleSum As Object = dtCustomerPayment.Compute("SUM(" & DbColumns.Amount & ")", DbColumns.ReconciledDate & " IS NOT NULL AND " & DbColumns.IsChequeVoid & " = FALSE ")
+            If Not IsDBNull(SettleSum) Then TotalPembayaranSettle = SettleSum
         End If
 
         Dim JumlahDP As Decimal = 0
