@@ -155,6 +155,9 @@ Partial Public Class Query
                 _BranchIn = ""
                 _SalesBranchIn = ""
             End If
+        Else
+            _BranchIn = ""
+            _SalesBranchIn = ""
         End If
 
         ' Journal vouchers, other deposits and other payments share one branch list. For branches
@@ -163,6 +166,7 @@ Partial Public Class Query
             Dim AllBranchStr As String = ""
             Dim AllBranch As IEnumerable(Of String) = From TempStr As RoleBranch In _LoginBranch Select TempStr.BranchNo
             AllBranchStr = String.Join(",", AllBranch.ToArray)
+            If AllBranchStr = "" Then AllBranchStr = "''"
             _JVBranchIn = " " & DbTable.JournalVoucher & "." & DbColumns.BranchNo & " In (" & AllBranchStr & ")"
             _OtherDepositBranchIn = " " & DbTable.OtherDeposits & "." & DbColumns.BranchNo & " In (" & AllBranchStr & ")"
             _OtherPaymentBranchIn = " " & DbTable.OtherPayments & "." & DbColumns.BranchNo & " In (" & AllBranchStr & ")"
