@@ -77,6 +77,7 @@ Partial Public Class Query
         If AllSettings.Count > 0 Then
             _QuickCalc = AllSettings.ToList()(0).SettingValue
         End If
+        Return True
     End Function
 #End Region
 #Region "Calculator"
