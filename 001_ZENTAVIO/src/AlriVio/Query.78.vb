@@ -135,8 +135,9 @@ Partial Public Class Query
             If StartTransaction = True Then
                 RollBack()
             End If
-            ' When the caller owns the transaction, nothing is rolled back here. The error is only
-            ' raised as an event, so the caller must check for it.
+            ' When the caller owns the transaction, nothing is rolled back here; the error goes
+            ' back to the caller, which rolls back its own transaction.
+            If StartTransaction = False Then Throw
             OnErrorOccured(Me, New ErrorInfo(60, ex.Message, ErrorInfo.ErrorType.Critical))
 
         End Try

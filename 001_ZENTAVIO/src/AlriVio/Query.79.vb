@@ -46,8 +46,10 @@ Partial Public Class Query
             End Using
             If StartTransaction Then Commit()
         Catch ex As Exception
-            ' The exception is reported but not rethrown.
+            ' With its own transaction the exception is reported here; otherwise it is rethrown
+            ' to the caller that owns the transaction.
             If StartTransaction Then RollBack()
+            If Not StartTransaction Then Throw
             OnErrorOccured(Me, New ErrorInfo(60, ex.Message, ErrorInfo.ErrorType.Critical))
         End Try
     End Sub
@@ -86,6 +88,7 @@ Partial Public Class Query
             CheckRecurringDueDate(FromDate, ToDate, False)
             CheckFADueDate(FromDate, ToDate, False)
             Commit()
+            Return True
         Catch ex As Exception
             RollBack()
             RaiseEvent ErrorOccured(Me, New ErrorInfo(60, ex.Message, ErrorInfo.ErrorType.Critical))
