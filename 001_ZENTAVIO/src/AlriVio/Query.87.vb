@@ -70,7 +70,7 @@ Partial Public Class Query
             DeleteAllFifoCogs(CogsFifo, MrList)
             Return Nothing
         Else
-            DeleteAllFifoCogs(CogsFifo, MrList)
+            AddDeleteQuery(DbTable.COGSFifo, DbColumns.RefNo, RefNo)
             Return CogsFifo
         End If
     End Function
@@ -106,7 +106,7 @@ Partial Public Class Query
             OldOrder = TrOrder
             ' Only a change of calendar day replaces the order. Otherwise the existing order and
             ' its OrderNo are kept.
-            If TrOrder.RefDate <> RefDate.Date Then
+            If TrOrder.RefDate.Date <> RefDate.Date Then
                 AddDeleteTransactionObject(TrOrder)
                 InsertData = True
             Else
