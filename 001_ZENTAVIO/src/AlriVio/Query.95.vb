@@ -187,8 +187,8 @@ Partial Public Class Query
             If pur IsNot Nothing Then
                 pur.TotalPoint += Point
 
+                AddUpdateTransactionObject(pur)
             End If
-            AddUpdateTransactionObject(pur)
         End If
 
     End Function
