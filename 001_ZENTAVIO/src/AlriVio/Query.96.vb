@@ -215,8 +215,8 @@ Partial Public Class Query
             End If
             UpdateProductQty(ProductNo, 0, 0, -Qty, 0, 0, 0, 0, 0, LastPurchasePrice, LastSalesPrice)
             If .WarehouseNo <> WarehouseNo Then
-                UpdateWarehouseItem(ProductNo, .WarehouseNo, Qty, 0, Qty, 0, 0, 0, 0, 0)
-                UpdateWarehouseItem(ProductNo, WarehouseNo, -Qty, 0, -Qty, 0, 0, 0, 0, 0)
+                UpdateWarehouseItem(ProductNo, .WarehouseNo, Qty, 0, -Qty, 0, 0, 0, 0, 0)
+                UpdateWarehouseItem(ProductNo, WarehouseNo, -Qty, 0, 0, 0, 0, 0, 0, 0)
             Else
                 UpdateWarehouseItem(ProductNo, .WarehouseNo, 0, 0, -Qty, 0, 0, 0, 0, 0)
             End If
