@@ -75,7 +75,7 @@ Partial Public Class Query
 									.TotalIn = RoundDecimal(.QtyIn * .COGS, 4)
 								ElseIf prevAvg.QtyLeft < 0 Then
 									''Kalau Qty Di Prev Kurang Dari 0
-									.COGS = .QtyLeft * .BasePrice
+									.COGS = .BasePrice
 								Else
 									Dim qty = .TotalIn + (prevAvg.QtyLeft * prevAvg.COGS)
 									.COGS = RoundDecimal(qty / .QtyLeft, 4)
@@ -242,7 +242,7 @@ Partial Public Class Query
 		userSession.SessionID = GetCurrentSessionID()
 
 		AddInsertTransactionObject(userSession)
-
+		Return True
 	End Function
 
 	''' <summary>
@@ -365,7 +365,7 @@ Partial Public Class Query
 			Else
 				AddInsertTransactionObject(LogUser)
 			End If
-
+			Return True
 		End If
 	End Function
 

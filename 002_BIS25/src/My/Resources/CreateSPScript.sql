@@ -38,7 +38,7 @@ BEGIN
                     SET @BasePrice = @COGS;
                     SET @TotalIn = ROUND(@QtyIn * @COGS, 4);
                 END
-                ELSE IF @PrevQtyLeft < 0 SET @COGS = @QtyLeft * @BasePrice;
+                ELSE IF @PrevQtyLeft < 0 SET @COGS = @BasePrice;
                 ELSE SET @COGS = ROUND((@TotalIn + @PrevQtyLeft * @PrevCOGS) / @QtyLeft, 4);
             END
             ELSE SET @COGS = ROUND(@TotalIn / @QtyIn, 4);
