@@ -81,12 +81,13 @@ Partial Public Class Query : Inherits SQLFramework
                                             DateSerial(DateAdd(DateInterval.Month, (i + 1), Startdate).Year, DateAdd(DateInterval.Month, (i + 1), Startdate).Month, 0),
                                             consolidation)
          ' The rows that follow read these lists by printlist position. Each printlist account is
-         ' therefore expected to match exactly one budget entry with the same Akun.
+         ' therefore expected to match at most one budget entry with the same Akun; a missing one
+         ' leaves Nothing at that position.
          NSD(i) = (From x In printlist Group Join y In NSD(i) _
              On x.Akun Equals y.Akun _
              Into Group _
-             From z In Group _
-             Select x.CloneProperties(z)).ToList
+             From z In Group.DefaultIfEmpty() _
+             Select If(z Is Nothing, Nothing, x.CloneProperties(z))).ToList
       Next
       If Not NSD Is Nothing AndAlso NSD.Count > 0 Then
          For i As Integer = 0 To printlist.Count - 1
@@ -150,8 +151,8 @@ Partial Public Class Query : Inherits SQLFramework
          LRD(i) = (From x In printlist Group Join y In LRD(i) _
                   On x.Akun Equals y.Akun _
                   Into Group _
-                  From z In Group _
-                  Select x.CloneProperties(z)).ToList
+                  From z In Group.DefaultIfEmpty() _
+                  Select If(z Is Nothing, Nothing, x.CloneProperties(z))).ToList
       Next
       If Not LRD Is Nothing AndAlso LRD.Count > 0 Then
          For i As Integer = 0 To printlist.Count - 1
@@ -228,8 +229,8 @@ Partial Public Class Query : Inherits SQLFramework
          LRD(i) = (From x In printlist Group Join y In LRD(i) _
                   On x.Akun Equals y.Akun _
                   Into Group _
-                  From z In Group _
-                  Select x.CloneProperties(z)).ToList
+                  From z In Group.DefaultIfEmpty() _
+                  Select If(z Is Nothing, Nothing, x.CloneProperties(z))).ToList
       Next
       If Not LRD Is Nothing AndAlso LRD.Count > 0 Then
          For i As Integer = 0 To printlist.Count - 1
@@ -278,8 +279,8 @@ Partial Public Class Query : Inherits SQLFramework
          LRAND(i) = (From x In printlist Group Join y In LRAND(i) _
              On x.Akun Equals y.Akun _
              Into Group _
-             From z In Group _
-             Select x.CloneProperties(z)).ToList
+             From z In Group.DefaultIfEmpty() _
+             Select If(z Is Nothing, Nothing, x.CloneProperties(z))).ToList
       Next
       If Not LRAND Is Nothing Then
          For i As Integer = 0 To printlist.Count - 1
