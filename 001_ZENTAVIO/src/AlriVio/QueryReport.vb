@@ -30,7 +30,7 @@ Partial Public Class Query
                     ' and vouchers without an expiry date are left out.
                     li = (From p In context.Vouchers Where p.IsUsed = True AndAlso p.ExpiredDate.HasValue AndAlso p.ExpiredDate.Value.Date >= FromDate.Value.Date AndAlso p.ExpiredDate.Value.Date <= Todate.Value.Date
                           From h In context.CompanyProfiles Select New PrintVoucher With {
-                              .Amount = p.Amount.Value,
+                              .Amount = If(p.Amount.HasValue, p.Amount.Value, 0D),
                               .ExpiredDate = p.ExpiredDate.Value.ToString,
                               .VoucherId = p.VoucherID,
                               .CompanyAddress = h.Address,
