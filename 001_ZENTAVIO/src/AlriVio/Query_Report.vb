@@ -164,11 +164,7 @@ Partial Public Class Query
                 Else
                     Dim XX = From p In _IncomeList
                              Where p.NoAkun = x.ParentAccountNo
-                             Select New PrintAccount With {
-                                 .ParentAccount = p.ParentAccount,
-                                 .NoAkun = p.NoAkun,
-                                 .Idx = p.Idx
-                             }
+                             Select p
                     If XX.Count > 0 Then
                         hsl.Idx = XX.ToList(0).Idx + 1
                         _IncomeList.Insert(_IncomeList.IndexOf(XX.ToList(0)) + 1, hsl)
@@ -184,11 +180,7 @@ Partial Public Class Query
                 While True
                     Dim XX = From p In _IncomeList
                              Where p.NoAkun = ChildAccNo
-                             Select New PrintAccount With {
-                                 .ParentAccount = p.ParentAccount,
-                                 .NoAkun = p.NoAkun,
-                                 .Idx = p.Idx
-                             }
+                             Select p
                     If XX.Count > 0 Then
                         XX.ToList(0).Value += Total
                         ChildAccNo = XX.ToList(0).ParentAccount
@@ -320,11 +312,7 @@ Partial Public Class Query
                 Else
                     Dim XXE = From p In _IncomeList
                               Where p.NoAkun = ProductBtn.ParentAccountNo
-                              Select New PrintAccount With {
-                                  .ParentAccount = p.ParentAccount,
-                                  .NoAkun = p.NoAkun,
-                                  .Idx = p.Idx
-                              }
+                              Select p
                     If XXE.Count > 0 Then
                         hsl.Idx = XXE.ToList(0).Idx + 1
                         _IncomeList.Insert(_IncomeList.IndexOf(XXE.ToList(0)) + 1, hsl)
@@ -339,11 +327,7 @@ Partial Public Class Query
                 While True
                     Dim XX = From p In _IncomeList
                              Where p.NoAkun = ChildAccNo
-                             Select New PrintAccount With {
-                                 .ParentAccount = p.ParentAccount,
-                                 .NoAkun = p.NoAkun,
-                                 .Idx = p.Idx
-                             }
+                             Select p
                     If XX.Count > 0 Then
                         XX.ToList(0).Value += Total
                         ChildAccNo = XX.ToList(0).ParentAccount
@@ -498,11 +482,7 @@ Partial Public Class Query
                 Else
                     Dim XXE = From p In _IncomeList
                               Where p.NoAkun = x.ParentAccountNo
-                              Select New PrintAccount With {
-                                  .ParentAccount = p.ParentAccount,
-                                  .NoAkun = p.NoAkun,
-                                  .Idx = p.Idx
-                              }
+                              Select p
                     If XXE.Count > 0 Then
                         hsl.Idx = XXE.ToList(0).Idx + 1
                         _IncomeList.Insert(_IncomeList.IndexOf(XXE.ToList(0)) + 1, hsl)
@@ -517,11 +497,7 @@ Partial Public Class Query
                 While True
                     Dim XX = From p In _IncomeList
                              Where p.NoAkun = ChildAccNo
-                             Select New PrintAccount With {
-                                 .ParentAccount = p.ParentAccount,
-                                 .NoAkun = p.NoAkun,
-                                 .Idx = p.Idx
-                             }
+                             Select p
                     If XX.Count > 0 Then
                         XX.ToList(0).Value += Total
                         ChildAccNo = XX.ToList(0).ParentAccount
@@ -692,11 +668,7 @@ Partial Public Class Query
                 Else
                     Dim XXE = From p In _IncomeList
                               Where p.NoAkun = x.ParentAccountNo
-                              Select New PrintAccount With {
-                                  .ParentAccount = p.ParentAccount,
-                                  .NoAkun = p.NoAkun,
-                                  .Idx = p.Idx
-                              }
+                              Select p
                     If XXE.Count > 0 Then
                         hsl.Idx = XXE.ToList(0).Idx + 1
                         _IncomeList.Insert(_IncomeList.IndexOf(XXE.ToList(0)) + 1, hsl)
@@ -711,11 +683,7 @@ Partial Public Class Query
                 While True
                     Dim XX = From p In _IncomeList
                              Where p.NoAkun = ChildAccNo
-                             Select New PrintAccount With {
-                                 .ParentAccount = p.ParentAccount,
-                                 .NoAkun = p.NoAkun,
-                                 .Idx = p.Idx
-                             }
+                             Select p
                     If XX.Count > 0 Then
                         XX.ToList(0).Value += Total
                         ChildAccNo = XX.ToList(0).ParentAccount
@@ -844,11 +812,7 @@ Partial Public Class Query
                 Else
                     Dim XXE = From p In _IncomeList
                               Where p.NoAkun = x.ParentAccountNo
-                              Select New PrintAccount With {
-                                  .ParentAccount = p.ParentAccount,
-                                  .NoAkun = p.NoAkun,
-                                  .Idx = p.Idx
-                              }
+                              Select p
                     If XXE.Count > 0 Then
                         hsl.Idx = XXE.ToList(0).Idx + 1
                         _IncomeList.Insert(_IncomeList.IndexOf(XXE.ToList(0)) + 1, hsl)
@@ -863,11 +827,7 @@ Partial Public Class Query
                 While True
                     Dim XX = From p In _IncomeList
                              Where p.NoAkun = ChildAccNo
-                             Select New PrintAccount With {
-                                 .ParentAccount = p.ParentAccount,
-                                 .NoAkun = p.NoAkun,
-                                 .Idx = p.Idx
-                             }
+                             Select p
                     If XX.Count > 0 Then
                         XX.ToList(0).Value += Total
                         ChildAccNo = XX.ToList(0).ParentAccount
