@@ -80,7 +80,7 @@ Public Class MembershipQuery
                                 sub1 += sub2
                             End If
                         Next
-                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1))
+                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1.ToLower))
                     End If
 
                     If InStr(Template(i), "mm", CompareMethod.Text) > 0 Then
@@ -104,7 +104,7 @@ Public Class MembershipQuery
                                 sub1 += sub2
                             End If
                         Next
-                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1))
+                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1.ToLower))
                     End If
                 End If
             End If
@@ -146,7 +146,7 @@ Public Class MembershipQuery
                     If charnum.Trim = "" Then
                         Return TempID & "1"
                     Else
-                        Return TempID & (CInt(charnum) + 1).ToString(zero)
+                        Return TempID & (CDec(charnum) + 1).ToString(zero)
                     End If
                 End If
             Else
@@ -163,7 +163,7 @@ Public Class MembershipQuery
                 If charnum.Trim = "" Then
                     Return TempID & "1"
                 Else
-                    Return TempID & (CInt(charnum) + 1).ToString(zero)
+                    Return TempID & (CDec(charnum) + 1).ToString(zero)
                 End If
             End If
         Next
@@ -176,9 +176,9 @@ Public Class MembershipQuery
                 JudulFormat += "0"
             Next
             If JudulFormat <> "" Then
-                Return (CInt(charnum) + 1).ToString(JudulFormat)
+                Return (CDec(charnum) + 1).ToString(JudulFormat)
             Else
-                Return (CInt(charnum) + 1).ToString
+                Return (CDec(charnum) + 1).ToString
             End If
         Else
             Return 1.ToString
@@ -212,7 +212,7 @@ Public Class MembershipQuery
                                 sub1 += sub2
                             End If
                         Next
-                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1))
+                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1.ToLower))
                     End If
 
                     If InStr(Template(i), "mm", CompareMethod.Text) > 0 Then
@@ -236,7 +236,7 @@ Public Class MembershipQuery
                                 sub1 += sub2
                             End If
                         Next
-                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1))
+                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1.ToLower))
                     End If
                     ' isparsed is set only for date segments, so only patterns with a date part
                     ' filter by prefix, and their numbering restarts whenever the date part
@@ -301,7 +301,7 @@ Public Class MembershipQuery
 
     ''' <summary>
     ''' With IsCommit True, a transaction is begun here and an Insert is logged. Otherwise an Update
-    ''' is logged and no transaction is begun, though Commit still runs. Sales rows are added only
+    ''' is logged and the caller's transaction is left for it to commit. Sales rows are added only
     ''' when both the sale and its detail are given. Failures roll back, are reported through
     ''' OnErrorOccured and return False.
     ''' </summary>
@@ -318,7 +318,9 @@ Public Class MembershipQuery
                 AddInsertTransactionObject(NewSales)
                 AddInsertTransactionObject(NewSalesDet)
             End If
-            Commit()
+            If IsCommit Then
+                Commit()
+            End If
             Return True
         Catch ex As Exception
             RollBack()
@@ -343,7 +345,9 @@ Public Class MembershipQuery
                 AddInsertTransactionObject(NewSales)
                 AddInsertTransactionObject(NewSalesDet)
             End If
-            Commit()
+            If IsCommit Then
+                Commit()
+            End If
             Return True
         Catch ex As Exception
             RollBack()
@@ -354,6 +358,9 @@ Public Class MembershipQuery
 
     Public Function SavePOSSalesGuest(NewSalesGuest As POSSalesGuest, NewSales As POSSales, NewSalesDet As POSSalesDetail, IsCommit As Boolean) As Boolean
         Try
+            If IsCommit Then
+                BeginTransaction()
+            End If
             ' A preset SalesNo is kept by turning identity insert on for this one insert.
             ' Otherwise the database assigns the number, and GetIdentityNo reads it back for the
             ' guest and detail rows.
@@ -371,7 +378,6 @@ Public Class MembershipQuery
             End If
             NewSalesGuest.POSSalesNo = NewSales.SalesNo
             If IsCommit Then
-                BeginTransaction()
                 InsertLog(EnumActionType.Insert, NewSalesGuest.POSSalesNo.ToString, Nothing, EnumSource.POSSales, "POS Sales", Nothing, Nothing)
             Else
                 InsertLog(EnumActionType.Update, NewSalesGuest.POSSalesNo.ToString, Nothing, EnumSource.POSSales, "POS Sales", Nothing, Nothing)
@@ -383,7 +389,9 @@ Public Class MembershipQuery
                 AddInsertTransactionObject(NewSalesDet)
                 AddInsertTransactionObject(NewSalesGuest)
             End If
-            Commit()
+            If IsCommit Then
+                Commit()
+            End If
             Return True
         Catch ex As Exception
             RollBack()
@@ -407,7 +415,9 @@ Public Class MembershipQuery
                 AddInsertTransactionObject(NewSalesDet)
                 AddInsertTransactionObject(NewSalesGuest)
             End If
-            Commit()
+            If IsCommit Then
+                Commit()
+            End If
             Return True
         Catch ex As Exception
             RollBack()
