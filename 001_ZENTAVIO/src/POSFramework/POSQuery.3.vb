@@ -30,7 +30,9 @@ Partial Public Class POSQuery
                 BeginTransaction()
             End If
             BulkInsertObject(Poslayout.ToArray)
-            Commit()
+            If IsCommit Then
+                Commit()
+            End If
             Return True
         Catch ex As Exception
             RollBack()
@@ -48,7 +50,9 @@ Partial Public Class POSQuery
                 InsertLog(EnumActionType.Transaction, NewReservasi.TableReservationNo.ToString, Nothing, EnumSource.TableReservation, "Reservasi", Nothing, Nothing)
             End If
             AddInsertTransactionObject(NewReservasi)
-            Commit()
+            If IsCommit Then
+                Commit()
+            End If
             Return True
         Catch ex As Exception
             RollBack()

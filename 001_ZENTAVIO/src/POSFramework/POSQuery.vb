@@ -85,7 +85,9 @@ Partial Public Class POSQuery
                 InsertLog(EnumActionType.Update, lotterywinner.LotteryWinnerNo.ToString, Nothing, EnumSource.LotteryWinner, "Pemenang Undian", Nothing, Nothing)
             End If
             AddInsertTransactionObject(lotterywinner)
-            Commit()
+            If IsCommit Then
+                Commit()
+            End If
             Return True
         Catch ex As Exception
             RollBack()
@@ -104,7 +106,9 @@ Partial Public Class POSQuery
                 InsertLog(EnumActionType.Update, lottery.LotteryNo.ToString, Nothing, EnumSource.Lottery, "Undian", Nothing, OldObject)
             End If
             AddInsertTransactionObject(lottery)
-            Commit()
+            If IsCommit Then
+                Commit()
+            End If
             Return True
         Catch ex As Exception
             RollBack()
