@@ -136,6 +136,7 @@ Partial Public Class POSQuery
         ' set available.
         Dim RoomCleaningHistory As New RoomCleaningHistory With {.RoomCleaningHistoryID = GenerateNo(DbTable.RoomCleaningHistory, DbColumns.RoomCleaningHistoryID), .RoomNo = RoomNo, .StartTime = Now, .Description = Description}
         AddInsertTransactionObject(RoomCleaningHistory)
+        CreateRoomCleaningHistory = True
     End Function
 
     Public Function MoveTherapyst(OldTherapyst As Therapyst, NewTherapyst As Therapyst) As Boolean
@@ -199,7 +200,7 @@ Partial Public Class POSQuery
         If IsCommit Then
             Dim TotalSales As Double = 0
             TotalSales = SelectRecord("Count", DbTable.QueueCurrent, DbColumns.CurrentQueueNo, DbColumns.CurrentQueueNo, EditedQueue.CurrentQueueNo)
-            If TotalSales > 0 Then
+            If TotalSales = 0 Then
                 Return False
             End If
         End If
@@ -240,7 +241,9 @@ Partial Public Class POSQuery
             End If
 
             AddInsertTransactionObject(CurrentQueue)
-            Commit()
+            If IsCommit Then
+                Commit()
+            End If
             Return True
         Catch ex As Exception
             RollBack()
@@ -262,7 +265,9 @@ Partial Public Class POSQuery
             ' succeed or fail together.
             AddIncrementUpdate(DbTable.QueueDepartment, DbColumns.CurrentNo, DbColumns.QueueDepartmentNo, Queue.QueueDepartmentNo, 1)
             AddInsertTransactionObject(Queue)
-            Commit()
+            If IsCommit Then
+                Commit()
+            End If
 
             Return True
         Catch ex As Exception
