@@ -24,7 +24,7 @@ Public Class SPT1771IVBagianB
             If (String.Equals(Me._fgv, value) = False) Then
                 Me.SendPropertyChanging()
                 Me._fgv = value
-                Me.SendPropertyChanged("SPT1771IVBagianB")
+                Me.SendPropertyChanged("fgv")
             End If
         End Set
     End Property
