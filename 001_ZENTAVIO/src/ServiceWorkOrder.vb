@@ -199,7 +199,7 @@ Public Class ServiceWorkOrder
             If (String.Equals(Me._Alias, value) = false) Then
                 Me.SendPropertyChanging
                 Me._Alias = value
-                Me.SendPropertyChanged("[Alias]")
+                Me.SendPropertyChanged("Alias")
             End If
         End Set
     End Property
