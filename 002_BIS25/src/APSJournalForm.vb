@@ -83,6 +83,7 @@ Public Class APSJournalForm
         Try
             SQL2.ConnectionString = CS
             SQL2.Open()
+            DatabaseComboBox.Items.Clear()
             DatabaseComboBox.Items.AddRange(SQL2.GetAllDatabase)
             SQL2.Close()
         Catch ex As Exception
@@ -142,7 +143,7 @@ Public Class APSJournalForm
         Else
             MinDate = New Date(Day.Year, Day.Month, BeforeDate)
             Day = Day.AddMonths(1)
-            MaxDate = New Date(Day.Year, Today.Month, AfterDate)
+            MaxDate = New Date(Day.Year, Day.Month, AfterDate)
         End If
 
         FromDateTimePicker.Value = MinDate
@@ -238,6 +239,7 @@ Public Class APSJournalForm
             SQL2.Close()
         Catch ex As Exception
             ' On failure the dialog stays open with cursor and status reset so the user can retry.
+            SQL2.Close()
             Cursor = Cursors.Default
             GlobalModule.SetStatusReady()
             MsgBox(ex.Message, MsgBoxStyle.Critical, GlobalModule.MessageboxTitle)
