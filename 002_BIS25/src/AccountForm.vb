@@ -98,6 +98,8 @@ Public Class AccountForm
     IsProductionCheckBox.Checked = obj.IsProduction
     If _EditedObject.ParentAccountNo <> Nothing Then
       SubAccountMultiColumnComboBox.SelectedValue = obj.ParentAccountNo
+    Else
+      SubAccountMultiColumnComboBox.SelectedIndex = -1
     End If
     IsSuspendCheckBox.Checked = obj.IsSuspended
     BalanceMultiTypeTextBox.Text = obj.Balance.ToString(DecimalFormat)
