@@ -56,6 +56,7 @@ Partial Public Class AdjustmentForm
             _SelectedSQ.AddRange(f.CheckedObjects.ToArray)
             For i = 0 To _SelectedSQ.Count - 1
                 Dim Sel As String = _SelectedSQ(i)
+                If (From r As DataGridViewRow In VDataGridView1.Rows Where Not r.IsNewRow AndAlso Convert.ToString(r.Cells(ItemTransferOutNoColumn.Index).Value) = Sel).Any Then Continue For
                 Dim dets = SQL.SelectItemTransferOutDetailByItemTransferOutNo(Sel, True)
                 Dim tro = SQL.SelectObject(Of ItemTransferOut)(DbColumns.ItemTransferOutNo, Sel)
                 Dim dtcomb = SQL.SelectInherit(Query.EnumSelectInheritType.ItemTransferOutDetailCombinationView, " WHERE " & DbTable.ItemTransferOutDetailCombination & "." & DbColumns.ItemTransferOutNo & "='" & Sel & "'")
