@@ -664,6 +664,7 @@ Public Class AdjustmentTabPage
         A.ImportType = ImportForm2.Type.CopyAdjustment
         ' The selection is cleared only when the copy dialog returns OK.
         If A.ShowDialog = DialogResult.OK Then GridView1.ClearSelection()
+        A.Dispose()
 
     End Sub
 End Class
