@@ -464,14 +464,13 @@ Partial Class AdvanceReportForm
                             Condition = SQL.PutAndOrWhere(Condition, "(" & DbColumns.ExpiredDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ExpiredDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "') OR " & DbColumns.ExpiredDate & " IS NULL")
 
                         Case EnumBISQueries.OnTimeEffectiveListing
-                            ' A row matches when either its FromDate column or its ToDate column
-                            ' lies inside the range. A record that starts before the range and
-                            ' ends after it has neither end inside, so it is not returned. With a
-                            ' range of day 10 to day 20, a record running from day 1 to day 30 is
-                            ' left out, while one running from day 15 to day 40 is kept.
+                            ' A row matches when its period overlaps the range: its FromDate
+                            ' column is on or before Todate and its ToDate column is on or after
+                            ' FromDate. With a range of day 10 to day 20, a record running from
+                            ' day 1 to day 30 is kept, as is one running from day 15 to day 40.
                             ' DbColumns.FromDate and DbColumns.ToDate name table columns here, not
                             ' the form's FromDate and Todate values.
-                            Condition = SQL.PutAndOrWhere(Condition, "(" & DbColumns.FromDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.FromDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "') OR (" & DbColumns.ToDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ToDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "')")
+                            Condition = SQL.PutAndOrWhere(Condition, "(" & DbColumns.FromDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ToDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "')")
 
                         Case EnumBISQueries.ItemTransferOutListing
                             Condition = SQL.PutAndOrWhere(Condition, DbColumns.ReleaseDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ReleaseDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
@@ -558,9 +557,9 @@ Partial Class AdvanceReportForm
                             Condition = SQL.PutAndOrWhere(Condition, DbColumns.ProductionDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ProductionDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")
 
                         Case EnumBISQueries.PromotionInfo
-                            ' Same two-ended match as OnTimeEffectiveListing, here on StartDate
-                            ' and ToDate. A promotion that spans the whole range is not returned.
-                            Condition = SQL.PutAndOrWhere(Condition, "(" & DbColumns.StartDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.StartDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "') OR (" & DbColumns.ToDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ToDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "')")
+                            ' Same overlap match as OnTimeEffectiveListing, here on StartDate
+                            ' and ToDate. A promotion that spans the whole range is returned.
+                            Condition = SQL.PutAndOrWhere(Condition, "(" & DbColumns.StartDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ToDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "')")
 
                         Case EnumBISQueries.PurchaseAnalysisBySupplier
                             Condition = SQL.PutAndOrWhere(Condition, DbColumns.PurchaseDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.PurchaseDate & " <= '" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'")

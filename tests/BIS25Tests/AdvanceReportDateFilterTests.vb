@@ -142,4 +142,36 @@ Public Class AdvanceReportDateFilterTests
         Next
         If Restricted <> "" Then Assert.Contains(Restricted & ".", Condition)
     End Sub
+
+    ''' <summary>The listing of price schedules in effect over a range keeps a schedule that runs from before the range to after it.</summary>
+    <Fact>
+    Public Sub EffectiveListingKeepsAScheduleSpanningTheRange()
+        Dim SQL = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), Query)
+        Dim Role = SQL.LoginRole
+        SQL.LoginRole = AllData
+        Asked = Nothing
+        Dim Patches As New Harmony("BIS25Tests.AdvanceReportEffective")
+        Try
+            Patches.Patch(GetType(Query).GetMethods.Single(Function(M) M.Name = "SelectInherit" AndAlso Not M.IsGenericMethod AndAlso M.GetParameters.Length = 3 AndAlso M.GetParameters()(2).ParameterType Is GetType(Boolean)), New HarmonyMethod(GetType(AdvanceReportDateFilterTests), NameOf(Inherit)))
+            Using f As New BIS25.AdvanceReportForm
+                Dim Handle = Part(Of Control)(f, "GridControl1").Handle
+                f.QueryID = Query.EnumSelectInheritType.OnTimeEffectiveListing
+                f.FromDate = #1/1/2026#
+                f.Todate = #1/31/2026#
+                f.RefreshData()
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.AdvanceReportEffective")
+            SQL.LoginRole = Role
+        End Try
+        ' The condition asked for, run on the stored schedules: one from December to February, one in March.
+        Dim Schedules As New DataTable
+        Schedules.Columns.Add("No", GetType(Integer))
+        Schedules.Columns.Add("FromDate", GetType(Date))
+        Schedules.Columns.Add("ToDate", GetType(Date))
+        Schedules.Rows.Add(1, #12/1/2025#, #2/28/2026#)
+        Schedules.Rows.Add(2, #3/1/2026#, #3/31/2026#)
+        Dim Kept = Schedules.Select(Regex.Replace(Asked, "^\s*WHERE\s+", "", RegexOptions.IgnoreCase))
+        Assert.Equal(1, CInt(Assert.Single(Kept)("No")))
+    End Sub
 End Class
