@@ -75,11 +75,11 @@ Partial Public Class AdvanceReportForm
         ' QueryID.
         If Not _EditedObject Is Nothing Then
             TempReportName = AdvanceReportFolder + "TempEditedAdvanceReport" + _EditedObject.AdvanceReportNo.ToString + "-" + TempNo.ToString + ".repx"
-            TempReportName = AdvanceReportFolder + "TempEditedPivotAdvanceReport" + _EditedObject.AdvanceReportNo.ToString + "-" + TempNo.ToString + ".repx"
+            TempPivotReportName = AdvanceReportFolder + "TempEditedPivotAdvanceReport" + _EditedObject.AdvanceReportNo.ToString + "-" + TempNo.ToString + ".repx"
             TempXMLReportName = AdvanceReportFolder + "TempEditedXMLAdvanceReport" + _EditedObject.AdvanceReportNo.ToString + "-" + TempNo.ToString + ".xml"
         Else
             TempReportName = AdvanceReportFolder + "TempAdvanceReport" + CStr(QueryID) + "-" + TempNo.ToString + ".repx"
-            TempReportName = AdvanceReportFolder + "TempPivotAdvanceReport" + CStr(QueryID) + "-" + TempNo.ToString + ".repx"
+            TempPivotReportName = AdvanceReportFolder + "TempPivotAdvanceReport" + CStr(QueryID) + "-" + TempNo.ToString + ".repx"
             TempXMLReportName = AdvanceReportFolder + "TempXMLAdvanceReport" + CStr(QueryID) + "-" + TempNo.ToString + ".xml"
         End If
 
