@@ -60,14 +60,14 @@ Partial Public Class AdvanceReportForm
                 ' A value cell with no field, such as a grand total, gets no extra items at all.
                 If SelectedInfo.ValueInfo.Field Is Nothing Then Exit Sub
 
-                If Not IsFieldUnboundExpression(SelectedInfo.HeaderField) Then
+                If Not IsFieldUnboundExpression(CType(SelectedInfo.ValueInfo.Field, PivotGridField)) Then
                     ' Format is offered only for bound DateTime, Int32, Decimal or Byte fields.
                     ' Unbound fields qualify only when their UnboundType is Decimal, Integer or
                     ' DateTime. Rename is always added, and Remove only for unbound expression
                     ' fields.
                     If SelectedInfo.ValueInfo.Field.DataType Is GetType(System.DateTime) Or SelectedInfo.ValueInfo.Field.DataType Is GetType(System.Int32) Or SelectedInfo.ValueInfo.Field.DataType Is GetType(System.Decimal) Or SelectedInfo.ValueInfo.Field.DataType Is GetType(System.Byte) Then e.Menu.Items.Add(CreateDXMenuItemFormat(GlobalModule.DxitemMenuFormatName, CType(SelectedInfo.ValueInfo.Field, PivotGridField)))
                 Else
-                    If CType(SelectedInfo.ValueInfo.Field, PivotGridField).UnboundType = DevExpress.Data.UnboundColumnType.Decimal Or CType(SelectedInfo.ValueInfo.Field, PivotGridField).UnboundType = DevExpress.Data.UnboundColumnType.Integer Or CType(SelectedInfo.ValueInfo.Field, PivotGridField).UnboundType = DevExpress.Data.UnboundColumnType.DateTime Then e.Menu.Items.Add(CreateDXMenuItemFormat(GlobalModule.DxitemMenuFormatName, SelectedInfo.HeaderField))
+                    If CType(SelectedInfo.ValueInfo.Field, PivotGridField).UnboundType = DevExpress.Data.UnboundColumnType.Decimal Or CType(SelectedInfo.ValueInfo.Field, PivotGridField).UnboundType = DevExpress.Data.UnboundColumnType.Integer Or CType(SelectedInfo.ValueInfo.Field, PivotGridField).UnboundType = DevExpress.Data.UnboundColumnType.DateTime Then e.Menu.Items.Add(CreateDXMenuItemFormat(GlobalModule.DxitemMenuFormatName, CType(SelectedInfo.ValueInfo.Field, PivotGridField)))
                 End If
 
                 e.Menu.Items.Add(CreateDXMenuItem(GlobalModule.DxItemMenuRenameName, CType(SelectedInfo.ValueInfo.Field, PivotGridField)))
@@ -86,10 +86,10 @@ Partial Public Class AdvanceReportForm
             ElseIf SelectedInfo.HeadersAreaInfo IsNot Nothing Then
                 If SelectedInfo.HeadersAreaInfo.Field Is Nothing Then Exit Sub
 
-                If Not IsFieldUnboundExpression(SelectedInfo.HeaderField) Then
+                If Not IsFieldUnboundExpression(CType(SelectedInfo.HeadersAreaInfo.Field, PivotGridField)) Then
                     If SelectedInfo.HeadersAreaInfo.Field.DataType Is GetType(System.DateTime) Or SelectedInfo.HeadersAreaInfo.Field.DataType Is GetType(System.Int32) Or SelectedInfo.HeadersAreaInfo.Field.DataType Is GetType(System.Decimal) Or SelectedInfo.HeadersAreaInfo.Field.DataType Is GetType(System.Byte) Then e.Menu.Items.Add(CreateDXMenuItemFormat(GlobalModule.DxitemMenuFormatName, CType(SelectedInfo.HeadersAreaInfo.Field, PivotGridField)))
                 Else
-                    If CType(SelectedInfo.HeadersAreaInfo.Field, PivotGridField).UnboundType = DevExpress.Data.UnboundColumnType.Decimal Or CType(SelectedInfo.HeadersAreaInfo.Field, PivotGridField).UnboundType = DevExpress.Data.UnboundColumnType.Integer Or CType(SelectedInfo.HeadersAreaInfo.Field, PivotGridField).UnboundType = DevExpress.Data.UnboundColumnType.DateTime Then e.Menu.Items.Add(CreateDXMenuItemFormat(GlobalModule.DxitemMenuFormatName, SelectedInfo.HeaderField))
+                    If CType(SelectedInfo.HeadersAreaInfo.Field, PivotGridField).UnboundType = DevExpress.Data.UnboundColumnType.Decimal Or CType(SelectedInfo.HeadersAreaInfo.Field, PivotGridField).UnboundType = DevExpress.Data.UnboundColumnType.Integer Or CType(SelectedInfo.HeadersAreaInfo.Field, PivotGridField).UnboundType = DevExpress.Data.UnboundColumnType.DateTime Then e.Menu.Items.Add(CreateDXMenuItemFormat(GlobalModule.DxitemMenuFormatName, CType(SelectedInfo.HeadersAreaInfo.Field, PivotGridField)))
                 End If
 
                 e.Menu.Items.Add(CreateDXMenuItem(GlobalModule.DxItemMenuRenameName, SelectedInfo.HeadersAreaInfo.Field))
