@@ -417,11 +417,11 @@ Partial Public Class AdvanceReportForm
             ' ConvertGridviewToXtraReport rebuilds the grid from scratch. Without this, a reloaded
             ' layout would add a second copy of the grid.
             If rep.Bands(BandKind.Detail) Is Nothing Then rep.Bands.Add(New DetailBand)
-            If Not rep.Bands(BandKind.GroupHeader) Is Nothing Then
+            While Not rep.Bands(BandKind.GroupHeader) Is Nothing
                 Dim RemovedBand As Band
                 RemovedBand = rep.Bands(BandKind.GroupHeader)
                 rep.Bands.Remove(RemovedBand)
-            End If
+            End While
             rep.Bands(BandKind.Detail).Controls.Clear()
             If Not rep.Bands(BandKind.ReportFooter) Is Nothing Then
                 Dim RemovedBand As Band

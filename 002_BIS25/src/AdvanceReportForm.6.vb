@@ -319,10 +319,10 @@ Partial Public Class AdvanceReportForm
             End If
 
             crep.Bands(BandKind.Detail).Controls.Clear()
-            If Not crep.Bands(BandKind.GroupHeader) Is Nothing Then
+            While Not crep.Bands(BandKind.GroupHeader) Is Nothing
                 Dim groupBand = crep.Bands(BandKind.GroupHeader)
                 crep.Bands.Remove(groupBand)
-            End If
+            End While
 
             ConvertGridviewToXtraReport(crep, GridView1)
         End If
