@@ -80,7 +80,7 @@ Partial Public Class AdvanceReportForm
         xtable2.AnchorVertical = VerticalAnchorStyles.None
         xtable2.LocationF = New PointF(10, 0)
         If crep.Bands.Item(BandKind.ReportHeader) Is Nothing Then
-            crep.Bands.Add(New PageHeaderBand)
+            crep.Bands.Add(New ReportHeaderBand)
         Else
             ' Clearing the existing band keeps repeated calls from stacking old tables under the
             ' new ones.
