@@ -146,7 +146,7 @@ Public Class AdvanceReportTabPage
         RefreshData()
     End Sub
     Private Sub EditReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If CInt(CType(objects, DataRowView).Row.Item(DbColumns.ReportNo)) = 34 Then Return
+        If objects IsNot Nothing AndAlso CInt(CType(objects, DataRowView).Row.Item(DbColumns.ReportNo)) = 34 Then Return
         If objects IsNot Nothing Then
             Dim objectItem = DataRowToObject(Of ReportView)(CType(objects, DataRowView).Row)
             Dim f As New FilterReportForm
