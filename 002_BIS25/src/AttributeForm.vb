@@ -92,8 +92,9 @@ Public Class AttributeForm
 
             ' Edit mode needs EditedObject set with at least AttributeNo before the form loads. If
             ' the record is no longer found, the fields stay empty.
-            _EditedObject = SQL.SelectObject(Of ZENTAVIO.Attribute)(DbColumns.AttributeNo, _EditedObject.AttributeNo, "")
-            If _EditedObject IsNot Nothing Then
+            Dim loadedObject = SQL.SelectObject(Of ZENTAVIO.Attribute)(DbColumns.AttributeNo, _EditedObject.AttributeNo, "")
+            If loadedObject IsNot Nothing Then
+                _EditedObject = loadedObject
                 LoadData(_EditedObject)
             End If
         ElseIf _state = StatusForm.View Then
