@@ -156,7 +156,7 @@ Public Class AttributeTabPage
                     rowdeleted.Add(GridView1.GetRow(i))
                 Next
             Else
-                rowdeleted.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then rowdeleted.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i In GridView1.GetSelectedRows
