@@ -52,6 +52,7 @@ Partial Public Class BISGlobalFunction
     Public Shared Sub ShowCustomerMembership()
         GlobalModule.SetStatusLoading()
         If GlobalModule.SQL.HasOtherModule(OtherModuleItemTypes.CustomerMembership, ObjectTypes.UserLog) = False Then
+            GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
         Else
             Dim forms = From WinForm In My.Application.OpenForms.OfType(Of CustomerMembershipForm)
