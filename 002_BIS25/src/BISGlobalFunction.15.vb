@@ -285,9 +285,9 @@ Partial Public Class BISGlobalFunction
         If TypeOf Obj Is Ticket Then
             Dim TicketFilter As Ticket = Obj
 
-            ' Any TicketResponForm already open is reused, and the ticket lookups below are
-            ' skipped.
-            Dim active = From f As TicketResponForm In My.Application.OpenForms.OfType(Of TicketResponForm)()
+            ' A TicketResponForm already open for this ticket is reused, and the ticket lookups
+            ' below are skipped.
+            Dim active = From f As TicketResponForm In My.Application.OpenForms.OfType(Of TicketResponForm)().Where(Function(x) x.Ticketinfo IsNot Nothing AndAlso x.Ticketinfo.TicketNo = TicketFilter.TicketNo)
             If active.Count > 0 Then
                 Dim frm = active.ToList()(0)
                 Dim active2 = From tab In MainForm.TabControl1.TabPages.Cast(Of Object).Where(Function(x) CType(x, BaseXtraTabPage).Form Is frm)
@@ -326,10 +326,11 @@ Partial Public Class BISGlobalFunction
                         For Each d In tmpFromDep
                             Dim tmpDep = SQL.SelectObject(Of TicketDepartment)(DbColumns.TicketDepartmentNo, d.FromTicketDepartmentNo, "")
                             If Not tmpDep Is Nothing Then 'cek ada atau enggak departmentnya 
-                                ' The detail row is looked up by the login user name alone. The
-                                ' loop stops at the first listed department that exists and has
-                                ' such a row. If none is found, TicketFromDepDetail stays Nothing.
-                                Dim objTmpDetail = SQL.SelectObject(Of TicketDepartmentDetail)(DbColumns.UserName, SQL.LoginUser.UserName, "")
+                                ' The detail row is looked up by the login user name and this
+                                ' department. The loop stops at the first listed department that
+                                ' exists and has such a row. If none is found, TicketFromDepDetail
+                                ' stays Nothing.
+                                Dim objTmpDetail = SQL.SelectTable(Of TicketDepartmentDetail)(DbColumns.UserName, DbColumns.TicketDepartmentNo, SQL.LoginUser.UserName, d.FromTicketDepartmentNo, "")
                                 If Not objTmpDetail Is Nothing Then
                                     TicketFromDepDetail = objTmpDetail
                                     Exit For
@@ -347,7 +348,7 @@ Partial Public Class BISGlobalFunction
                             For Each d In tmpFromDep
                                 Dim tmpDep = SQL.SelectObject(Of TicketDepartment)(DbColumns.TicketDepartmentNo, d.FromTicketDepartmentNo, "")
                                 If Not tmpDep Is Nothing Then 'cek ada atau enggak departmentnya 
-                                    Dim objTmpDetail = SQL.SelectObject(Of TicketDepartmentDetail)(DbColumns.UserName, SQL.LoginUser.UserName, "")
+                                    Dim objTmpDetail = SQL.SelectTable(Of TicketDepartmentDetail)(DbColumns.UserName, DbColumns.TicketDepartmentNo, SQL.LoginUser.UserName, d.FromTicketDepartmentNo, "")
                                     If Not objTmpDetail Is Nothing Then
                                         TicketFromDepDetail = objTmpDetail
                                         Exit For
@@ -370,7 +371,7 @@ Partial Public Class BISGlobalFunction
                         For Each d In tmpToDep
                             Dim tmpDep = SQL.SelectObject(Of TicketDepartment)(DbColumns.TicketDepartmentNo, d.ToTicketDepartmentNo, "")
                             If Not tmpDep Is Nothing Then
-                                Dim ObjTmpDetail = SQL.SelectObject(Of TicketDepartmentDetail)(DbColumns.UserName, SQL.LoginUser.UserName, "")
+                                Dim ObjTmpDetail = SQL.SelectTable(Of TicketDepartmentDetail)(DbColumns.UserName, DbColumns.TicketDepartmentNo, SQL.LoginUser.UserName, d.ToTicketDepartmentNo, "")
                                 If Not ObjTmpDetail Is Nothing Then
                                     ToUserDepDetail = ObjTmpDetail
                                     Exit For
@@ -388,7 +389,7 @@ Partial Public Class BISGlobalFunction
                             For Each d In tmpToDep
                                 Dim tmpDep = SQL.SelectObject(Of TicketDepartment)(DbColumns.TicketDepartmentNo, d.ToTicketDepartmentNo, "")
                                 If Not tmpDep Is Nothing Then
-                                    Dim ObjTmpDetail = SQL.SelectObject(Of TicketDepartmentDetail)(DbColumns.UserName, SQL.LoginUser.UserName, "")
+                                    Dim ObjTmpDetail = SQL.SelectTable(Of TicketDepartmentDetail)(DbColumns.UserName, DbColumns.TicketDepartmentNo, SQL.LoginUser.UserName, d.ToTicketDepartmentNo, "")
                                     If Not ObjTmpDetail Is Nothing Then
                                         ToUserDepDetail = ObjTmpDetail
                                         Exit For
@@ -398,10 +399,9 @@ Partial Public Class BISGlobalFunction
                         End If
                     End If
                 End If
-                ' The closed check reads TicketStatusNo from the Ticket passed in, not from
-                ' TicketInfo reloaded above, so a caller's copy decides whether the form opens as
-                ' Closed.
-                If TicketFilter.TicketStatusNo = 3 Then
+                ' The closed check reads TicketStatusNo from TicketInfo reloaded above, so the
+                ' stored row decides whether the form opens as Closed.
+                If TicketInfo.TicketStatusNo = 3 Then
 
                     NewTicket.Status = TicketResponForm.StatusForm.Closed
                     ShowForm(NewTicket, Nothing)
