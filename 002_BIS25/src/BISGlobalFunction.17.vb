@@ -432,6 +432,7 @@ End Sub
         frm.IsDialog = True
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             frm.Dispose()
+            Call GlobalModule.SetStatusReady()
             Return frm.EditedObject
         Else
             frm.Dispose()
@@ -540,6 +541,7 @@ End Sub
         frm.IsDialog = True
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             frm.Dispose()
+            Call GlobalModule.SetStatusReady()
             Return frm.EditedObject
         Else
             frm.Dispose()
