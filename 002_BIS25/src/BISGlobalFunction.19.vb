@@ -96,8 +96,8 @@ Partial Public Class BISGlobalFunction
             rf_eso = EnumSource.OtherPayment
         ElseIf TypeOf obj Is ZENTAVIO.POSSales Then
             ' POSSales converts its SalesNo with ToString, while Sales below reads SalesNo as
-            ' text. Both end up in the same rf_no space, so equal numbers from the two types find
-            ' the same open view.
+            ' text. Both end up in the same rf_no space, but each keeps its own source, so equal
+            ' numbers from the two types open separate views.
             rf_no = CType(obj, ZENTAVIO.POSSales).SalesNo.ToString
             rf_eso = EnumSource.POSSales
         ElseIf TypeOf obj Is ZENTAVIO.Production Then
@@ -401,9 +401,9 @@ Partial Public Class BISGlobalFunction
             rf_no = CType(obj, ZENTAVIO.JournalTemplate).JournalTemplateNo.ToString
             rf_eso = EnumSource.JournalTemplate
         ElseIf TypeOf obj Is ZENTAVIO.EFaktur Then
-            ' EFaktur takes its number from SPTNo, the same property the SPT branch reads. Given
-            ' the number-only match above, an EFaktur and an SPT with equal SPTNo share one
-            ' history view.
+            ' EFaktur takes its number from SPTNo, the same property the SPT branch reads. Since
+            ' the match below also checks the source type, an EFaktur and an SPT with equal SPTNo
+            ' keep separate history views.
             rf_no = CType(obj, ZENTAVIO.EFaktur).SPTNo
             rf_eso = EnumSource.EFaktur
         ElseIf TypeOf obj Is ZENTAVIO.SPT Then
@@ -421,10 +421,9 @@ Partial Public Class BISGlobalFunction
             Exit Sub
         End If
 
-        ' Matching is by number text alone, not by source type. A Tax with TaxNo 7 and a Term with
-        ' TermNo 7 both give "7", so while the history view for one is open, asking for the other
-        ' focuses that same view instead of opening a new one.
-        Dim qForm = From a As LogHistoryTabPage In My.Application.OpenForms.OfType(Of LogHistoryTabPage)() Where a.RefNo = rf_no
+        ' Matching is by number text and source type together. A Tax with TaxNo 7 and a Term with
+        ' TermNo 7 both give "7", but their sources differ, so each gets its own history view.
+        Dim qForm = From a As LogHistoryTabPage In My.Application.OpenForms.OfType(Of LogHistoryTabPage)() Where a.RefNo = rf_no AndAlso a.SourceTypes = rf_eso
 
         ' Count runs the query over the open forms, and ToList runs it again. Only the first
         ' matching view is used when more than one exists.
@@ -438,7 +437,7 @@ Partial Public Class BISGlobalFunction
         End If
 
 
-        ' A new view is created only when no open history view has this number.
+        ' A new view is created only when no open history view has this number and source type.
         Dim frm As New LogHistoryTabPage
         ' The record, number and source type are assigned before ShowForm, so they are in place
         ' when the form is shown.
