@@ -32,10 +32,14 @@ Partial Public Class BISGlobalFunction
     Public Shared Function LoadImageOnline(ByVal Url As String) As Bitmap
         Try
             Dim Request As System.Net.WebRequest = System.Net.WebRequest.Create(Url)
-            Dim Response As System.Net.WebResponse = Request.GetResponse()
-            Dim Stream As System.IO.Stream = Response.GetResponseStream()
-            Dim Bitmap As Bitmap = New Bitmap(Stream)
-            Return Bitmap
+            Using Response As System.Net.WebResponse = Request.GetResponse()
+                Using Stream As System.IO.Stream = Response.GetResponseStream()
+                    Using Source As Bitmap = New Bitmap(Stream)
+                        Dim Bitmap As Bitmap = New Bitmap(Source)
+                        Return Bitmap
+                    End Using
+                End Using
+            End Using
         Catch e As Exception
             Return Nothing
         End Try
@@ -161,7 +165,7 @@ Partial Public Class BISGlobalFunction
                     End If
 
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
             End If

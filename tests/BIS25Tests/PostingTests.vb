@@ -372,4 +372,32 @@ Public Class PostingTests
         Dim Journal = Rebuild(Production(5, 10), AlriVio.Query.EnumCOGSMethod.AVG, New TransactionOrder With {.RefDate = #1/5/2026#}, True, "PR1")
         Assert.Equal("Material Cr 10, Labour Cr 30, Goods Dr 40", Journal)
     End Sub
+
+    ''' <summary>Query.SelectAvgHistory, a LINQ query: a product's two movements, 1 and 2.</summary>
+    Private Shared Function TwoMovements(ByRef __result As List(Of AlriVio.ItemHistory)) As Boolean
+        __result = New List(Of AlriVio.ItemHistory) From {New AlriVio.ItemHistory With {.No = 1}, New AlriVio.ItemHistory With {.No = 2}}
+        Return False
+    End Function
+
+    ''' <summary>Recalculating a product's average cost (the Calc button of its item history, and the product list's) when the
+    ''' cost row of its second movement is gone: the recalculation fails, so its caller rolls back, rather than returning as done
+    ''' with the first row rewritten and the product left as it was.</summary>
+    <Fact>
+    Public Sub AverageRecalculationFailsWhenAMovementsCostRowIsGone()
+        Rows = New List(Of Object) From {New COGSAverage With {.No = 1, .ProductNo = "P1", .QtyIn = 10, .BasePrice = 5, .TotalIn = 50}, New Product With {.ProductNo = "P1"}}
+        Dim SQL = ProductEditTests.ProgramSQL()
+        Dim Method = SQL.COGSMethode
+        Dim Framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+        Dim Patches As New Harmony("BIS25Tests.AverageCost")
+        Try
+            SQL.COGSMethode = AlriVio.Query.EnumCOGSMethod.AVG
+            Patches.Patch(AccessTools.Method(GetType(AlriVio.Query), "SelectAvgHistory"), New HarmonyMethod(GetType(PostingTests), NameOf(TwoMovements)))
+            Patches.Patch(AccessTools.Method(Framework, "Fill"), New HarmonyMethod(GetType(PostingTests), NameOf(Fill)))
+            Patches.Patch(AccessTools.Method(Framework, "AddUpdateTransactionObject", {GetType(Object)}), New HarmonyMethod(GetType(PostingTests), NameOf(Done)))
+            Assert.Throws(Of NullReferenceException)(Sub() BIS25.BISGlobalFunction.CalculateCOGS(New Product With {.ProductNo = "P1"}, Nothing, Nothing))
+        Finally
+            Patches.UnpatchAll("BIS25Tests.AverageCost")
+            SQL.COGSMethode = Method
+        End Try
+    End Sub
 End Class
