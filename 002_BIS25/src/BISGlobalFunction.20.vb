@@ -427,10 +427,10 @@ Partial Public Class BISGlobalFunction
     Public Shared Sub DataAccountHistory(Account As ZENTAVIO.Account)
         GlobalModule.SetStatusLoading()
 
-        ' There is no HistoryType filter here, so any open AccountHistoryTabPage is reused,
-        ' including one opened by DataCustomerDPHistory. HistoryType is only assigned when the tab
+        ' Only an open AccountHistoryTabPage of the Account history type is reused, so a tab opened
+        ' by DataCustomerDPHistory is left alone. HistoryType is only assigned when the tab
         ' is created, and on reuse only Account changes before the refresh.
-        Dim tabHistorys = From a In My.Application.OpenForms.OfType(Of AccountHistoryTabPage)()
+        Dim tabHistorys = From a In My.Application.OpenForms.OfType(Of AccountHistoryTabPage)() Where a.HistoryType = AccountHistoryTabPage.HistoryTypes.Account
 
         If tabHistorys.Count > 0 Then
             Dim tabHistory = tabHistorys.ToList(0)
@@ -450,9 +450,9 @@ Partial Public Class BISGlobalFunction
     Public Shared Sub DataCustomerDPHistory(CustomerDownPayment As ZENTAVIO.CustomerDownPayment)
         GlobalModule.SetStatusLoading()
 
-        ' This is the same lookup as in DataAccountHistory, so down payment history and account
-        ' history share a single AccountHistoryTabPage. On reuse only RefNo and Title change.
-        Dim tabHistorys = From a In My.Application.OpenForms.OfType(Of AccountHistoryTabPage)()
+        ' This lookup matches the Ref history type, so down payment history and account
+        ' history use separate AccountHistoryTabPage tabs. On reuse only RefNo and Title change.
+        Dim tabHistorys = From a In My.Application.OpenForms.OfType(Of AccountHistoryTabPage)() Where a.HistoryType = AccountHistoryTabPage.HistoryTypes.Ref
 
         If tabHistorys.Count > 0 Then
             Dim tabHistory = tabHistorys.ToList(0)
