@@ -139,8 +139,9 @@ Partial Public Class BISGlobalFunction
             Dim DownPaymentHistoryTabPage1 = Mform.ToList()(0)
             DownPaymentHistoryTabPage1.Types = Global.BIS25.DownPaymentHistoryTabPage.DownPaymentHistoryType.CustomerDownPayment
             DownPaymentHistoryTabPage1.CustomerDownPayment = CustomerDownPayment
+            MainForm.TabControl1.SelectForm(DownPaymentHistoryTabPage1)
             SelectForm(DownPaymentHistoryTabPage1)
-            MainForm.TabControl1.TabPages.Add(DownPaymentHistoryTabPage1)
+            DownPaymentHistoryTabPage1.RefreshData()
 
         Else
             Dim DownPaymentHistoryTabPage1 As New DownPaymentHistoryTabPage
@@ -646,8 +647,9 @@ Partial Public Class BISGlobalFunction
             Dim DownPaymentHistoryTabPage1 = Mform.ToList()(0)
             DownPaymentHistoryTabPage1.Types = Global.BIS25.DownPaymentHistoryTabPage.DownPaymentHistoryType.SupplierDownPayment
             DownPaymentHistoryTabPage1.SupplierDownPayment = SupplierDownPayment
-            MainForm.TabControl1.TabPages.Add(DownPaymentHistoryTabPage1)
+            MainForm.TabControl1.SelectForm(DownPaymentHistoryTabPage1)
             SelectForm(DownPaymentHistoryTabPage1)
+            DownPaymentHistoryTabPage1.RefreshData()
         Else
             Dim DownPaymentHistoryTabPage1 As New DownPaymentHistoryTabPage
             DownPaymentHistoryTabPage1.Types = Global.BIS25.DownPaymentHistoryTabPage.DownPaymentHistoryType.SupplierDownPayment
