@@ -97,6 +97,7 @@ Partial Public Class BISGlobalFunction
             tp.Warehouse = WarehouseHis
             BIS25.MainForm.TabControl1.SelectForm(tp)
             SelectForm(tp)
+            tp.RefreshData()
         Else
             Dim tp As New ItemHistoryAVGTabPage()
             tp.Types = ItemHistoryAVGTabPage.ItemHistoryType.WarehouseHistory
