@@ -177,6 +177,8 @@ Partial Public Class BISGlobalFunction
                     p.Show()
                     p.Select()
                 End If
+                SetStatusReady()
+                Exit Sub
             Else
                 ' Each Sales record gets at most one form through this path. The form is created
                 ' only when no open form already holds this exact instance.
@@ -192,8 +194,8 @@ Partial Public Class BISGlobalFunction
             End If
         End If
 
-        ' A Sales record already matched above also reaches this point. The Add-form rules below
-        ' then run after that form was brought forward.
+        ' A Sales record does not reach this point, as both of its branches exit above. The
+        ' Add-form rules below run only for Nothing or any other type.
         Dim salesList2 = From A As SalesForm In My.Application.OpenForms.OfType(Of SalesForm)() Where A.Status = SalesForm.StatusForm.Add
         If salesList2.Count > 0 Then
             If MySettings.AllowShowMultipleNewForm Then
