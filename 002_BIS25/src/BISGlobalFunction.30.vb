@@ -130,6 +130,7 @@ Partial Public Class BISGlobalFunction
         ' This is the only permission test before a ReconciledForm opens: one HasOtherModule call
         ' with the fixed argument 1, and no CanInsert call.
         If Not GlobalModule.SQL.HasOtherModule(1, ObjectTypes.Transaction) Then
+            GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
             Exit Sub
         End If
