@@ -356,7 +356,8 @@ Partial Public Class BISGlobalFunction
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
         Else
-            Dim print = From f As SPTTahunanForm In My.Application.OpenForms.OfType(Of SPTTahunanForm)
+            Dim print = From f As SPTTahunanForm In My.Application.OpenForms.OfType(Of SPTTahunanForm).Where(
+                    Function(f) f.Status = SPTTahunanForm.StatusForm.Add)
 
             If print.Count > 0 Then
                 If MySettings.AllowShowMultipleNewForm Then
