@@ -339,7 +339,7 @@ Partial Public Class BISGlobalFunction
     ''' nothing.
     ''' </summary>
     Public Shared Sub EditSalesQuotationForm(ByVal dr As Object)
-        GlobalModule.SetStatusReady()
+        GlobalModule.SetStatusLoading()
         Dim salesQuotationForm As ZENTAVIO.SalesQuotation = Nothing
 
         If TypeOf dr Is ZENTAVIO.SalesQuotation Then
