@@ -34,6 +34,7 @@ Partial Public Class BISGlobalFunction
                 ' ShowDialog blocks until the form closes, so the status is reset first. Otherwise
                 ' it would show loading for as long as the dialog stays open.
                 SetStatusReady()
+                frm.MdiParent = Nothing
                 frm.ShowDialog()
             Else
                 frm.Show()
