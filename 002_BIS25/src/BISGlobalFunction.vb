@@ -188,7 +188,7 @@ Partial Public Class BISGlobalFunction
 
     Public Shared Function GetEncoder(ByVal format As System.Drawing.Imaging.ImageFormat) As System.Drawing.Imaging.ImageCodecInfo
 
-        Dim codecs As System.Drawing.Imaging.ImageCodecInfo() = System.Drawing.Imaging.ImageCodecInfo.GetImageDecoders()
+        Dim codecs As System.Drawing.Imaging.ImageCodecInfo() = System.Drawing.Imaging.ImageCodecInfo.GetImageEncoders()
 
         Dim codec As System.Drawing.Imaging.ImageCodecInfo
         For Each codec In codecs
@@ -379,7 +379,7 @@ Partial Public Class BISGlobalFunction
         Using MS As System.IO.MemoryStream = New System.IO.MemoryStream()
             Dim rdStream() As Byte
             CompressImage(Image, MS)
-            ReDim rdStream(CInt(MS.Length))
+            ReDim rdStream(CInt(MS.Length) - 1)
             MS.Position = 0
             MS.Read(rdStream, 0, rdStream.Length)
             Dim base64Image As String
@@ -397,7 +397,7 @@ Partial Public Class BISGlobalFunction
             Dim TmpDBName As String = ""
             GetAPISetting(TmpUserName, TmpPassword, TmpHost, TmpDBName)
 
-            Dim ReturnData = SQL.SendAndReadAPIFromServerFullPath("Base64=" & base64Image & "&FileName=" & FileName & "&" & ZENTAVIO.AlriVio.DbColumns.UserName & "=" & TmpUserName & "&" & PassParameterName & "=" & TmpPassword & "&" & DBParameterName & "=" & TmpDBName & "&" & HostParameteName & "=" & TmpHost & UUIDParameterName, Address, "", 100000)
+            Dim ReturnData = SQL.SendAndReadAPIFromServerFullPath("Base64=" & base64Image & "&FileName=" & System.Web.HttpUtility.UrlEncode(FileName) & "&" & ZENTAVIO.AlriVio.DbColumns.UserName & "=" & System.Web.HttpUtility.UrlEncode(TmpUserName) & "&" & PassParameterName & "=" & System.Web.HttpUtility.UrlEncode(TmpPassword) & "&" & DBParameterName & "=" & TmpDBName & "&" & HostParameteName & "=" & TmpHost & UUIDParameterName, Address, "", 100000)
             If Not ReturnData.Success Is Nothing AndAlso TypeOf ReturnData.Success Is Boolean AndAlso CBool(ReturnData.Success) Then
                 Dim lFile As List(Of ReceiveFile) = New List(Of ReceiveFile)
                 ' The reply message may be a list of file records or a single record; both shapes
@@ -432,7 +432,7 @@ Partial Public Class BISGlobalFunction
     ''' the caller's values.
     ''' </summary>
     Private Shared Function ShowPromp(ByRef Date1 As DateTime?, ByRef Date2 As DateTime?) As Boolean
-        Dim frm As PromptDateForm = New PromptDateForm()
+        Using frm As PromptDateForm = New PromptDateForm()
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             If frm.DateCheckBox.Checked Then
                 Date1 = frm.FromDateTimePicker.Value
@@ -442,6 +442,7 @@ Partial Public Class BISGlobalFunction
         Else
             Return False
         End If
+        End Using
     End Function
 
 #End Region
