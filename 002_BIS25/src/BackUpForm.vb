@@ -106,8 +106,10 @@ Public Class BackUpForm
             End If
         End If
 
-        ' A new popup is built on each reload so it holds the refreshed list.
-        popup = New PopupControl.Popup(ChkCombo)
+        ' The popup is built once; it hosts ChkCombo, so it shows the refreshed list.
+        If popup Is Nothing Then
+            popup = New PopupControl.Popup(ChkCombo)
+        End If
 
         Me.Cursor = Cursors.Default
         PleaseWaitLabel.Visible = False
@@ -151,6 +153,8 @@ Public Class BackUpForm
 
         If l Is Nothing OrElse l.Count = 0 Then Exit Sub
 
+        Dim anyFailed As Boolean = False
+
         For Each dbname As BackUpClass In l
             SetStatusLoading()
             Me.Cursor = Cursors.WaitCursor
@@ -171,11 +175,16 @@ Public Class BackUpForm
                 ' not stop the others.
                 SQL2.Close()
                 SetStatusReady()
+                anyFailed = True
                 MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MessageboxTitle)
                 Continue For
             End Try
             SetStatusReady()
         Next
+        If anyFailed Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         MsgBox("Backup berhasil", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, MessageboxTitle)
         Me.Cursor = Cursors.Default
         Me.DialogResult = Windows.Forms.DialogResult.OK
