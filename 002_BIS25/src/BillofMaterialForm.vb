@@ -245,6 +245,8 @@ Public Class BillofMaterialForm
             BillOfMaterialObj.ProductNo = ProductNoMultiColumnComboBox.SelectedValue
             If Not DescriptionMultiTypeTextBox.Text Is Nothing AndAlso DescriptionMultiTypeTextBox.Text <> "" Then
                 BillOfMaterialObj.Description = DescriptionMultiTypeTextBox.Text
+            Else
+                BillOfMaterialObj.Description = Nothing
             End If
             BillOfMaterialObj.IsSuspended = IsSuspendedCheckBox.Checked
 
@@ -517,6 +519,7 @@ Public Class BillofMaterialForm
 
         BoMIDMultiTypeTextBox.Text = Obj.BillOfMaterialID
         BoMTitleMultiTypeTextBox.Text = Obj.BillOfMaterialTitle
+        DescriptionMultiTypeTextBox.Text = Obj.Description
         ProductNoMultiColumnComboBox.SelectedValue = Obj.ProductNo
 
         IsSuspendedCheckBox.Checked = Obj.IsSuspended
@@ -563,6 +566,7 @@ Public Class BillofMaterialForm
             Next
 
         End If
+        CalculateExpense()
 
     End Sub
 
@@ -582,6 +586,7 @@ Public Class BillofMaterialForm
 
             BoMIDMultiTypeTextBox.Text = BoMObj.BillOfMaterialID
             BoMTitleMultiTypeTextBox.Text = BoMObj.BillOfMaterialTitle
+            DescriptionMultiTypeTextBox.Text = BoMObj.Description
             ProductNoMultiColumnComboBox.SelectedValue = BoMObj.ProductNo
 
             IsSuspendedCheckBox.Checked = BoMObj.IsSuspended
@@ -637,6 +642,7 @@ Public Class BillofMaterialForm
                     Rowx.Cells(TotalCostColumn.Index).Value = ExpenseObj.TotalCost
                 Next
             End If
+            CalculateExpense()
         End If
     End Sub
 
@@ -756,6 +762,7 @@ Public Class BillofMaterialForm
                 ExpenseVDataGridView.EndEdit()
                 ExpenseVDataGridView.NotifyCurrentCellDirty(True)
                 UpdateExpenseRow(e.RowIndex, MyBrowseForm.SelectedObject)
+                ExpenseVDataGridView_CellEndEdit(ExpenseVDataGridView, New DataGridViewCellEventArgs(CostColumn.Index, e.RowIndex))
                 ExpenseVDataGridView.NotifyCurrentCellDirty(False)
             End If
             MyBrowseForm.Dispose()
@@ -785,6 +792,7 @@ Public Class BillofMaterialForm
                     ' clears the row.
                     ConverionCost = SQL.SelectObject(Of ZENTAVIO.ConvertionCost)(DbColumns.ConvertionCostID, ExpenseVDataGridView.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
                     UpdateExpenseRow(e.RowIndex, ConverionCost)
+                    ExpenseVDataGridView_CellEndEdit(ExpenseVDataGridView, New DataGridViewCellEventArgs(CostColumn.Index, e.RowIndex))
                 End If
             End If
 
@@ -801,7 +809,7 @@ Public Class BillofMaterialForm
             If Not ExpenseVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is Nothing Then
                 If IsNumeric(ExpenseVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
                     Dim Price As Decimal
-                    If Not ExpenseVDataGridView(CostColumn.Index, e.RowIndex).Value Is Nothing Then
+                    If Not ExpenseVDataGridView(CostColumn.Index, e.RowIndex).Value Is Nothing AndAlso Not ExpenseVDataGridView(CostColumn.Index, e.RowIndex).Value.ToString = "" Then
                         Price = CDec(ExpenseVDataGridView(CostColumn.Index, e.RowIndex).Value)
                     Else
                         Price = 0
@@ -1128,7 +1136,7 @@ Public Class BillofMaterialForm
                 If VDataGridView1.CanSelect Then
                     Dim Prd As ZENTAVIO.Product = SQL.SelectObject(Of ZENTAVIO.Product)(DbColumns.ProductID, arr(0).ToUpper, "")
                     ' IDs that match nothing are skipped without a message.
-                    If Prd Is Nothing Then
+                    If Prd Is Nothing OrElse Not CheckMaterial(Prd) Then
                         Continue For
                     End If
                     Dim rowid As Integer = VDataGridView1.Rows.Add()
@@ -1140,7 +1148,7 @@ Public Class BillofMaterialForm
                         row.Cells(ProductNameColumn.Index).Value = Prd.ProductName
                         If arr.Length > 2 Then
                             row.Cells(QtyColumn.Index).Value = arr(2)
-                            If arr.Length > 3 Then
+                            If arr.Length > 3 AndAlso DirectCast(row.Cells(UnitColumn.Index), DataGridViewComboBoxCell).DataSource IsNot Nothing Then
                                 Dim DataGridViewCell As DataGridViewComboBoxCell = DirectCast(row.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
                                 Dim DataGridViewCellType As List(Of ZENTAVIO.ProductUnit) = DataGridViewCell.DataSource
                                 Dim bomResult = From p In DataGridViewCellType Where p.UnitName.ToUpper = arr(3).ToUpper Select p
