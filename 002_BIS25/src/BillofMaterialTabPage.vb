@@ -162,7 +162,7 @@ Public Class BillofMaterialTabPage
                     HasilObject.Add(GridView1.GetRow(RowHandle))
                 Next
             Else
-                HasilObject.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then HasilObject.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each RowHandle As Integer In GridView1.GetSelectedRows
