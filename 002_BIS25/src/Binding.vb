@@ -412,7 +412,7 @@ Public Class Binding
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 ListSupplier = (From p In Supplier Where p.IsSuspended = 0 AndAlso (From r As RoleSupplierType In SQL.LoginRoleSupplierType Select r.SupplierTypeNo).Contains(p.SupplierTypeNo) Select p).ToList
             Else 'tanpa pembatasan 
-                ListSupplier = New List(Of Supplier)
+                ListSupplier = (From p In Supplier Where p.IsSuspended = 0 Select p).ToList
             End If
 
             Dim Resultquery = From p In ListSupplier Where p.SupplierNo = SuppliersNo Select p
@@ -543,7 +543,7 @@ Public Class Binding
         If Resultquery.Count = 0 Then
             'tolong binding ulang
 
-            BindProductToComboBox(cb, "", False, " and " & DbColumns.ActiveDays & " is not null")
+            BindProductToComboBox(cb, "", False, DbColumns.ActiveDays & " is not null")
         End If
     End Sub
 
@@ -574,7 +574,7 @@ Public Class Binding
             whereproduct = whereproduct & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & " IN (" & CType(4, Byte).ToString & "," & CType(3, Byte).ToString & ") AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & " = " & CType(1, Byte)
         End If
         If Not wherequery = "" Then
-            whereproduct = " and " & wherequery
+            whereproduct = whereproduct & " and " & wherequery
         End If
         If ProductNo <> "" Then
             ' Only non-suspended products with no children (TotalChild = 0) are offered.
@@ -604,7 +604,7 @@ Public Class Binding
             ElseIf SQL.LoginRole.FilterProductMethodNo = EnumFilterMethods.FilterByCategory Then
                 ListProduct = (From p In ProductList Where p.IsSuspended = 0 AndAlso p.TotalChild = 0 AndAlso Not p.CategoryNo Is Nothing AndAlso (From r As RoleCategory In SQL.LoginRoleCategory Select r.CategoryNo).Contains(p.CategoryNo) Select p).ToList
             Else 'tanpa pembatasan 
-                ListProduct = New List(Of Product)
+                ListProduct = (From p In ProductList Where p.IsSuspended = 0 AndAlso p.TotalChild = 0 Select p).ToList
             End If
 
             Dim Resultquery = From p In ListProduct Where p.ProductNo = ProNo Select p
@@ -767,7 +767,7 @@ Public Class Binding
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 ListCustomer = (From p In CustomerList Where p.IsSuspended = 0 AndAlso (From r As RoleCustomerType In SQL.LoginRoleCustomerType Select r.CustomerTypeNo).Contains(p.CustomerTypeNo) Select p).ToList
             Else 'tanpa pembatasan 
-                ListCustomer = New List(Of Customer)
+                ListCustomer = (From p In CustomerList Where p.IsSuspended = 0 Select p).ToList
             End If
 
             Dim Resultquery = From p In ListCustomer Where p.CustomerNo = CustNo Select p
@@ -1450,7 +1450,7 @@ Public Class Binding
         If Resultquery.Count = 0 Then
             'tolong binding ulang
 
-            BindCustomerToComboBox(cb)
+            BindProspectiveCustomerToComboBox(cb)
         End If
 
     End Sub
@@ -1505,10 +1505,9 @@ Public Class Binding
 
         Dim ModDB As List(Of Category) = CType(cb.DataSource, List(Of Category))
         Dim Resultquery = From p In ModDB Where p.CategoryNo = Obj.CategoryNo Select p
-        Dim ModDBBARU = (From p In ModDB Where p.CategoryNo = Obj.CategoryNo AndAlso p.TotalChild = 0 Select p).ToList
         If Resultquery.Count = 0 Then
             'tolong binding ulang
-            BindCategoryToComboBox(cb, ModDBBARU)
+            BindCategoryToComboBox(cb, SQL.SelectTable(Of Category)(DbColumns.TotalChild, "0", ""))
         End If
     End Sub
 
