@@ -110,7 +110,10 @@ Public Class BranchForm
         If _state = StatusForm.Edit Then
             SaveButton.Enabled = SQL.CanUpdate(76, ZENTAVIO.AlriVio.Query.ObjectTypes.Form)
             NextButton.Enabled = SaveButton.Enabled
-            _EditedObject = SQL.SelectObject(Of Branch)(ZENTAVIO.AlriVio.DbColumns.BranchNo, _EditedObject.BranchNo, "")
+            Dim LoadedBranch = SQL.SelectObject(Of Branch)(ZENTAVIO.AlriVio.DbColumns.BranchNo, _EditedObject.BranchNo, "")
+            If LoadedBranch IsNot Nothing Then
+                _EditedObject = LoadedBranch
+            End If
             BranchNameMultiTypeTextBox.Text = _EditedObject.BranchName
             CountryNoMultiColumnComboBox.SelectedValue = _EditedObject.CountryNo
             CityMultiColumnComboBox.SelectedValue = _EditedObject.CityNo
@@ -193,6 +196,9 @@ Public Class BranchForm
         ProvinceMultiColumnComboBox.SelectedValue = 0
         SalesPriceLevelMultiColumnComboBox.SelectedIndex = 0
         RegionMultiColumnComboBox.SelectedIndex = -1
+        AddressMultiTypeTextBox.Clear()
+        PhoneMultiTypeTextBox.Clear()
+        TelephoneMultiTypeTextBox.Clear()
         BranchNameMultiTypeTextBox.Focus()
     End Sub
 
