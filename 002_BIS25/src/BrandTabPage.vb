@@ -161,8 +161,8 @@ Public Class BrandTabPage
             Return
         End If
 
-        ' The prompt is skipped when nothing is checked or focused. Only the keyboard path can
-        ' still collect a row without a prompt, because it falls back to the focused row.
+        ' The prompt is skipped when nothing is checked or focused. No path collects a row
+        ' without a prompt, because the focused row is used only when it is not Nothing.
         If GridView1.SelectedRowsCount > 0 Or GridView1.GetFocusedRow IsNot Nothing Then
             If MessageBox.ShowDeletePrompt = MsgBoxResult.No Then Return
         End If
@@ -180,7 +180,7 @@ Public Class BrandTabPage
                     End If
                     Objects.Add(GridView1.GetRow(i))
                 Next
-            Else
+            ElseIf GridView1.GetFocusedRow IsNot Nothing Then
                 Objects.Add(GridView1.GetFocusedRow)
             End If
         Else
