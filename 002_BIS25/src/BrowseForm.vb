@@ -596,7 +596,7 @@ Public Class BrowseForm
             If My.Computer.FileSystem.FileExists(VoucherTabPage.LayoutName) Then
                 grid.RestoreLayoutFromXml(VoucherTabPage.LayoutName)
             Else
-                SalesmanTabPage.DefaultHideColumn(grid)
+                VoucherTabPage.DefaultHideColumn(grid)
             End If
             VoucherTabPage.RenameColumn(grid)
             Me.Text = "Daftar Voucher"
@@ -606,7 +606,7 @@ Public Class BrowseForm
             Else
                 RoomTabPage.DefaultHideColumn(grid)
             End If
-            VoucherTabPage.RenameColumn(grid)
+            RoomTabPage.RenameColumn(grid)
             Me.Text = "Daftar Room"
         ElseIf _Types = BrowseTypes.Therapyst Then
             If My.Computer.FileSystem.FileExists(TherapistTabPage.LayoutName) Then

@@ -503,7 +503,7 @@ Public Class BrowseForm2
             If My.Computer.FileSystem.FileExists(VoucherTabPage.LayoutName) Then
                 Grid.RestoreLayoutFromXml(VoucherTabPage.LayoutName)
             Else
-                SalesmanTabPage.DefaultHideColumn(Grid)
+                VoucherTabPage.DefaultHideColumn(Grid)
             End If
             VoucherTabPage.RenameColumn(Grid)
             Text = "Daftar Voucher"
@@ -513,7 +513,7 @@ Public Class BrowseForm2
             Else
                 RoomTabPage.DefaultHideColumn(Grid)
             End If
-            VoucherTabPage.RenameColumn(Grid)
+            RoomTabPage.RenameColumn(Grid)
             Text = "Daftar Room"
         ElseIf _Types = BrowseTypes.Therapyst Then
             If My.Computer.FileSystem.FileExists(TherapistTabPage.LayoutName) Then
