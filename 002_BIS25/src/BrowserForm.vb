@@ -45,14 +45,14 @@ Public Class BrowserForm
         If _tipe = BrowserType.LiveSupport Then
             Me.Text = "Live Support"
             ' Ping blocks Load; on failure the window stays open and blank.
-            If My.Computer.Network.Ping(DomainName) Then
+            If CanPingDomain() Then
                 WebBrowser1.Navigate("http://www.vendor.example/support/livechat")
             Else
                 MsgBox("Server not found", MsgBoxStyle.Critical, MessageboxTitle)
             End If
         ElseIf _tipe = BrowserType.Iklan Then
             Me.Text = "Live News"
-            If My.Computer.Network.Ping(DomainName) Then
+            If CanPingDomain() Then
                 WebBrowser1.Navigate("http://www.vendor.example/adsbis.html")
             Else
                 ' The ad page closes silently when unreachable.
@@ -65,6 +65,16 @@ Public Class BrowserForm
         ' Navigate returns before the page loads, so ready shows early.
         If Not Me.IsInitializing Then Call SetStatusReady()
     End Sub
+
+    Private Function CanPingDomain() As Boolean
+        Try
+            Return My.Computer.Network.Ping(DomainName)
+        Catch ex As System.Net.NetworkInformation.PingException
+            Return False
+        Catch ex As InvalidOperationException
+            Return False
+        End Try
+    End Function
 
 
 End Class
