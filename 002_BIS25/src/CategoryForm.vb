@@ -106,10 +106,14 @@ Public Class CategoryForm
             ' Save and Next are enabled only when the user may update this object type.
             SaveButton.Enabled = SQL.CanUpdate(13, Query.ObjectTypes.FO)
             Me.NextButton.Enabled = SaveButton.Enabled
-            _EditedObject = SQL.SelectObject(Of Category)(DbColumns.CategoryNo, EditedObject.CategoryNo, "")
-            If _EditedObject Is Nothing Then
+            Dim LoadedObj = SQL.SelectObject(Of Category)(DbColumns.CategoryNo, EditedObject.CategoryNo, "")
+            If LoadedObj Is Nothing Then
+                If Not IsInitializing Then
+                    SetStatusReady()
+                End If
                 Exit Sub
             End If
+            _EditedObject = LoadedObj
             CategoryNameMultiTypeTextBox.Text = _EditedObject.CategoryName
             If _EditedObject.ParentCategoryNo IsNot Nothing Then
                 CategoryIDMultiColumnComboBox.SelectedValue = _EditedObject.ParentCategoryNo.Value
@@ -348,7 +352,7 @@ Public Class CategoryForm
             If PictureBox1.Image IsNot Nothing AndAlso IO.File.Exists(ImagePath) Then
                     Try
                         Dim fi As IO.FileInfo = New IO.FileInfo(ImagePath)
-                        Dim TempImagefolder = MySettings.ImageFolder & "\" & fi.Name
+                        Dim TempImagefolder = If(Strings.Right(MySettings.ImageFolder, 1) = "\", MySettings.ImageFolder, MySettings.ImageFolder & "\") & fi.Name
                         Obj.FileName = fi.Name
                         ' No copy is made when the image already comes from the image folder.
                         If ImagePath <> TempImagefolder Then
@@ -357,10 +361,11 @@ Public Class CategoryForm
                                     Exit Sub
                                 End If
                             End If
-                            IO.File.Copy(ImagePath, TempImagefolder)
+                            IO.File.Copy(ImagePath, TempImagefolder, True)
                         End If
                     Catch ex As Exception
-
+                        MsgBox(ex.Message)
+                        Exit Sub
                     End Try
                 Else
                     Obj.FileName = ""
