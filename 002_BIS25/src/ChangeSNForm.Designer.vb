@@ -151,7 +151,7 @@ Partial Class ChangeSNForm
         '
         'ChangeSNDateTimePicker
         '
-        Me.ChangeSNDateTimePicker.CustomFormat = "dd-MMMM-yyyyyy"
+        Me.ChangeSNDateTimePicker.CustomFormat = "dd-MMMM-yyyy"
         Me.ChangeSNDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.ChangeSNDateTimePicker.Location = New System.Drawing.Point(103, 42)
         Me.ChangeSNDateTimePicker.Name = "ChangeSNDateTimePicker"

@@ -276,7 +276,7 @@ Partial Class CustomerDownPaymentForm
         'ChequeDateDateTimePicker
         '
         Me.ChequeDateDateTimePicker.Checked = False
-        Me.ChequeDateDateTimePicker.CustomFormat = "dd-MMMM-yyyyyy"
+        Me.ChequeDateDateTimePicker.CustomFormat = "dd-MMMM-yyyy"
         Me.ChequeDateDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.ChequeDateDateTimePicker.Location = New System.Drawing.Point(120, 238)
         Me.ChequeDateDateTimePicker.Name = "ChequeDateDateTimePicker"
@@ -402,7 +402,7 @@ Partial Class CustomerDownPaymentForm
         '
         'PaymentDateTimePicker
         '
-        Me.PaymentDateTimePicker.CustomFormat = "dd-MMMM-yyyyyy"
+        Me.PaymentDateTimePicker.CustomFormat = "dd-MMMM-yyyy"
         Me.PaymentDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.PaymentDateTimePicker.Location = New System.Drawing.Point(120, 35)
         Me.PaymentDateTimePicker.Name = "PaymentDateTimePicker"

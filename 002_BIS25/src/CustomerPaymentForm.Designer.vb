@@ -636,7 +636,7 @@ Partial Class CustomerPaymentForm
         'ChequeDateDateTimePicker
         Me.ChequeDateDateTimePicker.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.ChequeDateDateTimePicker.Checked = False
-        Me.ChequeDateDateTimePicker.CustomFormat = "dd-MMMM-yyyyyy"
+        Me.ChequeDateDateTimePicker.CustomFormat = "dd-MMMM-yyyy"
         Me.ChequeDateDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.ChequeDateDateTimePicker.Location = New System.Drawing.Point(797, 61)
         Me.ChequeDateDateTimePicker.Name = "ChequeDateDateTimePicker"
@@ -818,7 +818,7 @@ Partial Class CustomerPaymentForm
         Me.TotalPaymentMultiTypeTextBox.TextboxType = IxroRel.Control.MultiTypeTextBox.TextBoxSpecialField.None
         'PaymentDateTimePicker
         Me.PaymentDateTimePicker.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.PaymentDateTimePicker.CustomFormat = "dd-MMMM-yyyyyy"
+        Me.PaymentDateTimePicker.CustomFormat = "dd-MMMM-yyyy"
         Me.PaymentDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.PaymentDateTimePicker.Location = New System.Drawing.Point(797, 6)
         Me.PaymentDateTimePicker.Name = "PaymentDateTimePicker"

@@ -165,7 +165,7 @@ Partial Class OtherDepositForm
         '
         Me.ChequeDateDateTimePicker.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.ChequeDateDateTimePicker.Checked = False
-        Me.ChequeDateDateTimePicker.CustomFormat = "dd-MMMM-yyyyyy"
+        Me.ChequeDateDateTimePicker.CustomFormat = "dd-MMMM-yyyy"
         Me.ChequeDateDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.ChequeDateDateTimePicker.Location = New System.Drawing.Point(862, 67)
         Me.ChequeDateDateTimePicker.Name = "ChequeDateDateTimePicker"
@@ -379,7 +379,7 @@ Partial Class OtherDepositForm
         'PaymentDateTimePicker
         '
         Me.PaymentDateTimePicker.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.PaymentDateTimePicker.CustomFormat = "dd-MMMM-yyyyyy"
+        Me.PaymentDateTimePicker.CustomFormat = "dd-MMMM-yyyy"
         Me.PaymentDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.PaymentDateTimePicker.Location = New System.Drawing.Point(863, 11)
         Me.PaymentDateTimePicker.Name = "PaymentDateTimePicker"

@@ -76,7 +76,7 @@ Partial Class PointForm
         '
         'HistoryPointDateDateTimePicker
         '
-        Me.HistoryPointDateDateTimePicker.CustomFormat = "dd-MMMM-yyyyyy"
+        Me.HistoryPointDateDateTimePicker.CustomFormat = "dd-MMMM-yyyy"
         Me.HistoryPointDateDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.HistoryPointDateDateTimePicker.Location = New System.Drawing.Point(107, 53)
         Me.HistoryPointDateDateTimePicker.Name = "HistoryPointDateDateTimePicker"
