@@ -115,6 +115,10 @@ Public Class ChatForm
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Public Sub ReceivedSMS(e As ZENTAVIO.Message)
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of ZENTAVIO.Message)(AddressOf ReceivedSMS), e)
+            Return
+        End If
         Control.CheckForIllegalCrossThreadCalls = False
         InsertText(_Contact.ContactName + " Says: ")
         InsertText(e.Messages)
@@ -127,6 +131,10 @@ Public Class ChatForm
     ''' <param name="Txt"></param>
     ''' <remarks></remarks>
     Public Sub ReceivedChat(Txt As GarvaRia.Message)
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of GarvaRia.Message)(AddressOf ReceivedChat), Txt)
+            Return
+        End If
         ' Nothing, system messages and messages whose MessageText is not a String add nothing to
         ' the window.
         If Txt Is Nothing Then
@@ -246,7 +254,7 @@ Public Class ChatForm
                     ' The contact's phone number has its single quotes doubled before it is
                     ' embedded in the SQL text, and both dates are written as yyyy-MM-dd strings.
                     ' Both bounds are inclusive.
-                    Where = " WHERE " & DbColumns.PhoneNumber & "='" & Replace(Me._Contact.PhoneNumber, "'", "''") & "' AND " & DbColumns.MessageTime & ">='" & F.DariDateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.MessageTime & "<='" & F.SampaiDateTimePicker.Value.ToString("yyyy-MM-dd") & "'"
+                    Where = " WHERE " & DbColumns.PhoneNumber & "='" & Replace(Me._Contact.PhoneNumber, "'", "''") & "' AND " & DbColumns.MessageTime & ">='" & F.DariDateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.MessageTime & "<'" & F.SampaiDateTimePicker.Value.AddDays(1).ToString("yyyy-MM-dd") & "'"
                 Else
                     Where = " WHERE " & DbColumns.PhoneNumber & "='" & Replace(Me._Contact.PhoneNumber, "'", "''") & "'"
                 End If
@@ -275,15 +283,16 @@ Public Class ChatForm
                     ' This clause ends in " AND " so that the user condition added below completes
                     ' it. When all messages are chosen, Where stays a single space and only that
                     ' user condition is left.
-                    Where = " " & DbColumns.ChatDate & ">='" & F.DariDateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.ChatDate & "<='" & F.SampaiDateTimePicker.Value.ToString("yyyy-MM-dd") & "' AND "
+                    Where = " " & DbColumns.ChatDate & ">='" & F.DariDateTimePicker1.Value.ToString("yyyy-MM-dd") & "' AND " & DbColumns.ChatDate & "<'" & F.SampaiDateTimePicker.Value.AddDays(1).ToString("yyyy-MM-dd") & "' AND "
                 Else
                 End If
 
                 ' The parentheses keep the OR together, so the date range applies to both the sent
                 ' and the received side.
                 Where = Where & "(" & DbColumns.FromUserName & "='" & Replace(SQL.LoginUser.UserName, "'", "''") & "' OR " & DbColumns.ToUserName & "='" & Replace(SQL.LoginUser.UserName, "'", "''") & "')"
+                Where = Where & " AND (" & DbColumns.FromUserName & "={0} OR " & DbColumns.ToUserName & "={0})"
 
-                Dim Tables As List(Of ChatHistory) = SQL.SelectTable(Of ChatHistory)(Where, -1, "")
+                Dim Tables As List(Of ChatHistory) = SQL.SelectTable(Of ChatHistory)(Where, New Object() {Me._Contact.PhoneNumber}, -1, "")
                 Dim strPesan As String = ""
                 Dim formatPesan As String = ""
                 If Tables.Count > 0 Then
@@ -308,6 +317,7 @@ Public Class ChatForm
     Private Sub PesanTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PesanTextBox.KeyDown
         If e.Control Then
             If e.KeyCode = Keys.Enter Then
+                IsCtrlEnter = True
                 KirimButton_Click(Nothing, Nothing)
             End If
         End If
@@ -328,8 +338,6 @@ Public Class ChatForm
                 PrintToolStripMenuItem_Click(PrintToolStripButton, New System.EventArgs())
             ElseIf e.KeyCode = Keys.S Then
                 SaveToolStripMenuItem_Click(SaveToolStripButton, New System.EventArgs())
-            ElseIf e.KeyCode = Keys.Enter Then
-                KirimButton_Click(KirimButton, New EventArgs)
             End If
         End If
     End Sub
