@@ -145,6 +145,36 @@ Public Class PostingTests
         Assert.Equal("Inventory Dr 60, COGS Cr 60, Return Dr 100, Receivable Cr 100", Journal)
     End Sub
 
+    Private Shared Updated As List(Of Object)
+
+    ''' <summary>After SQLFramework.AddUpdateTransactionObject: the row it was given is kept.</summary>
+    Private Shared Sub Updating(NewObj As Object)
+        Updated.Add(NewObj)
+    End Sub
+
+    ''' <summary>Returning a line of 100 from a sale of 100 at the return's discount of 10%: the return is worth 90, so the
+    ''' invoice's TotalReturn rises by 90 and 10 is left for it to be paid.</summary>
+    <Fact>
+    Public Sub SalesReturnTakesItsValueLessItsDiscountOffTheInvoice()
+        Updated = New List(Of Object)
+        Dim Patches As New Harmony("BIS25Tests.Posting.Updates")
+        Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "AddUpdateTransactionObject", {GetType(Object)}), postfix:=New HarmonyMethod(GetType(PostingTests), NameOf(Updating)))
+        Try
+            Post({New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1, .AVGPrice = 60, .InventoryAccountNo = "Inventory", .COGSAccountNo = "COGS", .SalesReturnAccountNo = "Return"},
+                  New Sales With {.SalesNo = "S1", .ARAccountNo = "Receivable", .CurrencyConvertion = 1, .GrandTotal = 100, .MustPay = 100},
+                  New SalesDetail With {.SalesDetailNo = "S1-1", .SalesNo = "S1", .ProductNo = "P1", .TotalQty = 1, .Price = 100, .COGSPrice = 60}},
+                 Function(SQL) SQL.SaveSalesReturnWithSP(New SalesReturn With {.SalesReturnNo = "SR1", .SalesReturnID = "SR-1", .CustomerNo = "C1", .SalesReturnDate = #1/5/2026#,
+                                                         .CurrencyConvertion = 1, .SubTotal = 100, .Discount = "10", .DiscountValue = 10, .TotalReturn = 90},
+                                                         New List(Of SalesReturnDetail) From {New SalesReturnDetail With {.SalesNo = "S1", .SalesDetailNo = "S1-1", .ProductNo = "P1", .Qty = 1,
+                                                         .UnitName = "PCS", .Price = 100, .Total = 100, .WarehouseNo = "W1"}}, Nothing, Nothing, Nothing, Nothing, True), "SR1")
+        Finally
+            Patches.UnpatchAll("BIS25Tests.Posting.Updates")
+        End Try
+        Dim Invoice = Updated.OfType(Of Sales).Single
+        Assert.Equal(90D, Invoice.TotalReturn)
+        Assert.Equal(10D, Invoice.MustPay)
+    End Sub
+
     ''' <summary>An installment of 100 with a fine of 5 left on it, paid as 105: the 5 pays the fine, on the fine account, and
     ''' 100 the installment, off the receivable and its MustPay; its FineLeft falls to 0.</summary>
     <Fact>
@@ -158,6 +188,23 @@ Public Class PostingTests
         Assert.Equal("Cash Dr 105, Fine Cr 5, Receivable Cr 100", Journal)
         Assert.Equal(0D, Installment.MustPay)
         Assert.Equal(0D, Installment.FineLeft)
+    End Sub
+
+    ''' <summary>A fixed asset of 100 bought from cash, when the asset account needs an authorization for more than 50 and the
+    ''' user cancels it: the save is refused, and no half of its acquisition journal is written.</summary>
+    <Fact>
+    Public Sub FixedAssetWhoseAcquisitionIsNotAuthorizedIsNotSaved()
+        Dim Saved As Boolean = True
+        Dim Journal = Post({},
+                           Function(SQL)
+                               SQL.LoginRoleAccountVerification = New List(Of RoleAccountVerification) From {New RoleAccountVerification With {.AccountNo = "Asset", .Amount = 50}}
+                               AddHandler SQL.AuthorizeNeeded, Sub(sender, e) e.Cancel = True
+                               Saved = SQL.SaveFixedAsset(New FixedAsset With {.FixedAssetNo = "FA1", .FixedAssetID = "FA-1", .AcquisitionDate = #1/5/2026#, .Total = 100,
+                                                                           .AssetAccountNo = "Asset", .CashBankAccountNo = "Cash"}, New List(Of FixedAssetDetail), Nothing, True)
+                               Return True
+                           End Function, "FA1")
+        Assert.False(Saved)
+        Assert.Equal("", Journal)
     End Sub
 
     ''' <summary>A member buying 150 with the point formula MyGrandTotal()/10: the sale writes one history row of 15 points under
@@ -178,6 +225,16 @@ Public Class PostingTests
         Assert.Equal("S1", Point.SalesNo)
         Assert.Equal(15, Point.Point)
         Assert.Equal(15, Member.TotalPoint)
+    End Sub
+
+    ''' <summary>A down payment of 100 paid in cash, with no cheque number (as ImportForm2.4 copies one from another database):
+    ''' it is saved, crediting the DP account and debiting the cash account.</summary>
+    <Fact>
+    Public Sub DownPaymentWithoutChequeNumberIsPosted()
+        Dim Journal = Post({New Customer With {.CustomerNo = "C1"}},
+                           Function(SQL) SQL.SaveCustomerDPWithSP(New CustomerDownPayment With {.CustomerDownPaymentNo = "DP1", .CustomerDownPaymentID = "DP-1", .CustomerNo = "C1",
+                                                                  .DownPaymentDate = #1/5/2026#, .CurrencyConvertion = 1, .TotalDP = 100, .DPAccountNo = "DP", .BankAccountNo = "Cash"}, Nothing, True), "DP1")
+        Assert.Equal("DP Cr 100, Cash Dr 100", Journal)
     End Sub
 
     ''' <summary>Exporting a POS sale of 150 paid 90 in cash and 50 by card with a fee of 2 (a split payment), 10 left unpaid:
@@ -314,5 +371,33 @@ Public Class PostingTests
     Public Sub PeriodCloseForJournalsOnlyPostsAProductionsJournalAgain()
         Dim Journal = Rebuild(Production(5, 10), AlriVio.Query.EnumCOGSMethod.AVG, New TransactionOrder With {.RefDate = #1/5/2026#}, True, "PR1")
         Assert.Equal("Material Cr 10, Labour Cr 30, Goods Dr 40", Journal)
+    End Sub
+
+    ''' <summary>Query.SelectAvgHistory, a LINQ query: a product's two movements, 1 and 2.</summary>
+    Private Shared Function TwoMovements(ByRef __result As List(Of AlriVio.ItemHistory)) As Boolean
+        __result = New List(Of AlriVio.ItemHistory) From {New AlriVio.ItemHistory With {.No = 1}, New AlriVio.ItemHistory With {.No = 2}}
+        Return False
+    End Function
+
+    ''' <summary>Recalculating a product's average cost (the Calc button of its item history, and the product list's) when the
+    ''' cost row of its second movement is gone: the recalculation fails, so its caller rolls back, rather than returning as done
+    ''' with the first row rewritten and the product left as it was.</summary>
+    <Fact>
+    Public Sub AverageRecalculationFailsWhenAMovementsCostRowIsGone()
+        Rows = New List(Of Object) From {New COGSAverage With {.No = 1, .ProductNo = "P1", .QtyIn = 10, .BasePrice = 5, .TotalIn = 50}, New Product With {.ProductNo = "P1"}}
+        Dim SQL = ProductEditTests.ProgramSQL()
+        Dim Method = SQL.COGSMethode
+        Dim Framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+        Dim Patches As New Harmony("BIS25Tests.AverageCost")
+        Try
+            SQL.COGSMethode = AlriVio.Query.EnumCOGSMethod.AVG
+            Patches.Patch(AccessTools.Method(GetType(AlriVio.Query), "SelectAvgHistory"), New HarmonyMethod(GetType(PostingTests), NameOf(TwoMovements)))
+            Patches.Patch(AccessTools.Method(Framework, "Fill"), New HarmonyMethod(GetType(PostingTests), NameOf(Fill)))
+            Patches.Patch(AccessTools.Method(Framework, "AddUpdateTransactionObject", {GetType(Object)}), New HarmonyMethod(GetType(PostingTests), NameOf(Done)))
+            Assert.Throws(Of NullReferenceException)(Sub() BIS25.BISGlobalFunction.CalculateCOGS(New Product With {.ProductNo = "P1"}, Nothing, Nothing))
+        Finally
+            Patches.UnpatchAll("BIS25Tests.AverageCost")
+            SQL.COGSMethode = Method
+        End Try
     End Sub
 End Class

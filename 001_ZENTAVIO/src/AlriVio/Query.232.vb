@@ -68,7 +68,7 @@ Partial Public Class Query
                     ' list are skipped, so with DO01-1 present the next free detail becomes
                     ' DO01-2. The whole list is checked each time, so resetting i further down
                     ' costs only extra loops, never a duplicate.
-                    If .DeliveryOrderNo Is Nothing OrElse .DeliveryOrderDetailNo = "" Then
+                    If .DeliveryOrderDetailNo Is Nothing OrElse .DeliveryOrderDetailNo = "" Then
                         Do
                             Dim DeliveryDetailNo As String = String.Concat(NewDO.DeliveryOrderNo, "-", i.ToString)
                             Dim ExistedDeliveryNo = From DODetail In DODetails Where DODetail.DeliveryOrderDetailNo = DeliveryDetailNo Select DODetail
@@ -409,8 +409,8 @@ Partial Public Class Query
 
             Dim Desc As String = "memberi DP senilai " & NewCustomerDP.CurrencyConvertion & NewCustomerDP.TotalDP.ToString(MySettings.CurrencyFormat)
 
-            ' ChequeNo must not be Nothing. Otherwise Trim throws and the save is rolled back.
-            If NewCustomerDP.ChequeNo.Trim <> "" Then
+            ' ChequeNo may be Nothing; it is trimmed and added to the text only when present.
+            If NewCustomerDP.ChequeNo IsNot Nothing AndAlso NewCustomerDP.ChequeNo.Trim <> "" Then
 
                 Desc &= " dengan check No" & NewCustomerDP.ChequeNo
             End If
