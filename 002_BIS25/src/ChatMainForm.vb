@@ -239,10 +239,10 @@ Public Class ChatMainForm
             If login.Image IsNot Nothing Then
                 Dim ms = New MemoryStream(login.Image)
                 PictureBox1.Image = Image.FromStream(ms)
-                ms.Dispose()
                 ' The photo is redrawn at the picture box size, so a large stored image is shown
                 ' scaled.
                 PictureBox1.Image = New Bitmap(PictureBox1.Image, PictureBox1.Width, PictureBox1.Height)
+                ms.Dispose()
             Else
                 PictureBox1.Image = GetSysImage(SysFileName.q_silhouette)
                 PictureBox1.Image = New Bitmap(PictureBox1.Image, PictureBox1.Width, PictureBox1.Height)
@@ -494,15 +494,16 @@ Public Class ChatMainForm
 
             If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-                PictureBox1.Image = Image.FromFile(OpenFileDialog.FileName)
-                PictureBox1.Image = New Bitmap(PictureBox1.Image, PictureBox1.Width, PictureBox1.Height)
+                Using picked = Image.FromFile(OpenFileDialog.FileName)
+                    PictureBox1.Image = New Bitmap(picked, PictureBox1.Width, PictureBox1.Height)
+                End Using
 
                 ' The resized bitmap is saved, not the original file, so the uploaded JPEG matches
                 ' the displayed size.
                 Using ms As New MemoryStream()
                     PictureBox1.Image.Save(ms, Imaging.ImageFormat.Jpeg)
 
-                    Dim outBlob(ms.Length) As Byte
+                    Dim outBlob(ms.Length - 1) As Byte
                     ms.Position = 0
                     ms.Read(outBlob, 0, outBlob.Length)
 
