@@ -266,6 +266,8 @@ Public Class CheckInForm
                 SQL.Commit()
             Catch ex As Exception
                 SQL.RollBack()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, MessageboxTitle)
+                Exit Sub
             End Try
             DialogResult = Windows.Forms.DialogResult.OK
             Close()

@@ -69,7 +69,7 @@ Public Class CheckOutForm
                 ES.DateOut = Now
                 ES.Comments = CommentsMultiTypeTextBox.Text
                 ES.UpdateBy = SQL.LoginUser.UserName
-                ES.UpdateOn = ES.DateIn.Value
+                ES.UpdateOn = Now
                 SQL.AddUpdateTransactionObject(ES, ES)
 
             Else
@@ -78,13 +78,15 @@ Public Class CheckOutForm
                 EP.DateOut = Now
                 EP.Comments = CommentsMultiTypeTextBox.Text
                 EP.UpdateBy = SQL.LoginUser.UserName
-                EP.UpdateOn = EP.DateIn.Value
+                EP.UpdateOn = Now
                 SQL.AddUpdateTransactionObject(EP, EP)
             End If
 
             SQL.Commit()
         Catch ex As Exception
             SQL.RollBack()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, MessageboxTitle)
+            Exit Sub
         End Try
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()

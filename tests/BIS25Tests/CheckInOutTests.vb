@@ -108,4 +108,31 @@ Public Class CheckInOutTests
         Assert.EndsWith(" kept open", Message)
         Assert.Empty(Therapists)
     End Sub
+
+    ''' <summary>Checks out sale S1, checked in on 5 January 2026, on CheckOutForm as the program opens it, on PostingTests'
+    ''' stand-ins for SQL Server: the sale written is stamped as updated at its check-out, not at its check-in.</summary>
+    <Fact>
+    Public Sub CheckOutStampsTheSaleUpdatedAtTheCheckOut()
+        Dim SQL = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
+        Dim User = SQL.LoginUser
+        Dim Patches As New Harmony("BIS25Tests.CheckOut")
+        Checked = New List(Of ZENTAVIO.Sales)
+        SQL.LoginUser = New ZENTAVIO.User With {.UserName = "kasir"}
+        SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "AddUpdateTransactionObject", {GetType(Object), GetType(Object)}), New HarmonyMethod(GetType(CheckInOutTests), NameOf(KeepSale)))
+            PostingTests.Post({New ZENTAVIO.Sales With {.SalesNo = "S1", .DateIn = #1/5/2026#, .RoomNo = 1}}, Function(Unused)
+                                                                                                       Using f As New BIS25.CheckOutForm With {.EditedSales = New ZENTAVIO.Sales With {.SalesNo = "S1"}}
+                                                                                                           f.GetType.GetMethod("SaveButton_Click", Flags).Invoke(f, {f, EventArgs.Empty})
+                                                                                                       End Using
+                                                                                                       Return True
+                                                                                                   End Function, "")
+        Finally
+            Patches.UnpatchAll("BIS25Tests.CheckOut")
+            SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.SQLServer
+            SQL.LoginUser = User
+        End Try
+        Assert.Equal(1, Checked.Count)
+        Assert.InRange(Checked(0).UpdateOn, Checked(0).DateOut.Value, Date.MaxValue)
+    End Sub
 End Class
