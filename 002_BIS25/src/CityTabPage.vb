@@ -172,7 +172,7 @@ Public Class CityTabPage
                     SelectedRowList.Add(GridView1.GetRow(RowHandle))
                 Next
             Else
-                SelectedRowList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then SelectedRowList.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each RowHandle As Integer In GridView1.GetSelectedRows
