@@ -236,6 +236,7 @@ Public Class CollectorForm
         DescriptionMultiTypeTextBox.Text = ""
 
         'User
+        XtraTabPage2.PageVisible = SQL.HasOtherModule(OtherModuleItemTypes.CollectorUser, ObjectTypes.Localized)
         UsernameMultiTypeTextBox.Text = ""
         PasswordMultiTypeTextBox.Text = ""
         ConfirmationMultiTypeTextBox.Text = ""
@@ -440,6 +441,7 @@ Public Class CollectorForm
         If obj IsNot Nothing Then
             Status = StatusForm.Edit
             _EditedObject = obj
+            XtraTabPage2.PageVisible = SQL.HasOtherModule(OtherModuleItemTypes.CollectorUser, ObjectTypes.Localized)
             LoadObject(obj)
 
         End If

@@ -51,4 +51,36 @@ Public Class CollectorFormTests
             Patches.UnpatchAll("BIS25Tests.CollectorCommission")
         End Try
     End Sub
+
+    ''' <summary>With the user tab hidden for a collector that has his login, the ID of collector KOL-2, who has none, is typed
+    ''' in (CollectorForm.FindData, on PostingTests' stand-ins for SQL Server): his login can be made, the user tab shows.</summary>
+    <Fact>
+    Public Sub TheNextCollectorWithoutALoginGetsTheUserTab()
+        Dim SQL = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), Query)
+        Dim Modules = SQL.AllModule, Rights = SQL.LoginRoleModule, OtherModules = SQL.AllOtherModule, OtherRights = SQL.LoginRoleOtherModule
+        Dim Shown As Boolean
+        SQL.AllModule = New List(Of ZENTAVIO.Module)
+        SQL.LoginRoleModule = New List(Of ZENTAVIO.RoleModule)
+        SQL.AllOtherModule = New List(Of ZENTAVIO.OtherModule) From {New ZENTAVIO.OtherModule With {.OtherModuleNo = Query.OtherModuleItemTypes.CollectorUser}}
+        SQL.LoginRoleOtherModule = New List(Of ZENTAVIO.RoleOtherModule) From {New ZENTAVIO.RoleOtherModule With {.OtherModuleNo = Query.OtherModuleItemTypes.CollectorUser, .IsAllowed = True}}
+        Try
+            PostingTests.Post({New ZENTAVIO.Collector With {.CollectorNo = "K2", .CollectorID = "KOL-2", .CollectorName = "Sari", .Commission = ""}},
+                              Function(Unused)
+                                  Using f As New BIS25.CollectorForm
+                                      Dim Tab = Part(Of DevExpress.XtraTab.XtraTabPage)(f, "XtraTabPage2")
+                                      Tab.PageVisible = False
+                                      Part(Of Control)(f, "ColectorIDMultiTypeTextBox").Text = "KOL-2"
+                                      f.GetType().GetMethod("FindData", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
+                                      Shown = Tab.PageVisible
+                                  End Using
+                                  Return True
+                              End Function, "")
+        Finally
+            SQL.AllModule = Modules
+            SQL.LoginRoleModule = Rights
+            SQL.AllOtherModule = OtherModules
+            SQL.LoginRoleOtherModule = OtherRights
+        End Try
+        Assert.True(Shown, "the user tab stays hidden for KOL-2")
+    End Sub
 End Class
