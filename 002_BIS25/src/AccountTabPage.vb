@@ -170,7 +170,7 @@ Public Class AccountTabPage
                     dRow.Add(GridView1.GetRow(RowIndex))
                 Next
             Else
-                dRow.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then dRow.Add(GridView1.GetFocusedRow)
             End If
 
         Else

@@ -216,7 +216,7 @@ Public Class AdjustmentTabPage
                     End If
                 Next
             Else
-                ls.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ls.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each rowHandle As Integer In GridView1.GetSelectedRows

@@ -179,7 +179,7 @@ Public Class AreaTabPage
                     SelectedListObject.Add(GridView1.GetRow(row))
                 Next
             Else
-                SelectedListObject.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then SelectedListObject.Add(GridView1.GetFocusedRow)
 
             End If
         Else

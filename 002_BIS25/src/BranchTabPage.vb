@@ -161,7 +161,7 @@ Partial Public Class BranchTabPage
                     SelectedRecordObj.Add(Me.GridView1.GetRow(rowHandle))
                 Next
             Else
-                SelectedRecordObj.Add(Me.GridView1.GetFocusedRow)
+                If Me.GridView1.GetFocusedRow IsNot Nothing Then SelectedRecordObj.Add(Me.GridView1.GetFocusedRow)
             End If
 
         Else

@@ -194,7 +194,7 @@ Public Class BudgetTabPage
                     Lists.Add(GridView1.GetRow(Row))
                 Next
             Else
-                Lists.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then Lists.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each Row In GridView1.GetSelectedRows

@@ -187,7 +187,7 @@ Public Class CategoryTabPage
                     End If
                 Next
             Else
-                lsItem.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then lsItem.Add(GridView1.GetFocusedRow)
             End If
         Else
             'Jika delete from contextmenu

@@ -170,7 +170,7 @@ Partial Public Class ChangeSNTabPage
                     End If
                 Next
             Else
-                Result.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then Result.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows

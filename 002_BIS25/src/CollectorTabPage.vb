@@ -142,7 +142,7 @@ Public Class CollectorTabPage : Implements TabPageInterface
                     ListObject.Add(GridView1.GetRow(i))
                 Next
             Else
-                ListObject.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ListObject.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows

@@ -179,7 +179,7 @@ Public Class ConvertionCostTabPage
                     DeletedObjects.Add(Me.GridView1.GetRow(RowsHandle))
                 Next
             Else
-                DeletedObjects.Add(Me.GridView1.GetFocusedRow)
+                If Me.GridView1.GetFocusedRow IsNot Nothing Then DeletedObjects.Add(Me.GridView1.GetFocusedRow)
             End If
         Else
             For Each RowsHandle As Integer In Me.GridView1.GetSelectedRows

@@ -170,7 +170,7 @@ Public Class CustomerHistoryPointTabPage
                     dataobjects.Add(GridView1.GetRow(i))
                 Next
             Else
-                dataobjects.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then dataobjects.Add(GridView1.GetFocusedRow)
             End If
 
         Else ' iscontextmenu

@@ -165,7 +165,7 @@ Public Class CustomerTabPage
                     End If
                 Next
             Else
-                selectedData.Add(GridView1.GetFocusedRow())
+                If GridView1.GetFocusedRow() IsNot Nothing Then selectedData.Add(GridView1.GetFocusedRow())
             End If
         Else
             selectedRowHandles = GridView1.GetSelectedRows

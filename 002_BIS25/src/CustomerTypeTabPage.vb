@@ -167,7 +167,7 @@ Public Class CustomerTypeTabPage
                         SelectedRows.Add(GridView1.GetRow(selectedRowhandle))
                     Next
                 Else
-                    SelectedRows.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then SelectedRows.Add(GridView1.GetFocusedRow)
                 End If
             Else
                 For Each selectedRowhandle As Integer In GridView1.GetSelectedRows

@@ -228,7 +228,7 @@ Public Class EFakturTabPage
                     End If
                 Next
             Else
-                SelectedRows.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then SelectedRows.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows

@@ -169,7 +169,7 @@ Public Class FeedbackTabPage
                     DeletedRow.Add(GridView1.GetRow(ncol))
                 Next
             Else
-                DeletedRow.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then DeletedRow.Add(GridView1.GetFocusedRow)
             End If
         Else
             Dim SelectedRows() As Integer = GridView1.GetSelectedRows

@@ -172,7 +172,7 @@ Public Class FixedAssetTabPage
                     If Not GridView1.IsGroupRow(selectedRows) Then objs.Add(GridView1.GetRow(selectedRows))
                 Next
             Else
-                objs.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then objs.Add(GridView1.GetFocusedRow)
             End If
 
         Else

@@ -169,7 +169,7 @@ Partial Public Class GroupTabPage
                     End If
                 Next
             Else
-                RowHandles.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then RowHandles.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows

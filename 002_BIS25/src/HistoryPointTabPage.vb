@@ -170,7 +170,7 @@ Public Class HistoryPointTabPage
                     SelectedListRows.Add(GridView1.GetRow(row))
                 Next
             Else
-                SelectedListRows.Add(GridView1.GetFocusedRow())
+                If GridView1.GetFocusedRow() IsNot Nothing Then SelectedListRows.Add(GridView1.GetFocusedRow())
             End If
         Else
             For Each row As Integer In GridView1.GetSelectedRows()

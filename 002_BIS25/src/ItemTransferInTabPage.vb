@@ -205,7 +205,7 @@ Public Class ItemTransferInTabPage
                     rowhandles.Add(GridView1.GetRow(rowhandle))
                 Next
             Else
-                rowhandles.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then rowhandles.Add(GridView1.GetFocusedRow)
             End If
         Else
             'GetSelectedRows lebih unggul karena bisa mengatasi umasalah multiselect dengan checkbox

@@ -199,7 +199,7 @@ Public Class ItemTransferOutTabPage
                     End If
                 Next
             Else
-                selListItems.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then selListItems.Add(GridView1.GetFocusedRow)
             End If
         Else
             'delete using delete button

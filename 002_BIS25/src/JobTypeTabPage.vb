@@ -135,7 +135,7 @@ Public Class JobTypeTabPage
                     IDs.Add(GridView1.GetRow(rHandle))
                 Next
             Else
-                IDs.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then IDs.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each rHandle As Integer In GridView1.GetSelectedRows

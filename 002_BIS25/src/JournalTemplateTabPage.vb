@@ -183,7 +183,7 @@ Public Class JournalTemplateTabPage
                     dataRowHandles.Add(GridView1.GetRow(RowHandle))
                 Next
             Else
-                dataRowHandles.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then dataRowHandles.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each RowHandle As Integer In GridView1.GetSelectedRows()

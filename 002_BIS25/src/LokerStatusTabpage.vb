@@ -152,7 +152,7 @@ Public Class LokerStatusTabpage : Implements TabPageInterface
                     ListOfRowHandle.Add(GridView1.GetRow(RowHandle))
                 Next
             Else
-                ListOfRowHandle.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ListOfRowHandle.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each RowHandle As Integer In GridView1.GetSelectedRows

@@ -163,7 +163,7 @@ Public Class LotteryScheduleTabPage
                     selectedData.Add(GridView1.GetRow(rowHandle))
                 Next
             Else
-                selectedData.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then selectedData.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each rowHandle In GridView1.GetSelectedRows

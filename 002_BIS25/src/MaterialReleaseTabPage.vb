@@ -196,7 +196,7 @@ Public Class MaterialReleaseTabPage
                     End If
                 Next
             Else
-                DataRows.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then DataRows.Add(GridView1.GetFocusedRow)
             End If
         Else
             Dim rows() As Integer = GridView1.GetSelectedRows()

@@ -311,7 +311,7 @@ Public Class MyDataTabPage
                     listSelectedRow.Add(GridView1.GetRow(rowHandle))
                 Next
             Else
-                listSelectedRow.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then listSelectedRow.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each rowHandle As Integer In GridView1.GetSelectedRows

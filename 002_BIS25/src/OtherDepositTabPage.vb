@@ -186,7 +186,7 @@ Public Class OtherDepositTabPage
                     Next
 
                 Else
-                    ObjectSelecteds.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then ObjectSelecteds.Add(GridView1.GetFocusedRow)
 
                 End If
             Else

@@ -176,7 +176,7 @@ Public Class OtherPaymentTabPage
                     listSelectedData.Add(GridView1.GetRow(item))
                 Next
             Else
-                listSelectedData.Add(GridView1.GetFocusedRow())
+                If GridView1.GetFocusedRow() IsNot Nothing Then listSelectedData.Add(GridView1.GetFocusedRow())
             End If
         Else
             For Each item As Integer In GridView1.GetSelectedRows

@@ -193,7 +193,7 @@ Public Class PrinterTabPage
                         End If
                     Next
                 Else
-                    selectedRowHandles.Add(Me.GridView1.GetFocusedRow())
+                    If Me.GridView1.GetFocusedRow() IsNot Nothing Then selectedRowHandles.Add(Me.GridView1.GetFocusedRow())
                 End If
             Else
                 Dim selectedRowHandle As Integer

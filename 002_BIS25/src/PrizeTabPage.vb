@@ -153,7 +153,7 @@ Public Class PrizeTabPage
                 Next
 
             Else
-                selected.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then selected.Add(GridView1.GetFocusedRow)
             End If
         Else
 

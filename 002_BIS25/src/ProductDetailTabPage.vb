@@ -199,7 +199,7 @@ Public Class ProductDetailTabPage
                         List.Add(GridView1.GetRow(selectedrow))
                     Next
                 Else
-                    List.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then List.Add(GridView1.GetFocusedRow)
                 End If
             Else
 

@@ -330,7 +330,7 @@ Public Class ProductTabPage
                     list.Add(GridView1.GetRow(row))
                 Next
             Else
-                list.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then list.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each row In GridView1.GetSelectedRows

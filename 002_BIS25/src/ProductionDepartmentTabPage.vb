@@ -201,7 +201,7 @@ Public Class ProductionDepartmentTabPage
                     objs.Add(GridView1.GetRow(rowHandle))
                 Next
             Else
-                objs.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then objs.Add(GridView1.GetFocusedRow)
             End If
         Else
             rowHandles = GridView1.GetSelectedRows

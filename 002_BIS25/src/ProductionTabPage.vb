@@ -180,7 +180,7 @@ Public Class ProductionTabPage : Implements TabPageInterface
                     End If
                 Next
             Else
-                ListModule.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ListModule.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each RowHandle In GridView1.GetSelectedRows

@@ -168,7 +168,7 @@ Public Class PromoTabPage
                     arrData.Add(GridView1.GetRow(selRow))
                 Next
             Else
-                arrData.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then arrData.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each selRow As Integer In GridView1.GetSelectedRows

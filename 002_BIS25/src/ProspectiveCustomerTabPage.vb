@@ -168,7 +168,7 @@ Public Class ProspectiveCustomerTabPage
                     End If
                 Next
             Else
-                lists.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then lists.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each a In GridView1.GetSelectedRows

@@ -175,7 +175,7 @@ Public Class ProvinceTabPage
                             End If
                         Next
                     Else
-                        ListOfSelectedObj.Add(GridView1.GetFocusedRow)
+                        If GridView1.GetFocusedRow IsNot Nothing Then ListOfSelectedObj.Add(GridView1.GetFocusedRow)
                     End If
                 Else
                     For Each selected In GridView1.GetSelectedRows

@@ -172,7 +172,7 @@ Public Class PurchaseOrderTabPage : Implements TabPageInterface
                     End If
                 Next
             Else
-                SelectedList.Add(Me.GridView1.GetFocusedRow)
+                If Me.GridView1.GetFocusedRow IsNot Nothing Then SelectedList.Add(Me.GridView1.GetFocusedRow)
             End If
         Else
             For Each row As Integer In Me.GridView1.GetSelectedRows

@@ -190,7 +190,7 @@ Public Class PurchasePriceScheduleTabPage
                     NewList.Add(GridView1.GetRow(i))
                 Next
             Else
-                NewList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then NewList.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows

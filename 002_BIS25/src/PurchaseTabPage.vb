@@ -216,7 +216,7 @@ Public Class PurchaseTabPage
                     ObjOfResultList.Add(GridView1.GetRow(selection))
                 Next
             Else
-                ObjOfResultList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ObjOfResultList.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each selection As Integer In GridView1.GetSelectedRows

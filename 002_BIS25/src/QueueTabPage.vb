@@ -147,7 +147,7 @@ Public Class QueueTabPage
                     End If
                 Next
             Else
-                listToDelete.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then listToDelete.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each rowhandle As Integer In GridView1.GetSelectedRows

@@ -132,7 +132,7 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
                     SelectedObject.Add(GridView1.GetRow(rowHandle))
                 Next
             Else
-                SelectedObject.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then SelectedObject.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each rowHandle As Integer In GridView1.GetSelectedRows

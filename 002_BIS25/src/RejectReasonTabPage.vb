@@ -197,7 +197,7 @@ Public Class RejectReasonTabPage
                     selectedRowsHandle.Add(GridView1.GetRow(row))
                 Next
             Else
-                selectedRowsHandle.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then selectedRowsHandle.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each row As Integer In GridView1.GetSelectedRows

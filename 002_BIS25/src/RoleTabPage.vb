@@ -165,7 +165,7 @@ Public Class RoleTabPage : Implements TabPageInterface
                     TagItems.Add(GridView1.GetRow(i))
                 Next
             Else
-                TagItems.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then TagItems.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows

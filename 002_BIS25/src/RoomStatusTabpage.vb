@@ -158,7 +158,7 @@ Public Class RoomStatusTabpage
                         ListOfObject.Add(GridView1.GetRow(index))
                     Next
                 Else
-                    ListOfObject.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then ListOfObject.Add(GridView1.GetFocusedRow)
                 End If
             Else
                 For Each index As Integer In GridView1.GetSelectedRows

@@ -181,7 +181,7 @@ Public Class RoomTabPage
                     End If
                 Next
             Else
-                selectedRows.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then selectedRows.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each RowHandle In GridView1.GetSelectedRows()

@@ -180,7 +180,7 @@ Public Class SPTTahunanTabPage
                     End If
                 Next
             Else
-                ObjList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ObjList.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows

@@ -197,7 +197,7 @@ Public Class SalesOrderTabPage
                     End If
                 Next
             Else
-                RowList.Add(GridView1.GetFocusedRow())
+                If GridView1.GetFocusedRow() IsNot Nothing Then RowList.Add(GridView1.GetFocusedRow())
             End If
         Else
             Rows = GridView1.GetSelectedRows

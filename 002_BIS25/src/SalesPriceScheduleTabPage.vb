@@ -186,7 +186,7 @@ Public Class SalesPriceScheduleTabPage
 
                 Next
             Else
-                RowHandleList.Add(GridView1.GetFocusedRow())
+                If GridView1.GetFocusedRow() IsNot Nothing Then RowHandleList.Add(GridView1.GetFocusedRow())
             End If
         Else
             For Each RowHandle As Integer In GridView1.GetSelectedRows()

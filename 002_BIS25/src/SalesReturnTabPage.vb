@@ -207,7 +207,7 @@ Public Class SalesReturnTabPage
                         End If
                     Next
                 Else
-                    listSelectedData.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then listSelectedData.Add(GridView1.GetFocusedRow)
                 End If
             Else
                 For Each selectedRow As Integer In GridView1.GetSelectedRows

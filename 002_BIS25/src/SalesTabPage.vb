@@ -225,7 +225,7 @@ Public Class SalesTabPage
                     objList.Add(GridView1.GetRow(i))
                 Next
             Else
-                objList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then objList.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each RowHandle As Integer In CType(GridView1, GridView).GetSelectedRows

@@ -160,7 +160,7 @@ Public Class SalesTeamTabPage
                     SelRows.Add(GridView1.GetRow(i))
                 Next
             Else
-                SelRows.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then SelRows.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows

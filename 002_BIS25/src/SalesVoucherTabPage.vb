@@ -201,7 +201,7 @@ Public Class SalesVoucherTabPage
                     DeleteObjects.Add(GridView1.GetRow(AroIDs))
                 Next
             Else
-                DeleteObjects.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then DeleteObjects.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each AroIDs In GridView1.GetSelectedRows()

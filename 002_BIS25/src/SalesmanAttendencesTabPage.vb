@@ -193,7 +193,7 @@ Public Class SalesmanAttendencesTabPage
                     End If
                 Next
             Else
-                SelectedList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then SelectedList.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows()

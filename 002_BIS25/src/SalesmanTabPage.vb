@@ -170,7 +170,7 @@ Public Class SalesmanTabPage
                     selectedObj.Add(GridView1.GetRow(i))                                 ' -- Tambah Uniquekey ke datasource
                 Next
             Else
-                selectedObj.Add(GridView1.GetFocusedRow())                                  ' -- Ambil Uniquekey Berdasarkan baris yang difokuskan
+                If GridView1.GetFocusedRow() IsNot Nothing Then selectedObj.Add(GridView1.GetFocusedRow())                                  ' -- Ambil Uniquekey Berdasarkan baris yang difokuskan
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows                      ' -- Ambil Uniquekey Berdasarkan baris yang diseleksi

@@ -168,7 +168,7 @@ Partial Public Class ServiceHistoryTabPage
                         Rows.Add(GridView1.GetRow(Row))
                     Next
                 Else
-                    Rows.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then Rows.Add(GridView1.GetFocusedRow)
                 End If
             Else
                 For Each Row As Integer In GridView1.GetSelectedRows

@@ -170,7 +170,7 @@ Public Class ServiceTabPage
                     End If
                 Next
             Else
-                Obj.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then Obj.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each rowHandle As Integer In GridView1.GetSelectedRows

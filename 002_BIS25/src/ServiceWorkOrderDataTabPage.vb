@@ -200,7 +200,7 @@ Public Class ServiceWorkOrderDataTabPage
                         End If
                     Next
                 Else
-                    List.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then List.Add(GridView1.GetFocusedRow)
                 End If
             Else
                 For Each i As Integer In GridView1.GetSelectedRows

@@ -159,7 +159,7 @@ Public Class ShipmentTabPage : Implements TabPageInterface
                     End If
                 Next
             Else
-                b.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then b.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each idx As Integer In GridView1.GetSelectedRows

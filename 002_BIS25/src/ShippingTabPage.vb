@@ -186,7 +186,7 @@ Public Class ShippingTabPage
                     objs.Add(GridView1.GetRow(intRow))
                 Next
             Else
-                objs.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then objs.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each intRow As Integer In GridView1.GetSelectedRows

@@ -249,7 +249,7 @@ Public Class ShippingTabPage2
                     ListDataSheet.Add(GridView1.GetRow(rowhand))
                 Next
             Else
-                ListDataSheet.Add(GridView1.GetFocusedRow())
+                If GridView1.GetFocusedRow() IsNot Nothing Then ListDataSheet.Add(GridView1.GetFocusedRow())
             End If
         Else
             For Each rowhand In GridView1.GetSelectedRows

@@ -187,7 +187,7 @@ Public Class SupplierDownPaymentTabPage
                     Selected.Add(GridView1.GetRow(iRow))
                 Next
             Else
-                Selected.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then Selected.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each iRow In GridView1.GetSelectedRows

@@ -228,7 +228,7 @@ Public Class SupplierPaymentTabPage
                         End If
                     Next
                 Else
-                    listOfTables.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then listOfTables.Add(GridView1.GetFocusedRow)
                 End If
             Else
 

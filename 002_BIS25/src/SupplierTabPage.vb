@@ -152,7 +152,7 @@ Public Class SupplierTabPage
                         itemsobj.Add(GridView1.GetRow(rowhandle))
                     Next
                 Else
-                    itemsobj.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then itemsobj.Add(GridView1.GetFocusedRow)
                 End If
             Else
                 For Each rowhandle In GridView1.GetSelectedRows

@@ -184,7 +184,7 @@ Public Class SupplierTypeTabPage
                     End If
                 Next
             Else
-                rows.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then rows.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows

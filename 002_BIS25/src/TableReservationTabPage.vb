@@ -199,7 +199,7 @@ Public Class TableReservationTabPage
                 Next
             Else
 
-                objList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then objList.Add(GridView1.GetFocusedRow)
             End If
         Else
 

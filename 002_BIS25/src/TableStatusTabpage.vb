@@ -153,7 +153,7 @@ Public Class TableStatusTabpage : Implements TabPageInterface
                     ListRowHandle.Add(GridView1.GetRow(index))
                 Next
             Else
-                ListRowHandle.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ListRowHandle.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each index In GridView1.GetSelectedRows

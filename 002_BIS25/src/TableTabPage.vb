@@ -182,7 +182,7 @@ Public Class TableTabPage
 
 
             Else
-                SelectedItemList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then SelectedItemList.Add(GridView1.GetFocusedRow)
             End If
 
         Else

@@ -177,7 +177,7 @@ Public Class TaxTabPage
                         arrAcchis.Add(GridView1.GetRow(i))
                     Next
                 Else
-                    arrAcchis.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then arrAcchis.Add(GridView1.GetFocusedRow)
                 End If
             Else
                 For Each i As Integer In GridView1.GetSelectedRows

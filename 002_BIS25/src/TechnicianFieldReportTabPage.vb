@@ -169,7 +169,7 @@ Public Class TechnicianFieldReportTabPage
                     DeletedRowHandles.Add(GridView1.GetRow(RowHandles))
                 Next
             Else
-                DeletedRowHandles.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then DeletedRowHandles.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each RowHandles As Integer In GridView1.GetSelectedRows

@@ -160,7 +160,7 @@ Public Class TechnicianTabPage
                     End If
                 Next
             Else
-                SelectedObj.Add(Me.GridView1.GetFocusedRow)
+                If Me.GridView1.GetFocusedRow IsNot Nothing Then SelectedObj.Add(Me.GridView1.GetFocusedRow)
             End If
         Else
             Dim selectedIndex() As Integer = GridView1.GetSelectedRows

@@ -169,7 +169,7 @@ Public Class TechnicianTypeTabPage
                     End If
                 Next
             Else
-                 RowDeleted.Add(Me.GridView1.GetFocusedRow)
+                 If Me.GridView1.GetFocusedRow IsNot Nothing Then RowDeleted.Add(Me.GridView1.GetFocusedRow)
             End If
         Else
             For Each row As Integer In Me.GridView1.GetSelectedRows

@@ -164,7 +164,7 @@ Public Class TemplateTabPage
                     selecteds.Add(GridView1.GetRow(i))
                 Next
             Else
-                selecteds.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then selecteds.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows

@@ -157,7 +157,7 @@ Public Class TermsTabPage : Implements TabPageInterface
                     ListOfObject.Add(GridView1.GetRow(iRow))
                 Next
             Else
-                ListOfObject.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ListOfObject.Add(GridView1.GetFocusedRow)
             End If
             '--------End Using Space------------
         Else

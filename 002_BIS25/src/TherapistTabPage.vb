@@ -138,7 +138,7 @@ Public Class TherapistTabPage
                     rowHandles.Add(Me.GridView1.GetRow(rowIndex))
                 Next
             Else
-                rowHandles.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then rowHandles.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each rowIndex In Me.GridView1.GetSelectedRows

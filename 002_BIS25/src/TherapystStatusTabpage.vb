@@ -157,7 +157,7 @@ Public Class TherapystStatusTabpage
                         enumerable.Add(GridView1.GetRow(dr))
                     Next
                 Else
-                    enumerable.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then enumerable.Add(GridView1.GetFocusedRow)
                 End If
             Else
                 Dim itempkltaru() As Integer

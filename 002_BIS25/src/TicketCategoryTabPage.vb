@@ -192,7 +192,7 @@ Partial Public Class TicketCategoryTabPage : Implements TabPageInterface
                         End If
                     Next
                 Else
-                    selectedModules.Add(GridView1.GetFocusedRow())
+                    If GridView1.GetFocusedRow() IsNot Nothing Then selectedModules.Add(GridView1.GetFocusedRow())
                 End If
             Else
                 selectedRowHandles = GridView1.GetSelectedRows

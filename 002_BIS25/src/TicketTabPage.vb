@@ -257,7 +257,7 @@ Public Class TicketTabPage
                         SelectedRows.Add(GridView1.GetRow(i))
                     Next
                 Else
-                    SelectedRows.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then SelectedRows.Add(GridView1.GetFocusedRow)
                 End If
             Else
                 For Each i As Integer In GridView1.GetSelectedRows

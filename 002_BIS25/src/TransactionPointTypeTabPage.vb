@@ -176,7 +176,7 @@ Public Class TransactionPointTypeTabPage : Implements TabPageInterface
                     Objects.Add(GridView1.GetRow(ItemRowHandle))
                 Next
             Else
-                Objects.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then Objects.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each ItemRowHandle In GridView1.GetSelectedRows

@@ -191,7 +191,7 @@ Public Class VoucherTabPage : Implements TabPageInterface
                     tempList.Add(GridView1.GetRow(Idx))
                 Next
             Else
-                tempList.Add(GridView1.GetFocusedRow())
+                If GridView1.GetFocusedRow() IsNot Nothing Then tempList.Add(GridView1.GetFocusedRow())
             End If
         Else
             For Each index In GridView1.GetSelectedRows()

@@ -170,7 +170,7 @@ Public Class VoucherTypeTabPage
                     End If
                 Next
             Else
-                tempIds.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then tempIds.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each rowhandle As Integer In GridView1.GetSelectedRows

@@ -162,7 +162,7 @@ Public Class WarehouseTabPage
                     SelectedItems.Add(GridView1.GetRow(row))
                 Next
             Else
-                SelectedItems.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then SelectedItems.Add(GridView1.GetFocusedRow)
             End If
         Else
             'Not From Key Press

@@ -190,7 +190,7 @@ Public Class WarehouseTransferTabPage
                     RowHandles.Add(GridView1.GetRow(RowHandle))
                 Next
             Else
-                RowHandles.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then RowHandles.Add(GridView1.GetFocusedRow)
             End If
 
         Else

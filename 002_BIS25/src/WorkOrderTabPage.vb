@@ -191,7 +191,7 @@ Public Class WorkOrderTabPage
                     selectedRowHandles.Add(GridView1.GetRow(selectedRowHandle))
                 Next
             Else
-                selectedRowHandles.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then selectedRowHandles.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each selectedRowHandle As Integer In GridView1.GetSelectedRows()
