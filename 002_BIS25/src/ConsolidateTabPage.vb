@@ -195,7 +195,7 @@ Public Class ConsolidateTabPage
 
                 Next
             Else
-                ListDeleted.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ListDeleted.Add(GridView1.GetFocusedRow)
             End If
         Else
             Dim ListSelectedRows() As Integer = GridView1.GetSelectedRows()
