@@ -92,6 +92,7 @@ Public Class ContactForm
                 Dim retval As Boolean = MessageBox.ShowReSave = MsgBoxResult.Yes
                 If retval Then
                     Status = StatusForm.Add
+                    contact.ContactNo = SQL.GenerateNo(DbTable.Contacts, DbColumns.ContactNo)
                 Else
                     Exit Sub
                 End If
@@ -142,6 +143,8 @@ Public Class ContactForm
             Catch ex As Exception
 
             End Try
+        Else
+            contact.FileName = Nothing
         End If
 
         Dim groupBrowseContact As New List(Of ContactGroup)
