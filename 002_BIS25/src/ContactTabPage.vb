@@ -146,7 +146,7 @@ Public Class ContactTabPage
                     objList.Add(GridView1.GetRow(i))
                 Next
             Else
-                objList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then objList.Add(GridView1.GetFocusedRow)
             End If
 
         Else
