@@ -41,7 +41,6 @@ Partial Public Class CostCenterTabPage
     End Sub
 
     Private Sub CostCenterTabPage_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
     End Sub
 
     Public Sub Filter() Implements TabPageInterface.Filter
@@ -171,7 +170,7 @@ Partial Public Class CostCenterTabPage
                     Next
 
                 Else
-                    selectedRows.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then selectedRows.Add(GridView1.GetFocusedRow)
                 End If
 
             Else

@@ -59,7 +59,6 @@ Public Class PaymentMethodeTabPage
     End Sub
 
     Private Sub MembersTabPage_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        Me.Dispose()
     End Sub
 
     Private Sub MembersTabPage_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
