@@ -97,7 +97,10 @@ Public Class CityForm
         If _state = StatusForm.Edit Then
             SaveButton.Enabled = SQL.CanUpdate(ZENTAVIO.AlriVio.Query.ModuleItemTypes.City, ZENTAVIO.AlriVio.Query.ObjectTypes.Module)
             NextButton.Enabled = SaveButton.Enabled
-            _EditedObject = SQL.SelectObject(Of ZENTAVIO.City)(ZENTAVIO.AlriVio.DbColumns.CityNo, _EditedObject.CityNo, "")
+            Dim LoadedObj As ZENTAVIO.City = SQL.SelectObject(Of ZENTAVIO.City)(ZENTAVIO.AlriVio.DbColumns.CityNo, _EditedObject.CityNo, "")
+            If LoadedObj IsNot Nothing Then
+                _EditedObject = LoadedObj
+            End If
             CategoryNameMultiTypeTextBox.Text = _EditedObject.CityName
         ElseIf _state = StatusForm.View Then
             If Not _EditedUserLog Is Nothing Then

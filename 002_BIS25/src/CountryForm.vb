@@ -110,7 +110,10 @@ Public Class CountryForm
             NextButton.Enabled = SaveButton.Enabled
             ' Edit needs only CountryNo set on EditedObject, since the full record is re-read
             ' here. EditedObject must not be Nothing in Edit.
-            _EditedObject = SQL.SelectObject(Of Country)(DbColumns.CountryNo, _EditedObject.CountryNo, "")
+            Dim LoadedObj As Country = SQL.SelectObject(Of Country)(DbColumns.CountryNo, _EditedObject.CountryNo, "")
+            If LoadedObj IsNot Nothing Then
+                _EditedObject = LoadedObj
+            End If
 
             Me.CategoryNameMultiTypeTextBox.Text = _EditedObject.CountryName
 

@@ -102,7 +102,10 @@ Public Class ProductSerialNumberForm
 
             ' Edit reloads the row by its number, so the caller only needs to set
             ' ProductSerialNumberNo.
-            _EditedObject = SQL.SelectObject(Of ProductSerialNumber)(DbColumns.ProductSerialNumberNo, _EditedObject.ProductSerialNumberNo, "")
+            Dim LoadedObj As ProductSerialNumber = SQL.SelectObject(Of ProductSerialNumber)(DbColumns.ProductSerialNumberNo, _EditedObject.ProductSerialNumberNo, "")
+            If LoadedObj IsNot Nothing Then
+                _EditedObject = LoadedObj
+            End If
             Me.SerialNoMultiTypeTextBox.Text = _EditedObject.ProductSerialNumberID
             If _EditedObject.ExpiredDate.HasValue Then
                 ExpDateTimePicker.Checked = True

@@ -98,7 +98,10 @@ Public Class SalesTeamForm
 
             If Not _EditedObject Is Nothing Then
                 ' Reloads by number so the form shows stored data rather than the caller's copy.
-                _EditedObject = SQL.SelectObject(Of SalesTeam)(DbColumns.SalesTeamNo, _EditedObject.SalesTeamNo, "")
+                Dim LoadedObj As SalesTeam = SQL.SelectObject(Of SalesTeam)(DbColumns.SalesTeamNo, _EditedObject.SalesTeamNo, "")
+                If LoadedObj IsNot Nothing Then
+                    _EditedObject = LoadedObj
+                End If
                 Me.TeamNameMultiTypeTextBox.Text = _EditedObject.SalesTeamName
             End If
 
