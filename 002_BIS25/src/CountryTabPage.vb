@@ -91,7 +91,7 @@ Public Class CountryTabPage
 
     Private Sub FilterMultiTypeTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles FilterMultiTypeTextBox.KeyPress
         ' With PressEnterToSearch set, only Enter triggers a search. Otherwise the handler below
-        ' searches on every key press. Both handlers are bound to KeyPress.
+        ' searches on every text change.
         If PressEnterToSearch Then
             If e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Enter) Then
                 Filter()
@@ -99,7 +99,7 @@ Public Class CountryTabPage
         End If
     End Sub
 
-    Private Sub MemberTypeMultiTypeTextBox_TextChanged(sender As Object, e As EventArgs) Handles FilterMultiTypeTextBox.KeyPress
+    Private Sub MemberTypeMultiTypeTextBox_TextChanged(sender As Object, e As EventArgs) Handles FilterMultiTypeTextBox.TextChanged
         If PressEnterToSearch = False Then
             Filter()
         End If
@@ -175,7 +175,7 @@ Public Class CountryTabPage
                     selectedList.Add(GridView1.GetRow(i))
                 Next
             Else
-                selectedList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then selectedList.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i In GridView1.GetSelectedRows
