@@ -149,9 +149,9 @@ Partial Public Class CreateDBForm
                         param.Add(MinorRevisionParam)
                         SQL.ExecuteNonQuery(CommandType.Text, My.Resources.LicenceValidate, param.ToArray, True)
                         SQL.Commit()
+                        DialogResult = System.Windows.Forms.DialogResult.OK
+                        Close()
                     End If
-                    DialogResult = System.Windows.Forms.DialogResult.OK
-                    Close()
                 End If
             Catch ex As Exception
                 SQL.RollBack()
