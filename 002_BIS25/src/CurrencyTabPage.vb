@@ -69,9 +69,9 @@ Public Class CurrencyTabPage
     End Sub
 
     Private Sub FilterMultiTypeTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles FilterMultiTypeTextBox.KeyPress
-        ' Filter runs on every key press while PressEnterToSearch is set. The key itself is not
-        ' checked here.
-        If MySettings.PressEnterToSearch Then Filter()
+        ' Filter runs when Enter is pressed while PressEnterToSearch is set. Other keys do not
+        ' run it here.
+        If MySettings.PressEnterToSearch AndAlso e.KeyChar = ControlChars.Cr Then Filter()
     End Sub
 
     Private Sub FilterMultiTypeTextBox_TextChanged(sender As Object, e As EventArgs) Handles FilterMultiTypeTextBox.TextChanged
@@ -151,7 +151,7 @@ Public Class CurrencyTabPage
                         End If
                     Next
                 Else
-                    ListData.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then ListData.Add(GridView1.GetFocusedRow)
                 End If
 
             Else

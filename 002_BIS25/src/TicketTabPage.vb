@@ -166,7 +166,7 @@ Public Class TicketTabPage
     ''' Exactly one of this handler and TextChanged runs Filter, chosen by PressEnterToSearch.
     ''' </summary>
     Private Sub FilterMultiTypeTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles FilterMultiTypeTextBox.KeyPress
-        If MySettings.PressEnterToSearch Then
+        If MySettings.PressEnterToSearch AndAlso e.KeyChar = ControlChars.Cr Then
             Filter()
         End If
     End Sub
