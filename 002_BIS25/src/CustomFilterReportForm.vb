@@ -77,9 +77,8 @@ Public Class CustomFilterReportForm
         If My.Computer.FileSystem.FileExists(S) = False Then
             Select Case _Report
 				Case CustomReportTypes.NeracaSaldoV2
-                    ' ReportFileName ignores this default whenever FileName is non-blank and
-                    ' returns FileName under ReportFolder with ".rpt" appended instead.
-                    S = ReportFileName("NeracaSaldoReportV2.repx")
+                    ' The default layout under ReportFolder is used whatever FileName holds.
+                    S = MySettings.ReportFolder & "\" & "NeracaSaldoReportV2.repx"
             End Select
         End If
         Return S
