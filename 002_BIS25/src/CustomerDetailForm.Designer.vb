@@ -408,7 +408,7 @@ Partial Class CustomerDetailForm
         Me.FaxMultiTypeTextBox.Reformat = True
         Me.FaxMultiTypeTextBox.ShowErrorProvider = False
         Me.FaxMultiTypeTextBox.Size = New System.Drawing.Size(200, 21)
-        Me.FaxMultiTypeTextBox.TabIndex = 0
+        Me.FaxMultiTypeTextBox.TabIndex = 10
         Me.FaxMultiTypeTextBox.TextboxType = IxroRel.Control.MultiTypeTextBox.TextBoxSpecialField.Phone
         '
         'Label11
