@@ -624,7 +624,7 @@ Public Class CustomerDownPaymentForm
             If _State = StatusForm.Add Then
                 st.CreatedBy = SQL.LoginUser.UserName
                 st.CreatedOn = Now
-                st.DPLeft = st.TotalDP
+                st.DPLeft = TotalPaymentMultiTypeTextBox.TextToDecimal
                 If SQL.LoginUser.BranchNo IsNot Nothing Then
                     st.BranchNo = SQL.LoginUser.BranchNo.Value
                 End If
