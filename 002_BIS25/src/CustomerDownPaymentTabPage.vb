@@ -126,7 +126,7 @@ Public Class CustomerDownPaymentTabPage
     End Sub
 
     Private Sub FilterMultiTypeTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles FilterMultiTypeTextBox.KeyPress
-        If ZENTAVIO.AlriVio.MySettings.PressEnterToSearch Then Filter()
+        If ZENTAVIO.AlriVio.MySettings.PressEnterToSearch AndAlso e.KeyChar = ChrW(Keys.Enter) Then Filter()
     End Sub
 
     Private Sub FilterMultiTypeTextBox_TextChanged(sender As Object, e As EventArgs) Handles FilterMultiTypeTextBox.TextChanged
@@ -170,7 +170,7 @@ Public Class CustomerDownPaymentTabPage
                             End If
                         Next
                     Else
-                        AllIDsToBeDeleted.Add(GridView1.GetFocusedRow)
+                        If GridView1.GetFocusedRow IsNot Nothing Then AllIDsToBeDeleted.Add(GridView1.GetFocusedRow)
                     End If
                 Else
                     For Each x In GridView1.GetSelectedRows
@@ -597,6 +597,7 @@ Public Class CustomerDownPaymentTabPage
         If frm.ShowDialog() = DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        frm.Dispose()
     End Sub
 
 End Class
