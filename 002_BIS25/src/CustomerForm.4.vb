@@ -265,15 +265,18 @@ Partial Public Class CustomerForm
             dlg.Multiselect = False
             If dlg.ShowDialog() = DialogResult.OK Then
                 ' Image.FromFile keeps the file locked for as long as the image exists.
+                Dim oldImage As System.Drawing.Image = ActualImage
                 ActualImage = System.Drawing.Image.FromFile(dlg.FileName)
                 PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
                 ImagePath = dlg.FileName
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             End If
         End Using
     End Sub
 
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         PictureBox1.Image = Nothing
+        If ActualImage IsNot Nothing Then ActualImage.Dispose()
         ActualImage = Nothing
     End Sub
 
@@ -286,16 +289,18 @@ Partial Public Class CustomerForm
     ''' </summary>
     Private Sub CaptureButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CaptureButton.Click
         Try
-            Dim frm As New PreviewForm
-            If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ImagePath = frm.Path
-                ' Clearing first means a failed load leaves the box empty rather than showing the
-                ' previous photo.
-                PictureBox1.Image = Nothing
-                ActualImage = System.Drawing.Image.FromFile(ImagePath)
-                PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
-            End If
-            frm.Dispose()
+            Using frm As New PreviewForm
+                If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    ImagePath = frm.Path
+                    ' Clearing first means a failed load leaves the box empty rather than showing the
+                    ' previous photo.
+                    PictureBox1.Image = Nothing
+                    Dim oldImage As System.Drawing.Image = ActualImage
+                    ActualImage = System.Drawing.Image.FromFile(ImagePath)
+                    PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
+                End If
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
