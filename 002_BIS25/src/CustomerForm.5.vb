@@ -12,7 +12,12 @@ Partial Public Class CustomerForm
     ''' </summary>
     Public Sub RedrawDatagridview()
         If IsInitializing = False Then SetStatusLoading()
+        Dim OldControls(KolomLainPanel.Controls.Count - 1) As Windows.Forms.Control
+        KolomLainPanel.Controls.CopyTo(OldControls, 0)
         KolomLainPanel.Controls.Clear()
+        For Each OldControl As Windows.Forms.Control In OldControls
+            OldControl.Dispose()
+        Next
         Dim Ref As List(Of ZENTAVIO.ColumnReference) = SQL.SelectTable(Of ZENTAVIO.ColumnReference)(DbColumns.SourceNo & " = " & _TabSource & " Order By " & DbColumns.OrderNo, -1, "")
         If Ref IsNot Nothing AndAlso Ref.Count > 0 Then
             _JumlahOrder = Ref.Count

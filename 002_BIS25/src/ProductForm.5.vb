@@ -377,7 +377,12 @@ Partial Public Class ProductForm
         If IsInitializing = False Then
             SetStatusLoading()
         End If
+        Dim OldControls(KolomLainPanel.Controls.Count - 1) As Windows.Forms.Control
+        KolomLainPanel.Controls.CopyTo(OldControls, 0)
         KolomLainPanel.Controls.Clear()
+        For Each OldControl As Windows.Forms.Control In OldControls
+            OldControl.Dispose()
+        Next
         Dim source As List(Of ColumnReference),
             gvv As ColumnReference
         ' Builds one label and one editor for each user-defined column of this tab source, in

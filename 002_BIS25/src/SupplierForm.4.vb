@@ -28,7 +28,12 @@ Partial Public Class SupplierForm
         If Not IsInitializing Then SetStatusLoading()
 
         ' Clearing first keeps repeated redraws from stacking duplicate rows.
+        Dim OldControls(KolomLainPanel.Controls.Count - 1) As Windows.Forms.Control
+        KolomLainPanel.Controls.CopyTo(OldControls, 0)
         KolomLainPanel.Controls.Clear()
+        For Each OldControl As Windows.Forms.Control In OldControls
+            OldControl.Dispose()
+        Next
         Dim k = SQL.SelectTable(Of ColumnReference)(DbColumns.SourceNo & " = " & _TabSource & " Order By " & DbColumns.OrderNo)
         If k IsNot Nothing AndAlso k.Count > 0 Then
             _JumlahOrder = k.Count
