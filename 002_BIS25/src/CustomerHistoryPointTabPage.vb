@@ -34,13 +34,13 @@ Public Class CustomerHistoryPointTabPage
             If _Customer IsNot Nothing Then where = " Where " & BISFramework.DbTable.HistoryPoint & "." & BISFramework.DbColumns.CustomerNo & "='" & Replace(_Customer.CustomerNo, "'", "''") & "'"
 
             ' Login roles with method 2 or 3 get an extra restriction appended, and any other
-            ' value adds none. Both cases start with AND, so they rely on the customer clause
-            ' above.
+            ' value adds none. Both cases start with AND after the customer clause above, or
+            ' with WHERE when there is none.
             Select Case SQL.LoginRole.FilterCustomerMethodNo
                 Case 2
-                    where &= " AND " & SQL.CustomerIn
+                    where &= If(where = "", " WHERE ", " AND ") & SQL.CustomerIn
                 Case 3
-                    where &= " AND " & SQL.CustomerTypeIn
+                    where &= If(where = "", " WHERE ", " AND ") & SQL.CustomerTypeIn
             End Select
 
             where &= " ORDER BY " & BISFramework.DbTable.HistoryPoint & "." & BISFramework.DbColumns.CustomerNo & " asc"
@@ -93,11 +93,11 @@ Public Class CustomerHistoryPointTabPage
 
 
     ''' <summary>
-    ''' This fires on every key press, not only Enter. With RefreshWhenQuickFilter set, each
-    ''' keystroke reloads from the database.
+    ''' This fires on every key press, but searches only on Enter. With RefreshWhenQuickFilter
+    ''' set, each Enter reloads from the database.
     ''' </summary>
     Private Sub FilterMultiTypeTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles FilterMultiTypeTextBox.KeyPress
-        If MySettings.PressEnterToSearch Then
+        If MySettings.PressEnterToSearch AndAlso e.KeyChar = ChrW(Keys.Return) Then
             Filter()
         End If
     End Sub
