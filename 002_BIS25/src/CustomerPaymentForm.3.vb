@@ -161,6 +161,7 @@ Partial Public Class CustomerPaymentForm
     Private Sub CalculateTerm(ByVal RowIdx As Integer)
         Dim eRow As DataGridViewRow = VDataGridView1.Rows(RowIdx)
         Dim Sales As ZENTAVIO.Sales = CType(eRow.Cells(InvoiceIDColumn.Index).Tag, Sales)
+        If Sales Is Nothing Then Return
         ' Installment rows keep the owing set by UpdateRow, which is the installment's MustPay
         ' plus FineLeft.
         If Sales.TotalInstallment > 1 Then Return
@@ -170,13 +171,13 @@ Partial Public Class CustomerPaymentForm
             eRow.Cells(DiscountDateColumn.Index).Value = Nothing
             eRow.Cells(DiscountValueColumn.Index).Value = Nothing
             If _State = StatusForm.Add Then
-                ' In Add, owing is MustPay as it stands. In other states, the row's paid amount is
-                ' added back, so the owing shown includes what this payment covers.
+                ' In Add, owing is MustPay as it stands. In other states, the row's stored payment
+                ' amount is added back, so the owing shown includes what this payment covers.
                 eRow.Cells(OwingColumn.Index).Value = Sales.MustPay
             Else
                 Dim overPaid = Decimal.Zero
-                If eRow.Cells(PaidAmountColumn.Index).Value IsNot Nothing Then
-                    overPaid = CDec(eRow.Cells(PaidAmountColumn.Index).Value)
+                If TypeOf eRow.Tag Is CustomerPaymentDetail Then
+                    overPaid = CType(eRow.Tag, CustomerPaymentDetail).Amount
                 End If
                 eRow.Cells(OwingColumn.Index).Value = Sales.MustPay + overPaid
             End If
