@@ -339,7 +339,9 @@ Partial Public Class CustomerPaymentForm
             End If
             frm.ReportPath = ReportFileName
             frm.IsInvoice = True
-            frm.InvoiceNo = CustomerPayFullNo
+            ' A preview keeps the number the lookup above compares; a print keeps the saved payment's
+            ' number, which PrintReport counts against.
+            frm.InvoiceNo = If(isPreview, InvoiceNo, CustomerPayFullNo)
             Dim F As New XtraReport
             F.LoadLayout(ReportFileName)
             F.DataSource = TempList
