@@ -84,6 +84,13 @@ Partial Public Class CustomerPaymentForm
                 If VDataGridView1.Rows(e.RowIndex).Cells(PaidAmountColumn.Index).Value.ToString.Trim <> "" Then
                     'Hitung Ulang Total Discount
                     Dim discvalue As Decimal = 0
+                    Dim disc2 As Decimal = 0
+
+                    If VDataGridView1.Rows(e.RowIndex).Cells(Disc2Column.Index).Value IsNot Nothing Then
+                        If VDataGridView1.Rows(e.RowIndex).Cells(Disc2Column.Index).Value.ToString.Trim <> "" Then
+                            disc2 = CDec(VDataGridView1.Rows(e.RowIndex).Cells(Disc2Column.Index).Value)
+                        End If
+                    End If
 
                     If VDataGridView1.Rows(e.RowIndex).Cells(DiscountValueColumn.Index).Value IsNot Nothing Then
                         If VDataGridView1.Rows(e.RowIndex).Cells(DiscountValueColumn.Index).Value.ToString.Trim <> "" Then
@@ -110,7 +117,7 @@ Partial Public Class CustomerPaymentForm
                     End If
 
                     Dim owing As Decimal = CDec(VDataGridView1.Rows(e.RowIndex).Cells(OwingColumn.Index).Value)
-                    VDataGridView1.Rows(e.RowIndex).Cells(PaidAmountColumn.Index).Value = owing - CDec(VDataGridView1.Rows(e.RowIndex).Cells(DPColumn.Index).Value) - discvalue
+                    VDataGridView1.Rows(e.RowIndex).Cells(PaidAmountColumn.Index).Value = owing - CDec(VDataGridView1.Rows(e.RowIndex).Cells(DPColumn.Index).Value) - discvalue - disc2
 
                 End If
             End If
