@@ -420,7 +420,7 @@ Partial Public Class CustomerPaymentForm
   End Sub
 
   Private Sub VDataGridView2_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles VDataGridView2.CellValueChanged
-    If e.ColumnIndex = CheckedColumn.Index Then
+    If e.ColumnIndex = ReturnDataGridViewCheckBoxColumn.Index Then
       If VDataGridView2.CurrentRow Is Nothing Then
         Return
       Else
