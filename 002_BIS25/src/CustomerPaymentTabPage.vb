@@ -216,7 +216,7 @@ Public Class CustomerPaymentTabPage
                     ListObject.Add(GridView1.GetRow(row))
                 Next
             Else 'no selected
-                ListObject.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ListObject.Add(GridView1.GetFocusedRow)
             End If
 
         Else 'this is from Edit Deleted button
@@ -615,5 +615,6 @@ Public Class CustomerPaymentTabPage
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        frm.Dispose()
     End Sub
 End Class
