@@ -76,7 +76,7 @@ Public Class CustomerTabPage
     Private Sub FilterMultiTypeTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles FilterMultiTypeTextBox.KeyPress
         ' KeyPress and TextChanged are split on PressEnterToSearch, so only one of them runs
         ' Filter for a given setting.
-        If MySettings.PressEnterToSearch Then
+        If MySettings.PressEnterToSearch AndAlso e.KeyChar = ChrW(Keys.Enter) Then
             Filter()
         End If
     End Sub
@@ -296,6 +296,7 @@ Public Class CustomerTabPage
         frm.Customer = AccHis
         frm.IsSystem = False
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub HistoryUndianToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HistoryUndianToolStripMenuItem.Click
