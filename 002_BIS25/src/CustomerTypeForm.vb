@@ -373,6 +373,7 @@ Public Class CustomerTypeForm
             If Obj.UseFormula Then
                 If Me.DiskonMultiTypeTextBox.Text.Trim <> "" Then
                     Obj.DiscountFormula = Me.DiskonMultiTypeTextBox.Text
+                    Obj.DefaultSalesDiscount = Nothing
                 Else
                     ShowDiscountFormulaWarning()
                     Exit Sub
