@@ -71,7 +71,7 @@ Public Class DatabaseForm
                                     SQL.Close()
                                     ' Pooled connections are cleared before the drop, since SQL
                                     ' Server cannot drop a database that is still in use.
-                                    SqlConnection.ClearPool(mConn)
+                                    SqlConnection.ClearAllPools()
                                     scriptCreate = Replace(My.Resources.DropDatabase, "@dbname", "BIS")
                                     mCmd.CommandText = scriptCreate
                                     mCmd.ExecuteNonQuery()
@@ -83,19 +83,23 @@ Public Class DatabaseForm
                                 End Try
 
                             Else
-                                ' This drop shows no message and execution continues to the login
-                                ' form.
-                                SqlConnection.ClearPool(mConn)
+                                ' After this drop the error is reported and the application
+                                ' ends.
+                                SQL.Close()
+                                SqlConnection.ClearAllPools()
                                 scriptCreate = Replace(My.Resources.DropDatabase, "@dbname", "BIS")
                                 mCmd.CommandText = scriptCreate
                                 mCmd.ExecuteNonQuery()
+                                Throw New Exception("Gagal membuat stored procedure database lokal.")
                             End If
 
                         Else
-                            SqlConnection.ClearPool(mConn)
+                            SQL.Close()
+                            SqlConnection.ClearAllPools()
                             scriptCreate = Replace(My.Resources.DropDatabase, "@dbname", "BIS")
                             mCmd.CommandText = scriptCreate
                             mCmd.ExecuteNonQuery()
+                            Throw New Exception("Gagal membuat tabel database lokal.")
                         End If
                         mCmd.Dispose()
                         mConn.Close()
@@ -185,8 +189,9 @@ Public Class DatabaseForm
     Private Sub MasterToolStripDropDownButton_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles MasterToolStripDropDownButton.MouseEnter
         Dim photosrc As String = IcoFolder & "buatdb2.png"
         If My.Computer.FileSystem.FileExists(photosrc) Then
-            MasterToolStripDropDownButton.Image = Nothing
+            Dim oldImage = MasterToolStripDropDownButton.Image
             MasterToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
         Label2.Text = "Buat Database"
 
@@ -195,8 +200,9 @@ Public Class DatabaseForm
     Private Sub MasterToolStripDropDownButton_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles MasterToolStripDropDownButton.MouseLeave
         Dim photosrc As String = IcoFolder & "buatdb1.png"
         If My.Computer.FileSystem.FileExists(photosrc) Then
-            MasterToolStripDropDownButton.Image = Nothing
+            Dim oldImage = MasterToolStripDropDownButton.Image
             MasterToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
         Label2.Text = "Pilih Aksi"
     End Sub
@@ -216,8 +222,9 @@ Public Class DatabaseForm
     Private Sub TransaksiToolStripDropDownButton_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles TransaksiToolStripDropDownButton.MouseEnter
         Dim photosrc As String = IcoFolder & "bukadb2.png"
         If My.Computer.FileSystem.FileExists(photosrc) Then
-            TransaksiToolStripDropDownButton.Image = Nothing
+            Dim oldImage = TransaksiToolStripDropDownButton.Image
             TransaksiToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
         Label2.Text = "Buka Database"
     End Sub
@@ -225,8 +232,9 @@ Public Class DatabaseForm
     Private Sub TransaksiToolStripDropDownButton_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles TransaksiToolStripDropDownButton.MouseLeave
         Dim photosrc As String = IcoFolder & "bukadb1.png"
         If My.Computer.FileSystem.FileExists(photosrc) Then
-            TransaksiToolStripDropDownButton.Image = Nothing
+            Dim oldImage = TransaksiToolStripDropDownButton.Image
             TransaksiToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
         Label2.Text = "Pilih Aksi"
     End Sub
@@ -242,6 +250,8 @@ Public Class DatabaseForm
             Dim frmProgress = New UpgradeProgressForm
             If frmProgress.ShowDialog = DialogResult.OK Then
                 frmProgress.Dispose()
+            Else
+                frmProgress.Dispose()
             End If
         End If
         frm.Dispose()
@@ -250,8 +260,9 @@ Public Class DatabaseForm
     Private Sub AssetToolStripDropDownButton_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles AssetToolStripDropDownButton.MouseEnter
         Dim photosrc As String = IcoFolder & "dbupgrade2.png"
         If My.Computer.FileSystem.FileExists(photosrc) Then
-            AssetToolStripDropDownButton.Image = Nothing
+            Dim oldImage = AssetToolStripDropDownButton.Image
             AssetToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
         Label2.Text = "Upgrade Aplikasi / Database"
     End Sub
@@ -259,8 +270,9 @@ Public Class DatabaseForm
     Private Sub AssetToolStripDropDownButton_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles AssetToolStripDropDownButton.MouseLeave
         Dim photosrc As String = IcoFolder & "dbupgrade1.png"
         If My.Computer.FileSystem.FileExists(photosrc) Then
-            AssetToolStripDropDownButton.Image = Nothing
+            Dim oldImage = AssetToolStripDropDownButton.Image
             AssetToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
         Label2.Text = "Pilih Aksi"
     End Sub
@@ -277,8 +289,9 @@ Public Class DatabaseForm
     Private Sub UserToolStripDropDownButton_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles UserToolStripDropDownButton.MouseEnter
         Dim photosrc As String = IcoFolder & "restoredata2.png"
         If My.Computer.FileSystem.FileExists(photosrc) Then
-            UserToolStripDropDownButton.Image = Nothing
+            Dim oldImage = UserToolStripDropDownButton.Image
             UserToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
         Label2.Text = "Restore Database"
     End Sub
@@ -286,8 +299,9 @@ Public Class DatabaseForm
     Private Sub UserToolStripDropDownButton_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles UserToolStripDropDownButton.MouseLeave
         Dim photosrc As String = IcoFolder & "restoredata1.png"
         If My.Computer.FileSystem.FileExists(photosrc) Then
-            UserToolStripDropDownButton.Image = Nothing
+            Dim oldImage = UserToolStripDropDownButton.Image
             UserToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
         Label2.Text = "Pilih Aksi"
     End Sub
