@@ -193,8 +193,8 @@ Partial Public Class DeliveryOrderForm
             frm.BrowseType = BrowseForm.BrowseTypes.AllProductIncludeGroup
             If frm.ShowDialog = DialogResult.OK Then
                 ' The flag makes the CellEndEdit raised by EndEdit skip the lookup by typed ID,
-                ' since UpdateRow below fills the row from the browsed object. CellEndEdit clears
-                ' the flag when the cell holds text.
+                ' since UpdateRow below fills the row from the browsed object. CellEndEdit then
+                ' clears the flag.
                 IsTextButtonClicked = True
                 VDataGridView1.EndEdit()
                 VDataGridView1.NotifyCurrentCellDirty(True)
@@ -313,9 +313,11 @@ Partial Public Class DeliveryOrderForm
     Private Sub VDataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles VDataGridView1.CellEndEdit
         If e.ColumnIndex = ProductIDColumn.Index Then
             If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then
+                IsTextButtonClicked = False
                 Return
             End If
             If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.Trim = "" Then
+                IsTextButtonClicked = False
             Else
                 If IsTextButtonClicked = False Then
                     ' The ID is matched upper-cased. Type 3 products are refused and the row is
@@ -327,7 +329,8 @@ Partial Public Class DeliveryOrderForm
                         VDataGridView1.NotifyCurrentCellDirty(False)
                     Else
                         VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value = Nothing
-                        VDataGridView1.Rows.Remove(VDataGridView1.CurrentRow)
+                        Dim removedRow = VDataGridView1.CurrentRow
+                        Me.BeginInvoke(New MethodInvoker(Sub() VDataGridView1.Rows.Remove(removedRow)))
                     End If
 
                 End If
@@ -502,7 +505,7 @@ Partial Public Class DeliveryOrderForm
         row.Cells(WarehouseColumn.Index).Value = det.WarehouseNo
         row.Cells(UnitColumn.Index).Value = det.UnitName
 
-        If Prod.ProductControlTypeNo = 3 Or Prod.ProductControlTypeNo = 2 Then
+        If Prod IsNot Nothing AndAlso (Prod.ProductControlTypeNo = 3 Or Prod.ProductControlTypeNo = 2) Then
 
             Dim SNRow = SQL.SelectSerialNumberBySODetailNo(det.SalesOrderDetailNo)
             row.Cells(SerialNumberColumn.Index).Tag = SNRow
@@ -511,7 +514,7 @@ Partial Public Class DeliveryOrderForm
                 ' taken.
                 AllRowSN.AddRange(SNRow)
             End If
-        ElseIf Prod.ProductControlTypeNo = 6 Then
+        ElseIf Prod IsNot Nothing AndAlso Prod.ProductControlTypeNo = 6 Then
             Dim drc = dtcomb.Select(DbColumns.SalesOrderDetailNo & "='" & det.SalesOrderDetailNo & "'")
             ' CopyToDataTable throws on an empty set, so a Tag is only set when matching rows
             ' exist.

@@ -221,7 +221,7 @@ Partial Public Class PurchaseOrderForm
                     VDataGridView1.NotifyCurrentCellDirty(False)
                 Else
                     VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value = Nothing
-                    VDataGridView1.Rows.Remove(VDataGridView1.CurrentRow)
+                    Me.BeginInvoke(New Action(Of DataGridViewRow)(AddressOf VDataGridView1.Rows.Remove), VDataGridView1.CurrentRow)
                 End If
             End If
             ' This clears the browse flag after each product cell edit, so the next typed ID is

@@ -106,7 +106,7 @@ Partial Public Class SalesOrderForm
                             CalculateTotal()
                         Else
                             VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value = Nothing
-                            VDataGridView1.Rows.Remove(VDataGridView1.CurrentRow)
+                            Me.BeginInvoke(New Action(Of DataGridViewRow)(AddressOf VDataGridView1.Rows.Remove), VDataGridView1.CurrentRow)
                         End If
                     End If
                     ' Cleared after every non-blank end edit so the next typed ID is looked up

@@ -23,7 +23,7 @@ Partial Public Class SalesQuotationForm
                     VDataGridView1.NotifyCurrentCellDirty(False)
                 Else
                     VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value = Nothing
-                    VDataGridView1.Rows.Remove(VDataGridView1.CurrentRow)
+                    Me.BeginInvoke(New Action(Of DataGridViewRow)(AddressOf VDataGridView1.Rows.Remove), VDataGridView1.CurrentRow)
                 End If
             End If
             IsTextButtonClicked = False
