@@ -148,7 +148,7 @@ Public Class DeliveryOrderTabPage
                         Rows.Add(GridView1.GetRow(RowHandle))
                     End If
                 Next
-            Else
+            ElseIf GridView1.GetFocusedRow IsNot Nothing Then
                 Rows.Add(GridView1.GetFocusedRow)
             End If
         Else
