@@ -33,14 +33,14 @@ Public Class DesktopTabPage
             If row(BISFramework.DbColumns.FileName).ToString = "" Then Return 0
             If My.Computer.FileSystem.FileExists(row(BISFramework.DbColumns.FileName).ToString) Then
                 If ImageList1.Images.IndexOfKey(row(BISFramework.DbColumns.FileName).ToString) < 0 Then
-                    ImageList1.Images.Add(row(BISFramework.DbColumns.FileName).ToString, Image.FromFile(row(BISFramework.DbColumns.FileName).ToString))
+                    ImageList1.Images.Add(row(BISFramework.DbColumns.FileName).ToString, LoadImageCopy(row(BISFramework.DbColumns.FileName).ToString))
                 End If
                 Return ImageList1.Images.IndexOfKey(row(BISFramework.DbColumns.FileName).ToString)
             Else
                 Dim s = IcoFolder & row(BISFramework.DbColumns.FileName).ToString
                 If My.Computer.FileSystem.FileExists(s) Then
                     If ImageList1.Images.IndexOfKey(row(BISFramework.DbColumns.FileName).ToString) < 0 Then
-                        ImageList1.Images.Add(row(BISFramework.DbColumns.FileName).ToString, Image.FromFile(s))
+                        ImageList1.Images.Add(row(BISFramework.DbColumns.FileName).ToString, LoadImageCopy(s))
                     End If
                     Return ImageList1.Images.IndexOfKey(row(BISFramework.DbColumns.FileName).ToString)
                 Else
@@ -49,6 +49,12 @@ Public Class DesktopTabPage
             End If
         End If
         Return 0
+    End Function
+
+    Private Function LoadImageCopy(path As String) As Image
+        Using img = System.Drawing.Image.FromFile(path)
+            Return New Bitmap(img)
+        End Using
     End Function
 
     ''' <summary>
@@ -114,7 +120,7 @@ Public Class DesktopTabPage
             Dim Name = CType(ObjectListView1.SelectedItems(0).Tag, DataRow)(BISFramework.DbColumns.No).ToString
             ' Rows.Find needs a primary key on the table; the row is found by its No.
             Dim row As DataRow = Desktop.Tables(0).Rows.Find(CStr(Name))
-            If Not row Is Nothing Then row(BISFramework.DbColumns.Text) = e.Label
+            If Not row Is Nothing AndAlso e.Label IsNot Nothing Then row(BISFramework.DbColumns.Text) = e.Label
             SaveDesktopIcon()
         End If
     End Sub
@@ -257,7 +263,7 @@ Public Class DesktopTabPage
         ' Numbers are max + 1, so rows No 1, 2 and 5 give 6, and an empty table starts at 1. A
         ' deleted number is reused only if it was the highest.
         If Desktop.Tables(0).Rows.Count > 0 Then No = CLng(Desktop.Tables(0).Compute("MAX(" & BISFramework.DbColumns.No & ")", "")) + 1
-        Dim Pos = ObjectListView1.PointToClient(RightClickPoint)
+        Dim Pos = RightClickPoint
 
         Dim row As DataRow = Desktop.Tables(0).NewRow
         row(BISFramework.DbColumns.No) = No
@@ -284,11 +290,15 @@ Public Class DesktopTabPage
                 ' The setting is saved before the image is loaded.
                 MySettings.DesktopWallPaper = ctrl.FileName
                 MyConfig.SaveSettings()
-                ObjectListView1.BackgroundImage = ScaleImage(Image.FromFile(MySettings.DesktopWallPaper), ObjectListView1.Height, ObjectListView1.Width)
+                Image = LoadImageCopy(MySettings.DesktopWallPaper)
+                Dim oldBack = ObjectListView1.BackgroundImage
+                Dim scaled = ScaleImage(Image, ObjectListView1.Height, ObjectListView1.Width)
 
                 ' Copies the scaled image into a bitmap the exact size of the list.
-                Dim objbackimg As New Bitmap(ObjectListView1.BackgroundImage, ObjectListView1.Width, ObjectListView1.Height)
+                Dim objbackimg As New Bitmap(scaled, ObjectListView1.Width, ObjectListView1.Height)
                 ObjectListView1.BackgroundImage = objbackimg
+                If scaled IsNot Image Then scaled.Dispose()
+                If oldBack IsNot Nothing Then oldBack.Dispose()
 
             End If
         End Using
@@ -321,7 +331,7 @@ Public Class DesktopTabPage
                 MySettings.DesktopWallPaper = ""
                 MyConfig.SaveSettings()
             Else
-                Image = Image.FromFile(MySettings.DesktopWallPaper)
+                Image = LoadImageCopy(MySettings.DesktopWallPaper)
                 RefreshBitmap()
             End If
         Else
@@ -350,7 +360,7 @@ Public Class DesktopTabPage
                     row(BISFramework.DbColumns.FileName) = ctrl.FileName
                     ' Keyed by the file name, so GetIcon in RefreshData finds it rather than
                     ' loading it again.
-                    ImageList1.Images.Add(ctrl.FileName, Image.FromFile(ctrl.FileName))
+                    ImageList1.Images.Add(ctrl.FileName, LoadImageCopy(ctrl.FileName))
                 End If
                 SaveDesktopIcon()
                 RefreshData()
