@@ -303,14 +303,14 @@ Public Class DownPaymentHistoryTabPage
     End Sub
 
     ''' <summary>
-    ''' The file name comes from the enum type, not from the current Types value. So the customer
-    ''' and supplier views read and write one shared layout file.
+    ''' The file name comes from the enum type; the supplier view adds its Types value. So the
+    ''' customer view keeps its stored layout file and the supplier view has its own.
     ''' </summary>
     Public ReadOnly Property LayoutName As String Implements TabPageInterface.LayoutName
         Get
             ' LayoutFolder is joined directly to the name, so it must already end with a path
             ' separator.
-            Return GlobalModule.LayoutFolder & GetType(DownPaymentHistoryType).Name & ".xml"
+            Return GlobalModule.LayoutFolder & GetType(DownPaymentHistoryType).Name & If(_Types = DownPaymentHistoryType.SupplierDownPayment, _Types.ToString(), "") & ".xml"
         End Get
     End Property
 
