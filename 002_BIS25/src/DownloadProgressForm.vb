@@ -48,7 +48,7 @@ Public Class DownloadProgressForm
     End Property
 
     Private Sub DownloadProgressForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If wb.IsBusy Then
+        If client.IsBusy Then
             e.Cancel = True
         End If
     End Sub
@@ -108,7 +108,20 @@ Public Class DownloadProgressForm
 
     End Sub
 
+    Private Sub DownloadFailed(err As Exception)
+        idxs = -1
+        UpDateList.Clear()
+        IsReinstall = False
+        IsSelfUpdate = False
+        client.Dispose()
+        Label2.Text = If(err IsNot Nothing, err.Message, "Download cancelled")
+    End Sub
+
     Private Sub wb_DownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles client.DownloadFileCompleted
+        If e.Error IsNot Nothing OrElse e.Cancelled Then
+            DownloadFailed(e.Error)
+            Exit Sub
+        End If
         DownloadComplete()
     End Sub
 
@@ -225,8 +238,11 @@ Public Class DownloadProgressForm
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim temp = SQL.TimeOut
         SQL.TimeOut = 300
-        Hasil = SQL.UpdateDatabase(Query, FolderVersion, BackgroundWorker1)
-        SQL.TimeOut = temp
+        Try
+            Hasil = SQL.UpdateDatabase(Query, FolderVersion, BackgroundWorker1)
+        Finally
+            SQL.TimeOut = temp
+        End Try
     End Sub
 
     Private Sub BackgroundWorker1_ProgressChanged(sender As Object, e As ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
@@ -235,6 +251,7 @@ Public Class DownloadProgressForm
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then Hasil = False
         If Hasil Then
             Me.DialogResult = DialogResult.Yes
             Me.Close()
@@ -245,6 +262,10 @@ Public Class DownloadProgressForm
     End Sub
 
     Private Sub client_DownloadStringCompleted(sender As Object, e As DownloadStringCompletedEventArgs) Handles client.DownloadStringCompleted
+        If e.Error IsNot Nothing OrElse e.Cancelled Then
+            DownloadFailed(e.Error)
+            Exit Sub
+        End If
         My.Computer.FileSystem.WriteAllText(e.UserState.ToString, e.Result, True)
         DownloadComplete()
     End Sub
