@@ -199,7 +199,7 @@ Public Class FastVoucherForm
         ' letters only, and 1, 6 or 7 for letters with numbers.
         If RandomType = 1 Then
             'phototicon
-            Dim roleuppercase() As String = {"a", "b", "c", "d", "e", "f", "g", "h", "i", "j", "k", "l", "m", "#,###0.####;-#,###0.####;0", "o", "p", "q", "r", "s", "t", "u", "v", "w", "x", "y", "z", "A", "B", "C", "D", "E", "F", "G", "H", "I", "J", "K", "L", "M", "#,###0.####;-#,###0.####;0", "O", "P", "Q", "R", "S", "T", "U", "V", "W", "X", "Y", "Z", "1", "2", "3", "4", "5", "6", "7", "8", "9", "0"}
+            Dim roleuppercase() As String = {"a", "b", "c", "d", "e", "f", "g", "h", "i", "j", "k", "l", "m", "n", "o", "p", "q", "r", "s", "t", "u", "v", "w", "x", "y", "z", "A", "B", "C", "D", "E", "F", "G", "H", "I", "J", "K", "L", "M", "N", "O", "P", "Q", "R", "S", "T", "U", "V", "W", "X", "Y", "Z", "1", "2", "3", "4", "5", "6", "7", "8", "9", "0"}
             ArrayList.AddRange(roleuppercase)
             Erase roleuppercase
         ElseIf RandomType = 2 Then
@@ -209,27 +209,27 @@ Public Class FastVoucherForm
             Erase roleNumeric
         ElseIf RandomType = 3 Then
             'mixalphabet
-            Dim roleMixalphabet() As String = {"a", "b", "c", "d", "e", "f", "g", "h", "i", "j", "k", "l", "m", "#,###0.####;-#,###0.####;0", "o", "p", "q", "r", "s", "t", "u", "v", "w", "x", "y", "z", "A", "B", "C", "D", "E", "F", "G", "H", "I", "J", "K", "L", "M", "#,###0.####;-#,###0.####;0", "O", "P", "Q", "R", "S", "T", "U", "V", "W", "X", "Y", "Z"}
+            Dim roleMixalphabet() As String = {"a", "b", "c", "d", "e", "f", "g", "h", "i", "j", "k", "l", "m", "n", "o", "p", "q", "r", "s", "t", "u", "v", "w", "x", "y", "z", "A", "B", "C", "D", "E", "F", "G", "H", "I", "J", "K", "L", "M", "N", "O", "P", "Q", "R", "S", "T", "U", "V", "W", "X", "Y", "Z"}
             ArrayList.AddRange(roleMixalphabet)
             Erase roleMixalphabet
         ElseIf RandomType = 4 Then
             'uppercase
-            Dim roleuppercase() As String = {"A", "B", "C", "D", "E", "F", "G", "H", "I", "J", "K", "L", "M", "#,###0.####;-#,###0.####;0", "O", "P", "Q", "R", "S", "T", "U", "V", "W", "X", "Y", "Z"}
+            Dim roleuppercase() As String = {"A", "B", "C", "D", "E", "F", "G", "H", "I", "J", "K", "L", "M", "N", "O", "P", "Q", "R", "S", "T", "U", "V", "W", "X", "Y", "Z"}
             ArrayList.AddRange(roleuppercase)
             Erase roleuppercase
         ElseIf RandomType = 5 Then
             'lowercase
-            Dim roleuppercase() As String = {"a", "b", "c", "d", "e", "f", "g", "h", "i", "j", "k", "l", "m", "#,###0.####;-#,###0.####;0", "o", "p", "q", "r", "s", "t", "u", "v", "w", "x", "y", "z"}
+            Dim roleuppercase() As String = {"a", "b", "c", "d", "e", "f", "g", "h", "i", "j", "k", "l", "m", "n", "o", "p", "q", "r", "s", "t", "u", "v", "w", "x", "y", "z"}
             ArrayList.AddRange(roleuppercase)
             Erase roleuppercase
         ElseIf RandomType = 6 Then
             'uppercase + number
-            Dim roleuppercase() As String = {"A", "B", "C", "D", "E", "F", "G", "H", "I", "J", "K", "L", "M", "#,###0.####;-#,###0.####;0", "O", "P", "Q", "R", "S", "T", "U", "V", "W", "X", "Y", "Z", "1", "2", "3", "4", "5", "6", "7", "8", "9", "0"}
+            Dim roleuppercase() As String = {"A", "B", "C", "D", "E", "F", "G", "H", "I", "J", "K", "L", "M", "N", "O", "P", "Q", "R", "S", "T", "U", "V", "W", "X", "Y", "Z", "1", "2", "3", "4", "5", "6", "7", "8", "9", "0"}
             ArrayList.AddRange(roleuppercase)
             Erase roleuppercase
         ElseIf RandomType = 7 Then
             'lowercase + number
-            Dim roleuppercase() As String = {"a", "b", "c", "d", "e", "f", "g", "h", "i", "j", "k", "l", "m", "#,###0.####;-#,###0.####;0", "o", "p", "q", "r", "s", "t", "u", "v", "w", "x", "y", "z", "1", "2", "3", "4", "5", "6", "7", "8", "9", "0"}
+            Dim roleuppercase() As String = {"a", "b", "c", "d", "e", "f", "g", "h", "i", "j", "k", "l", "m", "n", "o", "p", "q", "r", "s", "t", "u", "v", "w", "x", "y", "z", "1", "2", "3", "4", "5", "6", "7", "8", "9", "0"}
             ArrayList.AddRange(roleuppercase)
             Erase roleuppercase
         End If
@@ -249,6 +249,18 @@ Public Class FastVoucherForm
         Next
         Erase role
         Return RandomChar.ToString
+    End Function
+
+    Private Function RandomPoolSize() As Integer
+        If NumberAndAlphabethRadioButton.Checked Then
+            If LowerCaseRadioButton.Checked OrElse UpperCaseRadioButton.Checked Then Return 36
+            Return 62
+        ElseIf NumberRadioButton.Checked Then
+            Return 10
+        ElseIf LowerCaseRadioButton.Checked OrElse UpperCaseRadioButton.Checked Then
+            Return 26
+        End If
+        Return 52
     End Function
 
 #End Region
@@ -411,6 +423,10 @@ Public Class FastVoucherForm
         End If
 
         Dim alfabet = AlpabetTextBox.Text
+        If Not IsNumeric(JumlahVoucherTextBox.Text) Then
+            JumlahVoucherTextBox.Focus()
+            Exit Sub
+        End If
         JumlahVoucher = CInt(JumlahVoucherTextBox.Text)
         NumberNow = StartNumberMultiTypeTextBox.TextToDouble
         ' A quantity of zero or less adds no rows.
@@ -424,7 +440,13 @@ Public Class FastVoucherForm
             ' Regenerates until the code is free. In generate-only mode it must not match,
             ' ignoring case, any code the caller already holds in TempVoucher, and in every mode
             ' it must not exist as a VoucherID in the database.
+            Dim TriedCodes As New HashSet(Of String)
             Do
+                If Not (NumberRadioButton.Checked AndAlso AscendingRadioButton.Checked) AndAlso TriedCodes.Count >= Math.Pow(RandomPoolSize(), Math.Max(0, DigitMultiTypeTextBox.TextToInteger - alfabet.Length)) Then
+                    VDataGridView2.Rows.RemoveAt(rowIndex)
+                    MsgBox("Kode voucher tidak tersedia")
+                    Exit Sub
+                End If
                 If NumberAndAlphabethRadioButton.Checked Then
                     If LowerCaseRadioButton.Checked Then
                         VoucherCode = alfabet & RandomString(7, DigitMultiTypeTextBox.TextToInteger - alfabet.Length)
@@ -453,6 +475,16 @@ Public Class FastVoucherForm
                     Else
                         VoucherCode = alfabet & RandomString(3, DigitMultiTypeTextBox.TextToInteger - alfabet.Length)
                     End If
+                End If
+                TriedCodes.Add(VoucherCode)
+                Dim IsInBatch As Boolean = False
+                For Each prevRow As DataGridViewRow In VDataGridView2.Rows
+                    If prevRow.Index <> rowIndex AndAlso String.Equals(CStr(prevRow.Cells(VoucherIdColumn.Index).Value), VoucherCode, StringComparison.OrdinalIgnoreCase) Then
+                        IsInBatch = True
+                    End If
+                Next
+                If IsInBatch Then
+                    Continue Do
                 End If
                 If _IsOnlyGenerate Then
                     If _TempVoucher IsNot Nothing Then
@@ -574,7 +606,7 @@ Public Class FastVoucherForm
         ' so the caller must set Status to Add or Edit before Save does anything.
         If Status <> StatusForm.View And Status <> StatusForm.None Then
 
-            If _State = StatusForm.Add Then
+            If _State = StatusForm.Add OrElse _State = StatusForm.Edit Then
                 Dim VOucherNoaa As Integer
                 ' Numbers are handed out consecutively from the value GenerateNo returns: for a
                 ' start of 500 and three rows the vouchers get 500, 501 and 502, and their product
