@@ -115,7 +115,7 @@ Partial Public Class FilterReportForm
 
                 ' The second argument is True for the Neraca cases and False for the LabaRugi and
                 ' product cases.
-                DynamicReport(rpt, False)
+                DynamicReport(rpt, True)
 
 
                 SetStatusReady()
@@ -686,11 +686,10 @@ Partial Public Class FilterReportForm
                 If IsPreview Then
                     frmResult = frmRpt
                 End If
-
+                DialogResult = DialogResult.OK
                 If IsPrint = True Then
                     frmRpt.PrintReport()
                     DialogResult = DialogResult.Yes
-                    Me.Close()
                 Else
                     If IsSave = True Then
                         frmRpt.ExportReport()
@@ -698,7 +697,6 @@ Partial Public Class FilterReportForm
                     End If
                 End If
 
-                DialogResult = DialogResult.OK
                 Me.Close()
 
             Case Else
