@@ -17,6 +17,7 @@ Partial Public Class FilterReportForm
         End If
 
         report.LoadLayout(filename)
+        report.Dispose()
 
         Dim designerForm As New ReportDesignerForm()
         designerForm.ReportDesigner1.OpenReport(filename)
