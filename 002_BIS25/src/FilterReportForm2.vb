@@ -128,7 +128,12 @@ Public Class FilterReportForm2
         End If
         ' A blank ticket number stops the run without any message, and the dialog stays open.
         If FilterMultiTypeTextBox.Enabled Then
-            If FilterMultiTypeTextBox.Text.Trim = "" Then Exit Sub
+            If FilterMultiTypeTextBox.Text.Trim = "" Then
+                SetStatusReady()
+                frm.Dispose()
+                rep.Dispose()
+                Exit Sub
+            End If
             ' The ticket is looked up again from the typed text. The object that BrowseButton
             ' stores in Tag is not used here.
             Dim o = SQL.SelectTable(Of ZENTAVIO.Ticket)(ZENTAVIO.AlriVio.DbColumns.TicketID, FilterMultiTypeTextBox.Text, "")
@@ -136,6 +141,8 @@ Public Class FilterReportForm2
         End If
         If My.Computer.FileSystem.FileExists(ReportFileName) = False Then
             SetStatusReady()
+            frm.Dispose()
+            rep.Dispose()
             ShowReportNotFindWarning()
         Else
             Select Case _Report
@@ -145,12 +152,16 @@ Public Class FilterReportForm2
                     Dim SubReportFileName1 As String = GetSubReportFilename(ReportTypes.TicketHistoryWithDetail, 1)
                     If Not My.Computer.FileSystem.FileExists(SubReportFileName1) Then
                         SetStatusReady()
+                        frm.Dispose()
+                        rep.Dispose()
                         ShowSubReportNotFindWarning()
                         Exit Sub
                     End If
                     Dim SubReportFileName2 As String = GetSubReportFilename(ReportTypes.TicketHistoryWithDetail, 2)
                     If Not My.Computer.FileSystem.FileExists(SubReportFileName2) Then
                         SetStatusReady()
+                        frm.Dispose()
+                        rep.Dispose()
                         ShowSubReportNotFindWarning()
                         Exit Sub
                     End If
@@ -172,9 +183,13 @@ Public Class FilterReportForm2
             Me.DialogResult = Windows.Forms.DialogResult.OK
             If IsPrint Then
                 frm.PrintReport()
+                frm.Dispose()
+                rep.Dispose()
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
             ElseIf IsSave Then
                 frm.ExportReport()
+                frm.Dispose()
+                rep.Dispose()
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
             End If
             ' Closing raises FormClosing, which disposes this dialog. The ReportForm in FormResult
