@@ -411,6 +411,7 @@ Public Class FilterReportKolomLainForm
                     Next
                 End If
         End Select
+        dlg.Dispose()
     End Sub
 
     ''' <summary>
@@ -448,7 +449,7 @@ Public Class FilterReportKolomLainForm
 
 
         If rep.Bands(DevExpress.XtraReports.UI.BandKind.ReportHeader) Is Nothing Then
-            rep.Bands.Add(New DevExpress.XtraReports.UI.PageHeaderBand)
+            rep.Bands.Add(New DevExpress.XtraReports.UI.ReportHeaderBand)
         End If
         If rep.Bands(DevExpress.XtraReports.UI.BandKind.Detail) Is Nothing Then
             rep.Bands.Add(New DevExpress.XtraReports.UI.DetailBand)
@@ -574,6 +575,7 @@ Public Class FilterReportKolomLainForm
                     Next
                 End If
         End Select
+        dlg.Dispose()
     End Sub
 
     ''' <summary>
@@ -614,6 +616,7 @@ Public Class FilterReportKolomLainForm
                     Next
                 End If
         End Select
+        dlg.Dispose()
     End Sub
 
 
@@ -653,6 +656,7 @@ Public Class FilterReportKolomLainForm
                     Next
                 End If
         End Select
+        dlg.Dispose()
     End Sub
 
     Private Sub ProductCheckAllCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProductCheckAllCheckBox.CheckedChanged
