@@ -218,6 +218,8 @@ Public Class FixedAssetForm
         If obj.DisposeDate IsNot Nothing Then
             DisposalDateTimePicker.Checked = True
             DisposalDateTimePicker.Value = obj.DisposeDate
+        Else
+            DisposalDateTimePicker.Checked = False
         End If
 
         DescriptionMultiTypeTextBox.Text = obj.Description
@@ -288,6 +290,8 @@ Public Class FixedAssetForm
             If obj.DisposeDate IsNot Nothing Then
                 DisposalDateTimePicker.Checked = True
                 DisposalDateTimePicker.Value = obj.DisposeDate
+            Else
+                DisposalDateTimePicker.Checked = False
             End If
 
             DescriptionMultiTypeTextBox.Text = obj.Description
@@ -510,7 +514,7 @@ Public Class FixedAssetForm
                     End If
                 End With
             Next
-            If hos.Count = 0 Then
+            If hos.Count = 0 AndAlso Not CType(MethodMultiColumnComboBox.SelectedValue, Byte) = 1 Then
                 ShowFixedAssetDetailWarning()
                 Exit Sub
             End If
