@@ -14,6 +14,7 @@ Public Class FixedAssetTypeForm
     Public Property EditedObject As FixedAssetType
 
     Private _state As StatusForm = StatusForm.None
+    Private _savedAndContinued As Boolean = False
 
     Public Property Status As StatusForm
         Get
@@ -47,9 +48,9 @@ Public Class FixedAssetTypeForm
 
 
     Private Sub CategoryForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The type list is refreshed only when the dialog ends with OK. The close button sets
-        ' Cancel.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The type list is refreshed when the dialog ends with OK, or when a record was saved
+        ' before continuing. The close button sets Cancel.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _savedAndContinued Then
             BISGlobalFunction.RefreshFixedAssetType()
         End If
     End Sub
@@ -153,6 +154,7 @@ Public Class FixedAssetTypeForm
             If result Then
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _savedAndContinued = True
                         Status = StatusForm.Add
                         ' Clearing the edited object makes the next save generate a fresh number.
                         _EditedObject = Nothing
