@@ -143,7 +143,9 @@ Public Class FixedAssetTypeTabPage
                     SelectedObjects.Add(GridView1.GetRow(row))
                 Next
             Else
-                SelectedObjects.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then
+                    SelectedObjects.Add(GridView1.GetFocusedRow)
+                End If
             End If
         Else
             For Each row As Integer In GridView1.GetSelectedRows
