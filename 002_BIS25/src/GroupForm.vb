@@ -11,6 +11,7 @@ Public Class GroupForm
     Public Event StatusFormChanged As StatusFormChangedEventHandler
     Private _state As StatusForm = StatusForm.None
     Private _EditedUserLog As ZENTAVIO.UserLog
+    Private _SavedAndContinued As Boolean = False
 #End Region
 
 #Region " Property "
@@ -70,9 +71,9 @@ Public Class GroupForm
     End Sub
 
     Private Sub GroupForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The group list is refreshed only after a save sets DialogResult to OK. Tutup sets
-        ' Cancel.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The group list is refreshed after a save sets DialogResult to OK, or when a group was
+        ' saved earlier with Next before closing. Tutup sets Cancel.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _SavedAndContinued Then
             RefreshGroup()
         End If
     End Sub
@@ -198,6 +199,7 @@ Public Class GroupForm
             If IsNext Then
                 ' On Yes the dialog stays open in Add mode, and DialogResult is left unset.
                 If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                    _SavedAndContinued = True
                     Status = StatusForm.Add
                     _EditedObject = Nothing
                     ClearField()
