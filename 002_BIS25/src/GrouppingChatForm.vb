@@ -52,7 +52,7 @@ Public Class GrouppingChatForm
                     Me.Close()
                 End If
             End If
-        ElseIf _FormType = Type.Assign Then
+        ElseIf _FormType = Type.Assign AndAlso GarvaRiaClient IsNot Nothing Then
             ' With no group chosen, the contact is taken out of its group instead of assigned.
             If GroupMultiColumnComboBox.SelectedValue Is Nothing Then
                 GarvaRiaClient.RemoveFromGroup(_Target.UserName)
