@@ -177,8 +177,8 @@ Public Class HistoryServiceWorkOrderTabPage
             ToDateTimePicker.Visible = False
         End If
         AddColumn(GridView1)
-        ' LayoutName is the same for all three history types, so a layout saved in one mode is
-        ' restored in the others.
+        ' LayoutName differs per history type, so each mode restores only a layout saved in that
+        ' mode.
         If My.Computer.FileSystem.FileExists(LayoutName) Then
             RestoreLayout(GridView1, LayoutName)
         Else
@@ -593,8 +593,11 @@ Public Class HistoryServiceWorkOrderTabPage
     End Sub
     Public ReadOnly Property LayoutName As String Implements TabPageInterface.LayoutName
         Get
-            ' A single file under LayoutFolder holds the saved layout for this page.
-            Return LayoutFolder & "HistoryServiceWorkOrderTabPage.xml"
+            ' One file under LayoutFolder holds the saved layout for each history type.
+            If _type = HistoryType.Customer Then
+                Return LayoutFolder & "HistoryServiceWorkOrderTabPage.xml"
+            End If
+            Return LayoutFolder & "HistoryServiceWorkOrderTabPage" & _type.ToString() & ".xml"
 
         End Get
     End Property
@@ -660,8 +663,8 @@ Public Class HistoryServiceWorkOrderTabPage
                         row = CType(obj, DataRow)
                     End If
                     If Not row Is Nothing Then
-                        If row(DbColumns.SourceNo) Is Nothing Then Exit Sub
-                        If row(DbColumns.RefNo) Is Nothing Then Exit Sub
+                        If row.IsNull(DbColumns.SourceNo) Then Exit Sub
+                        If row.IsNull(DbColumns.RefNo) Then Exit Sub
 
                         ' SourceNo is compared as a number parsed from its text. Value 26 opens a
                         ' response for the row's TicketNo, and 30 opens the work order named by
