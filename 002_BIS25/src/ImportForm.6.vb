@@ -105,7 +105,7 @@ Partial Public Class ImportForm
                     AvailableColumns = AvailableColumns.Union(AllMappingColumns.Where(Function(p) p.No = colNo).OrderBy(Function(x) x.No)).ToList
                 ElseIf colNo = 1 Then
                     If Not AllColumnDefinition(e.RowIndex).AllowNull Then
-                        AvailableColumns = AvailableColumns.Where(Function(p) Not p.No = colNo).Select(Function(p) p).ToList
+                        If Not AvailableColumns.Any(Function(p) p.No = colNo) Then AvailableColumns.Add(New MappingColumn With {.No = 1, .MappingColumnName = "Abaikan"})
                     Else
                         Dim cx = AvailableColumns.Where(Function(p) p.No = 1).Select(Function(p) p)
                         If cx.Count = 0 Then
