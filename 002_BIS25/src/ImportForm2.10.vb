@@ -83,6 +83,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = Windows.Forms.DialogResult.OK
                 Close()
+            Else
+                Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception
@@ -215,6 +218,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = Windows.Forms.DialogResult.OK
                 Close()
+            Else
+                Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception

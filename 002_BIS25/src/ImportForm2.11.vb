@@ -114,7 +114,7 @@ Partial Public Class ImportForm2
                 For Each detail In DDs
                     Dim DetailArr = detail.DeliveryOrderDetailNo.Split("-"c)
                     Dim DetailNo = ""
-                    If DetailArr.Length > 0 Then
+                    If DetailArr.Length > 1 Then
                         DetailNo = NewDO.DeliveryOrderNo & "-" & DetailArr(1)
                     End If
 
@@ -185,12 +185,16 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
         Catch ex As Exception
             ' On any exception the local database target is detached as well, and the full
             ' exception text is shown.
+            Sql2.Close()
             DetachLocalDBTarget()
 
             SetStatusReady()
@@ -348,10 +352,14 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
 
             SetStatusReady()

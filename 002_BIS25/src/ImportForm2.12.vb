@@ -145,6 +145,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
@@ -270,6 +273,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()

@@ -199,6 +199,9 @@ XYZ:
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception
@@ -338,6 +341,9 @@ XYZ:
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception

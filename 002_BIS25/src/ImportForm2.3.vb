@@ -128,6 +128,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception
@@ -225,6 +228,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception
@@ -315,6 +321,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception

@@ -265,6 +265,9 @@ Partial Public Class ImportForm2
 
             Sql2.Close()
 
+            Me.Cursor = Cursors.Default
+            PleaseWaitLabel.Visible = False
+
             If Success Then
 
                 DetachLocalDBTarget()
@@ -356,6 +359,9 @@ Partial Public Class ImportForm2
             Next
 
             Sql2.Close()
+
+            Me.Cursor = Cursors.Default
+            PleaseWaitLabel.Visible = False
 
             If Success Then
 

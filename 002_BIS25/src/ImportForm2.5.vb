@@ -97,6 +97,9 @@ Partial Public Class ImportForm2
 
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
@@ -244,6 +247,9 @@ Partial Public Class ImportForm2
 
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()

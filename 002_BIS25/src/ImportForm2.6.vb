@@ -208,9 +208,12 @@ Partial Public Class ImportForm2
                 ShowCopySuccess()
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
-            ' Still runs after Close, and is the only reset when no record was saved.
+            ' Still runs after Close, and resets the status when no record was saved.
             SetStatusReady()
         Catch ex As Exception
             DetachLocalDBTarget()
@@ -295,6 +298,9 @@ Partial Public Class ImportForm2
                 ShowCopySuccess()
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()

@@ -125,6 +125,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = Windows.Forms.DialogResult.OK
                 Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
@@ -229,6 +232,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = Windows.Forms.DialogResult.OK
                 Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
@@ -360,6 +366,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = Windows.Forms.DialogResult.OK
                 Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()

@@ -151,7 +151,7 @@ Partial Public Class ImportForm2
 
             Sql2.Close()
             ' The form closes with OK if at least one record was saved, even when others failed.
-            ' If none was saved, it stays open and only the status is reset.
+            ' If none was saved, it stays open and the status and cursor are reset.
             If IsOK Then
                 DetachLocalDBTarget()
 
@@ -159,6 +159,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             ' This runs on both paths: after a successful close and when nothing was saved.
@@ -354,6 +357,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()

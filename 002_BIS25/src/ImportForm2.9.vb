@@ -167,6 +167,9 @@ Partial Public Class ImportForm2
 
                 DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                Me.PleaseWaitLabel.Visible = False
             End If
             ' This also runs after Close, so the status is reset in both outcomes.
             SetStatusReady()
@@ -323,6 +326,9 @@ Partial Public Class ImportForm2
 
                 DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                Me.PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
 
