@@ -154,6 +154,7 @@ Partial Public Class ImportForm2
         Catch ex As Exception
             ' On any error the local target is detached and the busy state is cleared before the
             ' full exception is shown.
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -280,6 +281,7 @@ Partial Public Class ImportForm2
 
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
