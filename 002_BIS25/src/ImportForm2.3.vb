@@ -118,7 +118,6 @@ Partial Public Class ImportForm2
                     End If
                 End If
             Next
-            ' Sql2 is closed here only when the loop ends without an exception.
             Sql2.Close()
             ' When nothing was saved the form stays open, and DetachLocalDBTarget is not called on
             ' this path.
@@ -136,6 +135,7 @@ Partial Public Class ImportForm2
         Catch ex As Exception
             ' An exception stops the loop, so the remaining items are not attempted. The full
             ' exception text is shown.
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -220,7 +220,6 @@ Partial Public Class ImportForm2
                     End If
                 End If
             Next
-            ' Sql2 is closed here only when the loop ends without an exception.
             Sql2.Close()
             If [resume] Then
                 DetachLocalDBTarget()
@@ -234,6 +233,7 @@ Partial Public Class ImportForm2
             End If
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -327,6 +327,7 @@ Partial Public Class ImportForm2
             End If
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
