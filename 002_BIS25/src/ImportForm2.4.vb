@@ -94,6 +94,9 @@ Partial Public Class ImportForm2
 
             Sql2.Close()
 
+            Me.Cursor = Cursors.Default
+            PleaseWaitLabel.Visible = False
+
             ' Success is set once any record saves. The form closes with OK even if other records
             ' failed, and stays open only when nothing was saved.
             If Success Then
@@ -112,6 +115,7 @@ Partial Public Class ImportForm2
         Catch ex As Exception
             ' Detaches the local target and restores the cursor and label before the full
             ' exception text is shown.
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -282,6 +286,7 @@ Partial Public Class ImportForm2
             Exit Sub
 
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -377,6 +382,7 @@ Partial Public Class ImportForm2
             Exit Sub
 
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
