@@ -89,6 +89,7 @@ Partial Public Class ImportForm2
             End If
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Cursor = Cursors.Default
@@ -224,6 +225,7 @@ Partial Public Class ImportForm2
             End If
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Cursor = Cursors.Default

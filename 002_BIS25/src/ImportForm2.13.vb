@@ -207,6 +207,7 @@ XYZ:
         Catch ex As Exception
             ' On any error the local target is detached, so the file is released even after a
             ' partial copy.
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -347,6 +348,7 @@ XYZ:
             End If
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default

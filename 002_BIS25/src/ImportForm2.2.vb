@@ -550,6 +550,7 @@ Partial Public Class ImportForm2
             End If
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             MsgBox(ex.ToString, vbCritical, MessageboxTitle)

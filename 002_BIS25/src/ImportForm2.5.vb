@@ -105,6 +105,7 @@ Partial Public Class ImportForm2
             SetStatusReady()
         Catch ex As Exception
             ' The target is detached on error as well as on success.
+            Sql2.Close()
             DetachLocalDBTarget()
 
             SetStatusReady()
@@ -254,6 +255,7 @@ Partial Public Class ImportForm2
 
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
 
             SetStatusReady()

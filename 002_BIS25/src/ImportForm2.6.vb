@@ -198,7 +198,7 @@ Partial Public Class ImportForm2
                 End If
             Next
 
-            ' Reached only when no exception occurred. The catch block does not close Sql2.
+            ' Reached only when no exception occurred.
             Sql2.Close()
 
             If success Then
@@ -216,6 +216,7 @@ Partial Public Class ImportForm2
             ' Still runs after Close, and resets the status when no record was saved.
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -305,6 +306,7 @@ Partial Public Class ImportForm2
 
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default

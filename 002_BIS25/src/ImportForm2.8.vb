@@ -170,6 +170,7 @@ Partial Public Class ImportForm2
         Catch ex As Exception
             ' DetachLocalDBTarget is called here and on success, but not when the loop saved
             ' nothing.
+            Sql2.Close()
             DetachLocalDBTarget()
 
             SetStatusReady()
@@ -365,6 +366,7 @@ Partial Public Class ImportForm2
             SetStatusReady()
 
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
 
             SetStatusReady()

@@ -177,6 +177,7 @@ Partial Public Class ImportForm2
         Catch ex As Exception
             ' An exception stops the remaining receipts. Ones already saved are kept, and the full
             ' exception text is shown.
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -334,6 +335,7 @@ Partial Public Class ImportForm2
 
         Catch ex As Exception
             ' An exception stops the remaining returns, and earlier saves are kept.
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
