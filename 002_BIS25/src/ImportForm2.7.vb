@@ -350,7 +350,7 @@ Partial Public Class ImportForm2
                     SetStatusReady()
 
                     'Save failed, show warning
-                    MessageBox.ShowCopyFailedWarning(hMaterialRelease.WorkOrderNo)
+                    MessageBox.ShowCopyFailedWarning(hMaterialRelease.MaterialReleaseNo)
                     Me.Cursor = Cursors.Default
                     PleaseWaitLabel.Visible = False
                     Continue For

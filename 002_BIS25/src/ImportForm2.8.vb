@@ -138,7 +138,7 @@ Partial Public Class ImportForm2
                 If Not sql2.SaveMaterialResultWithSP(item, query2, productserialnumberinherits,
                                             materialresultdetailinherits, New List(Of RefProcess), Nothing, True) Then
                     SetStatusReady()
-                    MessageBox.ShowCopyFailedWarning(item.WorkOrderNo)
+                    MessageBox.ShowCopyFailedWarning(item.MaterialResultNo)
 
                     Cursor = Cursors.Default
                     PleaseWaitLabel.Visible = False
