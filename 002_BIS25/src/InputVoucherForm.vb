@@ -166,6 +166,7 @@ Public Class InputVoucherForm
             Me._TempSN.Add(cln)
             Me.UpdateRow(idx, cln)
         Next
+        Me.SumQty()
 
         If Not Me.IsInitializing Then GlobalModule.SetStatusReady()
     End Sub
@@ -279,14 +280,14 @@ Public Class InputVoucherForm
                 ' New IDs are created only for incoming vouchers, or for outgoing ones when
                 ' ProductTypeNo is 3.
                 If Me._IsIn Then
-                    Me.CreateSN(Me.SerialNoMultiTypeTextBox.Text)
+                    Me.CreateSN(Me.SerialNoMultiTypeTextBox.Text.Trim)
 
                     Me.SerialNoMultiTypeTextBox.Clear()
                     Me.SerialNoMultiTypeTextBox.Focus()
                     Me.SumQty()
                 Else
                     If Me.Product.ProductTypeNo = 3 Then
-                        Me.CreateSN(Me.SerialNoMultiTypeTextBox.Text)
+                        Me.CreateSN(Me.SerialNoMultiTypeTextBox.Text.Trim)
 
                         Me.SerialNoMultiTypeTextBox.Clear()
                         Me.SerialNoMultiTypeTextBox.Focus()

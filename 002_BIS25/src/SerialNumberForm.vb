@@ -160,6 +160,7 @@ Public Class SerialNumberForm
             End If
             UpdateRow(RowIdx, obj1)
         Next
+        SumQty()
         'Pembandingnya
         _AllSNExcludeThisGrid = _AllSN.ToList.ToList
         _AllSNExcludeThisGrid = (From p In _AllSN
@@ -343,7 +344,7 @@ Public Class SerialNumberForm
             Else
                 ' An incoming line may create a serial the database does not know.
                 If _IsIn Then
-                    CreateSN(SerialNoMultiTypeTextBox.Text)
+                    CreateSN(SerialNoMultiTypeTextBox.Text.Trim)
                     SerialNoMultiTypeTextBox.Clear()
                     SerialNoMultiTypeTextBox.Focus()
                     SumQty()
@@ -351,7 +352,7 @@ Public Class SerialNumberForm
                     ' An outgoing line may create an unknown serial only for product type 3.
                     ' Otherwise the serial must already exist.
                     If Product.ProductTypeNo = 3 Then
-                        CreateSN(SerialNoMultiTypeTextBox.Text)
+                        CreateSN(SerialNoMultiTypeTextBox.Text.Trim)
                         SerialNoMultiTypeTextBox.Clear()
                         SerialNoMultiTypeTextBox.Focus()
                         SumQty()
