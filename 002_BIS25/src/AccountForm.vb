@@ -47,6 +47,7 @@ Public Class AccountForm
   End Enum
 
   Private _State As StatusForm = StatusForm.None
+  Private _HasSaved As Boolean = False
   Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
   Public Property Status As StatusForm
     Get
@@ -298,6 +299,7 @@ Public Class AccountForm
       If issuccess Then
         If Isnext Then
           If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             ' Yes keeps the dialog open in Add mode for another account.
             Status = StatusForm.Add
             _EditedObject = Nothing
@@ -324,7 +326,7 @@ Public Class AccountForm
   End Sub
 
   Private Sub AccountForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-    If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+    If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
       RefreshAccount()
     End If
   End Sub

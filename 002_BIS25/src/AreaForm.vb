@@ -15,6 +15,7 @@ Public Class AreaForm
     End Enum
     Public Property EditedObject As Area
     Dim _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Property Status As StatusForm
         Get
             Return _state
@@ -48,8 +49,9 @@ Public Class AreaForm
     End Sub
 
     Private Sub CategoryForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The area list is refreshed only after a successful save, not after Close.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The area list is refreshed after a successful save, also when Close follows an area
+        ' saved earlier with save-and-continue.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshaArea()
         End If
     End Sub
@@ -167,6 +169,7 @@ Public Class AreaForm
             If valid Then
                 If IsNext Then
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Me.Status = StatusForm.Add
 
                         ' Clearing the edited object makes the next save generate a fresh number.

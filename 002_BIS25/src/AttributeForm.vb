@@ -10,6 +10,7 @@ Imports IxroRel.AdoNetOOP
 Public Class AttributeForm
     Private _EditedObject As ZENTAVIO.Attribute
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
     Private _EditedUserLog As ZENTAVIO.UserLog
 
@@ -71,8 +72,9 @@ Public Class AttributeForm
     End Sub
 
     Private Sub CategoryForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The attribute list is refreshed only after a successful save.
-        If DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The attribute list is refreshed after a save that closes with OK, or when attributes
+        ' were saved earlier with save-and-continue, even if the form is then closed with Tutup.
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshaAttribute()
         End If
     End Sub
@@ -254,6 +256,7 @@ Public Class AttributeForm
             If bErr Then 'Jika save berhasil
                 If IsNext Then
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

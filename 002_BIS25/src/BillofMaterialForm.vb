@@ -17,6 +17,7 @@ Public Class BillofMaterialForm
     Public Property EditedUserLog As ZENTAVIO.UserLog
     Public Property EditedObject As ZENTAVIO.BillOfMaterial
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     ''' <summary>
     ''' The default report template for this form, set by AddPriviewFileName and used by Print when
     ''' no file is given.
@@ -123,9 +124,9 @@ Public Class BillofMaterialForm
     End Sub
 
     Private Sub BillofMaterialForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The bill list is refreshed only after a successful save, which is the only place that
-        ' sets OK.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The bill list is refreshed after a successful save, which is the only place that sets
+        ' OK, or when bills were saved earlier with save-and-continue and the form is then closed.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshBillOfMaterial()
         End If
     End Sub
@@ -367,6 +368,7 @@ Public Class BillofMaterialForm
                     ' Answering Yes keeps the form open as a new, empty Add entry with a fresh ID.
                     ' Otherwise the form closes with OK.
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

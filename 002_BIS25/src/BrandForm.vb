@@ -5,6 +5,7 @@ Public Class BrandForm
 
 #Region "Property"
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Enum StatusForm
         Add
@@ -56,8 +57,9 @@ Public Class BrandForm
     End Sub
 
     Private Sub BrandForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
-            ' The brand list is refreshed only when the dialog closes with OK.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
+            ' The brand list is refreshed when the dialog closes with OK, or when brands were
+            ' saved earlier with save-and-continue.
             RefreshBrand()
         End If
     End Sub
@@ -184,6 +186,7 @@ Public Class BrandForm
             If result = True Then
                 If IsNext = True Then
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         ' Continuing switches to Add and drops the edited record, so the next save
                         ' inserts a new brand.
                         Status = StatusForm.Add

@@ -22,6 +22,7 @@ Public Class BudgetForm
     Public Property EditedObject As Budget
 
     Dim _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Property Status() As StatusForm
         Get
             Return _state
@@ -56,11 +57,11 @@ Public Class BudgetForm
     End Sub
 
     ''' <summary>
-    ''' RefreshBudget runs only when a save closed the form with OK; Close and the title-bar close
-    ''' skip it.
+    ''' RefreshBudget runs when a save closed the form with OK, or when budgets were saved earlier
+    ''' with save-and-continue; Close and the title-bar close skip it only when nothing was saved.
     ''' </summary>
     Private Sub BrandForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If DialogResult = Windows.Forms.DialogResult.OK Then
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshBudget()
         End If
     End Sub
@@ -340,6 +341,7 @@ Public Class BudgetForm
                 If IsNext Then
                     ' With Next, Yes starts a new budget in the same window and No closes it.
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

@@ -38,6 +38,7 @@ Public Class CategoryForm
     ''' and sets the title.
     ''' </summary>
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Property Status() As StatusForm
         Get
             Return _state
@@ -77,10 +78,11 @@ Public Class CategoryForm
         Me.Dispose()
     End Sub
     ''' <summary>
-    ''' The category list is refreshed only after a successful save closes the form with OK.
+    ''' The category list is refreshed after a successful save closes the form with OK, or when
+    ''' categories were saved earlier with save-and-continue and the form is then closed.
     ''' </summary>
     Private Sub CategoryForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        If DialogResult = Windows.Forms.DialogResult.OK Then
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshCategory()
         End If
     End Sub
@@ -413,6 +415,7 @@ Public Class CategoryForm
                     ' form, No closes it with OK.
                     If IsNext Then
                         If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                            _HasSaved = True
                             Status = StatusForm.Add
                             _EditedObject = Nothing
                             ClearField()

@@ -23,6 +23,7 @@ Public Class ChangeSNForm
 
     Public Event StatusFormChanged(sender As Object, e As StatusForm)
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     ''' <summary>
     ''' The event is raised before the field changes, so handlers must read the new state from e,
     ''' not from Status. Setting the same value raises nothing.
@@ -88,8 +89,9 @@ Public Class ChangeSNForm
     End Sub
 
     Private Sub OtherDepositForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only a successful save sets OK, so the refresh is skipped when the form is just closed.
-        If DialogResult = Windows.Forms.DialogResult.OK Then
+        ' Only a successful save sets OK or _HasSaved, so the refresh is skipped when the form is
+        ' closed without any save.
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshChangeSN()
         End If
     End Sub
@@ -496,6 +498,7 @@ Public Class ChangeSNForm
                 ' before Close so FormClosing refreshes the list.
                 If Isnext Then
                     If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

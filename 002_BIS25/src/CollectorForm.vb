@@ -5,6 +5,7 @@ Public Class CollectorForm
     Private _EditedObject As Collector
     Private _EditedUserLog As UserLog
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
     Public Sub New()
 
@@ -170,7 +171,7 @@ Public Class CollectorForm
 
     End Sub
     Private Sub CollectorForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshCollector()
         End If
     End Sub
@@ -402,6 +403,7 @@ Public Class CollectorForm
             If Success Then
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue = Microsoft.VisualBasic.MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

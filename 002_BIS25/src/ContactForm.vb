@@ -17,6 +17,7 @@ Public Class ContactForm
     Private ImagePath As String = ""
 
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Property Status() As StatusForm
         Get
             Return _state
@@ -40,9 +41,9 @@ Public Class ContactForm
     End Sub
 
     Private Sub ContactForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The contact list is refreshed only after a successful save, because Close and Cancel
-        ' leave DialogResult as Cancel.
-        If DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The contact list is refreshed after a successful save sets OK, or when contacts were
+        ' saved earlier with Lanjut, even if Close and Cancel then leave DialogResult as Cancel.
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshContact()
         End If
     End Sub
@@ -188,6 +189,7 @@ Public Class ContactForm
                 ' On Yes the form stays open in Add mode with _EditedObject cleared. The fields
                 ' and ticked groups keep their values as the starting point for the next entry.
                 If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                    _HasSaved = True
                     Status = StatusForm.Add
                     _EditedObject = Nothing
                 Else
@@ -375,7 +377,8 @@ Public Class ContactForm
     End Sub
 
     Private Sub CloseButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CloseButton.Click
-        ' Cancel keeps FormClosing from refreshing the contact list.
+        ' Cancel keeps FormClosing from refreshing the contact list, unless contacts were saved
+        ' with Lanjut.
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub

@@ -30,6 +30,7 @@ Public Class ConvertionCostForm
   End Property
 
   Private _state As StatusForm = StatusForm.None
+  Private _HasSaved As Boolean = False
   Public Property Status() As StatusForm
     Get
       Return _state
@@ -63,8 +64,9 @@ Public Class ConvertionCostForm
   End Sub
 
   Private Sub CategoryForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-    ' The list is refreshed only after a close with OK, which only a successful save sets.
-    If Me.DialogResult = Windows.Forms.DialogResult.OK Then BISGlobalFunction.RefreshConvertionCost()
+    ' The list is refreshed after a close with OK, which only a successful save sets, or when
+    ' costs were saved earlier with save-and-continue.
+    If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then BISGlobalFunction.RefreshConvertionCost()
   End Sub
 
   Private Sub LoadData(obj As ConvertionCost)
@@ -245,6 +247,7 @@ Public Class ConvertionCostForm
       If IsNext Then
 
         If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+          _HasSaved = True
           ' Status is set before the fields are cleared, and ClearField suggests a new ID for the
           ' next entry.
           Status = StatusForm.Add

@@ -20,6 +20,7 @@ Public Class CostCenterForm
     ''' nothing.
     ''' </summary>
     Dim _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Sub SetbuttonBackColor()
         Me.NextButton.BackColor = MainForm.ThemeColor
@@ -86,9 +87,9 @@ Public Class CostCenterForm
     End Sub
 
     Private Sub CostCenterForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' RefreshCostCenter runs only after a successful save. The Close button sets Cancel, so it
-        ' skips the refresh.
-        If DialogResult = DialogResult.OK Then
+        ' RefreshCostCenter runs after a successful save. The Close button sets Cancel, so it
+        ' skips the refresh unless cost centers were saved earlier with save-and-continue.
+        If DialogResult = DialogResult.OK OrElse _HasSaved Then
             RefreshCostCenter()
         End If
     End Sub
@@ -225,6 +226,7 @@ Public Class CostCenterForm
                 If saveresult Then
                     If IsNext Then
                         If MessageBox.ShowSaveAndContinue() = vbYes Then
+                            _HasSaved = True
                             ' Switching to Add and clearing _EditedObject makes the next save
                             ' generate a fresh number.
                             Status = StatusForm.Add

@@ -42,12 +42,14 @@ Public Class CurrencyForm
     ''' Save and Load act only after this is changed from None.
     ''' </summary>
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     ''' <summary>
-    ''' Currencies are refreshed only after a successful save, never on Cancel.
+    ''' Currencies are refreshed after a successful save, and on Cancel only when currencies were
+    ''' saved earlier with save-and-continue.
     ''' </summary>
     Private Sub CurrencyForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = DialogResult.OK Then
+        If Me.DialogResult = DialogResult.OK OrElse _HasSaved Then
             RefreshCurrency()
         End If
     End Sub
@@ -191,7 +193,8 @@ Public Class CurrencyForm
 
 
     ''' <summary>
-    ''' Closing with Cancel skips the refresh in FormClosing.
+    ''' Closing with Cancel skips the refresh in FormClosing, unless a currency was saved with
+    ''' save-and-continue.
     ''' </summary>
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
@@ -344,6 +347,7 @@ Public Class CurrencyForm
                                 ' Continuing clears only name and symbol; every account combo
                                 ' keeps the last saved selection for the next new currency.
                                 If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                                    _HasSaved = True
                                     Status = StatusForm.Add
                                     _EditedObject = Nothing
                                     ClearField()

@@ -43,6 +43,7 @@ Public Class CustomerDownPaymentForm
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
 
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     ''' <summary>
     ''' The event is raised before _State is stored, so handlers that read Status still see the old
@@ -87,7 +88,7 @@ Public Class CustomerDownPaymentForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = DialogResult.OK Then
+        If Me.DialogResult = DialogResult.OK OrElse _HasSaved Then
             RefreshCustomerDownPayment()
         End If
     End Sub
@@ -685,8 +686,8 @@ Public Class CustomerDownPaymentForm
                 End If
             End If
 
-            ' Every success path except "continue" closes with DialogResult OK. That result makes
-            ' FormClosing refresh the down payment list.
+            ' Every success path except "continue" closes with DialogResult OK; "continue" sets
+            ' _HasSaved. Either makes FormClosing refresh the down payment list.
             If O = True Then
                 If IsPrint = True Then
                     Print(False, st.CustomerDownPaymentNo)
@@ -696,6 +697,7 @@ Public Class CustomerDownPaymentForm
                 If IsNext Then
                     Dim result As MsgBoxResult = MessageBox.ShowSaveAndContinue()
                     If result = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

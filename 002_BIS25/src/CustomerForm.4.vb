@@ -111,11 +111,11 @@ Partial Public Class CustomerForm
     End Sub
 
     ''' <summary>
-    ''' The customer list is refreshed only when the form closes with OK, so cancelling or closing
-    ''' refreshes nothing.
+    ''' The customer list is refreshed when a save closes with OK, or when customers were saved
+    ''' earlier through save-and-continue, even if the form is then cancelled or closed.
     ''' </summary>
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshCustomer()
         End If
     End Sub
@@ -584,6 +584,7 @@ Partial Public Class CustomerForm
         End If
         _EditedObject = obj
         If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             _EditedObject = Nothing
             ClearField()

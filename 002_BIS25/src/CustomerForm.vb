@@ -89,6 +89,7 @@ Partial Public Class CustomerForm
     ''' The form starts in the None state.
     ''' </summary>
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     ''' <summary>
     ''' Because the event is Private, only code inside this class can raise it or attach handlers to
     ''' it.

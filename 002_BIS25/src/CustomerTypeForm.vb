@@ -38,6 +38,7 @@ Public Class CustomerTypeForm
         None
     End Enum
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Event StatusFormChanged(sender As Object, e As StatusForm)
     ''' <summary>
@@ -69,8 +70,9 @@ Public Class CustomerTypeForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        ' OK is set only after a successful save, so the list is refreshed only then.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' OK is set only after a successful save, so the list is refreshed then, or when types
+        ' were saved earlier with save-and-continue and the form is then closed.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshCustomerType()
         End If
     End Sub
@@ -429,6 +431,7 @@ Public Class CustomerTypeForm
                 If xResult Then
                     If IsNext Then
                         If ShowSaveAndContinue() = vbYes Then
+                            _HasSaved = True
                             ' Continuing switches to Add, so the next save generates a new number.
                             Status = StatusForm.Add
                             _EditedObject = Nothing

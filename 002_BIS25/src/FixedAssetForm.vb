@@ -41,6 +41,7 @@ Public Class FixedAssetForm
 
 #Region "Status Changed Event"
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
 
     Public Property Status() As StatusForm
@@ -90,9 +91,9 @@ Public Class FixedAssetForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' RefreshFixedAsset runs only when the form closes with OK, which is set only after a
-        ' successful save.
-        If Me.DialogResult = DialogResult.OK Then
+        ' RefreshFixedAsset runs when the form closes with OK, which is set only after a
+        ' successful save, or when assets were saved earlier with save-and-continue.
+        If Me.DialogResult = DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshFixedAsset()
         End If
     End Sub
@@ -537,6 +538,7 @@ Public Class FixedAssetForm
                     ' Yes keeps the form open in Add with cleared fields, and No closes with OK
                     ' like a plain save.
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

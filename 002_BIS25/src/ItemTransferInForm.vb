@@ -41,12 +41,13 @@ Public Class ItemTransferInForm
     ''' only adds its lines when the user does it.
     ''' </summary>
     Private _Loading As Boolean
+    Private _HasSaved As Boolean = False
 
     Private Sub ItemTransferInForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Me.Dispose()
     End Sub
     Private Sub ItemTransferInForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshItemTransferIn()
         End If
     End Sub
@@ -349,6 +350,7 @@ Public Class ItemTransferInForm
         EditedObject = NewTI
         If IsPrint Then Print(False)
         If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             EditedObject = Nothing
             ClearField()

@@ -38,15 +38,16 @@ Public Class ItemTransferOutForm
     End Property
     Private DefaultItemTransferOutInvoice As InvoiceTemplate = Nothing
     Private AllRowSN As New List(Of ProductSerialNumberInherit)
+    Private _HasSaved As Boolean = False
     Private Sub ItemTransferOutForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The form disposes itself once closed, so an instance cannot be shown again. Callers must
         ' read its results before this point, as FormClosing does.
         Me.Dispose()
     End Sub
     Private Sub ItemTransferOutForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Transfer-in data is refreshed only when the form closes with OK. CloseButton always
-        ' closes with Cancel.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' Transfer-in data is refreshed when the form closes with OK, or when a transfer was saved
+        ' earlier with save and continue, even if CloseButton then closes with Cancel.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshItemTransferIn()
         End If
     End Sub
@@ -1126,6 +1127,7 @@ Public Class ItemTransferOutForm
         End If
         If IsPrint Then Print(False, NewTO.ItemTransferOutNo, Nothing)
         If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             _EditedObject = Nothing
             ClearField()

@@ -14,6 +14,7 @@ Public Class JobTypeForm
     Public Property EditedUserLog As UserLog
     Public Property EditedObject As JobType
     Private _state As StatusForm = StatusForm.None
+    Private _hasSaved As Boolean = False
 #End Region
 #Region "Constructors"
     Public Sub New()
@@ -62,9 +63,9 @@ Public Class JobTypeForm
     End Sub
 
     Private Sub BrandForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only a successful save closes with OK, so the job type list is refreshed only then and
-        ' not on Tutup.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The job type list is refreshed when a save closes with OK, or when records were saved
+        ' earlier through save-and-continue, even if the form is then closed with Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _hasSaved Then
             RefreshJobType()
         End If
     End Sub
@@ -176,6 +177,7 @@ Public Class JobTypeForm
             If IsNext Then
                 ' Choosing Yes keeps the form open in Add mode for another entry.
                 If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                    _hasSaved = True
                     Status = StatusForm.Add
                     _EditedObject = Nothing
                     ClearField()

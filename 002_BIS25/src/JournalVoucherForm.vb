@@ -11,6 +11,7 @@ Imports System.Collections.Generic
 Public Class JournalVoucherForm
     Private _RetryCount As Integer = 0
     Private _EditedImageList As New List(Of Image)
+    Private _HasSaved As Boolean = False
     Public Property EditedUserLog As UserLog = Nothing
 
 
@@ -99,8 +100,9 @@ Public Class JournalVoucherForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Journal vouchers are refreshed only when the form closes with OK.
-        If DialogResult = Windows.Forms.DialogResult.OK Then RefreshJournalVoucher()
+        ' Journal vouchers are refreshed when the form closes with OK, or when one was saved with
+        ' save and continue, even if the form is then closed with Tutup.
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then RefreshJournalVoucher()
     End Sub
 
 
@@ -983,6 +985,7 @@ Public Class JournalVoucherForm
         _EditedObject = NewJV
         If IsPrint Then Print(False)
         If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             _EditedObject = Nothing
             ClearField()

@@ -7,6 +7,7 @@ Public Class LokerForm
     Private _state As StatusForm = StatusForm.None
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
     Private _EditedUserLog As UserLog
+    Private _HasSaved As Boolean = False
 #End Region
 
 #Region "Property"
@@ -63,8 +64,9 @@ Public Class LokerForm
     End Sub
 
     Private Sub CategoryForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The list is refreshed only after a successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The list is refreshed after any successful save, even when the form is then closed with
+        ' Cancel.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshLoker()
         End If
     End Sub
@@ -191,6 +193,7 @@ Public Class LokerForm
             If IsSuccess Then
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Me.Status = StatusForm.Add
                         'Set nothing pada object, agar ditambah
                         Me._EditedObject = Nothing

@@ -12,6 +12,7 @@ Public Class MaterialReleaseForm
     End Enum
     Dim DefaultSerialNumber As New List(Of ProductSerialNumberInherit)
     Dim _state As StatusForm = StatusForm.None
+    Dim _HasSaved As Boolean = False
     Public Property EditedUserLog As UserLog
     Public Property EditedObject As MaterialRelease
 
@@ -365,8 +366,9 @@ Public Class MaterialReleaseForm
 
     Private Sub MaterialReleaseForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' The release list is refreshed only when the form closes with an OK result.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The release list is refreshed when the form closes with an OK result, or when a release
+        ' was saved earlier with save and continue.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshMaterialRelease()
         End If
         'Saat Menutup Forms
@@ -1162,6 +1164,7 @@ Public Class MaterialReleaseForm
         End If
         If IsPrint Then Print(False, NewRelease.MaterialReleaseNo, Nothing)
         If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             EditedObject = Nothing
             ClearField()

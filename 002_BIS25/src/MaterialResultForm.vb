@@ -28,6 +28,7 @@ Public Class MaterialResultForm
     ''' Starts as None, in which state Save does nothing.
     ''' </summary>
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Property Status As StatusForm
         Get
             Return _state
@@ -440,6 +441,7 @@ Public Class MaterialResultForm
                     End If
                     If IsNext Then
                         If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                            _HasSaved = True
                             Status = StatusForm.Add
                             _EditedObject = Nothing
                             ClearField()
@@ -466,8 +468,9 @@ Public Class MaterialResultForm
     End Sub
 
     Private Sub MaterialReleaseForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The result list is refreshed only after a successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The result list is refreshed when a save closes with OK, or when results were saved
+        ' earlier through save-and-continue, even if the form is then closed with Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshMaterialResult()
         End If
     End Sub

@@ -6,6 +6,7 @@ Public Class OtherPaymentForm
     Property EditedObject As OtherPayment
     Private _RetryCount As Integer = 0
     Private _EditedImageList As New List(Of Image)
+    Private _HasSaved As Boolean = False
     Sub SetbuttonBackColor()
         SaveButton.BackColor = MainForm.ThemeColor
         CloseButton.BackColor = MainForm.ThemeColor
@@ -70,8 +71,9 @@ Public Class OtherPaymentForm
     End Sub
 
     Private Sub OtherPaymentForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The payment list is refreshed only when the form closes with an OK result.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The payment list is refreshed when the form closes with an OK result, or when a payment was
+        ' saved earlier with save and continue.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshOtherPaymentt()
         End If
     End Sub
@@ -808,6 +810,7 @@ Public Class OtherPaymentForm
         EditedObject = NewOD
         If IsPrint Then Print(False)
         If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             EditedObject = Nothing
             ClearField()

@@ -48,8 +48,9 @@ Partial Public Class POSSalesForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only a close with an OK result refreshes the form. Any other close skips the refresh.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The sales list is refreshed when a save closes with OK, or when sales were saved earlier
+        ' through save-and-continue, even if the form is then closed with Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshForm()
         End If
     End Sub

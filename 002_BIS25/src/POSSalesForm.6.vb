@@ -537,6 +537,7 @@ Partial Public Class POSSalesForm
         _EditedObject = NewSales
         If IsPrint Then Print(False)
         If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             _EditedObject = Nothing
             ClearField()

@@ -24,6 +24,7 @@ Partial Public Class POSSalesForm
     ''' Starts at StatusForm.None until something assigns a state.
     ''' </summary>
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Event StatusFormChanged As StatusFormChangedEventHandler
     ''' <summary>
     ''' The list is created with the form, so it is empty rather than Nothing and can be added to at

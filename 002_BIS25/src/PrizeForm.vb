@@ -14,6 +14,7 @@ Public Class PrizeForm
 
     Private _EditedObject As New Prize
     Private ImagePath As String = ""
+    Private _HasSaved As Boolean = False
 
     Public Property EditedUserLog As UserLog
         Get
@@ -88,7 +89,8 @@ Public Class PrizeForm
         End If
     End Sub
     Private Sub CloseButton_Click(sender As System.Object, e As System.EventArgs) Handles CloseButton.Click
-        ' Cancel keeps FormClosing from refreshing the prize list.
+        ' Cancel keeps FormClosing from refreshing the prize list, unless a prize was saved with
+        ' save and continue.
         Me.DialogResult = DialogResult.Cancel
         Me.Close()
     End Sub
@@ -287,6 +289,7 @@ Public Class PrizeForm
                 If IsNext Then
                     Dim r As MsgBoxResult = MessageBox.ShowSaveAndContinue()
                     If r = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         ' After Yes the form stays open as a fresh Add entry, with the fields and
                         ' the edited object cleared.
                         Status = StatusForm.Add
@@ -315,8 +318,9 @@ Public Class PrizeForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The list is refreshed only after a successful save.
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        ' The list is refreshed after any successful save, even when the form is then closed with
+        ' Cancel.
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshPrize()
         End If
     End Sub

@@ -273,8 +273,9 @@ Partial Public Class ProductDetailForm
     End Sub
     Private Sub ProductDetailForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' The product group is refreshed only when the form closes with OK.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The product group is refreshed when a save closes with OK, or when records were saved
+        ' earlier through save-and-continue, even if the form is then closed with Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshProductGroup()
         End If
     End Sub

@@ -331,6 +331,7 @@ Partial Public Class ProductDetailForm
             If IsNext Then
                 If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
 
+                    _HasSaved = True
                     Status = StatusForm.Add
                     _EditedObject = Nothing
                     ClearField()

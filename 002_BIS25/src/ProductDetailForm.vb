@@ -102,6 +102,7 @@ Partial Public Class ProductDetailForm
     ''' The form starts in the None state until something assigns _State.
     ''' </summary>
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Private ActualImage As System.Drawing.Image = Nothing
     ''' <summary>
     ''' A private event can only be raised and subscribed to from inside this class.

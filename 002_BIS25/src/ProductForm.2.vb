@@ -22,6 +22,7 @@ Partial Public Class ProductForm
     Private ProductCOmbinationData As List(Of ZENTAVIO.ProductCombination) = New List(Of ZENTAVIO.ProductCombination)
 
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Private _JumlahOrder As Integer = 0
 

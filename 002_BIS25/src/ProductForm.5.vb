@@ -83,9 +83,10 @@ Partial Public Class ProductForm
     End Sub
 
     Private Sub ProductForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Product lists are refreshed only when the form closes with OK. The product type picks
-        ' which list is refreshed.
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        ' Product lists are refreshed when a save closes with OK, or when products were saved
+        ' earlier through save-and-continue, even if the form is then closed with Tutup. The
+        ' product type picks which list is refreshed.
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             If _Types = ProductTypes.Inventory Then
                 BISGlobalFunction.RefreshInventoryProduct()
             ElseIf _Types = ProductTypes.NonInventory Then
@@ -910,6 +911,7 @@ Partial Public Class ProductForm
         End If
         _EditedObject = o
         If IsNext AndAlso MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             _EditedObject = Nothing
             ClearField()

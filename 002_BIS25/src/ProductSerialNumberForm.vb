@@ -11,6 +11,7 @@ Public Class ProductSerialNumberForm
     Private _EditedUserLog As UserLog
     Private _EditedObject As ProductSerialNumber
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Property EditedUserLog() As UserLog
         Get
@@ -67,8 +68,9 @@ Public Class ProductSerialNumberForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only a successful save closes with OK, so Cancel skips the serial-number refresh.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The serial numbers are refreshed when a save closes with OK, or when serials were saved
+        ' earlier through save-and-continue, even if the form is then closed with Cancel.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshForm()
         End If
     End Sub
@@ -221,6 +223,7 @@ Public Class ProductSerialNumberForm
                 ' keeps its value.
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

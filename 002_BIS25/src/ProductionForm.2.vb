@@ -84,9 +84,9 @@ Partial Public Class ProductionForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only an OK result refreshes the production list; CloseButton sets Cancel, so closing
-        ' through it skips the refresh.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The production list is refreshed when a save closes with OK, or when runs were saved
+        ' earlier through save-and-continue, even if CloseButton then closes with Cancel.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshProduction()
         End If
 

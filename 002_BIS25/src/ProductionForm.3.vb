@@ -516,6 +516,7 @@ Partial Public Class ProductionForm
                 End If
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         ' Clears the edited object so the next save is treated as a new run, not a
                         ' replacement.

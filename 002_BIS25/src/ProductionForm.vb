@@ -149,6 +149,7 @@ Partial Public Class ProductionForm
     ''' Starts at StatusForm.None, so the form holds no edit state until something sets one.
     ''' </summary>
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     ''' <summary>
     ''' Being Private, this event can only be raised and handled from inside this class.
     ''' </summary>

@@ -20,6 +20,7 @@ Public Class PromoForm
         End Set
     End Property
     Private _EditedObject As Promo
+    Private _HasSaved As Boolean = False
     Public Property EditedObject() As Promo
         Get
             Return _EditedObject
@@ -82,9 +83,9 @@ Public Class PromoForm
         Me.Dispose()
     End Sub
     Private Sub CustomerForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The promo list refreshes only when the form closes with OK, which the shown code sets
-        ' only after a successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The promo list refreshes when the form closes with OK, which the shown code sets only
+        ' after a successful save, or when a promo was saved earlier with save and continue.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshForm()
         End If
     End Sub
@@ -277,6 +278,7 @@ Public Class PromoForm
                         'Bila Yes, Biarkan Form Terbuka Dan Lakukan Insert Seperti Biasa.
                         'Bila No, Tutup Form Ini.
                         If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                            _HasSaved = True
                             ' The grid is not cleared, so the saved lines carry over as a template
                             ' for the next new promo.
                             Status = StatusForm.Add

@@ -6,6 +6,7 @@ Public Class ProspectiveCustomerForm
     Private _IsDialog As Boolean = False
     Private ImagePath As String = ""
     Private _EditedUserLog As ZENTAVIO.UserLog
+    Private _HasSaved As Boolean = False
 
 
     Public Property EditedUserLog() As ZENTAVIO.UserLog
@@ -379,6 +380,7 @@ Public Class ProspectiveCustomerForm
                         ' generates a new number.
                         If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
                             'lanjut rekaman
+                            _HasSaved = True
                             Status = StatusForm.Add
                             _EditedObject = Nothing
                             ClearField()
@@ -413,10 +415,11 @@ Public Class ProspectiveCustomerForm
     End Sub
 
     ''' <summary>
-    ''' The customer list is refreshed only when the form closes with OK.
+    ''' The customer list is refreshed when the form closes with OK, or when a record was saved
+    ''' earlier with save and continue.
     ''' </summary>
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             Call RefreshCustomer()
         End If
     End Sub

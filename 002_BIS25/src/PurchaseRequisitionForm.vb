@@ -58,6 +58,7 @@ Public Class PurchaseRequisitionForm
     Private DefaultPRInvoice As InvoiceTemplate = Nothing
     Private IsTextButtonClicked As Boolean = False
     Private SplitExpand As Boolean = False
+    Private _HasSaved As Boolean = False
 #End Region
 
 #Region "Private Member"
@@ -240,7 +241,7 @@ Public Class PurchaseRequisitionForm
     End Sub
 
     Private Sub PurchaseRequisitionForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If DialogResult = Windows.Forms.DialogResult.OK Then RefreshPurchaseRequisition()
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then RefreshPurchaseRequisition()
     End Sub
 
     ''' <summary>
@@ -635,6 +636,7 @@ Public Class PurchaseRequisitionForm
 
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

@@ -39,6 +39,7 @@ Public Class ReceivedItemsForm
     Private DefaultRIInvoice As InvoiceTemplate = Nothing
     Private IsTextButtonClicked As Boolean = False
     Private AllRowSN As New List(Of ProductSerialNumberInherit)
+    Private _HasSaved As Boolean = False
 
 
     Public Property Status() As StatusForm
@@ -82,8 +83,9 @@ Public Class ReceivedItemsForm
 
     End Sub
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The receipt list is only refreshed when the form closes with OK.
-        If DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The receipt list is refreshed when the form closes with OK, or when a receipt was saved
+        ' earlier with save and continue.
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshReceivedItems()
         End If
 
@@ -1450,6 +1452,7 @@ Public Class ReceivedItemsForm
         End If
         If IsPrint Then Print(False, item.ReceiptNo)
         If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             _EditedObject = Nothing
             ClearField()

@@ -10,6 +10,7 @@ Public Class ReceivingForm
 
     Private _EditedObject As Receiving
     Private _EditedUserLog As UserLog
+    Private _HasSaved As Boolean = False
 
 
 #Region "Property"
@@ -81,10 +82,11 @@ Public Class ReceivingForm
     End Sub
 
     ''' <summary>
-    ''' Only a close with OK refreshes the receiving list.
+    ''' A close with OK refreshes the receiving list, and so does any close after a receiving was
+    ''' saved with save and continue.
     ''' </summary>
     Private Sub ItemTransferInForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshForm()
         End If
     End Sub
@@ -503,6 +505,7 @@ Public Class ReceivingForm
                 ' "Save and continue" resets to a blank Add form with a new ID instead of closing.
                 If Isnext = True Then
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

@@ -15,6 +15,7 @@ Public Class ReceivingForm2
     Private AllRowSN As New List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit)
     Private _SelectedShipping As List(Of String) = New List(Of String)
     Private SplitExpand As Boolean = False
+    Private _HasSaved As Boolean = False
 
 #End Region
 #Region "Properties"
@@ -79,8 +80,9 @@ Public Class ReceivingForm2
         Dispose()
     End Sub
     Private Sub ItemTransferInForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The receiving list is refreshed only after a successful save, which is what sets OK.
-        If DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The receiving list is refreshed after a successful save, which is what sets OK, and also
+        ' after one made with save and continue, even if the form is then closed with Cancel.
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshReceiving()
         End If
     End Sub
@@ -662,6 +664,7 @@ Public Class ReceivingForm2
             End If
             If Isnext = True Then
                 If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                    _HasSaved = True
                     ' Status is set before the rest is reset, so the title switches to [Baru]
                     ' before ClearField generates the next ID.
                     Me.Status = StatusForm.Add

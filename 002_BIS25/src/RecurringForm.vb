@@ -124,6 +124,7 @@ Public Class RecurringForm
 
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As RecurringForm.StatusForm)
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Property Status() As RecurringForm.StatusForm
         Get
             Return _State
@@ -242,8 +243,9 @@ Public Class RecurringForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' The recurring list is refreshed only after a successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then BISGlobalFunction.RefreshRecurring()
+        ' The recurring list is refreshed after any successful save, even when the form is then
+        ' closed with Cancel.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then BISGlobalFunction.RefreshRecurring()
     End Sub
 
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
@@ -396,6 +398,7 @@ Public Class RecurringForm
             If Result Then
                 If Isnext = True Then
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         ' Set directly, like the re-save path, so the title does not change. The
                         ' form stays open for a new entry.
                         _State = StatusForm.Add

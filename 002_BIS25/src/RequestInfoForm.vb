@@ -28,6 +28,7 @@ Public Class RequestInfoForm
     End Enum
 
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
 
@@ -74,8 +75,9 @@ Public Class RequestInfoForm
     End Sub
 
     Private Sub RequestInfoForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only a successful save refreshes the list; closing with Cancel does not.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' A successful save refreshes the list; closing with Cancel does too once a record was
+        ' saved with save and continue.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshRequestInfo()
         End If
     End Sub
@@ -185,6 +187,7 @@ Public Class RequestInfoForm
             If SavingSucceed Then
                 If IsNext Then
                     If ShowSaveAndContinue() = vbYes Then
+                        _HasSaved = True
                         ' Switching to Add and clearing _EditedObject makes the next save generate
                         ' a new number rather than overwrite this entry.
                         Status = StatusForm.Add

@@ -45,8 +45,9 @@ Partial Public Class SalesReturnForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The return list is refreshed only when the form closes with an OK result.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The return list is refreshed when the form closes with an OK result, or when returns were
+        ' saved earlier through save-and-continue, even if the form is then closed with Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshSalesReturn()
         End If
 
@@ -403,6 +404,7 @@ Partial Public Class SalesReturnForm
         End If
         If IsPrint Then Print(False, NewSR.SalesReturnNo)
         If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             _EditedObject = Nothing
             ClearField()

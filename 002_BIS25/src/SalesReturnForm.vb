@@ -81,6 +81,7 @@ Partial Public Class SalesReturnForm
     ''' after construction.
     ''' </summary>
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 #End Region
 
     ''' <summary>

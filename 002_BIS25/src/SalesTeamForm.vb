@@ -6,6 +6,7 @@ Public Class SalesTeamForm
     Private _EditedObject As SalesTeam
     Private _EditedUserLog As UserLog
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 #End Region
 
 #Region "Class Property Declarations"
@@ -79,8 +80,9 @@ Public Class SalesTeamForm
     End Sub
 
     Private Sub SalesTeamForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The caller's list is refreshed only after a successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The caller's list is refreshed when a save closes with OK, or when teams were saved
+        ' earlier through save-and-continue, even if the form is then closed with Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshSalesTeam()
         End If
     End Sub
@@ -221,6 +223,7 @@ Public Class SalesTeamForm
             If Result Then
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         ' Clearing _EditedObject and switching to Add makes the next save generate
                         ' a new number.
                         Status = StatusForm.Add

@@ -47,6 +47,7 @@ Public Class SalesVoucherForm
     End Enum
 
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
 
@@ -73,10 +74,11 @@ Public Class SalesVoucherForm
 
 
     ''' <summary>
-    ''' Runs only after a successful save, which is where DialogResult is set to OK.
+    ''' Refreshes the list after a save that set DialogResult to OK, or when vouchers were saved
+    ''' earlier through save-and-continue, even if the form is then closed with Tutup.
     ''' </summary>
     Private Sub SalesVoucherForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshSalesVoucher()
         End If
     End Sub
@@ -718,6 +720,7 @@ Public Class SalesVoucherForm
                 If IsNext Then
                     Dim str = MessageBox.ShowSaveAndContinue()
                     If str = MsgBoxResult.Yes Then
+                        _HasSaved = True
 
                         Status = StatusForm.Add
                         _EditedObject = Nothing

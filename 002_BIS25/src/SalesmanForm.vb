@@ -7,6 +7,7 @@ Public Class SalesmanForm
     Private _EditedObject As Salesman
     Private _EditedUserLog As UserLog
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Property EditedUserLog As UserLog
         Get
@@ -95,7 +96,7 @@ Public Class SalesmanForm
         SalesmanIDMultiTypeTextBox.Text = SQL.GenerateID(DbTable.Salesman, DbColumns.SalesmanID, PrimaryColumns.StrNoSalesman)
     End Sub
     Private Sub SalesmanForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = DialogResult.OK Then
+        If Me.DialogResult = DialogResult.OK OrElse _HasSaved Then
             RefreshSalesman()
         End If
     End Sub
@@ -436,6 +437,7 @@ Public Class SalesmanForm
             If IsSaveSuccess Then
                 If IsNext Then
                     If MsgBoxResult.Yes = ShowSaveAndContinue() Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

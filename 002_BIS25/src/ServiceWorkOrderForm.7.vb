@@ -247,6 +247,7 @@ Partial Public Class ServiceWorkOrderForm
                 ' No closes it with OK.
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()
@@ -275,9 +276,10 @@ Partial Public Class ServiceWorkOrderForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The work order list is refreshed only when the form closes with OK, which Save sets
-        ' after a successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The work order list is refreshed when the form closes with OK, which Save sets after a
+        ' successful save, or when orders were saved earlier through save-and-continue, even if the
+        ' form is then closed with Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshServiceWorkOrder()
         End If
     End Sub

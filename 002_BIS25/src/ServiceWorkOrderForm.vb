@@ -24,6 +24,7 @@ Partial Public Class ServiceWorkOrderForm
     ''' The form starts in the None state until something assigns another state.
     ''' </summary>
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     ''' <summary>
     ''' A Private event can only be raised and handled inside this class, so outside code cannot
     ''' subscribe to state changes.

@@ -10,6 +10,7 @@ Public Class ServicesForm
         None = 3
     End Enum
     Private _EditedObject As Service
+    Private _HasSaved As Boolean = False
     Public Property EditedUserLog As UserLog
 
     Public Property EditedObject As Service
@@ -297,6 +298,7 @@ Public Class ServicesForm
                 If IsNext Then
 
                     If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()
@@ -326,11 +328,12 @@ Public Class ServicesForm
     End Sub
 
     ''' <summary>
-    ''' RefreshService runs only when a save closed the form with OK. Closing with CloseButton sets
+    ''' RefreshService runs when a save closed the form with OK, or when services were saved earlier
+    ''' through save-and-continue, even if the form is then closed with CloseButton, which sets
     ''' Cancel.
     ''' </summary>
     Private Sub CustomerForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshService()
         End If
     End Sub

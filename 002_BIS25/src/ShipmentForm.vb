@@ -30,6 +30,7 @@ Public Class ShipmentForm
 
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Property Status As StatusForm
         Get
             Return _State
@@ -61,8 +62,9 @@ Public Class ShipmentForm
     End Sub
 
     Private Sub ShipmentForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only an OK result refreshes the list. CloseButton always sets Cancel.
-        If DialogResult = Windows.Forms.DialogResult.OK Then
+        ' An OK result refreshes the list, and so does a save made earlier through save-and-continue,
+        ' even when CloseButton then sets Cancel.
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
              RefreshShipment()
         End If
 
@@ -200,6 +202,7 @@ Public Class ShipmentForm
                     ' Yes keeps the dialog open as a blank Add form. No closes it with OK so the
                     ' list is refreshed.
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

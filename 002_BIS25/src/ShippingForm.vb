@@ -34,6 +34,7 @@ Public Class ShippingForm
 #Region "Variables"
 
     Dim _State As StatusForm = StatusForm.None
+    Dim _HasSaved As Boolean = False
     ''' <summary>
     ''' This is the pool of serial numbers assigned across all rows, shared with the serial dialog.
     ''' </summary>
@@ -67,8 +68,9 @@ Public Class ShippingForm
     End Sub
 
     Private Sub ItemTransferInForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The shipping list is refreshed only when the form closes with OK.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then BISGlobalFunction.RefreshShipping()
+        ' The shipping list is refreshed when the form closes with OK, or when shippings were saved
+        ' earlier through save-and-continue, even if the form is then closed with Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then BISGlobalFunction.RefreshShipping()
     End Sub
 
     Sub SetbuttonBackColor()
@@ -514,6 +516,7 @@ Public Class ShippingForm
                 ' the same as Save.
                 If Isnext Then
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

@@ -14,6 +14,7 @@ Public Class ShippingForm2
     End Enum
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
     Dim _State As StatusForm = StatusForm.None
+    Dim _HasSaved As Boolean = False
     Public Shadows Property EditedUserLog As UserLog
     Public Shadows Property EditedObject As Shippings2
     Dim DefaultShippingInvoice As InvoiceTemplate = Nothing
@@ -54,8 +55,10 @@ Public Class ShippingForm2
     End Sub
 
     Private Sub ItemTransferInForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
-            ' The shipping list is refreshed only after a save closed the form with OK.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
+            ' The shipping list is refreshed after a save closed the form with OK, or when
+            ' shippings were saved earlier through save-and-continue, even if the form is then
+            ' closed with Tutup.
             RefreshShipping2()
         End If
     End Sub
@@ -542,6 +545,7 @@ Public Class ShippingForm2
                     If IsPrint Then Print(False, sdh.ShippingNo)
                     If IsNext Then
                         If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                            _HasSaved = True
                             ' Choosing to continue resets the form to Add with a fresh ID and one
                             ' empty row.
                             Status = StatusForm.Add

@@ -14,6 +14,7 @@ Public Class SupplierDownPaymentForm
     Private _EditedUserLog As UserLog
 
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
     Private DefaultSupplierDPInvoice As InvoiceTemplate = Nothing
     Public Enum StatusForm
@@ -105,9 +106,10 @@ Public Class SupplierDownPaymentForm
     End Property
 
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The list is refreshed only when the form closes with OK, which happens only after a
-        ' successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The list is refreshed when the form closes with OK, which happens only after a successful
+        ' save, or when down payments were saved earlier through save-and-continue, even if the form
+        ' is then closed with Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshSupplierDownPayment()
         End If
     End Sub
@@ -410,6 +412,7 @@ Public Class SupplierDownPaymentForm
                 End If
                 If IsNext Then
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         [Status] = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()
@@ -602,7 +605,8 @@ Public Class SupplierDownPaymentForm
     End Sub
 
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
-        ' A Cancel result keeps FormClosing from refreshing the list.
+        ' A Cancel result keeps FormClosing from refreshing the list, unless a save was made earlier
+        ' through save-and-continue.
         DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub

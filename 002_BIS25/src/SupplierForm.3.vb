@@ -322,8 +322,9 @@ Partial Public Class SupplierForm
 
 
     Private Sub SupplierForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Open supplier lists are refreshed only when the form closes with OK.
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        ' Open supplier lists are refreshed when the form closes with OK, or when suppliers were saved
+        ' earlier through save-and-continue, even if the form is then closed with Tutup.
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshSupplier()
         End If
     End Sub
@@ -583,6 +584,7 @@ Partial Public Class SupplierForm
         End If
         _EditedObject = obj
         If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             _EditedObject = Nothing
             ClearField()

@@ -83,6 +83,7 @@ Partial Public Class SupplierForm
     ''' needs to follow later changes of this state.
     ''' </summary>
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     ''' <summary>
     ''' Handlers attached from outside keep this form reachable until they are removed.
     ''' </summary>

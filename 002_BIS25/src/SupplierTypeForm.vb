@@ -32,6 +32,7 @@ Public Class SupplierTypeForm
     ''' showing the form.
     ''' </summary>
     Dim _State As StatusForm = StatusForm.None
+    Dim _HasSaved As Boolean = False
 #End Region
 
 #Region "Form Event"
@@ -57,8 +58,9 @@ Public Class SupplierTypeForm
     End Sub
 
     Private Sub SupplierTypeForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Refreshes only on OK, so closing with Cancel does not reload the list.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' Refreshes on OK, or when types were saved earlier through save-and-continue, so closing
+        ' with Cancel reloads the list only after such a save.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshSupplierType()
         End If
     End Sub
@@ -171,6 +173,7 @@ Public Class SupplierTypeForm
                     ' Yes keeps the dialog open in Add mode for another entry; No closes it with
                     ' OK.
                     If ShowSaveAndContinue() = vbYes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         EditedObject = Nothing
                         ClearField()

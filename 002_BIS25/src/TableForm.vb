@@ -7,6 +7,7 @@ Imports ZENTAVIO.AlriVio
 Public Class TableForm
     Private _EditedObject As Table
     Private _EditedUserLog As UserLog
+    Private _HasSaved As Boolean = False
 
     Public Property EditedUserLog() As UserLog
         Get
@@ -64,8 +65,9 @@ Public Class TableForm
     End Sub
 
     Private Sub TableForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only a successful save closes with OK; Close and the window button skip the refresh.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' A successful save closes with OK, and save-and-continue sets _HasSaved; Close and the
+        ' window button without any save skip the refresh.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshTable()
         End If
     End Sub
@@ -237,6 +239,7 @@ Public Class TableForm
                     ' On Yes only the text boxes are cleared. The type, area and status selections
                     ' carry over to the next new table.
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

@@ -19,6 +19,7 @@ Partial Public Class TableStatusForm
     Public Property EditedUserLog As UserLog
     Public Property EditedObject As TableStatus
     Dim _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Sub SetbuttonBackColor()
         NextButton.BackColor = MainForm.ThemeColor
@@ -58,8 +59,9 @@ Partial Public Class TableStatusForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The shared list is refreshed only after a successful save, never on Cancel.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The shared list is refreshed after a successful save, also one made through
+        ' save-and-continue before Cancel; Cancel without any save skips it.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshTableStatus()
         End If
     End Sub
@@ -175,6 +177,7 @@ Partial Public Class TableStatusForm
                     ' Yes keeps the form open as a fresh Add, so the next save creates a new
                     ' record.
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

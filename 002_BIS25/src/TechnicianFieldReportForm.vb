@@ -15,6 +15,7 @@ Public Class TechnicianFieldReportForm
     ''' The full-size photo; the PictureBox only holds a copy scaled to its size.
     ''' </summary>
     Dim ActualImage As Image = Nothing
+    Private _HasSaved As Boolean = False
     Public Property EditedUserLog() As UserLog
         Get
             Return _EditedUserLog
@@ -450,6 +451,7 @@ Public Class TechnicianFieldReportForm
                     ' Save-and-continue goes back to Add with every field cleared; declining
                     ' closes the dialog with OK.
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         Call ClearField()
@@ -477,9 +479,9 @@ Public Class TechnicianFieldReportForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The list is refreshed only after a successful save, which is the only place DialogResult
-        ' becomes OK.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The list is refreshed after a successful save: one that closes with OK, or an earlier
+        ' save-and-continue that set _HasSaved before the form was closed with Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshTechnicianFieldReport()
         End If
     End Sub

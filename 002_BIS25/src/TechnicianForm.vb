@@ -13,6 +13,7 @@ Public Class TechnicianForm
         End Set
     End Property
     Private _EditedObject As Technician
+    Private _HasSaved As Boolean = False
     Public Property EditedObject As Technician
         Get
             Return _EditedObject
@@ -91,11 +92,11 @@ Public Class TechnicianForm
         EmailMultiTypeTextBox.Text = ""
     End Sub
     ''' <summary>
-    ''' The technician list is refreshed only after a save that closed with OK. Closing with Tutup
-    ''' sets Cancel.
+    ''' The technician list is refreshed after a save that closed with OK, or when records were
+    ''' saved through save-and-continue before closing with Tutup (which sets Cancel).
     ''' </summary>
     Private Sub SalesmanForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshTechnician()
         End If
     End Sub
@@ -326,6 +327,7 @@ Public Class TechnicianForm
             If IsSaved Then
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
 
                         ' Dropping the edited record makes the next save a plain Add.

@@ -4,6 +4,7 @@ Imports ZENTAVIO.AlriVio
 Public Class TechnicianTypeForm
     Private _EditedUserLog As UserLog
     Private _EditedObject As TechnicianType
+    Private _HasSaved As Boolean = False
     Enum StatusForm
         Add
         Edit
@@ -78,8 +79,9 @@ Public Class TechnicianTypeForm
     End Sub
 
     Private Sub RegionForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The list is refreshed only after a successful save, not on Cancel.
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        ' The list is refreshed after a successful save, also one made through save-and-continue
+        ' before Cancel; Cancel without any save skips it.
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshtechnicionType()
         End If
     End Sub
@@ -173,6 +175,7 @@ Public Class TechnicianTypeForm
                     ' Continuing switches to Add and clears _EditedObject, so the next save
                     ' generates a new number instead of replacing this record.
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

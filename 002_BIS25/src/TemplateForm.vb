@@ -21,6 +21,7 @@ Public Class TemplateForm
     Public Property EditedUserLog As UserLog
     Public Property EditedObject As Template
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Property Status As StatusForm
         Get
@@ -56,9 +57,9 @@ Public Class TemplateForm
     End Sub
 
     Private Sub CategoryForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The list is refreshed only after a successful save, because the Close button sets
-        ' Cancel.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The list is refreshed after a save that closes with OK, or when records were saved
+        ' through save-and-continue before the Close button (which sets Cancel).
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshTemplate()
         End If
     End Sub
@@ -170,6 +171,7 @@ Public Class TemplateForm
             If successfullysaved Then
                 If IsNext Then
                     If ShowSaveAndContinue() = vbYes Then
+                        _HasSaved = True
                         ' Switching to Add here gives the next save a new ID.
                         Status = StatusForm.Add
                         EditedObject = Nothing

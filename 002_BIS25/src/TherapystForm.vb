@@ -15,6 +15,7 @@ Public Class TherapystForm
     End Property
 
     Private _EditedObject As Therapyst
+    Private _HasSaved As Boolean = False
     Public Property EditedObject As Therapyst
         Get
             Return _EditedObject
@@ -163,6 +164,7 @@ Public Class TherapystForm
             If Success Then
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()
@@ -248,8 +250,9 @@ EndProc:
     End Sub
 
     Private Sub WarehouseForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The therapist list is refreshed only after a successful save, not after Tutup.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then RefreshTherapist()
+        ' The therapist list is refreshed after a successful save, also when records were saved
+        ' through save-and-continue before Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then RefreshTherapist()
 
     End Sub
 

@@ -23,6 +23,7 @@ Public Class TherapystStatusForm
 
     Private _EditedUserLog As UserLog
     Private _EditedObject As TherapystStatus
+    Private _HasSaved As Boolean = False
 #End Region
 
 #Region "Properties"
@@ -91,9 +92,9 @@ Public Class TherapystStatusForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The list is refreshed only when the dialog closes with OK, which only a successful save
-        ' sets.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The list is refreshed when the dialog closes with OK, which only a successful save sets,
+        ' or when records were saved through save-and-continue before the dialog was closed.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshTherapystStatus()
         End If
 
@@ -222,6 +223,7 @@ Public Class TherapystStatusForm
             If Result = True Then
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         ' Switching to Add before clearing means the next save creates a new
                         ' record instead of replacing the one just saved.
                         Status = StatusForm.Add

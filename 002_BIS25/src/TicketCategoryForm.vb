@@ -20,6 +20,7 @@ Public Class TicketCategoryForm
     Private _EditedObject As TicketCategory
 
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     '#R78
     Private _EditedUserLog As UserLog
@@ -84,9 +85,9 @@ Public Class TicketCategoryForm
 
     '#25565
     Private Sub TicketCategoryForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        ' The list is refreshed only after a successful save. Close sets Cancel, so closing
-        ' without saving skips it.
-        If Me.DialogResult = DialogResult.OK Then
+        ' The list is refreshed after a successful save, also one made through save-and-continue
+        ' before Close. Close sets Cancel, so closing without any save skips it.
+        If Me.DialogResult = DialogResult.OK OrElse _HasSaved Then
             RefreshTicketCategory()
         End If
 
@@ -224,6 +225,7 @@ Public Class TicketCategoryForm
                 If IsNext Then
                     ' Yes keeps the form open in Add mode for another entry. No closes with OK.
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

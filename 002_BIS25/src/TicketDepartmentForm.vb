@@ -14,6 +14,7 @@ Public Class TicketDepartmentForm
     End Enum
     Private _EditedObject As TicketDepartment
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Event StatusFormChanged(sender As Object, e As StatusForm)
     Private _EditedUserLog As UserLog
@@ -70,8 +71,9 @@ Public Class TicketDepartmentForm
 
 
     Private Sub TicketDepartmentForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The list refreshes only when the dialog ends with OK; the Close button sets Cancel.
-        If Me.DialogResult = DialogResult.OK Then
+        ' The list refreshes when the dialog ends with OK or records were saved through
+        ' save-and-continue; the Close button sets Cancel, so closing without any save skips it.
+        If Me.DialogResult = DialogResult.OK OrElse _HasSaved Then
             RefreshTicketDepartment()
         End If
     End Sub
@@ -264,6 +266,7 @@ Public Class TicketDepartmentForm
                 If IsNext Then
                     ' Yes keeps the dialog open in Add state for another entry.
                     If ShowSaveAndContinue() = Microsoft.VisualBasic.MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Me.Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

@@ -20,6 +20,7 @@ Public Class TicketForm
     End Enum
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Property Status() As StatusForm
         Get
             Return _State
@@ -53,7 +54,7 @@ Public Class TicketForm
     End Sub
 
     Private Sub TicketForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshTicket()
             RefreshMyTicket()
         End If
@@ -355,6 +356,7 @@ Public Class TicketForm
         End If
         EditedObject = NewTicket
         If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             EditedObject = Nothing
             ClearField()

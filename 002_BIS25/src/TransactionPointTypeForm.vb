@@ -25,6 +25,7 @@ Public Class TransactionPointTypeForm
     End Enum
 
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Sub SetbuttonBackColor()
         Me.NextButton.BackColor = MainForm.ThemeColor
@@ -62,8 +63,8 @@ Public Class TransactionPointTypeForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' Only an OK result refreshes the list.
-        If DialogResult = Windows.Forms.DialogResult.OK Then
+        ' An OK result, or records saved through save-and-continue, refreshes the list.
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshForm()
         End If
     End Sub
@@ -175,6 +176,7 @@ Public Class TransactionPointTypeForm
             If Success Then
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         ' Clearing the edited object makes the next save insert a new record with
                         ' a newly generated number.

@@ -23,6 +23,7 @@ Public Class UserForm
 
     Dim _EditedObject As User
     Private _LoginFinger As List(Of UserFinger)
+    Private _HasSaved As Boolean = False
     Public Property EditedUserLog As UserLog
     Public Property EditedObject As User
         Get
@@ -43,7 +44,7 @@ Public Class UserForm
     End Sub
     Private Sub UserForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshForm()
         End If
     End Sub
@@ -387,6 +388,7 @@ Public Class UserForm
         If IsValid = True Then
             If IsNext = True Then
                 If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                    _HasSaved = True
                     Status = StatusForm.add
                     _EditedObject = Nothing
                     ClearField()

@@ -11,6 +11,7 @@ Imports IxroRel.Linq
 Public Class VoucherForm
     Private _EditedObject As Voucher
     Private _EditedUserLog As UserLog
+    Private _HasSaved As Boolean = False
     Property EditedUserLog() As UserLog
         Get
             Return _EditedUserLog
@@ -869,6 +870,7 @@ Public Class VoucherForm
                     ' amount. The other fields and the grid selections carry over to the next
                     ' voucher.
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()
@@ -901,8 +903,9 @@ Public Class VoucherForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' The voucher list is refreshed only when a successful save has closed the form with OK.
-        If DialogResult = System.Windows.Forms.DialogResult.OK Then
+        ' The voucher list is refreshed when a successful save has closed the form with OK, or when
+        ' records were saved through save-and-continue before the form was closed.
+        If DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshVoucher()
         End If
     End Sub

@@ -18,6 +18,7 @@ Public Class VoucherTypeForm
     Public Property EditedUserLog As ZENTAVIO.UserLog
     Public Property EditedObject As ZENTAVIO.VoucherType
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 #End Region
 
 #Region "Property"
@@ -61,10 +62,11 @@ Public Class VoucherTypeForm
     End Sub
 
     ''' <summary>
-    ''' The caller's voucher type list is refreshed only after a successful save.
+    ''' The caller's voucher type list is refreshed after a successful save, also when records
+    ''' were saved through save-and-continue before the form was closed.
     ''' </summary>
     Private Sub TicketCategoryForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshVoucherType()
         End If
     End Sub
@@ -173,6 +175,7 @@ Public Class VoucherTypeForm
             If result Then
                 If IsNext Then
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = VoucherTypeForm.StatusForm.Add
                         ' Yes resets the form to Add for another entry while the form stays open.
                         _EditedObject = Nothing

@@ -7,6 +7,7 @@ Public Class WarehouseForm
 
     Private _EditedObject As ZENTAVIO.Warehouse
     Private _EditedUserLog As ZENTAVIO.UserLog
+    Private _HasSaved As Boolean = False
 
     Public Property EditedUserLog As ZENTAVIO.UserLog
         Get
@@ -171,6 +172,7 @@ Public Class WarehouseForm
                 If IsNext Then
                     Dim Result As MsgBoxResult = MessageBox.ShowSaveAndContinue()
                     If Result = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         ' Clearing the edited object makes the next save generate a new warehouse
                         ' number.
@@ -271,9 +273,9 @@ Public Class WarehouseForm
     End Sub
 
     Private Sub WarehouseForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The warehouse list is refreshed only when the form closes with OK, which only a
-        ' successful save sets.
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        ' The warehouse list is refreshed when the form closes with OK, which only a successful
+        ' save sets, or when records were saved through save-and-continue before it closed.
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshWarehouse()
         End If
     End Sub

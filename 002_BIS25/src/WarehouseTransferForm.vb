@@ -50,6 +50,7 @@ Public Class WarehouseTransferForm
     ''' None is the default, and Save does nothing in that state.
     ''' </summary>
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Enum StatusForm
         Add
@@ -69,10 +70,11 @@ Public Class WarehouseTransferForm
     End Sub
 
     ''' <summary>
-    ''' The transfer list is refreshed only after an OK close.
+    ''' The transfer list is refreshed after an OK close, or after records were saved through
+    ''' save-and-continue.
     ''' </summary>
     Private Sub CustomerForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshWarehouseTransfer()
         End If
     End Sub
@@ -664,6 +666,7 @@ Public Class WarehouseTransferForm
                 ' user chooses.
                 If Isnext Then
                     If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()
