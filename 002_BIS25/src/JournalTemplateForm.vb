@@ -27,6 +27,7 @@ Public Class JournalTemplateForm
 
     Private _EditedObject As JournalTemplate
     Private _EditedUserLog As UserLog
+    Private _HasSaved As Boolean = False
 #End Region
 
 #Region "Property"
@@ -223,7 +224,7 @@ Public Class JournalTemplateForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = DialogResult.OK Then
+        If Me.DialogResult = DialogResult.OK OrElse _HasSaved Then
             RefreshJournalTemplate()
         End If
     End Sub
@@ -327,12 +328,15 @@ Public Class JournalTemplateForm
 
             If saved = True Then
                 If Not (IsNext) Then
+                    Me.DialogResult = DialogResult.OK
                     Me.Close()
                 Else
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
                         ' The state is kept, so in Add mode the next save generates a new number.
+                        _HasSaved = True
                         ClearField()
                     Else
+                        Me.DialogResult = DialogResult.OK
                         Me.Close()
                     End If
                 End If
