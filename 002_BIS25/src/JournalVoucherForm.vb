@@ -365,16 +365,15 @@ Public Class JournalVoucherForm
                 If VDataGridView1.Rows(i).Cells(DebitColumn.Index).Value IsNot Nothing Then
                     If VDataGridView1.Rows(i).Cells(DebitColumn.Index).Value.ToString.Trim <> "" Then
                         ' A rate cell left empty shows "1" through the column's NullValue style,
-                        ' but its value is Nothing, which converts to 0 here, so that row adds
-                        ' nothing to the totals.
-                        Dim _Rate As Decimal = VDataGridView1.Rows(i).Cells(RateColumn.Index).Value
+                        ' and its value is Nothing, which is taken as 1 here, as Print does.
+                        Dim _Rate As Decimal = If(VDataGridView1.Rows(i).Cells(RateColumn.Index).Value Is Nothing OrElse VDataGridView1.Rows(i).Cells(RateColumn.Index).Value.ToString.Trim = "", 1D, CDec(VDataGridView1.Rows(i).Cells(RateColumn.Index).Value))
                         TotalDebit += CDec(VDataGridView1.Rows(i).Cells(DebitColumn.Index).Value) * _Rate
                     End If
                 End If
 
                 If VDataGridView1.Rows(i).Cells(CreditColumn.Index).Value IsNot Nothing Then
                     If VDataGridView1.Rows(i).Cells(CreditColumn.Index).Value.ToString.Trim <> "" Then
-                        Dim _Rate As Decimal = VDataGridView1.Rows(i).Cells(RateColumn.Index).Value
+                        Dim _Rate As Decimal = If(VDataGridView1.Rows(i).Cells(RateColumn.Index).Value Is Nothing OrElse VDataGridView1.Rows(i).Cells(RateColumn.Index).Value.ToString.Trim = "", 1D, CDec(VDataGridView1.Rows(i).Cells(RateColumn.Index).Value))
 
                         TotalCredit += CDec(VDataGridView1.Rows(i).Cells(CreditColumn.Index).Value) * _Rate
                     End If
@@ -529,7 +528,7 @@ Public Class JournalVoucherForm
             Dim InvoiceNo As String = JournalVoucherNoMultiTypeTextBox.Text
             ' When editing, the stored ID is used as the invoice number, not the text in the box.
             If Not _EditedObject Is Nothing Then InvoiceNo = _EditedObject.JournalVoucherID
-            Dim ReportList1 = From _Report In My.Application.OpenForms.OfType(Of ReportForm)() Where _Report.IsInvoice AndAlso _Report.InvoiceType = ReportForm.InvoiceTypes.None AndAlso _Report.InvoiceNo = InvoiceNo
+            Dim ReportList1 = From _Report In My.Application.OpenForms.OfType(Of ReportForm)() Where _Report.IsInvoice AndAlso _Report.InvoiceType = ReportForm.InvoiceTypes.JournalVoucher AndAlso _Report.InvoiceNo = InvoiceNo
 
 
             ' A preview reuses an open report window with the same invoice number. Printing always
@@ -677,6 +676,7 @@ Public Class JournalVoucherForm
             Erase Values
         Next
         Erase Lines
+        CalculateTotal()
     End Sub
     Private Sub GetJournalTemplateButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetJournalTemplateButton.Click
         Dim Browse As New BrowseForm
@@ -754,7 +754,9 @@ Public Class JournalVoucherForm
                         If IsImage(fi) Then
                             ' The full path serves as both the ImageList key and the item's image
                             ' key, and the Tag holds it for opening on double-click.
-                            ImageList1.Images.Add(a, Image.FromFile(a))
+                            Using _Img As Image = Image.FromFile(a)
+                                ImageList1.Images.Add(a, New Bitmap(_Img))
+                            End Using
                             Dim item As ListViewItem = ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), a)
                             item.Tag = a
                         Else
@@ -779,7 +781,7 @@ Public Class JournalVoucherForm
                 If MsgBox("Are you sure want to delete?", vbYesNo, MessageboxTitle) = MsgBoxResult.Yes Then
                     Dim a As ListViewItem
                     For Each a In ListView1.SelectedItems
-                        ImageList1.Images.RemoveAt(a.Index)
+                        ImageList1.Images.RemoveByKey(a.ImageKey)
                         ListView1.Items.RemoveAt(a.Index)
                     Next
                 End If
@@ -864,7 +866,9 @@ Public Class JournalVoucherForm
             If img.FileName Is Nothing OrElse Not File.Exists(folder & img.FileName) Then Continue For
             Dim fi As New FileInfo(folder & img.FileName)
             If IsImage(fi) Then
-                ImageList1.Images.Add(fi.FullName, Image.FromFile(fi.FullName))
+                Using _Img As Image = Image.FromFile(fi.FullName)
+                    ImageList1.Images.Add(fi.FullName, New Bitmap(_Img))
+                End Using
                 _EditedImageList.Add(ImageList1.Images(fi.FullName))
                 ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), fi.FullName).Tag = fi.FullName
             Else

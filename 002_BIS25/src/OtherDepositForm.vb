@@ -437,7 +437,7 @@ Public Class OtherDepositForm
         If EditedObject IsNot Nothing Then
             key = EditedObject.OtherDepositID
         End If
-        Dim frms = From form In My.Application.OpenForms.OfType(Of ReportForm)() Where form.IsInvoice AndAlso form.InvoiceType = ReportForm.InvoiceTypes.None AndAlso form.InvoiceNo = key
+        Dim frms = From form In My.Application.OpenForms.OfType(Of ReportForm)() Where form.IsInvoice AndAlso form.InvoiceType = ReportForm.InvoiceTypes.OtherDeposit AndAlso form.InvoiceNo = key
 
         ' A preview brings an already open report for this key to the front. Printing always
         ' builds a fresh report form and disposes it after printing.
@@ -586,7 +586,9 @@ Public Class OtherDepositForm
                         If IsImage(fInfo) Then
                             ' The full path is the image key, which also lets Delete remove the
                             ' thumbnail by the item's ImageKey.
-                            ImageList1.Images.Add(imagePath, Image.FromFile(imagePath))
+                            Using _Img As Image = Image.FromFile(imagePath)
+                                ImageList1.Images.Add(imagePath, New Bitmap(_Img))
+                            End Using
                             Dim ListItem As ListViewItem = ListView1.Items.Add(fInfo.Name.Replace(fInfo.Extension, ""), imagePath)
                             ListItem.Tag = imagePath
                         Else
@@ -691,7 +693,9 @@ Public Class OtherDepositForm
             If img.FileName Is Nothing OrElse Not System.IO.File.Exists(folder & img.FileName) Then Continue For
             Dim fi As New System.IO.FileInfo(folder & img.FileName)
             If IsImage(fi) Then
-                ImageList1.Images.Add(fi.FullName, Image.FromFile(fi.FullName))
+                Using _Img As Image = Image.FromFile(fi.FullName)
+                    ImageList1.Images.Add(fi.FullName, New Bitmap(_Img))
+                End Using
                 _EditedImageList.Add(ImageList1.Images(fi.FullName))
                 ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), fi.FullName).Tag = fi.FullName
             Else

@@ -1135,7 +1135,7 @@ Public Class ReceivingForm2
         Dim reffno As String = ShippingNoMultiTypeTextBox.Text
         If Not EditedObject Is Nothing Then reffno = EditedObject.ReceivingNo
         Dim query = From item As ReportForm In My.Application.OpenForms.OfType(Of ReportForm)
-                    Where item.IsInvoice = True AndAlso item.InvoiceType = ReportForm.InvoiceTypes.None AndAlso item.InvoiceNo = reffno
+                    Where item.IsInvoice = True AndAlso item.InvoiceType = ReportForm.InvoiceTypes.ReceivedItem2 AndAlso item.InvoiceNo = reffno
         ' A preview for a number that already has an open report form selects that form instead of
         ' opening another.
         If query.Count > 0 Then

@@ -359,7 +359,9 @@ Partial Public Class ServiceWorkOrderForm
                         If IsImage(fileI) = True Then
                             ' The full path is used as the image key and as the item's image key,
                             ' so each item shows its own thumbnail.
-                            ImageList1.Images.Add(fn, Image.FromFile(fn))
+                            Using _Img As Image = Image.FromFile(fn)
+                                ImageList1.Images.Add(fn, New Bitmap(_Img))
+                            End Using
                             Dim itm As ListViewItem = ListView1.Items.Add(fileI.Name.Replace(fileI.Extension, ""), fn)
                             itm.Tag = fn
                         Else
@@ -383,7 +385,7 @@ Partial Public Class ServiceWorkOrderForm
                 If MsgBox("Are you sure want to delete?", vbYesNo, GlobalModule.MessageboxTitle) = vbYes Then
                     For Each selectedNode As ListViewItem In ListView1.SelectedItems
                         If IsImage(New FileInfo(selectedNode.Tag.ToString)) = True Then
-                            ImageList1.Images.RemoveAt(selectedNode.Index)
+                            ImageList1.Images.RemoveByKey(selectedNode.ImageKey)
                         End If
 
                         ListView1.Items.RemoveAt(selectedNode.Index)

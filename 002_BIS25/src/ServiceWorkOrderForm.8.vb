@@ -114,7 +114,9 @@ Partial Public Class ServiceWorkOrderForm
                                     ' The image is keyed by its full path, and the ListView item
                                     ' below uses the same path as its image key, so the two must
                                     ' stay identical.
-                                    ImageList1.Images.Add(imgfolder & filename, Image.FromFile(imgfolder & filename))
+                                    Using _Img As Image = Image.FromFile(imgfolder & filename)
+                                        ImageList1.Images.Add(imgfolder & filename, New Bitmap(_Img))
+                                    End Using
                                     ' The item text is the file name without its extension, for
                                     ' example "scan.jpg" becomes "scan". Tag holds the full path.
                                     Dim lvi As ListViewItem = ListView1.Items.Add(Fi.Name.Replace(Fi.Extension, ""), imgfolder & filename)

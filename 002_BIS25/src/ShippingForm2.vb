@@ -892,7 +892,7 @@ Public Class ShippingForm2
         Else
             Dim OpenInvoiceNo As String = ShippingNoMultiTypeTextBox.Text
             If Not _EditedObject Is Nothing Then OpenInvoiceNo = _EditedObject.ShippingNo
-            Dim existingforms = From p In My.Application.OpenForms.OfType(Of ReportForm)() Where p.IsInvoice AndAlso p.InvoiceType = ReportForm.InvoiceTypes.None AndAlso p.InvoiceNo = OpenInvoiceNo
+            Dim existingforms = From p In My.Application.OpenForms.OfType(Of ReportForm)() Where p.IsInvoice AndAlso p.InvoiceType = ReportForm.InvoiceTypes.Shipping2 AndAlso p.InvoiceNo = OpenInvoiceNo
             ' If a report for this shipping is already open, a preview just brings that tab
             ' forward; printing still builds a fresh report.
             If existingforms.Count > 0 Then

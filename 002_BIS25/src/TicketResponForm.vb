@@ -79,7 +79,9 @@ Public Class TicketResponForm
                                 ' The ImageList key is the full path, and the ListView item uses
                                 ' the same key to show its thumbnail. Non-image files are added
                                 ' without an image key.
-                                ImageList1.Images.Add(folder & newimg, Image.FromFile(folder & newimg))
+                                Using _Img As Image = Image.FromFile(folder & newimg)
+                                    ImageList1.Images.Add(folder & newimg, New Bitmap(_Img))
+                                End Using
                                 ' Every occurrence of the extension text is removed from the name,
                                 ' e.g. "a.jpg.jpg" shows as "a".
                                 Dim items = ListView1.Items.Add(ff.Name.Replace(ff.Extension, ""), folder & newimg)
@@ -172,7 +174,9 @@ Public Class TicketResponForm
                 If IO.File.Exists(folder & newimg) Then
                     Dim ff As New System.IO.FileInfo(folder & newimg)
                     If IsImage(ff) Then
-                        ImageList1.Images.Add(folder & newimg, Image.FromFile(folder & newimg))
+                        Using _Img As Image = Image.FromFile(folder & newimg)
+                            ImageList1.Images.Add(folder & newimg, New Bitmap(_Img))
+                        End Using
                         Dim items = ListView1.Items.Add(ff.Name.Replace(ff.Extension, ""), folder & newimg)
                         items.Tag = folder & newimg
                         items.Group = Listgroup
@@ -720,7 +724,9 @@ Public Class TicketResponForm
                         If IsImage(ff) Then
                             ' The ImageList key is the source path, and the ListView item uses it
                             ' as its image key.
-                            ImageList2.Images.Add(imgname, Image.FromFile(imgname))
+                            Using _Img As Image = Image.FromFile(imgname)
+                                ImageList2.Images.Add(imgname, New Bitmap(_Img))
+                            End Using
                             Dim item = ListView2.Items.Add(ff.Name.Replace(ff.Extension, ""), imgname)
                             item.Tag = imgname
                         Else
@@ -773,7 +779,7 @@ Public Class TicketResponForm
             If ListView2.SelectedItems.Count > 0 Then
                 If MsgBox("Are you sure want to delete?", MsgBoxStyle.YesNo, MessageboxTitle) = MsgBoxResult.Yes Then
                     For Each c As ListViewItem In ListView2.SelectedItems
-                        If IsImage(New IO.FileInfo(c.Tag.ToString)) Then ImageList2.Images.RemoveAt(c.Index)
+                        If IsImage(New IO.FileInfo(c.Tag.ToString)) Then ImageList2.Images.RemoveByKey(c.ImageKey)
                         ListView2.Items.RemoveAt(c.Index)
                     Next
                 End If
