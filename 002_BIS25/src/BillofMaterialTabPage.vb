@@ -542,5 +542,6 @@ Public Class BillofMaterialTabPage
         If MemberInput.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        MemberInput.Dispose()
     End Sub
 End Class

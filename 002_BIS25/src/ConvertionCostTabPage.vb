@@ -623,5 +623,6 @@ Public Class ConvertionCostTabPage
         If ImportForm.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.GridView1.ClearSelection()
         End If
+        ImportForm.Dispose()
     End Sub
 End Class

@@ -626,5 +626,6 @@ Public Class DeliveryOrderTabPage
             ' another try.
             GridView1.ClearSelection()
         End If
+        myForm.Dispose()
     End Sub
 End Class

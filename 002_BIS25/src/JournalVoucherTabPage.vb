@@ -165,7 +165,7 @@ Public Class JournalVoucherTabPage : Implements TabPageInterface
 						listDeleted.Add(GridView1.GetRow(selectedRowHandle))
 					End If
 				Next
-			Else
+			ElseIf GridView1.GetFocusedRow IsNot Nothing Then
 				listDeleted.Add(GridView1.GetFocusedRow)
 			End If
 		Else
@@ -623,6 +623,7 @@ Public Class JournalVoucherTabPage : Implements TabPageInterface
 		If form.ShowDialog = Windows.Forms.DialogResult.OK Then
 			GridView1.ClearSelection()
 		End If
+		form.Dispose()
     End Sub
 
 End Class

@@ -638,6 +638,7 @@ Public Class MaterialReleaseTabPage
             If Im.ShowDialog = DialogResult.OK Then
                 GridView1.ClearSelection()
             End If
+            Im.Dispose()
         End If
     End Sub
 End Class

@@ -597,6 +597,7 @@ Public Class MaterialResultTabPage
         If imp.ShowDialog = Windows.Forms.DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        imp.Dispose()
     End Sub
 
 End Class

@@ -588,5 +588,6 @@ Public Class ProductionTabPage : Implements TabPageInterface
         If frm.ShowDialog() = DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        frm.Dispose()
     End Sub
 End Class

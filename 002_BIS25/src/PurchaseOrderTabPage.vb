@@ -610,5 +610,6 @@ Public Class PurchaseOrderTabPage : Implements TabPageInterface
         If _form.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.GridView1.ClearSelection()
         End If
+        _form.Dispose()
     End Sub
 End Class

@@ -588,5 +588,6 @@ Public Class PurchaseRequisitionTabPage
         If m.ShowDialog = DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        m.Dispose()
     End Sub
 End Class

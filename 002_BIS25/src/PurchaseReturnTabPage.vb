@@ -582,5 +582,6 @@ Public Class PurchaseReturnTabPage
         ' The selection is cleared only when the import dialog returns OK, so after a cancel the
         ' same rows can be copied again.
         If ImportForm.ShowDialog = DialogResult.OK Then GridView1.ClearSelection()
+        ImportForm.Dispose()
     End Sub
 End Class

@@ -634,6 +634,7 @@ Public Class PurchaseTabPage
         frm.SelectedPurchase = LstPurchase
         frm.ImportType = ImportForm2.Type.CopyPurchases
         If frm.ShowDialog = DialogResult.OK Then GridView1.ClearSelection()
+        frm.Dispose()
 
     End Sub
     Public Sub GridviewCheckBoxSelectorColumnName(e As System.Windows.Forms.KeyEventArgs) Implements TabPageInterface.GridviewCheckBoxSelectorColumnName

@@ -614,5 +614,6 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
         If im.ShowDialog() = DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        im.Dispose()
     End Sub
 End Class

@@ -522,6 +522,7 @@ Public Class ReceivingTabPage
             frm.ImportType = ImportForm2.Type.Receiving
             ' The selection is cleared only when the import screen returns OK.
             If frm.ShowDialog = DialogResult.OK Then GridView1.ClearSelection()
+            frm.Dispose()
         End If
     End Sub
 

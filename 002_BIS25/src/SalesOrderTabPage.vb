@@ -702,6 +702,7 @@ Public Class SalesOrderTabPage
         If form.ShowDialog = Windows.Forms.DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        form.Dispose()
 
     End Sub
 End Class

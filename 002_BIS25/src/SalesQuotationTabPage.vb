@@ -686,6 +686,7 @@ Public Class SalesQuotationTabPage
             GridView1.ClearSelection()
 
         End If
+        f.Dispose()
 
     End Sub
 End Class

@@ -609,5 +609,6 @@ Public Class SalesReturnTabPage
         If lunasForm.ShowDialog = DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        lunasForm.Dispose()
     End Sub
 End Class

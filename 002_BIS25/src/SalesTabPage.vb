@@ -717,6 +717,7 @@ Public Class SalesTabPage
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        frm.Dispose()
     End Sub
 
     Public Sub GridviewCheckBoxSelectorColumnName(e As KeyEventArgs) Implements TabPageInterface.GridviewCheckBoxSelectorColumnName

@@ -665,6 +665,7 @@ Public Class ShippingTabPage2
         If frm.ShowDialog = DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        frm.Dispose()
 
 
     End Sub

@@ -620,5 +620,6 @@ Public Class SupplierDownPaymentTabPage
         If ImportForm.ShowDialog = Windows.Forms.DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        ImportForm.Dispose()
     End Sub
 End Class

@@ -657,5 +657,6 @@ Public Class SupplierPaymentTabPage
         If f.ShowDialog = DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        f.Dispose()
     End Sub
 End Class

@@ -606,5 +606,6 @@ Public Class WorkOrderTabPage
             ' The selection is kept if the dialog is cancelled, so the user can try again.
             GridView1.ClearSelection()
         End If
+        frm.Dispose()
     End Sub
 End Class
