@@ -188,6 +188,18 @@ Public Class FilterReportKolomLainForm
     Private _Source As New List(Of EnumSource)
     Private PopUpName As String = "PopUp"
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If Brandpopup IsNot Nothing Then Brandpopup.Dispose()
+        BrandChkCombo.Dispose()
+        If Productpopup IsNot Nothing Then Productpopup.Dispose()
+        ProductChkCombo.Dispose()
+        If Salesmanpopup IsNot Nothing Then Salesmanpopup.Dispose()
+        SalesmanChkCombo.Dispose()
+        For i As Integer = 0 To RefColumnPopUP.Count - 1
+            RefColumnPopUP(i).Dispose()
+            RefColumnChkCombo(i).Dispose()
+        Next
         MyBase.Dispose()
     End Sub
 

@@ -174,6 +174,8 @@ Public Class LevelFilterReportForm
     Private WithEvents popup As PopupControl.Popup
 
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
         MyBase.Dispose()
     End Sub
 

@@ -252,6 +252,10 @@ Public Class MultiFilterAdjustmentDetailReportForm
 #Region "Form"
 
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup2 IsNot Nothing Then popup2.Dispose()
+        ChkCombo2.Dispose()
         MyBase.Dispose()
     End Sub
 

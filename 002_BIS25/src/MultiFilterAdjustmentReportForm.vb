@@ -205,6 +205,10 @@ Public Class MultiFilterAdjustmentReportForm
     Private WithEvents popup2 As PopupControl.Popup
 
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup2 IsNot Nothing Then popup2.Dispose()
+        ChkCombo2.Dispose()
         MyBase.Dispose()
     End Sub
 

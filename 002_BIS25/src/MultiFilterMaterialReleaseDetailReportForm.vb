@@ -222,6 +222,12 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
     Private WithEvents ChkCombo3 As CheckedListBoxUserControl = New CheckedListBoxUserControl
     Private WithEvents popup3 As PopupControl.Popup
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup2 IsNot Nothing Then popup2.Dispose()
+        ChkCombo2.Dispose()
+        If popup3 IsNot Nothing Then popup3.Dispose()
+        ChkCombo3.Dispose()
         MyBase.Dispose()
     End Sub
 

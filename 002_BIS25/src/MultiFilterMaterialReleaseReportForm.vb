@@ -222,6 +222,12 @@ Public Class MultiFilterMaterialReleaseReportForm
     Private WithEvents ChkCombo3 As New CheckedListBoxUserControl
 
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup2 IsNot Nothing Then popup2.Dispose()
+        ChkCombo2.Dispose()
+        If popup3 IsNot Nothing Then popup3.Dispose()
+        ChkCombo3.Dispose()
         MyBase.Dispose()
     End Sub
     Private Sub SelectButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectButton.Click

@@ -191,6 +191,12 @@ Public Class MultiFilterMaterialResultReportForm
     Dim WithEvents ChkCombo3 As New CheckedListBoxUserControl
     Dim WithEvents popup3 As PopupControl.Popup
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup2 IsNot Nothing Then popup2.Dispose()
+        ChkCombo2.Dispose()
+        If popup3 IsNot Nothing Then popup3.Dispose()
+        ChkCombo3.Dispose()
         MyBase.Dispose()
     End Sub
 

@@ -229,6 +229,10 @@ Public Class MultiFilterRIDetailReportForm
     Dim WithEvents ChkCombo3 As  New CheckedListBoxUserControl
     Dim WithEvents popup3 As PopupControl.Popup
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup3 IsNot Nothing Then popup3.Dispose()
+        ChkCombo3.Dispose()
         MyBase.Dispose()
     End Sub
 

@@ -115,6 +115,10 @@ Public Class MultiFilterReportForm
     End Sub
 
     Public Overloads Sub Dispose()
+        For Each f As FilterList In _Filters
+            If f.Popup IsNot Nothing Then f.Popup.Dispose()
+            f.ChkCombo.Dispose()
+        Next
         MyBase.Dispose()
     End Sub
 
