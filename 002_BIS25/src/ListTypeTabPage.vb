@@ -122,10 +122,10 @@ Public Class ListTypeTabPage
             Return _Types
         End Get
         Set(ByVal value As ListType)
-            ' The event fires before _Types is updated, and only on a real change. A new instance
-            ' already holds ListTypeCustomer, so assigning that value first raises nothing and
-            ' leaves the title unset.
-            If value <> _Types Then
+            ' The event fires before _Types is updated. Before Load it fires on every assignment,
+            ' so assigning the default ListTypeCustomer still sets the title. After Load it fires
+            ' only on a real change.
+            If value <> _Types OrElse IsFormLoad = False Then
                 RaiseEvent ListTypeChanged(Me, value)
             End If
             _Types = value
@@ -226,10 +226,15 @@ Public Class ListTypeTabPage
         If _Types = ListType.Category Then
             Dim WhereCategory As String = ""
             WhereCategory = " where " & DbTable.Category & "." & DbColumns.CategoryNo & "='" & _Category.CategoryNo & "'"
-            ' If the category no longer exists, the refresh stops here. The previous data source
-            ' and the loading status are left as they were.
+            ' If the category no longer exists, the grid is cleared, the status is set back to
+            ' ready and the refresh stops here.
             Dim catObj As Category = SQL.SelectObject(Of Category)(DbColumns.CategoryNo, _Category.CategoryNo, "")
             If catObj Is Nothing Then
+                GridControl1.DataSource = Nothing
+                QuickFilter()
+                If IsInitializing = False Then
+                    SetStatusReady()
+                End If
                 Exit Sub
             End If
             Dim cdt As DataTable = SQL.SelectInherit(181, WhereCategory, False)
@@ -260,9 +265,9 @@ Public Class ListTypeTabPage
             Where = SQL.ProductInQuery(Where)
             ProductDataTable = SQL.SelectProduct(Query.EnumProductType.inventoryandservice, True, Where, Nothing, Nothing, False)
             ' The rows are sorted on the client with DataTable.Select, so sortBy never reaches the
-            ' query. The grid is bound to the resulting DataRow array rather than to the table.
+            ' query. The grid is bound to a table copied from the resulting DataRow array.
             Dim foundRows() As DataRow = ProductDataTable.Select(Nothing, sortBy)
-            GridControl1.DataSource = foundRows
+            GridControl1.DataSource = If(foundRows.Length > 0, foundRows.CopyToDataTable(), ProductDataTable.Clone())
         End If
 
 
@@ -474,8 +479,8 @@ Public Class ListTypeTabPage
             Dim cc As New DevExpress.XtraGrid.Columns.GridColumn
             cc.VisibleIndex = 2
             cc.Caption = "No Retur"
-            cc.FieldName = DbColumns.SalesReturnDate
-            cc.Name = DbColumns.SalesReturnDate
+            cc.FieldName = DbColumns.SalesReturnID
+            cc.Name = DbColumns.SalesReturnID
             grid.Columns.Add(cc)
             Dim cp As New DevExpress.XtraGrid.Columns.GridColumn
             cp.VisibleIndex = 3
