@@ -62,9 +62,11 @@ Public Class LockerStatusForm
         Me.Dispose()
     End Sub
 
+    Private _HasSaved As Boolean = False
+
     Private Sub CustomerForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Only a successful save sets OK. Close and Cancel skip the refresh.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' Only a successful save sets OK or _HasSaved. Close and Cancel without any save skip the refresh.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshLokerStatus()
         End If
     End Sub
@@ -183,6 +185,7 @@ Public Class LockerStatusForm
             End If
 
             If result Then
+                _HasSaved = True
                 If IsNext Then
                     If ShowSaveAndContinue() = MsgBoxResult.Yes Then
                         ' Going back to Add and dropping the edited object makes the next save
@@ -223,7 +226,8 @@ Public Class LockerStatusForm
     End Sub
 
     Private Sub BrowseButton_Click(sender As Object, e As EventArgs) Handles BrowseButton.Click
-        With New System.Windows.Forms.ColorDialog
+        Using Dialog As New System.Windows.Forms.ColorDialog
+        With Dialog
             .AllowFullOpen = True
             .AnyColor = True
             .FullOpen = True
@@ -231,6 +235,7 @@ Public Class LockerStatusForm
                 ColorLabel.BackColor = .Color
             End If
         End With
+        End Using
     End Sub
 
 #End Region
