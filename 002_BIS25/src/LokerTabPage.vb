@@ -174,7 +174,7 @@ Public Class LokerTabPage
                     objs.Add(GridView1.GetRow(i))
                 Next
             Else
-                objs.Add(GridView1.GetFocusedRow())
+                If GridView1.GetFocusedRow() IsNot Nothing Then objs.Add(GridView1.GetFocusedRow())
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows
