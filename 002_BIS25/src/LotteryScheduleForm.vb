@@ -21,6 +21,7 @@ Public Class LotteryScheduleForm
     Private _EditedObject As LotterySchedule
     Private _EditedUserLog As UserLog
     Private _State As StatusForm = StatusForm.None
+    Private _SavedBeforeContinue As Boolean = False
 
     Public Property EditedUserLog() As UserLog
         Get
@@ -212,6 +213,7 @@ Public Class LotteryScheduleForm
                     ' Yes keeps the dialog open in Add mode with _EditedObject cleared; the
                     ' pickers keep the last values as a starting point for the next schedule.
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _SavedBeforeContinue = True
                         Me.Status = StatusForm.Add
                         _EditedObject = Nothing
                     Else
@@ -239,10 +241,10 @@ Public Class LotteryScheduleForm
 
 
     ''' <summary>
-    ''' The schedule list is refreshed only after a successful save; Cancel closes without it.
+    ''' The schedule list is refreshed only after a successful save; Cancel closes without it unless a save-and-continue saved rows earlier.
     ''' </summary>
     Private Sub CustomerForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        If DialogResult = Windows.Forms.DialogResult.OK Then
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _SavedBeforeContinue Then
             BISGlobalFunction.RefreshLotterySchedule()
         End If
     End Sub
