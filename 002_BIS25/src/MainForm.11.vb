@@ -72,6 +72,7 @@ Partial Public Class MainForm
                     ' completion.
                     Me.client.GetStream.BeginRead(Me.readBuffer, 0, Me.BYTES_TO_READ, New AsyncCallback(AddressOf doRead), Nothing)
                 ElseIf client.Connected = False Then
+                    Me.client.Close()
                     Me.client = New System.Net.Sockets.TcpClient("www.vendor.example", 1212)
                     Me.client.GetStream.BeginRead(Me.readBuffer, 0, Me.BYTES_TO_READ, New AsyncCallback(AddressOf doRead), Nothing)
                 End If
@@ -91,6 +92,12 @@ Partial Public Class MainForm
         Dim actualNumberOfBytesRead As Int32
         Try
             actualNumberOfBytesRead = Me.client.GetStream.EndRead(ar)
+            If actualNumberOfBytesRead = 0 Then
+                ' The server closed the connection; the listen loop opens a new one.
+                Me.client.Close()
+                Me.client = Nothing
+                Exit Sub
+            End If
         Catch ex As Exception
 
         End Try
