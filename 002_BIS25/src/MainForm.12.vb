@@ -222,6 +222,7 @@ Partial Class MainForm
                             Catch exx As Exception
                                 MsgBox(exx.Message)
                             End Try
+                            MsgBox(ex.Message)
                         End Try
                     Catch ex As Exception
                         MsgBox(ex.Message)
@@ -358,6 +359,7 @@ Partial Class MainForm
             End If
             frm2.Dispose()
         End If
+        FormDate.Dispose()
     End Sub
 
     Private Sub TambahCustomReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TambahCustomReportToolStripMenuItem.Click
