@@ -1439,25 +1439,34 @@ Partial Public Class MainForm
         JadwalPurchasePriceToolStripMenuItem.Visible = SQL.HasOtherModule(127, ObjectTypes.User)
 
         'Membuat parent menu menjadi invisible apabila tidak ada submenu yang bisa dibuka
-        HistoryPointToolStripMenuItem.Visible = HistoryPointToolStripMenuItem.HasDropDownItems
-        ManufactureToolStripMenuItem.Visible = ManufactureToolStripMenuItem.HasDropDownItems
-        LainLainToolStripMenuItem.Visible = LainLainToolStripMenuItem.HasDropDownItems
-        BarangDanJasaToolStripMenuItem.Visible = BarangDanJasaToolStripMenuItem.HasDropDownItems
-        LainnyaToolStripMenuItem.Visible = LainnyaToolStripMenuItem.HasDropDownItems
-        PenjualanToolStripMenuItem.Visible = PenjualanToolStripMenuItem.HasDropDownItems
-        PembelianToolStripMenuItem.Visible = PembelianToolStripMenuItem.HasDropDownItems
-        MutasiBarangToolStripMenuItem.Visible = MutasiBarangToolStripMenuItem.HasDropDownItems
-        RestoranToolStripMenuItem.Visible = RestoranToolStripMenuItem.HasDropDownItems
-        UndianToolStripMenuItem.Visible = UndianToolStripMenuItem.HasDropDownItems
-        VoucherToolStripMenuItem.Visible = VoucherToolStripMenuItem.HasDropDownItems
-        ServisWorkOrderToolStripMenuItem.Visible = ServisWorkOrderToolStripMenuItem.HasDropDownItems
-        MasterToolStripMenuItem.Visible = MasterToolStripMenuItem.HasDropDownItems
-        TransaksiToolStripMenuItem.Visible = TransaksiToolStripMenuItem.HasDropDownItems
-        POSToolStripMenuItem.Visible = POSToolStripMenuItem.HasDropDownItems
-        CRMToolStripMenuItem.Visible = CRMToolStripMenuItem.HasDropDownItems
-        SyncToolStripMenuItem.Visible = SyncToolStripMenuItem.HasDropDownItems
-        AssetToolStripMenuItem.Visible = AssetToolStripMenuItem.HasDropDownItems
-        LainnyaToolStripMenuItem1.Visible = LainnyaToolStripMenuItem1.HasDropDownItems
-        SMSToolStripMenuItem.Visible = SMSToolStripMenuItem.HasDropDownItems
+        HistoryPointToolStripMenuItem.Visible = HasAvailableDropDownItems(HistoryPointToolStripMenuItem)
+        ManufactureToolStripMenuItem.Visible = HasAvailableDropDownItems(ManufactureToolStripMenuItem)
+        LainLainToolStripMenuItem.Visible = HasAvailableDropDownItems(LainLainToolStripMenuItem)
+        BarangDanJasaToolStripMenuItem.Visible = HasAvailableDropDownItems(BarangDanJasaToolStripMenuItem)
+        LainnyaToolStripMenuItem.Visible = HasAvailableDropDownItems(LainnyaToolStripMenuItem)
+        PenjualanToolStripMenuItem.Visible = HasAvailableDropDownItems(PenjualanToolStripMenuItem)
+        PembelianToolStripMenuItem.Visible = HasAvailableDropDownItems(PembelianToolStripMenuItem)
+        MutasiBarangToolStripMenuItem.Visible = HasAvailableDropDownItems(MutasiBarangToolStripMenuItem)
+        RestoranToolStripMenuItem.Visible = HasAvailableDropDownItems(RestoranToolStripMenuItem)
+        UndianToolStripMenuItem.Visible = HasAvailableDropDownItems(UndianToolStripMenuItem)
+        VoucherToolStripMenuItem.Visible = HasAvailableDropDownItems(VoucherToolStripMenuItem)
+        ServisWorkOrderToolStripMenuItem.Visible = HasAvailableDropDownItems(ServisWorkOrderToolStripMenuItem)
+        MasterToolStripMenuItem.Visible = HasAvailableDropDownItems(MasterToolStripMenuItem)
+        TransaksiToolStripMenuItem.Visible = HasAvailableDropDownItems(TransaksiToolStripMenuItem)
+        POSToolStripMenuItem.Visible = HasAvailableDropDownItems(POSToolStripMenuItem)
+        CRMToolStripMenuItem.Visible = HasAvailableDropDownItems(CRMToolStripMenuItem)
+        SyncToolStripMenuItem.Visible = HasAvailableDropDownItems(SyncToolStripMenuItem)
+        AssetToolStripMenuItem.Visible = AssetToolStripMenuItem.Available AndAlso HasAvailableDropDownItems(AssetToolStripMenuItem)
+        LainnyaToolStripMenuItem1.Visible = HasAvailableDropDownItems(LainnyaToolStripMenuItem1)
+        SMSToolStripMenuItem.Visible = HasAvailableDropDownItems(SMSToolStripMenuItem)
     End Sub
+
+    Private Function HasAvailableDropDownItems(ByVal item As ToolStripMenuItem) As Boolean
+        For Each child As ToolStripItem In item.DropDownItems
+            If child.Available AndAlso Not TypeOf child Is ToolStripSeparator Then
+                Return True
+            End If
+        Next
+        Return False
+    End Function
 End Class

@@ -41,4 +41,30 @@ Public Class MenuModulesTests
             SQL.LoginRoleOtherModule = OthersHeld
         End Try
     End Sub
+    ''' <summary>A parent menu shows only while one of its entries does: the point history menu, whose entries are the point and
+    ''' transaction type menus, is hidden from a role without those modules and shown to one given the point module.</summary>
+    <Fact>
+    Public Sub ParentMenuIsHiddenWhenNoneOfItsEntriesShows()
+        Dim Forms = GetType(BIS25.MainForm).Assembly.GetType("BIS25.My.MyProject").GetProperty("Forms", Flags).GetValue(Nothing)
+        Dim Main = CType(Forms.GetType.GetProperty("MainForm", Flags).GetValue(Forms), BIS25.MainForm)
+        Dim SQL = CType(GetType(BIS25.MainForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), AlriVio.Query)
+        Dim Parent = CType(GetType(BIS25.MainForm).GetProperty("HistoryPointToolStripMenuItem", Flags).GetValue(Main), ToolStripItem)
+        Dim Licensed = SQL.AllModule, Held = SQL.LoginRoleModule, Others = SQL.AllOtherModule, OthersHeld = SQL.LoginRoleOtherModule
+        SQL.AllOtherModule = New List(Of OtherModule)
+        SQL.LoginRoleOtherModule = New List(Of RoleOtherModule)
+        SQL.AllModule = New List(Of ZENTAVIO.Module) From {New ZENTAVIO.Module With {.ModuleNo = AlriVio.Query.ModuleItemTypes.Point}}
+        Try
+            For Each Granted In {False, True}
+                SQL.LoginRoleModule = New List(Of RoleModule)
+                If Granted Then SQL.LoginRoleModule.Add(New RoleModule With {.ModuleNo = AlriVio.Query.ModuleItemTypes.Point, .IsInsertAllowed = True, .IsViewAllowed = True})
+                Main.SetPrivilegesMenu()
+                Assert.True(Parent.Available = Granted, $"HistoryPointToolStripMenuItem with the point module {If(Granted, "given", "not given")}")
+            Next
+        Finally
+            SQL.AllModule = Licensed
+            SQL.LoginRoleModule = Held
+            SQL.AllOtherModule = Others
+            SQL.LoginRoleOtherModule = OthersHeld
+        End Try
+    End Sub
 End Class
