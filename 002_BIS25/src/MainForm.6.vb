@@ -158,9 +158,8 @@ Partial Public Class MainForm
     Me.ProspectiveCustomerBaruToolStripMenuItem.Tag = SysFileName.ProspectiveCustomerBaru
     Me.DataProspectiveCustomerToolStripMenuItem.Tag = SysFileName.DataProspectiveCustomer
     Me.SalesmanAttendenceBaruToolStripMenuItem.Tag = SysFileName.SalesmanattendenceBaru
-    ' Same tag as DataProspectiveCustomerToolStripMenuItem, so both items lead to one screen; the
-    ' SysFileName value decides the screen, not the menu item's name.
-    Me.DataSalesmanAttendenceToolStripMenuItem.Tag = SysFileName.DataProspectiveCustomer
+    ' The SysFileName value decides the screen, not the menu item's name.
+    Me.DataSalesmanAttendenceToolStripMenuItem.Tag = SysFileName.DataSalesmanattendence
     Me.RejectReasonBaruToolStripMenuItem.Tag = SysFileName.RejectReasonBaru
     Me.DataRejectReasonToolStripMenuItem.Tag = SysFileName.DataRejectReason
     Me.TipeTeknisiBaruToolStripMenuItem.Tag = SysFileName.TechnicianTypeBaru
