@@ -597,6 +597,7 @@ Partial Public Class MainForm
         If ModuleNo Is Nothing Then
             SQL.AllModule = AllModules
             SQL.BulkInsertObject(AllModules.ToArray)
+            Exit Sub
         End If
 
         ' This query is deferred. Count and ToArray each run the filter again over AllModules,
