@@ -189,9 +189,10 @@ Partial Public Class MainForm
             End If
         End If
 
-        ' A new thread is created each time Load runs. It stays a foreground thread, so the
-        ' process stays alive until GetUpdateInfo returns, even after the form closes.
+        ' A new thread is created each time Load runs. It is a background thread, so it does not
+        ' keep the process alive after the form closes.
         GetUpdateInfoThread = New System.Threading.Thread(AddressOf GetUpdateInfo)
+        GetUpdateInfoThread.IsBackground = True
         GetUpdateInfoThread.Start()
 
         ' Runs last, after the update-info thread has started; skipped when an update was chosen
