@@ -189,7 +189,7 @@ Public Class MaterialResultTabPage
                     End If
                 Next
             Else
-                ListOfObjects.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ListOfObjects.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each row As Integer In GridView1.GetSelectedRows
