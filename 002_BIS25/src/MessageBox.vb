@@ -1602,7 +1602,7 @@ Public Class MessageBox
         Return MsgBox("Kuantitas split tidak boleh kosong atau lebih besar dari kuantitas", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, GlobalModule.MessageboxTitle)
     End Function
     Public Shared Function ShowInvalidRecurring() As MsgBoxResult
-        MsgBox("Maaf bukan faktur recurring atau faktur sudah dibuat recurring", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, GlobalModule.MessageboxTitle)
+        Return MsgBox("Maaf bukan faktur recurring atau faktur sudah dibuat recurring", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, GlobalModule.MessageboxTitle)
     End Function
     ''' <summary>
     ''' nofaktur is placed inside the question. For example, nofaktur = "F001" gives "Perpanjangan
