@@ -19,6 +19,7 @@ Public Class MessageTabPage
     Public ReadOnly ThisModule As ModuleItemTypes = ModuleItemTypes.MessageTabPage
     Private _EditedObject As ZENTAVIO.Message
     Private IsFormLoad As Boolean = False
+    Private BoldFont As Font
 
 
     ''' <summary>
@@ -155,6 +156,14 @@ Public Class MessageTabPage
                 SetStatusLoading()
             End If
 
+            ' With no selection the filter falls back to Inbox. AfterSelect is detached while the
+            ' node is set, so RefreshData is not run again from inside this call.
+            If MessagesTreeView.SelectedNode Is Nothing Then
+                RemoveHandler MessagesTreeView.AfterSelect, AddressOf MessagesTreeView_AfterSelect
+                MessagesTreeView.SelectedNode = InboxTreeNode
+                AddHandler MessagesTreeView.AfterSelect, AddressOf MessagesTreeView_AfterSelect
+            End If
+
             ' With auto-population off, only the columns that AddColumn builds for the selected
             ' folder are shown. Clearing first keeps columns from piling up when the user switches
             ' folders.
@@ -173,11 +182,6 @@ Public Class MessageTabPage
             ' Every folder starts from IsQueue=0. The branches below only append AND conditions to
             ' it.
             Dim where As String = " WHERE " & DbColumns.IsQueue & "=0"
-
-            ' With no selection the filter falls back to Inbox. If the tree's handle exists,
-            ' setting SelectedNode raises AfterSelect, which runs RefreshData again from inside
-            ' this call.
-            If MessagesTreeView.SelectedNode Is Nothing Then MessagesTreeView.SelectedNode = InboxTreeNode
 
             ' Folder-to-filter rule: Inbox shows type 1, Sent Items shows type 3, and the Messages
             ' root or any other node shows types 1 and 3. Drafts and Reports add no type
@@ -213,6 +217,7 @@ Public Class MessageTabPage
     ''' </summary>
     Private Sub DaftarSmsTabPages_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Dispose()
+        If BoldFont IsNot Nothing Then BoldFont.Dispose()
     End Sub
 
     Private Sub DaftarSmsTabPages_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
@@ -242,16 +247,18 @@ Public Class MessageTabPage
         MainForm.CountToolStripStatusLabel.Text = "Count: " & GridView1.DataRowCount
     End Sub
     Private Sub FilterMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles FilterMultiTypeTextBox.KeyPress
-        If MySettings.PressEnterToSearch = True Then
+        If MySettings.PressEnterToSearch = True AndAlso e.KeyChar = ChrW(Keys.Enter) Then
             Filter()
         End If
     End Sub
 
     ''' <summary>
-    ''' This filters on every text change, whatever PressEnterToSearch is set to.
+    ''' This filters on every text change when PressEnterToSearch is off.
     ''' </summary>
     Private Sub FilterMultiTypeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FilterMultiTypeTextBox.TextChanged
-        Filter()
+        If MySettings.PressEnterToSearch = False Then
+            Filter()
+        End If
     End Sub
 
     Private Sub SelectAllCheckbox_CheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectAllCheckbox.CheckChanged
@@ -526,7 +533,11 @@ Public Class MessageTabPage
                 ' the casts throw. Unread rows, where HasRead is False, are drawn bold and red.
                 Dim dr As DataRow = CType(obj, DataRowView).Row
                 If CType(dr.Item(DbColumns.HasRead), Boolean) = False Then
-                    e.Appearance.Font = New Font(e.Appearance.Font, FontStyle.Bold)
+                    If BoldFont Is Nothing OrElse BoldFont.Name <> e.Appearance.Font.Name OrElse BoldFont.Size <> e.Appearance.Font.Size Then
+                        If BoldFont IsNot Nothing Then BoldFont.Dispose()
+                        BoldFont = New Font(e.Appearance.Font, FontStyle.Bold)
+                    End If
+                    e.Appearance.Font = BoldFont
                     e.Appearance.ForeColor = Color.Red
                 End If
             End If
