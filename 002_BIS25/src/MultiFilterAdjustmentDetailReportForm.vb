@@ -169,6 +169,8 @@ Public Class MultiFilterAdjustmentDetailReportForm
         If Not My.Computer.FileSystem.FileExists(ReportFileName) Then
             SetStatusReady()
             ShowReportNotFindWarning()
+            RForm.Dispose()
+            Rep.Dispose()
         Else
             RForm.ReportPath = ReportFileName
             RForm.IsInvoice = False
@@ -189,6 +191,10 @@ Public Class MultiFilterAdjustmentDetailReportForm
             ElseIf IsSave Then
                 RForm.ExportReport()
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
+            End If
+            If Not IsPreview Then
+                RForm.Dispose()
+                Rep.Dispose()
             End If
             ' Closing also disposes this form through FormClosing, so the form cannot be shown
             ' again.

@@ -217,6 +217,10 @@ Public Class MultiFilterReportForm
             Report.ExportReport()
             Me.DialogResult = Windows.Forms.DialogResult.Yes
         End If
+        If Not IsPreview Then
+            Report.Dispose()
+            XtraReport1.Dispose()
+        End If
         Me.Close()
     End Sub
 
