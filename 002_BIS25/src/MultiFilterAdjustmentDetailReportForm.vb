@@ -65,7 +65,7 @@ Public Class MultiFilterAdjustmentDetailReportForm
     ''' The form disposes itself on every close, so each report run needs a new instance.
     ''' </summary>
     Private Sub FilterReportForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
     Private Function ReportFileName(ByVal DefaultFileName As String) As String

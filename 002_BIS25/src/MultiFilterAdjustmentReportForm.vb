@@ -46,7 +46,7 @@ Public Class MultiFilterAdjustmentReportForm
     ''' the field after close.
     ''' </summary>
     Private Sub FilterReportForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
@@ -134,6 +134,8 @@ Public Class MultiFilterAdjustmentReportForm
         If My.Computer.FileSystem.FileExists(reportFilename) = False Then
             SetStatusReady()
             MessageBox.ShowReportNotFindWarning()
+            dialog1.Dispose()
+            rep.Dispose()
         Else
             dialog1.ReportPath = reportFilename
         
@@ -158,6 +160,10 @@ Public Class MultiFilterAdjustmentReportForm
             ElseIf Issave Then
                 dialog1.ExportReport()
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
+            End If
+            If Not IsPreview Then
+                dialog1.Dispose()
+                rep.Dispose()
             End If
             Me.Close()
     

@@ -61,7 +61,7 @@ Public Class MultiFilterDODetailReportForm
 
     Private Sub FilterReportForm_FormClosing(sender As Object, e As FormClosingEventArgs) _
         Handles Me.FormClosing
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
 #Region "Preview and Print"

@@ -56,7 +56,7 @@ Public Class MultiFilterDOReportForm
         ' Closing disposes the form, so an instance cannot be shown again. Callers must read
         ' FormResult and DialogResult before reusing the object. The preview ReportForm is not a
         ' child control, so it outlives this form.
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
         Dim Result As String = MySettings.ReportFolder & "\" & DefaultFileName

@@ -46,7 +46,7 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
     ''' can still be read afterwards because it is a plain field.
     ''' </summary>
     Private Sub FilterReportForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
         Dim FileName As String = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName

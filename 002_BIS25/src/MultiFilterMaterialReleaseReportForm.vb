@@ -58,7 +58,7 @@ Public Class MultiFilterMaterialReleaseReportForm
     ''' before showing another.
     ''' </summary>
     Private Sub FilterReportForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
         Dim Result As String = MySettings.ReportFolder & "\" & DefaultFileName

@@ -37,7 +37,7 @@ Public Class MultiFilterMaterialResultReportForm
         Me.Close()
     End Sub
     Private Sub FilterReportForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
         Dim FileName As String = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName

@@ -49,7 +49,7 @@ Public Class MultiFilterRIDetailReportForm
     ''' The form disposes itself on every close, so it cannot be shown again afterwards.
     ''' </summary>
     Private Sub FilterReportForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
     ''' <summary>

@@ -111,7 +111,7 @@ Public Class MultiFilterReportForm
     End Sub
 
     Private Sub FilterReportForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
     Public Overloads Sub Dispose()
