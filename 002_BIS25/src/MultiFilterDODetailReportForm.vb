@@ -199,6 +199,8 @@ Public Class MultiFilterDODetailReportForm
         If Not My.Computer.FileSystem.FileExists(ReportPath) Then
             SetStatusReady()
             MessageBox.ShowReportNotFindWarning()
+            Report.Dispose()
+            XtraReport1.Dispose()
             Exit Sub
         End If
 
@@ -224,6 +226,11 @@ Public Class MultiFilterDODetailReportForm
         ElseIf IsSave Then
             Report.ExportReport()
             Me.DialogResult = Windows.Forms.DialogResult.Yes
+        End If
+
+        If Not IsPreview Then
+            Report.Dispose()
+            XtraReport1.Dispose()
         End If
 
         Me.Close()
