@@ -157,6 +157,8 @@ Public Class MultiFilterDOReportForm
             ' is open. The form stays open so the user can retry.
             SetStatusReady()
             ShowReportNotFindWarning()
+            Report.Dispose()
+            ReportDoc.Dispose()
         Else
             Report.ReportPath = ReportFile
             Report.IsInvoice = False
@@ -177,6 +179,10 @@ Public Class MultiFilterDOReportForm
             ElseIf Issave Then
                 Report.ExportReport()
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
+            End If
+            If Not IsPreview Then
+                Report.Dispose()
+                ReportDoc.Dispose()
             End If
 
             Me.Close()
