@@ -146,6 +146,8 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
         If My.Computer.FileSystem.FileExists(FileName) = False Then
             SetStatusReady()
             MessageBox.ShowReportNotFindWarning()
+            Report.Dispose()
+            XtraReport1.Dispose()
             Exit Sub
         End If
         Report.ReportPath = FileName
@@ -165,6 +167,10 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
         ElseIf IsSave Then
             Report.ExportReport()
             DialogResult = Windows.Forms.DialogResult.Yes
+        End If
+        If Not IsPreview Then
+            Report.Dispose()
+            XtraReport1.Dispose()
         End If
         Me.Close()
     End Sub
