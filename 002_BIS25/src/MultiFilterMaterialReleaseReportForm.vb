@@ -149,6 +149,8 @@ Public Class MultiFilterMaterialReleaseReportForm
         If Not My.Computer.FileSystem.FileExists(ReportPath) Then
             SetStatusReady()
             ShowReportNotFindWarning()
+            frm.Dispose()
+            rpt.Dispose()
         Else
 
             frm.ReportPath = ReportPath
@@ -169,6 +171,10 @@ Public Class MultiFilterMaterialReleaseReportForm
             ElseIf IsSave Then
                 frm.ExportReport()
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
+            End If
+            If Not IsPreview Then
+                frm.Dispose()
+                rpt.Dispose()
             End If
             Me.Close()
         End If
