@@ -126,6 +126,8 @@ Public Class MultiFilterMaterialResultReportForm
         If Not My.Computer.FileSystem.FileExists(FileName) Then
             Call SetStatusReady()
             Call ShowReportNotFindWarning()
+            fm.Dispose()
+            Report.Dispose()
             Exit Sub
         End If
         fm.ReportPath = FileName
@@ -146,6 +148,10 @@ Public Class MultiFilterMaterialResultReportForm
         ElseIf Issave = True Then
             fm.ExportReport()
             Me.DialogResult = Windows.Forms.DialogResult.Yes
+        End If
+        If Not IsPreview Then
+            fm.Dispose()
+            Report.Dispose()
         End If
         Me.Close()
     End Sub
@@ -405,17 +411,17 @@ Public Class MultiFilterMaterialResultReportForm
     End Sub
 
     Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox2.CheckedChanged
-        If (ChkCombo3.VCheckedListBox1.DataSource Is Nothing) Then
+        If (ChkCombo2.VCheckedListBox1.DataSource Is Nothing) Then
 
-        ElseIf Not TypeOf ChkCombo3.VCheckedListBox1.DataSource Is IList Then
+        ElseIf Not TypeOf ChkCombo2.VCheckedListBox1.DataSource Is IList Then
 
         Else
-            Dim vta As IList = ChkCombo3.VCheckedListBox1.DataSource
+            Dim vta As IList = ChkCombo2.VCheckedListBox1.DataSource
             For i As Integer = 0 To vta.Count - 1
                 If CheckBox2.Checked Then
-                    ChkCombo3.VCheckedListBox1.SetItemChecked(i, CheckState.Checked)
+                    ChkCombo2.VCheckedListBox1.SetItemChecked(i, CheckState.Checked)
                 Else
-                    ChkCombo3.VCheckedListBox1.SetItemChecked(i, CheckState.Unchecked)
+                    ChkCombo2.VCheckedListBox1.SetItemChecked(i, CheckState.Unchecked)
                 End If
 
             Next
