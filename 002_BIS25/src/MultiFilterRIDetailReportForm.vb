@@ -155,6 +155,8 @@ Public Class MultiFilterRIDetailReportForm
         If Not My.Computer.FileSystem.FileExists(FileName) Then
             SetStatusReady()
             MessageBox.ShowReportNotFindWarning()
+            frmReport.Dispose()
+            Report.Dispose()
         Else
             frmReport.ReportPath = FileName
             frmReport.IsInvoice = False
@@ -179,6 +181,10 @@ Public Class MultiFilterRIDetailReportForm
             ElseIf IsSave Then
                 frmReport.ExportReport()
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
+            End If
+            If Not IsPreview Then
+                frmReport.Dispose()
+                Report.Dispose()
             End If
             Me.Close()
         End If
