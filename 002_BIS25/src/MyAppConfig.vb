@@ -101,7 +101,8 @@ Public Class MyAppConfig
 
     ''' <summary>
     ''' Expects "Name,Size,Bold,Italic,Underline,Strikeout", as written by ConvertObjectToString,
-    ''' for example "Tahoma,8.25,255,0,0,0". The default is used only when there is no row at all.
+    ''' for example "Tahoma,8.25,255,0,0,0". The default is used when there is no row or the stored
+    ''' text has fewer than six items.
     ''' </summary>
     Public Function ReadValueAsFont(ByVal SettingName As String, ByVal DefaultValue As Object) As Font
         Dim Dr As DataRow = dt.Rows.Find("1")
@@ -115,6 +116,9 @@ Public Class MyAppConfig
         Else
             Dim FontString As String = Dr(SettingName).ToString
             Dim FontItems() As String = FontString.Split(",")
+            If FontItems.Length < 6 Then
+                Return DefaultValue
+            End If
             Dim FontStyles As System.Drawing.FontStyle = FontStyle.Regular
             ' Each flag string is converted to Boolean, so "0" is off and any other number, such
             ' as "255", is on.
@@ -321,6 +325,7 @@ Public Class MyAppConfig
         ZENTAVIO.AlriVio.MySettings.IsDefaultPrinter = CType(Me.ReadValue("IsDefaultPrinter", ZENTAVIO.AlriVio.MySettings.IsDefaultPrinter), Boolean)
         ZENTAVIO.AlriVio.MySettings.IsDefaultImagePath = CType(Me.ReadValue("IsDefaultImagePath", ZENTAVIO.AlriVio.MySettings.IsDefaultImagePath), Boolean)
         ZENTAVIO.AlriVio.MySettings.IsDefaultReportPath = CType(Me.ReadValue("IsDefaultReportPath", ZENTAVIO.AlriVio.MySettings.IsDefaultReportPath), Boolean)
+        ZENTAVIO.AlriVio.MySettings.IsDefaultCustomReportPath = CType(Me.ReadValue("IsDefaultCustomReportPath", ZENTAVIO.AlriVio.MySettings.IsDefaultCustomReportPath), Boolean)
         ZENTAVIO.AlriVio.MySettings.DefaultPrinterName = Me.ReadValue("DefaultPrinterName", ZENTAVIO.AlriVio.MySettings.DefaultPrinterName).ToString
         ZENTAVIO.AlriVio.MySettings.FakturPaperName = Me.ReadValue("FakturPaperName", ZENTAVIO.AlriVio.MySettings.FakturPaperName).ToString
         ZENTAVIO.AlriVio.MySettings.PrintReturBeliSNTerpisah = CType(Me.ReadValue("PrintReturBeliSNTerpisah", ZENTAVIO.AlriVio.MySettings.PrintReturBeliSNTerpisah), Boolean)
