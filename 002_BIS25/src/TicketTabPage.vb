@@ -15,6 +15,8 @@ Public Class TicketTabPage
     ''' context-menu handlers do nothing while it is Nothing.
     ''' </summary>
     Dim AccHis As ZENTAVIO.Ticket = Nothing
+    Private BoldCellFont As Font = Nothing
+    Private RegularCellFont As Font = Nothing
 
     Public ReadOnly Property thisModule As ModuleItemTypes Implements TabPageInterface.thisModule
         Get
@@ -130,6 +132,8 @@ Public Class TicketTabPage
 
     Private Sub MembersTabPage_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dispose()
+        If BoldCellFont IsNot Nothing Then BoldCellFont.Dispose() : BoldCellFont = Nothing
+        If RegularCellFont IsNot Nothing Then RegularCellFont.Dispose() : RegularCellFont = Nothing
     End Sub
 
     Private Sub MembersTabPage_GotFocus(sender As Object, e As EventArgs) Handles MyBase.GotFocus
@@ -737,18 +741,20 @@ Public Class TicketTabPage
 
             End If
             If row IsNot Nothing Then
+                If BoldCellFont Is Nothing Then BoldCellFont = New Font(e.Appearance.Font, FontStyle.Bold)
+                If RegularCellFont Is Nothing Then RegularCellFont = New Font(e.Appearance.Font, FontStyle.Regular)
                 If row(DbColumns.ResponseIsRead) IsNot Nothing AndAlso row(DbColumns.ResponseIsRead) IsNot DBNull.Value AndAlso CBool(row(DbColumns.ResponseIsRead)) = False Then
-                    e.Appearance.Font = New Font(e.Appearance.Font, FontStyle.Bold)
+                    e.Appearance.Font = BoldCellFont
                 Else
-                    e.Appearance.Font = New Font(e.Appearance.Font, FontStyle.Regular)
+                    e.Appearance.Font = RegularCellFont
 
                     If row(DbColumns.Isread) IsNot Nothing AndAlso row(DbColumns.Isread) IsNot DBNull.Value AndAlso CBool(row(DbColumns.Isread)) = False Then
 
-                        e.Appearance.Font = New Font(e.Appearance.Font, FontStyle.Bold)
+                        e.Appearance.Font = BoldCellFont
 
 
                     Else
-                        e.Appearance.Font = New Font(e.Appearance.Font, FontStyle.Regular)
+                        e.Appearance.Font = RegularCellFont
                     End If
                 End If
             End If
