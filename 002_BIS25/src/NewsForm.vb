@@ -109,6 +109,7 @@ Public Class NewsForm
                         ' Switching to Add makes the rest of this save take the insert path,
                         ' including CreatedBy/CreatedOn and the insert flag on SaveNews.
                         Status = StatusForm.Add
+                        InfoData.NewsNo = SQL.GenerateNo(DbTable.News, DbColumns.NewsNo)
                     Else
                         Exit Sub
                     End If
