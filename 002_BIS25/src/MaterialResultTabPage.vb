@@ -168,9 +168,9 @@ Public Class MaterialResultTabPage
         ' An empty grid returns before any prompt.
         If GridView1.DataRowCount = 0 Then Exit Sub
 
-        ' With no selection and no focused row, no prompt is shown. The lists below then stay
-        ' empty and nothing is deleted.
-        If GridView1.SelectedRowsCount > 0 Or GridView1.GetFocusedRow IsNot Nothing Then
+        ' With no selection, and no focused row or a toolbar delete, no prompt is shown. The lists
+        ' below then stay empty and nothing is deleted.
+        If GridView1.SelectedRowsCount > 0 Or (IsFromKeyPress AndAlso GridView1.GetFocusedRow IsNot Nothing) Then
             If MessageBox.ShowDeletePrompt() = MsgBoxResult.No Then Exit Sub
         End If
 

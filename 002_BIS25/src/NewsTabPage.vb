@@ -152,7 +152,7 @@ Public Class NewsTabPage : Implements TabPageInterface
             If SQL.CanDelete(thisModule, ObjectTypes.Module) <> AuthorizeType.NoAccess Then
                 If GridView1.DataRowCount = 0 Then Exit Sub
 
-                If GridView1.SelectedRowsCount > 0 Or GridView1.GetFocusedRow IsNot Nothing Then
+                If GridView1.SelectedRowsCount > 0 Or (IsFromKeyPress AndAlso GridView1.GetFocusedRow IsNot Nothing) Then
                     If MessageBox.ShowDeletePrompt() = Microsoft.VisualBasic.MsgBoxResult.No Then Exit Sub
                 End If
 
@@ -166,7 +166,7 @@ Public Class NewsTabPage : Implements TabPageInterface
                                 selectedRow.Add(GridView1.GetRow(rowHandle))
                             End If
                         Next
-                    Else
+                    ElseIf GridView1.GetFocusedRow IsNot Nothing Then
                         selectedRow.Add(GridView1.GetFocusedRow)
                     End If
                 Else
