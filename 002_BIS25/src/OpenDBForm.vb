@@ -221,8 +221,9 @@ Public Class OpenDBForm
             Else
                 ConnectionString = DefaultConnectionString.Replace("@datasource", ServerNameVTextbox.Text.Trim).Replace("@dbname", fi.Name.Replace(fi.Extension, ""))
             End If
+            CurrentDatabase = fi.Name.Replace(fi.Extension, "")
         End If
-        CurrentDatabase = DatabaseComboBox.Text.Trim
+        If OpenRadioButton.Checked = True Then CurrentDatabase = DatabaseComboBox.Text.Trim
         CurrentServer = ServerNameVTextbox.Text
 
         ' The shared SQL object is repointed at the newly chosen database before the version check
