@@ -269,7 +269,7 @@ Partial Public Class POSSalesForm
         SetFormIcon(Me)
 
         ' The empty filter loads all rows of each listed type in one call.
-        Dim AllMaster = CType(SQL.SelectTable(Of Customer, POSSalesStatus, POSSalesStatus, PaymentMethod, UpdatePOSType, Account, Salesman, Warehouse)(""), List(Of Object))
+        Dim AllMaster = CType(SQL.SelectTable(Of Customer, POSSalesStatus, PaymentMethod, UpdatePOSType, Account, Salesman, Warehouse)(""), List(Of Object))
         Dim AllCustomerSupplier = AllMaster.OfType(Of Customer)().ToList
         Dim AllPaymentMethod = AllMaster.OfType(Of PaymentMethod)().ToList
         Dim AllSalesStatus = AllMaster.OfType(Of POSSalesStatus)().ToList
