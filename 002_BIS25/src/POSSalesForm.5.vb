@@ -84,7 +84,9 @@ Partial Public Class POSSalesForm
 
                 ' An amount typed into the discount-value column is turned back into a percentage
                 ' of the unit price. For example, 1500 off a price of 10000 stores "15".
-                Row.Cells(DiscountColumn.Index).Value = ((mDiscValue / Price) * 100).ToString
+                If Price <> 0 Then
+                    Row.Cells(DiscountColumn.Index).Value = ((mDiscValue / Price) * 100).ToString
+                End If
 
                 If Row.Cells(DiscountColumn.Index).Value IsNot Nothing Then
                     Disc1 = Row.Cells(DiscountColumn.Index).Value.ToString
@@ -173,7 +175,9 @@ Partial Public Class POSSalesForm
                     ' tax box. With 2, each row uses the rate of the Tax record that UpdateRow
                     ' placed in the row's tax cell Tag, and a row without that Tag adds no tax.
                     ' Any other value adds no tax.
-                    If Supplier.TaxCalcTypeNo = 1 Then
+                    If Supplier Is Nothing Then
+                        mTax = 0
+                    ElseIf Supplier.TaxCalcTypeNo = 1 Then
                         mTax = (After * TaxPercent) / 100
                     ElseIf Supplier.TaxCalcTypeNo = 2 Then
                         Dim objTax As Tax = Nothing

@@ -193,7 +193,7 @@ Partial Public Class SalesForm
                 ' cells use the undiscounted subtotal. For example, a row of 1000 with a discount
                 ' of 100 is taxed on 900, so 10% gives 90.
                 tTaxValueTmp2 = tmpSubTotal - BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, tmpSubTotal)
-                If CType(dg.Cells(IsTaxableColumn.Index).Value, Boolean) Then
+                If CType(dg.Cells(IsTaxableColumn.Index).Value, Boolean) AndAlso dCustomer IsNot Nothing Then
                     If dCustomer.TaxCalcTypeNo = 1 Then  ' Single Tax
                         tTaxValueTmp = (tTaxValueTmp2 * TaxRate / 100)
                     ElseIf dCustomer.TaxCalcTypeNo = 2 Then ' Multi Tax

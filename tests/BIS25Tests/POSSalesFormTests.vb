@@ -86,6 +86,24 @@ Public Class POSSalesFormTests
     End Sub
 
     <Fact>
+    Public Sub TaxableLineIsTotalledBeforeACustomerIsChosen()
+        Using f As New BIS25.POSSalesForm
+            f.CreateControl()
+            Part(Of CheckBox)(f, "IsTaxableCheckBox").Checked = True
+            Part(Of Control)(f, "TaxMultiTypeTextBox").Text = "10"
+            Dim lines = Part(Of DataGridView)(f, "VDataGridView1")
+            Dim line = lines.Rows(lines.Rows.Add())
+            line.Cells("PriceColumn").Value = 150D
+            line.Cells("QtyColumn").Value = 1D
+            line.Cells("IsTaxableColumn").Value = True
+            f.GetType().GetMethod("VDataGridView1_CellEndEdit", Flags).Invoke(f, {lines, New DataGridViewCellEventArgs(lines.Columns("QtyColumn").Index, 0)})
+
+            ' No customer yet, so no tax kind: the line counts without tax.
+            Assert.Equal("150", Part(Of Control)(f, "GrandTotalMultiTypeTextBox").Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CopyPOSSalesGoesToAnotherDatabaseOfTheServer()
         GlobalModule.GetField("CurrentServer").SetValue(Nothing, "SRV")
         GlobalModule.GetField("CurrentDatabase").SetValue(Nothing, "Shop")
