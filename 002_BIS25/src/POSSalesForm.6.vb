@@ -258,8 +258,6 @@ Partial Public Class POSSalesForm
                     COmbForm.Dispose()
                     Exit Sub
                 ElseIf Prod.ProductControlTypeNo <> ZENTAVIO.AlriVio.Glob.BISEnum.ProductType.ProductSeries Then
-                    Dim ProductNo As String
-
                     Dim SNform As New SerialNumberForm
                     SNform.Product = Prod
                     SNform.IsIn = False
@@ -283,7 +281,7 @@ Partial Public Class POSSalesForm
                     Dim MyAllRowSN As List(Of ProductSerialNumberInherit) = AllRowSN.ToList
 
                     If SNform.RowSN Is Nothing = False Then
-                        MyAllRowSN = MyAllRowSN.Where(Function(p) p.ProductNo = Prod.ProductNo And p.DetailNo = ProductNo).Select(Function(p) p).ToList
+                        MyAllRowSN = MyAllRowSN.Where(Function(p) Not SNform.RowSN.Any(Function(x) x.ProductNo = p.ProductNo AndAlso x.ProductSerialNumberNo = p.ProductSerialNumberNo AndAlso x.ProductSerialNumberID = p.ProductSerialNumberID)).ToList
                     End If
                     SNform.AllRowSN = AllRowSN
                     If SNform.ShowDialog = Windows.Forms.DialogResult.OK Then

@@ -119,4 +119,44 @@ Public Class POSSalesFormTests
             Assert.Contains("Initial Catalog=Branch", Part(Of ZENTAVIO.AlriVio.Query)(f, "Sql2").ConnectionString)
         End Using
     End Sub
+
+    ''' <summary>SerialNumberForm's ShowDialog: the user picks serial S3 for the line and confirms.</summary>
+    Private Shared Function PickS3(__instance As Form, ByRef __result As DialogResult) As Boolean
+        If Not TypeOf __instance Is BIS25.SerialNumberForm Then Return True
+        CType(__instance, BIS25.SerialNumberForm).RowSN = New List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) From {Serial("S3")}
+        __result = DialogResult.OK
+        Return False
+    End Function
+
+    Private Shared Function Serial(No As String) As ZENTAVIO.AlriVio.ProductSerialNumberInherit
+        Return New ZENTAVIO.AlriVio.ProductSerialNumberInherit With {.ProductNo = "P1", .ProductSerialNumberNo = No, .ProductSerialNumberID = "IMEI-" & No, .DetailNo = "", .Qty = 1}
+    End Function
+
+    <Fact>
+    Public Sub ChangingALinesSerialKeepsTheOtherLinesSerials()
+        Dim Patches As New HarmonyLib.Harmony("BIS25Tests.POSSalesSerials")
+        Try
+            Patches.Patch(HarmonyLib.AccessTools.Method(GetType(Form), "ShowDialog", Type.EmptyTypes), New HarmonyLib.HarmonyMethod(GetType(POSSalesFormTests), NameOf(PickS3)))
+            Using f As New BIS25.POSSalesForm
+                ' Two new lines of the same serial-controlled product, holding S1 and S2.
+                Dim Product As New ZENTAVIO.Product With {.ProductNo = "P1", .ProductControlTypeNo = ZENTAVIO.AlriVio.Query.EnumProductControlType.SNControl}
+                Dim lines = Part(Of DataGridView)(f, "VDataGridView1")
+                Dim AllRowSN As New List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit)
+                For Each No In {"S1", "S2"}
+                    Dim line = lines.Rows(lines.Rows.Add())
+                    line.Cells("ProductIDColumn").Tag = Product
+                    line.Cells("SerialNumberColumn").Tag = New List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) From {Serial(No)}
+                    AllRowSN.Add(Serial(No))
+                Next
+                f.GetType().GetField("AllRowSN", Flags).SetValue(f, AllRowSN)
+
+                ' The first line's serial is changed to S3.
+                f.GetType().GetMethod("VDataGridView1_CellContentClick", Flags).Invoke(f, {lines, New DataGridViewCellEventArgs(lines.Columns("SerialNumberColumn").Index, 0)})
+                Dim Kept = CType(f.GetType().GetField("AllRowSN", Flags).GetValue(f), List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit))
+                Assert.Equal({"S2", "S3"}, Kept.Select(Function(S) S.ProductSerialNumberNo).OrderBy(Function(N) N))
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.POSSalesSerials")
+        End Try
+    End Sub
 End Class
