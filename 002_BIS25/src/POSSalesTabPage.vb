@@ -209,7 +209,7 @@ Public Class POSSalesTabPage
                         Produks.Add(GridView1.GetRow(RowHandle))
                     End If
                 Next
-            Else
+            ElseIf GridView1.GetFocusedRow IsNot Nothing Then
                 Produks.Add(GridView1.GetFocusedRow)
             End If
         Else
@@ -663,6 +663,7 @@ Public Class POSSalesTabPage
     Public Sub RowcellRightClick(ByVal e As RowCellClickEventArgs) Implements TabPageInterface.RowcellRightClick
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             Dim o As Object = GridView1.GetFocusedRow
+            _PosSales = Nothing
             If TypeOf o Is POSSales Then
                 _PosSales = o
             ElseIf TypeOf o Is DataRowView Then
