@@ -108,6 +108,7 @@ Public Class PaymentMethodeForm
             ' In Edit, saving depends on the user's update right for this menu entry. Add leaves
             ' the buttons enabled.
             SaveButton.Enabled = GlobalModule.SQL.CanUpdate(52, Query.ObjectTypes.Menu)
+            NextButton.Enabled = SaveButton.Enabled
             MethodeNameMultiTypeTextBox.Text = _EditedObject.PaymentMethodName
             FeeTextBox.Text = _EditedObject.Fee.ToString(MySettings.CurrencyFormat)
             ' Account combos are set only for stored account numbers, so an empty account leaves
