@@ -188,7 +188,7 @@ Public Class PaymentMethodeTabPage
                     ObjList.Add(GridView1.GetRow(rowHandle))
                 Next
             Else
-                ObjList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ObjList.Add(GridView1.GetFocusedRow)
             End If
 
 
