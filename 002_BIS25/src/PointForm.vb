@@ -10,6 +10,7 @@ Public Class PointForm
     Private _EditedObject As HistoryPoint
     Private _Customer As Customer
     Private _IsSystem As Boolean
+    Private _HasSaved As Boolean = False
 
     Enum StatusForm
         Add
@@ -100,7 +101,7 @@ Public Class PointForm
 
     Private Sub HistoryPointForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The point list is refreshed only after a successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             Call BISGlobalFunction.RefreshHistoryPoint()
         End If
 
@@ -282,9 +283,9 @@ Public Class PointForm
         NewObj.CustomerNo = CustomerMultiColumnComboBox.SelectedValue
         NewObj.Point = PointTextBox.Text
 
-        ' An empty remark leaves Remarks unassigned. On edit, NewObj still holds the stored
-        ' remark, so clearing the box does not erase it.
+        ' An empty remark clears Remarks, so on edit the stored remark is removed.
         If RemarkTextBox.Text Is Nothing OrElse RemarkTextBox.Text.Trim = "" Then
+            NewObj.Remarks = Nothing
         Else
             NewObj.Remarks = RemarkTextBox.Text
         End If
@@ -310,6 +311,7 @@ Public Class PointForm
         End If
 
         If SaveSucces = True Then
+            _HasSaved = True
 
             ' On Yes the form stays open in Add mode with cleared fields. The date picker keeps
             ' its last value.
