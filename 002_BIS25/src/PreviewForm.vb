@@ -27,6 +27,7 @@ Public Class PreviewForm
 
     Dim _IsDialog As Boolean = False
     Dim WebCam As New WebCam()
+    Dim _Captured As Boolean = False
 
     Public Property IsDialog() As Boolean
         Get
@@ -87,23 +88,30 @@ Public Class PreviewForm
     End Sub
 
     Private Sub NextButton_Click(sender As Object, e As EventArgs) Handles NextButton.Click
+        Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = WebCam.CaptureImage()
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         WebCam.StopPreview()
+        _Captured = True
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' Stopping first lets the preview restart after Capture has stopped it.
         WebCam.StopPreview()
         WebCam.StartPreview()
+        _Captured = False
     End Sub
 
     Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
-        ' The saved picture is the frame taken here, replacing whatever Capture last showed.
-        PictureBox1.Image = WebCam.CaptureImage()
-        WebCam.StopPreview()
+        ' The saved picture is the frame Capture last showed, or a frame taken here if none.
+        If Not _Captured Then
+            PictureBox1.Image = WebCam.CaptureImage()
+            WebCam.StopPreview()
+            _Captured = True
+        End If
         Dim saveFileDialog1 As New SaveFileDialog()
         Try
-            saveFileDialog1.Filter = "Image File (*.jpg)|*.jpeg"
+            saveFileDialog1.Filter = "Image File (*.jpg)|*.jpg"
 
             If saveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' Image is an Image object to be saved to disk
