@@ -23,6 +23,7 @@ Public Class PrinterForm
 
     Private _EditedObject As Printer
     Private _state As StatusForm = StatusForm.None
+    Private _hasSaved As Boolean = False
 #End Region
 
 #Region " Property "
@@ -82,8 +83,8 @@ Public Class PrinterForm
     End Sub
 
     Private Sub CategoryForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Refresh only after a successful save. Closing the form sets Cancel.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' Refresh after any successful save, even when the form is then closed with Cancel.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _hasSaved Then
             BISGlobalFunction.RefreshPrinter()
         End If
     End Sub
@@ -163,6 +164,7 @@ Public Class PrinterForm
     Private Sub ClearField()
         Me.PrinterComboBox.Text = ""
         Me.TitleMultiTypeTextBox.Clear()
+        Me.RemarksMultiTypeTextBox.Clear()
 
         Me.PrinterComboBox.Focus()
     End Sub
@@ -217,6 +219,7 @@ Public Class PrinterForm
                 End If
 
                 If result Then
+                    _hasSaved = True
                     If IsNext Then
                         If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
                             ' Switch to Add before clearing the edited object, so the next save
