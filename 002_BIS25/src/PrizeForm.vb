@@ -254,21 +254,26 @@ Public Class PrizeForm
             If Not PictureBox1.Image Is Nothing AndAlso System.IO.File.Exists(ImagePath) Then
                 Try
                     Dim fi As New FileInfo(ImagePath)
-                    Dim NewPath As String = BISFramework.MySettings.ImageFolder & "\" & fi.Name
+                    Dim NewPath As String = If(Microsoft.VisualBasic.Right(BISFramework.MySettings.ImageFolder, 1) = "\", BISFramework.MySettings.ImageFolder, BISFramework.MySettings.ImageFolder & "\") & fi.Name
                     obj.Image = fi.Name
                     If ImagePath <> NewPath Then
                         If System.IO.File.Exists(NewPath) Then
-                            ' Answering No cancels the whole save, not just the image copy.
+                            ' Answering No cancels the whole save, not just the image copy. Yes keeps
+                            ' the existing file and links to it by name.
                             If MsgBox("'" & fi.Name & "' sudah ada. Lanjutkan?", MsgBoxStyle.YesNo, MessageboxTitle) = MsgBoxResult.No Then
                                 Exit Sub
                             End If
+                        Else
+                            File.Copy(ImagePath, NewPath)
                         End If
-                        File.Copy(ImagePath, NewPath)
                     End If
 
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
+                    Exit Sub
                 End Try
+            ElseIf PictureBox1.Image Is Nothing Then
+                obj.Image = Nothing
             End If
 
             Dim success As Boolean = False
@@ -341,14 +346,14 @@ Public Class PrizeForm
 
     Private Sub CaptureButton_Click(sender As System.Object, e As System.EventArgs) Handles CaptureButton.Click
         Try
-            Dim frm As New PreviewForm
+            Using frm As New PreviewForm
             If frm.ShowDialog() = DialogResult.OK Then
                 ImagePath = frm.Path
                 ' The old picture is cleared before the captured file is loaded.
                 PictureBox1.Image = Nothing
                 PictureBox1.Image = GlobalModule.ScaleImage(Image.FromFile(ImagePath), PictureBox1.Height, PictureBox1.Width)
             End If
-            frm.Dispose()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
