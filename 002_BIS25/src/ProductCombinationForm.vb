@@ -226,11 +226,14 @@ Public Class ProductCombinationForm
             Dim CombinationDetail As New ProductCombinationDetail
             Dim ProductCombine As New ZENTAVIO.ProductCombination
             ' A row without a CombinationNo is new and gets the next generated number. If that
-            ' number is already in Dt, the number after the last loaded group is used instead.
+            ' number is already in Dt, it advances to the next number that is not in Dt.
             If Row.Cells(CombinationColumnNo.Index).Value Is Nothing Then
                 Dim obj = (From p In Dt Where p.CombinationNo = No Select p)
                 If obj IsNot Nothing AndAlso obj.Count > 0 Then
-                    CombinationDetail.CombinationNo = Dt(Dt.Count - 1).CombinationNo + 1
+                    Do While (From p In Dt Where p.CombinationNo = No Select p).Any()
+                        No += 1
+                    Loop
+                    CombinationDetail.CombinationNo = No
                 Else
                     CombinationDetail.CombinationNo = No
                 End If

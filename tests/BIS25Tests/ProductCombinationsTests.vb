@@ -53,4 +53,32 @@ Public Class ProductCombinationsTests
             Patches.UnpatchAll("BIS25Tests.ProductCombinations")
         End Try
     End Sub
+
+    ''' <summary>New combinations, when the generated number and the one after it are already taken by loaded
+    ''' combinations, each get a free number of their own instead of all merging into one.</summary>
+    <Fact>
+    Public Sub NewCombinationsGetFreeNumbersOfTheirOwn()
+        ProductEditTests.ProgramSQL()
+        Dim Patches As New Harmony("BIS25Tests.ProductCombinations")
+        Try
+            SyncTests.Reading(Patches, Attributes())
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Fill"), New HarmonyMethod(GetType(ProductCombinationsTests), NameOf(NoneUsed)))
+            Patches.Patch(AccessTools.Method(GetType(AlriVio.Query), "GenerateNo", {GetType(String), GetType(String)}), New HarmonyMethod(GetType(ProductCombinationsTests), NameOf(NextNo)))
+            ' Red is saved as combination 100 and Blue as 101; Red-L, Blue-L and L are ticked as new ones.
+            Using f As New BIS25.ProductCombinationForm With {
+                .Objects = New List(Of ProductCombinationDetail) From {New ProductCombinationDetail With {.CombinationNo = 100, .AttributeNo = 1, .AttributeDetailNo = 10},
+                                                                       New ProductCombinationDetail With {.CombinationNo = 101, .AttributeNo = 1, .AttributeDetailNo = 30}},
+                .ProductCombination = New List(Of ProductCombination) From {New ProductCombination With {.CombinationNo = 100}, New ProductCombination With {.CombinationNo = 101}}}
+                GetType(BIS25.ProductCombinationForm).GetMethod("CategoryForm_Load", Flags).Invoke(f, {f, EventArgs.Empty})
+                Dim Grid = CType(GetType(BIS25.ProductCombinationForm).GetProperty("DataGridView1", Flags).GetValue(f), Windows.Forms.DataGridView)
+                For Each Row As Windows.Forms.DataGridViewRow In Grid.Rows
+                    Row.Cells("CheckBoxColumnColumn").Value = True
+                Next
+                GetType(BIS25.ProductCombinationForm).GetMethod("Save", Flags).Invoke(f, Nothing)
+                Assert.Equal({100L, 101L, 102L, 103L, 104L}, f.ProductCombination.Select(Function(C) C.CombinationNo).OrderBy(Function(N) N))
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.ProductCombinations")
+        End Try
+    End Sub
 End Class
