@@ -191,7 +191,7 @@ Partial Public Class ProductDetailForm
 
         Next
 
-        ' A failure here stops the remaining photos silently. Rows already added stay.
+        ' A failure outside a single photo's load stops the remaining photos silently. Rows already added stay.
         Try
             '' loader Product Photo
             Dim MyData As List(Of ProductPhoto) = SQL.SelectTable(Of ProductPhoto)(DbColumns.ProductNo, obj.ProductNo, "")
@@ -205,6 +205,8 @@ Partial Public Class ProductDetailForm
                     If Not IsShowPhoto Then
                         Dim dirStandard As String = If(Strings.Right(MySettings.ImageFolder, 1) = "\", MySettings.ImageFolder, MySettings.ImageFolder + "\")
                         If IO.File.Exists(dirStandard & strImageFilename) Then
+                            ' A local photo that fails to load is skipped. The others still load.
+                            Try
                             Dim fInfoPhoto As New IO.FileInfo(dirStandard & strImageFilename)
 
                             ' Files that are not images are still listed, by name only, without a
@@ -214,7 +216,9 @@ Partial Public Class ProductDetailForm
                             If IsLoadedPhoto Then
                                 ' The full path is the ImageList key, and the same key links the
                                 ' ListView item to its thumbnail.
-                                ImageList1.Images.Add(dirStandard & strImageFilename, Image.FromFile(dirStandard & strImageFilename))
+                                Using FileImage As Image = Image.FromFile(dirStandard & strImageFilename)
+                                    ImageList1.Images.Add(dirStandard & strImageFilename, New Bitmap(FileImage))
+                                End Using
                                 Dim EdtPhoto As Image = ImageList1.Images(dirStandard & strImageFilename)
                                 ' The Tag holds the bare file name, without the folder.
                                 EdtPhoto.Tag = strImageFilename
@@ -225,6 +229,8 @@ Partial Public Class ProductDetailForm
                                 Dim Litm As ListViewItem = ListView1.Items.Add(fInfoPhoto.Name.Replace(fInfoPhoto.Extension, ""))
                                 Litm.Tag = dirStandard & strImageFilename
                             End If
+                            Catch ex As Exception
+                            End Try
 
                         End If
                     Else
