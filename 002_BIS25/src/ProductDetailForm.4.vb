@@ -138,7 +138,7 @@ Partial Public Class ProductDetailForm
             For Each obj In ProductDetails
                 Dim tmpProduct As Product = Nothing
                 Dim FindRes = (From n In ALLProduct
-                               Where n.ProductNo = obj.ProductNo
+                               Where n.ProductNo = obj.ItemNo
                                Select n)
                 If FindRes IsNot Nothing AndAlso FindRes.Count > 0 Then
                     tmpProduct = FindRes(0)
@@ -217,8 +217,8 @@ Partial Public Class ProductDetailForm
             Next
 
 
-            ' Any failure while listing photos silently drops the remaining photos. Only the web
-            ' branch has its own per-photo catch.
+            ' A failure outside the per-photo catches silently drops the remaining photos. A local
+            ' photo that cannot be read is listed without a thumbnail.
             Try
                 Dim _ProductPhotos = Allobj.OfType(Of ProductPhoto)().ToList()
                 If _ProductPhotos IsNot Nothing AndAlso _ProductPhotos.Count > 0 Then
@@ -234,8 +234,12 @@ Partial Public Class ProductDetailForm
                                 ' thumbnail. The full path is both the ImageList key and the
                                 ' item's image key.
                                 If Me.IsImage(ImageFile) Then
-                                    ImageList1.Images.Add(ImageFolder & tmpFileName,
-                           System.Drawing.Bitmap.FromFile(ImageFolder & tmpFileName))
+                                    Try
+                                        Using FileImage = System.Drawing.Bitmap.FromFile(ImageFolder & tmpFileName)
+                                            ImageList1.Images.Add(ImageFolder & tmpFileName, New System.Drawing.Bitmap(FileImage))
+                                        End Using
+                                    Catch ex As Exception
+                                    End Try
                                     ' The shown name is the file name without its extension, for
                                     ' example "photo.png" becomes "photo".
                                     Dim ImgItems As ListViewItem = ListView1.Items.Add(ImageFile.Name.Replace(ImageFile.Extension, ""), ImageFolder & tmpFileName)
