@@ -172,11 +172,12 @@ Partial Public Class ProductDetailForm
                         End If
 
                     End If
-                    ' Any error in this block leaves FileName unchanged and the save
-                    ' continues.
+                    ' Any error in this block is shown and ends the save.
                     o.FileName = p.Name
 
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    Exit Sub
                 End Try
             Else
                 o.FileName = ""
@@ -195,7 +196,8 @@ Partial Public Class ProductDetailForm
                 End If
 
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
         End If
 
@@ -393,9 +395,13 @@ Partial Public Class ProductDetailForm
             If e3.ShowDialog = DialogResult.OK Then
                 ' ActualImage keeps the full-size picture for saving or uploading; the picture
                 ' box only shows a copy scaled to its size.
+                Dim oldActual As Image = ActualImage
+                Dim oldScaled As Image = PictureBox1.Image
                 ActualImage = Image.FromFile(e3.FileName)
                 PictureBox1.Image = ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
                 ImagePath = e3.FileName
+                If oldScaled IsNot Nothing AndAlso oldScaled IsNot oldActual Then oldScaled.Dispose()
+                If oldActual IsNot Nothing AndAlso oldActual IsNot _EditedImage Then oldActual.Dispose()
             End If
         End Using
 
@@ -449,16 +455,20 @@ Partial Public Class ProductDetailForm
     Private Sub CaptureButton_Click(sender As Object, e As EventArgs) Handles CaptureButton.Click
 
         Try
-            Dim f As New PreviewForm
+            Using f As New PreviewForm
             ' The preview form returns the path of the captured file, which is then loaded
             ' like a browsed image.
             If f.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ImagePath = f.Path
+                Dim oldActual As Image = ActualImage
+                Dim oldScaled As Image = PictureBox1.Image
                 PictureBox1.Image = Nothing
                 ActualImage = Image.FromFile(ImagePath)
                 PictureBox1.Image = ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
+                If oldScaled IsNot Nothing AndAlso oldScaled IsNot oldActual Then oldScaled.Dispose()
+                If oldActual IsNot Nothing AndAlso oldActual IsNot _EditedImage Then oldActual.Dispose()
             End If
-            f.Dispose()
+            End Using
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -501,13 +511,13 @@ Partial Public Class ProductDetailForm
                                     Exit Sub
                                 End If
                             End If
-                        Else
-                            File.Copy(s, ZENTAVIO.AlriVio.MySettings.ImageFolder & "\" & fileObj.Name)
                         End If
                         ' Non-image files are still listed under the same key, but no
                         ' thumbnail is added for them.
                         If IsImage(fileObj) Then
-                            ImageList1.Images.Add(s, Image.FromFile(s))
+                            Using img As Image = Image.FromFile(s)
+                                ImageList1.Images.Add(s, New Bitmap(img))
+                            End Using
                             ' The display text is the file name without its extension; the Tag
                             ' keeps the full path used later when saving.
                             Dim item As ListViewItem = ListView1.Items.Add(fileObj.Name.Replace(fileObj.Extension, ""), s)
