@@ -461,9 +461,13 @@ Partial Public Class ProductForm
             If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' ActualImage keeps the full-size picture and the preview shows a scaled copy.
                 ' Image.FromFile keeps the file open for as long as the image object exists.
+                Dim OldActual = ActualImage
+                Dim OldImage = PictureBox1.Image
                 ActualImage = Image.FromFile(ofd.FileName)
 
                 PictureBox1.Image = ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
+                If OldImage IsNot Nothing Then OldImage.Dispose()
+                If OldActual IsNot Nothing Then OldActual.Dispose()
                 ' The chosen path is kept together with the image.
                 ImagePath = ofd.FileName
             End If

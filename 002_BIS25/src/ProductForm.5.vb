@@ -194,8 +194,8 @@ Partial Public Class ProductForm
     Private Sub CalcTotalOpening()
         Dim totqty As Decimal = 0
         Dim unitcost As Decimal = 0
-        If QtyMultiTypeTextBox.Text.Trim <> "" Then
-            totqty = QtyMultiTypeTextBox.TextToDecimal
+        If OpeningQtyMultiTypeTextBox.Text.Trim <> "" Then
+            totqty = OpeningQtyMultiTypeTextBox.TextToDecimal
         End If
         If OpeningUnitPriceMultiTypeTextBox.Text.Trim <> "" Then
             unitcost = OpeningUnitPriceMultiTypeTextBox.TextToDecimal
@@ -212,20 +212,23 @@ Partial Public Class ProductForm
 
     Private Sub CaptureButton_Click(sender As Object, e As EventArgs) Handles CaptureButton.Click
         Try
-            Dim Preview As New PreviewForm
-            If Preview.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImagePath = Preview.Path
-                ' The old image is detached before loading. ActualImage keeps the full-size
-                ' picture while the box shows a copy scaled to its size.
-                PictureBox1.Image = Nothing
-                ' Image.FromFile keeps the file open for as long as the image is alive.
-                ActualImage = Image.FromFile(ImagePath)
-                PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
-            End If
-            Preview.Dispose()
+            Using Preview As New PreviewForm
+                If Preview.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    ImagePath = Preview.Path
+                    ' The old image is detached before loading. ActualImage keeps the full-size
+                    ' picture while the box shows a copy scaled to its size.
+                    Dim OldImage = PictureBox1.Image
+                    PictureBox1.Image = Nothing
+                    If OldImage IsNot Nothing Then OldImage.Dispose()
+                    If ActualImage IsNot Nothing Then ActualImage.Dispose()
+                    ActualImage = Nothing
+                    ' Image.FromFile keeps the file open for as long as the image is alive.
+                    ActualImage = Image.FromFile(ImagePath)
+                    PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
+                End If
+            End Using
         Catch ex As Exception
-            ' Any failure in preview or loading is shown as a message box and the current picture
-            ' is left as it was.
+            ' Any failure in preview or loading is shown as a message box.
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -325,7 +328,9 @@ Partial Public Class ProductForm
                         ' ListView item uses that same key and keeps the path in Tag. Other files
                         ' get an item with no picture.
                         If IsImage(fi) Then
-                            ImageList1.Images.Add(file, Image.FromFile(file))
+                            Using img = Image.FromFile(file)
+                                ImageList1.Images.Add(file, New Bitmap(img))
+                            End Using
                             Dim listItem = ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), file)
                             listItem.Tag = file
                         Else
@@ -688,7 +693,9 @@ Partial Public Class ProductForm
             If photo.FileName Is Nothing OrElse Not File.Exists(folder & photo.FileName) Then Continue For
             Dim fi As New FileInfo(folder & photo.FileName)
             If IsImage(fi) Then
-                ImageList1.Images.Add(fi.FullName, Image.FromFile(fi.FullName))
+                Using img = Image.FromFile(fi.FullName)
+                    ImageList1.Images.Add(fi.FullName, New Bitmap(img))
+                End Using
                 _EditedImageList.Add(ImageList1.Images(fi.FullName))
                 ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), fi.FullName).Tag = fi.FullName
             Else

@@ -79,4 +79,17 @@ Public Class ProductEditTests
             Assert.Same(Row, f.EditedObject)
         End Using
     End Sub
+
+    ''' <summary>The opening balance of a product is its opening quantity times its opening unit price.</summary>
+    <Fact>
+    Public Sub OpeningBalanceIsOpeningQtyTimesUnitPrice()
+        ProgramSQL()
+        Using f As New BIS25.ProductForm
+            Dim Box = Function(Name As String) CType(GetType(BIS25.ProductForm).GetProperty(Name, Flags).GetValue(f), IxroRel.Control.MultiTypeTextBox)
+            Box("QtyMultiTypeTextBox").Text = "0"
+            Box("OpeningUnitPriceMultiTypeTextBox").Text = "2"
+            Box("OpeningQtyMultiTypeTextBox").Text = "5"
+            Assert.Equal(10D, Box("OpeningBalanceMultiTypeTextBox").TextToDecimal)
+        End Using
+    End Sub
 End Class
