@@ -17,7 +17,7 @@ Partial Public Class ProductForm
         Dim Y As Integer = 0
         Dim StartIDX As Integer = 0
         ' Rows must arrive grouped by CombinationNo, because a new label and quantity box are only
-        ' made when the number differs from the previous row's.
+        ' made at the last row of each group, when the next row's number differs or no row follows.
         For i As Integer = StartIDX To ProductCombiDetail.Count - 1
 
             '=== Attribute ===
@@ -33,7 +33,7 @@ Partial Public Class ProductForm
                 End If
             End If
 
-            If ProductCombinationNo <> ProductCombiDetail(i).CombinationNo Then
+            If i = ProductCombiDetail.Count - 1 OrElse ProductCombiDetail(i + 1).CombinationNo <> ProductCombiDetail(i).CombinationNo Then
                 ProductCombinationNo = ProductCombiDetail(i).CombinationNo
                 ' Rows with CombinationNo 0 get no controls, and their attribute values stay in
                 ' the text for the next label.

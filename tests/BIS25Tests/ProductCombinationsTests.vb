@@ -81,4 +81,28 @@ Public Class ProductCombinationsTests
             Patches.UnpatchAll("BIS25Tests.ProductCombinations")
         End Try
     End Sub
+
+    ''' <summary>The product form's stock by combination, made from details grouped by combination number: each label
+    ''' shows the values of its own combination.</summary>
+    <Fact>
+    Public Sub EachCombinationIsShownWithItsOwnValues()
+        ProductEditTests.ProgramSQL()
+        Dim Patches As New Harmony("BIS25Tests.ProductCombinations")
+        Try
+            ' SelectTable(Of AttributeDetail), a LINQ to SQL query: the attribute values.
+            PostingTests.Rows = Attributes()
+            Patches.Patch(AccessTools.Method(AccessTools.TypeByName("System.Data.Linq.SqlClient.SqlProvider"), "System.Data.Linq.Provider.IProvider.Execute"), New HarmonyMethod(GetType(PostingTests), NameOf(PostingTests.Linq)))
+            Using f As New BIS25.ProductForm
+                f.SetSaldoKombinasi(New List(Of ProductCombinationDetail) From {New ProductCombinationDetail With {.CombinationNo = 7, .AttributeNo = 1, .AttributeDetailNo = 10},
+                                                                                New ProductCombinationDetail With {.CombinationNo = 7, .AttributeNo = 2, .AttributeDetailNo = 20},
+                                                                                New ProductCombinationDetail With {.CombinationNo = 8, .AttributeNo = 1, .AttributeDetailNo = 30},
+                                                                                New ProductCombinationDetail With {.CombinationNo = 8, .AttributeNo = 2, .AttributeDetailNo = 20}},
+                                    New List(Of ProductCombination) From {New ProductCombination With {.CombinationNo = 7, .Qty = 5}, New ProductCombination With {.CombinationNo = 8, .Qty = 3}})
+                Dim Panel = CType(GetType(BIS25.ProductForm).GetProperty("KombinasiPanel", Flags).GetValue(f), Windows.Forms.Control)
+                Assert.Equal({"Red - L", "Blue - L"}, Panel.Controls.OfType(Of Windows.Forms.Label).Select(Function(L) L.Text))
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.ProductCombinations")
+        End Try
+    End Sub
 End Class
