@@ -27,7 +27,7 @@ Public Class ProductSalesHistoryTabPage
         If GridControl1.IsHandleCreated = False Then Exit Sub
 
         If IsInitializing = False Then
-            SetStatusReady()
+            SetStatusLoading()
         End If
 
         ' Binding a DataTable then leaves the grid's columns alone, so only the six columns from
