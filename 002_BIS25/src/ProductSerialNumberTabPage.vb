@@ -59,7 +59,7 @@ Public Class ProductSerialNumberTabPage
                         If Me.GridView1.IsGroupRow(rowHandle) Then Continue For
                         rows.Add(Me.GridView1.GetRow(rowHandle))
                     Next
-                Else
+                ElseIf Me.GridView1.GetFocusedRow() IsNot Nothing Then
                     rows.Add(Me.GridView1.GetFocusedRow())
                 End If
             Else
