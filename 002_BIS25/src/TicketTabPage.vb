@@ -9,14 +9,14 @@ Imports ZENTAVIO
 ''' </summary>
 Public Class TicketTabPage
     Implements TabPageInterface
+    Private BoldCellFont As System.Drawing.Font = Nothing
+    Private RegularCellFont As System.Drawing.Font = Nothing
 
     ''' <summary>
     ''' The ticket from the last right-clicked row. It is Nothing until a right-click, and the
     ''' context-menu handlers do nothing while it is Nothing.
     ''' </summary>
     Dim AccHis As ZENTAVIO.Ticket = Nothing
-    Private BoldCellFont As Font = Nothing
-    Private RegularCellFont As Font = Nothing
 
     Public ReadOnly Property thisModule As ModuleItemTypes Implements TabPageInterface.thisModule
         Get
