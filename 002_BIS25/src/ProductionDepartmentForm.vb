@@ -7,6 +7,7 @@ Public Class ProductionDepartmentForm
         None
     End Enum
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Property EditedUserLog As ZENTAVIO.UserLog
 
     Public Property EditedObject As ZENTAVIO.ProductionDepartment
@@ -43,7 +44,7 @@ Public Class ProductionDepartmentForm
 
     Private Sub CategoryForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' The category list is refreshed only after a successful save.
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshCategory()
         End If
     End Sub
@@ -60,7 +61,7 @@ Public Class ProductionDepartmentForm
         End If
         If _state = StatusForm.Edit Then
             SaveButton.Enabled = SQL.CanUpdate(13, ZENTAVIO.AlriVio.Query.ObjectTypes.Form)
-            NextButton.Enabled = SaveButton.Enabled
+            NextButton.Enabled = SaveButton.Enabled AndAlso Not _IsDialog
             Me.ProductionDepartmentNameMultiTypeTextBox.Text = _EditedObject.ProductionDepartmentName
         ElseIf _state = StatusForm.View Then
             If IsNothing(_EditedUserLog) = False Then
@@ -168,6 +169,7 @@ Public Class ProductionDepartmentForm
                     ' Continuing keeps the form open in Add mode with no edited object, ready for
                     ' the next name.
                     If MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()
