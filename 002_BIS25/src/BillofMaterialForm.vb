@@ -453,6 +453,7 @@ Public Class BillofMaterialForm
                     unitTmp.UnitName = prod.Unit
                     listUnit.Insert(0, unitTmp)
                     Dim DataGridViewCell As DataGridViewComboBoxCell = DirectCast(.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
+                    DataGridViewCell.ReadOnly = False
                     DataGridViewCell.DisplayMember = DbColumns.UnitName
                     DataGridViewCell.ValueMember = DbColumns.UnitName
                     DataGridViewCell.DataSource = listUnit

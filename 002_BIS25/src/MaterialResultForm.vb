@@ -141,6 +141,7 @@ Public Class MaterialResultForm
                 ' must be a unit name.
                 ProductUnitList.Insert(0, DT)
                 Dim CB As DataGridViewComboBoxCell = RowResult.Cells(UnitColumn.Index)
+                CB.ReadOnly = False
                 CB.DisplayMember = DbColumns.UnitName
                 CB.ValueMember = DbColumns.UnitName
                 CB.DataSource = ProductUnitList
@@ -646,7 +647,7 @@ Public Class MaterialResultForm
 
     Private Sub VDataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles VDataGridView1.CellEndEdit
         If e.ColumnIndex = ProductIDColumn.Index Then
-            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then Exit Sub
+            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then IsTextButtonClicked = False : Exit Sub
             ' After a browse pick the ID cell also ends its edit. The flag stops that from
             ' triggering a second lookup by the typed ID, which would overwrite the picked
             ' product.

@@ -404,6 +404,7 @@ Partial Public Class ProductDetailForm
                     BaseUnit.UnitName = ResultProduct.Unit
                     ProductUnits.Insert(0, BaseUnit)
                     With CType(.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
+                        .ReadOnly = False
                         .DataSource = Nothing
                         .DisplayMember = DbColumns.UnitName
                         .ValueMember = DbColumns.UnitName

@@ -61,6 +61,7 @@ Partial Public Class ProductionForm
 				' A non-numeric amount is replaced by zero, so CalculateExpense can convert every
 				' non-blank cell with CDec.
 				ExpenseVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "0"
+				CalculateExpense()
 			End If
 		End If
 	End Sub
@@ -217,6 +218,7 @@ Partial Public Class ProductionForm
 					' gives three entries, with the base at index 0.
 					PdtUnit.Insert(0, objPdtUnit)
 					Dim cbm As DataGridViewComboBoxCell = CType(.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
+					cbm.ReadOnly = False
 					' Unbind before changing DisplayMember and ValueMember, then bind last, so the
 					' new members apply to the new list rather than the previous product's units.
 					cbm.DataSource = Nothing
@@ -301,6 +303,7 @@ Partial Public Class ProductionForm
                     objPdtUnit.UnitName = Pdt.Unit
                     PdtUnit.Insert(0, objPdtUnit)
                     Dim cbm As DataGridViewComboBoxCell = CType(.Cells(UnitColumn1.Index), DataGridViewComboBoxCell)
+                    cbm.ReadOnly = False
                     cbm.DataSource = Nothing
                     cbm.DisplayMember = UnitName
                     cbm.ValueMember = UnitName
@@ -435,9 +438,11 @@ Partial Public Class ProductionForm
     Private Sub VDataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles VDataGridView1.CellEndEdit
         If e.ColumnIndex = ProductIDColumn.Index Then
             If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then
+                IsTextButtonClicked = False
                 Exit Sub
             End If
             If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.Trim = "" Then
+                IsTextButtonClicked = False
                 Exit Sub
             End If
             If Not IsTextButtonClicked Then
@@ -458,9 +463,11 @@ Partial Public Class ProductionForm
     Private Sub VDataGridView3_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles VDataGridView3.CellEndEdit
         If e.ColumnIndex = ProductIDColumn1.Index Then
             If VDataGridView3.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then
+                IsTextButtonClicked = False
                 Exit Sub
             End If
             If VDataGridView3.CurrentRow.Cells(e.ColumnIndex).Value.ToString.Trim = "" Then
+                IsTextButtonClicked = False
                 Exit Sub
             End If
             If Not IsTextButtonClicked Then

@@ -204,6 +204,7 @@ Partial Public Class ProductionForm
                     Me.CalculateNonExpense()
                 Else
                     Me.VDataGridView2.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "0"
+                    Me.CalculateNonExpense()
                 End If
             End If
         End If

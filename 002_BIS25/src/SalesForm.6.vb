@@ -394,7 +394,7 @@ Partial Public Class SalesForm
         If e.ColumnIndex = ProductIDColumn.Index Then
             If e.ColumnIndex = ProductIDColumn.Index Then
                 ' An emptied product cell leaves the row and the totals as they were.
-                If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then Exit Sub
+                If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then IsTextButtonClicked = False : Exit Sub
                 If Not IsTextButtonClicked Then
                     ' The typed ID is upper-cased before the lookup.
                     dProduct = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")

@@ -74,8 +74,8 @@ Partial Public Class SalesReturnForm
 
     Private Sub VDataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles VDataGridView1.CellEndEdit
         If e.ColumnIndex = ProductIDColumn.Index Then
-            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then Exit Sub 'Ignore if result is nothing
-            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.Trim = "" Then Exit Sub
+            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then IsTextButtonClicked = False : Exit Sub 'Ignore if result is nothing
+            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.Trim = "" Then IsTextButtonClicked = False : Exit Sub
             ' When IsTextButtonClicked is set, the product lookup from the typed text is skipped.
             ' The flag is reset after every product edit, so the next typed entry is looked up
             ' again.

@@ -270,9 +270,11 @@ Public Class SalesVoucherForm
         If e.ColumnIndex = VoucherIDColumn.Index Then
             Dim NOVoucher = VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value
             If NOVoucher Is Nothing Then
+                IsTextButtonClicked = False
                 Exit Sub
             Else
                 If NOVoucher.ToString.Trim = "" Then
+                    IsTextButtonClicked = False
                     Exit Sub
                 End If
             End If
