@@ -457,7 +457,12 @@ Public Class BillofMaterialForm
                     DataGridViewCell.DisplayMember = DbColumns.UnitName
                     DataGridViewCell.ValueMember = DbColumns.UnitName
                     DataGridViewCell.DataSource = listUnit
-                    DataGridViewCell.Value = prod.DefaultUnit
+                    ' A default unit missing from the list falls back to the product's own unit.
+                    Dim UnitValue As String = prod.Unit
+                    For Each pu In listUnit
+                        If pu.UnitName = prod.DefaultUnit Then UnitValue = prod.DefaultUnit
+                    Next
+                    DataGridViewCell.Value = UnitValue
                 Else
                     ' A product without a unit gets a read-only unit cell whose only choice is an
                     ' empty unit.

@@ -135,7 +135,12 @@ Public Class MaterialReleaseForm
 
                 UnitCol.DataSource = ProdUnit
 
-                UnitCol.Value = Produk.DefaultUnit.Trim
+                ' A default unit missing from the list falls back to the product's own unit.
+                Dim UnitValue As String = Produk.Unit
+                For Each pu In ProdUnit
+                    If pu.UnitName = Produk.DefaultUnit.Trim Then UnitValue = Produk.DefaultUnit.Trim
+                Next
+                UnitCol.Value = UnitValue
             Else
                 Dim RowCB As DataGridViewComboBoxCell = CType(RowData.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
                 RowCB.DataSource = Nothing

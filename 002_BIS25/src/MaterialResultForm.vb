@@ -145,7 +145,12 @@ Public Class MaterialResultForm
                 CB.DisplayMember = DbColumns.UnitName
                 CB.ValueMember = DbColumns.UnitName
                 CB.DataSource = ProductUnitList
-                CB.Value = ResultProduct.DefaultUnit
+                ' A default unit missing from the list falls back to the product's own unit.
+                Dim UnitValue As String = ResultProduct.Unit
+                For Each pu In ProductUnitList
+                    If pu.UnitName = ResultProduct.DefaultUnit Then UnitValue = ResultProduct.DefaultUnit
+                Next
+                CB.Value = UnitValue
             Else
                 Dim CB As DataGridViewComboBoxCell = RowResult.Cells(UnitColumn.Index)
                 ' The value is cleared before the data source changes. A DataGridViewComboBoxCell

@@ -322,9 +322,13 @@ Partial Public Class POSSalesForm
                 UnitCell.DisplayMember = DbColumns.UnitName
                 UnitCell.ValueMember = DbColumns.UnitName
                 UnitCell.DataSource = gud2
-                ' ValueMember is UnitName, so DefaultUnit must match one of the UnitName entries
-                ' bound above.
-                UnitCell.Value = gud.DefaultUnit
+                ' ValueMember is UnitName; a default unit missing from the list falls back to the
+                ' product's own unit.
+                Dim UnitValue As String = gud.Unit
+                For Each pu In gud2
+                    If pu.UnitName = gud.DefaultUnit Then UnitValue = gud.DefaultUnit
+                Next
+                UnitCell.Value = UnitValue
             Else
                 UnitCell = CType(Row.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
                 UnitCell.DataSource = Nothing

@@ -403,14 +403,19 @@ Partial Public Class ProductDetailForm
                     BaseUnit.ProductNo = ResultProduct.ProductNo
                     BaseUnit.UnitName = ResultProduct.Unit
                     ProductUnits.Insert(0, BaseUnit)
+                    ' The product's default unit is selected, not necessarily the base unit; a
+                    ' default unit missing from the list falls back to the product's own unit.
+                    Dim UnitValue As String = ResultProduct.Unit
+                    For Each pu In ProductUnits
+                        If pu.UnitName = ResultProduct.DefaultUnit Then UnitValue = ResultProduct.DefaultUnit
+                    Next
                     With CType(.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
                         .ReadOnly = False
                         .DataSource = Nothing
                         .DisplayMember = DbColumns.UnitName
                         .ValueMember = DbColumns.UnitName
                         .DataSource = ProductUnits
-                        ' The product's default unit is selected, not necessarily the base unit.
-                        .Value = ResultProduct.DefaultUnit
+                        .Value = UnitValue
                     End With
                 Else
                     With CType(.Cells(UnitColumn.Index), DataGridViewComboBoxCell)

@@ -225,10 +225,13 @@ Partial Public Class ProductionForm
 					cbm.DisplayMember = UnitName
 					cbm.ValueMember = UnitName
 					cbm.DataSource = PdtUnit
-					' Set after binding so the value is matched against the new list; DefaultUnit
-					' must equal one of the UnitName entries or the grid raises a data error for
-					' the cell.
-					cbm.Value = Pdt.DefaultUnit
+					' Set after binding so the value is matched against the new list; a default
+					' unit missing from the list falls back to the product's own unit.
+					Dim UnitValue As String = Pdt.Unit
+					For Each pu In PdtUnit
+						If pu.UnitName = Pdt.DefaultUnit Then UnitValue = Pdt.DefaultUnit
+					Next
+					cbm.Value = UnitValue
 				Else
 					Dim cbUnit As DataGridViewComboBoxCell = CType(.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
 					cbUnit.DataSource = Nothing
@@ -308,7 +311,12 @@ Partial Public Class ProductionForm
                     cbm.DisplayMember = UnitName
                     cbm.ValueMember = UnitName
                     cbm.DataSource = PdtUnit
-                    cbm.Value = Pdt.DefaultUnit
+                    ' A default unit missing from the list falls back to the product's own unit.
+                    Dim UnitValue As String = Pdt.Unit
+                    For Each pu In PdtUnit
+                        If pu.UnitName = Pdt.DefaultUnit Then UnitValue = Pdt.DefaultUnit
+                    Next
+                    cbm.Value = UnitValue
                 Else
                     Dim cbUnit As DataGridViewComboBoxCell = CType(.Cells(UnitColumn1.Index), DataGridViewComboBoxCell)
                     cbUnit.DataSource = Nothing

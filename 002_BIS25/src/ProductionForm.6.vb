@@ -21,10 +21,10 @@ Partial Public Class ProductionForm
                 Dim q = SQL.SelectTable(Of BillOfMaterialDetail)(DbColumns.BillOfMaterialNo, DirectCast(browse.SelectedObject, BillOfMaterial).BillOfMaterialNo, "")
                 If q.Count > 0 Then
                     For Each item In q
-                        Dim i = VDataGridView1.Rows.Add
-                        Dim row = VDataGridView1.Rows(i)
                         Dim p = SQL.SelectObject(Of Product)(DbColumns.ProductNo, item.ProductNo, "")
                         If p IsNot Nothing Then
+                            Dim i = VDataGridView1.Rows.Add
+                            Dim row = VDataGridView1.Rows(i)
                             row.Cells(ProductNoColumn.Index).Value = item.ProductNo
                             row.Cells(ProductIDColumn.Index).Value = p.ProductID
                             ' Component quantity scales with the entered quantity: a bill line of
@@ -113,7 +113,12 @@ Partial Public Class ProductionForm
                         o.DisplayMember = DbColumns.UnitName
                         o.ValueMember = DbColumns.UnitName
                         o.DataSource = ck
-                        o.Value = pri.DefaultUnit
+                        ' A default unit missing from the list falls back to the product's own unit.
+                        Dim UnitValue As String = pri.Unit
+                        For Each pu In ck
+                            If pu.UnitName = pri.DefaultUnit Then UnitValue = pri.DefaultUnit
+                        Next
+                        o.Value = UnitValue
                     End If
                     ' The finished product takes the entered quantity unscaled; only component
                     ' lines are multiplied.

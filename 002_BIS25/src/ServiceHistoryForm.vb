@@ -104,7 +104,12 @@ Public Class ServiceHistoryForm
                 UnitCell.DisplayMember = DbColumns.UnitName
                 UnitCell.ValueMember = DbColumns.UnitName
                 UnitCell.DataSource = lstUnit
-                UnitCell.Value = oProduct.DefaultUnit
+                ' A default unit missing from the list falls back to the product's own unit.
+                Dim UnitValue As String = oProduct.Unit
+                For Each pu In lstUnit
+                    If pu.UnitName = oProduct.DefaultUnit Then UnitValue = oProduct.DefaultUnit
+                Next
+                UnitCell.Value = UnitValue
             Else
                 ' Without a unit, the cell gets a single empty unit so it still has a valid item,
                 ' and it is locked.

@@ -250,9 +250,12 @@ Partial Public Class ServiceWorkOrderForm
                 UnitCB.DisplayMember = DbColumns.UnitName
                 UnitCB.ValueMember = DbColumns.UnitName
                 UnitCB.DataSource = ProductUnitList
-                ' DefaultUnit has to match a UnitName in the bound list. Otherwise the grid raises
-                ' a DataError for this cell.
-                UnitCB.Value = Product.DefaultUnit
+                ' A default unit missing from the list falls back to the product's own unit.
+                Dim UnitValue As String = Product.Unit
+                For Each pu In ProductUnitList
+                    If pu.UnitName = Product.DefaultUnit Then UnitValue = Product.DefaultUnit
+                Next
+                UnitCB.Value = UnitValue
 
                 If Product.Unit <> Product.DefaultUnit Then
                     Dim dis = (From n In ProductUnitList Where n.UnitName = Product.Unit Select n)

@@ -123,7 +123,12 @@ Partial Public Class ServiceWorkOrderForm
                     UnitCombobox.ValueMember = DbColumns.UnitName
                     UnitCombobox.DataSource = ListProductUnit
 
-                    UnitCombobox.Value = SelectedProduct.DefaultUnit
+                    ' A default unit missing from the list falls back to the product's own unit.
+                    Dim UnitValue As String = SelectedProduct.Unit
+                    For Each pu In ListProductUnit
+                        If pu.UnitName = SelectedProduct.DefaultUnit Then UnitValue = SelectedProduct.DefaultUnit
+                    Next
+                    UnitCombobox.Value = UnitValue
 
                     ' ConvertionValue is always 1 here, so the divisor has no effect. First throws
                     ' if no entry matches, but the base unit inserted at index 0 always carries

@@ -445,6 +445,11 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                     ' always offered first, even when the product has no extra units.
                     PU.Insert(0, DefaultProductUnit)
 
+                    ' A default unit missing from the list falls back to the product's own unit.
+                    Dim UnitValue As String = product.Unit
+                    For Each ListedUnit In PU
+                        If ListedUnit.UnitName = product.DefaultUnit Then UnitValue = product.DefaultUnit
+                    Next
                     With CType(.Cells(SWODetailUnitColumn.Index), DataGridViewComboBoxCell)
                         ' The source is cleared before the members are set, and the new list is
                         ' attached last.
@@ -452,7 +457,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                         .DisplayMember = DbColumns.UnitName
                         .ValueMember = DbColumns.UnitName
                         .DataSource = PU
-                        .Value = product.DefaultUnit
+                        .Value = UnitValue
                     End With
 
                     ' The price is scaled to the default unit. For example, SalesPrice 5,000 with

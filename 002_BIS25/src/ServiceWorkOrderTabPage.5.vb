@@ -108,7 +108,12 @@ Partial Public Class ServiceWorkOrderTabPage
                     cd.DisplayMember = DbColumns.UnitName
                     cd.ValueMember = DbColumns.UnitName
                     cd.DataSource = listProdUnit
-                    cd.Value = iprod.DefaultUnit
+                    ' A default unit missing from the list falls back to the product's own unit.
+                    Dim UnitValue As String = iprod.Unit
+                    For Each pu In listProdUnit
+                        If pu.UnitName = iprod.DefaultUnit Then UnitValue = iprod.DefaultUnit
+                    Next
+                    cd.Value = UnitValue
                     If iprod.Unit <> iprod.DefaultUnit Then
                         Dim lstUnit = From t In listProdUnit Where t.UnitName = iprod.Unit.Trim Select t
 
