@@ -344,5 +344,6 @@ Public Class PromoForm
             barisX.Cells(FormulaColumn.Index).Value = FormData.DiscountFormulaMultiTypeTextBox.Text
             barisX.Cells(DescriptionColumn.Index).Value = FormData.DescriptionMultiTypeTextBox.Text
         End If
+        FormData.Dispose()
     End Sub
 End Class
