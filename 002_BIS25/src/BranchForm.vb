@@ -99,8 +99,7 @@ Public Class BranchForm
         BindRegionToComboBox(RegionMultiColumnComboBox, DBObject.OfType(Of ZENTAVIO.Region).ToList)
         ' Item 0 is price level 1. This is the default until an edited record sets its own level.
         SalesPriceLevelMultiColumnComboBox.SelectedIndex = 0
-        ' In Edit and View, NextButton is set again below to follow SaveButton, which overrides
-        ' this.
+        ' A dialog takes one save per opening, so Next stays off in every state.
         If IsDialog Then
             NextButton.Enabled = False
         End If
@@ -109,7 +108,7 @@ Public Class BranchForm
         ' database by that number.
         If _state = StatusForm.Edit Then
             SaveButton.Enabled = SQL.CanUpdate(76, ZENTAVIO.AlriVio.Query.ObjectTypes.Form)
-            NextButton.Enabled = SaveButton.Enabled
+            NextButton.Enabled = SaveButton.Enabled AndAlso Not IsDialog
             Dim LoadedBranch = SQL.SelectObject(Of Branch)(ZENTAVIO.AlriVio.DbColumns.BranchNo, _EditedObject.BranchNo, "")
             If LoadedBranch IsNot Nothing Then
                 _EditedObject = LoadedBranch

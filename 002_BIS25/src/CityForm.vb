@@ -96,11 +96,9 @@ Public Class CityForm
         ' then read again from the database. Add state loads nothing and leaves the name empty.
         If _state = StatusForm.Edit Then
             SaveButton.Enabled = SQL.CanUpdate(ZENTAVIO.AlriVio.Query.ModuleItemTypes.City, ZENTAVIO.AlriVio.Query.ObjectTypes.Module)
-            NextButton.Enabled = SaveButton.Enabled
-            Dim LoadedObj As ZENTAVIO.City = SQL.SelectObject(Of ZENTAVIO.City)(ZENTAVIO.AlriVio.DbColumns.CityNo, _EditedObject.CityNo, "")
-            If LoadedObj IsNot Nothing Then
-                _EditedObject = LoadedObj
-            End If
+            NextButton.Enabled = SaveButton.Enabled AndAlso Not IsDialog
+            Dim LoadedCity = SQL.SelectObject(Of ZENTAVIO.City)(ZENTAVIO.AlriVio.DbColumns.CityNo, _EditedObject.CityNo, "")
+            If LoadedCity IsNot Nothing Then _EditedObject = LoadedCity
             CategoryNameMultiTypeTextBox.Text = _EditedObject.CityName
         ElseIf _state = StatusForm.View Then
             If Not _EditedUserLog Is Nothing Then

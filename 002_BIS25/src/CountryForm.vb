@@ -107,7 +107,7 @@ Public Class CountryForm
         End If
         If _state = StatusForm.Edit Then
             SaveButton.Enabled = SQL.CanUpdate(79, ObjectTypes.Menu)
-            NextButton.Enabled = SaveButton.Enabled
+            NextButton.Enabled = SaveButton.Enabled AndAlso Not IsDialog
             ' Edit needs only CountryNo set on EditedObject, since the full record is re-read
             ' here. EditedObject must not be Nothing in Edit.
             Dim LoadedObj As Country = SQL.SelectObject(Of Country)(DbColumns.CountryNo, _EditedObject.CountryNo, "")

@@ -204,7 +204,7 @@ Public Class CustomerDownPaymentForm
 
     Private Sub LoadData(ByVal obj As CustomerDownPayment)
         SaveButton.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.ChangeCustomerDP, ObjectTypes.OtherModule)
-        NextButton.Enabled = SaveButton.Enabled
+        NextButton.Enabled = SaveButton.Enabled AndAlso Not IsDialog
         SavePrintToolStripMenuItem.Enabled = SaveButton.Enabled
         InfoLabel.Visible = True
         InfoLabel.Text = "Created By: " & obj.CreatedBy & " On " & obj.CreatedOn.ToString("dd-MM-yy HH:mm:ss")

@@ -62,8 +62,9 @@ Public Class ProvinceForm
         If _state = StatusForm.Edit Then
             ' Both Save and Next depend on the update right, so a user without it can only view.
             SaveButton.Enabled = SQL.CanUpdate(78, ZENTAVIO.AlriVio.Query.ObjectTypes.InputData)
-            NextButton.Enabled = SaveButton.Enabled
-            _EditedObject = SQL.SelectObject(Of ZENTAVIO.Province)(ZENTAVIO.AlriVio.DbColumns.ProvinceNo, _EditedObject.ProvinceNo, "")
+            NextButton.Enabled = SaveButton.Enabled AndAlso Not IsDialog
+            Dim oLoaded As ZENTAVIO.Province = SQL.SelectObject(Of ZENTAVIO.Province)(ZENTAVIO.AlriVio.DbColumns.ProvinceNo, _EditedObject.ProvinceNo, "")
+            If oLoaded IsNot Nothing Then _EditedObject = oLoaded
             CategoryNameMultiTypeTextBox.Text = _EditedObject.ProvinceName
         ElseIf _state = StatusForm.View Then
             If _EditedUserLog IsNot Nothing Then
