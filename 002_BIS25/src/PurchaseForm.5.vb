@@ -44,7 +44,7 @@ Partial Public Class PurchaseForm
 
     ''' <summary>
     ''' With confirmation on, answering No cancels the delete and keeps the DP number reserved.
-    ''' Otherwise the DP number in the current row of VDataGridView1 is removed from _SelectedDP so
+    ''' Otherwise the DP number in the row being deleted is removed from _SelectedDP so
     ''' it can be chosen again.
     ''' </summary>
     Private Sub DPVDataGridView_UserDeletingRow(sender As Object, e As DataGridViewRowCancelEventArgs) Handles DPVDataGridView.UserDeletingRow
@@ -52,12 +52,12 @@ Partial Public Class PurchaseForm
             If MessageBox.ShowUserDeletingRowWarning() = MsgBoxResult.No Then
                 e.Cancel = True
             Else
-                If VDataGridView1.CurrentRow.Cells(DPNoColumn.Index).Value IsNot Nothing Then
-                    _SelectedDP.Remove(VDataGridView1.CurrentRow.Cells(DPNoColumn.Index).Value.ToString)
+                If e.Row.Cells(DPNoColumn.Index).Value IsNot Nothing Then
+                    _SelectedDP.Remove(e.Row.Cells(DPNoColumn.Index).Value.ToString)
                 End If
             End If
-        ElseIf VDataGridView1.CurrentRow.Cells(DPNoColumn.Index).Value IsNot Nothing Then
-            _SelectedDP.Remove(VDataGridView1.CurrentRow.Cells(DPNoColumn.Index).Value.ToString)
+        ElseIf e.Row.Cells(DPNoColumn.Index).Value IsNot Nothing Then
+            _SelectedDP.Remove(e.Row.Cells(DPNoColumn.Index).Value.ToString)
         End If
     End Sub
 
