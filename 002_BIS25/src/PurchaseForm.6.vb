@@ -83,7 +83,9 @@ Partial Public Class PurchaseForm
                         VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag = InputVoucherForm.RowSN
                         VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = InputVoucherForm.RowSN.Count
                         AllRowSN.AddRange(InputVoucherForm.RowSN)
+                        CalculateRow(e.RowIndex)
                         AllRowVoucher = AllRowSN
+                        CalculateTotal()
                     End If
                     InputVoucherForm.Dispose()
                 End If
