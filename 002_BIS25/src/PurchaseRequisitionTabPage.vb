@@ -126,7 +126,7 @@ Public Class PurchaseRequisitionTabPage
                     If GridView1.IsGroupRow(I) Then Continue For
                     ls.Add(GridView1.GetRow(I))
                 Next
-            Else
+            ElseIf GridView1.GetFocusedRow IsNot Nothing Then
                 ls.Add(GridView1.GetFocusedRow)
             End If
         Else
