@@ -4,6 +4,7 @@ Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.Grid
 Imports ZENTAVIO.AlriVio.Query
 Imports DevExpress.Utils.Menu
+Imports System.Text.RegularExpressions
 
 Public Class QueryTabPage
     Implements TabPageInterface
@@ -22,17 +23,17 @@ Public Class QueryTabPage
                 Return
             End If
 
-            If InStr(QueryMultiTypeTextBox.Text, "insert", CompareMethod.Text) > 0 Then
+            If Regex.IsMatch(QueryMultiTypeTextBox.Text, "\binsert\b", RegexOptions.IgnoreCase) Then
                 If Not IsInitializing Then SetStatusReady()
                 Return
             End If
 
-            If InStr(QueryMultiTypeTextBox.Text, "update", CompareMethod.Text) > 0 Then
+            If Regex.IsMatch(QueryMultiTypeTextBox.Text, "\bupdate\b", RegexOptions.IgnoreCase) Then
                 If Not IsInitializing Then SetStatusReady()
                 Return
             End If
 
-            If InStr(QueryMultiTypeTextBox.Text, "delete", CompareMethod.Text) > 0 Then
+            If Regex.IsMatch(QueryMultiTypeTextBox.Text, "\bdelete\b", RegexOptions.IgnoreCase) Then
                 If Not IsInitializing Then SetStatusReady()
                 Return
             End If
