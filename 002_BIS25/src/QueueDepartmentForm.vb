@@ -19,6 +19,7 @@ Public Class QueueDepartmentForm
     Private _EditedUserLog As UserLog
     Private _state As StatusForm = StatusForm.None
     Private _IsDialog As Boolean = False
+    Private _HasSaved As Boolean = False
 
     Sub New()
 
@@ -95,8 +96,8 @@ Public Class QueueDepartmentForm
     End Sub
 
     Private Sub CategoryForm_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' Only a successful save closes with OK, so Close and the window button skip the refresh.
-        If Me.DialogResult = DialogResult.OK Then
+        ' The list is refreshed when any save succeeded, however the form is closed.
+        If Me.DialogResult = DialogResult.OK OrElse _HasSaved Then
             RefreshQueueDepartment()
         End If
     End Sub
@@ -112,8 +113,7 @@ Public Class QueueDepartmentForm
 
         If IsDialog Then
 
-            ' The Edit and View branches below set NextButton.Enabled again, so this only holds
-            ' for other states.
+            ' A dialog takes one save per opening, so Next stays off in every state.
             NextButton.Enabled = False
 
         End If
@@ -121,11 +121,12 @@ Public Class QueueDepartmentForm
         If _state = StatusForm.Edit Then
 
             SaveButton.Enabled = SQL.CanUpdate(77, Query.ObjectTypes.Menu)
-            NextButton.Enabled = SaveButton.Enabled
+            NextButton.Enabled = SaveButton.Enabled AndAlso Not IsDialog
 
             ' Edit mode needs EditedObject set with its QueueDepartmentNo before the form loads;
-            ' the record is then re-read so the fields show stored data.
-            _EditedObject = SQL.SelectObject(Of QueueDepartment)(DbColumns.QueueDepartmentNo, _EditedObject.QueueDepartmentNo, "")
+            ' the record is then re-read, when it still exists, so the fields show stored data.
+            Dim storedObject = SQL.SelectObject(Of QueueDepartment)(DbColumns.QueueDepartmentNo, _EditedObject.QueueDepartmentNo, "")
+            If storedObject IsNot Nothing Then _EditedObject = storedObject
 
             DepartmentNameMultiTypeTextBox.Text = _EditedObject.QueueDepartmentName
             StartingNumberMultiTypeTextBox.Text = _EditedObject.StartingNumber
@@ -271,6 +272,7 @@ Public Class QueueDepartmentForm
             End If
 
             If Succeed Then
+                _HasSaved = True
                 If IsNext Then
                     ' Continuing clears only the name; the numbers and code stay for the next
                     ' entry.
