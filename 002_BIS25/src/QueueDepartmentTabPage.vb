@@ -199,7 +199,7 @@ Public Class QueueDepartmentTabPage
                         End If
                     Next
                 Else
-                    RowList.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then RowList.Add(GridView1.GetFocusedRow)
                 End If
             Else
                 For Each RowCount In GridView1.GetSelectedRows
