@@ -215,7 +215,7 @@ Partial Public Class PurchaseOrderForm
                 Dim ProductRow As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
                 ' Header group products cannot be order lines, so the row is cleared and removed.
                 ' RowsRemoved then refreshes the totals.
-                If ProductRow.ProductTypeNo <> EnumProductType.Group Then
+                If ProductRow Is Nothing OrElse ProductRow.ProductTypeNo <> EnumProductType.Group Then
                     VDataGridView1.NotifyCurrentCellDirty(True)
                     UpdateRow(e.RowIndex, ProductRow, Nothing, Nothing)
                     VDataGridView1.NotifyCurrentCellDirty(False)

@@ -417,7 +417,7 @@ Public Class ReceivedItemsForm
             Dim SF As New ReportForm
             SF.InvoiceType = ReportForm.InvoiceTypes.ReceivedItem
             SF.IsInvoice = True
-            SF.InvoiceNo = ReportNo
+            SF.InvoiceNo = InvoiceNoText
             SF.ReportPath = ReportPath
 
 
@@ -653,6 +653,7 @@ Public Class ReceivedItemsForm
                 End If
             End If
         End If
+        If e.Cancel Then Exit Sub
         ' Rows without serials, and combination rows whose Tag is a DataTable, have nothing to
         ' release.
         If e.Row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
@@ -752,7 +753,7 @@ Public Class ReceivedItemsForm
                     Dim Prod As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
                     ' Type 3 products cannot be entered by typing their ID; the row is removed
                     ' instead.
-                    If Not Prod.ProductTypeNo = 3 Then
+                    If Prod Is Nothing OrElse Not Prod.ProductTypeNo = 3 Then
                         VDataGridView1.NotifyCurrentCellDirty(True)
                         UpdateRow(e.RowIndex, Prod, Nothing, Nothing)
 
@@ -763,7 +764,8 @@ Public Class ReceivedItemsForm
                         VDataGridView1.Rows(e.RowIndex).Cells(PriceColumn.Index).Value = 0
                     Else
                         VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value = Nothing
-                        VDataGridView1.Rows.Remove(VDataGridView1.CurrentRow)
+                        Dim RemRow As DataGridViewRow = VDataGridView1.CurrentRow
+                        Me.BeginInvoke(New MethodInvoker(Sub() VDataGridView1.Rows.Remove(RemRow)))
                     End If
 
                 End If
@@ -876,6 +878,7 @@ Public Class ReceivedItemsForm
         If _State = StatusForm.Add Then
             If Me._SelectedPO.Count > 0 Then
                 VDataGridView1.Rows.Clear()
+                AllRowSN.Clear()
                 _SelectedPO.Clear()
             End If
         End If
@@ -906,6 +909,7 @@ Public Class ReceivedItemsForm
             _SelectedPO.AddRange(Browser.CheckedObjects.ToArray)
 
             VDataGridView1.Rows.Clear()
+            AllRowSN.Clear()
 
             Dim Counter As Integer = 0
             For Counter = 0 To _SelectedPO.Count - 1
