@@ -173,7 +173,7 @@ Public Class ReceivingTabPage
                     ListOfRow.Add(GridView1.GetRow(row))
                 Next
             Else
-                ListOfRow.Add(GridView1.GetFocusedRow())
+                If GridView1.GetFocusedRow() IsNot Nothing Then ListOfRow.Add(GridView1.GetFocusedRow())
             End If
         Else
             For Each row In GridView1.GetSelectedRows()
