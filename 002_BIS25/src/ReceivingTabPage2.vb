@@ -207,7 +207,7 @@ Public Class ReceivingTabPage2
                     If GridView1.IsGroupRow(Item) Then Continue For
                     tempListObject.Add(GridView1.GetRow(Item))
                 Next
-            Else
+            ElseIf GridView1.GetFocusedRow IsNot Nothing Then
                 tempListObject.Add(GridView1.GetFocusedRow)
             End If
         Else
