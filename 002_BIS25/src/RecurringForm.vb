@@ -13,7 +13,7 @@ Public Class RecurringForm
             _Recurring = SQL.ConvertToObject(Of ZENTAVIO.RecurringDetail)(obj)
         ElseIf TypeOf obj Is DataRowView Then
             _Recurring = SQL.ConvertToObject(Of ZENTAVIO.RecurringDetail)(DirectCast(obj, DataRowView).Row)
-        ElseIf TypeOf obj Is Recurring Then
+        ElseIf TypeOf obj Is RecurringDetail Then
             _Recurring = DirectCast(obj, ZENTAVIO.RecurringDetail)
         End If
 
@@ -369,6 +369,7 @@ Public Class RecurringForm
                     _Detail.DueDate = mrow.Cells(DueDateColumn.Index).Value
                     _Detail.Amount = mrow.Cells(AmountColumn.Index).Value
                     _Detail.IsStop = mrow.Cells(IsStopColumn.Index).Value
+                    _Detail.IsProceed = mrow.Cells(IsExecuteColumn.Index).Value
                     _ListOfDetail.Add(_Detail)
                 End If
             Next
