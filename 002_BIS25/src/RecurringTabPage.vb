@@ -189,7 +189,7 @@ Public Class RecurringTabPage
                     End If
                     ids.Add(GridView1.GetRow(i))
                 Next
-            Else
+            ElseIf GridView1.GetFocusedRow IsNot Nothing Then
                 ids.Add(GridView1.GetFocusedRow)
             End If
         Else
