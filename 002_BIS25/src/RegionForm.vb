@@ -9,6 +9,7 @@ Public Class RegionForm
     End Enum
     Private _EditedObject As ZENTAVIO.Region
     Private _EditedUserLog As ZENTAVIO.UserLog
+    Private _HasSaved As Boolean = False
 
     Private _State As StatusForm = StatusForm.None
     Public Event StatusFormChanged(sender As Object, e As StatusForm)
@@ -78,9 +79,9 @@ Public Class RegionForm
         End If
     End Sub
     Private Sub RegionForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The region list is refreshed only after a successful save, which closes the form with
-        ' OK.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The region list is refreshed whenever at least one region was saved while the form was
+        ' open.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshRegion()
         End If
     End Sub
@@ -200,6 +201,7 @@ Public Class RegionForm
                 Saved = SQL.SaveRegion(Obj, xElmt, False)
             End If
             If Saved Then
+                _HasSaved = True
                 If IsNext Then
                     ' On Yes the form stays open in Add mode with cleared fields and a newly
                     ' proposed code; on No it closes with OK.
@@ -234,6 +236,7 @@ Public Class RegionForm
     ''' record, so an Add can silently become an edit.
     ''' </summary>
     Private Sub RegionIDMultiTypeTextBox_LostFocus(sender As Object, e As EventArgs) Handles RegionIDMultiTypeTextBox.LostFocus
+        If _State = StatusForm.View Then Exit Sub
         Dim CheckRegion = SQL.SelectObject(Of ZENTAVIO.Region)(DbColumns.RegionID, Me.RegionIDMultiTypeTextBox.Text.Trim, "")
         If CheckRegion IsNot Nothing Then
             Me.Status = StatusForm.Edit
