@@ -155,7 +155,7 @@ Public Class RegionTabPage
                     If GridView1.IsGroupRow(i) Then Continue For
                     selectedObjects.Add(GridView1.GetRow(i))
                 Next
-            Else
+            ElseIf GridView1.GetFocusedRow IsNot Nothing Then
                 selectedObjects.Add(GridView1.GetFocusedRow)
             End If
         Else
