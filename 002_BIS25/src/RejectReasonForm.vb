@@ -28,6 +28,7 @@ Public Class RejectReasonForm
     End Property
 
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Property Status As StatusForm
         Get
             Return _state
@@ -61,8 +62,8 @@ Public Class RejectReasonForm
     End Sub
 
     Private Sub TicketCategoryForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The list refreshes only on an OK close; Cancel skips it.
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        ' The list refreshes on an OK close, or on any close after a record was saved with Next.
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshRejectReason()
         End If
     End Sub
@@ -183,6 +184,7 @@ Public Class RejectReasonForm
             If IsSuccess Then
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Me.Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()
