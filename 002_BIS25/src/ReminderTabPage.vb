@@ -118,7 +118,7 @@ Public Class ReminderTabPage
         ' exists yet, meaning the next sale has not been created. In any other state the click
         ' does nothing and shows no message.
         If (Penj.RecurringDate IsNot Nothing) AndAlso Penj.RecurringSalesNo Is Nothing Then
-            Dim result = MessageBox.ShowCancelRecurringWarning(Penj.RecurringSalesNo)
+            Dim result = MessageBox.ShowCancelRecurringWarning(Penj.SalesNo)
             If result = MsgBoxResult.Yes Then
                 ' Flags the sale with Penj.SalesNo as cancelled for recurrence, then reloads so it
                 ' leaves the reminder list.
