@@ -166,13 +166,17 @@ Public Class ReportTabPage
                 ' The category restriction is applied in memory on the default view. For example,
                 ' with ReportCategoryNo 7 the filter reads "<ReportCategoryNo column>=7", with the
                 ' number inserted unquoted.
-                Dim dataview As DataView = data4.DefaultView
-                dataview.RowFilter = BISFramework.DbColumns.ReportCategoryNo & "=" & row.ReportCategoryNo
+                If data4 Is Nothing Then
+                    GridControl2.DataSource = New DataTable()
+                Else
+                    Dim dataview As DataView = data4.DefaultView
+                    dataview.RowFilter = BISFramework.DbColumns.ReportCategoryNo & "=" & row.ReportCategoryNo
 
-                ' ToTable copies only the rows that pass the filter. The grid binds to a table
-                ' holding just this category's reports, not to the unfiltered data4.
-                Dim data0 As DataTable = dataview.ToTable
-                GridControl2.DataSource = data0
+                    ' ToTable copies only the rows that pass the filter. The grid binds to a table
+                    ' holding just this category's reports, not to the unfiltered data4.
+                    Dim data0 As DataTable = dataview.ToTable
+                    GridControl2.DataSource = data0
+                End If
             End If
 
             GridView2.OptionsView.ColumnAutoWidth = True
