@@ -170,7 +170,7 @@ Public Sub DeleteObject(ByVal IsFromKeyPress As Boolean) Implements TabPageInter
                 Next
             Else
                 'Cara single row
-                ListData.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ListData.Add(GridView1.GetFocusedRow)
 
             End If
         Else
