@@ -132,7 +132,14 @@ Public Class RestoreDBForm
 
         ' The extracted file sits next to the backup and is deleted again after a successful
         ' restore or when an exception is caught.
-        Dim UnzipPath As String = UnzipArchive(BackupPathVTextbox.Text)
+        Dim UnzipPath As String = ""
+        Try
+            UnzipPath = UnzipArchive(BackupPathVTextbox.Text)
+        Catch ex As Exception
+            Cursor = Cursors.Default
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
 
         If CreateNewRadioButton.Checked Then
 
