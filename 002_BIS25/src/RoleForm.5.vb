@@ -265,9 +265,9 @@ Partial Public Class RoleForm
                 AuthoritySalesReturnMaxMultiTypeTextBox.Text = "0"
             End If
             ' This grid and the checkbox below take the role number and IsAllRole from
-            ' _EditedObject, not from the snapshot's Role.
-            AllowedRoleVDataGridView.DataSource = SQL.CreateRoleAllowedRoleUpdate(_EditedObject.RoleNo, ListAllowedRole)
-            AllRoleCheckBox.Checked = _EditedObject.IsAllRole
+            ' the snapshot's Role.
+            AllowedRoleVDataGridView.DataSource = SQL.CreateRoleAllowedRoleUpdate(ObjHisRole.RoleNo, ListAllowedRole)
+            AllRoleCheckBox.Checked = ObjHisRole.IsAllRole
         End If
     End Sub
     ''' <summary>
