@@ -152,6 +152,8 @@ Public Class RoleTabPage : Implements TabPageInterface
             If MessageBox.ShowDeletePrompt = MsgBoxResult.No Then
                 Exit Sub
             End If
+        Else
+            Exit Sub
         End If
         Dim IsSuccess As Boolean = False
         Dim TagItems As New List(Of Object)
