@@ -12,6 +12,7 @@ Public Class RoomForm
 
     Private _EditedObject As Room
     Private _EditedUserLog As UserLog
+    Private _RoomsSaved As Boolean = False
     Public Property EditedUserLog() As UserLog
         Get
             Return _EditedUserLog
@@ -46,7 +47,7 @@ Public Class RoomForm
     End Property
 
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
-        ' Close always ends with Cancel, so rooms are not refreshed.
+        ' Close always ends with Cancel. Rooms are refreshed only if a room was saved earlier.
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
@@ -65,7 +66,7 @@ Public Class RoomForm
     End Sub
     Private Sub CategoryForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Rooms are refreshed only when the dialog closed after a successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _RoomsSaved Then
             BISGlobalFunction.RefreshRooms()
         End If
     End Sub
@@ -265,6 +266,7 @@ Public Class RoomForm
                     result = SQL.SaveRoom(objTmp, _SalesPrice, xelementRoom, False)
                 End If
                 If result Then
+                    _RoomsSaved = True
                     If IsNext Then
                         ' Yes keeps the dialog open in Add mode with cleared fields for another
                         ' room. No closes it with OK.
