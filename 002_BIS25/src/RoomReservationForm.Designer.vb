@@ -214,7 +214,7 @@ Partial Class RoomReservationForm
         '
         'FinishedDateTimePicker
         '
-        Me.FinishedDateTimePicker.CustomFormat = "dd-MMMM-yyyy / hh:mm:ss"
+        Me.FinishedDateTimePicker.CustomFormat = "dd-MMMM-yyyy / HH:mm:ss"
         Me.FinishedDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.FinishedDateTimePicker.Location = New System.Drawing.Point(150, 146)
         Me.FinishedDateTimePicker.Name = "FinishedDateTimePicker"
@@ -235,7 +235,7 @@ Partial Class RoomReservationForm
         '
         'StartDateTimePicker
         '
-        Me.StartDateTimePicker.CustomFormat = "dd-MMMM-yyyy / hh:mm:ss"
+        Me.StartDateTimePicker.CustomFormat = "dd-MMMM-yyyy / HH:mm:ss"
         Me.StartDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.StartDateTimePicker.Location = New System.Drawing.Point(150, 120)
         Me.StartDateTimePicker.Name = "StartDateTimePicker"

@@ -150,7 +150,7 @@ Partial Class ShippingForm2
         '
         Me.ArrivalDateTimePicker.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.ArrivalDateTimePicker.Checked = False
-        Me.ArrivalDateTimePicker.CustomFormat = "dd-MMMM-yyyy hh:mm:ss"
+        Me.ArrivalDateTimePicker.CustomFormat = "dd-MMMM-yyyy HH:mm:ss"
         Me.ArrivalDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.ArrivalDateTimePicker.Location = New System.Drawing.Point(682, 44)
         Me.ArrivalDateTimePicker.Name = "ArrivalDateTimePicker"
@@ -162,7 +162,7 @@ Partial Class ShippingForm2
         '
         Me.DepartureDateTimePicker.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.DepartureDateTimePicker.Checked = False
-        Me.DepartureDateTimePicker.CustomFormat = "dd-MMMM-yyyy hh:mm:ss"
+        Me.DepartureDateTimePicker.CustomFormat = "dd-MMMM-yyyy HH:mm:ss"
         Me.DepartureDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DepartureDateTimePicker.Location = New System.Drawing.Point(682, 15)
         Me.DepartureDateTimePicker.Name = "DepartureDateTimePicker"

@@ -128,7 +128,7 @@ Partial Class TableReservationForm
         '
         'FinishedDateTimePicker
         '
-        Me.FinishedDateTimePicker.CustomFormat = "dd-MMMM-yyyy / hh:mm:ss"
+        Me.FinishedDateTimePicker.CustomFormat = "dd-MMMM-yyyy / HH:mm:ss"
         Me.FinishedDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.FinishedDateTimePicker.Location = New System.Drawing.Point(150, 147)
         Me.FinishedDateTimePicker.Name = "FinishedDateTimePicker"
@@ -149,7 +149,7 @@ Partial Class TableReservationForm
         '
         'StartDateTimePicker
         '
-        Me.StartDateTimePicker.CustomFormat = "dd-MMMM-yyyy / hh:mm:ss"
+        Me.StartDateTimePicker.CustomFormat = "dd-MMMM-yyyy / HH:mm:ss"
         Me.StartDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.StartDateTimePicker.Location = New System.Drawing.Point(150, 121)
         Me.StartDateTimePicker.Name = "StartDateTimePicker"
