@@ -21,8 +21,8 @@ Public Class RoomReservationForm
         KontakMultiTypeTextBox.Clear()
         TableNoMultiColumnComboBox.SelectedIndex = -1
         StartDateTimePicker.Value = Now()
-        FinishedDateTimePicker.Checked = False
         FinishedDateTimePicker.Value = Now()
+        FinishedDateTimePicker.Checked = False
         DescriptionTextBox.Clear()
     End Sub
 

@@ -68,8 +68,8 @@ Public Class TableReservationForm
         Me.TableNoMultiColumnComboBox.SelectedIndex = -1
         Me.StartDateTimePicker.Value = Now()
         ' The end time starts unchecked, so it stays empty unless staff tick it.
-        Me.FinishedDateTimePicker.Checked = False
         Me.FinishedDateTimePicker.Value = Now()
+        Me.FinishedDateTimePicker.Checked = False
         Me.DescriptionTextBox.Clear()
     End Sub
    
