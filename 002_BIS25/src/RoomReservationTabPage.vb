@@ -30,7 +30,7 @@ Public Class RoomReservationTabPage
                 ' Only the date part of each picker is sent, as yyyy-MM-dd, so the time of day
                 ' shown in the pickers plays no part. Both ends are inclusive. If From is later
                 ' than Until, no row can match and the grid is empty.
-                wheretext = PutAndOrWhere(wheretext, DbTable.RoomReservations & "." & DbColumns.StartedOn & " >='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' And " & DbTable.RoomReservations & "." & DbColumns.StartedOn & " <= '" & UntilDateTimePicker.Value.ToString("yyyy-MM-dd") & "'")
+                wheretext = PutAndOrWhere(wheretext, DbTable.RoomReservations & "." & DbColumns.StartedOn & " >='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' And " & DbTable.RoomReservations & "." & DbColumns.StartedOn & " < '" & UntilDateTimePicker.Value.AddDays(1).ToString("yyyy-MM-dd") & "'")
             End If
             ' This must be appended after every condition, because anything added later would
             ' follow ORDER BY. It is added even when there is no date condition. Newest start
@@ -179,7 +179,7 @@ Public Class RoomReservationTabPage
                         End If
                     Next
                 Else
-                    Rowindices.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then Rowindices.Add(GridView1.GetFocusedRow)
                 End If
             Else
                 For Each r As Integer In GridView1.GetSelectedRows
