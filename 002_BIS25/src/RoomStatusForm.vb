@@ -21,6 +21,7 @@ Public Class RoomStatusForm
 
     Private _EditedUserLog As UserLog
     Private _EditedObject As RoomStatus
+    Private _SavedAndContinued As Boolean = False
     Public Property EditedUserLog As UserLog
         Get
             Return _EditedUserLog
@@ -71,7 +72,7 @@ Public Class RoomStatusForm
 
     Private Sub CustomerForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The list is refreshed only after a successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _SavedAndContinued Then
             RefreshRoomStatus()
         End If
     End Sub
@@ -186,8 +187,9 @@ Public Class RoomStatusForm
         If result Then
             If IsNext Then
                 ' Save-and-continue keeps the form open in Add mode with cleared fields.
-                ' DialogResult stays unset, so closing later with Cancel skips the refresh.
+                ' DialogResult stays unset, so the list is refreshed on close because a save happened.
                 If ShowSaveAndContinue() = MsgBoxResult.Yes Then
+                    _SavedAndContinued = True
                     Status = StatusForm.Add
                     _EditedObject = Nothing
                     ClearField()
@@ -228,6 +230,7 @@ Public Class RoomStatusForm
                 ColorLabel.BackColor = .Color
             End If
         End With
+        f.Dispose()
     End Sub
 
 End Class

@@ -232,6 +232,7 @@ Partial Public Class TableStatusForm
         If _colorDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ColorLabel.BackColor = _colorDialog.Color
         End If
+        _colorDialog.Dispose()
         _colorDialog = Nothing
     End Sub
 End Class

@@ -269,6 +269,7 @@ Public Class TherapystStatusForm
                 ColorLabel.BackColor = .Color
             End If
         End With
+        Color.Dispose()
     End Sub
 
 #End Region
