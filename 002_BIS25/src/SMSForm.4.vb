@@ -84,13 +84,13 @@ Partial Public Class SMSForm
                         End If
                         If phoneNo Is Nothing OrElse phoneNo.Trim() = "" Then
                         Else
-                            SendToTextBox.Text &= phoneNo
-                            ' A separator is added only while i is below the contact count, so the
+                            ' A separator is added before every number except the first, so the
                             ' last number gets no trailing semicolon. Example: three contacts,
                             ' each with a number, give "a;b;c".
-                            If i < _ObjKontak.Count Then
+                            If i > 1 Then
                                 SendToTextBox.Text &= ";"
                             End If
+                            SendToTextBox.Text &= phoneNo
                             i += 1
                         End If
                     Next
@@ -167,10 +167,10 @@ Partial Public Class SMSForm
                         End If
                         If phoneNo Is Nothing OrElse phoneNo.Trim() = "" Then
                         Else
-                            SendToTextBox.Text &= phoneNo
-                            If i < _ObjKontak.Count Then
+                            If i > 1 Then
                                 SendToTextBox.Text &= ";"
                             End If
+                            SendToTextBox.Text &= phoneNo
                             i += 1
                         End If
                     Next
@@ -322,10 +322,10 @@ Partial Public Class SMSForm
                             End If
                             If phoneNo Is Nothing OrElse phoneNo.Trim() = "" Then
                             Else
-                                SendToTextBox.Text &= phoneNo
-                                If i < _ObjKontak.Count Then
+                                If i > 1 Then
                                     SendToTextBox.Text &= ";"
                                 End If
+                                SendToTextBox.Text &= phoneNo
                                 i += 1
                             End If
                         Next
