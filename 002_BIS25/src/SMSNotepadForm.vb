@@ -241,7 +241,7 @@ Public Class SMSNotepadForm
             SetStatusReady()
         End If
     End Sub
-    Private Sub PesanTextBox_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub PesanTextBox_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PesanTextBox.KeyDown
         If e.Control Then
             If e.KeyCode = Keys.Enter Then
                 isCtrlEnter = True
