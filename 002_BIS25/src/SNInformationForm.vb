@@ -18,6 +18,7 @@ Public Class SNInformationForm
 
     Public Sub RefreshData()
         If Not IsInitializing Then SetStatusLoading()
+        Try
         ' An empty serial number exits before the info box is cleared. After Enter empties the
         ' field, the LostFocus refresh therefore keeps the last result on screen.
         If SNMultiTypeTextBox.Text = "" Then Exit Sub
@@ -62,7 +63,9 @@ Public Class SNInformationForm
             If Not row.Item(DbColumns.SalesPrice) Is Nothing Then SNInfoMultiTypeTextBox.Text &= "Harga: " & Format(row.Item(DbColumns.SalesPrice), MySettings.CurrencyFormat) & vbCrLf
             SNInfoMultiTypeTextBox.Text &= vbCrLf
         Next
-        If Not IsInitializing Then SetStatusReady()
+        Finally
+            If Not IsInitializing Then SetStatusReady()
+        End Try
     End Sub
 
 

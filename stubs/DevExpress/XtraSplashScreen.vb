@@ -107,8 +107,10 @@ Namespace DevExpress.XtraSplashScreen
                 _form.StartPosition = FormStartPosition.Manual
                 _form.Location = New Point(_parent.Left + (_parent.Width - _form.Width) \ 2, _parent.Top + (_parent.Height - _form.Height) \ 2)
             End If
-            _form.Show()
-            _form.Refresh()
+            ' Showing moves the focus, and a handler that runs on it may close the form again at once.
+            Dim shown = _form
+            shown.Show()
+            shown.Refresh()
         End Sub
 
         Public Sub CloseWaitForm()
