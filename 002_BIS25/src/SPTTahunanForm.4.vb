@@ -434,7 +434,7 @@ Partial Public Class SPTTahunanForm
                 .KondisiNilai = If(KondisiNilaiComboBox1771i.SelectedIndex = 0, 1, 2)
                 .SelisihPenyusutan = If(SelisihPenyusulanAmortisasiFiskalComboBox1771i.SelectedIndex = 0, 3, 4)
                 .AtauBarisDiIsiNilai = AtauBarisIniDiisiDngnNilaiCheckBox1771i.Checked
-                .AtauBarisDiIsiNilaiValue = If(AtauBaris1771IMultiTypeTextBox.Text <> "", CDec(AtauBaris1771IMultiTypeTextBox.Text), 1)
+                .AtauBarisDiIsiNilaiValue = If(AtauBaris1771IMultiTypeTextBox.Text <> "", CDec(AtauBaris1771IMultiTypeTextBox.Text), 0)
                 .TotalNilaiBarisDikali = If(TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text <> "", CDec(TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text), 1)
                 ' Uraian and SubNo must be filled in every kept row, because they are read
                 ' with .ToString without a fallback.

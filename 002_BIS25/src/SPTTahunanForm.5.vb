@@ -58,7 +58,7 @@ Partial Public Class SPTTahunanForm
             ' Skips the grid's placeholder row for new entries, which holds no account.
             If baris.IsNewRow = True Then Continue For
 
-            DataGridViewAkunAkun21771i.Rows.Add()
+            n = DataGridViewAkunAkun21771i.Rows.Add()
             DataGridViewAkunAkun21771i.Rows(n).Cells(NoAkunDataGridViewAkunAkun21771i.Index).Value = baris.Cells(NoAkunColumnDataGridViewAkunAkun1771I.Index).Value
             DataGridViewAkunAkun21771i.Rows(n).Cells(NamaAkunDataGridViewAkunAkun21771i.Index).Value = baris.Cells(NamaAkunColumnDataGridViewAkunAkun1771I.Index).Value
             ' Kept on the shown row's key as KananButton1771i keeps a chosen account, so RowEnter and Save find it.
@@ -74,7 +74,7 @@ Partial Public Class SPTTahunanForm
         For Each baris As DataGridViewRow In DataGridViewAkunAkun21771i.Rows
             If baris.IsNewRow = True Then Continue For
 
-            DataGridViewAkunAkun1771I.Rows.Add()
+            n = DataGridViewAkunAkun1771I.Rows.Add()
             DataGridViewAkunAkun1771I.Rows(n).Cells(NoAkunColumnDataGridViewAkunAkun1771I.Index).Value = baris.Cells(NoAkunDataGridViewAkunAkun21771i.Index).Value
             DataGridViewAkunAkun1771I.Rows(n).Cells(NamaAkunColumnDataGridViewAkunAkun1771I.Index).Value = baris.Cells(NamaAkunDataGridViewAkunAkun21771i.Index).Value
             n += 1
@@ -172,8 +172,8 @@ Partial Public Class SPTTahunanForm
                 index = DataGridViewAkunAkun21771i.Rows.Add()
                 With DataGridViewAkunAkun21771i.Rows(index)
 
-                    ' Shows the stored key without its final character.
-                    .Cells(NoAkunColumnDataGridViewAkunAkun1771I.Index).Value = Microsoft.VisualBasic.Left(i.AccountNo, n - 1)
+                    ' Shows the stored key without the trailing row index.
+                    .Cells(NoAkunColumnDataGridViewAkunAkun1771I.Index).Value = Microsoft.VisualBasic.Left(i.AccountNo, n - Len(e.RowIndex.ToString))
                     .Cells(NamaAkunColumnDataGridViewAkunAkun1771I.Index).Value = x.AccountName
 
                 End With
@@ -261,15 +261,16 @@ Partial Public Class SPTTahunanForm
     ''' entries with the same key stay, and readers take the latest batch.
     ''' </summary>
     Private Sub Simpan1771I()
+        Dim jumlahDisimpan As Integer = DataGridViewDenganPerhitunganIsian1771i.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow AndAlso r.Cells(DitambahDikurangColumnDataGridViewDenganPerhitunganIsian1771i.Index).Value IsNot Nothing)
         For Each baris As DataGridViewRow In DataGridViewDenganPerhitunganIsian1771i.Rows
             ' Rows without an add or subtract choice are not stored.
             If baris.IsNewRow = True Or baris.Cells(DitambahDikurangColumnDataGridViewDenganPerhitunganIsian1771i.Index).Value Is Nothing Then Continue For
             Dim skn1771i As New Spt1771IInherit
             With skn1771i
                 .No = If(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value Is Nothing, "", DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString) & barisTag.ToString
-                ' Counts every grid row except the new-row placeholder. RowEnter uses it to find
+                ' Counts the grid rows that are stored. RowEnter uses it to find
                 ' where the newest batch starts.
-                .Jlh = DataGridViewDenganPerhitunganIsian1771i.RowCount - 1
+                .Jlh = jumlahDisimpan
                 .DitambahDikurang = baris.Cells(DitambahDikurangColumnDataGridViewDenganPerhitunganIsian1771i.Index).Value.ToString
                 .Baris = If(baris.Cells(BarisColumnDataGridViewDenganPerhitunganIsian1771i.Index).Value Is Nothing, "", baris.Cells(BarisColumnDataGridViewDenganPerhitunganIsian1771i.Index).Value.ToString)
             End With
@@ -296,8 +297,8 @@ Partial Public Class SPTTahunanForm
             End If
 
             .AtauBarisDiIsiNilai = AtauBarisIniDiisiDngnNilaiCheckBox1771i.Checked
-            ' An empty box is stored as 1, and non-numeric text makes CDec throw.
-            .AtauBarisDiIsiNilaiValue = If(AtauBaris1771IMultiTypeTextBox.Text <> "", CDec(AtauBaris1771IMultiTypeTextBox.Text), 1)
+            ' An empty box is stored as 0, and non-numeric text makes CDec throw.
+            .AtauBarisDiIsiNilaiValue = If(AtauBaris1771IMultiTypeTextBox.Text <> "", CDec(AtauBaris1771IMultiTypeTextBox.Text), 0)
             .TotalNilaiBarisDikali = If(TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text <> "", CDec(TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text), 1)
         End With
         datanya.Add(skn)

@@ -88,6 +88,49 @@ Public Class SPTTahunanTests
             Assert.Equal({2D, 1D, 2D, 2D}, Part(Of List(Of ZENTAVIO.SPT1771I))(f, "listOf1771I").Take(4).Select(Function(r) r.TotalNilaiBarisDikali))
         End Using
     End Sub
+
+    ''' <summary>A fiscal row's lists as the user builds them: move-all adds below the accounts already chosen, a row
+    ''' from the tenth on shows its accounts' numbers, and entering the row again shows only its latest saved lines.</summary>
+    <Fact>
+    Public Sub RowListsKeepWhatWasChosenAndSavedForTheRow()
+        Using f As New BIS25.SPTTahunanForm
+            f.GetType().GetField("AccountObj", Flags).SetValue(f, New List(Of ZENTAVIO.Account) From {
+                New ZENTAVIO.Account With {.AccountNo = "K1", .AccountName = "Kas"},
+                New ZENTAVIO.Account With {.AccountNo = "B1", .AccountName = "Bank"}})
+            Run(f, "Spt1771I")
+            ' The binding context the open form has (its Load binds the account list), so the lists' rows stay.
+            f.BindingContext = New BindingContext()
+            Dim chosen = Part(Of DataGridView)(f, "DataGridViewAkunAkun21771i")
+            Dim column = Part(Of DataGridViewColumn)(f, "NoAkunDataGridViewAkunAkun21771i").Index
+            Dim Shown = Function() chosen.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(column).Value))
+            Dim RowEnter = Sub(row As Integer) f.GetType().GetMethod("DataGridViewPERHITUNGANPENGHASILANNETOFISKAL_RowEnter", Flags).Invoke(f, New Object() {Nothing, New DataGridViewCellEventArgs(0, row)})
+
+            ' Row 11 has K1 chosen; move-all then brings B1 from the account list.
+            f.GetType().GetField("barisTag", Flags).SetValue(f, 10)
+            chosen.Rows(chosen.Rows.Add()).Cells(column).Value = "K1"
+            Part(Of List(Of Object))(f, "datanya").Add(New ZENTAVIO.SPT1771IAccount With {.AccountNo = "K110"})
+            Dim accounts = Part(Of DataGridView)(f, "DataGridViewAkunAkun1771I")
+            accounts.Rows(accounts.Rows.Add()).Cells(Part(Of DataGridViewColumn)(f, "NoAkunColumnDataGridViewAkunAkun1771I").Index).Value = "B1"
+            f.GetType().GetMethod("KanakKananButton1771i_Click", Flags).Invoke(f, New Object() {Nothing, EventArgs.Empty})
+            Assert.Equal({"K1", "B1"}, Shown())
+            RowEnter(10)
+            Assert.Equal({"K1", "B1"}, Shown())
+
+            ' Row 4 saved with one line, then with one line and a line left without its plus or minus.
+            f.GetType().GetField("barisTag", Flags).SetValue(f, 3)
+            Dim lines = Part(Of DataGridView)(f, "DataGridViewDenganPerhitunganIsian1771i")
+            Dim sign = Part(Of DataGridViewColumn)(f, "DitambahDikurangColumnDataGridViewDenganPerhitunganIsian1771i").Index
+            Dim baris = Part(Of DataGridViewColumn)(f, "BarisColumnDataGridViewDenganPerhitunganIsian1771i").Index
+            lines.Rows(lines.Rows.Add()).Cells(sign).Value = "DITAMBAH"
+            Run(f, "Simpan1771I")
+            lines.Rows.Clear()
+            lines.Rows(lines.Rows.Add()).Cells(sign).Value = "DIKURANG"
+            lines.Rows(lines.Rows.Add()).Cells(baris).Value = "2"
+            Run(f, "Simpan1771I")
+            RowEnter(3)
+            Assert.Equal({"DIKURANG"}, lines.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(sign).Value)))
+        End Using
+    End Sub
 End Class
 
 ''' <summary>The annual tax return's save (Query.SaveSPTTahunan) as it runs on SQL Server, whose transaction and commands
