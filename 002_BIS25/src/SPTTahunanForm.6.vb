@@ -34,6 +34,7 @@ Partial Public Class SPTTahunanForm
             HargaPokokPenjualan1771iiMultiTypeTextBox.Text = "0"
             Beban1771iiMultiTypeTextBox.Text = "0"
             BebanLainLain1771iiMultiTypeTextBox.Text = "0"
+            AtauBarisIniDisiNilaiChechkBox1771ii.Checked = False
 
             If datanya.OfType(Of SPT1771II)() IsNot Nothing Then
                 ' Records are matched on the zero-based grid index, while Spt1771II displays i + 1
@@ -116,9 +117,8 @@ Partial Public Class SPTTahunanForm
             ' A negative taxable income (loss larger than income) gives no tax.
             PPhYgTerutangMultiTypeTextBox.Text = "0"
         End If
-        ' This text box has no empty-text fallback, so it must already hold a number whenever
-        ' Hitung runs.
-        JumlahPPhYgTerutangMultiTypeTextBox.Text = (CDec(PPhYgTerutangMultiTypeTextBox.Text) + CDec(PengembalianPenguranganKreditPajakMultiTypeTextBox.Text)).ToString(MySettings.CurrencyFormat)
+        ' Empty text in this text box is taken as 0, as for the figures above.
+        JumlahPPhYgTerutangMultiTypeTextBox.Text = (CDec(PPhYgTerutangMultiTypeTextBox.Text) + CDec(If(PengembalianPenguranganKreditPajakMultiTypeTextBox.Text = "", "0", PengembalianPenguranganKreditPajakMultiTypeTextBox.Text))).ToString(MySettings.CurrencyFormat)
     End Sub
 
     ''' <summary>

@@ -131,6 +131,16 @@ Public Class SPTTahunanTests
             Assert.Equal({"DIKURANG"}, lines.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(sign).Value)))
         End Using
     End Sub
+
+    ''' <summary>Clearing the tax credit box works the total tax due out with the credit as 0.</summary>
+    <Fact>
+    Public Sub EmptiedTaxCreditCountsAsZero()
+        Using f As New BIS25.SPTTahunanForm
+            Part(Of Control)(f, "PendapatanSebelumPajak3MultiTypeTextBox").Text = "1000"
+            Part(Of Control)(f, "PengembalianPenguranganKreditPajakMultiTypeTextBox").Text = ""
+            Assert.Equal(100D, CDec(Part(Of Control)(f, "JumlahPPhYgTerutangMultiTypeTextBox").Text))
+        End Using
+    End Sub
 End Class
 
 ''' <summary>The annual tax return's save (Query.SaveSPTTahunan) as it runs on SQL Server, whose transaction and commands
