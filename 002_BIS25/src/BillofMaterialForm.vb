@@ -17,6 +17,7 @@ Public Class BillofMaterialForm
     Public Property EditedUserLog As ZENTAVIO.UserLog
     Public Property EditedObject As ZENTAVIO.BillOfMaterial
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     ''' <summary>
     ''' The default report template for this form, set by AddPriviewFileName and used by Print when
     ''' no file is given.
@@ -123,9 +124,9 @@ Public Class BillofMaterialForm
     End Sub
 
     Private Sub BillofMaterialForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The bill list is refreshed only after a successful save, which is the only place that
-        ' sets OK.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The bill list is refreshed after a successful save, which is the only place that sets
+        ' OK, or when bills were saved earlier with save-and-continue and the form is then closed.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshBillOfMaterial()
         End If
     End Sub
@@ -367,6 +368,7 @@ Public Class BillofMaterialForm
                     ' Answering Yes keeps the form open as a new, empty Add entry with a fresh ID.
                     ' Otherwise the form closes with OK.
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()
@@ -451,10 +453,16 @@ Public Class BillofMaterialForm
                     unitTmp.UnitName = prod.Unit
                     listUnit.Insert(0, unitTmp)
                     Dim DataGridViewCell As DataGridViewComboBoxCell = DirectCast(.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
+                    DataGridViewCell.ReadOnly = False
                     DataGridViewCell.DisplayMember = DbColumns.UnitName
                     DataGridViewCell.ValueMember = DbColumns.UnitName
                     DataGridViewCell.DataSource = listUnit
-                    DataGridViewCell.Value = prod.DefaultUnit
+                    ' A default unit missing from the list falls back to the product's own unit.
+                    Dim UnitValue As String = prod.Unit
+                    For Each pu In listUnit
+                        If pu.UnitName = prod.DefaultUnit Then UnitValue = prod.DefaultUnit
+                    Next
+                    DataGridViewCell.Value = UnitValue
                 Else
                     ' A product without a unit gets a read-only unit cell whose only choice is an
                     ' empty unit.

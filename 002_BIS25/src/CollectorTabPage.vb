@@ -45,7 +45,6 @@ Public Class CollectorTabPage : Implements TabPageInterface
     End Sub
 
     Private Sub MembersTabPage_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
     End Sub
     Private Sub MembersTabPage_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
         SetInfo()
@@ -142,7 +141,7 @@ Public Class CollectorTabPage : Implements TabPageInterface
                     ListObject.Add(GridView1.GetRow(i))
                 Next
             Else
-                ListObject.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ListObject.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows

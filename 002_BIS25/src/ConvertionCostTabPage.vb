@@ -179,7 +179,7 @@ Public Class ConvertionCostTabPage
                     DeletedObjects.Add(Me.GridView1.GetRow(RowsHandle))
                 Next
             Else
-                DeletedObjects.Add(Me.GridView1.GetFocusedRow)
+                If Me.GridView1.GetFocusedRow IsNot Nothing Then DeletedObjects.Add(Me.GridView1.GetFocusedRow)
             End If
         Else
             For Each RowsHandle As Integer In Me.GridView1.GetSelectedRows
@@ -623,5 +623,6 @@ Public Class ConvertionCostTabPage
         If ImportForm.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.GridView1.ClearSelection()
         End If
+        ImportForm.Dispose()
     End Sub
 End Class

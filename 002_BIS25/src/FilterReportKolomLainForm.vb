@@ -188,6 +188,18 @@ Public Class FilterReportKolomLainForm
     Private _Source As New List(Of EnumSource)
     Private PopUpName As String = "PopUp"
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If Brandpopup IsNot Nothing Then Brandpopup.Dispose()
+        BrandChkCombo.Dispose()
+        If Productpopup IsNot Nothing Then Productpopup.Dispose()
+        ProductChkCombo.Dispose()
+        If Salesmanpopup IsNot Nothing Then Salesmanpopup.Dispose()
+        SalesmanChkCombo.Dispose()
+        For i As Integer = 0 To RefColumnPopUP.Count - 1
+            RefColumnPopUP(i).Dispose()
+            RefColumnChkCombo(i).Dispose()
+        Next
         MyBase.Dispose()
     End Sub
 
@@ -411,6 +423,7 @@ Public Class FilterReportKolomLainForm
                     Next
                 End If
         End Select
+        dlg.Dispose()
     End Sub
 
     ''' <summary>
@@ -448,7 +461,7 @@ Public Class FilterReportKolomLainForm
 
 
         If rep.Bands(DevExpress.XtraReports.UI.BandKind.ReportHeader) Is Nothing Then
-            rep.Bands.Add(New DevExpress.XtraReports.UI.PageHeaderBand)
+            rep.Bands.Add(New DevExpress.XtraReports.UI.ReportHeaderBand)
         End If
         If rep.Bands(DevExpress.XtraReports.UI.BandKind.Detail) Is Nothing Then
             rep.Bands.Add(New DevExpress.XtraReports.UI.DetailBand)
@@ -574,6 +587,7 @@ Public Class FilterReportKolomLainForm
                     Next
                 End If
         End Select
+        dlg.Dispose()
     End Sub
 
     ''' <summary>
@@ -614,6 +628,7 @@ Public Class FilterReportKolomLainForm
                     Next
                 End If
         End Select
+        dlg.Dispose()
     End Sub
 
 
@@ -653,6 +668,7 @@ Public Class FilterReportKolomLainForm
                     Next
                 End If
         End Select
+        dlg.Dispose()
     End Sub
 
     Private Sub ProductCheckAllCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProductCheckAllCheckBox.CheckedChanged

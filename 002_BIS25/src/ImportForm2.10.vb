@@ -83,9 +83,13 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = Windows.Forms.DialogResult.OK
                 Close()
+            Else
+                Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Cursor = Cursors.Default
@@ -215,9 +219,13 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = Windows.Forms.DialogResult.OK
                 Close()
+            Else
+                Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Cursor = Cursors.Default

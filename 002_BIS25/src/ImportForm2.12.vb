@@ -145,12 +145,16 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
         Catch ex As Exception
             ' On any error the local target is detached and the busy state is cleared before the
             ' full exception is shown.
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -270,10 +274,14 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default

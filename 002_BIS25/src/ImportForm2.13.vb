@@ -199,11 +199,15 @@ XYZ:
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception
             ' On any error the local target is detached, so the file is released even after a
             ' partial copy.
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -338,9 +342,13 @@ XYZ:
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default

@@ -118,7 +118,6 @@ Partial Public Class ImportForm2
                     End If
                 End If
             Next
-            ' Sql2 is closed here only when the loop ends without an exception.
             Sql2.Close()
             ' When nothing was saved the form stays open, and DetachLocalDBTarget is not called on
             ' this path.
@@ -128,11 +127,15 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception
             ' An exception stops the loop, so the remaining items are not attempted. The full
             ' exception text is shown.
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -217,7 +220,6 @@ Partial Public Class ImportForm2
                     End If
                 End If
             Next
-            ' Sql2 is closed here only when the loop ends without an exception.
             Sql2.Close()
             If [resume] Then
                 DetachLocalDBTarget()
@@ -225,9 +227,13 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -315,9 +321,13 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default

@@ -97,11 +97,15 @@ Partial Public Class ImportForm2
 
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
         Catch ex As Exception
             ' The target is detached on error as well as on success.
+            Sql2.Close()
             DetachLocalDBTarget()
 
             SetStatusReady()
@@ -244,10 +248,14 @@ Partial Public Class ImportForm2
 
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
 
             SetStatusReady()

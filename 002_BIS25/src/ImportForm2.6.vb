@@ -198,7 +198,7 @@ Partial Public Class ImportForm2
                 End If
             Next
 
-            ' Reached only when no exception occurred. The catch block does not close Sql2.
+            ' Reached only when no exception occurred.
             Sql2.Close()
 
             If success Then
@@ -208,11 +208,15 @@ Partial Public Class ImportForm2
                 ShowCopySuccess()
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
-            ' Still runs after Close, and is the only reset when no record was saved.
+            ' Still runs after Close, and resets the status when no record was saved.
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -295,10 +299,14 @@ Partial Public Class ImportForm2
                 ShowCopySuccess()
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default

@@ -125,10 +125,14 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = Windows.Forms.DialogResult.OK
                 Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -229,10 +233,14 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = Windows.Forms.DialogResult.OK
                 Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -342,7 +350,7 @@ Partial Public Class ImportForm2
                     SetStatusReady()
 
                     'Save failed, show warning
-                    MessageBox.ShowCopyFailedWarning(hMaterialRelease.WorkOrderNo)
+                    MessageBox.ShowCopyFailedWarning(hMaterialRelease.MaterialReleaseNo)
                     Me.Cursor = Cursors.Default
                     PleaseWaitLabel.Visible = False
                     Continue For
@@ -360,10 +368,14 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 DialogResult = Windows.Forms.DialogResult.OK
                 Close()
+            Else
+                Me.Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default

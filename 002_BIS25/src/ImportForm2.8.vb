@@ -138,7 +138,7 @@ Partial Public Class ImportForm2
                 If Not sql2.SaveMaterialResultWithSP(item, query2, productserialnumberinherits,
                                             materialresultdetailinherits, New List(Of RefProcess), Nothing, True) Then
                     SetStatusReady()
-                    MessageBox.ShowCopyFailedWarning(item.WorkOrderNo)
+                    MessageBox.ShowCopyFailedWarning(item.MaterialResultNo)
 
                     Cursor = Cursors.Default
                     PleaseWaitLabel.Visible = False
@@ -151,7 +151,7 @@ Partial Public Class ImportForm2
 
             Sql2.Close()
             ' The form closes with OK if at least one record was saved, even when others failed.
-            ' If none was saved, it stays open and only the status is reset.
+            ' If none was saved, it stays open and the status and cursor are reset.
             If IsOK Then
                 DetachLocalDBTarget()
 
@@ -159,6 +159,9 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             ' This runs on both paths: after a successful close and when nothing was saved.
@@ -167,6 +170,7 @@ Partial Public Class ImportForm2
         Catch ex As Exception
             ' DetachLocalDBTarget is called here and on success, but not when the loop saved
             ' nothing.
+            Sql2.Close()
             DetachLocalDBTarget()
 
             SetStatusReady()
@@ -354,11 +358,15 @@ Partial Public Class ImportForm2
                 MessageBox.ShowCopySuccess()
                 Me.DialogResult = DialogResult.OK
                 Me.Close()
+            Else
+                Cursor = Cursors.Default
+                PleaseWaitLabel.Visible = False
             End If
 
             SetStatusReady()
 
         Catch ex As Exception
+            Sql2.Close()
             DetachLocalDBTarget()
 
             SetStatusReady()

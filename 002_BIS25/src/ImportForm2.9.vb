@@ -167,6 +167,9 @@ Partial Public Class ImportForm2
 
                 DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                Me.PleaseWaitLabel.Visible = False
             End If
             ' This also runs after Close, so the status is reset in both outcomes.
             SetStatusReady()
@@ -174,6 +177,7 @@ Partial Public Class ImportForm2
         Catch ex As Exception
             ' An exception stops the remaining receipts. Ones already saved are kept, and the full
             ' exception text is shown.
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default
@@ -323,11 +327,15 @@ Partial Public Class ImportForm2
 
                 DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
+            Else
+                Me.Cursor = Cursors.Default
+                Me.PleaseWaitLabel.Visible = False
             End If
             SetStatusReady()
 
         Catch ex As Exception
             ' An exception stops the remaining returns, and earlier saves are kept.
+            Sql2.Close()
             DetachLocalDBTarget()
             SetStatusReady()
             Me.Cursor = Cursors.Default

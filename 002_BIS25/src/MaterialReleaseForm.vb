@@ -12,6 +12,7 @@ Public Class MaterialReleaseForm
     End Enum
     Dim DefaultSerialNumber As New List(Of ProductSerialNumberInherit)
     Dim _state As StatusForm = StatusForm.None
+    Dim _HasSaved As Boolean = False
     Public Property EditedUserLog As UserLog
     Public Property EditedObject As MaterialRelease
 
@@ -134,7 +135,12 @@ Public Class MaterialReleaseForm
 
                 UnitCol.DataSource = ProdUnit
 
-                UnitCol.Value = Produk.DefaultUnit.Trim
+                ' A default unit missing from the list falls back to the product's own unit.
+                Dim UnitValue As String = Produk.Unit
+                For Each pu In ProdUnit
+                    If pu.UnitName = Produk.DefaultUnit.Trim Then UnitValue = Produk.DefaultUnit.Trim
+                Next
+                UnitCol.Value = UnitValue
             Else
                 Dim RowCB As DataGridViewComboBoxCell = CType(RowData.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
                 RowCB.DataSource = Nothing
@@ -365,8 +371,9 @@ Public Class MaterialReleaseForm
 
     Private Sub MaterialReleaseForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' The release list is refreshed only when the form closes with an OK result.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The release list is refreshed when the form closes with an OK result, or when a release
+        ' was saved earlier with save and continue.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshMaterialRelease()
         End If
         'Saat Menutup Forms
@@ -1162,6 +1169,7 @@ Public Class MaterialReleaseForm
         End If
         If IsPrint Then Print(False, NewRelease.MaterialReleaseNo, Nothing)
         If IsNext AndAlso ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             EditedObject = Nothing
             ClearField()

@@ -196,7 +196,7 @@ Public Class MaterialReleaseTabPage
                     End If
                 Next
             Else
-                DataRows.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then DataRows.Add(GridView1.GetFocusedRow)
             End If
         Else
             Dim rows() As Integer = GridView1.GetSelectedRows()
@@ -638,6 +638,7 @@ Public Class MaterialReleaseTabPage
             If Im.ShowDialog = DialogResult.OK Then
                 GridView1.ClearSelection()
             End If
+            Im.Dispose()
         End If
     End Sub
 End Class

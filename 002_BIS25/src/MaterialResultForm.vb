@@ -28,6 +28,7 @@ Public Class MaterialResultForm
     ''' Starts as None, in which state Save does nothing.
     ''' </summary>
     Private _state As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Property Status As StatusForm
         Get
             Return _state
@@ -140,10 +141,16 @@ Public Class MaterialResultForm
                 ' must be a unit name.
                 ProductUnitList.Insert(0, DT)
                 Dim CB As DataGridViewComboBoxCell = RowResult.Cells(UnitColumn.Index)
+                CB.ReadOnly = False
                 CB.DisplayMember = DbColumns.UnitName
                 CB.ValueMember = DbColumns.UnitName
                 CB.DataSource = ProductUnitList
-                CB.Value = ResultProduct.DefaultUnit
+                ' A default unit missing from the list falls back to the product's own unit.
+                Dim UnitValue As String = ResultProduct.Unit
+                For Each pu In ProductUnitList
+                    If pu.UnitName = ResultProduct.DefaultUnit Then UnitValue = ResultProduct.DefaultUnit
+                Next
+                CB.Value = UnitValue
             Else
                 Dim CB As DataGridViewComboBoxCell = RowResult.Cells(UnitColumn.Index)
                 ' The value is cleared before the data source changes. A DataGridViewComboBoxCell
@@ -440,6 +447,7 @@ Public Class MaterialResultForm
                     End If
                     If IsNext Then
                         If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                            _HasSaved = True
                             Status = StatusForm.Add
                             _EditedObject = Nothing
                             ClearField()
@@ -466,8 +474,9 @@ Public Class MaterialResultForm
     End Sub
 
     Private Sub MaterialReleaseForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The result list is refreshed only after a successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The result list is refreshed when a save closes with OK, or when results were saved
+        ' earlier through save-and-continue, even if the form is then closed with Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshMaterialResult()
         End If
     End Sub
@@ -643,7 +652,7 @@ Public Class MaterialResultForm
 
     Private Sub VDataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles VDataGridView1.CellEndEdit
         If e.ColumnIndex = ProductIDColumn.Index Then
-            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then Exit Sub
+            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then IsTextButtonClicked = False : Exit Sub
             ' After a browse pick the ID cell also ends its edit. The flag stops that from
             ' triggering a second lookup by the typed ID, which would overwrite the picked
             ' product.

@@ -168,9 +168,9 @@ Public Class MaterialResultTabPage
         ' An empty grid returns before any prompt.
         If GridView1.DataRowCount = 0 Then Exit Sub
 
-        ' With no selection and no focused row, no prompt is shown. The lists below then stay
-        ' empty and nothing is deleted.
-        If GridView1.SelectedRowsCount > 0 Or GridView1.GetFocusedRow IsNot Nothing Then
+        ' With no selection, and no focused row or a toolbar delete, no prompt is shown. The lists
+        ' below then stay empty and nothing is deleted.
+        If GridView1.SelectedRowsCount > 0 Or (IsFromKeyPress AndAlso GridView1.GetFocusedRow IsNot Nothing) Then
             If MessageBox.ShowDeletePrompt() = MsgBoxResult.No Then Exit Sub
         End If
 
@@ -189,7 +189,7 @@ Public Class MaterialResultTabPage
                     End If
                 Next
             Else
-                ListOfObjects.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ListOfObjects.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each row As Integer In GridView1.GetSelectedRows
@@ -597,6 +597,7 @@ Public Class MaterialResultTabPage
         If imp.ShowDialog = Windows.Forms.DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        imp.Dispose()
     End Sub
 
 End Class

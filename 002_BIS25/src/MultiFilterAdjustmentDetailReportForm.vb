@@ -65,7 +65,7 @@ Public Class MultiFilterAdjustmentDetailReportForm
     ''' The form disposes itself on every close, so each report run needs a new instance.
     ''' </summary>
     Private Sub FilterReportForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
@@ -169,6 +169,8 @@ Public Class MultiFilterAdjustmentDetailReportForm
         If Not My.Computer.FileSystem.FileExists(ReportFileName) Then
             SetStatusReady()
             ShowReportNotFindWarning()
+            RForm.Dispose()
+            Rep.Dispose()
         Else
             RForm.ReportPath = ReportFileName
             RForm.IsInvoice = False
@@ -189,6 +191,10 @@ Public Class MultiFilterAdjustmentDetailReportForm
             ElseIf IsSave Then
                 RForm.ExportReport()
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
+            End If
+            If Not IsPreview Then
+                RForm.Dispose()
+                Rep.Dispose()
             End If
             ' Closing also disposes this form through FormClosing, so the form cannot be shown
             ' again.
@@ -252,6 +258,10 @@ Public Class MultiFilterAdjustmentDetailReportForm
 #Region "Form"
 
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup2 IsNot Nothing Then popup2.Dispose()
+        ChkCombo2.Dispose()
         MyBase.Dispose()
     End Sub
 

@@ -61,7 +61,7 @@ Public Class MultiFilterDODetailReportForm
 
     Private Sub FilterReportForm_FormClosing(sender As Object, e As FormClosingEventArgs) _
         Handles Me.FormClosing
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
 #Region "Preview and Print"
@@ -199,6 +199,8 @@ Public Class MultiFilterDODetailReportForm
         If Not My.Computer.FileSystem.FileExists(ReportPath) Then
             SetStatusReady()
             MessageBox.ShowReportNotFindWarning()
+            Report.Dispose()
+            XtraReport1.Dispose()
             Exit Sub
         End If
 
@@ -224,6 +226,11 @@ Public Class MultiFilterDODetailReportForm
         ElseIf IsSave Then
             Report.ExportReport()
             Me.DialogResult = Windows.Forms.DialogResult.Yes
+        End If
+
+        If Not IsPreview Then
+            Report.Dispose()
+            XtraReport1.Dispose()
         End If
 
         Me.Close()
@@ -279,6 +286,12 @@ Public Class MultiFilterDODetailReportForm
     Private WithEvents popup As PopupControl.Popup
 
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup2 IsNot Nothing Then popup2.Dispose()
+        ChkCombo2.Dispose()
+        If popup3 IsNot Nothing Then popup3.Dispose()
+        ChkCombo3.Dispose()
         MyBase.Dispose()
 
     End Sub

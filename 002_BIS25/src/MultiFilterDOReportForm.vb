@@ -56,7 +56,7 @@ Public Class MultiFilterDOReportForm
         ' Closing disposes the form, so an instance cannot be shown again. Callers must read
         ' FormResult and DialogResult before reusing the object. The preview ReportForm is not a
         ' child control, so it outlives this form.
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
         Dim Result As String = MySettings.ReportFolder & "\" & DefaultFileName
@@ -157,6 +157,8 @@ Public Class MultiFilterDOReportForm
             ' is open. The form stays open so the user can retry.
             SetStatusReady()
             ShowReportNotFindWarning()
+            Report.Dispose()
+            ReportDoc.Dispose()
         Else
             Report.ReportPath = ReportFile
             Report.IsInvoice = False
@@ -177,6 +179,10 @@ Public Class MultiFilterDOReportForm
             ElseIf Issave Then
                 Report.ExportReport()
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
+            End If
+            If Not IsPreview Then
+                Report.Dispose()
+                ReportDoc.Dispose()
             End If
 
             Me.Close()
@@ -236,6 +242,12 @@ Public Class MultiFilterDOReportForm
     Private WithEvents popup3 As PopupControl.Popup
 
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup2 IsNot Nothing Then popup2.Dispose()
+        ChkCombo2.Dispose()
+        If popup3 IsNot Nothing Then popup3.Dispose()
+        ChkCombo3.Dispose()
         MyBase.Dispose()
     End Sub
 

@@ -46,7 +46,7 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
     ''' can still be read afterwards because it is a plain field.
     ''' </summary>
     Private Sub FilterReportForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
         Dim FileName As String = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
@@ -146,6 +146,8 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
         If My.Computer.FileSystem.FileExists(FileName) = False Then
             SetStatusReady()
             MessageBox.ShowReportNotFindWarning()
+            Report.Dispose()
+            XtraReport1.Dispose()
             Exit Sub
         End If
         Report.ReportPath = FileName
@@ -165,6 +167,10 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
         ElseIf IsSave Then
             Report.ExportReport()
             DialogResult = Windows.Forms.DialogResult.Yes
+        End If
+        If Not IsPreview Then
+            Report.Dispose()
+            XtraReport1.Dispose()
         End If
         Me.Close()
     End Sub
@@ -222,6 +228,12 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
     Private WithEvents ChkCombo3 As CheckedListBoxUserControl = New CheckedListBoxUserControl
     Private WithEvents popup3 As PopupControl.Popup
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup2 IsNot Nothing Then popup2.Dispose()
+        ChkCombo2.Dispose()
+        If popup3 IsNot Nothing Then popup3.Dispose()
+        ChkCombo3.Dispose()
         MyBase.Dispose()
     End Sub
 

@@ -58,7 +58,7 @@ Public Class MultiFilterMaterialReleaseReportForm
     ''' before showing another.
     ''' </summary>
     Private Sub FilterReportForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
         Dim Result As String = MySettings.ReportFolder & "\" & DefaultFileName
@@ -149,6 +149,8 @@ Public Class MultiFilterMaterialReleaseReportForm
         If Not My.Computer.FileSystem.FileExists(ReportPath) Then
             SetStatusReady()
             ShowReportNotFindWarning()
+            frm.Dispose()
+            rpt.Dispose()
         Else
 
             frm.ReportPath = ReportPath
@@ -169,6 +171,10 @@ Public Class MultiFilterMaterialReleaseReportForm
             ElseIf IsSave Then
                 frm.ExportReport()
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
+            End If
+            If Not IsPreview Then
+                frm.Dispose()
+                rpt.Dispose()
             End If
             Me.Close()
         End If
@@ -222,6 +228,12 @@ Public Class MultiFilterMaterialReleaseReportForm
     Private WithEvents ChkCombo3 As New CheckedListBoxUserControl
 
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup2 IsNot Nothing Then popup2.Dispose()
+        ChkCombo2.Dispose()
+        If popup3 IsNot Nothing Then popup3.Dispose()
+        ChkCombo3.Dispose()
         MyBase.Dispose()
     End Sub
     Private Sub SelectButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectButton.Click

@@ -37,7 +37,7 @@ Public Class MultiFilterMaterialResultReportForm
         Me.Close()
     End Sub
     Private Sub FilterReportForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
         Dim FileName As String = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
@@ -126,6 +126,8 @@ Public Class MultiFilterMaterialResultReportForm
         If Not My.Computer.FileSystem.FileExists(FileName) Then
             Call SetStatusReady()
             Call ShowReportNotFindWarning()
+            fm.Dispose()
+            Report.Dispose()
             Exit Sub
         End If
         fm.ReportPath = FileName
@@ -146,6 +148,10 @@ Public Class MultiFilterMaterialResultReportForm
         ElseIf Issave = True Then
             fm.ExportReport()
             Me.DialogResult = Windows.Forms.DialogResult.Yes
+        End If
+        If Not IsPreview Then
+            fm.Dispose()
+            Report.Dispose()
         End If
         Me.Close()
     End Sub
@@ -191,6 +197,12 @@ Public Class MultiFilterMaterialResultReportForm
     Dim WithEvents ChkCombo3 As New CheckedListBoxUserControl
     Dim WithEvents popup3 As PopupControl.Popup
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup2 IsNot Nothing Then popup2.Dispose()
+        ChkCombo2.Dispose()
+        If popup3 IsNot Nothing Then popup3.Dispose()
+        ChkCombo3.Dispose()
         MyBase.Dispose()
     End Sub
 
@@ -399,17 +411,17 @@ Public Class MultiFilterMaterialResultReportForm
     End Sub
 
     Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox2.CheckedChanged
-        If (ChkCombo3.VCheckedListBox1.DataSource Is Nothing) Then
+        If (ChkCombo2.VCheckedListBox1.DataSource Is Nothing) Then
 
-        ElseIf Not TypeOf ChkCombo3.VCheckedListBox1.DataSource Is IList Then
+        ElseIf Not TypeOf ChkCombo2.VCheckedListBox1.DataSource Is IList Then
 
         Else
-            Dim vta As IList = ChkCombo3.VCheckedListBox1.DataSource
+            Dim vta As IList = ChkCombo2.VCheckedListBox1.DataSource
             For i As Integer = 0 To vta.Count - 1
                 If CheckBox2.Checked Then
-                    ChkCombo3.VCheckedListBox1.SetItemChecked(i, CheckState.Checked)
+                    ChkCombo2.VCheckedListBox1.SetItemChecked(i, CheckState.Checked)
                 Else
-                    ChkCombo3.VCheckedListBox1.SetItemChecked(i, CheckState.Unchecked)
+                    ChkCombo2.VCheckedListBox1.SetItemChecked(i, CheckState.Unchecked)
                 End If
 
             Next

@@ -49,7 +49,7 @@ Public Class MultiFilterRIDetailReportForm
     ''' The form disposes itself on every close, so it cannot be shown again afterwards.
     ''' </summary>
     Private Sub FilterReportForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
     ''' <summary>
@@ -155,6 +155,8 @@ Public Class MultiFilterRIDetailReportForm
         If Not My.Computer.FileSystem.FileExists(FileName) Then
             SetStatusReady()
             MessageBox.ShowReportNotFindWarning()
+            frmReport.Dispose()
+            Report.Dispose()
         Else
             frmReport.ReportPath = FileName
             frmReport.IsInvoice = False
@@ -179,6 +181,10 @@ Public Class MultiFilterRIDetailReportForm
             ElseIf IsSave Then
                 frmReport.ExportReport()
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
+            End If
+            If Not IsPreview Then
+                frmReport.Dispose()
+                Report.Dispose()
             End If
             Me.Close()
         End If
@@ -229,6 +235,10 @@ Public Class MultiFilterRIDetailReportForm
     Dim WithEvents ChkCombo3 As  New CheckedListBoxUserControl
     Dim WithEvents popup3 As PopupControl.Popup
     Public Overloads Sub Dispose()
+        If popup IsNot Nothing Then popup.Dispose()
+        ChkCombo.Dispose()
+        If popup3 IsNot Nothing Then popup3.Dispose()
+        ChkCombo3.Dispose()
         MyBase.Dispose()
     End Sub
 

@@ -111,10 +111,14 @@ Public Class MultiFilterReportForm
     End Sub
 
     Private Sub FilterReportForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
+        BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
 
     Public Overloads Sub Dispose()
+        For Each f As FilterList In _Filters
+            If f.Popup IsNot Nothing Then f.Popup.Dispose()
+            f.ChkCombo.Dispose()
+        Next
         MyBase.Dispose()
     End Sub
 
@@ -212,6 +216,10 @@ Public Class MultiFilterReportForm
         ElseIf IsSave Then
             Report.ExportReport()
             Me.DialogResult = Windows.Forms.DialogResult.Yes
+        End If
+        If Not IsPreview Then
+            Report.Dispose()
+            XtraReport1.Dispose()
         End If
         Me.Close()
     End Sub

@@ -6,6 +6,7 @@ Public Class OtherPaymentForm
     Property EditedObject As OtherPayment
     Private _RetryCount As Integer = 0
     Private _EditedImageList As New List(Of Image)
+    Private _HasSaved As Boolean = False
     Sub SetbuttonBackColor()
         SaveButton.BackColor = MainForm.ThemeColor
         CloseButton.BackColor = MainForm.ThemeColor
@@ -70,8 +71,9 @@ Public Class OtherPaymentForm
     End Sub
 
     Private Sub OtherPaymentForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The payment list is refreshed only when the form closes with an OK result.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The payment list is refreshed when the form closes with an OK result, or when a payment was
+        ' saved earlier with save and continue.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshOtherPaymentt()
         End If
     End Sub
@@ -584,7 +586,9 @@ Public Class OtherPaymentForm
                         If IsImage(fInfo) Then
                             ' The full path is the image key, which also lets Delete remove the
                             ' thumbnail by the item's ImageKey.
-                            ImageList1.Images.Add(imagePath, Image.FromFile(imagePath))
+                            Using _Img As Image = Image.FromFile(imagePath)
+                                ImageList1.Images.Add(imagePath, New Bitmap(_Img))
+                            End Using
                             Dim ListItem As ListViewItem = ListView1.Items.Add(fInfo.Name.Replace(fInfo.Extension, ""), imagePath)
                             ListItem.Tag = imagePath
                         Else
@@ -689,7 +693,9 @@ Public Class OtherPaymentForm
             If img.FileName Is Nothing OrElse Not System.IO.File.Exists(folder & img.FileName) Then Continue For
             Dim fi As New System.IO.FileInfo(folder & img.FileName)
             If IsImage(fi) Then
-                ImageList1.Images.Add(fi.FullName, Image.FromFile(fi.FullName))
+                Using _Img As Image = Image.FromFile(fi.FullName)
+                    ImageList1.Images.Add(fi.FullName, New Bitmap(_Img))
+                End Using
                 _EditedImageList.Add(ImageList1.Images(fi.FullName))
                 ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), fi.FullName).Tag = fi.FullName
             Else
@@ -808,6 +814,7 @@ Public Class OtherPaymentForm
         EditedObject = NewOD
         If IsPrint Then Print(False)
         If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             EditedObject = Nothing
             ClearField()

@@ -59,7 +59,6 @@ Public Class PaymentMethodeTabPage
     End Sub
 
     Private Sub MembersTabPage_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        Me.Dispose()
     End Sub
 
     Private Sub MembersTabPage_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
@@ -189,7 +188,7 @@ Public Class PaymentMethodeTabPage
                     ObjList.Add(GridView1.GetRow(rowHandle))
                 Next
             Else
-                ObjList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ObjList.Add(GridView1.GetFocusedRow)
             End If
 
 

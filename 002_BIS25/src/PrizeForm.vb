@@ -14,6 +14,7 @@ Public Class PrizeForm
 
     Private _EditedObject As New Prize
     Private ImagePath As String = ""
+    Private _HasSaved As Boolean = False
 
     Public Property EditedUserLog As UserLog
         Get
@@ -88,7 +89,8 @@ Public Class PrizeForm
         End If
     End Sub
     Private Sub CloseButton_Click(sender As System.Object, e As System.EventArgs) Handles CloseButton.Click
-        ' Cancel keeps FormClosing from refreshing the prize list.
+        ' Cancel keeps FormClosing from refreshing the prize list, unless a prize was saved with
+        ' save and continue.
         Me.DialogResult = DialogResult.Cancel
         Me.Close()
     End Sub
@@ -252,21 +254,26 @@ Public Class PrizeForm
             If Not PictureBox1.Image Is Nothing AndAlso System.IO.File.Exists(ImagePath) Then
                 Try
                     Dim fi As New FileInfo(ImagePath)
-                    Dim NewPath As String = BISFramework.MySettings.ImageFolder & "\" & fi.Name
+                    Dim NewPath As String = If(Microsoft.VisualBasic.Right(BISFramework.MySettings.ImageFolder, 1) = "\", BISFramework.MySettings.ImageFolder, BISFramework.MySettings.ImageFolder & "\") & fi.Name
                     obj.Image = fi.Name
                     If ImagePath <> NewPath Then
                         If System.IO.File.Exists(NewPath) Then
-                            ' Answering No cancels the whole save, not just the image copy.
+                            ' Answering No cancels the whole save, not just the image copy. Yes keeps
+                            ' the existing file and links to it by name.
                             If MsgBox("'" & fi.Name & "' sudah ada. Lanjutkan?", MsgBoxStyle.YesNo, MessageboxTitle) = MsgBoxResult.No Then
                                 Exit Sub
                             End If
+                        Else
+                            File.Copy(ImagePath, NewPath)
                         End If
-                        File.Copy(ImagePath, NewPath)
                     End If
 
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
+                    Exit Sub
                 End Try
+            ElseIf PictureBox1.Image Is Nothing Then
+                obj.Image = Nothing
             End If
 
             Dim success As Boolean = False
@@ -287,6 +294,7 @@ Public Class PrizeForm
                 If IsNext Then
                     Dim r As MsgBoxResult = MessageBox.ShowSaveAndContinue()
                     If r = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         ' After Yes the form stays open as a fresh Add entry, with the fields and
                         ' the edited object cleared.
                         Status = StatusForm.Add
@@ -315,8 +323,9 @@ Public Class PrizeForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The list is refreshed only after a successful save.
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        ' The list is refreshed after any successful save, even when the form is then closed with
+        ' Cancel.
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshPrize()
         End If
     End Sub
@@ -337,14 +346,14 @@ Public Class PrizeForm
 
     Private Sub CaptureButton_Click(sender As System.Object, e As System.EventArgs) Handles CaptureButton.Click
         Try
-            Dim frm As New PreviewForm
+            Using frm As New PreviewForm
             If frm.ShowDialog() = DialogResult.OK Then
                 ImagePath = frm.Path
                 ' The old picture is cleared before the captured file is loaded.
                 PictureBox1.Image = Nothing
                 PictureBox1.Image = GlobalModule.ScaleImage(Image.FromFile(ImagePath), PictureBox1.Height, PictureBox1.Width)
             End If
-            frm.Dispose()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

@@ -83,9 +83,10 @@ Partial Public Class ProductForm
     End Sub
 
     Private Sub ProductForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Product lists are refreshed only when the form closes with OK. The product type picks
-        ' which list is refreshed.
-        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
+        ' Product lists are refreshed when a save closes with OK, or when products were saved
+        ' earlier through save-and-continue, even if the form is then closed with Tutup. The
+        ' product type picks which list is refreshed.
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             If _Types = ProductTypes.Inventory Then
                 BISGlobalFunction.RefreshInventoryProduct()
             ElseIf _Types = ProductTypes.NonInventory Then
@@ -193,8 +194,8 @@ Partial Public Class ProductForm
     Private Sub CalcTotalOpening()
         Dim totqty As Decimal = 0
         Dim unitcost As Decimal = 0
-        If QtyMultiTypeTextBox.Text.Trim <> "" Then
-            totqty = QtyMultiTypeTextBox.TextToDecimal
+        If OpeningQtyMultiTypeTextBox.Text.Trim <> "" Then
+            totqty = OpeningQtyMultiTypeTextBox.TextToDecimal
         End If
         If OpeningUnitPriceMultiTypeTextBox.Text.Trim <> "" Then
             unitcost = OpeningUnitPriceMultiTypeTextBox.TextToDecimal
@@ -211,20 +212,23 @@ Partial Public Class ProductForm
 
     Private Sub CaptureButton_Click(sender As Object, e As EventArgs) Handles CaptureButton.Click
         Try
-            Dim Preview As New PreviewForm
-            If Preview.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImagePath = Preview.Path
-                ' The old image is detached before loading. ActualImage keeps the full-size
-                ' picture while the box shows a copy scaled to its size.
-                PictureBox1.Image = Nothing
-                ' Image.FromFile keeps the file open for as long as the image is alive.
-                ActualImage = Image.FromFile(ImagePath)
-                PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
-            End If
-            Preview.Dispose()
+            Using Preview As New PreviewForm
+                If Preview.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    ImagePath = Preview.Path
+                    ' The old image is detached before loading. ActualImage keeps the full-size
+                    ' picture while the box shows a copy scaled to its size.
+                    Dim OldImage = PictureBox1.Image
+                    PictureBox1.Image = Nothing
+                    If OldImage IsNot Nothing Then OldImage.Dispose()
+                    If ActualImage IsNot Nothing Then ActualImage.Dispose()
+                    ActualImage = Nothing
+                    ' Image.FromFile keeps the file open for as long as the image is alive.
+                    ActualImage = Image.FromFile(ImagePath)
+                    PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
+                End If
+            End Using
         Catch ex As Exception
-            ' Any failure in preview or loading is shown as a message box and the current picture
-            ' is left as it was.
+            ' Any failure in preview or loading is shown as a message box.
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -324,7 +328,9 @@ Partial Public Class ProductForm
                         ' ListView item uses that same key and keeps the path in Tag. Other files
                         ' get an item with no picture.
                         If IsImage(fi) Then
-                            ImageList1.Images.Add(file, Image.FromFile(file))
+                            Using img = Image.FromFile(file)
+                                ImageList1.Images.Add(file, New Bitmap(img))
+                            End Using
                             Dim listItem = ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), file)
                             listItem.Tag = file
                         Else
@@ -377,7 +383,12 @@ Partial Public Class ProductForm
         If IsInitializing = False Then
             SetStatusLoading()
         End If
+        Dim OldControls(KolomLainPanel.Controls.Count - 1) As Windows.Forms.Control
+        KolomLainPanel.Controls.CopyTo(OldControls, 0)
         KolomLainPanel.Controls.Clear()
+        For Each OldControl As Windows.Forms.Control In OldControls
+            OldControl.Dispose()
+        Next
         Dim source As List(Of ColumnReference),
             gvv As ColumnReference
         ' Builds one label and one editor for each user-defined column of this tab source, in
@@ -682,7 +693,9 @@ Partial Public Class ProductForm
             If photo.FileName Is Nothing OrElse Not File.Exists(folder & photo.FileName) Then Continue For
             Dim fi As New FileInfo(folder & photo.FileName)
             If IsImage(fi) Then
-                ImageList1.Images.Add(fi.FullName, Image.FromFile(fi.FullName))
+                Using img = Image.FromFile(fi.FullName)
+                    ImageList1.Images.Add(fi.FullName, New Bitmap(img))
+                End Using
                 _EditedImageList.Add(ImageList1.Images(fi.FullName))
                 ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), fi.FullName).Tag = fi.FullName
             Else
@@ -905,6 +918,7 @@ Partial Public Class ProductForm
         End If
         _EditedObject = o
         If IsNext AndAlso MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             _EditedObject = Nothing
             ClearField()

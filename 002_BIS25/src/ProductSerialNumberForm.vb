@@ -11,6 +11,7 @@ Public Class ProductSerialNumberForm
     Private _EditedUserLog As UserLog
     Private _EditedObject As ProductSerialNumber
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
 
     Public Property EditedUserLog() As UserLog
         Get
@@ -67,8 +68,9 @@ Public Class ProductSerialNumberForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only a successful save closes with OK, so Cancel skips the serial-number refresh.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The serial numbers are refreshed when a save closes with OK, or when serials were saved
+        ' earlier through save-and-continue, even if the form is then closed with Cancel.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshForm()
         End If
     End Sub
@@ -102,7 +104,10 @@ Public Class ProductSerialNumberForm
 
             ' Edit reloads the row by its number, so the caller only needs to set
             ' ProductSerialNumberNo.
-            _EditedObject = SQL.SelectObject(Of ProductSerialNumber)(DbColumns.ProductSerialNumberNo, _EditedObject.ProductSerialNumberNo, "")
+            Dim LoadedObj As ProductSerialNumber = SQL.SelectObject(Of ProductSerialNumber)(DbColumns.ProductSerialNumberNo, _EditedObject.ProductSerialNumberNo, "")
+            If LoadedObj IsNot Nothing Then
+                _EditedObject = LoadedObj
+            End If
             Me.SerialNoMultiTypeTextBox.Text = _EditedObject.ProductSerialNumberID
             If _EditedObject.ExpiredDate.HasValue Then
                 ExpDateTimePicker.Checked = True
@@ -218,6 +223,7 @@ Public Class ProductSerialNumberForm
                 ' keeps its value.
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()

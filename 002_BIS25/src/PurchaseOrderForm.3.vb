@@ -215,13 +215,13 @@ Partial Public Class PurchaseOrderForm
                 Dim ProductRow As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
                 ' Header group products cannot be order lines, so the row is cleared and removed.
                 ' RowsRemoved then refreshes the totals.
-                If ProductRow.ProductTypeNo <> EnumProductType.Group Then
+                If ProductRow Is Nothing OrElse ProductRow.ProductTypeNo <> EnumProductType.Group Then
                     VDataGridView1.NotifyCurrentCellDirty(True)
                     UpdateRow(e.RowIndex, ProductRow, Nothing, Nothing)
                     VDataGridView1.NotifyCurrentCellDirty(False)
                 Else
                     VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value = Nothing
-                    VDataGridView1.Rows.Remove(VDataGridView1.CurrentRow)
+                    Me.BeginInvoke(New Action(Of DataGridViewRow)(AddressOf VDataGridView1.Rows.Remove), VDataGridView1.CurrentRow)
                 End If
             End If
             ' This clears the browse flag after each product cell edit, so the next typed ID is

@@ -172,7 +172,7 @@ Public Class PurchaseOrderTabPage : Implements TabPageInterface
                     End If
                 Next
             Else
-                SelectedList.Add(Me.GridView1.GetFocusedRow)
+                If Me.GridView1.GetFocusedRow IsNot Nothing Then SelectedList.Add(Me.GridView1.GetFocusedRow)
             End If
         Else
             For Each row As Integer In Me.GridView1.GetSelectedRows
@@ -610,5 +610,6 @@ Public Class PurchaseOrderTabPage : Implements TabPageInterface
         If _form.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.GridView1.ClearSelection()
         End If
+        _form.Dispose()
     End Sub
 End Class

@@ -195,7 +195,7 @@ Public Class PurchaseReturnTabPage
                     objs.Add(GridView1.GetRow(i))
                 Next
             Else
-                objs.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then objs.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows
@@ -582,5 +582,6 @@ Public Class PurchaseReturnTabPage
         ' The selection is cleared only when the import dialog returns OK, so after a cancel the
         ' same rows can be copied again.
         If ImportForm.ShowDialog = DialogResult.OK Then GridView1.ClearSelection()
+        ImportForm.Dispose()
     End Sub
 End Class

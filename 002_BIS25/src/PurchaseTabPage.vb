@@ -216,7 +216,7 @@ Public Class PurchaseTabPage
                     ObjOfResultList.Add(GridView1.GetRow(selection))
                 Next
             Else
-                ObjOfResultList.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then ObjOfResultList.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each selection As Integer In GridView1.GetSelectedRows
@@ -634,6 +634,7 @@ Public Class PurchaseTabPage
         frm.SelectedPurchase = LstPurchase
         frm.ImportType = ImportForm2.Type.CopyPurchases
         If frm.ShowDialog = DialogResult.OK Then GridView1.ClearSelection()
+        frm.Dispose()
 
     End Sub
     Public Sub GridviewCheckBoxSelectorColumnName(e As System.Windows.Forms.KeyEventArgs) Implements TabPageInterface.GridviewCheckBoxSelectorColumnName

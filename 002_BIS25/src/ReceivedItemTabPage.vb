@@ -132,7 +132,7 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
                     SelectedObject.Add(GridView1.GetRow(rowHandle))
                 Next
             Else
-                SelectedObject.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then SelectedObject.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each rowHandle As Integer In GridView1.GetSelectedRows
@@ -614,5 +614,6 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
         If im.ShowDialog() = DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        im.Dispose()
     End Sub
 End Class

@@ -15,6 +15,7 @@ Public Class ReceivingForm2
     Private AllRowSN As New List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit)
     Private _SelectedShipping As List(Of String) = New List(Of String)
     Private SplitExpand As Boolean = False
+    Private _HasSaved As Boolean = False
 
 #End Region
 #Region "Properties"
@@ -79,8 +80,9 @@ Public Class ReceivingForm2
         Dispose()
     End Sub
     Private Sub ItemTransferInForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The receiving list is refreshed only after a successful save, which is what sets OK.
-        If DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The receiving list is refreshed after a successful save, which is what sets OK, and also
+        ' after one made with save and continue, even if the form is then closed with Cancel.
+        If DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshReceiving()
         End If
     End Sub
@@ -662,6 +664,7 @@ Public Class ReceivingForm2
             End If
             If Isnext = True Then
                 If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                    _HasSaved = True
                     ' Status is set before the rest is reset, so the title switches to [Baru]
                     ' before ClearField generates the next ID.
                     Me.Status = StatusForm.Add
@@ -1132,7 +1135,7 @@ Public Class ReceivingForm2
         Dim reffno As String = ShippingNoMultiTypeTextBox.Text
         If Not EditedObject Is Nothing Then reffno = EditedObject.ReceivingNo
         Dim query = From item As ReportForm In My.Application.OpenForms.OfType(Of ReportForm)
-                    Where item.IsInvoice = True AndAlso item.InvoiceType = ReportForm.InvoiceTypes.None AndAlso item.InvoiceNo = reffno
+                    Where item.IsInvoice = True AndAlso item.InvoiceType = ReportForm.InvoiceTypes.ReceivedItem2 AndAlso item.InvoiceNo = reffno
         ' A preview for a number that already has an open report form selects that form instead of
         ' opening another.
         If query.Count > 0 Then

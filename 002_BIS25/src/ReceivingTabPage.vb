@@ -173,7 +173,7 @@ Public Class ReceivingTabPage
                     ListOfRow.Add(GridView1.GetRow(row))
                 Next
             Else
-                ListOfRow.Add(GridView1.GetFocusedRow())
+                If GridView1.GetFocusedRow() IsNot Nothing Then ListOfRow.Add(GridView1.GetFocusedRow())
             End If
         Else
             For Each row In GridView1.GetSelectedRows()
@@ -522,6 +522,7 @@ Public Class ReceivingTabPage
             frm.ImportType = ImportForm2.Type.Receiving
             ' The selection is cleared only when the import screen returns OK.
             If frm.ShowDialog = DialogResult.OK Then GridView1.ClearSelection()
+            frm.Dispose()
         End If
     End Sub
 

@@ -13,7 +13,7 @@ Public Class RecurringForm
             _Recurring = SQL.ConvertToObject(Of ZENTAVIO.RecurringDetail)(obj)
         ElseIf TypeOf obj Is DataRowView Then
             _Recurring = SQL.ConvertToObject(Of ZENTAVIO.RecurringDetail)(DirectCast(obj, DataRowView).Row)
-        ElseIf TypeOf obj Is Recurring Then
+        ElseIf TypeOf obj Is RecurringDetail Then
             _Recurring = DirectCast(obj, ZENTAVIO.RecurringDetail)
         End If
 
@@ -124,6 +124,7 @@ Public Class RecurringForm
 
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As RecurringForm.StatusForm)
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Property Status() As RecurringForm.StatusForm
         Get
             Return _State
@@ -242,8 +243,9 @@ Public Class RecurringForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' The recurring list is refreshed only after a successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then BISGlobalFunction.RefreshRecurring()
+        ' The recurring list is refreshed after any successful save, even when the form is then
+        ' closed with Cancel.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then BISGlobalFunction.RefreshRecurring()
     End Sub
 
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
@@ -367,6 +369,7 @@ Public Class RecurringForm
                     _Detail.DueDate = mrow.Cells(DueDateColumn.Index).Value
                     _Detail.Amount = mrow.Cells(AmountColumn.Index).Value
                     _Detail.IsStop = mrow.Cells(IsStopColumn.Index).Value
+                    _Detail.IsProceed = mrow.Cells(IsExecuteColumn.Index).Value
                     _ListOfDetail.Add(_Detail)
                 End If
             Next
@@ -396,6 +399,7 @@ Public Class RecurringForm
             If Result Then
                 If Isnext = True Then
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         ' Set directly, like the re-save path, so the title does not change. The
                         ' form stays open for a new entry.
                         _State = StatusForm.Add

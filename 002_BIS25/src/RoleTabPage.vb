@@ -152,6 +152,8 @@ Public Class RoleTabPage : Implements TabPageInterface
             If MessageBox.ShowDeletePrompt = MsgBoxResult.No Then
                 Exit Sub
             End If
+        Else
+            Exit Sub
         End If
         Dim IsSuccess As Boolean = False
         Dim TagItems As New List(Of Object)
@@ -165,7 +167,7 @@ Public Class RoleTabPage : Implements TabPageInterface
                     TagItems.Add(GridView1.GetRow(i))
                 Next
             Else
-                TagItems.Add(GridView1.GetFocusedRow)
+                If GridView1.GetFocusedRow IsNot Nothing Then TagItems.Add(GridView1.GetFocusedRow)
             End If
         Else
             For Each i As Integer In GridView1.GetSelectedRows

@@ -197,7 +197,7 @@ Public Class SalesOrderTabPage
                     End If
                 Next
             Else
-                RowList.Add(GridView1.GetFocusedRow())
+                If GridView1.GetFocusedRow() IsNot Nothing Then RowList.Add(GridView1.GetFocusedRow())
             End If
         Else
             Rows = GridView1.GetSelectedRows
@@ -702,6 +702,7 @@ Public Class SalesOrderTabPage
         If form.ShowDialog = Windows.Forms.DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        form.Dispose()
 
     End Sub
 End Class

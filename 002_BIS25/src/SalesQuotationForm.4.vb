@@ -12,18 +12,18 @@ Partial Public Class SalesQuotationForm
 #Region "DataGridViewRelated"
     Private Sub VDataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles VDataGridView1.CellEndEdit
         If e.ColumnIndex = ProductIDColumn.Index Then
-            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then Exit Sub
-            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.Trim = "" Then Exit Sub
+            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value Is Nothing Then IsTextButtonClicked = False : Exit Sub
+            If VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.Trim = "" Then IsTextButtonClicked = False : Exit Sub
 
             If Not IsTextButtonClicked Then
                 Dim p As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
-                If p.ProductTypeNo <> 3 Then
+                If p Is Nothing OrElse p.ProductTypeNo <> 3 Then
                     VDataGridView1.NotifyCurrentCellDirty(True)
                     UpdateRow(e.RowIndex, p, Nothing, Nothing, Nothing)
                     VDataGridView1.NotifyCurrentCellDirty(False)
                 Else
                     VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value = Nothing
-                    VDataGridView1.Rows.Remove(VDataGridView1.CurrentRow)
+                    Me.BeginInvoke(New Action(Of DataGridViewRow)(AddressOf VDataGridView1.Rows.Remove), VDataGridView1.CurrentRow)
                 End If
             End If
             IsTextButtonClicked = False

@@ -123,7 +123,12 @@ Partial Public Class ServiceWorkOrderForm
                     UnitCombobox.ValueMember = DbColumns.UnitName
                     UnitCombobox.DataSource = ListProductUnit
 
-                    UnitCombobox.Value = SelectedProduct.DefaultUnit
+                    ' A default unit missing from the list falls back to the product's own unit.
+                    Dim UnitValue As String = SelectedProduct.Unit
+                    For Each pu In ListProductUnit
+                        If pu.UnitName = SelectedProduct.DefaultUnit Then UnitValue = SelectedProduct.DefaultUnit
+                    Next
+                    UnitCombobox.Value = UnitValue
 
                     ' ConvertionValue is always 1 here, so the divisor has no effect. First throws
                     ' if no entry matches, but the base unit inserted at index 0 always carries
@@ -324,7 +329,9 @@ Partial Public Class ServiceWorkOrderForm
                         ' the same key to show it as a thumbnail. Image.FromFile keeps the file
                         ' open while the image exists, so the file cannot be replaced or deleted
                         ' while the form shows it.
-                        ImageList1.Images.Add(Folder & Filename, Image.FromFile(Folder & Filename))
+                        Using _Img As Image = Image.FromFile(Folder & Filename)
+                            ImageList1.Images.Add(Folder & Filename, New Bitmap(_Img))
+                        End Using
                         Dim LvI As ListViewItem = ListView1.Items.Add(FileInfo.Name.Replace(FileInfo.Extension, ""), Folder & Filename)
                         LvI.Tag = (Folder & Filename)
                     Else
@@ -456,7 +463,9 @@ Partial Public Class ServiceWorkOrderForm
                         If File.Exists(Folder & Filename) Then
                             Dim FileInfo As New FileInfo(Folder & Filename)
                             If IsImage(FileInfo) Then
-                                ImageList1.Images.Add(Folder & Filename, Image.FromFile(Folder & Filename))
+                                Using _Img As Image = Image.FromFile(Folder & Filename)
+                                    ImageList1.Images.Add(Folder & Filename, New Bitmap(_Img))
+                                End Using
                                 Dim LvI As ListViewItem = ListView1.Items.Add(FileInfo.Name.Replace(FileInfo.Extension, ""), Folder & Filename)
                                 LvI.Tag = (Folder & Filename)
                             Else

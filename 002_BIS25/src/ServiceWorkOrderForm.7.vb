@@ -247,6 +247,7 @@ Partial Public Class ServiceWorkOrderForm
                 ' No closes it with OK.
                 If IsNext Then
                     If MessageBox.ShowSaveAndContinue = MsgBoxResult.Yes Then
+                        _HasSaved = True
                         Status = StatusForm.Add
                         _EditedObject = Nothing
                         ClearField()
@@ -275,9 +276,10 @@ Partial Public Class ServiceWorkOrderForm
     End Sub
 
     Private Sub CustomerForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' The work order list is refreshed only when the form closes with OK, which Save sets
-        ' after a successful save.
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        ' The work order list is refreshed when the form closes with OK, which Save sets after a
+        ' successful save, or when orders were saved earlier through save-and-continue, even if the
+        ' form is then closed with Tutup.
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             BISGlobalFunction.RefreshServiceWorkOrder()
         End If
     End Sub
@@ -357,7 +359,9 @@ Partial Public Class ServiceWorkOrderForm
                         If IsImage(fileI) = True Then
                             ' The full path is used as the image key and as the item's image key,
                             ' so each item shows its own thumbnail.
-                            ImageList1.Images.Add(fn, Image.FromFile(fn))
+                            Using _Img As Image = Image.FromFile(fn)
+                                ImageList1.Images.Add(fn, New Bitmap(_Img))
+                            End Using
                             Dim itm As ListViewItem = ListView1.Items.Add(fileI.Name.Replace(fileI.Extension, ""), fn)
                             itm.Tag = fn
                         Else
@@ -381,7 +385,7 @@ Partial Public Class ServiceWorkOrderForm
                 If MsgBox("Are you sure want to delete?", vbYesNo, GlobalModule.MessageboxTitle) = vbYes Then
                     For Each selectedNode As ListViewItem In ListView1.SelectedItems
                         If IsImage(New FileInfo(selectedNode.Tag.ToString)) = True Then
-                            ImageList1.Images.RemoveAt(selectedNode.Index)
+                            ImageList1.Images.RemoveByKey(selectedNode.ImageKey)
                         End If
 
                         ListView1.Items.RemoveAt(selectedNode.Index)

@@ -249,7 +249,7 @@ Public Class ShippingTabPage2
                     ListDataSheet.Add(GridView1.GetRow(rowhand))
                 Next
             Else
-                ListDataSheet.Add(GridView1.GetFocusedRow())
+                If GridView1.GetFocusedRow() IsNot Nothing Then ListDataSheet.Add(GridView1.GetFocusedRow())
             End If
         Else
             For Each rowhand In GridView1.GetSelectedRows
@@ -665,6 +665,7 @@ Public Class ShippingTabPage2
         If frm.ShowDialog = DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        frm.Dispose()
 
 
     End Sub

@@ -228,7 +228,7 @@ Public Class SupplierPaymentTabPage
                         End If
                     Next
                 Else
-                    listOfTables.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then listOfTables.Add(GridView1.GetFocusedRow)
                 End If
             Else
 
@@ -657,5 +657,6 @@ Public Class SupplierPaymentTabPage
         If f.ShowDialog = DialogResult.OK Then
             GridView1.ClearSelection()
         End If
+        f.Dispose()
     End Sub
 End Class

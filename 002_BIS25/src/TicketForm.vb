@@ -20,6 +20,7 @@ Public Class TicketForm
     End Enum
     Public Event StatusFormChanged(ByVal sender As Object, ByVal e As StatusForm)
     Private _State As StatusForm = StatusForm.None
+    Private _HasSaved As Boolean = False
     Public Property Status() As StatusForm
         Get
             Return _State
@@ -53,7 +54,7 @@ Public Class TicketForm
     End Sub
 
     Private Sub TicketForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK OrElse _HasSaved Then
             RefreshTicket()
             RefreshMyTicket()
         End If
@@ -201,7 +202,9 @@ Public Class TicketForm
     Private Sub AddFile(ByVal Path As String)
         Dim fi As New IO.FileInfo(Path)
         If IsImage(fi) Then
-            ImageList1.Images.Add(Path, Image.FromFile(Path))
+            Using _Img As Image = Image.FromFile(Path)
+                ImageList1.Images.Add(Path, New Bitmap(_Img))
+            End Using
             ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), Path).Tag = Path
         Else
             ListView1.Items.Add(fi.Name.Replace(fi.Extension, "")).Tag = Path
@@ -355,6 +358,7 @@ Public Class TicketForm
         End If
         EditedObject = NewTicket
         If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
+            _HasSaved = True
             Status = StatusForm.Add
             EditedObject = Nothing
             ClearField()

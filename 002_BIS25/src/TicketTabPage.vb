@@ -9,6 +9,8 @@ Imports ZENTAVIO
 ''' </summary>
 Public Class TicketTabPage
     Implements TabPageInterface
+    Private BoldCellFont As System.Drawing.Font = Nothing
+    Private RegularCellFont As System.Drawing.Font = Nothing
 
     ''' <summary>
     ''' The ticket from the last right-clicked row. It is Nothing until a right-click, and the
@@ -130,6 +132,8 @@ Public Class TicketTabPage
 
     Private Sub MembersTabPage_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dispose()
+        If BoldCellFont IsNot Nothing Then BoldCellFont.Dispose() : BoldCellFont = Nothing
+        If RegularCellFont IsNot Nothing Then RegularCellFont.Dispose() : RegularCellFont = Nothing
     End Sub
 
     Private Sub MembersTabPage_GotFocus(sender As Object, e As EventArgs) Handles MyBase.GotFocus
@@ -166,7 +170,7 @@ Public Class TicketTabPage
     ''' Exactly one of this handler and TextChanged runs Filter, chosen by PressEnterToSearch.
     ''' </summary>
     Private Sub FilterMultiTypeTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles FilterMultiTypeTextBox.KeyPress
-        If MySettings.PressEnterToSearch Then
+        If MySettings.PressEnterToSearch AndAlso e.KeyChar = ControlChars.Cr Then
             Filter()
         End If
     End Sub
@@ -257,7 +261,7 @@ Public Class TicketTabPage
                         SelectedRows.Add(GridView1.GetRow(i))
                     Next
                 Else
-                    SelectedRows.Add(GridView1.GetFocusedRow)
+                    If GridView1.GetFocusedRow IsNot Nothing Then SelectedRows.Add(GridView1.GetFocusedRow)
                 End If
             Else
                 For Each i As Integer In GridView1.GetSelectedRows
@@ -737,18 +741,20 @@ Public Class TicketTabPage
 
             End If
             If row IsNot Nothing Then
+                If BoldCellFont Is Nothing Then BoldCellFont = New Font(e.Appearance.Font, FontStyle.Bold)
+                If RegularCellFont Is Nothing Then RegularCellFont = New Font(e.Appearance.Font, FontStyle.Regular)
                 If row(DbColumns.ResponseIsRead) IsNot Nothing AndAlso row(DbColumns.ResponseIsRead) IsNot DBNull.Value AndAlso CBool(row(DbColumns.ResponseIsRead)) = False Then
-                    e.Appearance.Font = New Font(e.Appearance.Font, FontStyle.Bold)
+                    e.Appearance.Font = BoldCellFont
                 Else
-                    e.Appearance.Font = New Font(e.Appearance.Font, FontStyle.Regular)
+                    e.Appearance.Font = RegularCellFont
 
                     If row(DbColumns.Isread) IsNot Nothing AndAlso row(DbColumns.Isread) IsNot DBNull.Value AndAlso CBool(row(DbColumns.Isread)) = False Then
 
-                        e.Appearance.Font = New Font(e.Appearance.Font, FontStyle.Bold)
+                        e.Appearance.Font = BoldCellFont
 
 
                     Else
-                        e.Appearance.Font = New Font(e.Appearance.Font, FontStyle.Regular)
+                        e.Appearance.Font = RegularCellFont
                     End If
                 End If
             End If
