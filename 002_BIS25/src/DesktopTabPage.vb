@@ -51,12 +51,6 @@ Public Class DesktopTabPage
         Return 0
     End Function
 
-    Private Function LoadImageCopy(path As String) As Image
-        Using img = System.Drawing.Image.FromFile(path)
-            Return New Bitmap(img)
-        End Using
-    End Function
-
     ''' <summary>
     ''' Copies the main menu, recursively, into the New submenu. Name is copied because it is the
     ''' key SetToolStripItems looks up on double-click. Only leaves get ts_click; Available is

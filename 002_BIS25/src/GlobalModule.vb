@@ -296,6 +296,16 @@ Module GlobalModule
         End If
     End Function
 
+    ''' <summary>
+    ''' A copy of the image file, so the file is not kept open (Image.FromFile holds it for as long
+    ''' as the image lives).
+    ''' </summary>
+    Public Function LoadImageCopy(ByVal FileName As String) As Image
+        Using FileImage As Image = System.Drawing.Image.FromFile(FileName)
+            Return New Bitmap(FileImage)
+        End Using
+    End Function
+
     Public Sub SetStatusLoading()
         MainForm.ToolStripStatusLabel1.Text = LoadingStatusString
     End Sub

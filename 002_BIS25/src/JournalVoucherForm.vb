@@ -754,9 +754,7 @@ Public Class JournalVoucherForm
                         If IsImage(fi) Then
                             ' The full path serves as both the ImageList key and the item's image
                             ' key, and the Tag holds it for opening on double-click.
-                            Using _Img As Image = Image.FromFile(a)
-                                ImageList1.Images.Add(a, New Bitmap(_Img))
-                            End Using
+                            ImageList1.Images.Add(a, LoadImageCopy(a))
                             Dim item As ListViewItem = ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), a)
                             item.Tag = a
                         Else
@@ -866,9 +864,7 @@ Public Class JournalVoucherForm
             If img.FileName Is Nothing OrElse Not File.Exists(folder & img.FileName) Then Continue For
             Dim fi As New FileInfo(folder & img.FileName)
             If IsImage(fi) Then
-                Using _Img As Image = Image.FromFile(fi.FullName)
-                    ImageList1.Images.Add(fi.FullName, New Bitmap(_Img))
-                End Using
+                ImageList1.Images.Add(fi.FullName, LoadImageCopy(fi.FullName))
                 _EditedImageList.Add(ImageList1.Images(fi.FullName))
                 ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), fi.FullName).Tag = fi.FullName
             Else

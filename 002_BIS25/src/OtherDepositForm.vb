@@ -586,9 +586,7 @@ Public Class OtherDepositForm
                         If IsImage(fInfo) Then
                             ' The full path is the image key, which also lets Delete remove the
                             ' thumbnail by the item's ImageKey.
-                            Using _Img As Image = Image.FromFile(imagePath)
-                                ImageList1.Images.Add(imagePath, New Bitmap(_Img))
-                            End Using
+                            ImageList1.Images.Add(imagePath, LoadImageCopy(imagePath))
                             Dim ListItem As ListViewItem = ListView1.Items.Add(fInfo.Name.Replace(fInfo.Extension, ""), imagePath)
                             ListItem.Tag = imagePath
                         Else
@@ -693,9 +691,7 @@ Public Class OtherDepositForm
             If img.FileName Is Nothing OrElse Not System.IO.File.Exists(folder & img.FileName) Then Continue For
             Dim fi As New System.IO.FileInfo(folder & img.FileName)
             If IsImage(fi) Then
-                Using _Img As Image = Image.FromFile(fi.FullName)
-                    ImageList1.Images.Add(fi.FullName, New Bitmap(_Img))
-                End Using
+                ImageList1.Images.Add(fi.FullName, LoadImageCopy(fi.FullName))
                 _EditedImageList.Add(ImageList1.Images(fi.FullName))
                 ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), fi.FullName).Tag = fi.FullName
             Else

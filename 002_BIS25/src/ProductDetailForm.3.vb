@@ -216,9 +216,7 @@ Partial Public Class ProductDetailForm
                             If IsLoadedPhoto Then
                                 ' The full path is the ImageList key, and the same key links the
                                 ' ListView item to its thumbnail.
-                                Using FileImage As Image = Image.FromFile(dirStandard & strImageFilename)
-                                    ImageList1.Images.Add(dirStandard & strImageFilename, New Bitmap(FileImage))
-                                End Using
+                                ImageList1.Images.Add(dirStandard & strImageFilename, LoadImageCopy(dirStandard & strImageFilename))
                                 Dim EdtPhoto As Image = ImageList1.Images(dirStandard & strImageFilename)
                                 ' The Tag holds the bare file name, without the folder.
                                 EdtPhoto.Tag = strImageFilename

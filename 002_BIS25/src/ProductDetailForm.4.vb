@@ -235,9 +235,7 @@ Partial Public Class ProductDetailForm
                                 ' item's image key.
                                 If Me.IsImage(ImageFile) Then
                                     Try
-                                        Using FileImage = System.Drawing.Bitmap.FromFile(ImageFolder & tmpFileName)
-                                            ImageList1.Images.Add(ImageFolder & tmpFileName, New System.Drawing.Bitmap(FileImage))
-                                        End Using
+                                        ImageList1.Images.Add(ImageFolder & tmpFileName, LoadImageCopy(ImageFolder & tmpFileName))
                                     Catch ex As Exception
                                     End Try
                                     ' The shown name is the file name without its extension, for

@@ -515,9 +515,7 @@ Partial Public Class ProductDetailForm
                         ' Non-image files are still listed under the same key, but no
                         ' thumbnail is added for them.
                         If IsImage(fileObj) Then
-                            Using img As Image = Image.FromFile(s)
-                                ImageList1.Images.Add(s, New Bitmap(img))
-                            End Using
+                            ImageList1.Images.Add(s, LoadImageCopy(s))
                             ' The display text is the file name without its extension; the Tag
                             ' keeps the full path used later when saving.
                             Dim item As ListViewItem = ListView1.Items.Add(fileObj.Name.Replace(fileObj.Extension, ""), s)

@@ -328,9 +328,7 @@ Partial Public Class ProductForm
                         ' ListView item uses that same key and keeps the path in Tag. Other files
                         ' get an item with no picture.
                         If IsImage(fi) Then
-                            Using img = Image.FromFile(file)
-                                ImageList1.Images.Add(file, New Bitmap(img))
-                            End Using
+                            ImageList1.Images.Add(file, LoadImageCopy(file))
                             Dim listItem = ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), file)
                             listItem.Tag = file
                         Else
@@ -693,9 +691,7 @@ Partial Public Class ProductForm
             If photo.FileName Is Nothing OrElse Not File.Exists(folder & photo.FileName) Then Continue For
             Dim fi As New FileInfo(folder & photo.FileName)
             If IsImage(fi) Then
-                Using img = Image.FromFile(fi.FullName)
-                    ImageList1.Images.Add(fi.FullName, New Bitmap(img))
-                End Using
+                ImageList1.Images.Add(fi.FullName, LoadImageCopy(fi.FullName))
                 _EditedImageList.Add(ImageList1.Images(fi.FullName))
                 ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), fi.FullName).Tag = fi.FullName
             Else

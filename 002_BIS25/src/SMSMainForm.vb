@@ -26,9 +26,7 @@ Public Class SMSMainForm
             End If
             If Not FotoImageList.Images.ContainsKey(rowitem(DbColumns.ContactNo).ToString) Then
                 ' Image.FromFile throws if the file is missing. The error is not handled here.
-                Using _Img As Image = Image.FromFile(MySettings.ImageFolder & "\" & rowitem(DbColumns.FileName).ToString)
-                    FotoImageList.Images.Add(rowitem(DbColumns.ContactNo).ToString, New Bitmap(_Img))
-                End Using
+                FotoImageList.Images.Add(rowitem(DbColumns.ContactNo).ToString, LoadImageCopy(MySettings.ImageFolder & "\" & rowitem(DbColumns.FileName).ToString))
             End If
             Return rowitem(DbColumns.ContactNo).ToString
         End If

@@ -90,9 +90,7 @@ Partial Public Class ServiceWorkOrderForm
                         If IsImage(_fi) Then
                             ' The full path is the image key. The list item below uses the same
                             ' key to show this preview.
-                            Using _Img As Image = Image.FromFile(FolderPicture & FileName)
-                                ImageList1.Images.Add(FolderPicture & FileName, New Bitmap(_Img))
-                            End Using
+                            ImageList1.Images.Add(FolderPicture & FileName, LoadImageCopy(FolderPicture & FileName))
                             ' The caption is the file name without its extension, so "report.jpg"
                             ' shows as "report".
                             Dim _item As ListViewItem = ListView1.Items.Add(_fi.Name.Replace(_fi.Extension, ""), FolderPicture & FileName)

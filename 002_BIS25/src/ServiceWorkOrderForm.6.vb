@@ -329,9 +329,7 @@ Partial Public Class ServiceWorkOrderForm
                         ' the same key to show it as a thumbnail. Image.FromFile keeps the file
                         ' open while the image exists, so the file cannot be replaced or deleted
                         ' while the form shows it.
-                        Using _Img As Image = Image.FromFile(Folder & Filename)
-                            ImageList1.Images.Add(Folder & Filename, New Bitmap(_Img))
-                        End Using
+                        ImageList1.Images.Add(Folder & Filename, LoadImageCopy(Folder & Filename))
                         Dim LvI As ListViewItem = ListView1.Items.Add(FileInfo.Name.Replace(FileInfo.Extension, ""), Folder & Filename)
                         LvI.Tag = (Folder & Filename)
                     Else
@@ -463,9 +461,7 @@ Partial Public Class ServiceWorkOrderForm
                         If File.Exists(Folder & Filename) Then
                             Dim FileInfo As New FileInfo(Folder & Filename)
                             If IsImage(FileInfo) Then
-                                Using _Img As Image = Image.FromFile(Folder & Filename)
-                                    ImageList1.Images.Add(Folder & Filename, New Bitmap(_Img))
-                                End Using
+                                ImageList1.Images.Add(Folder & Filename, LoadImageCopy(Folder & Filename))
                                 Dim LvI As ListViewItem = ListView1.Items.Add(FileInfo.Name.Replace(FileInfo.Extension, ""), Folder & Filename)
                                 LvI.Tag = (Folder & Filename)
                             Else

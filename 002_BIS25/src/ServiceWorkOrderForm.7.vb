@@ -359,9 +359,7 @@ Partial Public Class ServiceWorkOrderForm
                         If IsImage(fileI) = True Then
                             ' The full path is used as the image key and as the item's image key,
                             ' so each item shows its own thumbnail.
-                            Using _Img As Image = Image.FromFile(fn)
-                                ImageList1.Images.Add(fn, New Bitmap(_Img))
-                            End Using
+                            ImageList1.Images.Add(fn, LoadImageCopy(fn))
                             Dim itm As ListViewItem = ListView1.Items.Add(fileI.Name.Replace(fileI.Extension, ""), fn)
                             itm.Tag = fn
                         Else

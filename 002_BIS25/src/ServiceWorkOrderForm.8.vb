@@ -114,9 +114,7 @@ Partial Public Class ServiceWorkOrderForm
                                     ' The image is keyed by its full path, and the ListView item
                                     ' below uses the same path as its image key, so the two must
                                     ' stay identical.
-                                    Using _Img As Image = Image.FromFile(imgfolder & filename)
-                                        ImageList1.Images.Add(imgfolder & filename, New Bitmap(_Img))
-                                    End Using
+                                    ImageList1.Images.Add(imgfolder & filename, LoadImageCopy(imgfolder & filename))
                                     ' The item text is the file name without its extension, for
                                     ' example "scan.jpg" becomes "scan". Tag holds the full path.
                                     Dim lvi As ListViewItem = ListView1.Items.Add(Fi.Name.Replace(Fi.Extension, ""), imgfolder & filename)

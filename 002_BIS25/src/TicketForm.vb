@@ -202,9 +202,7 @@ Public Class TicketForm
     Private Sub AddFile(ByVal Path As String)
         Dim fi As New IO.FileInfo(Path)
         If IsImage(fi) Then
-            Using _Img As Image = Image.FromFile(Path)
-                ImageList1.Images.Add(Path, New Bitmap(_Img))
-            End Using
+            ImageList1.Images.Add(Path, LoadImageCopy(Path))
             ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), Path).Tag = Path
         Else
             ListView1.Items.Add(fi.Name.Replace(fi.Extension, "")).Tag = Path

@@ -79,9 +79,7 @@ Public Class TicketResponForm
                                 ' The ImageList key is the full path, and the ListView item uses
                                 ' the same key to show its thumbnail. Non-image files are added
                                 ' without an image key.
-                                Using _Img As Image = Image.FromFile(folder & newimg)
-                                    ImageList1.Images.Add(folder & newimg, New Bitmap(_Img))
-                                End Using
+                                ImageList1.Images.Add(folder & newimg, LoadImageCopy(folder & newimg))
                                 ' Every occurrence of the extension text is removed from the name,
                                 ' e.g. "a.jpg.jpg" shows as "a".
                                 Dim items = ListView1.Items.Add(ff.Name.Replace(ff.Extension, ""), folder & newimg)
@@ -174,9 +172,7 @@ Public Class TicketResponForm
                 If IO.File.Exists(folder & newimg) Then
                     Dim ff As New System.IO.FileInfo(folder & newimg)
                     If IsImage(ff) Then
-                        Using _Img As Image = Image.FromFile(folder & newimg)
-                            ImageList1.Images.Add(folder & newimg, New Bitmap(_Img))
-                        End Using
+                        ImageList1.Images.Add(folder & newimg, LoadImageCopy(folder & newimg))
                         Dim items = ListView1.Items.Add(ff.Name.Replace(ff.Extension, ""), folder & newimg)
                         items.Tag = folder & newimg
                         items.Group = Listgroup
@@ -724,9 +720,7 @@ Public Class TicketResponForm
                         If IsImage(ff) Then
                             ' The ImageList key is the source path, and the ListView item uses it
                             ' as its image key.
-                            Using _Img As Image = Image.FromFile(imgname)
-                                ImageList2.Images.Add(imgname, New Bitmap(_Img))
-                            End Using
+                            ImageList2.Images.Add(imgname, LoadImageCopy(imgname))
                             Dim item = ListView2.Items.Add(ff.Name.Replace(ff.Extension, ""), imgname)
                             item.Tag = imgname
                         Else
