@@ -458,10 +458,7 @@ Public Class BillofMaterialForm
                     DataGridViewCell.ValueMember = DbColumns.UnitName
                     DataGridViewCell.DataSource = listUnit
                     ' A default unit missing from the list falls back to the product's own unit.
-                    Dim UnitValue As String = prod.Unit
-                    For Each pu In listUnit
-                        If pu.UnitName = prod.DefaultUnit Then UnitValue = prod.DefaultUnit
-                    Next
+                    Dim UnitValue As String = ShownUnit(prod, listUnit)
                     DataGridViewCell.Value = UnitValue
                 Else
                     ' A product without a unit gets a read-only unit cell whose only choice is an

@@ -306,6 +306,18 @@ Module GlobalModule
         End Using
     End Function
 
+    ''' <summary>
+    ''' The unit a product's line shows: its default unit when Units lists it, else the product's own
+    ''' unit.
+    ''' </summary>
+    Public Function ShownUnit(ByVal Product As ZENTAVIO.Product, ByVal Units As IEnumerable(Of ZENTAVIO.ProductUnit)) As String
+        Dim UnitValue As String = Product.Unit
+        For Each ListedUnit In Units
+            If ListedUnit.UnitName = Product.DefaultUnit Then UnitValue = Product.DefaultUnit
+        Next
+        Return UnitValue
+    End Function
+
     Public Sub SetStatusLoading()
         MainForm.ToolStripStatusLabel1.Text = LoadingStatusString
     End Sub

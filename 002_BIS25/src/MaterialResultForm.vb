@@ -146,10 +146,7 @@ Public Class MaterialResultForm
                 CB.ValueMember = DbColumns.UnitName
                 CB.DataSource = ProductUnitList
                 ' A default unit missing from the list falls back to the product's own unit.
-                Dim UnitValue As String = ResultProduct.Unit
-                For Each pu In ProductUnitList
-                    If pu.UnitName = ResultProduct.DefaultUnit Then UnitValue = ResultProduct.DefaultUnit
-                Next
+                Dim UnitValue As String = ShownUnit(ResultProduct, ProductUnitList)
                 CB.Value = UnitValue
             Else
                 Dim CB As DataGridViewComboBoxCell = RowResult.Cells(UnitColumn.Index)

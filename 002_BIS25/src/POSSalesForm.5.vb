@@ -324,10 +324,7 @@ Partial Public Class POSSalesForm
                 UnitCell.DataSource = gud2
                 ' ValueMember is UnitName; a default unit missing from the list falls back to the
                 ' product's own unit.
-                Dim UnitValue As String = gud.Unit
-                For Each pu In gud2
-                    If pu.UnitName = gud.DefaultUnit Then UnitValue = gud.DefaultUnit
-                Next
+                Dim UnitValue As String = ShownUnit(gud, gud2)
                 UnitCell.Value = UnitValue
             Else
                 UnitCell = CType(Row.Cells(UnitColumn.Index), DataGridViewComboBoxCell)

@@ -403,10 +403,7 @@ Partial Public Class ProductDetailForm
                     ProductUnits.Insert(0, BaseUnit)
                     ' The product's default unit is selected, not necessarily the base unit; a
                     ' default unit missing from the list falls back to the product's own unit.
-                    Dim UnitValue As String = ResultProduct.Unit
-                    For Each pu In ProductUnits
-                        If pu.UnitName = ResultProduct.DefaultUnit Then UnitValue = ResultProduct.DefaultUnit
-                    Next
+                    Dim UnitValue As String = ShownUnit(ResultProduct, ProductUnits)
                     With CType(.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
                         .ReadOnly = False
                         .DataSource = Nothing

@@ -227,10 +227,7 @@ Partial Public Class ProductionForm
 					cbm.DataSource = PdtUnit
 					' Set after binding so the value is matched against the new list; a default
 					' unit missing from the list falls back to the product's own unit.
-					Dim UnitValue As String = Pdt.Unit
-					For Each pu In PdtUnit
-						If pu.UnitName = Pdt.DefaultUnit Then UnitValue = Pdt.DefaultUnit
-					Next
+					Dim UnitValue As String = ShownUnit(Pdt, PdtUnit)
 					cbm.Value = UnitValue
 				Else
 					Dim cbUnit As DataGridViewComboBoxCell = CType(.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
@@ -312,10 +309,7 @@ Partial Public Class ProductionForm
                     cbm.ValueMember = UnitName
                     cbm.DataSource = PdtUnit
                     ' A default unit missing from the list falls back to the product's own unit.
-                    Dim UnitValue As String = Pdt.Unit
-                    For Each pu In PdtUnit
-                        If pu.UnitName = Pdt.DefaultUnit Then UnitValue = Pdt.DefaultUnit
-                    Next
+                    Dim UnitValue As String = ShownUnit(Pdt, PdtUnit)
                     cbm.Value = UnitValue
                 Else
                     Dim cbUnit As DataGridViewComboBoxCell = CType(.Cells(UnitColumn1.Index), DataGridViewComboBoxCell)

@@ -114,10 +114,7 @@ Partial Public Class ProductionForm
                         o.ValueMember = DbColumns.UnitName
                         o.DataSource = ck
                         ' A default unit missing from the list falls back to the product's own unit.
-                        Dim UnitValue As String = pri.Unit
-                        For Each pu In ck
-                            If pu.UnitName = pri.DefaultUnit Then UnitValue = pri.DefaultUnit
-                        Next
+                        Dim UnitValue As String = ShownUnit(pri, ck)
                         o.Value = UnitValue
                     End If
                     ' The finished product takes the entered quantity unscaled; only component

@@ -105,10 +105,7 @@ Public Class ServiceHistoryForm
                 UnitCell.ValueMember = DbColumns.UnitName
                 UnitCell.DataSource = lstUnit
                 ' A default unit missing from the list falls back to the product's own unit.
-                Dim UnitValue As String = oProduct.Unit
-                For Each pu In lstUnit
-                    If pu.UnitName = oProduct.DefaultUnit Then UnitValue = oProduct.DefaultUnit
-                Next
+                Dim UnitValue As String = ShownUnit(oProduct, lstUnit)
                 UnitCell.Value = UnitValue
             Else
                 ' Without a unit, the cell gets a single empty unit so it still has a valid item,

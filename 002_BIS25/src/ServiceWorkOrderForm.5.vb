@@ -251,10 +251,7 @@ Partial Public Class ServiceWorkOrderForm
                 UnitCB.ValueMember = DbColumns.UnitName
                 UnitCB.DataSource = ProductUnitList
                 ' A default unit missing from the list falls back to the product's own unit.
-                Dim UnitValue As String = Product.Unit
-                For Each pu In ProductUnitList
-                    If pu.UnitName = Product.DefaultUnit Then UnitValue = Product.DefaultUnit
-                Next
+                Dim UnitValue As String = ShownUnit(Product, ProductUnitList)
                 UnitCB.Value = UnitValue
 
                 If Product.Unit <> Product.DefaultUnit Then

@@ -124,10 +124,7 @@ Partial Public Class ServiceWorkOrderForm
                     UnitCombobox.DataSource = ListProductUnit
 
                     ' A default unit missing from the list falls back to the product's own unit.
-                    Dim UnitValue As String = SelectedProduct.Unit
-                    For Each pu In ListProductUnit
-                        If pu.UnitName = SelectedProduct.DefaultUnit Then UnitValue = SelectedProduct.DefaultUnit
-                    Next
+                    Dim UnitValue As String = ShownUnit(SelectedProduct, ListProductUnit)
                     UnitCombobox.Value = UnitValue
 
                     ' ConvertionValue is always 1 here, so the divisor has no effect. First throws

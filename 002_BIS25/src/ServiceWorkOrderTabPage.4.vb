@@ -446,10 +446,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                     PU.Insert(0, DefaultProductUnit)
 
                     ' A default unit missing from the list falls back to the product's own unit.
-                    Dim UnitValue As String = product.Unit
-                    For Each ListedUnit In PU
-                        If ListedUnit.UnitName = product.DefaultUnit Then UnitValue = product.DefaultUnit
-                    Next
+                    Dim UnitValue As String = ShownUnit(product, PU)
                     With CType(.Cells(SWODetailUnitColumn.Index), DataGridViewComboBoxCell)
                         ' The source is cleared before the members are set, and the new list is
                         ' attached last.

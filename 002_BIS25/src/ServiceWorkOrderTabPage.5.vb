@@ -109,10 +109,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     cd.ValueMember = DbColumns.UnitName
                     cd.DataSource = listProdUnit
                     ' A default unit missing from the list falls back to the product's own unit.
-                    Dim UnitValue As String = iprod.Unit
-                    For Each pu In listProdUnit
-                        If pu.UnitName = iprod.DefaultUnit Then UnitValue = iprod.DefaultUnit
-                    Next
+                    Dim UnitValue As String = ShownUnit(iprod, listProdUnit)
                     cd.Value = UnitValue
                     If iprod.Unit <> iprod.DefaultUnit Then
                         Dim lstUnit = From t In listProdUnit Where t.UnitName = iprod.Unit.Trim Select t
