@@ -427,8 +427,8 @@ Partial Public Class SPTTahunanForm
             ' A non-empty box must hold text that CDec can convert, otherwise it throws
             ' InvalidCastException. An empty box stores 0.
             .HargaPokokPenjualan = If(HargaPokokPenjualan1771iiMultiTypeTextBox.Text <> "", CDec(HargaPokokPenjualan1771iiMultiTypeTextBox.Text), 0)
-            .Beban = If(Beban1771iiMultiTypeTextBox.Text <> "", CDec(Beban1771iiMultiTypeTextBox.Text), 1)
-            .BebanLainLain = If(BebanLainLain1771iiMultiTypeTextBox.Text <> "", CDec(BebanLainLain1771iiMultiTypeTextBox.Text), 1)
+            .Beban = If(Beban1771iiMultiTypeTextBox.Text <> "", CDec(Beban1771iiMultiTypeTextBox.Text), 0)
+            .BebanLainLain = If(BebanLainLain1771iiMultiTypeTextBox.Text <> "", CDec(BebanLainLain1771iiMultiTypeTextBox.Text), 0)
         End With
         ' This appends rather than replaces, so each Leave adds another SPT1771II record for the
         ' same key.
@@ -463,12 +463,13 @@ Partial Public Class SPTTahunanForm
             If x.IsNewRow Or x.Cells(DikurangiDitambahColumnDataGridView1771Ke2.Index).Value Is Nothing Then Continue For
             Dim lapK As New Spt1771Inherit
             With lapK
-                .No = barisTag.ToString
+                .No = If(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value Is Nothing, "", DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString) & barisTag.ToString
                 ' This is the batch size that RowEnter uses to find where the newest save starts.
-                ' The one subtracted is for the new-entry row that the loop skips.
-                .Jumlah = DataGridView1771Ke2.RowCount - 1
+                ' It counts only the rows that this loop stores.
+                .Jumlah = DataGridView1771Ke2.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow AndAlso r.Cells(DikurangiDitambahColumnDataGridView1771Ke2.Index).Value IsNot Nothing)
                 .DitambahDikurang = x.Cells(DikurangiDitambahColumnDataGridView1771Ke2.Index).Value.ToString
                 .Baris = If(x.Cells(BArisColumnDataGridView1771Ke2.Index).Value Is Nothing, "", x.Cells(BArisColumnDataGridView1771Ke2.Index).Value.ToString)
+                .DikaliTarifPs17 = x.Cells(DikaliTarifPPhColumnDataGridView1771Ke2.Index).Value
             End With
             datanya.Add(lapK)
         Next

@@ -132,6 +132,28 @@ Public Class SPTTahunanTests
         End Using
     End Sub
 
+    ''' <summary>A 1771 line's detail lines come back, with their rate tick, when the line is entered again.</summary>
+    <Fact>
+    Public Sub Line1771DetailsComeBackWhenTheLineIsEnteredAgain()
+        Using f As New BIS25.SPTTahunanForm
+            f.GetType().GetField("AccountObj", Flags).SetValue(f, New List(Of ZENTAVIO.Account))
+            Run(f, "Spt1771I")
+            Dim details = Part(Of DataGridView)(f, "DataGridView1771Ke2")
+            Dim sign = Part(Of DataGridViewColumn)(f, "DikurangiDitambahColumnDataGridView1771Ke2").Index
+            Dim rate = Part(Of DataGridViewColumn)(f, "DikaliTarifPPhColumnDataGridView1771Ke2").Index
+            Dim RowEnter = Sub(row As Integer) f.GetType().GetMethod("DataGridView1771_RowEnter", Flags).Invoke(f, New Object() {Nothing, New DataGridViewCellEventArgs(0, row)})
+            RowEnter(0)
+            With details.Rows(details.Rows.Add())
+                .Cells(sign).Value = "DITAMBAH"
+                .Cells(rate).Value = True
+            End With
+            Run(f, "Simpan1771")
+            RowEnter(1)
+            RowEnter(0)
+            Assert.Equal({"DITAMBAH True"}, details.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(sign).Value) & " " & CStr(r.Cells(rate).Value)))
+        End Using
+    End Sub
+
     ''' <summary>Clearing the tax credit box works the total tax due out with the credit as 0.</summary>
     <Fact>
     Public Sub EmptiedTaxCreditCountsAsZero()
