@@ -594,13 +594,16 @@ Public Class SPTTahunanTabPage
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles AutoCreateToolStripButton.Click
         SetStatusLoading()
         With New SPTTahunanForm
-            .Status = SPTTahunanForm.StatusForm.Add
-            .Show()
-            .Visible = False
-            .AutoCreateSPT()
-            .Dispose()
+            Try
+                .Status = SPTTahunanForm.StatusForm.Add
+                .Show()
+                .Visible = False
+                .AutoCreateSPT()
+            Finally
+                .Dispose()
+                SetStatusReady()
+            End Try
         End With
-        SetStatusReady()
         RefreshData()
     End Sub
 
