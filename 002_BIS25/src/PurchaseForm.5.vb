@@ -409,8 +409,7 @@ Partial Public Class PurchaseForm
 
     ''' <summary>
     ''' Shows the last purchase line and the product's last purchase price in DescriptionLabel. With
-    ''' no history value the label is cleared and the price is not shown, even if the product is
-    ''' known.
+    ''' no history value the purchase line is skipped and the price is still shown.
     ''' </summary>
     Private Sub ShowInfo(ByVal RowIndex As Integer)
 
@@ -420,9 +419,6 @@ Partial Public Class PurchaseForm
                 Dim dr As DataRow = VDataGridView1.Rows(RowIndex).Cells(PurchaseHistoryColumn.Index).Value
                 text &= " Beli Trkhr: " & dr(DbColumns.SupplierName).ToString & " " & CDate(dr(DbColumns.PurchaseDate)).ToString(MySettings.DateFormat) & " " & CDec(dr(DbColumns.Price)).ToString(DecimalFormat) & vbNewLine
 
-            Else
-                DescriptionLabel.Text = text
-                Exit Sub
             End If
 
 

@@ -8,14 +8,11 @@ Partial Public Class SalesForm
     Private Sub ShowInfo(RowIndex As Integer)
         Dim Description As String = ""
         Try
-            ' Without a sales history row the label is cleared and nothing else is shown, not even
-            ' the product's prices.
+            ' Without a sales history row the last sales line is skipped, and the product's prices
+            ' are still shown.
             If VDataGridView1.Rows(RowIndex).Cells(SalesHistoryColumn.Index).Value IsNot Nothing Then
                 Dim Row As DataRow = VDataGridView1.Rows(RowIndex).Cells(SalesHistoryColumn.Index).Value
                 Description &= " Jual Trkhr: " & CType(Row(DbColumns.SalesDate), Date).ToString(MySettings.DateFormat) & " " & CType(Row(DbColumns.Price), Decimal).ToString(DecimalFormat) & vbCrLf
-            Else
-                DescriptionLabel.Text = Description
-                Exit Sub
             End If
             Dim p As Product = VDataGridView1.Rows(RowIndex).Cells(ProductIDColumn.Index).Tag
             If p IsNot Nothing Then
@@ -69,7 +66,7 @@ Partial Public Class SalesForm
 
     Private Sub AddDPButton_Click(sender As Object, e As EventArgs) Handles AddDPButton.Click
         If CustomerMultiColumnComboBox.SelectedValue Is Nothing Then
-            MessageBox.ShowSupplierWarning()
+            MessageBox.ShowChoiceCustomerWarning()
             Exit Sub
         End If
         Dim x As CustomerDownPayment = CreateNewCustomerDownPaymentDialog(CustomerMultiColumnComboBox.SelectedValue.ToString())

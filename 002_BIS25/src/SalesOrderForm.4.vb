@@ -313,7 +313,7 @@ Partial Public Class SalesOrderForm
 
     Private Sub BrowseSQToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BrowseSQToolStripMenuItem.Click
         If CustomerMultiColumnComboBox.SelectedValue Is Nothing Then
-            ShowSupplierWarning()
+            ShowChoiceCustomerWarning()
 
             Exit Sub
         End If

@@ -219,7 +219,7 @@ Partial Public Class SalesQuotationForm
                 ShowSQNoWarning()
                 SalesQuotationNoMultiTypeTextBox.Focus()
             ElseIf CustomerMultiColumnComboBox.SelectedValue Is Nothing Then
-                ShowSupplierWarning()
+                ShowChoiceCustomerWarning()
                 CustomerMultiColumnComboBox.Focus()
             Else
                 If FreightMultiTypeTextBox.Text.Trim = "" Then
