@@ -87,7 +87,7 @@ Partial Public Class SalesForm
         QtyShippedColumn.DefaultCellStyle.Format = DecimalFormat
 
         DueDateColumn.ValueType = GetType(Date)
-        DueDateColumn.DefaultCellStyle.Format = DecimalFormat
+        DueDateColumn.DefaultCellStyle.Format = MySettings.DateFormat
 
         DPAmountColumn.ValueType = GetType(Decimal)
         DPAmountColumn.DefaultCellStyle.Format = DecimalFormat
