@@ -182,7 +182,7 @@ Partial Public Class SalesForm
 
                     If _State = StatusForm.Add Then
                         Dim Terms = CType(TermsMultiColumnComboBox.SelectedItem, ZENTAVIO.Term)
-                        If Not Terms.IsCOD Then
+                        If Terms IsNot Nothing AndAlso Not Terms.IsCOD Then
                             InvoiceStock.DueDate = PurchaseDateTimePicker.Value.AddDays(Terms.NetDays)
                         Else
                             InvoiceStock.DueDate = PurchaseDateTimePicker.Value
@@ -193,7 +193,7 @@ Partial Public Class SalesForm
 
                 Else
                     Dim Terms = CType(TermsMultiColumnComboBox.SelectedItem, ZENTAVIO.Term)
-                    If Not Terms.IsCOD Then
+                    If Terms IsNot Nothing AndAlso Not Terms.IsCOD Then
                         InvoiceStock.DueDate = PurchaseDateTimePicker.Value.AddDays(Terms.NetDays)
                     Else
                         InvoiceStock.DueDate = PurchaseDateTimePicker.Value
@@ -461,7 +461,7 @@ Partial Public Class SalesForm
                 ReportForm.ReportPath = ReportPath
                 ReportForm.IsInvoice = True
                 ' InvoiceNo is the key the open-form lookup above compares against.
-                ReportForm.InvoiceNo = SalesNo_
+                ReportForm.InvoiceNo = SalesNoPath
                 Dim xtra As New XtraReport
                 xtra.LoadLayout(ReportPath)
                 xtra.DataSource = InvoiceStocks
@@ -483,10 +483,12 @@ Partial Public Class SalesForm
                 ReportForm.InvoiceType = ReportForm.InvoiceTypes.SalesDeliveryOrder
             ElseIf Type = InvoiceType.Sales Then
                 ReportForm.InvoiceType = ReportForm.InvoiceTypes.SalesInvoice
+            ElseIf Type = InvoiceType.FakturPajak Then
+                ReportForm.InvoiceType = ReportForm.InvoiceTypes.FakturPajak
             End If
 
             ReportForm.IsInvoice = True
-            ReportForm.InvoiceNo = SalesNo_
+            ReportForm.InvoiceNo = SalesNoPath
             ReportForm.ReportPath = ReportPath
 
             Dim xtra As New XtraReport
