@@ -146,7 +146,7 @@ Partial Public Class DeliveryOrderForm
         For i = 0 To VDataGridView1.Rows.Count - 1
             ' Matches the product number without regard to case. The first matching row wins, and
             ' Nothing means the product has no row yet.
-            If VDataGridView1.Rows(i).Cells(ProductNoColumn.Index).Value.ToString.ToUpper = pro.ProductNo.ToUpper Then
+            If Not VDataGridView1.Rows(i).Cells(ProductNoColumn.Index).Value Is Nothing AndAlso VDataGridView1.Rows(i).Cells(ProductNoColumn.Index).Value.ToString.ToUpper = pro.ProductNo.ToUpper Then
                 Return VDataGridView1.Rows(i)
             End If
         Next

@@ -272,12 +272,12 @@ Partial Public Class SalesForm
             Else
                 ' The deleted row's number is dropped from _SelectedDP so the next browse no
                 ' longer treats it as selected.
-                If Not DPVDataGridView.CurrentRow.Cells(DPNoColumn.Index).Value Is Nothing Then _SelectedDP.Remove(DPVDataGridView.CurrentRow.Cells(DPNoColumn.Index).Value.ToString)
+                If Not e.Row.Cells(DPNoColumn.Index).Value Is Nothing Then _SelectedDP.Remove(e.Row.Cells(DPNoColumn.Index).Value.ToString)
             End If
         Else
             ' Without the confirmation prompt the selection list is kept in step the same way.
-            If Not DPVDataGridView.CurrentRow Is Nothing Then
-                If Not DPVDataGridView.CurrentRow.Cells(DPNoColumn.Index).Value Is Nothing Then _SelectedDP.Remove(DPVDataGridView.CurrentRow.Cells(DPNoColumn.Index).Value.ToString)
+            If Not e.Row Is Nothing Then
+                If Not e.Row.Cells(DPNoColumn.Index).Value Is Nothing Then _SelectedDP.Remove(e.Row.Cells(DPNoColumn.Index).Value.ToString)
             End If
         End If
     End Sub
@@ -387,7 +387,7 @@ Partial Public Class SalesForm
     ''' </summary>
     Private Function FindRow(ByVal pro As Product) As DataGridViewRow
         For x As Integer = 0 To VDataGridView1.Rows.Count - 1
-            If VDataGridView1.Rows(x).Cells(ProductNoColumn.Index).Value.ToString.ToUpper = pro.ProductNo.ToUpper Then
+            If Not VDataGridView1.Rows(x).Cells(ProductNoColumn.Index).Value Is Nothing AndAlso VDataGridView1.Rows(x).Cells(ProductNoColumn.Index).Value.ToString.ToUpper = pro.ProductNo.ToUpper Then
                 Return VDataGridView1.Rows(x)
             End If
         Next

@@ -182,7 +182,7 @@ Partial Public Class SalesReturnForm
         For i As Integer = 0 To VDataGridView1.Rows.Count - 1
             ' Product numbers are compared case-insensitively; the first match is returned, or
             ' Nothing when none matches.
-            If VDataGridView1.Rows(i).Cells(ProductNoColumn.Index).Value.ToString().ToUpper() = pro.ProductNo.ToUpper Then
+            If Not VDataGridView1.Rows(i).Cells(ProductNoColumn.Index).Value Is Nothing AndAlso VDataGridView1.Rows(i).Cells(ProductNoColumn.Index).Value.ToString().ToUpper() = pro.ProductNo.ToUpper Then
                 Return VDataGridView1.Rows(i)
             End If
         Next
