@@ -442,7 +442,10 @@ Partial Public Class SalesForm
 
 
                 If startcalculate Then
-                    AlinputPrice = CDec(e.FormattedValue)
+                    If Not Decimal.TryParse(e.FormattedValue.ToString, Globalization.NumberStyles.Any, Globalization.CultureInfo.CurrentCulture, AlinputPrice) Then
+                        e.Cancel = True
+                        Exit Sub
+                    End If
                 End If
 
                 ' Service products are exempt from the cost check and accept any price.
