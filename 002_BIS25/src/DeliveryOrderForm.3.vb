@@ -491,7 +491,7 @@ Partial Public Class DeliveryOrderForm
         Dim indx As Integer = VDataGridView1.Rows.Add
         Dim row As DataGridViewRow = VDataGridView1.Rows(indx)
         Dim Prod As Product = SQL.SelectObject(Of Product)(DbColumns.ProductNo, det.ProductNo, "")
-        If Not IsParent Then SetRowVisibility(Prod, row)
+        If Not IsParent AndAlso Prod IsNot Nothing Then SetRowVisibility(Prod, row)
         UpdateRow(indx, Prod, Nothing, Nothing, Nothing, False)
         row.Cells(DetailNoColumn.Index).Value = det.DeliveryOrderDetailNo
         row.Cells(ProductNameColumn.Index).Value = det.ProductName

@@ -29,7 +29,7 @@ Partial Public Class SalesOrderForm
         Else
             p = (From x In ProductList Where x.ProductNo = sd.ProductNo Select x).FirstOrDefault
         End If
-        If Not IsParent Then SetRowVisibility(p, row)
+        If Not IsParent AndAlso p IsNot Nothing Then SetRowVisibility(p, row)
         ' The saved detail values below are written after UpdateRow, so the row shows the order's
         ' stored figures rather than anything UpdateRow filled in. CalculateRow then runs on those
         ' figures.
@@ -59,6 +59,7 @@ Partial Public Class SalesOrderForm
         CalculateRow(i)
         ' Control types 2 and 3 keep serial numbers as a list matched on product, order and detail
         ' number, and also collect them in AllRowSN. Type 6 keeps them as a DataTable.
+        If p Is Nothing Then Return row
         If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
             Dim tmp As List(Of ProductSerialNumberInherit) = (From sn In SNList Where sn.ProductNo = sd.ProductNo And sn.RefNo = sd.SalesOrderNo And sn.DetailNo = sd.SalesOrderDetailNo Select sn).ToList
 
