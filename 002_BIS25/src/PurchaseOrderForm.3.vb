@@ -121,7 +121,7 @@ Partial Public Class PurchaseOrderForm
             GrandTotalMultiTypeTextBox.Text = (currSubTotal - TotalDiscountValue + currTaxValue + currFreight).ToString(DecimalFormat)
 
         Else
-            SubTotalMultiTypeTextBox.Text = currFreight.ToString(DecimalFormat)
+            SubTotalMultiTypeTextBox.Text = currSubTotal.ToString(DecimalFormat)
             GrandTotalMultiTypeTextBox.Text = currFreight.ToString(DecimalFormat)
             If IsTaxableCheckBox.Checked = True Then
                 TaxValueMultiTypeTextBox.Text = currTaxValue.ToString(DecimalFormat)

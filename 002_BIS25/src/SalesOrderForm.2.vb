@@ -687,7 +687,7 @@ Partial Public Class SalesOrderForm
             NewSO.PercentageTax = Nothing
             NewSO.TaxValue = Nothing
         End If
-        NewSO.GrandTotal = GrandTotalMultiTypeTextBox.TextToDecimal
+        NewSO.GrandTotal = GrandTotalMultiTypeTextBox.TextToDecimal - If(IsTaxableCheckBox.Checked AndAlso Not NewSO.IsTaxable, TaxValueMultiTypeTextBox.TextToDecimal, 0D)
         NewSO.HasValidate = ValidateCheckBox.Checked
         NewSO.ValidateBy = If(NewSO.HasValidate, SQL.LoginUser.UserName, Nothing)
         NewSO.ValidateOn = If(NewSO.HasValidate, Now, CType(Nothing, Date?))

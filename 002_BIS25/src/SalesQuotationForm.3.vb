@@ -71,7 +71,7 @@ Partial Public Class SalesQuotationForm
             ' 153.5.
             GrandTotalMultiTypeTextBox.Text = (vTotal - vDiscount + vTaxValue + vFreight).ToString(DecimalFormat)
         Else
-            SubTotalMultiTypeTextBox.Text = vFreight.ToString(DecimalFormat)
+            SubTotalMultiTypeTextBox.Text = vTotal.ToString(DecimalFormat)
             GrandTotalMultiTypeTextBox.Text = vFreight.ToString(DecimalFormat)
             If IsTaxableCheckBox.Checked Then
                 TaxValueMultiTypeTextBox.Text = vTaxValue.ToString(DecimalFormat)
@@ -303,6 +303,7 @@ Partial Public Class SalesQuotationForm
                     ' taxable box is ticked.
                     If Not NewSalesQuotation.TaxNo.HasValue Then
                         NewSalesQuotation.IsTaxable = False
+                        NewSalesQuotation.TaxValue = Nothing
                         NewSalesQuotation.PercentageTax = Nothing 'Kosong jika tanpa pajak
                     Else
                         NewSalesQuotation.PercentageTax = TaxMultiTypeTextBox.TextToDecimal  'Kosong jika tanpa pajak
@@ -314,7 +315,7 @@ Partial Public Class SalesQuotationForm
                     NewSalesQuotation.TaxNo = Nothing
                 End If
 
-                NewSalesQuotation.GrandTotal = GrandTotalMultiTypeTextBox.TextToDecimal
+                NewSalesQuotation.GrandTotal = GrandTotalMultiTypeTextBox.TextToDecimal - If(IsTaxableCheckBox.Checked AndAlso Not NewSalesQuotation.IsTaxable, TaxValueMultiTypeTextBox.TextToDecimal, 0D)
                 NewSalesQuotation.UpdateOn = Now()
                 NewSalesQuotation.UpdateBy = SQL.LoginUser.UserName
                 NewSalesQuotation.HasValidate = ValidateCheckBox.Checked
@@ -424,7 +425,6 @@ Partial Public Class SalesQuotationForm
                                 NewSalesQuotationDetail.UnitName = .Cells(UnitColumn.Index).Value.ToString
                             End If
 
-                            NewSalesQuotationDetail.IsTaxable = IsTaxableCheckBox.Checked
                             NewSalesQuotationDetail.Description = DescriptionMultiTypeTextBox.Text
                             ListSalesQuotationDetail.Add(NewSalesQuotationDetail)
                         End If
