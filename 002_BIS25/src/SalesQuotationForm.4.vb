@@ -413,7 +413,7 @@ Partial Public Class SalesQuotationForm
 
     Private Sub InsertClipboardButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertClipboardButton.Click
         Dim CBoard As String = Windows.Forms.Clipboard.GetText
-        Dim CTable As String() = CBoard.Split(vbCrLf)
+        Dim CTable As String() = CBoard.Split(New Char() {Chr(13), Chr(10)})
         Dim plist As List(Of Product) = SQL.SelectTable(Of Product)(Nothing)
         Dim pdlist As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(Nothing)
         Dim pulist As List(Of ProductUnit) = SQL.SelectTable(Of ProductUnit)(Nothing)
