@@ -209,7 +209,7 @@ Public Class SalesQuotationTabPage
                     End If
 
                 Next
-            Else
+            ElseIf GridView1.GetFocusedRow IsNot Nothing Then
                 rowHandles.Add(DirectCast(GridView1.GetFocusedRow, Object))
             End If
         Else
