@@ -414,7 +414,7 @@ NextItem:
             Dim WReportForm = New ReportForm()
             WReportForm.InvoiceType = ReportForm.InvoiceTypes.SalesReturnInvoice
             WReportForm.IsInvoice = True
-            WReportForm.InvoiceNo = SalesReturnNo
+            WReportForm.InvoiceNo = If(SalesReturnNo Is Nothing, InvoiceNo, SalesReturnNo)
             WReportForm.ReportPath = RepxFullPath
             Dim WXReport = New DevExpress.XtraReports.UI.XtraReport
             WXReport.LoadLayout(RepxFullPath)
