@@ -288,7 +288,7 @@ Partial Public Class SalesReturnForm
 
                 For Each det As SalesDetail In detailprodlist
                     Dim detparentrow As DataGridViewRow = LoadSIDetail(det, dt, listsn, True, listproduct, listproductdets, listproductunits)
-                    Dim detchild As List(Of SalesDetail) = detaillist.Where(Function(sid As SalesDetail) sid.ProductNo.Trim = det.ProductNo.Trim).Select(Function(sid As SalesDetail) sid).ToList
+                    Dim detchild As List(Of SalesDetail) = detaillist.Where(Function(sid As SalesDetail) sid IsNot det AndAlso sid.ProductNo.Trim = det.ProductNo.Trim).Select(Function(sid As SalesDetail) sid).ToList
                     Dim listproddet As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & Replace(det.ProductNo, "'", "''") & "'", -1, "")
                     For Each detch As SalesDetail In detchild
                         Dim detchildrow As DataGridViewRow = LoadSIDetail(detch, dt, listsn, False, listproduct, listproductdets, listproductunits)

@@ -42,7 +42,7 @@ Partial Public Class SalesReturnForm
                         row.Cells(ProductIDColumn.Index).ReadOnly = True
                         row.Cells(UnitColumn.Index).ReadOnly = True
                         Dim listPODetail As List(Of DeliveryOrderDetail) = (From detail In source1.OfType(Of DeliveryOrderDetail)()
-                                              Where CDec(detail.Qty) - detail.QtyReturn > 0 AndAlso detail.ProductNo = RIDet.ProductNo).ToList()
+                                              Where detail IsNot RIDet AndAlso CDec(detail.Qty) - detail.QtyReturn > 0 AndAlso detail.ProductNo = RIDet.ProductNo).ToList()
                         Dim productdetail As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & Replace(RIDet.ProductNo, "'", "''") & "'", -1, "")
                         For Each subItem As DeliveryOrderDetail In listPODetail
                             Dim rowDetail As DataGridViewRow = LoadDODetail(subItem, tableRI, SerialNumbers, False, listProduct, listProductDetail, listUnit)
