@@ -133,11 +133,11 @@ Partial Public Class SalesReturnForm
     End Sub
     Private Sub VDataGridView1_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles VDataGridView1.CellValueChanged
         If e.ColumnIndex = IsTaxableColumn.Index Then
-            If Not VDataGridView1.CurrentRow Is Nothing Then
+            If e.RowIndex >= 0 Then
                 ' Rows carrying a delivery order number cannot be marked taxable; the tick is
                 ' reverted to False.
-                If Not VDataGridView1.CurrentRow.Cells(RINoColumn.Index).Value Is Nothing Then
-                    VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value = False
+                If Not VDataGridView1.Rows(e.RowIndex).Cells(RINoColumn.Index).Value Is Nothing Then
+                    VDataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = False
                     Exit Sub
                 End If
             End If
