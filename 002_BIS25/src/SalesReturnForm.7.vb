@@ -276,7 +276,7 @@ Partial Public Class SalesReturnForm
                     dr.Cells(PriceColumn.Index).Value = 0
                     dr.Cells(DiscountColumn.Index).Value = 0
 
-                    dr.Cells(ProductIDColumn.Index).Value = RowData(0)
+                    dr.Cells(ProductIDColumn.Index).Value = clipProduct.ProductID
 
                     If RowData.Length > 1 Then
 
