@@ -309,10 +309,11 @@ Public Class SalesTabPage
         Dim frm As SalesForm
         Dim WhatType As OtherModuleItemTypes = OtherModuleItemTypes.FormNonCabang
         Dim ps As Drawing.Printing.PrinterSettings = Nothing
-        ' If the dialog is cancelled, ps stays Nothing and the invoices are still printed with
-        ' Nothing as the printer settings.
+        ' If the dialog is cancelled, nothing is printed.
         If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             ps = PrintDialog1.PrinterSettings
+        Else
+            Exit Sub
         End If
 
         For Each RowHandle As Integer In CType(GridView1, GridView).GetSelectedRows
