@@ -125,6 +125,15 @@ Public Class SalesVoucherForm
 
         Else
             Dim currentrow = VDataGridView1.Rows(RowIdx)
+            If TypeOf currentrow.Cells(VoucherIDColumn.Index).Tag Is Voucher Then
+                Dim vo As Voucher = CType(currentrow.Cells(VoucherIDColumn.Index).Tag, Voucher)
+                Dim vou = From p In _VoucherList
+                          Where p.VoucherNo = vo.VoucherNo
+                          Select p
+                If vou.Count > 0 Then
+                    _VoucherList.Remove(vou.ToList(0))
+                End If
+            End If
             currentrow.Cells(VoucherNoColumn.Index).Value = Nothing
             currentrow.Cells(VoucherIDColumn.Index).Value = Nothing
             currentrow.Cells(VoucherIDColumn.Index).Tag = Nothing
@@ -280,6 +289,16 @@ Public Class SalesVoucherForm
             End If
             If Not IsTextButtonClicked Then
                 Dim vt As Voucher = SQL.SelectObject(Of Voucher)(DbColumns.VoucherID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
+                If Not vt Is Nothing Then
+                    Dim oldVo As Voucher = TryCast(VDataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag, Voucher)
+                    Dim dup = From p In _VoucherList
+                              Where p.VoucherNo = vt.VoucherNo AndAlso (oldVo Is Nothing OrElse p.VoucherNo <> oldVo.VoucherNo)
+                              Select p
+                    If dup.Count > 0 Then
+                        MessageBox.ShowVoucherWarning()
+                        vt = oldVo
+                    End If
+                End If
                 VDataGridView1.NotifyCurrentCellDirty(True)
                 UpdateRow(e.RowIndex, vt)
                 VDataGridView1.NotifyCurrentCellDirty(False)
@@ -333,6 +352,7 @@ Public Class SalesVoucherForm
                           Select p
                 If vou.Count > 0 Then
                     MessageBox.ShowVoucherWarning()
+                    IsTextButtonClicked = False
                     BarcodeMultiTypeTextBox.Text = ""
                     BarcodeMultiTypeTextBox.Focus()
                 Else
@@ -381,6 +401,7 @@ Public Class SalesVoucherForm
         VDataGridView1.Rows.Clear()
 
         ' Disini harus disesuaikan dengan object 
+        _VoucherList.Clear()
         Dim details As List(Of SalesVoucherDetail) = SQL.SelectSalesVoucherDetailBySalesVoucherNo(obj.SalesVoucherNo)
         For i As Integer = 0 To details.Count - 1
             Dim index As Integer = VDataGridView1.Rows.Add ' buat sejumlah yang ada di database detailnya
@@ -826,8 +847,8 @@ Public Class SalesVoucherForm
         CalculateTotal()
     End Sub
     ''' <summary>
-    ''' Only user deletions pass through here; rows removed in code with Rows.Clear keep their
-    ''' entries in _VoucherList.
+    ''' Only user deletions pass through here; ClearField and LoadData empty _VoucherList
+    ''' themselves when they clear the grid.
     ''' </summary>
     Private Sub VDataGridView1_UserDeletingRow(sender As Object, e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles VDataGridView1.UserDeletingRow
         If TypeOf (e.Row.Cells(VoucherIDColumn.Index).Tag) Is Voucher Then
@@ -852,6 +873,7 @@ Public Class SalesVoucherForm
         DescriptionMultiTypeTextBox.Text = ""
         GrandTotalMultiTypeTextBox.Text = "0"
         VDataGridView1.Rows.Clear()
+        _VoucherList.Clear()
         VDataGridView1.Rows.Add()
         SalesNoMultiTypeTextBox.Focus()
     End Sub
