@@ -622,7 +622,7 @@ Partial Class SalesmanAttendencesForm
         '
         'EndVisitDateTimePicker
         '
-        Me.EndVisitDateTimePicker.CustomFormat = "dd-MMMM-yyyy / hh:mm:ss"
+        Me.EndVisitDateTimePicker.CustomFormat = "dd-MMMM-yyyy / HH:mm:ss"
         Me.EndVisitDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.EndVisitDateTimePicker.Location = New System.Drawing.Point(148, 44)
         Me.EndVisitDateTimePicker.Name = "EndVisitDateTimePicker"
@@ -644,7 +644,7 @@ Partial Class SalesmanAttendencesForm
         '
         Me.ExpectedNextVisitdateDateTimePicker.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.ExpectedNextVisitdateDateTimePicker.CustomFormat = "dd-MMMM-yyyy / hh:mm:ss"
+        Me.ExpectedNextVisitdateDateTimePicker.CustomFormat = "dd-MMMM-yyyy / HH:mm:ss"
         Me.ExpectedNextVisitdateDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.ExpectedNextVisitdateDateTimePicker.Location = New System.Drawing.Point(814, 329)
         Me.ExpectedNextVisitdateDateTimePicker.Name = "ExpectedNextVisitdateDateTimePicker"
@@ -667,7 +667,7 @@ Partial Class SalesmanAttendencesForm
         '
         'StartVisitDateTimePicker
         '
-        Me.StartVisitDateTimePicker.CustomFormat = "dd-MMMM-yyyy / hh:mm:ss"
+        Me.StartVisitDateTimePicker.CustomFormat = "dd-MMMM-yyyy / HH:mm:ss"
         Me.StartVisitDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.StartVisitDateTimePicker.Location = New System.Drawing.Point(148, 11)
         Me.StartVisitDateTimePicker.Name = "StartVisitDateTimePicker"
