@@ -297,7 +297,7 @@ Public Class SalesmanAttendencesForm
                 ' key.
                 obj.No = SQL.GenerateNo(DbTable.SalesmanAttendences, DbColumns.No)
             ElseIf _State = StatusForm.Edit Then
-                obj.No = _EditedObject.ProspectiveCustomerNo
+                obj.No = _EditedObject.No
 
                 ' Reload the stored record so the delete below works on the database copy, not on
                 ' what was loaded when the form opened. _EditedObject gets a separate clone, so
@@ -376,6 +376,7 @@ Public Class SalesmanAttendencesForm
 
                     ' The grid's placeholder new row holds no product and is skipped.
                     If row.IsNewRow Then Continue For
+                    If String.IsNullOrEmpty(CStr(.Cells(ProductNoColumn.Index).Value)) Then Continue For
 
                     obji.SalesmanAttendanceNo = obj.No
                     obji.ProductNo = CStr(row.Cells(ProductNoColumn.Index).Value)
@@ -540,6 +541,7 @@ Public Class SalesmanAttendencesForm
 
                     If Not IsTextButtonClicked Then
                         Dim pro As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
+                        UpdateRow(e.RowIndex, pro, True)
 
                         VDataGridView1.NotifyCurrentCellDirty(True)
                         VDataGridView1.NotifyCurrentCellDirty(False)
