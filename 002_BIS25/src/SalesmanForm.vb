@@ -71,6 +71,9 @@ Public Class SalesmanForm
     Private Sub ClearField()
 
         FormulaMultiTypeTextBox.Text = ""
+        AddressMultiTypeTextBox.Text = ""
+        IsSuspendCheckBox.Checked = False
+        CheckBox1.Checked = False
         PhoneMultiTypeTextBox.Text = ""
         HPMultiTypeTextBox.Text = ""
         FaxMultiTypeTextBox.Text = ""
@@ -342,7 +345,6 @@ Public Class SalesmanForm
             obj.HP = HPMultiTypeTextBox.Text
             obj.Fax = FaxMultiTypeTextBox.Text
             obj.IsSuspended = IsSuspendCheckBox.Checked = True
-            obj.CommissionFormula = FormulaMultiTypeTextBox.Text
             obj.Commission = ""
 
             If TeamMultiColumnComboBox.SelectedValue IsNot Nothing Then
@@ -464,6 +466,7 @@ Public Class SalesmanForm
     End Sub
 
     Private Sub FindData()
+        If _State = StatusForm.View Then Exit Sub
         If _State = StatusForm.Edit Then
             If _EditedObject.SalesmanID.ToUpper.Trim = SalesmanIDMultiTypeTextBox.Text.Trim.ToUpper Then
                 Exit Sub
