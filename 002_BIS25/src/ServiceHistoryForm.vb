@@ -150,7 +150,6 @@ Public Class ServiceHistoryForm
         If TypeOf e.Control Is DataGridViewComboBoxEditingControl Then
             Dim cb As DataGridViewComboBoxEditingControl = e.Control
             cb.DropDownStyle = ComboBoxStyle.DropDown
-            cb.DropDownStyle = DataGridViewComboBoxDisplayStyle.ComboBox
             cb.AutoCompleteMode = AutoCompleteMode.Suggest
             cb.AutoCompleteSource = AutoCompleteSource.ListItems
         End If
@@ -323,7 +322,7 @@ Public Class ServiceHistoryForm
             For Each Row As DataGridViewRow In VDataGridView1.Rows
                 Dim ServiceHistoryDetail As New ServiceHistoryDetail
                 With Row
-                    If .IsNewRow Then Continue For
+                    If .IsNewRow OrElse .Cells(ProductNoColumn.Index).Value Is Nothing Then Continue For
                     RowCounter = RowCounter + 1
                     ' Detail numbers are the header number plus a four-digit row counter. For
                     ' header "123", the third row gives "123-0003". The new-row placeholder is
@@ -551,11 +550,11 @@ Public Class ServiceHistoryForm
             Dim detail As ServiceHistoryDetail = lstDetail(i)
             Dim oProduct = SQL.SelectObject(Of Product)(DbColumns.ProductNo, detail.ProductNo, "")
             ' UpdateRow runs first to build the unit list and set the Qty read-only state. The
-            ' stored detail values then overwrite the cells. The ID column receives ProductNo
-            ' here, not ProductID.
+            ' stored detail values then overwrite the cells. The ID column receives ProductID,
+            ' or ProductNo when the product is not found.
             UpdateRow(RowIdx, oProduct)
             Row.Cells(ProductNoColumn.Index).Value = detail.ProductNo
-            Row.Cells(ProductIDColumn.Index).Value = detail.ProductNo
+            Row.Cells(ProductIDColumn.Index).Value = If(oProduct IsNot Nothing, oProduct.ProductID, detail.ProductNo)
             Row.Cells(UnitColumn.Index).Value = detail.UnitName.Trim
             Row.Cells(ProductNameColumn.Index).Value = detail.ProductName
             Row.Cells(QtyColumn.Index).Value = detail.Qty
@@ -594,7 +593,7 @@ Public Class ServiceHistoryForm
                 ' filled from the logged detail.
                 UpdateRow(RowIdx, oProduct)
                 Row.Cells(ProductNoColumn.Index).Value = detail.ProductNo
-                Row.Cells(ProductIDColumn.Index).Value = detail.ProductNo
+                Row.Cells(ProductIDColumn.Index).Value = If(oProduct IsNot Nothing, oProduct.ProductID, detail.ProductNo)
                 Row.Cells(UnitColumn.Index).Value = detail.UnitName.Trim
                 Row.Cells(ProductNameColumn.Index).Value = detail.ProductName
                 Row.Cells(QtyColumn.Index).Value = detail.Qty
@@ -603,10 +602,11 @@ Public Class ServiceHistoryForm
         End If
     End Sub
     ''' <summary>
-    ''' Leaving the ID box with an ID that already exists loads that record and switches to Edit.
+    ''' Outside View mode, leaving the ID box with an ID that already exists loads that record and switches to Edit.
     ''' Typing an existing ID while adding therefore turns the form into an edit of that record.
     ''' </summary>
     Private Sub ServiceHistoryIdMultiTypeTextBox_LostFocus(sender As Object, e As EventArgs) Handles ServiceHistoryIdMultiTypeTextBox.LostFocus
+        If _state = StatusForm.View Then Exit Sub
         Dim obj = SQL.SelectObject(Of ServiceHistory)(DbColumns.ServiceHistoryID, ServiceHistoryIdMultiTypeTextBox.Text, "")
         If obj IsNot Nothing Then
             Status = StatusForm.Edit
