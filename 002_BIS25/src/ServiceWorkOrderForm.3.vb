@@ -97,7 +97,7 @@ Partial Public Class ServiceWorkOrderForm
                             ' Tag keeps the full path for both image and non-image items.
                             _item.Tag = FolderPicture & FileName
                         Else
-                            Dim _item As ListViewItem = ListView1.Items.Add(_fi.Name.Replace(_fi.Extension, ""))
+                            Dim _item As ListViewItem = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(_fi.Name))
                             _item.Tag = FolderPicture & FileName
                         End If
 

@@ -86,7 +86,7 @@ Public Class TicketResponForm
                                 items.Tag = folder & newimg
                                 items.Group = Listgroup
                             Else
-                                Dim item2 = ListView1.Items.Add(ff.Name.Replace(ff.Extension, ""))
+                                Dim item2 = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(ff.Name))
                                 item2.Tag = folder & newimg
                                 item2.Group = Listgroup
                             End If
@@ -177,7 +177,7 @@ Public Class TicketResponForm
                         items.Tag = folder & newimg
                         items.Group = Listgroup
                     Else
-                        Dim item2 = ListView1.Items.Add(ff.Name.Replace(ff.Extension, ""))
+                        Dim item2 = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(ff.Name))
                         item2.Tag = folder & newimg
                         item2.Group = Listgroup
                     End If
@@ -724,7 +724,7 @@ Public Class TicketResponForm
                             Dim item = ListView2.Items.Add(ff.Name.Replace(ff.Extension, ""), imgname)
                             item.Tag = imgname
                         Else
-                            Dim item2 = ListView2.Items.Add(ff.Name.Replace(ff.Extension, ""), imgname)
+                            Dim item2 = ListView2.Items.Add(IO.Path.GetFileNameWithoutExtension(ff.Name), imgname)
                             item2.Tag = imgname
                         End If
 
