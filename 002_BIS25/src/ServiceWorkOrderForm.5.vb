@@ -253,9 +253,10 @@ Partial Public Class ServiceWorkOrderForm
                 ' A default unit missing from the list falls back to the product's own unit.
                 Dim UnitValue As String = ShownUnit(Product, ProductUnitList)
                 UnitCB.Value = UnitValue
+                UnitCB.ReadOnly = False
 
                 If Product.Unit <> Product.DefaultUnit Then
-                    Dim dis = (From n In ProductUnitList Where n.UnitName = Product.Unit Select n)
+                    Dim dis = (From n In ProductUnitList Where n.UnitName = Product.DefaultUnit Select n)
                     Dim Convert As Decimal = 1
                     If dis.Count > 0 Then
                         Convert = dis(0).ConvertionValue
@@ -300,7 +301,8 @@ Partial Public Class ServiceWorkOrderForm
             With Me.VDataGridView3.Rows(RowIdx)
                 .Cells(Me.SOWProductNoColumn.Index).Value = Nothing
                 .Cells(Me.SOWdetailProductIDColumn.Index).Value = Nothing
-                .Cells(Me.SOWDetailProductName.Index).Tag = Nothing
+                .Cells(Me.SOWdetailProductIDColumn.Index).Tag = Nothing
+                .Cells(Me.SOWDetailProductName.Index).Value = Nothing
                 .Cells(Me.SOWProductDetailPrice.Index).Value = Nothing
                 .Cells(Me.SOWDetailEstimateDays.Index).Value = Nothing
                 .Cells(Me.SWODetailQtyColumn.Index).Value = Nothing
