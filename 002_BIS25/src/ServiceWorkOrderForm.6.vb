@@ -126,14 +126,15 @@ Partial Public Class ServiceWorkOrderForm
                     ' A default unit missing from the list falls back to the product's own unit.
                     Dim UnitValue As String = ShownUnit(SelectedProduct, ListProductUnit)
                     UnitCombobox.Value = UnitValue
+                    UnitCombobox.ReadOnly = False
 
                     ' ConvertionValue is always 1 here, so the divisor has no effect. First throws
-                    ' if no entry matches, but the base unit inserted at index 0 always carries
-                    ' SelectedProduct.Unit, so a match exists. For example, a SalesPrice of 50,000
-                    ' with a conversion of 1 gives a Price of 50,000.
+                    ' if no entry matches, but ShownUnit takes the unit shown from this list, so a
+                    ' match exists. For example, a SalesPrice of 50,000 with a default unit of
+                    ' conversion 12 gives a Price of 600,000.
                     If SelectedProduct.Unit <> SelectedProduct.DefaultUnit Then
                         Dim NewConvertionValue = (From p In ListProductUnit
-                                                 Where p.UnitName = SelectedProduct.Unit
+                                                 Where p.UnitName = UnitValue
                                                  Select UnitConvertionValue = p.ConvertionValue).First
                         Price = (SelectedProduct.SalesPrice * NewConvertionValue) / ConvertionValue
                     Else
@@ -170,7 +171,8 @@ Partial Public Class ServiceWorkOrderForm
             With ItemVDataGridView.Rows(RowIdx)
                 .Cells(ItemVDataGridView.Columns(ProductNoColumn.Index).Name).Value = Nothing
                 .Cells(ItemVDataGridView.Columns(ProductIDColumn.Index).Name).Value = Nothing
-                .Cells(ItemVDataGridView.Columns(ProductNameColumn.Index).Name).Tag = Nothing
+                .Cells(ItemVDataGridView.Columns(ProductIDColumn.Index).Name).Tag = Nothing
+                .Cells(ItemVDataGridView.Columns(ProductNameColumn.Index).Name).Value = Nothing
                 .Cells(ItemVDataGridView.Columns(PriceColumn.Index).Name).Value = Nothing
                 .Cells(ItemVDataGridView.Columns(HariColumn.Index).Name).Value = Nothing
                 .Cells(ItemVDataGridView.Columns(QtyColumn.Index).Name).Value = Nothing
@@ -342,7 +344,7 @@ Partial Public Class ServiceWorkOrderForm
         ' grid row.
         Dim ListSWOTechnician As List(Of ServiceWorkOrderTechnician) = SQL.SelectTable(Of ServiceWorkOrderTechnician)(DbColumns.ServiceWorkOrderNo, obj.ServiceWorkOrderNo, "")
 
-        If Not ListSWOTechnician Is Nothing And ListSWOTechnician.Count > 0 Then
+        If Not ListSWOTechnician Is Nothing AndAlso ListSWOTechnician.Count > 0 Then
 
             For Each SWOTechnician In ListSWOTechnician
                 Dim Technician As Technician = SQL.SelectObject(Of Technician)(DbColumns.TechnicianNo, SWOTechnician.TechnicianNo, "")
