@@ -758,7 +758,7 @@ Public Class JournalVoucherForm
                             Dim item As ListViewItem = ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), a)
                             item.Tag = a
                         Else
-                            Dim item As ListViewItem = ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), a)
+                            Dim item As ListViewItem = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(fi.Name), a)
                             item.Tag = a
                         End If
 

@@ -592,7 +592,7 @@ Public Class OtherPaymentForm
                         Else
                             ' Non-image files are listed without a thumbnail, but the path is
                             ' still kept for opening.
-                            Dim ListItem As ListViewItem = ListView1.Items.Add(fInfo.Name.Replace(fInfo.Extension, ""), imagePath)
+                            Dim ListItem As ListViewItem = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(fInfo.Name), imagePath)
                             ListItem.Tag = imagePath
                         End If
                     Catch ex As Exception
@@ -695,7 +695,7 @@ Public Class OtherPaymentForm
                 _EditedImageList.Add(ImageList1.Images(fi.FullName))
                 ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), fi.FullName).Tag = fi.FullName
             Else
-                ListView1.Items.Add(fi.Name.Replace(fi.Extension, "")).Tag = fi.FullName
+                ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(fi.Name)).Tag = fi.FullName
             End If
         Next
     End Sub

@@ -224,7 +224,7 @@ Partial Public Class ProductDetailForm
                                 Dim Litm As ListViewItem = ListView1.Items.Add(fInfoPhoto.Name.Replace(fInfoPhoto.Extension, ""), dirStandard & strImageFilename)
                                 Litm.Tag = dirStandard & strImageFilename
                             Else
-                                Dim Litm As ListViewItem = ListView1.Items.Add(fInfoPhoto.Name.Replace(fInfoPhoto.Extension, ""))
+                                Dim Litm As ListViewItem = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(fInfoPhoto.Name))
                                 Litm.Tag = dirStandard & strImageFilename
                             End If
                             Catch ex As Exception

@@ -243,7 +243,7 @@ Partial Public Class ProductDetailForm
                                     Dim ImgItems As ListViewItem = ListView1.Items.Add(ImageFile.Name.Replace(ImageFile.Extension, ""), ImageFolder & tmpFileName)
                                     ImgItems.Tag = CType(ImageFolder & tmpFileName, String)
                                 Else
-                                    Dim ImgItems As ListViewItem = ListView1.Items.Add(ImageFile.Name.Replace(ImageFile.Extension, ""))
+                                    Dim ImgItems As ListViewItem = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(ImageFile.Name))
 
                                     ImgItems.Tag = CType(ImageFolder & tmpFileName, String)
                                 End If

@@ -521,7 +521,7 @@ Partial Public Class ProductDetailForm
                             Dim item As ListViewItem = ListView1.Items.Add(fileObj.Name.Replace(fileObj.Extension, ""), s)
                             item.Tag = s
                         Else
-                            Dim item As ListViewItem = ListView1.Items.Add(fileObj.Name.Replace(fileObj.Extension, ""), s)
+                            Dim item As ListViewItem = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(fileObj.Name), s)
                             item.Tag = s
                         End If
                     Catch ex As Exception

@@ -363,7 +363,7 @@ Partial Public Class ServiceWorkOrderForm
                             Dim itm As ListViewItem = ListView1.Items.Add(fileI.Name.Replace(fileI.Extension, ""), fn)
                             itm.Tag = fn
                         Else
-                            Dim itm As ListViewItem = ListView1.Items.Add(fileI.Name.Replace(fileI.Extension, ""), fn)
+                            Dim itm As ListViewItem = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(fileI.Name), fn)
                             itm.Tag = fn
                         End If
 

@@ -121,7 +121,7 @@ Partial Public Class ServiceWorkOrderForm
 
                                     lvi.Tag = imgfolder & filename
                                 Else
-                                    Dim lvi As ListViewItem = ListView1.Items.Add(Fi.Name.Replace(Fi.Extension, ""))
+                                    Dim lvi As ListViewItem = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(Fi.Name))
                                     lvi.Tag = imgfolder & filename
                                 End If
                             End If
@@ -131,6 +131,7 @@ Partial Public Class ServiceWorkOrderForm
                     End If
                 End If
             End If
+            sf.Dispose()
 
         Else
 
@@ -387,7 +388,7 @@ Partial Public Class ServiceWorkOrderForm
             Dim F As New ReportForm
             F.InvoiceType = ReportForm.InvoiceTypes.ServiceWorkOrder
             F.IsInvoice = True
-            F.InvoiceNo = ss
+            F.InvoiceNo = If(isPreview, ID, ss)
             F.ReportPath = ReportPath
 
             Dim Report As New XtraReport

@@ -205,7 +205,7 @@ Public Class TicketForm
             ImageList1.Images.Add(Path, LoadImageCopy(Path))
             ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), Path).Tag = Path
         Else
-            ListView1.Items.Add(fi.Name.Replace(fi.Extension, "")).Tag = Path
+            ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(fi.Name)).Tag = Path
         End If
     End Sub
 
