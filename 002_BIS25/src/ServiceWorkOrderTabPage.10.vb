@@ -40,6 +40,7 @@ Partial Public Class ServiceWorkOrderTabPage
 
             If AccHis IsNot Nothing Then
 
+                KomentarToolStripMenuItem.Visible = True
                 ' CStr(CByte(1)) gives "1", so tab pages are named by status number as plain
                 ' digits and compared as strings.
                 If selectedTabName = CStr(CByte(1)) Then
@@ -56,8 +57,8 @@ Partial Public Class ServiceWorkOrderTabPage
                     IndentToolStripMenuItem.Visible = False
                     PreparingToolStripMenuItem.Visible = False
                     MutasiBarangToolStripMenuItem.Visible = False
-                    ' Only this branch sets the comment item. Every other tab leaves it as the
-                    ' last right-click set it.
+                    ' Only this branch hides the comment item. Every other tab keeps it visible
+                    ' as set above.
                     KomentarToolStripMenuItem.Visible = False
 
                 ElseIf selectedTabName = CStr(CByte(2)) Then
@@ -312,6 +313,7 @@ Partial Public Class ServiceWorkOrderTabPage
             RemarksForm1.RemarksMultiTypeTextBox.ReadOnly = True
             RemarksForm1.RemarksMultiTypeTextBox.Text = KomentarVDataGridView4.Rows(e.RowIndex).Cells(KomentarColumn.Index).Value.ToString
             RemarksForm1.ShowDialog()
+            RemarksForm1.Dispose()
         End If
     End Sub
 
@@ -342,6 +344,7 @@ Partial Public Class ServiceWorkOrderTabPage
                 ' point.
                 callKomentar()
             End If
+            RemarksForm1.Dispose()
 
         End If
     End Sub
