@@ -22,7 +22,7 @@ Partial Public Class ServiceWorkOrderTabPage
         With grid.Columns
             Dim column As New Columns.GridColumn
             With column
-                .VisibleIndex = 0
+                .VisibleIndex = 1
                 .Caption = "No Tiket"
                 .FieldName = ZENTAVIO.AlriVio.DbColumns.TicketID
             End With
