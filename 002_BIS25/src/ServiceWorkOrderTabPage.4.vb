@@ -455,6 +455,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                         .ValueMember = DbColumns.UnitName
                         .DataSource = PU
                         .Value = UnitValue
+                        .ReadOnly = False
                     End With
 
                     ' The price is scaled to the default unit. For example, SalesPrice 5,000 with
@@ -504,10 +505,11 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                 CalculateTotal()
             End With
         Else
-            With ItemVDataGridView.Rows(RowIdx)
+            With VDataGridView3.Rows(RowIdx)
                 .Cells(SOWProductNoColumn.Index).Value = Nothing
                 .Cells(SOWdetailProductIDColumn.Index).Value = Nothing
-                .Cells(SOWDetailProductName.Index).Tag = Nothing
+                .Cells(SOWdetailProductIDColumn.Index).Tag = Nothing
+                .Cells(SOWDetailProductName.Index).Value = Nothing
                 .Cells(SOWProductDetailPrice.Index).Value = Nothing
                 .Cells(SOWDetailEstimateDays.Index).Value = Nothing
                 .Cells(SWODetailQtyColumn.Index).Value = Nothing
