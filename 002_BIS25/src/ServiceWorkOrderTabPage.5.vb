@@ -111,14 +111,15 @@ Partial Public Class ServiceWorkOrderTabPage
                     ' A default unit missing from the list falls back to the product's own unit.
                     Dim UnitValue As String = ShownUnit(iprod, listProdUnit)
                     cd.Value = UnitValue
+                    cd.ReadOnly = False
                     If iprod.Unit <> iprod.DefaultUnit Then
-                        Dim lstUnit = From t In listProdUnit Where t.UnitName = iprod.Unit.Trim Select t
+                        Dim lstUnit = From t In listProdUnit Where t.UnitName = iprod.DefaultUnit.Trim Select t
 
                         Dim convertionValueDefaultUnit As Decimal = 1
                         If lstUnit.Count > 0 Then
                             convertionValueDefaultUnit = lstUnit(0).ConvertionValue
                         End If
-                        ' Price is scaled by the conversion value of the product's base unit name,
+                        ' Price is scaled by the conversion value of the product's default unit name,
                         ' and the divisor is always 1. For example, a sales price of 2,500 with
                         ' conversion 12 gives 30,000. With no matching unit the conversion stays 1
                         ' and the price is unchanged.
@@ -157,7 +158,8 @@ Partial Public Class ServiceWorkOrderTabPage
             With ItemVDataGridView.Rows(RowIdx)
                 .Cells(ProductNoColumn.Index).Value = Nothing
                 .Cells(ProductIDColumn.Index).Value = Nothing
-                .Cells(ProductNameColumn.Index).Tag = Nothing
+                .Cells(ProductIDColumn.Index).Tag = Nothing
+                .Cells(ProductNameColumn.Index).Value = Nothing
                 .Cells(PriceColumn.Index).Value = Nothing
                 .Cells(HariColumn.Index).Value = Nothing
                 .Cells(QtyColumn.Index).Value = Nothing
@@ -185,6 +187,7 @@ Partial Public Class ServiceWorkOrderTabPage
                 ' result is applied below.
                 DetailItemIsTextButtonClicked = True
                 ItemVDataGridView.EndEdit()
+                DetailItemIsTextButtonClicked = False
                 ItemVDataGridView.NotifyCurrentCellDirty(True)
                 UpdateitemRow(e.RowIndex, browse.SelectedObject)
                 ItemVDataGridView.NotifyCurrentCellDirty(False)
@@ -322,7 +325,7 @@ Partial Public Class ServiceWorkOrderTabPage
                 Continue For
             Else
                 ' Estimated days are required on every detail row.
-                If row.Cells(SOWDetailEstimateDays.Index).Value.ToString.Trim = "" Then
+                If row.Cells(SOWDetailEstimateDays.Index).Value Is Nothing OrElse row.Cells(SOWDetailEstimateDays.Index).Value.ToString.Trim = "" Then
                     ShowEstimatedDaysWarning()
                     Exit Sub
                 Else
@@ -355,7 +358,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     If row.Cells(SWODetailWarehouseColumn.Index).Value IsNot Nothing Then
                         swoDetail.WarehouseNo = row.Cells(SWODetailWarehouseColumn.Index).Value.ToString
                     End If
-                    swoDetail.Discount = row.Cells(SWODetailDiscountColumn.Index).Value.ToString
+                    swoDetail.Discount = If(row.Cells(SWODetailDiscountColumn.Index).Value IsNot Nothing, row.Cells(SWODetailDiscountColumn.Index).Value.ToString, "0")
                     swoDetail.DiscountValue = CDec(row.Cells(SWODetailDiscountValueColumn.Index).Value)
                     swoDetail.Total = CDec(row.Cells(SWODetailSubTotalColumn.Index).Value)
                     If row.Cells(SOWDetailRemarksColumn.Index).Value IsNot Nothing Then
@@ -388,6 +391,10 @@ Partial Public Class ServiceWorkOrderTabPage
             Else
                 Dim iDetail As New ServiceWorkOrderItemDetail
                 Dim iprod As Product = row.Cells(ProductIDColumn.Index).Tag
+                If iprod Is Nothing Then
+                    ShowSelectItemsWarning()
+                    Exit Sub
+                End If
                 If iprod.ProductTypeNo = 1 Then
                     If row.Cells(WareHouseColumn.Index).Value Is Nothing Then
                         ShowSelectWarehouseWarning()

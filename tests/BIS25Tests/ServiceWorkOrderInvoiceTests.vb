@@ -95,4 +95,31 @@ Public Class ServiceWorkOrderInvoiceTests
         Assert.Equal(Saved.SalesNo, Order.SalesNo)
         Assert.Equal(150D, Order.TotalPrice)
     End Sub
+
+    ''' <summary>Query.SelectProductUnitByProductNo: the product's one stored unit, a box of twelve.</summary>
+    Private Shared Function BoxOfTwelve(ProductNo As String, ByRef __result As List(Of ZENTAVIO.ProductUnit)) As Boolean
+        __result = New List(Of ZENTAVIO.ProductUnit) From {New ZENTAVIO.ProductUnit With {.ProductNo = ProductNo, .UnitName = "box", .ConvertionValue = 12D}}
+        Return False
+    End Function
+
+    ''' <summary>An item line of the order takes a product that is sold by the box of twelve pieces: the line shows the box
+    ''' and is priced for a box, twelve times the piece price.</summary>
+    <Fact>
+    Public Sub ItemLineOfADefaultUnitIsPricedForThatUnit()
+        Dim Patches As New Harmony("BIS25Tests.ServiceWorkOrderItemUnit")
+        Dim Price As Object = Nothing
+        Try
+            Patches.Patch(AccessTools.Method(GetType(ZENTAVIO.AlriVio.Query), "SelectProductUnitByProductNo"), New HarmonyMethod(GetType(ServiceWorkOrderInvoiceTests), NameOf(BoxOfTwelve)))
+            Using Tab As New BIS25.ServiceWorkOrderTabPage
+                Dim Items = DirectCast(GetType(BIS25.ServiceWorkOrderTabPage).GetProperty("ItemVDataGridView", Flags).GetValue(Tab), DataGridView)
+                Dim Row = Items.Rows.Add()
+                Dim Screw As New ZENTAVIO.Product With {.ProductNo = "P1", .ProductID = "SCREW", .ProductName = "Screw", .Unit = "pcs", .DefaultUnit = "box", .SalesPrice = 2500D, .ProductTypeNo = 2, .ProductControlTypeNo = 1}
+                GetType(BIS25.ServiceWorkOrderTabPage).GetMethod("UpdateitemRow", Flags).Invoke(Tab, {Row, Screw})
+                Price = Items.Rows(Row).Cells("PriceColumn").Value
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.ServiceWorkOrderItemUnit")
+        End Try
+        Assert.Equal(30000D, CDec(Price))
+    End Sub
 End Class
