@@ -16,10 +16,10 @@ Partial Public Class ServiceWorkOrderTabPage
     Private Sub callKomentar()
         ' Comments are listed newest first.
         Dim kms = (From x As ServiceWorkOrderComment In SQL.SelectTable(Of ServiceWorkOrderComment)(DbColumns.ServiceWorkOrderNo, selectedwo.ServiceWorkOrderNo, "") Select x Order By x.CreatedOn Descending).ToList
+        KomentarVDataGridView4.Rows.Clear()
         If kms.Count > 0 Then
             ' All statuses are loaded once, not queried for each comment.
             Dim LeadStatus = SQL.SelectTable(Of ServiceWorkOrderStatus)(Nothing)
-            KomentarVDataGridView4.Rows.Clear()
             For Each kmt In kms
                 Dim kms1 = (From x As ServiceWorkOrderStatus In LeadStatus Where x.ServiceWorkOrderStatusNo = kmt.ServiceWorkOrderStatusNo Select x.ServiceWorkOrderStatusName).FirstOrDefault
 
