@@ -60,11 +60,11 @@ Public Class ServiceWorkOrderTemplateForm
             ' Reads the stored row by ServiceWorkOrderStatusNo, so the editors show what is saved
             ' rather than whatever the caller's copy held.
             Dim obj As ServiceWorkOrderStatus = SQL.SelectObject(Of ServiceWorkOrderStatus)(DbColumns.ServiceWorkOrderStatusNo, _editedobj.ServiceWorkOrderStatusNo, "")
-            ' This runs before editedobject is replaced on the next lines, so the checkbox shows
-            ' ISSend from the caller's object, not from the row just read.
-            IsSendMailCheckBox.Checked = editedobject.ISSend
+            ' The checkbox is set only after editedobject is replaced, so it shows ISSend from the
+            ' row just read, not from the caller's object.
             If obj IsNot Nothing Then
                 editedobject = obj
+                IsSendMailCheckBox.Checked = obj.ISSend
 
                 ' A Nothing template leaves the editor as the designer created it, so a status
                 ' that has never been saved opens empty instead of failing.
@@ -156,11 +156,10 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            ' The whole HTML string is rebuilt with the placeholder spliced in at the caret's
-            ' integer offset and then reassigned. The editor therefore reloads the entire document
-            ' on each insert.
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.ServiceWorkOrderDate)
-            ' After the reload the caret is placed at the end of the document.
+            ' The placeholder is inserted into the document at the caret position, so it lands in
+            ' the text and not inside the HTML markup.
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.ServiceWorkOrderDate)
+            ' After the insert the caret is placed at the end of the document.
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -175,7 +174,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.SalesNo)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.SalesNo)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -190,7 +189,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.CustomerName)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.CustomerName)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -205,7 +204,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.GrandTotal)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.GrandTotal)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -221,7 +220,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.LoginUserName)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.LoginUserName)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -240,7 +239,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.DateTime)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.DateTime)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -255,7 +254,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.Remarks)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.Remarks)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -270,7 +269,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.ProductID)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.ProductID)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -285,7 +284,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.ProductName)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.ProductName)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -300,7 +299,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.ServiceWorkOrderNo)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.ServiceWorkOrderNo)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -319,7 +318,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.ServiceWorkOrderFromstatus)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.ServiceWorkOrderFromstatus)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -334,7 +333,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.ServiceWorkOrdertostatus)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.ServiceWorkOrdertostatus)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -349,7 +348,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.TotalEstimateDay)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.TotalEstimateDay)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -373,7 +372,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.DPNo)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.DPNo)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -388,7 +387,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.LastRemarks)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.LastRemarks)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -403,7 +402,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.RefNo)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.RefNo)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -418,7 +417,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.CustomerCompanyName)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.CustomerCompanyName)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -433,7 +432,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.TicketID)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.TicketID)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -448,7 +447,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.Subject)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.Subject)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -467,7 +466,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.TicketDate)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.TicketDate)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -483,7 +482,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.RefSubject)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.RefSubject)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
@@ -498,7 +497,7 @@ Public Class ServiceWorkOrderTemplateForm
             SMSRichTextBox.SelectionStart = SMSRichTextBox.Text.Length + 1
         End If
         If MailHtmlRichTextbox.HtmlRichEditControl.Focused Then
-            MailHtmlRichTextbox.HtmlRichEditControl.HtmlText = MailHtmlRichTextbox.HtmlRichEditControl.HtmlText.Insert(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition.ToInt, TemplateParameter.RefMessage)
+            MailHtmlRichTextbox.HtmlRichEditControl.Document.InsertText(MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition, TemplateParameter.RefMessage)
             MailHtmlRichTextbox.HtmlRichEditControl.Document.CaretPosition = MailHtmlRichTextbox.HtmlRichEditControl.Document.Range.End
         End If
     End Sub
