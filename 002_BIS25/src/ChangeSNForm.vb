@@ -530,6 +530,7 @@ Public Class ChangeSNForm
     End Sub
 
     Private Sub FindData()
+        If _State = StatusForm.View Then Exit Sub
         If _State = StatusForm.Edit Then
             ' In Edit, an unchanged ID skips the reload so unsaved edits in the grid are kept.
             If _EditedObject.ChangeSNID.ToUpper.Trim = ChangeSNIDMultiTypeTextBox.Text.Trim.ToUpper Then

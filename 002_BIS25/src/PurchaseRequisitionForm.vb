@@ -793,6 +793,7 @@ Public Class PurchaseRequisitionForm
     End Sub
 
     Private Sub FindData()
+        If _State = StatusForm.View Then Exit Sub
         If _State = StatusForm.Edit AndAlso _EditedObject.PurchaseRequisitionID.ToUpper().Trim() = RequisitionNoMultiTypeTextBox.Text.Trim().ToUpper() Then
         Else
             Dim obj = SQL.SelectObject(Of PurchaseRequisition)(DbColumns.PurchaseRequisitionID, RequisitionNoMultiTypeTextBox.Text.Trim(), "")

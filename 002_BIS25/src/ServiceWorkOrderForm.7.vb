@@ -285,8 +285,9 @@ Partial Public Class ServiceWorkOrderForm
     End Sub
 
     Private Sub IdServiceTextBox_LostFocus(sender As Object, e As EventArgs) Handles IdServiceTextBox.LostFocus
-        ' Leaving the ID box on an ID that already exists switches the form to editing that order
-        ' and loads it.
+        ' Outside View mode, leaving the ID box on an ID that already exists switches the form to
+        ' editing that order and loads it.
+        If _State = StatusForm.View Then Exit Sub
         Dim Customer As ZENTAVIO.ServiceWorkOrder = SQL.SelectObject(Of ZENTAVIO.ServiceWorkOrder)(ZENTAVIO.AlriVio.DbColumns.ServiceID, IdServiceTextBox.Text, "")
         If Not Customer Is Nothing Then
             Status = StatusForm.Edit

@@ -343,6 +343,7 @@ Public Class ServicesForm
     ''' record, even from Add.
     ''' </summary>
     Private Sub IdServiceTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles IdServiceTextBox.LostFocus
+        If Me._State = StatusForm.View Then Exit Sub
         Dim temp = SQL.SelectObject(Of Service)(DbColumns.ServiceID, Me.IdServiceTextBox.Text, "")
         If temp IsNot Nothing Then
             Me.Status = StatusForm.Edit

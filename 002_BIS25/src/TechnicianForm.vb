@@ -359,6 +359,7 @@ Public Class TechnicianForm
     ''' it started in Add mode. In Edit mode, the record's own code (trimmed, any case) is skipped.
     ''' </summary>
     Private Sub FindData()
+        If _State = StatusForm.View Then Exit Sub
         If _State = StatusForm.Edit Then
             If _EditedObject.TechnicianID.ToUpper.Trim = TechnicianIDMultiTypeTextBox.Text.Trim.ToUpper Then
                 Exit Sub
