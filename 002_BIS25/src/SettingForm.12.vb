@@ -209,6 +209,7 @@ Partial Public Class SettingForm
                     Listbox.Items(Listbox.SelectedIndex) = AddFileName.Template
                 End If
             End If
+            AddFileName.Dispose()
         End If
     End Sub
 
