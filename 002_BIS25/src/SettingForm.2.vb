@@ -277,9 +277,9 @@ Partial Public Class SettingForm
         ' A Nothing value is stored as an empty string. Single quotes are doubled so they stay
         ' inside the quoted literal.
         If Not Value Is Nothing Then xValue = Value.ToString().Replace("'", "''")
-        ' @value is replaced before @no and @name. The setting number is the enum's integer value.
+        ' @value is replaced after @no and @name. The setting number is the enum's integer value.
         ' For example, SettingNo 12 with value a'b gives SettingValue='a''b' WHERE SettingNo=12.
-        Dim NextQuery = Found.Replace("@value", xValue).Replace("@no", CInt(SettingNo).ToString).Replace("@name", SQL.GetSettingName(SettingNo))
+        Dim NextQuery = Found.Replace("@no", CInt(SettingNo).ToString).Replace("@name", SQL.GetSettingName(SettingNo)).Replace("@value", xValue)
 
         ' The semicolon separates this statement from the next one appended to the same ExecQuery.
         ExecQuery += NextQuery + ";"
