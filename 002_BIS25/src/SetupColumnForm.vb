@@ -149,9 +149,9 @@ Public Class SetupColumnForm
 
     Private Sub DataGridView1_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles DataGridView1.RowsAdded
         Dim row As DataGridViewRow = DataGridView1.Rows(e.RowIndex)
-        ' Every added row gets -1 here. LoadData then overwrites it with the stored number, so
-        ' only rows not yet saved keep -1.
-        row.Cells(OrderNoColumn.Index).Value = -1
+        ' Every added row without a Tag gets -1 here. LoadData then overwrites it with the stored
+        ' number, so only rows not yet saved keep -1.
+        If row.Tag Is Nothing Then row.Cells(OrderNoColumn.Index).Value = -1
     End Sub
 
     Private Sub DataGridView1_UserDeletingRow(sender As Object, e As DataGridViewRowCancelEventArgs) Handles DataGridView1.UserDeletingRow
@@ -185,7 +185,7 @@ Public Class SetupColumnForm
                 If dragIndex >= DataGridView1.Rows.Count Then
                     DataGridView1.Rows.Insert(dragIndex - 1, rowData)
                     DataGridView1.ClearSelection()
-                    DataGridView1.Rows(dragIndex).Selected = True
+                    DataGridView1.Rows(dragIndex - 1).Selected = True
                 Else
                     DataGridView1.Rows.Insert(dragIndex, rowData)
                     DataGridView1.ClearSelection()
