@@ -750,9 +750,7 @@ Public Class ItemTransferOutForm
             If row.Cells(QtyColumn.Index).Value Is Nothing Then
                 MyData.Qty = 0
             Else
-                ' CInt rounds to a whole number, so a quantity of 2.5 prints as 2 and 3.5 prints
-                ' as 4.
-                MyData.Qty = CInt(row.Cells(QtyColumn.Index).Value)
+                MyData.Qty = CDec(row.Cells(QtyColumn.Index).Value)
 
             End If
             If row.Cells(UnitColumn.Index).Value Is Nothing Then

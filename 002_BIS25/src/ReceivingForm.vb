@@ -312,7 +312,7 @@ Public Class ReceivingForm
 
         ' Saving does nothing in View or None.
         If _State <> StatusForm.View And _State <> StatusForm.None Then
-            If ShippingNoMultiTypeTextBox.Text Is Nothing Then
+            If ShippingNoMultiTypeTextBox.Text.Trim = "" Then
                 ShowShippingNoWarning()
                 ShippingNoMultiTypeTextBox.Focus()
                 Exit Sub

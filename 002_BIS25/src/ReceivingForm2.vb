@@ -435,7 +435,7 @@ Public Class ReceivingForm2
         ' View and None never save. Only Add and Edit go on.
         If _State = StatusForm.View OrElse _State = StatusForm.None Then Exit Sub
 
-        If Not ShippingNoMultiTypeTextBox.Text Is Nothing Then
+        If ShippingNoMultiTypeTextBox.Text.Trim <> "" Then
             'ok
         Else
             MessageBox.ShowShippingNoWarning()
@@ -1057,7 +1057,7 @@ Public Class ReceivingForm2
             If myrow.Cells(QtyColumn.Index).Value Is Nothing Then
                 tmp.Qty = Nothing
             Else
-                tmp.Qty = CInt(myrow.Cells(QtyColumn.Index).Value)
+                tmp.Qty = CDec(myrow.Cells(QtyColumn.Index).Value)
             End If
             If myrow.Cells(UnitColumn.Index).Value Is Nothing Then
                 tmp.Unit = ""

@@ -325,7 +325,7 @@ Public Class ShippingForm
         ' Save does nothing in View or None.
         If ((_State <> StatusForm.View) And (_State <> StatusForm.None)) Then
             Dim objShipping As Shipping
-            If ShippingNoMultiTypeTextBox.Text Is Nothing Then
+            If ShippingNoMultiTypeTextBox.Text.Trim = "" Then
                 ShowShippingNoWarning()
                 ShippingNoMultiTypeTextBox.Focus()
                 Exit Sub
@@ -731,7 +731,7 @@ Public Class ShippingForm
             End If
         End If
 
-        Dim Item As Shipping = SQL.SelectObject(Of Shipping)(DbColumns.ShippingNo, ShippingNoMultiTypeTextBox.Text, "")
+        Dim Item As Shipping = SQL.SelectObject(Of Shipping)(DbColumns.ShippingID, ShippingNoMultiTypeTextBox.Text, "")
         ' A match switches the form to Edit and loads that shipping.
         If Item IsNot Nothing Then
             Status = StatusForm.Edit
@@ -753,6 +753,13 @@ Public Class ShippingForm
     Private Sub NextButton_Click(sender As Object, e As EventArgs) Handles NextButton.Click
         Save(True)
     End Sub
+
+    Private Function HasSalesDetailRow(ByVal SalesDetailNo As String) As Boolean
+        For Each Row As DataGridViewRow In VDataGridView1.Rows
+            If Not Row.IsNewRow AndAlso Row.Cells(SalesDetailNoColumn.Index).Value IsNot Nothing AndAlso Row.Cells(SalesDetailNoColumn.Index).Value.ToString = SalesDetailNo Then Return True
+        Next
+        Return False
+    End Function
 
     Private Sub SaveButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         Save(False)
@@ -779,8 +786,8 @@ Public Class ShippingForm
                     For Each detail As SalesDetail In alldetail
                         Dim Item As SalesDetail = detail
 
-                        ' Fully shipped sales lines are skipped.
-                        If (Item.Qty - Item.QtyShipped) = 0 Then
+                        ' Fully shipped sales lines, and lines already in the grid, are skipped.
+                        If (Item.Qty - Item.QtyShipped) = 0 OrElse HasSalesDetailRow(Item.SalesDetailNo) Then
                             Continue For
                         End If
 

@@ -159,7 +159,7 @@ Public Class ShippingForm2
             ' A form opened from a user log is never replaced by a lookup.
             If Not EditedUserLog Is Nothing Then Exit Sub
         End If
-        Dim pc = SQL.SelectObject(Of Shippings2)(DbColumns.ShippingNo, ShippingNoMultiTypeTextBox.Text)
+        Dim pc = SQL.SelectObject(Of Shippings2)(DbColumns.ShippingID, ShippingNoMultiTypeTextBox.Text)
         If Not pc Is Nothing Then
             ' Finding an existing shipping switches the form to Edit on that record.
             Status = StatusForm.Edit
@@ -262,6 +262,7 @@ Public Class ShippingForm2
                     DefaultUnit.ConvertionValue = 1
                     DefaultUnit.ProductNo = objProduct.ProductNo
                     DefaultUnit.UnitName = ""
+                    If ListProductUnit Is Nothing Then ListProductUnit = New List(Of ProductUnit)
                     ListProductUnit.Insert(0, DefaultUnit)
 
                     Dim UnitCell = CType(Dtr.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
@@ -309,7 +310,7 @@ Public Class ShippingForm2
         ' Saving does nothing in View or None.
         If Not _State = StatusForm.View AndAlso _State <> StatusForm.None Then
             With Me
-                If ShippingNoMultiTypeTextBox.Text Is Nothing Then
+                If ShippingNoMultiTypeTextBox.Text.Trim = "" Then
                     MessageBox.ShowShippingNoWarning()
                     .ShippingNoMultiTypeTextBox.Focus()
                     Exit Sub
@@ -588,9 +589,10 @@ Public Class ShippingForm2
                 Dim ListProductUnit As List(Of ProductUnit) = (From p In Detail.OfType(Of ProductUnit) Select p).ToList
                 Dim ListProductDetail As List(Of ProductDetail) = (From p In Detail.OfType(Of ProductDetail) Select p).ToList
                 For Each s As SalesDetail In Params
-                    ' Only an exact zero remainder is skipped; a negative remainder still adds a
-                    ' row, which Save then rejects because its qty is not above zero.
-                    If s.Qty - s.QtyShipped = 0 Then
+                    ' An exact zero remainder, or a sales line already in the grid, is skipped; a
+                    ' negative remainder still adds a row, which Save then rejects because its qty
+                    ' is not above zero.
+                    If s.Qty - s.QtyShipped = 0 OrElse HasSalesDetailRow(s.SalesDetailNo) Then
                         Continue For
                     Else
                         Dim RowIdx = VDataGridView1.Rows.Add
@@ -643,6 +645,13 @@ Public Class ShippingForm2
             Next
         End If
     End Sub
+    Private Function HasSalesDetailRow(ByVal SalesDetailNo As String) As Boolean
+        For Each Row As DataGridViewRow In VDataGridView1.Rows
+            If Not Row.IsNewRow AndAlso Row.Cells(SalesDetailNoColumn.Index).Value IsNot Nothing AndAlso Row.Cells(SalesDetailNoColumn.Index).Value.ToString = SalesDetailNo Then Return True
+        Next
+        Return False
+    End Function
+
     Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
         Save(False, False)
     End Sub
@@ -815,8 +824,8 @@ Public Class ShippingForm2
                 If dtr.Cells(QtyColumn.Index).Value Is Nothing Then
                     csp1.Qty = 0
                 Else
-                    ' CInt rounds halves to even, so 2.5 prints as 2 and 3.5 as 4.
-                    csp1.Qty = CInt(dtr.Cells(QtyColumn.Index).Value)
+                    ' The quantity is printed as entered, keeping any fraction.
+                    csp1.Qty = CDec(dtr.Cells(QtyColumn.Index).Value)
                 End If
                 If dtr.Cells(UnitColumn.Index).Value Is Nothing Then
                     csp1.Unit = ""
@@ -826,7 +835,7 @@ Public Class ShippingForm2
                     csp1.Unit = dtr.Cells(UnitColumn.Index).Value.ToString
                 End If
                 If dtr.Cells(CustomerNameColumn.Index).Value Is Nothing Then
-                    csp1.SupplierName = ""
+                    csp1.CustomerName = ""
                 ElseIf dtr.Cells(CustomerNameColumn.Index).Value.ToString.Trim = "" Then
                     csp1.CustomerName = ""
                 Else
