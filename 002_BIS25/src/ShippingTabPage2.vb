@@ -34,7 +34,7 @@ Public Class ShippingTabPage2
                 Continue For
             End If
 
-            EditShippingForm(GridView1.GetRow(rowhand))
+            EditShippingForm2(GridView1.GetRow(rowhand))
             GridView1.UnselectRow(rowhand)
         Next
 
