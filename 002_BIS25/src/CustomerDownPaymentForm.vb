@@ -227,6 +227,7 @@ Public Class CustomerDownPaymentForm
                 ChequeDateDateTimePicker.Checked = False
             End If
         Else
+            ChequeNoMultiTypeTextBox.Text = ""
             If obj.ChequeDate IsNot Nothing Then
                 ChequeDateDateTimePicker.Checked = True
                 ChequeDateDateTimePicker.Value = obj.ChequeDate.Value

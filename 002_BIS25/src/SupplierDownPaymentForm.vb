@@ -163,7 +163,7 @@ Public Class SupplierDownPaymentForm
         ' supplier has one, replaces the DP account selected above.
         SupplierMultiColumnComboBox.SelectedValue = obj.SupplierNo
 
-        ' Without a cheque number the cheque controls are left untouched.
+        ' Without a cheque number the cheque controls are reset.
         If Not obj.ChequeNo Is Nothing AndAlso Not obj.ChequeNo.Trim = "" Then
             ChequeNoMultiTypeTextBox.Text = obj.ChequeNo
 
@@ -174,6 +174,9 @@ Public Class SupplierDownPaymentForm
                 ChequeDateDateTimePicker.Checked = False
             End If
         Else
+            ChequeNoMultiTypeTextBox.Text = ""
+            ChequeDateDateTimePicker.Value = Today
+            ChequeDateDateTimePicker.Checked = False
         End If
 
         ' A record with no branch shows the login user's branch.
