@@ -96,9 +96,16 @@ Partial Public Class SupplierForm
 
         BirthDateTimePicker.Checked = False
         BalanceMultiTypeTextBox.Text = "0"
+        LimitBalanceMultiTypeTextBox.Text = "0"
         PhoneMultiTypeTextBox.Text = ""
         HPMultiTypeTextBox.Text = ""
+        HP2MultiTypeTextBox.Text = ""
+        HP3MultiTypeTextBox.Text = ""
         FaxMultiTypeTextBox.Text = ""
+        ' Terms and currency go back to the first entry, as a new form starts.
+        If TermsNoMultiColumnComboBox.Items.Count > 0 Then TermsNoMultiColumnComboBox.SelectedIndex = 0
+        If CurrencyMultiColumnComboBox.Items.Count > 0 Then CurrencyMultiColumnComboBox.SelectedIndex = 0
+        TaxMultiColumnComboBox.SelectedValue = ""
         TKPMultiTypeTextBox.Text = ""
         DPAccountNoMultiColumnComboBox.Text = ""
         PurchaseAccountMultiColumnComboBox.Text = ""
