@@ -411,6 +411,7 @@ Partial Public Class ProductDetailForm
         ' ImagePath is kept, but Save checks the picture first, so a cleared picture saves an
         ' empty file name.
         PictureBox1.Image = Nothing
+        If ActualImage IsNot Nothing Then ActualImage.Dispose()
         ActualImage = Nothing
     End Sub
 

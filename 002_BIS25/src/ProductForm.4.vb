@@ -448,6 +448,7 @@ Partial Public Class ProductForm
     ''' </summary>
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         PictureBox1.Image = Nothing
+        If ActualImage IsNot Nothing Then ActualImage.Dispose()
         ActualImage = Nothing
     End Sub
 

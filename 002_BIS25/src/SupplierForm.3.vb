@@ -385,7 +385,10 @@ Partial Public Class SupplierForm
     End Sub
 
     Private Sub DeleteButton_Click(sender As Object, e As EventArgs) Handles DeleteButton.Click
+        Dim oldImage As System.Drawing.Image = PictureBox1.Image
         PictureBox1.Image = Nothing
+        If Not oldImage Is Nothing Then oldImage.Dispose()
+        If Not ActualImage Is Nothing Then ActualImage.Dispose()
         ActualImage = Nothing
     End Sub
 
@@ -396,9 +399,13 @@ Partial Public Class SupplierForm
             ofd.Multiselect = False
             If ofd.ShowDialog() = DialogResult.OK Then
                 ' The chosen file stays locked while ActualImage holds it.
+                Dim oldActual As System.Drawing.Image = ActualImage
+                Dim oldScaled As System.Drawing.Image = PictureBox1.Image
                 ActualImage = System.Drawing.Image.FromFile(ofd.FileName)
                 PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
                 ImagePath = ofd.FileName
+                If Not oldScaled Is Nothing Then oldScaled.Dispose()
+                If Not oldActual Is Nothing Then oldActual.Dispose()
             End If
         End Using
 
@@ -407,16 +414,16 @@ Partial Public Class SupplierForm
 
     Private Sub CaptureButton_Click(sender As Object, e As EventArgs) Handles CaptureButton.Click
         Try
-            Dim myform As PreviewForm = New PreviewForm
-            If myform.ShowDialog = DialogResult.OK Then
-                ImagePath = myform.Path
-                PictureBox1.Image = Nothing
-                ' Any error while loading the captured image is shown in a message box instead of
-                ' propagating.
-                ActualImage = System.Drawing.Image.FromFile(ImagePath)
-                PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
-            End If
-            myform.Dispose()
+            Using myform As PreviewForm = New PreviewForm
+                If myform.ShowDialog = DialogResult.OK Then
+                    ImagePath = myform.Path
+                    PictureBox1.Image = Nothing
+                    ' Any error while loading the captured image is shown in a message box instead of
+                    ' propagating.
+                    ActualImage = System.Drawing.Image.FromFile(ImagePath)
+                    PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
+                End If
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
