@@ -131,8 +131,8 @@ Partial Public Class SupplierForm
                 Y = Y + 40
             Next
 
-            If Not IsInitializing Then SetStatusReady()
         End If
+        If Not IsInitializing Then SetStatusReady()
 
 
     End Sub
