@@ -14,8 +14,9 @@ Partial Public Class CustomerPaymentForm
             ElseIf IsNumeric(VDataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
                 CalculateTotal()
             Else
-                ' Non-numeric input is reset to "0" without refreshing the totals.
+                ' Non-numeric input is reset to "0" and the totals are refreshed.
                 VDataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "0"
+                CalculateTotal()
             End If
 
         ElseIf e.ColumnIndex = CheckedColumn.Index Then 'Jika Pilih Checkbox

@@ -130,6 +130,7 @@ Partial Public Class SupplierPaymentForm
                     CalculateTotal()
                 Else
                     VDataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "0"
+                    CalculateTotal()
                 End If
             End If
         ElseIf e.ColumnIndex = CheckedColumn.Index Then
