@@ -356,7 +356,7 @@ Partial Public Class CustomerPaymentForm
         If sisadp < 0 Then
           MsgBox("DP sudah melewati sisa " & sisadp.ToString(DecimalFormat), MsgBoxStyle.Critical, MessageboxTitle)
           With tempDP
-            .DPLeft = .DPLeft - sisadp
+            .DPLeft = sisadp
           End With
           DPVDataGridView.BeginEdit(True)
         Else

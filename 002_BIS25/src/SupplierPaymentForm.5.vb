@@ -201,13 +201,13 @@ Partial Public Class SupplierPaymentForm
                 If DPList.Count > 0 Then
                     Dim dp As SupplierDownPayment = DPList.ToList(0)
                     ' Remainder after this row's use. For example, DPLeft 100 with 150 entered
-                    ' gives Sisa -50: the warning shows -50, DPLeft is not set to Sisa, and the
-                    ' editor is reopened so the amount gets entered again.
+                    ' gives Sisa -50: the warning shows -50, DPLeft takes out the entered amount,
+                    ' and the editor is reopened (giving it back) so the amount gets entered again.
                     Dim Sisa As Decimal = dp.DPLeft - DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
                     If Sisa < 0 Then
                         MsgBox("DP sudah melewati sisa " + Sisa.ToString(DecimalFormat), MsgBoxStyle.Critical, MessageboxTitle)
                         With dp
-                            .DPLeft -= Sisa
+                            .DPLeft = Sisa
                             DPVDataGridView.BeginEdit(True)
                         End With
                     Else
