@@ -204,9 +204,8 @@ Partial Public Class SyncForm
         masterPaymentMethods.Checked = False
         masterPaymentMethods.No = 26
         masterPaymentMethods.TableName = BISFramework.DbTable.PaymentMethods
-        ' A MasterTable is offered only if it is passed to listTable.Add. Whether GetSyncData has
-        ' a Case for its No does not matter for that.
         masterPaymentMethods.TableAlias = "Metode Pembayaran"
+        listTable.Add(masterPaymentMethods)
 
         Dim masterUser As New MasterTable()
         masterUser.Checked = False
