@@ -27,7 +27,9 @@ Partial Public Class SyncForm
     End Sub
 
     Private Sub SyncForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.SQL2.Dispose()
+        If Me.SQL2 IsNot GlobalModule.SQL Then
+            Me.SQL2.Dispose()
+        End If
     End Sub
     Private Sub SetUserAndPassword(ByVal SetDefault As Boolean, ByRef ConnectionString As String)
         If SetDefault Then
@@ -124,6 +126,9 @@ Partial Public Class SyncForm
 
             Me.SQL2.Close()
         Catch ex As Exception
+            Me.SQL2.Close()
+            Me.Cursor = Cursors.Default
+            Me.PleaseWaitLabel.Visible = False
             MsgBox(ex.Message, MsgBoxStyle.Critical, GlobalModule.MessageboxTitle)
             Return
         End Try
@@ -237,6 +242,7 @@ Partial Public Class SyncForm
                 Return
             End If
             Me.ListDatabaseName.Clear()
+            Dim refusedIndices As New List(Of Integer)
             For i As Integer = 0 To Me.ChkCombo.CheckedItems.Count - 1
                 Dim lol = Me.ChkCombo.CheckedItems.Item(i)
                 Dim lous = Me.ChkCombo.CheckedIndices(i)
@@ -270,12 +276,15 @@ Partial Public Class SyncForm
                 ' exactly, while the database name is compared without regard to case. Such a
                 ' database never reaches ListDatabaseName.
                 If GlobalModule.CurrentServer = Me.ServerNameVTextbox.Text AndAlso GlobalModule.CurrentDatabase.ToUpper = lol.ToString.ToUpper Then
-                    Me.ChkCombo.SetItemChecked(lous, True)
+                    refusedIndices.Add(lous)
                     Call MessageBox.ShowDefaultDataSyncFailed(lol.ToString)
                 Else
                     Me.ListDatabaseName.Add(lol.ToString)
                 End If
 
+            Next
+            For Each refusedIndex In refusedIndices
+                Me.ChkCombo.SetItemChecked(refusedIndex, False)
             Next
             Me.Cursor = Cursors.Default
             ' The worker starts only if at least one target passed the checks. Otherwise the
@@ -300,9 +309,12 @@ Partial Public Class SyncForm
             CS = String.Format(LocalDBConStr, Me.MdfFileVTextbox.Text, GlobalModule.LocalDBCatalogName, Me.ServerNameVTextbox.Text)
             Try
                 ' If the chosen file resolves to the same connection string as the working
-                ' connection, that connection is reused. SameFile makes RunWorkerCompleted close
-                ' and detach it afterwards.
+                ' connection, that connection is reused. RunWorkerCompleted closes and detaches
+                ' only a separately opened target afterwards.
                 If GlobalModule.SQL.ConnectionString = CS Then
+                    If Me.SQL2 IsNot GlobalModule.SQL Then
+                        Me.SQL2.Dispose()
+                    End If
                     Me.SQL2 = GlobalModule.SQL
                     SameFile = True
                 Else
@@ -315,9 +327,9 @@ Partial Public Class SyncForm
                 End If
 
             Catch ex As Exception
-                ' Only a reused working file is detached here, so the error path does not leave it
-                ' attached under this form.
-                If SameFile Then
+                ' Only a separately opened target is detached here, so the error path does not leave
+                ' it attached under this form.
+                If Not SameFile Then
                     DetachLocalDBTarget()
                 End If
                 MsgBox(ex.Message, MsgBoxStyle.Critical, MessageboxTitle)
@@ -403,7 +415,7 @@ Partial Public Class SyncForm
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Me.OKButton.Enabled = True
         Me.CloseButton.Enabled = True
-        If SameFile Then
+        If Not SameFile Then
             Me.SQL2.Close()
             DetachLocalDBTarget()
         End If
@@ -424,7 +436,9 @@ Partial Public Class SyncForm
 
     Private Sub SelectDatabaseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectDatabaseButton.Click
         GetDatabase()
-        popup.Show(Me.SelectDatabaseButton)
+        If popup IsNot Nothing Then
+            popup.Show(Me.SelectDatabaseButton)
+        End If
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
