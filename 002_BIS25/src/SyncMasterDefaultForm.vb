@@ -278,6 +278,9 @@ Public Class SyncMasterDefaultForm
                 If SQL.ConnectionString = CS Then
                     ' From here on SQL2 is the shared connection for the rest of the form's life.
                     ' UseGlobalConnection keeps it from being closed or detached below.
+                    If SQL2 IsNot SQL Then
+                        SQL2.Dispose()
+                    End If
                     SQL2 = SQL
                     UseGlobalConnection = True
                 Else
@@ -322,7 +325,9 @@ Public Class SyncMasterDefaultForm
 
     Private Sub SelectDatabaseButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectDatabaseButton.Click
         GetDatabase()
-        popup.Show(SelectDatabaseButton)
+        If popup IsNot Nothing Then
+            popup.Show(SelectDatabaseButton)
+        End If
     End Sub
 
     Private Sub LocalRadioButton_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LocalRadioButton.CheckedChanged
