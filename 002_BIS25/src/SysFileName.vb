@@ -34,7 +34,7 @@ Public Class SysFileName
     Public Shared ReadOnly Png54 As String = "54x54-icon.png"
     Public Shared ReadOnly PngAsset As String = "asset.png"
     Public Shared ReadOnly Buatdb1 As String = "buatdb1.png"
-    Public Shared ReadOnly Buatdb2 As String = "buatdb1.png"
+    Public Shared ReadOnly Buatdb2 As String = "buatdb2.png"
     Public Shared ReadOnly Bukadb1 As String = "bukadb1.png"
     Public Shared ReadOnly dbterakhir1 As String = "dbterakhir1.png"
     Public Shared ReadOnly dbterakhir2 As String = "dbterakhir2.png"
