@@ -166,7 +166,7 @@ Public Class TableForm
                 Exit Sub
             End If
 
-            If TotalPersonTexbox.Text.Trim = "" Then
+            If TotalPersonTexbox.Text.Trim = "" OrElse Not IsNumeric(TotalPersonTexbox.Text) Then
                 ShowTotalPersonWarning()
                 TotalPersonTexbox.Focus()
                 Exit Sub
@@ -213,8 +213,7 @@ Public Class TableForm
 
             obj.TableName = TableNameTextBox.Text
             obj.TableTypeNo = CInt(TableTypeComboBox.SelectedValue)
-            ' CByte throws OverflowException for values above 255, as does CInt for text that is
-            ' not a whole number.
+            ' CByte throws OverflowException for values above 255.
             obj.AreaNo = CByte(AreaComboBox.SelectedValue)
             obj.TotalPerson = CInt(TotalPersonTexbox.Text)
             obj.Description = DescriptionMultiTypeTextBox.Text
