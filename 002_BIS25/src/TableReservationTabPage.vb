@@ -336,6 +336,7 @@ Public Class TableReservationTabPage
                     GridView1.UnselectRow(i)
                 End If
             Next
+            RefreshData()
         End If
 
     End Sub
@@ -343,6 +344,7 @@ Public Class TableReservationTabPage
         If ShowCancelTableReservationWarning() = MsgBoxResult.Yes Then
             If Not CategoryHis Is Nothing Then
                 SaveCancel(CategoryHis)
+                RefreshData()
             End If
         End If
 
