@@ -134,7 +134,7 @@ Partial Public Class TableStatusForm
             If _State = StatusForm.Add Then
                 ' CByte narrows the generated number; a value above 255 throws OverflowException
                 ' before anything is saved.
-                _myObj.TableStatusNo = CByte(SQL.GenerateNo(DbTable.RoomStatus, DbColumns.RoomStatusNo))
+                _myObj.TableStatusNo = CByte(SQL.GenerateNo(DbTable.TableStatus, DbColumns.TableStatusNo))
             Else
                 _myObj.TableStatusNo = _EditedObject.TableStatusNo
                 Dim _ExistsObj = SQL.SelectObject(Of TableStatus)(DbColumns.TableStatusNo, _EditedObject.TableStatusNo, "")
