@@ -140,7 +140,7 @@ Public Class FixedAssetTypeTabPage
         If IsFromKeyPress Then
             If GridView1.GetSelectedRows.Length > 0 Then
                 For Each row As Integer In GridView1.GetSelectedRows
-                    SelectedObjects.Add(GridView1.GetRow(row))
+                    If Not GridView1.IsGroupRow(row) Then SelectedObjects.Add(GridView1.GetRow(row))
                 Next
             Else
                 If GridView1.GetFocusedRow IsNot Nothing Then

@@ -174,7 +174,9 @@ Public Class TaxTabPage
             If IsFromKeyPress Then
                 If GridView1.GetSelectedRows.Length > 0 Then
                     For Each i As Integer In GridView1.GetSelectedRows
-                        arrAcchis.Add(GridView1.GetRow(i))
+                        If Not GridView1.IsGroupRow(i) Then
+                            arrAcchis.Add(GridView1.GetRow(i))
+                        End If
                     Next
                 Else
                     If GridView1.GetFocusedRow IsNot Nothing Then arrAcchis.Add(GridView1.GetFocusedRow)
