@@ -158,7 +158,7 @@ Partial Public Class ProductDetailForm
 
                 Try
                     Dim p As New IO.FileInfo(ImagePath)
-                    Dim item2save As String = ZENTAVIO.AlriVio.MySettings.ImageFolder & "\" & p.Name
+                    Dim item2save As String = If(Strings.Right(ZENTAVIO.AlriVio.MySettings.ImageFolder, 1) = "\", ZENTAVIO.AlriVio.MySettings.ImageFolder, ZENTAVIO.AlriVio.MySettings.ImageFolder & "\") & p.Name
                     ' A file already inside the image folder is not copied again. If one with
                     ' the same name exists, Yes keeps the existing file and links to it by
                     ' name, and No cancels the whole save.
@@ -274,7 +274,7 @@ Partial Public Class ProductDetailForm
             If Not v Then
                 Dim fileObj As New IO.FileInfo(ListView1.Items.Item(index).Tag)
                 item.FileName = fileObj.Name
-                Dim item2save As String = ZENTAVIO.AlriVio.MySettings.ImageFolder & "\" & fileObj.Name
+                Dim item2save As String = If(Strings.Right(ZENTAVIO.AlriVio.MySettings.ImageFolder, 1) = "\", ZENTAVIO.AlriVio.MySettings.ImageFolder, ZENTAVIO.AlriVio.MySettings.ImageFolder & "\") & fileObj.Name
                 If CStr(ListView1.Items.Item(index).Tag) <> item2save Then
                     If File.Exists(item2save) Then
                         If MsgBox("'" & fileObj.Name & "' sudah ada. Lanjutkan?", MsgBoxStyle.YesNo, GlobalModule.MessageboxTitle) = MsgBoxResult.No Then

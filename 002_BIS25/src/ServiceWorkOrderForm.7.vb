@@ -160,7 +160,7 @@ Partial Public Class ServiceWorkOrderForm
                 Dim detf As New ZENTAVIO.ServiceWorkOrderFile
                 Dim fi As New FileInfo(ListView1.Items(i).Tag)
                 detf.Filename = fi.Name
-                Dim newFilename As String = MySettings.ImageFolder & "\" & fi.Name
+                Dim newFilename As String = If(Strings.Right(MySettings.ImageFolder, 1) = "\", MySettings.ImageFolder, MySettings.ImageFolder & "\") & fi.Name
                 ' Files already in the image folder are not copied again. If a file of the same
                 ' name is already there, Yes keeps the existing file without overwriting it and No
                 ' abandons the whole save.

@@ -123,6 +123,7 @@ Public Class TechnicianFieldReportForm
         Me.DescriptionMultiTypeTextBox.Text = ""
         Me.TechnicianFieldReportDateTimePicker.Value = Now()
         Me.TechnicianMultiColumnComboBox.SelectedIndex = -1
+        Me.JobTypeMultiColumnComboBox.SelectedIndex = -1
         Me.ApprovedByMultiTypeTextBox.Text = ""
         Me.TitleMultiTypeTextBox.Text = ""
         SelectedTicket = Nothing
@@ -310,7 +311,7 @@ Public Class TechnicianFieldReportForm
                 TitleMultiTypeTextBox.Focus()
                 Exit Sub
             ElseIf DescriptionMultiTypeTextBox.Text.Trim = "" Then
-                MessageBox.ShowTitleWarning()
+                MessageBox.ShowDescriptionWarning()
                 DescriptionMultiTypeTextBox.Focus()
                 Exit Sub
             ElseIf TechnicianMultiColumnComboBox.SelectedValue Is Nothing Then
@@ -382,7 +383,7 @@ Public Class TechnicianFieldReportForm
                     If Not PictureBox1.Image Is Nothing AndAlso IO.File.Exists(ImagePath) Then
                         Try
                             Dim fi As New IO.FileInfo(ImagePath)
-                            Dim NewNewPath As String = MySettings.ImageFolder + "\" + fi.Name
+                            Dim NewNewPath As String = If((Strings.Right(MySettings.ImageFolder, 1)) = "\", MySettings.ImageFolder, MySettings.ImageFolder + "\") + fi.Name
                             obj.FileName = fi.Name
                             ' Local mode copies the photo into the image folder under its own name
                             ' and stores only that name, e.g. "D:\cam\a.jpg" with folder "C:\Img"
@@ -414,7 +415,7 @@ Public Class TechnicianFieldReportForm
                     Try
                         ' Online mode needs both the shown picture and the full-size ActualImage;
                         ' FileName becomes whatever SaveImageToOnline returns, and any exception
-                        ' leaves FileName unchanged.
+                        ' stops the save.
                         If Not PictureBox1.Image Is Nothing AndAlso Not ActualImage Is Nothing Then
                             Dim FileName As String = IO.Path.GetFileName(ImagePath)
                             If Not OnlinePath Is Nothing AndAlso Not OnlinePath.Trim = "" Then
@@ -424,7 +425,8 @@ Public Class TechnicianFieldReportForm
                             obj.FileName = ""
                         End If
                     Catch ex As Exception
-
+                        MsgBox(ex.Message)
+                        Exit Sub
                     End Try
                 End If
             Else
@@ -514,6 +516,7 @@ Public Class TechnicianFieldReportForm
             Binding.RebindingTechnicianComboBox(CType(obj.SelectedObject, Technician), TechnicianMultiColumnComboBox)
             Me.TechnicianMultiColumnComboBox.SelectedValue = CType(obj.SelectedObject, Technician).TechnicianNo
         End If
+        obj.Dispose()
     End Sub
 
     Private Sub GetTicketButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseTicketToolStripMenuItem.Click
@@ -529,6 +532,7 @@ Public Class TechnicianFieldReportForm
                 _SelectedSWO = Nothing
 
             End If
+            SubCatform.Dispose()
         Else
             MessageBox.ShowCustomerWarning()
         End If
@@ -566,6 +570,7 @@ Public Class TechnicianFieldReportForm
                 _SelectedSWO = CType(SubCatform.SelectedObject, ServiceWorkOrder)
                 _SelectedTicket = Nothing
             End If
+            SubCatform.Dispose()
         Else
             MessageBox.ShowCustomerWarning()
         End If
@@ -579,7 +584,7 @@ Public Class TechnicianFieldReportForm
             If xx.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ImagePath = xx.Path
                 ' The old picture is dropped before the new file is loaded.
-                PictureBox1.Image = Nothing
+                DisposeShownImages()
                 ActualImage = Bitmap.FromFile(ImagePath)
                 PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
             End If
@@ -599,7 +604,9 @@ Public Class TechnicianFieldReportForm
             If ofd.ShowDialog() = DialogResult.OK Then
                 ' Bitmap.FromFile keeps the file open while ActualImage is alive; ImagePath
                 ' remembers the source for the copy or upload on save.
-                ActualImage = Bitmap.FromFile(ofd.FileName)
+                Dim NewImage As Image = Bitmap.FromFile(ofd.FileName)
+                DisposeShownImages()
+                ActualImage = NewImage
                 PictureBox1.Image = GlobalModule.ScaleImage(ActualImage, PictureBox1.Height, PictureBox1.Width)
                 ImagePath = ofd.FileName
             End If
@@ -610,6 +617,14 @@ Public Class TechnicianFieldReportForm
         End Try
     End Sub
 
+
+    Private Sub DisposeShownImages()
+        Dim OldScaled As Image = PictureBox1.Image
+        PictureBox1.Image = Nothing
+        If OldScaled IsNot Nothing AndAlso OldScaled IsNot ActualImage AndAlso OldScaled IsNot _EditedImage Then OldScaled.Dispose()
+        If ActualImage IsNot Nothing AndAlso ActualImage IsNot _EditedImage Then ActualImage.Dispose()
+        ActualImage = Nothing
+    End Sub
 
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         ' ImagePath is kept, but with no picture the save stores an empty FileName.

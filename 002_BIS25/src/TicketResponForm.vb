@@ -376,7 +376,7 @@ Public Class TicketResponForm
             tf.TicketNo = u.TicketReplyNo
             Dim ff As New System.IO.FileInfo(ListView2.Items(i).Tag)
             tf.FileName = ff.Name
-            Dim newimg As String = MySettings.ImageFolder & "\" & ff.Name
+            Dim newimg As String = If(Microsoft.VisualBasic.Right(MySettings.ImageFolder, 1) = "\", MySettings.ImageFolder, MySettings.ImageFolder & "\") & ff.Name
             ' A file whose Tag already equals the target path is in the image folder, so it is not
             ' copied.
             If CStr(ListView2.Items(i).Tag) <> newimg Then
