@@ -166,7 +166,9 @@ Public Class TechnicianFieldReportTabPage
         If IsFromKeyPress = True Then
             If GridView1.GetSelectedRows.Length > 0 Then
                 For Each RowHandles As Integer In GridView1.GetSelectedRows
-                    DeletedRowHandles.Add(GridView1.GetRow(RowHandles))
+                    If Not GridView1.IsGroupRow(RowHandles) Then
+                        DeletedRowHandles.Add(GridView1.GetRow(RowHandles))
+                    End If
                 Next
             Else
                 If GridView1.GetFocusedRow IsNot Nothing Then DeletedRowHandles.Add(GridView1.GetFocusedRow)
