@@ -84,6 +84,7 @@ Public Class TechnicianForm
         Binding.BindTechnicianTypeToComboBox(TechnicianTypeMultiColumnComboBox)
 
         IsSuspendCheckBox.Checked = False
+        AddressMultiTypeTextBox.Text = ""
 
         DescriptionMultiTypeTextBox.Text = ""
 
@@ -257,10 +258,11 @@ Public Class TechnicianForm
                     ' that the delete below is given.
                     Obj = IxroRel.Objects.Reflection.Clone(EditedObject)
                 Else
-                    ' If the stored record no longer exists, answering Yes switches to Add, so the
-                    ' Created fields below are filled in.
+                    ' If the stored record no longer exists, answering Yes switches to Add under the
+                    ' same TechnicianNo, so the Created fields below are filled in.
                     If MessageBox.ShowReSave() = MsgBoxResult.Yes Then
                         Status = StatusForm.Add
+                        Obj.TechnicianNo = _EditedObject.TechnicianNo
                     Else
                         Exit Sub
                     End If
