@@ -104,7 +104,7 @@ Public Class TherapystStatusForm
         If e = StatusForm.Add Then
             Me.Text = "Status Therapist [Baru]"
         ElseIf e = StatusForm.View Then
-            Me.Text = "Status Therapist [Baru]"
+            Me.Text = "Status Therapist [View]"
         Else
             Me.Text = "Status Therapist [Ubah]"
         End If
@@ -176,7 +176,7 @@ Public Class TherapystStatusForm
             End If
             Dim StatusObj As New TherapystStatus
             If _State = StatusForm.Add Then
-                StatusObj.TherapystStatusNo = SQL.GenerateNo(BISFramework.DbTable.LockerStatus, BISFramework.DbColumns.TherapystStatusNo)
+                StatusObj.TherapystStatusNo = SQL.GenerateNo(BISFramework.DbTable.TherapystStatus, BISFramework.DbColumns.TherapystStatusNo)
             Else
                 StatusObj.TherapystStatusNo = _EditedObject.TherapystStatusNo
                 'Cek apakah data pada server masih ada
