@@ -501,7 +501,7 @@ Partial Public Class ProductDetailForm
             If f.ShowDialog = DialogResult.OK Then
 
 
-                ' Errors on one file are ignored and the loop moves on; answering No to a
+                ' Errors on one file are shown and the loop moves on; answering No to a
                 ' duplicate name stops adding the remaining files.
                 For Each s As String In f.FileNames
                     Try
@@ -526,7 +526,7 @@ Partial Public Class ProductDetailForm
                             item.Tag = s
                         End If
                     Catch ex As Exception
-
+                        MsgBox("'" & s & "': " & ex.Message, MsgBoxStyle.Exclamation, GlobalModule.MessageboxTitle)
                     End Try
 
                 Next

@@ -341,7 +341,7 @@ Partial Public Class ServiceWorkOrderForm
             ofd.Filter = "Image Files (*.jpg, *.png, *.jpeg)|*.jpg;*.png;*.jpeg|All Files (*.*)|*.*"
             ofd.Multiselect = True
             If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' An error on one file is ignored and the next file is tried; answering No to the
+                ' An error on one file is shown and the next file is tried; answering No to the
                 ' duplicate question stops adding the remaining files.
                 For Each fn As String In ofd.FileNames
                     Try
@@ -353,8 +353,6 @@ Partial Public Class ServiceWorkOrderForm
                                     Exit Sub
                                 End If
                             End If
-                        Else
-                            File.Copy(fn, MySettings.ImageFolder & "\" & fileI.Name)
                         End If
 
                         If IsImage(fileI) = True Then
@@ -369,6 +367,7 @@ Partial Public Class ServiceWorkOrderForm
                         End If
 
                     Catch ex As Exception
+                        MsgBox("'" & fn & "': " & ex.Message, MsgBoxStyle.Exclamation, GlobalModule.MessageboxTitle)
                     End Try
 
                 Next

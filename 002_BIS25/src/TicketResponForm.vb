@@ -56,8 +56,8 @@ Public Class TicketResponForm
             Dim Files = SQL.SelectTable(Of TicketResponseFile)(DbColumns.TicketNo & " IN ('" & s & "')", -1, "")
             Dim Files2 As New List(Of TicketResponseFile)
             For Each item In obj
-                PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & item.CreatedOn.ToString & vbCrLf
-                PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & item.CreatedBy & " >>" & item.TicketMessage & vbCrLf
+                PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & item.CreatedOn.ToString & "<br/>"
+                PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & item.CreatedBy & " >>" & item.TicketMessage & "<br/>"
                 Dim ideduppr As Long = item.TicketReplyNo
                 ' The TicketNo of a file row holds a reply number as text, converted with CInt to
                 ' match it against TicketReplyNo.
@@ -123,9 +123,9 @@ Public Class TicketResponForm
             Dim Tickets = SQL.SelectTable(Of TicketFromUser)(DbColumns.TicketNo, _Ticket.TicketNo, "")
             Dim s2 As String = ""
             Dim lists = From l In Tickets Select l.FromUsername
-            s2 = String.Join("','", lists.ToArray())
-            PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & _Ticket.CreatedOn.ToString & vbCrLf
-            PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & s2 & " >> " & _Ticket.TicketMessage & vbCrLf
+            s2 = String.Join(", ", lists.ToArray())
+            PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & _Ticket.CreatedOn.ToString & "<br/>"
+            PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & s2 & " >> " & _Ticket.TicketMessage & "<br/>"
         ElseIf _Ticket.TicketFromNo = 2 Then
             Dim Tickets = SQL.SelectTable(Of TicketFromDepartment)()
             Dim alldepartment = SQL.SelectTable(Of TicketDepartment)()
@@ -134,15 +134,15 @@ Public Class TicketResponForm
             Dim CTickets As List(Of TicketDepartment) = (From w In alldepartment Group Join q In Tickets On w.TicketDepartmentNo Equals q.FromTicketDepartmentNo Into grp1 = Group From a In grp1 Where a.TicketNo = _Ticket.TicketNo Select w).ToList
             Dim s2 As String = ""
             Dim lists = From l In CTickets Select l.TicketDepartmentName
-            s2 = String.Join("','", lists.ToArray())
-            PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & _Ticket.CreatedOn.ToString & vbCrLf
-            PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & s2 & " >> " & _Ticket.TicketMessage & vbCrLf
+            s2 = String.Join(", ", lists.ToArray())
+            PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & _Ticket.CreatedOn.ToString & "<br/>"
+            PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & s2 & " >> " & _Ticket.TicketMessage & "<br/>"
         ElseIf _Ticket.TicketFromNo = 3 Then
             Dim Tickets = SQL.SelectTable(Of TicketFromUser)(DbColumns.TicketNo, _Ticket.TicketNo, "")
             Dim S2 As String = ""
             If Tickets.Count > 0 Then
                 Dim lists = From l In Tickets Select l.FromUsername
-                S2 = String.Join("','", lists.ToArray())
+                S2 = String.Join(", ", lists.ToArray())
             End If
 
             Dim S22 As String = ""
@@ -152,11 +152,11 @@ Public Class TicketResponForm
             Dim CTickets = (From w In alldepartment Group Join q In Tickets2 On w.TicketDepartmentNo Equals q.FromTicketDepartmentNo Into grp1 = Group From a In grp1 Where a.TicketNo = _Ticket.TicketNo Select w).ToList
             If CTickets.Count > 0 Then
                 Dim lists = From l In CTickets Select l.TicketDepartmentName
-                S22 = String.Join("','", lists.ToArray())
+                S22 = String.Join(", ", lists.ToArray())
             End If
-            PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & _Ticket.CreatedOn.ToString & vbCrLf
+            PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & _Ticket.CreatedOn.ToString & "<br/>"
             ' When only one side has names, the text starts or ends with ", ".
-            PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & S2 & ", " & S22 & " >> " & _Ticket.TicketMessage & vbCrLf
+            PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & S2 & ", " & S22 & " >> " & _Ticket.TicketMessage & "<br/>"
         End If
 
         Dim TicketFiles = SQL.SelectTable(Of TicketFile)(DbColumns.TicketNo, _Ticket.TicketNo, "")
@@ -711,10 +711,6 @@ Public Class TicketResponForm
                                     Return
                                 End If
                             End If
-
-                        Else
-
-                            IO.File.Copy(imgname, MySettings.ImageFolder & "\" & ff.Name)
                         End If
 
                         If IsImage(ff) Then
@@ -730,9 +726,9 @@ Public Class TicketResponForm
 
 
                     Catch ex As Exception
-                        ' An exception skips only the current file; the loop continues with the
+                        ' An exception is shown and skips only the current file; the loop goes on with the
                         ' next one.
-                        Dim cx = ex.Message
+                        MsgBox("'" & imgname & "': " & ex.Message, MsgBoxStyle.Exclamation, MessageboxTitle)
 
                     End Try
 
