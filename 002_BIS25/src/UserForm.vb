@@ -67,6 +67,7 @@ Public Class UserForm
 
         If _State = StatusForm.Edit Then
             SaveButton.Enabled = SQL.CanUpdate(44, Query.ObjectTypes.Menu)
+            Button1.Enabled = SaveButton.Enabled
 
             UsernameMultiTypeTextBox.Text = _EditedObject.UserName
             IsSuspendCheckBox.Checked = _EditedObject.IsSuspended
@@ -190,6 +191,7 @@ Public Class UserForm
         IsSuspendCheckBox.Checked = False
         PasswordMultiTypeTextBox.Text = ""
         RepeatPasswordMultiTypeTextBox.Text = ""
+        PINMultiTypeTextBox.Text = ""
         InitialMultiTypeTextBox.Text = ""
         LoginMultiColumnComboBox.SelectedIndex = 0
         RoleMultiColumnComboBox.SelectedIndex = 0
@@ -229,6 +231,12 @@ Public Class UserForm
                 RepeatPasswordMultiTypeTextBox.Focus()
                 Exit Sub
             End If
+            If PasswordMultiTypeTextBox.Text <> RepeatPasswordMultiTypeTextBox.Text Then
+                ShowPasswordDifferentWarning()
+                PasswordMultiTypeTextBox.Focus()
+                Exit Sub
+            End If
+        ElseIf PasswordMultiTypeTextBox.Text.Trim <> "" Then
             If PasswordMultiTypeTextBox.Text <> RepeatPasswordMultiTypeTextBox.Text Then
                 ShowPasswordDifferentWarning()
                 PasswordMultiTypeTextBox.Focus()
