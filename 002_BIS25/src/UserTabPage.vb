@@ -164,7 +164,7 @@ Public Class UserTabPage
                                 ListOfObjects.Add(.GridView1.GetRow(RowHandle))
                             End If
                         Next
-                    Else
+                    ElseIf .GridView1.GetFocusedRow() IsNot Nothing Then
                         ListOfObjects.Add(.GridView1.GetFocusedRow())
                     End If
                 Else
