@@ -286,7 +286,7 @@ Partial Class WarehouseForm
         Me.LongitudeMultiTypeTextBox.ShowErrorProvider = False
         Me.LongitudeMultiTypeTextBox.Size = New System.Drawing.Size(206, 21)
         Me.LongitudeMultiTypeTextBox.TabIndex = 10
-        Me.LongitudeMultiTypeTextBox.TextboxType = IxroRel.Control.MultiTypeTextBox.TextBoxSpecialField.Text
+        Me.LongitudeMultiTypeTextBox.TextboxType = IxroRel.Control.MultiTypeTextBox.TextBoxSpecialField.Float
         '
         'LatitudeMultiTypeTextBox
         '
