@@ -81,6 +81,9 @@ Public Class WarehouseForm
         Me.WarehouseNameMultiTypeTextBox.Text = ""
         Me.IsSuspendCheckBox.Checked = False
         Me.LocationMultiTypeTextBox.Text = ""
+        Me.DescriptionMultiTypeTextBox.Text = ""
+        Me.LatitudeMultiTypeTextBox.Text = ""
+        Me.LongitudeMultiTypeTextBox.Text = ""
         Me.WarehouseNameMultiTypeTextBox.Focus()
 
     End Sub
