@@ -587,11 +587,14 @@ Public Class WarehouseItemTabPage
     End Sub
 
     ''' <summary>
-    ''' The file name does not depend on Type. Normal and Kombinasi lists therefore save to and
-    ''' restore from the same layout file.
+    ''' The file name depends on Type. Normal and Kombinasi lists therefore save to and
+    ''' restore from separate layout files.
     ''' </summary>
     Public ReadOnly Property LayoutName As String Implements TabPageInterface.LayoutName
         Get
+            If _Type = EnumType.Kombinasi Then
+                Return LayoutFolder & "WarehouseitemTabPageKombinasi.xml"
+            End If
             Return LayoutFolder & "WarehouseitemTabPage.xml"
         End Get
     End Property
