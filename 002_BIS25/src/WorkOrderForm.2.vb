@@ -215,7 +215,7 @@ Partial Public Class WorkOrderForm
             Dim RForm = New ReportForm()
             RForm.InvoiceType = ReportForm.InvoiceTypes.WorkOrder
             RForm.IsInvoice = True
-            RForm.InvoiceNo = WorkOrderNo
+            RForm.InvoiceNo = MyReportingId
             RForm.ReportPath = g
             Dim salesRpt As New DevExpress.XtraReports.UI.XtraReport
             salesRpt.LoadLayout(g)
