@@ -141,9 +141,9 @@ Partial Public Class WorkOrderForm
         Dim No As String = WorkOrderNoMultiTypeTextBox.Text
         If _EditedObject IsNot Nothing Then No = _EditedObject.WorkOrderID
 
-        ' The match uses only IsInvoice and InvoiceNo, not InvoiceType. Any open invoice report
-        ' with this number counts, including one of the other document type.
-        TabList = (From OpenReportForm In My.Application.OpenForms.OfType(Of ReportForm)() Where OpenReportForm.IsInvoice AndAlso OpenReportForm.InvoiceNo = No)
+        ' The match uses IsInvoice, InvoiceNo and InvoiceType. Only an open formula sheet report
+        ' with this number counts.
+        TabList = (From OpenReportForm In My.Application.OpenForms.OfType(Of ReportForm)() Where OpenReportForm.IsInvoice AndAlso OpenReportForm.InvoiceNo = No AndAlso OpenReportForm.InvoiceType = ReportForm.InvoiceTypes.WorkOrderFormula)
         If TabList.Count > 0 Then
             ' A preview for a number that is already open just brings that tab forward. It is not
             ' rebuilt, so edits made since it opened are not shown.
@@ -286,9 +286,9 @@ Partial Public Class WorkOrderForm
         ' A saved work order's ID overrides the typed number as the tab key.
         If _EditedObject IsNot Nothing Then No = _EditedObject.WorkOrderID
 
-        ' Because the match ignores InvoiceType, an open formula sheet preview for the same number
-        ' is selected instead of a slip preview.
-        TabList = (From OpenReportForm In My.Application.OpenForms.OfType(Of ReportForm)() Where OpenReportForm.IsInvoice AndAlso OpenReportForm.InvoiceNo = No)
+        ' The match uses IsInvoice, InvoiceNo and InvoiceType. Only an open material slip report
+        ' with this number counts.
+        TabList = (From OpenReportForm In My.Application.OpenForms.OfType(Of ReportForm)() Where OpenReportForm.IsInvoice AndAlso OpenReportForm.InvoiceNo = No AndAlso OpenReportForm.InvoiceType = ReportForm.InvoiceTypes.MaterialSlip)
         If TabList.Count > 0 Then
             If IsPreview Then
                 Dim frm As ReportForm = TabList.ToList()(0)
