@@ -26,7 +26,9 @@ Partial Public Class WorkOrderForm
             End If
             ' In BoM mode the product is looked up by the BoM's ProductNo, so a BoM whose product
             ' is not found clears the row instead of filling it.
-            Product = SQL.SelectObject(Of Product)(DbColumns.ProductNo, bom.ProductNo, "")
+            If Not bom Is Nothing Then
+                Product = SQL.SelectObject(Of Product)(DbColumns.ProductNo, bom.ProductNo, "")
+            End If
         Else
             If TypeOf obj Is DataRow Then
                 Product = SQL.ConvertToObject(Of Product)(DirectCast(obj, DataRow))
