@@ -434,6 +434,7 @@ Partial Public Class AdjustmentForm
             If brow.ShowDialog = DialogResult.OK Then
                 IsTextButtonClicked = True
                 VDataGridView1.EndEdit()
+                IsTextButtonClicked = False
                 VDataGridView1.NotifyCurrentCellDirty(True)
                 UpdateRow(e.RowIndex, brow.SelectedObject, True, Nothing, Nothing, Nothing)
                 VDataGridView1.NotifyCurrentCellDirty(False)

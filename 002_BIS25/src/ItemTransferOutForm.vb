@@ -490,6 +490,7 @@ Public Class ItemTransferOutForm
                 ' so the committed cell value does not overwrite the browsed product.
                 IsTextButtonClicked = True
                 VDataGridView1.EndEdit()
+                IsTextButtonClicked = False
                 VDataGridView1.NotifyCurrentCellDirty(True)
                 UpdateRow(e.RowIndex, Brs.SelectedObject)
                 VDataGridView1.NotifyCurrentCellDirty(False)

@@ -259,10 +259,11 @@ Partial Public Class PurchaseForm
             BrowseFormDS.BrowseType = BrowseForm.BrowseTypes.AllInventoryItems
             If BrowseFormDS.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' The flag makes the CellEndEdit raised by EndEdit below skip its lookup by typed
-                ' product ID, so the browsed product is the one loaded; that handler then clears
-                ' the flag.
+                ' product ID, so the browsed product is the one loaded; the flag is cleared again
+                ' after EndEdit.
                 IsTextButtonClicked = True
                 VDataGridView1.EndEdit()
+                IsTextButtonClicked = False
                 VDataGridView1.NotifyCurrentCellDirty(True)
 
                 With BrowseFormDS

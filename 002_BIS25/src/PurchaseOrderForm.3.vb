@@ -162,6 +162,7 @@ Partial Public Class PurchaseOrderForm
                 ' row just chosen in the browser.
                 IsTextButtonClicked = True
                 VDataGridView1.EndEdit()
+                IsTextButtonClicked = False
                 VDataGridView1.NotifyCurrentCellDirty(True)
                 UpdateRow(e.RowIndex, BrowseProduct.SelectedObject, Nothing, Nothing)
                 VDataGridView1.NotifyCurrentCellDirty(False)

@@ -754,6 +754,7 @@ Public Class PurchaseRequisitionForm
             If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 IsTextButtonClicked = True
                 VDataGridView1.EndEdit()
+                IsTextButtonClicked = False
                 VDataGridView1.NotifyCurrentCellDirty(True)
                 UpdateRow(e.RowIndex, dlg.SelectedObject, Nothing, Nothing, Nothing)
                 VDataGridView1.NotifyCurrentCellDirty(False)

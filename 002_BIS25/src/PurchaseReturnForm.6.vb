@@ -13,9 +13,10 @@ Partial Public Class PurchaseReturnForm
             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' This flag tells CellEndEdit that the row was already filled from the browse
                 ' dialog, so it must skip the lookup by typed product ID. It has to be set before
-                ' EndEdit, because EndEdit raises CellEndEdit, which clears the flag.
+                ' EndEdit, because EndEdit raises CellEndEdit, and cleared after it.
                 Me.IsTextButtonClicked = True
                 Me.VDataGridView1.EndEdit()
+                Me.IsTextButtonClicked = False
                 Me.VDataGridView1.NotifyCurrentCellDirty(True)
                 UpdateRow(e.RowIndex, frm.SelectedObject, Nothing, Nothing, Nothing)
                 Me.VDataGridView1.NotifyCurrentCellDirty(False)
@@ -178,7 +179,6 @@ Partial Public Class PurchaseReturnForm
                     UpdateRow(e.RowIndex, prdct, Nothing, Nothing, Nothing)
                     Me.VDataGridView1.NotifyCurrentCellDirty(False)
                 End If
-                ' The flag is only cleared when the product cell holds text.
                 Me.IsTextButtonClicked = False
             End If
         ElseIf e.ColumnIndex = Me.QtyColumn.Index Or e.ColumnIndex = Me.PriceColumn.Index Or e.ColumnIndex = Me.IsTaxableColumn.Index Then

@@ -602,9 +602,10 @@ Public Class ReceivedItemsForm
             Browser.BrowseType = BrowseForm.BrowseTypes.AllProductExcludeGroup
             If (Browser.ShowDialog = DialogResult.OK) Then
                 ' The flag is set before EndEdit so that CellEndEdit skips its own ProductID
-                ' lookup for the text typed in the cell. CellEndEdit resets the flag.
+                ' lookup for the text typed in the cell. It is reset after EndEdit.
                 IsTextButtonClicked = True
                 VDataGridView1.EndEdit()
+                IsTextButtonClicked = False
                 VDataGridView1.NotifyCurrentCellDirty(True)
                 UpdateRow(e.RowIndex, Browser.SelectedObject, Nothing, Nothing)
                 VDataGridView1.NotifyCurrentCellDirty(False)
@@ -769,7 +770,7 @@ Public Class ReceivedItemsForm
                     End If
 
                 End If
-                ' The flag is cleared in every case, so the next edit does its lookup again.
+                ' The flag is cleared, so the next edit does its lookup again.
                 IsTextButtonClicked = False
             End If
         End If

@@ -37,10 +37,11 @@ Partial Public Class SalesOrderForm
                 bsf.BrowseType = BrowseForm.BrowseTypes.AllProductIncludeGroup
                 If bsf.ShowDialog = Windows.Forms.DialogResult.OK Then
                     ' Set before EndEdit so that CellEndEdit skips the lookup by typed ID, since
-                    ' the row is filled here from the browsed product. CellEndEdit clears the flag
-                    ' again.
+                    ' the row is filled here from the browsed product. The flag is cleared again
+                    ' after EndEdit.
                     IsTextButtonClicked = True
                     VDataGridView1.EndEdit()
+                    IsTextButtonClicked = False
                     VDataGridView1.NotifyCurrentCellDirty(True)
                     UpdateRow(e.RowIndex, bsf.SelectedObject, Nothing, Nothing, Nothing, True)
                     VDataGridView1.NotifyCurrentCellDirty(False)

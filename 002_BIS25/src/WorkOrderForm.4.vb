@@ -304,11 +304,12 @@ Partial Public Class WorkOrderForm
         Fom.BrowseType = BrowseForm.BrowseTypes.BillofMaterial
 
         If Fom.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' Nothing in this handler resets this flag, so it stays set after the update.
+            ' The flag is set only while EndEdit runs, so its CellEndEdit skips the lookup.
             ResultIsTextButtonClicked = True
             ' This commits any pending edit in the result grid before the selected bill of
             ' materials overwrites the row.
             ResultVDataGridView.EndEdit()
+            ResultIsTextButtonClicked = False
             ResultVDataGridView.NotifyCurrentCellDirty(True)
             Me.UpdateRowResult(0, Fom.SelectedObject, True, True, Nothing, Nothing, Nothing, Nothing, Nothing)
             ResultVDataGridView.NotifyCurrentCellDirty(False)

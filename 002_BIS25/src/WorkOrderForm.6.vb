@@ -33,8 +33,8 @@ Partial Public Class WorkOrderForm
                         UpdateRowResult(e.RowIndex, tProd, False, False, Nothing, Nothing, Nothing, Nothing, Nothing)
                         Me.ResultVDataGridView.NotifyCurrentCellDirty(False)
                     End If
-                    ' The flag is cleared only when the cell holds non-blank text, so each dialog
-                    ' pick suppresses exactly one lookup.
+                    ' The flag is cleared here when the cell holds non-blank text, and by the button
+                    ' handler after EndEdit, so each dialog pick suppresses at most one lookup.
                     Me.ResultIsTextButtonClicked = False
 
                 End If
@@ -67,6 +67,7 @@ Partial Public Class WorkOrderForm
                 ' not overwritten by a lookup of the typed cell text.
                 Me.ResultIsTextButtonClicked = True
                 Me.ResultVDataGridView.EndEdit()
+                Me.ResultIsTextButtonClicked = False
                 Me.ResultVDataGridView.NotifyCurrentCellDirty(True)
                 UpdateRowResult(e.RowIndex, formBrowse.SelectedObject, False, False, Nothing, Nothing, Nothing, Nothing, Nothing)
                 Me.ResultVDataGridView.NotifyCurrentCellDirty(False)
@@ -79,6 +80,7 @@ Partial Public Class WorkOrderForm
             If formBrowse.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Me.ResultIsTextButtonClicked = True
                 Me.ResultVDataGridView.EndEdit()
+                Me.ResultIsTextButtonClicked = False
                 Me.ResultVDataGridView.NotifyCurrentCellDirty(True)
                 UpdateRowResult(e.RowIndex, formBrowse.SelectedObject, True, False, Nothing, Nothing, Nothing, Nothing, Nothing)
                 Me.ResultVDataGridView.NotifyCurrentCellDirty(False)
@@ -214,6 +216,7 @@ Partial Public Class WorkOrderForm
                     ' after EndEdit.
                     Me.MaterialIsTextButtonClicked = True
                     Me.MaterialVDataGridView.EndEdit()
+                    Me.MaterialIsTextButtonClicked = False
                     Me.MaterialVDataGridView.NotifyCurrentCellDirty(True)
                     Me.DeleteRow(Me.MaterialVDataGridView.Rows(e.RowIndex))
                     Me.UpdateMaterialRow(e.RowIndex, formBrowse.SelectedObject, Nothing)
