@@ -273,7 +273,7 @@ Partial Public Class WorkOrderForm
     Private Sub ResultVDataGridView_SelectionChanged(ByVal sender As System.Object, ByVal e As EventArgs) Handles ResultVDataGridView.SelectionChanged
         ' The material and expense grids always show the selected line. They are cleared when the
         ' new-row placeholder or a line without a product is selected.
-        If ResultVDataGridView.CurrentRow.IsNewRow Then
+        If ResultVDataGridView.CurrentRow Is Nothing OrElse ResultVDataGridView.CurrentRow.IsNewRow Then
             MaterialVDataGridView.Rows.Clear()
             ExpenseVDataGridView.Rows.Clear()
         Else
@@ -296,8 +296,7 @@ Partial Public Class WorkOrderForm
 
     ''' <summary>
     ''' Returns False, blocking the delete, when some quantity of the material was already taken.
-    ''' Otherwise the material's Tag object is removed from the selected line's list, and only when
-    ''' the taken cell is filled.
+    ''' Otherwise the material's Tag object is removed from the selected line's list.
     ''' </summary>
     Private Function DeleteRow(ByVal row As DataGridViewRow) As Boolean
         If row.Cells(QtyTakenColumn.Index).Value IsNot Nothing Then
@@ -305,14 +304,14 @@ Partial Public Class WorkOrderForm
                 If CType(row.Cells(QtyTakenColumn.Index).Value, Decimal) > 0 Then
                     Return False
                 End If
-                Dim wom As WorkOrderMaterial = CType(row.Tag, WorkOrderMaterial)
-                If ResultVDataGridView.CurrentRow.Cells(MaterialListColumn.Index).Value IsNot Nothing Then
-                    Dim lst As List(Of WorkOrderMaterial) = CType(ResultVDataGridView.CurrentRow.Cells(MaterialListColumn.Index).Value, List(Of WorkOrderMaterial))
-
-                    lst.Remove(wom)
-                    ResultVDataGridView.CurrentRow.Cells(MaterialListColumn.Index).Value = lst
-                End If
             End If
+        End If
+        Dim wom As WorkOrderMaterial = CType(row.Tag, WorkOrderMaterial)
+        If ResultVDataGridView.CurrentRow.Cells(MaterialListColumn.Index).Value IsNot Nothing Then
+            Dim lst As List(Of WorkOrderMaterial) = CType(ResultVDataGridView.CurrentRow.Cells(MaterialListColumn.Index).Value, List(Of WorkOrderMaterial))
+
+            lst.Remove(wom)
+            ResultVDataGridView.CurrentRow.Cells(MaterialListColumn.Index).Value = lst
         End If
         Return True
     End Function
