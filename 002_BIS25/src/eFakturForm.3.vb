@@ -107,9 +107,9 @@ Partial Public Class eFakturForm
             ' passed object. _EditedObject is then replaced with the loaded copy, so later steps
             ' see the stored state.
             Dim obj As EFaktur = SQL.SelectObject(Of EFaktur)(DbColumns.SPTNo, _EditedObject.SPTNo, "")
-            VDataGridView1.DataSource = SQL.EditPajakKeluaran(obj.SPTNo)
-            VDataGridView2.DataSource = SQL.EditPajakMasukan(obj.SPTNo)
             If Not obj Is Nothing Then
+                VDataGridView1.DataSource = SQL.EditPajakKeluaran(obj.SPTNo)
+                VDataGridView2.DataSource = SQL.EditPajakMasukan(obj.SPTNo)
                 _EditedObject = obj
                 LoadData(obj)
             End If
