@@ -92,8 +92,8 @@ Partial Public Class eFakturForm
                     End If
             End Select
             IsProses = False
-            ' Category ticks return here, so only a change to the main tick reaches perhitungan
-            ' below.
+            ' Category ticks recalculate here and return.
+            perhitungan()
             Exit Sub
         End If
 
@@ -180,6 +180,7 @@ Partial Public Class eFakturForm
                     End If
             End Select
             IsProses = False
+            perhitungan()
             Exit Sub
         End If
 
@@ -234,6 +235,7 @@ Partial Public Class eFakturForm
         Else
             ' A positive result is an overpayment, and the group that chooses refund or
             ' compensation becomes available.
+            PPNKurangLebihBayarRadioButton.Enabled = True
             PPNKurangLebihBayarRadioButton.Checked = True
             PPNKurangLebihBayarKrnaPembetulanRadioButton.Enabled = PPNKurangLebihBayarRadioButton.Enabled
             JumlahLebihBayarOlehGroupBox.Enabled = True
@@ -301,13 +303,12 @@ Partial Public Class eFakturForm
 
 
     Private Sub TidakTerutangPPNMultiTypeTextBox_TextChanged(sender As Object, e As System.EventArgs) Handles TidakTerutangPPNMultiTypeTextBox.TextChanged
-        ' Clearing the box skips recalculation, so the totals from the last non-empty value
-        ' remain.
-        If TidakTerutangPPNMultiTypeTextBox.Text = "" Then Else perhitungan()
+        ' Clearing the box recalculates with the empty value counted as zero.
+        perhitungan()
     End Sub
 
     Private Sub PPNDisetorDimukaMultyTypeTextbox_TextChanged(sender As Object, e As System.EventArgs) Handles PPNDisetorDimukaMultyTypeTextbox.TextChanged
-        If PPNDisetorDimukaMultyTypeTextbox.Text = "" Then Else perhitungan()
+        perhitungan()
     End Sub
 
     Private Sub DikembalikanResitusiRadioButton_CheckedChanged(sender As Object, e As System.EventArgs) Handles DikembalikanResitusiRadioButton.CheckedChanged

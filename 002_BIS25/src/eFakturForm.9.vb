@@ -68,9 +68,7 @@ Partial Public Class eFakturForm
     End Sub
 
     Private Sub PPNKurangBayarSPTYgDibetulkanMultyTypeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles PPNKurangBayarSPTYgDibetulkanMultyTypeTextBox.TextChanged
-        ' An empty box skips the recalculation, so clearing the field leaves the last computed
-        ' figures in place. Any other change, each keystroke included, runs perhitungan again.
-        If PPNKurangBayarSPTYgDibetulkanMultyTypeTextBox.Text = "" Then Exit Sub
+        ' Every change, each keystroke included, runs perhitungan again; an empty box counts as zero.
         perhitungan()
     End Sub
 End Class
