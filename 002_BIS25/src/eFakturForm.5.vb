@@ -63,6 +63,10 @@ Partial Public Class eFakturForm
                 ' Only columns 16 to 27 are checked, by position, and the first checked one
                 ' decides the codes. Columns 16 to 18 give transaction 1, document 6, type 1; the
                 ' rest give 2, 1, 0. Moving a grid column changes the exported codes.
+                KodeTransaksi = ""
+                KodeStatus = ""
+                KodeDokumen = ""
+                JenisDokumen = ""
                 For idxCol As Integer = 16 To 27
                     If CBool(temp.Cells(idxCol).Value) Then
                         If idxCol <= 18 Then
@@ -121,6 +125,10 @@ Partial Public Class eFakturForm
                 objWriter.Write("B" & Delimiter)
                 ' Positions 11 to 27 are read by index, and the first checked one wins. The ranges
                 ' depend on I1, I3 and II9 staying in that order in the grid.
+                KodeTransaksi = ""
+                KodeStatus = ""
+                KodeDokumen = ""
+                JenisDokumen = ""
                 For idxCol As Integer = 11 To 27
                     If CBool(temp.Cells(idxCol).Value) Then
                         JenisDokumen = "0"
@@ -181,6 +189,7 @@ Partial Public Class eFakturForm
         SaveFileDialog1.FileName = ""
         Return
 Fail:
+        If objWriter IsNot Nothing Then objWriter.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, MessageboxTitle)
         SaveFileDialog1.FileName = ""
     End Sub
@@ -256,6 +265,7 @@ Fail:
         SaveFileDialog1.FileName = ""
         Return
 Fail:
+        If objWriter IsNot Nothing Then objWriter.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, MessageboxTitle)
         SaveFileDialog1.FileName = ""
     End Sub
@@ -291,9 +301,9 @@ Fail:
             objWriter.Write("OB" & Delimiter)
             objWriter.Write(iProduct.ProductID & Delimiter)
             objWriter.Write(iProduct.ProductName & Delimiter)
-            ' Concatenation formats the price with the current culture. A culture with a decimal
-            ' comma puts a comma inside this field.
-            objWriter.Write(iProduct.SalesPrice & Delimiter)
+            ' Concatenation formats the price with the current culture. Under a comma delimiter the
+            ' invariant culture is used, so no decimal comma enters this field.
+            objWriter.Write(If(Delimiter = ",", System.Convert.ToString(iProduct.SalesPrice, System.Globalization.CultureInfo.InvariantCulture), CStr(iProduct.SalesPrice)) & Delimiter)
             objWriter.WriteLine()
         Next
 
@@ -304,6 +314,7 @@ Fail:
         SaveFileDialog1.FileName = ""
         Return
 Fail:
+        If objWriter IsNot Nothing Then objWriter.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, MessageboxTitle)
         SaveFileDialog1.FileName = ""
     End Sub
@@ -376,7 +387,7 @@ Fail:
             ' Supplier lines carry an empty NPWP.
             objWriter.Write("" & Delimiter)
             objWriter.Write(iSupplier.SupplierName & Delimiter)
-            objWriter.Write(iSupplier.Address & Delimiter)
+            objWriter.Write(Microsoft.VisualBasic.Replace(iSupplier.Address, ",", ". ") & Delimiter)
             objWriter.Write("" & Delimiter)
             objWriter.Write("" & Delimiter)
             objWriter.Write("" & Delimiter)
@@ -397,6 +408,7 @@ Fail:
         SaveFileDialog1.FileName = ""
         Return
 Fail:
+        If objWriter IsNot Nothing Then objWriter.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, MessageboxTitle)
         SaveFileDialog1.FileName = ""
     End Sub
