@@ -5,10 +5,11 @@ Partial Public Class eFakturForm
     Inherits DevExpress.XtraEditors.XtraForm
 
     Private Sub EksportDokumenLain()
+        Dim sw As IO.StreamWriter = Nothing
         Try
             ' When both grids are empty, no file is created and no message is shown.
             If VDataGridView1.RowCount > 0 Or VDataGridView2.RowCount > 0 Then
-                Dim sw As New IO.StreamWriter(SaveFileDialog1.FileName)
+                sw = New IO.StreamWriter(SaveFileDialog1.FileName)
 
                 ' Write the column's header.
                 If DelimiterComboBox.SelectedIndex() = 0 Then
@@ -57,7 +58,7 @@ Partial Public Class eFakturForm
                     Dim listcustomer As List(Of Customer) = SQL.SelectTable(Of Customer)(BISFramework.DbColumns.CustomerNo & " IN ('" & xxxxx & "')", -1, "")
                     Dim NoFakturCounterDatagrid1 As Integer = 0
                     For Each item In xxx
-                        Dim row = VDataGridView1.Rows(NoFakturCounterDatagrid1)
+                        Dim row = VDataGridView1.Rows(list.IndexOf(item))
                         Dim customerStatus = (From i In listcustomer
                                               Where i.CustomerNo = item.CustomerNo
                                               Select i).FirstOrDefault
@@ -96,11 +97,13 @@ Partial Public Class eFakturForm
                             sw.Write(DariDatetimePicker.Value.Month.ToString & Delimiter)
                             sw.Write(DariDatetimePicker.Value.Year.ToString & Delimiter)
                             sw.Write("NPWP" & Delimiter)
-                            sw.Write(row.Cells(CustomerNameColumnDatagrid1.Index).Value.ToString & Delimiter)
-                            sw.Write(customerStatus.Address & Delimiter)
+                            ' A separator inside the name or address becomes ". " so the row keeps its column count.
+                            sw.Write(Replace(row.Cells(CustomerNameColumnDatagrid1.Index).Value.ToString, Delimiter, ". ") & Delimiter)
+                            sw.Write(Replace(customerStatus.Address, Delimiter, ". ") & Delimiter)
                             sw.Write("DPPBM" & Delimiter)
                             sw.Write(row.Cells(PPNColumn.Index).Value.ToString & Delimiter)
                             sw.Write("0" & Delimiter)
+                            sw.Write("" & Delimiter)
 
                             row = Nothing
                             NoFakturCounterDatagrid1 += 1
@@ -121,7 +124,7 @@ Partial Public Class eFakturForm
                     Dim listSupplier As List(Of Supplier) = SQL.SelectTable(Of Supplier)(BISFramework.DbColumns.SupplierNo & " IN ('" & xxxxx & "')", -1, "")
                     Dim NoFakturCounterDatagrid2 As Integer = 0
                     For Each item In xxx
-                        Dim row = VDataGridView2.Rows(NoFakturCounterDatagrid2)
+                        Dim row = VDataGridView2.Rows(list.IndexOf(item))
                         ' Supplier rows are left out when no supplier matches the number.
                         Dim customerStatus = (From i In listSupplier
                                       Where i.SupplierNo = item.SupplierNo
@@ -150,11 +153,12 @@ Partial Public Class eFakturForm
                             sw.Write(DariDatetimePicker.Value.Month.ToString & Delimiter)
                             sw.Write(DariDatetimePicker.Value.Year.ToString & Delimiter)
                             sw.Write("NPWP" & Delimiter)
-                            sw.Write(row.Cells(PemasokColumnDatagrid2.Index).Value.ToString & Delimiter)
-                            sw.Write(customerStatus.Address & Delimiter)
+                            sw.Write(Replace(row.Cells(PemasokColumnDatagrid2.Index).Value.ToString, Delimiter, ". ") & Delimiter)
+                            sw.Write(Replace(customerStatus.Address, Delimiter, ". ") & Delimiter)
                             sw.Write("DPPBM" & Delimiter)
                             sw.Write(row.Cells(PPNColumnDatagrid2.Index).Value.ToString & Delimiter)
                             sw.Write("0" & Delimiter)
+                            sw.Write("" & Delimiter)
 
                             row = Nothing
                             NoFakturCounterDatagrid2 += 1
@@ -177,6 +181,7 @@ Partial Public Class eFakturForm
             End If
 
         Catch ex As Exception
+            If sw IsNot Nothing Then sw.Close()
             MsgBox(ex.Message, vbCritical, MessageboxTitle)
             ' The name is cleared on failure too, so a failed export does not carry over its path.
             SaveFileDialog1.FileName = ""

@@ -89,6 +89,39 @@ Public Class EFakturTests
         Assert.Contains(Lines, Function(L) L.StartsWith("FM;1;0;;1;2026;") AndAlso L.Contains(";Toko B;Jl. B;;10;"))
     End Sub
 
+    ''' <summary>Dokumen Lain: a sale without a tax invoice number gets its DK line from its own grid row, after a row that has
+    ''' one, with as many fields as the header.</summary>
+    <Fact>
+    Public Sub EachOtherDocumentIsWrittenFromItsOwnRow()
+        Dim Patches As New Harmony("BIS25Tests.EFakturDokumenLain")
+        Dim Csv = Path.GetTempFileName()
+        Try
+            Patches.Patch(AccessTools.Method(GetType(DataContext), "ExecuteMethodCall"), New HarmonyMethod(GetType(EFakturTests), NameOf(Query)))
+            Using f As New BIS25.eFakturForm
+                Part(Of DataGridViewColumn)(f, "NoFakturColumnDatagrid1").DataPropertyName = AlriVio.DbColumns.EFakturPajakKeluarNo
+                Part(Of DataGridViewColumn)(f, "TanggalFakturColumn").DataPropertyName = AlriVio.DbColumns.FakturPajakDate
+                Part(Of DataGridViewColumn)(f, "CustomerNameColumnDatagrid1").DataPropertyName = AlriVio.DbColumns.CustomerName
+                Part(Of DataGridViewColumn)(f, "PPNColumn").DataPropertyName = AlriVio.DbColumns.PPNPajakKeluaran
+                Dim Grid = Part(Of DataGridView)(f, "VDataGridView1")
+                Grid.AutoGenerateColumns = False
+                Grid.DataSource = New List(Of AlriVio.PajakKeluaranInherit) From {
+                    New AlriVio.PajakKeluaranInherit With {.EFakturPajakKeluarNo = "FP-1", .FakturPajakKeluarId = "010.000-26.00000001", .CustomerNo = "C1", .CustomerName = "Toko A", .FakturPajakDate = #1/5/2026#, .PPNPajakKeluaran = 10},
+                    New AlriVio.PajakKeluaranInherit With {.EFakturPajakKeluarNo = "DOC-2", .CustomerNo = "C1", .CustomerName = "Toko A", .FakturPajakDate = #1/6/2026#, .PPNPajakKeluaran = 20}}
+                f.CreateControl()
+                Part(Of SaveFileDialog)(f, "SaveFileDialog1").FileName = Csv
+                POSSalesFormTests.Messages(f, "EksportDokumenLain")
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.EFakturDokumenLain")
+        End Try
+        Dim Lines = File.ReadAllLines(Csv)
+        File.Delete(Csv)
+        Dim Line = Lines.Single(Function(L) L.StartsWith("DK;"))
+        Assert.Contains(";DOC-2;", Line)
+        Assert.Contains(";Toko A;", Line)
+        Assert.Equal(Lines(0).Split(";"c).Length, Line.Split(";"c).Length)
+    End Sub
+
     Private Shared Shown As Form
 
     ''' <summary>BISGlobalFunction.ShowForm: the report tab the preview opens, kept and not shown.</summary>
