@@ -625,8 +625,8 @@ Public Class ClassBuilder
    Public Function CreateCustomDataTable(ByVal TableName As String, ByVal ColumnName() As String, ByVal DataTypeName() As String) As String
       Dim sb As New StringBuilder
       If _language = LanguageType.VBNET Then
-         ' The generated Sub's name is "Create " followed by TableName.
-         sb.Append("Public Sub Create " & TableName & "()" & vbCrLf) ' Function 
+         ' The generated Sub's name is "Create" followed by TableName.
+         sb.Append("Public Sub Create" & TableName & "()" & vbCrLf) ' Function 
          sb.Append(SetTab(1) & "Dim " & TableName & "Table as New DataTable" & vbCrLf & vbCrLf)
          sb.Append(SetTab(1) & TableName & "Table.TableName =" & Chr(34) & TableName & Chr(34) & vbCrLf & vbCrLf)
 
@@ -662,7 +662,7 @@ Public Class ClassBuilder
       If cps.Length > 0 Then
 
          If _language = LanguageType.VBNET Then
-            sb.Append("Public Sub Create " & _QueryBuilder.TableName & "()" & vbCrLf) ' Function 
+            sb.Append("Public Sub Create" & _QueryBuilder.TableName & "()" & vbCrLf) ' Function 
             sb.Append(SetTab(1) & "Dim " & _QueryBuilder.TableName & "Table as New DataTable" & vbCrLf)
             sb.Append(SetTab(1) & _QueryBuilder.TableName & "Table.TableName =" & Chr(34) & _QueryBuilder.TableName & Chr(34) & vbCrLf & vbCrLf)
 
@@ -733,6 +733,7 @@ Public Class ClassBuilder
                            "Data Type = " & cps(i).DataTypeName & _
                            ". Length = " & cps(i).DataTypeLength.ToString & _
                            ". Primary Key = " & IIf(cps(i).isPrimaryKey, "YES. ", "NO. ") & " Allow NULL = " & IIf(cps(i).isNull, "YES. ", "NO. "))
+               property_Renamed.Append(SetTab(1) & XML & vbCrLf)
 
                '################################### XML ##########################################################################################
 
@@ -866,6 +867,7 @@ Public Class ClassBuilder
                            "Data Type = " & cps(i).DataTypeName & _
                            ". Length = " & cps(i).DataTypeLength.ToString & _
                            ". Primary Key = " & IIf(cps(i).isPrimaryKey, "YES. ", "NO. ") & " Allow NULL = " & IIf(cps(i).isNull, "YES. ", "NO. "))
+               property_Renamed.Append(SetTab(1) & XML & vbCrLf)
 
                '################################### XML ##########################################################################################
 
@@ -984,6 +986,7 @@ Public Class ClassBuilder
                            "Data Type = " & cps(i).DataTypeName & _
                            ". Length = " & cps(i).DataTypeLength.ToString & _
                            ". Primary Key = " & IIf(cps(i).isPrimaryKey, "YES. ", "NO. ") & " Allow NULL = " & IIf(cps(i).isNull, "YES. ", "NO. "))
+               property_Renamed.Append(SetTab(1) & XML & vbCrLf)
 
 
 
@@ -1375,7 +1378,7 @@ Public Class ClassBuilder
                Select Case i
                   Case 0 : columBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Insert" & TableName).Replace("@par", "ByVal value As " & TableName).Replace("@typ", " Boolean "))
                   Case 1 : columBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Update" & TableName).Replace("@par", "ByVal value As " & TableName).Replace("@typ", " Boolean "))
-                  Case 2 : columBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Delete" & TableName).Replace("@par", "ByVal value As String ").Replace("@typ", " Boolean "))
+                  Case 2 : columBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Delete" & TableName).Replace("@par", "ByVal value As " & TableName).Replace("@typ", " Boolean "))
                   Case 3 : columBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Select" & TableName).Replace("@par", "").Replace("@typ", " List(Of " & TableName & ")"))
                   Case 4 : columBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Select" & TableName).Replace("@par", "ByVal value As String").Replace("@typ", TableName))
                End Select
@@ -1451,13 +1454,13 @@ Public Class ClassBuilder
                Select Case i
                   Case 0
                      columBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Insert" & TableName).Replace("@par", "ByVal value As " & TableName).Replace("@typ", " Boolean "))
-                     columBuilder.Append(SetTab(2) & "Dim _Query As String= " & Chr(34) & _QueryBuilder.InsertQuery(TableName) & vbCrLf)
+                     columBuilder.Append(SetTab(2) & "Dim _Query As String= " & Chr(34) & _QueryBuilder.InsertQuery(TableName) & Chr(34) & vbCrLf)
                   Case 1
                      columBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Update" & TableName).Replace("@par", "ByVal value As " & TableName).Replace("@typ", " Boolean "))
-                     columBuilder.Append(SetTab(2) & "Dim _Query As String= " & Chr(34) & _QueryBuilder.UpdateQuery(TableName) & vbCrLf)
+                     columBuilder.Append(SetTab(2) & "Dim _Query As String= " & Chr(34) & _QueryBuilder.UpdateQuery(TableName) & Chr(34) & vbCrLf)
                   Case 2
                      columBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Delete" & TableName).Replace("@par", "ByVal value As " & TableName).Replace("@typ", " Boolean "))
-                     columBuilder.Append(SetTab(2) & "Dim _Query As String= " & Chr(34) & _QueryBuilder.DeleteQuery(TableName) & vbCrLf)
+                     columBuilder.Append(SetTab(2) & "Dim _Query As String= " & Chr(34) & _QueryBuilder.DeleteQuery(TableName) & Chr(34) & vbCrLf)
                   Case 3
                      columBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Select" & TableName).Replace("@par", "").Replace("@typ", " List(Of " & TableName & ")"))
                   Case 4
@@ -1467,7 +1470,7 @@ Public Class ClassBuilder
                columBuilder.Append(SetTab(2) & "Dim QB As New QueryBuilder" & vbCrLf)
                columBuilder.Append(SetTab(2) & "QB.ConnectionString = My.Settings.ConnectionString" & vbCrLf)
                If i = 2 Then
-                  columBuilder.Append(SetTab(2) & "Dim param(0) As SqlClient.SqlParameter" & vbCrLf)
+                  columBuilder.Append(SetTab(2) & "Dim param(" & xmlattr.Length - 1 & ") As SqlClient.SqlParameter" & vbCrLf)
                ElseIf i >= 0 And i <= 2 Then
                   columBuilder.Append(SetTab(2) & "Dim param(" & xmlattr.Length - 1 & ") As SqlClient.SqlParameter" & vbCrLf)
                ElseIf i = 3 Then
@@ -1561,7 +1564,7 @@ Public Class ClassBuilder
          For i As Integer = 0 To 4
             Select Case i
                Case 0 : XMLAttributeBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Insert" & TableName).Replace("@par", "ByVal value As " & TableName).Replace("@typ", " Boolean "))
-               Case 1 : XMLAttributeBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Update" & TableName).Replace("@par", "ByVal value As String ").Replace("@typ", " Boolean "))
+               Case 1 : XMLAttributeBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Update" & TableName).Replace("@par", "ByVal value As String, ByVal obj As " & TableName).Replace("@typ", " Boolean "))
                Case 2 : XMLAttributeBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Delete" & TableName).Replace("@par", "ByVal value As String").Replace("@typ", " Boolean "))
                Case 3 : XMLAttributeBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Select" & TableName).Replace("@par", "").Replace("@typ", " List(Of " & TableName & ")"))
                Case 4 : XMLAttributeBuilder.Append(SetTab(1) & PublicSharedFunction.Replace("@var", "Select" & TableName).Replace("@par", "ByVal value As String").Replace("@typ", TableName))
@@ -1598,7 +1601,7 @@ Public Class ClassBuilder
                   ElseIf i = 1 Then
                      ' One tab deeper than Insert, because Update assignments sit inside the "If
                      ' dr IsNot Nothing" block.
-                     XMLAttributeBuilder.Append(SetTab(3) & "dr(" & xmlattr(col).ColumnName & ") = value." & xmlattr(col).ColumnName & vbCrLf)
+                     XMLAttributeBuilder.Append(SetTab(3) & "dr(" & xmlattr(col).ColumnName & ") = obj." & xmlattr(col).ColumnName & vbCrLf)
                   End If
                End If
             Next
@@ -1698,8 +1701,8 @@ Public Class ClassBuilder
                My.Computer.FileSystem.DeleteFile(Path)
             End If
          Catch ex As Exception
-            ' If the old file cannot be deleted, the method returns without writing anything.
-            Return
+            ' If the old file cannot be deleted, nothing is written and the error reaches the caller.
+            Throw
          End Try
 
          ' Errors from opening or writing the file are not caught and reach the caller.
