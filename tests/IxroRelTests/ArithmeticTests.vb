@@ -22,6 +22,7 @@ Public Class ArithmeticTests
         Assert.Equal(" Dua Ribu Lima Ratus Dua Belas", Math.ReadIndonesianNumber(2512))
         Assert.Equal(" Seribu Seratus Sebelas", Math.ReadIndonesianNumber(1111))
         Assert.Equal(" Tiga Juta Empat Puluh Lima", Math.ReadIndonesianNumber(3000045))
+        Assert.Throws(Of ArgumentOutOfRangeException)(Function() Math.ReadIndonesianNumber(-5))
     End Sub
 
     <Fact>

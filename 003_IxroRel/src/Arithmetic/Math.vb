@@ -102,6 +102,8 @@ Public Class Math
             Result = ReadIndonesianNumber(Fix(Number / 1000)) + " Ribu" + ReadIndonesianNumber(Number Mod 1000)
         ElseIf System.Math.Floor(Number) >= 1000000 AndAlso System.Math.Floor(Number) <= 999999999 Then
             Result = ReadIndonesianNumber(Fix(Number / 1000000)) + " Juta" + ReadIndonesianNumber(Number Mod 1000000)
+        ElseIf Number < 0 Then
+            Throw New System.ArgumentOutOfRangeException("Number")
         Else
             Result = ReadIndonesianNumber(Fix(Number / 1000000000)) + " Milyar" + ReadIndonesianNumber(Number Mod 1000000000)
         End If
