@@ -44,7 +44,7 @@ Partial Public Class QueryBuilder
     ''' </summary>
     Public Shared ReadOnly SQlConnectionString As String = "Data Source=localhost; Initial Catalog=master; Integrated Security=true"
     Public Shared ReadOnly ExcelConnectionString As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=d:\MJA.xlsx;Extended Properties=""Excel 12.0 xml;HDR=Yes;IMEX=1"""
-    Public Shared ReadOnly FoxproConnectionString As String = "Provider = VFPOLEDB;Data Source=C:\MyFoxProdbFolder;Mode=Write;Collating;Sequence=MACHINE;"
+    Public Shared ReadOnly FoxproConnectionString As String = "Provider = VFPOLEDB;Data Source=C:\MyFoxProdbFolder;Mode=Write;Collating Sequence=MACHINE;"
     Public Shared ReadOnly AccessConnectionString As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=C:\myFolder\myAccess2007file.accdb;Jet OLEDB:Database Password=MyDbPassword;"
     Public Shared ReadOnly MySQLConnectionString As String = "Server=localhost;Port=3306;Database=mySQL;Uid=root;Pwd=myPassword;"
 

@@ -87,14 +87,14 @@ Namespace Data
                     Return ds
 
                 End If
-                ' Uses the same provider and extended properties as the Excel2007 branch.
+                ' Uses the same provider as the Excel2007 branch, with the binary workbook extended properties.
                 If _ExportType = Format.Excel2003 Then
                     Dim ADO As New QueryBuilder()
                     If _ImportFirstRow = True Then
 
-                        ADO.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & _fileName & ";Extended Properties=""Excel 12.0 Xml;HDR=YES"";"
+                        ADO.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & _fileName & ";Extended Properties=""Excel 8.0;HDR=YES"";"
                     Else
-                        ADO.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & _fileName & ";Extended Properties=""Excel 12.0 Xml;HDR=NO"";"
+                        ADO.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & _fileName & ";Extended Properties=""Excel 8.0;HDR=NO"";"
 
                     End If
                     ADO.DatabaseType = QueryBuilder.DatabaseTypes.Excel
@@ -109,7 +109,7 @@ Namespace Data
                 If _ExportType = Format.DBF Then
                     Dim ADO As New QueryBuilder()
                     ' Data Source takes the full FileName path.
-                    ADO.ConnectionString = "Provider = VFPOLEDB;Data Source=@path;Mode=Read;Collating;Sequence=MACHINE;"
+                    ADO.ConnectionString = "Provider = VFPOLEDB;Data Source=@path;Mode=Read;Collating Sequence=MACHINE;"
                     ADO.ConnectionString = ADO.ConnectionString.Replace("@path", _fileName)
                     ADO.DatabaseType = QueryBuilder.DatabaseTypes.FoxPro
                     Dim ds As New DataSet
