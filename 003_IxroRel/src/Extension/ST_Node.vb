@@ -27,7 +27,7 @@ Public Class ST_Node(Of T As Class)
         If NameProp IsNot Nothing Then
             Dim a As PropertyInfo = m_oType.GetProperty(NameProp, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
 
-            Me.Name = a.GetGetMethod().Invoke(o, Nothing).ToString()
+            Me.Name = a.GetGetMethod(True).Invoke(o, Nothing).ToString()
         End If
 
 
@@ -35,7 +35,7 @@ Public Class ST_Node(Of T As Class)
             Dim e As PropertyInfo = m_oType.GetProperty(DefaultID, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
             ' Prefixing the type FullName keeps IDs of different types apart. For example, type
             ' "Ns.Customer" with ID 42 gives "Ns.Customer_42".
-            Me.UniqueID = m_oType.FullName & "_" & e.GetGetMethod().Invoke(o, Nothing).ToString()
+            Me.UniqueID = m_oType.FullName & "_" & e.GetGetMethod(True).Invoke(o, Nothing).ToString()
         End If
 
     End Sub
@@ -91,15 +91,15 @@ Public Class ST_Node(Of T As Class)
         If methodsCachePrimary.ContainsKey(CacheKey) Then
             value = methodsCachePrimary(CacheKey)
         Else
-            If Key.IndexOf("()") > 0 Then
-                Key = Key.Replace("()", "")
+            If KeyWithoutPoint.IndexOf("()") > 0 Then
+                Key = KeyWithoutPoint.Replace("()", "")
                 value = o.GetType().GetMethod(Key, New Type(-1) {})
             Else
                 Dim a = o.GetType().GetProperty(KeyWithoutPoint, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
-                If a Is Nothing OrElse a.GetGetMethod Is Nothing Then
+                If a Is Nothing OrElse a.GetGetMethod(True) Is Nothing Then
                     Throw New NotImplementedException("property " & KeyWithoutPoint & " does not exists")
                 Else
-                    value = a.GetGetMethod()
+                    value = a.GetGetMethod(True)
                 End If
             End If
             methodsCachePrimary.Add(CacheKey, value)
