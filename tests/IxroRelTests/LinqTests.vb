@@ -148,5 +148,10 @@ Public Class LinqTests
         parts = LinQQueryBuilder.SelectData(Of Part)("SELECT * FROM ixro_linq WHERE Qty > 10")
         Assert.Equal({"Valve:12"}, parts.Select(Function(p) p.Name & ":" & p.Qty).ToArray())
         Assert.Empty(LinQQueryBuilder.SelectData(Of Part)("SELECT * FROM ixro_linq WHERE Qty > 100"))
+        ' The reader comes back open.
+        Using reader = LinQQueryBuilder.ExecuteReader(CommandType.Text, "SELECT Qty FROM ixro_linq", Nothing)
+            Assert.True(reader.Read())
+            Assert.Equal(12, reader.GetInt32(0))
+        End Using
     End Sub
 End Class

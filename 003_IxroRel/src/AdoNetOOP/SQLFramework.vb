@@ -812,7 +812,7 @@ Public Class SQLFramework
                             Dim img As Image = DbParam.Value
                             Dim str As MemoryStream = New MemoryStream
                             img.Save(str, img.RawFormat)
-                            DbParam.Value = str.GetBuffer()
+                            DbParam.Value = str.ToArray()
                             str.Dispose()
                         ElseIf TypeOf DbParam.Value Is Binary Then
                             DbParam.Value = CType(DbParam.Value, Binary).ToArray
@@ -943,7 +943,7 @@ skip:
             Dim img As Image = par.Value
             Dim str As MemoryStream = New MemoryStream
             img.Save(str, img.RawFormat)
-            par.Value = str.GetBuffer()
+            par.Value = str.ToArray()
             str.Dispose()
         ElseIf TypeOf par.Value Is Binary Then
             par.Value = CType(par.Value, Binary).ToArray
@@ -1052,7 +1052,7 @@ skip:
                             Dim img As Image = DbParam.Value
                             Dim str As MemoryStream = New MemoryStream
                             img.Save(str, img.RawFormat)
-                            DbParam.Value = str.GetBuffer()
+                            DbParam.Value = str.ToArray()
                             str.Dispose()
                         ElseIf TypeOf DbParam.Value Is Binary Then
                             DbParam.Value = CType(DbParam.Value, Binary).ToArray
@@ -1476,7 +1476,7 @@ skip:
                             Dim img As Image = DbParam.Value
                             Dim str As MemoryStream = New MemoryStream
                             img.Save(str, img.RawFormat)
-                            DbParam.Value = str.GetBuffer()
+                            DbParam.Value = str.ToArray()
                             str.Dispose()
                         ElseIf TypeOf DbParam.Value Is Binary Then
                             DbParam.Value = CType(DbParam.Value, Binary).ToArray
@@ -1551,6 +1551,9 @@ skip:
 
         ElseIf InStr(TipeData, "Xml", CompareMethod.Text) > 0 Then
             Return SqlDbType.Xml
+
+        ElseIf InStr(TipeData, "binary", CompareMethod.Text) > 0 Then
+            Return SqlDbType.VarBinary
 
         End If
     End Function
@@ -1885,7 +1888,7 @@ skip:
                 If Me.DatabaseType = DatabaseTypes.Excel Then
                     sql = "Select * From [" + GetTableName(GetType(T)) + "$]"
                 Else
-                    sql = "Select * From " + GetTableName(GetType(T))
+                    sql = "Select * From " + FixName(GetTableName(GetType(T)))
                 End If
 
                 Dim DataTable As DataTable = Fill(CommandType.Text, sql, Nothing)

@@ -69,8 +69,8 @@ Public Class LinQDataset
                             ' An image is stored as bytes in its own RawFormat, so the format it
                             ' was loaded with is kept.
                             bm.Save(ms, bm.RawFormat)
-                            obval = ms.GetBuffer()
-                            dr(columnname) = ms.GetBuffer()
+                            obval = ms.ToArray()
+                            dr(columnname) = ms.ToArray()
                             ms.Dispose()
                         Else
                             If TypeOf obval Is System.Data.Linq.Binary Then
@@ -200,10 +200,10 @@ Public Class LinQDataset
                             bm.Save(ms, bm.RawFormat)
                             If dra IsNot Nothing AndAlso dra.Count > 0 Then
                                 For k As Integer = 0 To dra.Length - 1
-                                    dra(k)(columnname) = ms.GetBuffer()
+                                    dra(k)(columnname) = ms.ToArray()
                                 Next
                             Else
-                                dr(columnname) = ms.GetBuffer()
+                                dr(columnname) = ms.ToArray()
                             End If
 
                             ms.Dispose()
@@ -332,10 +332,10 @@ Public Class LinQDataset
                             bm.Save(ms, bm.RawFormat)
                             If dra IsNot Nothing AndAlso dra.Count > 0 Then
                                 For k As Integer = 0 To dra.Length - 1
-                                    dra(k)(columnname) = ms.GetBuffer
+                                    dra(k)(columnname) = ms.ToArray
                                 Next
                             Else
-                                dr(columnname) = ms.GetBuffer
+                                dr(columnname) = ms.ToArray
                             End If
                             ms.Dispose()
                         Else
@@ -490,8 +490,8 @@ Public Class LinQDataset
                                         Dim bm As System.Drawing.Image = TryCast(obval, System.Drawing.Image)
                                         Dim ms As New System.IO.MemoryStream()
                                         bm.Save(ms, bm.RawFormat)
-                                        obval = ms.GetBuffer()
-                                        dr(columnname) = ms.GetBuffer()
+                                        obval = ms.ToArray()
+                                        dr(columnname) = ms.ToArray()
                                         ms.Dispose()
                                     Else
                                         If TypeOf obval Is System.Data.Linq.Binary Then
@@ -612,10 +612,10 @@ Public Class LinQDataset
                                         bm.Save(ms, bm.RawFormat)
                                         If dra IsNot Nothing AndAlso dra.Count > 0 Then
                                             For k As Integer = 0 To dra.Length - 1
-                                                dra(k)(columnname) = ms.GetBuffer()
+                                                dra(k)(columnname) = ms.ToArray()
                                             Next
                                         Else
-                                            dr(columnname) = ms.GetBuffer()
+                                            dr(columnname) = ms.ToArray()
                                         End If
 
                                         ms.Dispose()

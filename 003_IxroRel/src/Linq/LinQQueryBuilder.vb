@@ -95,6 +95,8 @@ Partial Public Class LinQQueryBuilder
                 Return "?"
             Case DatabaseTypes.Excel
                 Return "?"
+            Case DatabaseTypes.PostgreSQL
+                Return "?"
             Case DatabaseTypes.MySQL
                 If AddOldParam Then
                     Return "?Old" & name.Replace(" ", "").Trim()
@@ -131,7 +133,7 @@ Partial Public Class LinQQueryBuilder
                     Case DatabaseTypes.Excel
                         ' Excel addresses a worksheet as "Name$". The "$" is added before
                         ' bracketing, so "Sheet 1" becomes "[Sheet 1$]".
-                        sb.Append(FixName(tblAttr.Name & "$").Replace("dbo.", "").Trim & " ")
+                        sb.Append("[" & tblAttr.Name.Replace("dbo.", "").Trim & "$] ")
                     Case Else
                         sb.Append(FixName(tblAttr.Name).Replace("dbo.", "").Trim & " ")
                 End Select
@@ -173,7 +175,7 @@ Partial Public Class LinQQueryBuilder
                                 Case DatabaseTypes.SQLServer
                                     DbParam = New SqlParameter
                                     CType(DbParam, SqlParameter).SqlDbType = ConvertSQLDataType(colAttr.DbType)
-                                Case DatabaseTypes.Access
+                                Case DatabaseTypes.Access, DatabaseTypes.PostgreSQL
                                     DbParam = New OleDbParameter
                                     CType(DbParam, OleDbParameter).OleDbType = ConvertOleDBDataType(colAttr.DbType)
                                 Case DatabaseTypes.Excel
@@ -206,7 +208,7 @@ Partial Public Class LinQQueryBuilder
                                     Dim img As Image = DbParam.Value
                                     Dim ms As New IO.MemoryStream
                                     img.Save(ms, img.RawFormat)
-                                    DbParam.Value = ms.GetBuffer
+                                    DbParam.Value = ms.ToArray
                                     ms.Dispose()
                                 ElseIf TypeOf (DbParam.Value) Is Binary Then
                                     DbParam.Value = CType(DbParam.Value, Binary).ToArray
@@ -252,7 +254,7 @@ Partial Public Class LinQQueryBuilder
 
                 Select Case DatabaseType
                     Case DatabaseTypes.Excel
-                        sb.Append(FixName(tblAttr.Name & "$").Replace("dbo.", "").Trim & " ")
+                        sb.Append("[" & tblAttr.Name.Replace("dbo.", "").Trim & "$] ")
                     Case Else
                         sb.Append(FixName(tblAttr.Name).Replace("dbo.", "").Trim & " ")
                 End Select
@@ -303,7 +305,7 @@ Partial Public Class LinQQueryBuilder
                             Case DatabaseTypes.SQLServer
                                 DbParam = New SqlParameter
                                 CType(DbParam, SqlParameter).SqlDbType = ConvertSQLDataType(colAttr.DbType)
-                            Case DatabaseTypes.Access
+                            Case DatabaseTypes.Access, DatabaseTypes.PostgreSQL
                                 DbParam = New OleDbParameter
                                 CType(DbParam, OleDbParameter).OleDbType = ConvertOleDBDataType(colAttr.DbType)
                             Case DatabaseTypes.Excel
@@ -328,7 +330,7 @@ Partial Public Class LinQQueryBuilder
                                 Dim img As Image = DbParam.Value
                                 Dim ms As New IO.MemoryStream
                                 img.Save(ms, img.RawFormat)
-                                DbParam.Value = ms.GetBuffer
+                                DbParam.Value = ms.ToArray
                                 ms.Dispose()
                             ElseIf TypeOf (DbParam.Value) Is Binary Then
                                 DbParam.Value = CType(DbParam.Value, Binary).ToArray
@@ -370,7 +372,7 @@ Partial Public Class LinQQueryBuilder
                                 Case DatabaseTypes.SQLServer
                                     DbParam = New SqlParameter
                                     CType(DbParam, SqlParameter).SqlDbType = ConvertSQLDataType(colAttr.DbType)
-                                Case DatabaseTypes.Access
+                                Case DatabaseTypes.Access, DatabaseTypes.PostgreSQL
                                     DbParam = New OleDbParameter
                                     CType(DbParam, OleDbParameter).OleDbType = ConvertOleDBDataType(colAttr.DbType)
                                 Case DatabaseTypes.Excel
@@ -604,47 +606,71 @@ Partial Public Class LinQQueryBuilder
         Select Case DatabaseType
             Case DatabaseTypes.SQLServer
 
-                Using conn As New SqlConnection(ConnectionString)
-                    Using cmd As New SqlCommand
-                        PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
-                        result = cmd.ExecuteReader
-                    End Using
-                End Using
+                Dim conn As New SqlConnection(ConnectionString)
+                Dim cmd As New SqlCommand
+                Try
+                    PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
+                    result = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+                Catch
+                    cmd.Dispose()
+                    conn.Dispose()
+                    Throw
+                End Try
             Case DatabaseTypes.FoxPro
-                Using conn As New System.Data.OleDb.OleDbConnection(ConnectionString)
-                    Using cmd As New System.Data.OleDb.OleDbCommand
-                        PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
-                        result = cmd.ExecuteReader
-                    End Using
-                End Using
+                Dim conn As New System.Data.OleDb.OleDbConnection(ConnectionString)
+                Dim cmd As New System.Data.OleDb.OleDbCommand
+                Try
+                    PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
+                    result = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+                Catch
+                    cmd.Dispose()
+                    conn.Dispose()
+                    Throw
+                End Try
             Case DatabaseTypes.Excel
-                Using conn As New System.Data.OleDb.OleDbConnection(ConnectionString)
-                    Using cmd As New System.Data.OleDb.OleDbCommand
-                        PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
-                        result = cmd.ExecuteReader
-                    End Using
-                End Using
+                Dim conn As New System.Data.OleDb.OleDbConnection(ConnectionString)
+                Dim cmd As New System.Data.OleDb.OleDbCommand
+                Try
+                    PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
+                    result = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+                Catch
+                    cmd.Dispose()
+                    conn.Dispose()
+                    Throw
+                End Try
             Case DatabaseTypes.Access
-                Using conn As New System.Data.OleDb.OleDbConnection(ConnectionString)
-                    Using cmd As New System.Data.OleDb.OleDbCommand
-                        PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
-                        result = cmd.ExecuteReader
-                    End Using
-                End Using
+                Dim conn As New System.Data.OleDb.OleDbConnection(ConnectionString)
+                Dim cmd As New System.Data.OleDb.OleDbCommand
+                Try
+                    PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
+                    result = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+                Catch
+                    cmd.Dispose()
+                    conn.Dispose()
+                    Throw
+                End Try
             Case DatabaseTypes.Firebird
-                Using conn As New FirebirdSql.Data.FirebirdClient.FbConnection(ConnectionString)
-                    Using cmd As New FirebirdSql.Data.FirebirdClient.FbCommand
-                        PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
-                        result = cmd.ExecuteReader
-                    End Using
-                End Using
+                Dim conn As New FirebirdSql.Data.FirebirdClient.FbConnection(ConnectionString)
+                Dim cmd As New FirebirdSql.Data.FirebirdClient.FbCommand
+                Try
+                    PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
+                    result = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+                Catch
+                    cmd.Dispose()
+                    conn.Dispose()
+                    Throw
+                End Try
             Case DatabaseTypes.MySQL
-                Using conn As New MySql.Data.MySqlClient.MySqlConnection(ConnectionString)
-                    Using cmd As New MySql.Data.MySqlClient.MySqlCommand
-                        PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
-                        result = cmd.ExecuteReader
-                    End Using
-                End Using
+                Dim conn As New MySql.Data.MySqlClient.MySqlConnection(ConnectionString)
+                Dim cmd As New MySql.Data.MySqlClient.MySqlCommand
+                Try
+                    PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
+                    result = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+                Catch
+                    cmd.Dispose()
+                    conn.Dispose()
+                    Throw
+                End Try
             Case Else
                 result = Nothing
         End Select
@@ -690,6 +716,7 @@ Partial Public Class LinQQueryBuilder
         Dim where As String = ""
         Dim LinQparam As New LinQParameter
         Dim param As New List(Of DbParameter)
+        Dim keyParam As New List(Of DbParameter)
         sb.Append("Delete From ")
         For Each attr As Attribute In GarvaRia.TypeDescriptor.GetAttributes(Instance)
             If TypeOf (attr) Is TableAttribute Then
@@ -697,7 +724,7 @@ Partial Public Class LinQQueryBuilder
 
                 Select Case DatabaseType
                     Case DatabaseTypes.Excel
-                        sb.Append(FixName(tblAttr.Name & "$").Replace("dbo.", "").Trim & " ")
+                        sb.Append("[" & tblAttr.Name.Replace("dbo.", "").Trim & "$] ")
                     Case Else
                         sb.Append(FixName(tblAttr.Name).Replace("dbo.", "").Trim & " ")
                 End Select
@@ -751,7 +778,7 @@ Partial Public Class LinQQueryBuilder
                             Case DatabaseTypes.SQLServer
                                 DbParam = New SqlParameter
                                 CType(DbParam, SqlParameter).SqlDbType = ConvertSQLDataType(colAttr.DbType)
-                            Case DatabaseTypes.Access
+                            Case DatabaseTypes.Access, DatabaseTypes.PostgreSQL
                                 DbParam = New OleDbParameter
                                 CType(DbParam, OleDbParameter).OleDbType = ConvertOleDBDataType(colAttr.DbType)
                             Case DatabaseTypes.Excel
@@ -776,13 +803,14 @@ Partial Public Class LinQQueryBuilder
                                 Dim img As Image = DbParam.Value
                                 Dim ms As New IO.MemoryStream
                                 img.Save(ms, img.RawFormat)
-                                DbParam.Value = ms.GetBuffer
+                                DbParam.Value = ms.ToArray
                                 ms.Dispose()
                             ElseIf TypeOf (DbParam.Value) Is Binary Then
                                 DbParam.Value = CType(DbParam.Value, Binary).ToArray
                             End If
                         End If
                         param.Add(DbParam)
+                        If colAttr.IsPrimaryKey Then keyParam.Add(DbParam)
                     End If
 
                     Exit For
@@ -796,7 +824,7 @@ Partial Public Class LinQQueryBuilder
         End If
         LinQparam.Query = sb.ToString
         LinQparam.QueryType = LinQParameter.QuertyTypes.DeleteQuery
-        If GenerateParam Then LinQparam.Parameters = param
+        If GenerateParam Then LinQparam.Parameters = If(IsGetPrimaryKey, keyParam, param)
         Return LinQparam
     End Function
 #Region "Convert Datatype"
@@ -824,14 +852,14 @@ Partial Public Class LinQQueryBuilder
             Return SqlDbType.Date
         ElseIf InStr(TipeData, "Image", CompareMethod.Text) > 0 Then
             Return SqlDbType.Image
-        ElseIf InStr(TipeData, "int", CompareMethod.Text) > 0 Then
-            Return SqlDbType.Int
         ElseIf InStr(TipeData, "Bigint", CompareMethod.Text) > 0 Then
             Return SqlDbType.BigInt
         ElseIf InStr(TipeData, "Tinyint", CompareMethod.Text) > 0 Then
             Return SqlDbType.TinyInt
         ElseIf InStr(TipeData, "SmallInt", CompareMethod.Text) > 0 Then
             Return SqlDbType.SmallInt
+        ElseIf InStr(TipeData, "int", CompareMethod.Text) > 0 Then
+            Return SqlDbType.Int
 
         ElseIf InStr(TipeData, "Bit", CompareMethod.Text) > 0 Then
             Return SqlDbType.Bit
@@ -849,6 +877,8 @@ Partial Public Class LinQQueryBuilder
             Return SqlDbType.Text
         ElseIf InStr(TipeData, "Float", CompareMethod.Text) > 0 Then
             Return SqlDbType.Float
+        ElseIf InStr(TipeData, "binary", CompareMethod.Text) > 0 Then
+            Return SqlDbType.VarBinary
         End If
     End Function
     ''' <summary>
@@ -962,10 +992,10 @@ Partial Public Class LinQQueryBuilder
             Return MySql.Data.MySqlClient.MySqlDbType.Date
         ElseIf InStr(TipeData, "Image", CompareMethod.Text) > 0 Then
             Return MySql.Data.MySqlClient.MySqlDbType.Binary
-        ElseIf InStr(TipeData, "int", CompareMethod.Text) > 0 Then
-            Return MySql.Data.MySqlClient.MySqlDbType.Int16
         ElseIf InStr(TipeData, "Bigint", CompareMethod.Text) > 0 Then
-            Return MySql.Data.MySqlClient.MySqlDbType.Int16
+            Return MySql.Data.MySqlClient.MySqlDbType.Int64
+        ElseIf InStr(TipeData, "int", CompareMethod.Text) > 0 Then
+            Return MySql.Data.MySqlClient.MySqlDbType.Int32
         ElseIf InStr(TipeData, "Tinyint", CompareMethod.Text) > 0 Then
             Return MySql.Data.MySqlClient.MySqlDbType.Int16
         ElseIf InStr(TipeData, "SmallInt", CompareMethod.Text) > 0 Then
@@ -1137,7 +1167,7 @@ Partial Public Class LinQQueryBuilder
                 If DatabaseType = DatabaseTypes.Excel Then
                     Query = "Select * From [" & GetTableName(GetType(T)) & "$]"
                 Else
-                    Query = "Select * From " & GetTableName(GetType(T))
+                    Query = "Select * From " & FixName(GetTableName(GetType(T)))
                 End If
                 dt = Fill(CommandType.Text, Query, Nothing)
 
@@ -1307,7 +1337,9 @@ Partial Public Class LinQQueryBuilder
                                     _LastQuery = _LastQuery & Qtype.Instance.ToString & vbNewLine
                                     cmd.CommandText = Qtype.Instance.ToString
                                     If Not Qtype.Parameter Is Nothing Then
-                                        cmd.Parameters.AddRange(Qtype.Parameter.ToArray)
+                                        For Each p As DbParameter In Qtype.Parameter
+                                            cmd.Parameters.AddWithValue(p.ParameterName, p.Value)
+                                        Next
                                     End If
                                 End If
                                 Result = cmd.ExecuteNonQuery
@@ -1435,7 +1467,7 @@ Partial Public Class LinQQueryBuilder
     End Sub
     ''' <summary>
     ''' For SQL Server, runs BACKUP DATABASE with the name and target file passed as parameters, and
-    ''' returns True only when ExecuteNonQuery reports more than 0. For XML, copies the .vdb file to
+    ''' returns True unless ExecuteNonQuery reports 0. For XML, copies the .vdb file to
     ''' Path &amp; databaseName &amp; ".vdb", so Path needs a trailing separator. For example,
     ''' "D:\Bak\" and "Shop" give "D:\Bak\Shop.vdb". CopyFile throws if that file already exists.
     ''' </summary>
@@ -1450,7 +1482,7 @@ Partial Public Class LinQQueryBuilder
             Dim param() As DbParameter = {New SqlParameter("@DatabaseName", If(databaseName, "")), _
                                           New SqlParameter("@Path", If(Path, "")), _
                                           New SqlParameter("@BackupName", databaseName & "-Full Database Backup")}
-            If ExecuteNonQuery(CommandType.Text, query, param) > 0 Then
+            If ExecuteNonQuery(CommandType.Text, query, param) <> 0 Then
                 Return True
             Else
 
@@ -1458,6 +1490,7 @@ Partial Public Class LinQQueryBuilder
             End If
         ElseIf DatabaseType = DatabaseTypes.XML Then
             My.Computer.FileSystem.CopyFile(DatasetPath, Path & databaseName & ".vdb")
+            Return True
 
 
         End If
