@@ -65,9 +65,11 @@ Public Class CheckBoxMultiColumnComboBox
                 ' An empty list gives a zero-length array. For any source that is neither IList
                 ' nor DataTable, the previous array is kept.
                 ReDim _ItemList(_Value.Count - 1)
+                sb = New Text.StringBuilder
             ElseIf TypeOf value Is DataTable Then
                 Dim _Value As DataTable = CType(value, DataTable)
                 ReDim _ItemList(_Value.Rows.Count - 1)
+                sb = New Text.StringBuilder
             End If
             ' The array is resized before the base binding, so any OnMeasureItem that runs
             ' afterwards indexes an array of matching length.
@@ -139,7 +141,7 @@ Public Class CheckBoxMultiColumnComboBox
         ' Items are matched by their stored Index, not by array position. If no item matches, the
         ' call does nothing.
         Dim q = From ite As CheckBoxItems In _ItemList
-                Where ite.Index = index
+                Where ite IsNot Nothing AndAlso ite.Index = index
                 Select ite
         If q.Count > 0 Then
             Dim CheckItem As CheckBoxItems = q.ToList(0)
@@ -197,7 +199,7 @@ Public Class CheckBoxMultiColumnComboBox
                     sb = sb.Remove(indexOf - 2, q.Length + 2)
                 End If
             End If
-        ElseIf ite.CheckState = CheckState.Unchecked Then
+        ElseIf state = CheckState.Checked Then
             ite.CheckState = CheckState.Checked
             Dim q As String = IxroRel.Objects.Reflection.GetObjectPropertyValue(ite.Item, DisplayMember).ToString
 
@@ -208,6 +210,7 @@ Public Class CheckBoxMultiColumnComboBox
             End If
             sb.Append("""" & q & """")
         End If
+        ite.CheckState = state
 
         ' The event is raised after sb is updated but before Text is rewritten from it.
         OnCheckChanged(New CheckChangedEventArgs(ite.Index, ite.Item, PreviousState, ite.CheckState))
@@ -240,7 +243,7 @@ Public Class CheckBoxMultiColumnComboBox
         MyBase.OnKeyPress(e)
         ' Space toggles the item at SelectedIndex. Every key press is then marked handled, so
         ' typed characters never reach the text.
-        If e.KeyChar = " "c Then
+        If e.KeyChar = " "c AndAlso SelectedIndex > -1 Then
             Dim ite As CheckBoxItems = _ItemList(SelectedIndex)
             SetState(ite)
         End If
