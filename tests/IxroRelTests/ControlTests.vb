@@ -173,4 +173,22 @@ Public Class ControlTests
         Assert.True(grid.EndEdit())
         Assert.Equal("AB1", grid.Rows(0).Cells(1).Value)
     End Sub
+
+    Public Class Account
+        Public Property Code As String
+        Public Property Name As String
+    End Class
+
+    <Fact>
+    Public Sub DataTextBoxFindsTheTypedRow()
+        Dim accounts As New List(Of Account) From {New Account With {.Code = "A1", .Name = "Cash"}, New Account With {.Code = "B2", .Name = "Bank"}}
+        ' Designer code sets the source before the box is on a form, and the members after it.
+        Dim box As New DataTextBox With {.DataSource = accounts, .DisplayMember = "Name"}
+        _form.Controls.Add(box)
+        Assert.Equal(2, box.AutoCompleteCustomSource.Count)
+        box.Text = "Bank"
+        Assert.Same(accounts(1), box.Value)
+        box.Text = "Petty cash"
+        Assert.Null(box.Value)
+    End Sub
 End Class

@@ -67,15 +67,16 @@ Public Class DataTextBox
   End Property
     Public Overloads ReadOnly Property Value As Object
         Get
-            ' Returns the first row whenever the list's items expose a property matching
-            ' DisplayMember, ignoring case and regardless of the typed text. Otherwise it returns
+            ' Returns the first row whose DisplayMember value (property name matched ignoring
+            ' case) equals the typed text. Otherwise it returns
             ' Nothing.
             If Me.BindingContext Is Nothing OrElse _
                 _CurrencyManager Is Nothing OrElse _
                 DataSource Is Nothing Then Return Nothing
             For Each Row As Object In _CurrencyManager.List
                 For Each Col As PropertyDescriptor In _CurrencyManager.GetItemProperties
-                    If Col.Name.ToUpper = _DisplayMember.ToUpper Then
+                    If Col.Name.ToUpper = _DisplayMember.ToUpper AndAlso _
+                        Convert.ToString(Col.GetValue(Row)) = Me.Text Then
                         Return Row
                     End If
                 Next
@@ -124,13 +125,20 @@ Public Class DataTextBox
                 For Each Col As PropertyDescriptor In _CurrencyManager.GetItemProperties
                     ' Each row adds exactly one suggestion, the text of its DisplayMember value,
                     ' matched case-insensitively.
-                    If Col.Name.ToUpper = _DisplayMember.ToUpper Then
+                    If _DisplayMember IsNot Nothing AndAlso Col.Name.ToUpper = _DisplayMember.ToUpper Then
                         _AutoCompleteStringCollection.Add(Col.GetValue(Row).ToString)
                         Exit For
                     End If
                 Next
             Next
             AutoCompleteCustomSource = _AutoCompleteStringCollection
+        End If
+    End Sub
+
+    Protected Overrides Sub OnBindingContextChanged(ByVal e As EventArgs)
+        MyBase.OnBindingContextChanged(e)
+        If _DataSource IsNot Nothing Then
+            BindDataSource()
         End If
     End Sub
 
