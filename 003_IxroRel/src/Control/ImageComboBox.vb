@@ -15,6 +15,7 @@ Public Class ImageComboBoxItem
     End Sub
     Public Sub New(Icon As Icon, Text As String)
         _Text = Text
+        _Index = -1
         _Icon = Icon
     End Sub
     Public Property Icon As Icon
@@ -90,6 +91,7 @@ Public Class ImageComboBox
         ' Index -1 comes when there is no item to draw; the background and focus are already
         ' painted, so the area is still cleared.
         If e.Index = -1 Then Return
+        Using TextBrush As New SolidBrush(e.ForeColor)
         If DataSource Is Nothing Then
             If TypeOf Items(e.Index) Is ImageComboBoxItem Then
                 Dim Item As ImageComboBoxItem = CType(Items(e.Index), ImageComboBoxItem)
@@ -100,19 +102,19 @@ Public Class ImageComboBox
                         ' The picture is stretched to ImageWidth by ItemHeight, whatever its own
                         ' size.
                         e.Graphics.DrawImage(ImageList.Images(Item.ImageIndex), e.Bounds.X, e.Bounds.Y, _ImageWidth, ItemHeight)
-                        e.Graphics.DrawString(Item.Text, e.Font, New SolidBrush(e.ForeColor), e.Bounds.X + _Space, e.Bounds.Y)
+                        e.Graphics.DrawString(Item.Text, e.Font, TextBrush, e.Bounds.X + _Space, e.Bounds.Y)
                     Else
                         Throw New Exception("Index is out of range")
                     End If
                 ElseIf Not Item.Icon Is Nothing Then
                     ' DrawIcon uses the icon's own size, unlike the scaled image-list path.
                     e.Graphics.DrawIcon(Item.Icon, e.Bounds.X, e.Bounds.Y)
-                    e.Graphics.DrawString(Item.Text, e.Font, New SolidBrush(e.ForeColor), e.Bounds.X + _Space, e.Bounds.Y)
+                    e.Graphics.DrawString(Item.Text, e.Font, TextBrush, e.Bounds.X + _Space, e.Bounds.Y)
                 Else
-                    e.Graphics.DrawString(Item.Text, e.Font, New SolidBrush(e.ForeColor), e.Bounds.X, e.Bounds.Y)
+                    e.Graphics.DrawString(Item.Text, e.Font, TextBrush, e.Bounds.X, e.Bounds.Y)
                 End If
             Else
-                e.Graphics.DrawString(Items(e.Index).ToString(), e.Font, New SolidBrush(e.ForeColor), e.Bounds.X, e.Bounds.Y)
+                e.Graphics.DrawString(Items(e.Index).ToString(), e.Font, TextBrush, e.Bounds.X, e.Bounds.Y)
             End If
         Else
             ' Bound rows are read by reflection, so ImageMember and DisplayMember must name public
@@ -130,20 +132,21 @@ Public Class ImageComboBox
                     End If
                     If Me.DisplayMember = "" = False Then
                         Dim Val2 = Values.Item(e.Index).GetType().GetProperty(Me.DisplayMember).GetValue(Values.Item(e.Index), Nothing).ToString()
-                        e.Graphics.DrawString(Val2, e.Font, New SolidBrush(e.ForeColor), e.Bounds.X + _Space, e.Bounds.Y)
+                        e.Graphics.DrawString(Val2, e.Font, TextBrush, e.Bounds.X + _Space, e.Bounds.Y)
                     Else
-                        e.Graphics.DrawString(Items(e.Index).ToString, e.Font, New SolidBrush(e.ForeColor), e.Bounds.X, e.Bounds.Y)
+                        e.Graphics.DrawString(Items(e.Index).ToString, e.Font, TextBrush, e.Bounds.X, e.Bounds.Y)
                     End If
                 Else
                     If Me.DisplayMember = "" = False Then
                         Dim Val2 = Values.Item(e.Index).GetType().GetProperty(Me.DisplayMember).GetValue(Values.Item(e.Index), Nothing).ToString()
-                        e.Graphics.DrawString(Val2, e.Font, New SolidBrush(e.ForeColor), e.Bounds.X, e.Bounds.Y)
+                        e.Graphics.DrawString(Val2, e.Font, TextBrush, e.Bounds.X, e.Bounds.Y)
                     Else
-                        e.Graphics.DrawString(Items(e.Index).ToString, e.Font, New SolidBrush(e.ForeColor), e.Bounds.X, e.Bounds.Y)
+                        e.Graphics.DrawString(Items(e.Index).ToString, e.Font, TextBrush, e.Bounds.X, e.Bounds.Y)
                     End If
                 End If
             End If
         End If
+        End Using
         ' The base call raises DrawItem, so handlers can paint over this drawing.
         MyBase.OnDrawItem(e)
     End Sub
