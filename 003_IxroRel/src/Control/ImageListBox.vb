@@ -105,10 +105,11 @@ Public Class ImageListBox
 
         ' Unbound lists draw from Items, and an IList DataSource is read by reflection. Any other
         ' DataSource gets only the background and focus rectangle from this method.
+        Dim textBrush As New SolidBrush(e.ForeColor)
         If Me.DataSource Is Nothing Then
 
-            If TypeOf Items(e.Index) Is ImageComboBoxItem Then
-                Dim ic As ImageComboBoxItem = CType(Items(e.Index), ImageComboBoxItem)
+            If TypeOf Items(e.Index) Is ImageListBoxItem Then
+                Dim ic As ImageListBoxItem = CType(Items(e.Index), ImageListBoxItem)
 
                 ' An ImageIndex of -1 falls back to the item's Icon, then to text alone at the
                 ' left edge.
@@ -119,21 +120,22 @@ Public Class ImageListBox
                         ' and 20, that leaves a 4-pixel gap, so keep the space at least as large
                         ' as the width.
                         e.Graphics.DrawImage(ImageList.Images(ic.ImageIndex), e.Bounds.X, e.Bounds.Y, _ImageWidth, ItemHeight)
-                        e.Graphics.DrawString(ic.Text, e.Font, New SolidBrush(e.ForeColor), e.Bounds.X + _Space, e.Bounds.Y)
+                        e.Graphics.DrawString(ic.Text, e.Font, textBrush, e.Bounds.X + _Space, e.Bounds.Y)
                     Else
+                        textBrush.Dispose()
                         Throw New Exception("Index is out of range")
                     End If
                 Else
                     If Not ic.Icon Is Nothing Then
                         ' DrawIcon uses the icon's own size, not ImageWidth.
                         e.Graphics.DrawIcon(ic.Icon, e.Bounds.X, e.Bounds.Y)
-                        e.Graphics.DrawString(ic.Text, e.Font, New SolidBrush(e.ForeColor), e.Bounds.X + _Space, e.Bounds.Y)
+                        e.Graphics.DrawString(ic.Text, e.Font, textBrush, e.Bounds.X + _Space, e.Bounds.Y)
                     Else
-                        e.Graphics.DrawString(ic.Text, e.Font, New SolidBrush(e.ForeColor), e.Bounds.X, e.Bounds.Y)
+                        e.Graphics.DrawString(ic.Text, e.Font, textBrush, e.Bounds.X, e.Bounds.Y)
                     End If
                 End If
             Else
-                e.Graphics.DrawString(Items(e.Index).ToString(), e.Font, New SolidBrush(e.ForeColor), e.Bounds.X, e.Bounds.Y)
+                e.Graphics.DrawString(Items(e.Index).ToString(), e.Font, textBrush, e.Bounds.X, e.Bounds.Y)
             End If
 
         ElseIf TypeOf Me.DataSource Is System.Collections.IList Then
@@ -150,21 +152,22 @@ Public Class ImageListBox
                     ' DisplayMember must name a public property whose value is not Nothing,
                     ' because ToString is called on it.
                     Dim str As String = ilist.Item(e.Index).GetType().GetProperty(Me.DisplayMember).GetValue(ilist.Item(e.Index), Nothing).ToString()
-                    e.Graphics.DrawString(str, e.Font, New SolidBrush(e.ForeColor), e.Bounds.X + _Space, e.Bounds.Y)
+                    e.Graphics.DrawString(str, e.Font, textBrush, e.Bounds.X + _Space, e.Bounds.Y)
                 Else
-                    e.Graphics.DrawString(Items(e.Index).ToString(), e.Font, New SolidBrush(e.ForeColor), e.Bounds.X, e.Bounds.Y)
+                    e.Graphics.DrawString(Items(e.Index).ToString(), e.Font, textBrush, e.Bounds.X, e.Bounds.Y)
                 End If
             Else
                 If Me.DisplayMember <> "" Then
                     Dim str As String = ilist.Item(e.Index).GetType().GetProperty(Me.DisplayMember).GetValue(ilist.Item(e.Index), Nothing).ToString()
-                    e.Graphics.DrawString(str, e.Font, New SolidBrush(e.ForeColor), e.Bounds.X, e.Bounds.Y)
+                    e.Graphics.DrawString(str, e.Font, textBrush, e.Bounds.X, e.Bounds.Y)
                 Else
-                    e.Graphics.DrawString(Items(e.Index).ToString(), e.Font, New SolidBrush(e.ForeColor), e.Bounds.X, e.Bounds.Y)
+                    e.Graphics.DrawString(Items(e.Index).ToString(), e.Font, textBrush, e.Bounds.X, e.Bounds.Y)
                 End If
 
             End If
 
         End If
+        textBrush.Dispose()
         ' The base call raises DrawItem after the custom painting, so handlers draw on top of it.
         MyBase.OnDrawItem(e)
     End Sub
@@ -177,14 +180,18 @@ Public Class ImageListBox
         Else
             If TypeOf Me.DataSource Is System.Collections.IList Then
                 Dim ilist As System.Collections.IList = CType(Me.DataSource, System.Collections.IList)
-                For i As Integer = 0 To SelectedItems.Count - 1
-                    ilist.Remove(SelectedItems(i))
+                Dim selected(SelectedItems.Count - 1) As Object
+                SelectedItems.CopyTo(selected, 0)
+                For Each obj As Object In selected
+                    ilist.Remove(obj)
                 Next
 
             ElseIf TypeOf Me.DataSource Is DataTable Then
                 Dim dtTable As DataTable = CType(Me.DataSource, DataTable)
-                For i As Integer = 0 To SelectedItems.Count - 1
-                    dtTable.Rows.Remove(DirectCast(SelectedItems(i), DataRow))
+                Dim selectedRows(SelectedItems.Count - 1) As Object
+                SelectedItems.CopyTo(selectedRows, 0)
+                For Each obj As Object In selectedRows
+                    dtTable.Rows.Remove(DirectCast(obj, DataRowView).Row)
                 Next
             End If
 
@@ -222,8 +229,8 @@ Public Class ImageListBox
     End Sub
 End Class
 ''' <summary>
-''' An item holds text with either an ImageIndex or an Icon. The Icon constructor leaves ImageIndex
-''' at 0.
+''' An item holds text with either an ImageIndex or an Icon. The Icon constructor sets ImageIndex
+''' to -1.
 ''' </summary>
 Public Class ImageListBoxItem
     Private _Text As String
@@ -236,6 +243,7 @@ Public Class ImageListBoxItem
     Public Sub New(ByVal Icon As Icon, ByVal Text As String)
         _Text = Text
         _Icon = Icon
+        _Index = -1
     End Sub
     Public Property Icon() As Icon
         Get
