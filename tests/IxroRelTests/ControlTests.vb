@@ -180,6 +180,15 @@ Public Class ControlTests
     End Class
 
     <Fact>
+    Public Sub MultiColumnComboBoxReadsTheSelectedRow()
+        Dim box As New MultiColumnComboBox With {.DataSource = New List(Of Account) From {New Account With {.Code = "A1", .Name = "Cash"}, New Account With {.Code = "B2", .Name = "Bank"}}}
+        _form.Controls.Add(box)
+        box.SelectedIndex = 1
+        ' An empty BindingColumn reads the row's first property.
+        Assert.Equal("B2", box.SelectedRowValue())
+    End Sub
+
+    <Fact>
     Public Sub DataTextBoxFindsTheTypedRow()
         Dim accounts As New List(Of Account) From {New Account With {.Code = "A1", .Name = "Cash"}, New Account With {.Code = "B2", .Name = "Bank"}}
         ' Designer code sets the source before the box is on a form, and the members after it.

@@ -226,6 +226,12 @@ Public Class MultiColumnComboBox
                     If SelectedItem Is Nothing Then
                         Return Nothing
                     End If
+                    If property_txt.Trim = "" Then
+                        For Each prop As PropertyInfo In SelectedItem.GetType.GetProperties()
+                            property_txt = prop.Name
+                            Exit For
+                        Next
+                    End If
                     Return SelectedItem.GetType.GetProperty(property_txt).GetValue(SelectedItem, Nothing)
                 ElseIf TypeOf (DataSource) Is DataTable Then
                 Else
@@ -263,11 +269,15 @@ Public Class MultiColumnComboBox
                 ' colour, each only when its own flag is set.
                 If e.Index Mod 2 = 1 Then
                     If _PaintAlternateItemBackColor Then
-                        e.Graphics.FillRectangle(New SolidBrush(_AlternateItemBackGroundColor), e.Bounds)
+                        Using altBrush As New SolidBrush(_AlternateItemBackGroundColor)
+                            e.Graphics.FillRectangle(altBrush, e.Bounds)
+                        End Using
                     End If
                 Else
                     If _PaintItemBackColor Then
-                        e.Graphics.FillRectangle(New SolidBrush(_ItemBackgroundColor), e.Bounds)
+                        Using itemBrush As New SolidBrush(_ItemBackgroundColor)
+                            e.Graphics.FillRectangle(itemBrush, e.Bounds)
+                        End Using
                     End If
                 End If
                  
@@ -289,7 +299,9 @@ Public Class MultiColumnComboBox
                         ' Strings and numbers have no properties to bind, so the item's own text
                         ' is drawn.
                         If IsNumeric(dataRow) Or TypeOf dataRow Is String Then
-                            e.Graphics.DrawString(dataRow.ToString, e.Font, New SolidBrush(e.ForeColor), posX, posY + space)
+                            Using textBrush As New SolidBrush(e.ForeColor)
+                                e.Graphics.DrawString(dataRow.ToString, e.Font, textBrush, posX + space, posY)
+                            End Using
                             space += Me.Width
                         Else
                             Dim val = dataRow.GetType.GetProperty(arrBindingColumn(i)).GetValue(dataRow, Nothing)
@@ -299,11 +311,17 @@ Public Class MultiColumnComboBox
                             ' empty.
                             If Not (TypeOf val Is Image Or TypeOf val Is System.Data.Linq.Binary Or TypeOf val Is Byte()) Then
                                 If val Is Nothing Then
-                                    e.Graphics.DrawString("", e.Font, New SolidBrush(e.ForeColor), posX + space, posY)
+                                    Using textBrush As New SolidBrush(e.ForeColor)
+                                        e.Graphics.DrawString("", e.Font, textBrush, posX + space, posY)
+                                    End Using
                                 ElseIf val Is DBNull.Value Then
-                                    e.Graphics.DrawString("", e.Font, New SolidBrush(e.ForeColor), posX + space, posY)
+                                    Using textBrush As New SolidBrush(e.ForeColor)
+                                        e.Graphics.DrawString("", e.Font, textBrush, posX + space, posY)
+                                    End Using
                                 Else
-                                    e.Graphics.DrawString(val.ToString, e.Font, New SolidBrush(e.ForeColor), posX + space, posY)
+                                    Using textBrush As New SolidBrush(e.ForeColor)
+                                        e.Graphics.DrawString(val.ToString, e.Font, textBrush, posX + space, posY)
+                                    End Using
                                 End If
                             ElseIf TypeOf val Is Image Then
                                 ' Pictures are scaled to ImageWidth by ItemHeight, 16 px wide by
@@ -312,13 +330,15 @@ Public Class MultiColumnComboBox
                             ElseIf TypeOf val Is System.Data.Linq.Binary Then
                                 Dim ms As New MemoryStream(DirectCast(val, System.Data.Linq.Binary).ToArray())
                                 Dim outImage As Image = Image.FromStream(ms)
-                                ms.Dispose()
                                 e.Graphics.DrawImage(outImage, posX + space, posY, _ImageWidth, Me.ItemHeight)
+                                outImage.Dispose()
+                                ms.Dispose()
                             ElseIf TypeOf val Is Byte() Then
                                 Dim ms As New MemoryStream(DirectCast(val, Byte()))
                                 Dim outImage As Image = Image.FromStream(ms)
-                                ms.Dispose()
                                 e.Graphics.DrawImage(outImage, posX + space, posY, _ImageWidth, Me.ItemHeight)
+                                outImage.Dispose()
+                                ms.Dispose()
                             End If
                             ' An empty width entry, which only an empty ColumnWidth yields, moves
                             ' on by the whole control width.
@@ -334,7 +354,9 @@ Public Class MultiColumnComboBox
                             If _ShowHorizontalGridLine Then
                                 ' The line runs along the bottom pixel row of the item across the
                                 ' full DropDownWidth.
-                                e.Graphics.DrawLine(New Pen(_HorizontalGridLineColor, _HorizontalWidth), e.Bounds.X, e.Bounds.Y + e.Bounds.Height - 1, e.Bounds.X + DropDownWidth, e.Bounds.Y + e.Bounds.Height - 1)
+                                Using gridPen As New Pen(_HorizontalGridLineColor, _HorizontalWidth)
+                                    e.Graphics.DrawLine(gridPen, e.Bounds.X, e.Bounds.Y + e.Bounds.Height - 1, e.Bounds.X + DropDownWidth, e.Bounds.Y + e.Bounds.Height - 1)
+                                End Using
                             End If
 
                             If i <> arrBindingColumn.Length - 1 Then
@@ -342,7 +364,9 @@ Public Class MultiColumnComboBox
                                     ' The divider sits 2 px left of the next column's start and is
                                     ' a fixed 15 px tall whatever ItemHeight is. None is drawn
                                     ' after the last column.
-                                    e.Graphics.DrawLine(New Pen(_VericalGridLineColor, _VerticalWidth), e.Bounds.X + space - 2, e.Bounds.Y, e.Bounds.X + space - 2, e.Bounds.Y + 15)
+                                    Using gridPen As New Pen(_VericalGridLineColor, _VerticalWidth)
+                                        e.Graphics.DrawLine(gridPen, e.Bounds.X + space - 2, e.Bounds.Y, e.Bounds.X + space - 2, e.Bounds.Y + 15)
+                                    End Using
                                 End If
                             End If
                         End If
@@ -367,13 +391,15 @@ Public Class MultiColumnComboBox
                         ' Only Image values become pictures here; a byte array column is drawn
                         ' through ToString.
                         If Not TypeOf val Is Image Then
-                            If val Is Nothing Then
-                                e.Graphics.DrawString("", e.Font, New SolidBrush(e.ForeColor), posX + space, posY)
-                            ElseIf val Is DBNull.Value Then
-                                e.Graphics.DrawString("", e.Font, New SolidBrush(e.ForeColor), posX + space, posY)
-                            Else
-                                e.Graphics.DrawString(val.ToString, e.Font, New SolidBrush(e.ForeColor), posX + space, posY)
-                            End If
+                            Using textBrush As New SolidBrush(e.ForeColor)
+                                If val Is Nothing Then
+                                    e.Graphics.DrawString("", e.Font, textBrush, posX + space, posY)
+                                ElseIf val Is DBNull.Value Then
+                                    e.Graphics.DrawString("", e.Font, textBrush, posX + space, posY)
+                                Else
+                                    e.Graphics.DrawString(val.ToString, e.Font, textBrush, posX + space, posY)
+                                End If
+                            End Using
                         Else
                             e.Graphics.DrawImage(DirectCast(val, Image), posX + space, posY, _ImageWidth, Me.ItemHeight)
                         End If
@@ -384,12 +410,16 @@ Public Class MultiColumnComboBox
                         End If
 
                         If _ShowHorizontalGridLine Then
-                            e.Graphics.DrawLine(New Pen(_HorizontalGridLineColor, _HorizontalWidth), e.Bounds.X, e.Bounds.Y + e.Bounds.Height - 1, e.Bounds.X + DropDownWidth, e.Bounds.Y + e.Bounds.Height - 1)
+                            Using gridPen As New Pen(_HorizontalGridLineColor, _HorizontalWidth)
+                                e.Graphics.DrawLine(gridPen, e.Bounds.X, e.Bounds.Y + e.Bounds.Height - 1, e.Bounds.X + DropDownWidth, e.Bounds.Y + e.Bounds.Height - 1)
+                            End Using
                         End If
 
                         If i <> arrBindingColumn.Length - 1 Then
                             If _ShowVerticalGridLine Then
-                                e.Graphics.DrawLine(New Pen(_VericalGridLineColor, _VerticalWidth), e.Bounds.X + space - 2, e.Bounds.Y, e.Bounds.X + space - 2, e.Bounds.Y + 15)
+                                Using gridPen As New Pen(_VericalGridLineColor, _VerticalWidth)
+                                    e.Graphics.DrawLine(gridPen, e.Bounds.X + space - 2, e.Bounds.Y, e.Bounds.X + space - 2, e.Bounds.Y + 15)
+                                End Using
                             End If
                         End If
                     Next
@@ -398,7 +428,9 @@ Public Class MultiColumnComboBox
                 arrColumnWidth = Nothing
             ElseIf Items.Count > 0 Then
                 Dim space As Integer = 0
-                e.Graphics.DrawString(Items(e.Index).ToString, e.Font, New SolidBrush(e.ForeColor), posX, posY + space)
+                Using textBrush As New SolidBrush(e.ForeColor)
+                    e.Graphics.DrawString(Items(e.Index).ToString, e.Font, textBrush, posX, posY + space)
+                End Using
                 space += Me.Width
             End If
 
