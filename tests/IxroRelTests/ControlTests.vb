@@ -89,6 +89,10 @@ Public Class ControlTests
         Public Sub Press(key As Keys)
             OnKeyUp(New KeyEventArgs(key))
         End Sub
+        Public Sub PressDownAndUp(key As Keys)
+            OnKeyDown(New KeyEventArgs(key))
+            OnKeyUp(New KeyEventArgs(key))
+        End Sub
     End Class
 
     <Fact>
@@ -116,6 +120,17 @@ Public Class ControlTests
         grid.AllowUserToDeleteRows = False
         grid.Press(Keys.Delete)
         Assert.Equal(2, grid.Rows.Count)
+
+        ' A row picked by its header is deleted by the grid itself on key down; key up takes no
+        ' other row with it.
+        grid.AllowUserToDeleteRows = True
+        grid.SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
+        grid.Rows.Add(2)
+        grid.CurrentCell = grid.Rows(2).Cells(0)
+        grid.ClearSelection()
+        grid.Rows(2).Selected = True
+        grid.PressDownAndUp(Keys.Delete)
+        Assert.Equal(3, grid.Rows.Count)
     End Sub
 
     <Fact>
@@ -172,6 +187,7 @@ Public Class ControlTests
         pair.Text = "AB1"
         Assert.True(grid.EndEdit())
         Assert.Equal("AB1", grid.Rows(0).Cells(1).Value)
+
     End Sub
 
     Public Class Account

@@ -32,6 +32,7 @@ Public Class VDataGridView
 
     Private _RowNumber As Boolean = True
     Private _RowNumberStartFromZero As Boolean = False
+    Private _DeleteRowsSelected As Boolean = False
 
     <Browsable(True)> _
 <DefaultValue(True)> _
@@ -68,7 +69,7 @@ Public Class VDataGridView
     ''' </summary>
     Protected Overrides Sub OnCellFormatting(ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
         MyBase.OnCellFormatting(e)
-        If _RowNumber = True Then
+        If _RowNumber = True AndAlso e.RowIndex >= 0 Then
             ' With StartFromZero False, the row at index 0 shows "1" and the row at index 9 shows
             ' "10"; with True they show "0" and "9".
             If _RowNumberStartFromZero Then
@@ -131,7 +132,7 @@ Public Class VDataGridView
         If (e.KeyCode = Keys.Delete) Then  '<<<<<<< JIKA DELETE DI TEKAN
             If Me.AllowUserToDeleteRows = True Then
 
-                If Me.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect Or Me.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.RowHeaderSelect Then
+                If (Me.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect Or Me.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.RowHeaderSelect) AndAlso Me.CurrentRow IsNot Nothing AndAlso Not _DeleteRowsSelected Then
                     Dim args = New DataGridViewRowCancelEventArgs(Me.CurrentRow)
                     Me.OnUserDeletingRow(args)
                     ' A UserDeletingRow handler can set Cancel to keep the row. The new-row
@@ -139,8 +140,9 @@ Public Class VDataGridView
                     ' for it.
                     If (Not args.Cancel) Then
                         If Me.CurrentRow.IsNewRow = False Then
-                            Me.OnUserDeletedRow(New DataGridViewRowEventArgs(Me.CurrentRow))
-                            Me.Rows.Remove(Me.CurrentRow)
+                            Dim deletedRow As DataGridViewRow = Me.CurrentRow
+                            Me.Rows.Remove(deletedRow)
+                            Me.OnUserDeletedRow(New DataGridViewRowEventArgs(deletedRow))
                         End If
                     End If
                 End If
@@ -148,7 +150,7 @@ Public Class VDataGridView
         ElseIf e.KeyCode = Keys.Back Then
             ' Backspace empties the current cell and then opens its editor, so the user can type a
             ' replacement value.
-            If Me.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect Or Me.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.RowHeaderSelect Then
+            If (Me.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect Or Me.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.RowHeaderSelect) AndAlso Me.CurrentCell IsNot Nothing AndAlso Not Me.CurrentCell.ReadOnly Then
                 Me.CurrentCell.Value = Nothing
                 Me.BeginEdit(False)
             End If
@@ -166,6 +168,7 @@ Public Class VDataGridView
     End Sub
 
     Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+        _DeleteRowsSelected = (e.KeyCode = Keys.Delete AndAlso Me.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.RowHeaderSelect AndAlso Me.SelectedRows.Count > 0)
         MyBase.OnKeyDown(e)
 
     End Sub
