@@ -21,7 +21,7 @@ Public Class VDataGridViewDateTimePickerCell
         dtpControl.CustomFormat = col.Format
         dtpControl.Format = col.DateTimePickerFormat
         ' An empty cell opens the picker on today's date.
-        If Me.Value Is Nothing Then
+        If Me.Value Is Nothing OrElse TypeOf Me.Value Is DBNull Then
             dtpControl.Value = DefaultNewRowValue
 
         Else
