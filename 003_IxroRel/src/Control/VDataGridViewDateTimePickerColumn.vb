@@ -19,7 +19,7 @@ Public Class VDataGridViewDateTimePickerColumn
             ' Nothing is passed to the base unchanged. Any other value that fails the type check
             ' against the cell class throws InvalidCastException.
             If value IsNot Nothing AndAlso _
-              Not value.[GetType]().IsAssignableFrom(GetType(VDataGridViewDateTimePickerCell)) Then
+              Not GetType(VDataGridViewDateTimePickerCell).IsAssignableFrom(value.[GetType]()) Then
                 Throw New InvalidCastException("Must be a DateTimePicker Cell")
             End If
             MyBase.CellTemplate = value

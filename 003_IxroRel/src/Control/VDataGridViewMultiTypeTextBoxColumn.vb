@@ -35,7 +35,7 @@ Public Class VDataGridViewMultiTypeTextBoxColumn
         End Get
         Set(ByVal value As DataGridViewCell)
             If value IsNot Nothing AndAlso _
-              Not value.[GetType]().IsAssignableFrom(GetType(VDataGridViewMultiTypeTextBoxCell)) Then
+              Not GetType(VDataGridViewMultiTypeTextBoxCell).IsAssignableFrom(value.[GetType]()) Then
                 Throw New InvalidCastException("Must be a MultiTypeTextBox Cell")
             End If
             MyBase.CellTemplate = value

@@ -15,7 +15,7 @@ Public Class VDataGridViewNumericUpDownColumn
         End Get
         Set(ByVal value As DataGridViewCell)
             If value IsNot Nothing AndAlso _
-              Not value.[GetType]().IsAssignableFrom(GetType(VDataGridViewNumericUpDownCell)) Then
+              Not GetType(VDataGridViewNumericUpDownCell).IsAssignableFrom(value.[GetType]()) Then
                 Throw New InvalidCastException("Must be a NumericUpDown Cell")
             End If
             MyBase.CellTemplate = value

@@ -15,7 +15,7 @@ Public Class VDataGridViewTrackBarColumn
         End Get
         Set(ByVal value As DataGridViewCell)
             If value IsNot Nothing AndAlso _
-              Not value.[GetType]().IsAssignableFrom(GetType(VDataGridViewTrackBarCell)) Then
+              Not GetType(VDataGridViewTrackBarCell).IsAssignableFrom(value.[GetType]()) Then
                 Throw New InvalidCastException("Must be a TrackBar Cell")
             End If
             MyBase.CellTemplate = value
