@@ -19,7 +19,7 @@ Public Class VDataGridViewMultiColumnComboBoxColumn
             ' Nothing is passed to the base unchanged. Any other value that fails the type check
             ' against the cell class throws InvalidCastException.
             If value IsNot Nothing AndAlso _
-              Not value.[GetType]().IsAssignableFrom(GetType(VDataGridViewMultiColumnComboBoxCell)) Then
+              Not GetType(VDataGridViewMultiColumnComboBoxCell).IsAssignableFrom(value.[GetType]()) Then
                 Throw New InvalidCastException("Must be a MultiColumnComboBox Cell")
             End If
             MyBase.CellTemplate = value
@@ -75,7 +75,7 @@ Public Class VDataGridViewMultiColumnComboBoxColumn
     ''' in the designer.
     ''' </summary>
     <Category("Data")> _
-    <TypeConverter("System.Windows.Forms.Design.DataMemberListEditor, System.Design")> _
+    <Editor("System.Windows.Forms.Design.DataMemberListEditor, System.Design", "System.Drawing.Design.UITypeEditor, System.Drawing")> _
     Public Property DataMember() As String
         Get
             Return _DataMember
