@@ -188,6 +188,13 @@ Public Class ControlTests
         Assert.True(grid.EndEdit())
         Assert.Equal("AB1", grid.Rows(0).Cells(1).Value)
 
+        ' A column left at the Any type keeps typed words as they are.
+        grid.Columns.Add(New VDataGridViewMultiTypeTextBoxColumn With {.Name = "Note"})
+        grid.CurrentCell = grid.Rows(0).Cells(2)
+        Assert.True(grid.BeginEdit(True))
+        grid.EditingControl.Text = "Blue box"
+        Assert.True(grid.EndEdit())
+        Assert.Equal("Blue box", grid.Rows(0).Cells(2).Value)
     End Sub
 
     Public Class Account

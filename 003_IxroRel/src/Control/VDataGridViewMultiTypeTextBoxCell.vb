@@ -21,7 +21,7 @@ Public Class VDataGridViewMultiTypeTextBoxCell : Inherits DataGridViewTextBoxCel
         dtpControl.Reformat = True
         dtpControl.FormatString = col.DefaultCellStyle.Format
         dtpControl.TextboxType = col.TextboxType
-        If Me.Value Is Nothing Then
+        If Me.Value Is Nothing OrElse Convert.IsDBNull(Me.Value) Then
 
             dtpControl.Text = DefaultNewRowValue
         Else
@@ -71,9 +71,13 @@ Public Class VDataGridViewMultiTypeTextBoxCell : Inherits DataGridViewTextBoxCel
 
         ' Blank text leaves the value unchanged. Otherwise CDec parses the text under the current
         ' culture and the result is reformatted; for example, "1234.5" with format "N2" under
-        ' en-US becomes "1,234.50". Text that is not a number throws.
+        ' en-US becomes "1,234.50". Text that is not a number is stored as typed.
         If dtpControl.Text.Trim <> "" Then
-            Me.Value = CDec(dtpControl.Text).ToString(col.DefaultCellStyle.Format)
+            If IsNumeric(dtpControl.Text) Then
+                Me.Value = CDec(dtpControl.Text).ToString(col.DefaultCellStyle.Format)
+            Else
+                Me.Value = dtpControl.Text
+            End If
         End If
 
         MyBase.DetachEditingControl()
