@@ -94,6 +94,7 @@ Public Class VDataGridViewNumericUpDownCell
             ctl.Value = DefaultNewRowValue
             Me.Value = ctl.Value
         ElseIf Me.Value.ToString = "" Then
+            ctl.Value = DefaultNewRowValue
             Me.Value = "0"
 
         Else
