@@ -62,7 +62,7 @@ Public Class VDataGridViewTextboxButtonColumn
         End Get
         Set(ByVal value As DataGridViewCell)
             If value IsNot Nothing AndAlso _
-              Not value.[GetType]().IsAssignableFrom(GetType(VDataGridViewTextBoxButtonCell)) Then
+              Not GetType(VDataGridViewTextBoxButtonCell).IsAssignableFrom(value.[GetType]()) Then
                 Throw New InvalidCastException("Must be a TextButtonCell")
             End If
             MyBase.CellTemplate = value
