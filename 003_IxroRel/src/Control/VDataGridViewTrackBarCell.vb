@@ -17,7 +17,7 @@ Public Class VDataGridViewTrackBarCell
         Dim dtpControl As VDataGridViewTrackBarEditingControl = CType(DataGridView.EditingControl, VDataGridViewTrackBarEditingControl)
         ' An empty cell opens the slider at 0. The slider throws if the stored value is outside
         ' its range.
-        If Me.Value Is Nothing Then
+        If Me.Value Is Nothing OrElse IsDBNull(Me.Value) Then
             dtpControl.Value = DefaultNewRowValue
 
         Else
