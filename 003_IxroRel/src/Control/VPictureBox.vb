@@ -68,9 +68,9 @@ Public Class VPictureBox
     Public Sub SetImageFromByte(ImageByte() As Byte)
         ' Throws if the bytes are not a decodable image; a Nothing array throws from the
         ' MemoryStream constructor.
-        Using st = New IO.MemoryStream(ImageByte)
-            Image = Image.FromStream(st)
-        End Using
+        ' The stream is left open because the image reads from it for as long as it lives.
+        Dim st = New IO.MemoryStream(ImageByte)
+        Image = Image.FromStream(st)
     End Sub
 
     ''' <summary>
@@ -95,10 +95,12 @@ Public Class VPictureBox
         ' paints over it.
         If Image Is Nothing Then
             If EmptyText IsNot Nothing Then
-                pe.Graphics.DrawString(_Text, _EmptyTextFont, New SolidBrush(_EmptyTextColor), pe.ClipRectangle.X, pe.ClipRectangle.Y)
+                Using br As New SolidBrush(_EmptyTextColor)
+                    pe.Graphics.DrawString(_Text, _EmptyTextFont, br, ClientRectangle.X, ClientRectangle.Y)
+                End Using
             End If
             If Not EmptyImage Is Nothing Then
-                pe.Graphics.DrawImage(_EmptyImage, pe.ClipRectangle)
+                pe.Graphics.DrawImage(_EmptyImage, ClientRectangle)
             End If
         End If
     End Sub
@@ -110,7 +112,7 @@ Public Class VPictureBox
             opt.RestoreDirectory = False
             opt.Title = "Open File"
             ' Each filter is a description|pattern pair, and only one file can be picked.
-            opt.Filter = "Jpeg Files (*.jpeg, *.jpg)|*.jpg|Bitmap Files (*.bmp)|*.bmp|Graphic Interchange Format Files (*.gif)|*.gif|Portable Network Graphic (*.png)|*.png|Icon Files (*.ico)|*.ico"
+            opt.Filter = "Jpeg Files (*.jpeg, *.jpg)|*.jpeg;*.jpg|Bitmap Files (*.bmp)|*.bmp|Graphic Interchange Format Files (*.gif)|*.gif|Portable Network Graphic (*.png)|*.png|Icon Files (*.ico)|*.ico"
 
             ' Cancelling leaves the current image unchanged.
             If opt.ShowDialog = DialogResult.OK Then
