@@ -266,6 +266,8 @@ Public Class VRichTextBox
             e.HasMorePages = True
         Else
             e.HasMorePages = False
+            ' Frees the control's cached formatting info for the printer device.
+            Api.SendMessage(MyBase.Handle, EM_FORMATRANGE, IntPtr.Zero, IntPtr.Zero)
         End If
     End Sub
     Public Sub New()
