@@ -33,7 +33,7 @@ Public Class VTextbox
     Private _CurrentSelection As Integer = -1
     Private _ClearWhenESC As Boolean = True
 
-    Private _MessageBoxTitle As String = ""
+    Private _MessageBoxTitle As String = "Message Box"
     Private _MessageDescription As String = ""
     Private _MesageBoxButton As MsgBoxStyle = MsgBoxStyle.Critical
     Private _ShowErrorProvider As Boolean = True
@@ -94,9 +94,14 @@ Public Class VTextbox
     ''' <summary>
     ''' The error provider is owned by this control and is disposed before the base control.
     ''' </summary>
-    Public Sub Dispose()
+    Public Overloads Sub Dispose()
         _ErrorProvider.Dispose()
         MyBase.Dispose()
+    End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then _ErrorProvider.Dispose()
+        MyBase.Dispose(disposing)
     End Sub
 
     ''' <summary>
@@ -145,13 +150,13 @@ Public Class VTextbox
             Return _MustFill
         End Get
         Set(ByVal value As Boolean)
-            _MustFill = value
             If value Then
-                _DefaultBgColor = Me.BackColor
+                If Not _MustFill Then _DefaultBgColor = Me.BackColor
                 Me.BackColor = _FillBgColor
-            Else
+            ElseIf _MustFill Then
                 Me.BackColor = _DefaultBgColor
             End If
+            _MustFill = value
         End Set
     End Property
     ''' <summary>
