@@ -59,16 +59,25 @@ Public Class vCheckedListBox
         Get
             ' Unmeasured slots are skipped. Each call returns a new list built from the current
             ' states.
+            If _ItemList Is Nothing Then
+                Return New List(Of Object)()
+            End If
             Return _ItemList.Where(Function(p) p IsNot Nothing AndAlso p.CheckState = CheckState.Checked).[Select](Function(p) p.Item).ToList()
         End Get
     End Property
     Public ReadOnly Property UnCheckedItems As IList(Of Object)
         Get
+            If _ItemList Is Nothing Then
+                Return New List(Of Object)()
+            End If
             Return _ItemList.Where(Function(p) p IsNot Nothing AndAlso p.CheckState = CheckState.Unchecked).[Select](Function(p) p.Item).ToList()
         End Get
     End Property
     Public ReadOnly Property IndeterminateCheckedItems As IList(Of Object)
         Get
+            If _ItemList Is Nothing Then
+                Return New List(Of Object)()
+            End If
             Return _ItemList.Where(Function(p) p IsNot Nothing AndAlso p.CheckState = CheckState.Indeterminate).[Select](Function(p) p.Item).ToList()
         End Get
     End Property
@@ -102,29 +111,13 @@ Public Class vCheckedListBox
     End Sub
 
     ''' <summary>
-    ''' The next state follows from the current one. In three-state mode it goes Unchecked, Checked,
-    ''' Indeterminate, then back to Unchecked. In two-state mode Indeterminate falls back to
-    ''' Unchecked.
+    ''' The item takes the requested state. For a toggle, SetState picks the next one: in
+    ''' three-state mode it goes Unchecked, Checked, Indeterminate, then back to Unchecked; in
+    ''' two-state mode Indeterminate falls back to Unchecked.
     ''' </summary>
     Private Sub ChangeCheckState(ite As CheckBoxItems, state As CheckState)
         Dim old As CheckState = ite.CheckState
-        If _ThreeState Then
-            If ite.CheckState = CheckState.Checked Then
-                ite.CheckState = CheckState.Indeterminate
-            ElseIf ite.CheckState = CheckState.Unchecked Then
-                ite.CheckState = CheckState.Checked
-            ElseIf ite.CheckState = CheckState.Indeterminate Then
-                ite.CheckState = CheckState.Unchecked
-            End If
-        Else
-            If ite.CheckState = CheckState.Checked Then
-                ite.CheckState = CheckState.Unchecked
-            ElseIf ite.CheckState = CheckState.Unchecked Then
-                ite.CheckState = CheckState.Checked
-            ElseIf ite.CheckState = CheckState.Indeterminate Then
-                ite.CheckState = CheckState.Unchecked
-            End If
-        End If
+        ite.CheckState = state
         ' Raised after the assignment, so handlers see the new state on the item. The event args
         ' carry both old and new states.
         OnCheckChanged(New CheckChangedEventArgs(ite.Index, ite.Item, old, ite.CheckState))
@@ -133,7 +126,7 @@ Public Class vCheckedListBox
     End Sub
     Protected Overloads Overrides Sub OnKeyPress(e As KeyPressEventArgs)
         MyBase.OnKeyPress(e)
-        If e.KeyChar = " "c Then
+        If e.KeyChar = " "c AndAlso SelectedIndex <> -1 Then
             Dim ite As CheckBoxItems = _ItemList(SelectedIndex)
             SetState(ite)
         End If
@@ -158,7 +151,7 @@ Public Class vCheckedListBox
         End If
     End Sub
     Public Sub SetItemChecked(index As Integer, CheckState As CheckState)
-        Dim list = _ItemList.Where(Function(p) p.Index = index).[Select](Function(p) p)
+        Dim list = _ItemList.Where(Function(p) p IsNot Nothing AndAlso p.Index = index).[Select](Function(p) p)
         If list.Count > 0 Then
             Dim ite As CheckBoxItems = list.ToList()(0)
             If ite.CheckState <> CheckState Then
@@ -171,7 +164,7 @@ Public Class vCheckedListBox
     ''' during the handler the item still holds the old state.
     ''' </summary>
     Public Sub ForceChangeState(index As Integer, State As CheckState)
-        Dim list = _ItemList.Where(Function(p) p.Index = index).[Select](Function(p) p)
+        Dim list = _ItemList.Where(Function(p) p IsNot Nothing AndAlso p.Index = index).[Select](Function(p) p)
         If list.Count > 0 Then
             Dim ite As CheckBoxItems = list.ToList()(0)
             If ite.CheckState <> State Then
@@ -190,6 +183,9 @@ Public Class vCheckedListBox
         Dim index As Integer = SelectedIndex
         SelectedIndex = _TempIdx
 
+        If index = -1 Then
+            Return
+        End If
         Dim ite As CheckBoxItems = _ItemList(index)
         If ite.CheckState <> CheckState Then
             ' Unlike SetItemChecked, this raises no CheckChanged and does not repaint.
@@ -220,6 +216,9 @@ Public Class vCheckedListBox
 
             node = TryCast(DataSource, IList)
             value = node(e.Index)
+            If e.Index >= _ItemList.Length Then
+                ReDim Preserve _ItemList(e.Index)
+            End If
             ' A new entry starts Unchecked. An existing one keeps its state and only rebinds its
             ' item and index.
             If _ItemList(e.Index) Is Nothing Then
@@ -238,6 +237,9 @@ Public Class vCheckedListBox
 
             node = TryCast(DataSource, DataTable)
             value = node.Rows(e.Index)
+            If e.Index >= _ItemList.Length Then
+                ReDim Preserve _ItemList(e.Index)
+            End If
             If _ItemList(e.Index) Is Nothing Then
                 _ItemList(e.Index) = New CheckBoxItems() With { _
                         .CheckState = CheckState.Unchecked, _
@@ -275,12 +277,12 @@ Public Class vCheckedListBox
                 node = TryCast(DataSource, IList)
                 value = node(e.Index)
                 If IsNumeric(value) Or TypeOf value Is String Then
-                    e.Graphics.DrawString(value.ToString(), e.Font, New System.Drawing.SolidBrush(e.ForeColor), CSng(r.X), CSng(r.Y + startPos))
+                    e.Graphics.DrawString(value.ToString(), e.Font, New System.Drawing.SolidBrush(e.ForeColor), CSng(r.X + startPos), CSng(r.Y))
                     startPos += Width
                 Else
-                    ' Reads the DisplayMember property by reflection, so the bound object must
-                    ' expose a property with that name.
-                    Dim val As Object = value.GetType().GetProperty(DisplayMember).GetValue(value, Nothing)
+                    ' Reads the DisplayMember property by reflection, or uses the item itself when
+                    ' DisplayMember is empty.
+                    Dim val As Object = If(String.IsNullOrEmpty(DisplayMember), value, value.GetType().GetProperty(DisplayMember).GetValue(value, Nothing))
                     If Not (TypeOf val Is Image Or TypeOf val Is Binary Or TypeOf val Is Byte()) Then
                         If val Is Nothing Then
                             e.Graphics.DrawString("", e.Font, New System.Drawing.SolidBrush(e.ForeColor), r.X + startPos, r.Y)
@@ -294,13 +296,15 @@ Public Class vCheckedListBox
                     ElseIf TypeOf val Is Binary Then
                         Dim ms As MemoryStream = New MemoryStream(DirectCast(val, Binary).ToArray())
                         Dim img As Image = Image.FromStream(ms)
-                        ms.Dispose()
                         e.Graphics.DrawImage(img, r.X + startPos, r.Y, _ImageWidth, ItemHeight)
+                        img.Dispose()
+                        ms.Dispose()
                     ElseIf TypeOf val Is Byte() Then
                         Dim ms As MemoryStream = New MemoryStream(DirectCast(val, Byte()))
                         Dim img As Image = Image.FromStream(ms)
-                        ms.Dispose()
                         e.Graphics.DrawImage(img, r.X + startPos, r.Y, _ImageWidth, ItemHeight)
+                        img.Dispose()
+                        ms.Dispose()
                     End If
                 End If
             ElseIf TypeOf DataSource Is DataTable Then
