@@ -68,8 +68,25 @@ Partial Public Class VComboBox
         MyBase.Dispose()
     End Sub
 
+    Protected Overrides Sub Dispose(disposing As Boolean)
+        If disposing Then _ErrorProvider.Dispose()
+        MyBase.Dispose(disposing)
+    End Sub
+
     Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
         MyBase.OnMouseDown(e)
+    End Sub
+
+    Protected Overrides Sub OnHandleCreated(e As EventArgs)
+        MyBase.OnHandleCreated(e)
+        info = GetComboBoxInfo(Me)
+        If _CueFont IsNot Nothing Then DrawPrompt()
+    End Sub
+
+    Protected Overrides Sub OnHandleDestroyed(e As EventArgs)
+        MyBase.OnHandleDestroyed(e)
+        If _EditHfont <> IntPtr.Zero Then Win32.Api.DeleteObject(_EditHfont)
+        _EditHfont = IntPtr.Zero
     End Sub
 #End Region
 
@@ -293,7 +310,7 @@ Partial Public Class VComboBox
     ''' <summary>
     ''' If true, unused combobox items can not be select. Its name show its function
     ''' </summary>
-    <DefaultValue(True)>
+    <DefaultValue(False)>
     <Description("If set to true, the control allow not choosing any item in item list")>
     Public Property AllowNotChoose As Boolean
         Get
@@ -403,9 +420,18 @@ Partial Public Class VComboBox
 
     Private Sub DrawPrompt()
         If (IsSupported) Then
-            Win32.Api.SendMessage(New HandleRef(Me, info.hwndEdit), WM_SETFONT, _CueFont.ToHfont(), _CueText)
+            SetEditFont(_CueFont, _CueText)
             Win32.Api.SendMessage(New HandleRef(Me, info.hwndEdit), EM_SETCUEBANNER, IntPtr.Zero, _CueText)
         End If
+    End Sub
+
+    Private _EditHfont As IntPtr = IntPtr.Zero
+
+    Private Sub SetEditFont(f As Font, lParam As String)
+        Dim hFont As IntPtr = f.ToHfont()
+        Win32.Api.SendMessage(New HandleRef(Me, info.hwndEdit), WM_SETFONT, hFont, lParam)
+        If _EditHfont <> IntPtr.Zero Then Win32.Api.DeleteObject(_EditHfont)
+        _EditHfont = hFont
     End Sub
 
 #End Region
@@ -420,7 +446,7 @@ Partial Public Class VComboBox
         ' Only an empty field switches to the cue font, so typed text keeps the normal font after
         ' focus leaves.
         If Me.Text.Length = 0 AndAlso Me.IsSupported Then
-            Win32.Api.SendMessage(New HandleRef(Me, info.hwndEdit), WM_SETFONT, _CueFont.ToHfont(), Nothing)
+            SetEditFont(_CueFont, Nothing)
         End If
     End Sub
 
@@ -432,7 +458,7 @@ Partial Public Class VComboBox
         ' While focused, the edit uses the control's Font, whatever the cue font is.
         MyBase.OnGotFocus(e)
         If (Me.IsSupported) Then
-            Win32.Api.SendMessage(New HandleRef(Me, info.hwndEdit), WM_SETFONT, Me.Font.ToHfont(), Nothing)
+            SetEditFont(Me.Font, Nothing)
         End If
     End Sub
 
@@ -481,7 +507,7 @@ Partial Public Class VComboBox
                 If _ShowErrorProvider Then
                     If (Me.DesignMode = False) Then
                         _IsErrorShow = True
-                        _ErrorProvider.SetError(Me, "Must " & Me.MaxLength & " Characters")
+                        _ErrorProvider.SetError(Me, "Please Choose An Item")
                         Return
                     End If
                 End If
@@ -594,11 +620,11 @@ Partial Public Class VComboBox
     End Sub
 
     Public Sub Copy()
-        Clipboard.SetText(SelectedText)
+        If SelectedText <> "" Then Clipboard.SetText(SelectedText)
     End Sub
 
     Public Sub Cut()
-        Clipboard.SetText(SelectedText)
+        If SelectedText <> "" Then Clipboard.SetText(SelectedText)
         ' Only the selected span is removed, and the rest of the text stays.
         Text = Text.Remove(SelectionStart, SelectionLength)
     End Sub

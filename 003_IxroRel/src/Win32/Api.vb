@@ -2,8 +2,8 @@ Imports System.Runtime.InteropServices
 
 Namespace Win32
 ''' <summary>
-''' The Windows calls that the controls and the webcam use. The native libraries (user32 and the
-''' avicap32 capture driver) exist only on Windows; elsewhere, as under Mono on Linux, each call is
+''' The Windows calls that the controls and the webcam use. The native libraries (user32, gdi32 and
+''' the avicap32 capture driver) exist only on Windows; elsewhere, as under Mono on Linux, each call is
 ''' a plain stand-in that does nothing and reports failure (0 / False), so no webcam is found.
 ''' </summary>
 Public Class Api
@@ -18,6 +18,7 @@ Public Class Api
     Private Declare Function NativeGetComboBoxInfo Lib "user32.dll" Alias "GetComboBoxInfo" (ByVal hWnd As IntPtr, ByRef info As Control.VComboBox.COMBOBOXINFO) As Boolean
     Private Declare Function NativeSetWindowPos Lib "user32.dll" Alias "SetWindowPos" (ByVal hWnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal flags As Integer) As Integer
     Private Declare Function NativeDestroyWindow Lib "user32.dll" Alias "DestroyWindow" (ByVal hWnd As Integer) As Boolean
+    Private Declare Function NativeDeleteObject Lib "gdi32.dll" Alias "DeleteObject" (ByVal hObject As IntPtr) As Boolean
     Private Declare Function NativeCapCreateCaptureWindowA Lib "avicap32.dll" Alias "capCreateCaptureWindowA" (ByVal windowName As String, ByVal style As Integer, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal hWndParent As Integer, ByVal id As Integer) As Integer
     Private Declare Function NativeCapGetDriverDescriptionA Lib "avicap32.dll" Alias "capGetDriverDescriptionA" (ByVal driver As Short, ByVal name As String, ByVal nameLength As Integer, ByVal version As String, ByVal versionLength As Integer) As Boolean
 
@@ -52,6 +53,10 @@ Public Class Api
     Public Shared Function DestroyWindow(ByVal hWnd As Integer) As Boolean
         If Not OnWindows Then Return False
         Return NativeDestroyWindow(hWnd)
+    End Function
+    Public Shared Function DeleteObject(ByVal hObject As IntPtr) As Boolean
+        If Not OnWindows Then Return False
+        Return NativeDeleteObject(hObject)
     End Function
     Public Shared Function capCreateCaptureWindowA(ByVal windowName As String, ByVal style As Integer, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal hWndParent As Integer, ByVal id As Integer) As Integer
         If Not OnWindows Then Return 0
