@@ -19,10 +19,19 @@ Public MustInherit Class VComboBoxEx
 
     Protected Overrides Sub OnHandleCreated(ByVal e As System.EventArgs)
         MyBase.OnHandleCreated(e)
-        BuildInternalHost()
+        If tsch Is Nothing Then BuildInternalHost()
+    End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            tsdd.Dispose()
+        End If
+        MyBase.Dispose(disposing)
     End Sub
 
     Protected Overrides Sub OnDropDown(ByVal e As System.EventArgs)
+        MyBase.OnDropDown(e)
+        RaiseEvent DropDown(Me, e)
         ' Prevents showing the drop-down again while it is already open.
         If tsdd.Visible = False Then
             tsch.Control.Size = GetDropSize()
@@ -42,7 +51,7 @@ Public MustInherit Class VComboBoxEx
         Return New Size(Me.Width, Me.DropDownHeight)
     End Function
 
-    Private m_dropDownHeight As Integer
+    Private m_dropDownHeight As Integer = 106
     <GarvaRia.DefaultValue(106)> _
     Public Overridable Shadows Property DropDownHeight() As Integer
         Get
