@@ -158,7 +158,7 @@ Partial Public Class ProductDetailForm
 
                 Try
                     Dim p As New IO.FileInfo(ImagePath)
-                    Dim item2save As String = ZENTAVIO.AlriVio.MySettings.ImageFolder & "\" & p.Name
+                    Dim item2save As String = If(Strings.Right(ZENTAVIO.AlriVio.MySettings.ImageFolder, 1) = "\", ZENTAVIO.AlriVio.MySettings.ImageFolder, ZENTAVIO.AlriVio.MySettings.ImageFolder & "\") & p.Name
                     ' A file already inside the image folder is not copied again. If one with
                     ' the same name exists, Yes keeps the existing file and links to it by
                     ' name, and No cancels the whole save.
@@ -274,7 +274,7 @@ Partial Public Class ProductDetailForm
             If Not v Then
                 Dim fileObj As New IO.FileInfo(ListView1.Items.Item(index).Tag)
                 item.FileName = fileObj.Name
-                Dim item2save As String = ZENTAVIO.AlriVio.MySettings.ImageFolder & "\" & fileObj.Name
+                Dim item2save As String = If(Strings.Right(ZENTAVIO.AlriVio.MySettings.ImageFolder, 1) = "\", ZENTAVIO.AlriVio.MySettings.ImageFolder, ZENTAVIO.AlriVio.MySettings.ImageFolder & "\") & fileObj.Name
                 If CStr(ListView1.Items.Item(index).Tag) <> item2save Then
                     If File.Exists(item2save) Then
                         If MsgBox("'" & fileObj.Name & "' sudah ada. Lanjutkan?", MsgBoxStyle.YesNo, GlobalModule.MessageboxTitle) = MsgBoxResult.No Then
@@ -411,6 +411,7 @@ Partial Public Class ProductDetailForm
         ' ImagePath is kept, but Save checks the picture first, so a cleared picture saves an
         ' empty file name.
         PictureBox1.Image = Nothing
+        If ActualImage IsNot Nothing Then ActualImage.Dispose()
         ActualImage = Nothing
     End Sub
 
@@ -500,7 +501,7 @@ Partial Public Class ProductDetailForm
             If f.ShowDialog = DialogResult.OK Then
 
 
-                ' Errors on one file are ignored and the loop moves on; answering No to a
+                ' Errors on one file are shown and the loop moves on; answering No to a
                 ' duplicate name stops adding the remaining files.
                 For Each s As String In f.FileNames
                     Try
@@ -521,11 +522,11 @@ Partial Public Class ProductDetailForm
                             Dim item As ListViewItem = ListView1.Items.Add(fileObj.Name.Replace(fileObj.Extension, ""), s)
                             item.Tag = s
                         Else
-                            Dim item As ListViewItem = ListView1.Items.Add(fileObj.Name.Replace(fileObj.Extension, ""), s)
+                            Dim item As ListViewItem = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(fileObj.Name), s)
                             item.Tag = s
                         End If
                     Catch ex As Exception
-
+                        MsgBox("'" & s & "': " & ex.Message, MsgBoxStyle.Exclamation, GlobalModule.MessageboxTitle)
                     End Try
 
                 Next

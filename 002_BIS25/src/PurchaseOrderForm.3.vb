@@ -121,7 +121,7 @@ Partial Public Class PurchaseOrderForm
             GrandTotalMultiTypeTextBox.Text = (currSubTotal - TotalDiscountValue + currTaxValue + currFreight).ToString(DecimalFormat)
 
         Else
-            SubTotalMultiTypeTextBox.Text = currFreight.ToString(DecimalFormat)
+            SubTotalMultiTypeTextBox.Text = currSubTotal.ToString(DecimalFormat)
             GrandTotalMultiTypeTextBox.Text = currFreight.ToString(DecimalFormat)
             If IsTaxableCheckBox.Checked = True Then
                 TaxValueMultiTypeTextBox.Text = currTaxValue.ToString(DecimalFormat)
@@ -162,6 +162,7 @@ Partial Public Class PurchaseOrderForm
                 ' row just chosen in the browser.
                 IsTextButtonClicked = True
                 VDataGridView1.EndEdit()
+                IsTextButtonClicked = False
                 VDataGridView1.NotifyCurrentCellDirty(True)
                 UpdateRow(e.RowIndex, BrowseProduct.SelectedObject, Nothing, Nothing)
                 VDataGridView1.NotifyCurrentCellDirty(False)

@@ -754,6 +754,7 @@ Public Class PurchaseRequisitionForm
             If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 IsTextButtonClicked = True
                 VDataGridView1.EndEdit()
+                IsTextButtonClicked = False
                 VDataGridView1.NotifyCurrentCellDirty(True)
                 UpdateRow(e.RowIndex, dlg.SelectedObject, Nothing, Nothing, Nothing)
                 VDataGridView1.NotifyCurrentCellDirty(False)
@@ -793,6 +794,7 @@ Public Class PurchaseRequisitionForm
     End Sub
 
     Private Sub FindData()
+        If _State = StatusForm.View Then Exit Sub
         If _State = StatusForm.Edit AndAlso _EditedObject.PurchaseRequisitionID.ToUpper().Trim() = RequisitionNoMultiTypeTextBox.Text.Trim().ToUpper() Then
         Else
             Dim obj = SQL.SelectObject(Of PurchaseRequisition)(DbColumns.PurchaseRequisitionID, RequisitionNoMultiTypeTextBox.Text.Trim(), "")

@@ -42,7 +42,7 @@ Partial Public Class SalesReturnForm
                         row.Cells(ProductIDColumn.Index).ReadOnly = True
                         row.Cells(UnitColumn.Index).ReadOnly = True
                         Dim listPODetail As List(Of DeliveryOrderDetail) = (From detail In source1.OfType(Of DeliveryOrderDetail)()
-                                              Where CDec(detail.Qty) - detail.QtyReturn > 0 AndAlso detail.ProductNo = RIDet.ProductNo).ToList()
+                                              Where detail IsNot RIDet AndAlso CDec(detail.Qty) - detail.QtyReturn > 0 AndAlso detail.ProductNo = RIDet.ProductNo).ToList()
                         Dim productdetail As List(Of ProductDetail) = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "='" & Replace(RIDet.ProductNo, "'", "''") & "'", -1, "")
                         For Each subItem As DeliveryOrderDetail In listPODetail
                             Dim rowDetail As DataGridViewRow = LoadDODetail(subItem, tableRI, SerialNumbers, False, listProduct, listProductDetail, listUnit)
@@ -133,11 +133,11 @@ Partial Public Class SalesReturnForm
     End Sub
     Private Sub VDataGridView1_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles VDataGridView1.CellValueChanged
         If e.ColumnIndex = IsTaxableColumn.Index Then
-            If Not VDataGridView1.CurrentRow Is Nothing Then
+            If e.RowIndex >= 0 Then
                 ' Rows carrying a delivery order number cannot be marked taxable; the tick is
                 ' reverted to False.
-                If Not VDataGridView1.CurrentRow.Cells(RINoColumn.Index).Value Is Nothing Then
-                    VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value = False
+                If Not VDataGridView1.Rows(e.RowIndex).Cells(RINoColumn.Index).Value Is Nothing Then
+                    VDataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = False
                     Exit Sub
                 End If
             End If
@@ -182,7 +182,7 @@ Partial Public Class SalesReturnForm
         For i As Integer = 0 To VDataGridView1.Rows.Count - 1
             ' Product numbers are compared case-insensitively; the first match is returned, or
             ' Nothing when none matches.
-            If VDataGridView1.Rows(i).Cells(ProductNoColumn.Index).Value.ToString().ToUpper() = pro.ProductNo.ToUpper Then
+            If Not VDataGridView1.Rows(i).Cells(ProductNoColumn.Index).Value Is Nothing AndAlso VDataGridView1.Rows(i).Cells(ProductNoColumn.Index).Value.ToString().ToUpper() = pro.ProductNo.ToUpper Then
                 Return VDataGridView1.Rows(i)
             End If
         Next

@@ -160,7 +160,7 @@ Partial Public Class ServiceWorkOrderForm
                 Dim detf As New ZENTAVIO.ServiceWorkOrderFile
                 Dim fi As New FileInfo(ListView1.Items(i).Tag)
                 detf.Filename = fi.Name
-                Dim newFilename As String = MySettings.ImageFolder & "\" & fi.Name
+                Dim newFilename As String = If(Strings.Right(MySettings.ImageFolder, 1) = "\", MySettings.ImageFolder, MySettings.ImageFolder & "\") & fi.Name
                 ' Files already in the image folder are not copied again. If a file of the same
                 ' name is already there, Yes keeps the existing file without overwriting it and No
                 ' abandons the whole save.
@@ -285,8 +285,9 @@ Partial Public Class ServiceWorkOrderForm
     End Sub
 
     Private Sub IdServiceTextBox_LostFocus(sender As Object, e As EventArgs) Handles IdServiceTextBox.LostFocus
-        ' Leaving the ID box on an ID that already exists switches the form to editing that order
-        ' and loads it.
+        ' Outside View mode, leaving the ID box on an ID that already exists switches the form to
+        ' editing that order and loads it.
+        If _State = StatusForm.View Then Exit Sub
         Dim Customer As ZENTAVIO.ServiceWorkOrder = SQL.SelectObject(Of ZENTAVIO.ServiceWorkOrder)(ZENTAVIO.AlriVio.DbColumns.ServiceID, IdServiceTextBox.Text, "")
         If Not Customer Is Nothing Then
             Status = StatusForm.Edit
@@ -340,7 +341,7 @@ Partial Public Class ServiceWorkOrderForm
             ofd.Filter = "Image Files (*.jpg, *.png, *.jpeg)|*.jpg;*.png;*.jpeg|All Files (*.*)|*.*"
             ofd.Multiselect = True
             If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' An error on one file is ignored and the next file is tried; answering No to the
+                ' An error on one file is shown and the next file is tried; answering No to the
                 ' duplicate question stops adding the remaining files.
                 For Each fn As String In ofd.FileNames
                     Try
@@ -352,8 +353,6 @@ Partial Public Class ServiceWorkOrderForm
                                     Exit Sub
                                 End If
                             End If
-                        Else
-                            File.Copy(fn, MySettings.ImageFolder & "\" & fileI.Name)
                         End If
 
                         If IsImage(fileI) = True Then
@@ -363,11 +362,12 @@ Partial Public Class ServiceWorkOrderForm
                             Dim itm As ListViewItem = ListView1.Items.Add(fileI.Name.Replace(fileI.Extension, ""), fn)
                             itm.Tag = fn
                         Else
-                            Dim itm As ListViewItem = ListView1.Items.Add(fileI.Name.Replace(fileI.Extension, ""), fn)
+                            Dim itm As ListViewItem = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(fileI.Name), fn)
                             itm.Tag = fn
                         End If
 
                     Catch ex As Exception
+                        MsgBox("'" & fn & "': " & ex.Message, MsgBoxStyle.Exclamation, GlobalModule.MessageboxTitle)
                     End Try
 
                 Next

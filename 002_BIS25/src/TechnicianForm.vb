@@ -84,6 +84,7 @@ Public Class TechnicianForm
         Binding.BindTechnicianTypeToComboBox(TechnicianTypeMultiColumnComboBox)
 
         IsSuspendCheckBox.Checked = False
+        AddressMultiTypeTextBox.Text = ""
 
         DescriptionMultiTypeTextBox.Text = ""
 
@@ -257,10 +258,11 @@ Public Class TechnicianForm
                     ' that the delete below is given.
                     Obj = IxroRel.Objects.Reflection.Clone(EditedObject)
                 Else
-                    ' If the stored record no longer exists, answering Yes switches to Add, so the
-                    ' Created fields below are filled in.
+                    ' If the stored record no longer exists, answering Yes switches to Add under the
+                    ' same TechnicianNo, so the Created fields below are filled in.
                     If MessageBox.ShowReSave() = MsgBoxResult.Yes Then
                         Status = StatusForm.Add
+                        Obj.TechnicianNo = _EditedObject.TechnicianNo
                     Else
                         Exit Sub
                     End If
@@ -359,6 +361,7 @@ Public Class TechnicianForm
     ''' it started in Add mode. In Edit mode, the record's own code (trimmed, any case) is skipped.
     ''' </summary>
     Private Sub FindData()
+        If _State = StatusForm.View Then Exit Sub
         If _State = StatusForm.Edit Then
             If _EditedObject.TechnicianID.ToUpper.Trim = TechnicianIDMultiTypeTextBox.Text.Trim.ToUpper Then
                 Exit Sub

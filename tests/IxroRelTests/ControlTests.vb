@@ -89,6 +89,10 @@ Public Class ControlTests
         Public Sub Press(key As Keys)
             OnKeyUp(New KeyEventArgs(key))
         End Sub
+        Public Sub PressDownAndUp(key As Keys)
+            OnKeyDown(New KeyEventArgs(key))
+            OnKeyUp(New KeyEventArgs(key))
+        End Sub
     End Class
 
     <Fact>
@@ -116,6 +120,17 @@ Public Class ControlTests
         grid.AllowUserToDeleteRows = False
         grid.Press(Keys.Delete)
         Assert.Equal(2, grid.Rows.Count)
+
+        ' A row picked by its header is deleted by the grid itself on key down; key up takes no
+        ' other row with it.
+        grid.AllowUserToDeleteRows = True
+        grid.SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
+        grid.Rows.Add(2)
+        grid.CurrentCell = grid.Rows(2).Cells(0)
+        grid.ClearSelection()
+        grid.Rows(2).Selected = True
+        grid.PressDownAndUp(Keys.Delete)
+        Assert.Equal(3, grid.Rows.Count)
     End Sub
 
     <Fact>
@@ -172,5 +187,40 @@ Public Class ControlTests
         pair.Text = "AB1"
         Assert.True(grid.EndEdit())
         Assert.Equal("AB1", grid.Rows(0).Cells(1).Value)
+
+        ' A column left at the Any type keeps typed words as they are.
+        grid.Columns.Add(New VDataGridViewMultiTypeTextBoxColumn With {.Name = "Note"})
+        grid.CurrentCell = grid.Rows(0).Cells(2)
+        Assert.True(grid.BeginEdit(True))
+        grid.EditingControl.Text = "Blue box"
+        Assert.True(grid.EndEdit())
+        Assert.Equal("Blue box", grid.Rows(0).Cells(2).Value)
+    End Sub
+
+    Public Class Account
+        Public Property Code As String
+        Public Property Name As String
+    End Class
+
+    <Fact>
+    Public Sub MultiColumnComboBoxReadsTheSelectedRow()
+        Dim box As New MultiColumnComboBox With {.DataSource = New List(Of Account) From {New Account With {.Code = "A1", .Name = "Cash"}, New Account With {.Code = "B2", .Name = "Bank"}}}
+        _form.Controls.Add(box)
+        box.SelectedIndex = 1
+        ' An empty BindingColumn reads the row's first property.
+        Assert.Equal("B2", box.SelectedRowValue())
+    End Sub
+
+    <Fact>
+    Public Sub DataTextBoxFindsTheTypedRow()
+        Dim accounts As New List(Of Account) From {New Account With {.Code = "A1", .Name = "Cash"}, New Account With {.Code = "B2", .Name = "Bank"}}
+        ' Designer code sets the source before the box is on a form, and the members after it.
+        Dim box As New DataTextBox With {.DataSource = accounts, .DisplayMember = "Name"}
+        _form.Controls.Add(box)
+        Assert.Equal(2, box.AutoCompleteCustomSource.Count)
+        box.Text = "Bank"
+        Assert.Same(accounts(1), box.Value)
+        box.Text = "Petty cash"
+        Assert.Null(box.Value)
     End Sub
 End Class
