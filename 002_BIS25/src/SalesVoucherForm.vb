@@ -101,18 +101,18 @@ Public Class SalesVoucherForm
             rowVoucher = CType(obj, Voucher)
         End If
 
-        If Not rowVoucher Is Nothing Then
-
-            Dim currentrow = VDataGridView1.Rows(RowIdx)
-            If Not currentrow.Cells(VoucherIDColumn.Index).Tag Is Nothing Then
-                Dim vo As Voucher = CType(currentrow.Cells(VoucherIDColumn.Index).Tag, Voucher)
-                Dim vou = From p In _VoucherList
-                          Where p.VoucherNo = vo.VoucherNo
-                          Select p
-                If vou.Count > 0 Then
-                    _VoucherList.Remove(vou.ToList(0))
-                End If
+        Dim currentrow = VDataGridView1.Rows(RowIdx)
+        If Not currentrow.Cells(VoucherIDColumn.Index).Tag Is Nothing Then
+            Dim vo As Voucher = CType(currentrow.Cells(VoucherIDColumn.Index).Tag, Voucher)
+            Dim vou = From p In _VoucherList
+                      Where p.VoucherNo = vo.VoucherNo
+                      Select p
+            If vou.Count > 0 Then
+                _VoucherList.Remove(vou.ToList(0))
             End If
+        End If
+
+        If Not rowVoucher Is Nothing Then
             currentrow.Cells(VoucherNoColumn.Index).Value = rowVoucher.VoucherNo
             currentrow.Cells(VoucherIDColumn.Index).Value = rowVoucher.VoucherID
             currentrow.Cells(VoucherIDColumn.Index).Tag = rowVoucher
@@ -124,16 +124,6 @@ Public Class SalesVoucherForm
             _VoucherList.Add(rowVoucher)
 
         Else
-            Dim currentrow = VDataGridView1.Rows(RowIdx)
-            If TypeOf currentrow.Cells(VoucherIDColumn.Index).Tag Is Voucher Then
-                Dim vo As Voucher = CType(currentrow.Cells(VoucherIDColumn.Index).Tag, Voucher)
-                Dim vou = From p In _VoucherList
-                          Where p.VoucherNo = vo.VoucherNo
-                          Select p
-                If vou.Count > 0 Then
-                    _VoucherList.Remove(vou.ToList(0))
-                End If
-            End If
             currentrow.Cells(VoucherNoColumn.Index).Value = Nothing
             currentrow.Cells(VoucherIDColumn.Index).Value = Nothing
             currentrow.Cells(VoucherIDColumn.Index).Tag = Nothing
