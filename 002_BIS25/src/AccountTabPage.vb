@@ -9,8 +9,6 @@ Public Class AccountTabPage
     ''' right-click resolves a row to an account.
     ''' </summary>
     Dim AccHis As ZENTAVIO.Account = Nothing
-    Private BoldCellFont As System.Drawing.Font = Nothing
-    Private RegularCellFont As System.Drawing.Font = Nothing
     Public Sub RefreshData() Implements TabPageInterface.RefreshData
         ' Nothing is loaded, including the balance warning, until the grid's handle exists.
         If GridControl1.IsHandleCreated Then
@@ -91,8 +89,6 @@ Public Class AccountTabPage
 
     Private Sub AccountTabPage_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Me.Dispose()
-        If BoldCellFont IsNot Nothing Then BoldCellFont.Dispose() : BoldCellFont = Nothing
-        If RegularCellFont IsNot Nothing Then RegularCellFont.Dispose() : RegularCellFont = Nothing
     End Sub
 
     Private Sub AccountTabPage_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
@@ -415,14 +411,12 @@ Public Class AccountTabPage
                 End If
                 ' An account with children is drawn bold and every other account regular. The font
                 ' is set on every draw because appearances are reused between cells.
-                If BoldCellFont Is Nothing Then BoldCellFont = New System.Drawing.Font(e.Appearance.Font, FontStyle.Bold)
-                If RegularCellFont Is Nothing Then RegularCellFont = New System.Drawing.Font(e.Appearance.Font, FontStyle.Regular)
                 If Acc.TotalChild > 0 Then
-                    e.Appearance.Font = BoldCellFont
+                    e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Bold)
                 ElseIf Acc.TotalChild = 0 AndAlso Acc.ParentAccountNo Is Nothing Then
-                    e.Appearance.Font = RegularCellFont
+                    e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Regular)
                 Else
-                    e.Appearance.Font = RegularCellFont
+                    e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Regular)
                 End If
 
             End If

@@ -38,10 +38,6 @@ Public Class CategoryTabPage
 
     Private Sub CategoryTabPage_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The form disposes itself on close, so it cannot be shown again afterwards.
-        For Each f As Font In CellFonts.Values
-            f.Dispose()
-        Next
-        CellFonts.Clear()
         Me.Dispose()
     End Sub
 
@@ -387,33 +383,18 @@ Public Class CategoryTabPage
                 ' Categories with children are drawn bold. Both other branches give regular, so a
                 ' root without children looks like any leaf.
                 If Category.TotalChild > 0 Then
-                    e.Appearance.Font = GetCellFont(e.Appearance.Font, FontStyle.Bold)
+                    e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Bold)
                 Else
                     If Category.TotalChild = 0 AndAlso Not Category.ParentCategoryNo.HasValue Then
-                        e.Appearance.Font = GetCellFont(e.Appearance.Font, FontStyle.Regular)
+                        e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Regular)
                     Else
-                        e.Appearance.Font = GetCellFont(e.Appearance.Font, FontStyle.Regular)
+                        e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Regular)
                     End If
                 End If
             End If
         End If
 
     End Sub
-
-    Private CellFonts As New Dictionary(Of FontStyle, Font)
-
-    Private Function GetCellFont(ByVal baseFont As Font, ByVal style As FontStyle) As Font
-        Dim f As Font = Nothing
-        If CellFonts.TryGetValue(style, f) AndAlso (f.Name <> baseFont.Name OrElse f.Size <> baseFont.Size OrElse f.Unit <> baseFont.Unit) Then
-            f.Dispose()
-            f = Nothing
-        End If
-        If f Is Nothing Then
-            f = New Font(baseFont, style)
-            CellFonts(style) = f
-        End If
-        Return f
-    End Function
 
     Public Sub CustomSummaryCalculate(e As DevExpress.Data.CustomSummaryEventArgs) Implements TabPageInterface.CustomSummaryCalculate
     End Sub

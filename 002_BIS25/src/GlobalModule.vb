@@ -306,6 +306,22 @@ Module GlobalModule
         End Using
     End Function
 
+    Private CellFonts As New Dictionary(Of String, Font)
+
+    ''' <summary>
+    ''' The base font in the given style, for a grid's cell painting: made once for each name, size,
+    ''' unit and style and kept, so painting makes no new font for every cell.
+    ''' </summary>
+    Public Function CellFont(ByVal BaseFont As Font, ByVal Style As FontStyle) As Font
+        Dim Key As String = BaseFont.Name & "|" & BaseFont.Size.ToString() & "|" & CInt(BaseFont.Unit).ToString() & "|" & CInt(Style).ToString()
+        Dim Result As Font = Nothing
+        If Not CellFonts.TryGetValue(Key, Result) Then
+            Result = New Font(BaseFont, Style)
+            CellFonts(Key) = Result
+        End If
+        Return Result
+    End Function
+
     ''' <summary>
     ''' The unit a product's line shows: its default unit when Units lists it, else the product's own
     ''' unit.

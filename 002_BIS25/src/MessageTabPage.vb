@@ -19,7 +19,6 @@ Public Class MessageTabPage
     Public ReadOnly ThisModule As ModuleItemTypes = ModuleItemTypes.MessageTabPage
     Private _EditedObject As ZENTAVIO.Message
     Private IsFormLoad As Boolean = False
-    Private BoldFont As Font
 
 
     ''' <summary>
@@ -217,7 +216,6 @@ Public Class MessageTabPage
     ''' </summary>
     Private Sub DaftarSmsTabPages_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Dispose()
-        If BoldFont IsNot Nothing Then BoldFont.Dispose()
     End Sub
 
     Private Sub DaftarSmsTabPages_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
@@ -533,11 +531,7 @@ Public Class MessageTabPage
                 ' the casts throw. Unread rows, where HasRead is False, are drawn bold and red.
                 Dim dr As DataRow = CType(obj, DataRowView).Row
                 If CType(dr.Item(DbColumns.HasRead), Boolean) = False Then
-                    If BoldFont Is Nothing OrElse BoldFont.Name <> e.Appearance.Font.Name OrElse BoldFont.Size <> e.Appearance.Font.Size Then
-                        If BoldFont IsNot Nothing Then BoldFont.Dispose()
-                        BoldFont = New Font(e.Appearance.Font, FontStyle.Bold)
-                    End If
-                    e.Appearance.Font = BoldFont
+                    e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Bold)
                     e.Appearance.ForeColor = Color.Red
                 End If
             End If

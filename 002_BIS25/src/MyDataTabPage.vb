@@ -223,10 +223,6 @@ Public Class MyDataTabPage
     End Sub
 
     Private Sub MembersTabPage_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        For Each styleFont As Drawing.Font In StyleFonts.Values
-            styleFont.Dispose()
-        Next
-        StyleFonts.Clear()
         Me.Dispose()
     End Sub
 
@@ -674,13 +670,13 @@ Public Class MyDataTabPage
             End If
             If dr IsNot Nothing Then
                 If dr(DbColumns.ResponseIsRead) IsNot Nothing AndAlso dr(DbColumns.ResponseIsRead) IsNot DBNull.Value AndAlso CBool(dr(DbColumns.ResponseIsRead)) = False Then
-                    e.Appearance.Font = GetStyleFont(e.Appearance.Font, FontStyle.Bold)
+                    e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Bold)
                 Else
-                    e.Appearance.Font = GetStyleFont(e.Appearance.Font, FontStyle.Regular)
+                    e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Regular)
                     If dr(DbColumns.Isread) IsNot Nothing AndAlso dr(DbColumns.Isread) IsNot DBNull.Value AndAlso CBool(dr(DbColumns.Isread)) = False Then
-                        e.Appearance.Font = GetStyleFont(e.Appearance.Font, FontStyle.Bold)
+                        e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Bold)
                     Else
-                        e.Appearance.Font = GetStyleFont(e.Appearance.Font, FontStyle.Regular)
+                        e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Regular)
                     End If
                 End If
 
@@ -688,18 +684,6 @@ Public Class MyDataTabPage
         End If
 
     End Sub
-
-    Private StyleFonts As Dictionary(Of String, Drawing.Font) = New Dictionary(Of String, Drawing.Font)
-
-    Private Function GetStyleFont(ByVal baseFont As Drawing.Font, ByVal style As FontStyle) As Drawing.Font
-        Dim key As String = baseFont.Name & "|" & baseFont.Size.ToString() & "|" & CInt(baseFont.Unit).ToString() & "|" & CInt(style).ToString()
-        Dim result As Drawing.Font = Nothing
-        If Not StyleFonts.TryGetValue(key, result) Then
-            result = New Drawing.Font(baseFont, style)
-            StyleFonts(key) = result
-        End If
-        Return result
-    End Function
 
     Public Sub SaveLayout() Implements TabPageInterface.SaveLayout
         BISGlobalFunction.SaveLayout(GridView1, LayoutName)

@@ -45,8 +45,6 @@ Public Class ProductTabPage
     ''' It stays set until the next right-click, and each handler does nothing while it is Nothing.
     ''' </summary>
     Private ProductHis As ZENTAVIO.Product = Nothing
-    Private _BoldFont As System.Drawing.Font = Nothing
-    Private _RegularFont As System.Drawing.Font = Nothing
     ''' <summary>
     ''' The setter changes only the title. Changing the type after Load leaves _Source and the
     ''' Balance button from the old type, while RefreshData and LayoutName already follow the new
@@ -181,10 +179,6 @@ Public Class ProductTabPage
 
     Private Sub MembersTabPage_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Me.Dispose()
-        If _BoldFont IsNot Nothing Then _BoldFont.Dispose()
-        If _RegularFont IsNot Nothing Then _RegularFont.Dispose()
-        _BoldFont = Nothing
-        _RegularFont = Nothing
     End Sub
     Private Sub MembersTabPage_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
         SetInfo()
@@ -1173,14 +1167,12 @@ Public Class ProductTabPage
                 Else
                     obj = CType(row, ZENTAVIO.Product)
                 End If
-                If _BoldFont Is Nothing Then _BoldFont = New System.Drawing.Font(e.Appearance.Font, System.Drawing.FontStyle.Bold)
-                If _RegularFont Is Nothing Then _RegularFont = New System.Drawing.Font(e.Appearance.Font, System.Drawing.FontStyle.Regular)
                 If obj.TotalChild > 0 Then
-                    e.Appearance.Font = _BoldFont
+                    e.Appearance.Font = CellFont(e.Appearance.Font, System.Drawing.FontStyle.Bold)
                 ElseIf obj.TotalChild = 0 AndAlso obj.ParentProductNo Is Nothing Then
-                    e.Appearance.Font = _RegularFont
+                    e.Appearance.Font = CellFont(e.Appearance.Font, System.Drawing.FontStyle.Regular)
                 Else
-                    e.Appearance.Font = _RegularFont
+                    e.Appearance.Font = CellFont(e.Appearance.Font, System.Drawing.FontStyle.Regular)
                 End If
                 If obj.ProductTypeNo = 1 Then
                     ' The comparison includes equality. Qty 5 with MinimumQty 5 is highlighted

@@ -9,8 +9,6 @@ Imports ZENTAVIO
 ''' </summary>
 Public Class TicketTabPage
     Implements TabPageInterface
-    Private BoldCellFont As System.Drawing.Font = Nothing
-    Private RegularCellFont As System.Drawing.Font = Nothing
 
     ''' <summary>
     ''' The ticket from the last right-clicked row. It is Nothing until a right-click, and the
@@ -132,8 +130,6 @@ Public Class TicketTabPage
 
     Private Sub MembersTabPage_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dispose()
-        If BoldCellFont IsNot Nothing Then BoldCellFont.Dispose() : BoldCellFont = Nothing
-        If RegularCellFont IsNot Nothing Then RegularCellFont.Dispose() : RegularCellFont = Nothing
     End Sub
 
     Private Sub MembersTabPage_GotFocus(sender As Object, e As EventArgs) Handles MyBase.GotFocus
@@ -741,20 +737,18 @@ Public Class TicketTabPage
 
             End If
             If row IsNot Nothing Then
-                If BoldCellFont Is Nothing Then BoldCellFont = New Font(e.Appearance.Font, FontStyle.Bold)
-                If RegularCellFont Is Nothing Then RegularCellFont = New Font(e.Appearance.Font, FontStyle.Regular)
                 If row(DbColumns.ResponseIsRead) IsNot Nothing AndAlso row(DbColumns.ResponseIsRead) IsNot DBNull.Value AndAlso CBool(row(DbColumns.ResponseIsRead)) = False Then
-                    e.Appearance.Font = BoldCellFont
+                    e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Bold)
                 Else
-                    e.Appearance.Font = RegularCellFont
+                    e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Regular)
 
                     If row(DbColumns.Isread) IsNot Nothing AndAlso row(DbColumns.Isread) IsNot DBNull.Value AndAlso CBool(row(DbColumns.Isread)) = False Then
 
-                        e.Appearance.Font = BoldCellFont
+                        e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Bold)
 
 
                     Else
-                        e.Appearance.Font = RegularCellFont
+                        e.Appearance.Font = CellFont(e.Appearance.Font, FontStyle.Regular)
                     End If
                 End If
             End If
