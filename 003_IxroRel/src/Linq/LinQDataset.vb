@@ -70,7 +70,7 @@ Public Class LinQDataset
                             ' was loaded with is kept.
                             bm.Save(ms, bm.RawFormat)
                             obval = ms.ToArray()
-                            dr(columnname) = ms.ToArray()
+                            dr(columnname) = obval
                             ms.Dispose()
                         Else
                             If TypeOf obval Is System.Data.Linq.Binary Then
@@ -491,7 +491,7 @@ Public Class LinQDataset
                                         Dim ms As New System.IO.MemoryStream()
                                         bm.Save(ms, bm.RawFormat)
                                         obval = ms.ToArray()
-                                        dr(columnname) = ms.ToArray()
+                                        dr(columnname) = obval
                                         ms.Dispose()
                                     Else
                                         If TypeOf obval Is System.Data.Linq.Binary Then

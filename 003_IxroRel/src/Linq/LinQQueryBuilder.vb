@@ -602,80 +602,29 @@ Partial Public Class LinQQueryBuilder
     ''' Returns Nothing for XML, PostgreSQL and Oracle.
     ''' </summary>
     Public Shared Function ExecuteReader(ByVal cmdType As CommandType, ByVal cmdText As String, ByVal commandParameters() As System.Data.Common.DbParameter) As DbDataReader
-        Dim result As DbDataReader
+        Dim conn As DbConnection
         Select Case DatabaseType
             Case DatabaseTypes.SQLServer
-
-                Dim conn As New SqlConnection(ConnectionString)
-                Dim cmd As New SqlCommand
-                Try
-                    PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
-                    result = cmd.ExecuteReader(CommandBehavior.CloseConnection)
-                Catch
-                    cmd.Dispose()
-                    conn.Dispose()
-                    Throw
-                End Try
-            Case DatabaseTypes.FoxPro
-                Dim conn As New System.Data.OleDb.OleDbConnection(ConnectionString)
-                Dim cmd As New System.Data.OleDb.OleDbCommand
-                Try
-                    PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
-                    result = cmd.ExecuteReader(CommandBehavior.CloseConnection)
-                Catch
-                    cmd.Dispose()
-                    conn.Dispose()
-                    Throw
-                End Try
-            Case DatabaseTypes.Excel
-                Dim conn As New System.Data.OleDb.OleDbConnection(ConnectionString)
-                Dim cmd As New System.Data.OleDb.OleDbCommand
-                Try
-                    PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
-                    result = cmd.ExecuteReader(CommandBehavior.CloseConnection)
-                Catch
-                    cmd.Dispose()
-                    conn.Dispose()
-                    Throw
-                End Try
-            Case DatabaseTypes.Access
-                Dim conn As New System.Data.OleDb.OleDbConnection(ConnectionString)
-                Dim cmd As New System.Data.OleDb.OleDbCommand
-                Try
-                    PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
-                    result = cmd.ExecuteReader(CommandBehavior.CloseConnection)
-                Catch
-                    cmd.Dispose()
-                    conn.Dispose()
-                    Throw
-                End Try
+                conn = New SqlConnection(ConnectionString)
+            Case DatabaseTypes.FoxPro, DatabaseTypes.Excel, DatabaseTypes.Access
+                conn = New System.Data.OleDb.OleDbConnection(ConnectionString)
             Case DatabaseTypes.Firebird
-                Dim conn As New FirebirdSql.Data.FirebirdClient.FbConnection(ConnectionString)
-                Dim cmd As New FirebirdSql.Data.FirebirdClient.FbCommand
-                Try
-                    PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
-                    result = cmd.ExecuteReader(CommandBehavior.CloseConnection)
-                Catch
-                    cmd.Dispose()
-                    conn.Dispose()
-                    Throw
-                End Try
+                conn = New FirebirdSql.Data.FirebirdClient.FbConnection(ConnectionString)
             Case DatabaseTypes.MySQL
-                Dim conn As New MySql.Data.MySqlClient.MySqlConnection(ConnectionString)
-                Dim cmd As New MySql.Data.MySqlClient.MySqlCommand
-                Try
-                    PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
-                    result = cmd.ExecuteReader(CommandBehavior.CloseConnection)
-                Catch
-                    cmd.Dispose()
-                    conn.Dispose()
-                    Throw
-                End Try
+                conn = New MySql.Data.MySqlClient.MySqlConnection(ConnectionString)
             Case Else
-                result = Nothing
+                Return Nothing
         End Select
-
-        Return result
+        ' The connection closes with the reader; on an error both are released here.
+        Dim cmd As DbCommand = conn.CreateCommand()
+        Try
+            PrepareCommand(cmd, conn, cmdType, cmdText, commandParameters)
+            Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            cmd.Dispose()
+            conn.Dispose()
+            Throw
+        End Try
     End Function
     ''' <summary>
     ''' Runs a query on a new connection, closed on return, and loads the whole result into a
