@@ -1469,9 +1469,7 @@ Public Class ClassBuilder
 
                columBuilder.Append(SetTab(2) & "Dim QB As New QueryBuilder" & vbCrLf)
                columBuilder.Append(SetTab(2) & "QB.ConnectionString = My.Settings.ConnectionString" & vbCrLf)
-               If i = 2 Then
-                  columBuilder.Append(SetTab(2) & "Dim param(" & xmlattr.Length - 1 & ") As SqlClient.SqlParameter" & vbCrLf)
-               ElseIf i >= 0 And i <= 2 Then
+               If i >= 0 And i <= 2 Then
                   columBuilder.Append(SetTab(2) & "Dim param(" & xmlattr.Length - 1 & ") As SqlClient.SqlParameter" & vbCrLf)
                ElseIf i = 3 Then
                   columBuilder.Append(SetTab(2) & "Dim dt As DataTable = QB.Fill(CommandType.Text, " & Chr(34) & _QueryBuilder.SelectQuery(TableName) & Chr(34) & ", Nothing)" & vbCrLf)

@@ -91,14 +91,13 @@ Public Class VTextbox
     End Sub
 
 
-    ''' <summary>
-    ''' The error provider is owned by this control and is disposed before the base control.
-    ''' </summary>
     Public Overloads Sub Dispose()
-        _ErrorProvider.Dispose()
         MyBase.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' The error provider is owned by this control and is disposed before the base control.
+    ''' </summary>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing Then _ErrorProvider.Dispose()
         MyBase.Dispose(disposing)

@@ -60,14 +60,13 @@ Partial Public Class VComboBox
         _ErrorProvider.BlinkStyle = ErrorBlinkStyle.AlwaysBlink
     End Sub
 
-    ''' <summary>
-    ''' The error provider is disposed first, then the base control.
-    ''' </summary>
     Public Overloads Sub Dispose()
-        _ErrorProvider.Dispose()
         MyBase.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' The error provider is disposed first, then the base control.
+    ''' </summary>
     Protected Overrides Sub Dispose(disposing As Boolean)
         If disposing Then _ErrorProvider.Dispose()
         MyBase.Dispose(disposing)
