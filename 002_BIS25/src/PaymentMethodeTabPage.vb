@@ -58,9 +58,6 @@ Public Class PaymentMethodeTabPage
         Me.Dispose()
     End Sub
 
-    Private Sub MembersTabPage_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-    End Sub
-
     Private Sub MembersTabPage_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
         SetInfo()
     End Sub

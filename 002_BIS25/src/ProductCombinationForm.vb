@@ -228,15 +228,10 @@ Public Class ProductCombinationForm
             ' A row without a CombinationNo is new and gets the next generated number. If that
             ' number is already in Dt, it advances to the next number that is not in Dt.
             If Row.Cells(CombinationColumnNo.Index).Value Is Nothing Then
-                Dim obj = (From p In Dt Where p.CombinationNo = No Select p)
-                If obj IsNot Nothing AndAlso obj.Count > 0 Then
-                    Do While (From p In Dt Where p.CombinationNo = No Select p).Any()
-                        No += 1
-                    Loop
-                    CombinationDetail.CombinationNo = No
-                Else
-                    CombinationDetail.CombinationNo = No
-                End If
+                Do While (From p In Dt Where p.CombinationNo = No Select p).Any()
+                    No += 1
+                Loop
+                CombinationDetail.CombinationNo = No
                 ' Advances on every new row, so two new rows never get the same generated number.
                 No += 1
             Else

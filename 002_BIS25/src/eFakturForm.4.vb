@@ -92,17 +92,9 @@ Partial Public Class eFakturForm
                     End If
             End Select
             IsProses = False
-            ' Category ticks recalculate here and return.
-            perhitungan()
-            Exit Sub
         End If
-
-        If e.ColumnIndex >= 15 And e.ColumnIndex <= 27 Then
-            perhitungan()
-        End If
-        If e.ColumnIndex = Pajak1ColumnDatagrid1.Index Then
-            perhitungan()
-        End If
+        ' Both the main tick and the category ticks recalculate.
+        perhitungan()
     End Sub
 
     ''' <summary>
@@ -180,16 +172,8 @@ Partial Public Class eFakturForm
                     End If
             End Select
             IsProses = False
-            perhitungan()
-            Exit Sub
         End If
-
-        If e.ColumnIndex >= 11 And e.ColumnIndex <= 27 Then
-            perhitungan()
-        End If
-        If e.ColumnIndex = Pajak1ColumnDatagrid2.Index Then
-            perhitungan()
-        End If
+        perhitungan()
     End Sub
 
     Private Sub VDataGridView2_CurrentCellDirtyStateChanged(sender As Object, e As System.EventArgs) Handles VDataGridView2.CurrentCellDirtyStateChanged

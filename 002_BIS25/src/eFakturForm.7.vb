@@ -56,7 +56,6 @@ Partial Public Class eFakturForm
                     ' and C2 become ('C1','C2'), so all addresses come from one query.
                     Dim xxxxx As String = String.Join("','", xxxx)
                     Dim listcustomer As List(Of Customer) = SQL.SelectTable(Of Customer)(BISFramework.DbColumns.CustomerNo & " IN ('" & xxxxx & "')", -1, "")
-                    Dim NoFakturCounterDatagrid1 As Integer = 0
                     For Each item In xxx
                         Dim row = VDataGridView1.Rows(list.IndexOf(item))
                         Dim customerStatus = (From i In listcustomer
@@ -106,7 +105,6 @@ Partial Public Class eFakturForm
                             sw.Write("" & Delimiter)
 
                             row = Nothing
-                            NoFakturCounterDatagrid1 += 1
                             sw.WriteLine()
                         End If
                     Next
@@ -122,7 +120,6 @@ Partial Public Class eFakturForm
                            Select i)
                     Dim xxxxx As String = String.Join("','", xxxx)
                     Dim listSupplier As List(Of Supplier) = SQL.SelectTable(Of Supplier)(BISFramework.DbColumns.SupplierNo & " IN ('" & xxxxx & "')", -1, "")
-                    Dim NoFakturCounterDatagrid2 As Integer = 0
                     For Each item In xxx
                         Dim row = VDataGridView2.Rows(list.IndexOf(item))
                         ' Supplier rows are left out when no supplier matches the number.
@@ -161,7 +158,6 @@ Partial Public Class eFakturForm
                             sw.Write("" & Delimiter)
 
                             row = Nothing
-                            NoFakturCounterDatagrid2 += 1
                             sw.WriteLine()
                         End If
                     Next
