@@ -85,13 +85,7 @@ Partial Public Class CustomerPaymentForm
                 If VDataGridView1.Rows(e.RowIndex).Cells(PaidAmountColumn.Index).Value.ToString.Trim <> "" Then
                     'Hitung Ulang Total Discount
                     Dim discvalue As Decimal = 0
-                    Dim disc2 As Decimal = 0
-
-                    If VDataGridView1.Rows(e.RowIndex).Cells(Disc2Column.Index).Value IsNot Nothing Then
-                        If VDataGridView1.Rows(e.RowIndex).Cells(Disc2Column.Index).Value.ToString.Trim <> "" Then
-                            disc2 = CDec(VDataGridView1.Rows(e.RowIndex).Cells(Disc2Column.Index).Value)
-                        End If
-                    End If
+                    Dim disc2 As Decimal = CellDecimal(VDataGridView1.Rows(e.RowIndex).Cells(Disc2Column.Index).Value)
 
                     If VDataGridView1.Rows(e.RowIndex).Cells(DiscountValueColumn.Index).Value IsNot Nothing Then
                         If VDataGridView1.Rows(e.RowIndex).Cells(DiscountValueColumn.Index).Value.ToString.Trim <> "" Then

@@ -174,6 +174,18 @@ Public Class DatabaseForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' Shows the icon file on the button when it exists, and releases the image it replaces.
+    ''' </summary>
+    Private Sub ShowButtonImage(ByVal Button As ToolStripItem, ByVal FileName As String)
+        Dim photosrc As String = IcoFolder & FileName
+        If My.Computer.FileSystem.FileExists(photosrc) Then
+            Dim oldImage = Button.Image
+            Button.Image = System.Drawing.Image.FromFile(photosrc)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
+        End If
+    End Sub
+
     Private Sub MasterToolStripDropDownButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MasterToolStripDropDownButton.Click
         Dim frm As New CreateDBForm
         If frm.ShowDialog = DialogResult.OK Then
@@ -187,23 +199,13 @@ Public Class DatabaseForm
     ''' restores the "1" image and "Pilih Aksi".
     ''' </summary>
     Private Sub MasterToolStripDropDownButton_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles MasterToolStripDropDownButton.MouseEnter
-        Dim photosrc As String = IcoFolder & "buatdb2.png"
-        If My.Computer.FileSystem.FileExists(photosrc) Then
-            Dim oldImage = MasterToolStripDropDownButton.Image
-            MasterToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
-            If oldImage IsNot Nothing Then oldImage.Dispose()
-        End If
+        ShowButtonImage(MasterToolStripDropDownButton, "buatdb2.png")
         Label2.Text = "Buat Database"
 
     End Sub
 
     Private Sub MasterToolStripDropDownButton_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles MasterToolStripDropDownButton.MouseLeave
-        Dim photosrc As String = IcoFolder & "buatdb1.png"
-        If My.Computer.FileSystem.FileExists(photosrc) Then
-            Dim oldImage = MasterToolStripDropDownButton.Image
-            MasterToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
-            If oldImage IsNot Nothing Then oldImage.Dispose()
-        End If
+        ShowButtonImage(MasterToolStripDropDownButton, "buatdb1.png")
         Label2.Text = "Pilih Aksi"
     End Sub
 
@@ -220,22 +222,12 @@ Public Class DatabaseForm
     End Sub
 
     Private Sub TransaksiToolStripDropDownButton_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles TransaksiToolStripDropDownButton.MouseEnter
-        Dim photosrc As String = IcoFolder & "bukadb2.png"
-        If My.Computer.FileSystem.FileExists(photosrc) Then
-            Dim oldImage = TransaksiToolStripDropDownButton.Image
-            TransaksiToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
-            If oldImage IsNot Nothing Then oldImage.Dispose()
-        End If
+        ShowButtonImage(TransaksiToolStripDropDownButton, "bukadb2.png")
         Label2.Text = "Buka Database"
     End Sub
 
     Private Sub TransaksiToolStripDropDownButton_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles TransaksiToolStripDropDownButton.MouseLeave
-        Dim photosrc As String = IcoFolder & "bukadb1.png"
-        If My.Computer.FileSystem.FileExists(photosrc) Then
-            Dim oldImage = TransaksiToolStripDropDownButton.Image
-            TransaksiToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
-            If oldImage IsNot Nothing Then oldImage.Dispose()
-        End If
+        ShowButtonImage(TransaksiToolStripDropDownButton, "bukadb1.png")
         Label2.Text = "Pilih Aksi"
     End Sub
 
@@ -258,22 +250,12 @@ Public Class DatabaseForm
     End Sub
 
     Private Sub AssetToolStripDropDownButton_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles AssetToolStripDropDownButton.MouseEnter
-        Dim photosrc As String = IcoFolder & "dbupgrade2.png"
-        If My.Computer.FileSystem.FileExists(photosrc) Then
-            Dim oldImage = AssetToolStripDropDownButton.Image
-            AssetToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
-            If oldImage IsNot Nothing Then oldImage.Dispose()
-        End If
+        ShowButtonImage(AssetToolStripDropDownButton, "dbupgrade2.png")
         Label2.Text = "Upgrade Aplikasi / Database"
     End Sub
 
     Private Sub AssetToolStripDropDownButton_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles AssetToolStripDropDownButton.MouseLeave
-        Dim photosrc As String = IcoFolder & "dbupgrade1.png"
-        If My.Computer.FileSystem.FileExists(photosrc) Then
-            Dim oldImage = AssetToolStripDropDownButton.Image
-            AssetToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
-            If oldImage IsNot Nothing Then oldImage.Dispose()
-        End If
+        ShowButtonImage(AssetToolStripDropDownButton, "dbupgrade1.png")
         Label2.Text = "Pilih Aksi"
     End Sub
 
@@ -287,22 +269,12 @@ Public Class DatabaseForm
     End Sub
 
     Private Sub UserToolStripDropDownButton_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles UserToolStripDropDownButton.MouseEnter
-        Dim photosrc As String = IcoFolder & "restoredata2.png"
-        If My.Computer.FileSystem.FileExists(photosrc) Then
-            Dim oldImage = UserToolStripDropDownButton.Image
-            UserToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
-            If oldImage IsNot Nothing Then oldImage.Dispose()
-        End If
+        ShowButtonImage(UserToolStripDropDownButton, "restoredata2.png")
         Label2.Text = "Restore Database"
     End Sub
 
     Private Sub UserToolStripDropDownButton_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles UserToolStripDropDownButton.MouseLeave
-        Dim photosrc As String = IcoFolder & "restoredata1.png"
-        If My.Computer.FileSystem.FileExists(photosrc) Then
-            Dim oldImage = UserToolStripDropDownButton.Image
-            UserToolStripDropDownButton.Image = System.Drawing.Image.FromFile(photosrc)
-            If oldImage IsNot Nothing Then oldImage.Dispose()
-        End If
+        ShowButtonImage(UserToolStripDropDownButton, "restoredata1.png")
         Label2.Text = "Pilih Aksi"
     End Sub
 

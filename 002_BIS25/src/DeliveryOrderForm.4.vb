@@ -329,8 +329,7 @@ Partial Public Class DeliveryOrderForm
                         VDataGridView1.NotifyCurrentCellDirty(False)
                     Else
                         VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value = Nothing
-                        Dim removedRow = VDataGridView1.CurrentRow
-                        Me.BeginInvoke(New MethodInvoker(Sub() VDataGridView1.Rows.Remove(removedRow)))
+                        Me.BeginInvoke(New Action(Of DataGridViewRow)(AddressOf VDataGridView1.Rows.Remove), VDataGridView1.CurrentRow)
                     End If
 
                 End If

@@ -364,16 +364,14 @@ Public Class JournalVoucherForm
                 Dim _DebitRate As Decimal = 0
                 If VDataGridView1.Rows(i).Cells(DebitColumn.Index).Value IsNot Nothing Then
                     If VDataGridView1.Rows(i).Cells(DebitColumn.Index).Value.ToString.Trim <> "" Then
-                        ' A rate cell left empty shows "1" through the column's NullValue style,
-                        ' and its value is Nothing, which is taken as 1 here, as Print does.
-                        Dim _Rate As Decimal = If(VDataGridView1.Rows(i).Cells(RateColumn.Index).Value Is Nothing OrElse VDataGridView1.Rows(i).Cells(RateColumn.Index).Value.ToString.Trim = "", 1D, CDec(VDataGridView1.Rows(i).Cells(RateColumn.Index).Value))
+                        Dim _Rate As Decimal = RowRate(VDataGridView1.Rows(i))
                         TotalDebit += CDec(VDataGridView1.Rows(i).Cells(DebitColumn.Index).Value) * _Rate
                     End If
                 End If
 
                 If VDataGridView1.Rows(i).Cells(CreditColumn.Index).Value IsNot Nothing Then
                     If VDataGridView1.Rows(i).Cells(CreditColumn.Index).Value.ToString.Trim <> "" Then
-                        Dim _Rate As Decimal = If(VDataGridView1.Rows(i).Cells(RateColumn.Index).Value Is Nothing OrElse VDataGridView1.Rows(i).Cells(RateColumn.Index).Value.ToString.Trim = "", 1D, CDec(VDataGridView1.Rows(i).Cells(RateColumn.Index).Value))
+                        Dim _Rate As Decimal = RowRate(VDataGridView1.Rows(i))
 
                         TotalCredit += CDec(VDataGridView1.Rows(i).Cells(CreditColumn.Index).Value) * _Rate
                     End If
@@ -390,6 +388,15 @@ Public Class JournalVoucherForm
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' The row's rate. A rate cell left empty shows "1" through the column's NullValue style, and
+    ''' its value, Nothing or blank, is taken as 1, as Print does.
+    ''' </summary>
+    Private Function RowRate(ByVal Row As DataGridViewRow) As Decimal
+        If Row.Cells(RateColumn.Index).Value Is Nothing OrElse Row.Cells(RateColumn.Index).Value.ToString.Trim = "" Then Return 1D
+        Return CDec(Row.Cells(RateColumn.Index).Value)
+    End Function
 
     Private Sub VDataGridView1_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles VDataGridView1.EditingControlShowing
         If TypeOf e.Control Is DataGridViewComboBoxEditingControl Then

@@ -765,8 +765,7 @@ Public Class ReceivedItemsForm
                         VDataGridView1.Rows(e.RowIndex).Cells(PriceColumn.Index).Value = 0
                     Else
                         VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value = Nothing
-                        Dim RemRow As DataGridViewRow = VDataGridView1.CurrentRow
-                        Me.BeginInvoke(New MethodInvoker(Sub() VDataGridView1.Rows.Remove(RemRow)))
+                        Me.BeginInvoke(New Action(Of DataGridViewRow)(AddressOf VDataGridView1.Rows.Remove), VDataGridView1.CurrentRow)
                     End If
 
                 End If

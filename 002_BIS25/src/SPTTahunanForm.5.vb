@@ -267,7 +267,7 @@ Partial Public Class SPTTahunanForm
             If baris.IsNewRow = True Or baris.Cells(DitambahDikurangColumnDataGridViewDenganPerhitunganIsian1771i.Index).Value Is Nothing Then Continue For
             Dim skn1771i As New Spt1771IInherit
             With skn1771i
-                .No = If(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value Is Nothing, "", DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString) & barisTag.ToString
+                .No = Kunci1771I(barisTag)
                 ' Counts the grid rows that are stored. RowEnter uses it to find
                 ' where the newest batch starts.
                 .Jlh = jumlahDisimpan
@@ -279,7 +279,7 @@ Partial Public Class SPTTahunanForm
 
         Dim skn As New ZENTAVIO.SPT1771I
         With skn
-            .No = If(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value Is Nothing, "", DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString) & barisTag.ToString
+            .No = Kunci1771I(barisTag)
             ' The figure that Perhitungan1771I worked out last for this row.
             .Nilai = Nilai1771I(barisTag)
             ' Combo indexes 0 and 1 are stored as codes 1 and 2. With no selection, the property

@@ -458,15 +458,16 @@ Partial Public Class SPTTahunanForm
     Private Sub Simpan1771()
         ' Each pass appends new records and never removes earlier ones, so datanya grows on every
         ' Leave and readers must pick out the latest batch.
+        Dim jumlahDisimpan As Integer = DataGridView1771Ke2.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow AndAlso r.Cells(DikurangiDitambahColumnDataGridView1771Ke2.Index).Value IsNot Nothing)
         For Each x As DataGridViewRow In DataGridView1771Ke2.Rows
             ' Rows with no add/subtract choice are not stored at all.
             If x.IsNewRow Or x.Cells(DikurangiDitambahColumnDataGridView1771Ke2.Index).Value Is Nothing Then Continue For
             Dim lapK As New Spt1771Inherit
             With lapK
-                .No = If(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value Is Nothing, "", DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString) & barisTag.ToString
+                .No = Kunci1771I(barisTag)
                 ' This is the batch size that RowEnter uses to find where the newest save starts.
                 ' It counts only the rows that this loop stores.
-                .Jumlah = DataGridView1771Ke2.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow AndAlso r.Cells(DikurangiDitambahColumnDataGridView1771Ke2.Index).Value IsNot Nothing)
+                .Jumlah = jumlahDisimpan
                 .DitambahDikurang = x.Cells(DikurangiDitambahColumnDataGridView1771Ke2.Index).Value.ToString
                 .Baris = If(x.Cells(BArisColumnDataGridView1771Ke2.Index).Value Is Nothing, "", x.Cells(BArisColumnDataGridView1771Ke2.Index).Value.ToString)
                 .DikaliTarifPs17 = x.Cells(DikaliTarifPPhColumnDataGridView1771Ke2.Index).Value
@@ -487,7 +488,7 @@ Partial Public Class SPTTahunanForm
             ' The key is the text of the No cell at the same row index in the fiscal net income
             ' grid followed by the row index. A Nothing cell contributes an empty string.
             Dim YangDitampilkan = From p As Spt1771Inherit In datanya.OfType(Of Spt1771Inherit)
-                                  Where p.No = If(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value Is Nothing, "", DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(barisTag).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString) & barisTag.ToString
+                                  Where p.No = Kunci1771I(barisTag)
                                 Select p
 
 

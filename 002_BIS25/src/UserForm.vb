@@ -231,17 +231,12 @@ Public Class UserForm
                 RepeatPasswordMultiTypeTextBox.Focus()
                 Exit Sub
             End If
-            If PasswordMultiTypeTextBox.Text <> RepeatPasswordMultiTypeTextBox.Text Then
-                ShowPasswordDifferentWarning()
-                PasswordMultiTypeTextBox.Focus()
-                Exit Sub
-            End If
-        ElseIf PasswordMultiTypeTextBox.Text.Trim <> "" Then
-            If PasswordMultiTypeTextBox.Text <> RepeatPasswordMultiTypeTextBox.Text Then
-                ShowPasswordDifferentWarning()
-                PasswordMultiTypeTextBox.Focus()
-                Exit Sub
-            End If
+        End If
+        ' A typed password, new or changed, must match its repeat.
+        If PasswordMultiTypeTextBox.Text.Trim <> "" AndAlso PasswordMultiTypeTextBox.Text <> RepeatPasswordMultiTypeTextBox.Text Then
+            ShowPasswordDifferentWarning()
+            PasswordMultiTypeTextBox.Focus()
+            Exit Sub
         End If
 
         If RoleMultiColumnComboBox.SelectedValue Is Nothing Then
