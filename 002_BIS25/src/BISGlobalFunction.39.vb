@@ -44,7 +44,7 @@ Partial Public Class BISGlobalFunction
                 ' When several windows match, only the first one in OpenForms order is reused.
                 Dim TargetForm As AdjustmentForm = Exist.ToList()(0)
                 Dim ExistTab = From c In MainForm.TabControl1.TabPages
-                               Where c Is TargetForm.Parent
+                               Where c.Form Is TargetForm
                                Select c
 
                 ' When the tab query finds a tab, the form is selected through the main tab
@@ -101,7 +101,7 @@ Partial Public Class BISGlobalFunction
             If Exist.Count > 0 Then
                 Dim TargetForm As RoomForm = Exist.ToList()(0)
                 Dim ExistTab = From c In MainForm.TabControl1.TabPages
-                               Where c Is TargetForm.Parent
+                               Where c.Form Is TargetForm
                                Select c
 
                 If ExistTab.Count > 0 Then
@@ -152,7 +152,7 @@ Partial Public Class BISGlobalFunction
             If Exist.Count > 0 Then
                 Dim TargetForm As NewsForm = Exist.ToList()(0)
                 Dim ExistTab = From c In MainForm.TabControl1.TabPages
-                               Where c Is TargetForm.Parent
+                               Where c.Form Is TargetForm
                                Select c
 
                 If ExistTab.Count > 0 Then

@@ -44,8 +44,6 @@ Public Class CollectorTabPage : Implements TabPageInterface
         Me.Dispose()
     End Sub
 
-    Private Sub MembersTabPage_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-    End Sub
     Private Sub MembersTabPage_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
         SetInfo()
     End Sub

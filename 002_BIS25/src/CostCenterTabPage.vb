@@ -40,9 +40,6 @@ Partial Public Class CostCenterTabPage
         Me.Dispose()
     End Sub
 
-    Private Sub CostCenterTabPage_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-    End Sub
-
     Public Sub Filter() Implements TabPageInterface.Filter
         ' This setting decides whether a search reloads from the database or only filters the rows
         ' already loaded.

@@ -324,12 +324,9 @@ Partial Public Class Query
                     Row(Dtbranch(a).BranchName) = nominal
 
                     akumulasi += nominal
-                    ' Total is rewritten after each branch, so the last write holds the full sum:
-                    ' head office 100 with branches 30 and 20 gives 150. With no branches it is
-                    ' written after the loop.
-                    Row("Total") = akumulasi
 
                 Next
+                ' Total is the head office value, when pusat is set, plus all branches.
                 Row("Total") = akumulasi
 
                 Dt.Rows.Add(Row)
@@ -395,11 +392,9 @@ Partial Public Class Query
                     Row(Dtbranch(a).BranchName) = nominal
 
                     akumulasi += nominal
-                    ' The last write holds head office plus all branches. With no branches it is
-                    ' written after the loop.
-                    Row("Total") = akumulasi
 
                 Next
+                ' Total is the head office value, when pusat is set, plus all branches.
                 Row("Total") = akumulasi
 
                 Dt.Rows.Add(Row)

@@ -168,10 +168,6 @@ Namespace AlriVio
                     If oJson.errors Is Nothing AndAlso oJson.Message Is Nothing AndAlso oJson.Success Is Nothing Then
                         oJson.errors = sTmp
                     End If
-                    reader.Close()
-                    dataStream.Close()
-                    response.Close()
-
                     Return oJson
                 End Using
             End Using
