@@ -183,14 +183,14 @@ Public Class FilterReportForm2
             Me.DialogResult = Windows.Forms.DialogResult.OK
             If IsPrint Then
                 frm.PrintReport()
-                frm.Dispose()
-                rep.Dispose()
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
             ElseIf IsSave Then
                 frm.ExportReport()
+                Me.DialogResult = Windows.Forms.DialogResult.Yes
+            End If
+            If Not IsPreview Then
                 frm.Dispose()
                 rep.Dispose()
-                Me.DialogResult = Windows.Forms.DialogResult.Yes
             End If
             ' Closing raises FormClosing, which disposes this dialog. The ReportForm in FormResult
             ' is a separate object.

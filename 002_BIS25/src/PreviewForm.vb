@@ -104,11 +104,7 @@ Public Class PreviewForm
 
     Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
         ' The saved picture is the frame Capture last showed, or a frame taken here if none.
-        If Not _Captured Then
-            PictureBox1.Image = WebCam.CaptureImage()
-            WebCam.StopPreview()
-            _Captured = True
-        End If
+        If Not _Captured Then NextButton_Click(sender, e)
         Dim saveFileDialog1 As New SaveFileDialog()
         Try
             saveFileDialog1.Filter = "Image File (*.jpg)|*.jpg"
