@@ -17,15 +17,12 @@ Public Class AdvanceReportDateFilterTests
         Return False
     End Function
 
-    <Theory>
-    <InlineData(Query.EnumSelectInheritType.SalesInherit, "SalesDate")>
-    <InlineData(Query.EnumSelectInheritType.WorkOrderInherit, "StartDate")>
-    <InlineData(Query.EnumSelectInheritType.TicketHistoryView, "RefDate")>
-    <InlineData(Query.EnumSelectInheritType.ChangeSNDetailInherit, "ChangeSNDate")>
-    Public Sub ReportOfAQueryIsLimitedToTheDateRangeOnItsDateColumn(QueryID As Query.EnumSelectInheritType, Column As String)
+    ''' <summary>The condition AdvanceReportForm.RefreshData asks Query.SelectInherit for, for QueryID over January 2026, for a
+    ''' user who sees all data.</summary>
+    Private Shared Function ConditionAsked(QueryID As Query.EnumSelectInheritType) As String
         Dim SQL = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), Query)
         Dim Role = SQL.LoginRole
-        SQL.LoginRole = New ZENTAVIO.Role With {.FilterSalesMethodNo = 1, .FilterCustomerMethodNo = 1, .FilterProductMethodNo = 1, .FilterSupplierMethodNo = 1, .FilterAccountMethodNo = 1}
+        SQL.LoginRole = AllData
         Asked = Nothing
         Dim Patches As New Harmony("BIS25Tests.AdvanceReportDateFilter")
         Try
@@ -42,8 +39,18 @@ Public Class AdvanceReportDateFilterTests
             Patches.UnpatchAll("BIS25Tests.AdvanceReportDateFilter")
             SQL.LoginRole = Role
         End Try
+        Return Asked
+    End Function
+
+    <Theory>
+    <InlineData(Query.EnumSelectInheritType.SalesInherit, "SalesDate")>
+    <InlineData(Query.EnumSelectInheritType.WorkOrderInherit, "StartDate")>
+    <InlineData(Query.EnumSelectInheritType.TicketHistoryView, "RefDate")>
+    <InlineData(Query.EnumSelectInheritType.ChangeSNDetailInherit, "ChangeSNDate")>
+    Public Sub ReportOfAQueryIsLimitedToTheDateRangeOnItsDateColumn(QueryID As Query.EnumSelectInheritType, Column As String)
+        Dim Condition = ConditionAsked(QueryID)
         Dim From = #1/1/2026#.ToString(MySettings.InternationalDateFormat), Until = #1/31/2026#.ToString(MySettings.InternationalDateFormat)
-        Assert.Matches($"(?i)^ WHERE\W+(Cast\W+)?{Column}\W*(AS Date\W+)?>= ?'{From}' AND\W+(Cast\W+)?{Column}\W*(AS Date\W+)?<= ?'{Until}'\W*$", Asked)
+        Assert.Matches($"(?i)^ WHERE\W+(Cast\W+)?{Column}\W*(AS Date\W+)?>= ?'{From}' AND\W+(Cast\W+)?{Column}\W*(AS Date\W+)?<= ?'{Until}'\W*$", Condition)
     End Sub
 
     Private Shared Sent As List(Of String)
@@ -146,24 +153,7 @@ Public Class AdvanceReportDateFilterTests
     ''' <summary>The listing of price schedules in effect over a range keeps a schedule that runs from before the range to after it.</summary>
     <Fact>
     Public Sub EffectiveListingKeepsAScheduleSpanningTheRange()
-        Dim SQL = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), Query)
-        Dim Role = SQL.LoginRole
-        SQL.LoginRole = AllData
-        Asked = Nothing
-        Dim Patches As New Harmony("BIS25Tests.AdvanceReportEffective")
-        Try
-            Patches.Patch(GetType(Query).GetMethods.Single(Function(M) M.Name = "SelectInherit" AndAlso Not M.IsGenericMethod AndAlso M.GetParameters.Length = 3 AndAlso M.GetParameters()(2).ParameterType Is GetType(Boolean)), New HarmonyMethod(GetType(AdvanceReportDateFilterTests), NameOf(Inherit)))
-            Using f As New BIS25.AdvanceReportForm
-                Dim Handle = Part(Of Control)(f, "GridControl1").Handle
-                f.QueryID = Query.EnumSelectInheritType.OnTimeEffectiveListing
-                f.FromDate = #1/1/2026#
-                f.Todate = #1/31/2026#
-                f.RefreshData()
-            End Using
-        Finally
-            Patches.UnpatchAll("BIS25Tests.AdvanceReportEffective")
-            SQL.LoginRole = Role
-        End Try
+        Dim Condition = ConditionAsked(Query.EnumSelectInheritType.OnTimeEffectiveListing)
         ' The condition asked for, run on the stored schedules: one from December to February, one in March.
         Dim Schedules As New DataTable
         Schedules.Columns.Add("No", GetType(Integer))
@@ -171,7 +161,7 @@ Public Class AdvanceReportDateFilterTests
         Schedules.Columns.Add("ToDate", GetType(Date))
         Schedules.Rows.Add(1, #12/1/2025#, #2/28/2026#)
         Schedules.Rows.Add(2, #3/1/2026#, #3/31/2026#)
-        Dim Kept = Schedules.Select(Regex.Replace(Asked, "^\s*WHERE\s+", "", RegexOptions.IgnoreCase))
+        Dim Kept = Schedules.Select(Regex.Replace(Condition, "^\s*WHERE\s+", "", RegexOptions.IgnoreCase))
         Assert.Equal(1, CInt(Assert.Single(Kept)("No")))
     End Sub
 End Class

@@ -6,7 +6,6 @@ Imports Xunit
 ''' <summary>A blank optional cell of a customer's contacts or a supplier's bank rows is saved as an empty text, since its
 ''' column takes no NULL.</summary>
 Public Class BlankOptionalCellsTests
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
     Private Shared Rows As IEnumerable(Of Object)
 
     ''' <summary>Query.SaveCustomer: the contacts it is handed.</summary>
@@ -28,17 +27,6 @@ Public Class BlankOptionalCellsTests
         __result = "NO00000001"
         Return False
     End Function
-
-    Private Shared Function Part(Of T)(owner As Object, name As String) As T
-        Return CType(owner.GetType().GetProperty(name, Flags).GetValue(owner), T)
-    End Function
-
-    Private Shared Sub Choose(f As Form, name As String, member As String, item As Object)
-        Dim combo = Part(Of ComboBox)(f, name)
-        combo.ValueMember = member
-        combo.DataSource = New List(Of Object) From {item}
-        combo.SelectedIndex = 0
-    End Sub
 
     ''' <summary>Fills the form's ID, name, currency and terms and one grid row whose Cell holds Value, runs its Save with Save
     ''' standing in for the query's, and gives the single row that save was handed, whose NOT NULL columns must hold a value.</summary>

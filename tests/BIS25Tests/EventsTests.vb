@@ -60,4 +60,12 @@ Friend Module FormParts
         Dim p = owner.GetType().GetProperty(name, flags)
         Return CType(If(p IsNot Nothing, p.GetValue(owner), owner.GetType().GetField(name, flags).GetValue(owner)), T)
     End Function
+
+    ''' <summary>Binds the form's combo box to the one item and selects it, as a user's pick does.</summary>
+    Sub Choose(f As Form, name As String, member As String, item As Object)
+        Dim combo = Part(Of ComboBox)(f, name)
+        combo.ValueMember = member
+        combo.DataSource = New List(Of Object) From {item}
+        combo.SelectedIndex = 0
+    End Sub
 End Module

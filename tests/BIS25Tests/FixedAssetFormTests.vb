@@ -19,13 +19,6 @@ Public Class FixedAssetFormTests
         Return False
     End Function
 
-    Private Shared Sub Choose(f As Form, name As String, member As String, item As Object)
-        Dim combo = Part(Of ComboBox)(f, name)
-        combo.ValueMember = member
-        combo.DataSource = New List(Of Object) From {item}
-        combo.SelectedIndex = 0
-    End Sub
-
     ''' <summary>An asset on method 1 (No Depreciation, MasterDefault.sql) has no schedule, which Save itself requires of it:
     ''' it is saved with none, and no warning is shown.</summary>
     <Fact>

@@ -22,13 +22,6 @@ Public Class RecurringInvoiceTests
         Return False
     End Function
 
-    Private Shared Sub Choose(f As Form, name As String, member As String, item As Object)
-        Dim combo = Part(Of ComboBox)(f, name)
-        combo.ValueMember = member
-        combo.DataSource = New List(Of Object) From {item}
-        combo.SelectedIndex = 0
-    End Sub
-
     ''' <summary>An invoice of one service: an ordinary one gives no days, so the invoice is saved with no RecurringValue or
     ''' RecurringDate and is not among the Recurring Invoice reminders; a package of 30 active days, sold 30 days ago, gives
     ''' the invoice a RecurringDate of today, and the reminder lists it on that date.</summary>
