@@ -60,14 +60,16 @@ Public Class MyComputer
     ''' </summary>
     Private Shared Function RunQuery(ByVal tableName As String, ByVal MethodName As String) As String
         Try
-            Dim oMs As New System.Management.ManagementObjectSearcher("Select * from Win32_" & tableName)
-            Dim oReturnCollection As ManagementObjectCollection = oMs.Get
-            For Each oReturn As ManagementObject In oReturnCollection
-                ' Only the first instance is read, so other processors, boards or disks are
-                ' ignored. A null property makes ToString throw, and the Catch turns that into an
-                ' empty string.
-                Return oReturn.Item(MethodName).ToString
-            Next
+            Using oMs As New System.Management.ManagementObjectSearcher("Select * from Win32_" & tableName)
+                Using oReturnCollection As ManagementObjectCollection = oMs.Get
+                    For Each oReturn As ManagementObject In oReturnCollection
+                        ' Only the first instance is read, so other processors, boards or disks are
+                        ' ignored. A null property makes ToString throw, and the Catch turns that into an
+                        ' empty string.
+                        Return oReturn.Item(MethodName).ToString
+                    Next
+                End Using
+            End Using
         Catch
             Return ""
         End Try
@@ -81,31 +83,34 @@ Public Class MyComputer
     Public Shared Function GetSerialNumber(ByVal DriveLetter As String) As String
         Dim ReturnText As String = ""
         'get physical disk object that is the first part of the path
-        Dim dsk As New Management.ManagementObject("Win32_LogicalDisk.DeviceID='" & DriveLetter.TrimEnd("\"c) & "'")
-        Dim related = dsk.GetRelated("Win32_DiskPartition")
-        'enumerate partitions
-        For Each partition _
-          As Management.ManagementObject In related
-            'get drives  from the partition
-            Dim pSet As Management.ManagementObjectCollection =
-              partition.GetRelated("Win32_DiskDrive")
-            'enum the disks
-            For Each disk _
-              As Management.ManagementObject In pSet
-                Dim Drive As String = disk("PnPDeviceID").ToString()
-                If Not Drive.StartsWith("USBSTOR") Then
-                    'not a USB disk
-                    Throw New ApplicationException(
-                      DriveLetter & " doesn't appear to be USB Device")
-                Else
-                    Dim Parts As String() = Drive.Split("\&".ToCharArray)
-                    ' Takes the second-to-last of the pieces split on '\' and '&'. For example,
-                    ' "USBSTOR\DISK&VEN_A&PROD_B\1234&0" yields "1234". If several disks are
-                    ' found, the last one wins.
-                    ReturnText = Parts(Parts.Length - 2)
-                End If
-            Next
-        Next
+        Using dsk As New Management.ManagementObject("Win32_LogicalDisk.DeviceID='" & DriveLetter.TrimEnd("\"c) & "'")
+            Using related = dsk.GetRelated("Win32_DiskPartition")
+                'enumerate partitions
+                For Each partition _
+                  As Management.ManagementObject In related
+                    'get drives  from the partition
+                    Using pSet As Management.ManagementObjectCollection =
+                      partition.GetRelated("Win32_DiskDrive")
+                        'enum the disks
+                        For Each disk _
+                          As Management.ManagementObject In pSet
+                            Dim Drive As String = disk("PnPDeviceID").ToString()
+                            If Not Drive.StartsWith("USBSTOR") Then
+                                'not a USB disk
+                                Throw New ApplicationException(
+                                  DriveLetter & " doesn't appear to be USB Device")
+                            Else
+                                Dim Parts As String() = Drive.Split("\&".ToCharArray)
+                                ' Takes the second-to-last of the pieces split on '\' and '&'. For example,
+                                ' "USBSTOR\DISK&VEN_A&PROD_B\1234&0" yields "1234". If several disks are
+                                ' found, the last one wins.
+                                ReturnText = Parts(Parts.Length - 2)
+                            End If
+                        Next
+                    End Using
+                Next
+            End Using
+        End Using
         Return ReturnText
     End Function
 
@@ -143,80 +148,96 @@ Public Class MyComputer
         Dim query As New SelectQuery("Win32_SerialPort")
         Dim search As ManagementObjectSearcher
         search = New ManagementObjectSearcher(query)
-        For Each info As ManagementObject In search.Get()
-            Dim com As String = info("DeviceID").ToString
-            If Devices.Where(Function(p) p.PortName.ToUpper = com.ToUpper).Count = 0 Then
-                Dim oDevice As New DeviceInfo
-                oDevice.PortName = info("DeviceID").ToString.ToUpper
-                oDevice.Caption = info("Name").ToString
-                oDevice.Description = info("Description").ToString
-                Devices.Add(oDevice)
-            Else
-                With Devices.Where(Function(p) p.PortName.ToUpper = com.ToUpper).ToList()(0)
-                    .PortName = info("DeviceID").ToString.ToUpper
-                    .Caption = info("Name").ToString
-                    .Description = info("Description").ToString
-                End With
-            End If
-        Next
+        Using search
+            Using results = search.Get()
+                For Each info As ManagementObject In results
+                    Dim com As String = info("DeviceID").ToString
+                    If Devices.Where(Function(p) p.PortName.ToUpper = com.ToUpper).Count = 0 Then
+                        Dim oDevice As New DeviceInfo
+                        oDevice.PortName = info("DeviceID").ToString.ToUpper
+                        oDevice.Caption = info("Name").ToString
+                        oDevice.Description = info("Description").ToString
+                        Devices.Add(oDevice)
+                    Else
+                        With Devices.Where(Function(p) p.PortName.ToUpper = com.ToUpper).ToList()(0)
+                            .PortName = info("DeviceID").ToString.ToUpper
+                            .Caption = info("Name").ToString
+                            .Description = info("Description").ToString
+                        End With
+                    End If
+                Next
+            End Using
+        End Using
 
         search = New ManagementObjectSearcher("root\WMI", "SELECT * FROM MSSerial_PortName")
-        For Each info As ManagementObject In search.Get()
-            Dim com As String = info("PortName").ToString.ToUpper
-            If Devices.Where(Function(p) p.PortName.ToUpper = com.ToUpper).Count = 0 Then
-                Dim oDevice As New DeviceInfo
-                oDevice.PortName = info("PortName").ToString.ToUpper
-                oDevice.Caption = info("InstanceName").ToString
-                ' Description holds the Active flag as text, e.g. "True".
-                oDevice.Description = info("Active").ToString
-                Devices.Add(oDevice)
-            Else
-                With Devices.Where(Function(p) p.PortName.ToUpper = com.ToUpper).ToList()(0)
-                    .PortName = info("PortName").ToString.ToUpper
-                    .Caption = info("InstanceName").ToString
-                    .Description = info("Active").ToString
-                End With
-            End If
-        Next
+        Using search
+            Using results = search.Get()
+                For Each info As ManagementObject In results
+                    Dim com As String = info("PortName").ToString.ToUpper
+                    If Devices.Where(Function(p) p.PortName.ToUpper = com.ToUpper).Count = 0 Then
+                        Dim oDevice As New DeviceInfo
+                        oDevice.PortName = info("PortName").ToString.ToUpper
+                        oDevice.Caption = info("InstanceName").ToString
+                        ' Description holds the Active flag as text, e.g. "True".
+                        oDevice.Description = info("Active").ToString
+                        Devices.Add(oDevice)
+                    Else
+                        With Devices.Where(Function(p) p.PortName.ToUpper = com.ToUpper).ToList()(0)
+                            .PortName = info("PortName").ToString.ToUpper
+                            .Caption = info("InstanceName").ToString
+                            .Description = info("Active").ToString
+                        End With
+                    End If
+                Next
+            End Using
+        End Using
 
         Dim Query1 As String = "SELECT * FROM Win32_POTSModem WHERE Status = 'OK'"
         search = New ManagementObjectSearcher(Query1)
-        For Each info As ManagementObject In search.Get()
-            Dim CommPort As String = info("AttachedTo").ToString.ToUpper
-            ' CommPort is already upper-cased, so only the stored name needs ToUpper.
-            If Devices.Where(Function(p) p.PortName.ToUpper = CommPort).Count = 0 Then
-                Dim oDevice As New DeviceInfo
-                oDevice.PortName = info("AttachedTo").ToString.ToUpper
-                oDevice.Caption = info("Name").ToString
-                oDevice.Description = info("Description").ToString
-                Devices.Add(oDevice)
-            Else
-                With Devices.Where(Function(p) p.PortName.ToUpper = CommPort).ToList()(0)
-                    .PortName = info("AttachedTo").ToString.ToUpper
-                    .Caption = info("Name").ToString
-                    .Description = info("Description").ToString
-                End With
-            End If
-        Next
+        Using search
+            Using results = search.Get()
+                For Each info As ManagementObject In results
+                    Dim CommPort As String = info("AttachedTo").ToString.ToUpper
+                    ' CommPort is already upper-cased, so only the stored name needs ToUpper.
+                    If Devices.Where(Function(p) p.PortName.ToUpper = CommPort).Count = 0 Then
+                        Dim oDevice As New DeviceInfo
+                        oDevice.PortName = info("AttachedTo").ToString.ToUpper
+                        oDevice.Caption = info("Name").ToString
+                        oDevice.Description = info("Description").ToString
+                        Devices.Add(oDevice)
+                    Else
+                        With Devices.Where(Function(p) p.PortName.ToUpper = CommPort).ToList()(0)
+                            .PortName = info("AttachedTo").ToString.ToUpper
+                            .Caption = info("Name").ToString
+                            .Description = info("Description").ToString
+                        End With
+                    End If
+                Next
+            End Using
+        End Using
 
         Dim Query2 As String = "SELECT * FROM Win32_SerialPort Where Status='OK'"
         search = New ManagementObjectSearcher(Query2)
-        For Each info As ManagementObject In search.Get()
-            Dim CommPort As String = info("DeviceID").ToString.ToUpper
-            If Devices.Where(Function(p) p.PortName.ToUpper = CommPort).Count = 0 Then
-                Dim oDevice As New DeviceInfo
-                oDevice.PortName = info("DeviceID").ToString.ToUpper
-                oDevice.Caption = info("Caption").ToString
-                oDevice.Description = info("Description").ToString
-                Devices.Add(oDevice)
-            Else
-                With Devices.Where(Function(p) p.PortName.ToUpper = CommPort).ToList()(0)
-                    .PortName = info("DeviceID").ToString.ToUpper
-                    .Caption = info("Caption").ToString
-                    .Description = info("Description").ToString
-                End With
-            End If
-        Next
+        Using search
+            Using results = search.Get()
+                For Each info As ManagementObject In results
+                    Dim CommPort As String = info("DeviceID").ToString.ToUpper
+                    If Devices.Where(Function(p) p.PortName.ToUpper = CommPort).Count = 0 Then
+                        Dim oDevice As New DeviceInfo
+                        oDevice.PortName = info("DeviceID").ToString.ToUpper
+                        oDevice.Caption = info("Caption").ToString
+                        oDevice.Description = info("Description").ToString
+                        Devices.Add(oDevice)
+                    Else
+                        With Devices.Where(Function(p) p.PortName.ToUpper = CommPort).ToList()(0)
+                            .PortName = info("DeviceID").ToString.ToUpper
+                            .Caption = info("Caption").ToString
+                            .Description = info("Description").ToString
+                        End With
+                    End If
+                Next
+            End Using
+        End Using
         Return Devices
     End Function
 
