@@ -15,11 +15,11 @@ Public Class AppSessionInherit
     Public Overrides Sub Send(data() As Byte, offset As Integer, length As Integer)
         Dim Header As Byte()
         Header = BitConverter.GetBytes(length)
-        Dim sendByte As List(Of Byte) = data.ToList
+        Dim sendByte As List(Of Byte) = data.Skip(offset).Take(length).ToList
         sendByte.InsertRange(0, Header)
         sendByte.Insert(0, HeaderByte(0))
         Dim newSendByte As Byte() = sendByte.ToArray
-        MyBase.Send(newSendByte, offset, newSendByte.Length)
+        MyBase.Send(newSendByte, 0, newSendByte.Length)
 
         sendByte = Nothing
         Header = Nothing
