@@ -31,6 +31,14 @@ Public Class FilterTests
         Assert.Equal(one.Length, rest)
         Assert.Equal("one", filter.Filter(both, two.Length, rest, True, rest).Message.MessageText)
         Assert.Equal(0, rest)
+
+        ' a frame split inside its header, in two chunks shorter than the header
+        Assert.Null(filter.Filter(one, 0, 3, True, rest))
+        Assert.Null(filter.Filter(one, 3, 1, True, rest))
+        Assert.Equal(0, rest)
+        Assert.Equal(4, filter.LeftBufferSize)
+        Assert.Equal("one", filter.Filter(one, 4, one.Length - 4, True, rest).Message.MessageText)
+        Assert.Equal(0, rest)
     End Sub
 
     <Fact>
@@ -40,9 +48,6 @@ Public Class FilterTests
         Assert.Null(filter.Filter(noHeader, 0, noHeader.Length, True, rest))
         Assert.Equal(0, rest)
         Assert.Equal(0, filter.LeftBufferSize)
-
-        Assert.Null(filter.Filter(New Byte() {35, 1, 0}, 0, 3, True, rest))
-        Assert.Equal(0, rest)
 
         ' a frame of length 0 is skipped, and what follows it is read
         Dim empty = New Byte() {35, 0, 0, 0, 0}.Concat(Frame("after")).ToArray()

@@ -33,8 +33,10 @@ Public Class ReceiverFilterInherit
             End If
             Array.Copy(readBuffer, offset, _inTemp, Me._bufferLastOffset, length)
 
-            If length < SkipLength Then
-                Reset()
+            If length + Me._leftBufferSize < SkipLength Then
+                Me._leftBufferSize = Me._leftBufferSize + length
+                ReDim Me._RemainByte(Me._leftBufferSize)
+                Array.Copy(_inTemp, Me._RemainByte, Me._leftBufferSize)
                 rest = 0
                 Return Nothing
             End If
@@ -103,6 +105,8 @@ Public Class ReceiverFilterInherit
             End If
 
         Catch ex As Exception
+            Reset()
+            rest = 0
             Return Nothing
         End Try
 
