@@ -503,7 +503,7 @@ Public Class Client
                     _inputBuffer = Nothing
                     readBuffer = Nothing
                 Catch ex As Exception
-
+                    Reset()
                     RaiseEvent ProtocolErrorEventhandler(Me, New ProtocolErrorEventArgs(ex))
                 End Try
             End SyncLock
@@ -519,10 +519,16 @@ Public Class Client
             _bufferLastOffset = _leftBufferSize
         End If
         Array.Copy(readBuffer, offset, _TotalBuffer, _bufferLastOffset, length)
-        If length < GlobalModule.SkipLength Then
+        If length + _leftBufferSize < GlobalModule.SkipLength Then
+            If _TotalBuffer(0) = GlobalModule.HeaderByte(0) Then '' Keep The Start Of A Frame
+                _leftBufferSize += length
+                _RemainByte = New Byte(_leftBufferSize) {}
+                Array.Copy(_TotalBuffer, _RemainByte, _leftBufferSize)
+            Else
+                Reset() '' Reject 
+            End If
             rest = 0
             _TotalBuffer = Nothing
-            Reset() '' Reject 
             Return Nothing
 
         End If
