@@ -33,10 +33,10 @@ Public Class Form1
                         If Strings.Left(f.Name, 3) = "tmp" Then
                             ' The old file is deleted first, because the rename below would fail
                             ' if the target name already existed.
-                            If My.Computer.FileSystem.FileExists(f.Name.Replace("tmp", "")) Then My.Computer.FileSystem.DeleteFile(f.Name.Replace("tmp", ""))
+                            If My.Computer.FileSystem.FileExists(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", ""))) Then My.Computer.FileSystem.DeleteFile(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", "")))
                             ' Replace strips every "tmp" in the name, not only the prefix:
                             ' "tmpCore.dll" becomes "Core.dll", and "tmpatmp.dll" becomes "a.dll".
-                            My.Computer.FileSystem.RenameFile(f.Name, f.Name.Replace("tmp", ""))
+                            My.Computer.FileSystem.RenameFile(f.FullName, f.Name.Replace("tmp", ""))
                         End If
 
                     End If
@@ -53,11 +53,11 @@ Public Class Form1
                         'pass
                     Else
                         If Strings.Left(f.Name, 3) = "tmp" Then
-                            If My.Computer.FileSystem.FileExists(f.Name.Replace("tmp", "")) Then My.Computer.FileSystem.DeleteFile(f.Name.Replace("tmp", ""))
-                            My.Computer.FileSystem.RenameFile(f.Name, f.Name.Replace("tmp", ""))
+                            If My.Computer.FileSystem.FileExists(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", ""))) Then My.Computer.FileSystem.DeleteFile(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", "")))
+                            My.Computer.FileSystem.RenameFile(f.FullName, f.Name.Replace("tmp", ""))
                             ' Pictures are renamed in place first and then moved into the Icon
                             ' subfolder, and any copy already there is overwritten.
-                            My.Computer.FileSystem.MoveFile(f.Name.Replace("tmp", ""), f.DirectoryName & "\" & "Icon" & "\" & f.Name.Replace("tmp", ""), True)
+                            My.Computer.FileSystem.MoveFile(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", "")), f.DirectoryName & "\" & "Icon" & "\" & f.Name.Replace("tmp", ""), True)
                         End If
 
                     End If
@@ -74,9 +74,9 @@ Public Class Form1
                         'pass
                     Else
                         If Strings.Left(f.Name, 3) = "tmp" Then
-                            If My.Computer.FileSystem.FileExists(f.Name.Replace("tmp", "")) Then My.Computer.FileSystem.DeleteFile(f.Name.Replace("tmp", ""))
-                            My.Computer.FileSystem.RenameFile(f.Name, f.Name.Replace("tmp", ""))
-                            My.Computer.FileSystem.MoveFile(f.Name.Replace("tmp", ""), f.DirectoryName & "\" & "Icon" & "\" & f.Name.Replace("tmp", ""), True)
+                            If My.Computer.FileSystem.FileExists(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", ""))) Then My.Computer.FileSystem.DeleteFile(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", "")))
+                            My.Computer.FileSystem.RenameFile(f.FullName, f.Name.Replace("tmp", ""))
+                            My.Computer.FileSystem.MoveFile(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", "")), f.DirectoryName & "\" & "Icon" & "\" & f.Name.Replace("tmp", ""), True)
                         End If
 
                     End If
@@ -93,9 +93,9 @@ Public Class Form1
                         'pass
                     Else
                         If Strings.Left(f.Name, 3) = "tmp" Then
-                            If My.Computer.FileSystem.FileExists(f.Name.Replace("tmp", "")) Then My.Computer.FileSystem.DeleteFile(f.Name.Replace("tmp", ""))
-                            My.Computer.FileSystem.RenameFile(f.Name, f.Name.Replace("tmp", ""))
-                            My.Computer.FileSystem.MoveFile(f.Name.Replace("tmp", ""), f.DirectoryName & "\" & "Icon" & "\" & f.Name.Replace("tmp", ""), True)
+                            If My.Computer.FileSystem.FileExists(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", ""))) Then My.Computer.FileSystem.DeleteFile(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", "")))
+                            My.Computer.FileSystem.RenameFile(f.FullName, f.Name.Replace("tmp", ""))
+                            My.Computer.FileSystem.MoveFile(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", "")), f.DirectoryName & "\" & "Icon" & "\" & f.Name.Replace("tmp", ""), True)
                         End If
 
                     End If
@@ -114,9 +114,9 @@ Public Class Form1
                     Else
                         If Strings.Left(f.Name, 3) = "tmp" Then
 
-                            If My.Computer.FileSystem.FileExists(f.Name.Replace("tmp", "")) Then My.Computer.FileSystem.DeleteFile(f.Name.Replace("tmp", ""))
-                            My.Computer.FileSystem.RenameFile(f.Name, f.Name.Replace("tmp", ""))
-                            My.Computer.FileSystem.MoveFile(f.Name.Replace("tmp", ""), f.DirectoryName & "\" & "Icon" & "\" & f.Name.Replace("tmp", ""), True)
+                            If My.Computer.FileSystem.FileExists(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", ""))) Then My.Computer.FileSystem.DeleteFile(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", "")))
+                            My.Computer.FileSystem.RenameFile(f.FullName, f.Name.Replace("tmp", ""))
+                            My.Computer.FileSystem.MoveFile(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", "")), f.DirectoryName & "\" & "Icon" & "\" & f.Name.Replace("tmp", ""), True)
 
                         End If
 
@@ -138,12 +138,12 @@ Public Class Form1
                         'pass
                     Else
                         If Strings.Left(f.Name, 3) = "tmp" Then
-                            If My.Computer.FileSystem.FileExists(f.Name.Replace("tmp", "")) Then My.Computer.FileSystem.DeleteFile(f.Name.Replace("tmp", ""))
-                            My.Computer.FileSystem.RenameFile(f.Name, f.Name.Replace("tmp", ""))
+                            If My.Computer.FileSystem.FileExists(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", ""))) Then My.Computer.FileSystem.DeleteFile(Path.Combine(f.DirectoryName, f.Name.Replace("tmp", "")))
+                            My.Computer.FileSystem.RenameFile(f.FullName, f.Name.Replace("tmp", ""))
                             If f.Extension.ToUpper = ".EXE" Then
                                 ' Only the last renamed executable in the listing is kept for the
                                 ' restart.
-                                exe = f.Name.Replace("tmp", "")
+                                exe = Path.Combine(f.DirectoryName, f.Name.Replace("tmp", ""))
 
                             Else
                             End If

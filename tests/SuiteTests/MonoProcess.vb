@@ -16,9 +16,9 @@ Public Module MonoProcess
         Return folder
     End Function
 
-    Public Function Start(folder As String, exe As String, arguments As String) As Process
+    Public Function Start(folder As String, exe As String, arguments As String, Optional workingDirectory As String = Nothing) As Process
         Dim info As New ProcessStartInfo("mono", """" & Path.Combine(folder, exe) & """ " & arguments)
-        info.WorkingDirectory = folder
+        info.WorkingDirectory = If(workingDirectory, folder)
         info.UseShellExecute = False
         info.RedirectStandardInput = True
         info.RedirectStandardOutput = True

@@ -11,14 +11,18 @@ Public Class UpdaterTests
         Return folder
     End Function
 
-    <Fact>
-    Public Sub WithSwitchRenamesDownloadsAndStartsTheNewProgram()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub WithSwitchRenamesDownloadsAndStartsTheNewProgram(startedElsewhere As Boolean)
         Dim folder = InstallUpdater()
+        ' BIS25 starts the updater by its full path, so it keeps the working directory BIS25 had.
+        Dim workingDirectory = If(startedElsewhere, NewFolder(), folder)
         ' The downloaded program is the licence manager, so its start can be seen on its port.
         File.Copy(Path.Combine(BuildFolder, "ZendeRix.exe"), Path.Combine(folder, "tmpZendeRix.exe"))
         File.Copy(Path.Combine(BuildFolder, "LicenseManager.dll"), Path.Combine(folder, "LicenseManager.dll"))
         File.WriteAllText(Path.Combine(folder, "CustomerID.txt"), "TEST")
-        Dim updater = Start(folder, "Updater.exe", "xhasd123")
+        Dim updater = Start(folder, "Updater.exe", "xhasd123", workingDirectory)
         Try
             ' Answer the message box the way a user does.
             Assert.True(WaitFor(Function() Shell("xdotool search --name '^Updater$'").Trim <> "", 30), "no message box")
@@ -32,8 +36,8 @@ Public Class UpdaterTests
             Assert.Equal(2, ZendeRixTests.RequestLicense("00000000-1111-2222-3333-444444444444").Length)
         Finally
             If Not updater.HasExited Then updater.Kill()
-            ' The restarted program runs in the folder: end it.
-            Shell("for p in $(pgrep mono); do [ ""$(readlink /proc/$p/cwd)"" = '" & folder & "' ] && kill $p; done")
+            ' The restarted program runs in the updater's working directory: end it.
+            Shell("for p in $(pgrep mono); do [ ""$(readlink /proc/$p/cwd)"" = '" & workingDirectory & "' ] && kill $p; done")
         End Try
     End Sub
 
