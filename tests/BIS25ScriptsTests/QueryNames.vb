@@ -40,7 +40,7 @@ Public Class QueryNames
     End Function
 
     ''' <summary>
-    ''' Checks one QueryText as GetXMLQuery (Query.101.vb) hands it out: #lock# removed or made an XLOCK hint, both of
+    ''' Checks one QueryText as GetXMLQuery (Query.XMLQuery.vb) hands it out: #lock# removed or made an XLOCK hint, both of
     ''' which must parse. A text mark (one the callers replace, or GetXMLQuery's pivot column list @PivotTbl) stands where
     ''' its caller puts SQL: the row must parse with the marks as they are (values), or with each @where... mark left out
     ''' (a WHERE clause that may be empty; after WHERE, AND, OR or ON a condition) and each other read as a name (a table,
