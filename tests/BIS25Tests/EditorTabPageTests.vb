@@ -1,8 +1,8 @@
 Imports Xunit
 
-''' <summary>The edit helpers of BISGlobalFunction.41 find an open editor's page in the main tab strip by each page's UcName
-''' (the Name of the form it hosts): a docked editor's page comes forward, and a hidden editor of its own window, which no
-''' page hosts, is shown while the strip's selection stays.</summary>
+''' <summary>The edit helpers of BISGlobalFunction.EditServices find an open editor's page in the main tab strip by each
+''' page's UcName (the Name of the form it hosts): a docked editor's page comes forward, and a hidden editor of its own
+''' window, which no page hosts, is shown while the strip's selection stays.</summary>
 Public Class EditorTabPageTests
     <Fact>
     Public Sub EditHelpersFindTheDockedEditorByItsPageUcName()

@@ -227,8 +227,8 @@ Public Class PostingTests
         Assert.Equal(15, Member.TotalPoint)
     End Sub
 
-    ''' <summary>A down payment of 100 paid in cash, with no cheque number (as ImportForm2.4 copies one from another database):
-    ''' it is saved, crediting the DP account and debiting the cash account.</summary>
+    ''' <summary>A down payment of 100 paid in cash, with no cheque number (as ImportForm2.CopyDownPayments copies one from
+    ''' another database): it is saved, crediting the DP account and debiting the cash account.</summary>
     <Fact>
     Public Sub DownPaymentWithoutChequeNumberIsPosted()
         Dim Journal = Post({New Customer With {.CustomerNo = "C1"}},
