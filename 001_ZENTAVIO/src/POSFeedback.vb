@@ -136,8 +136,8 @@ Public Class POSFeedback
 
 #Region "Function"
 
-    Public Event PropertyChanging As GarvaRia.PropertyChangingEventHandler Implements GarvaRia.INotifyPropertyChanging.PropertyChanging
-    Public Event PropertyChanged As GarvaRia.PropertyChangedEventHandler Implements GarvaRia.INotifyPropertyChanged.PropertyChanged
+    Public Event PropertyChanging As PropertyChangingEventHandler Implements INotifyPropertyChanging.PropertyChanging
+    Public Event PropertyChanged As PropertyChangedEventHandler Implements INotifyPropertyChanged.PropertyChanged
 
     Protected Overridable Sub SendPropertyChanging()
 

@@ -642,7 +642,7 @@ Public Class Supplier
     ''' name. PropertyChanging handlers therefore learn only that something on this object is about
     ''' to change, not what.
     ''' </summary>
-    Private Shared emptyChangingEventArgs As New GarvaRia.PropertyChangingEventArgs(String.Empty)
+    Private Shared emptyChangingEventArgs As New System.ComponentModel.PropertyChangingEventArgs(String.Empty)
 
     ''' <summary>
     ''' Raised before a field is assigned, never after, so that change tracking can copy the row's
@@ -662,7 +662,7 @@ Public Class Supplier
     ''' value. Unlike the changing event, each call gets fresh args naming the property.
     ''' </summary>
     Protected Overridable Sub SendPropertyChanged(propertyName As [String])
-        RaiseEvent PropertyChanged(Me, New GarvaRia.PropertyChangedEventArgs(propertyName))
+        RaiseEvent PropertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
     End Sub
 
 #End Region

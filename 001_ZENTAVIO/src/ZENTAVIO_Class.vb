@@ -3,7 +3,7 @@
 ''' occur only once.
 ''' </summary>
 <Global.System.Data.Linq.Mapping.TableAttribute(Name:="dbo.RoleCustomReports")>
-Public Class RoleCustomReport : Implements GarvaRia.INotifyPropertyChanging, GarvaRia.INotifyPropertyChanged
+Public Class RoleCustomReport : Implements System.ComponentModel.INotifyPropertyChanging, System.ComponentModel.INotifyPropertyChanged
 
     Public Sub New()
         MyBase.New()
@@ -51,14 +51,14 @@ Public Class RoleCustomReport : Implements GarvaRia.INotifyPropertyChanging, Gar
 
     Private _ReportNo As Integer
 
-    Public Event PropertyChanging As GarvaRia.PropertyChangingEventHandler Implements GarvaRia.INotifyPropertyChanging.PropertyChanging
-    Public Event PropertyChanged As GarvaRia.PropertyChangedEventHandler Implements GarvaRia.INotifyPropertyChanged.PropertyChanged
+    Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
+    Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
 
     ''' <summary>
     ''' One shared instance serves every row. The empty property name signals that any property may
     ''' change, and the args carry no per-row state.
     ''' </summary>
-    Private Shared emptyChangingEventArgs As GarvaRia.PropertyChangingEventArgs = New GarvaRia.PropertyChangingEventArgs(String.empty)
+    Private Shared emptyChangingEventArgs As System.ComponentModel.PropertyChangingEventArgs = New System.ComponentModel.PropertyChangingEventArgs(String.empty)
 
     ''' <summary>
     ''' Called only from property setters, and always before the field is written.
@@ -78,7 +78,7 @@ Public Class RoleCustomReport : Implements GarvaRia.INotifyPropertyChanging, Gar
     Protected Overridable Sub SendPropertyChanged(propertyName As [String])
         If ((Not (Me.PropertyChangedEvent) Is Nothing)  _
                     = true) Then
-            RaiseEvent PropertyChanged(Me, New GarvaRia.PropertyChangedEventArgs(propertyName))
+            RaiseEvent PropertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
         End If
     End Sub
 End Class
@@ -87,7 +87,7 @@ End Class
 ''' Lists custom modules by number, with names up to 200 characters.
 ''' </summary>
 <Global.System.Data.Linq.Mapping.TableAttribute(Name:="dbo.CustomModules")>
-Public Class CustomModule : Implements GarvaRia.INotifyPropertyChanging, GarvaRia.INotifyPropertyChanged
+Public Class CustomModule : Implements System.ComponentModel.INotifyPropertyChanging, System.ComponentModel.INotifyPropertyChanged
 
     Public Sub New()
         MyBase.New()
@@ -133,10 +133,10 @@ Public Class CustomModule : Implements GarvaRia.INotifyPropertyChanging, GarvaRi
 
     Private _ModuleName As String
 
-    Public Event PropertyChanging As GarvaRia.PropertyChangingEventHandler Implements GarvaRia.INotifyPropertyChanging.PropertyChanging
-    Public Event PropertyChanged As GarvaRia.PropertyChangedEventHandler Implements GarvaRia.INotifyPropertyChanged.PropertyChanged
+    Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
+    Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
 
-    Private Shared emptyChangingEventArgs As GarvaRia.PropertyChangingEventArgs = New GarvaRia.PropertyChangingEventArgs(String.empty)
+    Private Shared emptyChangingEventArgs As System.ComponentModel.PropertyChangingEventArgs = New System.ComponentModel.PropertyChangingEventArgs(String.empty)
 
     Protected Overridable Sub SendPropertyChanging()
         If ((Not (Me.PropertyChangingEvent) Is Nothing)  _
@@ -148,7 +148,7 @@ Public Class CustomModule : Implements GarvaRia.INotifyPropertyChanging, GarvaRi
     Protected Overridable Sub SendPropertyChanged(propertyName As [String])
         If ((Not (Me.PropertyChangedEvent) Is Nothing)  _
                     = true) Then
-            RaiseEvent PropertyChanged(Me, New GarvaRia.PropertyChangedEventArgs(propertyName))
+            RaiseEvent PropertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
         End If
     End Sub
 End Class
@@ -157,7 +157,7 @@ End Class
 ''' Lists the other modules by number, with names up to 100 characters.
 ''' </summary>
 <Global.System.Data.Linq.Mapping.TableAttribute(Name:="dbo.CustomOtherModules")>
-Public Class CustomOtherModule : Implements GarvaRia.INotifyPropertyChanging, GarvaRia.INotifyPropertyChanged
+Public Class CustomOtherModule : Implements System.ComponentModel.INotifyPropertyChanging, System.ComponentModel.INotifyPropertyChanged
 
     Public Sub New()
         MyBase.New()
@@ -199,10 +199,10 @@ Public Class CustomOtherModule : Implements GarvaRia.INotifyPropertyChanging, Ga
 
     Private _OtherModuleName As String
 
-    Public Event PropertyChanging As GarvaRia.PropertyChangingEventHandler Implements GarvaRia.INotifyPropertyChanging.PropertyChanging
-    Public Event PropertyChanged As GarvaRia.PropertyChangedEventHandler Implements GarvaRia.INotifyPropertyChanged.PropertyChanged
+    Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
+    Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
 
-    Private Shared emptyChangingEventArgs As GarvaRia.PropertyChangingEventArgs = New GarvaRia.PropertyChangingEventArgs(String.empty)
+    Private Shared emptyChangingEventArgs As System.ComponentModel.PropertyChangingEventArgs = New System.ComponentModel.PropertyChangingEventArgs(String.empty)
 
     Protected Overridable Sub SendPropertyChanging()
         If ((Not (Me.PropertyChangingEvent) Is Nothing)  _
@@ -214,7 +214,7 @@ Public Class CustomOtherModule : Implements GarvaRia.INotifyPropertyChanging, Ga
     Protected Overridable Sub SendPropertyChanged(propertyName As [String])
         If ((Not (Me.PropertyChangedEvent) Is Nothing)  _
                     = true) Then
-            RaiseEvent PropertyChanged(Me, New GarvaRia.PropertyChangedEventArgs(propertyName))
+            RaiseEvent PropertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
         End If
     End Sub
 End Class
@@ -224,7 +224,7 @@ End Class
 ''' together form the key.
 ''' </summary>
 <Global.System.Data.Linq.Mapping.TableAttribute(Name:="dbo.RoleCustomOtherModules")>
-Public Class RoleCustomOtherModule : Implements GarvaRia.INotifyPropertyChanging, GarvaRia.INotifyPropertyChanged
+Public Class RoleCustomOtherModule : Implements System.ComponentModel.INotifyPropertyChanging, System.ComponentModel.INotifyPropertyChanged
 
     Public Sub New()
         MyBase.New()
@@ -284,10 +284,10 @@ Public Class RoleCustomOtherModule : Implements GarvaRia.INotifyPropertyChanging
 
     Private _IsAllowed As Boolean
 
-    Public Event PropertyChanging As GarvaRia.PropertyChangingEventHandler Implements GarvaRia.INotifyPropertyChanging.PropertyChanging
-    Public Event PropertyChanged As GarvaRia.PropertyChangedEventHandler Implements GarvaRia.INotifyPropertyChanged.PropertyChanged
+    Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
+    Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
 
-    Private Shared emptyChangingEventArgs As GarvaRia.PropertyChangingEventArgs = New GarvaRia.PropertyChangingEventArgs(String.empty)
+    Private Shared emptyChangingEventArgs As System.ComponentModel.PropertyChangingEventArgs = New System.ComponentModel.PropertyChangingEventArgs(String.empty)
 
     Protected Overridable Sub SendPropertyChanging()
         If ((Not (Me.PropertyChangingEvent) Is Nothing)  _
@@ -299,7 +299,7 @@ Public Class RoleCustomOtherModule : Implements GarvaRia.INotifyPropertyChanging
     Protected Overridable Sub SendPropertyChanged(propertyName As [String])
         If ((Not (Me.PropertyChangedEvent) Is Nothing)  _
                     = true) Then
-            RaiseEvent PropertyChanged(Me, New GarvaRia.PropertyChangedEventArgs(propertyName))
+            RaiseEvent PropertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
         End If
     End Sub
 End Class
@@ -309,7 +309,7 @@ End Class
 ''' number and serial number form the key, so a serial can appear once per detail line.
 ''' </summary>
 <Global.System.Data.Linq.Mapping.TableAttribute(Name:="dbo.MaterialResultSN")>
-Public Class MaterialResultSN : Implements GarvaRia.INotifyPropertyChanging, GarvaRia.INotifyPropertyChanged
+Public Class MaterialResultSN : Implements System.ComponentModel.INotifyPropertyChanging, System.ComponentModel.INotifyPropertyChanged
 
     Public Sub New()
         MyBase.New()
@@ -401,10 +401,10 @@ Public Class MaterialResultSN : Implements GarvaRia.INotifyPropertyChanging, Gar
 
     Private _Qty As Decimal
 
-    Public Event PropertyChanging As GarvaRia.PropertyChangingEventHandler Implements GarvaRia.INotifyPropertyChanging.PropertyChanging
-    Public Event PropertyChanged As GarvaRia.PropertyChangedEventHandler Implements GarvaRia.INotifyPropertyChanged.PropertyChanged
+    Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
+    Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
 
-    Private Shared emptyChangingEventArgs As GarvaRia.PropertyChangingEventArgs = New GarvaRia.PropertyChangingEventArgs(String.empty)
+    Private Shared emptyChangingEventArgs As System.ComponentModel.PropertyChangingEventArgs = New System.ComponentModel.PropertyChangingEventArgs(String.empty)
 
     Protected Overridable Sub SendPropertyChanging()
         If ((Not (Me.PropertyChangingEvent) Is Nothing)  _
@@ -416,7 +416,7 @@ Public Class MaterialResultSN : Implements GarvaRia.INotifyPropertyChanging, Gar
     Protected Overridable Sub SendPropertyChanged(propertyName As [String])
         If ((Not (Me.PropertyChangedEvent) Is Nothing)  _
                     = true) Then
-            RaiseEvent PropertyChanged(Me, New GarvaRia.PropertyChangedEventArgs(propertyName))
+            RaiseEvent PropertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
         End If
     End Sub
 End Class

@@ -52,7 +52,7 @@ Public MustInherit Class VComboBoxEx
     End Function
 
     Private m_dropDownHeight As Integer = 106
-    <GarvaRia.DefaultValue(106)> _
+    <System.ComponentModel.DefaultValue(106)> _
     Public Overridable Shadows Property DropDownHeight() As Integer
         Get
             Return m_dropDownHeight

@@ -126,7 +126,7 @@ Partial Public Class LinQQueryBuilder
         Dim LinQparam As New LinQParameter
         sb.Append("Insert Into ")
         ' Only the first TableAttribute is used. Without one, the statement has no table name.
-        For Each attr As Attribute In GarvaRia.TypeDescriptor.GetAttributes(Instance)
+        For Each attr As Attribute In System.ComponentModel.TypeDescriptor.GetAttributes(Instance)
             If TypeOf (attr) Is TableAttribute Then
                 Dim tblAttr As System.Data.Linq.Mapping.TableAttribute = attr
                 Select Case DatabaseType
@@ -248,7 +248,7 @@ Partial Public Class LinQQueryBuilder
         Dim sb As New System.Text.StringBuilder
         Dim value As String = ""
         sb.Append("Update ")
-        For Each attr As Attribute In GarvaRia.TypeDescriptor.GetAttributes(Instance)
+        For Each attr As Attribute In System.ComponentModel.TypeDescriptor.GetAttributes(Instance)
             If TypeOf (attr) Is TableAttribute Then
                 Dim tblAttr As System.Data.Linq.Mapping.TableAttribute = attr
 
@@ -415,7 +415,7 @@ Partial Public Class LinQQueryBuilder
     ''' "$". Returns "" when the type has no TableAttribute.
     ''' </summary>
     Public Shared Function GetTableName(ByVal Instance As Type) As String
-        For Each attr As Attribute In GarvaRia.TypeDescriptor.GetAttributes(Instance)
+        For Each attr As Attribute In System.ComponentModel.TypeDescriptor.GetAttributes(Instance)
             If TypeOf (attr) Is TableAttribute Then
                 Dim tblAttr As System.Data.Linq.Mapping.TableAttribute = attr
 
@@ -667,7 +667,7 @@ Partial Public Class LinQQueryBuilder
         Dim param As New List(Of DbParameter)
         Dim keyParam As New List(Of DbParameter)
         sb.Append("Delete From ")
-        For Each attr As Attribute In GarvaRia.TypeDescriptor.GetAttributes(Instance)
+        For Each attr As Attribute In System.ComponentModel.TypeDescriptor.GetAttributes(Instance)
             If TypeOf (attr) Is TableAttribute Then
                 Dim tblAttr As System.Data.Linq.Mapping.TableAttribute = attr
 
