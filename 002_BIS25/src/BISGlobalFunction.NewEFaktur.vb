@@ -21,7 +21,7 @@ Partial Public Class BISGlobalFunction
 
 #Region "CreateNewClass"
 
-#Region "1"
+#Region "Area"
 	''' <summary>
 	''' Opens an Area entry screen in Add state once the module and insert rights are confirmed. The
 	''' status bar is set to loading at the start, and every path, both refusals included, sets it
@@ -91,7 +91,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 #End Region 
 
-#Region "40"
+#Region "JournalTemplate"
     ''' <summary>
     ''' Same access checks and reuse rules as CreateNewArea, applied to JournalTemplateForm with the
     ''' JournalTemplate module rights.
@@ -141,7 +141,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 #End Region
 
-#Region "439"
+#Region "ChangeSN"
     ''' <summary>
     ''' Same access checks and reuse rules as CreateNewArea, applied to ChangeSNForm with the
     ''' ChangeSN module rights.
@@ -191,7 +191,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 #End Region
 
-#Region "86"
+#Region "Loker"
     ''' <summary>
     ''' Same access checks and reuse rules as CreateNewArea, applied to LokerForm with the Loker
     ''' module rights.
@@ -241,7 +241,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 #End Region
 
-#Region "89"
+#Region "Feedback"
     ''' <summary>
     ''' Same access checks and reuse rules as CreateNewArea, applied to FeedbackForm with the
     ''' Feedback module rights.
@@ -291,7 +291,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 #End Region
 
-#Region "90"
+#Region "EFaktur"
     ''' <summary>
     ''' Same access checks and reuse rules as CreateNewArea, applied to eFakturForm with the eFaktur
     ''' module rights.
@@ -341,7 +341,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 #End Region
 
-#Region "121"
+#Region "SPTTahunan"
     ''' <summary>
     ''' Opens an SPTTahunanForm in Add state. It is gated by the SPTTahunan module and insert rights
     ''' and follows the CreateNewArea flow.
@@ -429,7 +429,7 @@ Partial Public Class BISGlobalFunction
 	End Sub
 #End Region
 
-#Region "122"
+#Region "SalesVoucher"
     ''' <summary>
     ''' Same access checks and reuse rules as CreateNewArea, applied to SalesVoucherForm with the
     ''' SalesVoucher module rights.
@@ -479,7 +479,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 #End Region
 
-#Region "1410"
+#Region "Therapist"
     ''' <summary>
     ''' Same access checks and reuse rules as CreateNewArea, applied to TherapystForm under the
     ''' Therapist module rights.
@@ -529,7 +529,7 @@ Partial Public Class BISGlobalFunction
     End Sub
 #End Region
 
-#Region "1411"
+#Region "Table"
     ''' <summary>
     ''' Same access checks and reuse rules as CreateNewArea, applied to TableForm with the Table
     ''' module rights.
