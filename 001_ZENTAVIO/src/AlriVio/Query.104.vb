@@ -226,7 +226,7 @@ Partial Public Class Query
             If NewSupplier.HP IsNot Nothing AndAlso NewSupplier.HP.Trim <> "" Then
                 'check if number phone is duplicate
                 If Not _AllowMultipNumberSave Then
-                    Dim isExist As Double = SelectTable(Of Contact)(DbColumns.PhoneNumber & "={0} AND NOT (" & DbColumns.RefNo & "={1} AND " & DbColumns.ContactSourceNo & "=" & 3 & ")", New Object() {NewSupplier.HP, NewSupplier.SupplierNo}).Count
+                    Dim isExist As Double = SelectTable(Of Contact)(DbColumns.PhoneNumber & "={0} AND NOT (" & DbColumns.RefNo & "={1} AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Supplier & ")", New Object() {NewSupplier.HP, NewSupplier.SupplierNo}).Count
                     If isExist > 0 Then
                         ' A transaction may already be open here, so it is rolled back before
                         ' returning.
@@ -400,7 +400,7 @@ Partial Public Class Query
             If NewSalesman.HP IsNot Nothing AndAlso NewSalesman.HP.Trim <> "" Then
                 'check if number phone is duplicate
                 If Not _AllowMultipNumberSave Then
-                    Dim isExist As Double = SelectTable(Of Contact)(DbColumns.PhoneNumber & "={0} AND NOT (" & DbColumns.RefNo & "={1} AND " & DbColumns.ContactSourceNo & "=" & 4 & ")", New Object() {NewSalesman.HP, NewSalesman.SalesmanNo}).Count
+                    Dim isExist As Double = SelectTable(Of Contact)(DbColumns.PhoneNumber & "={0} AND NOT (" & DbColumns.RefNo & "={1} AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Salesman & ")", New Object() {NewSalesman.HP, NewSalesman.SalesmanNo}).Count
                     If isExist > 0 Then
                         RollBack()
                         OnErrorOccured(Me, New ErrorInfo(1, "Salesman " & NewSalesman.SalesmanName & " tidak bisa diinput karena duplikat no hp", ErrorInfo.ErrorType.Critical))

@@ -28,7 +28,7 @@ Partial Public Class Query
                     ' therefore discards those queued objects too, and nothing is saved when the
                     ' number is taken.
                     Dim counter As Double = SelectRecord("COUNT", DbTable.Contacts & _NOLOCK, "*", DbColumns.PhoneNumber, NewCollector.HP)
-                    counter -= SelectTable(Of Contact)(DbColumns.RefNo & "={0} AND " & DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & 5 & " AND " & DbColumns.PhoneNumber & "={1}", New Object() {NewCollector.CollectorNo, NewCollector.HP}).Count
+                    counter -= SelectTable(Of Contact)(DbColumns.RefNo & "={0} AND " & DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Collector & " AND " & DbColumns.PhoneNumber & "={1}", New Object() {NewCollector.CollectorNo, NewCollector.HP}).Count
                     If counter > 0 Then
                         RollBack()
                         OnErrorOccured(Me, New ErrorInfo(ErrorType:=ErrorInfo.ErrorType.Critical, [ErrorNumber]:=1, [ErrorDescription]:="Kolektor " & NewCollector.CollectorName & " tidak bisa diinput karena duplikat no hp"))
