@@ -592,16 +592,16 @@ Partial Public Class Query
                 d.SalesDetailNo = NewPOSSales.SalesNo & "-" & (n + 1)
                 d.TotalQty = RoundDecimal(d.TotalQty, 4)
                 Dim SNs = If(ProductSN, New List(Of ProductSerialNumberInherit)).Where(Function(x) x.DetailNo = CameNo).ToList
-                If NewPOSSales.POSSalesStatusNo = 1 Then
-                    Dim Product = SelectObject(Of Product)(DbColumns.ProductNo, d.ProductNo, If(NewPOSSales.UpdatePOSTypeNo = 3, _XLOCK, ""))
+                If NewPOSSales.POSSalesStatusNo = EnumPOSSalesStatus.NoVoid Then
+                    Dim Product = SelectObject(Of Product)(DbColumns.ProductNo, d.ProductNo, If(NewPOSSales.UpdatePOSTypeNo = EnumUpdatePOSType.UpdateWarehouseAndMaster, _XLOCK, ""))
                     ' The line's voucher is used once more.
                     If d.VoucherNo IsNot Nothing Then
                         AddIncrementUpdate(DbTable.Voucher, DbColumns.TotalUsage, DbColumns.VoucherNo, d.VoucherNo.Value, 1)
                         AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, d.VoucherNo.Value, True)
                     End If
-                    If Product IsNot Nothing AndAlso Product.ProductTypeNo = 1 AndAlso (NewPOSSales.UpdatePOSTypeNo = 2 Or NewPOSSales.UpdatePOSTypeNo = 3) Then
+                    If Product IsNot Nothing AndAlso Product.ProductTypeNo = EnumProductType.Inventory AndAlso (NewPOSSales.UpdatePOSTypeNo = EnumUpdatePOSType.UpdateWarehouse Or NewPOSSales.UpdatePOSTypeNo = EnumUpdatePOSType.UpdateWarehouseAndMaster) Then
                         UpdateWarehouseItem(d.ProductNo, d.WarehouseNo, -d.TotalQty)
-                        If NewPOSSales.UpdatePOSTypeNo = 3 Then
+                        If NewPOSSales.UpdatePOSTypeNo = EnumUpdatePOSType.UpdateWarehouseAndMaster Then
                             UpdateProductQty(d.ProductNo, -d.TotalQty)
                             ' An edit's delete keeps the cost of the lines the sale still holds unchanged under their number; only the others get one.
                             If _COGSMethod = EnumCOGSMethod.AVG AndAlso (IsCommit OrElse SelectObject(Of COGSAverage)(DbColumns.RefDetailNo, d.SalesDetailNo, "") Is Nothing) Then
@@ -615,7 +615,7 @@ Partial Public Class Query
                         ' Serials leave the line's warehouse; type 3 also lowers the serial's own Qty.
                         For Each s In SNs
                             UpdateProductSNWarehouse(s.ProductSerialNumberNo, d.WarehouseNo, -RoundDecimal(s.Qty, 4))
-                            If NewPOSSales.UpdatePOSTypeNo = 3 Then AddIncrementUpdate(DbTable.ProductSerialNumber, DbColumns.Qty, DbColumns.ProductSerialNumberNo, s.ProductSerialNumberNo, -RoundDecimal(s.Qty, 4))
+                            If NewPOSSales.UpdatePOSTypeNo = EnumUpdatePOSType.UpdateWarehouseAndMaster Then AddIncrementUpdate(DbTable.ProductSerialNumber, DbColumns.Qty, DbColumns.ProductSerialNumberNo, s.ProductSerialNumberNo, -RoundDecimal(s.Qty, 4))
                         Next
                     End If
                 End If
@@ -631,19 +631,19 @@ Partial Public Class Query
             Next
 
             ' The sale's own voucher is used, and a voucher paying a split payment is used once more.
-            If NewPOSSales.PaymentMethodNo = 2 Then AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, NewPOSSales.VoucherNo.Value, True)
+            If NewPOSSales.PaymentMethodNo = EnumPaymentMethod.Voucher Then AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, NewPOSSales.VoucherNo.Value, True)
             For Each p In If(MultiPayments, New List(Of POSMultiPayment))
                 p.SalesNo = NewPOSSales.SalesNo
                 p.POSPaymentNo = NewPOSSales.SalesNo & "-" & (MultiPayments.IndexOf(p) + 1)
                 AddInsertTransactionObject(p)
-                If p.PaymentMethodNo = 2 Then
+                If p.PaymentMethodNo = EnumPaymentMethod.Voucher Then
                     AddUpdateQuery(DbTable.Voucher, DbColumns.IsUsed, DbColumns.VoucherNo, p.VoucherNo.Value, True)
                     AddIncrementUpdate(DbTable.Voucher, DbColumns.TotalUsage, DbColumns.VoucherNo, p.VoucherNo.Value, 1)
                 End If
             Next
 
             ' The sale's tables are taken while it is open and unpaid, as the table status reads them.
-            Dim Status = CByte(If(NewPOSSales.POSSalesStatusNo = 1 AndAlso NewPOSSales.PaymentMethodNo Is Nothing, EnumTableStatus.InOrder, EnumTableStatus.Available))
+            Dim Status = CByte(If(NewPOSSales.POSSalesStatusNo = EnumPOSSalesStatus.NoVoid AndAlso NewPOSSales.PaymentMethodNo Is Nothing, EnumTableStatus.InOrder, EnumTableStatus.Available))
             If NewPOSSales.TableNo IsNot Nothing Then AddUpdateQuery(DbTable.Table, DbColumns.TableStatusNo, DbColumns.TableNo, NewPOSSales.TableNo.Value, Status)
             For Each t In If(Tables, New List(Of POSTable))
                 t.SalesNo = NewPOSSales.SalesNo

@@ -30,7 +30,7 @@ Partial Public Class Query
         Dim Combs As List(Of Object) = If(GetType(TComb) Is GetType(Object), New List(Of Object), SelectTable(Of TComb)(DocNoName, RefNo, "").Cast(Of Object).ToList)
         For Each D As Object In SelectTable(Of TDetail)(DocNoName, RefNo, "")
             Dim P As Product = SelectObject(Of Product)(DbColumns.ProductNo, CStr(D.ProductNo), "")
-            If P Is Nothing OrElse P.ProductTypeNo <> 1 OrElse (Skip IsNot Nothing AndAlso Skip(D)) Then Continue For
+            If P Is Nothing OrElse P.ProductTypeNo <> EnumProductType.Inventory OrElse (Skip IsNot Nothing AndAlso Skip(D)) Then Continue For
             Dim DetailNo As String = CStr(CallByName(D, DetailNoName, CallType.Get))
             Dim WarehouseNo As String = If(Warehouse, CStr(D.WarehouseNo))
             Dim Qty As Decimal = RoundDecimal(Direction * CDec(D.TotalQty), 4)
@@ -559,8 +559,8 @@ Partial Public Class Query
     ''' </summary>
     Private Sub PostPOSSales(S As POSSales, ByRef mResult As List(Of RefProcess))
         Dim Costs As New Dictionary(Of String, Decimal)
-        If S.UpdatePOSTypeNo <> 3 Then
-            Costs = PostStock(Of POSSalesDetail, POSSN, Object)(EnumSource.POSSales, S.SalesNo, S.SalesNo, S.SalesDate, DbColumns.SalesNo, DbColumns.SalesDetailNo, -1, 1, Function(D) CDec(D.Total), mResult, , , , S.UpdatePOSTypeNo <> 2)
+        If S.UpdatePOSTypeNo <> EnumUpdatePOSType.UpdateWarehouseAndMaster Then
+            Costs = PostStock(Of POSSalesDetail, POSSN, Object)(EnumSource.POSSales, S.SalesNo, S.SalesNo, S.SalesDate, DbColumns.SalesNo, DbColumns.SalesDetailNo, -1, 1, Function(D) CDec(D.Total), mResult, , , , S.UpdatePOSTypeNo <> EnumUpdatePOSType.UpdateWarehouse)
         End If
         Dim Idx As Integer = 1, Lines As New List(Of AccountHistory), Rate As Decimal = S.CurrencyConvertion
         Dim Details As List(Of POSSalesDetail) = SelectTable(Of POSSalesDetail)(DbColumns.SalesNo, S.SalesNo, "")
