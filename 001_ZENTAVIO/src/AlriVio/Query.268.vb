@@ -82,7 +82,7 @@ Partial Public Class Query
         Dim ListRD As List(Of MaterialResultDetail) = SelectTable(Of MaterialResultDetail)(DbColumns.MaterialResultNo, MaterialResult.MaterialResultNo, "")
         For Each RD As MaterialResultDetail In ListRD
             If Recalculate AndAlso RD.WorkOrderDetailNo IsNot Nothing Then
-                Dim Released As Decimal = RoundDecimal(CDec(SelectRecord("SUM", DbTable.MaterialReleaseDetail, DbColumns.Total, DbColumns.WorkOrderDetailNo, DirectCast(RD.WorkOrderDetailNo, Object))), 4)
+                Dim Released As Decimal = RoundDecimal(CDec(SelectRecord("SUM", DbTable.MaterialReleaseDetail, DbColumns.Total, DbColumns.WorkOrderDetailNo, RD.WorkOrderDetailNo)), 4)
                 RD.Total = RoundDecimal(RD.Portion / 100 * Released, 4)
                 AddUpdateTransactionObject(RD)
             End If
@@ -122,8 +122,7 @@ Partial Public Class Query
             co.TotalQty = RoundDecimal(Prev.TotalQty + co.QtyIn - co.QtyOut, 4)
             co.TotalValue = RoundDecimal(Prev.TotalValue + co.TotalIn - co.TotalOut, 4)
             AddUpdateTransactionObject(co)
-            Dim Doc As COGSFIFO = co
-            If Not MrList.Any(Function(m) m.SourceNo = Doc.SourceNo AndAlso m.RefNo = Doc.RefNo) Then
+            If Not MrList.Any(Function(m) m.SourceNo = co.SourceNo AndAlso m.RefNo = co.RefNo) Then
                 MrList.Add(New RefProcess With {.RefNo = co.RefNo, .RefObject = co, .SourceNo = co.SourceNo})
             End If
             Prev = co

@@ -391,8 +391,7 @@ Partial Public Class Query
                 Dim Serial As ProductSerialNumber = SelectObject(Of ProductSerialNumber)(DbColumns.ProductSerialNumberID, SN.ProductSerialNumberID)
                 If Serial IsNot Nothing Then
                     Row.ProductSerialNumberNo = Serial.ProductSerialNumberNo
-                    Dim ID As String = SN.ProductSerialNumberID
-                    If Outgoing AndAlso Not PassQtyMinus(Serial, RoundDecimal(SNs.Where(Function(S) S.ProductSerialNumberID = ID).Sum(Function(S) S.Qty), 4)) Then Return Nothing
+                    If Outgoing AndAlso Not PassQtyMinus(Serial, RoundDecimal(SNs.Where(Function(S) S.ProductSerialNumberID = SN.ProductSerialNumberID).Sum(Function(S) S.Qty), 4)) Then Return Nothing
                     Desc &= " Dengan SN : " & Serial.ProductSerialNumberNo
                 End If
                 Rows.Add(CType(Row, T))
