@@ -634,7 +634,7 @@ Partial Public Class Query
         ProductImagePath = 199
         ProductionAccountNo = ProductioNAccount
         PurchaseAccount = 201
-        PurchaseAccountNo = 201
+        PurchaseAccountNo = PurchaseAccount
         PurchaseDiscountAccount = AkunDiscPembelian
         PurchaseDiscountAccountNo = AkunDiscPembelian
         PurchaseDownPaymentAccountNo = AkunDPBeli
