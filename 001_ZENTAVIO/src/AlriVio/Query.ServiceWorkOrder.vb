@@ -93,7 +93,7 @@ Partial Public Class Query
             AddInsertTransactionObject(NewServisHistory)
 
             If NewServisHistory.ServiceStatusNo = ServiceStatus.Diganti Then
-                ' A finished (Selesai) history moves stock. The exchange product leaves the scrap
+                ' An exchanged (Diganti) history moves stock. The exchange product leaves the scrap
                 ' warehouse (-1 on Product and WarehouseItem), and the serviced product goes back
                 ' into the stock warehouse (+1). For example, exchange qty 10 becomes 9 and
                 ' serviced qty 4 becomes 5. DeleteServiceHistory applies the exact opposite
@@ -135,7 +135,7 @@ Partial Public Class Query
             BeginTransaction(_TransactionIsoLevel)
             OldObject = GetOldObjectXML(EditedServiceHistory.ServiceHistoryNo, EnumSource.ServiceHistory)
 
-            ' This reverses the stock moves made by SaveServiceHistory for a finished history. It
+            ' This reverses the stock moves made by SaveServiceHistory for an exchanged history. It
             ' must stay the exact mirror of that block.
             If EditedServiceHistory.ServiceStatusNo = ServiceStatus.Diganti Then
                 AddIncrementUpdate(DbTable.Product, DbColumns.Qty, DbColumns.ProductNo, EditedServiceHistory.ExchangeProductNo, 1)
