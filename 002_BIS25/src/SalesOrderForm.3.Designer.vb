@@ -1,4 +1,0 @@
-Partial Class SalesOrderForm
-    Inherits DevExpress.XtraEditors.XtraForm
-
-End Class

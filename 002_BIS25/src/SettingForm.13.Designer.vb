@@ -1,4 +1,0 @@
-Partial Class SettingForm
-    Inherits DevExpress.XtraEditors.XtraForm
-
-End Class
