@@ -95,7 +95,7 @@ Partial Public Class AdjustmentForm
 
             Dim cond = " WHERE " & DbTable.Product & "." & DbColumns.ProductID & "='" & barcode & "' OR " _
                                    & DbTable.Product & "." & DbColumns.BarcodeNo & "='" & barcode & "'"
-            Dim Prod = SQL.SelectCteInherit(3, cond)
+            Dim Prod = SQL.SelectCteInherit(Query.EnumSelectInheritType.ProductInherit, cond)
             If Prod.Rows.Count > 0 Then
                 Dim ID As Integer = VDataGridView1.Rows.Add
                 UpdateRow(ID, Prod.Rows(0), True, Nothing, Nothing, Nothing)
