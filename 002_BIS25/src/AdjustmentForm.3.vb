@@ -575,8 +575,8 @@ Partial Public Class AdjustmentForm
         End If
 
         ' Serial, voucher and combination quantities come from their dialogs.
-        row.Cells(QtyColumn.Index).ReadOnly = p.ProductControlTypeNo <> 1
-        If p.ProductTypeNo = 6 Then row.Cells(ProductIDColumn.Index).ReadOnly = True
+        row.Cells(QtyColumn.Index).ReadOnly = p.ProductControlTypeNo <> EnumProductControlType.NoControl
+        If p.ProductTypeNo = EnumProductType.Group Then row.Cells(ProductIDColumn.Index).ReadOnly = True
         row.Cells(ProductNoColumn.Index).Value = p.ProductNo
         row.Cells(ProductIDColumn.Index).Value = p.ProductID
         row.Cells(ProductIDColumn.Index).Tag = p
@@ -597,7 +597,7 @@ Partial Public Class AdjustmentForm
         cellunit.Value = If(p.Unit.Trim = "", Nothing, p.Unit)
         cellunit.ReadOnly = p.Unit.Trim = ""
 
-        If p.ProductTypeNo = 6 AndAlso AddDetail Then
+        If p.ProductTypeNo = EnumProductType.Group AndAlso AddDetail Then
             Dim parts As List(Of ProductDetail)
             If productdet Is Nothing Then
                 parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {p.ProductNo})

@@ -509,7 +509,7 @@ Partial Public Class AdjustmentForm
         Dim row As DataGridViewRow = VDataGridView1.Rows(e.RowIndex)
         Dim p As Product = CType(row.Cells(ProductIDColumn.Index).Tag, Product)
         If p Is Nothing Then Return
-        If p.ProductControlTypeNo = 6 Then
+        If p.ProductControlTypeNo = EnumProductControlType.Combination Then
             Dim frm As New CombinationForms
             frm.Product = p
             If TypeOf row.Cells(SerialNumberColumn.Index).Tag Is DataTable Then frm.dt = row.Cells(SerialNumberColumn.Index).Tag
@@ -518,7 +518,7 @@ Partial Public Class AdjustmentForm
                 row.Cells(QtyColumn.Index).Value = frm.Total
             End If
             frm.Dispose()
-        ElseIf p.ProductControlTypeNo <> 1 Then
+        ElseIf p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
             Dim frm As New SerialNumberForm
             frm.Product = p
             ' A negative adjustment takes serials out of stock; a positive one brings them in.

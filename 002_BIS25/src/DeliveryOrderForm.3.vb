@@ -508,11 +508,11 @@ Partial Public Class DeliveryOrderForm
             If so IsNot Nothing Then row.Cells(POIDColumn.Index).Value = so.SalesOrderID
         End If
         If Prod Is Nothing Then Return row
-        If Prod.ProductControlTypeNo = 2 Or Prod.ProductControlTypeNo = 3 Then
+        If Prod.ProductControlTypeNo = EnumProductControlType.SNControl Or Prod.ProductControlTypeNo = EnumProductControlType.ExpControl Then
             Dim SNRow As List(Of ProductSerialNumberInherit) = snlist.Where(Function(s) s.DetailNo = det.DeliveryOrderDetailNo).ToList
             row.Cells(SerialNumberColumn.Index).Tag = SNRow
             AllRowSN.AddRange(SNRow)
-        ElseIf Prod.ProductControlTypeNo = 6 Then
+        ElseIf Prod.ProductControlTypeNo = EnumProductControlType.Combination Then
             Dim drc = dtcomb.Select(DbColumns.DeliveryOrderDetailNo & "='" & det.DeliveryOrderDetailNo.Replace("'", "''") & "'")
             If drc.Length > 0 Then row.Cells(SerialNumberColumn.Index).Tag = drc.CopyToDataTable
         End If

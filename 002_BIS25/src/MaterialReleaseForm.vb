@@ -1066,10 +1066,10 @@ Public Class MaterialReleaseForm
                 .Cells(DescriptionColumn.Index).Tag = detail.Description
                 Dim p As Product = TryCast(.Cells(ProductIDColumn.Index).Tag, Product)
                 If p Is Nothing Then Continue For
-                If p.ProductControlTypeNo = 6 Then
+                If p.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim combos As DataRow() = dtcomb.Select(DbColumns.MaterialReleaseDetailNo & "='" & detail.MaterialReleaseDetailNo.Replace("'", "''") & "'")
                     If combos.Length > 0 Then .Cells(SerialNumberColumn.Index).Tag = combos.CopyToDataTable
-                ElseIf p.ProductControlTypeNo <> 1 Then
+                ElseIf p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     .Cells(SerialNumberColumn.Index).Tag = snlist.Where(Function(sn) sn.DetailNo = detail.MaterialReleaseDetailNo).ToList
                 End If
             End With

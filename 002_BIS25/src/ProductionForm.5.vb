@@ -576,9 +576,9 @@ Partial Public Class ProductionForm
         row.Cells(descCol.Index).Value = description
         Dim p As Product = TryCast(row.Cells(idCol.Index).Tag, Product)
         If p Is Nothing Then Exit Sub
-        If p.ProductControlTypeNo = 6 Then
+        If p.ProductControlTypeNo = EnumProductControlType.Combination Then
             row.Cells(snCol.Index).Tag = combos
-        ElseIf p.ProductControlTypeNo <> 1 Then
+        ElseIf p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
             row.Cells(snCol.Index).Tag = snlist
         End If
     End Sub

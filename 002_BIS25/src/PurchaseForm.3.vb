@@ -512,7 +512,7 @@ Partial Public Class PurchaseForm
         ElseIf TypeOf obj Is Product Then
             Prod = CType(obj, Product)
         End If
-        If Prod IsNot Nothing AndAlso Prod.ProductTypeNo = 6 Then Prod = Nothing
+        If Prod IsNot Nothing AndAlso Prod.ProductTypeNo = EnumProductType.Group Then Prod = Nothing
         Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
         Dim Cell As DataGridViewComboBoxCell = row.Cells(UnitColumn.Index)
         If Prod Is Nothing Then
@@ -528,8 +528,8 @@ Partial Public Class PurchaseForm
             Return
         End If
 
-        If Prod.ProductTypeNo = 1 Or Prod.ProductTypeNo = 3 Then
-            row.Cells(QtyColumn.Index).ReadOnly = Prod.ProductControlTypeNo <> 1
+        If Prod.ProductTypeNo = EnumProductType.Inventory Or Prod.ProductTypeNo = EnumProductType.Service Then
+            row.Cells(QtyColumn.Index).ReadOnly = Prod.ProductControlTypeNo <> EnumProductControlType.NoControl
             row.Cells(WarehouseColumn.Index).ReadOnly = False
         Else
             row.Cells(QtyColumn.Index).ReadOnly = False

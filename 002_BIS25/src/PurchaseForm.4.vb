@@ -532,10 +532,10 @@ Partial Public Class PurchaseForm
                 If detail.ReceiptNo IsNot Nothing AndAlso Not _SelectedRI.Contains(detail.ReceiptNo) Then _SelectedRI.Add(detail.ReceiptNo)
                 Dim p As Product = TryCast(.Cells(ProductIDColumn.Index).Tag, Product)
                 If p IsNot Nothing Then
-                    If p.ProductControlTypeNo = 6 Then
+                    If p.ProductControlTypeNo = EnumProductControlType.Combination Then
                         Dim combos As DataRow() = dtcomb.Select(DbColumns.PurchaseDetailNo & "='" & detail.PurchaseDetailNo.Replace("'", "''") & "'")
                         If combos.Length > 0 Then .Cells(SerialNumberColumn.Index).Tag = combos.CopyToDataTable
-                    ElseIf p.ProductControlTypeNo <> 1 Then
+                    ElseIf p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                         Dim rowsn As List(Of ProductSerialNumberInherit) = snlist.Where(Function(sn) sn.DetailNo = detail.PurchaseDetailNo).ToList
                         .Cells(SerialNumberColumn.Index).Tag = rowsn
                         AllRowSN.AddRange(rowsn)

@@ -634,12 +634,12 @@ Partial Public Class PurchaseForm
             End If
             Dim p As Product = TryCast(row.Cells(ProductIDColumn.Index).Tag, Product)
             If p IsNot Nothing AndAlso row.Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
-                If p.ProductControlTypeNo = 6 AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is DataTable Then
+                If p.ProductControlTypeNo = EnumProductControlType.Combination AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is DataTable Then
                     For Each r As DataRow In CType(row.Cells(SerialNumberColumn.Index).Tag, DataTable).Rows
                         combinations.Add(New PurchaseDetailCombination With {.PurchaseNo = item.PurchaseNo, .PurchaseDetailNo = d.PurchaseDetailNo,
                                                                              .CombinationNo = CLng(r(DbColumns.CombinationNo)), .Qty = CDec(r(DbColumns.Qty))})
                     Next
-                ElseIf p.ProductControlTypeNo <> 1 AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is List(Of ProductSerialNumberInherit) Then
+                ElseIf p.ProductControlTypeNo <> EnumProductControlType.NoControl AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is List(Of ProductSerialNumberInherit) Then
                     For Each sn In CType(row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit))
                         sn.DetailNo = d.PurchaseDetailNo
                         sn.RefNo = item.PurchaseNo

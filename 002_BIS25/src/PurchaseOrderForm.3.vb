@@ -426,7 +426,7 @@ Partial Public Class PurchaseOrderForm
         ElseIf TypeOf obj Is Product Then
             Prod = CType(obj, Product)
         End If
-        If Prod IsNot Nothing AndAlso Prod.ProductTypeNo = 6 Then Prod = Nothing
+        If Prod IsNot Nothing AndAlso Prod.ProductTypeNo = EnumProductType.Group Then Prod = Nothing
         Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
         Dim Cell As DataGridViewComboBoxCell = row.Cells(UnitColumn.Index)
         If Prod Is Nothing Then
@@ -442,8 +442,8 @@ Partial Public Class PurchaseOrderForm
             Return
         End If
 
-        If Prod.ProductTypeNo = 1 Or Prod.ProductTypeNo = 3 Then
-            row.Cells(QtyColumn.Index).ReadOnly = Prod.ProductControlTypeNo <> 1
+        If Prod.ProductTypeNo = EnumProductType.Inventory Or Prod.ProductTypeNo = EnumProductType.Service Then
+            row.Cells(QtyColumn.Index).ReadOnly = Prod.ProductControlTypeNo <> EnumProductControlType.NoControl
             row.Cells(WarehouseColumn.Index).ReadOnly = False
         Else
             row.Cells(QtyColumn.Index).ReadOnly = False
@@ -563,10 +563,10 @@ Partial Public Class PurchaseOrderForm
                 If detail.SalesOrderNo IsNot Nothing AndAlso Not _SelectedSO.Contains(detail.SalesOrderNo) Then _SelectedSO.Add(detail.SalesOrderNo)
                 Dim p As Product = TryCast(.Cells(ProductIDColumn.Index).Tag, Product)
                 If p IsNot Nothing Then
-                    If p.ProductControlTypeNo = 6 Then
+                    If p.ProductControlTypeNo = EnumProductControlType.Combination Then
                         Dim combos As DataRow() = dtcomb.Select(DbColumns.PurchaseOrderDetailNo & "='" & detail.PurchaseOrderDetailNo.Replace("'", "''") & "'")
                         If combos.Length > 0 Then .Cells(SerialNumberColumn.Index).Tag = combos.CopyToDataTable
-                    ElseIf p.ProductControlTypeNo <> 1 Then
+                    ElseIf p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                         Dim rowsn As List(Of ProductSerialNumberInherit) = snlist.Where(Function(sn) sn.DetailNo = detail.PurchaseOrderDetailNo).ToList
                         .Cells(SerialNumberColumn.Index).Tag = rowsn
                         AllRowSN.AddRange(rowsn)
@@ -702,12 +702,12 @@ Partial Public Class PurchaseOrderForm
             End If
             Dim p As Product = TryCast(row.Cells(ProductIDColumn.Index).Tag, Product)
             If p IsNot Nothing AndAlso row.Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
-                If p.ProductControlTypeNo = 6 AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is DataTable Then
+                If p.ProductControlTypeNo = EnumProductControlType.Combination AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is DataTable Then
                     For Each r As DataRow In CType(row.Cells(SerialNumberColumn.Index).Tag, DataTable).Rows
                         combinations.Add(New PurchaseOrderDetailCombination With {.PurchaseOrderNo = item.PurchaseOrderNo, .PurchaseOrderDetailNo = d.PurchaseOrderDetailNo,
                                                                                   .CombinationNo = CLng(r(DbColumns.CombinationNo)), .Qty = CDec(r(DbColumns.Qty))})
                     Next
-                ElseIf p.ProductControlTypeNo <> 1 AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is List(Of ProductSerialNumberInherit) Then
+                ElseIf p.ProductControlTypeNo <> EnumProductControlType.NoControl AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is List(Of ProductSerialNumberInherit) Then
                     For Each sn In CType(row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit))
                         sn.DetailNo = d.PurchaseOrderDetailNo
                         sn.RefNo = item.PurchaseOrderNo

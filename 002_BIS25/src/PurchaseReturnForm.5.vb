@@ -565,7 +565,7 @@ Partial Public Class PurchaseReturnForm
                         Next
                         .Cells(SerialNumberColumn.Index).Tag = dt
                     End If
-                ElseIf p.ProductControlTypeNo <> 1 Then
+                ElseIf p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     .Cells(SerialNumberColumn.Index).Tag = snlist.Where(Function(sn) sn.DetailNo = detail.PurchaseReturnDetailNo).ToList
                 End If
             End With

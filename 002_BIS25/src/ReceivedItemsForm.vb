@@ -1302,10 +1302,10 @@ Public Class ReceivedItemsForm
                 If detail.PurchaseOrderNo IsNot Nothing AndAlso Not _SelectedPO.Contains(detail.PurchaseOrderNo) Then _SelectedPO.Add(detail.PurchaseOrderNo)
                 Dim p As Product = TryCast(.Cells(ProductIDColumn.Index).Tag, Product)
                 If p IsNot Nothing Then
-                    If p.ProductControlTypeNo = 6 Then
+                    If p.ProductControlTypeNo = EnumProductControlType.Combination Then
                         Dim combos As DataRow() = dtcomb.Select(DbColumns.ReceiptDetailNo & "='" & detail.ReceiptDetailNo.Replace("'", "''") & "'")
                         If combos.Length > 0 Then .Cells(SerialNumberColumn.Index).Tag = combos.CopyToDataTable
-                    ElseIf p.ProductControlTypeNo <> 1 Then
+                    ElseIf p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                         Dim rowsn As List(Of ProductSerialNumberInherit) = snlist.Where(Function(sn) sn.DetailNo = detail.ReceiptDetailNo).ToList
                         .Cells(SerialNumberColumn.Index).Tag = rowsn
                         AllRowSN.AddRange(rowsn)
@@ -1421,12 +1421,12 @@ Public Class ReceivedItemsForm
             End If
             Dim p As Product = TryCast(row.Cells(ProductIDColumn.Index).Tag, Product)
             If p IsNot Nothing AndAlso row.Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
-                If p.ProductControlTypeNo = 6 AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is DataTable Then
+                If p.ProductControlTypeNo = EnumProductControlType.Combination AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is DataTable Then
                     For Each r As DataRow In CType(row.Cells(SerialNumberColumn.Index).Tag, DataTable).Rows
                         combinations.Add(New ReceivedItemDetailCombination With {.ReceiptNo = item.ReceiptNo, .ReceiptDetailNo = d.ReceiptDetailNo,
                                                                                  .CombinationNo = CLng(r(DbColumns.CombinationNo)), .Qty = CDec(r(DbColumns.Qty))})
                     Next
-                ElseIf p.ProductControlTypeNo <> 1 AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is List(Of ProductSerialNumberInherit) Then
+                ElseIf p.ProductControlTypeNo <> EnumProductControlType.NoControl AndAlso TypeOf row.Cells(SerialNumberColumn.Index).Tag Is List(Of ProductSerialNumberInherit) Then
                     For Each sn In CType(row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit))
                         sn.DetailNo = d.ReceiptDetailNo
                         sn.RefNo = item.ReceiptNo

@@ -519,15 +519,15 @@ Partial Public Class SalesForm
 
         ' Inventory, group and bundle lines take a warehouse and, unless serial, voucher or
         ' combination dialogs give the quantity, a typed one; any other line is one of its kind.
-        If p.ProductTypeNo = 1 Or p.ProductTypeNo = 3 Or p.ProductTypeNo = 6 Then
-            row.Cells(QtyColumn.Index).ReadOnly = p.ProductControlTypeNo <> 1
+        If p.ProductTypeNo = EnumProductType.Inventory Or p.ProductTypeNo = EnumProductType.Service Or p.ProductTypeNo = EnumProductType.Group Then
+            row.Cells(QtyColumn.Index).ReadOnly = p.ProductControlTypeNo <> EnumProductControlType.NoControl
             row.Cells(WarehouseColumn.Index).ReadOnly = False
         Else
             row.Cells(QtyColumn.Index).ReadOnly = False
             row.Cells(WarehouseColumn.Index).ReadOnly = True
             row.Cells(QtyColumn.Index).Value = 1
         End If
-        If p.ProductTypeNo = 6 Then row.Cells(ProductIDColumn.Index).ReadOnly = True
+        If p.ProductTypeNo = EnumProductType.Group Then row.Cells(ProductIDColumn.Index).ReadOnly = True
         row.Cells(ProductNoColumn.Index).Value = p.ProductNo
         row.Cells(ProductIDColumn.Index).Value = p.ProductID
         row.Cells(ProductIDColumn.Index).Tag = p
@@ -562,7 +562,7 @@ Partial Public Class SalesForm
         ' The price of the product's own unit, as CellValidated sets it when the unit changes.
         If RateMultiTypeTextBox.TextToDecimal <> 0 Then row.Cells(PriceColumn.Index).Value = p.SalesPrice / RateMultiTypeTextBox.TextToDecimal
 
-        If p.ProductTypeNo = 6 AndAlso AddDetail Then
+        If p.ProductTypeNo = EnumProductType.Group AndAlso AddDetail Then
             Dim parts As List(Of ProductDetail)
             If productdet Is Nothing Then
                 parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {p.ProductNo})

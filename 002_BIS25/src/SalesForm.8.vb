@@ -617,7 +617,7 @@ Partial Public Class SalesForm
                 Return False
             End If
             Dim p As Product = row.Cells(ProductIDColumn.Index).Tag
-            If p IsNot Nothing AndAlso p.ProductTypeNo = 1 AndAlso row.Cells(WarehouseColumn.Index).Value Is Nothing Then
+            If p IsNot Nothing AndAlso p.ProductTypeNo = EnumProductType.Inventory AndAlso row.Cells(WarehouseColumn.Index).Value Is Nothing Then
                 ShowSelectWarehouseWarning()
                 Return False
             End If
@@ -671,7 +671,7 @@ Partial Public Class SalesForm
             End If
 
             Dim snTag As Object = row.Cells(SerialNumberColumn.Index).Tag
-            If p IsNot Nothing AndAlso (p.ProductControlTypeNo = 2 Or p.ProductControlTypeNo = 3) Then
+            If p IsNot Nothing AndAlso (p.ProductControlTypeNo = EnumProductControlType.SNControl Or p.ProductControlTypeNo = EnumProductControlType.ExpControl) Then
                 If Not TypeOf snTag Is List(Of ProductSerialNumberInherit) OrElse CType(snTag, List(Of ProductSerialNumberInherit)).Count = 0 Then
                     ShowSNCantNullWarning()
                     Return False
@@ -681,14 +681,14 @@ Partial Public Class SalesForm
                                                                    .ProductSerialNumberID = s.ProductSerialNumberID, .ProductSerialNumberNo = s.ProductSerialNumberNo,
                                                                    .Qty = s.Qty, .RefNo = NewSales.SalesNo})
                 Next
-            ElseIf p IsNot Nothing AndAlso p.ProductControlTypeNo = 5 Then
+            ElseIf p IsNot Nothing AndAlso p.ProductControlTypeNo = EnumProductControlType.Voucher Then
                 If TypeOf snTag Is List(Of VoucherInherit) Then
                     For Each v In CType(snTag, List(Of VoucherInherit))
                         v.DetailNo = d.SalesDetailNo
                         AllVouc.Add(v)
                     Next
                 End If
-            ElseIf p IsNot Nothing AndAlso p.ProductControlTypeNo = 6 Then
+            ElseIf p IsNot Nothing AndAlso p.ProductControlTypeNo = EnumProductControlType.Combination Then
                 If Not TypeOf snTag Is DataTable Then
                     ShowCombinationCantNullWarning()
                     Return False

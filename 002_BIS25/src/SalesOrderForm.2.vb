@@ -426,15 +426,15 @@ Partial Public Class SalesOrderForm
 
         ' Inventory, group and bundle lines take a warehouse and, unless serial, voucher or
         ' combination dialogs give the quantity, a typed one; any other line is one of its kind.
-        If p.ProductTypeNo = 1 Or p.ProductTypeNo = 3 Or p.ProductTypeNo = 6 Then
-            row.Cells(QtyColumn.Index).ReadOnly = p.ProductControlTypeNo <> 1
+        If p.ProductTypeNo = EnumProductType.Inventory Or p.ProductTypeNo = EnumProductType.Service Or p.ProductTypeNo = EnumProductType.Group Then
+            row.Cells(QtyColumn.Index).ReadOnly = p.ProductControlTypeNo <> EnumProductControlType.NoControl
             row.Cells(WarehouseColumn.Index).ReadOnly = False
         Else
             row.Cells(QtyColumn.Index).ReadOnly = False
             row.Cells(WarehouseColumn.Index).ReadOnly = True
             row.Cells(QtyColumn.Index).Value = 1
         End If
-        If p.ProductTypeNo = 6 Then row.Cells(ProductIDColumn.Index).ReadOnly = True
+        If p.ProductTypeNo = EnumProductType.Group Then row.Cells(ProductIDColumn.Index).ReadOnly = True
         row.Cells(ProductNoColumn.Index).Value = p.ProductNo
         row.Cells(ProductIDColumn.Index).Value = p.ProductID
         row.Cells(ProductIDColumn.Index).Tag = p
@@ -462,7 +462,7 @@ Partial Public Class SalesOrderForm
         ' The price of the product's own unit, as CellValidated sets it when the unit changes.
         If RateMultiTypeTextBox.TextToDecimal <> 0 Then row.Cells(PriceColumn.Index).Value = p.SalesPrice / RateMultiTypeTextBox.TextToDecimal
 
-        If p.ProductTypeNo = 6 AndAlso AddDetail Then
+        If p.ProductTypeNo = EnumProductType.Group AndAlso AddDetail Then
             Dim parts As List(Of ProductDetail)
             If productdet Is Nothing Then
                 parts = SQL.SelectTable(Of ProductDetail)(DbColumns.ProductNo & "={0}", New Object() {p.ProductNo})
@@ -783,13 +783,13 @@ Partial Public Class SalesOrderForm
             d.Description = DescriptionMultiTypeTextBox.Text
 
             Dim tag As Object = row.Cells(SerialNumberColumn.Index).Tag
-            If p IsNot Nothing AndAlso (p.ProductControlTypeNo = 2 Or p.ProductControlTypeNo = 3) AndAlso TypeOf tag Is List(Of ProductSerialNumberInherit) Then
+            If p IsNot Nothing AndAlso (p.ProductControlTypeNo = EnumProductControlType.SNControl Or p.ProductControlTypeNo = EnumProductControlType.ExpControl) AndAlso TypeOf tag Is List(Of ProductSerialNumberInherit) Then
                 For Each s In CType(tag, List(Of ProductSerialNumberInherit))
                     AllSN.Add(New ProductSerialNumberInherit With {.DetailNo = d.SalesOrderDetailNo, .ProductNo = s.ProductNo, .ExpiredDate = s.ExpiredDate,
                                                                    .ProductSerialNumberID = s.ProductSerialNumberID, .ProductSerialNumberNo = s.ProductSerialNumberNo,
                                                                    .Qty = s.Qty, .RefNo = NewSO.SalesOrderNo})
                 Next
-            ElseIf p IsNot Nothing AndAlso p.ProductControlTypeNo = 6 AndAlso TypeOf tag Is DataTable Then
+            ElseIf p IsNot Nothing AndAlso p.ProductControlTypeNo = EnumProductControlType.Combination AndAlso TypeOf tag Is DataTable Then
                 AllComb.AddRange(From r In CType(tag, DataTable).AsEnumerable
                                  Select New SalesOrderDetailCombination With {.SalesOrderDetailNo = d.SalesOrderDetailNo, .SalesOrderNo = d.SalesOrderNo,
                                                                               .CombinationNo = r.Item(DbColumns.CombinationNo), .Qty = r.Item(DbColumns.Qty)})

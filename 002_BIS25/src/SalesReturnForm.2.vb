@@ -432,7 +432,7 @@ Partial Public Class SalesReturnForm
                 Return False
             End If
             Dim p As Product = row.Cells(ProductIDColumn.Index).Tag
-            If p IsNot Nothing AndAlso p.ProductTypeNo = 1 AndAlso row.Cells(WarehouseColumn.Index).Value Is Nothing Then
+            If p IsNot Nothing AndAlso p.ProductTypeNo = EnumProductType.Inventory AndAlso row.Cells(WarehouseColumn.Index).Value Is Nothing Then
                 ShowSelectWarehouseWarning()
                 Return False
             End If
@@ -470,7 +470,7 @@ Partial Public Class SalesReturnForm
             End If
 
             Dim tag As Object = row.Cells(SerialNumberColumn.Index).Tag
-            If p IsNot Nothing AndAlso (p.ProductControlTypeNo = 2 Or p.ProductControlTypeNo = 3) Then
+            If p IsNot Nothing AndAlso (p.ProductControlTypeNo = EnumProductControlType.SNControl Or p.ProductControlTypeNo = EnumProductControlType.ExpControl) Then
                 If Not TypeOf tag Is List(Of ProductSerialNumberInherit) OrElse CType(tag, List(Of ProductSerialNumberInherit)).Count = 0 Then
                     ShowSNCantNullWarning()
                     Return False
@@ -480,7 +480,7 @@ Partial Public Class SalesReturnForm
                                                                    .ProductSerialNumberID = s.ProductSerialNumberID, .ProductSerialNumberNo = s.ProductSerialNumberNo,
                                                                    .Qty = s.Qty, .RefNo = NewSR.SalesReturnNo})
                 Next
-            ElseIf p IsNot Nothing AndAlso p.ProductControlTypeNo = 6 Then
+            ElseIf p IsNot Nothing AndAlso p.ProductControlTypeNo = EnumProductControlType.Combination Then
                 If Not TypeOf tag Is DataTable Then
                     ShowCombinationCantNullWarning()
                     Return False

@@ -1082,11 +1082,11 @@ Public Class ShippingForm2
                 End If
             End If
             If p Is Nothing Then Continue For
-            If p.ProductControlTypeNo = 2 Or p.ProductControlTypeNo = 3 Then
+            If p.ProductControlTypeNo = EnumProductControlType.SNControl Or p.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                 Dim sn As List(Of ProductSerialNumberInherit) = serialsOf(d)
                 dr.Cells(SerialNumberColumn.Index).Tag = sn
                 If sn IsNot Nothing Then AllRowSN.AddRange(sn)
-            ElseIf p.ProductControlTypeNo = 6 Then
+            ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
                 Dim drc = dtcomb.Select(DbColumns.ShippingDetailNo & "='" & d.ShippingDetailNo.Replace("'", "''") & "'")
                 If drc.Length > 0 Then dr.Cells(SerialNumberColumn.Index).Tag = drc.CopyToDataTable
             End If
