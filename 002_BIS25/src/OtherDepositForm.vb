@@ -657,7 +657,7 @@ Public Class OtherDepositForm
         PaymentIDMultiTypeTextBox.Text = obj.OtherDepositID
         PaymentDateTimePicker.Value = obj.DepositDate
         Dim bank As Account = SQL.SelectObject(Of Account)(DbColumns.AccountNo, obj.AccountNo, "")
-        If bank IsNot Nothing Then Binding.RebindingAccountToComboBox(bank, BankAccountNoMultiColumnComboBox, 1)
+        If bank IsNot Nothing Then Binding.RebindingAccountToComboBox(bank, BankAccountNoMultiColumnComboBox, EnumAccountType.KasBank)
         BankAccountNoMultiColumnComboBox.SelectedValue = obj.AccountNo
         RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString
         PayeeNameMultiTypeTextBox.Text = obj.ReceivedFrom

@@ -161,7 +161,7 @@ Public Class OtherPaymentForm
         frm.BrowseType = BrowseForm.BrowseTypes.CashBank
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim acc As Account = DirectCast(frm.SelectedObject, Account)
-            Binding.RebindingAccountToComboBox(acc, BankAccountNoMultiColumnComboBox, 1)
+            Binding.RebindingAccountToComboBox(acc, BankAccountNoMultiColumnComboBox, EnumAccountType.KasBank)
             BankAccountNoMultiColumnComboBox.SelectedValue = acc.AccountNo
         End If
         frm.Dispose()
@@ -230,7 +230,7 @@ Public Class OtherPaymentForm
         If Not IsInitializing Then SetStatusLoading()
         SetFormIcon(Me)
         SetbuttonBackColor()
-        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, 1)
+        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, EnumAccountType.KasBank)
         Binding.BindBranchToComboBox(BranchMultiColumnComboBox, Nothing)
         If _State = StatusForm.Add Then
             ' The branch combo must be bound before this line, otherwise SelectedValue has no item
@@ -291,7 +291,7 @@ Public Class OtherPaymentForm
     Private Sub AddPriviewFileName()
         Dim InvoiceTemplates As List(Of InvoiceTemplate) = SQL.AllInvoiceTemplate
         If InvoiceTemplates IsNot Nothing AndAlso InvoiceTemplates.Count > 0 Then
-            Dim It2 As List(Of InvoiceTemplate) = (From p In InvoiceTemplates Where p.InvoiceTemplateTypeNo = 23 Select p).ToList
+            Dim It2 As List(Of InvoiceTemplate) = (From p In InvoiceTemplates Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.OtherPayment Select p).ToList
             If It2 IsNot Nothing AndAlso It2.Count > 0 Then
                 DefaultOtherPaymentInvoice = (From p In It2 Where p.IsDefault Select p).FirstOrDefault
                 If DefaultOtherPaymentInvoice Is Nothing Then DefaultOtherPaymentInvoice = It2(0)
@@ -657,7 +657,7 @@ Public Class OtherPaymentForm
         PaymentIDMultiTypeTextBox.Text = obj.OtherPaymentID
         PaymentDateTimePicker.Value = obj.PaymentDate
         Dim bank As Account = SQL.SelectObject(Of Account)(DbColumns.AccountNo, obj.AccountNo, "")
-        If bank IsNot Nothing Then Binding.RebindingAccountToComboBox(bank, BankAccountNoMultiColumnComboBox, 1)
+        If bank IsNot Nothing Then Binding.RebindingAccountToComboBox(bank, BankAccountNoMultiColumnComboBox, EnumAccountType.KasBank)
         BankAccountNoMultiColumnComboBox.SelectedValue = obj.AccountNo
         RateMultiTypeTextBox.Text = obj.CurrencyConvertion.ToString
         PayeeNameMultiTypeTextBox.Text = obj.Payee
