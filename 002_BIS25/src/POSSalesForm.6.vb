@@ -374,7 +374,7 @@ Partial Public Class POSSalesForm
             Exit Sub
         End If
 
-        Dim NewSales As New POSSales With {.CreatedBy = SQL.LoginUser.UserName, .CreatedOn = Now, .POSSalesStatusNo = 1}
+        Dim NewSales As New POSSales With {.CreatedBy = SQL.LoginUser.UserName, .CreatedOn = Now, .POSSalesStatusNo = EnumPOSSalesStatus.NoVoid}
         If _State = StatusForm.Edit Then
             Dim curobj As POSSales = SQL.SelectObject(Of POSSales)(DbColumns.SalesNo, _EditedObject.SalesNo, "")
             If curobj Is Nothing Then
@@ -430,7 +430,7 @@ Partial Public Class POSSalesForm
                 Exit Sub
             End If
             Dim p As Product = row.Cells(ProductIDColumn.Index).Tag
-            Dim d As POSSalesDetail = If(TryCast(row.Tag, POSSalesDetail), New POSSalesDetail With {.CreatedBy = SQL.LoginUser.UserName, .CreatedOn = Now, .ProductStatusNo = 1})
+            Dim d As POSSalesDetail = If(TryCast(row.Tag, POSSalesDetail), New POSSalesDetail With {.CreatedBy = SQL.LoginUser.UserName, .CreatedOn = Now, .ProductStatusNo = EnumProductStatus.Siap})
             d.SalesDetailNo = NewSales.SalesNo & "-" & (details.Count + 1)
             d.ProductNo = row.Cells(ProductNoColumn.Index).Value.ToString
             d.ProductName = If(row.Cells(ProductNameColumn.Index).Value, "").ToString
