@@ -546,7 +546,7 @@ Partial Public Class SPTTahunanForm
                 .TahunPajak = TahunPajakMultiTypeTextBox.Text, .NamaWajibPajak = NamaWajibPajakMultiTypeTextBox.Text, .JenisUsaha = JenisUsahaMultiTypeTextBox.Text, .KLU = KLUMultiTypeTextBox.Text,
                 .NoTelepon = NoTelponMultiTypeTextBox.Text, .NoFax = NoFaksimiliMultiTypeTextBox.Text, .Negara = NegaraMultiTypeTextBox.Text,
                 .Diaudit = PembukuanDiauditRadioButton.Checked, .TidakDiaudit = PembukuanTidakDiauditRadioButton.Checked,
-                .OpiniAkuntan = If(OpiniWajarTanpaPengecualianRadioButton.Checked, 3, If(OpiniWajarDngnPengecualianRadioButton.Checked, 4, If(OpiniTdakWajarRadioButton.Checked, 5, If(OpiniTdakAdaOpiniRadioButton.Checked, 6, 0)))),
+                .OpiniAkuntan = If(OpiniWajarTanpaPengecualianRadioButton.Checked, EnumSPTTahunanPemeriksa.WajarTanpaPengecualian, If(OpiniWajarDngnPengecualianRadioButton.Checked, EnumSPTTahunanPemeriksa.WajarDngnPengecualian, If(OpiniTdakWajarRadioButton.Checked, EnumSPTTahunanPemeriksa.OpiniTdakWajar, If(OpiniTdakAdaOpiniRadioButton.Checked, EnumSPTTahunanPemeriksa.TidakAdaOpini, 0)))),
                 .NamaKantorAkuntanPublik = NamaKantorAkuntanPublikMultiTypeTextBox.Text, .NPWPKantorAkuntanPublik = NamaKantorAkuntanPublikNPWPMultiTypeTextBox.Text,
                 .NamaAkuntanPublik = NamaAkuntanPublikMultiTypeTextBox.Text, .NPWPAkuntanPublik = NamaAkuntanPublikNPWPMultiTypeTextBox.Text,
                 .NamaKantorKonsultanPajak = NamaKantorKonsultanPajakMultiTypeTextBox.Text, .NPWPKantorKonsultanPajak = NamaKantorKonsultanPajakNPWPMultiTypeTextBox.Text,

@@ -258,12 +258,12 @@ Partial Public Class SPTTahunanForm
 		NamaKantorKonsultanPajakNPWPMultiTypeTextBox.Text = obj.NamaKantorKonsultanPajakNPWP
 		NamaKonsultanPublikMultiTypeTextBox.Text = obj.NamaKonsultanPajak
 		NamaKonsultanPublikNPWPMultiTypeTextBox.Text = obj.NamaKonsultanPajakNPWP
-		PembukuanDiauditRadioButton.Checked = obj.PembukuanType = 1
-		PembukuanTidakDiauditRadioButton.Checked = obj.PembukuanType = 2
-		OpiniWajarTanpaPengecualianRadioButton.Checked = obj.OpiniAkuntan = 3
-		OpiniWajarDngnPengecualianRadioButton.Checked = obj.OpiniAkuntan = 4
-		OpiniTdakWajarRadioButton.Checked = obj.OpiniAkuntan = 5
-		OpiniTdakAdaOpiniRadioButton.Checked = obj.OpiniAkuntan = 6
+		PembukuanDiauditRadioButton.Checked = obj.PembukuanType = EnumSPTTahunanPemeriksa.Diaudit
+		PembukuanTidakDiauditRadioButton.Checked = obj.PembukuanType = EnumSPTTahunanPemeriksa.TidakDiaudit
+		OpiniWajarTanpaPengecualianRadioButton.Checked = obj.OpiniAkuntan = EnumSPTTahunanPemeriksa.WajarTanpaPengecualian
+		OpiniWajarDngnPengecualianRadioButton.Checked = obj.OpiniAkuntan = EnumSPTTahunanPemeriksa.WajarDngnPengecualian
+		OpiniTdakWajarRadioButton.Checked = obj.OpiniAkuntan = EnumSPTTahunanPemeriksa.OpiniTdakWajar
+		OpiniTdakAdaOpiniRadioButton.Checked = obj.OpiniAkuntan = EnumSPTTahunanPemeriksa.TidakAdaOpini
 		UndangUndangNoMultiTypeTextBox.Text = obj.UndangUndangNo
 		TentangMultiTypeTextBox.Text = obj.Tentang
 		PasalMultiTypeTextBox.Text = obj.Pasal
@@ -336,8 +336,8 @@ Partial Public Class SPTTahunanForm
 					.AtauBarisDiIsiNilai = x.AtauBarisDiIsiNilai, .AtauBarisDiIsiNilaiValue = x.AtauBarisDiIsiNilaiValue, .TotalNilaiBarisDikali = x.TotalNilaiBarisDikali})
 		Next
 		If l1771I.Count > 0 Then
-			KondisiNilaiComboBox1771i.SelectedIndex = If(l1771I(0).KondisiNilai = 1, 0, 1)
-			SelisihPenyusulanAmortisasiFiskalComboBox1771i.SelectedIndex = If(l1771I(0).SelisihPenyusutan = 3, 0, 1)
+			KondisiNilaiComboBox1771i.SelectedIndex = If(l1771I(0).KondisiNilai = EnumKondisiSelisihFiskal.Besar0, 0, 1)
+			SelisihPenyusulanAmortisasiFiskalComboBox1771i.SelectedIndex = If(l1771I(0).SelisihPenyusutan = EnumKondisiSelisihFiskal.Penyusutan, 0, 1)
 			AtauBarisIniDiisiDngnNilaiCheckBox1771i.Checked = l1771I(0).AtauBarisDiIsiNilai
 			AtauBaris1771IMultiTypeTextBox.Text = l1771I(0).AtauBarisDiIsiNilaiValue.ToString
 			TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text = l1771I(0).TotalNilaiBarisDikali.ToString
