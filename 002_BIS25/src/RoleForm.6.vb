@@ -89,9 +89,9 @@ Partial Public Class RoleForm
         ' Settings 1 to 9 (EnumOtherSetting) as LoadData reads them back: 1 is stored 1-based from
         ' the combo index, 2 only when given, 3 to 9 as minimum and maximum.
         Dim Settings As New List(Of RoleOtherSetting)
-        Settings.Add(SQL.SetRoleOtherSettingValue(1, NewRole.RoleNo, (OverPlafonTypeMultiColumnComboBox.SelectedIndex + 1).ToString, Nothing))
+        Settings.Add(SQL.SetRoleOtherSettingValue(EnumOtherSetting.OverPlafonTypeNo, NewRole.RoleNo, (OverPlafonTypeMultiColumnComboBox.SelectedIndex + 1).ToString, Nothing))
         If MaximalAutorisasiPlafonMultiTypeTextBox.Text.Trim <> "" Then
-            Settings.Add(SQL.SetRoleOtherSettingValue(2, NewRole.RoleNo, CDec(MaximalAutorisasiPlafonMultiTypeTextBox.Text).ToString, Nothing))
+            Settings.Add(SQL.SetRoleOtherSettingValue(EnumOtherSetting.MaxPlafonAuthentication, NewRole.RoleNo, CDec(MaximalAutorisasiPlafonMultiTypeTextBox.Text).ToString, Nothing))
         End If
         Dim Limits = {AuthorityPOMinMultiTypeTextBox, AuthorityPOMaxMultiTypeTextBox, AuthorityPurchaseMinMultiTypeTextBox, AuthorityPurchaseMaxMultiTypeTextBox,
                       AuthorityPurchaseReturnMinMultiTypeTextBox, AuthorityPurchaseReturnMaxMultiTypeTextBox, AuthoritySalesQuotationMinMultiTypeTextBox, AuthoritySalesQuotationMaxMultiTypeTextBox,
