@@ -721,7 +721,7 @@ Public Class OtherPaymentForm
             Exit Sub
         End If
 
-        Dim NewOD As New OtherPayment
+        Dim NewOP As New OtherPayment
         If _State = StatusForm.Add Then
             If SQL.CheckCode(DbTable.OtherPayments, DbColumns.OtherPaymentID, PaymentIDMultiTypeTextBox.Text) Then
                 If MessageBox.ShowIDHasBeenUsedContinuous() = MsgBoxResult.Yes Then
@@ -731,20 +731,20 @@ Public Class OtherPaymentForm
                     Exit Sub
                 End If
             End If
-            NewOD.OtherPaymentNo = SQL.GenerateNo(DbTable.OtherPayments, DbColumns.OtherPaymentNo, PrimaryColumns.StrOtherPaymentNo, 10)
-            NewOD.CreatedBy = SQL.LoginUser.UserName
-            NewOD.CreatedOn = Now
+            NewOP.OtherPaymentNo = SQL.GenerateNo(DbTable.OtherPayments, DbColumns.OtherPaymentNo, PrimaryColumns.StrOtherPaymentNo, 10)
+            NewOP.CreatedBy = SQL.LoginUser.UserName
+            NewOP.CreatedOn = Now
         Else
             Dim curobj As OtherPayment = SQL.SelectObject(Of OtherPayment)(DbColumns.OtherPaymentNo, EditedObject.OtherPaymentNo, "")
             If curobj Is Nothing Then
                 If MessageBox.ShowReSave() <> MsgBoxResult.Yes Then Exit Sub
                 Status = StatusForm.Add
-                NewOD.OtherPaymentNo = EditedObject.OtherPaymentNo
-                NewOD.CreatedBy = SQL.LoginUser.UserName
-                NewOD.CreatedOn = Now
+                NewOP.OtherPaymentNo = EditedObject.OtherPaymentNo
+                NewOP.CreatedBy = SQL.LoginUser.UserName
+                NewOP.CreatedOn = Now
             Else
                 EditedObject = CType(IxroRel.Objects.Reflection.Clone(curobj), OtherPayment)
-                NewOD = curobj
+                NewOP = curobj
             End If
             If EditedObject.OtherPaymentID.ToUpper <> PaymentIDMultiTypeTextBox.Text.ToUpper AndAlso
                SQL.CheckCode(DbTable.OtherPayments, DbColumns.OtherPaymentID, PaymentIDMultiTypeTextBox.Text) Then
@@ -754,18 +754,18 @@ Public Class OtherPaymentForm
             End If
         End If
 
-        NewOD.OtherPaymentID = PaymentIDMultiTypeTextBox.Text
-        NewOD.PaymentDate = PaymentDateTimePicker.Value
-        NewOD.AccountNo = BankAccountNoMultiColumnComboBox.SelectedValue.ToString
-        NewOD.CurrencyConvertion = If(IsNumeric(RateMultiTypeTextBox.Text) AndAlso CDec(RateMultiTypeTextBox.Text) <> 0, CDec(RateMultiTypeTextBox.Text), 1D)
-        NewOD.Payee = PayeeNameMultiTypeTextBox.Text
-        NewOD.Description = DescriptionMultiTypeTextBox.Text
-        NewOD.ChequeNo = ChequeNoMultiTypeTextBox.Text
-        NewOD.ChequeDate = If(ChequeDateDateTimePicker.Checked, ChequeDateDateTimePicker.Value, CType(Nothing, Date?))
-        NewOD.IsChequeVoid = IsVoidChequeCheckBox.Checked
-        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then NewOD.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
-        NewOD.UpdateBy = SQL.LoginUser.UserName
-        NewOD.UpdateOn = Now
+        NewOP.OtherPaymentID = PaymentIDMultiTypeTextBox.Text
+        NewOP.PaymentDate = PaymentDateTimePicker.Value
+        NewOP.AccountNo = BankAccountNoMultiColumnComboBox.SelectedValue.ToString
+        NewOP.CurrencyConvertion = If(IsNumeric(RateMultiTypeTextBox.Text) AndAlso CDec(RateMultiTypeTextBox.Text) <> 0, CDec(RateMultiTypeTextBox.Text), 1D)
+        NewOP.Payee = PayeeNameMultiTypeTextBox.Text
+        NewOP.Description = DescriptionMultiTypeTextBox.Text
+        NewOP.ChequeNo = ChequeNoMultiTypeTextBox.Text
+        NewOP.ChequeDate = If(ChequeDateDateTimePicker.Checked, ChequeDateDateTimePicker.Value, CType(Nothing, Date?))
+        NewOP.IsChequeVoid = IsVoidChequeCheckBox.Checked
+        If BranchMultiColumnComboBox.SelectedValue IsNot Nothing Then NewOP.BranchNo = CInt(BranchMultiColumnComboBox.SelectedValue)
+        NewOP.UpdateBy = SQL.LoginUser.UserName
+        NewOP.UpdateOn = Now
 
         ' A line needs an account; an empty amount counts as zero.
         Dim details As New List(Of OtherPaymentDetail)
@@ -773,8 +773,8 @@ Public Class OtherPaymentForm
             If row.IsNewRow Then Continue For
             If row.Cells(AccountNoColumn.Index).Value Is Nothing OrElse row.Cells(AccountNoColumn.Index).Value.ToString.Trim = "" Then Continue For
             Dim d As New OtherPaymentDetail
-            d.OtherPaymentDetailNo = NewOD.OtherPaymentNo & "-" & (details.Count + 1).ToString("0000")
-            d.OtherPaymentNo = NewOD.OtherPaymentNo
+            d.OtherPaymentDetailNo = NewOP.OtherPaymentNo & "-" & (details.Count + 1).ToString("0000")
+            d.OtherPaymentNo = NewOP.OtherPaymentNo
             d.AccountNo = row.Cells(AccountNoColumn.Index).Value.ToString
             d.Amount = If(IsNumeric(row.Cells(PaidAmountColumn.Index).Value), CDec(row.Cells(PaidAmountColumn.Index).Value), 0D)
             d.Description = If(row.Cells(MemoColumn.Index).Value Is Nothing, "", row.Cells(MemoColumn.Index).Value.ToString)
@@ -784,30 +784,30 @@ Public Class OtherPaymentForm
             MessageBox.ShowOrderPaymnetDetailWarning()
             Exit Sub
         End If
-        NewOD.TotalPaid = details.Sum(Function(d) d.Amount)
+        NewOP.TotalPaid = details.Sum(Function(d) d.Amount)
 
         Dim images As New List(Of OtherPaymentImage)
         For Each item As ListViewItem In ListView1.Items
             Dim fi As New System.IO.FileInfo(CStr(item.Tag))
             Dim target As String = MySettings.ImageFolder & "\" & fi.Name
             If CStr(item.Tag) <> target AndAlso Not System.IO.File.Exists(target) AndAlso fi.Exists Then System.IO.File.Copy(fi.FullName, target)
-            images.Add(New OtherPaymentImage With {.OtherPaymentImageNo = NewOD.OtherPaymentNo & "-" & (images.Count + 1).ToString("0000"),
-                                                   .OtherPaymentNo = NewOD.OtherPaymentNo, .FileName = fi.Name})
+            images.Add(New OtherPaymentImage With {.OtherPaymentImageNo = NewOP.OtherPaymentNo & "-" & (images.Count + 1).ToString("0000"),
+                                                   .OtherPaymentNo = NewOP.OtherPaymentNo, .FileName = fi.Name})
         Next
 
         Dim oldxml As XElement = Nothing
         Dim result As Boolean
         If _State = StatusForm.Add Then
-            result = SQL.SaveOtherPayment(NewOD, details, images, oldxml, True)
+            result = SQL.SaveOtherPayment(NewOP, details, images, oldxml, True)
         Else
-            result = SQL.DeleteOtherPayment(EditedObject, oldxml, False) AndAlso SQL.SaveOtherPayment(NewOD, details, images, oldxml, False)
+            result = SQL.DeleteOtherPayment(EditedObject, oldxml, False) AndAlso SQL.SaveOtherPayment(NewOP, details, images, oldxml, False)
         End If
         If Not result Then
             MessageBox.ShowSaveFailed()
             Exit Sub
         End If
 
-        EditedObject = NewOD
+        EditedObject = NewOP
         If IsPrint Then Print(False)
         If IsNext AndAlso MessageBox.ShowSaveAndContinue() = MsgBoxResult.Yes Then
             _HasSaved = True
