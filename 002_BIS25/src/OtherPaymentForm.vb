@@ -239,11 +239,11 @@ Public Class OtherPaymentForm
         End If
         ' Module 145 enables branch selection, while modules 61 and 45 disable the date picker and
         ' preview/print.
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(145, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInOtherPayment, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
 
 
-        PaymentDateTimePicker.Enabled = Not SQL.HasOtherModule(61, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
-        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(45, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
+        PaymentDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockOtherPaymentDate, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
+        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         VDataGridView1.Rows.Clear()
 
