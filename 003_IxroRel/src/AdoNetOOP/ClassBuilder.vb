@@ -515,7 +515,7 @@ Public Class ClassBuilder
          Dim txt As String = String.Empty 'Attribute
          txt &= PublicClass & ClassName & vbCrLf
          Dim var As String = String.Empty 'Variable
-         Dim property_Renamed As New StringBuilder ' Property
+         Dim propertyCode As New StringBuilder ' Property
          Dim DataType As String = ""
          Dim ColumnName As String = ""
 
@@ -527,26 +527,26 @@ Public Class ClassBuilder
             var &= SetTab(1) & PrivateString & ColumnName & AsString & DataType & vbCrLf 'Variable
 
             ' Property 
-            property_Renamed.Append(SetTab(1) & PublicProperty & Column.ColumnName & AsString & DataType & vbCrLf) 'Setter 
+            propertyCode.Append(SetTab(1) & PublicProperty & Column.ColumnName & AsString & DataType & vbCrLf) 'Setter 
 
-            property_Renamed.Append(SetTab(2) & GetString) ' getter
+            propertyCode.Append(SetTab(2) & GetString) ' getter
 
-            property_Renamed.Append(SetTab(3) & ReturnString & ColumnName & vbCrLf) 'getter
+            propertyCode.Append(SetTab(3) & ReturnString & ColumnName & vbCrLf) 'getter
 
-            property_Renamed.Append(SetTab(2) & EndGet) 'getter
+            propertyCode.Append(SetTab(2) & EndGet) 'getter
 
             ' In SetString, @var is the value's type; in AssignVariable, @var is the backing
             ' field.
-            property_Renamed.Append(SetTab(2) & SetString.Replace("@var", DataType) & vbCrLf) 'setter
+            propertyCode.Append(SetTab(2) & SetString.Replace("@var", DataType) & vbCrLf) 'setter
 
-            property_Renamed.Append(SetTab(3) & AssignVariable.Replace("@var", ColumnName) & vbCrLf) 'setter
+            propertyCode.Append(SetTab(3) & AssignVariable.Replace("@var", ColumnName) & vbCrLf) 'setter
 
-            property_Renamed.Append(SetTab(2) & EndSet) 'setter
+            propertyCode.Append(SetTab(2) & EndSet) 'setter
 
-            property_Renamed.Append(SetTab(1) & EndProperty & vbCrLf)
+            propertyCode.Append(SetTab(1) & EndProperty & vbCrLf)
          Next
 
-         txt &= var & vbCrLf & property_Renamed.ToString
+         txt &= var & vbCrLf & propertyCode.ToString
          txt &= EndClass
          Return txt
 
@@ -572,7 +572,7 @@ Public Class ClassBuilder
             If _language = LanguageType.VBNET Then
                txt &= PublicClass & ClassName & vbCrLf
                Dim var As String = String.Empty 'Variable
-               Dim property_Renamed As New StringBuilder ' Property
+               Dim propertyCode As New StringBuilder ' Property
                Dim DataType As String = ""
                Dim ColumnName As String = ""
 
@@ -583,24 +583,24 @@ Public Class ClassBuilder
                   var &= SetTab(1) & PrivateString & ColumnName & AsString & DataTypeName(i) & vbCrLf 'Variable
 
                   ' Property 
-                  property_Renamed.Append(SetTab(1) & PublicProperty & PropertyName(i) & AsString & DataTypeName(i) & vbCrLf) 'Setter 
+                  propertyCode.Append(SetTab(1) & PublicProperty & PropertyName(i) & AsString & DataTypeName(i) & vbCrLf) 'Setter 
 
-                  property_Renamed.Append(SetTab(2) & GetString) ' getter
+                  propertyCode.Append(SetTab(2) & GetString) ' getter
 
-                  property_Renamed.Append(SetTab(3) & ReturnString & ColumnName & vbCrLf) 'getter
+                  propertyCode.Append(SetTab(3) & ReturnString & ColumnName & vbCrLf) 'getter
 
-                  property_Renamed.Append(SetTab(2) & EndGet) 'getter
+                  propertyCode.Append(SetTab(2) & EndGet) 'getter
 
-                  property_Renamed.Append(SetTab(2) & SetString.Replace("@var", DataTypeName(i)) & vbCrLf) 'setter
+                  propertyCode.Append(SetTab(2) & SetString.Replace("@var", DataTypeName(i)) & vbCrLf) 'setter
 
-                  property_Renamed.Append(SetTab(3) & AssignVariable.Replace("@var", ColumnName) & vbCrLf) 'setter
+                  propertyCode.Append(SetTab(3) & AssignVariable.Replace("@var", ColumnName) & vbCrLf) 'setter
 
-                  property_Renamed.Append(SetTab(2) & EndSet) 'setter
+                  propertyCode.Append(SetTab(2) & EndSet) 'setter
 
-                  property_Renamed.Append(SetTab(1) & EndProperty & vbCrLf)
+                  propertyCode.Append(SetTab(1) & EndProperty & vbCrLf)
                Next
 
-               txt &= var & vbCrLf & property_Renamed.ToString
+               txt &= var & vbCrLf & propertyCode.ToString
                txt &= EndClass
                Return txt
 
@@ -714,7 +714,7 @@ Public Class ClassBuilder
             End If
             txt &= SetTab(0) & PublicClass & cps(0).TableName & vbCrLf
             Dim var As String = String.Empty 'Variable
-            Dim property_Renamed As New StringBuilder ' Property
+            Dim propertyCode As New StringBuilder ' Property
 
             Dim DataType As String = ""
             Dim ColumnName As String = ""
@@ -733,7 +733,7 @@ Public Class ClassBuilder
                            "Data Type = " & cps(i).DataTypeName & _
                            ". Length = " & cps(i).DataTypeLength.ToString & _
                            ". Primary Key = " & IIf(cps(i).isPrimaryKey, "YES. ", "NO. ") & " Allow NULL = " & IIf(cps(i).isNull, "YES. ", "NO. "))
-               property_Renamed.Append(SetTab(1) & XML & vbCrLf)
+               propertyCode.Append(SetTab(1) & XML & vbCrLf)
 
                '################################### XML ##########################################################################################
 
@@ -791,29 +791,29 @@ Public Class ClassBuilder
 
                   ' The trailing " _" continues the attribute onto the property line that follows.
                   Attribute &= ")>  _"
-                  property_Renamed.Append(SetTab(1) & Attribute & vbCrLf)
+                  propertyCode.Append(SetTab(1) & Attribute & vbCrLf)
                End If
 
                ' Property 
-               property_Renamed.Append(SetTab(1) & PublicProperty & cps(i).ColumnName & AsString & DataType & vbCrLf) 'Setter 
+               propertyCode.Append(SetTab(1) & PublicProperty & cps(i).ColumnName & AsString & DataType & vbCrLf) 'Setter 
 
-               property_Renamed.Append(SetTab(2) & GetString) ' getter
+               propertyCode.Append(SetTab(2) & GetString) ' getter
 
-               property_Renamed.Append(SetTab(3) & ReturnString & ColumnName & vbCrLf) 'getter
+               propertyCode.Append(SetTab(3) & ReturnString & ColumnName & vbCrLf) 'getter
 
-               property_Renamed.Append(SetTab(2) & EndGet) 'getter
+               propertyCode.Append(SetTab(2) & EndGet) 'getter
 
-               property_Renamed.Append(SetTab(2) & SetString.Replace("@var", DataType) & vbCrLf) 'setter
+               propertyCode.Append(SetTab(2) & SetString.Replace("@var", DataType) & vbCrLf) 'setter
 
-               property_Renamed.Append(SetTab(3) & AssignVariable.Replace("@var", ColumnName) & vbCrLf) 'setter
+               propertyCode.Append(SetTab(3) & AssignVariable.Replace("@var", ColumnName) & vbCrLf) 'setter
 
-               property_Renamed.Append(SetTab(2) & EndSet) 'setter
+               propertyCode.Append(SetTab(2) & EndSet) 'setter
 
-               property_Renamed.Append(SetTab(1) & EndProperty & vbCrLf)
+               propertyCode.Append(SetTab(1) & EndProperty & vbCrLf)
             Next
             'Free Variable
             cps = Nothing
-            txt = txt & var & vbCrLf & property_Renamed.ToString
+            txt = txt & var & vbCrLf & propertyCode.ToString
             txt = txt & SetTab(0) & EndClass
 
             Return txt
@@ -850,7 +850,7 @@ Public Class ClassBuilder
             End If
             txt &= SetTab(0) & PublicClass & cps(0).TableName & vbCrLf
             Dim var As String = String.Empty 'Variable
-            Dim property_Renamed As New StringBuilder ' Property
+            Dim propertyCode As New StringBuilder ' Property
 
             Dim DataType As String = ""
             Dim ColumnName As String = ""
@@ -867,7 +867,7 @@ Public Class ClassBuilder
                            "Data Type = " & cps(i).DataTypeName & _
                            ". Length = " & cps(i).DataTypeLength.ToString & _
                            ". Primary Key = " & IIf(cps(i).isPrimaryKey, "YES. ", "NO. ") & " Allow NULL = " & IIf(cps(i).isNull, "YES. ", "NO. "))
-               property_Renamed.Append(SetTab(1) & XML & vbCrLf)
+               propertyCode.Append(SetTab(1) & XML & vbCrLf)
 
                '################################### XML ##########################################################################################
 
@@ -915,29 +915,29 @@ Public Class ClassBuilder
 
 
                   Attribute &= ")>  _"
-                  property_Renamed.Append(SetTab(1) & Attribute & vbCrLf)
+                  propertyCode.Append(SetTab(1) & Attribute & vbCrLf)
                End If
 
                ' Property 
-               property_Renamed.Append(SetTab(1) & PublicProperty & cps(i).ColumnName & AsString & DataType & vbCrLf) 'Setter 
+               propertyCode.Append(SetTab(1) & PublicProperty & cps(i).ColumnName & AsString & DataType & vbCrLf) 'Setter 
 
-               property_Renamed.Append(SetTab(2) & GetString) ' getter
+               propertyCode.Append(SetTab(2) & GetString) ' getter
 
-               property_Renamed.Append(SetTab(3) & ReturnString & ColumnName & vbCrLf) 'getter
+               propertyCode.Append(SetTab(3) & ReturnString & ColumnName & vbCrLf) 'getter
 
-               property_Renamed.Append(SetTab(2) & EndGet) 'getter
+               propertyCode.Append(SetTab(2) & EndGet) 'getter
 
-               property_Renamed.Append(SetTab(2) & SetString.Replace("@var", DataType) & vbCrLf) 'setter
+               propertyCode.Append(SetTab(2) & SetString.Replace("@var", DataType) & vbCrLf) 'setter
 
-               property_Renamed.Append(SetTab(3) & AssignVariable.Replace("@var", ColumnName) & vbCrLf) 'setter
+               propertyCode.Append(SetTab(3) & AssignVariable.Replace("@var", ColumnName) & vbCrLf) 'setter
 
-               property_Renamed.Append(SetTab(2) & EndSet) 'setter
+               propertyCode.Append(SetTab(2) & EndSet) 'setter
 
-               property_Renamed.Append(SetTab(1) & EndProperty & vbCrLf)
+               propertyCode.Append(SetTab(1) & EndProperty & vbCrLf)
             Next
             'Free Variable
             cps = Nothing
-            txt = txt & var & vbCrLf & property_Renamed.ToString
+            txt = txt & var & vbCrLf & propertyCode.ToString
             txt = txt & SetTab(0) & EndClass
 
             Return txt
@@ -971,7 +971,7 @@ Public Class ClassBuilder
                txt &= ("<Table(Name:=" & Chr(34) & "dbo." & cps(0).TableName & Chr(34) & ")>  _" & vbCrLf)
             End If
             txt &= SetTab(0) & PublicClass & cps(0).TableName & vbCrLf
-            Dim property_Renamed As New StringBuilder ' Property
+            Dim propertyCode As New StringBuilder ' Property
 
             Dim DataType As String = ""
             Dim ColumnName As String = ""
@@ -986,7 +986,7 @@ Public Class ClassBuilder
                            "Data Type = " & cps(i).DataTypeName & _
                            ". Length = " & cps(i).DataTypeLength.ToString & _
                            ". Primary Key = " & IIf(cps(i).isPrimaryKey, "YES. ", "NO. ") & " Allow NULL = " & IIf(cps(i).isNull, "YES. ", "NO. "))
-               property_Renamed.Append(SetTab(1) & XML & vbCrLf)
+               propertyCode.Append(SetTab(1) & XML & vbCrLf)
 
 
 
@@ -1016,18 +1016,18 @@ Public Class ClassBuilder
 
 
                   Attribute &= ")>  _"
-                  property_Renamed.Append(SetTab(1) & Attribute & vbCrLf)
+                  propertyCode.Append(SetTab(1) & Attribute & vbCrLf)
                End If
 
                ' Property 
-               property_Renamed.Append(SetTab(1) & PublicProperty & cps(i).ColumnName & AsString & DataType & vbCrLf) 'Setter
+               propertyCode.Append(SetTab(1) & PublicProperty & cps(i).ColumnName & AsString & DataType & vbCrLf) 'Setter
                ' A blank line separates properties only when attributes are emitted.
-               If AutoCreateAttribute Then property_Renamed.Append(vbCrLf)
+               If AutoCreateAttribute Then propertyCode.Append(vbCrLf)
 
             Next
             'Free Variable
             cps = Nothing
-            txt &= property_Renamed.ToString
+            txt &= propertyCode.ToString
             txt = txt & SetTab(0) & EndClass
 
             Return txt
@@ -1284,7 +1284,7 @@ Public Class ClassBuilder
          txt &= "Public Class DbColumns" & vbCrLf
 
          Dim var As String = String.Empty 'Variable
-         Dim property_Renamed As New StringBuilder ' Property
+         Dim propertyCode As New StringBuilder ' Property
 
          Dim DataType As String = ""
          Dim ColumnName As String = ""
@@ -1307,26 +1307,26 @@ Public Class ClassBuilder
                var &= SetTab(1) & PrivateString & ColumnName & AsString & DataType & vbCrLf 'Variable
 
                ' Property 
-               property_Renamed.Append(SetTab(1) & PublicProperty & psoColumn.ColumnName & AsString & DataType & vbCrLf) 'Setter 
+               propertyCode.Append(SetTab(1) & PublicProperty & psoColumn.ColumnName & AsString & DataType & vbCrLf) 'Setter 
 
-               property_Renamed.Append(SetTab(2) & GetString) ' getter
+               propertyCode.Append(SetTab(2) & GetString) ' getter
 
-               property_Renamed.Append(SetTab(3) & ReturnString & ColumnName & vbCrLf) 'getter
+               propertyCode.Append(SetTab(3) & ReturnString & ColumnName & vbCrLf) 'getter
 
-               property_Renamed.Append(SetTab(2) & EndGet) 'getter
+               propertyCode.Append(SetTab(2) & EndGet) 'getter
 
-               property_Renamed.Append(SetTab(2) & SetString.Replace("@var", DataType) & vbCrLf) 'setter
+               propertyCode.Append(SetTab(2) & SetString.Replace("@var", DataType) & vbCrLf) 'setter
 
-               property_Renamed.Append(SetTab(3) & AssignVariable.Replace("@var", ColumnName) & vbCrLf) 'setter
+               propertyCode.Append(SetTab(3) & AssignVariable.Replace("@var", ColumnName) & vbCrLf) 'setter
 
-               property_Renamed.Append(SetTab(2) & EndSet) 'setter
+               propertyCode.Append(SetTab(2) & EndSet) 'setter
 
                ' Unlike the other class generators, no blank line follows each property.
-               property_Renamed.Append(SetTab(1) & EndProperty)
+               propertyCode.Append(SetTab(1) & EndProperty)
             Next
          Next
 
-         txt &= var & vbCrLf & property_Renamed.ToString
+         txt &= var & vbCrLf & propertyCode.ToString
          txt &= EndClass
 
          Return txt

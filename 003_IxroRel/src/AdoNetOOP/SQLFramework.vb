@@ -1991,34 +1991,34 @@ skip:
         Dim length As Integer = obj.Length * propinfo.Length
         Dim quer As LinQParameter
         Dim qrange As Integer = Math.Ceiling(length / 2000)
-        Dim Mycount1 As Integer = Math.Floor(2000 / propinfo.Length)
-        If Mycount1 > 0 Then qrange = Math.Ceiling(obj.Length / Mycount1)
+        Dim objectsPerQuery As Integer = Math.Floor(2000 / propinfo.Length)
+        If objectsPerQuery > 0 Then qrange = Math.Ceiling(obj.Length / objectsPerQuery)
         Dim action As Integer = 0
         Dim nowat As Integer = 0
         Dim nowat2 As Integer = 0
         For i = 0 To qrange - 1
-            Dim splitattay() As Object = obj
+            Dim splitArray() As Object = obj
 
 
             If qrange > 1 Then
-                If (obj.Length - nowat2) < Mycount1 Then
-                    splitattay = New Object(obj.Length - nowat2 - 1) {}
-                    Array.Copy(obj, nowat, splitattay, 0, obj.Length - nowat2)
+                If (obj.Length - nowat2) < objectsPerQuery Then
+                    splitArray = New Object(obj.Length - nowat2 - 1) {}
+                    Array.Copy(obj, nowat, splitArray, 0, obj.Length - nowat2)
                     nowat2 = nowat2 + (obj.Length - nowat2)
                     nowat = nowat + (obj.Length - nowat2)
 
 
                 Else
-                    splitattay = New Object(Mycount1 - 1) {}
-                    Array.Copy(obj, nowat, splitattay, 0, Mycount1)
-                    nowat2 = nowat2 + Mycount1
-                    nowat = nowat + Mycount1
+                    splitArray = New Object(objectsPerQuery - 1) {}
+                    Array.Copy(obj, nowat, splitArray, 0, objectsPerQuery)
+                    nowat2 = nowat2 + objectsPerQuery
+                    nowat = nowat + objectsPerQuery
 
                 End If
             End If
 
 
-            quer = Me.GenerateInsertStatement(tipe, splitattay, True)
+            quer = Me.GenerateInsertStatement(tipe, splitArray, True)
             _LastQuery = quer.Query
             If DatabaseType = DatabaseTypes.SQLServer Then
                 With _SQLCmd

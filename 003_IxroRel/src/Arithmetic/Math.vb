@@ -111,10 +111,10 @@ Public Class Math
     End Function
 
     Public Shared Function CountCircleArea(radius As Integer) As Integer
-        Dim phi As Double = System.Math.PI 'πr2
+        Dim pi As Double = System.Math.PI 'πr2
         ' CInt rounds to the nearest integer, with halves going to even. For example, radius 3
         ' gives 28.27, which becomes 28.
-        Return CInt(phi * radius * radius)
+        Return CInt(pi * radius * radius)
     End Function
 
     Public Shared Function CountQuadrangleArea(Length As Integer, Width As Integer) As Integer

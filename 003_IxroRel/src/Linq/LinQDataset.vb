@@ -48,17 +48,17 @@ Public Class LinQDataset
 
             For Each attr As Object In p.GetCustomAttributes(False)
                 If TypeOf attr Is ColumnAttribute Then
-                    Dim ab As ColumnAttribute = DirectCast(attr, ColumnAttribute)
+                    Dim colAttr As ColumnAttribute = DirectCast(attr, ColumnAttribute)
                     ' Columns whose DbType mentions identity, in any case, are left unset in the
                     ' new row.
-                    If InStr(ab.DbType, "identity", CompareMethod.Text) > 0 Then
+                    If InStr(colAttr.DbType, "identity", CompareMethod.Text) > 0 Then
                         Continue For
                     End If
                     ' The column name is the mapping's Storage with its first character dropped,
                     ' so the Storage value must be the column name behind a one-character prefix.
                     ' For example, a Storage of "_CustomerName" writes to the column
                     ' "CustomerName".
-                    Dim columnname As String = Mid(ab.Storage, 2, ab.Storage.Length)
+                    Dim columnname As String = Mid(colAttr.Storage, 2, colAttr.Storage.Length)
                     Dim obval As Object = p.GetValue(Obj, Nothing)
                     If obval Is Nothing Then
                         dr(columnname) = DBNull.Value
@@ -118,13 +118,13 @@ Public Class LinQDataset
             For Each attr As Object In p.GetCustomAttributes(False)
 
                 If TypeOf attr Is ColumnAttribute Then
-                    Dim ab As ColumnAttribute = DirectCast(attr, ColumnAttribute)
-                    Dim columnname As String = Mid(ab.Storage, 2, ab.Storage.Length)
+                    Dim colAttr As ColumnAttribute = DirectCast(attr, ColumnAttribute)
+                    Dim columnname As String = Mid(colAttr.Storage, 2, colAttr.Storage.Length)
                     Dim obval As Object = p.GetValue(OldObject, Nothing)
                     ' Key values come from the old object, so the row is located by its key before
                     ' the edit. Non-key key columns are still written from the new object below,
                     ' so the key itself can change.
-                    If ab.IsPrimaryKey Then
+                    If colAttr.IsPrimaryKey Then
                         If obval Is Nothing Then
                             pkey.Add(DBNull.Value)
                         Else
@@ -166,18 +166,18 @@ Public Class LinQDataset
             For Each attr As Object In p.GetCustomAttributes(False)
 
                 If TypeOf attr Is ColumnAttribute Then
-                    Dim ab As ColumnAttribute = DirectCast(attr, ColumnAttribute)
-                    Dim columnname As String = Mid(ab.Storage, 2, ab.Storage.Length)
+                    Dim colAttr As ColumnAttribute = DirectCast(attr, ColumnAttribute)
+                    Dim columnname As String = Mid(colAttr.Storage, 2, colAttr.Storage.Length)
 
-                    If ab.IsPrimaryKey Then
+                    If colAttr.IsPrimaryKey Then
                         ' Identity columns, whether key or not, are never written by an update.
                         ' Continue For moves on to the property's next attribute, so with a single
                         ' ColumnAttribute the property is skipped.
-                        If InStr(ab.DbType, "identity", CompareMethod.Text) > 0 Then
+                        If InStr(colAttr.DbType, "identity", CompareMethod.Text) > 0 Then
                             Continue For
                         End If
                     Else
-                        If InStr(ab.DbType, "identity", CompareMethod.Text) > 0 Then
+                        If InStr(colAttr.DbType, "identity", CompareMethod.Text) > 0 Then
                             Continue For
                         End If
                     End If
@@ -265,11 +265,11 @@ Public Class LinQDataset
             For Each attr As Object In p.GetCustomAttributes(False)
 
                 If TypeOf attr Is ColumnAttribute Then
-                    Dim ab As ColumnAttribute = DirectCast(attr, ColumnAttribute)
-                    Dim columnname As String = Mid(ab.Storage, 2, ab.Storage.Length)
+                    Dim colAttr As ColumnAttribute = DirectCast(attr, ColumnAttribute)
+                    Dim columnname As String = Mid(colAttr.Storage, 2, colAttr.Storage.Length)
                     ' Lookup values are read from the object that also supplies the new values.
                     Dim obval As Object = p.GetValue(NewObject, Nothing)
-                    If ab.IsPrimaryKey = True Then
+                    If colAttr.IsPrimaryKey = True Then
                         If obval Is Nothing Then
                             pkey.Add(DBNull.Value)
                         Else
@@ -303,15 +303,15 @@ Public Class LinQDataset
             For Each attr As Object In p.GetCustomAttributes(False)
 
                 If TypeOf attr Is ColumnAttribute Then
-                    Dim ab As ColumnAttribute = DirectCast(attr, ColumnAttribute)
-                    Dim columnname As String = Mid(ab.Storage, 2, ab.Storage.Length)
+                    Dim colAttr As ColumnAttribute = DirectCast(attr, ColumnAttribute)
+                    Dim columnname As String = Mid(colAttr.Storage, 2, colAttr.Storage.Length)
 
-                    If ab.IsPrimaryKey Then
-                        If InStr(ab.DbType, "identity", CompareMethod.Text) > 0 Then
+                    If colAttr.IsPrimaryKey Then
+                        If InStr(colAttr.DbType, "identity", CompareMethod.Text) > 0 Then
                             Continue For
                         End If
                     Else
-                        If InStr(ab.DbType, "identity", CompareMethod.Text) > 0 Then
+                        If InStr(colAttr.DbType, "identity", CompareMethod.Text) > 0 Then
                             Continue For
                         End If
                     End If
@@ -392,11 +392,11 @@ Public Class LinQDataset
             For Each attr As Object In p.GetCustomAttributes(False)
 
                 If TypeOf attr Is ColumnAttribute Then
-                    Dim ab As ColumnAttribute = DirectCast(attr, ColumnAttribute)
-                    Dim columnname As String = Mid(ab.Storage, 2, ab.Storage.Length)
+                    Dim colAttr As ColumnAttribute = DirectCast(attr, ColumnAttribute)
+                    Dim columnname As String = Mid(colAttr.Storage, 2, colAttr.Storage.Length)
                     Dim obval As Object = p.GetValue(obj, Nothing)
 
-                    If ab.IsPrimaryKey Then
+                    If colAttr.IsPrimaryKey Then
                         If obval Is Nothing Then
                             pkey.Add(DBNull.Value)
                         Else
@@ -477,11 +477,11 @@ Public Class LinQDataset
 
                         For Each attr As Object In p.GetCustomAttributes(False)
                             If TypeOf attr Is ColumnAttribute Then
-                                Dim ab As ColumnAttribute = DirectCast(attr, ColumnAttribute)
-                                If InStr(ab.DbType, "identity", CompareMethod.Text) > 0 Then
+                                Dim colAttr As ColumnAttribute = DirectCast(attr, ColumnAttribute)
+                                If InStr(colAttr.DbType, "identity", CompareMethod.Text) > 0 Then
                                     Continue For
                                 End If
-                                Dim columnname As String = Mid(ab.Storage, 2, ab.Storage.Length)
+                                Dim columnname As String = Mid(colAttr.Storage, 2, colAttr.Storage.Length)
                                 Dim obval As Object = p.GetValue(LinqObjectQuery.Instance, Nothing)
                                 If obval Is Nothing Then
                                     dr(columnname) = DBNull.Value
@@ -533,10 +533,10 @@ Public Class LinQDataset
                         For Each attr As Object In p.GetCustomAttributes(False)
 
                             If TypeOf attr Is ColumnAttribute Then
-                                Dim ab As ColumnAttribute = DirectCast(attr, ColumnAttribute)
+                                Dim colAttr As ColumnAttribute = DirectCast(attr, ColumnAttribute)
                                 Dim obval As Object = p.GetValue(OldObject, Nothing)
-                                Dim columnname As String = Mid(ab.Storage, 2, ab.Storage.Length)
-                                If ab.IsPrimaryKey Then
+                                Dim columnname As String = Mid(colAttr.Storage, 2, colAttr.Storage.Length)
+                                If colAttr.IsPrimaryKey Then
 
                                     If obval Is Nothing Then
                                         pkey.Add(DBNull.Value)
@@ -547,7 +547,7 @@ Public Class LinQDataset
 
                                     ' Unlike the standalone Update, identity non-key columns are
                                     ' left out of this filter.
-                                    If InStr(ab.DbType, "identity", CompareMethod.Text) > 0 Then
+                                    If InStr(colAttr.DbType, "identity", CompareMethod.Text) > 0 Then
                                         Continue For
                                     End If
 
@@ -582,15 +582,15 @@ Public Class LinQDataset
                         For Each attr As Object In p.GetCustomAttributes(False)
 
                             If TypeOf attr Is ColumnAttribute Then
-                                Dim ab As ColumnAttribute = DirectCast(attr, ColumnAttribute)
-                                Dim columnname As String = Mid(ab.Storage, 2, ab.Storage.Length)
+                                Dim colAttr As ColumnAttribute = DirectCast(attr, ColumnAttribute)
+                                Dim columnname As String = Mid(colAttr.Storage, 2, colAttr.Storage.Length)
 
-                                If ab.IsPrimaryKey Then
-                                    If InStr(ab.DbType, "identity", CompareMethod.Text) > 0 Then
+                                If colAttr.IsPrimaryKey Then
+                                    If InStr(colAttr.DbType, "identity", CompareMethod.Text) > 0 Then
                                         Continue For
                                     End If
                                 Else
-                                    If InStr(ab.DbType, "identity", CompareMethod.Text) > 0 Then
+                                    If InStr(colAttr.DbType, "identity", CompareMethod.Text) > 0 Then
                                         Continue For
                                     End If
                                 End If
@@ -668,11 +668,11 @@ Public Class LinQDataset
                         For Each attr As Object In p.GetCustomAttributes(False)
 
                             If TypeOf attr Is ColumnAttribute Then
-                                Dim ab As ColumnAttribute = DirectCast(attr, ColumnAttribute)
-                                Dim columnname As String = Mid(ab.Storage, 2, ab.Storage.Length)
+                                Dim colAttr As ColumnAttribute = DirectCast(attr, ColumnAttribute)
+                                Dim columnname As String = Mid(colAttr.Storage, 2, colAttr.Storage.Length)
                                 Dim obval As Object = p.GetValue(LinqObjectQuery.Instance, Nothing)
 
-                                If ab.IsPrimaryKey Then
+                                If colAttr.IsPrimaryKey Then
                                     If obval Is Nothing Then
                                         pkey.Add(DBNull.Value)
                                     Else

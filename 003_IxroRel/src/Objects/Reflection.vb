@@ -102,10 +102,10 @@ Public Class Reflection
         If ShowAll Then
             Return SelectedObject.GetType().GetMethods
         Else
-            Dim _at As MethodInfo() = SelectedObject.GetType().GetMethods()
+            Dim methods As MethodInfo() = SelectedObject.GetType().GetMethods()
             ' Keeps only methods whose IsHideBySig is False.
-            _at = (From _k As MethodInfo In _at Where _k.IsHideBySig = False Select _k).ToArray
-            Return _at
+            methods = (From _k As MethodInfo In methods Where _k.IsHideBySig = False Select _k).ToArray
+            Return methods
         End If
     End Function
 
@@ -119,9 +119,9 @@ Public Class Reflection
         If ShowAll Then
             Return SelectedObject.GetMethods
         Else
-            Dim _at As MethodInfo() = SelectedObject.GetMethods()
-            _at = (From _k As MethodInfo In _at Where _k.IsHideBySig = False Select _k).ToArray
-            Return _at
+            Dim methods As MethodInfo() = SelectedObject.GetMethods()
+            methods = (From _k As MethodInfo In methods Where _k.IsHideBySig = False Select _k).ToArray
+            Return methods
         End If
     End Function
 
