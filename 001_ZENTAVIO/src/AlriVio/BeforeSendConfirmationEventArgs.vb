@@ -21,15 +21,15 @@ Namespace AlriVio
         ''' Defaults are None and Cancel True, so if no handler acts, the send stays marked
         ''' cancelled.
         ''' </summary>
-        Private _tupe As ConfirmationTypes = ConfirmationTypes.None
+        Private _ConfirmType As ConfirmationTypes = ConfirmationTypes.None
         Private _Cancel As Boolean = True
 
         Property ConfirmType As ConfirmationTypes
             Get
-                Return _tupe
+                Return _ConfirmType
             End Get
             Set(value As ConfirmationTypes)
-                _tupe = value
+                _ConfirmType = value
             End Set
         End Property
 

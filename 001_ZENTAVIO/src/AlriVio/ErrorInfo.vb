@@ -16,7 +16,7 @@ Namespace AlriVio
         Private _ErrorNo As Integer
         Private _Error As String
         Private _UserErrorInfo As String
-        Private _tupe As ErrorType
+        Private _ErrorKind As ErrorType
 
         ''' <summary>
         ''' Every property is read-only, so values stored here cannot change afterwards.
@@ -28,7 +28,7 @@ Namespace AlriVio
             _ErrorNo = ErrorNo
             _Error = Errors
             _UserErrorInfo = UserInfo
-            _tupe = tipe
+            _ErrorKind = tipe
         End Sub
 
         ''' <summary>
@@ -40,7 +40,7 @@ Namespace AlriVio
 
         ReadOnly Property ErrorKind As ErrorType
             Get
-                Return _tupe
+                Return _ErrorKind
             End Get
         End Property
         ReadOnly Property ErrorInfo As String
