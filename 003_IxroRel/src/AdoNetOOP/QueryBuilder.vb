@@ -717,9 +717,7 @@ Partial Public Class QueryBuilder
                         Dim p As Integer = StrConn(i).IndexOf("=")
                         Dim msg As String = StrConn(i)
                         StrConn = Nothing
-                        Dim value As String
-                        value = Mid(msg, p + 2).Trim
-                        Return value
+                        Return Mid(msg, p + 2).Trim
                     End If
                 Next
                 StrConn = Nothing
@@ -750,8 +748,7 @@ Partial Public Class QueryBuilder
                         Dim p As Integer = StrConn(i).IndexOf("=")
                         Dim msg As String = StrConn(i)
                         StrConn = Nothing
-                        Dim value As String = Mid(msg, p + 2).Trim
-                        Return value
+                        Return Mid(msg, p + 2).Trim
                     End If
                 Next
                 StrConn = Nothing
@@ -764,9 +761,7 @@ Partial Public Class QueryBuilder
                         Dim p As Integer = StrConn(i).IndexOf("=")
                         Dim msg As String = StrConn(i)
                         StrConn = Nothing
-                        Dim value As String
-                        value = Mid(msg, p + 2).Trim
-                        Return value
+                        Return Mid(msg, p + 2).Trim
                     End If
                 Next
                 StrConn = Nothing
@@ -780,8 +775,7 @@ Partial Public Class QueryBuilder
                         Dim p As Integer = StrConn(i).IndexOf("=")
                         Dim msg As String = StrConn(i)
                         StrConn = Nothing
-                        Dim value As String = Mid(msg, p + 2).Trim
-                        Return value
+                        Return Mid(msg, p + 2).Trim
 
                     End If
                 Next

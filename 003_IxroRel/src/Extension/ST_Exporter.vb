@@ -100,8 +100,7 @@ Namespace Extension
 			Dim targs(0) As Type
 			targs(0) = oLoop.GetType
 			_cType = oType.MakeGenericType(targs)
-			Dim _rNode As INode = TryCast(Activator.CreateInstance(_cType, oLoop, NameProp, DefaultID), INode)
-			Return _rNode
+			Return TryCast(Activator.CreateInstance(_cType, oLoop, NameProp, DefaultID), INode)
 		End Function
 	End Class
 

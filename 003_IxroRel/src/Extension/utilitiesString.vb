@@ -5,14 +5,12 @@ Namespace Extension
 Class utilitiesString
     Public Shared Function UTF8ByteArrayToString(ByVal bytes As Byte()) As String
         Dim encoding As System.Text.UTF8Encoding = New System.Text.UTF8Encoding()
-        Dim constructedString As String = encoding.GetString(bytes)
-        Return (constructedString)
+        Return encoding.GetString(bytes)
     End Function
 
     Public Shared Function StringToUTF8ByteArray(ByVal chars As String) As Byte()
         Dim encoding As System.Text.UTF8Encoding = New System.Text.UTF8Encoding()
-        Dim byteArray As Byte() = encoding.GetBytes(chars)
-        Return byteArray
+        Return encoding.GetBytes(chars)
     End Function
 
 End Class

@@ -116,15 +116,13 @@ Public Class MyComputer
 
     Public Shared Function GetAllFont() As FontFamily()
         Dim oFont As New System.Drawing.Text.InstalledFontCollection
-        Dim FontFamily As FontFamily() = oFont.Families
-        Return FontFamily
+        Return oFont.Families
     End Function
 
     Public Shared Function GetAllProcess() As Process()
         ' This is a snapshot at call time, and listed processes may exit before the caller uses
         ' them.
-        Dim Processes As Process() = Process.GetProcesses
-        Return Processes
+        Return Process.GetProcesses
     End Function
 
     ''' <summary>

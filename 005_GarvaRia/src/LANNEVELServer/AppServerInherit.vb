@@ -554,8 +554,7 @@ Public Class AppServerInherit
         End If
         _Message.ListGroup = ListOfGroup
         _Message.ConnectedBuddy = DataListOfBuddy
-        Dim data As Byte() = GlobalModule.ObjectToByte(_Message)
-        Return data
+        Return GlobalModule.ObjectToByte(_Message)
     End Function
 
     Private Function GetAllGroup(dt As DataTable) As List(Of Group)
@@ -579,8 +578,7 @@ Public Class AppServerInherit
         _Message.CreatedOn = Now
         _Message.ListGroup = ListOfGroup
         _Message.ConnectedBuddy = DataListOfBuddy
-        Dim data As Byte() = GlobalModule.ObjectToByte(_Message)
-        Return data
+        Return GlobalModule.ObjectToByte(_Message)
     End Function
 
     Private Sub RemoveBuddy(session As AppSessionInherit)

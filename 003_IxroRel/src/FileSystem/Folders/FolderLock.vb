@@ -153,8 +153,7 @@ Namespace FileSystem.Folders
                 For Loopc As Integer = 0 To files.Length - 1
                     InfoDataset.ReadXml(Directory & "\\" & files(Loopc).Name)
                     Try
-                        Dim Hint As String = InfoDataset.Tables(0).Rows(0)(1).ToString
-                        Return Hint
+                        Return InfoDataset.Tables(0).Rows(0)(1).ToString
                     Catch
 
                     End Try
