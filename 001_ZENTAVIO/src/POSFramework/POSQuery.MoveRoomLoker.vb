@@ -49,7 +49,7 @@ Partial Public Class POSQuery
             ' With no match at header level, the room is held only on detail lines. This search
             ' joins sale and detail, so only those detail rows are moved and the sale header keeps
             ' its room.
-            Dim dt = SelectInherit(204, " WHERE " & DbTable.POSSalesDetail & "." & DbColumns.RoomNo & "=" & OldRoom.RoomNo & " AND " & DbTable.POSSales & "." & DbColumns.MustPay & ">0 AND " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & CType(EnumPOSSalesStatus.NoVoid, Byte) & " AND " & DbTable.POSSalesDetail & "." & DbColumns.DateOut & " IS NULL ", False)
+            Dim dt = SelectInherit(EnumSelectInheritType.POSSalesDetailView, " WHERE " & DbTable.POSSalesDetail & "." & DbColumns.RoomNo & "=" & OldRoom.RoomNo & " AND " & DbTable.POSSales & "." & DbColumns.MustPay & ">0 AND " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & CType(EnumPOSSalesStatus.NoVoid, Byte) & " AND " & DbTable.POSSalesDetail & "." & DbColumns.DateOut & " IS NULL ", False)
             If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
                 Try
                     BeginTransaction()
@@ -140,7 +140,7 @@ Partial Public Class POSQuery
     End Function
 
     Public Function MoveTherapyst(OldTherapyst As Therapyst, NewTherapyst As Therapyst) As Boolean
-        Dim dt = SelectInherit(204, " WHERE " & DbTable.POSSales & "." & DbColumns.MustPay & ">0 and " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & CType(EnumPOSSalesStatus.NoVoid, Byte) & " and " & DbTable.POSSalesDetail & "." & DbColumns.TherapystNo & "=" & OldTherapyst.TherapystNo, False)
+        Dim dt = SelectInherit(EnumSelectInheritType.POSSalesDetailView, " WHERE " & DbTable.POSSales & "." & DbColumns.MustPay & ">0 and " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & CType(EnumPOSSalesStatus.NoVoid, Byte) & " and " & DbTable.POSSalesDetail & "." & DbColumns.TherapystNo & "=" & OldTherapyst.TherapystNo, False)
         ' Without an open payable sale for the old therapist, nothing changes and the result is
         ' False.
         If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then

@@ -368,7 +368,7 @@ Partial Public Class POSQuery
 
         ' True when query 112 returns a row with RecurringDate today or later, a matching customer
         ' ID and MustPay equal to 0.
-        Dim DtVoucher As DataTable = SelectInherit(112, " where " & DbTable.Sales & "." & DbColumns.RecurringDate _
+        Dim DtVoucher As DataTable = SelectInherit(EnumSelectInheritType.PaketMemberView, " where " & DbTable.Sales & "." & DbColumns.RecurringDate _
                                                     & " >= '" & Today.ToString(MySettings.InternationalDateFormat) _
                                                     & "' and " & DbTable.Customer & "." & DbColumns.CustomerID _
                                                     & " ='" & Replace(MemberNo, "'", "''") & "' AND " & DbColumns.MustPay & "=0", False)
