@@ -201,13 +201,13 @@ Public Class VRichTextBox
                 ret = TextAlign.Left
             Else
                 Select Case pf.wAlignment
-                    Case 1
+                    Case TextAlign.Left
                         ret = TextAlign.Left
-                    Case 2
+                    Case TextAlign.Right
                         ret = TextAlign.Right
-                    Case 3
+                    Case TextAlign.Center
                         ret = TextAlign.Center
-                    Case 4
+                    Case TextAlign.Justify
                         ret = TextAlign.Justify
                 End Select
             End If
