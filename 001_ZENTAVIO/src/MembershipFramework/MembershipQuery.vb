@@ -45,9 +45,9 @@ Public Class MembershipQuery
     ''' gives False.
     ''' </summary>
     Public Function CheckCustomerPoint(CustomerNo As String, Point As Integer) As Boolean
-        Dim Customer1 As Customer = Me.SelectObject(Of Customer)(DbColumns.CustomerNo, CustomerNo, "")
-        If Customer1 IsNot Nothing Then
-            If Customer1.TotalPoint + Point >= 0 Then
+        Dim Cust As Customer = Me.SelectObject(Of Customer)(DbColumns.CustomerNo, CustomerNo, "")
+        If Cust IsNot Nothing Then
+            If Cust.TotalPoint + Point >= 0 Then
                 Return True
             End If
         End If
@@ -73,38 +73,38 @@ Public Class MembershipQuery
                     ' Date parts come from the server clock, not the local machine.
                     Dim [Date] As DateTime = GetServerDateTime()
                     If InStr(Template(i), "dd", CompareMethod.Text) > 0 Then
-                        Dim sub1 As String = ""
+                        Dim DatePattern As String = ""
                         For j As Integer = 0 To Template(i).Length - 1
-                            Dim sub2 As String = Mid(Template(i), j + 1, 1)
-                            If sub2.ToUpper = "D" Then
-                                sub1 += sub2
+                            Dim Letter As String = Mid(Template(i), j + 1, 1)
+                            If Letter.ToUpper = "D" Then
+                                DatePattern += Letter
                             End If
                         Next
-                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1.ToLower))
+                        Result = Result.Replace("@" & DatePattern, [Date].ToString(DatePattern.ToLower))
                     End If
 
                     If InStr(Template(i), "mm", CompareMethod.Text) > 0 Then
-                        Dim sub1 As String = ""
+                        Dim DatePattern As String = ""
                         For j As Integer = 0 To Template(i).Length - 1
-                            Dim sub2 As String = Mid(Template(i), j + 1, 1)
-                            If sub2.ToUpper = "M" Then
-                                sub1 += sub2
+                            Dim Letter As String = Mid(Template(i), j + 1, 1)
+                            If Letter.ToUpper = "M" Then
+                                DatePattern += Letter
                             End If
                         Next
                         ' Month letters are upper-cased because lowercase "mm" is the minutes
                         ' specifier in .NET date formats.
-                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1.ToUpper))
+                        Result = Result.Replace("@" & DatePattern, [Date].ToString(DatePattern.ToUpper))
                     End If
 
                     If InStr(Template(i), "yy", CompareMethod.Text) > 0 Then
-                        Dim sub1 As String = ""
+                        Dim DatePattern As String = ""
                         For j As Integer = 0 To Template(i).Length - 1
-                            Dim sub2 As String = Mid(Template(i), j + 1, 1)
-                            If sub2.ToUpper = "Y" Then
-                                sub1 += sub2
+                            Dim Letter As String = Mid(Template(i), j + 1, 1)
+                            If Letter.ToUpper = "Y" Then
+                                DatePattern += Letter
                             End If
                         Next
-                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1.ToLower))
+                        Result = Result.Replace("@" & DatePattern, [Date].ToString(DatePattern.ToLower))
                     End If
                 End If
             End If
@@ -205,38 +205,38 @@ Public Class MembershipQuery
                 ElseIf InStr(Template(i), "dd", CompareMethod.Text) > 0 Or InStr(Template(i), "mm", CompareMethod.Text) > 0 Or InStr(Template(i), "YY", CompareMethod.Text) > 0 Then
                     Dim [Date] As DateTime = GetServerDateTime
                     If InStr(Template(i), "dd", CompareMethod.Text) > 0 Then
-                        Dim sub1 As String = ""
+                        Dim DatePattern As String = ""
                         For j As Integer = 0 To Template(i).Length - 1
-                            Dim sub2 As String = Mid(Template(i), j + 1, 1)
-                            If sub2.ToUpper = "D" Then
-                                sub1 += sub2
+                            Dim Letter As String = Mid(Template(i), j + 1, 1)
+                            If Letter.ToUpper = "D" Then
+                                DatePattern += Letter
                             End If
                         Next
-                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1.ToLower))
+                        Result = Result.Replace("@" & DatePattern, [Date].ToString(DatePattern.ToLower))
                     End If
 
                     If InStr(Template(i), "mm", CompareMethod.Text) > 0 Then
-                        Dim sub1 As String = ""
+                        Dim DatePattern As String = ""
                         For j As Integer = 0 To Template(i).Length - 1
-                            Dim sub2 As String = Mid(Template(i), j + 1, 1)
-                            If sub2.ToUpper = "M" Then
-                                sub1 += sub2
+                            Dim Letter As String = Mid(Template(i), j + 1, 1)
+                            If Letter.ToUpper = "M" Then
+                                DatePattern += Letter
                             End If
                         Next
                         ' Month letters are upper-cased because lowercase "mm" is the minutes
                         ' specifier in .NET date formats.
-                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1.ToUpper))
+                        Result = Result.Replace("@" & DatePattern, [Date].ToString(DatePattern.ToUpper))
                     End If
 
                     If InStr(Template(i), "yy", CompareMethod.Text) > 0 Then
-                        Dim sub1 As String = ""
+                        Dim DatePattern As String = ""
                         For j As Integer = 0 To Template(i).Length - 1
-                            Dim sub2 As String = Mid(Template(i), j + 1, 1)
-                            If sub2.ToUpper = "Y" Then
-                                sub1 += sub2
+                            Dim Letter As String = Mid(Template(i), j + 1, 1)
+                            If Letter.ToUpper = "Y" Then
+                                DatePattern += Letter
                             End If
                         Next
-                        Result = Result.Replace("@" & sub1, [Date].ToString(sub1.ToLower))
+                        Result = Result.Replace("@" & DatePattern, [Date].ToString(DatePattern.ToLower))
                     End If
                     ' isparsed is set only for date segments, so only patterns with a date part
                     ' filter by prefix, and their numbering restarts whenever the date part
