@@ -251,21 +251,21 @@ Public Class AppServerInherit
         session.PingCount = 0
         If (requestInfo.Message.Key = Message.EnumKey.SignIn) Then
             session.UserName = requestInfo.Message.FromUserName
-            Dim Buddy1 As New Buddy(session.UserName, session.SessionID)
-            Buddy1.DisplayName = session.UserName
+            Dim SessionBuddy As New Buddy(session.UserName, session.SessionID)
+            SessionBuddy.DisplayName = session.UserName
             If (_UserData IsNot Nothing AndAlso _UserData.Rows.Count > 0) Then
                 Dim UserDataDr() As DataRow = _UserData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "'")
                 If (Not UserDataDr Is Nothing AndAlso UserDataDr.Count > 0) Then
                     Dim Dr As DataRow = UserDataDr(0)
 
-                    UpdateBuddy(Buddy1, Dr)
+                    UpdateBuddy(SessionBuddy, Dr)
                 Else
-                    AddUserData(Buddy1)
+                    AddUserData(SessionBuddy)
                 End If
             Else
-                AddUserData(Buddy1)
+                AddUserData(SessionBuddy)
             End If
-            DataListOfBuddy.Add(Buddy1)
+            DataListOfBuddy.Add(SessionBuddy)
 
         ElseIf (requestInfo.Message.Key = Message.EnumKey.ReceivePing) Then
             Console.WriteLine("reply Ping")
