@@ -41,13 +41,13 @@ Public Class ItemParentCategoryValue
                 Return 0
             Else
                 'category in branch
-                Dim empnos = (From s As String In p Select s).ToArray()
+                Dim categoryArgs = (From s As String In p Select s).ToArray()
                 Dim categoryNos As New List(Of String)
-                For Each empno As String In empnos
+                For Each categoryArg As String In categoryArgs
                     Dim categoryNo As Integer
                     ' Parsing and then reprinting each value keeps only integers in the SQL IN
                     ' list. For example, "12", "x", " 7" becomes "12,7".
-                    If Integer.TryParse(empno, categoryNo) Then
+                    If Integer.TryParse(categoryArg, categoryNo) Then
                         categoryNos.Add(categoryNo.ToString())
                     End If
                 Next

@@ -331,8 +331,8 @@ Partial Public Class POSQuery
             ' after the first '?'. Example: "^NAME^REM?;111=222?" gives Name "NAME", Remarks
             ' "REM", CardNumber1 "111" and CardNumber2 "222".
             Dim Cards() As String = CardString.Split("?")
-            Dim c1 As New CardInfo
-            c1.InfoCardNumber = strCardNumber
+            Dim Card As New CardInfo
+            Card.InfoCardNumber = strCardNumber
             Dim CardNo As String()
             If Cards.Length > 1 Then
                 CardNo = GetCardNumber(Cards(1))
@@ -341,9 +341,9 @@ Partial Public Class POSQuery
                     For i As Integer = 0 To subCards.Length - 1
                         If i = 0 Then
                         ElseIf i = 1 Then
-                            c1.Name = subCards(i)
+                            Card.Name = subCards(i)
                         ElseIf i = 2 Then
-                            c1.Remarks = subCards(i)
+                            Card.Remarks = subCards(i)
                         End If
                     Next
                 End If
@@ -353,14 +353,14 @@ Partial Public Class POSQuery
             ' Only a two-part number fills both fields. Otherwise CardNumber1 falls back to the
             ' 16-digit scan.
             If Not CardNo Is Nothing AndAlso CardNo.Length > 1 Then
-                c1.CardNumber1 = CardNo(0)
-                c1.CardNumber2 = CardNo(1)
+                Card.CardNumber1 = CardNo(0)
+                Card.CardNumber2 = CardNo(1)
             Else
-                c1.CardNumber1 = c1.InfoCardNumber
+                Card.CardNumber1 = Card.InfoCardNumber
             End If
             Erase CardNo
 
-            Return c1
+            Return Card
         End If
         Return Nothing
     End Function
@@ -419,7 +419,7 @@ Partial Public Class POSQuery
     End Function
 
     Public Function CalculateDeliveryFormula(ByVal Formula As String, POSSales As POSSales, POSSalesdetail As List(Of POSSalesDetailInherit)) As Decimal
-        Dim DLL As New CalcEngine.CalcEngine
+        Dim Engine As New CalcEngine.CalcEngine
         Dim Cost As String = GetSetting(EnumSettings.DeliveryCost)
         ' Blank settings become "0" so that CDec below has a number to convert.
         If Cost.Trim = "" Then
@@ -450,7 +450,7 @@ Partial Public Class POSQuery
         Formula = ReplaceFormula(Formula, FormulaFunctionName.StandardDeliveryCost, CDec(Cost))
 
         Formula = ReplaceFormula(Formula, FormulaFunctionName.Distance, If(POSSales.Distance, 0))
-        Dim Hasil As Decimal = DLL.Evaluate(Formula)
+        Dim Hasil As Decimal = Engine.Evaluate(Formula)
 
 
         Return Hasil
