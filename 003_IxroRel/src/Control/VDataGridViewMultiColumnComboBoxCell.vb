@@ -28,67 +28,67 @@ Public Class VDataGridViewMultiColumnComboBoxCell : Inherits DataGridViewComboBo
         MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
 
 
-        Dim dtpControl As VDataGridViewMultiColumnComboBoxEditingControl = CType(Me.DataGridView.EditingControl, VDataGridViewMultiColumnComboBoxEditingControl)
+        Dim editControl As VDataGridViewMultiColumnComboBoxEditingControl = CType(Me.DataGridView.EditingControl, VDataGridViewMultiColumnComboBoxEditingControl)
 
         Dim col As VDataGridViewMultiColumnComboBoxColumn = CType(Me.DataGridView.Columns(Me.ColumnIndex), VDataGridViewMultiColumnComboBoxColumn)
 
-        dtpControl.MaxDropDownItems = col.MaxDropDownItems
-        dtpControl.BindingColumn = Me.BindingColumn
+        editControl.MaxDropDownItems = col.MaxDropDownItems
+        editControl.BindingColumn = Me.BindingColumn
         ' A blank or whitespace-only cell BindingColumn falls back to the column's value.
-        If Me.BindingColumn.Trim = "" Then dtpControl.BindingColumn = col.BindingColumn
+        If Me.BindingColumn.Trim = "" Then editControl.BindingColumn = col.BindingColumn
 
         ' If the cell has no DisplayMember, the column's is used and is also copied onto the cell.
         ' ValueMember below follows the same rule.
         If Me.DisplayMember Is Nothing OrElse Me.DisplayMember = "" Then
-            If dtpControl.DisplayMember <> col.DisplayMember Then
-                dtpControl.DisplayMember = col.DisplayMember
+            If editControl.DisplayMember <> col.DisplayMember Then
+                editControl.DisplayMember = col.DisplayMember
                 Me.DisplayMember = col.DisplayMember
             End If
         Else
-            If dtpControl.DisplayMember <> Me.DisplayMember Then
+            If editControl.DisplayMember <> Me.DisplayMember Then
 
-                dtpControl.DisplayMember = Me.DisplayMember
+                editControl.DisplayMember = Me.DisplayMember
             End If
         End If
 
         If Me.ValueMember Is Nothing OrElse Me.ValueMember = "" Then
-            If dtpControl.ValueMember <> col.ValueMember Then
-                dtpControl.ValueMember = col.ValueMember
+            If editControl.ValueMember <> col.ValueMember Then
+                editControl.ValueMember = col.ValueMember
                 Me.ValueMember = col.ValueMember
             End If
         Else
-            If dtpControl.ValueMember <> Me.ValueMember Then
+            If editControl.ValueMember <> Me.ValueMember Then
 
-                dtpControl.ValueMember = Me.ValueMember
+                editControl.ValueMember = Me.ValueMember
             End If
         End If
 
 
-        dtpControl.DropDownHeight = col.DropDownHeight
-        If dtpControl.DropDownStyle <> col.DropDownStyle Then dtpControl.DropDownStyle = col.DropDownStyle
-        dtpControl.ColumnWidth = Me.ColumnWidth
+        editControl.DropDownHeight = col.DropDownHeight
+        If editControl.DropDownStyle <> col.DropDownStyle Then editControl.DropDownStyle = col.DropDownStyle
+        editControl.ColumnWidth = Me.ColumnWidth
         ' Same fallback rule as BindingColumn: a blank cell value uses the column's ColumnWidth.
-        If Me.ColumnWidth.Trim = "" Then dtpControl.ColumnWidth = col.ColumnWidth
-        If dtpControl.AutoCompleteMode <> col.AutoCompleteMode Then
-            dtpControl.AutoCompleteMode = col.AutoCompleteMode
+        If Me.ColumnWidth.Trim = "" Then editControl.ColumnWidth = col.ColumnWidth
+        If editControl.AutoCompleteMode <> col.AutoCompleteMode Then
+            editControl.AutoCompleteMode = col.AutoCompleteMode
         End If
-        If dtpControl.AutoCompleteSource <> col.AutoCompleteSource Then
-            dtpControl.AutoCompleteSource = col.AutoCompleteSource
+        If editControl.AutoCompleteSource <> col.AutoCompleteSource Then
+            editControl.AutoCompleteSource = col.AutoCompleteSource
         End If
-        dtpControl.AutoCompleteCustomSource = col.AutoCompleteCustomSource
+        editControl.AutoCompleteCustomSource = col.AutoCompleteCustomSource
 
         ' The cell's data source takes precedence over the column's, and the column's is stored on
         ' the cell. DataSource is assigned only when the reference differs, because rebinding a
         ' ComboBox resets its list and selection.
         If DataSource IsNot Nothing Then
-            If DataSource Is dtpControl.DataSource Then
+            If DataSource Is editControl.DataSource Then
             Else
-                dtpControl.DataSource = DataSource
+                editControl.DataSource = DataSource
             End If
         Else
-            If dtpControl.DataSource Is col.DataSource Then
+            If editControl.DataSource Is col.DataSource Then
             Else
-                dtpControl.DataSource = col.DataSource
+                editControl.DataSource = col.DataSource
                 DataSource = col.DataSource
             End If
 
@@ -97,12 +97,12 @@ Public Class VDataGridViewMultiColumnComboBoxCell : Inherits DataGridViewComboBo
         ' The grid reuses one editing control for every cell of this type. Without a data source,
         ' Clear stops items left from the previous cell; the list is then filled from the cell's
         ' items, or the column's if the cell has none.
-        If dtpControl.DataSource Is Nothing Then
-            dtpControl.Items.Clear()
+        If editControl.DataSource Is Nothing Then
+            editControl.Items.Clear()
             If Items.Count > 0 Then
-                dtpControl.Items.AddRange(Items.Cast(Of Object)().Select(Function(p) p).ToArray())
+                editControl.Items.AddRange(Items.Cast(Of Object)().Select(Function(p) p).ToArray())
             ElseIf col.Items.Count > 0 Then
-                dtpControl.Items.AddRange(col.Items.Cast(Of Object)().Select(Function(p) p).ToArray())
+                editControl.Items.AddRange(col.Items.Cast(Of Object)().Select(Function(p) p).ToArray())
             End If
            
         End If
@@ -111,12 +111,12 @@ Public Class VDataGridViewMultiColumnComboBoxCell : Inherits DataGridViewComboBo
 
         ' Nothing and DBNull both open as empty text.
         If Me.Value Is Nothing Then
-            dtpControl.Text = DefaultNewRowValue
+            editControl.Text = DefaultNewRowValue
 
         ElseIf Me.Value Is DBNull.Value Then
-            dtpControl.Text = ""
+            editControl.Text = ""
         Else
-            dtpControl.Text = CStr(Me.Value)
+            editControl.Text = CStr(Me.Value)
         End If
 
     End Sub
@@ -124,23 +124,23 @@ Public Class VDataGridViewMultiColumnComboBoxCell : Inherits DataGridViewComboBo
     Public Overrides Sub DetachEditingControl()
 
 
-        Dim dtpControl As VDataGridViewMultiColumnComboBoxEditingControl = CType(Me.DataGridView.EditingControl, VDataGridViewMultiColumnComboBoxEditingControl)
+        Dim editControl As VDataGridViewMultiColumnComboBoxEditingControl = CType(Me.DataGridView.EditingControl, VDataGridViewMultiColumnComboBoxEditingControl)
 
         ' The selection is captured before the data source is cleared below, because clearing it
         ' resets the selection.
-        Me._SelectedItem = dtpControl.SelectedItem
-        Me._SelectedValue = dtpControl.SelectedValue
-        Me._SelectedIndex = dtpControl.SelectedIndex
+        Me._SelectedItem = editControl.SelectedItem
+        Me._SelectedValue = editControl.SelectedValue
+        Me._SelectedIndex = editControl.SelectedIndex
 
 
         ' Clears the bindings, so the shared control carries none of this cell's settings into the
         ' next cell it edits.
-        dtpControl.DataSource = Nothing
-        dtpControl.BindingColumn = ""
+        editControl.DataSource = Nothing
+        editControl.BindingColumn = ""
 
-        dtpControl.DisplayMember = ""
-        dtpControl.ValueMember = ""
-        dtpControl.ColumnWidth = ""
+        editControl.DisplayMember = ""
+        editControl.ValueMember = ""
+        editControl.ColumnWidth = ""
         MyBase.DetachEditingControl()
     End Sub
 

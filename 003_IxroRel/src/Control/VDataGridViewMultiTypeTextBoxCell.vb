@@ -13,20 +13,20 @@ Public Class VDataGridViewMultiTypeTextBoxCell : Inherits DataGridViewTextBoxCel
         If Not VDataGridView.OnMono Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
 
 
-        Dim dtpControl As VDataGridViewMultiTypeTextBoxEditingControl = CType(DataGridView.EditingControl, VDataGridViewMultiTypeTextBoxEditingControl)
+        Dim editControl As VDataGridViewMultiTypeTextBoxEditingControl = CType(DataGridView.EditingControl, VDataGridViewMultiTypeTextBoxEditingControl)
         Dim col As VDataGridViewMultiTypeTextBoxColumn = CType(DataGridView.Columns(ColumnIndex), VDataGridViewMultiTypeTextBoxColumn)
         ' The editing control is shared, so its settings are reloaded from the column every time
         ' editing starts.
-        dtpControl.FormatOnLostFocus = True
-        dtpControl.Reformat = True
-        dtpControl.FormatString = col.DefaultCellStyle.Format
-        dtpControl.TextboxType = col.TextboxType
+        editControl.FormatOnLostFocus = True
+        editControl.Reformat = True
+        editControl.FormatString = col.DefaultCellStyle.Format
+        editControl.TextboxType = col.TextboxType
         If Me.Value Is Nothing OrElse Convert.IsDBNull(Me.Value) Then
 
-            dtpControl.Text = DefaultNewRowValue
+            editControl.Text = DefaultNewRowValue
         Else
 
-            dtpControl.Text = Me.Value
+            editControl.Text = Me.Value
         End If
 
     End Sub
@@ -64,7 +64,7 @@ Public Class VDataGridViewMultiTypeTextBoxCell : Inherits DataGridViewTextBoxCel
     Public Overrides Sub DetachEditingControl()
 
 
-        Dim dtpControl As VDataGridViewMultiTypeTextBoxEditingControl _
+        Dim editControl As VDataGridViewMultiTypeTextBoxEditingControl _
                  = CType(DataGridView.EditingControl, VDataGridViewMultiTypeTextBoxEditingControl)
 
         Dim col As VDataGridViewMultiTypeTextBoxColumn = CType(DataGridView.Columns(ColumnIndex), VDataGridViewMultiTypeTextBoxColumn)
@@ -72,11 +72,11 @@ Public Class VDataGridViewMultiTypeTextBoxCell : Inherits DataGridViewTextBoxCel
         ' Blank text leaves the value unchanged. Otherwise CDec parses the text under the current
         ' culture and the result is reformatted; for example, "1234.5" with format "N2" under
         ' en-US becomes "1,234.50". Text that is not a number is stored as typed.
-        If dtpControl.Text.Trim <> "" Then
-            If IsNumeric(dtpControl.Text) Then
-                Me.Value = CDec(dtpControl.Text).ToString(col.DefaultCellStyle.Format)
+        If editControl.Text.Trim <> "" Then
+            If IsNumeric(editControl.Text) Then
+                Me.Value = CDec(editControl.Text).ToString(col.DefaultCellStyle.Format)
             Else
-                Me.Value = dtpControl.Text
+                Me.Value = editControl.Text
             End If
         End If
 

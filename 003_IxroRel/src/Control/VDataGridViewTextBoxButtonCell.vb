@@ -14,24 +14,24 @@ Public Class VDataGridViewTextBoxButtonCell
 
         If Not VDataGridView.OnMono Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
 
-        Dim dtpControl As VDataGridViewTextBoxButtonEditingControl = CType(DataGridView.EditingControl, VDataGridViewTextBoxButtonEditingControl)
+        Dim editControl As VDataGridViewTextBoxButtonEditingControl = CType(DataGridView.EditingControl, VDataGridViewTextBoxButtonEditingControl)
         ' Fills the cell bounds, so the text box and button share the cell.
-        dtpControl.Dock = DockStyle.Fill
+        editControl.Dock = DockStyle.Fill
         Dim col As VDataGridViewTextboxButtonColumn = CType(DataGridView.Columns(ColumnIndex), VDataGridViewTextboxButtonColumn)
         ' The editing control is shared, so its limits and autocomplete settings are reloaded from
         ' the column every time editing starts.
-        dtpControl.TextBox.MaxLength = col.MaxLength
+        editControl.TextBox.MaxLength = col.MaxLength
 
-        dtpControl.TextBox.TextboxType = col.TextboxType
-        dtpControl.Button.Text = col.ButtonText
-        dtpControl.TextBox.AutoCompleteCustomSource = col.AutoCompleteCustomSource
-        dtpControl.TextBox.AutoCompleteMode = col.AutoCompleteMode
-        dtpControl.TextBox.AutoCompleteSource = col.AutoCompleteSource
+        editControl.TextBox.TextboxType = col.TextboxType
+        editControl.Button.Text = col.ButtonText
+        editControl.TextBox.AutoCompleteCustomSource = col.AutoCompleteCustomSource
+        editControl.TextBox.AutoCompleteMode = col.AutoCompleteMode
+        editControl.TextBox.AutoCompleteSource = col.AutoCompleteSource
 
         If Me.Value Is Nothing Then
-            dtpControl.Text = ""
+            editControl.Text = ""
         Else
-            dtpControl.Text = Me.Value.ToString
+            editControl.Text = Me.Value.ToString
         End If
        
     End Sub
@@ -42,12 +42,12 @@ Public Class VDataGridViewTextBoxButtonCell
     ''' </summary>
     Public Property MaxLength As Integer
         Get
-            Dim dtpControl As VDataGridViewTextBoxButtonEditingControl = CType(DataGridView.EditingControl, VDataGridViewTextBoxButtonEditingControl)
-            Return dtpControl.MaxLength
+            Dim editControl As VDataGridViewTextBoxButtonEditingControl = CType(DataGridView.EditingControl, VDataGridViewTextBoxButtonEditingControl)
+            Return editControl.MaxLength
         End Get
         Set(value As Integer)
-            Dim dtpControl As VDataGridViewTextBoxButtonEditingControl = CType(DataGridView.EditingControl, VDataGridViewTextBoxButtonEditingControl)
-            dtpControl.MaxLength = value
+            Dim editControl As VDataGridViewTextBoxButtonEditingControl = CType(DataGridView.EditingControl, VDataGridViewTextBoxButtonEditingControl)
+            editControl.MaxLength = value
         End Set
     End Property
 
@@ -59,8 +59,8 @@ Public Class VDataGridViewTextBoxButtonCell
     Public Sub PerformClick()
         'Call to perform Textbox button click
 
-        Dim dtpControl As VDataGridViewTextBoxButtonEditingControl = CType(DataGridView.EditingControl, VDataGridViewTextBoxButtonEditingControl)
-        dtpControl.Button.PerformClick()
+        Dim editControl As VDataGridViewTextBoxButtonEditingControl = CType(DataGridView.EditingControl, VDataGridViewTextBoxButtonEditingControl)
+        editControl.Button.PerformClick()
         Dim e As New VDataGridViewButtonClickedEventArgs(ColumnIndex, RowIndex)
 
         If TypeOf DataGridView Is VDataGridView Then
@@ -104,10 +104,10 @@ Public Class VDataGridViewTextBoxButtonCell
         Return DestinationCell
     End Function
     Public Overrides Sub DetachEditingControl()
-        Dim dtpControl As VDataGridViewTextBoxButtonEditingControl = CType(DataGridView.EditingControl, VDataGridViewTextBoxButtonEditingControl)
-        dtpControl.TextBox.AutoCompleteCustomSource = Nothing 
+        Dim editControl As VDataGridViewTextBoxButtonEditingControl = CType(DataGridView.EditingControl, VDataGridViewTextBoxButtonEditingControl)
+        editControl.TextBox.AutoCompleteCustomSource = Nothing 
         ' Commits the text box content as a string.
-        Me.Value = dtpControl.TextBox.Text
+        Me.Value = editControl.TextBox.Text
         MyBase.DetachEditingControl()
     End Sub
 

@@ -14,14 +14,14 @@ Public Class VDataGridViewTrackBarCell
 
         If Not VDataGridView.OnMono Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
 
-        Dim dtpControl As VDataGridViewTrackBarEditingControl = CType(DataGridView.EditingControl, VDataGridViewTrackBarEditingControl)
+        Dim editControl As VDataGridViewTrackBarEditingControl = CType(DataGridView.EditingControl, VDataGridViewTrackBarEditingControl)
         ' An empty cell opens the slider at 0. The slider throws if the stored value is outside
         ' its range.
         If Me.Value Is Nothing OrElse IsDBNull(Me.Value) Then
-            dtpControl.Value = DefaultNewRowValue
+            editControl.Value = DefaultNewRowValue
 
         Else
-            dtpControl.Value = Me.Value
+            editControl.Value = Me.Value
         End If
 
     End Sub
