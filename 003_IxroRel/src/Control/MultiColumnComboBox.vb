@@ -282,29 +282,29 @@ Public Class MultiColumnComboBox
                 End If
                  
                 If TypeOf (DataSource) Is IList Then
-                    Dim dataSet As IList
-                    dataSet = DataSource
-                    Dim dataRow = dataSet(e.Index)
+                    Dim sourceList As IList
+                    sourceList = DataSource
+                    Dim listItem = sourceList(e.Index)
                     Dim space As Integer = 20
                     For i = 0 To arrBindingColumn.Length - 1
                         ' A blank binding entry falls back to the first property reflection
                         ' returns. The choice is written into the local array, so it is redone for
                         ' every row painted.
                         If arrBindingColumn(i).Trim = "" Then
-                            For Each prop As PropertyInfo In dataRow.GetType.GetProperties()
+                            For Each prop As PropertyInfo In listItem.GetType.GetProperties()
                                 arrBindingColumn(i) = prop.Name
                                 Exit For
                             Next
                         End If
                         ' Strings and numbers have no properties to bind, so the item's own text
                         ' is drawn.
-                        If IsNumeric(dataRow) Or TypeOf dataRow Is String Then
+                        If IsNumeric(listItem) Or TypeOf listItem Is String Then
                             Using textBrush As New SolidBrush(e.ForeColor)
-                                e.Graphics.DrawString(dataRow.ToString, e.Font, textBrush, posX + space, posY)
+                                e.Graphics.DrawString(listItem.ToString, e.Font, textBrush, posX + space, posY)
                             End Using
                             space += Me.Width
                         Else
-                            Dim val = dataRow.GetType.GetProperty(arrBindingColumn(i)).GetValue(dataRow, Nothing)
+                            Dim val = listItem.GetType.GetProperty(arrBindingColumn(i)).GetValue(listItem, Nothing)
 
                             ' Images, LINQ Binary and byte arrays are painted as pictures. Any
                             ' other value is drawn as text, with Nothing and DBNull shown as
@@ -373,16 +373,16 @@ Public Class MultiColumnComboBox
                     Next
 
                 ElseIf TypeOf DataSource Is DataTable Then 
-                    Dim dataSet As DataTable
-                    dataSet = DataSource
-                    Dim dataRow As DataRow = dataSet.Rows(e.Index)
+                    Dim sourceTable As DataTable
+                    sourceTable = DataSource
+                    Dim dataRow As DataRow = sourceTable.Rows(e.Index)
                     Dim space As Integer = 0
                     For i = 0 To arrBindingColumn.Length - 1
                         'count all sum of width
 
                         If arrBindingColumn(i).Trim = "" Then
                             ' A blank binding entry falls back to the table's first column.
-                            arrBindingColumn(i) = dataSet.Columns(0).ColumnName
+                            arrBindingColumn(i) = sourceTable.Columns(0).ColumnName
                         End If
                         ' The column is looked up by name, so a binding name absent from the table
                         ' throws.

@@ -89,16 +89,16 @@ Public Class vCheckedListBox
             ' Every check state is discarded when the source changes.
             ClearObjects()
             If TypeOf value Is IList Then
-                Dim node As IList
+                Dim sourceList As IList
 
-                node = TryCast(value, IList)
+                sourceList = TryCast(value, IList)
                 ' Example: a list of 5 items gives slots 0 to 4, all Nothing. A source that is
                 ' neither an IList nor a DataTable leaves _ItemList as Nothing.
-                ReDim _ItemList(node.Count - 1)
+                ReDim _ItemList(sourceList.Count - 1)
             ElseIf TypeOf value Is DataTable Then
-                Dim node As DataTable
-                node = TryCast(value, DataTable)
-                ReDim _ItemList(node.Rows.Count - 1)
+                Dim sourceTable As DataTable
+                sourceTable = TryCast(value, DataTable)
+                ReDim _ItemList(sourceTable.Rows.Count - 1)
             End If
             MyBase.DataSource = value
             Me.Refresh()
@@ -211,11 +211,11 @@ Public Class vCheckedListBox
     Protected Overloads Overrides Sub OnMeasureItem(e As MeasureItemEventArgs)
         MyBase.OnMeasureItem(e)
         If TypeOf DataSource Is IList Then
-            Dim node As IList
+            Dim sourceList As IList
             Dim value As Object
 
-            node = TryCast(DataSource, IList)
-            value = node(e.Index)
+            sourceList = TryCast(DataSource, IList)
+            value = sourceList(e.Index)
             If e.Index >= _ItemList.Length Then
                 ReDim Preserve _ItemList(e.Index)
             End If
@@ -232,11 +232,11 @@ Public Class vCheckedListBox
                 _ItemList(e.Index).Item = value
             End If
         ElseIf TypeOf DataSource Is DataTable Then
-            Dim node As DataTable
+            Dim sourceTable As DataTable
             Dim value As DataRow
 
-            node = TryCast(DataSource, DataTable)
-            value = node.Rows(e.Index)
+            sourceTable = TryCast(DataSource, DataTable)
+            value = sourceTable.Rows(e.Index)
             If e.Index >= _ItemList.Length Then
                 ReDim Preserve _ItemList(e.Index)
             End If
@@ -271,11 +271,11 @@ Public Class vCheckedListBox
         End If
         If DataSource IsNot Nothing Then
             If TypeOf DataSource Is IList Then
-                Dim node As IList
+                Dim sourceList As IList
                 Dim value As Object
 
-                node = TryCast(DataSource, IList)
-                value = node(e.Index)
+                sourceList = TryCast(DataSource, IList)
+                value = sourceList(e.Index)
                 If IsNumeric(value) Or TypeOf value Is String Then
                     e.Graphics.DrawString(value.ToString(), e.Font, New System.Drawing.SolidBrush(e.ForeColor), CSng(r.X + startPos), CSng(r.Y))
                     startPos += Width
@@ -308,11 +308,11 @@ Public Class vCheckedListBox
                     End If
                 End If
             ElseIf TypeOf DataSource Is DataTable Then
-                Dim node As DataTable
+                Dim sourceTable As DataTable
                 Dim value As DataRow
 
-                node = TryCast(DataSource, DataTable)
-                value = node.Rows(e.Index)
+                sourceTable = TryCast(DataSource, DataTable)
+                value = sourceTable.Rows(e.Index)
                 ' DataTable entries are also created here, so a row that is drawn has a slot even
                 ' if it was never measured.
                 If _ItemList(e.Index) Is Nothing Then
