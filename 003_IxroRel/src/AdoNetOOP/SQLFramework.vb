@@ -453,8 +453,8 @@ Public Class SQLFramework
     End Sub
 
     Public Function HasActiveTransaction() As Boolean
-        Dim aT As DataTable = Fill(CommandType.Text, "select * from sys.dm_tran_active_transactions where name='user_transaction'", Nothing)
-        If aT.Rows.Count > 0 Then
+        Dim activeTransactions As DataTable = Fill(CommandType.Text, "select * from sys.dm_tran_active_transactions where name='user_transaction'", Nothing)
+        If activeTransactions.Rows.Count > 0 Then
             Return True
         Else
             Return False

@@ -97,7 +97,7 @@ Public Module CollectionRenderProperties
             If o Is Nothing Then
                 Continue For
             End If
-            Dim an = GenReflectNode.CreateExporter(o, Nothing, Nothing)
+            Dim itemNode = GenReflectNode.CreateExporter(o, Nothing, Nothing)
             For Each p In properties
                 ' Throws KeyNotFoundException when properties names something that is not a
                 ' public, readable, parameterless property of type.
@@ -111,17 +111,17 @@ Public Module CollectionRenderProperties
                     Else
                         value = k.ToString()
                     End If
-                    an.Properties.Add(p.NameProp, value)
+                    itemNode.Properties.Add(p.NameProp, value)
                 Else
                     ' Null values become empty strings, so every child has every key the root
                     ' declares.
-                    an.Properties.Add(p.NameProp, "")
+                    itemNode.Properties.Add(p.NameProp, "")
                 End If
             Next
             ' Interlocked.Increment returns the new value of i and i - 1 is then the old one, so
             ' Math.Max always yields the new value. Keys therefore run K1, K2, ... with no gaps,
             ' unlike NodeFromDataTable, which starts at K0.
-            c.Add("K" & Math.Max(Threading.Interlocked.Increment(i), i - 1), an)
+            c.Add("K" & Math.Max(Threading.Interlocked.Increment(i), i - 1), itemNode)
 
         Next
         ' Templates reach the rows through the subnode key "A".
@@ -271,7 +271,7 @@ Public Module CollectionRenderProperties
         Next
         Dim i As Integer = 0
         For Each row As DataRow In dt.Rows
-            Dim an As INode = New ST_Node(Of DataRow)(row, Nothing, Nothing)
+            Dim itemNode As INode = New ST_Node(Of DataRow)(row, Nothing, Nothing)
             For Each p In properties
                 ' Throws ArgumentException when the table has no column of that name.
                 Dim k As Object = row(p.NameProp)
@@ -283,12 +283,12 @@ Public Module CollectionRenderProperties
                     Else
                         value = k.ToString()
                     End If
-                    an.Properties.Add(p.NameProp, value)
+                    itemNode.Properties.Add(p.NameProp, value)
                 Else
-                    an.Properties.Add(p.NameProp, "")
+                    itemNode.Properties.Add(p.NameProp, "")
                 End If
             Next
-            c.Add("K" & i, an)
+            c.Add("K" & i, itemNode)
             i += 1
         Next
         n.SubNodes.Add("A", c)
