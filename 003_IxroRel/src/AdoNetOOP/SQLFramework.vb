@@ -1862,8 +1862,7 @@ skip:
                         dc.Transaction = Me._Transac
                         dc.CommandTimeout = Me._TimeOut
 
-                        Dim query = SelectQuery
-                        ItemList = dc.ExecuteQuery(Of T)(query).ToList()
+                        ItemList = dc.ExecuteQuery(Of T)(SelectQuery).ToList()
 
                     End Using
                     dc.Dispose()

@@ -1084,8 +1084,7 @@ Partial Public Class LinQQueryBuilder
             Case Else
                 Dim result As IList(Of T) = Nothing
                 Dim dt As DataTable
-                Dim Query As String = SelectQuery
-                dt = Fill(CommandType.Text, Query, Nothing)
+                dt = Fill(CommandType.Text, SelectQuery, Nothing)
 
                 result = LinQDataset.DataTableToObject(Of T)(dt)
 
