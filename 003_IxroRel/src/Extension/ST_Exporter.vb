@@ -31,9 +31,7 @@ Namespace Extension
 		Public Shared Function DeserializeObject(ByVal XML As String) As ST_Node_Serializer
 			Dim m As New MemoryStream(utilitiesString.StringToUTF8ByteArray(XML))
 			Dim xtw As New XmlTextWriter(m, Encoding.UTF8)
-			Dim re As ST_Node_Serializer
-			re = TryCast(xmls.Deserialize(m), ST_Node_Serializer)
-			Return re
+			Return TryCast(xmls.Deserialize(m), ST_Node_Serializer)
 		End Function
 
 		Public Sub New()

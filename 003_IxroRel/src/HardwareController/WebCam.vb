@@ -141,7 +141,6 @@ Public Class WebCam
     ''' </summary>
     ''' <returns>Bitmap of current preview</returns>
     Public Function CaptureImage() As System.Drawing.Image
-        Dim bmp As Image = Nothing
         ' The frame goes through the system clipboard, so whatever the clipboard held before is
         ' replaced by this frame.
         SendMessage(hHwnd, WM_CAP_EDIT_COPY, 0, 0)
@@ -150,8 +149,7 @@ Public Class WebCam
 
         ' When no bitmap reached the clipboard, Nothing is returned and callers must check for it.
         If clipBoardData.GetDataPresent(GetType(System.Drawing.Bitmap)) Then
-            bmp = CType(clipBoardData.GetData(GetType(System.Drawing.Bitmap)), Image)
-            Return bmp
+            Return CType(clipBoardData.GetData(GetType(System.Drawing.Bitmap)), Image)
         End If
 
         Return Nothing

@@ -915,10 +915,8 @@ Public Class LinQDataset
         ' A missing or empty table gives Nothing, not an empty list, so callers must check for
         ' Nothing.
         If dt Is Nothing OrElse dt.Rows.Count = 0 Then Return Nothing
-        Dim lists As New List(Of T)
-        Dim testquery As IEnumerable(Of T) = From p In dt.Rows Select DataRowToObject(Of T)(DirectCast(p, DataRow))
-        lists = testquery.ToList
-        Return lists
+        Dim items As IEnumerable(Of T) = From p In dt.Rows Select DataRowToObject(Of T)(DirectCast(p, DataRow))
+        Return items.ToList
     End Function
     ''' <summary>
     ''' Fills a new T from one row, matching column names to public instance properties without
