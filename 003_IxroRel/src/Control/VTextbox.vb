@@ -309,7 +309,7 @@ Public Class VTextbox
         End Get
         Set(ByVal value As String)
             ' The value is trimmed, and the event fires even if the text is unchanged.
-            _CueText = (CStr(value)).Trim()
+            _CueText = value.Trim()
             OnCueTextChanged(New EventArgs())
             Invalidate()
         End Set
