@@ -11,7 +11,7 @@ Public Class ReceiverFilterInherit
   
     Private _leftBufferSize As Integer
 
-    Private _receivedBufferSize As IReceiveFilter(Of StringRequestInherit)
+    Private _nextReceiveFilter As IReceiveFilter(Of StringRequestInherit)
 
     ' Requet 가 앞 부분을 잘 리시브하고 게속해서 시블드 안오면 이 변수에 쌓아둠.
     Protected _bufferLastOffset As Integer
@@ -55,10 +55,10 @@ Public Class ReceiverFilterInherit
             End If
 
 
-            Dim _lenghtByte As Integer = BitConverter.ToInt32(_headerByte, HeaderByte.Length)
+            Dim _messageLength As Integer = BitConverter.ToInt32(_headerByte, HeaderByte.Length)
 
 
-            If _lenghtByte <= 0 Then
+            If _messageLength <= 0 Then
                 rest = length - SkipLength 'return left bufffer size
                 _inTemp = Nothing
                 _headerByte = Nothing
@@ -66,7 +66,7 @@ Public Class ReceiverFilterInherit
             End If
 
             'Is not enought
-            If length + Me._leftBufferSize - SkipLength < _lenghtByte Then
+            If length + Me._leftBufferSize - SkipLength < _messageLength Then
 
                 Me._leftBufferSize = Me._leftBufferSize + length
                 ReDim Me._RemainByte(Me._leftBufferSize)
@@ -79,10 +79,10 @@ Public Class ReceiverFilterInherit
             End If
 
 
-            If _lenghtByte < (Me._leftBufferSize + length - SkipLength) Then
-                Array.Copy(_inTemp, SkipLength, _inputBuffer, 0, _lenghtByte)
+            If _messageLength < (Me._leftBufferSize + length - SkipLength) Then
+                Array.Copy(_inTemp, SkipLength, _inputBuffer, 0, _messageLength)
                 Dim Obj As Message = byteToObject(_inputBuffer)
-                rest = (LeftBufferSize + length) - (_lenghtByte + SkipLength)
+                rest = (LeftBufferSize + length) - (_messageLength + SkipLength)
 
                 Dim req As New StringRequestInherit(Obj)
                 Reset()
@@ -91,10 +91,10 @@ Public Class ReceiverFilterInherit
 
             Else
 
-                Array.Copy(_inTemp, SkipLength, _inputBuffer, 0, _lenghtByte)
+                Array.Copy(_inTemp, SkipLength, _inputBuffer, 0, _messageLength)
                 Dim Obj As Message = byteToObject(_inputBuffer)
 
-                rest = (LeftBufferSize + length) - (_lenghtByte + SkipLength)
+                rest = (LeftBufferSize + length) - (_messageLength + SkipLength)
                 Reset()
                 Me._bufferLastOffset = 0
                 _headerByte = Nothing
@@ -126,7 +126,7 @@ Public Class ReceiverFilterInherit
 
     Public ReadOnly Property NextReceiveFilter As IReceiveFilter(Of StringRequestInherit) Implements IReceiveFilter(Of StringRequestInherit).NextReceiveFilter
         Get
-            Return Me._receivedBufferSize
+            Return Me._nextReceiveFilter
         End Get
     End Property
 
