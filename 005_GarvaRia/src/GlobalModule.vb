@@ -31,9 +31,7 @@ Module GlobalModule
                 memoryStream.Position = 0
 
 
-                Dim _Obj As Message = CType(binaryFormatter.Deserialize(memoryStream), Message)
-
-                Return _Obj
+                Return CType(binaryFormatter.Deserialize(memoryStream), Message)
 
             End Using
 
