@@ -450,10 +450,7 @@ Partial Public Class POSQuery
         Formula = ReplaceFormula(Formula, FormulaFunctionName.StandardDeliveryCost, CDec(Cost))
 
         Formula = ReplaceFormula(Formula, FormulaFunctionName.Distance, If(POSSales.Distance, 0))
-        Dim Hasil As Decimal = Engine.Evaluate(Formula)
-
-
-        Return Hasil
+        Return Engine.Evaluate(Formula)
     End Function
     ''' <summary>
     ''' The payment methods the cashier summary sorts sales by: cash and voucher are the system
