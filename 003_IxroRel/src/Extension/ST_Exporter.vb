@@ -31,9 +31,7 @@ Namespace Extension
 		Public Shared Function DeserializeObject(ByVal XML As String) As ST_Node_Serializer
 			Dim m As New MemoryStream(utilitiesString.StringToUTF8ByteArray(XML))
 			Dim xtw As New XmlTextWriter(m, Encoding.UTF8)
-			Dim re As ST_Node_Serializer
-			re = TryCast(xmls.Deserialize(m), ST_Node_Serializer)
-			Return re
+			Return TryCast(xmls.Deserialize(m), ST_Node_Serializer)
 		End Function
 
 		Public Sub New()
@@ -100,8 +98,7 @@ Namespace Extension
 			Dim targs(0) As Type
 			targs(0) = oLoop.GetType
 			_cType = oType.MakeGenericType(targs)
-			Dim _rNode As INode = TryCast(Activator.CreateInstance(_cType, oLoop, NameProp, DefaultID), INode)
-			Return _rNode
+			Return TryCast(Activator.CreateInstance(_cType, oLoop, NameProp, DefaultID), INode)
 		End Function
 	End Class
 
