@@ -29,7 +29,7 @@ Partial Public Class Query
 
                 ' Role scope: 3 means permitted branches only, 2 means sales the user created,
                 ' anything else means all sales.
-                If LoginRole.FilterSalesMethodNo = 3 Then
+                If LoginRole.FilterSalesMethodNo = EnumFilterSalesMethod.Branch Then
                     ' Sales without a BranchNo are never returned in this mode.
                     SalesList = (From p In Context.Sales Where p.MustPay <> 0D AndAlso p.CustomerNo = CustomerNo AndAlso p.BranchNo.HasValue AndAlso CType(_LoginBranch, IEnumerable(Of RoleBranch)).Select(Function(x) x.BranchNo).Contains(p.BranchNo.Value) Select p).ToList
 
@@ -40,7 +40,7 @@ Partial Public Class Query
                     ' The two queries split on the sale's own MustPay (nonzero here, zero in the
                     ' instalment query), so no sale can come from both.
                     SalesList = SalesList.Union(table).ToList
-                ElseIf LoginRole.FilterSalesMethodNo = 2 Then
+                ElseIf LoginRole.FilterSalesMethodNo = EnumFilterSalesMethod.CreatedBy Then
                     SalesList = (From p In Context.Sales Where p.MustPay <> 0D AndAlso p.CustomerNo = CustomerNo AndAlso p.CreatedBy = LoginUser.UserName).ToList
 
                     Dim table = (From p In Context.Sales Group Join q In Context.SalesInstallments On p.SalesNo Equals q.SalesNo Into grp1 = Group From a In grp1 Where p.MustPay = 0D AndAlso (a.MustPay > 0 Or a.FineLeft > 0) AndAlso p.CustomerNo = CustomerNo AndAlso p.CreatedBy = LoginUser.UserName Select p).ToList.GroupBy(Function(s) s.SalesNo).Select(Function(g) g.First()).ToList

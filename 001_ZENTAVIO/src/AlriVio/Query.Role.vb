@@ -50,14 +50,14 @@ Partial Public Class Query
             ' Report rows depend on the method number. 1 writes none, 2 writes report and custom
             ' report, 3 writes report category, and 4 writes all three. Any other value writes
             ' none.
-            If NewRole.FilterReportMethodNo = 1 Then
+            If NewRole.FilterReportMethodNo = EnumFilterReportMethods.NoFilter Then
                 'do nothing
-            ElseIf NewRole.FilterReportMethodNo = 3 Then
+            ElseIf NewRole.FilterReportMethodNo = EnumFilterReportMethods.FilterByCategory Then
                 BulkInsertObject(NewRoleReportCategory.ToArray)
-            ElseIf NewRole.FilterReportMethodNo = 2 Then
+            ElseIf NewRole.FilterReportMethodNo = EnumFilterReportMethods.FilterByDetails Then
                 BulkInsertObject(NewRoleReport.ToArray)
                 BulkInsertObject(NewCustomRoleReport.ToArray)
-            ElseIf NewRole.FilterReportMethodNo = 4 Then
+            ElseIf NewRole.FilterReportMethodNo = EnumFilterReportMethods.Both Then
                 BulkInsertObject(NewRoleReport.ToArray)
                 BulkInsertObject(NewCustomRoleReport.ToArray)
                 BulkInsertObject(NewRoleReportCategory.ToArray)
@@ -68,29 +68,29 @@ Partial Public Class Query
                 BulkInsertObject(NewRoleChat.ToArray)
             End If
 
-            If NewRole.FilterCustomerMethodNo = 3 Then
+            If NewRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 BulkInsertObject(NewRoleCustomerType.ToArray)
-            ElseIf NewRole.FilterCustomerMethodNo = 2 Then
+            ElseIf NewRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 BulkInsertObject(NewRoleCustomer.ToArray)
             End If
 
-            If NewRole.FilterSupplierMethodNo = 3 Then
+            If NewRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 BulkInsertObject(NewRoleSupplierType.ToArray)
-            ElseIf NewRole.FilterSupplierMethodNo = 2 Then
+            ElseIf NewRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 BulkInsertObject(NewRoleSupplier.ToArray)
             End If
 
-            If NewRole.FilterProductMethodNo = 3 Then
+            If NewRole.FilterProductMethodNo = EnumFilterMethods.FilterByCategory Then
                 BulkInsertObject(NewRoleProductCategory.ToArray)
-            ElseIf NewRole.FilterProductMethodNo = 2 Then
+            ElseIf NewRole.FilterProductMethodNo = EnumFilterMethods.FilterByDetails Then
                 BulkInsertObject(NewRoleProduct.ToArray)
             End If
             ' 2 writes account rows, 3 writes account type rows, and 4 writes both.
-            If NewRole.FilterAccountMethodNo = 2 Then
+            If NewRole.FilterAccountMethodNo = EnumFilterAccountMethods.FilterByDetails Then
                 BulkInsertObject(NewRoleAccount.ToArray)
-            ElseIf NewRole.FilterAccountMethodNo = 3 Then
+            ElseIf NewRole.FilterAccountMethodNo = EnumFilterAccountMethods.FilterByType Then
                 BulkInsertObject(NewRoleAccountType.ToArray)
-            ElseIf NewRole.FilterAccountMethodNo = 4 Then
+            ElseIf NewRole.FilterAccountMethodNo = EnumFilterAccountMethods.FilterByBoth Then
                 BulkInsertObject(NewRoleAccount.ToArray)
                 BulkInsertObject(NewRoleAccountType.ToArray)
             End If

@@ -53,13 +53,13 @@ Partial Public Class Query
         If Not IsNothing(Result) Then
             Result = FirstWhere
         End If
-        If LoginRole.FilterSupplierMethodNo <> 1 Then
+        If LoginRole.FilterSupplierMethodNo <> EnumFilterMethods.NoFilter Then
             If Result <> "" Then
                 Result += " AND "
             End If
-            If LoginRole.FilterSupplierMethodNo = 2 Then
+            If LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Result += SupplierIn
-            ElseIf LoginRole.FilterSupplierMethodNo = 3 Then
+            ElseIf LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Result += DbTable.Supplier + "." + SupplierTypeIn
             End If
         End If
@@ -71,13 +71,13 @@ Partial Public Class Query
         If Not IsNothing(Result) Then
             Result = FirstWhere
         End If
-        If LoginRole.FilterCustomerMethodNo <> 1 Then
+        If LoginRole.FilterCustomerMethodNo <> EnumFilterMethods.NoFilter Then
             If Result <> "" Then
                 Result += " AND "
             End If
-            If LoginRole.FilterCustomerMethodNo = 2 Then
+            If LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Result += CustomerIn
-            ElseIf LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Result += DbTable.Customer + "." + CustomerTypeIn
             End If
         End If
@@ -86,11 +86,11 @@ Partial Public Class Query
     
     Public Function FilterDataBranch(ByVal TableName As String) As String
         Dim QueryCondition As String = ""
-        If LoginRole.FilterJVMethodNo = 1 Then
+        If LoginRole.FilterJVMethodNo = EnumFilterJVMethod.Defaults Then
             QueryCondition = ""
-        ElseIf LoginRole.FilterJVMethodNo = 2 Then
+        ElseIf LoginRole.FilterJVMethodNo = EnumFilterJVMethod.CreatedBy Then
             QueryCondition = " Where " + TableName + "." + DbColumns.CreatedBy + " ='" + Replace(LoginUser.UserName, "'", "''") + "'"
-        ElseIf LoginRole.FilterJVMethodNo = 3 Then
+        ElseIf LoginRole.FilterJVMethodNo = EnumFilterJVMethod.Branch Then
             
             If TableName.ToUpper = DbTable.JournalVoucher.ToUpper Then
                 If _JVBranchIn.Trim <> "" Then
@@ -119,15 +119,15 @@ Partial Public Class Query
     
     Public Function FilterSales() As String
         Dim QueryCondition As String = ""
-        If LoginRole.FilterSalesMethodNo = 1 Then
-            If LoginRole.FilterCustomerMethodNo = 2 Then
+        If LoginRole.FilterSalesMethodNo = EnumFilterSalesMethod.Defaults Then
+            If LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 QueryCondition = " where " + CustomerIn
-            ElseIf LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 QueryCondition = " where " + CustomerTypeIn
             End If
-        ElseIf LoginRole.FilterSalesMethodNo = 2 Then
+        ElseIf LoginRole.FilterSalesMethodNo = EnumFilterSalesMethod.CreatedBy Then
             QueryCondition = " Where " + DbTable.Sales + "." + DbColumns.CreatedBy + " ='" + Replace(LoginUser.UserName, "'", "''") + "'"
-        ElseIf LoginRole.FilterSalesMethodNo = 3 Then
+        ElseIf LoginRole.FilterSalesMethodNo = EnumFilterSalesMethod.Branch Then
             If _BranchIn.Trim <> "" Then
                 QueryCondition = " Where " + _SalesBranchIn
             Else
