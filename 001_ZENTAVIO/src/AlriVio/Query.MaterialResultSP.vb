@@ -220,7 +220,7 @@ NewDetNo:
                     End If
 
                     If Me._TransactionType = TransactionTypes.Perpetual And Not _RecalcOnSave Then
-                        If Prod.ProductTypeNo = 1 Then
+                        If Prod.ProductTypeNo = EnumProductType.Inventory Then
                             If Me._COGSMethod = EnumCOGSMethod.AVG Then
                             ElseIf Me._COGSMethod = EnumCOGSMethod.FIFO Or Me._COGSMethod = EnumCOGSMethod.LIFO Then
                             End If
@@ -229,7 +229,7 @@ NewDetNo:
 
                     ' Serial numbers are recorded only for ProductTypeNo 1. They are matched to the
                     ' detail by its MaterialResultDetailNo.
-                    If Prod.ProductTypeNo = 1 Then
+                    If Prod.ProductTypeNo = EnumProductType.Inventory Then
                         If MRSN IsNot Nothing Then
                             Dim SNSeq As Integer = 1
                             Dim nSNHistNo As Long = GenerateSNHistoryNo()

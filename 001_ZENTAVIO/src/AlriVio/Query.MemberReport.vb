@@ -328,7 +328,7 @@ Partial Public Class Query
         End If
         mSQLOrder = mWhereStr & " ORDER BY " & DbTable.Customer & "." & DbColumns.CreatedOn & ", " & DbTable.Customer & "." & DbColumns.CustomerID
 
-        Dim itemID As EnumSelectInheritType = 1
+        Dim itemID As EnumSelectInheritType = EnumSelectInheritType.CustomerInherit
         mSQLStr = GetXMLQuery(itemID)
         mSQLStr = CrossJoinCompanyProfile(mSQLStr, DbColumns.ExpiredDate, 10, mSQLOrder)
         Dim dt As DataTable
@@ -346,7 +346,7 @@ Partial Public Class Query
             wherestr = wherestr
         End If
         mSQLOrder = wherestr & " ORDER BY " & DbTable.Customer & "." & DbColumns.BirthDate & ", " & DbTable.Customer & "." & DbColumns.CustomerID
-        Dim itemID As EnumSelectInheritType = 1
+        Dim itemID As EnumSelectInheritType = EnumSelectInheritType.CustomerInherit
         Sqlstr = GetXMLQuery(itemID)
         Sqlstr = CrossJoinCompanyProfile(Sqlstr, DbColumns.ExpiredDate, 10, mSQLOrder)
         Dim dt As DataTable

@@ -145,7 +145,7 @@ Partial Public Class Query
                     If Query.Count > 0 Then
                         oTable = Query.ToList()(0)
                         ' Status 4 maps to OutOfOrder and wins over any open sale on the table.
-                        If oTable.TableStatusNo = 4 Then
+                        If oTable.TableStatusNo = EnumTableStatus.OutOfOrder Then
                             Result = EnumTableStatus.OutOfOrder
                         Else
 
@@ -161,7 +161,7 @@ Partial Public Class Query
                             If QueryPOSSales.Count > 0 Then
                                 Result = EnumTableStatus.InOrder
                             Else
-                                If oTable.TableStatusNo = 2 Then
+                                If oTable.TableStatusNo = EnumTableStatus.Reserve Then
                                     Result = EnumTableStatus.Reserve
                                 Else
                                     Result = EnumTableStatus.Available

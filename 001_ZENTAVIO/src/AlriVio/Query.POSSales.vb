@@ -60,7 +60,7 @@ Partial Public Class Query
             Dim POSMultiPayment = SelectTable(Of POSMultiPayment)(DbColumns.SalesNo & "=" & EditedPOSSales.SalesNo)
             ' Stock, serial-number and COGS returns happen only for POSSalesStatusNo 1. Vouchers,
             ' tables, points and record deletion below apply to every status.
-            If EditedPOSSales.POSSalesStatusNo = 1 Then
+            If EditedPOSSales.POSSalesStatusNo = EnumPOSSalesStatus.NoVoid Then
 
 
                 Dim DetailPOSs = SelectTable(Of POSSalesDetail)(DbColumns.SalesNo & "=" & EditedPOSSales.SalesNo)
@@ -75,7 +75,7 @@ Partial Public Class Query
                     Dim LockQuery As String = ""
                     ' The lock hint is applied only for UpdatePOSTypeNo 3, the one path below that
                     ' also changes product quantity and COGS.
-                    If EditedPOSSales.UpdatePOSTypeNo = 3 Then
+                    If EditedPOSSales.UpdatePOSTypeNo = EnumUpdatePOSType.UpdateWarehouseAndMaster Then
                         LockQuery = _XLOCK
                     End If
 
@@ -128,12 +128,12 @@ Partial Public Class Query
                     End If
                     ' Only ProductTypeNo 1 carries stock. Type 2 returns warehouse quantity only,
                     ' while type 3 also returns product quantity and reverses COGS.
-                    If Product.ProductTypeNo = 1 Then
-                        If EditedPOSSales.UpdatePOSTypeNo = 2 Then
+                    If Product.ProductTypeNo = EnumProductType.Inventory Then
+                        If EditedPOSSales.UpdatePOSTypeNo = EnumUpdatePOSType.UpdateWarehouse Then
                             UpdateWarehouseItem(i.ProductNo, i.WarehouseNo, i.TotalQty)
                         End If
 
-                        If EditedPOSSales.UpdatePOSTypeNo = 3 Then
+                        If EditedPOSSales.UpdatePOSTypeNo = EnumUpdatePOSType.UpdateWarehouseAndMaster Then
                             UpdateWarehouseItem(i.ProductNo, i.WarehouseNo, i.TotalQty)
 
                             UpdateProductQty(i.ProductNo, i.TotalQty)
@@ -145,7 +145,7 @@ Partial Public Class Query
                             ' quantity and warehouse; any other line is reversed, so the save
                             ' costs it again. If UpdatedDet is Nothing, nothing is reversed.
                             If IsCommit Then
-                                If Product.ProductTypeNo = 1 Then
+                                If Product.ProductTypeNo = EnumProductType.Inventory Then
                                     If _COGSMethod = EnumCOGSMethod.AVG Then
                                         ' The AVG method reverses through DeleteAvgCogs and FIFO
                                         ' or LIFO through DeleteFifoCOGS. Any other _COGSMethod
@@ -156,7 +156,7 @@ Partial Public Class Query
                                     End If
                                 End If
                             ElseIf Not IsCommit Then
-                                If Product.ProductTypeNo = 1 Then
+                                If Product.ProductTypeNo = EnumProductType.Inventory Then
                                     If QuickCalc Then
                                         If _COGSMethod = EnumCOGSMethod.AVG Then
                                             DeleteAvgCogs(i.SalesDetailNo, mResult)
@@ -194,11 +194,11 @@ Partial Public Class Query
                         For Each s In SNs
                             s.Qty = RoundDecimal(s.Qty, 4)
 
-                            If EditedPOSSales.UpdatePOSTypeNo = 2 Then
+                            If EditedPOSSales.UpdatePOSTypeNo = EnumUpdatePOSType.UpdateWarehouse Then
                                 UpdateProductSNWarehouse(s.ProductSerialNumberNo, i.WarehouseNo, s.Qty)
                             End If
 
-                            If EditedPOSSales.UpdatePOSTypeNo = 3 Then
+                            If EditedPOSSales.UpdatePOSTypeNo = EnumUpdatePOSType.UpdateWarehouseAndMaster Then
                                 UpdateProductSNWarehouse(s.ProductSerialNumberNo, i.WarehouseNo, s.Qty)
                                 ' Only type 3 also raises the serial number's own Qty.
                                 AddIncrementUpdate(DbTable.ProductSerialNumber, DbColumns.Qty, DbColumns.ProductSerialNumberNo, s.ProductSerialNumberNo, s.Qty)
@@ -209,7 +209,7 @@ Partial Public Class Query
             End If
             ' VoucherNo must be set when PaymentMethodNo is 2. Reading Value on Nothing throws,
             ' and the whole deletion rolls back.
-            If EditedPOSSales.PaymentMethodNo = 2 Then
+            If EditedPOSSales.PaymentMethodNo = EnumPaymentMethod.Voucher Then
                 If ServerSQL IsNot Nothing Then
                     Try
                         If Not SqlTransaction Then
@@ -258,7 +258,7 @@ Partial Public Class Query
             ' by one. Its VoucherNo must be set.
             If POSMultiPayment IsNot Nothing Then
                 For Each p In POSMultiPayment
-                    If p.PaymentMethodNo = 2 Then
+                    If p.PaymentMethodNo = EnumPaymentMethod.Voucher Then
                         If ServerSQL IsNot Nothing Then
                             Try
                                 If Not SqlTransaction Then
@@ -483,7 +483,7 @@ Partial Public Class Query
             ' commit, and any server transaction begun above is left open along with both
             ' connections.
             If IsCommit Then
-                If EditedPOSSales.UpdatePOSTypeNo = 3 Then
+                If EditedPOSSales.UpdatePOSTypeNo = EnumUpdatePOSType.UpdateWarehouseAndMaster Then
                     ' This clears every TempCOGS row, not only rows belonging to this sale.
                     AddQuery("DELETE FROM " & DbTable.TempCOGS)
                 End If

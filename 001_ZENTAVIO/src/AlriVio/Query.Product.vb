@@ -31,7 +31,7 @@ Namespace AlriVio
                     If CreateLog Then
                         ' ProductTypeNo 6 is logged under the ProductGroup source; every other
                         ' type is logged under Product.
-                        If NewProduct.ProductTypeNo = 6 Then
+                        If NewProduct.ProductTypeNo = EnumProductType.Group Then
                             InsertLog(EnumActionType.Insert, NewProduct.ProductNo, NewProduct.ProductID, EnumSource.ProductGroup, "Product Group", Nothing, OldObject)
                         Else
                             InsertLog(EnumActionType.Insert, NewProduct.ProductNo, NewProduct.ProductID, EnumSource.Product, "Product", Nothing, OldObject)
@@ -40,7 +40,7 @@ Namespace AlriVio
                 Else
                     ' No transaction is begun on this path, yet the error paths below still call
                     ' RollBack and CommitSave still calls Commit.
-                    If NewProduct.ProductTypeNo = 6 Then
+                    If NewProduct.ProductTypeNo = EnumProductType.Group Then
                         InsertLog(EnumActionType.Update, NewProduct.ProductNo, NewProduct.ProductID, EnumSource.ProductGroup, "Product Group", Nothing, OldObject)
                     Else
                         InsertLog(EnumActionType.Update, NewProduct.ProductNo, NewProduct.ProductID, EnumSource.Product, "Product", Nothing, OldObject)
@@ -368,19 +368,19 @@ Namespace AlriVio
                 ' Usage checks run before authorisation, so a product in use is refused whatever
                 ' the user's rights. Product types other than 1, 2, 3 and 6 get no delete
                 ' authorisation check.
-                If EditedProduct.ProductTypeNo = 1 Then
+                If EditedProduct.ProductTypeNo = EnumProductType.Inventory Then
                     If Not CheckDeleteAuthorization(ModuleItemTypes.Persediaan, Au) Then
                         Return False
                     End If
-                ElseIf EditedProduct.ProductTypeNo = 2 Then
+                ElseIf EditedProduct.ProductTypeNo = EnumProductType.NonInventory Then
                     If Not CheckDeleteAuthorization(ModuleItemTypes.NonPersediaan, Au) Then
                         Return False
                     End If
-                ElseIf EditedProduct.ProductTypeNo = 3 Then
+                ElseIf EditedProduct.ProductTypeNo = EnumProductType.Service Then
                     If Not CheckDeleteAuthorization(ModuleItemTypes.Jasa, Au) Then
                         Return False
                     End If
-                ElseIf EditedProduct.ProductTypeNo = 6 Then
+                ElseIf EditedProduct.ProductTypeNo = EnumProductType.Group Then
                     If Not CheckDeleteAuthorization(ModuleItemTypes.ProductGroup, Au) Then
                         Return False
                     End If
@@ -390,7 +390,7 @@ Namespace AlriVio
             Try
                 BeginTransaction()
 
-                If EditedProduct.ProductTypeNo = 6 Then
+                If EditedProduct.ProductTypeNo = EnumProductType.Group Then
                     ' The snapshot is taken before any delete is queued, so the log keeps the
                     ' record as it was.
                     OldObject = GetOldObjectXML(EditedProduct.ProductNo, EnumSource.ProductGroup)
@@ -438,7 +438,7 @@ Namespace AlriVio
                     ExecuteQueryStatement()
                     ClearQueryStatement()
 
-                    If EditedProduct.ProductTypeNo = 6 Then
+                    If EditedProduct.ProductTypeNo = EnumProductType.Group Then
                         InsertLog(EnumActionType.Delete, EditedProduct.ProductNo, EditedProduct.ProductID, EnumSource.ProductGroup, "Product Group", Nothing, OldObject)
                     Else
                         InsertLog(EnumActionType.Delete, EditedProduct.ProductNo, EditedProduct.ProductID, EnumSource.Product, "Product", Nothing, OldObject)

@@ -112,7 +112,7 @@ Partial Public Class Query
                 Dim mProduct As Product = SelectObject(Of Product)(DbColumns.ProductNo, mProductionDet.ProductNo)
                 ' Only ProductTypeNo 1 gets warehouse, product, serial and COGS reversal.
                 ' Combination quantities below are reversed for every row.
-                If mProduct.ProductTypeNo = 1 Then
+                If mProduct.ProductTypeNo = EnumProductType.Inventory Then
                     ' Detail lines were consumed, so their quantity is added back.
                     UpdateWarehouseItem(mProductionDet.ProductNo, mProductionDet.WarehouseNo, mProductionDet.TotalQty, 0, 0, 0, 0, 0, 0, 0)
                     UpdateProductQty(mProductionDet.ProductNo, mProductionDet.TotalQty, 0, 0, 0, 0, 0, 0, 0)
@@ -164,7 +164,7 @@ Partial Public Class Query
             For Each mProductionResult In lProductionResult
                 mProductionResult.TotalQty = RoundDecimal(mProductionResult.TotalQty, 4)
                 Dim mProduct As Product = SelectObject(Of Product)(DbColumns.ProductNo, mProductionResult.ProductNo)
-                If mProduct.ProductTypeNo = 1 Then
+                If mProduct.ProductTypeNo = EnumProductType.Inventory Then
                     ' Result lines were produced, so their quantity is subtracted.
                     UpdateWarehouseItem(mProductionResult.ProductNo, mProductionResult.WarehouseNo, -mProductionResult.TotalQty, 0, 0, 0, 0, 0, 0, 0)
                     UpdateProductQty(mProductionResult.ProductNo, -mProductionResult.TotalQty, 0, 0, 0, 0, 0, 0, 0)

@@ -247,7 +247,7 @@ Partial Public Class Query
                 End If
                 If Product IsNot Nothing Then
                     ' Costing records are removed only for products of type 1.
-                    If Product.ProductTypeNo = 1 Then
+                    If Product.ProductTypeNo = EnumProductType.Inventory Then
                         ' For a real delete, costing records go for every line. During an edit,
                         ' they go only for lines that the edited return no longer holds as a live
                         ' row (RowStatus > -1). If UpdatedDet is Nothing, none are removed.

@@ -63,7 +63,7 @@ Partial Public Class Query
                 ' Control types 2 and 3 are reversed through their serial-number rows and type 6
                 ' through its combination rows. Other types touch only product and warehouse
                 ' stock.
-                If Product.ProductControlTypeNo = 2 Or Product.ProductControlTypeNo = 3 Then
+                If Product.ProductControlTypeNo = EnumProductControlType.SNControl Or Product.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                     Dim ListOfShippingSN As List(Of ShippingSN) = SelectTable(Of ShippingSN)(DbColumns.ShippingDetailNo & "='" & Replace(SD.ShippingDetailNo, "'", "''") & "'")
                     For Each Pn In ListOfShippingSN
                         Pn.Qty = RoundDecimal(Pn.Qty)
@@ -75,7 +75,7 @@ Partial Public Class Query
                         End If
                         UpdateSNQty(Pn.ProductSerialNumberNo, 0, 0, 0, 0, 0, Pn.Qty, 0, 0)
                     Next
-                ElseIf Product.ProductControlTypeNo = 6 Then
+                ElseIf Product.ProductControlTypeNo = EnumProductControlType.Combination Then
                     ' Combination rows may be absent for a shipping.
                     If Not ListOfShippingCombination Is Nothing Then
                         For Each SC In (From Data In ListOfShippingCombination Where Data.ShippingDetailNo = SD.ShippingDetailNo Select Data).ToList
@@ -275,7 +275,7 @@ Partial Public Class Query
 
                 ' Only types 2 and 3 get serial stock reversed. ReceivingSN rows are deleted below
                 ' for every type.
-                If product.ProductControlTypeNo = 2 Or product.ProductControlTypeNo = 3 Then
+                If product.ProductControlTypeNo = EnumProductControlType.SNControl Or product.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                     Dim listOfReceivingSN As List(Of ReceivingSN) = Me.SelectTable(Of ReceivingSN)(DbColumns.ReceivingDetailNo & "='" & Replace(RD.ReceivingDetailNo, "'", "''") & "'")
                     For Each RN In listOfReceivingSN
                         RN.Qty = RoundDecimal(RN.Qty)

@@ -251,7 +251,7 @@ Partial Public Class Query
 
                 ' Serial rows are reversed only for control types 2 and 3, and combinations only
                 ' for type 6. The save applies whatever serial and combination lists it is given.
-                If Product.ProductControlTypeNo = 2 Or Product.ProductControlTypeNo = 3 Then
+                If Product.ProductControlTypeNo = EnumProductControlType.SNControl Or Product.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                     Dim RecevingSN As List(Of ReceivingSN) = SelectTable(Of ReceivingSN)(DbColumns.ReceivingDetailNo & "='" & Replace(ReceivingDetails.ReceivingDetailNo, "'", "''") & "'",,)
                     For B As Integer = 0 To RecevingSN.Count - 1
                         RecevingSN(B).Qty = RoundDecimal(RecevingSN(B).Qty, 4)
@@ -265,7 +265,7 @@ Partial Public Class Query
 
                         UpdateSNQty(RecevingSN(B).ProductSerialNumberNo, 0, 0, 0, 0, RecevingSN(B).Qty)
                     Next
-                ElseIf Product.ProductControlTypeNo = 6 Then
+                ElseIf Product.ProductControlTypeNo = EnumProductControlType.Combination Then
 
                     If Not ReceivingComb Is Nothing Then
                         Dim RecevingComb_Detail As List(Of ReceivingDetailCombination) = (From i As ReceivingDetailCombination In ReceivingComb

@@ -384,7 +384,7 @@ Partial Public Class Query
         Dim CheckOverLossResult As Boolean = True
         If Pro Is Nothing Then Return CheckOverLossResult
 
-        If Pro.PurchasePriceTypeNo = 2 Then
+        If Pro.PurchasePriceTypeNo = EnumPriceType.Margin Then
             GrandTotal = 0
             LossMargin = 0
             CalculateLossPrice = 0

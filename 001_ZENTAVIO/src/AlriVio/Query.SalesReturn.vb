@@ -81,7 +81,7 @@ Partial Public Class Query
 
 					' Only ProductTypeNo 1 moves warehouse and product quantities, and only it has
 					' cost entries.
-					If oP.ProductTypeNo = 1 Then
+					If oP.ProductTypeNo = EnumProductType.Inventory Then
 						UpdateWarehouseItem(PRD.ProductNo, PRD.WarehouseNo, -PRD.TotalQty, 0D, 0D, 0D, 0D, 0D, 0D, 0D)
 						UpdateProductQty(PRD.ProductNo, -PRD.TotalQty, 0D, 0D, 0D, 0D, 0D, 0D, 0D, Nothing, Nothing)
 					End If
@@ -110,7 +110,7 @@ Partial Public Class Query
 
 					If _TransactionType = TransactionTypes.Perpetual And IsCommit = True Then
 
-						If oP.ProductTypeNo = 1 Then
+						If oP.ProductTypeNo = EnumProductType.Inventory Then
 							If _COGSMethod = EnumCOGSMethod.AVG Then
 								Me.DeleteAvgCogs(PRD.SalesReturnDetailNo, mResult)
 							ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
@@ -120,7 +120,7 @@ Partial Public Class Query
 
 					ElseIf _TransactionType = TransactionTypes.Perpetual And IsCommit = False Then
 
-						If oP.ProductTypeNo = 1 Then
+						If oP.ProductTypeNo = EnumProductType.Inventory Then
 
 							' On the edit path, cost entries are removed only if UpdatedDet holds
 							' no row for this return. If UpdatedDet is Nothing, none are removed.

@@ -24,7 +24,7 @@ Partial Public Class Query
 				db.CommandTimeout = _TimeOut
 
 				Dim lSO = db.Sources.Where(Function(p) p.SourceNo = 3 Or p.SourceNo = 10).ToList
-				Dim tmppc = (From p In lSO Where p.SourceNo = 10).ToList
+				Dim tmppc = (From p In lSO Where p.SourceNo = EnumSource.SupplierPayment).ToList
 				If tmppc.Count > 0 Then SourceName = tmppc(0).SourceName
 
 				' ToList runs the query now, so SourceName is read before it is reassigned below.
@@ -40,7 +40,7 @@ Partial Public Class Query
 							 .DPUsed = p.DPUsed
 					 }).ToList
 
-				tmppc = (From p In lSO Where p.SourceNo = 3).ToList
+				tmppc = (From p In lSO Where p.SourceNo = EnumSource.Purchase).ToList
 				If tmppc.Count > 0 Then SourceName = tmppc(0).SourceName
 				Dim oData2 = (From d In db.PurchaseDownPayments, z In db.Purchases
 							  Where d.PurchaseNo = z.PurchaseNo And d.SupplierDownPaymentNo = SupplierDownPayment.SupplierDownPaymentNo

@@ -236,12 +236,12 @@ Partial Public Class Query
                     End If
                 End If
                 'check contact
-                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(NewSupplier.SupplierNo, "'", "''") & "' AND " & DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & 3, -1, "")
+                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(NewSupplier.SupplierNo, "'", "''") & "' AND " & DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Supplier, -1, "")
                 If Contact.Count = 0 Then
                     Dim NewContact = New Contact
                     NewContact.ContactName = NewSupplier.SupplierName
                     NewContact.ContactNo = GenerateNo(DbTable.Contacts, DbColumns.ContactNo)
-                    NewContact.ContactSourceNo = 3
+                    NewContact.ContactSourceNo = EnumContactSource.Supplier
                     NewContact.FileName = Nothing
                     NewContact.IsDefault = True
                     NewContact.PhoneNumber = NewSupplier.HP
@@ -408,12 +408,12 @@ Partial Public Class Query
                     End If
                 End If
                 'check contact
-                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(NewSalesman.SalesmanNo, "'", "''") & "' AND " & DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & 4, -1, "")
+                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(NewSalesman.SalesmanNo, "'", "''") & "' AND " & DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Salesman, -1, "")
                 If Contact.Count = 0 Then
                     Dim NewContact = New Contact
                     NewContact.ContactName = NewSalesman.SalesmanName
                     NewContact.ContactNo = GenerateNo(DbTable.Contacts, DbColumns.ContactNo)
-                    NewContact.ContactSourceNo = 4
+                    NewContact.ContactSourceNo = EnumContactSource.Salesman
                     NewContact.FileName = Nothing
                     NewContact.IsDefault = True
                     NewContact.PhoneNumber = NewSalesman.HP

@@ -242,7 +242,7 @@ Namespace AlriVio
 
 
             s.VoidRemarks = Remarks
-            s.POSSalesStatusNo = 2
+            s.POSSalesStatusNo = EnumPOSSalesStatus.Void
             s.VoidBy = LoginUser.UserName
             s.VoidOn = Now
 

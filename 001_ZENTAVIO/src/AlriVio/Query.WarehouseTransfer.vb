@@ -100,7 +100,7 @@ Partial Public Class Query
             UpdateWarehouseItem(edi.ProductNo, EditedItemTransferOut.FromWarehouseNo, 0, 0, 0, -edi.TotalQty, 0, 0, 0, 0)
 
             ' Serial-number rows are adjusted only for control types 2 and 3.
-            If Product.ProductControlTypeNo = 2 Or Product.ProductControlTypeNo = 3 Then
+            If Product.ProductControlTypeNo = EnumProductControlType.SNControl Or Product.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                 Dim ProductSNs As List(Of ItemTransferOutSN) = SelectTable(Of ItemTransferOutSN)(DbColumns.ItemTransferOutDetailNo & "='" & If(edi.ItemTransferOutDetailNo, "").Replace("'", "''") & "'", -1, "")
                 For Each ProductSN As ItemTransferOutSN In ProductSNs
                     ProductSN.Qty = RoundDecimal(ProductSN.Qty, 4)
@@ -226,7 +226,7 @@ Partial Public Class Query
                 ewtd.TotalQty = RoundDecimal(ewtd.Qty * ewtd.ConvertionValue, 4)
                 ' Warehouse stock moves only for ProductTypeNo 1. Serial and combination moves
                 ' above run for every product type.
-                If (Product.ProductTypeNo = 1) Then
+                If (Product.ProductTypeNo = EnumProductType.Inventory) Then
                     UpdateWarehouseItem(ewtd.ProductNo, NewWarehouseTransfer.FromWarehouseNo, -ewtd.TotalQty, 0, 0, 0, 0, 0, 0, 0)
                     UpdateWarehouseItem(ewtd.ProductNo, NewWarehouseTransfer.ToWarehouseNo, +ewtd.TotalQty, 0, 0, 0, 0, 0, 0, 0)
                 End If
@@ -275,7 +275,7 @@ Partial Public Class Query
                 edit.TotalQty = RoundDecimal(edit.TotalQty, 4)
 
                 Dim Product As Product = Me.SelectObject(Of Product)(DbColumns.ProductNo, edit.ProductNo, _XLOCK)
-                If (Product.ProductTypeNo = 1) Then
+                If (Product.ProductTypeNo = EnumProductType.Inventory) Then
                     UpdateWarehouseItem(edit.ProductNo, EditedWarehouseTransfer.FromWarehouseNo, edit.TotalQty, 0, 0, 0, 0, 0, 0, 0)
                     UpdateWarehouseItem(edit.ProductNo, EditedWarehouseTransfer.ToWarehouseNo, -edit.TotalQty, 0, 0, 0, 0, 0, 0, 0)
                 End If

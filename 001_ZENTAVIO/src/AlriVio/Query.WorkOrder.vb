@@ -334,7 +334,7 @@ Partial Public Class Query
         If IsCommit Then
             ' Only a work order whose WorkOrderStatusNo is 1 may be deleted. Any other status is
             ' refused before authorization is asked.
-            If EditedWO.WorkOrderStatusNo <> 1 Then
+            If EditedWO.WorkOrderStatusNo <> WOStatus.WaitingList Then
                 OnErrorOccured(Me, New ErrorInfo(1, "WO No " & EditedWO.WorkOrderID & " tidak bisa dihapus karena sudah di proses", ErrorInfo.ErrorType.Critical))
                 Return False
             End If

@@ -160,7 +160,7 @@ Partial Public Class Query
 
         Dim CurrentUser As User = Nothing
         If IsCommit Then
-            If EditedWO.WorkOrderStatusNo <> 1 Then
+            If EditedWO.WorkOrderStatusNo <> WOStatus.WaitingList Then
                 OnErrorOccured(Me, New ErrorInfo(EnumExceptionError.ValidationError, "WO No " & EditedWO.WorkOrderID & " tidak bisa dihapus karena sudah di proses", ErrorInfo.ErrorType.Critical))
                 Return False
             End If
@@ -302,7 +302,7 @@ Partial Public Class Query
                     grandt = grandt + Me.RoundDecimal(ReleaseTotal, 4)
                 End If
                 ' Serial numbers are handled only for product type 1.
-                If Product.ProductTypeNo = 1 AndAlso Not MRSN Is Nothing Then
+                If Product.ProductTypeNo = EnumProductType.Inventory AndAlso Not MRSN Is Nothing Then
                     ' This resets the detail-number counter, so later blank lines search again
                     ' from 0001. They still skip numbers already in use.
                     mrCount = 1
