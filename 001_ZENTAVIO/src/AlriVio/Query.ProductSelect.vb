@@ -34,7 +34,7 @@ Partial Public Class Query
             If ProductType = EnumProductType.AllWithNoParent Then
                 Cond = " WHERE " & DbTable.Product & "." & DbColumns.TotalChild & "=0" & " AND " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & CondCheckIsReleaseedBefore & TmpCond
             ElseIf ProductType = EnumProductType.AllInventoryFinishedOrWIPMaterial Then ' query utk product WIP dipake di SOUT
-                Cond = " WHERE " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & EnumProductType.Inventory & " AND " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 " & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & " IN ( " & 4 & "," & 3 & ")  " & CondCheckIsReleaseedBefore & TmpCond
+                Cond = " WHERE " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & EnumProductType.Inventory & " AND " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 " & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & " IN ( " & EnumInvenoryPartType.FinishedGoodsMaterial & "," & EnumInvenoryPartType.WIPMaterial & ")  " & CondCheckIsReleaseedBefore & TmpCond
             ElseIf ProductType = EnumProductType.AllProductExcludeGroup Then
                 Cond = " WHERE " & DbTable.Product & "." & DbColumns.ProductTypeNo & " IN(" & EnumProductType.Inventory & "," & EnumProductType.NonInventory & "," & EnumProductType.Service & ")" & " AND " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 " & CondCheckIsReleaseedBefore & TmpCond
             ElseIf ProductType = EnumProductType.AllProductIncludeGroup Then
@@ -42,9 +42,9 @@ Partial Public Class Query
             ElseIf ProductType = EnumProductType.ProductWithActiveDays Then
                 Cond = " WHERE " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Product & "." & DbColumns.ActiveDays & " is not null " & CondCheckIsReleaseedBefore & TmpCond
             ElseIf ProductType = EnumProductType.ProductRelease Then
-                Cond = " WHERE " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & 1 & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & "  IN (" & 1 & "," & 3 & ")" & CondCheckIsReleaseedBefore & TmpCond
+                Cond = " WHERE " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & EnumProductType.Inventory & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & "  IN (" & EnumInvenoryPartType.RawMaterial & "," & EnumInvenoryPartType.WIPMaterial & ")" & CondCheckIsReleaseedBefore & TmpCond
             ElseIf ProductType = EnumProductType.ProductResult Then
-                Cond = " WHERE " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & 1 & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & " In (" & 3 & "," & 4 & ")" & CondCheckIsReleaseedBefore & TmpCond
+                Cond = " WHERE " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & EnumProductType.Inventory & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & " In (" & EnumInvenoryPartType.WIPMaterial & "," & EnumInvenoryPartType.FinishedGoodsMaterial & ")" & CondCheckIsReleaseedBefore & TmpCond
             Else
                 Cond = " WHERE " & DbTable.Product & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & ProductType & CondCheckIsReleaseedBefore & TmpCond
             End If

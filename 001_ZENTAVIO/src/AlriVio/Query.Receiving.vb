@@ -12,7 +12,7 @@ Partial Public Class Query
             Dim User As User = Nothing
             If Not CheckDeleteAuthorization(ModuleItemTypes.Shipping, User) Then Return False
 
-            Me.AddDeleteQuery(DbTable.CustomerLogs, DbColumns.RefNo & " = '" & Replace(EditedShipping.ShippingNo, "'", "''") & "' AND " & DbColumns.SourceNo & " = " & 29)
+            Me.AddDeleteQuery(DbTable.CustomerLogs, DbColumns.RefNo & " = '" & Replace(EditedShipping.ShippingNo, "'", "''") & "' AND " & DbColumns.SourceNo & " = " & EnumSource.Shipping)
         End If
 
         ' Only the user who validated a shipping may delete it. This runs before BeginTransaction,

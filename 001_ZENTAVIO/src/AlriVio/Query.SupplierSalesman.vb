@@ -335,9 +335,9 @@ Partial Public Class Query
             If IsCommit Then
                 ' The contacts are read first so their numbers can be used to clear the contact
                 ' groups. Contacts and groups are only removed when IsCommit is True.
-                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(EditedSupplier.SupplierNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & 3, -1, "")
+                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(EditedSupplier.SupplierNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Supplier, -1, "")
                 If Contact.Count > 0 Then
-                    AddDeleteQuery(DbTable.Contacts, DbColumns.RefNo & "='" & Replace(EditedSupplier.SupplierNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & 3)
+                    AddDeleteQuery(DbTable.Contacts, DbColumns.RefNo & "='" & Replace(EditedSupplier.SupplierNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Supplier)
                     Dim ContactNo As String = ""
                     Dim ContactNos As IEnumerable(Of String) = Contact.Select(Function(x) x.ContactNo)
                     ContactNo = String.Join(",", ContactNos.ToArray)
@@ -493,9 +493,9 @@ Partial Public Class Query
             End If
             AddDeleteTransactionObject(EditedSalesman)
             If IsCommit Then
-                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(EditedSalesman.SalesmanNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & 4, -1, "")
+                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(EditedSalesman.SalesmanNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Salesman, -1, "")
                 If Contact.Count > 0 Then
-                    AddDeleteQuery(DbTable.Contacts, DbColumns.RefNo & "='" & Replace(EditedSalesman.SalesmanNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & 4)
+                    AddDeleteQuery(DbTable.Contacts, DbColumns.RefNo & "='" & Replace(EditedSalesman.SalesmanNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Salesman)
                     Dim ContactNo As String = ""
                     Dim ContactNos As IEnumerable(Of String) = Contact.Select(Function(x) x.ContactNo)
                     ContactNo = String.Join(",", ContactNos.ToArray)
