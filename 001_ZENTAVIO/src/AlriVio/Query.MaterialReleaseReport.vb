@@ -85,7 +85,7 @@ Partial Public Class Query
         ' ORDER BY has to be appended after every condition. A condition added later would land
         ' after it and break the statement.
         WhereCommand = WhereCommand & " ORDER BY " & DbTable.MaterialResult & "." & DbColumns.MaterialResultNo
-        Dim CommandText As String = CrossJoinCompanyProfile(122, "", Nothing)
+        Dim CommandText As String = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialResultInherit, "", Nothing)
         ' The base text is built with an empty filter, and the conditions go to JoinCombination
         ' instead. This lets them refer to the combination table.
         CommandText = JoinCombination(EnumSelectInheritType.MaterialResultInherit, CommandText, WhereCommand, True)
@@ -123,7 +123,7 @@ Partial Public Class Query
         ' ORDER BY stays last, after the optional date condition.
         WhereCommand = WhereCommand & " ORDER BY " & DbColumns.MaterialResultNo
 
-        Dim CommandText As String = CrossJoinCompanyProfile(121, WhereCommand, Nothing)
+        Dim CommandText As String = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialResultView, WhereCommand, Nothing)
         Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
     ''' <summary>
@@ -154,7 +154,7 @@ Partial Public Class Query
         End If
         WhereCommand = WhereCommand & " ORDER BY " & DbColumns.MaterialResultNo
 
-        Dim CommandText As String = CrossJoinCompanyProfile(122, WhereCommand, Nothing)
+        Dim CommandText As String = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialResultInherit, WhereCommand, Nothing)
         Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
@@ -186,7 +186,7 @@ Partial Public Class Query
         End If
         WhereCommand = WhereCommand & " ORDER BY " & DbColumns.MaterialReleaseNo
 
-        Dim CommandText As String = CrossJoinCompanyProfile(117, WhereCommand, Nothing)
+        Dim CommandText As String = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialReleaseView, WhereCommand, Nothing)
         Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
     ''' <summary>
@@ -215,7 +215,7 @@ Partial Public Class Query
         End If
         WhereCommand = WhereCommand & " ORDER BY " & DbColumns.MaterialReleaseNo
 
-        Dim CommandText As String = CrossJoinCompanyProfile(120, WhereCommand, Nothing)
+        Dim CommandText As String = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialReleaseInherit, WhereCommand, Nothing)
         Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
     ''' <summary>
@@ -244,7 +244,7 @@ Partial Public Class Query
         End If
         WhereCommand = WhereCommand & " ORDER BY " & DbColumns.MaterialReleaseNo
 
-        Dim CommandText As String = CrossJoinCompanyProfile(124, WhereCommand, Nothing)
+        Dim CommandText As String = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialReleaseSNView, WhereCommand, Nothing)
         Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
     ''' <summary>
@@ -310,7 +310,7 @@ Partial Public Class Query
         ' Appended after all conditions, so any new filter must be added above this line.
         WhereCommand = WhereCommand & " ORDER BY " & DbColumns.MaterialReleaseNo
 
-        Dim CommandText As String = CrossJoinCompanyProfile(124, WhereCommand, Nothing)
+        Dim CommandText As String = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialReleaseSNView, WhereCommand, Nothing)
 
         Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
@@ -340,7 +340,7 @@ Partial Public Class Query
         End If
         WhereCommand = WhereCommand & " ORDER BY " & DbColumns.MaterialReleaseNo
 
-        Dim CommandText As String = CrossJoinCompanyProfile(117, WhereCommand, Nothing)
+        Dim CommandText As String = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialReleaseView, WhereCommand, Nothing)
         Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
     ''' <summary>
@@ -381,7 +381,7 @@ Partial Public Class Query
             WhereCommand = WhereCommand
         End If
         WhereCommand = WhereCommand & " ORDER BY " & DbColumns.MaterialReleaseNo
-        Dim CommandText As String = CrossJoinCompanyProfile(117, WhereCommand, Nothing)
+        Dim CommandText As String = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialReleaseView, WhereCommand, Nothing)
         Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
     ''' <summary>
@@ -410,7 +410,7 @@ Partial Public Class Query
         End If
         WhereCommand = WhereCommand & " ORDER BY " & DbColumns.MaterialReleaseNo
 
-        Dim CommandText As String = CrossJoinCompanyProfile(120, WhereCommand, Nothing)
+        Dim CommandText As String = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialReleaseInherit, WhereCommand, Nothing)
         Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
     ''' <summary>
@@ -472,7 +472,7 @@ Partial Public Class Query
         ' ORDER BY must stay after every condition added above.
         WhereCommand = WhereCommand & " ORDER BY " & DbColumns.MaterialReleaseNo
 
-        Dim CommandText As String = CrossJoinCompanyProfile(120, WhereCommand, Nothing)
+        Dim CommandText As String = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialReleaseInherit, WhereCommand, Nothing)
 
         Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function

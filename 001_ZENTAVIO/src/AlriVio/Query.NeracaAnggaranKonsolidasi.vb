@@ -123,7 +123,7 @@ Partial Public Class Query
             End If
         End If
 
-        Dim query = GetXMLQuery(174, False, Nothing)
+        Dim query = GetXMLQuery(EnumSelectInheritType.ConsolidationProductPivot, False, Nothing)
         query = query.Replace("@wherequery", filter)
 
         Dim branch As List(Of Branch) = SelectTable(Of Branch)()
@@ -149,7 +149,7 @@ Partial Public Class Query
     Public Function CreateProductConsolidation(Optional WhereStr As String = "") As DataTable
         Dim filter As String = WhereStr
 
-        Dim query = GetXMLQuery(174, False, Nothing)
+        Dim query = GetXMLQuery(EnumSelectInheritType.ConsolidationProductPivot, False, Nothing)
         query = query.Replace("@wherequery", filter)
 
         Dim branch As List(Of Branch) = SelectTable(Of Branch)()

@@ -74,7 +74,7 @@ Partial Public Class Query
 
         strCondition = strCondition + " ORDER BY " + DbColumns.OrderDate
 
-        strSQL = CrossJoinCompanyProfile(155, strCondition, isPaging)
+        strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseOrderDetailView, strCondition, isPaging)
 
         CreatePurchaseOrderDetailMultiFilterReport = Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
@@ -139,7 +139,7 @@ Partial Public Class Query
 
         strCondition = PutAndOrWhere(strCondition, " ( " & DbTable.PurchaseOrderDetailCombination & "." & DbColumns.Qty & " > 0 OR " & DbTable.PurchaseOrderDetailCombination & "." & DbColumns.Qty & " IS NULL )")
         strCondition = strCondition + " ORDER BY " + DbColumns.OrderDate
-        strSQL = CrossJoinCompanyProfile(155, "", isPaging)
+        strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseOrderDetailView, "", isPaging)
         strSQL = JoinCombination(EnumSelectInheritType.PurchaseOrderDetailView, strSQL, strCondition, True)
         CreatePurchaseOrderDetailKombinasiMultiFilterReport = Fill(CommandType.Text, strSQL, Nothing, True)
 
@@ -207,7 +207,7 @@ Partial Public Class Query
 
         strCondition = strCondition + " ORDER BY " + DbColumns.OrderDate
 
-        strSQL = CrossJoinCompanyProfile(241, strCondition, isPaging)
+        strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.POSNView, strCondition, isPaging)
 
         CreatePurchaseOrderSNMultiFilterReport = Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
@@ -235,7 +235,7 @@ Partial Public Class Query
         End If
         strCondition = strCondition + " and " & DbTable.PurchaseOrderDetail & "." & DbColumns.IsClosed & "=" & isclosed
         strCondition = strCondition + " ORDER BY " + DbColumns.OrderDate
-        strSQL = CrossJoinCompanyProfile(155, strCondition, isPaging)
+        strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseOrderDetailView, strCondition, isPaging)
 
         CreatePurchaseOrderReport = Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
@@ -265,7 +265,7 @@ Partial Public Class Query
         End If
         strCondition = strCondition + " and " & DbTable.SalesOrderDetail & "." & DbColumns.IsClosed & "=" & isclosed
         strCondition = strCondition + " ORDER BY " + DbColumns.OrderDate
-        strSQL = CrossJoinCompanyProfile(156, strCondition, isPaging)
+        strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesOrderDetailView, strCondition, isPaging)
 
         CreateSalesOrderReport = Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
@@ -319,7 +319,7 @@ Partial Public Class Query
 
         strCondition = strCondition + " ORDER BY " + DbColumns.OrderDate
 
-        strSQL = CrossJoinCompanyProfile(19, strCondition, isPaging)
+        strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesOrderInherit, strCondition, isPaging)
         CreateSalesOrderMultiFilterReport = Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
@@ -399,7 +399,7 @@ Partial Public Class Query
 
         strCondition = strCondition + " ORDER BY " + DbColumns.OrderDate
 
-        strSQL = CrossJoinCompanyProfile(156, strCondition, isPaging)
+        strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesOrderDetailView, strCondition, isPaging)
         CreateSalesOrderDetailMultiFilterReport = Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
     Public Function CreateSalesOrderDetailKombinasiMultiFilterReport(fromDate As Date?, ToDate As Date?, SO As List(Of SalesOrder), Product As List(Of Product), Salesman As List(Of Salesman), Customer As List(Of Customer), isclosed As Boolean?, ProductID As String) As DataTable
@@ -479,7 +479,7 @@ Partial Public Class Query
 
         strCondition = strCondition + " ORDER BY " + DbColumns.OrderDate
 
-        strSQL = CrossJoinCompanyProfile(156, "", isPaging)
+        strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesOrderDetailView, "", isPaging)
         strSQL = JoinCombination(EnumSelectInheritType.SalesOrderDetailView, strSQL, strCondition, True)
 
         CreateSalesOrderDetailKombinasiMultiFilterReport = Fill(CommandType.Text, strSQL, Nothing, True)

@@ -79,7 +79,7 @@ Partial Public Class Query
         Else
             WhereSales = WhereStatus
         End If
-        WhereText = CrossJoinCompanyProfile(40, WhereSales, Nothing)
+        WhereText = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesInherit, WhereSales, Nothing)
         Return Me.Fill(CommandType.Text, WhereText, Nothing, True)
     End Function
 
@@ -177,7 +177,7 @@ Partial Public Class Query
         Else
             WhereSales = WhereStatus
         End If
-        WhereText = Me.CrossJoinCompanyProfile(236, WhereSales, Nothing)
+        WhereText = Me.CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailWithCombinationView, WhereSales, Nothing)
         Return Me.Fill(CommandType.Text, WhereText, Nothing, True)
     End Function
     ''' <summary>
@@ -257,7 +257,7 @@ Partial Public Class Query
         Else
             WhereSales = WhereStatus
         End If
-        WhereText = Me.CrossJoinCompanyProfile(240, WhereSales, Nothing)
+        WhereText = Me.CrossJoinCompanyProfile(EnumSelectInheritType.POSalesSNView, WhereSales, Nothing)
         Return Me.Fill(CommandType.Text, WhereText, Nothing, True)
     End Function
 
@@ -340,7 +340,7 @@ Partial Public Class Query
         Else
             WhereSales = WhereStatus
         End If
-        WhereText = Me.CrossJoinCompanyProfile(52, WhereSales, Nothing)
+        WhereText = Me.CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailInherit, WhereSales, Nothing)
         Return Me.Fill(CommandType.Text, WhereText, Nothing, True)
     End Function
 
@@ -373,7 +373,7 @@ Partial Public Class Query
         End If
 
 
-        CmdText = CrossJoinCompanyProfile(38, WhereClause, Nothing)
+        CmdText = CrossJoinCompanyProfile(EnumSelectInheritType.SalesDetailInherit, WhereClause, Nothing)
         Return Fill(CommandType.Text, CmdText, Nothing, True)
     End Function
 
@@ -402,7 +402,7 @@ Partial Public Class Query
         Else
             WhereClause += " AND " & DbTable.ItemTransferOut & "." & DbColumns.FromWarehouseNo & WarehouseText
         End If
-        CmdText = CrossJoinCompanyProfile(53, WhereClause, Nothing)
+        CmdText = CrossJoinCompanyProfile(EnumSelectInheritType.ItemTransferOutDetailInherit, WhereClause, Nothing)
         Return Fill(CommandType.Text, CmdText, Nothing, True)
     End Function
 

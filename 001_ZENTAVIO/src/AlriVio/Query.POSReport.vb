@@ -73,7 +73,7 @@ Partial Public Class Query
 
 
         ' Rows come sorted by customer name, then cheque date.
-        Return SelectInherit(177, Where & " Order By  " & DbColumns.CustomerName & " ASC ," & DbColumns.ChequeDate & " ASC", False)
+        Return SelectInherit(EnumSelectInheritType.LaporanGiroView, Where & " Order By  " & DbColumns.CustomerName & " ASC ," & DbColumns.ChequeDate & " ASC", False)
     End Function
 #End Region
 
@@ -98,7 +98,7 @@ Partial Public Class Query
                 Where = Where & " AND " & DbTable.Sales & "." & DbColumns.MustPay & "<>0"
             End If
 
-            NoBrdStr = CrossJoinCompanyProfile(8, Where, Nothing)
+            NoBrdStr = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, Where, Nothing)
 
             Return Fill(CommandType.Text, NoBrdStr, Nothing, True)
         End If
@@ -113,7 +113,7 @@ Partial Public Class Query
             mWhere = mWhere & " AND " & DbTable.Sales & "." & DbColumns.MustPay & "<>0"
         End If
 
-        NoBrdStr = CrossJoinCompanyProfile(8, mWhere, Nothing)
+        NoBrdStr = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, mWhere, Nothing)
 
         Return Fill(CommandType.Text, NoBrdStr, Nothing, True)
     End Function
@@ -138,7 +138,7 @@ Partial Public Class Query
                 Where = Where
             End If
 
-            Return SelectInherit(8, Where, False)
+            Return SelectInherit(EnumSelectInheritType.SalesInherit, Where, False)
         End If
 
         ' Unlike the receivables report, customers without a region are left out here once any
@@ -151,7 +151,7 @@ Partial Public Class Query
             mWhere = mWhere
         End If
 
-        nobrdstr = CrossJoinCompanyProfile(8, mWhere, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, mWhere, Nothing)
 
         Return Fill(CommandType.Text, nobrdstr, Nothing, True)
     End Function
@@ -169,7 +169,7 @@ Partial Public Class Query
         Else
             Where = Where
         End If
-        nobrdstr = CrossJoinCompanyProfile(40, Where, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesInherit, Where, Nothing)
         Return Fill(CommandType.Text, nobrdstr, Nothing, True)
     End Function
 #End Region
@@ -197,7 +197,7 @@ Partial Public Class Query
             End If
         End If
 
-        nobrdstr = CrossJoinCompanyProfile(40, Where, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesInherit, Where, Nothing)
         Return Fill(CommandType.Text, nobrdstr, Nothing, True)
     End Function
 #End Region
@@ -218,7 +218,7 @@ Partial Public Class Query
         ' IN (...) unchanged, so it must hold a comma-separated list, for example "3,5" gives IN
         ' (3,5).
         Where = Where & " AND " & DbTable.POSSalesDetail & "." & DbColumns.DateIn & " IS NOT NULL AND " & DbTable.POSSalesDetail & "." & DbColumns.DateOut & " IS NOT NULL AND " & DbTable.POSSales & "." & DbColumns.LokerNo & " IS NOT NULL AND " & DbTable.POSSales & "." & DbColumns.RoomNo & " IS NULL AND " & DbTable.POSSalesDetail & "." & DbColumns.DateOut & ">" & DbTable.POSSalesDetail & "." & DbColumns.EstimatedDateOut & " AND " & DbColumns.CategoryNo & " IN (" & cat & ")"
-        nobrdstr = CrossJoinCompanyProfile(63, Where, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.SPAQuery, Where, Nothing)
         ' Query 63's text carries @Where1, @Where2 and @CategoryNo placeholders, so these
         ' replacements must run on the string CrossJoinCompanyProfile returns. The same filter
         ' goes to both the call and @Where1, and @Where2 is cleared to an empty string.
@@ -254,7 +254,7 @@ Partial Public Class Query
             End If
         End If
 
-        nobrdstr = CrossJoinCompanyProfile(40, Where, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesInherit, Where, Nothing)
         Return Fill(CommandType.Text, nobrdstr, Nothing, True)
     End Function
 #End Region
@@ -272,7 +272,7 @@ Partial Public Class Query
         End If
         Dim nobrdstr As String
 
-        nobrdstr = CrossJoinCompanyProfile(179, Where, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.QueueInherit, Where, Nothing)
 
         Return Fill(CommandType.Text, nobrdstr, Nothing, True)
     End Function
@@ -289,7 +289,7 @@ Partial Public Class Query
             Where = Where
         End If
         Dim nobrdstr As String
-        nobrdstr = CrossJoinCompanyProfile(176, Where, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.LotteryWinnerInherit, Where, Nothing)
         Return Fill(CommandType.Text, nobrdstr, Nothing, True)
     End Function
 #End Region
@@ -305,7 +305,7 @@ Partial Public Class Query
             Where = Where
         End If
         Dim nobrdstr As String
-        nobrdstr = CrossJoinCompanyProfile(178, Where, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.LaporanFeeMethodePembayaran, Where, Nothing)
 
         Return Fill(CommandType.Text, nobrdstr, Nothing, True)
 
@@ -325,7 +325,7 @@ Partial Public Class Query
             Where = Where
         End If
         Dim nobrdstr As String
-        nobrdstr = CrossJoinCompanyProfile(178, Where, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.LaporanFeeMethodePembayaran, Where, Nothing)
 
         Return Fill(CommandType.Text, nobrdstr, Nothing, True)
 
@@ -350,7 +350,7 @@ Partial Public Class Query
 
         Where = Where & " AND " & DbTable.Lottery & "." & DbColumns.CustomerNo & CustomerNo
 
-        nobrdstr = CrossJoinCompanyProfile(171, Where, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.LotteryInherit, Where, Nothing)
 
         Return Fill(CommandType.Text, nobrdstr, Nothing, True)
     End Function
@@ -371,7 +371,7 @@ Partial Public Class Query
 
         Where = Where & " AND " & DbTable.Lottery & "." & DbColumns.CustomerNo & CustomerNo
 
-        nobrdstr = CrossJoinCompanyProfile(171, Where, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.LotteryInherit, Where, Nothing)
 
         Return Fill(CommandType.Text, nobrdstr, Nothing, True)
     End Function
@@ -393,7 +393,7 @@ Partial Public Class Query
 
         Where = Where & " AND " & DbTable.Lottery & "." & DbColumns.CustomerNo & CustomerNo
 
-        nobrdstr = CrossJoinCompanyProfile(171, Where, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.LotteryInherit, Where, Nothing)
 
         Return Fill(CommandType.Text, nobrdstr, Nothing, True)
     End Function
@@ -431,7 +431,7 @@ Partial Public Class Query
             End If
         End If
 
-        nobrdstr = CrossJoinCompanyProfile(52, Where, Nothing)
+        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailInherit, Where, Nothing)
         Return Fill(CommandType.Text, nobrdstr, Nothing, True)
     End Function
 #End Region

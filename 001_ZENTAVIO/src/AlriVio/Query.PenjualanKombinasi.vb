@@ -62,7 +62,7 @@ FromDate As Date?, Todate As Date?, Customers As List(Of Customer)) As DataTable
 
         ' The three single-filter combination reports share report number 237 and differ only in
         ' the filter text.
-        Dim Query As String = CrossJoinCompanyProfile(237, basicFilter, Nothing)
+        Dim Query As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesDetailWithCombinationView, basicFilter, Nothing)
 
 
         Return Fill(CommandType.Text, Query, Nothing, True)
@@ -105,7 +105,7 @@ FromDate As Date?, Todate As Date?, Salesman As List(Of Salesman)) As DataTable
 
         basicFilter += " ORDER BY " & DbColumns.SalesNo & " , " & DbColumns.SalesDate
 
-        Dim Query As String = CrossJoinCompanyProfile(237, basicFilter, Nothing)
+        Dim Query As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesDetailWithCombinationView, basicFilter, Nothing)
 
 
         Return Fill(CommandType.Text, Query, Nothing, True)
@@ -149,7 +149,7 @@ FromDate As Date?, Todate As Date?, WareHouse As List(Of Warehouse)) As DataTabl
 
         basicFilter += " ORDER BY " & DbColumns.SalesNo & " , " & DbColumns.SalesDate
 
-        Dim Query As String = CrossJoinCompanyProfile(237, basicFilter, Nothing)
+        Dim Query As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesDetailWithCombinationView, basicFilter, Nothing)
 
 
         Return Fill(CommandType.Text, Query, Nothing, True)
@@ -274,7 +274,7 @@ FromDate As Date?, Todate As Date?, WareHouse As List(Of Warehouse), Salesman As
         ' Added last so the ordering follows every condition.
         innerFilter += " ORDER BY " & DbColumns.SalesNo & " , " & DbColumns.SalesDate
 
-        Dim Query As String = CrossJoinCompanyProfile(237, innerFilter, Nothing)
+        Dim Query As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesDetailWithCombinationView, innerFilter, Nothing)
 
         Return Fill(CommandType.Text, Query, Nothing, True)
 
@@ -371,7 +371,7 @@ FromDate As Date?, Todate As Date?, WareHouse As List(Of Warehouse), Salesman As
             basicFilter = basicFilter
         End If
 
-        Dim Query As String = CrossJoinCompanyProfile(8, basicFilter, Nothing)
+        Dim Query As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, basicFilter, Nothing)
 
 
         Return Fill(CommandType.Text, Query, Nothing, True)
@@ -487,7 +487,7 @@ FromDate As Date?, Todate As Date?, WareHouse As List(Of Warehouse), Salesman As
 
         innerFilter += " ORDER BY " & DbColumns.SalesNo & " , " & DbColumns.SalesDate
 
-        Dim Query As String = CrossJoinCompanyProfile(38, innerFilter, Nothing)
+        Dim Query As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesDetailInherit, innerFilter, Nothing)
 
         Return Fill(CommandType.Text, Query, Nothing, True)
 
@@ -587,7 +587,7 @@ FromDate As Date?, Todate As Date?, WareHouse As List(Of Warehouse), Salesman As
 
         innerFilter += " ORDER BY " & DbColumns.PurchaseNo & " , " & DbColumns.PurchaseDate
 
-        Dim Query As String = CrossJoinCompanyProfile(39, innerFilter, Nothing)
+        Dim Query As String = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseDetailInherit, innerFilter, Nothing)
         Return Fill(CommandType.Text, Query, Nothing, True)
 
     End Function
@@ -682,7 +682,7 @@ FromDate As Date?, Todate As Date?, WareHouse As List(Of Warehouse), Supplier As
         ' ORDER BY must stay after every condition added above.
         innerFilter += " ORDER BY " & DbColumns.PurchaseNo & " , " & DbColumns.PurchaseDate
 
-        Dim Query As String = CrossJoinCompanyProfile(238, innerFilter, Nothing)
+        Dim Query As String = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseDetailWithCombinationView, innerFilter, Nothing)
         Return Fill(CommandType.Text, Query, Nothing, True)
 
 

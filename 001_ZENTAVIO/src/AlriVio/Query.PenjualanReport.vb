@@ -62,7 +62,7 @@ Namespace AlriVio
             Else
                 Where = Where
             End If
-            Dim sql As String = CrossJoinCompanyProfile(103, Where, Nothing)
+            Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesSNView, Where, Nothing)
             Return Me.Fill(CommandType.Text, sql, Nothing, True)
         End Function
 
@@ -113,7 +113,7 @@ Namespace AlriVio
             Else
                 Where = Where
             End If
-            Dim sql As String = CrossJoinCompanyProfile(103, Where, Nothing)
+            Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesSNView, Where, Nothing)
             Return Me.Fill(CommandType.Text, sql, Nothing, True)
         End Function
 
@@ -134,7 +134,7 @@ Namespace AlriVio
             Else
                 Where = Where
             End If
-            Dim sql As String = CrossJoinCompanyProfile(103, Where, Nothing)
+            Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesSNView, Where, Nothing)
             Return Me.Fill(CommandType.Text, sql, Nothing, True)
         End Function
 
@@ -155,7 +155,7 @@ Namespace AlriVio
             Else
                 Where = Where
             End If
-            Dim sql As String = CrossJoinCompanyProfile(8, Where, Nothing)
+            Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, Where, Nothing)
             Return Me.Fill(CommandType.Text, sql, Nothing, True)
         End Function
 
@@ -177,7 +177,7 @@ Namespace AlriVio
             Else
                 Where = Where
             End If
-            Dim sql As String = CrossJoinCompanyProfile(190, "", Nothing)
+            Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.laporanPenjualanDetailGroupByProductView, "", Nothing)
             Dim newIndex As Integer = InStr(sql, "Group By", CompareMethod.Text)
             sql = sql.Insert(newIndex - 1, Where)
             Dim dt = Me.Fill(CommandType.Text, sql, Nothing, True)
@@ -199,7 +199,7 @@ Namespace AlriVio
             Else
                 Where = Where
             End If
-            Dim sql As String = CrossJoinCompanyProfile(190, "", Nothing)
+            Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.laporanPenjualanDetailGroupByProductView, "", Nothing)
             Dim newIndex As Integer = InStr(sql, "Group By", CompareMethod.Text)
             sql = sql.Insert(newIndex - 1, Where)
             Dim dt = Me.Fill(CommandType.Text, sql, Nothing, True)
@@ -230,7 +230,7 @@ Namespace AlriVio
             Else
                 Where = Where
             End If
-            Dim sql As String = CrossJoinCompanyProfile(8, Where, Nothing)
+            Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, Where, Nothing)
             Return Me.Fill(CommandType.Text, sql, Nothing, True)
         End Function
 
@@ -251,7 +251,7 @@ Namespace AlriVio
             Else
                 Where = Where
             End If
-            Dim sql As String = CrossJoinCompanyProfile(38, Where, Nothing)
+            Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesDetailInherit, Where, Nothing)
             Return Me.Fill(CommandType.Text, sql, Nothing, True)
         End Function
 

@@ -93,7 +93,7 @@ Partial Public Class Query
         ' condition must be added above this line.
         Where = Where + " ORDER BY " + DbColumns.OrderDate
 
-        sqlQuery = CrossJoinCompanyProfile(242, Where, Nothing)
+        sqlQuery = CrossJoinCompanyProfile(EnumSelectInheritType.SalesOrderSNView, Where, Nothing)
         Return Me.Fill(CommandType.Text, sqlQuery, Nothing, True)
     End Function
 
@@ -112,7 +112,7 @@ Partial Public Class Query
             strwhere1 = PutAndOrWhere(strwhere1, DbColumns.PurchaseDate + ">='" + FromDate.Value.ToString(MySettings.InternationalDateFormat) + "' AND '" + ToDate.Value.ToString(MySettings.InternationalDateFormat) + "'>=" + DbColumns.PurchaseDate + " ")
         Else
         End If
-        wholeQuery = Me.GetXMLQuery(158, False, Nothing)
+        wholeQuery = Me.GetXMLQuery(EnumSelectInheritType.PajakMasukanView, False, Nothing)
         stringpos = InStr(wholeQuery, "union", CompareMethod.Text)
         ' The date filter for the first branch is inserted just before the first "union". InStr is
         ' 1-based and case-insensitive, hence the -1. If the stored text has no "union", InStr
@@ -154,7 +154,7 @@ Partial Public Class Query
             ' only rows dated before 1900-01-01.
             strwhere2 = " where " + DbColumns.RefDate + "< '1900-01-01'"
         End If
-        wholeQuery = CrossJoinCompanyProfile(159, "", Nothing)
+        wholeQuery = CrossJoinCompanyProfile(EnumSelectInheritType.RekapPajakMasukPajakKeluar, "", Nothing)
         stringpos = InStr(wholeQuery, "union", CompareMethod.Text)
         ' The stored text must hold @where1 and @where2 spelled exactly, because String.Replace is
         ' case-sensitive.
@@ -178,7 +178,7 @@ Partial Public Class Query
             strwhere1 = PutAndOrWhere(strwhere1, DbColumns.SalesDate + ">='" + FromDate.Value.ToString(MySettings.InternationalDateFormat) + "' AND '" + ToDate.Value.ToString(MySettings.InternationalDateFormat) + "'>=" + DbColumns.SalesDate + " ")
         Else
         End If
-        wholeQuery = Me.GetXMLQuery(157, False, Nothing)
+        wholeQuery = Me.GetXMLQuery(EnumSelectInheritType.PajakKeluaranView, False, Nothing)
         stringpos = InStr(wholeQuery, "union", CompareMethod.Text)
         ' The same splice as the purchase report: the sales-date filter goes just before the first
         ' "union", and the text must contain one or Insert throws.
@@ -228,7 +228,7 @@ Partial Public Class Query
         whereString = whereString + " and " + DbTable.SalesQuotationDetail + "." + DbColumns.IsClosed + "=" + CStr(isclosed)
         whereString = whereString + " ORDER BY " + DbColumns.QuoteDate
 
-        Dim finQueryString = CrossJoinCompanyProfile(154, whereString, Nothing)
+        Dim finQueryString = CrossJoinCompanyProfile(EnumSelectInheritType.SalesQuotationDetailView, whereString, Nothing)
         Return Me.Fill(CommandType.Text, finQueryString, Nothing, True)
     End Function
 
@@ -253,7 +253,7 @@ Partial Public Class Query
 
         whereString = whereString + " ORDER BY " + DbTable.BillOfMaterial + "." + DbColumns.BillOfMaterialNo
 
-        Dim finQueryString = CrossJoinCompanyProfile(123, whereString, Nothing)
+        Dim finQueryString = CrossJoinCompanyProfile(EnumSelectInheritType.BillofMaterialDetailInherit, whereString, Nothing)
         Return Me.Fill(CommandType.Text, finQueryString, Nothing, True)
     End Function
 
@@ -282,7 +282,7 @@ Partial Public Class Query
             whereString = whereString
         End If
         whereString = whereString + " ORDER BY " + DbColumns.MaterialResultNo
-        Dim finQueryString = CrossJoinCompanyProfile(125, whereString, Nothing)
+        Dim finQueryString = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialResultSNView, whereString, Nothing)
         Return Me.Fill(CommandType.Text, finQueryString, Nothing, True)
 
     End Function
@@ -344,7 +344,7 @@ Partial Public Class Query
         End If
 
         whereString = whereString + " ORDER BY " + DbColumns.MaterialResultNo
-        sqlQuery = CrossJoinCompanyProfile(125, whereString, Nothing)
+        sqlQuery = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialResultSNView, whereString, Nothing)
         Return Me.Fill(CommandType.Text, sqlQuery, Nothing, True)
     End Function
 
@@ -371,7 +371,7 @@ Partial Public Class Query
             whereString = whereString
         End If
         whereString = whereString + " ORDER BY " + DbColumns.MaterialResultNo
-        Dim finQueryString = CrossJoinCompanyProfile(121, whereString, Nothing)
+        Dim finQueryString = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialResultView, whereString, Nothing)
         Return Me.Fill(CommandType.Text, finQueryString, Nothing, True)
     End Function
 
@@ -407,7 +407,7 @@ Partial Public Class Query
             whereString = whereString
         End If
         whereString = whereString + " ORDER BY " + DbColumns.MaterialResultNo
-        Dim finQueryString = CrossJoinCompanyProfile(121, whereString, Nothing)
+        Dim finQueryString = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialResultView, whereString, Nothing)
         Return Me.Fill(CommandType.Text, finQueryString, Nothing, True)
     End Function
 
@@ -434,7 +434,7 @@ Partial Public Class Query
             whereString = whereString
         End If
         whereString = whereString + " ORDER BY " + DbColumns.MaterialResultNo
-        Dim finQueryString = CrossJoinCompanyProfile(122, whereString, Nothing)
+        Dim finQueryString = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialResultInherit, whereString, Nothing)
         Return Me.Fill(CommandType.Text, finQueryString, Nothing, True)
     End Function
 
@@ -495,7 +495,7 @@ Partial Public Class Query
         End If
 
         whereString = whereString + " ORDER BY " + DbColumns.MaterialResultNo
-        sqlQuery = CrossJoinCompanyProfile(122, whereString, Nothing)
+        sqlQuery = CrossJoinCompanyProfile(EnumSelectInheritType.MaterialResultInherit, whereString, Nothing)
         Return Me.Fill(CommandType.Text, sqlQuery, Nothing, True)
     End Function
 End Class

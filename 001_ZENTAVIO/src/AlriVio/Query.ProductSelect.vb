@@ -98,7 +98,7 @@ Partial Public Class Query
         ' credit total. The column names are substituted as text.
         Dim strCond As String = " HAVING (SUM(@Col1) <> SUM(@Col2))"
         strCond = strCond.Replace("@Col1", DbColumns.Debit).Replace("@Col2", DbColumns.Credit)
-        Dim Query As String = GetXMLQuery(62, False, Nothing)
+        Dim Query As String = GetXMLQuery(EnumSelectInheritType.AccountHistoryGroup, False, Nothing)
         Dim iA As Integer = InStr(Query, "Group By", CompareMethod.Text)
         ' The date filter must sit before "Group By" so rows are filtered before being summed.
         ' Query 62 must contain "Group By".

@@ -36,13 +36,13 @@ Namespace AlriVio
             Dim Qry As String
             Qry = ""
             If COGSMethode = EnumCOGSMethod.AVG Then
-                Qry = GetXMLQuery(248, False, Nothing)
+                Qry = GetXMLQuery(EnumSelectInheritType.LaporanRekapStockCOGSInherit, False, Nothing)
                 ' The quoted date and a descending RefDate, OrderNo ordering replace the "@where1"
                 ' placeholder in the stored query, so the newest row on or before that date comes
                 ' first.
                 Qry = Qry.Replace(WhereRefDate, WhereDate1 & " Order By " & DbColumns.RefDate & " desc ," & DbColumns.OrderNo & " desc ")
             Else
-                Qry = GetXMLQuery(249, False, Nothing)
+                Qry = GetXMLQuery(EnumSelectInheritType.LaporanRekapStockFIFOInherit, False, Nothing)
                 Qry = Qry.Replace(WhereRefDate, WhereDate1 & " Order By " & DbColumns.RefDate & " desc, " & DbColumns.OrderNo & " desc ")
             End If
             ' Both ends of the range are inclusive by date, and the period rows are ordered
@@ -62,10 +62,10 @@ Namespace AlriVio
             Dim Qry As String
             Qry = ""
             If COGSMethode = EnumCOGSMethod.AVG Then
-                Qry = GetXMLQuery(248, False, Nothing)
+                Qry = GetXMLQuery(EnumSelectInheritType.LaporanRekapStockCOGSInherit, False, Nothing)
                 Qry = Qry.Replace(WhereRefDate, WhereDate1 & " Order By " & DbColumns.RefDate & " desc ," & DbColumns.OrderNo & " desc ")
             Else
-                Qry = GetXMLQuery(249, False, Nothing)
+                Qry = GetXMLQuery(EnumSelectInheritType.LaporanRekapStockFIFOInherit, False, Nothing)
                 Qry = Qry.Replace(WhereRefDate, WhereDate1 & " Order By " & DbColumns.RefDate & " desc, " & DbColumns.OrderNo & " desc ")
             End If
             Dim Temp As String

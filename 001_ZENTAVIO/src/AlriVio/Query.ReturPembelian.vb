@@ -34,7 +34,7 @@ Partial Public Class Query
             StrSQL2 = WhereProduct2
         End If
 
-        SQL = CrossJoinCompanyProfile(146, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseTransferDetailView, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -64,7 +64,7 @@ Partial Public Class Query
             StrSQL2 = WhereProduct2
         End If
 
-        SQL = CrossJoinCompanyProfile(146, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseTransferDetailView, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -94,7 +94,7 @@ Partial Public Class Query
             StrSQL2 = WhereProduct2
         End If
 
-        SQL = CrossJoinCompanyProfile(111, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseTransferSNView, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -124,7 +124,7 @@ Partial Public Class Query
             StrSQL2 = WhereCustomer2
         End If
 
-        SQL = CrossJoinCompanyProfile(22, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesReturnInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -154,7 +154,7 @@ Partial Public Class Query
             StrSQL2 = WhereSupplier2
         End If
 
-        SQL = CrossJoinCompanyProfile(21, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseReturnInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -184,7 +184,7 @@ Partial Public Class Query
             StrSQL2 = WhereSupplier2
         End If
 
-        SQL = CrossJoinCompanyProfile(48, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseReturnDetailInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -241,7 +241,7 @@ Partial Public Class Query
             StrSQL2 = StrFirstWhere
         End If
 
-        SQL = CrossJoinCompanyProfile(48, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseReturnDetailInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -301,7 +301,7 @@ Partial Public Class Query
         StrSQL2 = PutAndOrWhere(StrSQL2, " ( " & DbTable.PurchaseReturnDetailCombination & "." & DbColumns.Qty & " > 0 OR " & DbTable.PurchaseReturnDetailCombination & "." & DbColumns.Qty & " IS NULL )")
 
 
-        SQL = CrossJoinCompanyProfile(48, "", SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseReturnDetailInherit, "", SQLGroupBy)
 
         SQL = JoinCombination(EnumSelectInheritType.PurchaseReturnDetailInherit, SQL, StrSQL2, True)
         Return Fill(CommandType.Text, SQL, Nothing, True)
@@ -335,7 +335,7 @@ Partial Public Class Query
 
         StrSQL2 = StrSQL2 & " AND " & DbTable.PurchaseReturnDetail & "." & DbColumns.IsClosed & "=0"
 
-        SQL = CrossJoinCompanyProfile(48, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseReturnDetailInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -364,7 +364,7 @@ Partial Public Class Query
             StrSQL2 = WhereCustomer2
         End If
 
-        SQL = CrossJoinCompanyProfile(18, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.CustomerDownPaymentInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -393,7 +393,7 @@ Partial Public Class Query
             StrSQL2 = WhereSupplier2
         End If
 
-        SQL = CrossJoinCompanyProfile(17, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.SupplierDownPaymentInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -412,7 +412,7 @@ Partial Public Class Query
         End If
         Dim SQLGroupBy As Integer?
 
-        SQL = CrossJoinCompanyProfile(8, Where, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, Where, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
 
@@ -443,7 +443,7 @@ Partial Public Class Query
             StrSQL2 = WhereSales2
         End If
 
-        SQL = CrossJoinCompanyProfile(8, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -475,7 +475,7 @@ Partial Public Class Query
             StrSQL2 = WhereSales2
         End If
 
-        SQL = CrossJoinCompanyProfile(101, "", SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.PenjualanBySalesTeam, "", SQLGroupBy)
         startsearch = InStr(SQL, "Group By", CompareMethod.Text)
         SQL = SQL.Insert(startsearch - 1, StrSQL2)
         Return Fill(CommandType.Text, SQL, Nothing, True)

@@ -46,7 +46,7 @@ Partial Public Class Query
         End If
 
         Dim XMLQuery As String
-        XMLQuery = CrossJoinCompanyProfile(3, Where)
+        XMLQuery = CrossJoinCompanyProfile(EnumSelectInheritType.ProductInherit, Where)
 
         Return Fill(CommandType.Text, XMLQuery, Nothing, True)
     End Function
@@ -67,7 +67,7 @@ Partial Public Class Query
         Where = " WHERE " & DbTable.Product & "." & DbColumns.ProductNo & Filter
 
         Dim XMLQuery As String
-        XMLQuery = CrossJoinCompanyProfile(188, Where)
+        XMLQuery = CrossJoinCompanyProfile(EnumSelectInheritType.ProductUnitInherit, Where)
 
         Return Fill(CommandType.Text, XMLQuery, Nothing, True)
     End Function
@@ -96,7 +96,7 @@ Partial Public Class Query
         End If
 
         Dim XMLQuery As String
-        XMLQuery = CrossJoinCompanyProfile(9, Where)
+        XMLQuery = CrossJoinCompanyProfile(EnumSelectInheritType.SupplierPaymentInherit, Where)
 
         Return Fill(CommandType.Text, XMLQuery, Nothing, True)
     End Function
@@ -123,7 +123,7 @@ Partial Public Class Query
 
         Dim XMLQuery As String
 
-        XMLQuery = CrossJoinCompanyProfile(43, Where)
+        XMLQuery = CrossJoinCompanyProfile(EnumSelectInheritType.SupplierPaymentDetailInehrit, Where)
 
         Return Fill(CommandType.Text, XMLQuery, Nothing, True)
     End Function
@@ -149,7 +149,7 @@ Partial Public Class Query
         End If
 
         Dim XMLQuery As String
-        XMLQuery = CrossJoinCompanyProfile(10, Where)
+        XMLQuery = CrossJoinCompanyProfile(EnumSelectInheritType.CustomerPaymentInherit, Where)
 
         Return Fill(CommandType.Text, XMLQuery, Nothing, True)
     End Function
@@ -291,7 +291,7 @@ Partial Public Class Query
         End If
 
         Dim XMLQuery As String
-        XMLQuery = CrossJoinCompanyProfile(13, Where)
+        XMLQuery = CrossJoinCompanyProfile(EnumSelectInheritType.OtherPaymentInherit, Where)
 
         Return Fill(CommandType.Text, XMLQuery, Nothing, True)
     End Function
@@ -316,7 +316,7 @@ Partial Public Class Query
         End If
 
         Dim XMLQuery As String
-        XMLQuery = CrossJoinCompanyProfile(46, Where)
+        XMLQuery = CrossJoinCompanyProfile(EnumSelectInheritType.SalesReturnDetailInherit, Where)
 
         Return Fill(CommandType.Text, XMLQuery, Nothing, True)
     End Function
@@ -380,7 +380,7 @@ Partial Public Class Query
         End If
 
         Dim XMLQuery As String
-        XMLQuery = CrossJoinCompanyProfile(46, "")
+        XMLQuery = CrossJoinCompanyProfile(EnumSelectInheritType.SalesReturnDetailInherit, "")
         ' The filter goes to JoinCombination rather than the template call, so both the
         ' combination join and the WHERE come from that step.
         XMLQuery = JoinCombination(EnumSelectInheritType.SalesReturnDetailInherit, XMLQuery, Where, True)
@@ -408,7 +408,7 @@ Partial Public Class Query
         End If
 
         Dim XMLQuery As String
-        XMLQuery = CrossJoinCompanyProfile(48, Where)
+        XMLQuery = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseReturnDetailInherit, Where)
 
         Return Fill(CommandType.Text, XMLQuery, Nothing, True)
     End Function
@@ -467,7 +467,7 @@ Partial Public Class Query
         End If
 
         Dim XMLQuery As String
-        XMLQuery = CrossJoinCompanyProfile(46, Where)
+        XMLQuery = CrossJoinCompanyProfile(EnumSelectInheritType.SalesReturnDetailInherit, Where)
 
         Return Fill(CommandType.Text, XMLQuery, If(Parameters.Count > 0, Parameters.ToArray(), Nothing), True)
     End Function
@@ -492,7 +492,7 @@ Partial Public Class Query
         End If
 
         Dim XMLQuery As String
-        XMLQuery = CrossJoinCompanyProfile(46, Where)
+        XMLQuery = CrossJoinCompanyProfile(EnumSelectInheritType.SalesReturnDetailInherit, Where)
 
         Return Fill(CommandType.Text, XMLQuery, Nothing, True)
     End Function

@@ -145,7 +145,7 @@ Partial Public Class Query
                                         + DbColumns.JournalDate + "<='" + UntilDate.Value.ToString("yyyy-MM-dd") + "'")
         End If
         WhereClause += " ORDER BY " & DbColumns.JournalDate & " desc"
-        Return SelectInherit(30, WhereClause, False)
+        Return SelectInherit(EnumSelectInheritType.JournalVoucherInherit, WhereClause, False)
     End Function
     
     Public Function SelectOtherPayment(ByVal FromDate As Date?, ByVal UntilDate As Date?) As DataTable
@@ -156,7 +156,7 @@ Partial Public Class Query
                                         + DbColumns.PaymentDate + "<='" + UntilDate.Value.ToString("yyyy-MM-dd") + "'")
         End If
         WhereClause += " ORDER BY " & DbColumns.PaymentDate & " desc"
-        Return SelectInherit(13, WhereClause, False)
+        Return SelectInherit(EnumSelectInheritType.OtherPaymentInherit, WhereClause, False)
     End Function
     
     Public Function SelectOtherDeposit(ByVal FromDate As Date?, ByVal UntilDate As Date?) As DataTable
@@ -167,7 +167,7 @@ Partial Public Class Query
                                         + DbColumns.DepositDate + "<='" + UntilDate.Value.ToString("yyyy-MM-dd") + "'")
         End If
         WhereClause += " ORDER BY " & DbColumns.DepositDate & " desc"
-        Return SelectInherit(14, WhereClause, False)
+        Return SelectInherit(EnumSelectInheritType.OtherDepositInherit, WhereClause, False)
     End Function
     
     Public Function SelectSales(ByVal FromDate As Date?, ByVal UntilDate As Date?, ByVal MustPayValueCondition As String) As DataTable
@@ -181,7 +181,7 @@ Partial Public Class Query
             WhereClause = PutAndOrWhere(WhereClause, DbColumns.MustPay + MustPayValueCondition)
         End If
         WhereClause += " ORDER BY " & DbColumns.SalesDate & " desc"
-        Return SelectInherit(8, WhereClause, False)
+        Return SelectInherit(EnumSelectInheritType.SalesInherit, WhereClause, False)
     End Function
     
     Public Function GetIdentityNo() As Long

@@ -81,7 +81,7 @@ Partial Public Class Query
 
         ' The criteria text goes to CrossJoinCompanyProfile as built. When no filter was given it
         ' is an empty string.
-        Where = CrossJoinCompanyProfile(105, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.SalesReturnSNView, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -148,7 +148,7 @@ Partial Public Class Query
 
         ' Both delivery-order methods pass 107, so the table and column names used in either
         ' method's criteria must suit the same query.
-        Where = CrossJoinCompanyProfile(107, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.DOSNView, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -184,7 +184,7 @@ Partial Public Class Query
             LimitCriteria = LimitCriteria
         End If
 
-        Where = CrossJoinCompanyProfile(107, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.DOSNView, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -236,7 +236,7 @@ Partial Public Class Query
             LimitCriteria = LimitCriteria
         End If
 
-        Where = CrossJoinCompanyProfile(108, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.RISNView, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -270,7 +270,7 @@ Partial Public Class Query
 
         ' Both received-item methods pass 108, so their criteria must name the same tables and
         ' columns.
-        Where = CrossJoinCompanyProfile(108, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.RISNView, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -304,7 +304,7 @@ Partial Public Class Query
 
         ' Both adjustment methods pass 106, so their criteria must name the same tables and
         ' columns.
-        Where = CrossJoinCompanyProfile(106, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.AdjustmentSNView, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -370,7 +370,7 @@ Partial Public Class Query
             LimitCriteria = PutAndOrWhere(LimitCriteria, ProductIDStr)
         End If
 
-        Where = CrossJoinCompanyProfile(106, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.AdjustmentSNView, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -388,7 +388,7 @@ Partial Public Class Query
             LimitCriteria = LimitCriteria
         End If
 
-        Where = CrossJoinCompanyProfile(7, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseInherit, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -420,7 +420,7 @@ Partial Public Class Query
             LimitCriteria = LimitCriteria
         End If
 
-        Where = CrossJoinCompanyProfile(39, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseDetailInherit, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -452,7 +452,7 @@ Partial Public Class Query
             LimitCriteria = LimitCriteria
         End If
 
-        Where = CrossJoinCompanyProfile(39, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseDetailInherit, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -481,7 +481,7 @@ Partial Public Class Query
         LimitCriteria = " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & CriteriaCollection
 
         LimitCriteria = LimitCriteria
-        Where = CrossJoinCompanyProfile(4, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseItemInherit, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -506,7 +506,7 @@ Partial Public Class Query
         LimitCriteria = " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & CriteriaCollection
 
         LimitCriteria = LimitCriteria
-        Where = CrossJoinCompanyProfile(3, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.ProductInherit, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -532,7 +532,7 @@ Partial Public Class Query
         LimitCriteria = " WHERE " & DbTable.Supplier & "." & DbColumns.SupplierTypeNo & CriteriaCollection
 
         LimitCriteria = LimitCriteria
-        Where = CrossJoinCompanyProfile(2, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.SupplierInherit, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -562,7 +562,7 @@ Partial Public Class Query
         LimitCriteria = LimitCriteria & " ORDER BY " & DbTable.BillOfMaterial & "." & DbColumns.BillOfMaterialNo
 
 
-        Where = CrossJoinCompanyProfile(114, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.BillofMaterialView, LimitCriteria, Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -589,7 +589,7 @@ Partial Public Class Query
         LimitCriteria = " WHERE " & DbColumns.BillOfMaterialNo & CriteriaCollection
         LimitCriteria = LimitCriteria & " ORDER BY " & DbColumns.BillOfMaterialNo
 
-        Where = CrossJoinCompanyProfile(114, "", Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.BillofMaterialView, "", Nothing)
 
         Return Fill(CommandType.Text, Where, Nothing, True)
     End Function
@@ -619,7 +619,7 @@ Partial Public Class Query
         ' text, no filter may be appended after it.
         LimitCriteria = LimitCriteria & " ORDER BY " & DbColumns.ProductName
 
-        Where = CrossJoinCompanyProfile(160, LimitCriteria, Nothing)
+        Where = CrossJoinCompanyProfile(EnumSelectInheritType.PriceListView, LimitCriteria, Nothing)
 
         dt = Fill(CommandType.Text, Where, Nothing, True)
 

@@ -32,7 +32,7 @@ Partial Public Class Query
             temp = temp
         End If
 
-        Dim strSQL As String = CrossJoinCompanyProfile(196, "", Nothing)
+        Dim strSQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.LaporanPembelianGroupBySupplierView, "", Nothing)
         Dim index As Integer = 0
         index = InStr(strSQL, "Group By", CompareMethod.Text)
         strSQL = strSQL.Insert(index - 1, temp)
@@ -58,7 +58,7 @@ Partial Public Class Query
         End If
         Dim ResultDT As DataTable
 
-        Dim strSQL As String = CrossJoinCompanyProfile(196, "", Nothing)
+        Dim strSQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.LaporanPembelianGroupBySupplierView, "", Nothing)
         Dim index As Integer = 0
         index = InStr(strSQL, "Group By", CompareMethod.Text)
         strSQL = strSQL.Insert(index - 1, sSQL)
@@ -81,7 +81,7 @@ Partial Public Class Query
             sSQL = " Where " & DbColumns.SalesDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & " <= '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
         sSQL = sSQL & " Order By " & DbColumns.SalesDate
-        Dim strSQL As String = CrossJoinCompanyProfile(8, sSQL, Nothing)
+        Dim strSQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, sSQL, Nothing)
         Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
@@ -96,7 +96,7 @@ Partial Public Class Query
             temp = temp & " AND ( " & DbTable.Sales & "." & DbColumns.SalesDate & " >= '" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbTable.Sales & "." & DbColumns.SalesDate & " <= '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "' )"
         End If
 
-        sSQL = CrossJoinCompanyProfile(38, temp, Nothing)
+        sSQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesDetailInherit, temp, Nothing)
         Return Fill(CommandType.Text, sSQL, Nothing, True)
 
     End Function
@@ -112,7 +112,7 @@ Partial Public Class Query
         End If
         Dim temp As String = " Where " & DbColumns.TicketNo & " IN ('" & sSQL & "') "
         Dim ResultDT As New DataTable
-        Dim strSQL As String = CrossJoinCompanyProfile(205, temp, Nothing)
+        Dim strSQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.TicketHistoryView, temp, Nothing)
         ResultDT = Fill(CommandType.Text, strSQL, Nothing, True)
 
         Return ResultDT
@@ -158,14 +158,14 @@ Partial Public Class Query
         Dim strWHERE As String
         strWHERE = " Where (" & DbTable.Account & "." & DbColumns.AccountTypeNo & " = " & CByte(14) & " OR " & DbTable.Account & "." & DbColumns.AccountTypeNo & " = " & CByte(15) & ") "
         strWHERE = PutAndOrWhere(strWHERE, "( " & DbTable.AccountHistory & "." & DbColumns.RefDate & " >= '" & Fromdate.Date & "' AND " & DbTable.AccountHistory & "." & DbColumns.RefDate & " <= '" & Todate.Date & "')")
-        Return SelectInherit(12, strWHERE, False)
+        Return SelectInherit(EnumSelectInheritType.AccountHistoryInherit, strWHERE, False)
     End Function
 
     Public Function CreateLaporanPerBandinganBiayaDanPenjualan(Fromdate As Date, Todate As Date) As DataTable
         Dim strWHERE As String
         strWHERE = " Where (" & DbTable.Account & "." & DbColumns.AccountTypeNo & " = " & CByte(14) & " OR " & DbTable.Account & "." & DbColumns.AccountTypeNo & " = " & CByte(15) & " OR " & DbTable.Account & "." & DbColumns.AccountTypeNo & " = " & CByte(12) & " OR " & DbTable.Account & "." & DbColumns.AccountTypeNo & " = " & CByte(16) & ") "
         strWHERE = PutAndOrWhere(strWHERE, "( " & DbTable.AccountHistory & "." & DbColumns.RefDate & " >= '" & Fromdate.Date & "' AND " & DbTable.AccountHistory & "." & DbColumns.RefDate & " <= '" & Todate.Date & "')")
-        Return SelectInherit(12, strWHERE, False)
+        Return SelectInherit(EnumSelectInheritType.AccountHistoryInherit, strWHERE, False)
     End Function
 
     Public Function CreateLaporanSWO(BedaHari As Integer?, isBerjalan As Boolean, FromDate As Date?, ToDate As Date?) As DataTable
@@ -227,7 +227,7 @@ Partial Public Class Query
             End If
         End If
 
-        strSQL = CrossJoinCompanyProfile(206, strWHERE, Nothing)
+        strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.SOIndentItemView, strWHERE, Nothing)
         ResultDT = Fill(CommandType.Text, strSQL, Nothing, True)
         Return ResultDT
     End Function
@@ -250,7 +250,7 @@ Partial Public Class Query
         End If
 
         temp = temp & " Order By " & DbColumns.FieldReportDate
-        Dim strSQL As String = CrossJoinCompanyProfile(200, temp, Nothing)
+        Dim strSQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.TechnicianFieldReportInherit, temp, Nothing)
         Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
@@ -272,7 +272,7 @@ Partial Public Class Query
         End If
 
         temp = temp & " Order By " & DbColumns.FieldReportDate
-        Dim strSQL As String = CrossJoinCompanyProfile(200, temp, Nothing)
+        Dim strSQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.TechnicianFieldReportInherit, temp, Nothing)
         Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
@@ -288,7 +288,7 @@ Partial Public Class Query
         End If
 
         Dim temp As String = " Where " & DbTable.TicketHistory & "." & DbColumns.TicketNo & " IN ('" & sTicketsNo & "') "
-        Dim strSQL As String = CrossJoinCompanyProfile(205, temp, Nothing)
+        Dim strSQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.TicketHistoryView, temp, Nothing)
         Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
@@ -304,7 +304,7 @@ Partial Public Class Query
         End If
 
         Dim temp As String = " Where " & DbTable.TicketHistory & "." & DbColumns.CustomerNo & " IN ('" & sCustNo & "') "
-        Dim strSQL As String = CrossJoinCompanyProfile(205, temp, Nothing)
+        Dim strSQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.TicketHistoryView, temp, Nothing)
         Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 

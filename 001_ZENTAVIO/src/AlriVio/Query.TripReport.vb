@@ -85,7 +85,7 @@ Partial Public Class Query
 		andor = PutAndOrWhere(FirstQuery:=andor, Query:=" ( " & DbTable.ProductionResultCombination & "." & DbColumns.Qty & " > 0 OR " & DbTable.ProductionResultCombination & "." & DbColumns.Qty & " IS NULL ) ")
         Dim d As Nullable(Of Integer)
         ' d is passed unassigned, so it holds Nothing at this call.
-        joincombination = CrossJoinCompanyProfile(243, "", d)
+        joincombination = CrossJoinCompanyProfile(EnumSelectInheritType.ProductionDetailAndResultView, "", d)
         joincombination = Me.JoinCombination(EnumSelectInheritType.ProductionDetailAndResultView, joincombination, andor, False)
 
 		Return Fill(CommandType.Text, joincombination, Nothing, True)
@@ -147,7 +147,7 @@ Partial Public Class Query
 		andor = PutAndOrWhere(FirstQuery:=andor, Query:=" ( " & DbTable.ProductionSN & "." & DbColumns.ProductSerialNumberNo & " IS NOT NULL OR " & DbTable.ProductionResultSN & "." & DbColumns.ProductSerialNumberNo & " IS NOT NULL )")
 
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(244, andor, d)
+        SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.ProductionDetailAndResultSNView, andor, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
 	End Function
 
@@ -168,7 +168,7 @@ Partial Public Class Query
         ' very end of its statement.
         temp = " WHERE " & DbColumns.ConvertionCostNo & where & " ORDER BY " & DbColumns.ConvertionCostNo
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(113, temp, d)
+        SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.ConvertionCostView, temp, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
     End Function
 
@@ -186,7 +186,7 @@ Partial Public Class Query
         End If
         temp = " WHERE " & DbTable.Customer & "." & DbColumns.CustomerNo & where & " and " & DbColumns.MustPay & " >0"
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(145, temp, d)
+        SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.UmurPiutangDetailInherit, temp, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
     End Function
 
@@ -204,7 +204,7 @@ Partial Public Class Query
         End If
         temp = " WHERE data." & DbColumns.CustomerNo & where & " and " & DbColumns.MustPay & " >0"
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(144, temp, d)
+        SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.UmurPiutangInherit, temp, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
     End Function
 
@@ -234,7 +234,7 @@ Partial Public Class Query
         End If
 
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(143, temp, d)
+        SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.Shipping2DetailView, temp, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
 
     End Function
@@ -262,7 +262,7 @@ Partial Public Class Query
         End If
 
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(142, temp, d)
+        SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.ShippingDetailView, temp, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
 
     End Function
@@ -291,7 +291,7 @@ Partial Public Class Query
         End If
 
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(143, temp, d)
+        SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.Shipping2DetailView, temp, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
 
     End Function
@@ -319,7 +319,7 @@ Partial Public Class Query
         End If
 
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(142, temp, d)
+        SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.ShippingDetailView, temp, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
 
     End Function
@@ -347,7 +347,7 @@ Partial Public Class Query
         End If
 
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(139, temp, d)
+        SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.ShippingView2, temp, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
 
     End Function
@@ -374,7 +374,7 @@ Partial Public Class Query
         End If
 
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(50, temp, d)
+        SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.ShippingInherit, temp, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
 
     End Function
@@ -405,7 +405,7 @@ Partial Public Class Query
         ' The sort is appended after the optional date clause so it always stays last.
         temp = temp & " ORDER BY " & DbColumns.WorkOrderNo
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(119, temp, d)
+        SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderView, temp, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
 
     End Function
@@ -440,7 +440,7 @@ Partial Public Class Query
 		' Ordered by requisition date, not by number, unlike the work order report.
 		temp = temp & " ORDER BY " & DbColumns.RequisitionDate
         Dim d As Nullable(Of Integer)
-		SQLCOMMAND = CrossJoinCompanyProfile(153, temp, d)
+		SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseRequisitionDetailView, temp, d)
 		Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
 
     End Function
@@ -488,7 +488,7 @@ Partial Public Class Query
         ' this line, or it would follow ORDER BY.
         andor = andor & " ORDER BY " & DbColumns.OrderDate
         Dim d As Nullable(Of Integer)
-        SQLCOMMAND = CrossJoinCompanyProfile(15, andor, d)
+        SQLCOMMAND = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseOrderInherit, andor, d)
         Return Fill(CommandType.Text, SQLCOMMAND, Nothing, True)
 
     End Function

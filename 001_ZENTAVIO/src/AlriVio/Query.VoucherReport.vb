@@ -113,7 +113,7 @@ Partial Public Class Query
             querystring += ""
         End If
 
-        Dim strSQL As String = CrossJoinCompanyProfile(61, querystring, Nothing)
+        Dim strSQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesVoucherDetailInherit, querystring, Nothing)
         Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
     ''' <summary>
@@ -139,7 +139,7 @@ Partial Public Class Query
             querystring += ""
         End If
 
-        Dim strSQL As String = CrossJoinCompanyProfile(38, querystring, Nothing)
+        Dim strSQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesDetailInherit, querystring, Nothing)
         Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
@@ -165,7 +165,7 @@ Partial Public Class Query
             querystring += ""
         End If
 
-        Dim strSQL As String = CrossJoinCompanyProfile(38, querystring, Nothing)
+        Dim strSQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesDetailInherit, querystring, Nothing)
         Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
@@ -194,7 +194,7 @@ Partial Public Class Query
         ' the statement.
         querystring += " ORDER BY " & DbColumns.SalesNo & " , " & DbColumns.SalesDate
 
-        Dim strSQL As String = CrossJoinCompanyProfile(237, querystring, Nothing)
+        Dim strSQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.SalesDetailWithCombinationView, querystring, Nothing)
         Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 #End Region

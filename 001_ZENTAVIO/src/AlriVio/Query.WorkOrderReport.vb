@@ -35,7 +35,7 @@ Partial Public Class Query
 
         where &= " ORDER BY " & DbColumns.SalesOrderNo
 
-        Dim strSQL = CrossJoinCompanyProfile(156, where, Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesOrderDetailView, where, Nothing)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
         Return dt
@@ -60,7 +60,7 @@ Partial Public Class Query
 
         where &= " ORDER BY " & DbColumns.ProductNo
 
-        Dim strSQL = CrossJoinCompanyProfile(24, where, Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductSerialNumberInherit, where, Nothing)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
         Return dt
@@ -85,7 +85,7 @@ Partial Public Class Query
 
         where &= " ORDER BY " & DbColumns.ProductNo
 
-        Dim strSQL = CrossJoinCompanyProfile(184, where, Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesPriceLevelInherit, where, Nothing)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
         Return dt
@@ -108,7 +108,7 @@ Partial Public Class Query
         Dim where As String = " WHERE " & DbTable.ProductDetail & "." & DbColumns.ProductNo & additional
         where &= " ORDER BY " & DbColumns.ProductName
 
-        Dim strSQL = CrossJoinCompanyProfile(80, where, Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductDetailInherit, where, Nothing)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
         Return dt
@@ -134,7 +134,7 @@ Partial Public Class Query
             where1 &= ""
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(116, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderInherit, "", Nothing)
 
         Dim insertPosition = InStr(strSQL, ")") - 1
 
@@ -165,7 +165,7 @@ Partial Public Class Query
             where1 &= ""
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(116, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderInherit, "", Nothing)
         Dim insertPosition = InStr(strSQL, ")") - 1
 
         strSQL = strSQL.Insert(insertPosition, where1)
@@ -195,7 +195,7 @@ Partial Public Class Query
 
         where1 &= " ORDER BY " & DbTable.ProductionDepartment & "." & DbColumns.ProductionDepartmentNo & "," & DbTable.WorkOrder & "." & DbColumns.WorkOrderNo
 
-        Dim strSQL = CrossJoinCompanyProfile(119, where1, Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderView, where1, Nothing)
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
         Return dt
     End Function
@@ -222,7 +222,7 @@ Partial Public Class Query
 
         where1 &= " ORDER BY " & DbTable.WorkOrderStatus & "." & DbColumns.WorkOrderStatusNo & "," & DbTable.WorkOrder & "." & DbColumns.WorkOrderNo
 
-        Dim strSQL = CrossJoinCompanyProfile(119, where1, Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderView, where1, Nothing)
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
         Return dt
     End Function
@@ -247,7 +247,7 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(126, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WIPView, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
@@ -279,7 +279,7 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(134, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductAndMaterialStatus, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2).Replace("@where3", where4)
         strSQL = strSQL & where3
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
@@ -302,7 +302,7 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(134, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductAndMaterialStatus, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2).Replace("@where3", where4)
         strSQL = strSQL & additionalWhere
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
@@ -330,7 +330,7 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(133, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ReleaseAndResultbyWorkOrderReport, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
@@ -346,7 +346,7 @@ Partial Public Class Query
             where2 = PutAndOrWhere(where2, " cast(" & DbColumns.ReleaseDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.ReleaseDate & " as date)")
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(133, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ReleaseAndResultbyWorkOrderReport, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
@@ -372,7 +372,7 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(132, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.StandardAndActualCostView, "", Nothing)
         strSQL = strSQL.Replace("@where", where)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
@@ -388,7 +388,7 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(132, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.StandardAndActualCostView, "", Nothing)
         strSQL = strSQL.Replace("@where", additionalWhere)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
@@ -404,7 +404,7 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(131, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductionRequestSchedule, "", Nothing)
         strSQL = strSQL.Replace("@where", where)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
