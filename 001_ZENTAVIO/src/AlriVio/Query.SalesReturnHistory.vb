@@ -59,16 +59,16 @@ Namespace AlriVio
                     ' × Price × (return rate − sale rate). For example, 2 × 10 at a return rate of
                     ' 15000 and a sale rate of 14500 adds 10000.
                     RealizeValue = RoundDecimal(RealizeValue, 4) + (RoundDecimal(TotalPrice, 4) - (RoundDecimal(RoundDecimal(item.TotalQty, 4) * RoundDecimal(item.Price, 4) * RoundDecimal(SalesKurs, 4), 4) - COGSPrice))
-                    CreateAccountHistory(item.InventoryAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, COGSPrice, 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
-                    CreateAccountHistory(item.COGSAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, 0D, COGSPrice, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                    CreateAccountHistory(item.InventoryAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.SalesReturn, Nothing, Nothing, [SalesReturn].Description, COGSPrice, 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                    CreateAccountHistory(item.COGSAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.SalesReturn, Nothing, Nothing, [SalesReturn].Description, 0D, COGSPrice, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
                     ' The return and item discount lines use Qty, while the cost and realize
                     ' amounts use TotalQty.
-                    CreateAccountHistory(item.SalesReturnAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, RoundDecimal(RoundDecimal(item.Price, 4) * RoundDecimal(item.Qty, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
-                    CreateAccountHistory(item.SalesItemDiscountAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, 0D, RoundDecimal(RoundDecimal(item.DiscountValue, 4) * RoundDecimal(item.Qty, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                    CreateAccountHistory(item.SalesReturnAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.SalesReturn, Nothing, Nothing, [SalesReturn].Description, RoundDecimal(RoundDecimal(item.Price, 4) * RoundDecimal(item.Qty, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                    CreateAccountHistory(item.SalesItemDiscountAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.SalesReturn, Nothing, Nothing, [SalesReturn].Description, 0D, RoundDecimal(RoundDecimal(item.DiscountValue, 4) * RoundDecimal(item.Qty, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
                     ' This test trims but the lookup test above does not. A sale number of only
                     ' spaces is looked up, yet still falls through to the customer total below.
                     If item.SalesNo IsNot Nothing AndAlso item.SalesNo.Trim() <> "" Then
-                        CreateAccountHistory(item.ARAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, 0D, RoundDecimal(RoundDecimal(item.Price, 4) * RoundDecimal(item.Qty, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                        CreateAccountHistory(item.ARAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.SalesReturn, Nothing, Nothing, [SalesReturn].Description, 0D, RoundDecimal(RoundDecimal(item.Price, 4) * RoundDecimal(item.Qty, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
                     End If
                 End If
             Next
@@ -79,13 +79,13 @@ Namespace AlriVio
                 If [SalesReturn].TaxValue IsNot Nothing Then
                     ' Unlike the other amounts, the tax amount is not rounded to 4 places.
                     Tax = CDec([SalesReturn].TaxValue.Value * [SalesReturn].CurrencyConvertion)
-                    CreateAccountHistory([SalesReturn].SalesTaxAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, Tax, 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                    CreateAccountHistory([SalesReturn].SalesTaxAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.SalesReturn, Nothing, Nothing, [SalesReturn].Description, Tax, 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
                 End If
 
                 If [SalesReturn].SalesTermDiscountNo IsNot Nothing Then
                     If [SalesReturn].DiscountValue IsNot Nothing Then
                         ' The term discount line carries no description.
-                        CreateAccountHistory([SalesReturn].SalesTermDiscountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, 6, Nothing, Nothing, Nothing, 0D, RoundDecimal(RoundDecimal([SalesReturn].DiscountValue.Value, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                        CreateAccountHistory([SalesReturn].SalesTermDiscountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.SalesReturn, Nothing, Nothing, Nothing, 0D, RoundDecimal(RoundDecimal([SalesReturn].DiscountValue.Value, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
                     End If
                 End If
 
@@ -93,9 +93,9 @@ Namespace AlriVio
                 ' credited as its absolute value. A zero total posts nothing.
                 If Not RealizeValue = 0D Then
                     If RealizeValue > 0D Then
-                        CreateAccountHistory([SalesReturn].RealizeAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, RealizeValue, 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                        CreateAccountHistory([SalesReturn].RealizeAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.SalesReturn, Nothing, Nothing, [SalesReturn].Description, RealizeValue, 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
                     Else
-                        CreateAccountHistory([SalesReturn].RealizeAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, 0D, System.Math.Abs(RealizeValue), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                        CreateAccountHistory([SalesReturn].RealizeAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.SalesReturn, Nothing, Nothing, [SalesReturn].Description, 0D, System.Math.Abs(RealizeValue), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
                     End If
                 End If
 
@@ -103,7 +103,7 @@ Namespace AlriVio
                 ' lines above leave: the lines without a sale at their price, less the discounts,
                 ' plus the tax (a negative rest is posted as a debit), so the journal balances.
                 TotalPiutang = RoundDecimal(lstAccountHistory.Sum(Function(H) H.Debit - H.Credit), 4)
-                CreateAccountHistory([SalesReturn].ARAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, [SalesReturn].CustomerNo, Nothing, Nothing, Nothing, 6, Nothing, Nothing, [SalesReturn].Description, 0D, TotalPiutang, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                CreateAccountHistory([SalesReturn].ARAccountNo, [SalesReturn].SalesReturnNo, [SalesReturn].SalesReturnID, [SalesReturn].SalesReturnDate, Sequence, [SalesReturn].CustomerNo, Nothing, Nothing, Nothing, EnumSource.SalesReturn, Nothing, Nothing, [SalesReturn].Description, 0D, TotalPiutang, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
             End If
 
             Return lstAccountHistory
@@ -146,10 +146,10 @@ Namespace AlriVio
 
 
                 RealizeValue = RoundDecimal(RealizeValue, 4) + (RoundDecimal(TotalPrice, 4) - (RoundDecimal(RoundDecimal(item.TotalQty, 4) * RoundDecimal(item.Price, 4) * RoundDecimal(SalesKurs, 4), 4) - RoundDecimal(COGSPrice, 4)))
-                CreateAccountHistory(item.InventoryAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, 11, Nothing, Nothing, CP.Description, COGSPrice, 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
-                CreateAccountHistory(item.COGSAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, 11, Nothing, Nothing, CP.Description, 0D, COGSPrice, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
-                CreateAccountHistory(item.SalesReturnAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, 11, Nothing, Nothing, CP.Description, RoundDecimal(RoundDecimal(item.Price, 4) * RoundDecimal(item.Qty, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
-                CreateAccountHistory(item.SalesItemDiscountAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, 11, Nothing, Nothing, CP.Description, 0D, RoundDecimal(RoundDecimal(item.DiscountValue, 4) * RoundDecimal(item.Qty, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                CreateAccountHistory(item.InventoryAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.CustomerPayment, Nothing, Nothing, CP.Description, COGSPrice, 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                CreateAccountHistory(item.COGSAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.CustomerPayment, Nothing, Nothing, CP.Description, 0D, COGSPrice, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                CreateAccountHistory(item.SalesReturnAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.CustomerPayment, Nothing, Nothing, CP.Description, RoundDecimal(RoundDecimal(item.Price, 4) * RoundDecimal(item.Qty, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                CreateAccountHistory(item.SalesItemDiscountAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.CustomerPayment, Nothing, Nothing, CP.Description, 0D, RoundDecimal(RoundDecimal(item.DiscountValue, 4) * RoundDecimal(item.Qty, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
             Next
 
             Dim Tax As Decimal = 0
@@ -157,20 +157,20 @@ Namespace AlriVio
             If [SalesReturn].TaxValue IsNot Nothing Then
                 ' Here the tax amount is rounded to 4 places like the other amounts.
                 Tax = RoundDecimal(RoundDecimal([SalesReturn].TaxValue.Value, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4)
-                CreateAccountHistory([SalesReturn].SalesTaxAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, 11, Nothing, Nothing, CP.Description, Tax, 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                CreateAccountHistory([SalesReturn].SalesTaxAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.CustomerPayment, Nothing, Nothing, CP.Description, Tax, 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
             End If
 
             If [SalesReturn].SalesTermDiscountNo IsNot Nothing Then
                 If [SalesReturn].DiscountValue IsNot Nothing Then
-                    CreateAccountHistory([SalesReturn].SalesTermDiscountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, 11, Nothing, Nothing, Nothing, 0D, RoundDecimal(RoundDecimal([SalesReturn].DiscountValue.Value, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                    CreateAccountHistory([SalesReturn].SalesTermDiscountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.CustomerPayment, Nothing, Nothing, Nothing, 0D, RoundDecimal(RoundDecimal([SalesReturn].DiscountValue.Value, 4) * RoundDecimal([SalesReturn].CurrencyConvertion, 4), 4), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
                 End If
             End If
 
             If Not RealizeValue = 0D Then
                 If RealizeValue > 0D Then
-                    CreateAccountHistory([SalesReturn].RealizeAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, 11, Nothing, Nothing, CP.Description, RealizeValue, 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                    CreateAccountHistory([SalesReturn].RealizeAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.CustomerPayment, Nothing, Nothing, CP.Description, RealizeValue, 0D, [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
                 Else
-                    CreateAccountHistory([SalesReturn].RealizeAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, 11, Nothing, Nothing, CP.Description, 0D, System.Math.Abs(RealizeValue), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
+                    CreateAccountHistory([SalesReturn].RealizeAccountNo, CP.CustomerPaymentNo, CP.CustomerPaymentID, CP.CustomerPaymentDate, Sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.CustomerPayment, Nothing, Nothing, CP.Description, 0D, System.Math.Abs(RealizeValue), [SalesReturn].CurrencyConvertion, lstAccountHistory, Nothing, Nothing)
                 End If
             End If
 
@@ -196,8 +196,8 @@ Namespace AlriVio
 
             For Each item In lstDetail
                 Dim COGSPrice = RoundDecimal(RoundDecimal(item.COGSPrice, 4) * RoundDecimal(item.TotalQty, 4), 4)
-                CreateAccountHistory(item.GoodsInTransitAccountNo, ItemTransferOut.ItemTransferOutNo, ItemTransferOut.ItemTransferOutID, ItemTransferOut.ItemTransferDate, sequence, Nothing, Nothing, Nothing, Nothing, 19, Nothing, Nothing, ItemTransferOut.Description, COGSPrice, 0D, 1D, lstAccountHistory, Nothing, Nothing)
-                CreateAccountHistory(item.InventoryAccountNo, ItemTransferOut.ItemTransferOutNo, ItemTransferOut.ItemTransferOutID, ItemTransferOut.ItemTransferDate, sequence, Nothing, Nothing, Nothing, Nothing, 19, Nothing, Nothing, ItemTransferOut.Description, 0D, COGSPrice, 1D, lstAccountHistory, Nothing, Nothing)
+                CreateAccountHistory(item.GoodsInTransitAccountNo, ItemTransferOut.ItemTransferOutNo, ItemTransferOut.ItemTransferOutID, ItemTransferOut.ItemTransferDate, sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.ItemTransferOut, Nothing, Nothing, ItemTransferOut.Description, COGSPrice, 0D, 1D, lstAccountHistory, Nothing, Nothing)
+                CreateAccountHistory(item.InventoryAccountNo, ItemTransferOut.ItemTransferOutNo, ItemTransferOut.ItemTransferOutID, ItemTransferOut.ItemTransferDate, sequence, Nothing, Nothing, Nothing, Nothing, EnumSource.ItemTransferOut, Nothing, Nothing, ItemTransferOut.Description, 0D, COGSPrice, 1D, lstAccountHistory, Nothing, Nothing)
             Next
             ' The status is updated only after the lines for every detail have been built.
             UpdateItemTransferOutStatus(ItemTransferOut.ItemTransferOutNo)
