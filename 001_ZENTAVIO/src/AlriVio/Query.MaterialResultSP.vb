@@ -21,7 +21,7 @@ Partial Public Class Query
             Dim MR As Double = 0.00
             ' Counts material result rows that share this release's work order. Any count above
             ' zero blocks the delete before a transaction is opened.
-            MR = SelectRecord("Count", DbTable.MaterialResult + _NOLOCK, DbColumns.WorkOrderNo, DbColumns.WorkOrderNo, DirectCast(EditedMaterialRelease.WorkOrderNo, Object))
+            MR = SelectRecord("Count", DbTable.MaterialResult + _NOLOCK, DbColumns.WorkOrderNo, DbColumns.WorkOrderNo, EditedMaterialRelease.WorkOrderNo)
             If MR > 0 Then
                 OnErrorOccured(Me, New ErrorInfo(1, "Material Release " & EditedMaterialRelease.MaterialReleaseID & " tidak bisa dihapus karena terdapat di Material Result", ErrorInfo.ErrorType.Critical))
                 Return False
@@ -192,7 +192,7 @@ NewDetNo:
                     Dim totmatrel As Double = 0.00
                     ' Total value already released to this work order detail. totmatrel is always
                     ' 0 here, so only this sum counts.
-                    Dim matrelDet As Double = SelectRecord("SUM", DbTable.MaterialReleaseDetail, DbColumns.Total, DbColumns.WorkOrderDetailNo, DirectCast(.WorkOrderDetailNo, Object))
+                    Dim matrelDet As Double = SelectRecord("SUM", DbTable.MaterialReleaseDetail, DbColumns.Total, DbColumns.WorkOrderDetailNo, .WorkOrderDetailNo)
                     Dim totalReleased As Decimal = RoundDecimal(CDec(totmatrel) + CDec(matrelDet), 4)
                     .Total = totalReleased
                     If .WorkOrderDetailNo IsNot Nothing Then
@@ -205,7 +205,7 @@ NewDetNo:
                             ' Sums the portions already stored for this work order detail. The
                             ' details being saved are inserted later, so they are not part of this
                             ' sum.
-                            Dim MaterialResultPortion As Decimal = SelectRecord("SUM", DbTable.MaterialResultDetail, DbColumns.Portion, DbColumns.WorkOrderDetailNo, DirectCast(.WorkOrderDetailNo, Object))
+                            Dim MaterialResultPortion As Decimal = SelectRecord("SUM", DbTable.MaterialResultDetail, DbColumns.Portion, DbColumns.WorkOrderDetailNo, .WorkOrderDetailNo)
                             Dim total As Decimal = 0
                             ' Portion is a percentage of the released total. With 1000 released,
                             ' Portion 30 and 50 already stored, Total is 300. With Portion 60 and
@@ -247,7 +247,7 @@ NewDetNo:
                                 ' An existing serial number found by ID is reused. If it belongs
                                 ' to another product, it is moved to this one and queued for
                                 ' update.
-                                Dim ProductsSerialNumber As ProductSerialNumber = SelectObject(Of ProductSerialNumber)(DbColumns.ProductSerialNumberID, DirectCast(SerialNumber.ProductSerialNumberID, Object), "")
+                                Dim ProductsSerialNumber As ProductSerialNumber = SelectObject(Of ProductSerialNumber)(DbColumns.ProductSerialNumberID, SerialNumber.ProductSerialNumberID, "")
                                 If ProductsSerialNumber IsNot Nothing Then
                                     RMRSN.ProductSerialNumberNo = ProductsSerialNumber.ProductSerialNumberNo
 

@@ -243,15 +243,15 @@ Partial Public Class Query
 
             Dim dbParam As DbParameter
             ' Output values are read back from the same parameter objects by name after the call.
-            dbParam = ListParam.Where(Function(param) CStr(param.ParameterName) = _ErrorParamText).Select(Function(param) param).FirstOrDefault
+            dbParam = ListParam.Where(Function(param) param.ParameterName = _ErrorParamText).Select(Function(param) param).FirstOrDefault
 
             errorText = ""
             errorText = DBParameterValueToString(dbParam)
 
-            dbParam = ListParam.Where(Function(param) CStr(param.ParameterName) = XMLParameter).Select(Function(param) param).FirstOrDefault
+            dbParam = ListParam.Where(Function(param) param.ParameterName = XMLParameter).Select(Function(param) param).FirstOrDefault
             OldObject = DBParameterValueToXElement(dbParam)
 
-            dbParam = ListParam.Where(Function(param) CStr(param.ParameterName) = ParamSuccessCount).Select(Function(param) param).FirstOrDefault
+            dbParam = ListParam.Where(Function(param) param.ParameterName = ParamSuccessCount).Select(Function(param) param).FirstOrDefault
             result = DBParameterValueToInteger(dbParam)
 
             ' The commit runs before errorText and result are examined, so neither of them undoes
