@@ -36,7 +36,7 @@ Partial Public Class Query
             Dim LsSMSSetting As List(Of Setting)
             ' This row is read from the database, while the API credentials come from
             ' _AllSettings.
-            LsSMSSetting = Me.SelectTable(Of Setting)(DbColumns.SettingNo + " = " + CStr(CByte(148)), -1, "")
+            LsSMSSetting = Me.SelectTable(Of Setting)(DbColumns.SettingNo + " = " + CStr(CByte(EnumSettings.ForgetPasswordSMS)), -1, "")
             If Not LsSMSSetting Is Nothing AndAlso LsSMSSetting.Count > 0 Then
                 Dim SMSSetting As Setting = LsSMSSetting(0)
                 If Not SMSSetting.SettingValue Is Nothing AndAlso SMSSetting.SettingValue.Trim() <> "" Then
