@@ -14,7 +14,7 @@ Partial Public Class Query
                                                              ByVal Shipment As List(Of Shipment),
                                                              ByVal ProductID As String) As DataTable
 
-        Dim Customerss As String = ""
+        Dim InCondition As String = ""
 
         'Where Clause
         Dim WhereString As String = ""
@@ -36,28 +36,28 @@ Partial Public Class Query
 
         If Not Customer Is Nothing AndAlso Customer.Count > 0 Then
             Dim Customers As IEnumerable(Of String) = Customer.Select(Function(b) Replace(b.CustomerNo, "'", "''"))
-            Customerss = String.Join("','", Customers.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", Customers.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
 
-            WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrder & "." & DbColumns.CustomerNo & Customerss)
+            WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrder & "." & DbColumns.CustomerNo & InCondition)
 
         Else
         End If
 
         If Not product Is Nothing AndAlso product.Count > 0 Then
             Dim product1 As IEnumerable(Of String) = product.Select(Function(b) Replace(b.productNo, "'", "''"))
-            Customerss = String.Join("','", product1.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", product1.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
 
-            WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrderDetail & "." & DbColumns.ProductNo & Customerss)
+            WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrderDetail & "." & DbColumns.ProductNo & InCondition)
         Else
         End If
         If Not Shipment Is Nothing AndAlso Shipment.Count > 0 Then
             Dim batchnoo As IEnumerable(Of String) = Shipment.Select(Function(b) Replace(b.ShipmentNo, "'", "''"))
-            Customerss = String.Join("','", batchnoo.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", batchnoo.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
 
-            WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrder & "." & DbColumns.ShipmentNo & Customerss)
+            WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrder & "." & DbColumns.ShipmentNo & InCondition)
         End If
 
         If FromDate.HasValue Then
@@ -78,18 +78,18 @@ Partial Public Class Query
 
     Public Function CreateDetailDOReport(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal Customer As List(Of Customer)) As DataTable
 
-        Dim Customerss As String = ""
+        Dim InCondition As String = ""
 
 
         If Customer.Count > 0 Then
             Dim Customers As IEnumerable(Of String) = Customer.Select(Function(b) Replace(b.CustomerNo, "'", "''"))
-            Customerss = String.Join("','", Customers.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", Customers.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim where As String = " WHERE " & DbTable.DeliveryOrder & "." & DbColumns.CustomerNo & Customerss
+        Dim where As String = " WHERE " & DbTable.DeliveryOrder & "." & DbColumns.CustomerNo & InCondition
         If FromDate.HasValue Then
 
             where &= " AND " & DbColumns.DeliveryDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.DeliveryDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
@@ -106,7 +106,7 @@ Partial Public Class Query
                                                             ByVal Shipment As List(Of Shipment),
                                                    ByVal ProductID As String) As DataTable
 
-        Dim Customerss As String = ""
+        Dim InCondition As String = ""
 
         'Where Clause
         Dim WhereString As String = " WHERE  ( " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.Qty & " > 0 OR " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.Qty & " is NULL )"
@@ -129,28 +129,28 @@ Partial Public Class Query
 
         If Not Customer Is Nothing AndAlso Customer.Count > 0 Then
             Dim Customers As IEnumerable(Of String) = Customer.Select(Function(b) Replace(b.CustomerNo, "'", "''"))
-            Customerss = String.Join("','", Customers.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", Customers.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
 
-            WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrder & "." & DbColumns.CustomerNo & Customerss)
+            WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrder & "." & DbColumns.CustomerNo & InCondition)
 
         Else
         End If
 
         If Not product Is Nothing AndAlso product.Count > 0 Then
             Dim product1 As IEnumerable(Of String) = product.Select(Function(b) Replace(b.productNo, "'", "''"))
-            Customerss = String.Join("','", product1.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", product1.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
 
-            WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrderDetail & "." & DbColumns.ProductNo & Customerss)
+            WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrderDetail & "." & DbColumns.ProductNo & InCondition)
         Else
         End If
         If Not Shipment Is Nothing AndAlso Shipment.Count > 0 Then
             Dim batchnoo As IEnumerable(Of String) = Shipment.Select(Function(b) Replace(b.ShipmentNo, "'", "''"))
-            Customerss = String.Join("','", batchnoo.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", batchnoo.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
 
-            WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrder & "." & DbColumns.ShipmentNo & Customerss)
+            WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrder & "." & DbColumns.ShipmentNo & InCondition)
         End If
 
         If FromDate.HasValue Then
@@ -169,25 +169,25 @@ Partial Public Class Query
 
     Public Function CreateRIReportMultiFilter(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal Supplier As List(Of Supplier), ByVal Shipment As List(Of Shipment)) As DataTable
 
-        Dim Customerss As String = ""
+        Dim InCondition As String = ""
 
         Dim whereString As String = ""
 
         If Not Supplier Is Nothing AndAlso Supplier.Count > 0 Then
             Dim Suppliers As IEnumerable(Of String) = Supplier.Select(Function(b) Replace(b.SupplierNo, "'", "''"))
-            Customerss = String.Join("','", Suppliers.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", Suppliers.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
 
-            whereString = PutAndOrWhere(whereString, DbTable.ReceivedItem & "." & DbColumns.SupplierNo & Customerss)
+            whereString = PutAndOrWhere(whereString, DbTable.ReceivedItem & "." & DbColumns.SupplierNo & InCondition)
 
         End If
 
         If Not Shipment Is Nothing AndAlso Shipment.Count > 0 Then
             Dim shipments As IEnumerable(Of Integer) = Shipment.Select(Function(b) b.ShipmentNo)
-            Customerss = String.Join("','", shipments.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", shipments.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
 
-            whereString = PutAndOrWhere(whereString, DbTable.ReceivedItem & "." & DbColumns.ShipmentNo & Customerss)
+            whereString = PutAndOrWhere(whereString, DbTable.ReceivedItem & "." & DbColumns.ShipmentNo & InCondition)
         End If
 
         If FromDate.HasValue Then
@@ -202,17 +202,17 @@ Partial Public Class Query
     End Function
     Public Function CreateRIReport(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal Supplier As List(Of Supplier)) As DataTable
 
-        Dim Customerss As String = ""
+        Dim InCondition As String = ""
 
         If Supplier.Count > 0 Then
             Dim Customers As IEnumerable(Of String) = Supplier.Select(Function(b) Replace(b.SupplierNo, "'", "''"))
-            Customerss = String.Join("','", Customers.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", Customers.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim where As String = " WHERE " & DbTable.ReceivedItem & "." & DbColumns.SupplierNo & Customerss
+        Dim where As String = " WHERE " & DbTable.ReceivedItem & "." & DbColumns.SupplierNo & InCondition
         If FromDate.HasValue Then
 
             where &= " AND " & DbColumns.ReceivedDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ReceivedDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
@@ -225,7 +225,7 @@ Partial Public Class Query
     End Function
     Public Function CreateDetailRIKombinasiReportMultiFilter(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal Supplier As List(Of Supplier),
                                                              ByVal Product As List(Of Product), ByVal ProductID As String) As DataTable
-        Dim Customerss As String = ""
+        Dim InCondition As String = ""
 
         'Where Clause
         Dim WhereString As String = " WHERE  ( " & DbTable.ReceivedItemDetailCombination & "." & DbColumns.Qty & " > 0 OR " & DbTable.ReceivedItemDetailCombination & "." & DbColumns.Qty & " is NULL )"
@@ -233,18 +233,18 @@ Partial Public Class Query
 
         If Not Supplier Is Nothing AndAlso Supplier.Count > 0 Then
             Dim Suppliers As IEnumerable(Of String) = Supplier.Select(Function(b) Replace(b.SupplierNo, "'", "''"))
-            Customerss = String.Join("','", Suppliers.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", Suppliers.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
 
-            WhereString = PutAndOrWhere(WhereString, DbTable.ReceivedItem & "." & DbColumns.SupplierNo & Customerss)
+            WhereString = PutAndOrWhere(WhereString, DbTable.ReceivedItem & "." & DbColumns.SupplierNo & InCondition)
         End If
 
         If Not Product Is Nothing AndAlso Product.Count > 0 Then
             Dim Products As IEnumerable(Of String) = Product.Select(Function(b) Replace(b.productNo, "'", "''"))
-            Customerss = String.Join("','", Products.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", Products.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
 
-            WhereString = PutAndOrWhere(WhereString, DbTable.ReceivedItemDetail & "." & DbColumns.ProductNo & Customerss)
+            WhereString = PutAndOrWhere(WhereString, DbTable.ReceivedItemDetail & "." & DbColumns.ProductNo & InCondition)
 
         End If
 
@@ -279,25 +279,25 @@ Partial Public Class Query
     Public Function CreateDetailRIReportMultiFilter(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal Supplier As List(Of Supplier),
                                                     ByVal Product As List(Of Product), ByVal ProductID As String) As DataTable
 
-        Dim Customerss As String = ""
+        Dim InCondition As String = ""
 
         'Where Clause
         Dim WhereString As String = ""
 
         If Not Supplier Is Nothing AndAlso Supplier.Count > 0 Then
             Dim Suppliers As IEnumerable(Of String) = Supplier.Select(Function(b) Replace(b.SupplierNo, "'", "''"))
-            Customerss = String.Join("','", Suppliers.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", Suppliers.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
 
-            WhereString = PutAndOrWhere(WhereString, DbTable.ReceivedItem & "." & DbColumns.SupplierNo & Customerss)
+            WhereString = PutAndOrWhere(WhereString, DbTable.ReceivedItem & "." & DbColumns.SupplierNo & InCondition)
         End If
 
         If Not Product Is Nothing AndAlso Product.Count > 0 Then
             Dim Products As IEnumerable(Of String) = Product.Select(Function(b) Replace(b.productNo, "'", "''"))
-            Customerss = String.Join("','", Products.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", Products.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
 
-            WhereString = PutAndOrWhere(WhereString, DbTable.ReceivedItemDetail & "." & DbColumns.ProductNo & Customerss)
+            WhereString = PutAndOrWhere(WhereString, DbTable.ReceivedItemDetail & "." & DbColumns.ProductNo & InCondition)
 
         End If
 
@@ -329,17 +329,17 @@ Partial Public Class Query
 
     Public Function CreateDetailRIReport(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal Supplier As List(Of Supplier)) As DataTable
 
-        Dim Customerss As String = ""
+        Dim InCondition As String = ""
 
         If Supplier.Count > 0 Then
             Dim Customers As IEnumerable(Of String) = Supplier.Select(Function(b) Replace(b.SupplierNo, "'", "''"))
-            Customerss = String.Join("','", Customers.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", Customers.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim where As String = " WHERE " & DbTable.ReceivedItem & "." & DbColumns.SupplierNo & Customerss
+        Dim where As String = " WHERE " & DbTable.ReceivedItem & "." & DbColumns.SupplierNo & InCondition
         If FromDate.HasValue Then
 
             where &= " AND " & DbColumns.ReceivedDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.ReceivedDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
@@ -353,7 +353,7 @@ Partial Public Class Query
 
     Public Function CreateFeedbackReport(ByVal FromDate As Date?, ByVal Todate As Date?) As DataTable
 
-        Dim Customerss As String = ""
+        Dim InCondition As String = ""
         Dim where As String = ""
 
         If FromDate.HasValue Then
@@ -370,17 +370,17 @@ Partial Public Class Query
 
     Public Function CreateDetailPembayaranPelangganReport(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal Customer As List(Of Customer)) As DataTable
 
-        Dim Customerss As String = ""
+        Dim InCondition As String = ""
 
         If Customer.Count > 0 Then
             Dim Customers As IEnumerable(Of String) = Customer.Select(Function(b) Replace(b.CustomerNo, "'", "''"))
-            Customerss = String.Join("','", Customers.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", Customers.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim where As String = " WHERE " & DbTable.CustomerPayment & "." & DbColumns.CustomerNo & Customerss
+        Dim where As String = " WHERE " & DbTable.CustomerPayment & "." & DbColumns.CustomerNo & InCondition
         If FromDate.HasValue Then
 
             where &= " AND " & DbColumns.CustomerPaymentDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.CustomerPaymentDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
@@ -395,17 +395,17 @@ Partial Public Class Query
 
     Public Function CreateDetailPembayaranLainReport(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal Account As List(Of Account)) As DataTable
 
-        Dim Customerss As String = ""
+        Dim InCondition As String = ""
 
         If Account.Count > 0 Then
             Dim Customers As IEnumerable(Of String) = Account.Select(Function(b) Replace(b.AccountNo, "'", "''"))
-            Customerss = String.Join("','", Customers.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
+            InCondition = String.Join("','", Customers.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim where As String = " WHERE " & DbTable.OtherPayments & "." & DbColumns.AccountNo & Customerss
+        Dim where As String = " WHERE " & DbTable.OtherPayments & "." & DbColumns.AccountNo & InCondition
         If FromDate.HasValue Then
 
             where &= " AND " & DbColumns.PaymentDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.PaymentDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
@@ -420,13 +420,13 @@ Partial Public Class Query
     Public Function CreateProductReport(ByVal Category As List(Of Product), ByVal ShowZeroQty As Boolean) As DataTable
 
         Dim WhereCustomer As String = ""
-        Dim Customerss As String = ""
+        Dim InCondition As String = ""
 
         If Category.Count > 0 Then
             Dim Customers As IEnumerable(Of String) = Category.Select(Function(b) Replace(b.productNo, "'", "''"))
-            Customerss = String.Join("','", Customers.ToArray())
-            Customerss = " IN ('" + Customerss + "')"
-            WhereCustomer = " WHERE " & DbTable.Product & "." & DbColumns.ProductNo & Customerss & " AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & " = " & EnumProductType.Inventory
+            InCondition = String.Join("','", Customers.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
+            WhereCustomer = " WHERE " & DbTable.Product & "." & DbColumns.ProductNo & InCondition & " AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & " = " & EnumProductType.Inventory
         Else
             Return New DataTable
         End If
