@@ -124,7 +124,7 @@ Partial Public Class Query
 
     Public Function CreateSalesByRegionReport(FromDate As Date?, Todate As Date?, Region As List(Of Region)) As DataTable
         Dim RegionNo As String = ""
-        Dim nobrdstr As String
+        Dim CommandText As String
 
         If Region.Count > 0 Then
             Dim AllRegionNo = From c In Region Select r = c.RegionNo
@@ -151,9 +151,9 @@ Partial Public Class Query
             mWhere = mWhere
         End If
 
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, mWhere, Nothing)
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, mWhere, Nothing)
 
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
 #End Region
@@ -161,7 +161,7 @@ Partial Public Class Query
 #Region "POS Sales"
 
     Public Function CreatePOSSalesReport(FromDate As Date?, Todate As Date?, Status As EnumPOSSalesStatus) As DataTable
-        Dim nobrdstr As String
+        Dim CommandText As String
         ' The enum is concatenated as its numeric value.
         Dim Where As String = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & Status
         If FromDate.HasValue Then
@@ -169,8 +169,8 @@ Partial Public Class Query
         Else
             Where = Where
         End If
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesInherit, Where, Nothing)
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesInherit, Where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 #End Region
 
@@ -178,7 +178,7 @@ Partial Public Class Query
 
     Public Function CreatePOSSalesReportByArea(FromDate As Date?, Todate As Date?, area As List(Of Area)) As DataTable
         Dim AreaNo As String = ""
-        Dim nobrdstr As String
+        Dim CommandText As String
         Dim Where As String = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & EnumPOSSalesStatus.NoVoid
         If FromDate.HasValue Then
             Where = Where & " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
@@ -197,15 +197,15 @@ Partial Public Class Query
             End If
         End If
 
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesInherit, Where, Nothing)
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesInherit, Where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 #End Region
 
 #Region "Over Checkout SPA"
 
     Public Function CreateSPAOverCheckout(FromDate As Date?, Todate As Date?) As DataTable
-        Dim nobrdstr As String
+        Dim CommandText As String
         Dim Where As String = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & EnumPOSSalesStatus.NoVoid
         If FromDate.HasValue Then
             Where = Where & " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
@@ -218,12 +218,12 @@ Partial Public Class Query
         ' IN (...) unchanged, so it must hold a comma-separated list, for example "3,5" gives IN
         ' (3,5).
         Where = Where & " AND " & DbTable.POSSalesDetail & "." & DbColumns.DateIn & " IS NOT NULL AND " & DbTable.POSSalesDetail & "." & DbColumns.DateOut & " IS NOT NULL AND " & DbTable.POSSales & "." & DbColumns.LokerNo & " IS NOT NULL AND " & DbTable.POSSales & "." & DbColumns.RoomNo & " IS NULL AND " & DbTable.POSSalesDetail & "." & DbColumns.DateOut & ">" & DbTable.POSSalesDetail & "." & DbColumns.EstimatedDateOut & " AND " & DbColumns.CategoryNo & " IN (" & cat & ")"
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.SPAQuery, Where, Nothing)
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.SPAQuery, Where, Nothing)
         ' Query 63's text carries @Where1, @Where2 and @CategoryNo placeholders, so these
         ' replacements must run on the string CrossJoinCompanyProfile returns. The same filter
         ' goes to both the call and @Where1, and @Where2 is cleared to an empty string.
-        nobrdstr = nobrdstr.Replace("@Where1", Where).Replace("@Where2", "").Replace("@CategoryNo", cat)
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        CommandText = CommandText.Replace("@Where1", Where).Replace("@Where2", "").Replace("@CategoryNo", cat)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
 #End Region
@@ -232,7 +232,7 @@ Partial Public Class Query
 
     Public Function CreateRoomNotMinCharge(FromDate As Date?, Todate As Date?, room As List(Of Room)) As DataTable
         Dim roomno As String = ""
-        Dim nobrdstr As String
+        Dim CommandText As String
         Dim Where As String = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & EnumPOSSalesStatus.NoVoid
         If FromDate.HasValue Then
             Where = Where & " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
@@ -254,8 +254,8 @@ Partial Public Class Query
             End If
         End If
 
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesInherit, Where, Nothing)
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesInherit, Where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 #End Region
 
@@ -270,11 +270,11 @@ Partial Public Class Query
         Else
             Where = Where
         End If
-        Dim nobrdstr As String
+        Dim CommandText As String
 
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.QueueInherit, Where, Nothing)
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.QueueInherit, Where, Nothing)
 
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 #End Region
 
@@ -288,9 +288,9 @@ Partial Public Class Query
         Else
             Where = Where
         End If
-        Dim nobrdstr As String
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.LotteryWinnerInherit, Where, Nothing)
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        Dim CommandText As String
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.LotteryWinnerInherit, Where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 #End Region
 
@@ -304,10 +304,10 @@ Partial Public Class Query
         Else
             Where = Where
         End If
-        Dim nobrdstr As String
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.LaporanFeeMethodePembayaran, Where, Nothing)
+        Dim CommandText As String
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.LaporanFeeMethodePembayaran, Where, Nothing)
 
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
 
     End Function
 
@@ -324,10 +324,10 @@ Partial Public Class Query
         Else
             Where = Where
         End If
-        Dim nobrdstr As String
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.LaporanFeeMethodePembayaran, Where, Nothing)
+        Dim CommandText As String
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.LaporanFeeMethodePembayaran, Where, Nothing)
 
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
 
     End Function
 
@@ -336,7 +336,7 @@ Partial Public Class Query
     Public Function CreateLotteryUsed(Customer As List(Of Customer)) As DataTable
 
         Dim CustomerNo As String = ""
-        Dim nobrdstr As String
+        Dim CommandText As String
         If Customer.Count > 0 Then
             Dim AllCustomerNo = From c In Customer Select Replace(c.CustomerNo, "'", "''")
             CustomerNo = String.Join("','", AllCustomerNo.ToArray)
@@ -350,14 +350,14 @@ Partial Public Class Query
 
         Where = Where & " AND " & DbTable.Lottery & "." & DbColumns.CustomerNo & CustomerNo
 
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.LotteryInherit, Where, Nothing)
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.LotteryInherit, Where, Nothing)
 
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
     Public Function CreateLotteryNotUsed(Customer As List(Of Customer)) As DataTable
         Dim CustomerNo As String = ""
-        Dim nobrdstr As String
+        Dim CommandText As String
         If Customer.Count > 0 Then
             Dim AllCustomerNo = From c In Customer Select Replace(c.CustomerNo, "'", "''")
             CustomerNo = String.Join("','", AllCustomerNo.ToArray)
@@ -371,14 +371,14 @@ Partial Public Class Query
 
         Where = Where & " AND " & DbTable.Lottery & "." & DbColumns.CustomerNo & CustomerNo
 
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.LotteryInherit, Where, Nothing)
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.LotteryInherit, Where, Nothing)
 
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
     Public Function CreateLottery(Customer As List(Of Customer)) As DataTable
 
         Dim CustomerNo As String = ""
-        Dim nobrdstr As String
+        Dim CommandText As String
         If Customer.Count > 0 Then
             Dim AllCustomerNo = From c In Customer Select Replace(c.CustomerNo, "'", "''")
             CustomerNo = String.Join("','", AllCustomerNo.ToArray)
@@ -393,9 +393,9 @@ Partial Public Class Query
 
         Where = Where & " AND " & DbTable.Lottery & "." & DbColumns.CustomerNo & CustomerNo
 
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.LotteryInherit, Where, Nothing)
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.LotteryInherit, Where, Nothing)
 
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 #End Region
 
@@ -403,7 +403,7 @@ Partial Public Class Query
 
     Public Function CreatePOSSalesDetailReport(FromDate As Date?, Todate As Date?, prod As List(Of Product), Status As EnumPOSSalesStatus) As DataTable
         Dim ProductNo As String = ""
-        Dim nobrdstr As String
+        Dim CommandText As String
 
 
         ' Only detail lines with the sales, spa service request or room booking product status are
@@ -431,8 +431,8 @@ Partial Public Class Query
             End If
         End If
 
-        nobrdstr = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailInherit, Where, Nothing)
-        Return Fill(CommandType.Text, nobrdstr, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailInherit, Where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 #End Region
 

@@ -15,9 +15,9 @@ Partial Public Class Query
         ' The warehouse list must not be Nothing, because Count is read without a check. An empty
         ' list returns a table with no columns, and no query is run.
         If WareHouse.Count > 0 Then
-            Dim WareHouseNo0 = (From a In WareHouse
+            Dim WareHouseNos = (From a In WareHouse
                           Select WhNo = a.WarehouseNo)
-            WareHouseNo = ToSqlInList(WareHouseNo0)
+            WareHouseNo = ToSqlInList(WareHouseNos)
         Else
             Return New DataTable
         End If
@@ -78,9 +78,9 @@ Partial Public Class Query
     Public Function CreateLaporanPembelianDetailKombinasiBySupplierReport(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal Supplier As List(Of Supplier)) As DataTable
         Dim SupplierNo As String = ""
         If Supplier.Count > 0 Then
-            Dim SupplierNo0 = (From a In Supplier
+            Dim SupplierNos = (From a In Supplier
                           Select SNo = a.SupplierNo)
-            SupplierNo = ToSqlInList(SupplierNo0)
+            SupplierNo = ToSqlInList(SupplierNos)
         Else
             Return New DataTable
         End If
@@ -107,9 +107,9 @@ Partial Public Class Query
         Dim Where As String = ""
         Dim SupplierNo As String = ""
         If Supplier.Count > 0 Then
-            Dim SupplierNo0 = (From a In Supplier
+            Dim SupplierNos = (From a In Supplier
                           Select SNo = a.SupplierNo)
-            SupplierNo = ToSqlInList(SupplierNo0)
+            SupplierNo = ToSqlInList(SupplierNos)
             Where = PutAndOrWhere(Where, DbTable.Purchase & "." & DbColumns.SupplierNo & SupplierNo)
         Else
         End If
@@ -141,9 +141,9 @@ Partial Public Class Query
     Public Function CreatePembelianReport(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal Supplier As List(Of Supplier)) As DataTable
         Dim SupplierNo As String = ""
         If Supplier.Count > 0 Then
-            Dim SupplierNo0 = (From a In Supplier
+            Dim SupplierNos = (From a In Supplier
                           Select SNo = a.SupplierNo)
-            SupplierNo = ToSqlInList(SupplierNo0)
+            SupplierNo = ToSqlInList(SupplierNos)
         Else
             Return New DataTable
         End If
@@ -168,17 +168,17 @@ Partial Public Class Query
     Public Function CreateMutasiDetailReport(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal FromWareHouse As List(Of Warehouse), ByVal ToWareHouse As List(Of Warehouse)) As DataTable
         Dim FromWareHouseNo As String = ""
         If FromWareHouse IsNot Nothing AndAlso FromWareHouse.Count > 0 Then
-            Dim WareHouseNo0 = (From a In FromWareHouse
+            Dim WareHouseNos = (From a In FromWareHouse
                           Select a.WareHouseNo)
-            FromWareHouseNo = ToSqlInList(WareHouseNo0)
+            FromWareHouseNo = ToSqlInList(WareHouseNos)
         Else
         End If
 
         Dim ToWareHouseNo As String = ""
         If ToWareHouse IsNot Nothing AndAlso ToWareHouse.Count > 0 Then
-            Dim WareHouseNo0 = (From a In ToWareHouse
+            Dim WareHouseNos = (From a In ToWareHouse
                           Select a.WareHouseNo)
-            ToWareHouseNo = ToSqlInList(WareHouseNo0)
+            ToWareHouseNo = ToSqlInList(WareHouseNos)
         End If
 
         Dim WhereString As String = ""
@@ -220,17 +220,17 @@ Partial Public Class Query
     Public Function CreateMutasiDetailSNReport(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal FromWareHouse As List(Of Warehouse), ByVal ToWareHouse As List(Of Warehouse)) As DataTable
         Dim FromWareHouseNo As String = ""
         If FromWareHouse IsNot Nothing AndAlso FromWareHouse.Count > 0 Then
-            Dim WareHouseNo0 = (From a In FromWareHouse
+            Dim WareHouseNos = (From a In FromWareHouse
                           Select a.WareHouseNo)
-            FromWareHouseNo = ToSqlInList(WareHouseNo0)
+            FromWareHouseNo = ToSqlInList(WareHouseNos)
         Else
         End If
 
         Dim ToWareHouseNo As String = ""
         If ToWareHouse IsNot Nothing AndAlso ToWareHouse.Count > 0 Then
-            Dim WareHouseNo0 = (From a In ToWareHouse
+            Dim WareHouseNos = (From a In ToWareHouse
                           Select a.WareHouseNo)
-            ToWareHouseNo = ToSqlInList(WareHouseNo0)
+            ToWareHouseNo = ToSqlInList(WareHouseNos)
         End If
 
         Dim WhereString As String = ""
@@ -268,9 +268,9 @@ Partial Public Class Query
     Public Function CreatePembelianDetailSNReport(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal Supplier As List(Of Supplier)) As DataTable
         Dim SupplierNo As String = ""
         If Supplier.Count > 0 Then
-            Dim SupplierNo0 = (From a In Supplier
+            Dim SupplierNos = (From a In Supplier
                           Select SNo = a.SupplierNo)
-            SupplierNo = ToSqlInList(SupplierNo0)
+            SupplierNo = ToSqlInList(SupplierNos)
         Else
             Return New DataTable
         End If
@@ -363,9 +363,9 @@ Partial Public Class Query
         Dim SupplierNo As String = ""
         Dim Where As String = ""
         If Supplier IsNot Nothing AndAlso Supplier.Count > 0 Then
-            Dim SupplierNo0 = (From a In Supplier
+            Dim SupplierNos = (From a In Supplier
                           Select SNo = a.SupplierNo)
-            SupplierNo = ToSqlInList(SupplierNo0)
+            SupplierNo = ToSqlInList(SupplierNos)
             Where = PutAndOrWhere(Where, DbTable.PurchaseReturn & "." & DbColumns.SupplierNo & SupplierNo)
         Else
         End If
@@ -410,9 +410,9 @@ Partial Public Class Query
     Public Function CreateReturPembelianDetailSNReport(ByVal FromDate As Date?, ByVal Todate As Date?, ByVal Supplier As List(Of Supplier)) As DataTable
         Dim SupplierNo As String = ""
         If Supplier.Count > 0 Then
-            Dim SupplierNo0 = (From a In Supplier
+            Dim SupplierNos = (From a In Supplier
                           Select SNo = a.SupplierNo)
-            SupplierNo = ToSqlInList(SupplierNo0)
+            SupplierNo = ToSqlInList(SupplierNos)
         Else
             Return New DataTable
         End If
