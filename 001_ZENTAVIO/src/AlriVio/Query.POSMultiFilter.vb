@@ -17,10 +17,10 @@ Partial Public Class Query
     ''' only when their list is non-empty. Nothing or an empty list means no filter on that field.
     ''' </summary>
     Public Function CreatePOSSalesMultiFilterReport(FromDate As Date?, Todate As Date?, Salesman As List(Of Classes.Salesman), Area As List(Of Classes.Area), PaymentMethode As List(Of Classes.PaymentMethod), Status As EnumPOSSalesStatus) As DataTable
-        Dim WhereBrandsInText As String
+        Dim InValues As String
         Dim WhereStatus As String
-        Dim WhereWarehouse As String
-        Dim WhereText As String
+        Dim WhereArea As String
+        Dim CommandText As String
         Dim WhereSalesman As String
         Dim WherePaymentMethode As String
         Dim paymentMethod As IEnumerable(Of String)
@@ -31,44 +31,44 @@ Partial Public Class Query
         ' PutAndOrWhere. All values are written into the SQL text, because Fill receives no
         ' parameters.
         WhereStatus = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & CByte(Status)
-        WhereBrandsInText = ""
+        InValues = ""
         If Area IsNot Nothing AndAlso Area.Count > 0 Then
             ' Single quotes are doubled so each number can sit inside a quoted SQL literal. Joined
             ' with "','" and wrapped in "('" and "')", the numbers A1 and B2 become ('A1','B2').
             area1 = Area.Select(Function(x) Replace(x.AreaNo, "'", "''"))
             If area1 IsNot Nothing AndAlso area1.Count > 0 Then
-                WhereBrandsInText = String.Join("','", area1.ToArray)
+                InValues = String.Join("','", area1.ToArray)
             End If
         End If
-        WhereWarehouse = ""
-        If WhereBrandsInText <> "" Then
-            WhereWarehouse = DbTable.Table & "." & DbColumns.AreaNo & " IN ('" & WhereBrandsInText & "')"
-            WhereStatus = PutAndOrWhere(WhereStatus, WhereWarehouse)
+        WhereArea = ""
+        If InValues <> "" Then
+            WhereArea = DbTable.Table & "." & DbColumns.AreaNo & " IN ('" & InValues & "')"
+            WhereStatus = PutAndOrWhere(WhereStatus, WhereArea)
         End If
-        ' WhereBrandsInText is shared by every filter and must be reset before each one. Otherwise
+        ' InValues is shared by every filter and must be reset before each one. Otherwise
         ' the area list would be reused as the payment method list when PaymentMethode is empty.
-        WhereBrandsInText = ""
+        InValues = ""
         If PaymentMethode IsNot Nothing AndAlso PaymentMethode.Count > 0 Then
             paymentMethod = PaymentMethode.Select(Function(x) Replace(x.PaymentMethodNo, "'", "''"))
             If paymentMethod IsNot Nothing AndAlso paymentMethod.Count > 0 Then
-                WhereBrandsInText = String.Join("','", paymentMethod.ToArray)
+                InValues = String.Join("','", paymentMethod.ToArray)
             End If
         End If
         WherePaymentMethode = ""
-        If WhereBrandsInText <> "" Then
-            WherePaymentMethode = DbTable.POSSales & "." & DbColumns.PaymentMethodNo & " IN ('" & WhereBrandsInText & "')"
+        If InValues <> "" Then
+            WherePaymentMethode = DbTable.POSSales & "." & DbColumns.PaymentMethodNo & " IN ('" & InValues & "')"
             WhereStatus = PutAndOrWhere(WhereStatus, WherePaymentMethode)
         End If
-        WhereBrandsInText = ""
+        InValues = ""
         If Salesman IsNot Nothing AndAlso Salesman.Count > 0 Then
             salesman1 = Salesman.Select(Function(x) Replace(x.SalesmanNo, "'", "''"))
             If salesman1 IsNot Nothing AndAlso salesman1.Count > 0 Then
-                WhereBrandsInText = String.Join("','", salesman1.ToArray)
+                InValues = String.Join("','", salesman1.ToArray)
             End If
         End If
         WhereSalesman = ""
-        If WhereBrandsInText <> "" Then
-            WhereSalesman = DbTable.POSSales & "." & DbColumns.SalesmanNo & " IN ('" & WhereBrandsInText & "')"
+        If InValues <> "" Then
+            WhereSalesman = DbTable.POSSales & "." & DbColumns.SalesmanNo & " IN ('" & InValues & "')"
             WhereStatus = PutAndOrWhere(WhereStatus, WhereSalesman)
         End If
         ' The date range applies only when FromDate has a value. Todate must then have a value
@@ -79,8 +79,8 @@ Partial Public Class Query
         Else
             WhereSales = WhereStatus
         End If
-        WhereText = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesInherit, WhereSales, Nothing)
-        Return Me.Fill(CommandType.Text, WhereText, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesInherit, WhereSales, Nothing)
+        Return Me.Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
     ''' <summary>
@@ -89,14 +89,14 @@ Partial Public Class Query
     ''' </summary>
     Public Function CreateLaporanPOSDetailKombinasiMultiFilter(FromDate As Date?, ToDate As Date?, Brands As List(Of Classes.Brand), WareHouses As List(Of Classes.Warehouse), Salesman As List(Of Classes.Salesman), Customer As List(Of Classes.Customer), ProductID As String, Status As EnumPOSSalesStatus) As DataTable
         Dim WhereProductID As String
-        Dim WhereBrandsInText As String
+        Dim InValues As String
         Dim Brands1 As IEnumerable(Of String)
         Dim WhereBrand As String
         Dim WhereStatus As String
 
         Dim warehouses1 As IEnumerable(Of String)
         Dim WhereWarehouse As String
-        Dim WhereText As String
+        Dim CommandText As String
         Dim WhereSalesman As String
         Dim Customers As IEnumerable(Of String)
         Dim salesman1 As IEnumerable(Of String)
@@ -121,55 +121,55 @@ Partial Public Class Query
             WhereProductID = DbTable.Product & "." & DbColumns.ProductID & " LIKE '" & ProductID.Replace("'", "''") & "'"
             WhereStatus = Me.PutAndOrWhere(WhereStatus, WhereProductID)
         End If
-        WhereBrandsInText = ""
+        InValues = ""
         If Brands IsNot Nothing AndAlso Brands.Count > 0 Then
             ' BrandNo values are joined with "," and are not quoted or escaped, so they go into
             ' the SQL as bare values: brands 3 and 7 give "IN ( 3,7 )".
             Brands1 = Brands.Select(Function(x) x.BrandNo)
             If Brands1 IsNot Nothing AndAlso Brands1.Count > 0 Then
-                WhereBrandsInText = String.Join(",", Brands1.ToArray)
+                InValues = String.Join(",", Brands1.ToArray)
             End If
         End If
         WhereBrand = ""
-        If WhereBrandsInText <> "" Then
+        If InValues <> "" Then
             ' Products with a NULL BrandNo always pass the brand filter, whatever brands are
             ' chosen.
-            WhereBrand = "(" & DbTable.Product & "." & DbColumns.BrandNo & " IN ( " & WhereBrandsInText & " ) Or " & DbTable.Product & "." & DbColumns.BrandNo & " IS NULL)"
+            WhereBrand = "(" & DbTable.Product & "." & DbColumns.BrandNo & " IN ( " & InValues & " ) Or " & DbTable.Product & "." & DbColumns.BrandNo & " IS NULL)"
             WhereStatus = PutAndOrWhere(WhereStatus, WhereBrand)
         End If
-        WhereBrandsInText = ""
+        InValues = ""
         If WareHouses IsNot Nothing AndAlso WareHouses.Count > 0 Then
             warehouses1 = WareHouses.Select(Function(x) Replace(x.WarehouseNo, "'", "''"))
             If warehouses1 IsNot Nothing AndAlso warehouses1.Count > 0 Then
-                WhereBrandsInText = String.Join("','", warehouses1.ToArray)
+                InValues = String.Join("','", warehouses1.ToArray)
             End If
         End If
         WhereWarehouse = ""
-        If WhereBrandsInText <> "" Then
+        If InValues <> "" Then
             ' The warehouse is matched on the detail line, not on the sale header, so a sale with
             ' lines from several warehouses returns only the lines from the chosen ones.
-            WhereWarehouse = DbTable.POSSalesDetail & "." & DbColumns.WarehouseNo & " IN ('" & WhereBrandsInText & "')"
+            WhereWarehouse = DbTable.POSSalesDetail & "." & DbColumns.WarehouseNo & " IN ('" & InValues & "')"
             WhereStatus = PutAndOrWhere(WhereStatus, WhereWarehouse)
         End If
-        WhereBrandsInText = ""
+        InValues = ""
         If Salesman IsNot Nothing AndAlso Salesman.Count > 0 Then
             salesman1 = Salesman.Select(Function(x) Replace(x.SalesmanNo, "'", "''"))
             If salesman1 IsNot Nothing AndAlso salesman1.Count > 0 Then
-                WhereBrandsInText = String.Join("','", salesman1.ToArray)
+                InValues = String.Join("','", salesman1.ToArray)
             End If
         End If
         WhereSalesman = ""
-        If WhereBrandsInText <> "" Then
-            WhereSalesman = DbTable.POSSales & "." & DbColumns.SalesmanNo & " IN ('" & WhereBrandsInText & "')"
+        If InValues <> "" Then
+            WhereSalesman = DbTable.POSSales & "." & DbColumns.SalesmanNo & " IN ('" & InValues & "')"
             WhereStatus = PutAndOrWhere(WhereStatus, WhereSalesman)
         End If
-        ' WhereBrandsInText is not reset here, but it is only read inside the branch that assigns
+        ' InValues is not reset here, but it is only read inside the branch that assigns
         ' it, so the salesman list cannot leak into this filter.
         If Customer IsNot Nothing AndAlso Customer.Count > 0 Then
             Customers = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
             If Customers IsNot Nothing AndAlso Customers.Count > 0 Then
-                WhereBrandsInText = String.Join("','", Customers.ToArray)
-                WhereStatus = PutAndOrWhere(WhereStatus, DbTable.POSSales & "." & DbColumns.CustomerNo & " IN ('" & WhereBrandsInText & "')")
+                InValues = String.Join("','", Customers.ToArray)
+                WhereStatus = PutAndOrWhere(WhereStatus, DbTable.POSSales & "." & DbColumns.CustomerNo & " IN ('" & InValues & "')")
             End If
         End If
         If FromDate IsNot Nothing Then
@@ -177,8 +177,8 @@ Partial Public Class Query
         Else
             WhereSales = WhereStatus
         End If
-        WhereText = Me.CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailWithCombinationView, WhereSales, Nothing)
-        Return Me.Fill(CommandType.Text, WhereText, Nothing, True)
+        CommandText = Me.CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailWithCombinationView, WhereSales, Nothing)
+        Return Me.Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
     ''' <summary>
     ''' Status always applies. ProductID, brands, warehouses, salesmen, customers and the date range
@@ -186,14 +186,14 @@ Partial Public Class Query
     ''' </summary>
     Public Function CreatePOSSNMultiFilter(FromDate As Date?, ToDate As Date?, Brands As List(Of Classes.Brand), WareHouses As List(Of Classes.Warehouse), Salesman As List(Of Classes.Salesman), Customer As List(Of Classes.Customer), ProductID As String, Status As EnumPOSSalesStatus) As DataTable
         Dim WhereProductID As String
-        Dim WhereBrandsInText As String
+        Dim InValues As String
         Dim Brands1 As IEnumerable(Of String)
         Dim WhereBrand As String
         Dim WhereStatus As String
 
         Dim warehouses1 As IEnumerable(Of String)
         Dim WhereWarehouse As String
-        Dim WhereText As String
+        Dim CommandText As String
         Dim WhereSalesman As String
         Dim Customers As IEnumerable(Of String)
         Dim salesman1 As IEnumerable(Of String)
@@ -208,47 +208,47 @@ Partial Public Class Query
             WhereProductID = DbTable.Product & "." & DbColumns.ProductID & " LIKE '" & ProductID.Replace("'", "''") & "'"
             WhereStatus = Me.PutAndOrWhere(WhereStatus, WhereProductID)
         End If
-        WhereBrandsInText = ""
+        InValues = ""
         If Brands IsNot Nothing AndAlso Brands.Count > 0 Then
             Brands1 = Brands.Select(Function(x) x.BrandNo)
             If Brands1 IsNot Nothing AndAlso Brands1.Count > 0 Then
-                WhereBrandsInText = String.Join(",", Brands1.ToArray)
+                InValues = String.Join(",", Brands1.ToArray)
             End If
         End If
         WhereBrand = ""
-        If WhereBrandsInText <> "" Then
-            WhereBrand = "(" & DbTable.Product & "." & DbColumns.BrandNo & " IN ( " & WhereBrandsInText & " ) Or " & DbTable.Product & "." & DbColumns.BrandNo & " IS NULL)"
+        If InValues <> "" Then
+            WhereBrand = "(" & DbTable.Product & "." & DbColumns.BrandNo & " IN ( " & InValues & " ) Or " & DbTable.Product & "." & DbColumns.BrandNo & " IS NULL)"
             WhereStatus = PutAndOrWhere(WhereStatus, WhereBrand)
         End If
-        WhereBrandsInText = ""
+        InValues = ""
         If WareHouses IsNot Nothing AndAlso WareHouses.Count > 0 Then
             warehouses1 = WareHouses.Select(Function(x) Replace(x.WarehouseNo, "'", "''"))
             If warehouses1 IsNot Nothing AndAlso warehouses1.Count > 0 Then
-                WhereBrandsInText = String.Join("','", warehouses1.ToArray)
+                InValues = String.Join("','", warehouses1.ToArray)
             End If
         End If
         WhereWarehouse = ""
-        If WhereBrandsInText <> "" Then
-            WhereWarehouse = DbTable.POSSalesDetail & "." & DbColumns.WarehouseNo & " IN ('" & WhereBrandsInText & "')"
+        If InValues <> "" Then
+            WhereWarehouse = DbTable.POSSalesDetail & "." & DbColumns.WarehouseNo & " IN ('" & InValues & "')"
             WhereStatus = PutAndOrWhere(WhereStatus, WhereWarehouse)
         End If
-        WhereBrandsInText = ""
+        InValues = ""
         If Salesman IsNot Nothing AndAlso Salesman.Count > 0 Then
             salesman1 = Salesman.Select(Function(x) Replace(x.SalesmanNo, "'", "''"))
             If salesman1 IsNot Nothing AndAlso salesman1.Count > 0 Then
-                WhereBrandsInText = String.Join("','", salesman1.ToArray)
+                InValues = String.Join("','", salesman1.ToArray)
             End If
         End If
         WhereSalesman = ""
-        If WhereBrandsInText <> "" Then
-            WhereSalesman = DbTable.POSSales & "." & DbColumns.SalesmanNo & " IN ('" & WhereBrandsInText & "')"
+        If InValues <> "" Then
+            WhereSalesman = DbTable.POSSales & "." & DbColumns.SalesmanNo & " IN ('" & InValues & "')"
             WhereStatus = PutAndOrWhere(WhereStatus, WhereSalesman)
         End If
         If Customer IsNot Nothing AndAlso Customer.Count > 0 Then
             Customers = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
             If Customers IsNot Nothing AndAlso Customers.Count > 0 Then
-                WhereBrandsInText = String.Join("','", Customers.ToArray)
-                WhereStatus = PutAndOrWhere(WhereStatus, DbTable.POSSales & "." & DbColumns.CustomerNo & " IN ('" & WhereBrandsInText & "')")
+                InValues = String.Join("','", Customers.ToArray)
+                WhereStatus = PutAndOrWhere(WhereStatus, DbTable.POSSales & "." & DbColumns.CustomerNo & " IN ('" & InValues & "')")
             End If
         End If
         If FromDate IsNot Nothing Then
@@ -257,8 +257,8 @@ Partial Public Class Query
         Else
             WhereSales = WhereStatus
         End If
-        WhereText = Me.CrossJoinCompanyProfile(EnumSelectInheritType.POSalesSNView, WhereSales, Nothing)
-        Return Me.Fill(CommandType.Text, WhereText, Nothing, True)
+        CommandText = Me.CrossJoinCompanyProfile(EnumSelectInheritType.POSalesSNView, WhereSales, Nothing)
+        Return Me.Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
 
@@ -268,14 +268,14 @@ Partial Public Class Query
     ''' </summary>
     Public Function CreateLaporanPOSDetailMultiFilter(FromDate As Date?, ToDate As Date?, Brands As List(Of Classes.Brand), WareHouses As List(Of Classes.Warehouse), Salesman As List(Of Classes.Salesman), Customer As List(Of Classes.Customer), ProductID As String, Status As EnumPOSSalesStatus) As DataTable
         Dim WhereProductID As String
-        Dim WhereBrandsInText As String
+        Dim InValues As String
         Dim Brands1 As IEnumerable(Of String)
         Dim WhereBrand As String
         Dim WhereStatus As String
 
         Dim warehouses1 As IEnumerable(Of String)
         Dim WhereWarehouse As String
-        Dim WhereText As String
+        Dim CommandText As String
         Dim WhereSalesman As String
         Dim Customers As IEnumerable(Of String)
         Dim salesman1 As IEnumerable(Of String)
@@ -290,48 +290,48 @@ Partial Public Class Query
             WhereProductID = DbTable.Product & "." & DbColumns.ProductID & " LIKE '" & ProductID.Replace("'", "''") & "'"
             WhereStatus = Me.PutAndOrWhere(WhereStatus, WhereProductID)
         End If
-        WhereBrandsInText = ""
+        InValues = ""
         If Brands IsNot Nothing AndAlso Brands.Count > 0 Then
             Brands1 = Brands.Select(Function(x) x.BrandNo)
             If Brands1 IsNot Nothing AndAlso Brands1.Count > 0 Then
-                WhereBrandsInText = String.Join(",", Brands1.ToArray)
+                InValues = String.Join(",", Brands1.ToArray)
             End If
         End If
         WhereBrand = ""
-        If WhereBrandsInText <> "" Then
-            WhereBrand = "(" & DbTable.Product & "." & DbColumns.BrandNo & " IN ( " & WhereBrandsInText & " ) Or " & DbTable.Product & "." & DbColumns.BrandNo & " IS NULL)"
+        If InValues <> "" Then
+            WhereBrand = "(" & DbTable.Product & "." & DbColumns.BrandNo & " IN ( " & InValues & " ) Or " & DbTable.Product & "." & DbColumns.BrandNo & " IS NULL)"
             WhereStatus = PutAndOrWhere(WhereStatus, WhereBrand)
         End If
-        WhereBrandsInText = ""
+        InValues = ""
         If WareHouses IsNot Nothing AndAlso WareHouses.Count > 0 Then
             warehouses1 = WareHouses.Select(Function(x) Replace(x.WarehouseNo, "'", "''"))
             If warehouses1 IsNot Nothing AndAlso warehouses1.Count > 0 Then
-                WhereBrandsInText = String.Join("','", warehouses1.ToArray)
+                InValues = String.Join("','", warehouses1.ToArray)
             End If
         End If
         WhereWarehouse = ""
-        If WhereBrandsInText <> "" Then
-            WhereWarehouse = DbTable.POSSalesDetail & "." & DbColumns.WarehouseNo & " IN ('" & WhereBrandsInText & "')"
+        If InValues <> "" Then
+            WhereWarehouse = DbTable.POSSalesDetail & "." & DbColumns.WarehouseNo & " IN ('" & InValues & "')"
             WhereStatus = PutAndOrWhere(WhereStatus, WhereWarehouse)
         End If
 
-        WhereBrandsInText = ""
+        InValues = ""
         If Salesman IsNot Nothing AndAlso Salesman.Count > 0 Then
             salesman1 = Salesman.Select(Function(x) Replace(x.SalesmanNo, "'", "''"))
             If salesman1 IsNot Nothing AndAlso salesman1.Count > 0 Then
-                WhereBrandsInText = String.Join("','", salesman1.ToArray)
+                InValues = String.Join("','", salesman1.ToArray)
             End If
         End If
         WhereSalesman = ""
-        If WhereBrandsInText <> "" Then
-            WhereSalesman = DbTable.POSSales & "." & DbColumns.SalesmanNo & " IN ('" & WhereBrandsInText & "')"
+        If InValues <> "" Then
+            WhereSalesman = DbTable.POSSales & "." & DbColumns.SalesmanNo & " IN ('" & InValues & "')"
             WhereStatus = PutAndOrWhere(WhereStatus, WhereSalesman)
         End If
         If Customer IsNot Nothing AndAlso Customer.Count > 0 Then
             Customers = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
             If Customers IsNot Nothing AndAlso Customers.Count > 0 Then
-                WhereBrandsInText = String.Join("','", Customers.ToArray)
-                WhereStatus = PutAndOrWhere(WhereStatus, DbTable.POSSales & "." & DbColumns.CustomerNo & " IN ('" & WhereBrandsInText & "')")
+                InValues = String.Join("','", Customers.ToArray)
+                WhereStatus = PutAndOrWhere(WhereStatus, DbTable.POSSales & "." & DbColumns.CustomerNo & " IN ('" & InValues & "')")
 
             End If
         End If
@@ -340,8 +340,8 @@ Partial Public Class Query
         Else
             WhereSales = WhereStatus
         End If
-        WhereText = Me.CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailInherit, WhereSales, Nothing)
-        Return Me.Fill(CommandType.Text, WhereText, Nothing, True)
+        CommandText = Me.CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailInherit, WhereSales, Nothing)
+        Return Me.Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
     ''' <summary>
