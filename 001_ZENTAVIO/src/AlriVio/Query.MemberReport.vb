@@ -328,12 +328,9 @@ Partial Public Class Query
         End If
         mSQLOrder = mWhereStr & " ORDER BY " & DbTable.Customer & "." & DbColumns.CreatedOn & ", " & DbTable.Customer & "." & DbColumns.CustomerID
 
-        Dim itemID As EnumSelectInheritType = EnumSelectInheritType.CustomerInherit
-        mSQLStr = GetXMLQuery(itemID)
+        mSQLStr = GetXMLQuery(EnumSelectInheritType.CustomerInherit)
         mSQLStr = CrossJoinCompanyProfile(mSQLStr, DbColumns.ExpiredDate, 10, mSQLOrder)
-        Dim dt As DataTable
-        dt = Me.Fill(CommandType.Text, mSQLStr)
-        Return dt
+        Return Me.Fill(CommandType.Text, mSQLStr)
     End Function
     Public Function CreateBirthdayPelangganReport(FromDate As Date?, ToDate As Date?) As DataTable
         'Inisiasi Variable dan Database Objects
@@ -346,12 +343,9 @@ Partial Public Class Query
             wherestr = wherestr
         End If
         mSQLOrder = wherestr & " ORDER BY " & DbTable.Customer & "." & DbColumns.BirthDate & ", " & DbTable.Customer & "." & DbColumns.CustomerID
-        Dim itemID As EnumSelectInheritType = EnumSelectInheritType.CustomerInherit
-        Sqlstr = GetXMLQuery(itemID)
+        Sqlstr = GetXMLQuery(EnumSelectInheritType.CustomerInherit)
         Sqlstr = CrossJoinCompanyProfile(Sqlstr, DbColumns.ExpiredDate, 10, mSQLOrder)
-        Dim dt As DataTable
-        dt = Me.Fill(CommandType.Text, Sqlstr)
-        Return dt
+        Return Me.Fill(CommandType.Text, Sqlstr)
     End Function
 
 #End Region

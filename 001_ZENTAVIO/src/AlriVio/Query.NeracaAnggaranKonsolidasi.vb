@@ -141,9 +141,7 @@ Partial Public Class Query
         query = query.Replace("@pivottable", pivottable)
         query = query.Replace("@sumpivot", sumpivot)
 
-        Dim datatable As DataTable = Fill(CommandType.Text, query, Nothing, True)
-
-        Return datatable
+        Return Fill(CommandType.Text, query, Nothing, True)
     End Function
 
     Public Function CreateProductConsolidation(Optional WhereStr As String = "") As DataTable
@@ -167,9 +165,7 @@ Partial Public Class Query
         query = query.Replace("@pivottable", pivottable)
         query = query.Replace("@sumpivot", sumpivot)
 
-        Dim datatable As DataTable = Fill(CommandType.Text, query, Nothing, True)
-
-        Return datatable
+        Return Fill(CommandType.Text, query, Nothing, True)
     End Function
 
     Public Function CreateNeracaSelisihBudgetPeriodeKonsolidasi(Startdate As Date, EndDate As Date) As DataTable

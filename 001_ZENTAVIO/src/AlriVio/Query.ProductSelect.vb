@@ -51,8 +51,7 @@ Partial Public Class Query
         End If
         ' Sorting by RootID then Node keeps rows of one tree together, in node order.
         Cond = Cond + " Order By " & DbTable.Product & "." & DbColumns.RootID & "," & DbTable.Product & "." & DbColumns.Node
-        Dim R1 As DataTable = SelectCteInherit(EnumSelectInheritType.ProductInherit, Cond, SourceNo, Params, IsCrossJoinCompanyProfile)
-        Return R1
+        Return SelectCteInherit(EnumSelectInheritType.ProductInherit, Cond, SourceNo, Params, IsCrossJoinCompanyProfile)
     End Function
 
 

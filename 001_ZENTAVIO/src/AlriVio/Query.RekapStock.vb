@@ -49,9 +49,7 @@ Namespace AlriVio
             ' ascending by RefDate, then OrderNo.
             Dim Temp As String = " Where " & DbTable.Product & "." & DbColumns.ProductNo & StrqryWhereProduk & " AND " & DbColumns.RefDate & " >= '" & fromdate.Date.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & " <= '" & Todate.Date.ToString(MySettings.InternationalDateFormat) & "' Order By " & DbColumns.RefDate & "," & DbColumns.OrderNo
             Qry = Qry & Temp
-            Dim Dt As New DataTable
-            Dt = Me.Fill(CommandType.Text, Qry, Nothing, True)
-            Return Dt
+            Return Me.Fill(CommandType.Text, Qry, Nothing, True)
         End Function
 
         Public Function CreateLaporanRekapStock(fromdate As Date, Todate As Date, Optional Where As String = "") As DataTable
@@ -73,9 +71,7 @@ Namespace AlriVio
             Temp = Where
             Temp = PutAndOrWhere(Temp, DbColumns.RefDate & " >= '" & fromdate.Date.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & " <= '" & Todate.Date.ToString(MySettings.InternationalDateFormat) & "' Order By " & DbColumns.RefDate & "," & DbColumns.OrderNo)
             Qry = Qry & Temp
-            Dim Dt As New DataTable
-            Dt = Me.Fill(CommandType.Text, Qry, Nothing, True)
-            Return Dt
+            Return Me.Fill(CommandType.Text, Qry, Nothing, True)
         End Function
 
 

@@ -232,8 +232,7 @@ Partial Public Class Query
         If NumberNo Is DBNull.Value Then
             Return 1
         Else
-            Dim IntNo = CInt(NumberNo) + 1
-            Return IntNo
+            Return CInt(NumberNo) + 1
         End If
     End Function
     

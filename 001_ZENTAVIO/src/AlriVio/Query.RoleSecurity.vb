@@ -23,9 +23,7 @@ Partial Public Class Query
     End Function
 
     Public Function GetRoleAdvanceReportInherit(ByVal roleNo As Integer) As List(Of RoleAdvanceReportInherit)
-        Dim result As List(Of RoleAdvanceReportInherit)
-        result = Me.GetRecord(Of AdvanceReport).GroupJoin(Me.GetTableNonView(Of RoleAdvanceReport).Where(Function(x) x.RoleNo = roleNo), Function(p) p.AdvanceReportNo, Function(x) x.AdvanceReportNo, Function(p, a) New With {Key .p = p, Key .grp1 = a}).SelectMany(Function(a) a.grp1.DefaultIfEmpty(), Function(a, b) New With {Key .p = a.p, Key .grp1 = a.grp1, Key .b = b}).OrderBy(Function(a) a.p.AdvanceReportNo).Select(Function(x) New RoleAdvanceReportInherit With {.AdvanceReportNo = x.p.AdvanceReportNo, .ReportName = x.p.ReportName, .IsChecked = If(x.b Is Nothing, 0, 1)}).OrderBy(Function(x) x.ReportName).ToList
-        Return result
+        Return Me.GetRecord(Of AdvanceReport).GroupJoin(Me.GetTableNonView(Of RoleAdvanceReport).Where(Function(x) x.RoleNo = roleNo), Function(p) p.AdvanceReportNo, Function(x) x.AdvanceReportNo, Function(p, a) New With {Key .p = p, Key .grp1 = a}).SelectMany(Function(a) a.grp1.DefaultIfEmpty(), Function(a, b) New With {Key .p = a.p, Key .grp1 = a.grp1, Key .b = b}).OrderBy(Function(a) a.p.AdvanceReportNo).Select(Function(x) New RoleAdvanceReportInherit With {.AdvanceReportNo = x.p.AdvanceReportNo, .ReportName = x.p.ReportName, .IsChecked = If(x.b Is Nothing, 0, 1)}).OrderBy(Function(x) x.ReportName).ToList
     End Function
 
     ''' <summary>
@@ -33,9 +31,7 @@ Partial Public Class Query
     ''' branch has IsChecked 1.
     ''' </summary>
     Public Function GetRoleBranchInherit(ByVal roleNo As Integer) As List(Of RoleBranchInherit)
-        Dim result As List(Of RoleBranchInherit)
-        result = Me.GetRecord(Of Branch).GroupJoin(Me.GetTableNonView(Of RoleBranch).Where(Function(x) x.RoleNo = roleNo), Function(p) p.BranchNo, Function(x) x.BranchNo, Function(p, a) New With {Key .p = p, Key .grp1 = a}).SelectMany(Function(a) a.grp1.DefaultIfEmpty(), Function(a, b) New With {Key .p = a.p, Key .grp1 = a.grp1, Key .b = b}).OrderBy(Function(a) a.p.BranchNo).Select(Function(x) New RoleBranchInherit With {.BranchNo = x.p.BranchNo, .BranchName = x.p.BranchName, .IsChecked = If(x.b Is Nothing, 0, 1)}).OrderBy(Function(x) x.BranchName).ToList
-        Return result
+        Return Me.GetRecord(Of Branch).GroupJoin(Me.GetTableNonView(Of RoleBranch).Where(Function(x) x.RoleNo = roleNo), Function(p) p.BranchNo, Function(x) x.BranchNo, Function(p, a) New With {Key .p = p, Key .grp1 = a}).SelectMany(Function(a) a.grp1.DefaultIfEmpty(), Function(a, b) New With {Key .p = a.p, Key .grp1 = a.grp1, Key .b = b}).OrderBy(Function(a) a.p.BranchNo).Select(Function(x) New RoleBranchInherit With {.BranchNo = x.p.BranchNo, .BranchName = x.p.BranchName, .IsChecked = If(x.b Is Nothing, 0, 1)}).OrderBy(Function(x) x.BranchName).ToList
     End Function
 
     ''' <summary>
@@ -43,9 +39,7 @@ Partial Public Class Query
     ''' appear in the list.
     ''' </summary>
     Public Function GetRoleAccount(ByVal roleNo As Integer) As List(Of RoleAccountInherit)
-        Dim result As List(Of RoleAccountInherit)
-        result = Me.GetRecord(Of Account).Where(Function(p) p.TotalChild = 0).GroupJoin(Me.GetTableNonView(Of RoleAccount).Where(Function(x) x.RoleNo = roleNo), Function(p) p.AccountNo, Function(x) x.AccountNo, Function(p, a) New With {Key .p = p, Key .grp1 = a}).SelectMany(Function(a) a.grp1.DefaultIfEmpty(), Function(a, b) New With {Key .p = a.p, Key .grp1 = a.grp1, Key .b = b}).OrderBy(Function(a) a.p.AccountID).Select(Function(x) New RoleAccountInherit With {.AccountNo = x.p.AccountNo, .AccountID = x.p.AccountID, .AccountName = x.p.AccountName, .IsChecked = If(x.b Is Nothing, 0, 1)}).OrderBy(Function(x) x.AccountID).ToList
-        Return result
+        Return Me.GetRecord(Of Account).Where(Function(p) p.TotalChild = 0).GroupJoin(Me.GetTableNonView(Of RoleAccount).Where(Function(x) x.RoleNo = roleNo), Function(p) p.AccountNo, Function(x) x.AccountNo, Function(p, a) New With {Key .p = p, Key .grp1 = a}).SelectMany(Function(a) a.grp1.DefaultIfEmpty(), Function(a, b) New With {Key .p = a.p, Key .grp1 = a.grp1, Key .b = b}).OrderBy(Function(a) a.p.AccountID).Select(Function(x) New RoleAccountInherit With {.AccountNo = x.p.AccountNo, .AccountID = x.p.AccountID, .AccountName = x.p.AccountName, .IsChecked = If(x.b Is Nothing, 0, 1)}).OrderBy(Function(x) x.AccountID).ToList
     End Function
 
     Public Function GetRoleAccountType(ByVal roleNo As Integer) As List(Of RoleAccountTypeInherit)
@@ -61,9 +55,7 @@ Partial Public Class Query
     ''' MaxAmount come from the role row and stay Nothing when the account is unchecked.
     ''' </summary>
     Public Function GetRoleAccountAuthorizationInherit(ByVal roleNo As Integer) As List(Of RoleAccountAuthorizationInherit)
-        Dim result As List(Of RoleAccountAuthorizationInherit)
-        result = Me.GetRecord(Of Account).Where(Function(p) p.AccountTypeNo = 1 AndAlso p.ParentAccountNo IsNot Nothing).GroupJoin(Me.GetTableNonView(Of RoleAccountAuthorization).Where(Function(x) x.RoleNo = roleNo), Function(p) p.AccountNo, Function(x) x.AccountNo, Function(p, a) New With {Key .p = p, Key .grp1 = a}).SelectMany(Function(a) a.grp1.DefaultIfEmpty(), Function(a, b) New With {Key .p = a.p, Key .grp1 = a.grp1, Key .b = b}).OrderBy(Function(a) a.p.AccountID).Select(Function(x) New RoleAccountAuthorizationInherit With {.AccountNo = x.p.AccountNo, .AccountID = x.p.AccountID, .AccountName = x.p.AccountName, .IsChecked = If(x.b Is Nothing, 0, 1), .MinAmount = If(x.b Is Nothing, Nothing, x.b.MinAmount), .MaxAmount = If(x.b Is Nothing, Nothing, x.b.MaxAmount)}).OrderBy(Function(x) x.AccountID).ToList
-        Return result
+        Return Me.GetRecord(Of Account).Where(Function(p) p.AccountTypeNo = 1 AndAlso p.ParentAccountNo IsNot Nothing).GroupJoin(Me.GetTableNonView(Of RoleAccountAuthorization).Where(Function(x) x.RoleNo = roleNo), Function(p) p.AccountNo, Function(x) x.AccountNo, Function(p, a) New With {Key .p = p, Key .grp1 = a}).SelectMany(Function(a) a.grp1.DefaultIfEmpty(), Function(a, b) New With {Key .p = a.p, Key .grp1 = a.grp1, Key .b = b}).OrderBy(Function(a) a.p.AccountID).Select(Function(x) New RoleAccountAuthorizationInherit With {.AccountNo = x.p.AccountNo, .AccountID = x.p.AccountID, .AccountName = x.p.AccountName, .IsChecked = If(x.b Is Nothing, 0, 1), .MinAmount = If(x.b Is Nothing, Nothing, x.b.MinAmount), .MaxAmount = If(x.b Is Nothing, Nothing, x.b.MaxAmount)}).OrderBy(Function(x) x.AccountID).ToList
     End Function
 
     ''' <summary>
@@ -71,9 +63,7 @@ Partial Public Class Query
     ''' role does not have.
     ''' </summary>
     Public Function GetRoleAccountVerificationInherit(ByVal roleNo As Integer) As List(Of RoleAccountVerificationInherit)
-        Dim result As List(Of RoleAccountVerificationInherit)
-        result = Me.GetRecord(Of Account).Where(Function(p) p.AccountTypeNo = 1 AndAlso p.ParentAccountNo IsNot Nothing).GroupJoin(Me.GetTableNonView(Of RoleAccountVerification).Where(Function(x) x.RoleNo = roleNo), Function(p) p.AccountNo, Function(x) x.AccountNo, Function(p, a) New With {Key .p = p, Key .grp1 = a}).SelectMany(Function(a) a.grp1.DefaultIfEmpty(), Function(a, b) New With {Key .p = a.p, Key .grp1 = a.grp1, Key .b = b}).OrderBy(Function(a) a.p.AccountID).Select(Function(x) New RoleAccountVerificationInherit With {.AccountNo = x.p.AccountNo, .AccountID = x.p.AccountID, .AccountName = x.p.AccountName, .IsChecked = If(x.b Is Nothing, 0, 1), .Amount = If(x.b Is Nothing, Nothing, x.b.Amount)}).OrderBy(Function(x) x.AccountID).ToList
-        Return result
+        Return Me.GetRecord(Of Account).Where(Function(p) p.AccountTypeNo = 1 AndAlso p.ParentAccountNo IsNot Nothing).GroupJoin(Me.GetTableNonView(Of RoleAccountVerification).Where(Function(x) x.RoleNo = roleNo), Function(p) p.AccountNo, Function(x) x.AccountNo, Function(p, a) New With {Key .p = p, Key .grp1 = a}).SelectMany(Function(a) a.grp1.DefaultIfEmpty(), Function(a, b) New With {Key .p = a.p, Key .grp1 = a.grp1, Key .b = b}).OrderBy(Function(a) a.p.AccountID).Select(Function(x) New RoleAccountVerificationInherit With {.AccountNo = x.p.AccountNo, .AccountID = x.p.AccountID, .AccountName = x.p.AccountName, .IsChecked = If(x.b Is Nothing, 0, 1), .Amount = If(x.b Is Nothing, Nothing, x.b.Amount)}).OrderBy(Function(x) x.AccountID).ToList
     End Function
 
     Public Function GetRoleChatInherit(ByVal roleNo As Integer) As List(Of RoleChatInherit)
@@ -102,9 +92,7 @@ Partial Public Class Query
     ''' same category can be checked for one payment method and unchecked for another.
     ''' </summary>
     Public Function GetPaymentMethodDiscountCategoryInherit(ByVal roleNo As Integer, paymentMethodNo As Integer) As List(Of PaymentMethodDiscountCategoryInherit)
-        Dim result As List(Of PaymentMethodDiscountCategoryInherit)
-        result = Me.GetRecord(Of DiscountCategory).GroupJoin(Me.GetTableNonView(Of PaymentMethodDiscountCategory).Where(Function(x) x.RoleNo = roleNo AndAlso x.PaymentMethodNo = paymentMethodNo), Function(p) p.CategoryID, Function(x) x.CategoryID, Function(p, a) New With {Key .p = p, Key .grp1 = a}).SelectMany(Function(a) a.grp1.DefaultIfEmpty(), Function(a, b) New With {Key .p = a.p, Key .grp1 = a.grp1, Key .b = b}).Select(Function(x) New PaymentMethodDiscountCategoryInherit With {.CategoryID = x.p.CategoryID, .CategoryName = x.p.CategoryName, .IsChecked = If(x.b Is Nothing, 0, 1)}).OrderBy(Function(x) x.CategoryName).ToList
-        Return result
+        Return Me.GetRecord(Of DiscountCategory).GroupJoin(Me.GetTableNonView(Of PaymentMethodDiscountCategory).Where(Function(x) x.RoleNo = roleNo AndAlso x.PaymentMethodNo = paymentMethodNo), Function(p) p.CategoryID, Function(x) x.CategoryID, Function(p, a) New With {Key .p = p, Key .grp1 = a}).SelectMany(Function(a) a.grp1.DefaultIfEmpty(), Function(a, b) New With {Key .p = a.p, Key .grp1 = a.grp1, Key .b = b}).Select(Function(x) New PaymentMethodDiscountCategoryInherit With {.CategoryID = x.p.CategoryID, .CategoryName = x.p.CategoryName, .IsChecked = If(x.b Is Nothing, 0, 1)}).OrderBy(Function(x) x.CategoryName).ToList
     End Function
 
     ''' <summary>

@@ -110,8 +110,7 @@ Partial Public Class Query
 
         Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductDetailInherit, where, Nothing)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateWorkOrderDetailbyWarehouseReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal warehouse As List(Of Warehouse)) As DataTable
@@ -140,8 +139,7 @@ Partial Public Class Query
 
         strSQL = strSQL.Insert(insertPosition, where1)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateWorkOrderDetailbyProductReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal Product As List(Of Product)) As DataTable
@@ -169,8 +167,7 @@ Partial Public Class Query
         Dim insertPosition = InStr(strSQL, ")") - 1
 
         strSQL = strSQL.Insert(insertPosition, where1)
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateWorkOrderbyDepartmentReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal ProductionDepartment As List(Of ProductionDepartment)) As DataTable
@@ -196,8 +193,7 @@ Partial Public Class Query
         where1 &= " ORDER BY " & DbTable.ProductionDepartment & "." & DbColumns.ProductionDepartmentNo & "," & DbTable.WorkOrder & "." & DbColumns.WorkOrderNo
 
         Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderView, where1, Nothing)
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateWorkOrderbyStatusReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal WorkOrderStatus As List(Of WorkOrderStatus)) As DataTable
@@ -223,8 +219,7 @@ Partial Public Class Query
         where1 &= " ORDER BY " & DbTable.WorkOrderStatus & "." & DbColumns.WorkOrderStatusNo & "," & DbTable.WorkOrder & "." & DbColumns.WorkOrderNo
 
         Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderView, where1, Nothing)
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateWIPbyWorkOrderDetailReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal WorkOrderDetail As List(Of WorkOrderDetail)) As DataTable
@@ -250,8 +245,7 @@ Partial Public Class Query
         Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WIPView, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateProductAndMaterialStatusReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal Product As List(Of Product)) As DataTable
@@ -282,8 +276,7 @@ Partial Public Class Query
         Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductAndMaterialStatus, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2).Replace("@where3", where4)
         strSQL = strSQL & where3
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateProductAndMaterialStatusReport(ByVal FromDate As Date?, ByVal ToDate As Date?, Optional ByVal Where As String = "") As DataTable
@@ -305,8 +298,7 @@ Partial Public Class Query
         Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductAndMaterialStatus, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2).Replace("@where3", where4)
         strSQL = strSQL & additionalWhere
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateReleaseAndResultbyWorkOrderReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal WorkOrder As List(Of WorkOrder)) As DataTable
@@ -333,8 +325,7 @@ Partial Public Class Query
         Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ReleaseAndResultbyWorkOrderReport, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateReleaseAndResultbyWorkOrderReport(ByVal FromDate As Date?, ByVal ToDate As Date?, Optional ByVal Where As String = "") As DataTable
@@ -349,8 +340,7 @@ Partial Public Class Query
         Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ReleaseAndResultbyWorkOrderReport, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateStandardAndActualCostReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal WorkOrderDetail As List(Of WorkOrderDetail)) As DataTable
@@ -375,8 +365,7 @@ Partial Public Class Query
         Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.StandardAndActualCostView, "", Nothing)
         strSQL = strSQL.Replace("@where", where)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateStandardAndActualCostReport(ByVal FromDate As Date?, ByVal ToDate As Date?, Optional ByVal Where As String = "") As DataTable
@@ -391,8 +380,7 @@ Partial Public Class Query
         Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.StandardAndActualCostView, "", Nothing)
         strSQL = strSQL.Replace("@where", additionalWhere)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateProductionRequestScheduleReport(ByVal FromDate As Date?, ByVal ToDate As Date?) As DataTable
@@ -407,8 +395,7 @@ Partial Public Class Query
         Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductionRequestSchedule, "", Nothing)
         strSQL = strSQL.Replace("@where", where)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 End Class
 

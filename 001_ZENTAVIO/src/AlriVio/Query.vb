@@ -197,9 +197,7 @@ Namespace AlriVio
         ''' </summary>
         Public ReadOnly Property DbName As String
             Get
-                Dim so As String = _SQLCon.Database
-
-                Return so
+                Return _SQLCon.Database
             End Get
         End Property
 #End Region
