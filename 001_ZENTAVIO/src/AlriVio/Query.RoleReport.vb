@@ -14,7 +14,7 @@ Partial Public Class Query
     ''' is sorted by name, but the combined list is not re-sorted.
     ''' </summary>
     Public Function CreateRoleReport() As List(Of RoleReportInherit)
-        Dim result = CType(Nothing, List(Of RoleReportInherit))
+        Dim result As List(Of RoleReportInherit) = Nothing
         Using context As New BisDataContext(_SQLCon)
 
             Using scope As New TransactionScope(_ScopeOption, New TransactionOptions With {.IsolationLevel = _OtherIsoLevel})
@@ -62,7 +62,7 @@ Partial Public Class Query
         Return result
     End Function
     Public Function CreateRoleReportCategory() As List(Of RoleReportCategoryInherit)
-        Dim result = CType(Nothing, List(Of RoleReportCategoryInherit))
+        Dim result As List(Of RoleReportCategoryInherit) = Nothing
         Using context As New BisDataContext(_SQLCon)
 
             Using scope As New TransactionScope(_ScopeOption, New TransactionOptions With {.IsolationLevel = _OtherIsoLevel})
