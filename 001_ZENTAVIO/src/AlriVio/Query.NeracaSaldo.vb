@@ -280,20 +280,20 @@ Partial Public Class Query
     ''' An empty account list returns an empty table instead of querying every account.
     ''' </summary>
     Public Function CreateGLHistoryReport(FromDate As Date?, Todate As Date?, Account As List(Of Account)) As DataTable
-        Dim tmp_whlist As String = ""
-        Dim F = ""
+        Dim InCondition As String = ""
+        Dim CommandText = ""
         If Account.Count > 0 Then
             ' A missing AccountNo becomes an empty string. Single quotes are doubled so each value
             ' stays inside its SQL literal, so A'1 becomes 'A''1'.
-            Dim poIds = Account.Select(Function(x) If(x.AccountNo, "").Replace("'", "''"))
-            tmp_whlist = String.Join("','", poIds.ToArray())
+            Dim QuotedNos = Account.Select(Function(x) If(x.AccountNo, "").Replace("'", "''"))
+            InCondition = String.Join("','", QuotedNos.ToArray())
             ' This produces a clause such as IN ('A1','B2').
-            tmp_whlist = " IN ('" + tmp_whlist + "')"
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim tmp_where = " WHERE " & DbTable.AccountHistory & "." & DbColumns.AccountNo & tmp_whlist
+        Dim tmp_where = " WHERE " & DbTable.AccountHistory & "." & DbColumns.AccountNo & InCondition
 
         ' Only FromDate is tested, so Todate must be set whenever FromDate is; otherwise
         ' Todate.Value throws. Both bounds are inclusive.
@@ -303,33 +303,33 @@ Partial Public Class Query
         ' ORDER BY is carried inside the where text, so any further conditions must be appended
         ' before this line.
         tmp_where &= " order by " & DbColumns.RefDate
-        F = CrossJoinCompanyProfile(ReportPath.ReportPathGLHistory, tmp_where, Nothing)
-        Return Fill(CommandType.Text, F, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(ReportPath.ReportPathGLHistory, tmp_where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
     ''' <summary>
     ''' This filters serial numbers held in the chosen warehouses. An empty list returns an empty
     ''' table.
     ''' </summary>
     Public Function CreateSNPergudangReport(FromDate As Date?, Todate As Date?, Warehouse As List(Of Warehouse)) As DataTable
-        Dim tmp_whlist As String = ""
-        Dim F = ""
+        Dim InCondition As String = ""
+        Dim CommandText = ""
         If Warehouse.Count > 0 Then
-            Dim poIds = Warehouse.Select(Function(x) If(x.WarehouseNo, "").Replace("'", "''"))
-            tmp_whlist = String.Join("','", poIds.ToArray())
-            tmp_whlist = " IN ('" + tmp_whlist + "')"
+            Dim QuotedNos = Warehouse.Select(Function(x) If(x.WarehouseNo, "").Replace("'", "''"))
+            InCondition = String.Join("','", QuotedNos.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim tmp_where = " WHERE " & DbTable.ProductSerialNumberWarehouse & "." & DbColumns.WarehouseNo & tmp_whlist
+        Dim tmp_where = " WHERE " & DbTable.ProductSerialNumberWarehouse & "." & DbColumns.WarehouseNo & InCondition
 
         If FromDate IsNot Nothing Then
             ' For this report the date range applies to the expiry date, not a transaction date.
             tmp_where &= " AND " & DbColumns.ExpiredDate & ">='" & FromDate.Value.ToString(InternationalDateFormat) & "' AND " & DbColumns.ExpiredDate & "<='" & Todate.Value.ToString(InternationalDateFormat) & "'"
         End If
 
-        F = CrossJoinCompanyProfile(ReportPath.ReportPathGudangSNStockReport, tmp_where, Nothing)
-        Return Fill(CommandType.Text, F, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(ReportPath.ReportPathGudangSNStockReport, tmp_where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
     ''' <summary>
@@ -337,23 +337,23 @@ Partial Public Class Query
     ''' returns an empty table.
     ''' </summary>
     Public Function CreateSNHistoryReport(FromDate As Date?, Todate As Date?, ProductSN As List(Of ProductSerialNumber)) As DataTable
-        Dim tmp_whlist As String = ""
-        Dim F = ""
+        Dim InCondition As String = ""
+        Dim CommandText = ""
         If ProductSN.Count > 0 Then
-            Dim poIds = ProductSN.Select(Function(x) If(x.ProductSerialNumberNo, "").Replace("'", "''"))
-            tmp_whlist = String.Join("','", poIds.ToArray())
-            tmp_whlist = " IN ('" + tmp_whlist + "')"
+            Dim QuotedNos = ProductSN.Select(Function(x) If(x.ProductSerialNumberNo, "").Replace("'", "''"))
+            InCondition = String.Join("','", QuotedNos.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim tmp_where = " WHERE " & DbTable.ItemTransferOutSN & "." & DbColumns.ProductSerialNumberNo & tmp_whlist
+        Dim tmp_where = " WHERE " & DbTable.ItemTransferOutSN & "." & DbColumns.ProductSerialNumberNo & InCondition
 
         If FromDate IsNot Nothing Then
             tmp_where &= " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(InternationalDateFormat) & "'"
         End If
-        F = CrossJoinCompanyProfile(ReportPath.ReportPathItemTransferOutSN, tmp_where, Nothing)
-        Return Fill(CommandType.Text, F, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(ReportPath.ReportPathItemTransferOutSN, tmp_where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
     ''' <summary>
@@ -361,46 +361,46 @@ Partial Public Class Query
     ''' transfer-in header, while the date range applies to the detail's transfer date.
     ''' </summary>
     Public Function CreateItemTransferInDetailReport(FromDate As Date?, Todate As Date?, ProductSN As List(Of Warehouse)) As DataTable
-        Dim tmp_whlist As String = ""
-        Dim F = ""
+        Dim InCondition As String = ""
+        Dim CommandText = ""
         If ProductSN.Count > 0 Then
-            Dim poIds = ProductSN.Select(Function(x) If(x.WarehouseNo, "").Replace("'", "''"))
-            tmp_whlist = String.Join("','", poIds.ToArray())
-            tmp_whlist = " IN ('" + tmp_whlist + "')"
+            Dim QuotedNos = ProductSN.Select(Function(x) If(x.WarehouseNo, "").Replace("'", "''"))
+            InCondition = String.Join("','", QuotedNos.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim tmp_where = " WHERE " & DbTable.ItemTransferIn & "." & DbColumns.WarehouseNo & tmp_whlist
+        Dim tmp_where = " WHERE " & DbTable.ItemTransferIn & "." & DbColumns.WarehouseNo & InCondition
 
         If FromDate IsNot Nothing Then
             tmp_where &= " AND " & DbTable.ItemTransferInDetail & "." & DbColumns.ItemTransferDate & ">='" & FromDate.Value.ToString(InternationalDateFormat) & "' AND " & DbTable.ItemTransferInDetail & "." & DbColumns.ItemTransferDate & "<='" & Todate.Value.ToString(InternationalDateFormat) & "'"
         End If
-        F = CrossJoinCompanyProfile(ReportPath.ReportPathItemTransferInDetailSN, tmp_where, Nothing)
-        Return Fill(CommandType.Text, F, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(ReportPath.ReportPathItemTransferInDetailSN, tmp_where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
     ''' <summary>
     ''' This filters transfer-in detail lines by product, with dates taken from the detail line.
     ''' </summary>
     Public Function CreateItemTransferInDetailSNReport(FromDate As Date?, Todate As Date?, ProductSN As List(Of Product)) As DataTable
-        Dim tmp_whlist As String = ""
-        Dim F = ""
+        Dim InCondition As String = ""
+        Dim CommandText = ""
         If ProductSN.Count > 0 Then
-            Dim poIds = ProductSN.Select(Function(x) If(x.ProductNo, "").Replace("'", "''"))
-            tmp_whlist = String.Join("','", poIds.ToArray())
-            tmp_whlist = " IN ('" + tmp_whlist + "')"
+            Dim QuotedNos = ProductSN.Select(Function(x) If(x.ProductNo, "").Replace("'", "''"))
+            InCondition = String.Join("','", QuotedNos.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim tmp_where = " WHERE " & DbTable.ItemTransferInDetail & "." & DbColumns.ProductNo & tmp_whlist
+        Dim tmp_where = " WHERE " & DbTable.ItemTransferInDetail & "." & DbColumns.ProductNo & InCondition
 
         If FromDate IsNot Nothing Then
             tmp_where &= " AND " & DbTable.ItemTransferInDetail & "." & DbColumns.ItemTransferDate & ">='" & FromDate.Value.ToString(InternationalDateFormat) & "' AND " & DbTable.ItemTransferInDetail & "." & DbColumns.ItemTransferDate & "<='" & Todate.Value.ToString(InternationalDateFormat) & "'"
         End If
-        F = CrossJoinCompanyProfile(ReportPath.ReportPathItemTransferInDetailSNDetail, tmp_where, Nothing)
-        Return Fill(CommandType.Text, F, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(ReportPath.ReportPathItemTransferInDetailSNDetail, tmp_where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
     ''' <summary>
@@ -408,25 +408,25 @@ Partial Public Class Query
     ''' header.
     ''' </summary>
     Public Function CreateItemTransferOutDetailSNReport(FromDate As Date?, Todate As Date?, ProductSN As List(Of Product)) As DataTable
-        Dim tmp_whlist As String = ""
-        Dim F = ""
+        Dim InCondition As String = ""
+        Dim CommandText = ""
         If ProductSN.Count > 0 Then
-            Dim poIds = ProductSN.Select(Function(x) If(x.ProductNo, "").Replace("'", "''"))
-            tmp_whlist = String.Join("','", poIds.ToArray())
-            tmp_whlist = " IN ('" + tmp_whlist + "')"
+            Dim QuotedNos = ProductSN.Select(Function(x) If(x.ProductNo, "").Replace("'", "''"))
+            InCondition = String.Join("','", QuotedNos.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
         ' Only lines whose quantity differs from the quantity received are kept. Lines fully
         ' received drop out.
-        Dim tmp_where = " WHERE " & DbTable.ItemTransferOutDetail & "." & DbColumns.ProductNo & tmp_whlist & " AND " & DbTable.ItemTransferOutDetail & "." & DbColumns.Qty & "<>" & DbTable.ItemTransferOutDetail & "." & DbColumns.QtyReceived
+        Dim tmp_where = " WHERE " & DbTable.ItemTransferOutDetail & "." & DbColumns.ProductNo & InCondition & " AND " & DbTable.ItemTransferOutDetail & "." & DbColumns.Qty & "<>" & DbTable.ItemTransferOutDetail & "." & DbColumns.QtyReceived
 
         If FromDate IsNot Nothing Then
             tmp_where &= " AND " & DbTable.ItemTransferOut & "." & DbColumns.ItemTransferDate & ">='" & FromDate.Value.ToString(InternationalDateFormat) & "' AND " & DbTable.ItemTransferOut & "." & DbColumns.ItemTransferDate & "<='" & Todate.Value.ToString(InternationalDateFormat) & "'"
         End If
-        F = CrossJoinCompanyProfile(ReportPath.ReportPathItemTransferOutDetailSNDetail, tmp_where, Nothing)
-        Return Fill(CommandType.Text, F, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(ReportPath.ReportPathItemTransferOutDetailSNDetail, tmp_where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
     ''' <summary>
@@ -434,21 +434,21 @@ Partial Public Class Query
     ''' an empty table.
     ''' </summary>
     Public Function CreateHutangReport(Supplier As List(Of Supplier)) As DataTable
-        Dim tmp_whlist As String = ""
-        Dim F = ""
+        Dim InCondition As String = ""
+        Dim CommandText = ""
 
         If Supplier.Count > 0 Then
-            Dim poIds = Supplier.Select(Function(x) If(x.SupplierNo, "").Replace("'", "''"))
-            tmp_whlist = String.Join("','", poIds.ToArray())
-            tmp_whlist = " IN ('" + tmp_whlist + "')"
+            Dim QuotedNos = Supplier.Select(Function(x) If(x.SupplierNo, "").Replace("'", "''"))
+            InCondition = String.Join("','", QuotedNos.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim tmp_where = " WHERE " & DbTable.Supplier & "." & DbColumns.SupplierNo & tmp_whlist & " AND " & DbColumns.Balance & ">0"
+        Dim tmp_where = " WHERE " & DbTable.Supplier & "." & DbColumns.SupplierNo & InCondition & " AND " & DbColumns.Balance & ">0"
         tmp_where &= ""
-        F = CrossJoinCompanyProfile(ReportPath.ReportPathHutangReports, tmp_where, Nothing)
-        Return Fill(CommandType.Text, F, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(ReportPath.ReportPathHutangReports, tmp_where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
     ''' <summary>
@@ -456,21 +456,21 @@ Partial Public Class Query
     ''' of warehouse.
     ''' </summary>
     Public Function CreateBarangPerItemReport(Product As List(Of Product)) As DataTable
-        Dim tmp_whlist As String = ""
-        Dim F = ""
+        Dim InCondition As String = ""
+        Dim CommandText = ""
 
         If Product.Count > 0 Then
-            Dim poIds = Product.Select(Function(x) If(x.ProductNo, "").Replace("'", "''"))
-            tmp_whlist = String.Join("','", poIds.ToArray())
-            tmp_whlist = " IN ('" + tmp_whlist + "')"
+            Dim QuotedNos = Product.Select(Function(x) If(x.ProductNo, "").Replace("'", "''"))
+            InCondition = String.Join("','", QuotedNos.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim tmp_where = " WHERE " & DbTable.WarehouseItem & "." & DbColumns.ProductNo & tmp_whlist
+        Dim tmp_where = " WHERE " & DbTable.WarehouseItem & "." & DbColumns.ProductNo & InCondition
         tmp_where &= ""
-        F = CrossJoinCompanyProfile(ReportPath.ReportPathStockItem, tmp_where, Nothing)
-        Return Fill(CommandType.Text, F, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(ReportPath.ReportPathStockItem, tmp_where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
 
     ''' <summary>
@@ -478,21 +478,21 @@ Partial Public Class Query
     ''' of product.
     ''' </summary>
     Public Function CreateBarangPerGudangReport(Warehouse As List(Of Warehouse)) As DataTable
-        Dim tmp_whlist As String = ""
-        Dim F = ""
+        Dim InCondition As String = ""
+        Dim CommandText = ""
 
         If Warehouse.Count > 0 Then
-            Dim poIds = Warehouse.Select(Function(x) If(x.WarehouseNo, "").Replace("'", "''"))
-            tmp_whlist = String.Join("','", poIds.ToArray())
-            tmp_whlist = " IN ('" + tmp_whlist + "')"
+            Dim QuotedNos = Warehouse.Select(Function(x) If(x.WarehouseNo, "").Replace("'", "''"))
+            InCondition = String.Join("','", QuotedNos.ToArray())
+            InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
         End If
 
-        Dim tmp_where = " WHERE " & DbTable.WarehouseItem & "." & DbColumns.WarehouseNo & tmp_whlist
+        Dim tmp_where = " WHERE " & DbTable.WarehouseItem & "." & DbColumns.WarehouseNo & InCondition
         tmp_where &= ""
-        F = CrossJoinCompanyProfile(ReportPath.ReportPathStockItem, tmp_where, Nothing)
-        Return Fill(CommandType.Text, F, Nothing, True)
+        CommandText = CrossJoinCompanyProfile(ReportPath.ReportPathStockItem, tmp_where, Nothing)
+        Return Fill(CommandType.Text, CommandText, Nothing, True)
     End Function
     ''' <summary>
     ''' The names these reports give their query templates in EnumSelectInheritType.
