@@ -45,16 +45,16 @@ Partial Public Class Query
         End If
 
         If Not product Is Nothing AndAlso product.Count > 0 Then
-            Dim product1 As IEnumerable(Of String) = product.Select(Function(b) Replace(b.productNo, "'", "''"))
-            InCondition = String.Join("','", product1.ToArray())
+            Dim Products As IEnumerable(Of String) = product.Select(Function(b) Replace(b.productNo, "'", "''"))
+            InCondition = String.Join("','", Products.ToArray())
             InCondition = " IN ('" + InCondition + "')"
 
             WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrderDetail & "." & DbColumns.ProductNo & InCondition)
         Else
         End If
         If Not Shipment Is Nothing AndAlso Shipment.Count > 0 Then
-            Dim batchnoo As IEnumerable(Of String) = Shipment.Select(Function(b) Replace(b.ShipmentNo, "'", "''"))
-            InCondition = String.Join("','", batchnoo.ToArray())
+            Dim Shipments As IEnumerable(Of String) = Shipment.Select(Function(b) Replace(b.ShipmentNo, "'", "''"))
+            InCondition = String.Join("','", Shipments.ToArray())
             InCondition = " IN ('" + InCondition + "')"
 
             WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrder & "." & DbColumns.ShipmentNo & InCondition)
@@ -138,16 +138,16 @@ Partial Public Class Query
         End If
 
         If Not product Is Nothing AndAlso product.Count > 0 Then
-            Dim product1 As IEnumerable(Of String) = product.Select(Function(b) Replace(b.productNo, "'", "''"))
-            InCondition = String.Join("','", product1.ToArray())
+            Dim Products As IEnumerable(Of String) = product.Select(Function(b) Replace(b.productNo, "'", "''"))
+            InCondition = String.Join("','", Products.ToArray())
             InCondition = " IN ('" + InCondition + "')"
 
             WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrderDetail & "." & DbColumns.ProductNo & InCondition)
         Else
         End If
         If Not Shipment Is Nothing AndAlso Shipment.Count > 0 Then
-            Dim batchnoo As IEnumerable(Of String) = Shipment.Select(Function(b) Replace(b.ShipmentNo, "'", "''"))
-            InCondition = String.Join("','", batchnoo.ToArray())
+            Dim Shipments As IEnumerable(Of String) = Shipment.Select(Function(b) Replace(b.ShipmentNo, "'", "''"))
+            InCondition = String.Join("','", Shipments.ToArray())
             InCondition = " IN ('" + InCondition + "')"
 
             WhereString = PutAndOrWhere(WhereString, DbTable.DeliveryOrder & "." & DbColumns.ShipmentNo & InCondition)
@@ -205,8 +205,8 @@ Partial Public Class Query
         Dim InCondition As String = ""
 
         If Supplier.Count > 0 Then
-            Dim Customers As IEnumerable(Of String) = Supplier.Select(Function(b) Replace(b.SupplierNo, "'", "''"))
-            InCondition = String.Join("','", Customers.ToArray())
+            Dim Suppliers As IEnumerable(Of String) = Supplier.Select(Function(b) Replace(b.SupplierNo, "'", "''"))
+            InCondition = String.Join("','", Suppliers.ToArray())
             InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
@@ -332,8 +332,8 @@ Partial Public Class Query
         Dim InCondition As String = ""
 
         If Supplier.Count > 0 Then
-            Dim Customers As IEnumerable(Of String) = Supplier.Select(Function(b) Replace(b.SupplierNo, "'", "''"))
-            InCondition = String.Join("','", Customers.ToArray())
+            Dim Suppliers As IEnumerable(Of String) = Supplier.Select(Function(b) Replace(b.SupplierNo, "'", "''"))
+            InCondition = String.Join("','", Suppliers.ToArray())
             InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
@@ -398,8 +398,8 @@ Partial Public Class Query
         Dim InCondition As String = ""
 
         If Account.Count > 0 Then
-            Dim Customers As IEnumerable(Of String) = Account.Select(Function(b) Replace(b.AccountNo, "'", "''"))
-            InCondition = String.Join("','", Customers.ToArray())
+            Dim Accounts As IEnumerable(Of String) = Account.Select(Function(b) Replace(b.AccountNo, "'", "''"))
+            InCondition = String.Join("','", Accounts.ToArray())
             InCondition = " IN ('" + InCondition + "')"
         Else
             Return New DataTable
@@ -423,8 +423,8 @@ Partial Public Class Query
         Dim InCondition As String = ""
 
         If Category.Count > 0 Then
-            Dim Customers As IEnumerable(Of String) = Category.Select(Function(b) Replace(b.productNo, "'", "''"))
-            InCondition = String.Join("','", Customers.ToArray())
+            Dim Products As IEnumerable(Of String) = Category.Select(Function(b) Replace(b.productNo, "'", "''"))
+            InCondition = String.Join("','", Products.ToArray())
             InCondition = " IN ('" + InCondition + "')"
             WhereCustomer = " WHERE " & DbTable.Product & "." & DbColumns.ProductNo & InCondition & " AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & " = " & EnumProductType.Inventory
         Else

@@ -23,9 +23,9 @@ Partial Public Class Query
 				db.Transaction = _Transac
 				db.CommandTimeout = _TimeOut
 
-				Dim lSO = db.Sources.Where(Function(p) p.SourceNo = 3 Or p.SourceNo = 10).ToList
-				Dim tmppc = (From p In lSO Where p.SourceNo = EnumSource.SupplierPayment).ToList
-				If tmppc.Count > 0 Then SourceName = tmppc(0).SourceName
+				Dim SourceRows = db.Sources.Where(Function(p) p.SourceNo = 3 Or p.SourceNo = 10).ToList
+				Dim SourceMatches = (From p In SourceRows Where p.SourceNo = EnumSource.SupplierPayment).ToList
+				If SourceMatches.Count > 0 Then SourceName = SourceMatches(0).SourceName
 
 				' ToList runs the query now, so SourceName is read before it is reassigned below.
 				' Deferring execution would label payment lines with the purchase source name.
@@ -40,8 +40,8 @@ Partial Public Class Query
 							 .DPUsed = p.DPUsed
 					 }).ToList
 
-				tmppc = (From p In lSO Where p.SourceNo = EnumSource.Purchase).ToList
-				If tmppc.Count > 0 Then SourceName = tmppc(0).SourceName
+				SourceMatches = (From p In SourceRows Where p.SourceNo = EnumSource.Purchase).ToList
+				If SourceMatches.Count > 0 Then SourceName = SourceMatches(0).SourceName
 				Dim oData2 = (From d In db.PurchaseDownPayments, z In db.Purchases
 							  Where d.PurchaseNo = z.PurchaseNo And d.SupplierDownPaymentNo = SupplierDownPayment.SupplierDownPaymentNo
 							  Select New DownPaymentHistory With {
