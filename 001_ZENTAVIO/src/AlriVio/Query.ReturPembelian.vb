@@ -14,24 +14,24 @@ Partial Public Class Query
         Dim Where As String = ""
         Dim SQL As String
         Dim StrSQL2 As String
-        Dim WhereProduct As String
-        Dim WhereProduct2 As String
+        Dim WhereWarehouse As String
+        Dim WhereWarehouse2 As String
         Dim SQLGroupBy As Integer?
 
         If Obj.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Obj.Select(Function(x) Replace(x.WarehouseNo, "'", "''"))
-            WhereProduct = String.Join("','", st.ToArray)
-            WhereProduct = " IN ('" & WhereProduct & "')"
+            Dim WarehouseNos As IEnumerable(Of String) = Obj.Select(Function(x) Replace(x.WarehouseNo, "'", "''"))
+            WhereWarehouse = String.Join("','", WarehouseNos.ToArray)
+            WhereWarehouse = " IN ('" & WhereWarehouse & "')"
         Else
             Return New DataTable
         End If
 
-        WhereProduct2 = " WHERE " & DbTable.WarehouseTransfer & "." & DbColumns.ToWarehouseNo & WhereProduct
+        WhereWarehouse2 = " WHERE " & DbTable.WarehouseTransfer & "." & DbColumns.ToWarehouseNo & WhereWarehouse
         If FromDate.HasValue Then
-            StrSQL2 = WhereProduct2 + " AND " & DbColumns.WarehouseTransferDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) &
+            StrSQL2 = WhereWarehouse2 + " AND " & DbColumns.WarehouseTransferDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) &
                       "' AND " & DbColumns.WarehouseTransferDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         Else
-            StrSQL2 = WhereProduct2
+            StrSQL2 = WhereWarehouse2
         End If
 
         SQL = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseTransferDetailView, StrSQL2, SQLGroupBy)
@@ -44,24 +44,24 @@ Partial Public Class Query
         Dim Where As String = ""
         Dim SQL As String
         Dim StrSQL2 As String
-        Dim WhereProduct As String
-        Dim WhereProduct2 As String
+        Dim WhereWarehouse As String
+        Dim WhereWarehouse2 As String
         Dim SQLGroupBy As Integer?
 
         If Obj.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Obj.Select(Function(x) Replace(x.WarehouseNo, "'", "''"))
-            WhereProduct = String.Join("','", st.ToArray)
-            WhereProduct = " IN ('" & WhereProduct & "')"
+            Dim WarehouseNos As IEnumerable(Of String) = Obj.Select(Function(x) Replace(x.WarehouseNo, "'", "''"))
+            WhereWarehouse = String.Join("','", WarehouseNos.ToArray)
+            WhereWarehouse = " IN ('" & WhereWarehouse & "')"
         Else
             Return New DataTable
         End If
 
-        WhereProduct2 = " WHERE " & DbTable.WarehouseTransfer & "." & DbColumns.FromWarehouseNo & WhereProduct
+        WhereWarehouse2 = " WHERE " & DbTable.WarehouseTransfer & "." & DbColumns.FromWarehouseNo & WhereWarehouse
         If FromDate.HasValue Then
-            StrSQL2 = WhereProduct2 + " AND " & DbColumns.WarehouseTransferDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) &
+            StrSQL2 = WhereWarehouse2 + " AND " & DbColumns.WarehouseTransferDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) &
                       "' AND " & DbColumns.WarehouseTransferDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         Else
-            StrSQL2 = WhereProduct2
+            StrSQL2 = WhereWarehouse2
         End If
 
         SQL = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseTransferDetailView, StrSQL2, SQLGroupBy)
@@ -79,8 +79,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Obj.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Obj.Select(Function(x) Replace(x.ProductNo, "'", "''"))
-            WhereProduct = String.Join("','", st.ToArray)
+            Dim ProductNos As IEnumerable(Of String) = Obj.Select(Function(x) Replace(x.ProductNo, "'", "''"))
+            WhereProduct = String.Join("','", ProductNos.ToArray)
             WhereProduct = " IN ('" & WhereProduct & "')"
         Else
             Return New DataTable
@@ -109,8 +109,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Customer.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
-            WhereCustomer = String.Join("','", st.ToArray)
+            Dim CustomerNos As IEnumerable(Of String) = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
+            WhereCustomer = String.Join("','", CustomerNos.ToArray)
             WhereCustomer = " IN ('" & WhereCustomer & "')"
         Else
             Return New DataTable
@@ -139,8 +139,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Supplier.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
-            WhereSupplier = String.Join("','", st.ToArray)
+            Dim SupplierNos As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
+            WhereSupplier = String.Join("','", SupplierNos.ToArray)
             WhereSupplier = " IN ('" & WhereSupplier & "')"
         Else
             Return New DataTable
@@ -169,8 +169,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Supplier.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
-            WhereSupplier = String.Join("','", st.ToArray)
+            Dim SupplierNos As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
+            WhereSupplier = String.Join("','", SupplierNos.ToArray)
             WhereSupplier = " IN ('" & WhereSupplier & "')"
         Else
             Return New DataTable
@@ -318,8 +318,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Supplier.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
-            WhereSupplier = String.Join("','", st.ToArray)
+            Dim SupplierNos As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
+            WhereSupplier = String.Join("','", SupplierNos.ToArray)
             WhereSupplier = " IN ('" & WhereSupplier & "')"
         Else
             Return New DataTable
@@ -350,8 +350,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Customer.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
-            WhereCustomer = String.Join("','", st.ToArray)
+            Dim CustomerNos As IEnumerable(Of String) = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
+            WhereCustomer = String.Join("','", CustomerNos.ToArray)
             WhereCustomer = " IN ('" & WhereCustomer & "')"
         Else
             Return New DataTable
@@ -379,8 +379,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Supplier.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
-            Wheresupplier = String.Join("','", st.ToArray)
+            Dim SupplierNos As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
+            Wheresupplier = String.Join("','", SupplierNos.ToArray)
             Wheresupplier = " IN ('" & Wheresupplier & "')"
         Else
             Return New DataTable
@@ -428,8 +428,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Salesman.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Salesman.Select(Function(x) Replace(x.SalesmanNo, "'", "''"))
-            WhereSales = String.Join("','", st.ToArray)
+            Dim SalesmanNos As IEnumerable(Of String) = Salesman.Select(Function(x) Replace(x.SalesmanNo, "'", "''"))
+            WhereSales = String.Join("','", SalesmanNos.ToArray)
             WhereSales = " IN ('" & WhereSales & "')"
         Else
             Return New DataTable
@@ -460,8 +460,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Salesman.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Salesman.Select(Function(x) Replace(x.SalesTeamNo, "'", "''"))
-            WhereSales = String.Join("','", st.ToArray)
+            Dim SalesTeamNos As IEnumerable(Of String) = Salesman.Select(Function(x) Replace(x.SalesTeamNo, "'", "''"))
+            WhereSales = String.Join("','", SalesTeamNos.ToArray)
             WhereSales = " IN ('" & WhereSales & "')"
         Else
             Return New DataTable
