@@ -27,7 +27,7 @@ Partial Public Class Query
                 Context.Transaction = _Transac
                 Context.CommandTimeout = _TimeOut
 
-                ' Role scope: 3 means permitted branches only, 2 means sales the user created,
+                ' Role scope: Branch means permitted branches only, CreatedBy means sales the user created,
                 ' anything else means all sales.
                 If LoginRole.FilterSalesMethodNo = EnumFilterSalesMethod.Branch Then
                     ' Sales without a BranchNo are never returned in this mode.
