@@ -123,7 +123,7 @@ Partial Public Class Query
             End If
         End If
 
-        Dim query = GetXMLQuery(174, False, Nothing)
+        Dim query = GetXMLQuery(EnumSelectInheritType.ConsolidationProductPivot, False, Nothing)
         query = query.Replace("@wherequery", filter)
 
         Dim branch As List(Of Branch) = SelectTable(Of Branch)()
@@ -141,15 +141,13 @@ Partial Public Class Query
         query = query.Replace("@pivottable", pivottable)
         query = query.Replace("@sumpivot", sumpivot)
 
-        Dim datatable As DataTable = Fill(CommandType.Text, query, Nothing, True)
-
-        Return datatable
+        Return Fill(CommandType.Text, query, Nothing, True)
     End Function
 
     Public Function CreateProductConsolidation(Optional WhereStr As String = "") As DataTable
         Dim filter As String = WhereStr
 
-        Dim query = GetXMLQuery(174, False, Nothing)
+        Dim query = GetXMLQuery(EnumSelectInheritType.ConsolidationProductPivot, False, Nothing)
         query = query.Replace("@wherequery", filter)
 
         Dim branch As List(Of Branch) = SelectTable(Of Branch)()
@@ -167,9 +165,7 @@ Partial Public Class Query
         query = query.Replace("@pivottable", pivottable)
         query = query.Replace("@sumpivot", sumpivot)
 
-        Dim datatable As DataTable = Fill(CommandType.Text, query, Nothing, True)
-
-        Return datatable
+        Return Fill(CommandType.Text, query, Nothing, True)
     End Function
 
     Public Function CreateNeracaSelisihBudgetPeriodeKonsolidasi(Startdate As Date, EndDate As Date) As DataTable

@@ -34,7 +34,7 @@ Partial Public Class Query
             If ProductType = EnumProductType.AllWithNoParent Then
                 Cond = " WHERE " & DbTable.Product & "." & DbColumns.TotalChild & "=0" & " AND " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & CondCheckIsReleaseedBefore & TmpCond
             ElseIf ProductType = EnumProductType.AllInventoryFinishedOrWIPMaterial Then ' query utk product WIP dipake di SOUT
-                Cond = " WHERE " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & EnumProductType.Inventory & " AND " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 " & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & " IN ( " & 4 & "," & 3 & ")  " & CondCheckIsReleaseedBefore & TmpCond
+                Cond = " WHERE " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & EnumProductType.Inventory & " AND " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 " & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & " IN ( " & EnumInvenoryPartType.FinishedGoodsMaterial & "," & EnumInvenoryPartType.WIPMaterial & ")  " & CondCheckIsReleaseedBefore & TmpCond
             ElseIf ProductType = EnumProductType.AllProductExcludeGroup Then
                 Cond = " WHERE " & DbTable.Product & "." & DbColumns.ProductTypeNo & " IN(" & EnumProductType.Inventory & "," & EnumProductType.NonInventory & "," & EnumProductType.Service & ")" & " AND " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 " & CondCheckIsReleaseedBefore & TmpCond
             ElseIf ProductType = EnumProductType.AllProductIncludeGroup Then
@@ -42,17 +42,16 @@ Partial Public Class Query
             ElseIf ProductType = EnumProductType.ProductWithActiveDays Then
                 Cond = " WHERE " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Product & "." & DbColumns.ActiveDays & " is not null " & CondCheckIsReleaseedBefore & TmpCond
             ElseIf ProductType = EnumProductType.ProductRelease Then
-                Cond = " WHERE " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & 1 & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & "  IN (" & 1 & "," & 3 & ")" & CondCheckIsReleaseedBefore & TmpCond
+                Cond = " WHERE " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & EnumProductType.Inventory & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & "  IN (" & EnumInvenoryPartType.RawMaterial & "," & EnumInvenoryPartType.WIPMaterial & ")" & CondCheckIsReleaseedBefore & TmpCond
             ElseIf ProductType = EnumProductType.ProductResult Then
-                Cond = " WHERE " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & 1 & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & " In (" & 3 & "," & 4 & ")" & CondCheckIsReleaseedBefore & TmpCond
+                Cond = " WHERE " & DbTable.Product & "." & DbColumns.IsSuspended & "=0" & " AND " & DbTable.Product & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & EnumProductType.Inventory & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & " In (" & EnumInvenoryPartType.WIPMaterial & "," & EnumInvenoryPartType.FinishedGoodsMaterial & ")" & CondCheckIsReleaseedBefore & TmpCond
             Else
                 Cond = " WHERE " & DbTable.Product & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & "=" & ProductType & CondCheckIsReleaseedBefore & TmpCond
             End If
         End If
         ' Sorting by RootID then Node keeps rows of one tree together, in node order.
         Cond = Cond + " Order By " & DbTable.Product & "." & DbColumns.RootID & "," & DbTable.Product & "." & DbColumns.Node
-        Dim R1 As DataTable = SelectCteInherit(3, Cond, SourceNo, Params, IsCrossJoinCompanyProfile)
-        Return R1
+        Return SelectCteInherit(EnumSelectInheritType.ProductInherit, Cond, SourceNo, Params, IsCrossJoinCompanyProfile)
     End Function
 
 
@@ -98,7 +97,7 @@ Partial Public Class Query
         ' credit total. The column names are substituted as text.
         Dim strCond As String = " HAVING (SUM(@Col1) <> SUM(@Col2))"
         strCond = strCond.Replace("@Col1", DbColumns.Debit).Replace("@Col2", DbColumns.Credit)
-        Dim Query As String = GetXMLQuery(62, False, Nothing)
+        Dim Query As String = GetXMLQuery(EnumSelectInheritType.AccountHistoryGroup, False, Nothing)
         Dim iA As Integer = InStr(Query, "Group By", CompareMethod.Text)
         ' The date filter must sit before "Group By" so rows are filtered before being summed.
         ' Query 62 must contain "Group By".

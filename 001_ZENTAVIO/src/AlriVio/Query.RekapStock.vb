@@ -36,22 +36,20 @@ Namespace AlriVio
             Dim Qry As String
             Qry = ""
             If COGSMethode = EnumCOGSMethod.AVG Then
-                Qry = GetXMLQuery(248, False, Nothing)
+                Qry = GetXMLQuery(EnumSelectInheritType.LaporanRekapStockCOGSInherit, False, Nothing)
                 ' The quoted date and a descending RefDate, OrderNo ordering replace the "@where1"
                 ' placeholder in the stored query, so the newest row on or before that date comes
                 ' first.
                 Qry = Qry.Replace(WhereRefDate, WhereDate1 & " Order By " & DbColumns.RefDate & " desc ," & DbColumns.OrderNo & " desc ")
             Else
-                Qry = GetXMLQuery(249, False, Nothing)
+                Qry = GetXMLQuery(EnumSelectInheritType.LaporanRekapStockFIFOInherit, False, Nothing)
                 Qry = Qry.Replace(WhereRefDate, WhereDate1 & " Order By " & DbColumns.RefDate & " desc, " & DbColumns.OrderNo & " desc ")
             End If
             ' Both ends of the range are inclusive by date, and the period rows are ordered
             ' ascending by RefDate, then OrderNo.
             Dim Temp As String = " Where " & DbTable.Product & "." & DbColumns.ProductNo & StrqryWhereProduk & " AND " & DbColumns.RefDate & " >= '" & fromdate.Date.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & " <= '" & Todate.Date.ToString(MySettings.InternationalDateFormat) & "' Order By " & DbColumns.RefDate & "," & DbColumns.OrderNo
             Qry = Qry & Temp
-            Dim Dt As New DataTable
-            Dt = Me.Fill(CommandType.Text, Qry, Nothing, True)
-            Return Dt
+            Return Me.Fill(CommandType.Text, Qry, Nothing, True)
         End Function
 
         Public Function CreateLaporanRekapStock(fromdate As Date, Todate As Date, Optional Where As String = "") As DataTable
@@ -62,10 +60,10 @@ Namespace AlriVio
             Dim Qry As String
             Qry = ""
             If COGSMethode = EnumCOGSMethod.AVG Then
-                Qry = GetXMLQuery(248, False, Nothing)
+                Qry = GetXMLQuery(EnumSelectInheritType.LaporanRekapStockCOGSInherit, False, Nothing)
                 Qry = Qry.Replace(WhereRefDate, WhereDate1 & " Order By " & DbColumns.RefDate & " desc ," & DbColumns.OrderNo & " desc ")
             Else
-                Qry = GetXMLQuery(249, False, Nothing)
+                Qry = GetXMLQuery(EnumSelectInheritType.LaporanRekapStockFIFOInherit, False, Nothing)
                 Qry = Qry.Replace(WhereRefDate, WhereDate1 & " Order By " & DbColumns.RefDate & " desc, " & DbColumns.OrderNo & " desc ")
             End If
             Dim Temp As String
@@ -73,9 +71,7 @@ Namespace AlriVio
             Temp = Where
             Temp = PutAndOrWhere(Temp, DbColumns.RefDate & " >= '" & fromdate.Date.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & " <= '" & Todate.Date.ToString(MySettings.InternationalDateFormat) & "' Order By " & DbColumns.RefDate & "," & DbColumns.OrderNo)
             Qry = Qry & Temp
-            Dim Dt As New DataTable
-            Dt = Me.Fill(CommandType.Text, Qry, Nothing, True)
-            Return Dt
+            Return Me.Fill(CommandType.Text, Qry, Nothing, True)
         End Function
 
 

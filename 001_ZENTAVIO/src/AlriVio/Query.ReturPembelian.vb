@@ -14,27 +14,27 @@ Partial Public Class Query
         Dim Where As String = ""
         Dim SQL As String
         Dim StrSQL2 As String
-        Dim WhereProduct As String
-        Dim WhereProduct2 As String
+        Dim WhereWarehouse As String
+        Dim WhereWarehouse2 As String
         Dim SQLGroupBy As Integer?
 
         If Obj.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Obj.Select(Function(x) Replace(x.WarehouseNo, "'", "''"))
-            WhereProduct = String.Join("','", st.ToArray)
-            WhereProduct = " IN ('" & WhereProduct & "')"
+            Dim WarehouseNos As IEnumerable(Of String) = Obj.Select(Function(x) Replace(x.WarehouseNo, "'", "''"))
+            WhereWarehouse = String.Join("','", WarehouseNos.ToArray)
+            WhereWarehouse = " IN ('" & WhereWarehouse & "')"
         Else
             Return New DataTable
         End If
 
-        WhereProduct2 = " WHERE " & DbTable.WarehouseTransfer & "." & DbColumns.ToWarehouseNo & WhereProduct
+        WhereWarehouse2 = " WHERE " & DbTable.WarehouseTransfer & "." & DbColumns.ToWarehouseNo & WhereWarehouse
         If FromDate.HasValue Then
-            StrSQL2 = WhereProduct2 + " AND " & DbColumns.WarehouseTransferDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) &
+            StrSQL2 = WhereWarehouse2 + " AND " & DbColumns.WarehouseTransferDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) &
                       "' AND " & DbColumns.WarehouseTransferDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         Else
-            StrSQL2 = WhereProduct2
+            StrSQL2 = WhereWarehouse2
         End If
 
-        SQL = CrossJoinCompanyProfile(146, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseTransferDetailView, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -44,27 +44,27 @@ Partial Public Class Query
         Dim Where As String = ""
         Dim SQL As String
         Dim StrSQL2 As String
-        Dim WhereProduct As String
-        Dim WhereProduct2 As String
+        Dim WhereWarehouse As String
+        Dim WhereWarehouse2 As String
         Dim SQLGroupBy As Integer?
 
         If Obj.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Obj.Select(Function(x) Replace(x.WarehouseNo, "'", "''"))
-            WhereProduct = String.Join("','", st.ToArray)
-            WhereProduct = " IN ('" & WhereProduct & "')"
+            Dim WarehouseNos As IEnumerable(Of String) = Obj.Select(Function(x) Replace(x.WarehouseNo, "'", "''"))
+            WhereWarehouse = String.Join("','", WarehouseNos.ToArray)
+            WhereWarehouse = " IN ('" & WhereWarehouse & "')"
         Else
             Return New DataTable
         End If
 
-        WhereProduct2 = " WHERE " & DbTable.WarehouseTransfer & "." & DbColumns.FromWarehouseNo & WhereProduct
+        WhereWarehouse2 = " WHERE " & DbTable.WarehouseTransfer & "." & DbColumns.FromWarehouseNo & WhereWarehouse
         If FromDate.HasValue Then
-            StrSQL2 = WhereProduct2 + " AND " & DbColumns.WarehouseTransferDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) &
+            StrSQL2 = WhereWarehouse2 + " AND " & DbColumns.WarehouseTransferDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) &
                       "' AND " & DbColumns.WarehouseTransferDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         Else
-            StrSQL2 = WhereProduct2
+            StrSQL2 = WhereWarehouse2
         End If
 
-        SQL = CrossJoinCompanyProfile(146, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseTransferDetailView, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -79,8 +79,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Obj.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Obj.Select(Function(x) Replace(x.ProductNo, "'", "''"))
-            WhereProduct = String.Join("','", st.ToArray)
+            Dim ProductNos As IEnumerable(Of String) = Obj.Select(Function(x) Replace(x.ProductNo, "'", "''"))
+            WhereProduct = String.Join("','", ProductNos.ToArray)
             WhereProduct = " IN ('" & WhereProduct & "')"
         Else
             Return New DataTable
@@ -94,7 +94,7 @@ Partial Public Class Query
             StrSQL2 = WhereProduct2
         End If
 
-        SQL = CrossJoinCompanyProfile(111, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseTransferSNView, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -109,8 +109,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Customer.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
-            WhereCustomer = String.Join("','", st.ToArray)
+            Dim CustomerNos As IEnumerable(Of String) = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
+            WhereCustomer = String.Join("','", CustomerNos.ToArray)
             WhereCustomer = " IN ('" & WhereCustomer & "')"
         Else
             Return New DataTable
@@ -124,7 +124,7 @@ Partial Public Class Query
             StrSQL2 = WhereCustomer2
         End If
 
-        SQL = CrossJoinCompanyProfile(22, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesReturnInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -139,8 +139,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Supplier.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
-            WhereSupplier = String.Join("','", st.ToArray)
+            Dim SupplierNos As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
+            WhereSupplier = String.Join("','", SupplierNos.ToArray)
             WhereSupplier = " IN ('" & WhereSupplier & "')"
         Else
             Return New DataTable
@@ -154,7 +154,7 @@ Partial Public Class Query
             StrSQL2 = WhereSupplier2
         End If
 
-        SQL = CrossJoinCompanyProfile(21, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseReturnInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -169,8 +169,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Supplier.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
-            WhereSupplier = String.Join("','", st.ToArray)
+            Dim SupplierNos As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
+            WhereSupplier = String.Join("','", SupplierNos.ToArray)
             WhereSupplier = " IN ('" & WhereSupplier & "')"
         Else
             Return New DataTable
@@ -184,7 +184,7 @@ Partial Public Class Query
             StrSQL2 = WhereSupplier2
         End If
 
-        SQL = CrossJoinCompanyProfile(48, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseReturnDetailInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -241,7 +241,7 @@ Partial Public Class Query
             StrSQL2 = StrFirstWhere
         End If
 
-        SQL = CrossJoinCompanyProfile(48, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseReturnDetailInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -301,7 +301,7 @@ Partial Public Class Query
         StrSQL2 = PutAndOrWhere(StrSQL2, " ( " & DbTable.PurchaseReturnDetailCombination & "." & DbColumns.Qty & " > 0 OR " & DbTable.PurchaseReturnDetailCombination & "." & DbColumns.Qty & " IS NULL )")
 
 
-        SQL = CrossJoinCompanyProfile(48, "", SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseReturnDetailInherit, "", SQLGroupBy)
 
         SQL = JoinCombination(EnumSelectInheritType.PurchaseReturnDetailInherit, SQL, StrSQL2, True)
         Return Fill(CommandType.Text, SQL, Nothing, True)
@@ -318,8 +318,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Supplier.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
-            WhereSupplier = String.Join("','", st.ToArray)
+            Dim SupplierNos As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
+            WhereSupplier = String.Join("','", SupplierNos.ToArray)
             WhereSupplier = " IN ('" & WhereSupplier & "')"
         Else
             Return New DataTable
@@ -335,7 +335,7 @@ Partial Public Class Query
 
         StrSQL2 = StrSQL2 & " AND " & DbTable.PurchaseReturnDetail & "." & DbColumns.IsClosed & "=0"
 
-        SQL = CrossJoinCompanyProfile(48, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseReturnDetailInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -350,8 +350,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Customer.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
-            WhereCustomer = String.Join("','", st.ToArray)
+            Dim CustomerNos As IEnumerable(Of String) = Customer.Select(Function(x) Replace(x.CustomerNo, "'", "''"))
+            WhereCustomer = String.Join("','", CustomerNos.ToArray)
             WhereCustomer = " IN ('" & WhereCustomer & "')"
         Else
             Return New DataTable
@@ -364,7 +364,7 @@ Partial Public Class Query
             StrSQL2 = WhereCustomer2
         End If
 
-        SQL = CrossJoinCompanyProfile(18, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.CustomerDownPaymentInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -379,8 +379,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Supplier.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
-            Wheresupplier = String.Join("','", st.ToArray)
+            Dim SupplierNos As IEnumerable(Of String) = Supplier.Select(Function(x) Replace(x.SupplierNo, "'", "''"))
+            Wheresupplier = String.Join("','", SupplierNos.ToArray)
             Wheresupplier = " IN ('" & Wheresupplier & "')"
         Else
             Return New DataTable
@@ -393,7 +393,7 @@ Partial Public Class Query
             StrSQL2 = WhereSupplier2
         End If
 
-        SQL = CrossJoinCompanyProfile(17, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.SupplierDownPaymentInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -412,7 +412,7 @@ Partial Public Class Query
         End If
         Dim SQLGroupBy As Integer?
 
-        SQL = CrossJoinCompanyProfile(8, Where, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, Where, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
 
@@ -428,8 +428,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Salesman.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Salesman.Select(Function(x) Replace(x.SalesmanNo, "'", "''"))
-            WhereSales = String.Join("','", st.ToArray)
+            Dim SalesmanNos As IEnumerable(Of String) = Salesman.Select(Function(x) Replace(x.SalesmanNo, "'", "''"))
+            WhereSales = String.Join("','", SalesmanNos.ToArray)
             WhereSales = " IN ('" & WhereSales & "')"
         Else
             Return New DataTable
@@ -443,7 +443,7 @@ Partial Public Class Query
             StrSQL2 = WhereSales2
         End If
 
-        SQL = CrossJoinCompanyProfile(8, StrSQL2, SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, StrSQL2, SQLGroupBy)
 
         Return Fill(CommandType.Text, SQL, Nothing, True)
     End Function
@@ -460,8 +460,8 @@ Partial Public Class Query
         Dim SQLGroupBy As Integer?
 
         If Salesman.Count > 0 Then
-            Dim st As IEnumerable(Of String) = Salesman.Select(Function(x) Replace(x.SalesTeamNo, "'", "''"))
-            WhereSales = String.Join("','", st.ToArray)
+            Dim SalesTeamNos As IEnumerable(Of String) = Salesman.Select(Function(x) Replace(x.SalesTeamNo, "'", "''"))
+            WhereSales = String.Join("','", SalesTeamNos.ToArray)
             WhereSales = " IN ('" & WhereSales & "')"
         Else
             Return New DataTable
@@ -475,7 +475,7 @@ Partial Public Class Query
             StrSQL2 = WhereSales2
         End If
 
-        SQL = CrossJoinCompanyProfile(101, "", SQLGroupBy)
+        SQL = CrossJoinCompanyProfile(EnumSelectInheritType.PenjualanBySalesTeam, "", SQLGroupBy)
         startsearch = InStr(SQL, "Group By", CompareMethod.Text)
         SQL = SQL.Insert(startsearch - 1, StrSQL2)
         Return Fill(CommandType.Text, SQL, Nothing, True)

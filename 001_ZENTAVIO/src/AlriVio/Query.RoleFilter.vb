@@ -53,13 +53,13 @@ Partial Public Class Query
         If Not IsNothing(Result) Then
             Result = FirstWhere
         End If
-        If LoginRole.FilterSupplierMethodNo <> 1 Then
+        If LoginRole.FilterSupplierMethodNo <> EnumFilterMethods.NoFilter Then
             If Result <> "" Then
                 Result += " AND "
             End If
-            If LoginRole.FilterSupplierMethodNo = 2 Then
+            If LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Result += SupplierIn
-            ElseIf LoginRole.FilterSupplierMethodNo = 3 Then
+            ElseIf LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Result += DbTable.Supplier + "." + SupplierTypeIn
             End If
         End If
@@ -71,13 +71,13 @@ Partial Public Class Query
         If Not IsNothing(Result) Then
             Result = FirstWhere
         End If
-        If LoginRole.FilterCustomerMethodNo <> 1 Then
+        If LoginRole.FilterCustomerMethodNo <> EnumFilterMethods.NoFilter Then
             If Result <> "" Then
                 Result += " AND "
             End If
-            If LoginRole.FilterCustomerMethodNo = 2 Then
+            If LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Result += CustomerIn
-            ElseIf LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Result += DbTable.Customer + "." + CustomerTypeIn
             End If
         End If
@@ -86,11 +86,11 @@ Partial Public Class Query
     
     Public Function FilterDataBranch(ByVal TableName As String) As String
         Dim QueryCondition As String = ""
-        If LoginRole.FilterJVMethodNo = 1 Then
+        If LoginRole.FilterJVMethodNo = EnumFilterJVMethod.Defaults Then
             QueryCondition = ""
-        ElseIf LoginRole.FilterJVMethodNo = 2 Then
+        ElseIf LoginRole.FilterJVMethodNo = EnumFilterJVMethod.CreatedBy Then
             QueryCondition = " Where " + TableName + "." + DbColumns.CreatedBy + " ='" + Replace(LoginUser.UserName, "'", "''") + "'"
-        ElseIf LoginRole.FilterJVMethodNo = 3 Then
+        ElseIf LoginRole.FilterJVMethodNo = EnumFilterJVMethod.Branch Then
             
             If TableName.ToUpper = DbTable.JournalVoucher.ToUpper Then
                 If _JVBranchIn.Trim <> "" Then
@@ -119,15 +119,15 @@ Partial Public Class Query
     
     Public Function FilterSales() As String
         Dim QueryCondition As String = ""
-        If LoginRole.FilterSalesMethodNo = 1 Then
-            If LoginRole.FilterCustomerMethodNo = 2 Then
+        If LoginRole.FilterSalesMethodNo = EnumFilterSalesMethod.Defaults Then
+            If LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 QueryCondition = " where " + CustomerIn
-            ElseIf LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 QueryCondition = " where " + CustomerTypeIn
             End If
-        ElseIf LoginRole.FilterSalesMethodNo = 2 Then
+        ElseIf LoginRole.FilterSalesMethodNo = EnumFilterSalesMethod.CreatedBy Then
             QueryCondition = " Where " + DbTable.Sales + "." + DbColumns.CreatedBy + " ='" + Replace(LoginUser.UserName, "'", "''") + "'"
-        ElseIf LoginRole.FilterSalesMethodNo = 3 Then
+        ElseIf LoginRole.FilterSalesMethodNo = EnumFilterSalesMethod.Branch Then
             If _BranchIn.Trim <> "" Then
                 QueryCondition = " Where " + _SalesBranchIn
             Else
@@ -145,7 +145,7 @@ Partial Public Class Query
                                         + DbColumns.JournalDate + "<='" + UntilDate.Value.ToString("yyyy-MM-dd") + "'")
         End If
         WhereClause += " ORDER BY " & DbColumns.JournalDate & " desc"
-        Return SelectInherit(30, WhereClause, False)
+        Return SelectInherit(EnumSelectInheritType.JournalVoucherInherit, WhereClause, False)
     End Function
     
     Public Function SelectOtherPayment(ByVal FromDate As Date?, ByVal UntilDate As Date?) As DataTable
@@ -156,7 +156,7 @@ Partial Public Class Query
                                         + DbColumns.PaymentDate + "<='" + UntilDate.Value.ToString("yyyy-MM-dd") + "'")
         End If
         WhereClause += " ORDER BY " & DbColumns.PaymentDate & " desc"
-        Return SelectInherit(13, WhereClause, False)
+        Return SelectInherit(EnumSelectInheritType.OtherPaymentInherit, WhereClause, False)
     End Function
     
     Public Function SelectOtherDeposit(ByVal FromDate As Date?, ByVal UntilDate As Date?) As DataTable
@@ -167,7 +167,7 @@ Partial Public Class Query
                                         + DbColumns.DepositDate + "<='" + UntilDate.Value.ToString("yyyy-MM-dd") + "'")
         End If
         WhereClause += " ORDER BY " & DbColumns.DepositDate & " desc"
-        Return SelectInherit(14, WhereClause, False)
+        Return SelectInherit(EnumSelectInheritType.OtherDepositInherit, WhereClause, False)
     End Function
     
     Public Function SelectSales(ByVal FromDate As Date?, ByVal UntilDate As Date?, ByVal MustPayValueCondition As String) As DataTable
@@ -181,7 +181,7 @@ Partial Public Class Query
             WhereClause = PutAndOrWhere(WhereClause, DbColumns.MustPay + MustPayValueCondition)
         End If
         WhereClause += " ORDER BY " & DbColumns.SalesDate & " desc"
-        Return SelectInherit(8, WhereClause, False)
+        Return SelectInherit(EnumSelectInheritType.SalesInherit, WhereClause, False)
     End Function
     
     Public Function GetIdentityNo() As Long
@@ -232,8 +232,7 @@ Partial Public Class Query
         If NumberNo Is DBNull.Value Then
             Return 1
         Else
-            Dim IntNo = CInt(NumberNo) + 1
-            Return IntNo
+            Return CInt(NumberNo) + 1
         End If
     End Function
     

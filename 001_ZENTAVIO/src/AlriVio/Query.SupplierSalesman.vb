@@ -236,12 +236,12 @@ Partial Public Class Query
                     End If
                 End If
                 'check contact
-                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(NewSupplier.SupplierNo, "'", "''") & "' AND " & DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & 3, -1, "")
+                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(NewSupplier.SupplierNo, "'", "''") & "' AND " & DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Supplier, -1, "")
                 If Contact.Count = 0 Then
                     Dim NewContact = New Contact
                     NewContact.ContactName = NewSupplier.SupplierName
                     NewContact.ContactNo = GenerateNo(DbTable.Contacts, DbColumns.ContactNo)
-                    NewContact.ContactSourceNo = 3
+                    NewContact.ContactSourceNo = EnumContactSource.Supplier
                     NewContact.FileName = Nothing
                     NewContact.IsDefault = True
                     NewContact.PhoneNumber = NewSupplier.HP
@@ -335,9 +335,9 @@ Partial Public Class Query
             If IsCommit Then
                 ' The contacts are read first so their numbers can be used to clear the contact
                 ' groups. Contacts and groups are only removed when IsCommit is True.
-                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(EditedSupplier.SupplierNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & 3, -1, "")
+                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(EditedSupplier.SupplierNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Supplier, -1, "")
                 If Contact.Count > 0 Then
-                    AddDeleteQuery(DbTable.Contacts, DbColumns.RefNo & "='" & Replace(EditedSupplier.SupplierNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & 3)
+                    AddDeleteQuery(DbTable.Contacts, DbColumns.RefNo & "='" & Replace(EditedSupplier.SupplierNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Supplier)
                     Dim ContactNo As String = ""
                     Dim ContactNos As IEnumerable(Of String) = Contact.Select(Function(x) x.ContactNo)
                     ContactNo = String.Join(",", ContactNos.ToArray)
@@ -408,12 +408,12 @@ Partial Public Class Query
                     End If
                 End If
                 'check contact
-                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(NewSalesman.SalesmanNo, "'", "''") & "' AND " & DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & 4, -1, "")
+                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(NewSalesman.SalesmanNo, "'", "''") & "' AND " & DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Salesman, -1, "")
                 If Contact.Count = 0 Then
                     Dim NewContact = New Contact
                     NewContact.ContactName = NewSalesman.SalesmanName
                     NewContact.ContactNo = GenerateNo(DbTable.Contacts, DbColumns.ContactNo)
-                    NewContact.ContactSourceNo = 4
+                    NewContact.ContactSourceNo = EnumContactSource.Salesman
                     NewContact.FileName = Nothing
                     NewContact.IsDefault = True
                     NewContact.PhoneNumber = NewSalesman.HP
@@ -493,9 +493,9 @@ Partial Public Class Query
             End If
             AddDeleteTransactionObject(EditedSalesman)
             If IsCommit Then
-                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(EditedSalesman.SalesmanNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & 4, -1, "")
+                Dim Contact = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(EditedSalesman.SalesmanNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Salesman, -1, "")
                 If Contact.Count > 0 Then
-                    AddDeleteQuery(DbTable.Contacts, DbColumns.RefNo & "='" & Replace(EditedSalesman.SalesmanNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & 4)
+                    AddDeleteQuery(DbTable.Contacts, DbColumns.RefNo & "='" & Replace(EditedSalesman.SalesmanNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Salesman)
                     Dim ContactNo As String = ""
                     Dim ContactNos As IEnumerable(Of String) = Contact.Select(Function(x) x.ContactNo)
                     ContactNo = String.Join(",", ContactNos.ToArray)

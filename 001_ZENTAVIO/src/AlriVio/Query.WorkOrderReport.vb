@@ -35,7 +35,7 @@ Partial Public Class Query
 
         where &= " ORDER BY " & DbColumns.SalesOrderNo
 
-        Dim strSQL = CrossJoinCompanyProfile(156, where, Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesOrderDetailView, where, Nothing)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
         Return dt
@@ -60,7 +60,7 @@ Partial Public Class Query
 
         where &= " ORDER BY " & DbColumns.ProductNo
 
-        Dim strSQL = CrossJoinCompanyProfile(24, where, Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductSerialNumberInherit, where, Nothing)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
         Return dt
@@ -85,7 +85,7 @@ Partial Public Class Query
 
         where &= " ORDER BY " & DbColumns.ProductNo
 
-        Dim strSQL = CrossJoinCompanyProfile(184, where, Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.SalesPriceLevelInherit, where, Nothing)
 
         Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
         Return dt
@@ -108,10 +108,9 @@ Partial Public Class Query
         Dim where As String = " WHERE " & DbTable.ProductDetail & "." & DbColumns.ProductNo & additional
         where &= " ORDER BY " & DbColumns.ProductName
 
-        Dim strSQL = CrossJoinCompanyProfile(80, where, Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductDetailInherit, where, Nothing)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateWorkOrderDetailbyWarehouseReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal warehouse As List(Of Warehouse)) As DataTable
@@ -134,14 +133,13 @@ Partial Public Class Query
             where1 &= ""
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(116, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderInherit, "", Nothing)
 
         Dim insertPosition = InStr(strSQL, ")") - 1
 
         strSQL = strSQL.Insert(insertPosition, where1)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateWorkOrderDetailbyProductReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal Product As List(Of Product)) As DataTable
@@ -165,12 +163,11 @@ Partial Public Class Query
             where1 &= ""
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(116, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderInherit, "", Nothing)
         Dim insertPosition = InStr(strSQL, ")") - 1
 
         strSQL = strSQL.Insert(insertPosition, where1)
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateWorkOrderbyDepartmentReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal ProductionDepartment As List(Of ProductionDepartment)) As DataTable
@@ -195,9 +192,8 @@ Partial Public Class Query
 
         where1 &= " ORDER BY " & DbTable.ProductionDepartment & "." & DbColumns.ProductionDepartmentNo & "," & DbTable.WorkOrder & "." & DbColumns.WorkOrderNo
 
-        Dim strSQL = CrossJoinCompanyProfile(119, where1, Nothing)
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderView, where1, Nothing)
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateWorkOrderbyStatusReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal WorkOrderStatus As List(Of WorkOrderStatus)) As DataTable
@@ -222,9 +218,8 @@ Partial Public Class Query
 
         where1 &= " ORDER BY " & DbTable.WorkOrderStatus & "." & DbColumns.WorkOrderStatusNo & "," & DbTable.WorkOrder & "." & DbColumns.WorkOrderNo
 
-        Dim strSQL = CrossJoinCompanyProfile(119, where1, Nothing)
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WorkOrderView, where1, Nothing)
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateWIPbyWorkOrderDetailReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal WorkOrderDetail As List(Of WorkOrderDetail)) As DataTable
@@ -247,11 +242,10 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(126, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.WIPView, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateProductAndMaterialStatusReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal Product As List(Of Product)) As DataTable
@@ -279,11 +273,10 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(134, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductAndMaterialStatus, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2).Replace("@where3", where4)
         strSQL = strSQL & where3
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateProductAndMaterialStatusReport(ByVal FromDate As Date?, ByVal ToDate As Date?, Optional ByVal Where As String = "") As DataTable
@@ -302,11 +295,10 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(134, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductAndMaterialStatus, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2).Replace("@where3", where4)
         strSQL = strSQL & additionalWhere
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateReleaseAndResultbyWorkOrderReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal WorkOrder As List(Of WorkOrder)) As DataTable
@@ -330,11 +322,10 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(133, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ReleaseAndResultbyWorkOrderReport, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateReleaseAndResultbyWorkOrderReport(ByVal FromDate As Date?, ByVal ToDate As Date?, Optional ByVal Where As String = "") As DataTable
@@ -346,11 +337,10 @@ Partial Public Class Query
             where2 = PutAndOrWhere(where2, " cast(" & DbColumns.ReleaseDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.ReleaseDate & " as date)")
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(133, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ReleaseAndResultbyWorkOrderReport, "", Nothing)
         strSQL = strSQL.Replace("@where1", where1).Replace("@where2", where2)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateStandardAndActualCostReport(ByVal FromDate As Date?, ByVal ToDate As Date?, ByVal WorkOrderDetail As List(Of WorkOrderDetail)) As DataTable
@@ -372,11 +362,10 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(132, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.StandardAndActualCostView, "", Nothing)
         strSQL = strSQL.Replace("@where", where)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateStandardAndActualCostReport(ByVal FromDate As Date?, ByVal ToDate As Date?, Optional ByVal Where As String = "") As DataTable
@@ -388,11 +377,10 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(132, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.StandardAndActualCostView, "", Nothing)
         strSQL = strSQL.Replace("@where", additionalWhere)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 
     Public Function CreateProductionRequestScheduleReport(ByVal FromDate As Date?, ByVal ToDate As Date?) As DataTable
@@ -404,11 +392,10 @@ Partial Public Class Query
 
         End If
 
-        Dim strSQL = CrossJoinCompanyProfile(131, "", Nothing)
+        Dim strSQL = CrossJoinCompanyProfile(EnumSelectInheritType.ProductionRequestSchedule, "", Nothing)
         strSQL = strSQL.Replace("@where", where)
 
-        Dim dt As DataTable = Fill(CommandType.Text, strSQL, Nothing, True)
-        Return dt
+        Return Fill(CommandType.Text, strSQL, Nothing, True)
     End Function
 End Class
 
