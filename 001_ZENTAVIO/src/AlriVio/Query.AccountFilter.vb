@@ -11,13 +11,13 @@ Partial Public Class Query
 #End Region
     Public Function ReplaceAccountIn(Optional ByVal Where As String = "") As String
         Dim SqlSentence = Where
-        If LoginRole.FilterAccountMethodNo <> 1 Then
+        If LoginRole.FilterAccountMethodNo <> EnumFilterAccountMethods.NoFilter Then
             If Where.Trim <> "" Then
                 SqlSentence += " AND "
             End If
             ' With both lists empty, method 4 gives "(AccountNo = '' AND AccountTypeNo = '')", so
             ' the group stays closed.
-            If LoginRole.FilterAccountMethodNo = 4 Then
+            If LoginRole.FilterAccountMethodNo = EnumFilterAccountMethods.FilterByBoth Then
                 If AccountIn <> "" Then
                     SqlSentence += " (" + AccountIn
                 Else
@@ -30,13 +30,13 @@ Partial Public Class Query
                 Else
                     SqlSentence += If(AccountIn <> "", ")", " AND " + DbTable.Account + "." + DbColumns.AccountTypeNo + " = '')")
                 End If
-            ElseIf LoginRole.FilterAccountMethodNo = 2 Then
+            ElseIf LoginRole.FilterAccountMethodNo = EnumFilterAccountMethods.FilterByDetails Then
                 If AccountIn <> "" Then
                     SqlSentence += AccountIn
                 Else
                     SqlSentence += DbTable.Account + "." + DbColumns.AccountNo + " = ''"
                 End If
-            ElseIf LoginRole.FilterAccountMethodNo = 3 Then
+            ElseIf LoginRole.FilterAccountMethodNo = EnumFilterAccountMethods.FilterByType Then
                 If AccountTypeIn <> "" Then
                     SqlSentence += AccountTypeIn
                 Else

@@ -90,7 +90,7 @@ Partial Public Class Query
                 _db.CommandTimeout = _TimeOut
 
                 'Get last price from Invoice
-                If Product.ProductTypeNo = 1 Then
+                If Product.ProductTypeNo = EnumProductType.Inventory Then
                     ' Only AVG, FIFO and LIFO are read. Any other method leaves 0. FIFO and LIFO
                     ' share one cost table.
                     If _COGSMethod = EnumCOGSMethod.AVG Then

@@ -46,7 +46,7 @@ Partial Public Class Query
                     ' Only products with ProductTypeNo 1 change warehouse and product quantities
                     ' or COGS here; other types keep only the serial-number and combination
                     ' reversals below.
-                    If mProduct.ProductTypeNo = 1 Then
+                    If mProduct.ProductTypeNo = EnumProductType.Inventory Then
                         UpdateWarehouseItem(mDet.ProductNo, mDet.WarehouseNo, -mDet.TotalQty, 0, 0, 0, 0, 0, 0, 0)
                         UpdateProductQty(mDet.ProductNo, -mDet.TotalQty, 0, 0, 0, 0, 0, 0, 0, Nothing, Nothing)
                         ' COGS entries are removed only under the perpetual transaction type; with
@@ -99,13 +99,13 @@ Partial Public Class Query
                         ' repeat if several details share one transfer, so its status update can
                         ' run more than once.
                         mListItemTraksferOutNo.Add(mDet.ItemTransferOutNo)
-                        If mProduct.ProductTypeNo = 1 Then
+                        If mProduct.ProductTypeNo = EnumProductType.Inventory Then
                             UpdateProductQty(mDet.ProductNo, mDet.TotalQty, 0, 0, mDet.TotalQty, 0, 0, 0, 0, Nothing, Nothing)
                             AddIncrementUpdate(DbTable.ItemTransferOutDetail, DbColumns.QtyReceived, DbColumns.ItemTransferOutDetailNo, mDet.ItemTransferOutDetaillNo, -mDet.TotalQty)
                         End If
 
                     Else
-                        If mProduct.ProductTypeNo = 1 Then
+                        If mProduct.ProductTypeNo = EnumProductType.Inventory Then
                             UpdateWarehouseItem(mDet.ProductNo, mDet.WarehouseNo, mDet.TotalQty, 0, 0, 0, 0, 0, 0, 0)
                             UpdateProductQty(mDet.ProductNo, mDet.TotalQty, 0, 0, 0, 0, 0, 0, 0, Nothing, Nothing)
                             If _TransactionType = Query.TransactionTypes.Perpetual And IsCommit Then

@@ -169,7 +169,7 @@ Partial Public Class Query
 							End If
 						End If
 
-					ElseIf .SourceNo = 20 Then
+					ElseIf .SourceNo = EnumSource.Production Then
 
 						'HPP bahan jadi
 						'Harga berdasarkan average perlu ditrack karena akan mempengaruhi komponen biaya bahan jadi
@@ -187,7 +187,7 @@ Partial Public Class Query
 							End If
 						End If
 
-					ElseIf .SourceNo = 21 Then
+					ElseIf .SourceNo = EnumSource.MaterialRelease Then
 						Dim mr = SelectObject(Of MaterialRelease)(DbColumns.MaterialReleaseNo, .RefNo, "")
 
 						If Not _UseStoreProcedure Then
@@ -202,7 +202,7 @@ Partial Public Class Query
 							MrList.Add(New RefProcess With {.RefNo = lstCogs(n).RefNo, .RefObject = lstCogs(n), .SourceNo = lstCogs(n).SourceNo})
 						End If
 
-					ElseIf .SourceNo = 22 Then
+					ElseIf .SourceNo = EnumSource.MaterialResult Then
 						Dim mr = SelectObject(Of MaterialResult)(DbColumns.MaterialResultNo, .RefNo, "")
 						Dim lstMr = (From item In MrList
 								Where item.SourceNo = lstCogs(n).SourceNo AndAlso CInt(item.RefNo) = .RefNo).ToList

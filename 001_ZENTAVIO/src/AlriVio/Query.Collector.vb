@@ -38,7 +38,7 @@ Partial Public Class Query
                 ' Finds the collector's own default contact: RefNo equal to CollectorNo, IsDefault
                 ' set and ContactSourceNo 5. Doubling single quotes keeps the value inside the SQL
                 ' literal, so a number of O'B becomes 'O''B'.
-                Dim CollectorContact As List(Of Contact) = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(NewCollector.CollectorNo, "'", "''") & "' AND " & DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & 5)
+                Dim CollectorContact As List(Of Contact) = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(NewCollector.CollectorNo, "'", "''") & "' AND " & DbColumns.IsDefault & "=1 AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Collector)
                 ' No default contact yet means one is created with a freshly generated number.
                 ' Otherwise only the first match is updated and any further matches are left
                 ' unchanged.
@@ -46,7 +46,7 @@ Partial Public Class Query
                     Dim NewContact As New Contact
                     NewContact.ContactName = NewCollector.CollectorName
                     NewContact.ContactNo = GenerateNo(DbTable.Contacts, DbColumns.ContactNo)
-                    NewContact.ContactSourceNo = 5
+                    NewContact.ContactSourceNo = EnumContactSource.Collector
                     NewContact.FileName = Nothing
                     NewContact.IsDefault = True
                     NewContact.PhoneNumber = NewCollector.HP
@@ -100,9 +100,9 @@ Partial Public Class Query
             If IsCommit Then
                 ' Unlike the lookup in SaveCollector, this one ignores IsDefault, so every
                 ' source-5 contact tied to the collector is removed.
-                Dim CollectorContacts As List(Of Contact) = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(EditedCollector.CollectorNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & 5)
+                Dim CollectorContacts As List(Of Contact) = SelectTable(Of Contact)(DbColumns.RefNo & "='" & Replace(EditedCollector.CollectorNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Collector)
                 If CollectorContacts.Count > 0 Then
-                    AddDeleteQuery(DbTable.Contacts, DbColumns.RefNo & "='" & Replace(EditedCollector.CollectorNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & 5)
+                    AddDeleteQuery(DbTable.Contacts, DbColumns.RefNo & "='" & Replace(EditedCollector.CollectorNo, "'", "''") & "' AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Collector)
                     Dim ContactNo As String = ""
                     Dim ListContactNo As IEnumerable(Of String) = CollectorContacts.Select(Function(contactItem) contactItem.ContactNo.ToString)
                     ' ContactNo values are joined without quotes. Contacts 12 and 15 give "

@@ -201,7 +201,7 @@ Partial Public Class Query
                 Contact = New Contact
                 Contact.ContactName = newCustomer.CustomerName
                 Contact.ContactNo = GenerateNo(DbTable.Contacts, DbColumns.ContactNo)
-                Contact.ContactSourceNo = 2
+                Contact.ContactSourceNo = EnumContactSource.Customer
                 Contact.FileName = Nothing
                 Contact.IsDefault = True
                 Contact.PhoneNumber = newCustomer.HP

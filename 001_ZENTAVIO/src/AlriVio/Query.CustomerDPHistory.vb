@@ -25,7 +25,7 @@ Partial Public Class Query
                                      Select A).ToList
                     Dim SourceName As String = ""
                     Dim SelectedSource As IEnumerable(Of Source) = From A In SourceList
-                                     Where A.SourceNo = 11
+                                     Where A.SourceNo = EnumSource.CustomerPayment
                                      Select A
                     If SelectedSource.Count > 0 Then
                         SourceName = SelectedSource.ToList(0).SourceName
@@ -46,7 +46,7 @@ Partial Public Class Query
                                  .DPUsed = CDP.DPUsed}).ToList
 
                     SelectedSource = From A In SourceList
-                                     Where A.SourceNo = 4
+                                     Where A.SourceNo = EnumSource.Sales
                                      Select A
                     If SelectedSource.Count > 0 Then
                         ' The customer-payment query was already run with ToList, so reassigning

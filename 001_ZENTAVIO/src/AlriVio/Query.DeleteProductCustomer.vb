@@ -39,28 +39,28 @@ Namespace AlriVio
                     For Each itm In EditedProduct
                         ' Only type numbers 1, 2, 3 and 6 map to a module here. Items of any other
                         ' type pass without a check.
-                        If itm.ProductTypeNo = 1 Then
+                        If itm.ProductTypeNo = EnumProductType.Inventory Then
 
                             IsAuthorized = CheckDeleteAuthorization(ModuleItemTypes.Persediaan, LoginEmployee)
                             If Not IsAuthorized Then
                                 DeleteProductWithSP = False
                                 Exit Function
                             End If
-                        ElseIf itm.ProductTypeNo = 2 Then
+                        ElseIf itm.ProductTypeNo = EnumProductType.NonInventory Then
 
                             IsAuthorized = CheckDeleteAuthorization(ModuleItemTypes.NonPersediaan, LoginEmployee)
                             If Not IsAuthorized Then
                                 DeleteProductWithSP = False
                                 Exit Function
                             End If
-                        ElseIf itm.ProductTypeNo = 3 Then
+                        ElseIf itm.ProductTypeNo = EnumProductType.Service Then
 
                             IsAuthorized = CheckDeleteAuthorization(ModuleItemTypes.Jasa, LoginEmployee)
                             If Not IsAuthorized Then
                                 DeleteProductWithSP = False
                                 Exit Function
                             End If
-                        ElseIf itm.ProductTypeNo = 6 Then
+                        ElseIf itm.ProductTypeNo = EnumProductType.Group Then
                             IsAuthorized = CheckDeleteAuthorization(ModuleItemTypes.ProductGroup, LoginEmployee)
                             If Not IsAuthorized Then
                                 DeleteProductWithSP = False

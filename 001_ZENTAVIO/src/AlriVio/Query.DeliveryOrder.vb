@@ -222,16 +222,16 @@ Namespace AlriVio
                     ' one, the SO warehouse is passed as well. Product types other than 1 and 6
                     ' move no stock here.
                     If SalesOrderDetail Is Nothing Then
-                        If Product.ProductTypeNo = 1 Then
+                        If Product.ProductTypeNo = EnumProductType.Inventory Then
                             UpdateMasterQty(Nothing, DODetail.WarehouseNo, DODetail.ProductNo, DODetail.TotalQty, EnumSource.DeliveryOrder)
-                        ElseIf Product.ProductTypeNo = 6 Then
+                        ElseIf Product.ProductTypeNo = EnumProductType.Group Then
                             UpdateProductQty(DODetail.ProductNo, 0, 0, DODetail.TotalQty, 0, 0, 0, 0, 0)
                             UpdateWarehouseItem(DODetail.ProductNo, DODetail.WarehouseNo, 0, 0, DODetail.TotalQty, 0, 0, 0, 0, 0)
                         End If
                     Else
-                        If Product.ProductTypeNo = 1 Then
+                        If Product.ProductTypeNo = EnumProductType.Inventory Then
                             UpdateMasterQty(SalesOrderDetail.WarehouseNo, DODetail.WarehouseNo, DODetail.ProductNo, DODetail.TotalQty, EnumSource.DeliveryOrder)
-                        ElseIf Product.ProductTypeNo = 6 Then
+                        ElseIf Product.ProductTypeNo = EnumProductType.Group Then
                             UpdateProductQty(DODetail.ProductNo, 0, 0, DODetail.TotalQty, 0, 0, 0, -DODetail.TotalQty, 0)
                             UpdateWarehouseItem(DODetail.ProductNo, DODetail.WarehouseNo, 0, 0, DODetail.TotalQty, 0, 0, 0, 0, -DODetail.TotalQty)
                         End If

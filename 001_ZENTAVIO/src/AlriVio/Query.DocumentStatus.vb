@@ -73,13 +73,13 @@ Partial Public Class Query
         Dim RecordCount = SelectRecord("Count", DbTable.WorkOrderDetail & _NOLOCK, "*", DbColumns.WorkOrderNo, No)
         Dim ClosedCount = SelectRecord("Count", DbTable.WorkOrderDetail & _NOLOCK, "*", DbColumns.WorkOrderNo & "='" & Replace(No, "'", "''") & "' AND " & DbColumns.IsClosed & "=1")
         If ClosedCount = RecordCount Then
-            WO.WorkOrderStatusNo = 3
+            WO.WorkOrderStatusNo = WOStatus.Closed
         Else
             If ClosedCount = 0 Then
                 Dim MrCount = SelectRecord("Count", DbTable.WorkOrderMaterial, "*", DbColumns.WorkOrderNo & "='" & Replace(No, "'", "''") & "' AND " & DbColumns.QtyTaken & ">=" & DbColumns.TotalQty)
-                If MrCount = 0 Then WO.WorkOrderStatusNo = 1 Else WO.WorkOrderStatusNo = 2
+                If MrCount = 0 Then WO.WorkOrderStatusNo = WOStatus.WaitingList Else WO.WorkOrderStatusNo = WOStatus.OnProgress
             Else
-                WO.WorkOrderStatusNo = 2
+                WO.WorkOrderStatusNo = WOStatus.OnProgress
             End If
         End If
         AddUpdateTransactionObject(WO)

@@ -124,7 +124,7 @@ Namespace AlriVio
 
                 ' A ticket number with no stored row still commits and returns True.
                 If TicketData IsNot Nothing Then
-                    TicketData.TicketStatusNo = 3
+                    TicketData.TicketStatusNo = EnumTicketStatus.Closed
                     TicketData.CloseBy = LoginUser.UserName
                     ' The closing time comes from the server clock, not the client.
                     TicketData.CloseOn = GetServerDateTime()

@@ -30,7 +30,7 @@ Partial Public Class Query
                 Context.CommandTimeout = _TimeOut
 
                 'Product.ProductTypeNo = 1(Jika Inventory/Stock Part)
-                If Product.ProductTypeNo = 1 Then
+                If Product.ProductTypeNo = EnumProductType.Inventory Then
                     'PurchaseDetail Stock
                     If Me._COGSMethod = EnumCOGSMethod.AVG Then
                         ' Only rows with SourceNo 3 count. When two rows share a RefDate, the

@@ -216,7 +216,7 @@ Partial Public Class Query
         If OverLimitStr IsNot Nothing AndAlso OverLimitStr.Trim <> "" Then
             Dim OverLimit As Integer = CType(OverLimitStr, Integer)
 
-            If OverLimit = 1 Then
+            If OverLimit = EnumOverPlavonType.Warning Then
                 'warning
                 Dim arg As New OverLimitWarningEventArgs("")
                 OnOverLimitWarning(Me, arg)
@@ -227,11 +227,11 @@ Partial Public Class Query
                     OnErrorOccured(Me, New ErrorInfo(ErrorNo.RefValueNotFound, "Transaksi sudah melewati batasan maksimum.", ErrorInfo.ErrorType.Critical))
                     Return False
                 End If
-            ElseIf OverLimit = 2 Then
+            ElseIf OverLimit = EnumOverPlavonType.CannotSave Then
                 'batalkan transaksi atau pilih metode pembayaran LUNAS
                 OnErrorOccured(Me, New ErrorInfo(ErrorNo.RefValueNotFound, "Transaksi sudah melewati batasan maksimum.", ErrorInfo.ErrorType.Critical))
                 Return False
-            ElseIf OverLimit = 3 Then
+            ElseIf OverLimit = EnumOverPlavonType.Authorization Then
                 Dim AutorizedName As String = Nothing
 
                 Dim CountAuthor As Integer = 0
@@ -253,7 +253,7 @@ Partial Public Class Query
                         Else
                             InsertLog(EnumActionType.Authorize, CType(obj, Sales).SalesNo, CType(obj, Sales).SalesID, EnumSource.Sales, "Sales", userValidate, Nothing)
 
-                            RoleOverplafon = SelectObject(Of RoleOtherSetting)("SELECT * FROM " & DbTable.RoleOtherSetting & " WHERE " & DbColumns.RoleNo & "=" & userValidate.RoleNo & " AND " & DbColumns.OtherSettingNo & "=" & 2)
+                            RoleOverplafon = SelectObject(Of RoleOtherSetting)("SELECT * FROM " & DbTable.RoleOtherSetting & " WHERE " & DbColumns.RoleNo & "=" & userValidate.RoleNo & " AND " & DbColumns.OtherSettingNo & "=" & EnumOtherSetting.MaxPlafonAuthentication)
                             If RoleOverplafon IsNot Nothing Then
                                 Dim BalanceLimitTo As Decimal
                                 If RoleOverplafon.SettingValue IsNot Nothing AndAlso Not RoleOverplafon.SettingValue.Trim = "" AndAlso IsNumeric(RoleOverplafon.SettingValue) Then
@@ -309,7 +309,7 @@ Partial Public Class Query
         If OverLimitStr IsNot Nothing AndAlso OverLimitStr.Trim <> "" Then
             Dim OverLimit As Integer = CType(OverLimitStr, Integer)
 
-            If OverLimit = 1 Then
+            If OverLimit = EnumOverPlavonType.Warning Then
                 'warning
                 Dim arg As New OverLimitWarningEventArgs("")
                 OnOverLimitWarning(Me, arg)
@@ -320,11 +320,11 @@ Partial Public Class Query
                     OnErrorOccured(Me, New ErrorInfo(ErrorNo.RefValueNotFound, "Transaksi sudah melewati batasan maksimum.", ErrorInfo.ErrorType.Critical))
                     Return False
                 End If
-            ElseIf OverLimit = 2 Then
+            ElseIf OverLimit = EnumOverPlavonType.CannotSave Then
                 'batalkan transaksi atau pilih metode pembayaran LUNAS
                 OnErrorOccured(Me, New ErrorInfo(ErrorNo.RefValueNotFound, "Transaksi sudah melewati batasan maksimum.", ErrorInfo.ErrorType.Critical))
                 Return False
-            ElseIf OverLimit = 3 Then
+            ElseIf OverLimit = EnumOverPlavonType.Authorization Then
 
                 Dim AutorizedName As String = Nothing
 
