@@ -28,7 +28,7 @@ Namespace AlriVio
             SQLView = SQLView
             ' CrossJoinCompanyProfile receives only the WHERE text and returns the full statement
             ' that Fill runs as plain text.
-            SQLView = CrossJoinCompanyProfile(4, SQLView, Nothing)
+            SQLView = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseItemInherit, SQLView, Nothing)
             Return Fill(CommandType.Text, SQLView, Nothing, True)
         End Function
         ''' <summary>
@@ -55,7 +55,7 @@ Namespace AlriVio
             Else
                 SQLView = SQLView
             End If
-            SQLView = CrossJoinCompanyProfile(24, SQLView, Nothing)
+            SQLView = CrossJoinCompanyProfile(EnumSelectInheritType.ProductSerialNumberInherit, SQLView, Nothing)
             Return Fill(CommandType.Text, SQLView, Nothing, True)
         End Function
         ''' <summary>
@@ -80,7 +80,7 @@ Namespace AlriVio
             Else
                 SQLView = SQLView & "AND " & DbColumns.MustPay & ">0"
             End If
-            SQLView = CrossJoinCompanyProfile(7, SQLView, Nothing)
+            SQLView = CrossJoinCompanyProfile(EnumSelectInheritType.PurchaseInherit, SQLView, Nothing)
             Return Fill(CommandType.Text, SQLView, Nothing, True)
         End Function
         ''' <summary>
@@ -103,7 +103,7 @@ Namespace AlriVio
             Else
                 SQLView = SQLView & "AND " & DbColumns.MustPay & ">0"
             End If
-            SQLView = CrossJoinCompanyProfile(8, SQLView, Nothing)
+            SQLView = CrossJoinCompanyProfile(EnumSelectInheritType.SalesInherit, SQLView, Nothing)
             Return Fill(CommandType.Text, SQLView, Nothing, True)
         End Function
         Public Function CreatePenerimaanLainReport(FromDate As Date?, Todate As Date?, Account As List(Of Account)) As DataTable
@@ -123,7 +123,7 @@ Namespace AlriVio
             Else
                 SQLView = SQLView
             End If
-            SQLView = CrossJoinCompanyProfile(14, SQLView, Nothing)
+            SQLView = CrossJoinCompanyProfile(EnumSelectInheritType.OtherDepositInherit, SQLView, Nothing)
             Return Fill(CommandType.Text, SQLView, Nothing, True)
         End Function
 
@@ -189,7 +189,7 @@ Namespace AlriVio
             Else
                 SQLView = SQLView
             End If
-            SQLView = CrossJoinCompanyProfile(28, SQLView, Nothing)
+            SQLView = CrossJoinCompanyProfile(EnumSelectInheritType.OtherDepositDetailInherit, SQLView, Nothing)
             Return Fill(CommandType.Text, SQLView, Nothing, True)
         End Function
         ''' <summary>
@@ -227,7 +227,7 @@ Namespace AlriVio
 
             ' SQLWhere may be empty here, whereas the single-filter reports always pass text
             ' starting with WHERE.
-            SQLView = CrossJoinCompanyProfile(20, SQLWhere, Nothing)
+            SQLView = CrossJoinCompanyProfile(EnumSelectInheritType.DeliveryOrderInherit, SQLWhere, Nothing)
             Return Fill(CommandType.Text, SQLView, Nothing, True)
         End Function
 
@@ -250,7 +250,7 @@ Namespace AlriVio
             End If
             ' Uses the same base as CreateDOMultiFilterReport, but an empty customer list returns
             ' an empty table instead of all orders.
-            SQLView = CrossJoinCompanyProfile(20, SQLView, Nothing)
+            SQLView = CrossJoinCompanyProfile(EnumSelectInheritType.DeliveryOrderInherit, SQLView, Nothing)
             Return Fill(CommandType.Text, SQLView, Nothing, True)
         End Function
         ''' <summary>
@@ -307,7 +307,7 @@ Namespace AlriVio
             Else
                 SQLWhere = SQLWhere
             End If
-            SQLView = CrossJoinCompanyProfile(49, SQLWhere, Nothing)
+            SQLView = CrossJoinCompanyProfile(EnumSelectInheritType.DeliveryOrderDetailInherit, SQLWhere, Nothing)
             Return Fill(CommandType.Text, SQLView, Nothing, True)
         End Function
 

@@ -110,7 +110,7 @@ Partial Public Class Query : Inherits SQLFramework
 
         ' The same value 236 is passed by the warehouse, salesman and brand detail reports, so all
         ' four share one base query.
-        crossOut = CrossJoinCompanyProfile(236, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailWithCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -140,7 +140,7 @@ Partial Public Class Query : Inherits SQLFramework
             End If
         End If
 
-        crossOut = CrossJoinCompanyProfile(52, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailInherit, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -165,7 +165,7 @@ Partial Public Class Query : Inherits SQLFramework
         ' Rows with zero stock are left out of the report.
         Dim queryOut As String = " Where " & DbTable.ProductCombination & "." & DbColumns.CombinationNo & " IN ('" & productNo & "') and " & DbTable.ProductCombination & "." & DbColumns.Qty & " != '0'"
         Dim crossOut As String
-        crossOut = CrossJoinCompanyProfile(213, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.ProductCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -190,7 +190,7 @@ Partial Public Class Query : Inherits SQLFramework
 
         Dim queryOut As String = " Where " & DbTable.ProductCombination & "." & DbColumns.ProductNo & " IN ('" & productNo & "') and " & DbTable.ProductCombination & "." & DbColumns.Qty & " != '0'"
         Dim crossOut As String
-        crossOut = CrossJoinCompanyProfile(213, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.ProductCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -222,7 +222,7 @@ Partial Public Class Query : Inherits SQLFramework
         queryOut &= DbTable.ProductCombination & "." & DbColumns.Qty & " != '0'"
 
         Dim crossOut As String
-        crossOut = CrossJoinCompanyProfile(213, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.ProductCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
 
     End Function
@@ -280,7 +280,7 @@ Partial Public Class Query : Inherits SQLFramework
             queryOut = PutAndOrWhere(queryOut, wareHouseNo)
         End If
 
-        crossOut = CrossJoinCompanyProfile(3, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.ProductInherit, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -303,7 +303,7 @@ Partial Public Class Query : Inherits SQLFramework
 
         Dim queryOut As String = " Where " & DbTable.WarehouseItemsCombination & "." & DbColumns.WarehouseNo & " IN ('" & productNo & "') and " & DbTable.WarehouseItemsCombination & "." & DbColumns.Qty & " !='0'"
         Dim crossOut As String
-        crossOut = CrossJoinCompanyProfile(232, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseItemCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -339,7 +339,7 @@ Partial Public Class Query : Inherits SQLFramework
         If FromDate IsNot Nothing Then
             queryOut &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
-        crossOut = CrossJoinCompanyProfile(236, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailWithCombinationView, queryOut)
 
 
         Return Fill(CommandType.Text, crossOut)
@@ -371,7 +371,7 @@ Partial Public Class Query : Inherits SQLFramework
         If FromDate IsNot Nothing Then
             queryOut &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
-        crossOut = CrossJoinCompanyProfile(236, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailWithCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -403,7 +403,7 @@ Partial Public Class Query : Inherits SQLFramework
         If fromDate IsNot Nothing Then
             queryOut &= " AND " & DbColumns.SalesDate & ">='" & fromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
-        crossOut = CrossJoinCompanyProfile(236, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailWithCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 

@@ -135,7 +135,7 @@ Namespace AlriVio
             Else
             End If
 
-            Dim SQL As String = CrossJoinCompanyProfile(12, Where, Nothing)
+            Dim SQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.AccountHistoryInherit, Where, Nothing)
             Return Fill(CommandType.Text, SQL, Nothing, True)
         End Function
         Function CreateNilaiSaldoAkunReport(FromDate As Date?, Todate As Date?, Account As List(Of Account)) As DataTable
@@ -154,7 +154,7 @@ Namespace AlriVio
                 Where = Where & " AND " & DbColumns.RefDate & "<='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "'"
             Else
             End If
-            Dim SQL As String = CrossJoinCompanyProfile(55, "", Nothing)
+            Dim SQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.AccountBalance, "", Nothing)
             i = InStr(SQL, "Group By", CompareMethod.Text)
             SQL = SQL.Insert(i - 1, Where)
             Return Fill(CommandType.Text, SQL, Nothing, True)
@@ -165,7 +165,7 @@ Namespace AlriVio
                 Where = PutAndOrWhere(Where, DbColumns.RefDate & "<='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "'")
             Else
             End If
-            Dim SQL As String = CrossJoinCompanyProfile(55, "", Nothing)
+            Dim SQL As String = CrossJoinCompanyProfile(EnumSelectInheritType.AccountBalance, "", Nothing)
             i = InStr(SQL, "Group By", CompareMethod.Text)
             SQL = SQL.Insert(i - 1, Where)
             Return Fill(CommandType.Text, SQL, Nothing, True)
@@ -190,11 +190,11 @@ Namespace AlriVio
             End If
             Select Case _COGSMethod
                 Case EnumCOGSMethod.AVG
-                    SQL = CrossJoinCompanyProfile(263, "", Nothing)
+                    SQL = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiBranchQuery, "", Nothing)
                     Dim i = InStr(SQL, "Group By", CompareMethod.Text)
                     SQL = SQL.Insert(i - 1, Where)
                 Case EnumCOGSMethod.FIFO, EnumCOGSMethod.LIFO
-                    SQL = CrossJoinCompanyProfile(74, "", Nothing)
+                    SQL = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoCustomerQuery, "", Nothing)
                     Dim i = InStr(SQL, ") abc", CompareMethod.Text)
                     SQL = SQL.Insert(i - 1, Where)
             End Select
@@ -219,11 +219,11 @@ Namespace AlriVio
             End If
             Select Case _COGSMethod
                 Case EnumCOGSMethod.AVG
-                    SQL = CrossJoinCompanyProfile(70, "", Nothing)
+                    SQL = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiCustomerQuery, "", Nothing)
                     Dim i = InStr(SQL, "Group By", CompareMethod.Text)
                     SQL = SQL.Insert(i - 1, Where)
                 Case EnumCOGSMethod.FIFO, EnumCOGSMethod.LIFO
-                    SQL = CrossJoinCompanyProfile(74, "", Nothing)
+                    SQL = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoCustomerQuery, "", Nothing)
                     Dim i = InStr(SQL, ") abc", CompareMethod.Text)
                     SQL = SQL.Insert(i - 1, Where)
             End Select
@@ -239,11 +239,11 @@ Namespace AlriVio
             End If
             Select Case _COGSMethod
                 Case EnumCOGSMethod.AVG
-                    SQL = CrossJoinCompanyProfile(263, "", Nothing)
+                    SQL = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiBranchQuery, "", Nothing)
                     Dim i = InStr(SQL, "Group By", CompareMethod.Text)
                     SQL = SQL.Insert(i - 1, Where)
                 Case EnumCOGSMethod.FIFO, EnumCOGSMethod.LIFO
-                    SQL = CrossJoinCompanyProfile(74, "", Nothing)
+                    SQL = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoCustomerQuery, "", Nothing)
                     Dim i = InStr(SQL, ") abc", CompareMethod.Text)
                     SQL = SQL.Insert(i - 1, Where)
             End Select
@@ -259,11 +259,11 @@ Namespace AlriVio
             End If
             Select Case _COGSMethod
                 Case EnumCOGSMethod.AVG
-                    SQL = CrossJoinCompanyProfile(70, "", Nothing)
+                    SQL = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiCustomerQuery, "", Nothing)
                     Dim i = InStr(SQL, "Group By", CompareMethod.Text)
                     SQL = SQL.Insert(i - 1, where)
                 Case EnumCOGSMethod.FIFO, EnumCOGSMethod.LIFO
-                    SQL = CrossJoinCompanyProfile(74, "", Nothing)
+                    SQL = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoCustomerQuery, "", Nothing)
                     Dim i = InStr(SQL, ") abc", CompareMethod.Text)
                     SQL = SQL.Insert(i - 1, where)
             End Select
@@ -288,11 +288,11 @@ Namespace AlriVio
             End If
             Select Case _COGSMethod
                 Case EnumCOGSMethod.AVG
-                    SQL = CrossJoinCompanyProfile(90, "", Nothing)
+                    SQL = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiCustomerTypeQuery, "", Nothing)
                     Dim i = InStr(SQL, "Group By", CompareMethod.Text)
                     SQL = SQL.Insert(i - 1, Where)
                 Case EnumCOGSMethod.FIFO, EnumCOGSMethod.LIFO
-                    SQL = CrossJoinCompanyProfile(95, "", Nothing)
+                    SQL = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoCustomerTypeQuery, "", Nothing)
                     Dim i = InStr(SQL, ") abc", CompareMethod.Text)
                     SQL = SQL.Insert(i - 1, Where)
             End Select
@@ -307,11 +307,11 @@ Namespace AlriVio
             End If
             Select Case _COGSMethod
                 Case EnumCOGSMethod.AVG
-                    SQL = CrossJoinCompanyProfile(90, "", Nothing)
+                    SQL = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiCustomerTypeQuery, "", Nothing)
                     Dim i = InStr(SQL, "Group By", CompareMethod.Text)
                     SQL = SQL.Insert(i - 1, Where)
                 Case EnumCOGSMethod.FIFO, EnumCOGSMethod.LIFO
-                    SQL = CrossJoinCompanyProfile(95, "", Nothing)
+                    SQL = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoCustomerTypeQuery, "", Nothing)
                     Dim i = InStr(SQL, ") abc", CompareMethod.Text)
                     SQL = SQL.Insert(i - 1, Where)
             End Select

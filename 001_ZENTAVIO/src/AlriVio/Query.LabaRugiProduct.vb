@@ -18,7 +18,7 @@ Partial Public Class Query
         Dim SalesTeamFilter As String = ""
         Dim Commandtext As String = ""
         Dim sqlCommand As String = ""
-        Commandtext = CrossJoinCompanyProfile(99, "", Nothing)
+        Commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNSalesTeamQuery, "", Nothing)
         start = InStr(Commandtext, "Group By")
         If Salesman.Count > 0 Then
             Dim SalesteamNo = From s In Salesman Select "'" & Replace(s.SalesTeamNo, "'", "''") & "'"
@@ -49,7 +49,7 @@ Partial Public Class Query
         Dim start As Integer
         Dim Commandtext As String = ""
         Dim sqlCommand As String
-        Commandtext = CrossJoinCompanyProfile(99, "", Nothing)
+        Commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNSalesTeamQuery, "", Nothing)
         start = InStr(Commandtext, "Group By")
         sqlCommand = where
 
@@ -82,7 +82,7 @@ Partial Public Class Query
     commandtext = ""
     sqlcommand = ""
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(66, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiGudangQuery, "", Nothing)
         sqlcommand = " WHERE " & DbTable.SalesDetail & "." & DbColumns.WarehouseNo & WarehouseNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -90,7 +90,7 @@ Partial Public Class Query
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(78, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoWarehouseQuery, "", Nothing)
         sqlcommand = " WHERE " & DbTable.COGSFifo & "." & DbColumns.WarehouseNo & WarehouseNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -109,14 +109,14 @@ Partial Public Class Query
         Dim sqlcommand As String = Where
 
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(66, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiGudangQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(78, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoWarehouseQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else
@@ -145,7 +145,7 @@ Partial Public Class Query
         Commandtext = ""
         sqlCommand = ""
 
-        Commandtext = CrossJoinCompanyProfile(83, "", Nothing)
+        Commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNWarehouse, "", Nothing)
         sqlCommand = " WHERE " & DbTable.SalesDetail & "." & DbColumns.WarehouseNo & WarehouseNoFilter
         If FromDate.HasValue Then
             sqlCommand &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -164,7 +164,7 @@ Partial Public Class Query
         Dim Commandtext As String = ""
         Dim sqlCommand As String = ""
 
-        Commandtext = CrossJoinCompanyProfile(83, "", Nothing)
+        Commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNWarehouse, "", Nothing)
         sqlCommand = Where
 
         If FromDate.HasValue Then
@@ -198,7 +198,7 @@ Partial Public Class Query
     commandtext = ""
     sqlcommand = ""
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(65, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiProdukQuery, "", Nothing)
         sqlcommand = " WHERE " & DbTable.SalesDetail & "." & DbColumns.ProductNo & ProductNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -206,7 +206,7 @@ Partial Public Class Query
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(77, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoproductQuery, "", Nothing)
         sqlcommand = " WHERE " & DbTable.COGSFifo & "." & DbColumns.ProductNo & ProductNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -224,14 +224,14 @@ Partial Public Class Query
         Dim sqlcommand As String = Where
 
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(65, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiProdukQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(77, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoproductQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else
@@ -261,7 +261,7 @@ Partial Public Class Query
     commandtext = ""
     sqlcommand = ""
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(89, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiBrandQuery, "", Nothing)
         sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & ProductNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -269,7 +269,7 @@ Partial Public Class Query
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(93, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoBrandQuery, "", Nothing)
         sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & ProductNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -287,7 +287,7 @@ Partial Public Class Query
         Dim sqlcommand As String = Where
 
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(89, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiBrandQuery, "", Nothing)
 
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
@@ -295,7 +295,7 @@ Partial Public Class Query
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(93, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoBrandQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else
@@ -324,7 +324,7 @@ Partial Public Class Query
     commandtext = ""
     sqlcommand = ""
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(91, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiCategoryQuery, "", Nothing)
         sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.CategoryNo & ProductNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -332,7 +332,7 @@ Partial Public Class Query
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(94, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoCategoryQuery, "", Nothing)
         sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.CategoryNo & ProductNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -350,14 +350,14 @@ Partial Public Class Query
         Dim sqlcommand As String = Where
 
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(91, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiCategoryQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(94, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoCategoryQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else

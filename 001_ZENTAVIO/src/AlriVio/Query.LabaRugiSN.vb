@@ -22,7 +22,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim Where As String = ""
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(86, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNProduct, "", LimitUser)
 
         Where &= " WHERE " & DbTable.SalesDetail & "." & DbColumns.ProductNo & Criteria
 
@@ -41,7 +41,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim WhereFrom As String = Where
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(86, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNProduct, "", LimitUser)
 
         If FromDate.HasValue Then
             WhereFrom = PutAndOrWhere(WhereFrom, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
@@ -71,7 +71,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim Where As String = ""
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(97, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNBrandQuery, "", LimitUser)
 
         Where &= " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & Criteria
 
@@ -90,7 +90,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim WhereFrom As String = Where
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(97, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNBrandQuery, "", LimitUser)
 
         If FromDate.HasValue Then
             WhereFrom = PutAndOrWhere(WhereFrom, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
@@ -119,7 +119,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim Where As String = ""
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(98, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNCategoryQuery, "", LimitUser)
 
         Where &= " WHERE " & DbTable.Product & "." & DbColumns.CategoryNo & Criteria
 
@@ -138,7 +138,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim whereFrom As String = where
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(98, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNCategoryQuery, "", LimitUser)
 
         If FromDate.HasValue Then
             whereFrom = PutAndOrWhere(whereFrom, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
@@ -167,7 +167,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim Where As String = ""
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(87, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSN, "", LimitUser)
 
         Where &= " WHERE " & DbTable.ProductSerialNumber & "." & DbColumns.ProductSerialNumberNo & Criteria
 
@@ -185,7 +185,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim WhereFrom As String = Where
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(87, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSN, "", LimitUser)
 
         If FromDate.HasValue Then
             WhereFrom = PutAndOrWhere(WhereFrom, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
@@ -220,12 +220,12 @@ Partial Public Class Query
         Dim Query As String = ""
         If _COGSMethod = EnumCOGSMethod.AVG Then
             Dim limit As Integer?
-            Query = CrossJoinCompanyProfile(67, "", limit)
+            Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFakturQuery, "", limit)
             Dim index As Integer = InStr(Query, "Group By")
             Query = Query.Insert(index - 1, Where)
         ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
             Dim limit As Integer?
-            Query = CrossJoinCompanyProfile(76, "", limit)
+            Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoSalesQuery, "", limit)
             Query &= Where
         End If
 
@@ -353,12 +353,12 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim LimitUser As Integer?
         If _COGSMethod = EnumCOGSMethod.AVG Then
-            Query = CrossJoinCompanyProfile(67, "", LimitUser)
+            Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFakturQuery, "", LimitUser)
 
             Dim index1 As Integer = InStr(Query, "Group By")
             Query = Query.Insert(index1 - 1, Where)
         ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-            Query = CrossJoinCompanyProfile(76, "", LimitUser)
+            Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoSalesQuery, "", LimitUser)
 
             Query &= Where
         End If
@@ -379,12 +379,12 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim LimitUser As Integer?
         If _COGSMethod = EnumCOGSMethod.AVG Then
-            Query = CrossJoinCompanyProfile(67, "", LimitUser)
+            Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFakturQuery, "", LimitUser)
 
             Dim index1 As Integer = InStr(Query, "Group By")
             Query = Query.Insert(index1 - 1, whereFrom)
         ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-            Query = CrossJoinCompanyProfile(76, "", LimitUser)
+            Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoSalesQuery, "", LimitUser)
 
             Query &= whereFrom
         End If
@@ -417,7 +417,7 @@ Partial Public Class Query
 
         Dim Query As String = ""
         Dim limit As Integer?
-        Query = CrossJoinCompanyProfile(81, "", limit)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNFaktur, "", limit)
 
         Dim index As Integer = InStr(Query, "Group By")
         Query = Query.Insert(index - 1, Where)
@@ -436,7 +436,7 @@ Partial Public Class Query
 
         Dim Query As String = ""
         Dim limit As Integer?
-        Query = CrossJoinCompanyProfile(81, "", limit)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNFaktur, "", limit)
 
         Dim index As Integer = InStr(Query, "Group By")
         Query = Query.Insert(index - 1, whereFrom)
