@@ -152,7 +152,7 @@ Partial Public Class Query
 
                 Else
                     Dim O1 As New PrintAccount
-                    O1.Idx = CInt(Pos + Acc.LevelNo)
+                    O1.Idx = Pos + Acc.LevelNo
                     O1.Akun = Space(O1.Idx * 10) + Acc.AccountName
                     O1.NoAkun = Acc.AccountNo
                     O1.ParentAccount = Acc.ParentAccountNo

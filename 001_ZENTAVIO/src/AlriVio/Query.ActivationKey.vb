@@ -168,11 +168,7 @@ Partial Public Class Query
 
         SQL = CrossJoinCompanyProfile(EnumSelectInheritType.QueueCurrentInherit, SQLCommand)
 
-        Dim datas As DataTable
-        datas = Fill(CommandType.Text, SQL)
-
-
-        Return datas
+        Return Fill(CommandType.Text, SQL)
     End Function
 
     Public Function GetSalesOrder(Optional SalesmanNo As String = "", Optional OrderDate As Date() = Nothing, Optional Filter As String = "") As List(Of SalesOrderInherit)

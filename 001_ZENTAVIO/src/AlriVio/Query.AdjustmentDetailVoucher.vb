@@ -10,7 +10,6 @@ Partial Public Class Query
     Inherits SQLFramework
 
     Public Function SelectVoucherByAdjustmentDetailNo(AdjustmentDetailNo As String) As List(Of VoucherInherit)
-        Dim _Result As List(Of VoucherInherit)
         Dim _Results As List(Of VoucherInherit) = Nothing
         Using _Context As New ZentavioDataContext(_SQLCon)
             Using _Scope As New TransactionScope(_ScopeOption, New TransactionOptions() With {.IsolationLevel = _OtherIsoLevel})
@@ -28,8 +27,7 @@ Partial Public Class Query
             End Using
             _Context.Dispose()
         End Using
-        _Result = _Results
-        Return _Result
+        Return _Results
     End Function
 
 End Class

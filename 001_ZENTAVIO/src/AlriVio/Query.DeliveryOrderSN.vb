@@ -66,12 +66,9 @@ Partial Public Class Query
     End Function
 
     Public Function SelectOwingPurchase(ByVal SupplierNo As String, ByVal Purchase As List(Of Purchase)) As List(Of Purchase)
-        Dim Result As List(Of Purchase) = Nothing
         ' The filter runs in memory on the passed list, which must not be Nothing; the result
         ' holds the same Purchase objects, not copies.
-        Result = Purchase.Where(Function(a) a.MustPay <> 0D And a.SupplierNo = SupplierNo).Select(Function(p) p).ToList
-
-        Return Result
+        Return Purchase.Where(Function(a) a.MustPay <> 0D And a.SupplierNo = SupplierNo).Select(Function(p) p).ToList
     End Function
 
 End Class

@@ -21,7 +21,6 @@ Namespace AlriVio
                                      .AccountName = p.AccountName
                                      }).ToList
 
-            listKoreksiFiskal = listKoreksiFiskal.ToList
 
             Return listKoreksiFiskal
         End Function
@@ -39,7 +38,6 @@ Namespace AlriVio
                                      .FixedAssetName = p.FixedAssetName
                                      }).ToList
 
-            listKoreksiFiskal = listKoreksiFiskal.ToList
 
             Return listKoreksiFiskal
         End Function
@@ -127,7 +125,6 @@ Namespace AlriVio
                                      .Nilai = p.Nilai,
                                      .SPTNo = p.SPTNo}).ToList
 
-            listOfBankAccount = listOfBankAccount.ToList
             Return listOfBankAccount
         End Function
 
@@ -149,7 +146,6 @@ Namespace AlriVio
                                      .Nilai = p.Nilai,
                                      .SPTNo = p.SPTNo}).ToList
 
-            listOfBankAccount = listOfBankAccount.ToList
             Return listOfBankAccount
         End Function
 
@@ -168,7 +164,6 @@ Namespace AlriVio
                                      .AccValue = p.AccValue,
                                      .SPTNo = p.SPTNo}).ToList
 
-            listOfBankAccount = listOfBankAccount.ToList
             Return listOfBankAccount
         End Function
 
@@ -186,7 +181,6 @@ Namespace AlriVio
                                      .AccValue = p.AccValue,
                                      .SPTNo = p.SPTNo}).ToList
 
-            listOfBankAccount = listOfBankAccount.ToList
             Return listOfBankAccount
         End Function
 

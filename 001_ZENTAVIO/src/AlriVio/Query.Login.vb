@@ -328,8 +328,7 @@ Partial Public Class Query
         TheProductNoStr = String.Join("','", ProductNo.Select(Function(TheNo) If(TheNo, "").Replace("'", "''")))
         TheProductNoStr = " IN ('" & TheProductNoStr & "')"
 
-        Dim TheReturn As List(Of Product) = Me.SelectTable(Of Product)(DbColumns.ProductNo & TheProductNoStr, -1, _XLOCK)
-        Return TheReturn
+        Return Me.SelectTable(Of Product)(DbColumns.ProductNo & TheProductNoStr, -1, _XLOCK)
     End Function
 
     ''' <summary>
@@ -341,8 +340,7 @@ Partial Public Class Query
         TheProductNoStr = String.Join("','", ProductNo.Select(Function(TheNo) If(TheNo, "").Replace("'", "''")))
         TheProductNoStr = " IN ('" & TheProductNoStr & "')"
 
-        Dim TheReturn As List(Of ProductUnit) = Me.SelectTable(Of ProductUnit)(DbColumns.ProductNo & TheProductNoStr, -1, "")
-        Return TheReturn
+        Return Me.SelectTable(Of ProductUnit)(DbColumns.ProductNo & TheProductNoStr, -1, "")
     End Function
 
 End Class
