@@ -82,7 +82,7 @@ Partial Public Class Query
             Akun = qhd.ToList
             For k = 0 To Akun.Count - 1
                 Dim akun1 As Account = Akun(k)
-                Dim d0 As IQueryable(Of Decimal) = Nothing
+                Dim BudgetAmounts As IQueryable(Of Decimal) = Nothing
                 Dim YearNo As Integer = 0
                 ' One pass per calendar year, inclusive. For 2021 to 2023, x runs from 0 to 2.
                 For x = 0 To EndDate.Year - StartDate.Year
@@ -92,46 +92,43 @@ Partial Public Class Query
                         ' The final year sums periods 1 through EndDate.Month. Earlier years sum
                         ' all twelve periods.
                         If x = EndDate.Year - StartDate.Year Then
-                            Dim q0 = From p In db.BudgetDetails Join q In db.BudgetPeriods On p.BudgetDetailNo Equals q.BudgetDetailNo _
+                            BudgetAmounts = From p In db.BudgetDetails Join q In db.BudgetPeriods On p.BudgetDetailNo Equals q.BudgetDetailNo _
                                      Join r In db.Budgets On p.BudgetNo Equals r.BudgetNo _
                                      Where p.Year = EndDate.Year _
                                      AndAlso q.PeriodeNo <= EndDate.Month _
                                      AndAlso p.AccountNo = akun1.AccountNo _
                                      AndAlso r.IsConsolidation = consolidation Select q.Amount
-                            d0 = q0
                         Else
-                            Dim q0 = From p In db.BudgetDetails Join q In db.BudgetPeriods On p.BudgetDetailNo Equals q.BudgetDetailNo _
+                            BudgetAmounts = From p In db.BudgetDetails Join q In db.BudgetPeriods On p.BudgetDetailNo Equals q.BudgetDetailNo _
                                      Join r In db.Budgets On p.BudgetNo Equals r.BudgetNo _
                                      Where p.Year = StartDate.Year + YearNo _
                                      AndAlso p.AccountNo = akun1.AccountNo _
                                      AndAlso r.IsConsolidation = consolidation _
                                      AndAlso q.PeriodeNo <= 12 Select q.Amount
-                            d0 = q0
                         End If
                     Else
-                        Dim q0 = From p In db.BudgetDetails Join q In db.BudgetPeriods On p.BudgetDetailNo Equals q.BudgetDetailNo _
+                        BudgetAmounts = From p In db.BudgetDetails Join q In db.BudgetPeriods On p.BudgetDetailNo Equals q.BudgetDetailNo _
                                  Join r In db.Budgets On p.BudgetNo Equals r.BudgetNo _
                                  Where p.Year = StartDate.Year _
                                  AndAlso q.PeriodeNo >= StartDate.Month _
                                  AndAlso q.PeriodeNo <= EndDate.Month _
                                  AndAlso p.AccountNo = akun1.AccountNo _
                                  AndAlso r.IsConsolidation = consolidation Select q.Amount
-                        d0 = q0
                     End If
-                    Dim mount As Decimal
-                    mount = 0
+                    Dim BudgetTotal As Decimal
+                    BudgetTotal = 0
                     ' Sum over no rows comes back as SQL NULL and cannot become a Decimal. An
                     ' empty match therefore stays at zero.
-                    If d0.Count > 0 Then
-                        mount = d0.Sum
+                    If BudgetAmounts.Count > 0 Then
+                        BudgetTotal = BudgetAmounts.Sum
                     End If
                     ' The sign is flipped before totalling, so Total and the header rollups both
                     ' receive the negated amount.
                     If Negate Then
-                        mount = -mount
+                        BudgetTotal = -BudgetTotal
                     End If
-                    Total += mount
-                    If mount <> 0 Then
+                    Total += BudgetTotal
+                    If BudgetTotal <> 0 Then
                         Dim dHeader As New PrintAccount
                         dHeader.Idx = Pos
                         dHeader.Akun = Space(dHeader.Idx * 10) & akun1.AccountName
@@ -162,7 +159,7 @@ Partial Public Class Query
                             Dim d4 = From q In PrintList Where q.NoAkun = TempParent Select q
                             If d4.Count > 0 Then
                                 Dim ptot = d4.ToList(0)
-                                ptot.Value += mount
+                                ptot.Value += BudgetTotal
                                 TempParent = d4.ToList(0).ParentAccount
                                 If TempParent Is Nothing Then
                                     Exit Do

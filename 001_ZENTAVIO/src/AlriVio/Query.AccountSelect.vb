@@ -34,45 +34,45 @@ Partial Public Class Query
 
     Function SelectWarehouseitemData(condition As String) As DataTable
 
-        Dim xy As String = ""
+        Dim StringWhere As String = ""
         Dim myIndex As Integer
-        xy = " Where " & condition
+        StringWhere = " Where " & condition
 
         Dim tableCommand As String = GetXMLQuery(EnumSelectInheritType.SelectWarehouseItemData, False)
         myIndex = InStr(tableCommand, "Group By", CompareMethod.Text)
         If myIndex <> 0 Then
-            tableCommand = tableCommand.Insert(myIndex - 1, xy)
+            tableCommand = tableCommand.Insert(myIndex - 1, StringWhere)
         Else
-            tableCommand &= xy
+            tableCommand &= StringWhere
         End If
         Return Fill(CommandType.Text, tableCommand)
     End Function
 
     Function SelectAccount(AccountTipe As EnumAccountType, IsAll As Boolean) As DataTable
 
-        Dim xy As String = ""
+        Dim StringWhere As String = ""
         Dim myIndex As Integer
         Dim tableCommand As String = GetXMLQuery(EnumSelectInheritType.SelectAccount, False)
         If IsAll Then
             If AccountTipe = EnumAccountType.All Then
             ElseIf AccountTipe = EnumAccountType.AllWithNoParent Then
-                xy = ReplaceAccountIn(" WHERE " & DbTable.Account & "." & DbColumns.TotalChild & "=0")
+                StringWhere = ReplaceAccountIn(" WHERE " & DbTable.Account & "." & DbColumns.TotalChild & "=0")
             End If
         Else
             If AccountTipe = EnumAccountType.AllWithNoParent Then
-                xy = ReplaceAccountIn(" WHERE " & DbTable.Account & "." & DbColumns.TotalChild & "=0")
+                StringWhere = ReplaceAccountIn(" WHERE " & DbTable.Account & "." & DbColumns.TotalChild & "=0")
             ElseIf AccountTipe = EnumAccountType.AllFromRoleAccount Then
-                xy = ReplaceAccountIn(" WHERE " & DbTable.Account & "." & DbColumns.TotalChild & "=0")
+                StringWhere = ReplaceAccountIn(" WHERE " & DbTable.Account & "." & DbColumns.TotalChild & "=0")
             Else
-                xy = ReplaceAccountIn(" WHERE " & DbTable.Account & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Account & "." & DbColumns.AccountTypeNo & "=" & AccountTipe)
+                StringWhere = ReplaceAccountIn(" WHERE " & DbTable.Account & "." & DbColumns.TotalChild & "=0 AND " & DbTable.Account & "." & DbColumns.AccountTypeNo & "=" & AccountTipe)
             End If
         End If
 
         myIndex = InStr(tableCommand, "Group By", CompareMethod.Text)
         If myIndex <> 0 Then
-            tableCommand = tableCommand.Insert(myIndex - 1, xy)
+            tableCommand = tableCommand.Insert(myIndex - 1, StringWhere)
         Else
-            tableCommand &= xy
+            tableCommand &= StringWhere
         End If
 
         tableCommand &= " ORDER BY " & DbTable.Account & "." & DbColumns.RootID & "," & DbTable.Account & "." & DbColumns.Node & "," & DbTable.Account & "." & DbColumns.AccountID & " asc"
@@ -82,14 +82,14 @@ Partial Public Class Query
 
     Function SelectSPTTahunan(AccountTipe As EnumAccountType, IsAll As Boolean) As DataTable
 
-        Dim xy As String = ""
+        Dim StringWhere As String = ""
         Dim myIndex As Integer
 
 
         Dim tableCommand As String = GetXMLQuery(EnumSelectInheritType.SelectSPTTahunan, False)
         myIndex = InStr(tableCommand, "Group By", CompareMethod.Text)
         If myIndex <> 0 Then
-            tableCommand = tableCommand.Insert(myIndex - 1, xy)
+            tableCommand = tableCommand.Insert(myIndex - 1, StringWhere)
         Else
             tableCommand = tableCommand
         End If

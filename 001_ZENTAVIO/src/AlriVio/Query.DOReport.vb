@@ -199,10 +199,10 @@ Namespace AlriVio
         Public Function CreateDOMultiFilterReport(FromDate As Date?, Todate As Date?, Customer As List(Of Customer), Shipment As List(Of Shipment)) As DataTable
             Dim CustomerQuery = "", SQLView = "", SQLWhere = ""
             If Customer IsNot Nothing AndAlso Customer.Count > 0 Then
-                Dim CusotmerSelected = From p In Customer
+                Dim CustomerSelected = From p In Customer
                                         Select p.CustomerNo
 
-                CustomerQuery = String.Join("','", CusotmerSelected.ToArray)
+                CustomerQuery = String.Join("','", CustomerSelected.ToArray)
                 CustomerQuery = " IN ('" & CustomerQuery & "')"
                 SQLWhere = PutAndOrWhere(SQLWhere, DbTable.DeliveryOrder & "." & DbColumns.CustomerNo & CustomerQuery)
             Else

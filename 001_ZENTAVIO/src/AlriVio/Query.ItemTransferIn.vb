@@ -48,11 +48,11 @@ Partial Public Class Query
                     If h.UnitName.ToUpper = prd.Unit.ToUpper Then
                         h.ConvertionValue = 1
                     Else
-                        Dim prooduktoconvert = From m In ObjPrdUnit
+                        Dim UnitToConvert = From m In ObjPrdUnit
                                                Where m.UnitName.ToUpper = h.UnitName.ToUpper
                                                Select m
-                        If prooduktoconvert.Count > 0 Then
-                            h.ConvertionValue = prooduktoconvert.ToList(0).ConvertionValue
+                        If UnitToConvert.Count > 0 Then
+                            h.ConvertionValue = UnitToConvert.ToList(0).ConvertionValue
                         Else
                             h.UnitName = prd.Unit
                             h.ConvertionValue = 1
@@ -145,12 +145,12 @@ Partial Public Class Query
                 Dim TotalQty As Decimal = 0
                 ' Reads each outgoing line after the increments queued above, so the value
                 ' includes this receipt.
-                Dim qudn As ItemTransferOutDetail = SelectObject(Of ItemTransferOutDetail)(DbColumns.ItemTransferOutDetailNo, ListItemTransferOutDetailNoA(j))
-                qudn.QtyReceived = RoundDecimal(qudn.QtyReceived, 4)
-                qudn.TotalQty = RoundDecimal(qudn.TotalQty, 4)
+                Dim TransferOutDetail As ItemTransferOutDetail = SelectObject(Of ItemTransferOutDetail)(DbColumns.ItemTransferOutDetailNo, ListItemTransferOutDetailNoA(j))
+                TransferOutDetail.QtyReceived = RoundDecimal(TransferOutDetail.QtyReceived, 4)
+                TransferOutDetail.TotalQty = RoundDecimal(TransferOutDetail.TotalQty, 4)
                 ' Both sides are compared at 4 decimals, so 10.00004 received against 10 passes.
                 ' Any excess undoes the whole save.
-                If qudn.QtyReceived > qudn.TotalQty Then
+                If TransferOutDetail.QtyReceived > TransferOutDetail.TotalQty Then
                     RollBack()
                     OnErrorOccured(Me, New ErrorInfo(ErrorInfo.ErrorTypes.Validation, NewItemTransferIn.ItemTransferInID & " tidak bisa disimpan karena qty yang diterima melebihi total qty", ErrorInfo.ErrorType.Critical))
                     Return False

@@ -30,16 +30,16 @@ Namespace AlriVio
         ''' them without touching the input list.
         ''' </summary>
         Public Function CreateAktivaTetap(akun As List(Of FixedAsset)) As List(Of FixedAsset)
-            Dim listKoreksiFiskal As List(Of FixedAsset) = Nothing
+            Dim listAktivaTetap As List(Of FixedAsset) = Nothing
 
-            listKoreksiFiskal = (From p In akun
+            listAktivaTetap = (From p In akun
                                  Select New FixedAsset With {
                                      .FixedAssetNo = p.FixedAssetNo,
                                      .FixedAssetName = p.FixedAssetName
                                      }).ToList
 
 
-            Return listKoreksiFiskal
+            Return listAktivaTetap
         End Function
 
         Public Function EditKoreksiFiskal(akun As List(Of Account), SptNo As String) As List(Of KoreksiFiskalInherit)
@@ -111,13 +111,13 @@ Namespace AlriVio
 
 #Region "Create Data SPT1771IPerhitunganPenghasilanNeto"
         Public Function CreatePerhitunganPenghasilanNetoFiskalSPTTahunan(ByVal SPTNo As String) As List(Of SPT1771I)
-            Dim listOfBankAccount As List(Of SPT1771I) = Nothing
+            Dim listPenghasilanNeto As List(Of SPT1771I) = Nothing
 
             ' Loads the whole table, then filters by SPTNo in memory. An unknown SPTNo gives an
             ' empty list, not Nothing.
             Dim tmPerhitunganPenghasilanNeto As List(Of SPT1771I) = SelectTable(Of SPT1771I)()
 
-            listOfBankAccount = (From p In tmPerhitunganPenghasilanNeto
+            listPenghasilanNeto = (From p In tmPerhitunganPenghasilanNeto
                                  Where p.SPTNo = SPTNo
                                  Select New SPT1771I With {
                                      .No = p.No,
@@ -125,20 +125,20 @@ Namespace AlriVio
                                      .Nilai = p.Nilai,
                                      .SPTNo = p.SPTNo}).ToList
 
-            Return listOfBankAccount
+            Return listPenghasilanNeto
         End Function
 
 #End Region
 
 #Region "1771-II.Perincian Harga Pokok"
         Public Function CreatePerincianHargaPokokSPTTAhunan(ByVal SPTNo As String) As List(Of SPT1771II)
-            Dim listOfBankAccount As List(Of SPT1771II) = Nothing
+            Dim listPerincianHargaPokok As List(Of SPT1771II) = Nothing
 
             ' Same pattern: the full table is read and filtered in memory. Only the four projected
             ' fields reach the caller.
-            Dim tmPerhitunganPenghasilanNeto As List(Of SPT1771II) = SelectTable(Of SPT1771II)()
+            Dim tmPerincianHargaPokok As List(Of SPT1771II) = SelectTable(Of SPT1771II)()
 
-            listOfBankAccount = (From p In tmPerhitunganPenghasilanNeto
+            listPerincianHargaPokok = (From p In tmPerincianHargaPokok
                                  Where p.SPTNo = SPTNo
                                  Select New SPT1771II With {
                                      .No = p.No,
@@ -146,17 +146,17 @@ Namespace AlriVio
                                      .Nilai = p.Nilai,
                                      .SPTNo = p.SPTNo}).ToList
 
-            Return listOfBankAccount
+            Return listPerincianHargaPokok
         End Function
 
         Public Function CreateAkun1771II(ByVal SPTNo As String) As List(Of SPT1771IIAccount)
-            Dim listOfBankAccount As List(Of SPT1771IIAccount) = Nothing
+            Dim listAkun1771II As List(Of SPT1771IIAccount) = Nothing
 
             ' Filtering happens after the full read, so cost grows with the whole table, not with
             ' one return.
-            Dim tmPerhitunganPenghasilanNeto As List(Of SPT1771IIAccount) = SelectTable(Of SPT1771IIAccount)()
+            Dim tmAkun1771II As List(Of SPT1771IIAccount) = SelectTable(Of SPT1771IIAccount)()
 
-            listOfBankAccount = (From p In tmPerhitunganPenghasilanNeto
+            listAkun1771II = (From p In tmAkun1771II
                                  Where p.SPTNo = SPTNo
                                  Select New SPT1771IIAccount With {
                                      .AccountNo = p.AccountNo,
@@ -164,16 +164,16 @@ Namespace AlriVio
                                      .AccValue = p.AccValue,
                                      .SPTNo = p.SPTNo}).ToList
 
-            Return listOfBankAccount
+            Return listAkun1771II
         End Function
 
         Public Function CreateAkun1771I(ByVal SPTNo As String) As List(Of SPT1771IAccount)
-            Dim listOfBankAccount As List(Of SPT1771IAccount) = Nothing
+            Dim listAkun1771I As List(Of SPT1771IAccount) = Nothing
 
             ' Same in-memory SPTNo filter as above. No match gives an empty list.
-            Dim tmPerhitunganPenghasilanNeto As List(Of SPT1771IAccount) = SelectTable(Of SPT1771IAccount)()
+            Dim tmAkun1771I As List(Of SPT1771IAccount) = SelectTable(Of SPT1771IAccount)()
 
-            listOfBankAccount = (From p In tmPerhitunganPenghasilanNeto
+            listAkun1771I = (From p In tmAkun1771I
                                  Where p.SPTNo = SPTNo
                                  Select New SPT1771IAccount With {
                                      .AccountNo = p.AccountNo,
@@ -181,7 +181,7 @@ Namespace AlriVio
                                      .AccValue = p.AccValue,
                                      .SPTNo = p.SPTNo}).ToList
 
-            Return listOfBankAccount
+            Return listAkun1771I
         End Function
 
 #End Region

@@ -318,42 +318,42 @@ Namespace AlriVio
                         If BranchList Is Nothing Then
                             ' RefDate is compared by date only, so both StartDate and EndDate are
                             ' whole, inclusive days.
-                            Dim vx = From p In db.AccountHistories _
+                            Dim taxMovements = From p In db.AccountHistories _
                         Where p.RefDate.Date >= StartDate.Date AndAlso p.RefDate.Date <= EndDate.Date AndAlso p.AccountNo = s.SettingValue
                         Select p.Debit - p.Credit
 
-                            Dim amount_vx As Decimal = 0
+                            Dim taxAmount As Decimal = 0
 
                             ' Count is checked first because a LINQ to SQL Sum over no rows reads
                             ' SQL NULL and cannot become a non-nullable Decimal.
-                            If vx.Count > 0 Then
-                                amount_vx = vx.Sum
+                            If taxMovements.Count > 0 Then
+                                taxAmount = taxMovements.Sum
 
                             End If
 
                             ' The tax total is Credit minus Debit, e.g. debit 500 and credit 0
                             ' lower the result by 500.
-                            amount_vx = amount_vx * -1
+                            taxAmount = taxAmount * -1
 
-                            total = total + amount_vx
+                            total = total + taxAmount
                         Else
                             ' Branch-filtered tax only counts rows that have a BranchNo in
                             ' BranchList, so rows with no branch are left out; branch numbers are
                             ' compared as strings.
-                            Dim vx = From p In db.AccountHistories _
+                            Dim taxMovements = From p In db.AccountHistories _
                           Where p.RefDate.Date >= StartDate.Date AndAlso p.RefDate.Date <= EndDate.Date AndAlso p.AccountNo = s.SettingValue AndAlso p.BranchNo.HasValue AndAlso BranchList.Select(Function(br) CStr(br.BranchNo)).Contains(CStr(p.BranchNo))
                           Select p.Debit - p.Credit
 
-                            Dim amount_vx As Decimal = 0
+                            Dim taxAmount As Decimal = 0
 
-                            If vx.Count > 0 Then
-                                amount_vx = vx.Sum
+                            If taxMovements.Count > 0 Then
+                                taxAmount = taxMovements.Sum
 
                             End If
 
-                            amount_vx = amount_vx * -1
+                            taxAmount = taxAmount * -1
 
-                            total = total + amount_vx
+                            total = total + taxAmount
                         End If
                     End Using
                 End If

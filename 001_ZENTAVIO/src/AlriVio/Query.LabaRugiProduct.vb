@@ -136,8 +136,8 @@ Partial Public Class Query
         Dim Commandtext As String = ""
         Dim sqlCommand As String = ""
         If Warehouse.Count > 0 Then
-            Dim WarehousetNo = From w In Warehouse Select Replace(w.WarehouseNo, "'", "''")
-            WarehouseNoFilter = String.Join("','", WarehousetNo.ToArray)
+            Dim WarehouseNos = From w In Warehouse Select Replace(w.WarehouseNo, "'", "''")
+            WarehouseNoFilter = String.Join("','", WarehouseNos.ToArray)
             WarehouseNoFilter = " IN ('" & WarehouseNoFilter & "') "
         Else
             Return New DataTable

@@ -71,7 +71,7 @@ Partial Public Class Query
                         ' Only unlinked, unused, untaken, started vouchers that are not yet
                         ' expired qualify. A null expiry date counts as never expiring. The list
                         ' is ordered largest amount first, then earliest expiry.
-                        Dim voucha = (From p In ctx.Vouchers
+                        Dim availableVouchers = (From p In ctx.Vouchers
                                      Where (From q In ctx.SalesVoucherDetails Select q.VoucherNo).Contains(p.VoucherNo) = False _
                                         AndAlso p.IsUsed = False _
                                         AndAlso p.IsTaken = False _
@@ -81,18 +81,18 @@ Partial Public Class Query
                                      Order By p.Amount Descending, p.ExpiredDate.Value).Select(Function(p) p).ToList
 
                         Dim nilaiVcheck As Decimal = NilaiVoucher
-                        If voucha.Count > 0 Then
+                        If availableVouchers.Count > 0 Then
                             ' Takes each voucher that still fits and skips any that don't. For 100
                             ' with amounts 60, 50 and 30, it takes 60 and 30, and 10 is left.
                             Do While True
-                                If nilaiVcheck >= voucha(0).Amount Then
-                                    lstvoucher.Add(voucha(0))
-                                    nilaiVcheck = nilaiVcheck - voucha(0).Amount
+                                If nilaiVcheck >= availableVouchers(0).Amount Then
+                                    lstvoucher.Add(availableVouchers(0))
+                                    nilaiVcheck = nilaiVcheck - availableVouchers(0).Amount
                                 End If
-                                voucha = (From p In voucha
-                                           Where p.VoucherNo <> voucha(0).VoucherNo
+                                availableVouchers = (From p In availableVouchers
+                                           Where p.VoucherNo <> availableVouchers(0).VoucherNo
                                            Select p).ToList
-                                If voucha.Count = 0 Then
+                                If availableVouchers.Count = 0 Then
                                     Exit Do
                                 End If
                             Loop
@@ -101,7 +101,7 @@ Partial Public Class Query
                         ' Leftover value starts a second pass over vouchers without an expiry
                         ' date. That pass is still capped by the full NilaiVoucher.
                         If nilaiVcheck > 0 Then
-                            voucha = (From p In ctx.Vouchers
+                            availableVouchers = (From p In ctx.Vouchers
                                      Where (From q In ctx.SalesVoucherDetails Select q.VoucherNo).Contains(p.VoucherNo) = False _
                                         AndAlso p.IsUsed = False _
                                         AndAlso p.IsTaken = False _
@@ -109,17 +109,17 @@ Partial Public Class Query
                                         AndAlso p.StartDate <= Now.Date _
                                         AndAlso p.Amount <= NilaiVoucher
                                      Order By p.Amount Descending).Select(Function(p) p).ToList
-                            voucha = voucha.Where(Function(p) Not lstvoucher.Any(Function(v) v.VoucherNo = p.VoucherNo)).ToList
-                            If voucha.Count > 0 Then
+                            availableVouchers = availableVouchers.Where(Function(p) Not lstvoucher.Any(Function(v) v.VoucherNo = p.VoucherNo)).ToList
+                            If availableVouchers.Count > 0 Then
                                 Do While True
-                                    If nilaiVcheck >= voucha(0).Amount Then
-                                        lstvoucher.Add(voucha(0))
-                                        nilaiVcheck = nilaiVcheck - voucha(0).Amount
+                                    If nilaiVcheck >= availableVouchers(0).Amount Then
+                                        lstvoucher.Add(availableVouchers(0))
+                                        nilaiVcheck = nilaiVcheck - availableVouchers(0).Amount
                                     End If
-                                    voucha = (From p In voucha
-                                               Where p.VoucherNo <> voucha(0).VoucherNo
+                                    availableVouchers = (From p In availableVouchers
+                                               Where p.VoucherNo <> availableVouchers(0).VoucherNo
                                                Select p).ToList
-                                    If voucha.Count = 0 Then
+                                    If availableVouchers.Count = 0 Then
                                         Exit Do
                                     ElseIf nilaiVcheck = 0 Then
                                         ' Stops once the value is used up exactly.
