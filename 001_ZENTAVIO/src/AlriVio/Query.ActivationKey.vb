@@ -185,9 +185,7 @@ Partial Public Class Query
             param.Add(OrderDate(1).ToString(MySettings.InternationalDateFormat))
         End If
 
-        Dim Obj As List(Of SalesOrderInherit) = SelectInherit(Of SalesOrderInherit)(EnumSelectInheritType.SalesOrderInherit, SQLCommand, param.ToArray)
-
-        Return Obj
+        Return SelectInherit(Of SalesOrderInherit)(EnumSelectInheritType.SalesOrderInherit, SQLCommand, param.ToArray)
     End Function
     Public Function GetSalesOrderByNo(SalesOrderNo As String, Optional SalesmanNo As String = "") As SalesOrderInherit
         Dim SQLCommand As String = String.Format("WHERE ({{0}}='' OR {0}.{1}={{0}}) AND {0}.{2}={{1}}", DbTable.Sales, DbColumns.SalesmanNo, DbColumns.SalesNo)
