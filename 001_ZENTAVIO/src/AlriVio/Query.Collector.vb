@@ -125,7 +125,7 @@ Partial Public Class Query
 
 #Region "ImportAccountHistory"
 
-    Public Function SaveImportAccountHistory(ByVal NewBrand As List(Of ImportAccountHistory), ByVal IsCommit As Boolean) As Boolean
+    Public Function SaveImportAccountHistory(ByVal NewImportAccountHistory As List(Of ImportAccountHistory), ByVal IsCommit As Boolean) As Boolean
         Try
             If IsCommit Then
                 BeginTransaction(_TransactionIsoLevel)
@@ -133,7 +133,7 @@ Partial Public Class Query
 
             ' The whole list is inserted in one bulk call, so one failing row rolls back every row
             ' in the batch.
-            BulkInsertObject(NewBrand.ToArray)
+            BulkInsertObject(NewImportAccountHistory.ToArray)
             ' Commit is called even when IsCommit is False and this method opened no transaction.
             Commit()
             Return True

@@ -244,7 +244,7 @@ Partial Public Class Query : Inherits SQLFramework
     ''' Same flow as DeleteOtherDepositWithSP, for provinces sent by integer ID and checked against
     ''' the Provinsi rights.
     ''' </summary>
-    Public Function DeleteProvinceWithSP(ByVal EditedCity As List(Of Province), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+    Public Function DeleteProvinceWithSP(ByVal EditedProvince As List(Of Province), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         Dim AuthorizedUser As User = Nothing
         If IsCommit Then
             If Not CheckDeleteAuthorization(ModuleItemTypes.Provinsi, AuthorizedUser) Then
@@ -254,7 +254,7 @@ Partial Public Class Query : Inherits SQLFramework
         Try
             BeginTransaction()
             Dim strListNo = ""
-            Dim items As IEnumerable(Of Integer) = EditedCity.[Select](Function(t) t.ProvinceNo)
+            Dim items As IEnumerable(Of Integer) = EditedProvince.[Select](Function(t) t.ProvinceNo)
             ' IDs are joined as text, e.g. IDs 3 and 7 give "3,7".
             strListNo = String.Join(Of Integer)(",", items.ToArray())
             Dim params As New List(Of DbParameter)
@@ -312,7 +312,7 @@ Partial Public Class Query : Inherits SQLFramework
     ''' Same flow as DeleteProvinceWithSP, for countries sent by integer ID and checked against the
     ''' Negara rights.
     ''' </summary>
-    Public Function DeleteCountryWithSP(ByVal EditedCity As List(Of Country), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+    Public Function DeleteCountryWithSP(ByVal EditedCountry As List(Of Country), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         Dim AuthorizedUser As User = Nothing
         If IsCommit Then
             If Not CheckDeleteAuthorization(ModuleItemTypes.Negara, AuthorizedUser) Then
@@ -322,7 +322,7 @@ Partial Public Class Query : Inherits SQLFramework
         Try
             BeginTransaction()
             Dim strListNo = ""
-            Dim items As IEnumerable(Of Integer) = EditedCity.[Select](Function(t) t.CountryNo)
+            Dim items As IEnumerable(Of Integer) = EditedCountry.[Select](Function(t) t.CountryNo)
             strListNo = String.Join(Of Integer)(",", items.ToArray())
             Dim params As New List(Of DbParameter)
             Dim prmListNo As New SqlParameter("@ListNo", strListNo)

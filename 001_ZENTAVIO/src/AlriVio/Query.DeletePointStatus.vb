@@ -104,7 +104,7 @@ Partial Public Class Query
     ''' Same flow as DeleteTransactionPointTypeWithSP, applied to table statuses. Items are keyed by
     ''' TableStatusNo, and a committing call is checked against the TableStatus module permission.
     ''' </summary>
-    Public Function DeleteTableStatusWithSP(ByVal EditedCategory As List(Of TableStatus), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+    Public Function DeleteTableStatusWithSP(ByVal EditedTableStatus As List(Of TableStatus), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         Try
             Dim UserAuth As User = Nothing
             If IsCommit Then
@@ -112,7 +112,7 @@ Partial Public Class Query
             End If
             BeginTransaction()
             Dim StringItemDeleted As String = ""
-            Dim ListTableStatusNo = From Item In EditedCategory Select Item.TableStatusNo
+            Dim ListTableStatusNo = From Item In EditedTableStatus Select Item.TableStatusNo
             StringItemDeleted = String.Join(",", ListTableStatusNo.ToArray)
             Dim DBParam As New List(Of DbParameter)
             Dim SQLParam As SqlClient.SqlParameter
@@ -167,7 +167,7 @@ Partial Public Class Query
     ''' keyed by TherapystStatusNo, and a committing call is checked against the TherapystStatus
     ''' module permission.
     ''' </summary>
-    Public Function DeleteTherapystStatusWithSP(ByVal EditedCategory As List(Of TherapystStatus), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+    Public Function DeleteTherapystStatusWithSP(ByVal EditedTherapystStatus As List(Of TherapystStatus), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         Try
             Dim UserAuth As User = Nothing
             If IsCommit Then
@@ -175,7 +175,7 @@ Partial Public Class Query
             End If
             BeginTransaction()
             Dim StringItemDeleted As String = ""
-            Dim ListTherapystStatusNo = From Item In EditedCategory Select Item.TherapystStatusNo
+            Dim ListTherapystStatusNo = From Item In EditedTherapystStatus Select Item.TherapystStatusNo
             StringItemDeleted = String.Join(",", ListTherapystStatusNo.ToArray)
             Dim DBParam As New List(Of DbParameter)
             Dim SQLParam As SqlClient.SqlParameter

@@ -24,7 +24,7 @@ Partial Public Class Query
     ''' Deletes several conversion costs in one stored-procedure call. Returns True only when the
     ''' procedure reports at least one row deleted. The old rows come back through OldObject as XML.
     ''' </summary>
-    Public Function DeleteConvertionCostWithSP(EditedCategory As List(Of ConvertionCost), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+    Public Function DeleteConvertionCostWithSP(EditedConvertionCost As List(Of ConvertionCost), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         Try
             Dim authorizedUser As User = Nothing
             ' The delete-right check is skipped when IsCommit is False, so a call that does not
@@ -41,7 +41,7 @@ Partial Public Class Query
             ' IDs are joined with commas, e.g. IDs 12, 15 and 20 give "12,15,20". An empty list
             ' sends an empty string. A list that is Nothing throws inside the Try after the
             ' transaction has begun, so it is rolled back and False is returned.
-            Dim ListNoList = From O In EditedCategory Select O.ConvertionCostNo
+            Dim ListNoList = From O In EditedConvertionCost Select O.ConvertionCostNo
             ListNo = String.Join(",", ListNoList.ToArray())
 
             'parameter handle
@@ -326,7 +326,7 @@ Partial Public Class Query
     ''' Same steps as the conversion-cost delete, for purchase requisitions under the
     ''' PermintaanPembelian item type.
     ''' </summary>
-    Public Function DeletePurchaseRequisitionWithSP(EditedPO As List(Of PurchaseRequisition), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+    Public Function DeletePurchaseRequisitionWithSP(EditedPurchaseRequisition As List(Of PurchaseRequisition), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         Try
             Dim authorizedUser As User = Nothing
             If IsCommit Then
@@ -338,7 +338,7 @@ Partial Public Class Query
             Me.BeginTransaction()
 
             Dim ListNo As String = ""
-            Dim ListNoList = From O In EditedPO Select O.PurchaseRequisitionNo
+            Dim ListNoList = From O In EditedPurchaseRequisition Select O.PurchaseRequisitionNo
             ListNo = String.Join(",", ListNoList.ToArray())
 
             'parameter handle

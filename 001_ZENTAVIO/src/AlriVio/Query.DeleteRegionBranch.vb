@@ -189,11 +189,11 @@ Partial Public Class Query
     ''' <summary>
     ''' Menghapus data Branch
     ''' </summary>
-    ''' <param name="EditedCategory">Branch ingin dihapus</param>
+    ''' <param name="EditedBranch">Branch ingin dihapus</param>
     ''' <param name="OldObject">object xml</param>
     ''' <returns>True/False</returns>
     ''' <remarks></remarks>
-    Public Function DeleteBranchWithSP(ByVal EditedCategory As List(Of Branch), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+    Public Function DeleteBranchWithSP(ByVal EditedBranch As List(Of Branch), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         ' Same flow as DeleteRegionWithSP, using the Cabang delete right and
         ' MultiDeleteBranchWithSP. With IsCommit False the right is not checked and no result
         ' message is raised.
@@ -203,7 +203,7 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim ListNo As String = ""
-            Dim Lists = From ld In EditedCategory Select ld.BranchNo
+            Dim Lists = From ld In EditedBranch Select ld.BranchNo
             ListNo = String.Join(",", Lists.ToArray())
             Dim DBParam As New List(Of DbParameter)
             Dim DBParameter As SqlParameter

@@ -16,7 +16,7 @@ Partial Public Class Query
     ''' still runs, but here there is no rights check, no commit and no notice. The Boolean result
     ''' and OldObject still come back, and any exception gives False.
     ''' </summary>
-    Public Function DeleteLokerWithSP(ByVal EditedRoom As List(Of Loker), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+    Public Function DeleteLokerWithSP(ByVal EditedLoker As List(Of Loker), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         Try
 
             Dim AuthUser As User = Nothing
@@ -31,7 +31,7 @@ Partial Public Class Query
             ' Locker numbers reach the procedure as one comma-separated string, so "L1" and "L2"
             ' become "L1,L2". An empty list sends an empty string.
             Dim lokerno As String = ""
-            Dim lokernos = From t In EditedRoom Select l = t.LokerNo
+            Dim lokernos = From t In EditedLoker Select l = t.LokerNo
             lokerno = String.Join(",", lokernos.ToArray)
             Dim Params As New List(Of System.Data.Common.DbParameter)
             Dim Param As SqlParameter
@@ -117,7 +117,7 @@ Partial Public Class Query
     ''' Same flow as DeleteLokerWithSP for locker statuses, checked under
     ''' ModuleItemTypes.LockerStatus and keyed by id.
     ''' </summary>
-    Public Function DeleteLokerStatusWithSP(ByVal EditedCategory As List(Of LokerStatus), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+    Public Function DeleteLokerStatusWithSP(ByVal EditedLokerStatus As List(Of LokerStatus), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         Try
 
             Dim AuthUser As User = Nothing
@@ -129,7 +129,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim lokerstatusstr As String = ""
             ' Each id is turned into text and joined with commas, so ids 4 and 7 become "4,7".
-            Dim lokerstatuses = From t In EditedCategory Select t.LokerStatusNo
+            Dim lokerstatuses = From t In EditedLokerStatus Select t.LokerStatusNo
             lokerstatusstr = String.Join(",", lokerstatuses.ToArray)
             Dim Params As New List(Of System.Data.Common.DbParameter)
             Dim Param As SqlParameter
@@ -289,7 +289,7 @@ Partial Public Class Query
     ''' <summary>
     ''' Same flow for room statuses, checked under ModuleItemTypes.RoomStatus and keyed by id.
     ''' </summary>
-    Public Function DeleteRoomStatusWithSP(ByVal EditedCategory As List(Of RoomStatus), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+    Public Function DeleteRoomStatusWithSP(ByVal EditedRoomStatus As List(Of RoomStatus), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         Try
 
             Dim AuthUser As User = Nothing
@@ -301,7 +301,7 @@ Partial Public Class Query
             BeginTransaction()
             Dim roomstatusstr As String = ""
             ' Ids 2 and 5 go out as "2,5".
-            Dim roomstatuses = From t In EditedCategory Select t.RoomStatusNo
+            Dim roomstatuses = From t In EditedRoomStatus Select t.RoomStatusNo
             roomstatusstr = String.Join(",", roomstatuses.ToArray)
             Dim Params As New List(Of System.Data.Common.DbParameter)
             Dim Param As SqlParameter

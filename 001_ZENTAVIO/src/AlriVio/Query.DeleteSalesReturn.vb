@@ -23,7 +23,7 @@ Partial Public Class Query
     ''' transaction. Returns True only when the procedure reports at least one deleted record. A
     ''' non-empty error text can still come with a True result.
     ''' </summary>
-    Public Function DeleteSalesReturnWithSP(ByVal EditedPR As List(Of SalesReturn), ByVal UpdatedDet As List(Of SalesReturnDetail), ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
+    Public Function DeleteSalesReturnWithSP(ByVal EditedSalesReturn As List(Of SalesReturn), ByVal UpdatedDet As List(Of SalesReturnDetail), ByRef mResult As List(Of RefProcess), ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         Try
             Dim AuthUser As User = Nothing
             ' Delete rights are checked only when this call commits. With IsCommit False the
@@ -36,7 +36,7 @@ Partial Public Class Query
             End If
             BeginTransaction()
             Dim ListNo As String = ""
-            Dim ListNos As IEnumerable(Of String) = EditedPR.Select(New Func(Of SalesReturn, String)(AddressOf SalesReturnNo))
+            Dim ListNos As IEnumerable(Of String) = EditedSalesReturn.Select(New Func(Of SalesReturn, String)(AddressOf SalesReturnNo))
             ' Keys are joined with commas, e.g. returns R1 and R2 give "R1,R2". An empty list
             ' sends "". A key that contains a comma cannot be told apart from two keys in this
             ' string.
@@ -75,7 +75,7 @@ Partial Public Class Query
             Params.Add(Param)
             ' The output values are filled into the same parameter objects only after this call
             ' has run. They are read back below by searching Params.
-            For Each R In EditedPR
+            For Each R In EditedSalesReturn
                 PostSalesReturn(R.SalesReturnNo, -1, mResult)
             Next
             ExecuteNonQuery(CommandType.StoredProcedure, DBStoreProcedure.MultiDeleteSalesReturnWithSP, Params.ToArray(), True)

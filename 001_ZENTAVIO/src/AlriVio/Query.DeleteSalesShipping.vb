@@ -13,7 +13,7 @@ Namespace AlriVio
         ''' message. Any exception ends in the Catch, and the function then returns the Boolean
         ''' default, False.
         ''' </summary>
-        Public Function DeleteSalesQuoatationWithSP(ByVal EditedPO As List(Of SalesQuotation), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
+        Public Function DeleteSalesQuoatationWithSP(ByVal EditedSalesQuotation As List(Of SalesQuotation), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
             Try
                 Dim authorizedUser As User = Nothing
                 ' The delete right is checked only when committing, and before the transaction
@@ -30,7 +30,7 @@ Namespace AlriVio
                 Dim soNo As String = ""
                 ' Labels are joined into one comma-separated string, e.g. "Q1", "Q2" and "Q3"
                 ' become "Q1,Q2,Q3". An empty list gives "".
-                Dim ListSo = From data As SalesQuotation In EditedPO Select data.SalesQuotationNo
+                Dim ListSo = From data As SalesQuotation In EditedSalesQuotation Select data.SalesQuotationNo
                 soNo = String.Join(",", ListSo.ToArray)
 
                 Dim cmdparams As New List(Of DbParameter)

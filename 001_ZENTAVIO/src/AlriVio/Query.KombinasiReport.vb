@@ -119,24 +119,24 @@ Partial Public Class Query : Inherits SQLFramework
     ''' Sales detail by therapist. queryOut always starts with WHERE, so later conditions are
     ''' appended with a plain AND.
     ''' </summary>
-    Public Function CreatePOSSalesDetailTherapystReport(FromDate As Date?, Todate As Date?, prod As List(Of Therapyst), Status As EnumPOSSalesStatus) As DataTable
+    Public Function CreatePOSSalesDetailTherapystReport(FromDate As Date?, Todate As Date?, Therapysts As List(Of Therapyst), Status As EnumPOSSalesStatus) As DataTable
         Dim crossOut As String
-        Dim prodstr As String
-        Dim productNos As IEnumerable(Of String)
+        Dim TherapystNoFilter As String
+        Dim TherapystNos As IEnumerable(Of String)
         Dim queryOut As String = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & Status
 
         If FromDate IsNot Nothing Then
             queryOut &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
         ' A Nothing or empty therapist list means no therapist filter.
-        If prod IsNot Nothing Then
-            If prod.Count > 0 Then
-                prodstr = ""
-                productNos = From x In prod Select x.TherapystNo
+        If Therapysts IsNot Nothing Then
+            If Therapysts.Count > 0 Then
+                TherapystNoFilter = ""
+                TherapystNos = From x In Therapysts Select x.TherapystNo
 
-                prodstr = ToSqlInList(productNos)
-                prodstr = " IN ('" & prodstr & "')"
-                queryOut &= " AND " & DbTable.POSSalesDetail & "." & DbColumns.TherapystNo & prodstr
+                TherapystNoFilter = ToSqlInList(TherapystNos)
+                TherapystNoFilter = " IN ('" & TherapystNoFilter & "')"
+                queryOut &= " AND " & DbTable.POSSalesDetail & "." & DbColumns.TherapystNo & TherapystNoFilter
             End If
         End If
 

@@ -246,15 +246,15 @@ Partial Public Class Query
 
 #Region "Laba Rugi Brand - per agustus 2014"
 
-    Public Function CreateLabaRugiBrandReport(FromDate As Date?, Todate As Date?, Product As List(Of Brand)) As DataTable
+    Public Function CreateLabaRugiBrandReport(FromDate As Date?, Todate As Date?, Brands As List(Of Brand)) As DataTable
         Dim start As Integer
-        Dim ProductNoFilter As String = ""
+        Dim BrandNoFilter As String = ""
         Dim commandtext As String = ""
     Dim sqlcommand As String = ""
-    If Product.Count > 0 Then
-        Dim Productno = From p In Product Select p.BrandNo
-        ProductNoFilter = String.Join(",", Productno.ToArray)
-        ProductNoFilter = " IN (" & ProductNoFilter & ") "
+    If Brands.Count > 0 Then
+        Dim BrandNos = From p In Brands Select p.BrandNo
+        BrandNoFilter = String.Join(",", BrandNos.ToArray)
+        BrandNoFilter = " IN (" & BrandNoFilter & ") "
     Else
         Return New DataTable
         End If
@@ -262,7 +262,7 @@ Partial Public Class Query
     sqlcommand = ""
     If _COGSMethod = EnumCOGSMethod.AVG Then
         commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiBrandQuery, "", Nothing)
-        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & ProductNoFilter
+        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & BrandNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
         Else
@@ -270,7 +270,7 @@ Partial Public Class Query
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
         commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoBrandQuery, "", Nothing)
-        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & ProductNoFilter
+        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & BrandNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
         Else
@@ -309,15 +309,15 @@ Partial Public Class Query
 #End Region
 #Region "Laba Rugi Category - per agustus 2014"
 
-    Public Function CreateLabaRugiCategoryReport(FromDate As Date?, Todate As Date?, Product As List(Of Category)) As DataTable
+    Public Function CreateLabaRugiCategoryReport(FromDate As Date?, Todate As Date?, Categories As List(Of Category)) As DataTable
         Dim start As Integer
-        Dim ProductNoFilter As String = ""
+        Dim CategoryNoFilter As String = ""
         Dim commandtext As String = ""
     Dim sqlcommand As String = ""
-    If Product.Count > 0 Then
-        Dim Productno = From p In Product Select p.CategoryNo
-        ProductNoFilter = String.Join(",", Productno.ToArray)
-        ProductNoFilter = " IN (" & ProductNoFilter & ") "
+    If Categories.Count > 0 Then
+        Dim CategoryNos = From p In Categories Select p.CategoryNo
+        CategoryNoFilter = String.Join(",", CategoryNos.ToArray)
+        CategoryNoFilter = " IN (" & CategoryNoFilter & ") "
     Else
         Return New DataTable
         End If
@@ -325,7 +325,7 @@ Partial Public Class Query
     sqlcommand = ""
     If _COGSMethod = EnumCOGSMethod.AVG Then
         commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiCategoryQuery, "", Nothing)
-        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.CategoryNo & ProductNoFilter
+        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.CategoryNo & CategoryNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
         Else
@@ -333,7 +333,7 @@ Partial Public Class Query
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
         commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoCategoryQuery, "", Nothing)
-        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.CategoryNo & ProductNoFilter
+        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.CategoryNo & CategoryNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
         Else

@@ -55,11 +55,11 @@ Partial Public Class Query
     End Function
 
 
-    Public Function CreateLabaRugiSNBrandReport(FromDate As Date?, Todate As Date?, Product As List(Of Brand)) As DataTable
+    Public Function CreateLabaRugiSNBrandReport(FromDate As Date?, Todate As Date?, Brands As List(Of Brand)) As DataTable
         Dim Criteria As String = ""
 
-        If Product.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Product
+        If Brands.Count > 0 Then
+            Dim StringProduct = (From MyVariable In Brands
                                  Select MyVariable.BrandNo).ToArray()
             Criteria = String.Join(",", StringProduct)
             Criteria = " IN (" & Criteria & ") "
@@ -103,11 +103,11 @@ Partial Public Class Query
         Return Fill(CommandType.Text, Query, Nothing, True)
     End Function
 
-    Public Function CreateLabaRugiSNCategoryReport(FromDate As Date?, Todate As Date?, Product As List(Of Category)) As DataTable
+    Public Function CreateLabaRugiSNCategoryReport(FromDate As Date?, Todate As Date?, Categories As List(Of Category)) As DataTable
         Dim Criteria As String = ""
 
-        If Product.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Product
+        If Categories.Count > 0 Then
+            Dim StringProduct = (From MyVariable In Categories
                                  Select MyVariable.CategoryNo).ToArray()
             Criteria = String.Join(",", StringProduct)
             Criteria = " IN (" & Criteria & ") "
@@ -260,11 +260,11 @@ Partial Public Class Query
         Return ListSalesmanComm
     End Function
 
-    Public Function CreateCollectorCommissionReport(FromDate As Date?, ToDate As Date?, Salesman As List(Of Collector)) As List(Of CollectorCommisssion)
+    Public Function CreateCollectorCommissionReport(FromDate As Date?, ToDate As Date?, Collectors As List(Of Collector)) As List(Of CollectorCommisssion)
         Dim Query As String = ""
 
-        If Salesman.Count > 0 Then
-            Dim StringSalesman = (From MyVariable In Salesman
+        If Collectors.Count > 0 Then
+            Dim StringSalesman = (From MyVariable In Collectors
                                   Select Replace(MyVariable.CollectorNo, "'", "''")).ToArray()
             Query = String.Join("','", StringSalesman)
             Query = " IN ('" & Query & "') "
@@ -327,12 +327,12 @@ Partial Public Class Query
 
     End Function
 
-    Public Function CreateLabaRugiCustomer2Report(FromDate As Date?, Todate As Date?, Faktur As List(Of Customer)) As DataTable
+    Public Function CreateLabaRugiCustomer2Report(FromDate As Date?, Todate As Date?, Customers As List(Of Customer)) As DataTable
 
         Dim Criteria As String = ""
 
-        If Faktur.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Faktur
+        If Customers.Count > 0 Then
+            Dim StringProduct = (From MyVariable In Customers
                                  Select Replace(MyVariable.CustomerNo, "'", "''")).ToArray()
             Criteria = String.Join("','", StringProduct)
             Criteria = " IN ('" & Criteria & "') "
