@@ -254,8 +254,8 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim CostCenterNos As String = ""
-            Dim QSupp = From p In EditedCostCenter Select p.CostCenterNo
-            CostCenterNos = String.Join(",", QSupp.ToArray)
+            Dim QCostCenter = From p In EditedCostCenter Select p.CostCenterNo
+            CostCenterNos = String.Join(",", QCostCenter.ToArray)
             Dim SQLQueryParams As New List(Of System.Data.Common.DbParameter)
             Dim Param As System.Data.SqlClient.SqlParameter
             Param = New System.Data.SqlClient.SqlParameter("@ListNo", CostCenterNos)
@@ -319,8 +319,8 @@ Partial Public Class Query
         Try
             BeginTransaction()
             Dim AccountNos As String = ""
-            Dim QSupp = From p In EditedAccount Select p.AccountNo
-            AccountNos = String.Join(",", QSupp.ToArray)
+            Dim QAccount = From p In EditedAccount Select p.AccountNo
+            AccountNos = String.Join(",", QAccount.ToArray)
             Dim SQLQueryParams As New List(Of System.Data.Common.DbParameter)
             Dim Param As System.Data.SqlClient.SqlParameter
             Param = New System.Data.SqlClient.SqlParameter("@ListNo", AccountNos)

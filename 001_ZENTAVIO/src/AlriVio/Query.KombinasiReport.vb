@@ -149,12 +149,12 @@ Partial Public Class Query : Inherits SQLFramework
     ''' every row.
     ''' </summary>
     Public Function CreateLaporanStokKombinasiByAttribute(Combination As List(Of ProductCombinationValue)) As DataTable
-        Dim productNo As String = ""
+        Dim CombinationNoList As String = ""
         If Combination IsNot Nothing AndAlso Combination.Count > 0 Then
-            Dim productNos As IEnumerable(Of String) = From x In Combination Select x.CombinationNo
+            Dim CombinationNos As IEnumerable(Of String) = From x In Combination Select x.CombinationNo
 
-            If productNos IsNot Nothing AndAlso productNos.Count > 0 Then
-                productNo = ToSqlInList(productNos)
+            If CombinationNos IsNot Nothing AndAlso CombinationNos.Count > 0 Then
+                CombinationNoList = ToSqlInList(CombinationNos)
             Else
                 Return New DataTable
             End If
@@ -163,7 +163,7 @@ Partial Public Class Query : Inherits SQLFramework
         End If
 
         ' Rows with zero stock are left out of the report.
-        Dim queryOut As String = " Where " & DbTable.ProductCombination & "." & DbColumns.CombinationNo & " IN ('" & productNo & "') and " & DbTable.ProductCombination & "." & DbColumns.Qty & " != '0'"
+        Dim queryOut As String = " Where " & DbTable.ProductCombination & "." & DbColumns.CombinationNo & " IN ('" & CombinationNoList & "') and " & DbTable.ProductCombination & "." & DbColumns.Qty & " != '0'"
         Dim crossOut As String
         crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.ProductCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
@@ -200,13 +200,13 @@ Partial Public Class Query : Inherits SQLFramework
     ''' brings in products without a brand.
     ''' </summary>
     Public Function CreateLaporanStokProductKombinasiByBrand(Brands As List(Of Brand)) As DataTable
-        Dim productNo As String = ""
+        Dim BrandNoList As String = ""
 
         If Brands IsNot Nothing AndAlso Brands.Count > 0 Then
-            Dim productNos As IEnumerable(Of String) = From x In Brands Select x.BrandNo
+            Dim BrandNos As IEnumerable(Of String) = From x In Brands Select x.BrandNo
 
-            If productNos IsNot Nothing AndAlso productNos.Count > 0 Then
-                productNo = ToSqlInList(productNos)
+            If BrandNos IsNot Nothing AndAlso BrandNos.Count > 0 Then
+                BrandNoList = ToSqlInList(BrandNos)
             Else
                 Return New DataTable
             End If
@@ -218,7 +218,7 @@ Partial Public Class Query : Inherits SQLFramework
 
         ' queryOut is empty here, so the result is just the PutAndOrWhere output. The fragment
         ' ends with "and ", and the next line must supply the quantity condition to complete it.
-        queryOut &= PutAndOrWhere(queryOut, "(" & DbTable.Product & "." & DbColumns.BrandNo & " IN ( '" & productNo & "' ) Or " & DbTable.Product & "." & DbColumns.BrandNo & " IS NULL) and ")
+        queryOut &= PutAndOrWhere(queryOut, "(" & DbTable.Product & "." & DbColumns.BrandNo & " IN ( '" & BrandNoList & "' ) Or " & DbTable.Product & "." & DbColumns.BrandNo & " IS NULL) and ")
         queryOut &= DbTable.ProductCombination & "." & DbColumns.Qty & " != '0'"
 
         Dim crossOut As String
@@ -288,12 +288,12 @@ Partial Public Class Query : Inherits SQLFramework
     ''' Stock per warehouse. An empty or Nothing list returns an empty table.
     ''' </summary>
     Public Function CreateLaporanStokKombinasiByGudang(Warehouses As List(Of Warehouse)) As DataTable
-        Dim productNo As String = ""
+        Dim WarehouseNoList As String = ""
         If Warehouses IsNot Nothing AndAlso Warehouses.Count > 0 Then
-            Dim productNos As IEnumerable(Of String) = From x In Warehouses Select x.WarehouseNo
+            Dim WarehouseNos As IEnumerable(Of String) = From x In Warehouses Select x.WarehouseNo
 
-            If productNos IsNot Nothing AndAlso productNos.Count > 0 Then
-                productNo = ToSqlInList(productNos)
+            If WarehouseNos IsNot Nothing AndAlso WarehouseNos.Count > 0 Then
+                WarehouseNoList = ToSqlInList(WarehouseNos)
             Else
                 Return New DataTable
             End If
@@ -301,7 +301,7 @@ Partial Public Class Query : Inherits SQLFramework
             Return New DataTable
         End If
 
-        Dim queryOut As String = " Where " & DbTable.WarehouseItemsCombination & "." & DbColumns.WarehouseNo & " IN ('" & productNo & "') and " & DbTable.WarehouseItemsCombination & "." & DbColumns.Qty & " !='0'"
+        Dim queryOut As String = " Where " & DbTable.WarehouseItemsCombination & "." & DbColumns.WarehouseNo & " IN ('" & WarehouseNoList & "') and " & DbTable.WarehouseItemsCombination & "." & DbColumns.Qty & " !='0'"
         Dim crossOut As String
         crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseItemCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)

@@ -269,11 +269,11 @@ Namespace AlriVio
             End Select
             Return Fill(CommandType.Text, SQL, Nothing, True)
         End Function
-        Function CreateLabaRugiCustomerTypeReport(FromDate As Date?, Todate As Date?, Customer As List(Of Model.CustomerType)) As DataTable
+        Function CreateLabaRugiCustomerTypeReport(FromDate As Date?, Todate As Date?, CustomerTypes As List(Of Model.CustomerType)) As DataTable
             Dim CustomerNumber$ = ""
             Dim Where$
-            If Customer.Count > 0 Then
-                Dim Data = From p In Customer Select p.CustomerTypeNo
+            If CustomerTypes.Count > 0 Then
+                Dim Data = From p In CustomerTypes Select p.CustomerTypeNo
                 CustomerNumber = String.Join(",", Data.ToArray)
                 CustomerNumber = " IN (" & CustomerNumber & ") "
             Else

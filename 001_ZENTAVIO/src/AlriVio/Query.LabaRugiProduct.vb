@@ -13,15 +13,15 @@ Partial Public Class Query
     Inherits SQLFramework
 #Region "Laba Rugi Sales Team"
 
-    Public Function CreateLabaRugiSNSalesTeamReport(FromDate As Date?, Todate As Date?, Salesman As List(Of SalesTeam)) As DataTable
+    Public Function CreateLabaRugiSNSalesTeamReport(FromDate As Date?, Todate As Date?, SalesTeams As List(Of SalesTeam)) As DataTable
         Dim start As Integer
         Dim SalesTeamFilter As String = ""
         Dim Commandtext As String = ""
         Dim sqlCommand As String = ""
         Commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNSalesTeamQuery, "", Nothing)
         start = InStr(Commandtext, "Group By")
-        If Salesman.Count > 0 Then
-            Dim SalesteamNo = From s In Salesman Select "'" & Replace(s.SalesTeamNo, "'", "''") & "'"
+        If SalesTeams.Count > 0 Then
+            Dim SalesteamNo = From s In SalesTeams Select "'" & Replace(s.SalesTeamNo, "'", "''") & "'"
             SalesTeamFilter = String.Join(",", SalesteamNo.ToArray)
             SalesTeamFilter = " IN (" & SalesTeamFilter & ") "
         Else

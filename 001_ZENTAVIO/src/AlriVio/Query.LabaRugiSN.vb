@@ -59,9 +59,9 @@ Partial Public Class Query
         Dim Criteria As String = ""
 
         If Brands.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Brands
+            Dim StringBrand = (From MyVariable In Brands
                                  Select MyVariable.BrandNo).ToArray()
-            Criteria = String.Join(",", StringProduct)
+            Criteria = String.Join(",", StringBrand)
             Criteria = " IN (" & Criteria & ") "
 
         Else
@@ -107,9 +107,9 @@ Partial Public Class Query
         Dim Criteria As String = ""
 
         If Categories.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Categories
+            Dim StringCategory = (From MyVariable In Categories
                                  Select MyVariable.CategoryNo).ToArray()
-            Criteria = String.Join(",", StringProduct)
+            Criteria = String.Join(",", StringCategory)
             Criteria = " IN (" & Criteria & ") "
 
         Else
@@ -151,13 +151,13 @@ Partial Public Class Query
         Return Fill(CommandType.Text, Query, Nothing, True)
     End Function
 
-    Public Function CreateLabaRugiSNReport(FromDate As Date?, Todate As Date?, Product As List(Of ProductSerialNumber)) As DataTable
+    Public Function CreateLabaRugiSNReport(FromDate As Date?, Todate As Date?, SerialNumbers As List(Of ProductSerialNumber)) As DataTable
         Dim Criteria As String = ""
 
-        If Product.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Product
+        If SerialNumbers.Count > 0 Then
+            Dim StringSerialNumber = (From MyVariable In SerialNumbers
                                  Select Replace(MyVariable.ProductSerialNumberNo, "'", "''")).ToArray()
-            Criteria = String.Join("','", StringProduct)
+            Criteria = String.Join("','", StringSerialNumber)
             Criteria = " IN ('" & Criteria & "') "
 
         Else
@@ -201,9 +201,9 @@ Partial Public Class Query
         Dim Criteria As String = ""
 
         If Faktur.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Faktur
+            Dim StringFaktur = (From MyVariable In Faktur
                                  Select Replace(MyVariable.SalesNo, "'", "''")).ToArray()
-            Criteria = String.Join("','", StringProduct)
+            Criteria = String.Join("','", StringFaktur)
             Criteria = " IN ('" & Criteria & "') "
 
         Else
@@ -264,9 +264,9 @@ Partial Public Class Query
         Dim Query As String = ""
 
         If Collectors.Count > 0 Then
-            Dim StringSalesman = (From MyVariable In Collectors
+            Dim StringCollector = (From MyVariable In Collectors
                                   Select Replace(MyVariable.CollectorNo, "'", "''")).ToArray()
-            Query = String.Join("','", StringSalesman)
+            Query = String.Join("','", StringCollector)
             Query = " IN ('" & Query & "') "
 
         Else
@@ -332,9 +332,9 @@ Partial Public Class Query
         Dim Criteria As String = ""
 
         If Customers.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Customers
+            Dim StringCustomer = (From MyVariable In Customers
                                  Select Replace(MyVariable.CustomerNo, "'", "''")).ToArray()
-            Criteria = String.Join("','", StringProduct)
+            Criteria = String.Join("','", StringCustomer)
             Criteria = " IN ('" & Criteria & "') "
 
         Else
@@ -397,9 +397,9 @@ Partial Public Class Query
         Dim Criteria As String = ""
 
         If Faktur.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Faktur
+            Dim StringFaktur = (From MyVariable In Faktur
                                  Select Replace(MyVariable.SalesNo, "'", "''")).ToArray()
-            Criteria = String.Join("','", StringProduct)
+            Criteria = String.Join("','", StringFaktur)
             Criteria = " IN ('" & Criteria & "') "
 
         Else

@@ -43,12 +43,12 @@ Partial Public Class Query
         Return Fill(CommandType.Text, _SQL, Nothing, True)
     End Function
 
-    Public Function CreateLabaRugiSNCustomerTypeReport(FromDate As DateTime?, Todate As DateTime?, Customer As List(Of CustomerType)) As DataTable
+    Public Function CreateLabaRugiSNCustomerTypeReport(FromDate As DateTime?, Todate As DateTime?, CustomerTypes As List(Of CustomerType)) As DataTable
         Dim _Where As String = ""
-        If Customer.Count > 0 Then
-            Dim _stringCustomer = From n In Customer
+        If CustomerTypes.Count > 0 Then
+            Dim _stringCustomerType = From n In CustomerTypes
                          Select n.CustomerTypeNo
-            _Where = String.Join(",", _stringCustomer.ToArray)
+            _Where = String.Join(",", _stringCustomerType.ToArray)
             _Where = " IN (" & _Where & ") "
         Else
             Return New DataTable
@@ -84,9 +84,9 @@ Partial Public Class Query
         Dim _WhereNSales As String = ""
         Dim _int As Integer
         If Region.Count > 0 Then
-            Dim _stringCustomer = From n In Region
+            Dim _stringRegion = From n In Region
                          Select n.RegionNo
-            _Where = String.Join(",", _stringCustomer.ToArray)
+            _Where = String.Join(",", _stringRegion.ToArray)
             _Where = " IN (" & _Where & ")"
         Else
             _Where = " is Null "
@@ -140,9 +140,9 @@ Partial Public Class Query
         _int = InStr(_SQL, "Group By", CompareMethod.Text)
 
         If Region.Count > 0 Then
-            Dim _stringCustomer = From n In Region
+            Dim _stringRegion = From n In Region
                          Select n.RegionNo
-            _Where = String.Join(",", _stringCustomer.ToArray)
+            _Where = String.Join(",", _stringRegion.ToArray)
             _Where = " IN (" & _Where & ")"
         Else
             Dim _WhereNull As String
@@ -183,9 +183,9 @@ Partial Public Class Query
         Dim _WhereNSales As String = ""
         Dim _int As Integer
         If Salesman.Count > 0 Then
-            Dim _stringCustomer = From n In Salesman
+            Dim _stringSalesman = From n In Salesman
                          Select Replace(n.SalesmanNo, "'", "''")
-            _Where = String.Join("','", _stringCustomer.ToArray)
+            _Where = String.Join("','", _stringSalesman.ToArray)
             _Where = " IN ('" & _Where & "') "
         Else
             _Where = " is Null "
@@ -230,14 +230,14 @@ Partial Public Class Query
         Return Fill(CommandType.Text, _SQL, Nothing, True)
     End Function
 
-    Public Function CreateLabaRugiSalesTeamReport(FromDate As DateTime?, Todate As DateTime?, Salesman As List(Of SalesTeam)) As DataTable
+    Public Function CreateLabaRugiSalesTeamReport(FromDate As DateTime?, Todate As DateTime?, SalesTeams As List(Of SalesTeam)) As DataTable
         Dim _Where As String = ""
         Dim _WhereNSales As String = ""
         Dim _int As Integer
-        If Salesman.Count > 0 Then
-            Dim _stringSalesman = From n In Salesman
+        If SalesTeams.Count > 0 Then
+            Dim _stringSalesTeam = From n In SalesTeams
                          Select n.SalesTeamNo
-            _Where = String.Join(",", _stringSalesman.ToArray)
+            _Where = String.Join(",", _stringSalesTeam.ToArray)
             _Where = " IN (" & _Where & ") "
         Else
             _Where = " is Null "
