@@ -21,9 +21,9 @@ Partial Public Class Query
         Using Context As New BisDataContext(_SQLCon)
             Using Scope = New TransactionScope(Me._ScopeOption, New TransactionOptions() With {.IsolationLevel = Me._OtherIsoLevel})
                 'SourceNo
-                ' 3 PAYMENT
-                ' 4 INVENTORYADJUSTMENT
-                ' 5 PURCHASEASSET
+                ' 3 Purchase
+                ' 4 Sales
+                ' 5 PurchaseReturn
                 Context.ObjectTrackingEnabled = False
                 ' Runs the query on the class's open transaction.
                 Context.Transaction = _Transac
