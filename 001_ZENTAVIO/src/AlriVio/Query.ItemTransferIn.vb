@@ -110,13 +110,13 @@ Partial Public Class Query
                                                                                                              Where m.ItemTransferInDetailNo = h.ItemTransferInDetailNo
                                                                                                              Select m).ToList
                     For j As Integer = 0 To ObjNewItemTransferInDetailCombination.Count - 1
-                        Dim jj = ObjNewItemTransferInDetailCombination(j)
-                        jj.Qty = RoundDecimal(jj.Qty, 4)
-                        jj.ItemTransferInNo = NewItemTransferIn.ItemTransferInNo
-                        AddInsertTransactionObject(jj)
+                        Dim DetailCombination = ObjNewItemTransferInDetailCombination(j)
+                        DetailCombination.Qty = RoundDecimal(DetailCombination.Qty, 4)
+                        DetailCombination.ItemTransferInNo = NewItemTransferIn.ItemTransferInNo
+                        AddInsertTransactionObject(DetailCombination)
                         ' As the line's stock: it comes into the receiving warehouse and leaves the sending one and its transit.
-                        UpdateCombinationQty(jj.CombinationNo, h.ProductNo, jj.Qty, , , , , , , , NewItemTransferIn.WarehouseNo)
-                        UpdateCombinationQty(jj.CombinationNo, h.ProductNo, -jj.Qty, , , , , -jj.Qty, , , ObjItemTransferOut.FromWarehouseNo)
+                        UpdateCombinationQty(DetailCombination.CombinationNo, h.ProductNo, DetailCombination.Qty, , , , , , , , NewItemTransferIn.WarehouseNo)
+                        UpdateCombinationQty(DetailCombination.CombinationNo, h.ProductNo, -DetailCombination.Qty, , , , , -DetailCombination.Qty, , , ObjItemTransferOut.FromWarehouseNo)
                     Next
                 End If
                 h.Qty = RoundDecimal(h.Qty, 4)
@@ -249,11 +249,11 @@ Partial Public Class Query
                                                                                                        Where m.ItemTransferInDetailNo = h.ItemTransferInDetailNo
                                                                                                        Select m).ToList
                 For j As Integer = 0 To ObjItemTransferInDetailCombToUpdate.Count - 1
-                    Dim jj = ObjItemTransferInDetailCombToUpdate(j)
+                    Dim DetailCombination = ObjItemTransferInDetailCombToUpdate(j)
                     ' Combinations are matched here by incoming detail number and go back as the save moved them,
                     ' as the serials above do: out of the receiving warehouse, into the sending one and its transit.
-                    UpdateCombinationQty(jj.CombinationNo, h.ProductNo, -jj.Qty, , , , , , , , EditedItemTransferIn.WarehouseNo)
-                    UpdateCombinationQty(jj.CombinationNo, h.ProductNo, jj.Qty, , , , , jj.Qty, , , ObjItemTransferOut.FromWarehouseNo)
+                    UpdateCombinationQty(DetailCombination.CombinationNo, h.ProductNo, -DetailCombination.Qty, , , , , , , , EditedItemTransferIn.WarehouseNo)
+                    UpdateCombinationQty(DetailCombination.CombinationNo, h.ProductNo, DetailCombination.Qty, , , , , DetailCombination.Qty, , , ObjItemTransferOut.FromWarehouseNo)
                 Next
             End If
         Next
