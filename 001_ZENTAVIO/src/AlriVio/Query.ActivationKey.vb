@@ -168,11 +168,7 @@ Partial Public Class Query
 
         SQL = CrossJoinCompanyProfile(EnumSelectInheritType.QueueCurrentInherit, SQLCommand)
 
-        Dim datas As DataTable
-        datas = Fill(CommandType.Text, SQL)
-
-
-        Return datas
+        Return Fill(CommandType.Text, SQL)
     End Function
 
     Public Function GetSalesOrder(Optional SalesmanNo As String = "", Optional OrderDate As Date() = Nothing, Optional Filter As String = "") As List(Of SalesOrderInherit)
@@ -189,9 +185,7 @@ Partial Public Class Query
             param.Add(OrderDate(1).ToString(MySettings.InternationalDateFormat))
         End If
 
-        Dim Obj As List(Of SalesOrderInherit) = SelectInherit(Of SalesOrderInherit)(EnumSelectInheritType.SalesOrderInherit, SQLCommand, param.ToArray)
-
-        Return Obj
+        Return SelectInherit(Of SalesOrderInherit)(EnumSelectInheritType.SalesOrderInherit, SQLCommand, param.ToArray)
     End Function
     Public Function GetSalesOrderByNo(SalesOrderNo As String, Optional SalesmanNo As String = "") As SalesOrderInherit
         Dim SQLCommand As String = String.Format("WHERE ({{0}}='' OR {0}.{1}={{0}}) AND {0}.{2}={{1}}", DbTable.Sales, DbColumns.SalesmanNo, DbColumns.SalesNo)

@@ -48,11 +48,11 @@ Partial Public Class Query
                     If h.UnitName.ToUpper = prd.Unit.ToUpper Then
                         h.ConvertionValue = 1
                     Else
-                        Dim prooduktoconvert = From m In ObjPrdUnit
+                        Dim UnitToConvert = From m In ObjPrdUnit
                                                Where m.UnitName.ToUpper = h.UnitName.ToUpper
                                                Select m
-                        If prooduktoconvert.Count > 0 Then
-                            h.ConvertionValue = prooduktoconvert.ToList(0).ConvertionValue
+                        If UnitToConvert.Count > 0 Then
+                            h.ConvertionValue = UnitToConvert.ToList(0).ConvertionValue
                         Else
                             h.UnitName = prd.Unit
                             h.ConvertionValue = 1
@@ -110,13 +110,13 @@ Partial Public Class Query
                                                                                                              Where m.ItemTransferInDetailNo = h.ItemTransferInDetailNo
                                                                                                              Select m).ToList
                     For j As Integer = 0 To ObjNewItemTransferInDetailCombination.Count - 1
-                        Dim jj = ObjNewItemTransferInDetailCombination(j)
-                        jj.Qty = RoundDecimal(jj.Qty, 4)
-                        jj.ItemTransferInNo = NewItemTransferIn.ItemTransferInNo
-                        AddInsertTransactionObject(jj)
+                        Dim DetailCombination = ObjNewItemTransferInDetailCombination(j)
+                        DetailCombination.Qty = RoundDecimal(DetailCombination.Qty, 4)
+                        DetailCombination.ItemTransferInNo = NewItemTransferIn.ItemTransferInNo
+                        AddInsertTransactionObject(DetailCombination)
                         ' As the line's stock: it comes into the receiving warehouse and leaves the sending one and its transit.
-                        UpdateCombinationQty(jj.CombinationNo, h.ProductNo, jj.Qty, , , , , , , , NewItemTransferIn.WarehouseNo)
-                        UpdateCombinationQty(jj.CombinationNo, h.ProductNo, -jj.Qty, , , , , -jj.Qty, , , ObjItemTransferOut.FromWarehouseNo)
+                        UpdateCombinationQty(DetailCombination.CombinationNo, h.ProductNo, DetailCombination.Qty, , , , , , , , NewItemTransferIn.WarehouseNo)
+                        UpdateCombinationQty(DetailCombination.CombinationNo, h.ProductNo, -DetailCombination.Qty, , , , , -DetailCombination.Qty, , , ObjItemTransferOut.FromWarehouseNo)
                     Next
                 End If
                 h.Qty = RoundDecimal(h.Qty, 4)
@@ -145,12 +145,12 @@ Partial Public Class Query
                 Dim TotalQty As Decimal = 0
                 ' Reads each outgoing line after the increments queued above, so the value
                 ' includes this receipt.
-                Dim qudn As ItemTransferOutDetail = SelectObject(Of ItemTransferOutDetail)(DbColumns.ItemTransferOutDetailNo, ListItemTransferOutDetailNoA(j))
-                qudn.QtyReceived = RoundDecimal(qudn.QtyReceived, 4)
-                qudn.TotalQty = RoundDecimal(qudn.TotalQty, 4)
+                Dim TransferOutDetail As ItemTransferOutDetail = SelectObject(Of ItemTransferOutDetail)(DbColumns.ItemTransferOutDetailNo, ListItemTransferOutDetailNoA(j))
+                TransferOutDetail.QtyReceived = RoundDecimal(TransferOutDetail.QtyReceived, 4)
+                TransferOutDetail.TotalQty = RoundDecimal(TransferOutDetail.TotalQty, 4)
                 ' Both sides are compared at 4 decimals, so 10.00004 received against 10 passes.
                 ' Any excess undoes the whole save.
-                If qudn.QtyReceived > qudn.TotalQty Then
+                If TransferOutDetail.QtyReceived > TransferOutDetail.TotalQty Then
                     RollBack()
                     OnErrorOccured(Me, New ErrorInfo(ErrorInfo.ErrorTypes.Validation, NewItemTransferIn.ItemTransferInID & " tidak bisa disimpan karena qty yang diterima melebihi total qty", ErrorInfo.ErrorType.Critical))
                     Return False
@@ -249,11 +249,11 @@ Partial Public Class Query
                                                                                                        Where m.ItemTransferInDetailNo = h.ItemTransferInDetailNo
                                                                                                        Select m).ToList
                 For j As Integer = 0 To ObjItemTransferInDetailCombToUpdate.Count - 1
-                    Dim jj = ObjItemTransferInDetailCombToUpdate(j)
+                    Dim DetailCombination = ObjItemTransferInDetailCombToUpdate(j)
                     ' Combinations are matched here by incoming detail number and go back as the save moved them,
                     ' as the serials above do: out of the receiving warehouse, into the sending one and its transit.
-                    UpdateCombinationQty(jj.CombinationNo, h.ProductNo, -jj.Qty, , , , , , , , EditedItemTransferIn.WarehouseNo)
-                    UpdateCombinationQty(jj.CombinationNo, h.ProductNo, jj.Qty, , , , , jj.Qty, , , ObjItemTransferOut.FromWarehouseNo)
+                    UpdateCombinationQty(DetailCombination.CombinationNo, h.ProductNo, -DetailCombination.Qty, , , , , , , , EditedItemTransferIn.WarehouseNo)
+                    UpdateCombinationQty(DetailCombination.CombinationNo, h.ProductNo, DetailCombination.Qty, , , , , DetailCombination.Qty, , , ObjItemTransferOut.FromWarehouseNo)
                 Next
             End If
         Next

@@ -110,7 +110,7 @@ Partial Public Class Query : Inherits SQLFramework
 
         ' The same value 236 is passed by the warehouse, salesman and brand detail reports, so all
         ' four share one base query.
-        crossOut = CrossJoinCompanyProfile(236, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailWithCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -119,28 +119,28 @@ Partial Public Class Query : Inherits SQLFramework
     ''' Sales detail by therapist. queryOut always starts with WHERE, so later conditions are
     ''' appended with a plain AND.
     ''' </summary>
-    Public Function CreatePOSSalesDetailTherapystReport(FromDate As Date?, Todate As Date?, prod As List(Of Therapyst), Status As EnumPOSSalesStatus) As DataTable
+    Public Function CreatePOSSalesDetailTherapystReport(FromDate As Date?, Todate As Date?, Therapysts As List(Of Therapyst), Status As EnumPOSSalesStatus) As DataTable
         Dim crossOut As String
-        Dim prodstr As String
-        Dim productNos As IEnumerable(Of String)
+        Dim TherapystNoFilter As String
+        Dim TherapystNos As IEnumerable(Of String)
         Dim queryOut As String = " WHERE " & DbTable.POSSales & "." & DbColumns.POSSalesStatusNo & "=" & Status
 
         If FromDate IsNot Nothing Then
             queryOut &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
         ' A Nothing or empty therapist list means no therapist filter.
-        If prod IsNot Nothing Then
-            If prod.Count > 0 Then
-                prodstr = ""
-                productNos = From x In prod Select x.TherapystNo
+        If Therapysts IsNot Nothing Then
+            If Therapysts.Count > 0 Then
+                TherapystNoFilter = ""
+                TherapystNos = From x In Therapysts Select x.TherapystNo
 
-                prodstr = ToSqlInList(productNos)
-                prodstr = " IN ('" & prodstr & "')"
-                queryOut &= " AND " & DbTable.POSSalesDetail & "." & DbColumns.TherapystNo & prodstr
+                TherapystNoFilter = ToSqlInList(TherapystNos)
+                TherapystNoFilter = " IN ('" & TherapystNoFilter & "')"
+                queryOut &= " AND " & DbTable.POSSalesDetail & "." & DbColumns.TherapystNo & TherapystNoFilter
             End If
         End If
 
-        crossOut = CrossJoinCompanyProfile(52, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailInherit, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -149,12 +149,12 @@ Partial Public Class Query : Inherits SQLFramework
     ''' every row.
     ''' </summary>
     Public Function CreateLaporanStokKombinasiByAttribute(Combination As List(Of ProductCombinationValue)) As DataTable
-        Dim productNo As String = ""
+        Dim CombinationNoList As String = ""
         If Combination IsNot Nothing AndAlso Combination.Count > 0 Then
-            Dim productNos As IEnumerable(Of String) = From x In Combination Select x.CombinationNo
+            Dim CombinationNos As IEnumerable(Of String) = From x In Combination Select x.CombinationNo
 
-            If productNos IsNot Nothing AndAlso productNos.Count > 0 Then
-                productNo = ToSqlInList(productNos)
+            If CombinationNos IsNot Nothing AndAlso CombinationNos.Count > 0 Then
+                CombinationNoList = ToSqlInList(CombinationNos)
             Else
                 Return New DataTable
             End If
@@ -163,9 +163,9 @@ Partial Public Class Query : Inherits SQLFramework
         End If
 
         ' Rows with zero stock are left out of the report.
-        Dim queryOut As String = " Where " & DbTable.ProductCombination & "." & DbColumns.CombinationNo & " IN ('" & productNo & "') and " & DbTable.ProductCombination & "." & DbColumns.Qty & " != '0'"
+        Dim queryOut As String = " Where " & DbTable.ProductCombination & "." & DbColumns.CombinationNo & " IN ('" & CombinationNoList & "') and " & DbTable.ProductCombination & "." & DbColumns.Qty & " != '0'"
         Dim crossOut As String
-        crossOut = CrossJoinCompanyProfile(213, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.ProductCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -190,7 +190,7 @@ Partial Public Class Query : Inherits SQLFramework
 
         Dim queryOut As String = " Where " & DbTable.ProductCombination & "." & DbColumns.ProductNo & " IN ('" & productNo & "') and " & DbTable.ProductCombination & "." & DbColumns.Qty & " != '0'"
         Dim crossOut As String
-        crossOut = CrossJoinCompanyProfile(213, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.ProductCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -200,13 +200,13 @@ Partial Public Class Query : Inherits SQLFramework
     ''' brings in products without a brand.
     ''' </summary>
     Public Function CreateLaporanStokProductKombinasiByBrand(Brands As List(Of Brand)) As DataTable
-        Dim productNo As String = ""
+        Dim BrandNoList As String = ""
 
         If Brands IsNot Nothing AndAlso Brands.Count > 0 Then
-            Dim productNos As IEnumerable(Of String) = From x In Brands Select x.BrandNo
+            Dim BrandNos As IEnumerable(Of String) = From x In Brands Select x.BrandNo
 
-            If productNos IsNot Nothing AndAlso productNos.Count > 0 Then
-                productNo = ToSqlInList(productNos)
+            If BrandNos IsNot Nothing AndAlso BrandNos.Count > 0 Then
+                BrandNoList = ToSqlInList(BrandNos)
             Else
                 Return New DataTable
             End If
@@ -218,11 +218,11 @@ Partial Public Class Query : Inherits SQLFramework
 
         ' queryOut is empty here, so the result is just the PutAndOrWhere output. The fragment
         ' ends with "and ", and the next line must supply the quantity condition to complete it.
-        queryOut &= PutAndOrWhere(queryOut, "(" & DbTable.Product & "." & DbColumns.BrandNo & " IN ( '" & productNo & "' ) Or " & DbTable.Product & "." & DbColumns.BrandNo & " IS NULL) and ")
+        queryOut &= PutAndOrWhere(queryOut, "(" & DbTable.Product & "." & DbColumns.BrandNo & " IN ( '" & BrandNoList & "' ) Or " & DbTable.Product & "." & DbColumns.BrandNo & " IS NULL) and ")
         queryOut &= DbTable.ProductCombination & "." & DbColumns.Qty & " != '0'"
 
         Dim crossOut As String
-        crossOut = CrossJoinCompanyProfile(213, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.ProductCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
 
     End Function
@@ -280,7 +280,7 @@ Partial Public Class Query : Inherits SQLFramework
             queryOut = PutAndOrWhere(queryOut, wareHouseNo)
         End If
 
-        crossOut = CrossJoinCompanyProfile(3, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.ProductInherit, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -288,12 +288,12 @@ Partial Public Class Query : Inherits SQLFramework
     ''' Stock per warehouse. An empty or Nothing list returns an empty table.
     ''' </summary>
     Public Function CreateLaporanStokKombinasiByGudang(Warehouses As List(Of Warehouse)) As DataTable
-        Dim productNo As String = ""
+        Dim WarehouseNoList As String = ""
         If Warehouses IsNot Nothing AndAlso Warehouses.Count > 0 Then
-            Dim productNos As IEnumerable(Of String) = From x In Warehouses Select x.WarehouseNo
+            Dim WarehouseNos As IEnumerable(Of String) = From x In Warehouses Select x.WarehouseNo
 
-            If productNos IsNot Nothing AndAlso productNos.Count > 0 Then
-                productNo = ToSqlInList(productNos)
+            If WarehouseNos IsNot Nothing AndAlso WarehouseNos.Count > 0 Then
+                WarehouseNoList = ToSqlInList(WarehouseNos)
             Else
                 Return New DataTable
             End If
@@ -301,9 +301,9 @@ Partial Public Class Query : Inherits SQLFramework
             Return New DataTable
         End If
 
-        Dim queryOut As String = " Where " & DbTable.WarehouseItemsCombination & "." & DbColumns.WarehouseNo & " IN ('" & productNo & "') and " & DbTable.WarehouseItemsCombination & "." & DbColumns.Qty & " !='0'"
+        Dim queryOut As String = " Where " & DbTable.WarehouseItemsCombination & "." & DbColumns.WarehouseNo & " IN ('" & WarehouseNoList & "') and " & DbTable.WarehouseItemsCombination & "." & DbColumns.Qty & " !='0'"
         Dim crossOut As String
-        crossOut = CrossJoinCompanyProfile(232, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.WarehouseItemCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -339,7 +339,7 @@ Partial Public Class Query : Inherits SQLFramework
         If FromDate IsNot Nothing Then
             queryOut &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
-        crossOut = CrossJoinCompanyProfile(236, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailWithCombinationView, queryOut)
 
 
         Return Fill(CommandType.Text, crossOut)
@@ -371,7 +371,7 @@ Partial Public Class Query : Inherits SQLFramework
         If FromDate IsNot Nothing Then
             queryOut &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
-        crossOut = CrossJoinCompanyProfile(236, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailWithCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 
@@ -403,7 +403,7 @@ Partial Public Class Query : Inherits SQLFramework
         If fromDate IsNot Nothing Then
             queryOut &= " AND " & DbColumns.SalesDate & ">='" & fromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'"
         End If
-        crossOut = CrossJoinCompanyProfile(236, queryOut)
+        crossOut = CrossJoinCompanyProfile(EnumSelectInheritType.POSSalesDetailWithCombinationView, queryOut)
         Return Fill(CommandType.Text, crossOut)
     End Function
 

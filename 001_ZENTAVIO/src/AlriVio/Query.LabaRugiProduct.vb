@@ -13,15 +13,15 @@ Partial Public Class Query
     Inherits SQLFramework
 #Region "Laba Rugi Sales Team"
 
-    Public Function CreateLabaRugiSNSalesTeamReport(FromDate As Date?, Todate As Date?, Salesman As List(Of SalesTeam)) As DataTable
+    Public Function CreateLabaRugiSNSalesTeamReport(FromDate As Date?, Todate As Date?, SalesTeams As List(Of SalesTeam)) As DataTable
         Dim start As Integer
         Dim SalesTeamFilter As String = ""
         Dim Commandtext As String = ""
         Dim sqlCommand As String = ""
-        Commandtext = CrossJoinCompanyProfile(99, "", Nothing)
+        Commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNSalesTeamQuery, "", Nothing)
         start = InStr(Commandtext, "Group By")
-        If Salesman.Count > 0 Then
-            Dim SalesteamNo = From s In Salesman Select "'" & Replace(s.SalesTeamNo, "'", "''") & "'"
+        If SalesTeams.Count > 0 Then
+            Dim SalesteamNo = From s In SalesTeams Select "'" & Replace(s.SalesTeamNo, "'", "''") & "'"
             SalesTeamFilter = String.Join(",", SalesteamNo.ToArray)
             SalesTeamFilter = " IN (" & SalesTeamFilter & ") "
         Else
@@ -49,7 +49,7 @@ Partial Public Class Query
         Dim start As Integer
         Dim Commandtext As String = ""
         Dim sqlCommand As String
-        Commandtext = CrossJoinCompanyProfile(99, "", Nothing)
+        Commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNSalesTeamQuery, "", Nothing)
         start = InStr(Commandtext, "Group By")
         sqlCommand = where
 
@@ -82,7 +82,7 @@ Partial Public Class Query
     commandtext = ""
     sqlcommand = ""
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(66, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiGudangQuery, "", Nothing)
         sqlcommand = " WHERE " & DbTable.SalesDetail & "." & DbColumns.WarehouseNo & WarehouseNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -90,7 +90,7 @@ Partial Public Class Query
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(78, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoWarehouseQuery, "", Nothing)
         sqlcommand = " WHERE " & DbTable.COGSFifo & "." & DbColumns.WarehouseNo & WarehouseNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -109,14 +109,14 @@ Partial Public Class Query
         Dim sqlcommand As String = Where
 
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(66, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiGudangQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(78, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoWarehouseQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else
@@ -136,8 +136,8 @@ Partial Public Class Query
         Dim Commandtext As String = ""
         Dim sqlCommand As String = ""
         If Warehouse.Count > 0 Then
-            Dim WarehousetNo = From w In Warehouse Select Replace(w.WarehouseNo, "'", "''")
-            WarehouseNoFilter = String.Join("','", WarehousetNo.ToArray)
+            Dim WarehouseNos = From w In Warehouse Select Replace(w.WarehouseNo, "'", "''")
+            WarehouseNoFilter = String.Join("','", WarehouseNos.ToArray)
             WarehouseNoFilter = " IN ('" & WarehouseNoFilter & "') "
         Else
             Return New DataTable
@@ -145,7 +145,7 @@ Partial Public Class Query
         Commandtext = ""
         sqlCommand = ""
 
-        Commandtext = CrossJoinCompanyProfile(83, "", Nothing)
+        Commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNWarehouse, "", Nothing)
         sqlCommand = " WHERE " & DbTable.SalesDetail & "." & DbColumns.WarehouseNo & WarehouseNoFilter
         If FromDate.HasValue Then
             sqlCommand &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -164,7 +164,7 @@ Partial Public Class Query
         Dim Commandtext As String = ""
         Dim sqlCommand As String = ""
 
-        Commandtext = CrossJoinCompanyProfile(83, "", Nothing)
+        Commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNWarehouse, "", Nothing)
         sqlCommand = Where
 
         If FromDate.HasValue Then
@@ -198,7 +198,7 @@ Partial Public Class Query
     commandtext = ""
     sqlcommand = ""
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(65, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiProdukQuery, "", Nothing)
         sqlcommand = " WHERE " & DbTable.SalesDetail & "." & DbColumns.ProductNo & ProductNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -206,7 +206,7 @@ Partial Public Class Query
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(77, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoproductQuery, "", Nothing)
         sqlcommand = " WHERE " & DbTable.COGSFifo & "." & DbColumns.ProductNo & ProductNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
@@ -224,14 +224,14 @@ Partial Public Class Query
         Dim sqlcommand As String = Where
 
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(65, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiProdukQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(77, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoproductQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else
@@ -246,31 +246,31 @@ Partial Public Class Query
 
 #Region "Laba Rugi Brand - per agustus 2014"
 
-    Public Function CreateLabaRugiBrandReport(FromDate As Date?, Todate As Date?, Product As List(Of Brand)) As DataTable
+    Public Function CreateLabaRugiBrandReport(FromDate As Date?, Todate As Date?, Brands As List(Of Brand)) As DataTable
         Dim start As Integer
-        Dim ProductNoFilter As String = ""
+        Dim BrandNoFilter As String = ""
         Dim commandtext As String = ""
     Dim sqlcommand As String = ""
-    If Product.Count > 0 Then
-        Dim Productno = From p In Product Select p.BrandNo
-        ProductNoFilter = String.Join(",", Productno.ToArray)
-        ProductNoFilter = " IN (" & ProductNoFilter & ") "
+    If Brands.Count > 0 Then
+        Dim BrandNos = From p In Brands Select p.BrandNo
+        BrandNoFilter = String.Join(",", BrandNos.ToArray)
+        BrandNoFilter = " IN (" & BrandNoFilter & ") "
     Else
         Return New DataTable
         End If
     commandtext = ""
     sqlcommand = ""
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(89, "", Nothing)
-        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & ProductNoFilter
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiBrandQuery, "", Nothing)
+        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & BrandNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
         Else
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(93, "", Nothing)
-        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & ProductNoFilter
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoBrandQuery, "", Nothing)
+        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & BrandNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
         Else
@@ -287,7 +287,7 @@ Partial Public Class Query
         Dim sqlcommand As String = Where
 
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(89, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiBrandQuery, "", Nothing)
 
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
@@ -295,7 +295,7 @@ Partial Public Class Query
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(93, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoBrandQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else
@@ -309,31 +309,31 @@ Partial Public Class Query
 #End Region
 #Region "Laba Rugi Category - per agustus 2014"
 
-    Public Function CreateLabaRugiCategoryReport(FromDate As Date?, Todate As Date?, Product As List(Of Category)) As DataTable
+    Public Function CreateLabaRugiCategoryReport(FromDate As Date?, Todate As Date?, Categories As List(Of Category)) As DataTable
         Dim start As Integer
-        Dim ProductNoFilter As String = ""
+        Dim CategoryNoFilter As String = ""
         Dim commandtext As String = ""
     Dim sqlcommand As String = ""
-    If Product.Count > 0 Then
-        Dim Productno = From p In Product Select p.CategoryNo
-        ProductNoFilter = String.Join(",", Productno.ToArray)
-        ProductNoFilter = " IN (" & ProductNoFilter & ") "
+    If Categories.Count > 0 Then
+        Dim CategoryNos = From p In Categories Select p.CategoryNo
+        CategoryNoFilter = String.Join(",", CategoryNos.ToArray)
+        CategoryNoFilter = " IN (" & CategoryNoFilter & ") "
     Else
         Return New DataTable
         End If
     commandtext = ""
     sqlcommand = ""
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(91, "", Nothing)
-        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.CategoryNo & ProductNoFilter
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiCategoryQuery, "", Nothing)
+        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.CategoryNo & CategoryNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
         Else
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(94, "", Nothing)
-        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.CategoryNo & ProductNoFilter
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoCategoryQuery, "", Nothing)
+        sqlcommand = " WHERE " & DbTable.Product & "." & DbColumns.CategoryNo & CategoryNoFilter
         If FromDate.HasValue Then
             sqlcommand &= " AND " & DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' "
         Else
@@ -350,14 +350,14 @@ Partial Public Class Query
         Dim sqlcommand As String = Where
 
     If _COGSMethod = EnumCOGSMethod.AVG Then
-        commandtext = CrossJoinCompanyProfile(91, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiCategoryQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else
         End If
 
     ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-        commandtext = CrossJoinCompanyProfile(94, "", Nothing)
+        commandtext = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoCategoryQuery, "", Nothing)
         If FromDate.HasValue Then
             sqlcommand = PutAndOrWhere(sqlcommand, DbColumns.RefDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.RefDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
         Else

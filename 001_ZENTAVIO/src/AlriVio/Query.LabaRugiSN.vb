@@ -22,7 +22,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim Where As String = ""
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(86, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNProduct, "", LimitUser)
 
         Where &= " WHERE " & DbTable.SalesDetail & "." & DbColumns.ProductNo & Criteria
 
@@ -41,7 +41,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim WhereFrom As String = Where
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(86, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNProduct, "", LimitUser)
 
         If FromDate.HasValue Then
             WhereFrom = PutAndOrWhere(WhereFrom, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
@@ -55,13 +55,13 @@ Partial Public Class Query
     End Function
 
 
-    Public Function CreateLabaRugiSNBrandReport(FromDate As Date?, Todate As Date?, Product As List(Of Brand)) As DataTable
+    Public Function CreateLabaRugiSNBrandReport(FromDate As Date?, Todate As Date?, Brands As List(Of Brand)) As DataTable
         Dim Criteria As String = ""
 
-        If Product.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Product
+        If Brands.Count > 0 Then
+            Dim StringBrand = (From MyVariable In Brands
                                  Select MyVariable.BrandNo).ToArray()
-            Criteria = String.Join(",", StringProduct)
+            Criteria = String.Join(",", StringBrand)
             Criteria = " IN (" & Criteria & ") "
 
         Else
@@ -71,7 +71,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim Where As String = ""
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(97, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNBrandQuery, "", LimitUser)
 
         Where &= " WHERE " & DbTable.Product & "." & DbColumns.BrandNo & Criteria
 
@@ -90,7 +90,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim WhereFrom As String = Where
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(97, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNBrandQuery, "", LimitUser)
 
         If FromDate.HasValue Then
             WhereFrom = PutAndOrWhere(WhereFrom, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
@@ -103,13 +103,13 @@ Partial Public Class Query
         Return Fill(CommandType.Text, Query, Nothing, True)
     End Function
 
-    Public Function CreateLabaRugiSNCategoryReport(FromDate As Date?, Todate As Date?, Product As List(Of Category)) As DataTable
+    Public Function CreateLabaRugiSNCategoryReport(FromDate As Date?, Todate As Date?, Categories As List(Of Category)) As DataTable
         Dim Criteria As String = ""
 
-        If Product.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Product
+        If Categories.Count > 0 Then
+            Dim StringCategory = (From MyVariable In Categories
                                  Select MyVariable.CategoryNo).ToArray()
-            Criteria = String.Join(",", StringProduct)
+            Criteria = String.Join(",", StringCategory)
             Criteria = " IN (" & Criteria & ") "
 
         Else
@@ -119,7 +119,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim Where As String = ""
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(98, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNCategoryQuery, "", LimitUser)
 
         Where &= " WHERE " & DbTable.Product & "." & DbColumns.CategoryNo & Criteria
 
@@ -138,7 +138,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim whereFrom As String = where
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(98, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNCategoryQuery, "", LimitUser)
 
         If FromDate.HasValue Then
             whereFrom = PutAndOrWhere(whereFrom, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
@@ -151,13 +151,13 @@ Partial Public Class Query
         Return Fill(CommandType.Text, Query, Nothing, True)
     End Function
 
-    Public Function CreateLabaRugiSNReport(FromDate As Date?, Todate As Date?, Product As List(Of ProductSerialNumber)) As DataTable
+    Public Function CreateLabaRugiSNReport(FromDate As Date?, Todate As Date?, SerialNumbers As List(Of ProductSerialNumber)) As DataTable
         Dim Criteria As String = ""
 
-        If Product.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Product
+        If SerialNumbers.Count > 0 Then
+            Dim StringSerialNumber = (From MyVariable In SerialNumbers
                                  Select Replace(MyVariable.ProductSerialNumberNo, "'", "''")).ToArray()
-            Criteria = String.Join("','", StringProduct)
+            Criteria = String.Join("','", StringSerialNumber)
             Criteria = " IN ('" & Criteria & "') "
 
         Else
@@ -167,7 +167,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim Where As String = ""
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(87, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSN, "", LimitUser)
 
         Where &= " WHERE " & DbTable.ProductSerialNumber & "." & DbColumns.ProductSerialNumberNo & Criteria
 
@@ -185,7 +185,7 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim WhereFrom As String = Where
         Dim LimitUser As Integer?
-        Query = CrossJoinCompanyProfile(87, "", LimitUser)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSN, "", LimitUser)
 
         If FromDate.HasValue Then
             WhereFrom = PutAndOrWhere(WhereFrom, DbColumns.SalesDate & ">='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND " & DbColumns.SalesDate & "<='" & Todate.Value.ToString(MySettings.InternationalDateFormat) & "' ")
@@ -201,9 +201,9 @@ Partial Public Class Query
         Dim Criteria As String = ""
 
         If Faktur.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Faktur
+            Dim StringFaktur = (From MyVariable In Faktur
                                  Select Replace(MyVariable.SalesNo, "'", "''")).ToArray()
-            Criteria = String.Join("','", StringProduct)
+            Criteria = String.Join("','", StringFaktur)
             Criteria = " IN ('" & Criteria & "') "
 
         Else
@@ -220,12 +220,12 @@ Partial Public Class Query
         Dim Query As String = ""
         If _COGSMethod = EnumCOGSMethod.AVG Then
             Dim limit As Integer?
-            Query = CrossJoinCompanyProfile(67, "", limit)
+            Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFakturQuery, "", limit)
             Dim index As Integer = InStr(Query, "Group By")
             Query = Query.Insert(index - 1, Where)
         ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
             Dim limit As Integer?
-            Query = CrossJoinCompanyProfile(76, "", limit)
+            Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoSalesQuery, "", limit)
             Query &= Where
         End If
 
@@ -260,13 +260,13 @@ Partial Public Class Query
         Return ListSalesmanComm
     End Function
 
-    Public Function CreateCollectorCommissionReport(FromDate As Date?, ToDate As Date?, Salesman As List(Of Collector)) As List(Of CollectorCommisssion)
+    Public Function CreateCollectorCommissionReport(FromDate As Date?, ToDate As Date?, Collectors As List(Of Collector)) As List(Of CollectorCommisssion)
         Dim Query As String = ""
 
-        If Salesman.Count > 0 Then
-            Dim StringSalesman = (From MyVariable In Salesman
+        If Collectors.Count > 0 Then
+            Dim StringCollector = (From MyVariable In Collectors
                                   Select Replace(MyVariable.CollectorNo, "'", "''")).ToArray()
-            Query = String.Join("','", StringSalesman)
+            Query = String.Join("','", StringCollector)
             Query = " IN ('" & Query & "') "
 
         Else
@@ -327,14 +327,14 @@ Partial Public Class Query
 
     End Function
 
-    Public Function CreateLabaRugiCustomer2Report(FromDate As Date?, Todate As Date?, Faktur As List(Of Customer)) As DataTable
+    Public Function CreateLabaRugiCustomer2Report(FromDate As Date?, Todate As Date?, Customers As List(Of Customer)) As DataTable
 
         Dim Criteria As String = ""
 
-        If Faktur.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Faktur
+        If Customers.Count > 0 Then
+            Dim StringCustomer = (From MyVariable In Customers
                                  Select Replace(MyVariable.CustomerNo, "'", "''")).ToArray()
-            Criteria = String.Join("','", StringProduct)
+            Criteria = String.Join("','", StringCustomer)
             Criteria = " IN ('" & Criteria & "') "
 
         Else
@@ -353,12 +353,12 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim LimitUser As Integer?
         If _COGSMethod = EnumCOGSMethod.AVG Then
-            Query = CrossJoinCompanyProfile(67, "", LimitUser)
+            Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFakturQuery, "", LimitUser)
 
             Dim index1 As Integer = InStr(Query, "Group By")
             Query = Query.Insert(index1 - 1, Where)
         ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-            Query = CrossJoinCompanyProfile(76, "", LimitUser)
+            Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoSalesQuery, "", LimitUser)
 
             Query &= Where
         End If
@@ -379,12 +379,12 @@ Partial Public Class Query
         Dim Query As String = ""
         Dim LimitUser As Integer?
         If _COGSMethod = EnumCOGSMethod.AVG Then
-            Query = CrossJoinCompanyProfile(67, "", LimitUser)
+            Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFakturQuery, "", LimitUser)
 
             Dim index1 As Integer = InStr(Query, "Group By")
             Query = Query.Insert(index1 - 1, whereFrom)
         ElseIf _COGSMethod = EnumCOGSMethod.FIFO Or _COGSMethod = EnumCOGSMethod.LIFO Then
-            Query = CrossJoinCompanyProfile(76, "", LimitUser)
+            Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiFifoSalesQuery, "", LimitUser)
 
             Query &= whereFrom
         End If
@@ -397,9 +397,9 @@ Partial Public Class Query
         Dim Criteria As String = ""
 
         If Faktur.Count > 0 Then
-            Dim StringProduct = (From MyVariable In Faktur
+            Dim StringFaktur = (From MyVariable In Faktur
                                  Select Replace(MyVariable.SalesNo, "'", "''")).ToArray()
-            Criteria = String.Join("','", StringProduct)
+            Criteria = String.Join("','", StringFaktur)
             Criteria = " IN ('" & Criteria & "') "
 
         Else
@@ -417,7 +417,7 @@ Partial Public Class Query
 
         Dim Query As String = ""
         Dim limit As Integer?
-        Query = CrossJoinCompanyProfile(81, "", limit)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNFaktur, "", limit)
 
         Dim index As Integer = InStr(Query, "Group By")
         Query = Query.Insert(index - 1, Where)
@@ -436,7 +436,7 @@ Partial Public Class Query
 
         Dim Query As String = ""
         Dim limit As Integer?
-        Query = CrossJoinCompanyProfile(81, "", limit)
+        Query = CrossJoinCompanyProfile(EnumSelectInheritType.LabaRugiSNFaktur, "", limit)
 
         Dim index As Integer = InStr(Query, "Group By")
         Query = Query.Insert(index - 1, whereFrom)

@@ -21,16 +21,16 @@ Partial Public Class Query
         Using Context As New BisDataContext(_SQLCon)
             Using Scope = New TransactionScope(Me._ScopeOption, New TransactionOptions() With {.IsolationLevel = Me._OtherIsoLevel})
                 'SourceNo
-                ' 3 PAYMENT
-                ' 4 INVENTORYADJUSTMENT
-                ' 5 PURCHASEASSET
+                ' 3 Purchase
+                ' 4 Sales
+                ' 5 PurchaseReturn
                 Context.ObjectTrackingEnabled = False
                 ' Runs the query on the class's open transaction.
                 Context.Transaction = _Transac
                 Context.CommandTimeout = _TimeOut
 
                 'Product.ProductTypeNo = 1(Jika Inventory/Stock Part)
-                If Product.ProductTypeNo = 1 Then
+                If Product.ProductTypeNo = EnumProductType.Inventory Then
                     'PurchaseDetail Stock
                     If Me._COGSMethod = EnumCOGSMethod.AVG Then
                         ' Only rows with SourceNo 3 count. When two rows share a RefDate, the
