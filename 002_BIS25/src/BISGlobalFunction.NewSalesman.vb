@@ -9,7 +9,7 @@ Partial Public Class BISGlobalFunction
         ' Every path that passes this point must end in SetStatusReady, on both the denied
         ' branches and the success branch.
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 57
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.ServiceHistory
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             ' The status is reset before the no-access message so the status bar does not stay in
             ' the loading state while the message is up or after it.
@@ -72,7 +72,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Sub DataItemTransferIn()
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 25 'Data Item Transfer In
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.BarangMasuk 'Data Item Transfer In
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
@@ -103,7 +103,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Function CreateNewSalesmanDialog() As System.Windows.Forms.DialogResult
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 5 'Salesman
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.Salesman 'Salesman
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
@@ -133,7 +133,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Function CreateNewSalesDialog(ByRef SalesFrm As SalesForm) As System.Windows.Forms.DialogResult
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 33 'Receipt
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.FakturJual 'Receipt
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
@@ -156,7 +156,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Function CreateNewChangeSNDialog(ByRef ChangeSNFrm As ChangeSNForm) As System.Windows.Forms.DialogResult
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 110 'ChangeSN
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.ChangeSN 'ChangeSN
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
@@ -179,7 +179,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Sub CreateNewSalesman()
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 5 'Salesman
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.Salesman 'Salesman
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
@@ -226,7 +226,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Sub CreateNewTechnician()
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 102 'Technician
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.Technician 'Technician
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
@@ -326,7 +326,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Sub DataSalesman()
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 5 'Salesman
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.Salesman 'Salesman
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
@@ -355,7 +355,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Sub CreateNewCollector()
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 6 'Collector
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.Kolektor 'Collector
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
@@ -403,7 +403,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Sub DataCollector()
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 6 'Collector
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.Kolektor 'Collector
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
@@ -432,7 +432,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Function CreateNewWarehouseDialog() As System.Windows.Forms.DialogResult
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 12 'Warehouse
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.Gudang 'Warehouse
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
@@ -456,7 +456,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Sub CreateNewWarehouse()
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 12 'Warehouse
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.Gudang 'Warehouse
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
@@ -502,7 +502,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Sub CreateNewRooms()
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 47
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.Rooms
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
@@ -549,7 +549,7 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Sub DataRoom()
         GlobalModule.SetStatusLoading()
-        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = 47
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.Rooms
         If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
