@@ -332,25 +332,25 @@ Public Class BankBookTabPage : Implements TabPageInterface
                 ' supplier down payment, 14 customer down payment. Any other value, including 0
                 ' and 12, opens nothing.
                 Select Case acchistory.SourceNo
-                    Case 8
+                    Case EnumSource.OtherPayment
                         Dim op As ZENTAVIO.OtherPayment = sql.SelectObject(Of OtherPayment)(DbColumns.OtherPaymentNo, acchistory.RefNo, "")
                         EditOtherPaymentForm(op)
-                    Case 10
+                    Case EnumSource.SupplierPayment
                         Dim sp As ZENTAVIO.SupplierPayment = sql.SelectObject(Of ZENTAVIO.SupplierPayment)(DbColumns.SupplierPaymentNo, acchistory.RefNo, "")
                         EditSupplierPaymentForm(sp)
-                    Case 13
+                    Case EnumSource.PurchaseDP
                         Dim sdp As ZENTAVIO.SupplierDownPayment = sql.SelectObject(Of ZENTAVIO.SupplierDownPayment)(DbColumns.SupplierDownPaymentNo, acchistory.RefNo, "")
                         EditSupplierDownPaymentForm(sdp)
-                    Case 9
+                    Case EnumSource.OtherDeposit
                         Dim sdp As ZENTAVIO.OtherDeposit = sql.SelectObject(Of ZENTAVIO.OtherDeposit)(DbColumns.OtherDepositNo, acchistory.RefNo, "")
                         EditOtherDepopsitForm(sdp)
-                    Case 7
+                    Case EnumSource.JournalVoucher
                         Dim sdp As ZENTAVIO.JournalVoucher = sql.SelectObject(Of ZENTAVIO.JournalVoucher)(DbColumns.JournalVoucherNo, acchistory.RefNo, "")
                         EditJournalVoucherForm(sdp)
-                    Case 11
+                    Case EnumSource.CustomerPayment
                         Dim sdp As ZENTAVIO.CustomerPayment = sql.SelectObject(Of ZENTAVIO.CustomerPayment)(DbColumns.CustomerPaymentNo, acchistory.RefNo, "")
                         EditCustomerPaymentForm(sdp)
-                    Case 14
+                    Case EnumSource.SalesDP
                         Dim sdp As ZENTAVIO.CustomerDownPayment = sql.SelectObject(Of ZENTAVIO.CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, acchistory.RefNo, "")
                         EditCustomerDownPaymentForm(sdp)
 

@@ -354,14 +354,14 @@ Public Class DownPaymentHistoryTabPage
                         ' The focused row must be a DownPaymentHistory. This holds because the
                         ' grid is bound to the history lists from SQL.
                         Dim x As DownPaymentHistory = GridView1.GetFocusedRow
-                        If x.SourceNo = 4 Then ' Sales
+                        If x.SourceNo = EnumSource.Sales Then ' Sales
                             ' RefNo is looked up as the document number of the target table, so it
                             ' must hold that table's number and not some other key.
                             Dim c As Sales = SQL.SelectObject(Of Sales)(DbColumns.SalesNo, x.RefNo, "")
                             If Not c Is Nothing Then
                                 EditSalesForm(c)
                             End If
-                        ElseIf x.SourceNo = 11 Then 'Customer Payment
+                        ElseIf x.SourceNo = EnumSource.CustomerPayment Then 'Customer Payment
                             Dim c As CustomerPayment = SQL.SelectObject(Of CustomerPayment)(DbColumns.CustomerPaymentNo, x.RefNo, "")
                             If Not c Is Nothing Then
                                 EditCustomerPaymentForm(c)
@@ -372,12 +372,12 @@ Public Class DownPaymentHistoryTabPage
                         ' Supplier side. Its source codes differ from the customer codes above, so
                         ' keep each branch's numbers separate.
                         Dim x As DownPaymentHistory = GridView1.GetFocusedRow
-                        If x.SourceNo = 3 Then 'purchase
+                        If x.SourceNo = EnumSource.Purchase Then 'purchase
                             Dim c As Purchase = SQL.SelectObject(Of Purchase)(DbColumns.PurchaseNo, x.RefNo, "")
                             If Not c Is Nothing Then
                                 EditPurchaseForm(c)
                             End If
-                        ElseIf x.SourceNo = 10 Then 'Supplier Pay
+                        ElseIf x.SourceNo = EnumSource.SupplierPayment Then 'Supplier Pay
                             Dim c As SupplierPayment = SQL.SelectObject(Of SupplierPayment)(DbColumns.SupplierPaymentNo, x.RefNo, "")
                             If Not c Is Nothing Then
                                 EditSupplierPaymentForm(c)
