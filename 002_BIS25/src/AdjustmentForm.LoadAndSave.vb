@@ -175,17 +175,17 @@ Partial Public Class AdjustmentForm
 
         ' A product matching sd.ProductNo is required, because Product is read here without a
         ' Nothing check.
-        If Product.ProductControlTypeNo = 3 Or Product.ProductControlTypeNo = 2 Then
+        If Product.ProductControlTypeNo = EnumProductControlType.ExpControl Or Product.ProductControlTypeNo = EnumProductControlType.SNControl Then
             ' The Tag is set even when no serial matches, so it becomes an empty list rather than
             ' Nothing. snlist must not be Nothing for these types.
             Dim [single] = (From q In snlist Where q.DetailNo = sd.AdjustmentDetailNo Select q).ToList
             row.Cells(SerialNumberColumn.Index).Tag = [single]
             If Not [single] Is Nothing Then AllRowSN.AddRange([single])
-        ElseIf Product.ProductControlTypeNo = 5 Then
+        ElseIf Product.ProductControlTypeNo = EnumProductControlType.Voucher Then
             Dim [single] = (From q In vouclist Where q.DetailNo = sd.AdjustmentDetailNo Select q).ToList
             row.Cells(SerialNumberColumn.Index).Tag = [single]
             If Not [single] Is Nothing Then AllRowVoucher.AddRange([single])
-        ElseIf Product.ProductControlTypeNo = 6 Then
+        ElseIf Product.ProductControlTypeNo = EnumProductControlType.Combination Then
             ' The filter keeps the rows whose AdjustmentDetailNo equals this detail number,
             ' compared as a quoted string.
             Dim singles = dtcomb.Select(AdjustmentDetailNo & "='" & sd.AdjustmentDetailNo & "'")
@@ -357,7 +357,7 @@ Partial Public Class AdjustmentForm
                     ' lists, and type 6 carries a combination DataTable, all stored in the serial
                     ' cell's Tag.
                     If Not .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
-                        If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+                        If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then
                             Dim thissnli As List(Of ProductSerialNumberInherit) = CType(.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList
                             If .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                                 ShowSNCantNullWarning()
@@ -380,7 +380,7 @@ Partial Public Class AdjustmentForm
                                                 }
                                               Select sn
                             AllSN.AddRange(ListSnAsset.ToList)
-                        ElseIf p.ProductControlTypeNo = 5 Then
+                        ElseIf p.ProductControlTypeNo = EnumProductControlType.Voucher Then
                             Dim thissnli As List(Of VoucherInherit) = CType(.Cells(SerialNumberColumn.Index).Tag, List(Of VoucherInherit)).ToList
                             If .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                                 ShowVoucherCantNullWarning()
@@ -398,7 +398,7 @@ Partial Public Class AdjustmentForm
                                                 }
                                               Select sn)
                             AllVouc.AddRange(ListSnAsset.ToList)
-                        ElseIf p.ProductControlTypeNo = 6 Then
+                        ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
                             If .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                                 ShowCombinationCantNullWarning()
                                 Return False
@@ -420,10 +420,10 @@ Partial Public Class AdjustmentForm
                     Else
                         ' When nothing was picked, only serial and voucher types are rejected.
                         ' Other types, including 6, pass without error.
-                        If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+                        If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then
                             ShowSNCantNullWarning()
                             Return False
-                        ElseIf p.ProductControlTypeNo = 5 Then
+                        ElseIf p.ProductControlTypeNo = EnumProductControlType.Voucher Then
                             ShowVoucherCantNullWarning()
                             Return False
                         End If

@@ -30,12 +30,12 @@ Partial Public Class AdjustmentForm
                 .Cells(ItemTransferOutDetailNoColumn.Index).Value = dets.ItemTransferOutDetailNo
                 .Cells(UnitColumn.Index).Value = dets.UnitName
                 Select Case p.ProductControlTypeNo
-                    Case 3, 2
+                    Case EnumProductControlType.ExpControl, EnumProductControlType.SNControl
                         Dim Sel = (From k In snlist Where k.DetailNo = dets.ItemTransferOutDetailNo Select k).ToList
                         .Cells(SerialNumberColumn.Index).Tag = Sel
                         If Sel IsNot Nothing Then AllRowSN.AddRange(Sel)
-                    Case 5
-                    Case 6
+                    Case EnumProductControlType.Voucher
+                    Case EnumProductControlType.Combination
                         Dim dr = dtcomb.Select(DbColumns.ItemTransferOutDetailNo & "='" & dets.ItemTransferOutDetailNo & "'")
                         If dr.Length > 0 Then .Cells(SerialNumberColumn.Index).Tag = dr.CopyToDataTable
 

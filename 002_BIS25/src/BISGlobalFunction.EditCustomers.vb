@@ -402,7 +402,7 @@ Partial Public Class BISGlobalFunction
             Else
                 ' ProductTypeNo 1, 2 and 3 select Inventory, NonInventory and Services. Any other
                 ' value opens no form, and the call ends with only the status reset.
-                If ProductToEdit.ProductTypeNo = 1 Then
+                If ProductToEdit.ProductTypeNo = EnumProductType.Inventory Then
                     Dim xform As New ProductForm
                     ' FormType, Status and EditedObject are all set before ShowForm, so the
                     ' product kind is in place before the form is shown.
@@ -411,14 +411,14 @@ Partial Public Class BISGlobalFunction
                     xform.EditedObject = ProductToEdit
                     ShowForm(xform, Nothing)
                     SelectForm(xform)
-                ElseIf ProductToEdit.ProductTypeNo = 2 Then
+                ElseIf ProductToEdit.ProductTypeNo = EnumProductType.NonInventory Then
                     Dim xform As New ProductForm
                     xform.FormType = ProductForm.ProductTypes.NonInventory
                     xform.Status = ProductForm.StatusForm.Edit
                     xform.EditedObject = ProductToEdit
                     ShowForm(xform, Nothing)
                     SelectForm(xform)
-                ElseIf ProductToEdit.ProductTypeNo = 3 Then
+                ElseIf ProductToEdit.ProductTypeNo = EnumProductType.Service Then
                     Dim xform As New ProductForm
                     xform.FormType = ProductForm.ProductTypes.Services
                     xform.Status = ProductForm.StatusForm.Edit

@@ -167,7 +167,7 @@ Partial Public Class BISGlobalFunction
         ' Type = 1 : Inventory
         ' Type = 2 : Non Inventory
         ' Type = 3 : Service
-        If ProductType = 1 Then
+        If ProductType = EnumProductType.Inventory Then
             If GlobalModule.SQL.HasModule(ModuleItemTypes.Inventory, ObjectTypes.Module) = False Then
                 GlobalModule.SetStatusReady()
                 MessageBox.ShowNoAccess()
@@ -177,7 +177,7 @@ Partial Public Class BISGlobalFunction
                 MessageBox.ShowNoAccess()
                 Exit Function
             End If
-        ElseIf ProductType = 2 Then
+        ElseIf ProductType = EnumProductType.NonInventory Then
             If GlobalModule.SQL.HasModule(ModuleItemTypes.NonInventory, ObjectTypes.Module) = False Then
                 GlobalModule.SetStatusReady()
                 MessageBox.ShowNoAccess()
@@ -187,7 +187,7 @@ Partial Public Class BISGlobalFunction
                 MessageBox.ShowNoAccess()
                 Exit Function
             End If
-        ElseIf ProductType = 3 Then
+        ElseIf ProductType = EnumProductType.Service Then
             If GlobalModule.SQL.HasModule(ModuleItemTypes.Service, ObjectTypes.Module) = False Then
                 GlobalModule.SetStatusReady()
                 MessageBox.ShowNoAccess()
@@ -202,14 +202,14 @@ Partial Public Class BISGlobalFunction
         Dim NewForm As New ProductForm()
 
         NewForm.Status = ProductForm.StatusForm.Add
-        If ProductType = 1 Then
+        If ProductType = EnumProductType.Inventory Then
             NewForm.FormType = ProductForm.ProductTypes.Inventory
             ' IsFromBoM is passed only for inventory products; the other types keep the form's
             ' default.
             NewForm.IsFromBoM = IsFromBoM
-        ElseIf ProductType = 3 Then
+        ElseIf ProductType = EnumProductType.Service Then
             NewForm.FormType = ProductForm.ProductTypes.Services
-        ElseIf ProductType = 2 Then
+        ElseIf ProductType = EnumProductType.NonInventory Then
             NewForm.FormType = ProductForm.ProductTypes.NonInventory
         End If
         NewForm.NextButton.Enabled = False
@@ -235,7 +235,7 @@ Partial Public Class BISGlobalFunction
         ' Type = 1 : Inventory
         ' Type = 2 : Non Inventory
         ' Type = 3 : Service
-        If ProductType = 1 Then
+        If ProductType = EnumProductType.Inventory Then
             If GlobalModule.SQL.HasModule(ModuleItemTypes.Inventory, ObjectTypes.Module) = False Then
                 GlobalModule.SetStatusReady()
                 MessageBox.ShowNoAccess()
@@ -245,7 +245,7 @@ Partial Public Class BISGlobalFunction
                 MessageBox.ShowNoAccess()
                 Exit Sub
             End If
-        ElseIf ProductType = 2 Then
+        ElseIf ProductType = EnumProductType.NonInventory Then
             If GlobalModule.SQL.HasModule(ModuleItemTypes.NonInventory, ObjectTypes.Module) = False Then
                 GlobalModule.SetStatusReady()
                 MessageBox.ShowNoAccess()
@@ -255,7 +255,7 @@ Partial Public Class BISGlobalFunction
                 MessageBox.ShowNoAccess()
                 Exit Sub
             End If
-        ElseIf ProductType = 3 Then
+        ElseIf ProductType = EnumProductType.Service Then
             If GlobalModule.SQL.HasModule(ModuleItemTypes.Service, ObjectTypes.Module) = False Then
                 GlobalModule.SetStatusReady()
                 MessageBox.ShowNoAccess()
@@ -271,16 +271,16 @@ Partial Public Class BISGlobalFunction
         ' Starts as an empty list so the Count check below still works when no branch assigns a
         ' query result.
         Dim lst As New List(Of ProductForm)
-        If ProductType = 1 Then
+        If ProductType = EnumProductType.Inventory Then
             ' Only forms of the same product type that are still in Add mode count. An inventory
             ' form being edited, or a new service form, does not stop a new inventory form from
             ' opening.
             lst = (From a As ProductForm In My.Application.OpenForms.OfType(Of ProductForm)
                    Where a.FormType = ProductForm.ProductTypes.Inventory And a.Status = ProductForm.StatusForm.Add).ToList
-        ElseIf ProductType = 2 Then
+        ElseIf ProductType = EnumProductType.NonInventory Then
             lst = (From a As ProductForm In My.Application.OpenForms.OfType(Of ProductForm)
                    Where a.FormType = ProductForm.ProductTypes.NonInventory And a.Status = ProductForm.StatusForm.Add).ToList
-        ElseIf ProductType = 3 Then
+        ElseIf ProductType = EnumProductType.Service Then
             lst = (From a As ProductForm In My.Application.OpenForms.OfType(Of ProductForm)
                    Where a.FormType = ProductForm.ProductTypes.Services And a.Status = ProductForm.StatusForm.Add).ToList
         End If
@@ -289,11 +289,11 @@ Partial Public Class BISGlobalFunction
             If MySettings.AllowShowMultipleNewForm = True Then
                 NewForm = New ProductForm()
 
-                If ProductType = 1 Then
+                If ProductType = EnumProductType.Inventory Then
                     NewForm.FormType = ProductForm.ProductTypes.Inventory
-                ElseIf ProductType = 3 Then
+                ElseIf ProductType = EnumProductType.Service Then
                     NewForm.FormType = ProductForm.ProductTypes.Services
-                ElseIf ProductType = 2 Then
+                ElseIf ProductType = EnumProductType.NonInventory Then
                     NewForm.FormType = ProductForm.ProductTypes.NonInventory
                 End If
 
@@ -315,11 +315,11 @@ Partial Public Class BISGlobalFunction
         Else
             NewForm = New ProductForm()
 
-            If ProductType = 1 Then
+            If ProductType = EnumProductType.Inventory Then
                 NewForm.FormType = ProductForm.ProductTypes.Inventory
-            ElseIf ProductType = 3 Then
+            ElseIf ProductType = EnumProductType.Service Then
                 NewForm.FormType = ProductForm.ProductTypes.Services
-            ElseIf ProductType = 2 Then
+            ElseIf ProductType = EnumProductType.NonInventory Then
                 NewForm.FormType = ProductForm.ProductTypes.NonInventory
             End If
 
@@ -418,7 +418,7 @@ Partial Public Class BISGlobalFunction
         ' Type = 1 : Inventory
         ' Type = 2 : Non Inventory
         ' Type = 3 : Service
-        If ProductType = 1 Then
+        If ProductType = EnumProductType.Inventory Then
             If GlobalModule.SQL.HasModule(ModuleItemTypes.Inventory, ObjectTypes.Module) = False Then
                 GlobalModule.SetStatusReady()
                 MessageBox.ShowNoAccess()
@@ -444,7 +444,7 @@ Partial Public Class BISGlobalFunction
                 ShowForm(NewForm, Nothing)
                 SelectForm(NewForm)
             End If
-        ElseIf ProductType = 2 Then
+        ElseIf ProductType = EnumProductType.NonInventory Then
             If GlobalModule.SQL.HasModule(ModuleItemTypes.NonInventory, ObjectTypes.Module) = False Then
                 GlobalModule.SetStatusReady()
                 MessageBox.ShowNoAccess()
@@ -468,7 +468,7 @@ Partial Public Class BISGlobalFunction
                 ShowForm(NewForm, Nothing)
                 SelectForm(NewForm)
             End If
-        ElseIf ProductType = 3 Then
+        ElseIf ProductType = EnumProductType.Service Then
             If GlobalModule.SQL.HasModule(ModuleItemTypes.Service, ObjectTypes.Module) = False Then
                 GlobalModule.SetStatusReady()
                 MessageBox.ShowNoAccess()

@@ -424,7 +424,7 @@ Public Class BillofMaterialForm
         End If
         If prod IsNot Nothing Then
             ' A product of type 6 is treated as no product, and the row is cleared.
-            If prod.ProductTypeNo = 6 Then
+            If prod.ProductTypeNo = EnumProductType.Group Then
                 prod = Nothing
             End If
         End If

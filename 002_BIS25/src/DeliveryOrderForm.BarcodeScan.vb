@@ -44,7 +44,7 @@ Partial Public Class DeliveryOrderForm
                     Dim SODReplace As List(Of SalesOrderDetail) = SOD.Where(Function(row As SalesOrderDetail) row.ReplaceFromNo Is Nothing).Select(Function(row) row).ToList
                     ' Quotes in the order number are doubled so it stays a single SQL string
                     ' literal.
-                    Dim SO As DataTable = SQL.SelectInherit(220, " WHERE " & DbTable.SalesOrder & "." & DbColumns.SalesOrderNo & "='" & SONo.Replace("'", "''") & "'", False)
+                    Dim SO As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesOrderCombinationView, " WHERE " & DbTable.SalesOrder & "." & DbColumns.SalesOrderNo & "='" & SONo.Replace("'", "''") & "'", False)
                     Dim SN As List(Of ProductSerialNumberInherit) = theData.OfType(Of ProductSerialNumberInherit).ToList
                     Dim SONoGettedFromPOOnDetail As List(Of Product) = theData.OfType(Of Product).ToList
                     Dim SONoGettedFromPOOnDetailProductControlType As List(Of ProductUnit) = theData.OfType(Of ProductUnit).ToList
@@ -190,7 +190,7 @@ Partial Public Class DeliveryOrderForm
                 End If
                 Dim mainProduct As Product = SQL.SelectObject(Of Product)(DbColumns.ProductNo, sn.ProductNo, "")
 
-                If mainProduct.ProductControlTypeNo = 2 Then
+                If mainProduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
                     ' For this control type each serial ID may be scanned once. An ID not yet in
                     ' AllRowSN always gets its own new grid row with quantity 1, even when the
                     ' product already has a row.
@@ -269,7 +269,7 @@ Partial Public Class DeliveryOrderForm
                             MsgBox("Imei sudah terdaftar", MsgBoxStyle.Critical, MessageboxTitle)
                         End If
                     End If
-                ElseIf mainProduct.ProductControlTypeNo = 3 Then
+                ElseIf mainProduct.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                     ' For this control type a serial may be scanned repeatedly. A serial not yet
                     ' recorded gets a new row with quantity 1. A serial already recorded raises
                     ' the quantity of the product's first row by 1 and adds 1 to that serial's

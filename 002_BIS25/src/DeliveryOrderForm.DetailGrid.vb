@@ -26,19 +26,19 @@ Partial Public Class DeliveryOrderForm
 
         If prod IsNot Nothing Then
             Dim row = VDataGridView1.Rows(RowIdx)
-            If prod.ProductTypeNo = 6 Then
+            If prod.ProductTypeNo = EnumProductType.Group Then
                 row.Cells(ProductIDColumn.Index).ReadOnly = True
             End If
             ' For types 1, 3 and 6, Qty is editable only when ProductControlTypeNo is 1, and the
             ' warehouse can be chosen. All other types get Qty 1 and a locked warehouse.
-            If prod.ProductTypeNo = 1 Or prod.ProductTypeNo = 6 Or prod.ProductTypeNo = 3 Then
-                If prod.ProductControlTypeNo <> 1 Then
+            If prod.ProductTypeNo = EnumProductType.Inventory Or prod.ProductTypeNo = EnumProductType.Group Or prod.ProductTypeNo = EnumProductType.Service Then
+                If prod.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     row.Cells(QtyColumn.Index).ReadOnly = True
                 Else
                     row.Cells(QtyColumn.Index).ReadOnly = False
                 End If
                 row.Cells(WarehouseColumn.Index).ReadOnly = False
-                If prod.ProductTypeNo = 6 Then
+                If prod.ProductTypeNo = EnumProductType.Group Then
                     row.Cells(ProductIDColumn.Index).ReadOnly = True
                 End If
             Else
@@ -94,7 +94,7 @@ Partial Public Class DeliveryOrderForm
                 cell.DataSource = units
             End If
 
-            If prod.ProductTypeNo = 6 Then
+            If prod.ProductTypeNo = EnumProductType.Group Then
                 If AddDetail Then
                     Dim details As List(Of ProductDetail) = Nothing
                     If productdet IsNot Nothing Then
@@ -323,7 +323,7 @@ Partial Public Class DeliveryOrderForm
                     ' The ID is matched upper-cased. Type 3 products are refused and the row is
                     ' removed. An unknown ID empties the row.
                     Dim prod = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper)
-                    If prod Is Nothing OrElse prod.ProductTypeNo <> 3 Then
+                    If prod Is Nothing OrElse prod.ProductTypeNo <> EnumProductType.Service Then
                         VDataGridView1.NotifyCurrentCellDirty(True)
                         UpdateRow(e.RowIndex, prod, Nothing, Nothing, Nothing, True)
                         VDataGridView1.NotifyCurrentCellDirty(False)
@@ -351,7 +351,7 @@ Partial Public Class DeliveryOrderForm
             Dim prod = DirectCast(VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag, Product)
             If prod IsNot Nothing Then
                 Select Case prod.ProductControlTypeNo
-                    Case 6
+                    Case EnumProductControlType.Combination
                         Dim frm As New CombinationForms
                         frm.Product = prod
 
@@ -375,7 +375,7 @@ Partial Public Class DeliveryOrderForm
                         frm.Dispose()
 
 
-                    Case 2, 3
+                    Case EnumProductControlType.SNControl, EnumProductControlType.ExpControl
                         Dim frm As New SerialNumberForm
                         frm.Product = prod
                         frm.IsIn = False

@@ -315,7 +315,7 @@ Partial Public Class DeliveryOrderForm
         RowGrid.Tag = sd
 
 
-        If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+        If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then
 
             Dim GenCollection As List(Of ProductSerialNumberInherit)
             ' Serial numbers belong to a row when their RefNo equals this detail number. They are
@@ -330,7 +330,7 @@ Partial Public Class DeliveryOrderForm
                 AllRowSN.AddRange(GenCollection)
             End If
 
-        ElseIf p.ProductControlTypeNo = 6 Then
+        ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
             ' The filter is built as a string over the DataTable. The Length check is needed
             ' because CopyToDataTable fails on an empty set, so a detail with no matching rows
             ' keeps no Tag.
