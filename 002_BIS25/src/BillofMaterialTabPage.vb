@@ -20,7 +20,7 @@ Public Class BillofMaterialTabPage
             ' The loading and ready status is skipped while IsInitializing, so no status flicker
             ' appears during startup.
             If Not IsInitializing Then GlobalModule.SetStatusLoading()
-            GridControl1.DataSource = GlobalModule.SQL.SelectInherit(114, "", False)
+            GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.BillofMaterialView, "", False)
             ' Reapplied after rebinding so the search text still filters the new rows and the
             ' count label matches them.
             QuickFilter()

@@ -14,7 +14,7 @@ Partial Public Class BranchTabPage
             ' The status bar is switched to loading and back only outside initialization; the data
             ' is rebound either way.
             If Not IsInitializing Then SetStatusLoading()
-            Me.GridControl1.DataSource = SQL.SelectInherit(150, "", False)
+            Me.GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.BranchView, "", False)
             ' The search text is applied again to the freshly bound rows, and SetInfo inside
             ' QuickFilter updates the count.
             QuickFilter()

@@ -229,11 +229,11 @@ Public Class BrowseForm
             Dim Where As String = " Where " &
                                    DbTable.ProductSerialNumber & "." & DbColumns.ProductNo & " ='" & Replace(whereno, "'", "''") &
                                    "'"
-            GridControl1.DataSource = SQL.SelectInherit(24, Where, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ProductSerialNumberInherit, Where, False)
         ElseIf _Types = BrowseTypes.Collector Then
             GridControl1.DataSource = SQL.SelectTable(Of Collector)(Nothing)
         ElseIf _Types = BrowseTypes.Salesman Then
-            GridControl1.DataSource = SQL.SelectInherit(37, "", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SalesmanInherit, "", False)
         ElseIf _Types = BrowseTypes.Account Then
             GridControl1.DataSource = SQL.SelectAccount(BISFramework.Query.EnumAccountType.All, True)
         ElseIf _Types = BrowseTypes.AccountWithNoParent Then
@@ -244,50 +244,50 @@ Public Class BrowseForm
             Dim ExtraWhere As String = ""
             ' Method 2 restricts to the role's supplier list and method 3 to its supplier types.
             ' Any other value adds no restriction, and suspended suppliers are always left out.
-            If SQL.LoginRole.FilterSupplierMethodNo = 2 Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 ExtraWhere = " AND " & SQL.SupplierIn
-            ElseIf SQL.LoginRole.FilterSupplierMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 ExtraWhere = " AND " & DbTable.Supplier & "." & SQL.SupplierTypeIn
             End If
-            GridControl1.DataSource = SQL.SelectInherit(2, " WHERE " & DbTable.Supplier & "." & DbColumns.IsSuspended & "=0" & ExtraWhere, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SupplierInherit, " WHERE " & DbTable.Supplier & "." & DbColumns.IsSuspended & "=0" & ExtraWhere, False)
         ElseIf _Types = BrowseTypes.Customer Then
             Dim ExtraWhere As String = ""
             ' Same role rules as for suppliers, but for customers. The method-3 fragment is
             ' prefixed with the Customer table name here, unlike in the Sales, Servis and
             ' CustomerDP branches.
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 ExtraWhere = " AND " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 ExtraWhere = " AND " & DbTable.Customer & "." & SQL.CustomerTypeIn
             End If
-            GridControl1.DataSource = SQL.SelectInherit(1, " WHERE " & DbTable.Customer & "." & DbColumns.IsSuspended & "=0" & ExtraWhere, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.CustomerInherit, " WHERE " & DbTable.Customer & "." & DbColumns.IsSuspended & "=0" & ExtraWhere, False)
         ElseIf _Types = BrowseTypes.SalesTeam Then
             GridControl1.DataSource = SQL.SelectTable(Of SalesTeam)(Nothing)
         ElseIf _Types = BrowseTypes.Sales Then
             Dim ExtraWhere As String = ""
             ' No base condition exists for Sales, so the role fragment opens the clause with its
             ' own where keyword.
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 ExtraWhere = " where " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 ExtraWhere = " where " & SQL.CustomerTypeIn
             End If
-            GridControl1.DataSource = SQL.SelectInherit(8, ExtraWhere, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, ExtraWhere, False)
         ElseIf _Types = BrowseTypes.Servis Then
             Dim ExtraWhere As String = ""
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 ExtraWhere = " and " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 ExtraWhere = " and " & SQL.CustomerTypeIn
             End If
             ' With ServiceHistory set, the clause is "ServiceNo = x OR status = 1 AND role
             ' filter". SQL binds AND tighter than OR, so the role filter narrows only the status
             ' branch and the named service is always listed.
             If _ServiceHistory Is Nothing Then
-                GridControl1.DataSource = SQL.SelectInherit(45, " WHERE " & DbColumns.ServiceStatusNo & "=" & 1 & ExtraWhere, False)
+                GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ServiceInherit, " WHERE " & DbColumns.ServiceStatusNo & "=" & 1 & ExtraWhere, False)
             Else
                 GridControl1.DataSource =
-                    SQL.SelectInherit(45,
+                    SQL.SelectInherit(EnumSelectInheritType.ServiceInherit,
                                       " WHERE " & DbColumns.ServiceNo & "='" & Replace(_ServiceHistory.ServiceNo, "'", "''") & "'" &
                                       " OR " & DbColumns.ServiceStatusNo & "=" & 1 & ExtraWhere, False)
             End If
@@ -301,13 +301,13 @@ Public Class BrowseForm
         ElseIf _Types = BrowseTypes.ProductSerualNumber Then
             ' Lists only the serial numbers of the product given through the Product property.
             GridControl1.DataSource =
-                SQL.SelectInherit(24,
+                SQL.SelectInherit(EnumSelectInheritType.ProductSerialNumberInherit,
                                   " WHERE " & DbTable.ProductSerialNumber & "." & DbColumns.ProductNo & "='" &
                                   Replace(_Product.ProductNo, "'", "''") & "'", False)
         ElseIf _Types = BrowseTypes.AllProductSerialNumber Then
-            GridControl1.DataSource = SQL.SelectInherit(24, "", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ProductSerialNumberInherit, "", False)
         ElseIf _Types = BrowseTypes.ConvertionCost Then
-            GridControl1.DataSource = SQL.SelectInherit(113, "", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ConvertionCostView, "", False)
         ElseIf _Types = BrowseTypes.ProductRelease Then
             Dim Where As String = ""
             Where = SQL.ProductInQuery(Where)
@@ -319,12 +319,12 @@ Public Class BrowseForm
         ElseIf _Types = BrowseTypes.BillofMaterial Then
             Dim Where As String = ""
             ' Only bills of material that are not suspended are listed.
-            GridControl1.DataSource = SQL.SelectInherit(114, " WHERE BillofMaterials.IsSuspended=0" & Where, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.BillofMaterialView, " WHERE BillofMaterials.IsSuspended=0" & Where, False)
         ElseIf _Types = BrowseTypes.WorkOrder Then
-            GridControl1.DataSource = SQL.SelectInherit(119, "", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.WorkOrderView, "", False)
         ElseIf _Types = BrowseTypes.WorkOrderNotClosed Then
             ' Lists every work order except those with status 3.
-            GridControl1.DataSource = SQL.SelectInherit(119, " Where " & DbTable.WorkOrder & "." & DbColumns.WorkOrderStatusNo & "<>" & 3, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.WorkOrderView, " Where " & DbTable.WorkOrder & "." & DbColumns.WorkOrderStatusNo & "<>" & 3, False)
         ElseIf _Types = BrowseTypes.VoucherType Then
             GridControl1.DataSource = SQL.SelectTable(Of VoucherType)(Nothing)
         ElseIf _Types = BrowseTypes.ProspectiveCustomer Then
@@ -337,7 +337,7 @@ Public Class BrowseForm
             Else
                 ProspectivecustomerWhere = " Where " & DbTable.ProspectiveCustomer & "." & DbColumns.SalesmanNo & "='" & Replace(SQL.LoginUser.UserRefNo, "'", "''") & "'"
             End If
-            GridControl1.DataSource = SQL.SelectInherit(186, ProspectivecustomerWhere, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ProspectiveCustomerInherit, ProspectivecustomerWhere, False)
         ElseIf _Types = BrowseTypes.TechnicianType Then
             GridControl1.DataSource = SQL.SelectTable(Of TechnicianType)(Nothing)
         ElseIf _Types = BrowseTypes.CustomerDP Then
@@ -346,17 +346,17 @@ Public Class BrowseForm
             ' filter.
             Dim Where = " WHERE " & DbTable.CustomerDownPayment & "." & DbColumns.CustomerNo & "='" & Replace(_whereno, "'", "''") &
                         "' AND " & DbColumns.DPLeft & ">0 AND " & DbColumns.IsChequeVoid & "=0"
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            Dim DT As DataTable = SQL.SelectInherit(18, Where, False)
+            Dim DT As DataTable = SQL.SelectInherit(EnumSelectInheritType.CustomerDownPaymentInherit, Where, False)
             GridControl1.DataSource = DT
         ElseIf _Types = BrowseTypes.Technician Then
             ' Suspended technicians are left out.
             Dim Where = " WHERE " & DbTable.Technician & "." & DbColumns.IsSuspended & " =0"
-            GridControl1.DataSource = SQL.SelectInherit(191, Where, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.TechnicianInherit, Where, False)
         ElseIf _Types = BrowseTypes.Ticket Then
             ' The SQL loads only tickets with status 1, 2 or 4, optionally for one customer. Order
             ' By is appended after every condition, so any new condition must be added before it.
@@ -368,7 +368,7 @@ Public Class BrowseForm
                 Where += " AND " & DbTable.Ticket & "." & DbColumns.CustomerNo & " = '" & Replace(whereno, "'", "''") & "'"
             End If
             Where += " Order By " & DbTable.Ticket & "." & DbColumns.TicketNo
-            Dim dt1 = SQL.SelectInherit(180, Where, False)
+            Dim dt1 = SQL.SelectInherit(EnumSelectInheritType.TicketInherit, Where, False)
 
             ' A ticket with IsProcess above 0 and status 1, 2 or 4 is shown as OnProcess. A NULL
             ' IsProcess counts as 0. The change lives only in the loaded DataTable.
@@ -411,7 +411,7 @@ Public Class BrowseForm
 
         ElseIf _Types = BrowseTypes.AllTicket Then
             ' Every ticket, with no status or customer condition.
-            Dim dt As DataTable = SQL.SelectInherit(180, "", False)
+            Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.TicketInherit, "", False)
             ' Same relabelling as the Ticket type, but no status filter follows, so relabelled
             ' rows stay visible.
             For Each row As DataRow In dt.Rows
@@ -452,10 +452,10 @@ Public Class BrowseForm
                 Where += " AND " & DbTable.ServiceWorkOrder & "." & DbColumns.CustomerNo & " = '" & Replace(whereno, "'", "''") & "'"
             End If
             Where += " Order By " & DbTable.ServiceWorkOrder & "." & DbColumns.ServiceWorkOrderNo
-            Dim dt = SQL.SelectInherit(192, Where, False)
+            Dim dt = SQL.SelectInherit(EnumSelectInheritType.ServiceWorkOrderInherit, Where, False)
             GridControl1.DataSource = dt
         ElseIf _Types = BrowseTypes.AllServiceWorkOrder Then
-            Dim dt = SQL.SelectInherit(192, "", False)
+            Dim dt = SQL.SelectInherit(EnumSelectInheritType.ServiceWorkOrderInherit, "", False)
             GridControl1.DataSource = dt
         ElseIf _Types = BrowseTypes.CustomerDetail Then
             ' Contacts of the customer whose number is in whereno.

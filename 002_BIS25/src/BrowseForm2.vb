@@ -197,9 +197,9 @@ Public Class BrowseForm2
             ' Role filter: method 2 limits the list to allowed suppliers and method 3 to allowed
             ' supplier types. Any other value adds no limit. Both fragments start with " AND "
             ' because they extend the IsSuspended=0 condition below.
-            If GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = 2 Then
+            If GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 WhereSupplier = " AND " & GlobalModule.SQL.SupplierIn
-            ElseIf GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = 3 Then
+            ElseIf GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 ' The table name is prefixed here so the supplier type column is qualified in the
                 ' joined query.
                 WhereSupplier = " AND " & DbTable.Supplier & "." & GlobalModule.SQL.SupplierTypeIn
@@ -208,9 +208,9 @@ Public Class BrowseForm2
             GridControl1.DataSource = GlobalModule.SQL.SelectInherit(InhType.SelectSupplier, " WHERE " & DbTable.Supplier & "." & DbColumns.IsSuspended & "=0" & WhereSupplier)
         ElseIf _Types = BrowseTypes.Customer Then
             Dim WhereCustomer As String = ""
-            If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 WhereCustomer = " AND " & GlobalModule.SQL.CustomerIn
-            ElseIf GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 WhereCustomer = " AND " & DbTable.Customer & "." & GlobalModule.SQL.CustomerTypeIn
             End If
             ' Same pattern as suppliers. Suspended customers are always excluded, and the role
@@ -220,21 +220,21 @@ Public Class BrowseForm2
             GridControl1.DataSource = GlobalModule.SQL.SelectTable(Of SalesTeam)()
         ElseIf _Types = BrowseTypes.Sales Then
             Dim WhereCustomer As String = ""
-            If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 ' There is no base condition here, so the role fragment carries its own " where ".
                 ' With no filter method, an empty string is passed and no WHERE is added.
                 WhereCustomer = " where " & GlobalModule.SQL.CustomerIn
-            ElseIf GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 WhereCustomer = " where " & GlobalModule.SQL.CustomerTypeIn
             End If
             GridControl1.DataSource = GlobalModule.SQL.SelectInherit(InhType.SelectSales, WhereCustomer)
         ElseIf _Types = BrowseTypes.Servis Then
             Dim WhereCustomer As String = ""
-            If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 ' Appended after the status condition below, so it starts with " and " rather than
                 ' " where ".
                 WhereCustomer = " and " & GlobalModule.SQL.CustomerIn
-            ElseIf GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 WhereCustomer = " and " & GlobalModule.SQL.CustomerTypeIn
             End If
             ' Without a ServiceHistory, only services with status Post are listed.
@@ -305,7 +305,7 @@ Public Class BrowseForm2
             Dim WhereCustomer As String = ""
             ' Only method 3 narrows the type list; method 2 restricts customers, not types. The
             ' fragment is passed with no WHERE or AND keyword, unlike the other branches.
-            If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 WhereCustomer = GlobalModule.SQL.CustomerTypeIn
             End If
             GridControl1.DataSource = GlobalModule.SQL.SelectTable(Of CustomerType)(WhereCustomer)

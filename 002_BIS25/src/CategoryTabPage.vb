@@ -30,7 +30,7 @@ Public Class CategoryTabPage
         ' The indented tree reads correctly only while rows stay in Node, GroupNo, CategoryNo
         ' order. A user sort on another column keeps the indents but breaks the visual nesting.
         SQLFilter = " order By " & DbColumns.Node & "," & DbColumns.GroupNo & "," & DbColumns.CategoryNo
-        Me.GridControl1.DataSource = SQL.SelectInherit(181, SQLFilter, False)
+        Me.GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.CategoryView, SQLFilter, False)
         ' The search text is reapplied after every reload, so new rows are filtered the same way.
         QuickFilter()
         If Not IsInitializing Then SetStatusReady()

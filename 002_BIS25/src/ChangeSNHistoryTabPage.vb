@@ -38,7 +38,7 @@ Public Class ChangeSNHistoryTabPage
         Qc &= " WHERE " & DbTable.ProductSerialNumber & "." & DbColumns.ProductSerialNumberNo & "='" & Replace(_ProductSN.ProductSerialNumberNo, "'", "''") & "'"
         ' Rows with the same change date keep their detail order through the second sort key.
         Qc &= " ORDER BY " & DbTable.ChangeSN & "." & DbColumns.ChangeSNDate & " asc ," & DbTable.ChangeSNDetail & "." & DbColumns.OrderNo & " asc"
-        GridControl1.DataSource = SQL.SelectInherit(255, Qc, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ChangeSNDetailInherit, Qc, False)
         ' Rebinding drops the grid's filter, so the current filter text is reapplied and the row
         ' count refreshed.
         QuickFilter()

@@ -56,7 +56,7 @@ Public Class CombinationForms
             DataGridView1.DataSource = dt
             ShowQty()
         Else
-            _dt = SQL.SelectInherit(213, " WHERE " & DbTable.ProductCombination & "." & DbColumns.ProductNo & "='" & Replace(_Product.ProductNo, "'", "''") & "'", False)
+            _dt = SQL.SelectInherit(EnumSelectInheritType.ProductCombinationView, " WHERE " & DbTable.ProductCombination & "." & DbColumns.ProductNo & "='" & Replace(_Product.ProductNo, "'", "''") & "'", False)
 
             ' Dropping and re-adding Qty gives a Decimal column with every row empty, so new
             ' entries start blank and SUM adds them as decimals.

@@ -49,7 +49,7 @@ Public Class ConsolidateTabPage
 
         ' The filter string is either empty or begins with " WHERE ", and the result replaces the
         ' grid's data source.
-        GridControl1.DataSource = SQL.SelectInherit(161, filtercari, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ConsolidateView, filtercari, False)
 
         ' The text search is applied again to the new data source, which also refreshes the row
         ' count shown in the status bar.

@@ -12,7 +12,7 @@ Public Class ContactTabPage
             If Not IsInitializing Then
                 SetStatusLoading()
             End If
-            GridControl1.DataSource = SQL.SelectInherit(56, "", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ContactInherit, "", False)
             ' The search text is applied again to the freshly loaded rows, and the count in the
             ' status bar is updated.
             QuickFilter()

@@ -30,9 +30,9 @@ Public Class CustomerDownPaymentTabPage
             Dim WhereFilter As String = ""
             ' Method 2 limits rows by customer and method 3 by customer type. Any other value
             ' applies no customer restriction.
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 WhereFilter = " WHERE " + SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 WhereFilter = " WHERE " + SQL.CustomerTypeIn
             End If
             If DateCheckBox.Checked Then
@@ -45,7 +45,7 @@ Public Class CustomerDownPaymentTabPage
             WhereFilter &= " ORDER BY " + DbColumns.DownPaymentDate + " desc"
             ' The grid is rebound to a new data source, so any text filter has to be applied again
             ' afterwards.
-            GridControl1.DataSource = SQL.SelectInherit(18, WhereFilter, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.CustomerDownPaymentInherit, WhereFilter, False)
 
             QuickFilter()
             If Not IsInitializing Then SetStatusReady()

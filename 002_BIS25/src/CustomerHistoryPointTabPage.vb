@@ -45,7 +45,7 @@ Public Class CustomerHistoryPointTabPage
 
             where &= " ORDER BY " & BISFramework.DbTable.HistoryPoint & "." & BISFramework.DbColumns.CustomerNo & " asc"
 
-            GridControl1.DataSource = SQL.SelectInherit(41, where, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.HistoryPointInherit, where, False)
 
             QuickFilter()
 

@@ -46,9 +46,9 @@ Public Class CustomerPaymentTabPage
 
         ' Filter method 2 adds SQL.CustomerIn and method 3 adds SQL.CustomerTypeIn. Any other
         ' value leaves the rows unrestricted by customer.
-        If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+        If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
             sqlQuery &= " WHERE " & SQL.CustomerIn
-        ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+        ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
             sqlQuery &= " WHERE " & SQL.CustomerTypeIn
         End If
 
@@ -63,7 +63,7 @@ Public Class CustomerPaymentTabPage
         ' ORDER BY has to be appended last, after every WHERE part, or the filters built above
         ' would follow it.
         sqlQuery &= " ORDER BY " & DbColumns.CustomerPaymentDate & " desc"
-        GridControl1.DataSource = SQL.SelectInherit(10, sqlQuery, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.CustomerPaymentInherit, sqlQuery, False)
         ' The search text is re-applied because a new DataSource drops the view's current filter
         ' result; this also updates the count.
         QuickFilter()

@@ -21,12 +21,12 @@ Public Class CustomerTabPage
         Dim strwhere As String = ""
         ' Method 2 limits rows to the role's customers and method 3 limits them by customer type.
         ' Any other value adds no where clause, so every customer is loaded.
-        If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+        If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
             strwhere = " where " & SQL.CustomerIn
-        ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+        ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
             strwhere = " where " & DbTable.CustomerType & "." & SQL.CustomerTypeIn
         End If
-        GridControl1.DataSource = SQL.SelectInherit(1, strwhere, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.CustomerInherit, strwhere, False)
         ' The search text is applied again to the new data source, so a refresh keeps the current
         ' filter and updates the count.
         QuickFilter()

@@ -22,10 +22,10 @@ Public Class CustomerTypeTabPage
             Dim filter As String = ""
             ' When FilterCustomerMethodNo is 3, only the types matching SQL.CustomerTypeIn are
             ' listed.
-            If SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 filter = " Where " & SQL.CustomerTypeIn
             End If
-            GridControl1.DataSource = SQL.SelectInherit(250, filter, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.CustomerTypeInherit, filter, False)
 
             ' Replacing the data source drops the grid's filter, so the search text is applied
             ' again here.

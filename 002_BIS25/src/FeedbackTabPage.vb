@@ -26,7 +26,7 @@ Public Class FeedbackTabPage
         If IsInitializing = False Then SetStatusLoading()
         ' The data source is replaced entirely, so checked rows and focus from the previous data
         ' are not kept.
-        GridControl1.DataSource = SQL.SelectInherit(170, "", False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.FeedBackView, "", False)
         ' The search text is applied again so the new rows stay filtered, and the row count is
         ' updated.
         QuickFilter()

@@ -143,7 +143,7 @@ Partial Public Class FilterReportForm
                     ' Both bounds are inclusive. The picker values are turned into text with the
                     ' shared international date format and compared as quoted literals in the
                     ' where clause.
-                    DataTable = SQL.SelectInherit(12, " where " & ZENTAVIO.AlriVio.DbColumns.RefDate & ">='" & FromDateTimePicker.Value.ToString(ZENTAVIO.AlriVio.MySettings.InternationalDateFormat) & "' AND " & ZENTAVIO.AlriVio.DbColumns.RefDate & "<='" & ToDateTimePicker.Value.ToString(ZENTAVIO.AlriVio.MySettings.InternationalDateFormat) & "'", False)
+                    DataTable = SQL.SelectInherit(EnumSelectInheritType.AccountHistoryInherit, " where " & ZENTAVIO.AlriVio.DbColumns.RefDate & ">='" & FromDateTimePicker.Value.ToString(ZENTAVIO.AlriVio.MySettings.InternationalDateFormat) & "' AND " & ZENTAVIO.AlriVio.DbColumns.RefDate & "<='" & ToDateTimePicker.Value.ToString(ZENTAVIO.AlriVio.MySettings.InternationalDateFormat) & "'", False)
                 End If
 
                 rpt.DataSource = DataTable

@@ -30,7 +30,7 @@ Public Class FixedAssetTabPage
             End If
             ' The whole data source is replaced. The current search text is then applied again so
             ' the new rows stay filtered and the count is updated.
-            GridControl1.DataSource = SQL.SelectInherit(23, "", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.FixedAssetInherit, "", False)
             QuickFilter()
             If Not IsInitializing Then
                 SetStatusReady()
