@@ -390,7 +390,7 @@ Partial Public Class BISGlobalFunction
         If Item IsNot Nothing Then
             ' Set before the insert is added, so the inserted row carries the new status rather
             ' than the one read from dr.
-            Item.TicketStatusNo = 3
+            Item.TicketStatusNo = EnumTicketStatus.Closed
             ' The delete is added before the insert. If both run in the order added, swapping them
             ' would make the delete on TicketNo remove the newly inserted row too.
             SQL.AddDeleteQuery(DbTable.Ticket, DbColumns.TicketNo, Item.TicketNo)

@@ -316,9 +316,9 @@ Partial Public Class BISGlobalFunction
                 Dim ToUserDepDetail As TicketDepartmentDetail = Nothing
                 ' TicketFromNo 1 means the ticket came from users. TicketFrom is set only when the
                 ' login user is among the sender rows for this ticket number.
-                If TicketInfo.TicketFromNo = 1 Then 'jika from User
+                If TicketInfo.TicketFromNo = EnumTicketDestinationNo.User Then 'jika from User
                     TicketFrom = SQL.SelectTable(Of TicketFromUser)(DbColumns.FromUserName, DbColumns.TicketNo, SQL.LoginUser.UserName, TicketInfo.TicketNo, "")
-                ElseIf TicketInfo.TicketFromNo = 2 Then 'jika from Department
+                ElseIf TicketInfo.TicketFromNo = EnumTicketDestinationNo.Department Then 'jika from Department
                     ' Each sender department must exist before the user's detail row is checked.
                     ' The first match ends the search.
                     Dim tmpFromDep = SQL.SelectTable(Of TicketFromDepartment)(DbColumns.TicketNo, TicketInfo.TicketNo, "")
@@ -338,7 +338,7 @@ Partial Public Class BISGlobalFunction
                             End If
                         Next
                     End If
-                ElseIf TicketInfo.TicketFromNo = 3 Then 'Jika from User dan dari Department
+                ElseIf TicketInfo.TicketFromNo = EnumTicketDestinationNo.Both Then 'Jika from User dan dari Department
                     ' For TicketFromNo 3 (user and department), the department lookup runs only
                     ' when the login user is not a named sender of this ticket.
                     TicketFrom = SQL.SelectTable(Of TicketFromUser)(DbColumns.FromUserName, DbColumns.TicketNo, SQL.LoginUser.UserName, TicketInfo.TicketNo, "")
@@ -361,9 +361,9 @@ Partial Public Class BISGlobalFunction
 
                 ' TicketDestinationNo 1 means the ticket went to users. ToUser is set only when
                 ' the login user is among the recipient rows for this ticket.
-                If TicketInfo.TicketDestinationNo = 1 Then 'ditujukan kepada ToUser
+                If TicketInfo.TicketDestinationNo = EnumTicketDestinationNo.User Then 'ditujukan kepada ToUser
                     ToUser = SQL.SelectTable(Of TicketTo)(DbColumns.ToUserName, DbColumns.TicketNo, SQL.LoginUser.UserName, TicketInfo.TicketNo, "")
-                ElseIf TicketInfo.TicketDestinationNo = 2 Then 'di Tujukan kepada Department
+                ElseIf TicketInfo.TicketDestinationNo = EnumTicketDestinationNo.Department Then 'di Tujukan kepada Department
                     ' Each destination department must exist before the user's detail row is
                     ' checked. The first match ends the search.
                     Dim tmpToDep = SQL.SelectTable(Of TicketDepartmentTo)(DbColumns.TicketNo, TicketInfo.TicketNo, "")
@@ -379,7 +379,7 @@ Partial Public Class BISGlobalFunction
                             End If
                         Next
                     End If
-                ElseIf TicketInfo.TicketDestinationNo = 3 Then 'Di tujukan keduanya
+                ElseIf TicketInfo.TicketDestinationNo = EnumTicketDestinationNo.Both Then 'Di tujukan keduanya
                     ' For TicketDestinationNo 3 (both), departments are searched only when the
                     ' login user is not a named recipient. This mirrors the sender side above.
                     ToUser = SQL.SelectTable(Of TicketTo)(DbColumns.ToUserName, DbColumns.TicketNo, SQL.LoginUser.UserName, TicketInfo.TicketNo, "")

@@ -284,12 +284,12 @@ Public Class BrowseForm
             ' filter". SQL binds AND tighter than OR, so the role filter narrows only the status
             ' branch and the named service is always listed.
             If _ServiceHistory Is Nothing Then
-                GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ServiceInherit, " WHERE " & DbColumns.ServiceStatusNo & "=" & 1 & ExtraWhere, False)
+                GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ServiceInherit, " WHERE " & DbColumns.ServiceStatusNo & "=" & EnumServicesStatus.Post & ExtraWhere, False)
             Else
                 GridControl1.DataSource =
                     SQL.SelectInherit(EnumSelectInheritType.ServiceInherit,
                                       " WHERE " & DbColumns.ServiceNo & "='" & Replace(_ServiceHistory.ServiceNo, "'", "''") & "'" &
-                                      " OR " & DbColumns.ServiceStatusNo & "=" & 1 & ExtraWhere, False)
+                                      " OR " & DbColumns.ServiceStatusNo & "=" & EnumServicesStatus.Post & ExtraWhere, False)
             End If
         ElseIf _Types = BrowseTypes.Voucher Then
             ' _Sales is passed as held by this form; no property in this class assigns it.
@@ -324,7 +324,7 @@ Public Class BrowseForm
             GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.WorkOrderView, "", False)
         ElseIf _Types = BrowseTypes.WorkOrderNotClosed Then
             ' Lists every work order except those with status 3.
-            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.WorkOrderView, " Where " & DbTable.WorkOrder & "." & DbColumns.WorkOrderStatusNo & "<>" & 3, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.WorkOrderView, " Where " & DbTable.WorkOrder & "." & DbColumns.WorkOrderStatusNo & "<>" & WOStatus.Closed, False)
         ElseIf _Types = BrowseTypes.VoucherType Then
             GridControl1.DataSource = SQL.SelectTable(Of VoucherType)(Nothing)
         ElseIf _Types = BrowseTypes.ProspectiveCustomer Then

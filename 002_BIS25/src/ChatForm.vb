@@ -267,10 +267,10 @@ Public Class ChatForm
                     For Each item As Message In Tables
                         ' Type 1 is shown as the contact's message and type 3 as the user's own.
                         ' Rows with any other type number are skipped.
-                        If item.MessageTypeNo = 1 Then
+                        If item.MessageTypeNo = EnumMessageTypes.Incoming Then
                             InsertText(Me._Contact.ContactName + " Says: ")
                             InsertText(item.Messages)
-                        ElseIf item.MessageTypeNo = 3 Then
+                        ElseIf item.MessageTypeNo = EnumMessageTypes.Sent Then
                             InsertText("You Says: ")
                             InsertText(item.Messages)
                         End If

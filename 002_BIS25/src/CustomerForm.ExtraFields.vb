@@ -71,10 +71,10 @@ Partial Public Class CustomerForm
 
                 ' Data type 1 is free text, 2 a positive number and 3 a date. Input type 1 is a
                 ' text box and 2 a drop-down. Any other combination gets a label but no editor.
-                If fro.ColumnDataType = 1 Then
+                If fro.ColumnDataType = Query.ColumnDataType.Varchar Then
 
 
-                    If fro.InputTypeNo = 1 Then
+                    If fro.InputTypeNo = EnumInputType.TextBox Then
                         Dim Value As New IxroRel.Control.MultiTypeTextBox
                         Value.Location = New Point(X + 100, Y)
                         Value.TextboxType = IxroRel.Control.MultiTypeTextBox.TextBoxSpecialField.None
@@ -84,7 +84,7 @@ Partial Public Class CustomerForm
                         Value.Name = fro.OrderNo & ValueBox
                         KolomLainPanel.Controls.Add(Value)
 
-                    ElseIf fro.InputTypeNo = 2 Then
+                    ElseIf fro.InputTypeNo = EnumInputType.ComboBox Then
                         Dim Value As New IxroRel.Control.MultiColumnComboBox
                         Value.Location = New Point(X + 100, Y)
                         ' Split on an empty ComboValues still returns one empty element, so the
@@ -99,9 +99,9 @@ Partial Public Class CustomerForm
                     End If
 
 
-                ElseIf fro.ColumnDataType = 2 Then
+                ElseIf fro.ColumnDataType = Query.ColumnDataType.Numeric Then
 
-                    If fro.InputTypeNo = 1 Then
+                    If fro.InputTypeNo = EnumInputType.TextBox Then
 
                         Dim Value As New IxroRel.Control.MultiTypeTextBox
                         Value.TextboxType = IxroRel.Control.MultiTypeTextBox.TextBoxSpecialField.NumberIsPositive
@@ -111,7 +111,7 @@ Partial Public Class CustomerForm
                         Value.Name = fro.OrderNo & ValueBox
                         KolomLainPanel.Controls.Add(Value)
 
-                    ElseIf fro.InputTypeNo = 2 Then
+                    ElseIf fro.InputTypeNo = EnumInputType.ComboBox Then
                         Dim Value As New IxroRel.Control.MultiColumnComboBox
                         Value.Location = New Point(X + 100, Y)
                         Dim Added() As String = Split(fro.ComboValues, Delimiter)
@@ -125,7 +125,7 @@ Partial Public Class CustomerForm
                     End If
 
 
-                ElseIf fro.ColumnDataType = 3 Then
+                ElseIf fro.ColumnDataType = Query.ColumnDataType.Dates Then
                     Dim Value As New DateTimePicker
                     ' An unchecked box stands for "no stored date".
                     Value.ShowCheckBox = True

@@ -142,7 +142,7 @@ Partial Public Class CustomerForm
         End If
 
         ' A TaxCalcTypeNo of 1 picks the first option, and every other value picks the second.
-        If Obj.TaxCalcTypeNo = 1 Then
+        If Obj.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then
             TaxCalcTypeNo1RadioButton.Checked = True
         Else
             TaxCalcTypeNo2RadioButton.Checked = True
@@ -374,7 +374,7 @@ Partial Public Class CustomerForm
                 DPAccountNoMultiColumnComboBox.SelectedValue = Obj.DPAccountNo
             End If
 
-            If Obj.TaxCalcTypeNo = 1 Then
+            If Obj.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then
                 TaxCalcTypeNo1RadioButton.Checked = True
             Else
                 TaxCalcTypeNo2RadioButton.Checked = True

@@ -145,7 +145,7 @@ Public Class CustomerTypeForm
             Me.TaxMultiColumnComboBox.SelectedValue = ""
         End If
         ' Any value other than 1 is shown as type 2.
-        If Obj.TaxCalcTypeNo = 1 Then
+        If Obj.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then
             Me.TaxCalcTypeNo1RadioButton.Checked = True
         Else
             Me.TaxCalcTypeNo2RadioButton.Checked = True
@@ -178,7 +178,7 @@ Public Class CustomerTypeForm
             Else
                 Me.TaxMultiColumnComboBox.SelectedValue = ""
             End If
-            If obj.TaxCalcTypeNo = 1 Then
+            If obj.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then
                 Me.TaxCalcTypeNo1RadioButton.Checked = True
             Else
                 Me.TaxCalcTypeNo2RadioButton.Checked = True
@@ -393,10 +393,10 @@ Public Class CustomerTypeForm
                 Obj.TaxNo = Me.TaxMultiColumnComboBox.SelectedValue
             End If
             If Me.TaxCalcTypeNo1RadioButton.Checked Then
-                Obj.TaxCalcTypeNo = 1
+                Obj.TaxCalcTypeNo = EnumTaxCalcType.ByMaster
             End If
             If Me.TaxCalcTypeNo2RadioButton.Checked Then
-                Obj.TaxCalcTypeNo = 2
+                Obj.TaxCalcTypeNo = EnumTaxCalcType.ByItem
             End If
             If Not Me.ServiceTaxMultiColumnComboBox.SelectedValue Is Nothing Then
 

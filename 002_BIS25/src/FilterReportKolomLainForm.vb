@@ -328,7 +328,7 @@ Public Class FilterReportKolomLainForm
                 ' A date column (ColumnDataType 3) always gets a picker, whatever its InputTypeNo.
                 ' Otherwise InputTypeNo 2 gives a popup list and 1 a text box, and any other value
                 ' leaves only the label.
-                If refColumn.ColumnDataType = 3 Then
+                If refColumn.ColumnDataType = Query.ColumnDataType.Dates Then
                     Dim dt As New DateTimePicker
                     dt.ShowCheckBox = True
                     dt.Tag = refColumn
@@ -337,7 +337,7 @@ Public Class FilterReportKolomLainForm
                     ' must therefore be unique among the loaded reference columns.
                     dt.Name = refColumn.OrderNo & ValueBox
                     Panel1.Controls.Add(dt)
-                ElseIf refColumn.InputTypeNo = 2 Then
+                ElseIf refColumn.InputTypeNo = EnumInputType.ComboBox Then
                     Dim cb As New Button
                     Dim chk As New CheckedListBox
                     cb.BackColor = MainForm.ThemeColor
@@ -360,12 +360,12 @@ Public Class FilterReportKolomLainForm
                     Panel1.Controls.Add(cb)
                     RefColumnPopUP.Add(pop)
                     RefColumnChkCombo.Add(chk)
-                ElseIf refColumn.InputTypeNo = 1 Then
+                ElseIf refColumn.InputTypeNo = EnumInputType.TextBox Then
                     Dim txb As New Control.MultiTypeTextBox
                     ' Other data types keep the text box's default input type.
-                    If refColumn.ColumnDataType = 2 Then
+                    If refColumn.ColumnDataType = Query.ColumnDataType.Numeric Then
                         txb.TextboxType = Control.MultiTypeTextBox.TextBoxSpecialField.NumbericOnly
-                    ElseIf refColumn.ColumnDataType = 1 Then
+                    ElseIf refColumn.ColumnDataType = Query.ColumnDataType.Varchar Then
                         txb.TextboxType = Control.MultiTypeTextBox.TextBoxSpecialField.TextOnly
                     End If
                     txb.Tag = refColumn
