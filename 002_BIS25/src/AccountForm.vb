@@ -87,7 +87,7 @@ Public Class AccountForm
   End Sub
 
   Private Sub LoadData(obj As Account)
-    SaveButton.Enabled = SQL.CanUpdate(1, Query.ObjectTypes.Account)
+    SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Akun, Query.ObjectTypes.Account)
     NextButton.Enabled = SaveButton.Enabled
     If obj Is Nothing Then
       Exit Sub

@@ -54,30 +54,30 @@ Partial Public Class AdjustmentForm
         If _State = StatusForm.Add Then
             BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
         End If
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(134, ObjectTypes.Object)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInAdjustment, ObjectTypes.Object)
 
 
-        ValidateCheckBox.Visible = SQL.HasOtherModule(8, ObjectTypes.Object)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidateAdjusment, ObjectTypes.Object)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
 
         Dim EnablePreviewPrint As Boolean = True
         Dim EnableDetailPreviewPrint As Boolean = True
 
-        If SQL.HasOtherModule(45, ObjectTypes.Object) Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ObjectTypes.Object) Then
             EnablePreviewPrint = False
         Else
 
         End If
 
         ' A validated adjustment cannot be previewed or printed unless module 125 is present.
-        If Not EditedObject Is Nothing AndAlso Not SQL.HasOtherModule(125, ObjectTypes.Object) AndAlso _EditedObject.HasValidate Then
+        If Not EditedObject Is Nothing AndAlso Not SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi, ObjectTypes.Object) AndAlso _EditedObject.HasValidate Then
             EnablePreviewPrint = False
         End If
 
         PreviewToolStripMenuItem.Enabled = EnablePreviewPrint
         PrintToolStripMenuItem.Enabled = EnablePreviewPrint
 
-        TransferDateTimePicker.Enabled = Not SQL.HasOtherModule(60, ObjectTypes.Object)
+        TransferDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockAdjustmentdate, ObjectTypes.Object)
 
         WarehouseColumn.DisplayMember = WarehouseName
         WarehouseColumn.ValueMember = DbColumns.WarehouseNo

@@ -65,7 +65,7 @@ Public Class AreaForm
 
         ' For Add and None, nothing is loaded into the field.
         If _state = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(49, Query.ObjectTypes.Menu)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Area, Query.ObjectTypes.Menu)
             NextButton.Enabled = SaveButton.Enabled
             CategoryNameMultiTypeTextBox.Text = _EditedObject.AreaName
         Else

@@ -89,7 +89,7 @@ Public Class AttributeForm
 
         If _state = StatusForm.Edit Then
             ' Save and Next both follow the user's update right.
-            SaveButton.Enabled = SQL.CanUpdate(107, ObjectTypes.BISMenu)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Attribute, ObjectTypes.BISMenu)
             NextButton.Enabled = SaveButton.Enabled
 
             ' Edit mode needs EditedObject set with at least AttributeNo before the form loads. If

@@ -128,8 +128,8 @@ Partial Public Class BISGlobalFunction
         GlobalModule.SetStatusLoading()
 
         ' This is the only permission test before a ReconciledForm opens: one HasOtherModule call
-        ' with the fixed argument 1, and no CanInsert call.
-        If Not GlobalModule.SQL.HasOtherModule(1, ObjectTypes.Transaction) Then
+        ' for Rekonsiliasi, and no CanInsert call.
+        If Not GlobalModule.SQL.HasOtherModule(OtherModuleItemTypes.Rekonsiliasi, ObjectTypes.Transaction) Then
             GlobalModule.SetStatusReady()
             MessageBox.ShowNoAccess()
             Exit Sub

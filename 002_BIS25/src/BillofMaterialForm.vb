@@ -513,7 +513,7 @@ Public Class BillofMaterialForm
         _EditedObject = Obj
         ' Save, Next and Save & Print follow the user's update right. Picking a new header product
         ' is disabled for a loaded bill.
-        SaveButton.Enabled = SQL.CanUpdate(72)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.BillOfMaterial)
         NextButton.Enabled = SaveButton.Enabled
         SavePrintToolStripMenuItem.Enabled = SaveButton.Enabled
         AddProductButton.Enabled = False
@@ -658,7 +658,7 @@ Public Class BillofMaterialForm
         SetbuttonBackColor()
         SetFormIcon(Me)
         ' Preview and Print are disabled when the other-module check returns True.
-        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(45)
+        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview)
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
 
         Dim LoadAllObj As List(Of Object) = SQL.SelectTable(Of ZENTAVIO.Product, ZENTAVIO.Warehouse)("")

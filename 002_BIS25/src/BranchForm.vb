@@ -107,7 +107,7 @@ Public Class BranchForm
         ' Edit needs EditedObject to carry at least its BranchNo. The record is re-read from the
         ' database by that number.
         If _state = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(76, ZENTAVIO.AlriVio.Query.ObjectTypes.Form)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Cabang, ZENTAVIO.AlriVio.Query.ObjectTypes.Form)
             NextButton.Enabled = SaveButton.Enabled AndAlso Not IsDialog
             Dim LoadedBranch = SQL.SelectObject(Of Branch)(ZENTAVIO.AlriVio.DbColumns.BranchNo, _EditedObject.BranchNo, "")
             If LoadedBranch IsNot Nothing Then

@@ -73,7 +73,7 @@ Public Class BrandForm
 
         ' Edit needs EditedObject set before the form loads.
         If Me._state = BrandForm.StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(59, Query.ObjectTypes.Form)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Brand, Query.ObjectTypes.Form)
             NextButton.Enabled = SaveButton.Enabled
 
             BrandNameMultiTypeTextBox.Text = _EditedObject.BrandName

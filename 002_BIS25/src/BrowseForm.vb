@@ -781,7 +781,7 @@ Public Class BrowseForm
         ' Without module 129, the purchase, FIFO, average price and total value columns are
         ' removed, not just hidden, so the user cannot bring them back from the column chooser.
         ' This must run after the columns have been created.
-        If Not SQL.HasOtherModule(129, BISFramework.Query.ObjectTypes.Form) Then
+        If Not SQL.HasOtherModule(OtherModuleItemTypes.TampilkanModalPadaProduk, BISFramework.Query.ObjectTypes.Form) Then
             GridView1.Columns.Remove(GridView1.Columns.ColumnByFieldName(DbColumns.LastPurchasePrice))
             GridView1.Columns.Remove(GridView1.Columns.ColumnByFieldName(DbColumns.LastFIFOPrice))
             GridView1.Columns.Remove(GridView1.Columns.ColumnByFieldName(DbColumns.AVGPrice))

@@ -71,7 +71,7 @@ Public Class BudgetForm
     ''' Save reads later.
     ''' </summary>
     Public Sub LoadData(ByVal obj As Budget)
-        SaveButton.Enabled = SQL.CanUpdate(80, ObjectTypes.Menu)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.AccountBudget, ObjectTypes.Menu)
         NextButton.Enabled = SaveButton.Enabled
         BudgetNoMultiTypeTextBox.Text = obj.BudgetID
         DescriptionMultiTypeTextBox.Text = obj.Description
@@ -147,7 +147,7 @@ Public Class BudgetForm
         End If
 
         ' The branch can be changed only by users who have module 133.
-        Dim bEnabled = SQL.HasOtherModule(133, ObjectTypes.Menu)
+        Dim bEnabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInBudget, ObjectTypes.Menu)
         BranchMultiColumnComboBox.Enabled = bEnabled
 
         If _state = StatusForm.Edit Then

@@ -106,7 +106,7 @@ Public Class CategoryForm
         ' language row is filled.
         If _state = StatusForm.Edit Then
             ' Save and Next are enabled only when the user may update this object type.
-            SaveButton.Enabled = SQL.CanUpdate(13, Query.ObjectTypes.FO)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Kategori, Query.ObjectTypes.FO)
             Me.NextButton.Enabled = SaveButton.Enabled
             Dim LoadedObj = SQL.SelectObject(Of Category)(DbColumns.CategoryNo, EditedObject.CategoryNo, "")
             If LoadedObj Is Nothing Then

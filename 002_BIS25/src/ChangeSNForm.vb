@@ -208,7 +208,7 @@ Public Class ChangeSNForm
 
         ' Rights are applied before the null check, so they take effect even when there is nothing
         ' to load.
-        SaveButton.Enabled = SQL.CanUpdate(110, Query.ObjectTypes.Menu)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.ChangeSN, Query.ObjectTypes.Menu)
         NextButton.Enabled = SaveButton.Enabled
         SavePrintToolStripMenuItem.Enabled = SaveButton.Enabled
 

@@ -70,7 +70,7 @@ Public Class ConvertionCostForm
   End Sub
 
   Private Sub LoadData(obj As ConvertionCost)
-    SaveButton.Enabled = SQL.CanUpdate(75, ZENTAVIO.AlriVio.Query.ObjectTypes.Form)
+    SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.ConvertionCost, ZENTAVIO.AlriVio.Query.ObjectTypes.Form)
     ' Next saves too, so it follows Save's update permission.
     NextButton.Enabled = SaveButton.Enabled
 

@@ -106,7 +106,7 @@ Public Class CountryForm
             NextButton.Enabled = False
         End If
         If _state = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(79, ObjectTypes.Menu)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Negara, ObjectTypes.Menu)
             NextButton.Enabled = SaveButton.Enabled AndAlso Not IsDialog
             ' Edit needs only CountryNo set on EditedObject, since the full record is re-read
             ' here. EditedObject must not be Nothing in Edit.

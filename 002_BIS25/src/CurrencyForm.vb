@@ -84,7 +84,7 @@ Public Class CurrencyForm
         ' Editing is allowed only when CanUpdate grants it. Account numbers that are Nothing are
         ' skipped, leaving the combo as binding left it.
         If _State = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(19, ObjectTypes.Master)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.MataUang, ObjectTypes.Master)
             NextButton.Enabled = SaveButton.Enabled
             CurrencyNameMultiTypeTextBox.Text = _EditedObject.CurrencyName
             SymbolMultiTypeTextBox.Text = _EditedObject.CurrencySymbol

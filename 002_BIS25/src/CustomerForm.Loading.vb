@@ -91,7 +91,7 @@ Partial Public Class CustomerForm
     Private Sub LoadData(Obj As Customer)
         ' Save and Next follow the update right for this menu, and a dialog keeps Next off. They
         ' are set before the Nothing check, so they hold even when no customer is loaded.
-        SaveButton.Enabled = SQL.CanUpdate(3, ObjectTypes.Menu)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Pelanggan, ObjectTypes.Menu)
         NextButton.Enabled = SaveButton.Enabled AndAlso Not IsDialog
         ' Nothing means new-entry mode. The prospect buttons are left as they are and the fields
         ' keep what ClearField put there.

@@ -14,8 +14,8 @@ Partial Public Class CustomerPaymentForm
         SetFormIcon(Me)
         DistributeChequeButton.BackgroundImage = GetSysImage(SysFileName.DistributeCheque)
         DistributeChequeButton.BackgroundImageLayout = ImageLayout.Stretch
-        PaymentDateTimePicker.Enabled = Not SQL.HasOtherModule(20)
-        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(45)
+        PaymentDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockCustomerPaymentDate)
+        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview)
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         ' One query loads customers, collectors and accounts together. Each combo box then takes
         ' only its own type from the list.
@@ -38,7 +38,7 @@ Partial Public Class CustomerPaymentForm
         If _State = StatusForm.Add Then
             Me.BranchMultiColumnComboBox.SelectedValue = SQL.LoginUser.BranchNo
         End If
-        Me.BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(139)
+        Me.BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInCustomerPayment)
         ' A Decimal ValueType makes the grid parse typed values as numbers rather than text, and
         ' DecimalFormat controls how they are displayed.
         AmountColumn.ValueType = GetType(Decimal)

@@ -100,7 +100,7 @@ Public Class CustomerTypeForm
 
         Dim editedobj As CustomerType
         If _State = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(15, ObjectTypes.Form)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.TipePelanggan, ObjectTypes.Form)
             ' Save-and-continue follows the same permission as Save.
             NextButton.Enabled = SaveButton.Enabled
             If _EditedObject IsNot Nothing Then

@@ -271,13 +271,13 @@ Public Class CustomerTypeTabPage
 
     ''' <summary>
     ''' Copies the type's price level and its formula and discount settings onto every customer of
-    ''' the type. It asks for confirmation and requires HasOtherModule(83). Both updates run in one
+    ''' the type. It asks for confirmation and requires HasOtherModule(OtherModuleItemTypes.UpdateAllCustomerByCustomerType). Both updates run in one
     ''' serializable transaction, so an exception rolls back both and shows the full exception text.
     ''' </summary>
     Private Sub UpdateTipeKeSemuaPelangganToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UpdateTipeKeSemuaPelangganToolStripMenuItem.Click
         If TypeHis IsNot Nothing Then
             If MsgBox("Apakah anda yakin?", MsgBoxStyle.YesNo, MessageboxTitle) = MsgBoxResult.Yes Then
-                If SQL.HasOtherModule(83, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
+                If SQL.HasOtherModule(OtherModuleItemTypes.UpdateAllCustomerByCustomerType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
                     Try
                         SQL.BeginTransaction(IsolationLevel.Serializable)
 

@@ -112,7 +112,7 @@ Partial Public Class DeliveryOrderForm
 
 
 
-        ValidateCheckBox.Visible = SQL.HasOtherModule(16, ObjectTypes.Permission)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidateDO, ObjectTypes.Permission)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
 
         Dim CanAdd As Boolean
@@ -121,7 +121,7 @@ Partial Public Class DeliveryOrderForm
 
         ' Holding permission 45 disables printing and preview. Without permission 125, a validated
         ' delivery order cannot be printed either.
-        If SQL.HasOtherModule(45, ObjectTypes.Permission) = True Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ObjectTypes.Permission) = True Then
 
             CanAdd = False
 
@@ -130,7 +130,7 @@ Partial Public Class DeliveryOrderForm
 
         End If
 
-        If EditedObject IsNot Nothing AndAlso SQL.HasOtherModule(125, ObjectTypes.Permission) = False AndAlso _EditedObject.HasValidate Then
+        If EditedObject IsNot Nothing AndAlso SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi, ObjectTypes.Permission) = False AndAlso _EditedObject.HasValidate Then
             CanAdd = False
         End If
 
@@ -138,7 +138,7 @@ Partial Public Class DeliveryOrderForm
         PreviewToolStripMenuItem.Enabled = CanAdd
         PrintToolStripMenuItem.Enabled = CanAdd
 
-        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(51, ObjectTypes.Permission)
+        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockDeliveryOrderDate, ObjectTypes.Permission)
 
 
         Dim tlist As List(Of Object)
@@ -159,7 +159,7 @@ Partial Public Class DeliveryOrderForm
             BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
         End If
 
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(136, ObjectTypes.Permission)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInDeliveryOrder, ObjectTypes.Permission)
 
 
         QtyInvoicedColumn.ValueType = GetType(Decimal)
