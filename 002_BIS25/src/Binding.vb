@@ -24,7 +24,7 @@ Public Class Binding
         If Tipe = 2 Then 'Hanya belum bayar dan LunaS
             ' Every stored status except number 5 is kept. The rows are loaded into a list first
             ' so the in-memory entry can be added before binding.
-            Dim ListStatus As List(Of POSOrderStatus) = SQL.SelectTable(Of POSOrderStatus)(DbColumns.POSOrderStatusNo & "<>" & CByte(5), -1, "")
+            Dim ListStatus As List(Of POSOrderStatus) = SQL.SelectTable(Of POSOrderStatus)(DbColumns.POSOrderStatusNo & "<>" & CByte(EnumPOSOrderStatus.Dikirim), -1, "")
             'Belum ada di db, jadi harus di tambahin manual
             Dim belumbayar As New POSOrderStatus
             ' Byte 0 is the lowest possible number, so after the sort below this entry comes
@@ -36,7 +36,7 @@ Public Class Binding
         Else
             ' Every Tipe other than 2 takes this set instead: statuses 2 and 3 are excluded, 5 is
             ' kept, and no in-memory entry is added.
-            cb.DataSource = SQL.SelectTable(Of POSOrderStatus)(DbColumns.POSOrderStatusNo & "<>" & CByte(3) & " AND " & DbColumns.POSOrderStatusNo & "<>" & CByte(2))
+            cb.DataSource = SQL.SelectTable(Of POSOrderStatus)(DbColumns.POSOrderStatusNo & "<>" & CByte(EnumPOSOrderStatus.DiAmbil) & " AND " & DbColumns.POSOrderStatusNo & "<>" & CByte(EnumPOSOrderStatus.DiPesan))
         End If
 
 
@@ -571,7 +571,7 @@ Public Class Binding
         If IsFromBom Then
             ' For BOM use, only products of inventory part types 4 and 3 with ProductTypeNo 1 are
             ' kept. Both columns are qualified with the Product table name.
-            whereproduct = whereproduct & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & " IN (" & CType(4, Byte).ToString & "," & CType(3, Byte).ToString & ") AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & " = " & CType(1, Byte)
+            whereproduct = whereproduct & " AND " & DbTable.Product & "." & DbColumns.InventoryPartTypeNo & " IN (" & CType(EnumInvenoryPartType.FinishedGoodsMaterial, Byte).ToString & "," & CType(EnumInvenoryPartType.WIPMaterial, Byte).ToString & ") AND " & DbTable.Product & "." & DbColumns.ProductTypeNo & " = " & CType(EnumProductType.Inventory, Byte)
         End If
         If Not wherequery = "" Then
             whereproduct = whereproduct & " and " & wherequery
@@ -635,8 +635,8 @@ Public Class Binding
         Dim FilterProduk = SQL.LoginRole.FilterProductMethodNo
         If IsFromBom Then
             Dim InventoryPartTypeList As New List(Of Byte)
-            InventoryPartTypeList.Add(4)
-            InventoryPartTypeList.Add(3)
+            InventoryPartTypeList.Add(EnumInvenoryPartType.FinishedGoodsMaterial)
+            InventoryPartTypeList.Add(EnumInvenoryPartType.WIPMaterial)
             ' InventoryPartTypeNo can be Nothing, so it is checked before Contains; such products
             ' never pass the BOM filter.
             Productlist = (From p In Productlist Where Not p.InventoryPartTypeNo Is Nothing AndAlso (From d As Byte In InventoryPartTypeList Select d).Contains(p.InventoryPartTypeNo) AndAlso p.ProductTypeNo = 1 Select p).ToList
@@ -1059,7 +1059,7 @@ Public Class Binding
             cb.DataSource = SQL.SelectTable(Of PaymentMethod)(DbColumns.IsSuspend & "=0")
         Else
             'This case is a feature called selling credit
-            cb.DataSource = SQL.SelectTable(Of PaymentMethod)(DbColumns.IsSuspend & "=0 AND " & DbColumns.PaymentMethodNo & "<>" & CInt(1).ToString)
+            cb.DataSource = SQL.SelectTable(Of PaymentMethod)(DbColumns.IsSuspend & "=0 AND " & DbColumns.PaymentMethodNo & "<>" & CInt(EnumPaymentMethod.Cash).ToString)
         End If
 
     End Sub
@@ -1155,9 +1155,9 @@ Public Class Binding
         ' Tipe 17 lists every leaf account (TotalChild = 0) whatever its type. Tipe 0 binds
         ' AccountList untouched, parent accounts included. Any other value is compared with
         ' AccountTypeNo and keeps only the leaf accounts of that type.
-        If Tipe = 17 Then
+        If Tipe = EnumAccountType.AllWithNoParent Then
             cb.DataSource = (From p In AccountList Where p.TotalChild = 0 Select p).ToList
-        ElseIf Tipe = 0 Then
+        ElseIf Tipe = EnumAccountType.All Then
             cb.DataSource = AccountList
         Else
             cb.DataSource = (From p In AccountList Where p.TotalChild = 0 AndAlso p.AccountTypeNo = Tipe Select p).ToList
