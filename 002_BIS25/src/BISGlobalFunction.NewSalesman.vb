@@ -145,8 +145,7 @@ Partial Public Class BISGlobalFunction
                 .NextButton.Enabled = False
             End With
             GlobalModule.SetStatusReady()
-            Dim Result = SalesFrm.ShowDialog()
-            Return Result
+            Return SalesFrm.ShowDialog()
         End If
     End Function
     ''' <summary>
@@ -169,8 +168,7 @@ Partial Public Class BISGlobalFunction
                 .NextButton.Enabled = False
             End With
             GlobalModule.SetStatusReady()
-            Dim Result = ChangeSNFrm.ShowDialog()
-            Return Result
+            Return ChangeSNFrm.ShowDialog()
         End If
     End Function
     ''' <summary>

@@ -355,8 +355,7 @@ Partial Public Class BISGlobalFunction
                     ms2.Read(byteImage2, 0, byteImage2.Length)
                 End Using
 
-                Dim Result = byteImage2.SequenceEqual(byteImage1)
-                Return Result
+                Return byteImage2.SequenceEqual(byteImage1)
             Catch ex As Exception
                 Return False
             End Try

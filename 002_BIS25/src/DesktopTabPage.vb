@@ -208,8 +208,7 @@ Public Class DesktopTabPage
                     Dim idx As Integer = -1
                     idx = smItem.DropDownItems.IndexOfKey(Name)
                     If idx >= 0 Then
-                        Dim itx = smItem.DropDownItems(idx)
-                        Return itx
+                        Return smItem.DropDownItems(idx)
                     ElseIf smItem.HasDropDownItems Then
                         Dim itx = SetToolStripItems(Name, smItem.DropDownItems)
                         If Not itx Is Nothing Then

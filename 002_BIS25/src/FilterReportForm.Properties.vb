@@ -42,8 +42,7 @@ Partial Public Class FilterReportForm
     ''' "Stock.repx" give "C:\Reports\Stock.repx".
     ''' </summary>
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
-        Dim folderName As String = MySettings.ReportFolder + "\" + DefaultFileName
-        Return folderName
+        Return MySettings.ReportFolder + "\" + DefaultFileName
     End Function
 
     ''' <summary>

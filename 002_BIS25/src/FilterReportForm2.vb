@@ -50,8 +50,7 @@ Public Class FilterReportForm2
         Me.Dispose()
     End Sub
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
-        Dim Result As String = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
-        Return Result
+        Return ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
     End Function
     ''' <summary>
     ''' A custom name gets ".repx" added unless the text ".repx" already appears anywhere in it, in
