@@ -103,8 +103,8 @@ Partial Public Class BISGlobalFunction
                     MainForm.TabControl1.SelectForm(NewBudget)
                     SelectForm(NewBudget)
                 Else
-                    CType(NewBudget, BudgetForm).Show()
-                    CType(NewBudget, BudgetForm).Select()
+                    NewBudget.Show()
+                    NewBudget.Select()
                 End If
             End If
         Else
@@ -177,8 +177,8 @@ Partial Public Class BISGlobalFunction
                     MainForm.TabControl1.SelectForm(NewTicketCategory)
                     SelectForm(NewTicketCategory)
                 Else
-                    CType(NewTicketCategory, TicketCategoryForm).Show()
-                    CType(NewTicketCategory, TicketCategoryForm).Select()
+                    NewTicketCategory.Show()
+                    NewTicketCategory.Select()
                 End If
             End If
         Else
@@ -221,8 +221,8 @@ Partial Public Class BISGlobalFunction
                     MainForm.TabControl1.SelectForm(NewVoucher)
                     SelectForm(NewVoucher)
                 Else
-                    CType(NewVoucher, VoucherTypeForm).Show()
-                    CType(NewVoucher, VoucherTypeForm).Select()
+                    NewVoucher.Show()
+                    NewVoucher.Select()
                 End If
             End If
         Else
@@ -264,8 +264,8 @@ Partial Public Class BISGlobalFunction
                     MainForm.TabControl1.SelectForm(newReject)
                     SelectForm(newReject)
                 Else
-                    CType(newReject, RejectReasonForm).Show()
-                    CType(newReject, RejectReasonForm).Select()
+                    newReject.Show()
+                    newReject.Select()
                 End If
             End If
         Else
@@ -464,8 +464,8 @@ Partial Public Class BISGlobalFunction
                     MainForm.TabControl1.SelectForm(NewTicketDepartment)
                     SelectForm(NewTicketDepartment)
                 Else
-                    CType(NewTicketDepartment, TicketDepartmentForm).Show()
-                    CType(NewTicketDepartment, TicketDepartmentForm).Select()
+                    NewTicketDepartment.Show()
+                    NewTicketDepartment.Select()
                 End If
             End If
         Else

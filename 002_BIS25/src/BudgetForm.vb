@@ -268,8 +268,8 @@ Public Class BudgetForm
                 End If
 
             End If
-            obj.BudgetID = CType(BudgetNoMultiTypeTextBox.Text, String)
-            obj.Description = CType(DescriptionMultiTypeTextBox.Text, String)
+            obj.BudgetID = BudgetNoMultiTypeTextBox.Text
+            obj.Description = DescriptionMultiTypeTextBox.Text
             obj.IsConsolidation = ConsolidationCheckBox.Checked
             obj.UpdateBy = SQL.LoginUser.UserName
             obj.UpdateOn = Now()

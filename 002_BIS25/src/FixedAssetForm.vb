@@ -421,7 +421,7 @@ Public Class FixedAssetForm
 
             ho.FixedAssetID = AssetIDMultiTypeTextBox.Text
             ho.FixedAssetName = AssetNameMultiTypeTextBox.Text
-            ho.FixedAssetTypeNo = CType(AssetTypeNoMultiColumnComboBox.SelectedValue, Object).ToString
+            ho.FixedAssetTypeNo = AssetTypeNoMultiColumnComboBox.SelectedValue.ToString
             ho.AcquisitionDate = AcquisitionDateTimePicker.Value
             ho.UsageDate = UsageDateTimePicker.Value
             ho.AssetAccountNo = AssetAccountNoMultiColumnComboBox.SelectedValue
