@@ -50,19 +50,19 @@ Partial Public Class FilterReportForm
     ''' DefaultFileName, so DefaultFileName is used only when FileName is blank.
     ''' </summary>
     Private Function CustomReportFileName(ByVal DefaultFileName As String) As String
-        Dim folderName As String = MySettings.CustomReportFolder + "\" + DefaultFileName
+        Dim reportPath As String = MySettings.CustomReportFolder + "\" + DefaultFileName
         If _FileName.Trim <> "" Then
             ' InStr with CompareMethod.Text ignores case and matches ".repx" anywhere in the name,
             ' so "Sales.REPX" and "Sales.repx.old" are kept unchanged.
             If InStr(FileName, ".repx", CompareMethod.Text) > 0 Then
-                folderName = MySettings.CustomReportFolder + "\" + FileName
+                reportPath = MySettings.CustomReportFolder + "\" + FileName
             Else
                 ' Adds the layout extension when it is missing, e.g. FileName "Sales" becomes
                 ' CustomReportFolder + "\Sales.repx".
-                folderName = MySettings.CustomReportFolder + "\" + FileName + ".repx"
+                reportPath = MySettings.CustomReportFolder + "\" + FileName + ".repx"
             End If
         End If
 
-        Return folderName
+        Return reportPath
     End Function
 End Class
