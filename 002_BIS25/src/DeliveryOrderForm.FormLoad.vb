@@ -17,8 +17,6 @@ Partial Public Class DeliveryOrderForm
     Public Property EditedObject As ZENTAVIO.DeliveryOrder
 
     Sub SetbuttonBackColor()
-        Dim uaa As System.Drawing.Color
-
         SaveButton.BackColor = MainForm.ThemeColor
         CloseButton.BackColor = MainForm.ThemeColor
         SplitButton1.BackColor = MainForm.ThemeColor
@@ -216,7 +214,6 @@ Partial Public Class DeliveryOrderForm
 
         Dim AllTemplate As List(Of InvoiceTemplate)
         AllTemplate = SQL.AllInvoiceTemplate
-        Dim uaa As System.Drawing.Color
 
         If AllTemplate IsNot Nothing AndAlso AllTemplate.Count > 0 Then
             Dim datatemplate As List(Of InvoiceTemplate) = (From line In AllTemplate Where line.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.DeliveryOrder Select line).ToList
