@@ -63,9 +63,9 @@ Public Class APSJournalForm
         CS = ConsStr
         ' The target database is not chosen yet, so the list is read through the master catalog.
         If NonDefaultRadioButton.Checked Then
-            Dim EncryptedPassword As String = PasswordMultiTypeTextBox.Text
-            Dim EncryptedUserName As String = UserNameVTextbox.Text
-            CS = CS.Replace("@datasource", ServerNameVTextbox.Text.Trim).Replace("@username", EncryptedUserName).Replace("@password", EncryptedPassword).Replace("@dbname", "master")
+            Dim Password As String = PasswordMultiTypeTextBox.Text
+            Dim UserName As String = UserNameVTextbox.Text
+            CS = CS.Replace("@datasource", ServerNameVTextbox.Text.Trim).Replace("@username", UserName).Replace("@password", Password).Replace("@dbname", "master")
         Else
             CS = CS.Replace("@username", MySettings.UserName).Replace("@password", MySettings.Password)
             CS = CS.Replace("@datasource", MySettings.DefaultServerName)
@@ -166,9 +166,9 @@ Public Class APSJournalForm
         Dim CurrentDB As String = DatabaseComboBox.Text.ToString
         CS = ConsStr
         If NonDefaultRadioButton.Checked Then
-            Dim EncryptedPassword As String = PasswordMultiTypeTextBox.Text
-            Dim EncryptedUserName As String = UserNameVTextbox.Text
-            CS = CS.Replace("@datasource", ServerNameVTextbox.Text.Trim).Replace("@username", EncryptedUserName).Replace("@password", EncryptedPassword).Replace("@dbname", CurrentDB)
+            Dim Password As String = PasswordMultiTypeTextBox.Text
+            Dim UserName As String = UserNameVTextbox.Text
+            CS = CS.Replace("@datasource", ServerNameVTextbox.Text.Trim).Replace("@username", UserName).Replace("@password", Password).Replace("@dbname", CurrentDB)
         Else
             CS = CS.Replace("@username", MySettings.UserName).Replace("@password", MySettings.Password)
             CS = CS.Replace("@datasource", MySettings.DefaultServerName)

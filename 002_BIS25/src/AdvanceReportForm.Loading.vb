@@ -312,8 +312,8 @@ Partial Public Class AdvanceReportForm
     Private Sub RenameHeaderPivot(ByVal sender As Object, ByVal e As EventArgs)
 
         If TypeOf sender Is DXMenuItem Then
-            Dim Dim_menuItem As DXMenuItem = CType(sender, DXMenuItem)
-            Dim Column As PivotGridField = Dim_menuItem.Tag
+            Dim menuItem As DXMenuItem = CType(sender, DXMenuItem)
+            Dim Column As PivotGridField = menuItem.Tag
             Dim NewCaption As String
             If Not Column Is Nothing Then
                 If Not Column.FieldName Is Nothing AndAlso Column.FieldName.Trim <> "" Then
@@ -365,8 +365,8 @@ Partial Public Class AdvanceReportForm
     Private Sub RenameHeader(ByVal sender As Object, ByVal e As EventArgs)
 
         If TypeOf sender Is DXMenuItem Then
-            Dim Dim_menuItem As DXMenuItem = CType(sender, DXMenuItem)
-            Dim Column As GridColumn = Dim_menuItem.Tag
+            Dim menuItem As DXMenuItem = CType(sender, DXMenuItem)
+            Dim Column As GridColumn = menuItem.Tag
             Dim NewCaption As String
             If Not Column Is Nothing Then
                 If Not Column.FieldName Is Nothing AndAlso
@@ -406,8 +406,8 @@ Partial Public Class AdvanceReportForm
     Public Sub FormatColumn(ByVal sender As Object, ByVal e As EventArgs)
 
         If TypeOf sender Is DXMenuItem Then
-            Dim Dim_menuItem As DXMenuItem = CType(sender, DXMenuItem)
-            Dim Column As GridColumn = Dim_menuItem.Tag
+            Dim menuItem As DXMenuItem = CType(sender, DXMenuItem)
+            Dim Column As GridColumn = menuItem.Tag
             Dim FormatString As String = FormatColumnResult(Column)
             If FormatString Is Nothing Then Return
             Dim TempFormatType As DevExpress.Utils.FormatType = Nothing
@@ -460,8 +460,8 @@ Partial Public Class AdvanceReportForm
     Public Sub FormatColumnPivot(ByVal sender As Object, ByVal e As EventArgs)
 
         If TypeOf sender Is DXMenuItem Then
-            Dim Dim_menuItem As DXMenuItem = CType(sender, DXMenuItem)
-            Dim Column As PivotGridField = Dim_menuItem.Tag
+            Dim menuItem As DXMenuItem = CType(sender, DXMenuItem)
+            Dim Column As PivotGridField = menuItem.Tag
             Dim FormatString As String = FormatColumnResult(Column)
             If FormatString Is Nothing Then Return
             Dim TempFormatType As DevExpress.Utils.FormatType = Nothing

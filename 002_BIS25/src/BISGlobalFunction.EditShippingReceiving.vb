@@ -248,24 +248,24 @@ Partial Public Class BISGlobalFunction
                             CType(w.EditedObject, WarehouseTransfer).WarehouseTransferNo = wt.WarehouseTransferNo
                       Select w
             If wts.Count > 0 Then
-                Dim wtf = wts.ToList.Item(0)
+                Dim transferForm = wts.ToList.Item(0)
                 Dim tp = From t In My.Forms.MainForm.TabControl1.TabPages
-                         Where t Is wtf
+                         Where t Is transferForm
                          Select t
 
                 If tp.Count > 0 Then
-                    My.Forms.MainForm.TabControl1.SelectForm(wtf)
-                    SelectForm(wtf)
+                    My.Forms.MainForm.TabControl1.SelectForm(transferForm)
+                    SelectForm(transferForm)
                 Else
-                    wtf.Show()
-                    wtf.Select()
+                    transferForm.Show()
+                    transferForm.Select()
                 End If
             Else
-                Dim wtf As New WarehouseTransferForm
-                wtf.Status = WarehouseTransferForm.StatusForm.Edit
-                wtf.EditedObject = wt
-                ShowForm(wtf, Nothing)
-                SelectForm(wtf)
+                Dim transferForm As New WarehouseTransferForm
+                transferForm.Status = WarehouseTransferForm.StatusForm.Edit
+                transferForm.EditedObject = wt
+                ShowForm(transferForm, Nothing)
+                SelectForm(transferForm)
             End If
         End If
 

@@ -177,8 +177,8 @@ Public Class DesktopTabPage
                 ' Rows are removed from the table while the list stays unchanged, so SelectedItems
                 ' keeps its count through the loop; RefreshData rebuilds the list afterwards.
                 For idx = 0 To ObjectListView1.SelectedItems.Count - 1
-                    Dim rrr As DataRow = ObjectListView1.SelectedItems(idx).Tag
-                    Dim Name = rrr(BISFramework.DbColumns.No).ToString
+                    Dim itemRow As DataRow = ObjectListView1.SelectedItems(idx).Tag
+                    Dim Name = itemRow(BISFramework.DbColumns.No).ToString
                     Dim row As DataRow = Desktop.Tables(0).Rows.Find(CStr(Name))
                     If Not row Is Nothing Then Desktop.Tables(0).Rows.Remove(row)
                 Next
@@ -347,8 +347,8 @@ Public Class DesktopTabPage
             ctrl.Multiselect = False
             ctrl.Title = "Select Picture"
             If ctrl.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim rrr As DataRow = ObjectListView1.SelectedItems(0).Tag
-                Dim row As DataRow = Desktop.Tables(0).Rows.Find(rrr(BISFramework.DbColumns.No))
+                Dim itemRow As DataRow = ObjectListView1.SelectedItems(0).Tag
+                Dim row As DataRow = Desktop.Tables(0).Rows.Find(itemRow(BISFramework.DbColumns.No))
                 If Not row Is Nothing Then
                     row(BISFramework.DbColumns.FileName) = ctrl.FileName
                     ' Keyed by the file name, so GetIcon in RefreshData finds it rather than

@@ -42,21 +42,21 @@ Partial Public Class eFakturForm
                     ' The grid must be bound to this list type. Any other source fails the cast
                     ' and ends in the Catch.
                     Dim list As List(Of PajakKeluaranInherit) = CType(VDataGridView1.DataSource, System.Collections.Generic.List(Of PajakKeluaranInherit))
-                    Dim xxx = (From i In list
+                    Dim exportRows = (From i In list
                            Where i.IsDPPNominalWaperaOk = "0"
                            Select i)
 
                     ' Single quotes are doubled so each number stays inside its own quoted SQL
                     ' literal, e.g. A'B becomes A''B.
-                    Dim xxxx = (From i In list
+                    Dim quotedCustomerNos = (From i In list
                            Where i.IsDPPNominalWaperaOk = "0"
                            Select Replace(i.CustomerNo, "'", "''")).ToArray
 
                     ' Joining with "','" and wrapping in "('" and "')" gives one IN list, e.g. C1
                     ' and C2 become ('C1','C2'), so all addresses come from one query.
-                    Dim xxxxx As String = String.Join("','", xxxx)
-                    Dim listcustomer As List(Of Customer) = SQL.SelectTable(Of Customer)(BISFramework.DbColumns.CustomerNo & " IN ('" & xxxxx & "')", -1, "")
-                    For Each item In xxx
+                    Dim customerNoList As String = String.Join("','", quotedCustomerNos)
+                    Dim listcustomer As List(Of Customer) = SQL.SelectTable(Of Customer)(BISFramework.DbColumns.CustomerNo & " IN ('" & customerNoList & "')", -1, "")
+                    For Each item In exportRows
                         Dim row = VDataGridView1.Rows(list.IndexOf(item))
                         Dim customerStatus = (From i In listcustomer
                                               Where i.CustomerNo = item.CustomerNo
@@ -112,15 +112,15 @@ Partial Public Class eFakturForm
 
                 If VDataGridView2.RowCount > 0 Then
                     Dim list As List(Of PajakMasukanInherit) = CType(VDataGridView2.DataSource, System.Collections.Generic.List(Of PajakMasukanInherit))
-                    Dim xxxx = (From i In list
+                    Dim quotedSupplierNos = (From i In list
                            Where i.IsDPPNominalWaperaOk = "0"
                            Select Replace(i.SupplierNo, "'", "''")).ToArray
-                    Dim xxx = (From i In list
+                    Dim exportRows = (From i In list
                            Where i.IsDPPNominalWaperaOk = "0"
                            Select i)
-                    Dim xxxxx As String = String.Join("','", xxxx)
-                    Dim listSupplier As List(Of Supplier) = SQL.SelectTable(Of Supplier)(BISFramework.DbColumns.SupplierNo & " IN ('" & xxxxx & "')", -1, "")
-                    For Each item In xxx
+                    Dim supplierNoList As String = String.Join("','", quotedSupplierNos)
+                    Dim listSupplier As List(Of Supplier) = SQL.SelectTable(Of Supplier)(BISFramework.DbColumns.SupplierNo & " IN ('" & supplierNoList & "')", -1, "")
+                    For Each item In exportRows
                         Dim row = VDataGridView2.Rows(list.IndexOf(item))
                         ' Supplier rows are left out when no supplier matches the number.
                         Dim customerStatus = (From i In listSupplier
