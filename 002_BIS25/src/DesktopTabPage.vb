@@ -113,7 +113,7 @@ Public Class DesktopTabPage
         If ObjectListView1.SelectedItems.Count > 0 Then
             Dim Name = CType(ObjectListView1.SelectedItems(0).Tag, DataRow)(BISFramework.DbColumns.No).ToString
             ' Rows.Find needs a primary key on the table; the row is found by its No.
-            Dim row As DataRow = Desktop.Tables(0).Rows.Find(CStr(Name))
+            Dim row As DataRow = Desktop.Tables(0).Rows.Find(Name)
             If Not row Is Nothing AndAlso e.Label IsNot Nothing Then row(BISFramework.DbColumns.Text) = e.Label
             SaveDesktopIcon()
         End If
@@ -143,7 +143,7 @@ Public Class DesktopTabPage
                 posY = loc.Y
             End If
             Dim Name = CType(Items(idx).Tag, DataRow)(BISFramework.DbColumns.No).ToString
-            Dim row As DataRow = Desktop.Tables(0).Rows.Find(CStr(Name))
+            Dim row As DataRow = Desktop.Tables(0).Rows.Find(Name)
             ' X and Y are written back to the row so the new spot survives RefreshData and the
             ' save.
             If Not row Is Nothing Then
@@ -179,7 +179,7 @@ Public Class DesktopTabPage
                 For idx = 0 To ObjectListView1.SelectedItems.Count - 1
                     Dim itemRow As DataRow = ObjectListView1.SelectedItems(idx).Tag
                     Dim Name = itemRow(BISFramework.DbColumns.No).ToString
-                    Dim row As DataRow = Desktop.Tables(0).Rows.Find(CStr(Name))
+                    Dim row As DataRow = Desktop.Tables(0).Rows.Find(Name)
                     If Not row Is Nothing Then Desktop.Tables(0).Rows.Remove(row)
                 Next
                 SaveDesktopIcon()
