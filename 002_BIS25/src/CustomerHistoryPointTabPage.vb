@@ -37,9 +37,9 @@ Public Class CustomerHistoryPointTabPage
             ' value adds none. Both cases start with AND after the customer clause above, or
             ' with WHERE when there is none.
             Select Case SQL.LoginRole.FilterCustomerMethodNo
-                Case 2
+                Case EnumFilterMethods.FilterByDetails
                     where &= If(where = "", " WHERE ", " AND ") & SQL.CustomerIn
-                Case 3
+                Case EnumFilterMethods.FilterByCategory
                     where &= If(where = "", " WHERE ", " AND ") & SQL.CustomerTypeIn
             End Select
 
