@@ -89,7 +89,7 @@ Public Class CustomerLogTabPage
         Dim mywhere As String = ""
         ' Only rows whose SourceNo is 25 or 26 are listed. ORDER BY must stay the last clause
         ' appended, since the whole string follows the customer condition.
-        mywhere &= " AND (" & DbTable.CustomerLogs & "." & DbColumns.SourceNo & " = " & CStr(CByte(25)) & " OR " & DbTable.CustomerLogs & "." & DbColumns.SourceNo & " = " & CStr(CByte(26)) & " ) "
+        mywhere &= " AND (" & DbTable.CustomerLogs & "." & DbColumns.SourceNo & " = " & CStr(CByte(EnumSource.Ticket)) & " OR " & DbTable.CustomerLogs & "." & DbColumns.SourceNo & " = " & CStr(CByte(EnumSource.TicketRespon)) & " ) "
 
         mywhere &= " ORDER BY " & DbTable.CustomerLogs & "." & DbColumns.RefDate
         ' Doubling single quotes keeps the customer number inside its SQL literal, so O'Neil

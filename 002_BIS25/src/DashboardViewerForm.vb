@@ -83,19 +83,19 @@ Public Class DashboardViewerForm
         If Settings IsNot Nothing AndAlso Settings.Count > 0 Then
             ' SettingValue must convert to an integer; otherwise CInt throws and the form fails to
             ' load.
-            If CInt(Settings(0).SettingValue) = 1 Then
+            If CInt(Settings(0).SettingValue) = EnumDashboardPeriode.Tahun Then
                 calendarDate = calendarDate.Date
                 ' Start of the previous calendar year: run in any month, this gives 1 January of
                 ' the year before.
                 calendarDate = New Date(calendarDate.Year - 1, 1, 1)
-            ElseIf CInt(Settings(0).SettingValue) = 2 Then
+            ElseIf CInt(Settings(0).SettingValue) = EnumDashboardPeriode.Bulan Then
                 calendarDate = calendarDate.Date
                 ' Spans one month ending today: run on the 15th, the start is the 16th of last
                 ' month; AddMonths clamps to the month's last day.
                 calendarDate = calendarDate.AddMonths(-1)
                 calendarDate = calendarDate.Date
                 calendarDate = calendarDate.AddDays(1)
-            ElseIf CInt(Settings(0).SettingValue) = 3 Then
+            ElseIf CInt(Settings(0).SettingValue) = EnumDashboardPeriode.Periode Then
                 calendarDate = calendarDate.Date
                 ' One year back plus one day, so exactly a year of dates up to today is included.
                 calendarDate = calendarDate.AddYears(-1)

@@ -123,7 +123,7 @@ Public Class FixedAssetForm
         DueDateColumn.ValueType = GetType(Date)
         DueDateColumn.DefaultCellStyle.Format = (MySettings.DateFormat)
         ' Method 1 is the default, and a loaded record overwrites it below.
-        MethodMultiColumnComboBox.SelectedValue = CByte(1)
+        MethodMultiColumnComboBox.SelectedValue = CByte(EnumDepreciationMethod.NoDepreciation)
 
         If _State = StatusForm.Edit Then
             ' Reloads by FixedAssetNo. If the record is gone, the fields stay blank.
