@@ -420,7 +420,7 @@ Partial Public Class BISGlobalFunction
         GlobalModule.SetStatusLoading()
         ' IsAll marks the all-users page; ShowUserLogHistory does not set it on the per-user pages
         ' it opens.
-        Dim activeFrm = (From frm As ProductPurchaseHistoryTabPage In My.Application.OpenForms.OfType(Of ProductPurchaseHistoryTabPage)() Where CType(frm, ProductPurchaseHistoryTabPage).IsAll)
+        Dim activeFrm = (From frm As ProductPurchaseHistoryTabPage In My.Application.OpenForms.OfType(Of ProductPurchaseHistoryTabPage)() Where frm.IsAll)
         If activeFrm.Count > 0 Then
             Dim frm As ProductPurchaseHistoryTabPage = activeFrm.ToList(0)
             MainForm.TabControl1.SelectForm(frm)
