@@ -58,12 +58,12 @@ Partial Public Class eFakturForm
                     Dim listcustomer As List(Of Customer) = SQL.SelectTable(Of Customer)(BISFramework.DbColumns.CustomerNo & " IN ('" & customerNoList & "')", -1, "")
                     For Each item In exportRows
                         Dim row = VDataGridView1.Rows(list.IndexOf(item))
-                        Dim customerStatus = (From i In listcustomer
+                        Dim matchedCustomer = (From i In listcustomer
                                               Where i.CustomerNo = item.CustomerNo
                                               Select i).FirstOrDefault
                         ' Rows whose customer is not found by number are left out of the file
                         ' entirely.
-                        If customerStatus IsNot Nothing Then
+                        If matchedCustomer IsNot Nothing Then
                             ' A sales row with an empty NPWP cell gets code 13, 14 or 15 from the
                             ' I1 and I2 boxes, with I1 taking precedence. Any NPWP value gives
                             ' code 1.
@@ -98,7 +98,7 @@ Partial Public Class eFakturForm
                             sw.Write("NPWP" & Delimiter)
                             ' A separator inside the name or address becomes ". " so the row keeps its column count.
                             sw.Write(Replace(row.Cells(CustomerNameColumnDatagrid1.Index).Value.ToString, Delimiter, ". ") & Delimiter)
-                            sw.Write(Replace(customerStatus.Address, Delimiter, ". ") & Delimiter)
+                            sw.Write(Replace(matchedCustomer.Address, Delimiter, ". ") & Delimiter)
                             sw.Write("DPPBM" & Delimiter)
                             sw.Write(row.Cells(PPNColumn.Index).Value.ToString & Delimiter)
                             sw.Write("0" & Delimiter)
@@ -123,10 +123,10 @@ Partial Public Class eFakturForm
                     For Each item In exportRows
                         Dim row = VDataGridView2.Rows(list.IndexOf(item))
                         ' Supplier rows are left out when no supplier matches the number.
-                        Dim customerStatus = (From i In listSupplier
+                        Dim matchedSupplier = (From i In listSupplier
                                       Where i.SupplierNo = item.SupplierNo
                                       Select i).FirstOrDefault
-                        If customerStatus IsNot Nothing Then
+                        If matchedSupplier IsNot Nothing Then
                             ' Purchase rows ignore NPWP: I1 gives 10, else I2 gives 11, else 12.
                             If CBool(row.Cells(I1ColumnDatagrid2.Index).Value) Then
                                 kdJenisTransaksi = "10"
@@ -151,7 +151,7 @@ Partial Public Class eFakturForm
                             sw.Write(DariDatetimePicker.Value.Year.ToString & Delimiter)
                             sw.Write("NPWP" & Delimiter)
                             sw.Write(Replace(row.Cells(PemasokColumnDatagrid2.Index).Value.ToString, Delimiter, ". ") & Delimiter)
-                            sw.Write(Replace(customerStatus.Address, Delimiter, ". ") & Delimiter)
+                            sw.Write(Replace(matchedSupplier.Address, Delimiter, ". ") & Delimiter)
                             sw.Write("DPPBM" & Delimiter)
                             sw.Write(row.Cells(PPNColumnDatagrid2.Index).Value.ToString & Delimiter)
                             sw.Write("0" & Delimiter)
