@@ -91,7 +91,7 @@ Partial Public Class CustomerForm
     Private Sub LoadData(Obj As Customer)
         ' Save and Next follow the update right for this menu, and a dialog keeps Next off. They
         ' are set before the Nothing check, so they hold even when no customer is loaded.
-        SaveButton.Enabled = SQL.CanUpdate(3, ObjectTypes.Menu)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Pelanggan, ObjectTypes.Menu)
         NextButton.Enabled = SaveButton.Enabled AndAlso Not IsDialog
         ' Nothing means new-entry mode. The prospect buttons are left as they are and the fields
         ' keep what ClearField put there.
@@ -142,7 +142,7 @@ Partial Public Class CustomerForm
         End If
 
         ' A TaxCalcTypeNo of 1 picks the first option, and every other value picks the second.
-        If Obj.TaxCalcTypeNo = 1 Then
+        If Obj.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then
             TaxCalcTypeNo1RadioButton.Checked = True
         Else
             TaxCalcTypeNo2RadioButton.Checked = True
@@ -374,7 +374,7 @@ Partial Public Class CustomerForm
                 DPAccountNoMultiColumnComboBox.SelectedValue = Obj.DPAccountNo
             End If
 
-            If Obj.TaxCalcTypeNo = 1 Then
+            If Obj.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then
                 TaxCalcTypeNo1RadioButton.Checked = True
             Else
                 TaxCalcTypeNo2RadioButton.Checked = True

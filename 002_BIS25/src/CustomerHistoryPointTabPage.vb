@@ -37,15 +37,15 @@ Public Class CustomerHistoryPointTabPage
             ' value adds none. Both cases start with AND after the customer clause above, or
             ' with WHERE when there is none.
             Select Case SQL.LoginRole.FilterCustomerMethodNo
-                Case 2
+                Case EnumFilterMethods.FilterByDetails
                     where &= If(where = "", " WHERE ", " AND ") & SQL.CustomerIn
-                Case 3
+                Case EnumFilterMethods.FilterByCategory
                     where &= If(where = "", " WHERE ", " AND ") & SQL.CustomerTypeIn
             End Select
 
             where &= " ORDER BY " & BISFramework.DbTable.HistoryPoint & "." & BISFramework.DbColumns.CustomerNo & " asc"
 
-            GridControl1.DataSource = SQL.SelectInherit(41, where, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.HistoryPointInherit, where, False)
 
             QuickFilter()
 

@@ -22,10 +22,10 @@ Public Class CustomerTypeTabPage
             Dim filter As String = ""
             ' When FilterCustomerMethodNo is 3, only the types matching SQL.CustomerTypeIn are
             ' listed.
-            If SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 filter = " Where " & SQL.CustomerTypeIn
             End If
-            GridControl1.DataSource = SQL.SelectInherit(250, filter, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.CustomerTypeInherit, filter, False)
 
             ' Replacing the data source drops the grid's filter, so the search text is applied
             ' again here.
@@ -271,13 +271,13 @@ Public Class CustomerTypeTabPage
 
     ''' <summary>
     ''' Copies the type's price level and its formula and discount settings onto every customer of
-    ''' the type. It asks for confirmation and requires HasOtherModule(83). Both updates run in one
+    ''' the type. It asks for confirmation and requires HasOtherModule(OtherModuleItemTypes.UpdateAllCustomerByCustomerType). Both updates run in one
     ''' serializable transaction, so an exception rolls back both and shows the full exception text.
     ''' </summary>
     Private Sub UpdateTipeKeSemuaPelangganToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UpdateTipeKeSemuaPelangganToolStripMenuItem.Click
         If TypeHis IsNot Nothing Then
             If MsgBox("Apakah anda yakin?", MsgBoxStyle.YesNo, MessageboxTitle) = MsgBoxResult.Yes Then
-                If SQL.HasOtherModule(83, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
+                If SQL.HasOtherModule(OtherModuleItemTypes.UpdateAllCustomerByCustomerType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
                     Try
                         SQL.BeginTransaction(IsolationLevel.Serializable)
 

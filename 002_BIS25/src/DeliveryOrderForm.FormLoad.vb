@@ -17,8 +17,6 @@ Partial Public Class DeliveryOrderForm
     Public Property EditedObject As ZENTAVIO.DeliveryOrder
 
     Sub SetbuttonBackColor()
-        Dim uaa As System.Drawing.Color
-
         SaveButton.BackColor = MainForm.ThemeColor
         CloseButton.BackColor = MainForm.ThemeColor
         SplitButton1.BackColor = MainForm.ThemeColor
@@ -112,7 +110,7 @@ Partial Public Class DeliveryOrderForm
 
 
 
-        ValidateCheckBox.Visible = SQL.HasOtherModule(16, ObjectTypes.Permission)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidateDO, ObjectTypes.Permission)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
 
         Dim CanAdd As Boolean
@@ -121,7 +119,7 @@ Partial Public Class DeliveryOrderForm
 
         ' Holding permission 45 disables printing and preview. Without permission 125, a validated
         ' delivery order cannot be printed either.
-        If SQL.HasOtherModule(45, ObjectTypes.Permission) = True Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ObjectTypes.Permission) = True Then
 
             CanAdd = False
 
@@ -130,7 +128,7 @@ Partial Public Class DeliveryOrderForm
 
         End If
 
-        If EditedObject IsNot Nothing AndAlso SQL.HasOtherModule(125, ObjectTypes.Permission) = False AndAlso _EditedObject.HasValidate Then
+        If EditedObject IsNot Nothing AndAlso SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi, ObjectTypes.Permission) = False AndAlso _EditedObject.HasValidate Then
             CanAdd = False
         End If
 
@@ -138,7 +136,7 @@ Partial Public Class DeliveryOrderForm
         PreviewToolStripMenuItem.Enabled = CanAdd
         PrintToolStripMenuItem.Enabled = CanAdd
 
-        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(51, ObjectTypes.Permission)
+        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockDeliveryOrderDate, ObjectTypes.Permission)
 
 
         Dim tlist As List(Of Object)
@@ -159,7 +157,7 @@ Partial Public Class DeliveryOrderForm
             BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
         End If
 
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(136, ObjectTypes.Permission)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInDeliveryOrder, ObjectTypes.Permission)
 
 
         QtyInvoicedColumn.ValueType = GetType(Decimal)
@@ -216,7 +214,6 @@ Partial Public Class DeliveryOrderForm
 
         Dim AllTemplate As List(Of InvoiceTemplate)
         AllTemplate = SQL.AllInvoiceTemplate
-        Dim uaa As System.Drawing.Color
 
         If AllTemplate IsNot Nothing AndAlso AllTemplate.Count > 0 Then
             Dim datatemplate As List(Of InvoiceTemplate) = (From line In AllTemplate Where line.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.DeliveryOrder Select line).ToList
@@ -315,7 +312,7 @@ Partial Public Class DeliveryOrderForm
         RowGrid.Tag = sd
 
 
-        If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+        If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then
 
             Dim GenCollection As List(Of ProductSerialNumberInherit)
             ' Serial numbers belong to a row when their RefNo equals this detail number. They are
@@ -330,7 +327,7 @@ Partial Public Class DeliveryOrderForm
                 AllRowSN.AddRange(GenCollection)
             End If
 
-        ElseIf p.ProductControlTypeNo = 6 Then
+        ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
             ' The filter is built as a string over the DataTable. The Length check is needed
             ' because CopyToDataTable fails on an empty set, so a detail with no matching rows
             ' keeps no Tag.

@@ -113,7 +113,7 @@ Public Class DesktopTabPage
         If ObjectListView1.SelectedItems.Count > 0 Then
             Dim Name = CType(ObjectListView1.SelectedItems(0).Tag, DataRow)(BISFramework.DbColumns.No).ToString
             ' Rows.Find needs a primary key on the table; the row is found by its No.
-            Dim row As DataRow = Desktop.Tables(0).Rows.Find(CStr(Name))
+            Dim row As DataRow = Desktop.Tables(0).Rows.Find(Name)
             If Not row Is Nothing AndAlso e.Label IsNot Nothing Then row(BISFramework.DbColumns.Text) = e.Label
             SaveDesktopIcon()
         End If
@@ -143,7 +143,7 @@ Public Class DesktopTabPage
                 posY = loc.Y
             End If
             Dim Name = CType(Items(idx).Tag, DataRow)(BISFramework.DbColumns.No).ToString
-            Dim row As DataRow = Desktop.Tables(0).Rows.Find(CStr(Name))
+            Dim row As DataRow = Desktop.Tables(0).Rows.Find(Name)
             ' X and Y are written back to the row so the new spot survives RefreshData and the
             ' save.
             If Not row Is Nothing Then
@@ -177,9 +177,9 @@ Public Class DesktopTabPage
                 ' Rows are removed from the table while the list stays unchanged, so SelectedItems
                 ' keeps its count through the loop; RefreshData rebuilds the list afterwards.
                 For idx = 0 To ObjectListView1.SelectedItems.Count - 1
-                    Dim rrr As DataRow = ObjectListView1.SelectedItems(idx).Tag
-                    Dim Name = rrr(BISFramework.DbColumns.No).ToString
-                    Dim row As DataRow = Desktop.Tables(0).Rows.Find(CStr(Name))
+                    Dim itemRow As DataRow = ObjectListView1.SelectedItems(idx).Tag
+                    Dim Name = itemRow(BISFramework.DbColumns.No).ToString
+                    Dim row As DataRow = Desktop.Tables(0).Rows.Find(Name)
                     If Not row Is Nothing Then Desktop.Tables(0).Rows.Remove(row)
                 Next
                 SaveDesktopIcon()
@@ -208,8 +208,7 @@ Public Class DesktopTabPage
                     Dim idx As Integer = -1
                     idx = smItem.DropDownItems.IndexOfKey(Name)
                     If idx >= 0 Then
-                        Dim itx = smItem.DropDownItems(idx)
-                        Return itx
+                        Return smItem.DropDownItems(idx)
                     ElseIf smItem.HasDropDownItems Then
                         Dim itx = SetToolStripItems(Name, smItem.DropDownItems)
                         If Not itx Is Nothing Then
@@ -348,8 +347,8 @@ Public Class DesktopTabPage
             ctrl.Multiselect = False
             ctrl.Title = "Select Picture"
             If ctrl.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim rrr As DataRow = ObjectListView1.SelectedItems(0).Tag
-                Dim row As DataRow = Desktop.Tables(0).Rows.Find(rrr(BISFramework.DbColumns.No))
+                Dim itemRow As DataRow = ObjectListView1.SelectedItems(0).Tag
+                Dim row As DataRow = Desktop.Tables(0).Rows.Find(itemRow(BISFramework.DbColumns.No))
                 If Not row Is Nothing Then
                     row(BISFramework.DbColumns.FileName) = ctrl.FileName
                     ' Keyed by the file name, so GetIcon in RefreshData finds it rather than

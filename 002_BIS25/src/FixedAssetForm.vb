@@ -123,7 +123,7 @@ Public Class FixedAssetForm
         DueDateColumn.ValueType = GetType(Date)
         DueDateColumn.DefaultCellStyle.Format = (MySettings.DateFormat)
         ' Method 1 is the default, and a loaded record overwrites it below.
-        MethodMultiColumnComboBox.SelectedValue = CByte(1)
+        MethodMultiColumnComboBox.SelectedValue = CByte(EnumDepreciationMethod.NoDepreciation)
 
         If _State = StatusForm.Edit Then
             ' Reloads by FixedAssetNo. If the record is gone, the fields stay blank.
@@ -421,7 +421,7 @@ Public Class FixedAssetForm
 
             ho.FixedAssetID = AssetIDMultiTypeTextBox.Text
             ho.FixedAssetName = AssetNameMultiTypeTextBox.Text
-            ho.FixedAssetTypeNo = CType(AssetTypeNoMultiColumnComboBox.SelectedValue, Object).ToString
+            ho.FixedAssetTypeNo = AssetTypeNoMultiColumnComboBox.SelectedValue.ToString
             ho.AcquisitionDate = AcquisitionDateTimePicker.Value
             ho.UsageDate = UsageDateTimePicker.Value
             ho.AssetAccountNo = AssetAccountNoMultiColumnComboBox.SelectedValue

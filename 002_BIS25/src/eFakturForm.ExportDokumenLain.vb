@@ -42,28 +42,28 @@ Partial Public Class eFakturForm
                     ' The grid must be bound to this list type. Any other source fails the cast
                     ' and ends in the Catch.
                     Dim list As List(Of PajakKeluaranInherit) = CType(VDataGridView1.DataSource, System.Collections.Generic.List(Of PajakKeluaranInherit))
-                    Dim xxx = (From i In list
+                    Dim exportRows = (From i In list
                            Where i.IsDPPNominalWaperaOk = "0"
                            Select i)
 
                     ' Single quotes are doubled so each number stays inside its own quoted SQL
                     ' literal, e.g. A'B becomes A''B.
-                    Dim xxxx = (From i In list
+                    Dim quotedCustomerNos = (From i In list
                            Where i.IsDPPNominalWaperaOk = "0"
                            Select Replace(i.CustomerNo, "'", "''")).ToArray
 
                     ' Joining with "','" and wrapping in "('" and "')" gives one IN list, e.g. C1
                     ' and C2 become ('C1','C2'), so all addresses come from one query.
-                    Dim xxxxx As String = String.Join("','", xxxx)
-                    Dim listcustomer As List(Of Customer) = SQL.SelectTable(Of Customer)(BISFramework.DbColumns.CustomerNo & " IN ('" & xxxxx & "')", -1, "")
-                    For Each item In xxx
+                    Dim customerNoList As String = String.Join("','", quotedCustomerNos)
+                    Dim listcustomer As List(Of Customer) = SQL.SelectTable(Of Customer)(BISFramework.DbColumns.CustomerNo & " IN ('" & customerNoList & "')", -1, "")
+                    For Each item In exportRows
                         Dim row = VDataGridView1.Rows(list.IndexOf(item))
-                        Dim customerStatus = (From i In listcustomer
+                        Dim matchedCustomer = (From i In listcustomer
                                               Where i.CustomerNo = item.CustomerNo
                                               Select i).FirstOrDefault
                         ' Rows whose customer is not found by number are left out of the file
                         ' entirely.
-                        If customerStatus IsNot Nothing Then
+                        If matchedCustomer IsNot Nothing Then
                             ' A sales row with an empty NPWP cell gets code 13, 14 or 15 from the
                             ' I1 and I2 boxes, with I1 taking precedence. Any NPWP value gives
                             ' code 1.
@@ -98,7 +98,7 @@ Partial Public Class eFakturForm
                             sw.Write("NPWP" & Delimiter)
                             ' A separator inside the name or address becomes ". " so the row keeps its column count.
                             sw.Write(Replace(row.Cells(CustomerNameColumnDatagrid1.Index).Value.ToString, Delimiter, ". ") & Delimiter)
-                            sw.Write(Replace(customerStatus.Address, Delimiter, ". ") & Delimiter)
+                            sw.Write(Replace(matchedCustomer.Address, Delimiter, ". ") & Delimiter)
                             sw.Write("DPPBM" & Delimiter)
                             sw.Write(row.Cells(PPNColumn.Index).Value.ToString & Delimiter)
                             sw.Write("0" & Delimiter)
@@ -112,21 +112,21 @@ Partial Public Class eFakturForm
 
                 If VDataGridView2.RowCount > 0 Then
                     Dim list As List(Of PajakMasukanInherit) = CType(VDataGridView2.DataSource, System.Collections.Generic.List(Of PajakMasukanInherit))
-                    Dim xxxx = (From i In list
+                    Dim quotedSupplierNos = (From i In list
                            Where i.IsDPPNominalWaperaOk = "0"
                            Select Replace(i.SupplierNo, "'", "''")).ToArray
-                    Dim xxx = (From i In list
+                    Dim exportRows = (From i In list
                            Where i.IsDPPNominalWaperaOk = "0"
                            Select i)
-                    Dim xxxxx As String = String.Join("','", xxxx)
-                    Dim listSupplier As List(Of Supplier) = SQL.SelectTable(Of Supplier)(BISFramework.DbColumns.SupplierNo & " IN ('" & xxxxx & "')", -1, "")
-                    For Each item In xxx
+                    Dim supplierNoList As String = String.Join("','", quotedSupplierNos)
+                    Dim listSupplier As List(Of Supplier) = SQL.SelectTable(Of Supplier)(BISFramework.DbColumns.SupplierNo & " IN ('" & supplierNoList & "')", -1, "")
+                    For Each item In exportRows
                         Dim row = VDataGridView2.Rows(list.IndexOf(item))
                         ' Supplier rows are left out when no supplier matches the number.
-                        Dim customerStatus = (From i In listSupplier
+                        Dim matchedSupplier = (From i In listSupplier
                                       Where i.SupplierNo = item.SupplierNo
                                       Select i).FirstOrDefault
-                        If customerStatus IsNot Nothing Then
+                        If matchedSupplier IsNot Nothing Then
                             ' Purchase rows ignore NPWP: I1 gives 10, else I2 gives 11, else 12.
                             If CBool(row.Cells(I1ColumnDatagrid2.Index).Value) Then
                                 kdJenisTransaksi = "10"
@@ -151,7 +151,7 @@ Partial Public Class eFakturForm
                             sw.Write(DariDatetimePicker.Value.Year.ToString & Delimiter)
                             sw.Write("NPWP" & Delimiter)
                             sw.Write(Replace(row.Cells(PemasokColumnDatagrid2.Index).Value.ToString, Delimiter, ". ") & Delimiter)
-                            sw.Write(Replace(customerStatus.Address, Delimiter, ". ") & Delimiter)
+                            sw.Write(Replace(matchedSupplier.Address, Delimiter, ". ") & Delimiter)
                             sw.Write("DPPBM" & Delimiter)
                             sw.Write(row.Cells(PPNColumnDatagrid2.Index).Value.ToString & Delimiter)
                             sw.Write("0" & Delimiter)
