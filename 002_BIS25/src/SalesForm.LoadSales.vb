@@ -219,7 +219,7 @@ Partial Public Class SalesForm
         ' (type 6) are then matched on ServiceWorkOrderItemDetailNo instead of SalesDetailNo, and
         ' voucher lists (type 5) are not loaded.
         If (Not salesdetaildata Is Nothing) AndAlso (salesdetaildata.Count > 0) Then
-            If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then 'seiko, batch
+            If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then 'seiko, batch
                 Dim SNList2 As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = (From n In snlist Where n.DetailNo = sd.SalesDetailNo Select n).ToList
                 Row.Cells(SerialNumberColumn.Index).Tag = SNList2
                 If Not SNList2 Is Nothing Then 'Jika tidak ada barang tersebut, artinya barang tersebut batch namun item batch masing hanya 1
@@ -228,7 +228,7 @@ Partial Public Class SalesForm
                     AllRowSN.AddRange(SNList2)
                 End If
 
-            ElseIf p.ProductControlTypeNo = 6 Then
+            ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
                 ' Any failure in the filter or the copy is swallowed, which leaves the cell Tag
                 ' empty. A line with no matching service rows also keeps an empty Tag.
                 Try
@@ -242,13 +242,13 @@ Partial Public Class SalesForm
             End If
 
         Else
-            If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then 'seiko, batch
+            If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then 'seiko, batch
                 Dim SNList2 As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = (From n In snlist Where n.DetailNo = sd.SalesDetailNo Select n).ToList
                 Row.Cells(SerialNumberColumn.Index).Tag = SNList2
                 If Not SNList2 Is Nothing Then 'Jika tidak ada barang tersebut, artinya barang tersebut batch namun item batch masing hanya 1
                     AllRowSN.AddRange(SNList2)
                 End If
-            ElseIf p.ProductControlTypeNo = 5 Then 'voucher
+            ElseIf p.ProductControlTypeNo = EnumProductControlType.Voucher Then 'voucher
                 Dim VoucList2 As List(Of VoucherInherit) = (From n In VoucList Where n.DetailNo = sd.SalesDetailNo Select n).ToList
                 Row.Cells(SerialNumberColumn.Index).Tag = VoucList2
                 If Not VoucList2 Is Nothing Then 'Jika tidak ada barang tersebut, artinya barang tersebut batch namun item batch masing hanya 1
@@ -256,7 +256,7 @@ Partial Public Class SalesForm
                     ' serial numbers.
                     AllRowVoucher.AddRange(VoucList2)
                 End If
-            ElseIf p.ProductControlTypeNo = 6 Then
+            ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
                 Try
                     Dim dts = dtcomb.Select(ZENTAVIO.AlriVio.DbColumns.SalesDetailNo + "='" + sd.SalesDetailNo + "'")
                     If dts.Length > 0 Then

@@ -52,7 +52,7 @@ Partial Public Class SalesForm
 
         ' Control types 2 and 3 carry serial numbers per detail. They go into the cell Tag and are
         ' also collected into AllRowSN across every loaded row.
-        If pro.ProductControlTypeNo = 3 Or pro.ProductControlTypeNo = 2 Then
+        If pro.ProductControlTypeNo = EnumProductControlType.ExpControl Or pro.ProductControlTypeNo = EnumProductControlType.SNControl Then
             Dim SerialNosList As List(Of ProductSerialNumberInherit) = SQL.SelectSerialNumberByDODetailNo(dets.DeliveryOrderDetailNo)
             row.Cells(SerialNumberColumn.Index).Tag = SerialNosList
 
@@ -60,8 +60,8 @@ Partial Public Class SalesForm
                 AllRowSN.AddRange(SerialNosList)
             End If
 
-        ElseIf pro.ProductControlTypeNo = 5 Then
-        ElseIf pro.ProductControlTypeNo = 6 Then
+        ElseIf pro.ProductControlTypeNo = EnumProductControlType.Voucher Then
+        ElseIf pro.ProductControlTypeNo = EnumProductControlType.Combination Then
             ' Control type 6 keeps its combination rows, matched by detail number, as a DataTable
             ' in the Tag. With no match the Tag stays empty.
             Dim dr = dtcomb.Select(BISFramework.DbColumns.DeliveryOrderDetailNo & "='" & dets.DeliveryOrderDetailNo & "'")

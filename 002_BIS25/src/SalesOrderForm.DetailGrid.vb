@@ -179,7 +179,7 @@ Partial Public Class SalesOrderForm
 
                 ' Combination rows keep a DataTable in the serial cell Tag. Serial and lot rows
                 ' keep a list of ProductSerialNumberInherit.
-                If p.ProductControlTypeNo = 6 Then 'Combination
+                If p.ProductControlTypeNo = EnumProductControlType.Combination Then 'Combination
                     Dim cbn As New CombinationForms
                     cbn.Product = p
                     If VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
@@ -197,7 +197,7 @@ Partial Public Class SalesOrderForm
                     End If
 
                     cbn.Dispose()
-                ElseIf (p.ProductControlTypeNo = 2) Or (p.ProductControlTypeNo = 3) Then 'serial and lot
+                ElseIf (p.ProductControlTypeNo = EnumProductControlType.SNControl) Or (p.ProductControlTypeNo = EnumProductControlType.ExpControl) Then 'serial and lot
 
                     Dim sf As New SerialNumberForm
                     sf.Product = p

@@ -60,12 +60,12 @@ Partial Public Class SalesOrderForm
         ' Control types 2 and 3 keep serial numbers as a list matched on product, order and detail
         ' number, and also collect them in AllRowSN. Type 6 keeps them as a DataTable.
         If p Is Nothing Then Return row
-        If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+        If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then
             Dim tmp As List(Of ProductSerialNumberInherit) = (From sn In SNList Where sn.ProductNo = sd.ProductNo And sn.RefNo = sd.SalesOrderNo And sn.DetailNo = sd.SalesOrderDetailNo Select sn).ToList
 
             row.Cells(SerialNumberColumn.Index).Tag = tmp
             If tmp IsNot Nothing Then AllRowSN.AddRange(tmp)
-        ElseIf p.ProductControlTypeNo = 6 Then
+        ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
             ' CopyToDataTable throws on an empty row array, so the tag is set only when this
             ' detail has at least one matching row.
             Dim dr() As DataRow = dtcomb.Select(DbColumns.SalesOrderDetailNo & "='" & sd.SalesOrderDetailNo & "'")

@@ -138,7 +138,7 @@ Public Class SerialNumberForm
         QtyColumn.DefaultCellStyle.Format = DecimalFormat
         ' Control type 3 starts with an expiry date and lets Qty be edited per serial. Other types
         ' fix Qty, and the date picker starts unchecked.
-        If Product.ProductControlTypeNo = 3 Then
+        If Product.ProductControlTypeNo = EnumProductControlType.ExpControl Then
             ExpDateTimePicker.Checked = True
             QtyColumn.ReadOnly = False
         Else
@@ -259,7 +259,7 @@ Public Class SerialNumberForm
                 SerialNoMultiTypeTextBox.Focus()
             Else
 
-                If Product.ProductControlTypeNo = 2 Then
+                If Product.ProductControlTypeNo = EnumProductControlType.SNControl Then
 
                     If (Not _IsIn AndAlso psn.Qty = 0) Then
                         If lsty.Count > 0 Then
@@ -286,7 +286,7 @@ Public Class SerialNumberForm
                         MessageBox.ShowSNAddWarning()
                         SerialNoMultiTypeTextBox.Focus()
                     Else
-                        If Product.ProductControlTypeNo = 2 Then
+                        If Product.ProductControlTypeNo = EnumProductControlType.SNControl Then
                             ' For control type 2 on an outgoing line, a stored quantity of 0 means
                             ' nothing is left to issue.
                             If (Not _IsIn AndAlso psn.Qty = 0) Then
@@ -311,7 +311,7 @@ Public Class SerialNumberForm
                             SerialNoMultiTypeTextBox.Focus()
                             SumQty()
                         Else
-                            If Product.ProductControlTypeNo = 2 Then
+                            If Product.ProductControlTypeNo = EnumProductControlType.SNControl Then
                                 ' For control type 2 on an incoming line, a serial whose stored
                                 ' quantity is above 0 is already in stock and cannot be received
                                 ' again.
@@ -351,7 +351,7 @@ Public Class SerialNumberForm
                 Else
                     ' An outgoing line may create an unknown serial only for product type 3.
                     ' Otherwise the serial must already exist.
-                    If Product.ProductTypeNo = 3 Then
+                    If Product.ProductTypeNo = EnumProductType.Service Then
                         CreateSN(SerialNoMultiTypeTextBox.Text.Trim)
                         SerialNoMultiTypeTextBox.Clear()
                         SerialNoMultiTypeTextBox.Focus()
@@ -412,7 +412,7 @@ Public Class SerialNumberForm
     ''' 0.5 show 4 in DecimalFormat.
     ''' </summary>
     Private Sub SumQty()
-        If Product.ProductControlTypeNo = 2 Then
+        If Product.ProductControlTypeNo = EnumProductControlType.SNControl Then
             QtyLabel.Text = "Qty: " & VDataGridView1.Rows.Count
         Else
             If Not _TempSN Is Nothing Then

@@ -80,7 +80,7 @@ Public Class ServiceHistoryForm
         If oProduct IsNot Nothing Then
             Dim Row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
             ' Qty can only be edited when ProductControlTypeNo is 1.
-            If oProduct.ProductControlTypeNo <> 1 Then
+            If oProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 Row.Cells(QtyColumn.Index).ReadOnly = True
             Else
                 Row.Cells(QtyColumn.Index).ReadOnly = False
@@ -474,7 +474,7 @@ Public Class ServiceHistoryForm
             Dim oProduct As Product = ProductMultiColumnComboBox.SelectedItem
             ' The serial number can be entered only when the product's ProductControlTypeNo is not
             ' 1.
-            If oProduct.ProductControlTypeNo <> 1 Then
+            If oProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 SerialNumberTextBox.Enabled = True
             Else
                 SerialNumberTextBox.Enabled = False
@@ -510,7 +510,7 @@ Public Class ServiceHistoryForm
             Dim oProduct As Product = ProductMultiColumnComboBox.SelectedItem
             ' Same rule as after browsing for a product: the serial number is enabled unless
             ' ProductControlTypeNo is 1.
-            If oProduct.ProductControlTypeNo <> 1 Then
+            If oProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 SerialNumberTextBox.Enabled = True
             Else
                 SerialNumberTextBox.Enabled = False

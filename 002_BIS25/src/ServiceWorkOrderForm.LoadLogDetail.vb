@@ -223,7 +223,7 @@ Partial Public Class ServiceWorkOrderForm
 
                     ' Products with control type 2 or 3 are linked to serial numbers, and type 6
                     ' is linked to combinations. Any other type gets no "SN" marker.
-                    If Product.ProductControlTypeNo = 3 Or Product.ProductControlTypeNo = 2 Then
+                    If Product.ProductControlTypeNo = EnumProductControlType.ExpControl Or Product.ProductControlTypeNo = EnumProductControlType.SNControl Then
                         Dim ResultList = (From SNItem In SerialNumberInheritList
                                           Where SNItem.DetailNo = Row.ServiceWorkOrderItemDetailNo And SNItem.ProductNo = Row.ProductNo
                                           Select New ZENTAVIO.AlriVio.ProductSerialNumberInherit With {
@@ -242,7 +242,7 @@ Partial Public Class ServiceWorkOrderForm
                             SerialNumberList.AddRange(ResultList)
                         End If
 
-                    ElseIf Product.ProductControlTypeNo = 6 Then
+                    ElseIf Product.ProductControlTypeNo = EnumProductControlType.Combination Then
 
                         ' ServiceWorkOrderItemDetailNo is a text column, so the value is quoted in
                         ' the filter.

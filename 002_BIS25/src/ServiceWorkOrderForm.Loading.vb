@@ -55,7 +55,7 @@ Partial Public Class ServiceWorkOrderForm
                 ' quantity is editable only for control type 1. Bundles also lock the product ID.
                 ' All other types lock the warehouse and reset the quantity to "1".
                 If SelectedProduct.ProductTypeNo = EnumProductType.Manufacture Or SelectedProduct.ProductTypeNo = EnumProductType.Bundling Or SelectedProduct.ProductTypeNo = EnumProductType.FA Then
-                    If SelectedProduct.ProductControlTypeNo <> 1 Then
+                    If SelectedProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                         .Cells(ItemVDataGridView.Columns(QtyColumn.Index).Name).ReadOnly = True
                     Else
                         .Cells(ItemVDataGridView.Columns(QtyColumn.Index).Name).ReadOnly = False
@@ -73,7 +73,7 @@ Partial Public Class ServiceWorkOrderForm
                 ' Control types 2, 3 and 6 force the quantity to the number 1. This overrides the
                 ' string "1" or the existing value set above, so it must stay after the
                 ' product-type block.
-                If SelectedProduct.ProductControlTypeNo <> 3 And SelectedProduct.ProductControlTypeNo <> 2 And SelectedProduct.ProductControlTypeNo <> 6 Then
+                If SelectedProduct.ProductControlTypeNo <> EnumProductControlType.ExpControl And SelectedProduct.ProductControlTypeNo <> EnumProductControlType.SNControl And SelectedProduct.ProductControlTypeNo <> EnumProductControlType.Combination Then
                 Else
                     .Cells(ItemVDataGridView.Columns(QtyColumn.Index).Name).Value = 1
                 End If

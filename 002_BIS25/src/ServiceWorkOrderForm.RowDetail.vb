@@ -17,7 +17,7 @@ Partial Public Class ServiceWorkOrderForm
             Dim Product As ZENTAVIO.Product = CType(ItemVDataGridView.Rows(e.RowIndex).Cells(Me.ProductIDColumn.Index).Tag, ZENTAVIO.Product)
             If IsNothing(Product) = False Then
 
-                If Product.ProductControlTypeNo = 6 Then
+                If Product.ProductControlTypeNo = EnumProductControlType.Combination Then
                     ' Paket Product Form
                     Dim PaketProductEditForm As New CombinationForms
                     PaketProductEditForm.Product = Product
@@ -42,7 +42,7 @@ Partial Public Class ServiceWorkOrderForm
                     ' disposed here whether or not it returned OK.
                     PaketProductEditForm.Dispose()
 
-                ElseIf Product.ProductControlTypeNo = 2 Or Product.ProductControlTypeNo = 3 Then
+                ElseIf Product.ProductControlTypeNo = EnumProductControlType.SNControl Or Product.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                     ' Serial Number Form
                     Dim SerialNumberForm As New SerialNumberForm
                     SerialNumberForm.Product = Product
@@ -78,7 +78,7 @@ Partial Public Class ServiceWorkOrderForm
                         CalculateTotal()
                     End If
                     SerialNumberForm.Dispose()
-                ElseIf Product.ProductControlTypeNo = 5 Then
+                ElseIf Product.ProductControlTypeNo = EnumProductControlType.Voucher Then
                     Dim InputVoucherForm As New InputVoucherForm
 
                     InputVoucherForm.Product = Product
@@ -189,15 +189,15 @@ Partial Public Class ServiceWorkOrderForm
                 CurrentRow.Cells(Me.SWODetailTotalPrintColumn.Index).Value = 0
             End If
 
-            If Product.ProductTypeNo = 1 Or Product.ProductTypeNo = 6 Or Product.ProductTypeNo = 3 Then
-                If Not Product.ProductControlTypeNo = 1 Then
+            If Product.ProductTypeNo = EnumProductType.Inventory Or Product.ProductTypeNo = EnumProductType.Group Or Product.ProductTypeNo = EnumProductType.Service Then
+                If Not Product.ProductControlTypeNo = EnumProductControlType.NoControl Then
                     CurrentRow.Cells(Me.QtyColumn.Index).ReadOnly = True
                 Else
                     CurrentRow.Cells(Me.QtyColumn.Index).ReadOnly = False
                 End If
                 CurrentRow.Cells(Me.WareHouseColumn.Index).ReadOnly = False
 
-                If Product.ProductTypeNo = 6 Then
+                If Product.ProductTypeNo = EnumProductType.Group Then
                     CurrentRow.Cells(Me.ProductIDColumn.Index).ReadOnly = True
                 End If
             Else

@@ -321,7 +321,7 @@ Partial Public Class ServiceWorkOrderForm
             ' Serial number browsing is enabled only for products whose ProductControlTypeNo is
             ' not 1. SelectedItem is cast to Product, so the chosen ProductNo must be in the combo
             ' box list.
-            If p.ProductControlTypeNo <> 1 Then
+            If p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 BrowseSNButton.Enabled = True
             Else
                 BrowseSNButton.Enabled = False

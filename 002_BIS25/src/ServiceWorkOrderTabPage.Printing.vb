@@ -25,7 +25,7 @@ Partial Class ServiceWorkOrderTabPage
             Dim p As ZENTAVIO.Product = CType(ItemVDataGridView.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag, ZENTAVIO.Product)
 
             If p IsNot Nothing Then
-                If p.ProductControlTypeNo = 6 Then
+                If p.ProductControlTypeNo = EnumProductControlType.Combination Then
 
                     Dim f As New CombinationForms
                     f.Product = p
@@ -48,7 +48,7 @@ Partial Class ServiceWorkOrderTabPage
 
                     f.Dispose()
 
-                ElseIf p.ProductControlTypeNo = 2 Or p.ProductControlTypeNo = 3 Then
+                ElseIf p.ProductControlTypeNo = EnumProductControlType.SNControl Or p.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                     Dim sf As New SerialNumberForm
                     sf.Product = p
                     sf.IsIn = False
@@ -89,7 +89,7 @@ Partial Class ServiceWorkOrderTabPage
 
                     sf.Dispose()
 
-                ElseIf p.ProductControlTypeNo = 5 Then
+                ElseIf p.ProductControlTypeNo = EnumProductControlType.Voucher Then
                     Dim sf As New InputVoucherForm
                     sf.AllRowSN = AllRowVoucher
                     sf.Product = p

@@ -56,14 +56,14 @@ Partial Public Class ServiceWorkOrderTabPage
 
             ' Product types 1, 6 and 3 take a warehouse, and their quantity can be edited only for
             ' control type 1. Every other type has no warehouse and a fixed quantity of 1.
-            If iprod.ProductTypeNo = 1 Or iprod.ProductTypeNo = 6 Or iprod.ProductTypeNo = 3 Then
-                If iprod.ProductControlTypeNo <> 1 Then
+            If iprod.ProductTypeNo = EnumProductType.Inventory Or iprod.ProductTypeNo = EnumProductType.Group Or iprod.ProductTypeNo = EnumProductType.Service Then
+                If iprod.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     RowTemp.Cells(QtyColumn.Index).ReadOnly = True
                 Else
                     RowTemp.Cells(QtyColumn.Index).ReadOnly = False
                 End If
                 RowTemp.Cells(WareHouseColumn.Index).ReadOnly = False
-                If iprod.ProductTypeNo = 6 Then
+                If iprod.ProductTypeNo = EnumProductType.Group Then
                     RowTemp.Cells(ProductIDColumn.Index).ReadOnly = True
                 End If
             Else
@@ -74,7 +74,7 @@ Partial Public Class ServiceWorkOrderTabPage
 
             ' Quantity is kept only for control types 3, 2 and 6. Every other control type is set
             ' to 1, which overrides any quantity written above.
-            If iprod.ProductControlTypeNo = 3 Or iprod.ProductControlTypeNo = 2 Or iprod.ProductControlTypeNo = 6 Then
+            If iprod.ProductControlTypeNo = EnumProductControlType.ExpControl Or iprod.ProductControlTypeNo = EnumProductControlType.SNControl Or iprod.ProductControlTypeNo = EnumProductControlType.Combination Then
 
             Else
                 RowTemp.Cells(QtyColumn.Index).Value = 1
@@ -332,7 +332,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     Dim swoDetail As New ServiceWorkOrderDetail
                     Dim iprod As Product = row.Cells(SOWdetailProductIDColumn.Index).Tag
                     ' Stock products (type 1) must have a warehouse before they can be saved.
-                    If iprod.ProductTypeNo = 1 Then
+                    If iprod.ProductTypeNo = EnumProductType.Inventory Then
                         If row.Cells(SWODetailWarehouseColumn.Index).Value Is Nothing Then
                             ShowSelectWarehouseWarning()
                             Exit Sub
@@ -395,7 +395,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     ShowSelectItemsWarning()
                     Exit Sub
                 End If
-                If iprod.ProductTypeNo = 1 Then
+                If iprod.ProductTypeNo = EnumProductType.Inventory Then
                     If row.Cells(WareHouseColumn.Index).Value Is Nothing Then
                         ShowSelectWarehouseWarning()
                         Exit Sub
@@ -456,7 +456,7 @@ Partial Public Class ServiceWorkOrderTabPage
                 End If
                 'SN itu kudu nentuin kan. jangan di ngawur sesuai sisa dari yang lu save di detail transfer
                 If row.Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
-                    If iproduct.ProductControlTypeNo = 3 Or iproduct.ProductControlTypeNo = 2 Then 'alatberat
+                    If iproduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or iproduct.ProductControlTypeNo = EnumProductControlType.SNControl Then 'alatberat
 
                         Dim lstPSN As List(Of ProductSerialNumberInherit) = DirectCast(row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList
                         If row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
@@ -484,7 +484,7 @@ Partial Public Class ServiceWorkOrderTabPage
                                                                .ProductSerialNumberNo = t.ProductSerialNumberNo
                                                                }).ToList
                         lstswoitemsn.AddRange(ilpoitemsn)
-                    ElseIf iproduct.ProductControlTypeNo = 6 Then 'obat
+                    ElseIf iproduct.ProductControlTypeNo = EnumProductControlType.Combination Then 'obat
                         If row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                             ShowSNCantNullWarning()
                             Exit Sub
@@ -501,10 +501,10 @@ Partial Public Class ServiceWorkOrderTabPage
                         lstswoitemcomb.AddRange(ilpocomb)
                     End If
                 Else
-                    If iproduct.ProductControlTypeNo = 2 Or iproduct.ProductControlTypeNo = 3 Then
+                    If iproduct.ProductControlTypeNo = EnumProductControlType.SNControl Or iproduct.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                         ShowSNCantNullWarning()
                         Exit Sub
-                    ElseIf iproduct.ProductControlTypeNo = 5 Then
+                    ElseIf iproduct.ProductControlTypeNo = EnumProductControlType.Voucher Then
                         ShowVoucherCantNullWarning()
                         Exit Sub
                     End If

@@ -153,7 +153,7 @@ Partial Public Class ServiceWorkOrderTabPage
                             ' appends one line, and any line keeps IsStockAvailable False, because
                             ' it is only set True when the text is empty.
                             If tipe = "4" Or tipe = "3" Then
-                                If pro.ProductTypeNo <> 3 Then
+                                If pro.ProductTypeNo <> EnumProductType.Service Then
                                     If pro.Qty < det.TotalQty Then
 
                                         AvailabilityinfoTextBox.Text = AvailabilityinfoTextBox.Text & pro.ProductName & " Not Enough Stock" & vbNewLine
@@ -236,7 +236,7 @@ Partial Public Class ServiceWorkOrderTabPage
                             ' The Tag type depends on the control type. For 3 or 2 it is always a
                             ' List(Of ProductSerialNumberInherit), possibly empty. For 6 it is a
                             ' DataTable, and the Tag stays unset when no rows match.
-                            If pro.ProductControlTypeNo = 3 Or pro.ProductControlTypeNo = 2 Then
+                            If pro.ProductControlTypeNo = EnumProductControlType.ExpControl Or pro.ProductControlTypeNo = EnumProductControlType.SNControl Then
                                 Dim itemsns As List(Of ServiceWorkOrderItemSN) = (From lj In alljoblist
                                                                                   Where lj.ServiceWorkOrderItemDetailNo = it.ServiceWorkOrderItemDetailNo
                                                                                   Select lj).ToList
@@ -259,7 +259,7 @@ Partial Public Class ServiceWorkOrderTabPage
                                     AllRowSN.AddRange(snlist)
                                 End If
 
-                            ElseIf pro.ProductControlTypeNo = 6 Then
+                            ElseIf pro.ProductControlTypeNo = EnumProductControlType.Combination Then
                                 ' Quotes are doubled here too, because DataTable.Select uses the
                                 ' same quoted-string syntax.
                                 Dim diitemsvc As DataRow() = detJT.Select(DbColumns.ServiceWorkOrderItemDetailNo & "='" & Replace(it.ServiceWorkOrderItemDetailNo, "'", "''") & "'")
@@ -290,7 +290,7 @@ Partial Public Class ServiceWorkOrderTabPage
                             ' Here the skip condition is ProductControlTypeNo 3, not
                             ' ProductTypeNo. No line is written when stock covers TotalQty.
                             If tipe = "4" Or tipe = "3" Then
-                                If pro.ProductControlTypeNo <> 3 Then
+                                If pro.ProductControlTypeNo <> EnumProductControlType.ExpControl Then
                                     If pro.Qty < it.TotalQty Then
                                         AvailabilityinfoTextBox.Text = AvailabilityinfoTextBox.Text & pro.ProductName & " Not Enough Stock" & vbNewLine
                                     End If

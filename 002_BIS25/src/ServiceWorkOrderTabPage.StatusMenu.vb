@@ -390,8 +390,8 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                 ' ProductControlTypeNo is 1, and the warehouse stays editable. Type 6 also locks
                 ' the product ID cell. All other types get an editable quantity, a locked
                 ' warehouse and a quantity of 1.
-                If product.ProductTypeNo = 1 Or product.ProductTypeNo = 6 Or product.ProductTypeNo = 3 Then
-                    If Not product.ProductControlTypeNo = 1 Then
+                If product.ProductTypeNo = EnumProductType.Inventory Or product.ProductTypeNo = EnumProductType.Group Or product.ProductTypeNo = EnumProductType.Service Then
+                    If Not product.ProductControlTypeNo = EnumProductControlType.NoControl Then
                         .Cells(QtyColumn.Index).ReadOnly = True
                     Else
                         .Cells(QtyColumn.Index).ReadOnly = False
@@ -399,7 +399,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                     End If
 
                     .Cells(WareHouseColumn.Index).ReadOnly = False
-                    If product.ProductTypeNo = 6 Then
+                    If product.ProductTypeNo = EnumProductType.Group Then
                         .Cells(ProductIDColumn.Index).ReadOnly = True
                     End If
                 Else

@@ -376,7 +376,7 @@ Public Class ServicesForm
             Dim adjproduct As Product = CType(Me.ProductComboBox.SelectedItem, Product)
             ' Serial entry is turned on only when the product's control type is not 1. It is set
             ' only through this button; choosing a product in the combo box leaves it as it was.
-            If adjproduct.ProductControlTypeNo <> 1 Then
+            If adjproduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 Me.SerialNumberTextBox.Enabled = True
             Else
                 Me.SerialNumberTextBox.Enabled = False

@@ -469,7 +469,7 @@ Public Class ShippingForm
                 If dr.Cells(Me.SerialNumberColumn.Index).Tag IsNot Nothing Then
                     Dim RowAllSerialNumbers As List(Of ProductSerialNumberInherit) = CType(dr.Cells(Me.SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList()
                     ' Products of control type 2 or 3 must carry at least one serial number.
-                    If ProductNo.ProductControlTypeNo = 2 Or ProductNo.ProductControlTypeNo = 3 Then
+                    If ProductNo.ProductControlTypeNo = EnumProductControlType.SNControl Or ProductNo.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                         If dr.Cells(Me.SerialNumberColumn.Index).Tag Is Nothing Then
                             ShowSNCantNullWarning()
                             Exit Sub
@@ -553,7 +553,7 @@ Public Class ShippingForm
             Dim dr As DataGridViewRow = VDataGridView1.Rows(RowIdx)
 
             ' Only control type 1 allows typing Qty. Other types take Qty from the serial dialog.
-            If Item.ProductControlTypeNo <> 1 Then
+            If Item.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 dr.Cells(Me.QtyColumn.Index).ReadOnly = True
             Else
                 dr.Cells(Me.QtyColumn.Index).ReadOnly = False
@@ -673,7 +673,7 @@ Public Class ShippingForm
         If e.ColumnIndex = SerialNumberColumn.Index Then
             Dim dataProduct As Product = CType(VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag, Product)
             If dataProduct IsNot Nothing Then
-                If dataProduct.ProductControlTypeNo <> 1 Then
+                If dataProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     Dim frm As New SerialNumberForm
                     frm.Product = dataProduct
                     frm.IsIn = False

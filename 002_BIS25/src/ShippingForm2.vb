@@ -223,7 +223,7 @@ Public Class ShippingForm2
             Dim Dtr = VDataGridView1.Rows(RowIdx)
             ' Only control type 1 takes a typed quantity. Other types get their quantity from the
             ' serial number or combination dialog.
-            If objProduct.ProductControlTypeNo <> 1 Then
+            If objProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 Dtr.Cells(QtyColumn.Index).ReadOnly = True
             Else
                 Dtr.Cells(QtyColumn.Index).ReadOnly = False
@@ -429,7 +429,7 @@ Public Class ShippingForm2
                             Dim _product = DirectCast(.Cells(ProductIDColumn.Index).Tag, Product)
                             ' Only product type 1 needs a warehouse. Other types are saved with an
                             ' empty warehouse number.
-                            If _product.ProductTypeNo = 1 Then
+                            If _product.ProductTypeNo = EnumProductType.Inventory Then
                                 If .Cells(WarehouseColumn.Index).Value Is Nothing Then
                                     MessageBox.ShowWarehouseWarning()
                                     Exit Sub
@@ -478,7 +478,7 @@ Public Class ShippingForm2
                                 ' Control type 6 stores a DataTable of combinations in the Tag,
                                 ' while types 2 and 3 store a List of ProductSerialNumberInherit,
                                 ' so the Tag type depends on this number.
-                                If _product.ProductControlTypeNo = 6 Then
+                                If _product.ProductControlTypeNo = EnumProductControlType.Combination Then
                                     If .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                                         MessageBox.ShowCombinationCantNullWarning()
                                         Exit Sub
@@ -492,7 +492,7 @@ Public Class ShippingForm2
                                                     .Qty = dr.Item(DbColumns.Qty)
                                                     }
                                     ShippingDtlCombinations2.AddRange(dts)
-                                ElseIf _product.ProductControlTypeNo = 2 Or _product.ProductControlTypeNo = 3 Then
+                                ElseIf _product.ProductControlTypeNo = EnumProductControlType.SNControl Or _product.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                                     Dim SNList = CType(.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList
                                     If .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                                         MessageBox.ShowSNCantNullWarning()
@@ -623,7 +623,7 @@ Public Class ShippingForm2
                             End If
                         End If
 
-                        If objProduct.ProductControlTypeNo = 3 Or objProduct.ProductControlTypeNo = 2 Then
+                        If objProduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or objProduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
                             Dim FillSN = (From p In ListSN Where p.DetailNo = s.SalesDetailNo Select p).ToList
                             ' Serial numbers reserved on the sales line are preloaded into the row
                             ' and added to AllRowSN, so the picker knows they are taken.
@@ -631,7 +631,7 @@ Public Class ShippingForm2
                             If Not FillSN Is Nothing Then
                                 AllRowSN.AddRange(FillSN)
                             End If
-                        ElseIf objProduct.ProductControlTypeNo = 6 Then
+                        ElseIf objProduct.ProductControlTypeNo = EnumProductControlType.Combination Then
                             Dim dtr = dtParams.Select(DbColumns.SalesDetailNo & "='" & s.SalesDetailNo & "'")
                             If dtr.Length > 0 Then
                                 ' Combination rows for this sales line are copied into a new
@@ -723,7 +723,7 @@ Public Class ShippingForm2
             If Not obj Is Nothing Then
                 ' Type 6 opens the combination editor, type 1 opens nothing, and every other type
                 ' opens the outgoing serial number picker.
-                If obj.ProductControlTypeNo = 6 Then
+                If obj.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim combination As New CombinationForms
                     combination.Product = obj
                     If Not VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag Is Nothing Then
@@ -737,7 +737,7 @@ Public Class ShippingForm2
                         VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = combination.Total
                     End If
                     combination.Dispose()
-                ElseIf obj.ProductControlTypeNo <> 1 Then
+                ElseIf obj.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     Dim sn As New SerialNumberForm
                     sn.Product = obj
                     ' IsIn False marks the picker as choosing stock that goes out.

@@ -187,7 +187,7 @@ Public Class WarehouseTransferForm
         ' Control types 2 and 3 keep their serial numbers in the SN cell's Tag as a list, and type
         ' 6 keeps its combinations there as a DataTable. ConvertRowToObject and the SN button read
         ' the Tag in these same shapes.
-        If obj.ProductControlTypeNo = 3 Or obj.ProductControlTypeNo = 2 Then
+        If obj.ProductControlTypeNo = EnumProductControlType.ExpControl Or obj.ProductControlTypeNo = EnumProductControlType.SNControl Then
             Dim snl As List(Of ProductSerialNumberInherit) = Nothing
             If Not SWOItem Is Nothing AndAlso SWOItem.Count > 0 Then
                 ' When the form was opened with service work order items, serial numbers are read
@@ -204,9 +204,9 @@ Public Class WarehouseTransferForm
                 ' serial number dialog.
                 AllRowSN.AddRange(snl)
             End If
-        ElseIf obj.ProductControlTypeNo = 5 Then
+        ElseIf obj.ProductControlTypeNo = EnumProductControlType.Voucher Then
 
-        ElseIf obj.ProductControlTypeNo = 6 Then
+        ElseIf obj.ProductControlTypeNo = EnumProductControlType.Combination Then
             Dim dr As DataRow() = dtcomb.Select(DbColumns.WarehouseTransferDetailNo & "='" & sd.WarehouseTransferDetailNo & "'")
             If dr.Length > 0 Then
                 ' CopyToDataTable gives the row its own table, so changes made in the combination
@@ -495,7 +495,7 @@ Public Class WarehouseTransferForm
 
             Dim tproduct As Product = CType(row.Cells(ProductIDColumn.Index).Tag, Product)
             If Not row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
-                If tproduct.ProductControlTypeNo = 6 Then
+                If tproduct.ProductControlTypeNo = EnumProductControlType.Combination Then
                     If row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                         MessageBox.ShowCombinationCantNullWarning()
                         Return False
@@ -508,7 +508,7 @@ Public Class WarehouseTransferForm
                                       .Qty = IIf(IsDBNull(obj(DbColumns.Qty)), 0, obj(DbColumns.Qty))
                                         }
                     AllComb.AddRange(objh)
-                ElseIf tproduct.ProductControlTypeNo <> 1 Then
+                ElseIf tproduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     Dim rowsn As List(Of ProductSerialNumberInherit) = CType(row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList
                     If row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                         MessageBox.ShowSNCantNullWarning()
@@ -764,13 +764,13 @@ Public Class WarehouseTransferForm
         If Not p Is Nothing Then
             Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
 
-            If p.ProductControlTypeNo <> 1 Then
+            If p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 row.Cells(QtyColumn.Index).ReadOnly = True
             Else
                 row.Cells(QtyColumn.Index).ReadOnly = False
             End If
 
-            If p.ProductTypeNo = 6 Then
+            If p.ProductTypeNo = EnumProductType.Group Then
                 row.Cells(ProductIDColumn.Index).ReadOnly = True
             End If
 
@@ -824,7 +824,7 @@ Public Class WarehouseTransferForm
                 cellunit2.DataSource = u2
             End If
 
-            If p.ProductTypeNo = 6 Then
+            If p.ProductTypeNo = EnumProductType.Group Then
                 If AddDetail Then
                     Dim q As List(Of ProductDetail) = Nothing
                     If productgrouplist Is Nothing Then
@@ -1020,7 +1020,7 @@ Public Class WarehouseTransferForm
         If e.ColumnIndex = SerialNumberColumn.Index Then
             Dim p As Product = CType(VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag, Product)
             If Not p Is Nothing Then
-                If p.ProductControlTypeNo = 6 Then
+                If p.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim frm As New CombinationForms
                     frm.Product = p
                     If Not VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag Is Nothing Then
@@ -1034,7 +1034,7 @@ Public Class WarehouseTransferForm
                         VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = frm.Total
                     End If
                     frm.Dispose()
-                ElseIf p.ProductControlTypeNo <> 1 Then
+                ElseIf p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     Dim frm As New SerialNumberForm
                     frm.Product = p
                     frm.IsIn = False
