@@ -121,7 +121,7 @@ Partial Public Class ServiceWorkOrderForm
                 OBJ.CreatedBy = SQL.LoginUser.UserName
                 OBJ.CreatedOn = Now
 
-                OBJ.ServiceWorkOrderStatusNo = 1
+                OBJ.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.baru
             End If
             OBJ.UpdateBy = SQL.LoginUser.UserName
             OBJ.UpdateOn = Now

@@ -198,39 +198,39 @@ Partial Public Class ServiceWorkOrderTabPage
         For Each stat As ZENTAVIO.ServiceWorkOrderStatus In statuss
 
             ' Status 7 never gets a tab, whatever the user's access.
-            If stat.ServiceWorkOrderStatusNo = 7 Then
+            If stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Cancel Then
                 Continue For
             End If
             ' Any status number not listed below keeps this False and gets no tab.
             Dim ha As Boolean = False
-            If stat.ServiceWorkOrderStatusNo = 1 Then
-                ha = SQL.HasOtherModule(98, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 2 Then
-                ha = SQL.HasOtherModule(99, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 3 Then
-                ha = SQL.HasOtherModule(100, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 4 Then
-                ha = SQL.HasOtherModule(102, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 6 Then
+            If stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.baru Then
+                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderNew, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Process Then
+                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderproses, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.WaitingCUstomerInformation Then
+                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderwaitingCustomerInformation, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.OnProgress Then
+                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderOnProgress, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Finish Then
                 ' Status 6 is shown if either module is present. Both checks always run because Or
                 ' does not short-circuit.
-                If SQL.HasOtherModule(103, Query.ObjectTypes.ModuleItem) Or SQL.HasOtherModule(105, Query.ObjectTypes.ModuleItem) Then
+                If SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderFinish, Query.ObjectTypes.ModuleItem) Or SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderCancel, Query.ObjectTypes.ModuleItem) Then
                     ha = True
                 Else
                     ha = False
                 End If
-            ElseIf stat.ServiceWorkOrderStatusNo = 5 Then
-                ha = SQL.HasOtherModule(101, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 8 Then
-                ha = SQL.HasOtherModule(104, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 9 Then
-                ha = SQL.HasOtherModule(106, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 10 Then
-                ha = SQL.HasOtherModule(107, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 11 Then
-                ha = SQL.HasOtherModule(108, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 12 Then
-                ha = SQL.HasOtherModule(109, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Reject Then
+                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderReject, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Calling Then
+                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderCalling, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Called Then
+                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderCalled, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Wasted Then
+                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderWasted, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Preparing Then
+                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderPreparing, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Indent Then
+                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderIndent, Query.ObjectTypes.ModuleItem)
             End If
 
             If ha = False Then
@@ -265,7 +265,7 @@ Partial Public Class ServiceWorkOrderTabPage
             ' must stay in the same format. CByte throws OverflowException for status numbers
             ' outside 0 to 255.
             taba.Name = CByte(stat.ServiceWorkOrderStatusNo).ToString
-            If stat.ServiceWorkOrderStatusNo = 6 Then
+            If stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Finish Then
                 taba.Text = "Finish / Cancel"
                 ' Adding Panel2 here moves it out of its current parent, so it appears only on the
                 ' status 6 tab.

@@ -487,7 +487,7 @@ Partial Class ServiceWorkOrderTabPage
 
                 Dim rf = r.RemarksMultiTypeTextBox.Text
                 ' The tab refreshes only when the status update succeeds.
-                If SQL.updateSWOStatus(AccHis, 12, rf, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Indent, rf, Nothing, True) Then
                     RefreshTab()
                 End If
 
@@ -505,7 +505,7 @@ Partial Class ServiceWorkOrderTabPage
             If r.ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 Dim rf = r.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 11, rf, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Preparing, rf, Nothing, True) Then
                     RefreshTab()
                 End If
 

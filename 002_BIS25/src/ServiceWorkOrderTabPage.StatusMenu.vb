@@ -42,7 +42,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             Dim rk As New RemarksForm
             If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 2, remark, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Process, remark, Nothing, True) Then
                     RefreshTab()
                 End If
 
@@ -58,7 +58,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim remarkincome As String = rk.RemarksMultiTypeTextBox.Text
                 Dim remarkoutcome As String = ""
-                If SQL.updateSWOStatus(AccHis, 5, remarkincome, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Reject, remarkincome, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -71,7 +71,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             Dim rk As New RemarksForm
             If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 3, remark, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.WaitingCUstomerInformation, remark, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -107,7 +107,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
             If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 4, remark, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.OnProgress, remark, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -124,7 +124,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim remarkincome As String = rk.RemarksMultiTypeTextBox.Text
                 Dim remarkoutcome As String = ""
-                If SQL.updateSWOStatus(AccHis, 6, remarkincome, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Finish, remarkincome, Nothing, True) Then
                     RefreshTab()
                 End If
 
@@ -180,7 +180,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             End If
             ' An order at status 7, the value the Cancel menu writes, is billed for its service
             ' rows only. Part rows are added to the invoice for every other status.
-            If Not AccHis.ServiceWorkOrderStatusNo = 7 Then
+            If Not AccHis.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Cancel Then
                 If Not listitem Is Nothing AndAlso listitem.Count > 0 Then
                     salesdetailitems.AddRange((From x In listitem
                                                Select New SalesDetail With {.Total = x.Total,
@@ -221,7 +221,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim ra As List(Of ServiceWorkOrderReminder) = reminderset(AccHis)
                 Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 8, remark, ra, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Calling, remark, ra, True) Then
                     RefreshTab()
                 End If
             End If
@@ -237,7 +237,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             Dim rk As New RemarksForm
             If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 8, remark, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Calling, remark, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -250,7 +250,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             Dim rk As New RemarksForm
             If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 9, remark, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Called, remark, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -291,7 +291,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             Dim rk As New RemarksForm
             If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 7, remark, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Cancel, remark, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -304,7 +304,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             Dim rk As New RemarksForm
             If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 10, remark, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Wasted, remark, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
