@@ -203,10 +203,10 @@ Public Class SMSMainForm
 
     Private Sub KontakContextMenuStrip_Opening(sender As Object, e As CancelEventArgs) Handles KontakContextMenuStrip.Opening
         ' Available follows Enabled, so a denied action is hidden rather than greyed out.
-        UbahToolStripMenuItem.Enabled = SQL.CanUpdate(65, CType(1, Query.ObjectTypes))
+        UbahToolStripMenuItem.Enabled = SQL.CanUpdate(ModuleItemTypes.Contact, Query.ObjectTypes.DefaultSystem)
         UbahToolStripMenuItem.Available = UbahToolStripMenuItem.Enabled
         ' Only NoAccess hides Hapus. Any other level leaves its current state as is.
-        If SQL.CanDelete(65, CType(1, Query.ObjectTypes)) = Query.AuthorizeType.NoAccess Then HapusToolStripMenuItem.Enabled = False
+        If SQL.CanDelete(ModuleItemTypes.Contact, Query.ObjectTypes.DefaultSystem) = Query.AuthorizeType.NoAccess Then HapusToolStripMenuItem.Enabled = False
         HapusToolStripMenuItem.Available = HapusToolStripMenuItem.Enabled
     End Sub
 

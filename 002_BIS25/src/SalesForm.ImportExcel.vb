@@ -19,7 +19,7 @@ Partial Public Class SalesForm
                 Description &= " HJ: " & p.LastSalesPrice.ToString(DecimalFormat) & vbCrLf
                 ' When HasOtherModule(63) is true, the last purchase price and average cost are
                 ' hidden from the label.
-                If Not SQL.HasOtherModule(63, Query.ObjectTypes.Module) Then
+                If Not SQL.HasOtherModule(OtherModuleItemTypes.HideSalesCOGSInfoLabel, Query.ObjectTypes.Module) Then
                     Description &= " HB: " & p.LastPurchasePrice.ToString(DecimalFormat) & vbCrLf
                     Description &= " Modal: " & p.AVGPrice.ToString(DecimalFormat) & vbCrLf
                 End If

@@ -22,17 +22,17 @@ Partial Public Class SalesForm
 
         ' The checkbox can only be enabled when visible, so a hidden checkbox can never be
         ' toggled.
-        ValidateCheckBox.Visible = SQL.HasOtherModule(17, Query.ObjectTypes.Primary)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidateSales, Query.ObjectTypes.Primary)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
-        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(19, Query.ObjectTypes.Primary)
+        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockSalesDate, Query.ObjectTypes.Primary)
 
         ' Printing is off when module 45 is present, or when editing an already validated invoice
         ' without module 125.
         Dim IsPrintable As Boolean = True
-        If SQL.HasOtherModule(45, Query.ObjectTypes.Primary) Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, Query.ObjectTypes.Primary) Then
             IsPrintable = False
         End If
-        If EditedObject IsNot Nothing AndAlso Not SQL.HasOtherModule(125, Query.ObjectTypes.Primary) AndAlso _EditedObject.HasValidate Then
+        If EditedObject IsNot Nothing AndAlso Not SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi, Query.ObjectTypes.Primary) AndAlso _EditedObject.HasValidate Then
             IsPrintable = False
         End If
         PreviewToolStripMenuItem.Enabled = IsPrintable
@@ -67,7 +67,7 @@ Partial Public Class SalesForm
         ' Only new invoices default to the login user's branch; edits keep the loaded branch.
         ' Without module 137 the combo is locked.
         If _State = StatusForm.Add Then BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(137, Query.ObjectTypes.Primary)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInSales, Query.ObjectTypes.Primary)
 
         WarehouseColumn.DisplayMember = DbColumns.WarehouseName
         WarehouseColumn.ValueMember = DbColumns.WarehouseNo
@@ -138,8 +138,8 @@ Partial Public Class SalesForm
 
         RateMultiTypeTextBox.Text = "1"
 
-        PaidButton.Enabled = SQL.HasOtherModule(65, Query.ObjectTypes.Primary)
-        AddCustomerButton.Enabled = SQL.CanInsert(3, Query.ObjectTypes.Primary)
+        PaidButton.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.PelunasanCash, Query.ObjectTypes.Primary)
+        AddCustomerButton.Enabled = SQL.CanInsert(ModuleItemTypes.Pelanggan, Query.ObjectTypes.Primary)
 
         ' Read once here and applied after all rows are loaded.
         ShowType = MySettings.ShowItemDetailType

@@ -80,16 +80,16 @@ Partial Public Class SalesOrderForm
 
         SetFormIcon(Me)
         Dim objs As List(Of Object) = SQL.SelectTable(Of Customer, Currency, Term, ShippingType, Shipment, Salesman, Warehouse)()
-        ValidateCheckBox.Visible = SQL.HasOtherModule(15)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidateSalesOrder)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
 
         Dim IsView As Boolean = True
-        If SQL.HasOtherModule(45) Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview) Then
             IsView = False
         End If
         ' Printing stays on unless module 45 is held, or the edited order has been validated while
         ' module 125 is not held.
-        If EditedObject Is Nothing OrElse SQL.HasOtherModule(125) OrElse Not _EditedObject.HasValidate Then
+        If EditedObject Is Nothing OrElse SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi) OrElse Not _EditedObject.HasValidate Then
         Else
             IsView = False
         End If
@@ -98,7 +98,7 @@ Partial Public Class SalesOrderForm
         PrintToolStripMenuItem.Enabled = IsView
         
 
-        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(57)
+        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockSalesOrderDate)
         Binding.BindCustomerToComboBox(CustomerMultiColumnComboBox, objs.OfType(Of Customer).ToList)
         Binding.BindCurrencyToComboBox(CurrencyMultiColumnComboBox, objs.OfType(Of Currency).ToList)
         Binding.BindTermsToComboBox(TermsMultiColumnComboBox, objs.OfType(Of Term).ToList)
@@ -109,7 +109,7 @@ Partial Public Class SalesOrderForm
         ' Only a new order defaults to the user's branch. An existing order keeps its own branch.
         If _State = StatusForm.Add Then BranchMultiColumnComboBox.SelectedValue = SQL.LoginUser.BranchNo
 
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(135)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInSalesOrder)
 
 
         

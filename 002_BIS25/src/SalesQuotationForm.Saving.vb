@@ -89,19 +89,19 @@ Partial Public Class SalesQuotationForm
         SetbuttonBackColor()
         SetFormIcon(Me) 'Logic  
 
-        ValidateCheckBox.Visible = SQL.HasOtherModule(14, Query.ObjectTypes.OtherModule)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidateSalesQuotation, Query.ObjectTypes.OtherModule)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
 
         'Security 
         Dim CanPrint As Boolean = True
         ' Having module 45 turns printing off for this user.
-        If SQL.HasOtherModule(45, Query.ObjectTypes.OtherModule) Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, Query.ObjectTypes.OtherModule) Then
             CanPrint = False
         End If
         If EditedObject IsNot Nothing Then
             ' A quotation that has already been validated can only be printed by users with module
             ' 125.
-            If Not SQL.HasOtherModule(125, Query.ObjectTypes.OtherModule) AndAlso _EditedObject.HasValidate Then
+            If Not SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi, Query.ObjectTypes.OtherModule) AndAlso _EditedObject.HasValidate Then
                 CanPrint = False
             End If
         End If
@@ -109,7 +109,7 @@ Partial Public Class SalesQuotationForm
         PrintToolStripMenuItem.Enabled = CanPrint
 
         ' Module 48 locks the quote date.
-        QuoteDateTimePicker.Enabled = Not SQL.HasOtherModule(48, Query.ObjectTypes.OtherModule) 'Security 
+        QuoteDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockSalesQuotationDate, Query.ObjectTypes.OtherModule) 'Security 
 
         BindCustomerToComboBox(CustomerMultiColumnComboBox, "") 'data source
 

@@ -362,7 +362,7 @@ Public Class SalesVoucherForm
     Private Sub LoadData(ByVal obj As SalesVoucher)
 
 
-        SaveButton.Enabled = SQL.CanUpdate(68, CType(1, Query.ObjectTypes))
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.SalesVoucher, Query.ObjectTypes.DefaultSystem)
         NextButton.Enabled = SaveButton.Enabled
         SaveAndPrintToolStripMenuItem.Enabled = SaveButton.Enabled
 
@@ -503,8 +503,8 @@ Public Class SalesVoucherForm
         SetbuttonBackColor()
         SetFormIcon(Me)
 
-        SalesDateTimePicker.Enabled = Not SQL.HasOtherModule(19, CType(1, Query.ObjectTypes))
-        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(45, CType(1, Query.ObjectTypes))
+        SalesDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockSalesDate, Query.ObjectTypes.DefaultSystem)
+        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, Query.ObjectTypes.DefaultSystem)
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         BindCustomerToComboBox(CustomerMultiColumnComboBox, "")
         BindAccountToComboBox(SalesAccountMultiColumnComboBox, 17)

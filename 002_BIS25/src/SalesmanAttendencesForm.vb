@@ -133,7 +133,7 @@ Public Class SalesmanAttendencesForm
         Dim i As Integer
 
         ' Permission 98 decides whether this record can be saved. Next follows the same rule.
-        If SQL.CanUpdate(98, Query.ObjectTypes.Form) Then
+        If SQL.CanUpdate(ModuleItemTypes.SalesmanAttendence, Query.ObjectTypes.Form) Then
             SaveButton.Enabled = True
         Else
             SaveButton.Enabled = False
@@ -626,8 +626,8 @@ Public Class SalesmanAttendencesForm
 
         ' Permission 97 covers creating prospective customers. Without that module the add button
         ' is always off.
-        If SQL.HasModule(97, Query.ObjectTypes.Form) Then
-            AddCustomerButton.Enabled = SQL.CanInsert(97, Query.ObjectTypes.Form)
+        If SQL.HasModule(ModuleItemTypes.ProspectiveCustomer, Query.ObjectTypes.Form) Then
+            AddCustomerButton.Enabled = SQL.CanInsert(ModuleItemTypes.ProspectiveCustomer, Query.ObjectTypes.Form)
         Else
             AddCustomerButton.Enabled = False
         End If

@@ -525,7 +525,7 @@ Public Class ServiceHistoryForm
     Private Sub LoadData(obj As ServiceHistory)
         ' The Save and Next buttons follow the update right. This runs before the null check, so
         ' the rights apply even when there is nothing to load.
-        SaveButton.Enabled = SQL.CanUpdate(57, Query.ObjectTypes.Form)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.ServiceHistory, Query.ObjectTypes.Form)
         NextButton.Enabled = SaveButton.Enabled
 
         If obj Is Nothing Then Exit Sub

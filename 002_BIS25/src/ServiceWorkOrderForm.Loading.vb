@@ -246,7 +246,7 @@ Partial Public Class ServiceWorkOrderForm
     ''' permission for menu 103.
     ''' </summary>
     Private Sub LoadData(obj As ServiceWorkOrder)
-        SaveButton.Enabled = SQL.CanUpdate(103, Query.ObjectTypes.Menu)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.ServiceWorkOrder, Query.ObjectTypes.Menu)
         NextButton.Enabled = SaveButton.Enabled
         SaveandPrintToolStripMenuItem.Enabled = SaveButton.Enabled
 
@@ -376,7 +376,7 @@ Partial Public Class ServiceWorkOrderForm
         SetbuttonBackColor()
         SetFormIcon(Me)
 
-        ServiceDateTimePicker.Enabled = SQL.HasOtherModule(97, Query.ObjectTypes.Menu)
+        ServiceDateTimePicker.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowGantiTanggalServiceWorkOrder, Query.ObjectTypes.Menu)
 
         ' The customer and down-payment combos are bound for the edited order's customer. When
         ' adding, an empty string is passed instead.

@@ -116,7 +116,7 @@ Public Class ServicesForm
 
         ' Permissions are applied before the Nothing check, so the buttons are set even when there
         ' is no record.
-        SaveButton.Enabled = SQL.CanUpdate(55, Query.ObjectTypes.User)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Services, Query.ObjectTypes.User)
         NextButton.Enabled = SaveButton.Enabled
 
         If obj Is Nothing Then Exit Sub

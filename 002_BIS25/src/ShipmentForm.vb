@@ -78,7 +78,7 @@ Public Class ShipmentForm
         SetbuttonBackColor()
         If _State = StatusForm.Edit Then
             '########### PRIVILEGES CONTROL ################
-            SaveButton.Enabled = SQL.CanUpdate(14, Query.ObjectTypes.Form)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Pengiriman, Query.ObjectTypes.Form)
             ' Next saves too, so it follows the same update right as Save.
             NextButton.Enabled = SaveButton.Enabled()
             ShipmentNameMultitypeTextbox.Text = _EditedObject.ShipmentName

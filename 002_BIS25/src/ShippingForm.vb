@@ -91,7 +91,7 @@ Public Class ShippingForm
         SetbuttonBackColor()
 
         SetFormIcon(Me)
-        ShippingDateTimePicker.Enabled = Not SQL.HasOtherModule(55, ObjectTypes.Form)
+        ShippingDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockShippingDate, ObjectTypes.Form)
 
         Binding.BindCustomerToComboBox(CustomerMultiColumnComboBox, If(_EditedObject Is Nothing, "", _EditedObject.CustomerNo))
         Binding.BindShippingTypeToComboBox(ShippingTypeNoMultiColumnComboBox)
@@ -135,7 +135,7 @@ Public Class ShippingForm
 
     Private Sub LoadData(obj As Shipping)
 
-        If SQL.CanUpdate(56, ObjectTypes.Form) Then
+        If SQL.CanUpdate(ModuleItemTypes.Shipping, ObjectTypes.Form) Then
             SaveButton.Enabled = True
         Else
             SaveButton.Enabled = False

@@ -145,7 +145,7 @@ Public Class SupplierDownPaymentForm
 
     Private Sub LoadData(ByVal obj As SupplierDownPayment)
         ' Save, Next and Save & Print all follow the update permission for the loaded record.
-        SaveButton.Enabled = SQL.CanUpdate(36, ObjectTypes.DataOtherModule)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.DPPembelian, ObjectTypes.DataOtherModule)
         NextButton.Enabled = SaveButton.Enabled
         SavePrintToolStripMenuItem.Enabled = SaveButton.Enabled
         InfoLabel.Visible = True
@@ -526,8 +526,8 @@ Public Class SupplierDownPaymentForm
         SetFormIcon(Me)
         ' ClearField runs before the combos are bound, so its text resets apply to empty lists.
         ClearField()
-        PaymentDateTimePicker.Enabled = Not SQL.HasOtherModule(47, ObjectTypes.DataOtherModule)
-        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(45, ObjectTypes.DataOtherModule)
+        PaymentDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockDPSupplierDate, ObjectTypes.DataOtherModule)
+        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ObjectTypes.DataOtherModule)
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
 
         ' One query returns accounts, currencies and suppliers together. OfType splits them per
@@ -542,7 +542,7 @@ Public Class SupplierDownPaymentForm
         Binding.BindCurrencyToComboBox(CurrencyMultiColumnComboBox, AccountObj.OfType(Of Currency).ToList)
         Binding.BindBranchToComboBox(BranchMultiColumnComboBox, Nothing)
         If _State = StatusForm.Add Then BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(154, ObjectTypes.DataOtherModule)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInSupplierDownPayment, ObjectTypes.DataOtherModule)
         ' The rate defaults to "1" after ClearField has blanked it. LoadData overwrites it in
         ' Edit.
         RateMultiTypeTextBox.Text = "1"

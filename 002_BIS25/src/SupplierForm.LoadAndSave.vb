@@ -210,7 +210,7 @@ Partial Public Class SupplierForm
         Binding.BindAccountToComboBox(ForeignExchangeAccountMultiColumnComboBox, MyAccount.ToList)
         Binding.BindAccountToComboBox(PurchaseDiscountMultiColumnComboBox, MyAccount.ToList)
 
-        SetupButton.Enabled = Not SQL.HasOtherModule(121,
+        SetupButton.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.DisableSetupKolomSupplier,
                                                       BISFramework.Query.ObjectTypes.BankList)
 
         ' Selecting a currency raises SelectedValueChanged, which may fill the account combos with

@@ -123,7 +123,7 @@ Partial Public Class SupplierForm
     Private Sub LoadData(ByVal obj As Supplier)
         ' Save and Next follow the user's update right for suppliers, so a read-only user can view
         ' but not save.
-        SaveButton.Enabled = SQL.CanUpdate(4, BISFramework.Query.ObjectTypes.Supplier)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Supplier, BISFramework.Query.ObjectTypes.Supplier)
         NextButton.Enabled = SaveButton.Enabled
 
         SupplierIDMultiTypeTextBox.Text = obj.SupplierID

@@ -105,9 +105,9 @@ Partial Public Class SupplierPaymentForm
         DistributeChequeButton.BackgroundImage = GetSysImage(SysFileName.DistributeCheque)
         DistributeChequeButton.BackgroundImageLayout = ImageLayout.Stretch
 
-        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(45)
+        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview)
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
-        PaymentDateTimePicker.Enabled = Not SQL.HasOtherModule(59)
+        PaymentDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockSupplierPaymentDate)
 
         ' One query returns both suppliers and accounts in a single list. OfType splits it, and
         ' the same account list feeds three combo boxes that differ only by the account level
@@ -126,7 +126,7 @@ Partial Public Class SupplierPaymentForm
             BranchMultiColumnComboBox.SelectedValue = SQL.LoginUser.BranchNo
         End If
 
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(144)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInSupplierPayment)
 
         ' Decimal and Date value types are needed for the format strings below to apply; cells
         ' holding strings would be shown unformatted.

@@ -72,7 +72,7 @@ Public Class SupplierTypeForm
 
         ' Add has no branch here, so a new entry opens with an empty field.
         If _State = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(16, Query.ObjectTypes.Menu)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.TipeSupplier, Query.ObjectTypes.Menu)
             NextButton.Enabled = SaveButton.Enabled
             SupplierNameMultiTypeTextBox.Text = EditedObject.SupplierTypeName
         ElseIf _State = StatusForm.View Then

@@ -87,7 +87,7 @@ Public Class TableForm
         TableStatusMultiColumnComboBox.SelectedIndex = 0
 
         If _state = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(50, BISFramework.Query.ObjectTypes.FilteredObject)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Table, BISFramework.Query.ObjectTypes.FilteredObject)
             ' Save and continue is allowed only when saving is.
             NextButton.Enabled = SaveButton.Enabled
 

@@ -83,7 +83,7 @@ Partial Public Class TableStatusForm
         SetFormIcon(Me)
         SetbuttonBackColor()
         If _State = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(85, Query.ObjectTypes.Form)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.TableStatus, Query.ObjectTypes.Form)
             NextButton.Enabled = SaveButton.Enabled
             DepartmentNameMultiTypeTextBox.Text = _EditedObject.TableStatusName
             ColorLabel.BackColor = Color.FromArgb(_EditedObject.Red, _EditedObject.Green, _EditedObject.Blue)

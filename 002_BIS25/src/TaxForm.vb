@@ -264,7 +264,7 @@ Public Class TaxForm
 
         If _State = StatusForm.Edit Then
             ' Save and Next share the same update permission.
-            SaveButton.Enabled = SQL.CanUpdate(18, Query.ObjectTypes.SingleData)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Pajak, Query.ObjectTypes.SingleData)
             NextButton.Enabled = SaveButton.Enabled
 
             TaxCodeMultiTypeTextBox.Text = CChar(_EditedObject.TaxCode)

@@ -103,7 +103,7 @@ Public Class TechnicianForm
     End Sub
     Private Sub LoadData(ByVal obj As Technician)
         ' Save and Next follow the user's update right, and Next always matches Save.
-        SaveButton.Enabled = GlobalModule.SQL.CanUpdate(102, CType(1, Query.ObjectTypes))
+        SaveButton.Enabled = GlobalModule.SQL.CanUpdate(ModuleItemTypes.Technician, Query.ObjectTypes.DefaultSystem)
         NextButton.Enabled = SaveButton.Enabled
 
         AddressMultiTypeTextBox.Text = obj.Address

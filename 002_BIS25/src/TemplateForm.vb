@@ -74,7 +74,7 @@ Public Class TemplateForm
 
         ' Status must be set before the form loads. Add leaves the message box empty.
         If _state = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(67, Query.ObjectTypes.Feature)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Template, Query.ObjectTypes.Feature)
             NextButton.Enabled = SaveButton.Enabled
             TemplateMultiTypeTextBox.Text = _EditedObject.Messages
         ElseIf _state = StatusForm.View Then

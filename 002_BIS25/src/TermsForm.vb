@@ -82,7 +82,7 @@ Public Class TermsForm
         ' check.
         If _State = StatusForm.Edit Then
             ' Save and Next always share the same update right.
-            SaveButton.Enabled = GlobalModule.SQL.CanUpdate(17, ZENTAVIO.AlriVio.Query.ObjectTypes.Menu)
+            SaveButton.Enabled = GlobalModule.SQL.CanUpdate(ModuleItemTypes.SyaratPembayaran, ZENTAVIO.AlriVio.Query.ObjectTypes.Menu)
             NextButton.Enabled = SaveButton.Enabled
             If _EditedObject.PaidWithin = 0 Then
                 PaidWithinMultiTypeTextBox.Text = "0"

@@ -193,7 +193,7 @@ EndProc:
 
     Sub LoadData()
         ' Next follows Save, so without update rights neither button can save.
-        Me.SaveButton.Enabled = SQL.CanUpdate(48, ObjectTypes.Warehouse)
+        Me.SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Therapist, ObjectTypes.Warehouse)
         Me.NextButton.Enabled = SaveButton.Enabled
         ' Edit mode needs _EditedObject set before the form loads.
         Me.CategoryNameMultiTypeTextBox.Text = _EditedObject.TherapystName

@@ -76,7 +76,7 @@ Public Class TransactionPointTypeForm
         SetbuttonBackColor()
         SetFormIcon(Me)
         If _State = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(62, ZENTAVIO.AlriVio.Query.ObjectTypes.Menu)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.JenisTransaksiPoin, ZENTAVIO.AlriVio.Query.ObjectTypes.Menu)
 
             NextButton.Enabled = SaveButton.Enabled
 

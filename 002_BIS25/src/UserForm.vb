@@ -66,7 +66,7 @@ Public Class UserForm
         LoginMultiColumnComboBox.SelectedValue = CByte(1)
 
         If _State = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(44, Query.ObjectTypes.Menu)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Users, Query.ObjectTypes.Menu)
             Button1.Enabled = SaveButton.Enabled
 
             UsernameMultiTypeTextBox.Text = _EditedObject.UserName

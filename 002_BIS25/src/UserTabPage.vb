@@ -96,8 +96,8 @@ Public Class UserTabPage
         ' The Delete button is hidden only on an explicit Deny. Any other AuthorizeType value
         ' leaves it visible.
         If SQL.CanDelete(thisModule, ObjectTypes.User) = AuthorizeType.Deny Then DeleteToolStripButton.Visible = False
-        ResendPasswordToolStripMenuItem.Visible = SQL.HasOtherModule(130, ObjectTypes.User)
-        ResendPasswordSMSToolStripMenuItem.Visible = SQL.HasOtherModule(131, ObjectTypes.User)
+        ResendPasswordToolStripMenuItem.Visible = SQL.HasOtherModule(OtherModuleItemTypes.ResendPassword, ObjectTypes.User)
+        ResendPasswordSMSToolStripMenuItem.Visible = SQL.HasOtherModule(OtherModuleItemTypes.ResendPasswordSMS, ObjectTypes.User)
         NewToolStripButton.Visible = SQL.CanInsert(thisModule, ObjectTypes.User)
         EditToolStripButton.Visible = SQL.CanUpdate(thisModule, ObjectTypes.User)
 

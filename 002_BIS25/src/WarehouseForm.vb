@@ -213,7 +213,7 @@ Public Class WarehouseForm
         ' Edit mode reads _EditedObject directly, so EditedObject must be set before the form
         ' loads.
         If _State = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(12, ZENTAVIO.AlriVio.Query.ObjectTypes.Form)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Gudang, ZENTAVIO.AlriVio.Query.ObjectTypes.Form)
             ' The Next button always follows the Save button's permission.
             NextButton.Enabled = SaveButton.Enabled
 

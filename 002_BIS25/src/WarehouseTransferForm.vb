@@ -219,7 +219,7 @@ Public Class WarehouseTransferForm
     End Function
     Private Sub LoadData(ByVal obj As WarehouseTransfer)
         ' Save and Next follow SQL.CanUpdate, so a user without that right can only look.
-        SaveButton.Enabled = SQL.CanUpdate(27, ObjectTypes.Branch)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Mutasi, ObjectTypes.Branch)
         NextButton.Enabled = SaveButton.Enabled
 
         InfoLabel.Visible = True
