@@ -62,7 +62,7 @@ Public Class SMSMainForm
         ' columns.
         GridView1.ClearGrouping()
         GridView1.Columns.Clear()
-        Dim dt As DataTable = SQL.SelectInherit(58, "", False)
+        Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.ContactGroupInherit, "", False)
         dt.TableName = "Contacts"
         Dim ds As New DataSet
         ds.Tables.Add(dt)

@@ -30,7 +30,7 @@ Public Class SNInformationForm
         ' Single quotes are doubled so a serial number containing a quote stays inside the SQL
         ' string literal. Ordering by RefDate makes the first row the earliest-dated entry.
         Dim WhereClause As String = " Where " & DbColumns.ProductSerialNumberNo & " = '" & Replace(prod.ProductSerialNumberNo, "'", "''") & "' Order By " & DbColumns.RefDate
-        Dim TableInherit As DataTable = SQL.SelectInherit(208, WhereClause, False)
+        Dim TableInherit As DataTable = SQL.SelectInherit(EnumSelectInheritType.SNInfoView, WhereClause, False)
         If TableInherit Is Nothing Then
             Exit Sub
         End If

@@ -60,7 +60,7 @@ Partial Public Class SalesForm
 
                 Dim objProduct As ZENTAVIO.Product = SQL.SelectObject(Of ZENTAVIO.Product)(DbColumns.ProductNo, objSerialNumber.ProductNo, "")
 
-                Dim sourcetable As DataTable = SQL.SelectInherit(102, " WHERE " & DbTable.ProductSerialNumber & "." & DbColumns.ProductSerialNumberNo & "='" & Replace(objSerialNumber.ProductSerialNumberNo, "'", "''") & "'", False)
+                Dim sourcetable As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseSNView, " WHERE " & DbTable.ProductSerialNumber & "." & DbColumns.ProductSerialNumberNo & "='" & Replace(objSerialNumber.ProductSerialNumberNo, "'", "''") & "'", False)
                 ' The info label is updated only when a purchase row is found; otherwise it keeps
                 ' the text from the previous scan.
                 If sourcetable IsNot Nothing Then

@@ -181,7 +181,7 @@ Partial Public Class SalesForm
             If _salesdetaildata IsNot Nothing AndAlso _salesdetaildata.Count > 0 Then ' For SWO
                 Dim ds = SQL.SelectLoadDetailUsingSP(Query.EnumSelectStoreProcedure.spGetServiceWorkOrderItem, _swo.ServiceWorkOrderNo, "")
                 Dim listnotaservice As List(Of ProductSerialNumberInherit) = ds.OfType(Of ProductSerialNumberInherit).ToList
-                Dim inherit = SQL.SelectInherit(233, " WHERE " & DbTable.ServiceWorkOrderItemCombination & "." & DbColumns.ServiceWorkOrderNo & "='" & Replace(_swo.ServiceWorkOrderNo, "'", "''") & "'", False)
+                Dim inherit = SQL.SelectInherit(EnumSelectInheritType.ServiceWorkOrderItemCombinationView, " WHERE " & DbTable.ServiceWorkOrderItemCombination & "." & DbColumns.ServiceWorkOrderNo & "='" & Replace(_swo.ServiceWorkOrderNo, "'", "''") & "'", False)
                 Dim listproduct As List(Of Product) = ds.OfType(Of Product).ToList
                 Dim listunit As List(Of ProductUnit) = ds.OfType(Of ProductUnit).ToList
                 Dim listdetail As List(Of ProductDetail) = ds.OfType(Of ProductDetail).ToList

@@ -349,7 +349,7 @@ Partial Public Class SalesForm
                 dt = dt.Where(Function(hh) hh.QtyShipped < hh.Qty).Select(Function(hh) hh).ToList
                 Dim newDetail = dt.Where(Function(hh) hh.Qty > hh.QtyShipped AndAlso hh.ParentSalesOrderDetailNo Is Nothing).Select(Function(hh) hh).ToList
                 ' Apostrophes are doubled so the order number stays inside the SQL string literal.
-                Dim dtcomb = SQL.SelectInherit(220, " WHERE " & DbTable.SalesOrder & "." & DbColumns.SalesOrderNo & "='" & sPo.Replace("'", "''") & "'", False)
+                Dim dtcomb = SQL.SelectInherit(EnumSelectInheritType.SalesOrderCombinationView, " WHERE " & DbTable.SalesOrder & "." & DbColumns.SalesOrderNo & "='" & sPo.Replace("'", "''") & "'", False)
                 Dim SNs = dd.OfType(Of ProductSerialNumberInherit).ToList()
 
                 Dim listproduct = dd.OfType(Of Product).ToList

@@ -101,7 +101,7 @@ Partial Public Class SalesForm
                 Dim parentList = (From c In deliveryOrderDetail Where c.IsParent = True Select c).ToList
                 ' Single quotes in the delivery order number are doubled so the number stays a
                 ' literal inside the WHERE clause.
-                Dim dtcomb As DataTable = SQL.SelectInherit(221, " WHERE " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.DeliveryOrderNo & "='" & Replace(invoiceno, "'", "''") & "'", False)
+                Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.DeliveryOrderDetailCombinationView, " WHERE " & DbTable.DeliveryOrderDetailCombination & "." & DbColumns.DeliveryOrderNo & "='" & Replace(invoiceno, "'", "''") & "'", False)
                 Dim SNList As List(Of ProductSerialNumberInherit) = objects.OfType(Of ProductSerialNumberInherit).ToList
                 Dim ProductList As List(Of Product) = objects.OfType(Of Product).ToList
                 Dim productunit As List(Of ProductUnit) = objects.OfType(Of ProductUnit).ToList

@@ -46,7 +46,7 @@ Public Class SalesQuotationTabPage
             ' or date filter, the string is only this clause. Newest quote dates come first.
             filter = filter + " " + "ORDER BY" + " " + BISFramework.QuoteDate + " desc"
 
-            GridControl1.DataSource = SQL.SelectInherit(32, filter, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SalesQuotationInherit, filter, False)
 
             ' Reapply the search text on each reload because the grid has just received a new data
             ' source.

@@ -59,7 +59,7 @@ Public Class SalesReturnTabPage
             ' ORDER BY has to be appended after every condition, or the date clause would land
             ' after it. Newest returns come first.
             criteria = criteria & " ORDER BY " & DbColumns.SalesReturnDate & " desc"
-            GridControl1.DataSource = SQL.SelectInherit(22, criteria, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SalesReturnInherit, criteria, False)
             ' Reapplies the search text to the fresh data and updates the count.
             QuickFilter()
             SetStatusReady()

@@ -66,7 +66,7 @@ Public Class SalesmanAttendencesTabPage
 
         ' Replacing the data source drops the grid filter, so QuickFilter reapplies the current
         ' search text.
-        GridControl1.DataSource = GlobalModule.SQL.SelectInherit(187, New_Filter, False)
+        GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.SalesmanAttendanceInherit, New_Filter, False)
         QuickFilter()
 
         If Not IsInitializing Then GlobalModule.SetStatusReady()

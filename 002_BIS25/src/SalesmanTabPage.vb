@@ -25,7 +25,7 @@ Public Class SalesmanTabPage
                 SetStatusLoading()
             End If
 
-            GridControl1.DataSource = SQL.SelectInherit(37, "", False)         ' -- Load Data dari database untuk ditampilkan di Grid
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SalesmanInherit, "", False)         ' -- Load Data dari database untuk ditampilkan di Grid
             ' The current search text is reapplied after every reload, so new rows are filtered
             ' the same way as the old ones.
             QuickFilter()                                                               ' -- Terapkan Filter dari quickfilter

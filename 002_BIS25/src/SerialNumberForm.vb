@@ -205,7 +205,7 @@ Public Class SerialNumberForm
             If PSN.ProductSerialNumberID.Trim <> "" Then
 
                 'LABEL INFO
-                Dim dt As DataTable = SQL.SelectInherit(102, " WHERE " & DbTable.ProductSerialNumber & "." & DbColumns.ProductSerialNumberNo & "='" & Replace(PSN.ProductSerialNumberNo, "'", "''") & "'", False)
+                Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseSNView, " WHERE " & DbTable.ProductSerialNumber & "." & DbColumns.ProductSerialNumberNo & "='" & Replace(PSN.ProductSerialNumberNo, "'", "''") & "'", False)
                 If Not dt Is Nothing Then
                     If dt.Rows.Count > 0 Then
                         Dim info As String = " SN INFO " & PSN.ProductSerialNumberID & vbNewLine

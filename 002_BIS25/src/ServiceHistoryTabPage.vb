@@ -42,7 +42,7 @@ Partial Public Class ServiceHistoryTabPage
             ' name is not prefixed with the table name, unlike in the date condition.
             Filter = Filter + " ORDER BY " + DbColumns.ServiceHistoryDate + " desc"
 
-            GridControl1.DataSource = SQL.SelectInherit(51, Filter)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ServiceHistoryInherit, Filter)
 
             ' Setting a new data source would show every loaded row, so the search text is applied
             ' again.

@@ -39,7 +39,7 @@ Public Class ServiceTabPage
             End If
             where &= " ORDER BY " & DbColumns.ServiceDate & " desc"
 
-            GridControl1.DataSource = SQL.SelectInherit(45, where, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ServiceInherit, where, False)
 
             ' The data source was just replaced, so the current search text is applied again to
             ' keep the grid filtered.

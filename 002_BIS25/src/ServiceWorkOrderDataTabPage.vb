@@ -42,7 +42,7 @@ Public Class ServiceWorkOrderDataTabPage
             ' date filter the string holds only this clause.
             doFilter &= " ORDER BY " & DbColumns.ServiceWorkOrderDate & " DESC"
 
-            GridControl1.DataSource = SQL.SelectInherit(192, doFilter, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ServiceWorkOrderInherit, doFilter, False)
 
             ' The new rows arrive unfiltered, so the search text is applied to them again and the
             ' count is updated.

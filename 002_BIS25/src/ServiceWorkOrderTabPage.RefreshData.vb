@@ -45,7 +45,7 @@ Partial Public Class ServiceWorkOrderTabPage
         End If
 
         ' ss stays empty when the Finish list is shown but no radio button is checked.
-        gridcon.DataSource = GlobalModule.SQL.SelectInherit(192, ss, False)
+        gridcon.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.ServiceWorkOrderInherit, ss, False)
         ' Runs after the new data source is bound, so it works on the freshly loaded rows.
         QuickFilter()
 

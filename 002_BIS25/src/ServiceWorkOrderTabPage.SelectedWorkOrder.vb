@@ -175,7 +175,7 @@ Partial Public Class ServiceWorkOrderTabPage
                 ' Loaded once for the whole order and filtered per item in memory below. Single
                 ' quotes in the number are doubled so the value stays inside the SQL string
                 ' literal.
-                Dim detJT As DataTable = SQL.SelectInherit(233, " WHERE " & DbTable.ServiceWorkOrderItemCombination & "." & DbColumns.ServiceWorkOrderNo & " = '" & Replace(selectedwo.ServiceWorkOrderNo, "'", "''") & "'", False)
+                Dim detJT As DataTable = SQL.SelectInherit(EnumSelectInheritType.ServiceWorkOrderItemCombinationView, " WHERE " & DbTable.ServiceWorkOrderItemCombination & "." & DbColumns.ServiceWorkOrderNo & " = '" & Replace(selectedwo.ServiceWorkOrderNo, "'", "''") & "'", False)
 
                 ' All serial-number links of the order are loaded once and matched to each item by
                 ' its detail number.

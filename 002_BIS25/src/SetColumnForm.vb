@@ -43,21 +43,21 @@ Public Class SetColumnForm
         Dim DtDefault As DataTable = Nothing
         Dim ColumnVisibility As List(Of ZENTAVIO.ColumnVisibility) = SQL.SelectTable(Of ZENTAVIO.ColumnVisibility)(DbColumns.TabSourceNo & "=" & _TabSourceNo, -1, "")
         If _TabSourceNo = EnumTabSource.SupplierInTransaksi Then
-            DtDefault = SQL.SelectInherit(2, " WHERE " & DbTable.Supplier & "." & DbColumns.SupplierNo & "=''", False)
+            DtDefault = SQL.SelectInherit(EnumSelectInheritType.SupplierInherit, " WHERE " & DbTable.Supplier & "." & DbColumns.SupplierNo & "=''", False)
         ElseIf _TabSourceNo = EnumTabSource.CustomerInTransaksi Then
-            DtDefault = SQL.SelectInherit(1, " WHERE " & DbTable.Customer & "." & DbColumns.CustomerNo & "=''", False)
+            DtDefault = SQL.SelectInherit(EnumSelectInheritType.CustomerInherit, " WHERE " & DbTable.Customer & "." & DbColumns.CustomerNo & "=''", False)
         ElseIf _TabSourceNo = EnumTabSource.PenerimaanBarang Then
-            DtDefault = SQL.SelectInherit(7, " WHERE " & DbTable.Purchase & "." & DbColumns.PurchaseNo & "=''", False)
+            DtDefault = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, " WHERE " & DbTable.Purchase & "." & DbColumns.PurchaseNo & "=''", False)
         ElseIf _TabSourceNo = EnumTabSource.Penjualan Then
-            DtDefault = SQL.SelectInherit(8, " WHERE " & DbTable.Sales & "." & DbColumns.SalesNo & "=''", False)
+            DtDefault = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, " WHERE " & DbTable.Sales & "." & DbColumns.SalesNo & "=''", False)
         ElseIf _TabSourceNo = EnumTabSource.ReturnPenjualan Then
-            DtDefault = SQL.SelectInherit(22, " WHERE " & DbTable.SalesReturn & "." & DbColumns.SalesReturnNo & "=''", False)
+            DtDefault = SQL.SelectInherit(EnumSelectInheritType.SalesReturnInherit, " WHERE " & DbTable.SalesReturn & "." & DbColumns.SalesReturnNo & "=''", False)
         ElseIf _TabSourceNo = EnumTabSource.PembayaranHutang Then
-            DtDefault = SQL.SelectInherit(9, " WHERE " & DbTable.SupplierPayment & "." & DbColumns.SupplierPaymentNo & "=''", False)
+            DtDefault = SQL.SelectInherit(EnumSelectInheritType.SupplierPaymentInherit, " WHERE " & DbTable.SupplierPayment & "." & DbColumns.SupplierPaymentNo & "=''", False)
         ElseIf _TabSourceNo = EnumTabSource.ReturnPembelian Then
-            DtDefault = SQL.SelectInherit(21, " WHERE " & DbTable.PurchaseReturn & "." & DbColumns.PurchaseReturnNo & "=''", False)
+            DtDefault = SQL.SelectInherit(EnumSelectInheritType.PurchaseReturnInherit, " WHERE " & DbTable.PurchaseReturn & "." & DbColumns.PurchaseReturnNo & "=''", False)
         ElseIf _TabSourceNo = EnumTabSource.PembayaranPiutang Then
-            DtDefault = SQL.SelectInherit(10, " WHERE " & DbTable.CustomerPayment & "." & DbColumns.CustomerPaymentNo & "=''", False)
+            DtDefault = SQL.SelectInherit(EnumSelectInheritType.CustomerPaymentInherit, " WHERE " & DbTable.CustomerPayment & "." & DbColumns.CustomerPaymentNo & "=''", False)
         ElseIf _TabSourceNo = EnumTabSource.Barang Then
             Dim Pwhere As String = DbTable.Product & "." & DbColumns.ProductNo & "='' "
             DtDefault = SQL.SelectProduct(EnumProductType.Barang, False, Pwhere, Nothing, Nothing, False)

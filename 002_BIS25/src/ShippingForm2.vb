@@ -583,7 +583,7 @@ Public Class ShippingForm2
                 Dim Params As List(Of SalesDetail) = (From p In Detail.OfType(Of SalesDetail) Select p).ToList
                 ' Single quotes in the sales number are doubled so it stays inside the SQL
                 ' literal.
-                Dim dtParams = SQL.SelectInherit(222, " WHERE " & DbTable.Sales & "." & DbColumns.SalesNo & "='" & If(SalesNo, "").Replace("'", "''") & "'", False)
+                Dim dtParams = SQL.SelectInherit(EnumSelectInheritType.SalesDetailCombinationView, " WHERE " & DbTable.Sales & "." & DbColumns.SalesNo & "='" & If(SalesNo, "").Replace("'", "''") & "'", False)
                 Dim ListSN As List(Of ProductSerialNumberInherit) = (From p In Detail.OfType(Of ProductSerialNumberInherit) Select p).ToList
                 Dim ListProduct As List(Of Product) = (From p In Detail.OfType(Of Product) Select p).ToList
                 Dim ListProductUnit As List(Of ProductUnit) = (From p In Detail.OfType(Of ProductUnit) Select p).ToList

@@ -51,7 +51,7 @@ Public Class ShippingTabPage
             ' ORDER BY must stay the last thing appended, after every condition. With no role or
             ' date filter, the string is only the ORDER BY part.
             strWhere = strWhere & " ORDER BY " & DbColumns.ShippingDate & " desc"
-            Me.GridControl1.DataSource = SQL.SelectInherit(50, strWhere, False)
+            Me.GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ShippingInherit, strWhere, False)
             ' Rebinding drops the view's filter state, so the search text is applied again to the
             ' new data.
             QuickFilter()

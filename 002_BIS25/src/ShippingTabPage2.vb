@@ -74,7 +74,7 @@ Public Class ShippingTabPage2
         ' line.
         strSQLWhere &= " ORDER BY " & DbColumns.ShippingDate & " desc"
 
-        GridControl1.DataSource = SQL.SelectInherit(139, strSQLWhere, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ShippingView2, strSQLWhere, False)
         ' The search text is applied again after every rebind, so a refresh keeps the current text
         ' filter and updates the row count.
         QuickFilter()

@@ -28,7 +28,7 @@ Public Class SupplierTabPage
                 join = " where " + DbTable.SupplierTypes + "." + SQL.SupplierTypeIn
             End If
 
-            GridControl1.DataSource = SQL.SelectInherit(2, join, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SupplierInherit, join, False)
             QuickFilter()
             If Not IsInitializing Then
                 SetStatusReady()

@@ -21,7 +21,7 @@ Public Class TableTabPage
             If Not IsInitializing Then SetStatusLoading()
             ' Each refresh replaces the whole data source. The quick filter is then reapplied,
             ' because the new rows do not carry the current search text.
-            GridControl1.DataSource = SQL.SelectInherit(33, "", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.TableInherit, "", False)
 
             QuickFilter()
 

@@ -34,7 +34,7 @@ Public Class TechnicianFieldReportTabPage
             ' cleared the criteria stays empty, so rows are not limited by date.
             kriteria = " Where " & ZENTAVIO.AlriVio.DbColumns.FieldReportDate & " >= '" & FromDateTimePicker.Value.Date.ToString(MySettings.DateFormat) & "' AND " & ZENTAVIO.AlriVio.DbColumns.FieldReportDate & " <= '" & UntilDateTimePicker.Value.Date.ToString(MySettings.DateFormat) & "'"
         End If
-        GridControl1.DataSource = GlobalModule.SQL.SelectInherit(200, kriteria, False)
+        GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.TechnicianFieldReportInherit, kriteria, False)
         ' Setting a new DataSource replaces the rows, so the search text is applied again here.
         ' This also refreshes the count in the status bar.
         QuickFilter()

@@ -34,7 +34,7 @@ Public Class TechnicianTabPage
             If Not IsInitializing Then SetStatusLoading()
             ' Each refresh replaces the whole data source, which drops the search filter, so
             ' QuickFilter must run after this line.
-            Me.GridControl1.DataSource = SQL.SelectInherit(191, "", False)
+            Me.GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.TechnicianInherit, "", False)
             ' Reapplies the search text to the new rows and updates the status bar count through
             ' SetInfo.
             QuickFilter()

@@ -33,7 +33,7 @@ Public Class TherapistTabPage
             ' Loading and ready are guarded by the same flag, so the status label is never left on
             ' loading by this method.
             If Not IsInitializing Then SetStatusLoading()
-            GridControl1.DataSource = SQL.SelectInherit(167, "", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.TherapystInherit, "", False)
             ' The search text is applied again after rebinding, so new data stays filtered and the
             ' count is updated.
             QuickFilter()

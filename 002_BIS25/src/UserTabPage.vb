@@ -26,7 +26,7 @@ Public Class UserTabPage
             ' it is Nothing or blank, no WHERE clause is sent.
             If Not SQL.FilterAllowedRoleIN Is Nothing AndAlso SQL.FilterAllowedRoleIN.Trim <> "" Then whereClause += " Where " & SQL.FilterAllowedRoleIN
 
-            GridControl1.DataSource = SQL.SelectInherit(5, whereClause, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.UserInherit, whereClause, False)
             ' The search text is applied again after the data source is replaced, and SetInfo then
             ' counts the filtered rows of the new data.
             QuickFilter()

@@ -29,7 +29,7 @@ Public Class VoucherTabPage : Implements TabPageInterface
         End If
         ' This replaces the whole data source. The quick filter is reapplied afterwards so the
         ' current search text and the row count in the status bar match the new data.
-        GridControl1.DataSource = SQL.SelectInherit(183, "", False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.VoucherView, "", False)
         Me.QuickFilter()
         If Not IsInitializing Then
             SetStatusReady()

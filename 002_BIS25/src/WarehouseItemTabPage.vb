@@ -96,7 +96,7 @@ Public Class WarehouseItemTabPage
                 strwhere = " Where " & DbTable.WarehouseItem & "." & DbColumns.ProductNo & "='" & Replace(_Product.ProductNo, "'", "''") & "'"
             End If
             strwhere = strwhere & " ORDER BY " & DbTable.WarehouseItem & "." & DbColumns.WarehouseNo & " asc "
-            GridControl1.DataSource = SQL.SelectInherit(4, strwhere, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.WarehouseItemInherit, strwhere, False)
         ElseIf _Type = EnumType.Kombinasi Then
             If Not _WareHouse Is Nothing Then
                 ' The Kombinasi branch filters and sorts on the combination table's columns,
@@ -106,7 +106,7 @@ Public Class WarehouseItemTabPage
                 strwhere = " Where " & DbTable.WarehouseItemsCombination & "." & DbColumns.ProductNo & "='" & Replace(_Product.ProductNo, "'", "''") & "'"
             End If
             strwhere = strwhere & " ORDER BY " & DbTable.WarehouseItemsCombination & "." & DbColumns.WarehouseNo & " asc "
-            GridControl1.DataSource = SQL.SelectInherit(232, strwhere, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.WarehouseItemCombinationView, strwhere, False)
         End If
 
         ' Reapplies the current quick-filter text to the freshly loaded rows and updates the row

@@ -139,7 +139,7 @@ Public Class WarehouseTransferForm
                 ' The item detail column is renamed so LoadDetail can filter combinations by
                 ' WarehouseTransferDetailNo, the same column name used when loading a saved
                 ' transfer.
-                Dim dtcomb As DataTable = SQL.SelectInherit(233, " WHERE " & DbTable.ServiceWorkOrderItemCombination & "." & DbColumns.ServiceWorkOrderNo & "='" & EscapeSqlText(_SWO.ServiceWorkOrderNo) & "'", False)
+                Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.ServiceWorkOrderItemCombinationView, " WHERE " & DbTable.ServiceWorkOrderItemCombination & "." & DbColumns.ServiceWorkOrderNo & "='" & EscapeSqlText(_SWO.ServiceWorkOrderNo) & "'", False)
                 dtcomb.Columns(DbColumns.ServiceWorkOrderItemDetailNo).ColumnName = DbColumns.WarehouseTransferDetailNo
                 For Each obj In SWOItem
                     If Not obj.WarehouseTransferDetailNo Is Nothing AndAlso obj.WarehouseTransferDetailNo.Trim <> "" Then
@@ -249,7 +249,7 @@ Public Class WarehouseTransferForm
         Dim ParentWOD As List(Of WarehouseTransferDetail) = (From p In WOD
                                                              Where p.ParentWarehouseTransferDetailNo Is Nothing
                                                              Select p).ToList
-        Dim dtcomb As DataTable = SQL.SelectInherit(225, " WHERE " & DbTable.WarehouseTransferDetailCombination & "." & DbColumns.WarehouseTransferNo & "='" & transferNo & "'", False)
+        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.WarehouseTransferDetailCombinationView, " WHERE " & DbTable.WarehouseTransferDetailCombination & "." & DbColumns.WarehouseTransferNo & "='" & transferNo & "'", False)
         Dim snlist As List(Of ProductSerialNumberInherit) = SQL.SelectSerialNumberByWarehouseTransferNo(obj.WarehouseTransferNo)
         Dim vouclist As List(Of VoucherInherit) = Nothing
         Dim productlist As List(Of Product) = all.OfType(Of Product).ToList
@@ -313,7 +313,7 @@ Public Class WarehouseTransferForm
                 ' (4,9). They are used only to look up display names, and a missing name leaves
                 ' the column DBNull.
                 sb = String.Join(",", lll.ToArray)
-                Dim dtc As DataTable = SQL.SelectInherit(213, " Where " & DbColumns.CombinationNo & " IN (" & sb & ")", False)
+                Dim dtc As DataTable = SQL.SelectInherit(EnumSelectInheritType.ProductCombinationView, " Where " & DbColumns.CombinationNo & " IN (" & sb & ")", False)
                 For Each detcom In WODC
                     Dim dr As DataRow = dtcomb.NewRow
                     dr(DbColumns.WarehouseTransferDetailNo) = detcom.WarehouseTransferDetailNo
