@@ -120,11 +120,11 @@ Partial Public Class SPTTahunanForm
                 ' The moved account keeps its name and balance, as the 1771-I accounts do.
                 akun.AccName = x.AccountName
                 akun.AccValue = x.Balance
-                If x.AccountTypeNo = 13 Then
+                If x.AccountTypeNo = EnumAccountType.HPP Then
                     f1 = x.Balance
-                ElseIf x.AccountTypeNo = 14 Then
+                ElseIf x.AccountTypeNo = EnumAccountType.Beban Then
                     f2 = x.Balance
-                ElseIf x.AccountTypeNo = 15 Then
+                ElseIf x.AccountTypeNo = EnumAccountType.BebanLainLain Then
                     f3 = x.Balance
                 End If
             Next

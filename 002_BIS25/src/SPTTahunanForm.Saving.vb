@@ -117,9 +117,9 @@ Partial Public Class SPTTahunanForm
                 ' If neither bookkeeping option is checked, PembukuanType is not assigned and
                 ' keeps its prior value: the stored one on edit, the default on add.
                 If PembukuanDiauditRadioButton.Checked Then
-                    .PembukuanType = 1
+                    .PembukuanType = EnumSPTTahunanPemeriksa.Diaudit
                 ElseIf PembukuanTidakDiauditRadioButton.Checked Then
-                    .PembukuanType = 2
+                    .PembukuanType = EnumSPTTahunanPemeriksa.TidakDiaudit
                 End If
 
                 ' Opinion codes run from 3 to 6. As with PembukuanType, the value is left

@@ -125,7 +125,7 @@ Partial Public Class SalesForm
             If oCustomer IsNot Nothing AndAlso IsTaxableCheckBox.Checked Then
                 ' Type 1 applies the form-wide rate to every taxable row. Type 2 uses the Tax
                 ' object kept in the tax cell's Tag, and a row without one gets 0.
-                If oCustomer.TaxCalcTypeNo = 1 Then
+                If oCustomer.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then
                     'Single Tax
                     Dim tTaxRate As Decimal = 0
                     If TaxMultiTypeTextBox.Text.Trim <> "" Then
@@ -137,7 +137,7 @@ Partial Public Class SalesForm
                     Else
                         .Cells(TaxValueColumn.Index).Value = 0
                     End If
-                ElseIf oCustomer.TaxCalcTypeNo = 2 Then
+                ElseIf oCustomer.TaxCalcTypeNo = EnumTaxCalcType.ByItem Then
                     'Multi Tax
                     Dim TaxRate As Decimal = 0
                     If .Cells(TaxValueColumn.Index).Tag IsNot Nothing Then
@@ -194,9 +194,9 @@ Partial Public Class SalesForm
                 ' of 100 is taxed on 900, so 10% gives 90.
                 tTaxValueTmp2 = tmpSubTotal - BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, tmpSubTotal)
                 If CType(dg.Cells(IsTaxableColumn.Index).Value, Boolean) AndAlso dCustomer IsNot Nothing Then
-                    If dCustomer.TaxCalcTypeNo = 1 Then  ' Single Tax
+                    If dCustomer.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then  ' Single Tax
                         tTaxValueTmp = (tTaxValueTmp2 * TaxRate / 100)
-                    ElseIf dCustomer.TaxCalcTypeNo = 2 Then ' Multi Tax
+                    ElseIf dCustomer.TaxCalcTypeNo = EnumTaxCalcType.ByItem Then ' Multi Tax
                         Dim dProdTax As Tax = Nothing
                         If dg.Cells(TaxValueColumn.Index).Tag IsNot Nothing Then
                             dProdTax = dg.Cells(TaxValueColumn.Index).Tag

@@ -270,7 +270,7 @@ Partial Public Class SalesForm
 
         ' 1 hides weight and dimensions, 2 shows weight, 3 shows length, width and height, and 4
         ' shows all four. Exactly one menu item stays checked.
-        If type = 1 Then
+        If type = EnumShowItemDetailType.TypeDefault Then
             WeightColumn.Visible = False
             LengthColumn.Visible = False
             WidthColumn.Visible = False
@@ -279,7 +279,7 @@ Partial Public Class SalesForm
             TampilkanBeratToolStripMenuItem.Checked = False
             TampilkanDimensiToolStripMenuItem.Checked = False
             TampilkanBeratDanDimensiToolStripMenuItem.Checked = False
-        ElseIf type = 2 Then
+        ElseIf type = EnumShowItemDetailType.TypeWeight Then
             WeightColumn.Visible = True
             LengthColumn.Visible = False
             WidthColumn.Visible = False
@@ -288,7 +288,7 @@ Partial Public Class SalesForm
             TampilkanBeratToolStripMenuItem.Checked = True
             TampilkanDimensiToolStripMenuItem.Checked = False
             TampilkanBeratDanDimensiToolStripMenuItem.Checked = False
-        ElseIf type = 3 Then
+        ElseIf type = EnumShowItemDetailType.TypeDimension Then
             WeightColumn.Visible = False
             LengthColumn.Visible = True
             WidthColumn.Visible = True
@@ -297,7 +297,7 @@ Partial Public Class SalesForm
             TampilkanBeratToolStripMenuItem.Checked = False
             TampilkanDimensiToolStripMenuItem.Checked = True
             TampilkanBeratDanDimensiToolStripMenuItem.Checked = False
-        ElseIf type = 4 Then
+        ElseIf type = EnumShowItemDetailType.TypeWeightAndDimension Then
             WeightColumn.Visible = True
             LengthColumn.Visible = True
             WidthColumn.Visible = True
@@ -314,22 +314,22 @@ Partial Public Class SalesForm
     End Sub
 
     Private Sub DefaultToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DefaultToolStripMenuItem.Click
-        ShowType = 1
+        ShowType = EnumShowItemDetailType.TypeDefault
         DatagridviewShowColumn(ShowType)
     End Sub
 
     Private Sub TampilkanBeratToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TampilkanBeratToolStripMenuItem.Click
-        ShowType = 2
+        ShowType = EnumShowItemDetailType.TypeWeight
         DatagridviewShowColumn(ShowType)
     End Sub
 
     Private Sub TampilkanDimensiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TampilkanDimensiToolStripMenuItem.Click
-        ShowType = 3
+        ShowType = EnumShowItemDetailType.TypeDimension
         DatagridviewShowColumn(ShowType)
     End Sub
 
     Private Sub TampilkanBeratDanDimensiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TampilkanBeratDanDimensiToolStripMenuItem.Click
-        ShowType = 4
+        ShowType = EnumShowItemDetailType.TypeWeightAndDimension
         DatagridviewShowColumn(ShowType)
 
     End Sub

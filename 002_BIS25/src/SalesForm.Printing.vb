@@ -91,13 +91,13 @@ Partial Public Class SalesForm
                 ' a non-zero line tax value. Any other type drops every row. This branch reads
                 ' CustomerReceive, so a customer must be selected for this type.
                 If Type = InvoiceType.FakturPajak Then
-                    If CustomerReceive.TaxCalcTypeNo = 1 Then 'Eksklusif
+                    If CustomerReceive.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then 'Eksklusif
                         If row.Cells(IsTaxableColumn.Index).Value Is Nothing Then
                             Continue For
                         ElseIf Not CBool(row.Cells(IsTaxableColumn.Index).Value) Then
                             Continue For
                         End If
-                    ElseIf CustomerReceive.TaxCalcTypeNo = 2 Then
+                    ElseIf CustomerReceive.TaxCalcTypeNo = EnumTaxCalcType.ByItem Then
                         If row.Cells(IsTaxableColumn.Index).Value Is Nothing Then
                             Continue For
                         ElseIf Not CBool(row.Cells(IsTaxableColumn.Index).Value) Then
@@ -303,13 +303,13 @@ Partial Public Class SalesForm
                 ' line's own tax, held in the TaxValue cell Tag.
                 If CBool(row.Cells(IsTaxableColumn.Index).Value) OrElse Not IsTaxableCheckBox.Checked Then
                     If CustomerReceive IsNot Nothing Then
-                        If CustomerReceive.TaxCalcTypeNo = 1 Then 'Eksklusif
+                        If CustomerReceive.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then 'Eksklusif
                             If _CustomerTax IsNot Nothing Then
                                 InvoiceStock.IsTax = _CustomerTax.TaxCode
                             Else
                                 InvoiceStock.IsTax = ""
                             End If
-                        ElseIf CustomerReceive.TaxCalcTypeNo = 2 Then
+                        ElseIf CustomerReceive.TaxCalcTypeNo = EnumTaxCalcType.ByItem Then
                             Dim ItemsTaxType = CType(row.Cells(TaxValueColumn.Index).Tag, ZENTAVIO.Tax)
                             If ItemsTaxType IsNot Nothing Then
                                 InvoiceStock.IsTax = ItemsTaxType.TaxCode

@@ -126,7 +126,7 @@ Partial Public Class SalesForm
     ''' Declared as Byte, so it can only hold 0 to 255; a larger value overflows instead of
     ''' widening. It starts at 1 for every new form.
     ''' </summary>
-    Private ShowType As Byte = 1
+    Private ShowType As Byte = EnumShowItemDetailType.TypeDefault
     ''' <summary>
     ''' Starts False for each new form instance.
     ''' </summary>

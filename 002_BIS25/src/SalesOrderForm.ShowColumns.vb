@@ -24,7 +24,7 @@ Partial Public Class SalesOrderForm
     ''' one menu item, so the menu always matches the visible columns.
     ''' </summary>
     Private Sub DatagridviewShowColumn(type As Byte)
-        If type = 1 Then
+        If type = EnumShowItemDetailType.TypeDefault Then
             WeightColumn.Visible = False
             LengthColumn.Visible = False
             WidthColumn.Visible = False
@@ -34,7 +34,7 @@ Partial Public Class SalesOrderForm
             BeratToolStripMenuItem.Checked = False
             DimensiToolStripMenuItem.Checked = False
             BeratDanDimensiToolStripMenuItem.Checked = False
-        ElseIf type = 2 Then
+        ElseIf type = EnumShowItemDetailType.TypeWeight Then
             WeightColumn.Visible = True
             LengthColumn.Visible = False
             WidthColumn.Visible = False
@@ -44,7 +44,7 @@ Partial Public Class SalesOrderForm
             BeratToolStripMenuItem.Checked = True
             DimensiToolStripMenuItem.Checked = False
             BeratDanDimensiToolStripMenuItem.Checked = False
-        ElseIf type = 3 Then
+        ElseIf type = EnumShowItemDetailType.TypeDimension Then
             WeightColumn.Visible = False
             LengthColumn.Visible = True
             WidthColumn.Visible = True
@@ -54,7 +54,7 @@ Partial Public Class SalesOrderForm
             BeratToolStripMenuItem.Checked = False
             DimensiToolStripMenuItem.Checked = True
             BeratDanDimensiToolStripMenuItem.Checked = False
-        ElseIf type = 4 Then
+        ElseIf type = EnumShowItemDetailType.TypeWeightAndDimension Then
             WeightColumn.Visible = True
             LengthColumn.Visible = True
             WidthColumn.Visible = True
@@ -83,7 +83,7 @@ Partial Public Class SalesOrderForm
     End Sub
 
     Private Sub TampilkanDimensiToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        ShowType = 3
+        ShowType = EnumShowItemDetailType.TypeDimension
         DatagridviewShowColumn(ShowType)
     End Sub
 
@@ -108,22 +108,22 @@ Partial Public Class SalesOrderForm
     Private Sub DefaultToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DefaultToolStripMenuItem1.Click
         ' Each menu handler's code must match its branch in DatagridviewShowColumn, or the wrong
         ' item gets checked.
-        ShowType = 1
+        ShowType = EnumShowItemDetailType.TypeDefault
         DatagridviewShowColumn(ShowType)
     End Sub
 
     Private Sub BeratToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BeratToolStripMenuItem.Click
-        ShowType = 2
+        ShowType = EnumShowItemDetailType.TypeWeight
         DatagridviewShowColumn(ShowType)
     End Sub
 
     Private Sub BeratDanDimensiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BeratDanDimensiToolStripMenuItem.Click
-        ShowType = 4
+        ShowType = EnumShowItemDetailType.TypeWeightAndDimension
         DatagridviewShowColumn(ShowType)
     End Sub
 
     Private Sub DimensiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DimensiToolStripMenuItem.Click
-        ShowType = 3
+        ShowType = EnumShowItemDetailType.TypeDimension
         DatagridviewShowColumn(ShowType)
     End Sub
 End Class

@@ -583,7 +583,7 @@ Public Class SalesOrderTabPage
         ContextMenuStrip1.Show(GridControl1, TryCast(e, System.Windows.Forms.MouseEventArgs).Location)
         ' Batal Indent is disabled for indent status 1, 3 and 4 and enabled for every other
         ' status.
-        If AccHis.IndentStatusNo = 3 Or AccHis.IndentStatusNo = 4 Or AccHis.IndentStatusNo = 1 Then
+        If AccHis.IndentStatusNo = EnumIndentStatus.IndentReceived Or AccHis.IndentStatusNo = EnumIndentStatus.CancelIndent Or AccHis.IndentStatusNo = EnumIndentStatus.NoIndent Then
             BatalIndentToolStripMenuItem.Enabled = False
         Else
             BatalIndentToolStripMenuItem.Enabled = True

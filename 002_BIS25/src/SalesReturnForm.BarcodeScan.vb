@@ -344,7 +344,7 @@ Partial Public Class SalesReturnForm
     End Sub
 
     Private Sub DatagridviewShowColumn(type As Byte)
-        If type = 1 Then 'default
+        If type = EnumShowItemDetailType.TypeDefault Then 'default
 
             WeightColumn.Visible = False
             LengthColumn.Visible = False
@@ -355,7 +355,7 @@ Partial Public Class SalesReturnForm
             TampilkanDimensiToolStripMenuItem.Checked = False
             TampilkanBeratDanDimensiToolStripMenuItem.Checked = False
 
-        ElseIf type = 2 Then 'tampilkan berat
+        ElseIf type = EnumShowItemDetailType.TypeWeight Then 'tampilkan berat
             WeightColumn.Visible = True
             LengthColumn.Visible = False
             WidthColumn.Visible = False
@@ -364,7 +364,7 @@ Partial Public Class SalesReturnForm
             TampilkanBeratToolStripMenuItem.Checked = True
             TampilkanDimensiToolStripMenuItem.Checked = False
             TampilkanBeratDanDimensiToolStripMenuItem.Checked = False
-        ElseIf type = 3 Then 'tampilkan dimensi
+        ElseIf type = EnumShowItemDetailType.TypeDimension Then 'tampilkan dimensi
             WeightColumn.Visible = False
             LengthColumn.Visible = True
             WidthColumn.Visible = True
@@ -373,7 +373,7 @@ Partial Public Class SalesReturnForm
             TampilkanBeratToolStripMenuItem.Checked = False
             TampilkanDimensiToolStripMenuItem.Checked = True
             TampilkanBeratDanDimensiToolStripMenuItem.Checked = False
-        ElseIf type = 4 Then 'tampilkan berat dan dimensi
+        ElseIf type = EnumShowItemDetailType.TypeWeightAndDimension Then 'tampilkan berat dan dimensi
             WeightColumn.Visible = True
             LengthColumn.Visible = True
             WidthColumn.Visible = True
@@ -390,25 +390,25 @@ Partial Public Class SalesReturnForm
 
     Private Sub DefaultToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DefaultToolStripMenuItem.Click
 
-        ShowType = 1
+        ShowType = EnumShowItemDetailType.TypeDefault
 
         DatagridviewShowColumn(ShowType)
     End Sub
 
     Private Sub TampilkanBeratToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TampilkanBeratToolStripMenuItem.Click
-        ShowType = 2
+        ShowType = EnumShowItemDetailType.TypeWeight
 
         DatagridviewShowColumn(ShowType)
     End Sub
 
     Private Sub TampilkanDimensiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TampilkanDimensiToolStripMenuItem.Click
-        ShowType = 3
+        ShowType = EnumShowItemDetailType.TypeDimension
 
         DatagridviewShowColumn(ShowType)
     End Sub
 
     Private Sub TampilkanBeratDanDimensiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TampilkanBeratDanDimensiToolStripMenuItem.Click
-        ShowType = 4
+        ShowType = EnumShowItemDetailType.TypeWeightAndDimension
 
         DatagridviewShowColumn(ShowType)
     End Sub

@@ -105,7 +105,7 @@ Partial Public Class SalesReturnForm
     ''' As a Byte, this can only hold values from 0 to 255. Assigning anything outside that range
     ''' throws an OverflowException.
     ''' </summary>
-    Private ShowType As Byte = 1
+    Private ShowType As Byte = EnumShowItemDetailType.TypeDefault
 
     ''' <summary>
     ''' Every control field is Nothing until InitializeComponent runs, so no control may be accessed

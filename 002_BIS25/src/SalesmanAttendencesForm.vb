@@ -637,7 +637,7 @@ Public Class SalesmanAttendencesForm
         ' Logins with UserSourceNo 3 and a UserRefNo are fixed to that salesman, and the customer
         ' list is bound with UserRefNo. If UserRefNo is Nothing, the customer list is not bound
         ' here at all.
-        If SQL.LoginUser.UserSourceNo = 3 Then
+        If SQL.LoginUser.UserSourceNo = EnumUserSourceNo.Salesman Then
             If SQL.LoginUser.UserRefNo IsNot Nothing Then
                 SalesmanMultiColumnComboBox.SelectedValue = SQL.LoginUser.UserRefNo
                 SalesmanMultiColumnComboBox.Enabled = False

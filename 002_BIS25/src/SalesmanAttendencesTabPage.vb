@@ -43,7 +43,7 @@ Public Class SalesmanAttendencesTabPage
 
         ' With UserSourceNo 3 and a UserRefNo present, rows are limited to that SalesmanNo. If
         ' UserRefNo is Nothing, no salesman restriction is applied.
-        If GlobalModule.SQL.LoginUser.UserSourceNo = 3 Then
+        If GlobalModule.SQL.LoginUser.UserSourceNo = EnumUserSourceNo.Salesman Then
             If GlobalModule.SQL.LoginUser.UserRefNo IsNot Nothing Then
                 ' Single quotes are doubled so the value stays inside one SQL string literal.
                 New_Filter = " Where " & DbTable.SalesmanAttendences & "." & DbColumns.SalesmanNo & "='" & GlobalModule.SQL.LoginUser.UserRefNo.Replace("'", "''") & "'"

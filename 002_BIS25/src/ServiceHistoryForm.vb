@@ -234,7 +234,7 @@ Public Class ServiceHistoryForm
 
             Dim RServiceStatus As ServiceStatus = ServiceStatusComboBox.SelectedItem
             ' Only status 4 requires the replacement product and both warehouses.
-            If RServiceStatus.ServiceStatusNo = 4 Then       'Ganti Produk
+            If RServiceStatus.ServiceStatusNo = Query.ServiceStatus.Diganti Then       'Ganti Produk
                 If ProductMultiColumnComboBox.SelectedValue Is Nothing Then
                     ShowProductNameWarning()
                     ProductMultiColumnComboBox.Focus()
@@ -495,7 +495,7 @@ Public Class ServiceHistoryForm
         ' When the selection becomes Nothing, the group keeps its current enabled state.
         If Not ServiceStatusComboBox.SelectedValue Is Nothing Then
             Dim Statuscombo As ServiceStatus = ServiceStatusComboBox.SelectedItem
-            If Statuscombo.ServiceStatusNo <> 4 Then
+            If Statuscombo.ServiceStatusNo <> Query.ServiceStatus.Diganti Then
                 GroupBox1.Enabled = False
 
             Else

@@ -79,7 +79,7 @@ Partial Public Class ServiceWorkOrderForm
                 End If
                 ' The default sales discount is filled only for discount type 1. Otherwise the
                 ' discount cell keeps its value.
-                If SelectedProduct.DiscountTypeNo = 1 Then
+                If SelectedProduct.DiscountTypeNo = EnumDiscountType.Percent Then
                     .Cells(ItemVDataGridView.Columns(DiscountColumn.Index).Name).Value = SelectedProduct.DefaultSalesDiscount
                 End If
 

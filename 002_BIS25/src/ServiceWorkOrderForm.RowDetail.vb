@@ -224,7 +224,7 @@ Partial Public Class ServiceWorkOrderForm
 
             ' The default discount is written only when DiscountTypeNo is 1. Otherwise the
             ' discount cell keeps whatever it held before.
-            If Product.DiscountTypeNo = 1 Then
+            If Product.DiscountTypeNo = EnumDiscountType.Percent Then
                 CurrentRow.Cells(Me.SWODetailDiscountColumn.Index).Value = Product.DefaultSalesDiscount
             End If
             Dim Price As Decimal = 0

@@ -80,7 +80,7 @@ Partial Public Class ServiceWorkOrderTabPage
                 RowTemp.Cells(QtyColumn.Index).Value = 1
             End If
 
-            If iprod.DiscountTypeNo = 1 Then
+            If iprod.DiscountTypeNo = EnumDiscountType.Percent Then
                 RowTemp.Cells(DiscountColumn.Index).Value = iprod.DefaultSalesDiscount
             End If
             If iprod.EstimatedDay IsNot Nothing Then

@@ -428,7 +428,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
                 ' The product's default sales discount is filled in only when DiscountTypeNo is 1.
                 ' Otherwise the discount cell keeps its old value.
-                If product.DiscountTypeNo = 1 Then
+                If product.DiscountTypeNo = EnumDiscountType.Percent Then
                     .Cells(SWODetailDiscountColumn.Index).Value = product.DefaultSalesDiscount
                 End If
 

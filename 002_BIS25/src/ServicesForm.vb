@@ -261,7 +261,7 @@ Public Class ServicesForm
             If _State = StatusForm.Add Then
                 temp.CreatedBy = SQL.LoginUser.UserName
                 temp.CreatedOn = Now
-                temp.ServiceStatusNo = 1
+                temp.ServiceStatusNo = Query.ServiceStatus.Diterima
             End If
             temp.UpdateBy = SQL.LoginUser.UserName
             temp.UpdateOn = Now

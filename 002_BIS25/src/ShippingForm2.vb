@@ -124,7 +124,7 @@ Public Class ShippingForm2
     Private Sub AddPriviewFileName()
         Dim Templates = SQL.AllInvoiceTemplate
         If Not Templates Is Nothing AndAlso Templates.Count > 0 Then
-            Dim ShippingInv = (From p In Templates Where p.InvoiceTemplateTypeNo = 13 Select p).ToList
+            Dim ShippingInv = (From p In Templates Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Shipping Select p).ToList
             If Not ShippingInv Is Nothing AndAlso ShippingInv.Count > 0 Then
                 DefaultShippingInvoice = (From p In ShippingInv Where p.IsDefault Select p).FirstOrDefault
                 ' With no template marked default, the first one of type 13 is used.

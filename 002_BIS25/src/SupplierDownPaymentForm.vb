@@ -586,7 +586,7 @@ Public Class SupplierDownPaymentForm
         If allforms IsNot Nothing AndAlso allforms.Count > 0 Then
             ' Only templates of type 21 are offered. The default is the one flagged IsDefault, or
             ' else the first.
-            Dim popmenu As List(Of InvoiceTemplate) = allforms.Where(Function(p) p.InvoiceTemplateTypeNo = 21).Select(Function(p) p).ToList
+            Dim popmenu As List(Of InvoiceTemplate) = allforms.Where(Function(p) p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.SupplierDP).Select(Function(p) p).ToList
             If popmenu IsNot Nothing AndAlso popmenu.Count > 0 Then
                 DefaultSupplierDPInvoice = popmenu.Where(Function(p) p.IsDefault).Select(Function(p) p).FirstOrDefault
                 If DefaultSupplierDPInvoice Is Nothing Then DefaultSupplierDPInvoice = popmenu.Item(0)

@@ -68,10 +68,9 @@ Partial Public Class SupplierForm
     Dim ImagePath As String = ""
 
     ''' <summary>
-    ''' The source is set from a bare number converted to EnumSource rather than from a named
-    ''' member. Renumbering that enumeration would silently change the value this form starts with.
+    ''' The source this form starts with: the supplier records.
     ''' </summary>
-    Dim _TabSource As EnumSource = 36
+    Dim _TabSource As EnumSource = EnumSource.Supplier
     Private _EditedUserLog As ZENTAVIO.UserLog
     ''' <summary>
     ''' This image and ActualImage are not held in the components container, so the Dispose override

@@ -192,7 +192,7 @@ Public Class TicketResponForm
         If _State = StatusForm.Reply Then
             ' TicketDestinationNo uses the same codes as TicketFromNo: 1 users, 2 departments, 3
             ' both.
-            If _Ticket.TicketDestinationNo = 2 Then
+            If _Ticket.TicketDestinationNo = EnumTicketDestinationNo.Department Then
                 DepartmentRadioButton.Checked = True
                 Dim departments = SQL.SelectTable(Of TicketDepartment)()
                 Dim departmentto = SQL.SelectTable(Of TicketDepartmentTo)(DbColumns.TicketNo, _Ticket.TicketNo, "")
@@ -207,7 +207,7 @@ Public Class TicketResponForm
                         GridView2.SelectRow(i)
                     End If
                 Next
-            ElseIf _Ticket.TicketDestinationNo = 1 Then
+            ElseIf _Ticket.TicketDestinationNo = EnumTicketDestinationNo.User Then
                 UserRadioButton.Checked = True
                 Dim users = SQL.SelectTable(Of User)()
                 Dim userto = SQL.SelectTable(Of TicketTo)(DbColumns.TicketNo, _Ticket.TicketNo, "")
@@ -220,7 +220,7 @@ Public Class TicketResponForm
                         GridView1.SelectRow(i)
                     End If
                 Next
-            ElseIf _Ticket.TicketDestinationNo = 3 Then
+            ElseIf _Ticket.TicketDestinationNo = EnumTicketDestinationNo.Both Then
                 BothRadioButton.Checked = True
                 Dim users = SQL.SelectTable(Of User)()
                 Dim userto = SQL.SelectTable(Of TicketTo)(DbColumns.TicketNo, _Ticket.TicketNo, "")

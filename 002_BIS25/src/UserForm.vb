@@ -78,15 +78,15 @@ Public Class UserForm
             InitialMultiTypeTextBox.Text = _EditedObject.InitialCode
             If _EditedObject.UserSourceNo IsNot Nothing Then
                 SourceMultiColumnComboBox.SelectedValue = _EditedObject.UserSourceNo
-                If CByte(_EditedObject.UserSourceNo) = 1 Then
+                If CByte(_EditedObject.UserSourceNo) = EnumUserSourceNo.Pelanggan Then
                     BindCustomerToComboBox(SourceDataMultiColumnComboBox, "")
-                ElseIf CByte(_EditedObject.UserSourceNo) = 3 Then
+                ElseIf CByte(_EditedObject.UserSourceNo) = EnumUserSourceNo.Salesman Then
                     BindSalesmanToComboBox(SourceDataMultiColumnComboBox, Nothing)
-                ElseIf CByte(_EditedObject.UserSourceNo) = 4 Then
+                ElseIf CByte(_EditedObject.UserSourceNo) = EnumUserSourceNo.Kolektor Then
                     BindCollectorToComboBox(SourceDataMultiColumnComboBox)
-                ElseIf CByte(_EditedObject.UserSourceNo) = 2 Then
+                ElseIf CByte(_EditedObject.UserSourceNo) = EnumUserSourceNo.Supplier Then
                     BindSupplierToComboBox(SourceDataMultiColumnComboBox, "")
-                ElseIf CByte(_EditedObject.UserSourceNo) = 5 Then
+                ElseIf CByte(_EditedObject.UserSourceNo) = EnumUserSourceNo.Teknisi Then
                     BindTechnicianToComboBox(SourceDataMultiColumnComboBox)
                 End If
             End If
@@ -129,15 +129,15 @@ Public Class UserForm
         InitialMultiTypeTextBox.Text = obj.InitialCode
         If obj.UserSourceNo IsNot Nothing Then
             SourceMultiColumnComboBox.SelectedValue = obj.UserSourceNo
-            If CByte(obj.UserSourceNo) = 1 Then
+            If CByte(obj.UserSourceNo) = EnumUserSourceNo.Pelanggan Then
                 BindCustomerToComboBox(SourceDataMultiColumnComboBox, "")
-            ElseIf CByte(obj.UserSourceNo) = 3 Then
+            ElseIf CByte(obj.UserSourceNo) = EnumUserSourceNo.Salesman Then
                 BindSalesmanToComboBox(SourceDataMultiColumnComboBox, Nothing)
-            ElseIf CByte(obj.UserSourceNo) = 4 Then
+            ElseIf CByte(obj.UserSourceNo) = EnumUserSourceNo.Kolektor Then
                 BindCollectorToComboBox(SourceDataMultiColumnComboBox)
-            ElseIf CByte(obj.UserSourceNo) = 2 Then
+            ElseIf CByte(obj.UserSourceNo) = EnumUserSourceNo.Supplier Then
                 BindSupplierToComboBox(SourceDataMultiColumnComboBox, "")
-            ElseIf CByte(obj.UserSourceNo) = 5 Then
+            ElseIf CByte(obj.UserSourceNo) = EnumUserSourceNo.Teknisi Then
                 BindTechnicianToComboBox(SourceDataMultiColumnComboBox)
             End If
         End If
@@ -342,7 +342,7 @@ Public Class UserForm
             Eu.WarehouseNo = Nothing
         End If
 
-        If Eu.LoginTypeNo <> 1 Then
+        If Eu.LoginTypeNo <> EnumLoginTypeNo.Password Then
             If _LoginFinger Is Nothing Then
                 ShowNoFingerPrint()
                 Exit Sub

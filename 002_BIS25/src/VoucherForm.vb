@@ -770,7 +770,7 @@ Public Class VoucherForm
             If Not VoucherKindMultiColumnComboBox.SelectedValue Is Nothing Then
                 VoucherObj.VoucherKindNo = VoucherKindMultiColumnComboBox.SelectedValue
             Else
-                VoucherObj.VoucherKindNo = 1
+                VoucherObj.VoucherKindNo = EnumVoucherKind.Nilai
             End If
 
 
