@@ -185,8 +185,8 @@ Partial Public Class ServiceWorkOrderTabPage
         SubtotalColumn.DefaultCellStyle.Format = DecimalFormat
 
         ' These menu items are enabled only when the user may insert on the given module items.
-        GenerateFakturToolStripMenuItem.Enabled = SQL.CanInsert(33, Query.ObjectTypes.ModuleItem)
-        BuatPerubahanSNToolStripMenuItem.Enabled = SQL.CanInsert(110, Query.ObjectTypes.ModuleItem)
+        GenerateFakturToolStripMenuItem.Enabled = SQL.CanInsert(ModuleItemTypes.FakturJual, Query.ObjectTypes.ModuleItem)
+        BuatPerubahanSNToolStripMenuItem.Enabled = SQL.CanInsert(ModuleItemTypes.ChangeSN, Query.ObjectTypes.ModuleItem)
 
         GrandtotalValueLabel.Text = "0"
         DetailTotalValueLabel.Text = "0"
@@ -327,7 +327,7 @@ Partial Public Class ServiceWorkOrderTabPage
         If XtraTabControl2.SelectedTabPage IsNot Nothing Then
             ' Status 1 hides the right-hand detail panel. Every other status shows it.
             Select Case XtraTabControl2.SelectedTabPage.Name
-                Case CByte(1).ToString
+                Case CByte(EnumServiceWorkOrderStatus.baru).ToString
                     SplitContainer1.Panel2.Visible = False
                 Case Else
                     SplitContainer1.Panel2.Visible = True
@@ -336,7 +336,7 @@ Partial Public Class ServiceWorkOrderTabPage
             ' Only statuses 2 and 4 make the detail grids editable and enable saving. The Else
             ' branch here sets read-only for status 4 as well, and the next block switches it
             ' back, so the status 4 block must stay after this one.
-            If XtraTabControl2.SelectedTabPage.Name = CByte(2).ToString Then
+            If XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.Process).ToString Then
                 VDataGridView3.ReadOnly = False
                 ItemVDataGridView.ReadOnly = False
                 SaveButton.Enabled = True
@@ -347,7 +347,7 @@ Partial Public Class ServiceWorkOrderTabPage
             End If
 
             ' Status 4 also shows the availability box and the split button.
-            If XtraTabControl2.SelectedTabPage.Name = CByte(4).ToString Then
+            If XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.OnProgress).ToString Then
                 VDataGridView3.ReadOnly = False
                 ItemVDataGridView.ReadOnly = False
                 AvailabilityinfoTextBox.Visible = True
@@ -360,12 +360,12 @@ Partial Public Class ServiceWorkOrderTabPage
 
             ' Status 3 shows the availability box again after the block above hid it, so this
             ' check must come after that block.
-            If XtraTabControl2.SelectedTabPage.Name = CByte(3).ToString Then
+            If XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.WaitingCUstomerInformation).ToString Then
                 AvailabilityinfoTextBox.Visible = True
             End If
 
             ' Calls can be inserted only on the status 8 tab.
-            If XtraTabControl2.SelectedTabPage.Name = CByte(8).ToString Then
+            If XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.Calling).ToString Then
                 InsertCallButton.Enabled = True
             Else
                 InsertCallButton.Enabled = False
@@ -373,11 +373,11 @@ Partial Public Class ServiceWorkOrderTabPage
 
             ' Prices, discounts, subtotals and totals are shown only for statuses 2, 3, 6, 7 and
             ' 8. They are hidden on every other tab.
-            If XtraTabControl2.SelectedTabPage.Name = CByte(3).ToString _
-                Or XtraTabControl2.SelectedTabPage.Name = CByte(7).ToString _
-                Or XtraTabControl2.SelectedTabPage.Name = CByte(8).ToString _
-                Or XtraTabControl2.SelectedTabPage.Name = CByte(6).ToString _
-                Or XtraTabControl2.SelectedTabPage.Name = CByte(2).ToString _
+            If XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.WaitingCUstomerInformation).ToString _
+                Or XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.Cancel).ToString _
+                Or XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.Calling).ToString _
+                Or XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.Finish).ToString _
+                Or XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.Process).ToString _
                 Then
 
                 VDataGridView3.Columns(SOWProductDetailPrice.Index).Visible = True

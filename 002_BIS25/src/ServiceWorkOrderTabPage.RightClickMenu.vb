@@ -41,9 +41,9 @@ Partial Public Class ServiceWorkOrderTabPage
             If AccHis IsNot Nothing Then
 
                 KomentarToolStripMenuItem.Visible = True
-                ' CStr(CByte(1)) gives "1", so tab pages are named by status number as plain
-                ' digits and compared as strings.
-                If selectedTabName = CStr(CByte(1)) Then
+                ' CStr(CByte(status)) gives the status number as plain digits, as the tab pages are named,
+                ' so names are compared as strings.
+                If selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.baru)) Then
                     ProsesToolStripMenuItem.Visible = True
                     RejectToolStripMenuItem.Visible = True
                     WaitingCustomerConfirmationToolStripMenuItem.Visible = False
@@ -61,7 +61,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     ' as set above.
                     KomentarToolStripMenuItem.Visible = False
 
-                ElseIf selectedTabName = CStr(CByte(2)) Then
+                ElseIf selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.Process)) Then
                     ProsesToolStripMenuItem.Visible = False
                     RejectToolStripMenuItem.Visible = True
                     WaitingCustomerConfirmationToolStripMenuItem.Visible = True
@@ -77,7 +77,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     BuatPerubahanSNToolStripMenuItem.Visible = False
                     MutasiBarangToolStripMenuItem.Visible = False
 
-                ElseIf selectedTabName = CStr(CByte(3)) Then
+                ElseIf selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.WaitingCUstomerInformation)) Then
                     ProsesToolStripMenuItem.Visible = True
                     RejectToolStripMenuItem.Visible = False
                     WaitingCustomerConfirmationToolStripMenuItem.Visible = False
@@ -92,7 +92,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     PreparingToolStripMenuItem.Visible = True
                     MutasiBarangToolStripMenuItem.Visible = False
 
-                ElseIf selectedTabName = CStr(CByte(4)) Then
+                ElseIf selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.OnProgress)) Then
                     ProsesToolStripMenuItem.Visible = True
                     RejectToolStripMenuItem.Visible = False
                     WaitingCustomerConfirmationToolStripMenuItem.Visible = True
@@ -107,7 +107,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     PreparingToolStripMenuItem.Visible = False
                     MutasiBarangToolStripMenuItem.Visible = False
 
-                ElseIf selectedTabName = CStr(CByte(7)) Then
+                ElseIf selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.Cancel)) Then
                     ProsesToolStripMenuItem.Visible = False
                     RejectToolStripMenuItem.Visible = False
                     WaitingCustomerConfirmationToolStripMenuItem.Visible = False
@@ -122,7 +122,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     PreparingToolStripMenuItem.Visible = False
                     MutasiBarangToolStripMenuItem.Visible = False
 
-                ElseIf selectedTabName = CStr(CByte(6)) Then
+                ElseIf selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.Finish)) Then
                     ProsesToolStripMenuItem.Visible = False
                     RejectToolStripMenuItem.Visible = False
                     WaitingCustomerConfirmationToolStripMenuItem.Visible = False
@@ -137,7 +137,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     PreparingToolStripMenuItem.Visible = False
                     MutasiBarangToolStripMenuItem.Visible = False
 
-                ElseIf selectedTabName = CStr(CByte(8)) Then
+                ElseIf selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.Calling)) Then
                     ProsesToolStripMenuItem.Visible = False
                     RejectToolStripMenuItem.Visible = False
                     WaitingCustomerConfirmationToolStripMenuItem.Visible = False
@@ -152,7 +152,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     PreparingToolStripMenuItem.Visible = False
                     MutasiBarangToolStripMenuItem.Visible = False
 
-                ElseIf selectedTabName = CStr(CByte(9)) Then
+                ElseIf selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.Called)) Then
                     ProsesToolStripMenuItem.Visible = False
                     RejectToolStripMenuItem.Visible = False
                     WaitingCustomerConfirmationToolStripMenuItem.Visible = False
@@ -167,7 +167,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     PreparingToolStripMenuItem.Visible = False
                     MutasiBarangToolStripMenuItem.Visible = False
 
-                ElseIf selectedTabName = CStr(CByte(10)) Then
+                ElseIf selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.Wasted)) Then
                     ProsesToolStripMenuItem.Visible = False
                     RejectToolStripMenuItem.Visible = False
                     WaitingCustomerConfirmationToolStripMenuItem.Visible = False
@@ -182,7 +182,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     PreparingToolStripMenuItem.Visible = False
                     MutasiBarangToolStripMenuItem.Visible = False
 
-                ElseIf selectedTabName = CStr(CByte(5)) Then
+                ElseIf selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.Reject)) Then
                     ProsesToolStripMenuItem.Visible = False
                     RejectToolStripMenuItem.Visible = False
                     WaitingCustomerConfirmationToolStripMenuItem.Visible = False
@@ -197,7 +197,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     PreparingToolStripMenuItem.Visible = False
                     MutasiBarangToolStripMenuItem.Visible = False
 
-                ElseIf selectedTabName = CStr(CByte(12)) Then
+                ElseIf selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.Indent)) Then
                     ProsesToolStripMenuItem.Visible = False
                     RejectToolStripMenuItem.Visible = False
                     WaitingCustomerConfirmationToolStripMenuItem.Visible = False
@@ -212,7 +212,7 @@ Partial Public Class ServiceWorkOrderTabPage
                     PreparingToolStripMenuItem.Visible = True
                     MutasiBarangToolStripMenuItem.Visible = False
 
-                ElseIf selectedTabName = CStr(CByte(11)) Then
+                ElseIf selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.Preparing)) Then
                     ProsesToolStripMenuItem.Visible = False
                     RejectToolStripMenuItem.Visible = False
                     WaitingCustomerConfirmationToolStripMenuItem.Visible = False
@@ -231,7 +231,7 @@ Partial Public Class ServiceWorkOrderTabPage
 
                 ' For tabs "7" and "6" this overrides the branch above. The SN change shows only
                 ' when serial numbers are loaded, so the True set earlier is provisional.
-                If selectedTabName = CStr(CByte(7)) Or selectedTabName = CStr(CByte(6)) Then
+                If selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.Cancel)) Or selectedTabName = CStr(CByte(EnumServiceWorkOrderStatus.Finish)) Then
                     If AllRowSN IsNot Nothing AndAlso AllRowSN.Count > 0 Then
                         BuatPerubahanSNToolStripMenuItem.Visible = True
                     Else
