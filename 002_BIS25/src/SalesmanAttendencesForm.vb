@@ -682,7 +682,7 @@ Public Class SalesmanAttendencesForm
             ' Only response state 3 enables the reject fields. Other states disable them but keep
             ' their text, and Save writes both reject fields whether or not they are enabled. With
             ' no selection, the enabled state is left as it is.
-            If CType(ResponNoMultiColumnComboBox.SelectedValue, Byte) = 3 Then
+            If CType(ResponNoMultiColumnComboBox.SelectedValue, Byte) = EnumResponState.Reject Then
                 RejectReasonNoMultiColumnComboBox.Enabled = True
                 RejectRemarksMultiTypeTextBox.Enabled = True
             Else
