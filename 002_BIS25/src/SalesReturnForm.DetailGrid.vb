@@ -34,7 +34,7 @@ Partial Public Class SalesReturnForm
 
             ' Types 1, 3 and 6 take a warehouse. Any other type has the warehouse locked and the
             ' quantity forced to 1.
-            If CType(product.ProductTypeNo = EnumProductType.Inventory Or product.ProductTypeNo = EnumProductType.Group Or product.ProductTypeNo = EnumProductType.Service, Boolean) Then
+            If product.ProductTypeNo = EnumProductType.Inventory Or product.ProductTypeNo = EnumProductType.Group Or product.ProductTypeNo = EnumProductType.Service Then
                 ' Control type 1 locks the quantity cell.
                 If product.ProductControlTypeNo = EnumProductControlType.NoControl Then
                     row.Cells(QtyColumn.Index).ReadOnly = True
@@ -42,7 +42,7 @@ Partial Public Class SalesReturnForm
                     row.Cells(QtyColumn.Index).ReadOnly = False
                 End If
                 row.Cells(WarehouseColumn.Index).ReadOnly = False
-                If CType(product.ProductTypeNo = EnumProductType.Group, Boolean) Then
+                If product.ProductTypeNo = EnumProductType.Group Then
                     row.Cells(ProductIDColumn.Index).ReadOnly = True
                 End If
             Else
@@ -51,7 +51,7 @@ Partial Public Class SalesReturnForm
                 row.Cells(QtyColumn.Index).Value = 1
             End If
             ' Type 6 always locks the product ID, whichever branch ran above.
-            If CType(product.ProductTypeNo = EnumProductType.Group, Boolean) Then
+            If product.ProductTypeNo = EnumProductType.Group Then
                 row.Cells(ProductIDColumn.Index).ReadOnly = True
             End If
             row.Cells(ProductNoColumn.Index).Value = product.ProductNo
@@ -117,7 +117,7 @@ Partial Public Class SalesReturnForm
                 cellunit.DisplayMember = DbColumns.UnitName
                 cellunit.DataSource = units2
             End If
-            If CType(product.ProductTypeNo = EnumProductType.Group, Boolean) Then
+            If product.ProductTypeNo = EnumProductType.Group Then
                 If AddDetail = True Then
                     Dim details As List(Of ProductDetail) = Nothing
                     If productdet IsNot Nothing Then

@@ -363,7 +363,7 @@ Public Class SalesmanForm
             If ParentMultiColumnComboBox.SelectedValue IsNot Nothing Then
                 obj.SalesmanParentNo = CType(ParentMultiColumnComboBox.SelectedValue, String)
             Else
-                obj.SalesmanParentNo = CType(Nothing, String)
+                obj.SalesmanParentNo = Nothing
             End If
 
 

@@ -180,7 +180,7 @@ Public Class SetColumnForm
     End Sub
 
     Private Sub SelectAllCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles SelectAllCheckBox.CheckedChanged
-        Dim d = CType(CType(DataGridView1.DataSource, List(Of ColumnVisibilityInherit)), List(Of ColumnVisibilityInherit))
+        Dim d = CType(DataGridView1.DataSource, List(Of ColumnVisibilityInherit))
         ' Only rows whose state differs from the new checkbox value are changed.
         Dim source As List(Of ColumnVisibilityInherit) = (From p In d Where p.IsChecked = Not SelectAllCheckBox.Checked Select p).ToList
         For Each row In source

@@ -51,7 +51,7 @@ Partial Public Class SyncForm
     End Sub
     Private Sub SyncForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SetButtonBackColor()
-        GlobalModule.SetFormIcon(CType(Me, Form))
+        GlobalModule.SetFormIcon(Me)
 
         RefreshData()
 
