@@ -50,7 +50,7 @@ Partial Public Class SalesForm
                 Dim oProd As Product = .Cells(ProductIDColumn.Index).Tag
                 ' Method 2 multiplies by weight. A blank weight makes the subtotal 0 rather than
                 ' falling back to qty × price.
-                If oProd.SalesCalculationMethodNo = 2 Then
+                If oProd.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceWeight Then
                     If Not (.Cells(WeightColumn.Index).Value Is Nothing OrElse _
                             (Not IsNothing(.Cells(WeightColumn.Index).Value) AndAlso .Cells(WeightColumn.Index).Value.ToString = "")) Then
 
@@ -58,7 +58,7 @@ Partial Public Class SalesForm
                     Else
                         tSubTotal = 0
                     End If
-                ElseIf oProd.SalesCalculationMethodNo = 3 Then ' Subtotal = Area * Qty * Price
+                ElseIf oProd.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimension Then ' Subtotal = Area * Qty * Price
                     ' Method 3 multiplies by length, width and the height cell, which is held in
                     ' Area. Any blank dimension stays 0, so the subtotal becomes 0. For example, 2
                     ' × 50 × 3 × 2 × 1 gives 600.
@@ -83,7 +83,7 @@ Partial Public Class SalesForm
 
                     tSubTotal = tSubTotal * tmpLength * tmpWidth * Area
 
-                ElseIf oProd.SalesCalculationMethodNo = 4 Then
+                ElseIf oProd.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimensionWeight Then
                     ' Method 4 multiplies by weight and all three dimensions. A blank weight or a
                     ' blank dimension gives a subtotal of 0.
                     Dim tmpWeight As Decimal = 0

@@ -261,13 +261,13 @@ Partial Public Class SalesOrderForm
             Dim p As Product = row.Cells(ProductIDColumn.Index).Tag
             ' Method 2 multiplies by weight. An empty weight makes the subtotal 0, e.g. 180 at
             ' weight 1.5 gives 270.
-            If p.SalesCalculationMethodNo = 2 Then
+            If p.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceWeight Then
                 If row.Cells(WeightColumn.Index).Value IsNot Nothing AndAlso row.Cells(WeightColumn.Index).Value.ToString <> "" Then
                     subt = subt * row.Cells(WeightColumn.Index).Value
                 Else
                     subt = 0
                 End If
-            ElseIf p.SalesCalculationMethodNo = 3 Then
+            ElseIf p.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimension Then
                 Dim l As Decimal = 0
                 Dim w As Decimal = 0
                 Dim h As Decimal = 0
@@ -281,7 +281,7 @@ Partial Public Class SalesOrderForm
                     h = row.Cells(HeightColumn.Index).Value
                 End If
                 subt = subt * l * w * h
-            ElseIf p.SalesCalculationMethodNo = 4 Then
+            ElseIf p.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimensionWeight Then
                 Dim l As Decimal = 0
                 Dim w As Decimal = 0
                 Dim h As Decimal = 0

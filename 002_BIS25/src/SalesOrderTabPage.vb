@@ -24,9 +24,9 @@ Public Class SalesOrderTabPage
             Dim whereString As String = ""
 
             'critia to retrieve customer that not allowed for user
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 whereString = " where " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 whereString = " where " & SQL.CustomerTypeIn
             End If
 

@@ -29,9 +29,9 @@ Public Class SalesQuotationTabPage
             ' Only FilterCustomerMethodNo 2 or 3 restricts customers. Any other value leaves the
             ' list unrestricted by customer.
             Dim filter As String = ""
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 filter = " where " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 filter = " where " & SQL.CustomerTypeIn
             End If
 

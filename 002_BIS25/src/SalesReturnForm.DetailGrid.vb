@@ -340,7 +340,7 @@ Partial Public Class SalesReturnForm
             With CType(row.Cells(ProductIDColumn.Index).Tag, Product)
                 ' Method 2 multiplies by weight, so 270 at weight 2 gives 540. A blank weight
                 ' makes the subtotal 0 rather than leaving it unscaled.
-                If .SalesCalculationMethodNo = 2 Then
+                If .SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceWeight Then
                     If row.Cells(WeightColumn.Index).Value IsNot Nothing AndAlso _
                                                     row.Cells(WeightColumn.Index).Value.ToString <> "" Then
                         subtotal *= CDec(row.Cells(WeightColumn.Index).Value)
@@ -349,7 +349,7 @@ Partial Public Class SalesReturnForm
                     End If
                 ' Method 3 multiplies by length, width and height. Any blank dimension stays 0 and
                 ' zeroes the subtotal.
-                ElseIf .SalesCalculationMethodNo = 3 Then
+                ElseIf .SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimension Then
                     Dim L, W, H As Decimal
                     L = 0 : W = 0 : H = 0
                     If row.Cells(LengthColumn.Index).Value IsNot Nothing AndAlso _
@@ -368,7 +368,7 @@ Partial Public Class SalesReturnForm
 
                 ' Method 4 applies both the weight and the dimension factors. A blank weight or
                 ' any blank dimension gives 0.
-                ElseIf .SalesCalculationMethodNo = 4 Then
+                ElseIf .SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimensionWeight Then
                     Dim L, W, H As Decimal
                     L = 0 : W = 0 : H = 0
                     If row.Cells(LengthColumn.Index).Value IsNot Nothing AndAlso _

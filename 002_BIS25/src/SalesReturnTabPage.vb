@@ -41,10 +41,10 @@ Public Class SalesReturnTabPage
             ' Only methods 2 and 3 start a where clause. Any other method leaves criteria empty,
             ' so no customer restriction is applied. PutAndOrWhere is used below because criteria
             ' may or may not already hold a where.
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 'Filter Customer Gudang Peserta
                 criteria = " where " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 'Filter Customer type
                 criteria = " where " & SQL.CustomerTypeIn
             End If

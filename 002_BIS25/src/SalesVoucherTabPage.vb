@@ -37,9 +37,9 @@ Public Class SalesVoucherTabPage
 
         ' Method 2 limits rows to the user's customer list and method 3 to the user's customer
         ' types. Any other value leaves the list unrestricted by customer.
-        If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+        If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
             WhereKondisi = " where " & SQL.CustomerIn
-        ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+        ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
             WhereKondisi = " where " & SQL.CustomerTypeIn
         End If
 

@@ -25,9 +25,9 @@ Partial Public Class ServiceHistoryTabPage
             ' The login role limits which customers are listed. Method 2 filters by a customer
             ' list and method 3 by customer type. Any other method number leaves Filter empty, so
             ' the date clause may have to start the WHERE itself.
-            If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Filter = " where " + GlobalModule.SQL.CustomerIn
-            ElseIf GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf GlobalModule.SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Filter = " where " + GlobalModule.SQL.CustomerTypeIn
             End If
 

@@ -26,9 +26,9 @@ Public Class ServiceTabPage
 
             ' Method 2 limits rows by customer and method 3 by customer type. Any other value adds
             ' no customer restriction, and PutAndOrWhere then receives an empty string.
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 where = " where " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 where = " where " & SQL.CustomerTypeIn
             End If
 

@@ -358,13 +358,13 @@ Partial Public Class ServiceWorkOrderForm
         SubtotalValue = Quantity * (Price - DiscountValue)
         If CurrentRow.Cells(Me.ProductIDColumn.Index).Tag IsNot Nothing Then
             Dim dProduct As ZENTAVIO.Product = CType(CurrentRow.Cells(Me.ProductIDColumn.Index).Tag, ZENTAVIO.Product)
-            If dProduct.SalesCalculationMethodNo = 2 Then
+            If dProduct.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceWeight Then
                 'weight
                 If dProduct.Weight IsNot Nothing Then
                     ' A missing weight leaves the subtotal unscaled.
                     SubtotalValue = SubtotalValue * dProduct.Weight.Value
                 End If
-            ElseIf dProduct.SalesCalculationMethodNo = 3 Then
+            ElseIf dProduct.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimension Then
                 ' Any missing dimension counts as 0, which makes the subtotal 0.
                 Dim l As Decimal = 0
                 Dim w As Decimal = 0
@@ -381,7 +381,7 @@ Partial Public Class ServiceWorkOrderForm
                 ' For example, a subtotal of 50 with length 2, width 3 and height 1 gives 50 * 2 *
                 ' 3 * 1 = 300.
                 SubtotalValue = SubtotalValue * l * w * h
-            ElseIf dProduct.SalesCalculationMethodNo = 4 Then
+            ElseIf dProduct.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimensionWeight Then
                 Dim l As Decimal = 0
                 Dim w As Decimal = 0
                 Dim h As Decimal = 0

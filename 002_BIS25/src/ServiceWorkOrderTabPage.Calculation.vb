@@ -150,11 +150,11 @@ Partial Public Class ServiceWorkOrderTabPage
         ' stands.
         If Row.Cells(ProductIDColumn.Index).Tag IsNot Nothing Then
             Dim prod As Product = Row.Cells(ProductIDColumn.Index).Tag
-            If prod.SalesCalculationMethodNo = 2 Then 'weight
+            If prod.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceWeight Then 'weight
                 If prod.Weight IsNot Nothing Then
                     subtotal *= prod.Weight.Value
                 End If
-            ElseIf prod.SalesCalculationMethodNo = 3 Then 'volume
+            ElseIf prod.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimension Then 'volume
                 Dim length As Decimal = 0
                 Dim width As Decimal = 0
                 Dim height As Decimal = 0
@@ -175,7 +175,7 @@ Partial Public Class ServiceWorkOrderTabPage
                 ' whole subtotal 0. Example: 180 * 2 * 3 * 0.5 = 540.
                 subtotal = subtotal * length * width * height
 
-            ElseIf prod.SalesCalculationMethodNo = 4 Then 'weight dan volume
+            ElseIf prod.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimensionWeight Then 'weight dan volume
                 Dim length As Decimal = 0
                 Dim width As Decimal = 0
                 Dim height As Decimal = 0

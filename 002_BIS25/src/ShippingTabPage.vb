@@ -37,9 +37,9 @@ Public Class ShippingTabPage
             Dim strWhere As String = ""
             ' Filter method 2 limits rows to the user's customers and 3 to the user's customer
             ' types. Any other value adds no customer condition.
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 strWhere = " where " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 strWhere = " where " & SQL.CustomerTypeIn
             End If
             If DateCheckBox.Checked Then

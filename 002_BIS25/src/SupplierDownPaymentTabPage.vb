@@ -32,9 +32,9 @@ Public Class SupplierDownPaymentTabPage
         Dim Filter As String = ""
         ' Method 2 adds the SupplierIn condition and method 3 adds the SupplierTypeIn condition.
         ' Any other value leaves the list unrestricted by supplier.
-        If SQL.LoginRole.FilterSupplierMethodNo = 2 Then
+        If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
             Filter = " where " & SQL.SupplierIn
-        ElseIf SQL.LoginRole.FilterSupplierMethodNo = 3 Then
+        ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
             Filter = " where " & SQL.SupplierTypeIn
         End If
 

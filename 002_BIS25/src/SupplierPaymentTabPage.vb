@@ -47,9 +47,9 @@ Public Class SupplierPaymentTabPage
         Dim Cmd As String = ""
         ' Value 2 restricts the list with SupplierIn and value 3 with SupplierTypeIn. Any other
         ' value adds no role restriction.
-        If SQL.LoginRole.FilterSupplierMethodNo = 2 Then
+        If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
             Cmd = " where " & GlobalModule.SQL.SupplierIn
-        ElseIf SQL.LoginRole.FilterSupplierMethodNo = 3 Then
+        ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
             Cmd = " where " & GlobalModule.SQL.SupplierTypeIn
         End If
         If DateCheckBox.Checked Then

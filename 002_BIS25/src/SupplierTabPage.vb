@@ -22,9 +22,9 @@ Public Class SupplierTabPage
                 SetStatusLoading()
             End If
             Dim join = ""
-            If SQL.LoginRole.FilterSupplierMethodNo = 2 Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 join = " where " & SQL.SupplierIn
-            ElseIf SQL.LoginRole.FilterSupplierMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 join = " where " + DbTable.SupplierTypes + "." + SQL.SupplierTypeIn
             End If
 

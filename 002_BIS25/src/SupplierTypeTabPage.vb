@@ -25,7 +25,7 @@ Public Class SupplierTypeTabPage
 
         ' Only login roles with FilterSupplierMethodNo 3 are limited to SQL.SupplierTypeIn. For
         ' every other role the criteria string stays empty and is passed as it is.
-        If SQL.LoginRole.FilterSupplierMethodNo = 3 Then
+        If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
             FilterCriteriaString = SQL.SupplierTypeIn
         End If
 
