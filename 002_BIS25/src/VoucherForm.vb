@@ -522,13 +522,13 @@ Public Class VoucherForm
         ' value shows all products. Suspended and parent products are always left out. The product
         ' combo was bound with the unfiltered list, so it can offer products the grid hides.
         Select Case GlobalModule.SQL.LoginRole.FilterProductMethodNo
-            Case 2
+            Case EnumFilterMethods.FilterByDetails
                 ListToShow = (From p As Product In ProductList _
                             Where p.IsSuspended = False AndAlso p.TotalChild = 0 _
                             AndAlso GlobalModule.SQL.LoginRoleProduct.Select(Function(q As RoleProduct) q.ProductNo).Contains(p.ProductNo) _
                             Select p).ToList()
 
-            Case 3
+            Case EnumFilterMethods.FilterByCategory
                 ListToShow = (From p As Product In ProductList _
                             Where p.IsSuspended = False AndAlso p.TotalChild = 0 _
                             AndAlso (p.CategoryNo.HasValue AndAlso GlobalModule.SQL.LoginRoleCategory.Select(Function(q As RoleCategory) q.CategoryNo).Contains(p.CategoryNo.Value)) _
