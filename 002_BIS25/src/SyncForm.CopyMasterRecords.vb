@@ -23,7 +23,7 @@ Partial Public Class SyncForm
         ' nothing. Every value from 1 to 28 has a case; any other Type opens the target connection
         ' and writes nothing.
         Select Case Type
-            Case 1
+            Case EnumMasterTable.Kategori
                 Dim Categories = Data.OfType(Of Category).ToList
                 ' All source category languages are read once here, even when no category is
                 ' selected, and are filtered per category below.
@@ -106,7 +106,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Shipments follow the category pattern keyed on ShipmentNo, with no child table.
-            Case 2
+            Case EnumMasterTable.Pengiriman
                 Dim Shipments = Data.OfType(Of Shipment).ToList
                 If Shipments IsNot Nothing AndAlso Shipments.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Shipment)
@@ -147,7 +147,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Supplier types follow the same pattern keyed on SupplierTypeNo, with no child table.
-            Case 3
+            Case EnumMasterTable.TipePemasok
                 Dim Items = Data.OfType(Of SupplierType).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of SupplierType)
@@ -188,7 +188,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Customer types follow the same pattern keyed on CustomerTypeNo, with no child table.
-            Case 4
+            Case EnumMasterTable.TipePelanggan
                 Dim Items = Data.OfType(Of CustomerType).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of CustomerType)
@@ -229,7 +229,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Terms follow the same pattern keyed on TermNo, with no child table.
-            Case 5
+            Case EnumMasterTable.SyaratPembayaran
                 Dim Items = Data.OfType(Of Term).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Term)
@@ -270,7 +270,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Taxes follow the same pattern keyed on TaxNo, with no child table.
-            Case 6
+            Case EnumMasterTable.Pajak
                 Dim Items = Data.OfType(Of Tax).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Tax)
@@ -311,7 +311,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Currencies follow the same pattern keyed on CurrencyNo, with no child table.
-            Case 7
+            Case EnumMasterTable.MataUang
                 Dim Items = Data.OfType(Of Currency).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Currency)
@@ -352,7 +352,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Sales teams follow the same pattern keyed on SalesTeamNo, with no child table.
-            Case 8
+            Case EnumMasterTable.Team
                 Dim Items = Data.OfType(Of SalesTeam).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of SalesTeam)
@@ -393,7 +393,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Regions follow the same pattern keyed on RegionNo, with no child table.
-            Case 9
+            Case EnumMasterTable.Wilayah
                 Dim Items = Data.OfType(Of Region).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Region)
@@ -434,7 +434,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Branches follow the same pattern keyed on BranchNo, with no child table.
-            Case 11
+            Case EnumMasterTable.Cabang
                 Dim Items = Data.OfType(Of Branch).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Branch)
@@ -475,7 +475,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Brands follow the same pattern keyed on BrandNo, with no child table.
-            Case 10
+            Case EnumMasterTable.Merek
                 Dim Items = Data.OfType(Of Brand).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Brand)
@@ -516,7 +516,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Cities follow the same pattern keyed on CityNo, with no child table.
-            Case 12
+            Case EnumMasterTable.Kota
                 Dim Items = Data.OfType(Of City).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of City)
@@ -557,7 +557,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Countries follow the same pattern keyed on CountryNo, with no child table.
-            Case 14
+            Case EnumMasterTable.Negara
                 Dim Items = Data.OfType(Of Country).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Country)
@@ -598,7 +598,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Provinces follow the same pattern keyed on ProvinceNo, with no child table.
-            Case 13
+            Case EnumMasterTable.Provinsi
                 Dim Items = Data.OfType(Of Province).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Province)
@@ -638,7 +638,7 @@ Partial Public Class SyncForm
                         End Try
                     End If
                 End If
-            Case 15
+            Case EnumMasterTable.Akun
                 Dim Items = Data.OfType(Of Account).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Account)
@@ -720,7 +720,7 @@ Partial Public Class SyncForm
                 End If
             ' Cost centers follow the same pattern keyed on CostCenterNo; the target row is
             ' replaced whole.
-            Case 16
+            Case EnumMasterTable.CostCenter
                 Dim Items = Data.OfType(Of CostCenter).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of CostCenter)
@@ -761,7 +761,7 @@ Partial Public Class SyncForm
                         End Try
                     End If
                 End If
-            Case 17
+            Case EnumMasterTable.Pelanggan
                 Dim Items = Data.OfType(Of Customer).ToList
                 ' Wallet rows are read whole from the source, before the customer check, and
                 ' filtered per customer below.
@@ -855,7 +855,7 @@ Partial Public Class SyncForm
                         End Try
                     End If
                 End If
-            Case 18
+            Case EnumMasterTable.Supplier
                 Dim Items = Data.OfType(Of Supplier).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Supplier)
@@ -929,7 +929,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Salesmen follow the same pattern keyed on SalesmanNo, with no child table.
-            Case 19
+            Case EnumMasterTable.Salesman
                 Dim Items = Data.OfType(Of Salesman).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Salesman)
@@ -970,7 +970,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Collectors follow the same pattern keyed on CollectorNo, with no child table.
-            Case 20
+            Case EnumMasterTable.Kolektor
                 Dim Items = Data.OfType(Of Collector).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Collector)
@@ -1010,7 +1010,7 @@ Partial Public Class SyncForm
                         End Try
                     End If
                 End If
-            Case 21
+            Case EnumMasterTable.BarangDanJasa
                 Dim Products = Data.OfType(Of Product).ToList
                 ' The product child tables are read whole from the source, before the product
                 ' check, and filtered per product below.
@@ -1180,7 +1180,7 @@ Partial Public Class SyncForm
                     End If
                 End If
             ' Warehouses follow the same pattern keyed on WarehouseNo, with no child table.
-            Case 22
+            Case EnumMasterTable.Gudang
                 Dim Items = Data.OfType(Of Warehouse).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of Warehouse)
@@ -1222,7 +1222,7 @@ Partial Public Class SyncForm
                 End If
             ' Production departments follow the same pattern keyed on ProductionDepartmentNo, with
             ' no child table.
-            Case 23
+            Case EnumMasterTable.ProductionDepartment
                 Dim Items = Data.OfType(Of ProductionDepartment).ToList
                 If Items IsNot Nothing AndAlso Items.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of ProductionDepartment)
@@ -1262,7 +1262,7 @@ Partial Public Class SyncForm
                         End Try
                     End If
                 End If
-            Case 24
+            Case EnumMasterTable.CustomerFinger
                 ' Both tables are read whole from the source; Data is not used by this case.
                 Dim AllCustomer = SQL.SelectTable(Of Customer)
                 Dim AllCustomerFinger = SQL.SelectTable(Of CustomerFinger)
@@ -1319,7 +1319,7 @@ Partial Public Class SyncForm
                         End Try
                     End If
                 End If
-            Case 25
+            Case EnumMasterTable.BOM
                 Dim BillOfMaterials = Data.OfType(Of BillOfMaterial).ToList
                 ' Details and costs are read whole from the source, before the header check, and
                 ' filtered per bill below.
@@ -1394,7 +1394,7 @@ Partial Public Class SyncForm
                 End If
             ' Payment methods follow the same pattern keyed on PaymentMethodNo, with no child
             ' table.
-            Case 26
+            Case EnumMasterTable.PaymentMethode
                 Dim PaymentMethods = Data.OfType(Of PaymentMethod).ToList
                 If PaymentMethods IsNot Nothing AndAlso PaymentMethods.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of PaymentMethod)
@@ -1434,7 +1434,7 @@ Partial Public Class SyncForm
                         End Try
                     End If
                 End If
-            Case 28
+            Case EnumMasterTable.AdvanceReport
                 Dim AdvanceReports = Data.OfType(Of AdvanceReport).ToList
                 If AdvanceReports IsNot Nothing AndAlso AdvanceReports.Count > 0 Then
                     Dim Data2 = SQL2.SelectTable(Of AdvanceReport)
@@ -1498,7 +1498,7 @@ Partial Public Class SyncForm
                         End Try
                     End If
                 End If
-            Case 27
+            Case EnumMasterTable.UserAndRole
                 ' Users, roles and all role permission tables arrive together in Data, and each is
                 ' picked out by its class.
                 Dim Users = Data.OfType(Of User).ToList

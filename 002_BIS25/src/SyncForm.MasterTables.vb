@@ -227,7 +227,7 @@ Partial Public Class SyncForm
     ''' <summary>
     ''' Loads every record of one master table, chosen by the No value from SetMasterTable, and
     ''' returns the rows. Each Case loads one entity type with a Nothing filter, so the whole table
-    ''' comes back, except Case 27.
+    ''' comes back, except UserAndRole.
     ''' </summary>
     Private Function GetSyncData(ByVal Type As Integer) As IList
         Dim listSync As IList
@@ -236,61 +236,61 @@ Partial Public Class SyncForm
         ' skipped in the Select Case.
         listSync = Nothing
         Select Case Type
-            Case 1
+            Case EnumMasterTable.Kategori
                 ' DirectCast throws InvalidCastException unless SQL's runtime type is SQLFramework
                 ' or a subclass of it. Every Case depends on that.
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Category)(Nothing)
-            Case 2
+            Case EnumMasterTable.Pengiriman
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Shipment)(Nothing)
-            Case 3
+            Case EnumMasterTable.TipePemasok
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of SupplierType)(Nothing)
-            Case 4
+            Case EnumMasterTable.TipePelanggan
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of CustomerType)(Nothing)
-            Case 5
+            Case EnumMasterTable.SyaratPembayaran
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Term)(Nothing)
-            Case 6
+            Case EnumMasterTable.Pajak
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Tax)(Nothing)
-            Case 7
+            Case EnumMasterTable.MataUang
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Currency)(Nothing)
-            Case 8
+            Case EnumMasterTable.Team
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of SalesTeam)(Nothing)
-            Case 9
+            Case EnumMasterTable.Wilayah
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Region)(Nothing)
-            Case 10
+            Case EnumMasterTable.Merek
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Brand)(Nothing)
-            Case 11
+            Case EnumMasterTable.Cabang
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Branch)(Nothing)
-            Case 12
+            Case EnumMasterTable.Kota
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of City)(Nothing)
-            ' Select Case matches by value, not position, so listing 14 before 13 (and 20 before
-            ' 19) changes nothing.
-            Case 14
+            ' Select Case matches by value, not position, so listing Negara before Provinsi (and Kolektor
+            ' before Salesman) changes nothing.
+            Case EnumMasterTable.Negara
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Country)(Nothing)
-            Case 13
+            Case EnumMasterTable.Provinsi
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Province)(Nothing)
-            Case 15
+            Case EnumMasterTable.Akun
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Account)(Nothing)
-            Case 16
+            Case EnumMasterTable.CostCenter
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of CostCenter)(Nothing)
-            Case 17
+            Case EnumMasterTable.Pelanggan
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Customer)(Nothing)
-            Case 18
+            Case EnumMasterTable.Supplier
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Supplier)(Nothing)
-            Case 20
+            Case EnumMasterTable.Kolektor
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Collector)(Nothing)
-            Case 19
+            Case EnumMasterTable.Salesman
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Salesman)(Nothing)
-            Case 21
+            Case EnumMasterTable.BarangDanJasa
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Product)(Nothing)
-            Case 22
+            Case EnumMasterTable.Gudang
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of Warehouse)(Nothing)
-            Case 23
+            Case EnumMasterTable.ProductionDepartment
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of ProductionDepartment)(Nothing)
-            Case 25
+            Case EnumMasterTable.BOM
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of BillOfMaterial)(Nothing)
-            Case 26
+            Case EnumMasterTable.PaymentMethode
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of PaymentMethod)(Nothing)
-            Case 27
+            Case EnumMasterTable.UserAndRole
                 ' Users and all role tables are one entry in the grid. The result mixes objects of
                 ' many entity types in a single list, so consumers cannot assume one element type.
                 Dim ListX As List(Of Object)
@@ -306,7 +306,7 @@ Partial Public Class SyncForm
                 ListX.AddRange(ListY)
                 ListX.AddRange(ListZ)
                 listSync = ListX
-            Case 28
+            Case EnumMasterTable.AdvanceReport
                 listSync = DirectCast(SQL, IxroRel.AdoNetOOP.SQLFramework).SelectTable(Of AdvanceReport)(Nothing)
         End Select
         Return listSync
