@@ -25,7 +25,7 @@ Partial Public Class SyncForm
         Dim masterCategory As New MasterTable()
         ' Every entry starts unchecked, so the user must opt in to each table.
         masterCategory.Checked = False
-        masterCategory.No = 1
+        masterCategory.No = EnumMasterTable.Kategori
         ' TableName is the DbTable value for the table. TableAlias is only the label the user
         ' sees.
         masterCategory.TableName = BISFramework.DbTable.Category
@@ -34,189 +34,189 @@ Partial Public Class SyncForm
 
         Dim masterShipment As New MasterTable()
         masterShipment.Checked = False
-        masterShipment.No = 2
+        masterShipment.No = EnumMasterTable.Pengiriman
         masterShipment.TableName = BISFramework.DbTable.Shipment
         masterShipment.TableAlias = "Pengiriman"
         listTable.Add(masterShipment)
 
         Dim masterSupplierTypes As New MasterTable()
         masterSupplierTypes.Checked = False
-        masterSupplierTypes.No = 3
+        masterSupplierTypes.No = EnumMasterTable.TipePemasok
         masterSupplierTypes.TableName = BISFramework.DbTable.SupplierTypes
         masterSupplierTypes.TableAlias = "Tipe Supplier"
         listTable.Add(masterSupplierTypes)
 
         Dim masterCustomerType As New MasterTable()
         masterCustomerType.Checked = False
-        masterCustomerType.No = 4
+        masterCustomerType.No = EnumMasterTable.TipePelanggan
         masterCustomerType.TableName = BISFramework.DbTable.CustomerType
         masterCustomerType.TableAlias = "Tipe Pelanggan"
         listTable.Add(masterCustomerType)
 
         Dim masterTerms As New MasterTable()
         masterTerms.Checked = False
-        masterTerms.No = 5
+        masterTerms.No = EnumMasterTable.SyaratPembayaran
         masterTerms.TableName = BISFramework.DbTable.Terms
         masterTerms.TableAlias = "Syarat Pembayaran"
         listTable.Add(masterTerms)
 
         Dim masterTax As New MasterTable()
         masterTax.Checked = False
-        masterTax.No = 6
+        masterTax.No = EnumMasterTable.Pajak
         masterTax.TableName = BISFramework.DbTable.Tax
         masterTax.TableAlias = "Pajak"
         listTable.Add(masterTax)
 
         Dim masterCurrency As New MasterTable()
         masterCurrency.Checked = False
-        masterCurrency.No = 7
+        masterCurrency.No = EnumMasterTable.MataUang
         masterCurrency.TableName = BISFramework.DbTable.Currency
         masterCurrency.TableAlias = "Mata Uang"
         listTable.Add(masterCurrency)
 
         Dim masterSalesTeam As New MasterTable()
         masterSalesTeam.Checked = False
-        masterSalesTeam.No = 8
+        masterSalesTeam.No = EnumMasterTable.Team
         masterSalesTeam.TableName = BISFramework.DbTable.SalesTeam
         masterSalesTeam.TableAlias = "Team"
         listTable.Add(masterSalesTeam)
 
         Dim masterRegion As New MasterTable()
         masterRegion.Checked = False
-        masterRegion.No = 9
+        masterRegion.No = EnumMasterTable.Wilayah
         masterRegion.TableName = BISFramework.DbTable.Region
         masterRegion.TableAlias = "Wilayah"
         listTable.Add(masterRegion)
 
         Dim masterBrand As New MasterTable()
         masterBrand.Checked = False
-        masterBrand.No = 10
+        masterBrand.No = EnumMasterTable.Merek
         masterBrand.TableName = BISFramework.DbTable.Brand
         masterBrand.TableAlias = "Merek"
         listTable.Add(masterBrand)
 
         Dim masterBranch As New MasterTable()
         masterBranch.Checked = False
-        masterBranch.No = 11
+        masterBranch.No = EnumMasterTable.Cabang
         masterBranch.TableName = BISFramework.DbTable.Branch
         masterBranch.TableAlias = "Cabang"
         listTable.Add(masterBranch)
 
         Dim masterCity As New MasterTable()
         masterCity.Checked = False
-        masterCity.No = 12
+        masterCity.No = EnumMasterTable.Kota
         masterCity.TableName = BISFramework.DbTable.City
         masterCity.TableAlias = "Kota"
         listTable.Add(masterCity)
 
         Dim masterProvince As New MasterTable()
         masterProvince.Checked = False
-        masterProvince.No = 13
+        masterProvince.No = EnumMasterTable.Provinsi
         masterProvince.TableName = BISFramework.DbTable.Province
         masterProvince.TableAlias = "Provinsi"
         listTable.Add(masterProvince)
 
         Dim masterCountry As New MasterTable()
         masterCountry.Checked = False
-        masterCountry.No = 14
+        masterCountry.No = EnumMasterTable.Negara
         masterCountry.TableName = BISFramework.DbTable.Country
         masterCountry.TableAlias = "Negara"
         listTable.Add(masterCountry)
 
         Dim masterAccount As New MasterTable()
         masterAccount.Checked = False
-        masterAccount.No = 15
+        masterAccount.No = EnumMasterTable.Akun
         masterAccount.TableName = BISFramework.DbTable.Account
         masterAccount.TableAlias = "Akun"
         listTable.Add(masterAccount)
 
         Dim masterCostCenter As New MasterTable()
         masterCostCenter.Checked = False
-        masterCostCenter.No = 16
+        masterCostCenter.No = EnumMasterTable.CostCenter
         masterCostCenter.TableName = BISFramework.DbTable.CostCenter
         masterCostCenter.TableAlias = "Cost Center"
         listTable.Add(masterCostCenter)
 
         Dim masterCustomer As New MasterTable()
         masterCustomer.Checked = False
-        masterCustomer.No = 17
+        masterCustomer.No = EnumMasterTable.Pelanggan
         masterCustomer.TableName = BISFramework.DbTable.Customer
         masterCustomer.TableAlias = "Pelanggan"
         listTable.Add(masterCustomer)
 
         Dim masterSupplier As New MasterTable()
         masterSupplier.Checked = False
-        masterSupplier.No = 18
+        masterSupplier.No = EnumMasterTable.Supplier
         masterSupplier.TableName = BISFramework.DbTable.Supplier
         masterSupplier.TableAlias = "Supplier"
         listTable.Add(masterSupplier)
 
         Dim masterSalesman As New MasterTable()
         masterSalesman.Checked = False
-        masterSalesman.No = 19
+        masterSalesman.No = EnumMasterTable.Salesman
         masterSalesman.TableName = BISFramework.DbTable.Salesman
         masterSalesman.TableAlias = "Salesman"
         listTable.Add(masterSalesman)
 
         Dim masterCollector As New MasterTable()
         masterCollector.Checked = False
-        masterCollector.No = 20
+        masterCollector.No = EnumMasterTable.Kolektor
         masterCollector.TableName = BISFramework.DbTable.Collector
         masterCollector.TableAlias = "Kolektor"
         listTable.Add(masterCollector)
 
         Dim masterProduct As New MasterTable()
         masterProduct.Checked = False
-        masterProduct.No = 21
+        masterProduct.No = EnumMasterTable.BarangDanJasa
         masterProduct.TableName = BISFramework.DbTable.Product
         masterProduct.TableAlias = "Barang, Jasa & Produk Grup"
         listTable.Add(masterProduct)
 
         Dim masterWarehouse As New MasterTable()
         masterWarehouse.Checked = False
-        masterWarehouse.No = 22
+        masterWarehouse.No = EnumMasterTable.Gudang
         masterWarehouse.TableName = BISFramework.DbTable.Warehouse
         masterWarehouse.TableAlias = "Gudang"
         listTable.Add(masterWarehouse)
 
         Dim masterProductionDepartment As New MasterTable()
         masterProductionDepartment.Checked = False
-        masterProductionDepartment.No = 23
+        masterProductionDepartment.No = EnumMasterTable.ProductionDepartment
         masterProductionDepartment.TableName = BISFramework.DbTable.ProductionDepartment
         masterProductionDepartment.TableAlias = "Production Department"
         listTable.Add(masterProductionDepartment)
 
         Dim masterCustomerFinger As New MasterTable()
         masterCustomerFinger.Checked = False
-        masterCustomerFinger.No = 24
+        masterCustomerFinger.No = EnumMasterTable.CustomerFinger
         masterCustomerFinger.TableName = BISFramework.DbTable.CustomerFinger
         masterCustomerFinger.TableAlias = "Daftar Jari Pelanggan"
         listTable.Add(masterCustomerFinger)
 
         Dim masterBillOfMaterial As New MasterTable()
         masterBillOfMaterial.Checked = False
-        masterBillOfMaterial.No = 25
+        masterBillOfMaterial.No = EnumMasterTable.BOM
         masterBillOfMaterial.TableName = BISFramework.DbTable.BillOfMaterial
         masterBillOfMaterial.TableAlias = "BOM"
         listTable.Add(masterBillOfMaterial)
 
         Dim masterPaymentMethods As New MasterTable()
         masterPaymentMethods.Checked = False
-        masterPaymentMethods.No = 26
+        masterPaymentMethods.No = EnumMasterTable.PaymentMethode
         masterPaymentMethods.TableName = BISFramework.DbTable.PaymentMethods
         masterPaymentMethods.TableAlias = "Metode Pembayaran"
         listTable.Add(masterPaymentMethods)
 
         Dim masterUser As New MasterTable()
         masterUser.Checked = False
-        masterUser.No = 27
+        masterUser.No = EnumMasterTable.UserAndRole
         masterUser.TableName = BISFramework.DbTable.Users
         masterUser.TableAlias = "User Dan Role"
         listTable.Add(masterUser)
 
         Dim masterAdvanceReport As New MasterTable()
         masterAdvanceReport.Checked = False
-        masterAdvanceReport.No = 28
+        masterAdvanceReport.No = EnumMasterTable.AdvanceReport
         masterAdvanceReport.TableName = BISFramework.DbTable.AdvanceReport
         masterAdvanceReport.TableAlias = "AdvanceReport"
         listTable.Add(masterAdvanceReport)
