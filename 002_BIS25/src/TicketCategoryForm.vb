@@ -22,7 +22,6 @@ Public Class TicketCategoryForm
     Private _state As StatusForm = StatusForm.None
     Private _HasSaved As Boolean = False
 
-    '#R78
     Private _EditedUserLog As UserLog
     Public Property EditedUserLog() As UserLog
         Get
@@ -33,7 +32,6 @@ Public Class TicketCategoryForm
         End Set
     End Property
 
-    '#R78
     Public Property EditedObject() As TicketCategory
         Get
             Return _EditedObject
@@ -65,7 +63,6 @@ Public Class TicketCategoryForm
     End Sub
 #End Region
 #Region "App Setting"
-    '#R98
     Sub SetbuttonBackColor()
         Me.NextButton.BackColor = MainForm.ThemeColor
         Me.SaveButton.BackColor = MainForm.ThemeColor
@@ -83,7 +80,6 @@ Public Class TicketCategoryForm
     End Sub
 
 
-    '#25565
     Private Sub TicketCategoryForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' The list is refreshed after a successful save, also one made through save-and-continue
         ' before Close. Close sets Cancel, so closing without any save skips it.
@@ -103,12 +99,11 @@ Public Class TicketCategoryForm
             SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.TicketCategory)
             NextButton.Enabled = SaveButton.Enabled
             CategoryNameMultiTypeTextBox.Text = _EditedObject.TicketCategoryName
-            '#25192
             If _EditedObject.EstimatedDay IsNot Nothing Then
                 EstimatedDayMultiTypeTextBox.Text = _EditedObject.EstimatedDay
             End If
 
-        ElseIf _state = StatusForm.View Then '#R78
+        ElseIf _state = StatusForm.View Then
             If Not _EditedUserLog Is Nothing Then
                 If Not _EditedUserLog.OldObject Is Nothing Then
                     Dim Allobj As List(Of Object) = SQL.DeSerializeXMLToObjectFromSQL(_EditedUserLog.OldObject.ToString, ListType)
@@ -126,7 +121,6 @@ Public Class TicketCategoryForm
         End If
     End Sub
 
-    '#25565
     Private Sub LoadLogData(ByVal Allobj As List(Of Object))
         If Not Allobj Is Nothing AndAlso Allobj.Count > 0 Then
             ' The log may hold several objects. Only the first TicketCategory is shown, and
