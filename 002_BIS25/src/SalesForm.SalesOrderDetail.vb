@@ -31,67 +31,67 @@ Partial Public Class SalesForm
 
                     comb.Dispose()
                 ElseIf selectedProduct.ProductControlTypeNo = EnumProductControlType.MultiItemSN Or selectedProduct.ProductControlTypeNo = EnumProductControlType.SingleItemSN Then
-                    Dim hhc As New SerialNumberForm
-                    hhc.Product = selectedProduct
-                    hhc.IsIn = False
+                    Dim serialForm As New SerialNumberForm
+                    serialForm.Product = selectedProduct
+                    serialForm.IsIn = False
                     If VDataGridView1.Rows(e.RowIndex).Cells(DetailNoColumn.Index).Value IsNot Nothing Then
-                        hhc.DetailNo = VDataGridView1.Rows(e.RowIndex).Cells(DetailNoColumn.Index).Value.ToString
+                        serialForm.DetailNo = VDataGridView1.Rows(e.RowIndex).Cells(DetailNoColumn.Index).Value.ToString
                     End If
                     If VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
                         ' For combination products this Tag holds a DataTable, and for serial
                         ' products it holds a list. The type check keeps a combination table from
                         ' being passed in as RowSN.
                         If Not TypeOf VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag Is DataTable Then
-                            hhc.RowSN = VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag
+                            serialForm.RowSN = VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag
                         End If
                     End If
                     ' AllRowSN holds the serial numbers used by every row. Dropping this row's own
                     ' serials here means that after OK the pool is the other rows' serials plus
                     ' this row's new selection, so it never carries stale or duplicate entries.
-                    Dim hhrow = AllRowSN.ToList
-                    If hhc.RowSN IsNot Nothing Then
-                        hhrow = hhrow.Where(Function(hh) Not hhc.RowSN.Contains(hh)).Select(Function(hh) hh).ToList
+                    Dim otherRowsSN = AllRowSN.ToList
+                    If serialForm.RowSN IsNot Nothing Then
+                        otherRowsSN = otherRowsSN.Where(Function(hh) Not serialForm.RowSN.Contains(hh)).Select(Function(hh) hh).ToList
                     End If
                     ' The dialog gets the full pool, including this row's current serials, not the
                     ' filtered copy.
-                    hhc.AllRowSN = AllRowSN
-                    If hhc.ShowDialog = DialogResult.OK Then
-                        VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag = hhc.RowSN
+                    serialForm.AllRowSN = AllRowSN
+                    If serialForm.ShowDialog = DialogResult.OK Then
+                        VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag = serialForm.RowSN
                         ' Quantity is the sum of the serial entries' Qty. For example, entries of
                         ' 3 and 2 give 5.
-                        VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = hhc.RowSN.Sum(Function(x) x.Qty)
-                        hhrow.AddRange(hhc.RowSN)
-                        AllRowSN = hhrow
+                        VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = serialForm.RowSN.Sum(Function(x) x.Qty)
+                        otherRowsSN.AddRange(serialForm.RowSN)
+                        AllRowSN = otherRowsSN
                         CalculateRow(e.RowIndex, Nothing)
                         CalculateTotal()
                     End If
-                    hhc.Dispose()
+                    serialForm.Dispose()
                 ElseIf selectedProduct.ProductControlTypeNo = EnumProductControlType.Voucher Then
-                    Dim hhc As New InputVoucherForm
-                    hhc.AllRowSN = AllRowVoucher
-                    hhc.Product = selectedProduct
-                    hhc.IsIn = False
+                    Dim voucherForm As New InputVoucherForm
+                    voucherForm.AllRowSN = AllRowVoucher
+                    voucherForm.Product = selectedProduct
+                    voucherForm.IsIn = False
                     If VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
                         ' ToList makes a copy, so the row's Tag keeps its old list unless the
                         ' dialog ends with OK.
-                        hhc.RowSN = CType(VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag, List(Of VoucherInherit)).ToList
+                        voucherForm.RowSN = CType(VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag, List(Of VoucherInherit)).ToList
                     End If
-                    Dim hhrow = AllRowVoucher.ToList
-                    If hhc.RowSN IsNot Nothing Then
-                        hhrow = hhrow.Where(Function(hh) Not hhc.RowSN.Contains(hh)).Select(Function(hh) hh).ToList
+                    Dim otherRowsVouchers = AllRowVoucher.ToList
+                    If voucherForm.RowSN IsNot Nothing Then
+                        otherRowsVouchers = otherRowsVouchers.Where(Function(hh) Not voucherForm.RowSN.Contains(hh)).Select(Function(hh) hh).ToList
                     End If
-                    hhc.AllRowSN = AllRowVoucher.ToList
-                    If hhc.ShowDialog = DialogResult.OK Then
-                        VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag = hhc.RowSN
+                    voucherForm.AllRowSN = AllRowVoucher.ToList
+                    If voucherForm.ShowDialog = DialogResult.OK Then
+                        VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag = voucherForm.RowSN
                         ' Each voucher counts as one unit, so quantity is the number of vouchers
                         ' picked.
-                        VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = hhc.RowSN.Count
-                        hhrow.AddRange(hhc.RowSN)
-                        AllRowVoucher = hhrow
+                        VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = voucherForm.RowSN.Count
+                        otherRowsVouchers.AddRange(voucherForm.RowSN)
+                        AllRowVoucher = otherRowsVouchers
                         CalculateRow(e.RowIndex, Nothing)
                         CalculateTotal()
                     End If
-                    hhc.Dispose()
+                    voucherForm.Dispose()
                 End If
             End If
             ' A click on the serial column is handled completely here and never falls through to
@@ -188,11 +188,11 @@ Partial Public Class SalesForm
         ' The percent box and the value box update each other. Only the box the user is typing in
         ' drives the other one, which stops the two handlers from setting each other endlessly.
         If Not DiscountValueMultiTypeTextBox.Focused Then
-            Dim hh As Decimal = 0
+            Dim subtotal As Decimal = 0
             If SubTotalMultiTypeTextBox.Text.Trim <> "" Then
-                hh = SubTotalMultiTypeTextBox.TextToDecimal
+                subtotal = SubTotalMultiTypeTextBox.TextToDecimal
             End If
-            DiscountValueMultiTypeTextBox.Text = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, hh).ToString(DecimalFormat)
+            DiscountValueMultiTypeTextBox.Text = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, subtotal).ToString(DecimalFormat)
             CalculateTotal()
         End If
     End Sub
@@ -207,9 +207,9 @@ Partial Public Class SalesForm
             If SubTotalMultiTypeTextBox.Text.Trim <> "" Then
                 subtotal = SubTotalMultiTypeTextBox.TextToDecimal
             End If
-            Dim hh As Decimal = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, subtotal)
+            Dim discountFromPercent As Decimal = BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, subtotal)
             ' If the amount already matches the percent, the percent text is left as typed.
-            If hh = otherdisc Then
+            If discountFromPercent = otherdisc Then
             ElseIf subtotal = 0 Then
                 ' A zero subtotal clears the percent instead of dividing by zero.
                 DiscountMultiTypeTextBox.Text = ""
@@ -306,10 +306,10 @@ Partial Public Class SalesForm
         ' pool, so other rows see them as used.
         If product.ProductControlTypeNo = EnumProductControlType.SingleItemSN Or
             product.ProductControlTypeNo = EnumProductControlType.MultiItemSN Then
-            Dim lls = SQL.SelectSerialNumberBySODetailNo(dets.SalesOrderDetailNo)
-            newrow.Cells(SerialNumberColumn.Index).Tag = lls
-            If lls IsNot Nothing Then
-                AllRowSN.AddRange(lls)
+            Dim orderLineSerials = SQL.SelectSerialNumberBySODetailNo(dets.SalesOrderDetailNo)
+            newrow.Cells(SerialNumberColumn.Index).Tag = orderLineSerials
+            If orderLineSerials IsNot Nothing Then
+                AllRowSN.AddRange(orderLineSerials)
             End If
         ElseIf product.ProductControlTypeNo = EnumProductControlType.Voucher Then
 

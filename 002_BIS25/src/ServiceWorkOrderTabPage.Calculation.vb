@@ -15,22 +15,22 @@ Partial Public Class ServiceWorkOrderTabPage
 #Region "Initial Logic"
     Private Sub callKomentar()
         ' Comments are listed newest first.
-        Dim kms = (From x As ServiceWorkOrderComment In SQL.SelectTable(Of ServiceWorkOrderComment)(DbColumns.ServiceWorkOrderNo, selectedwo.ServiceWorkOrderNo, "") Select x Order By x.CreatedOn Descending).ToList
+        Dim orderComments = (From x As ServiceWorkOrderComment In SQL.SelectTable(Of ServiceWorkOrderComment)(DbColumns.ServiceWorkOrderNo, selectedwo.ServiceWorkOrderNo, "") Select x Order By x.CreatedOn Descending).ToList
         KomentarVDataGridView4.Rows.Clear()
-        If kms.Count > 0 Then
+        If orderComments.Count > 0 Then
             ' All statuses are loaded once, not queried for each comment.
             Dim LeadStatus = SQL.SelectTable(Of ServiceWorkOrderStatus)(Nothing)
-            For Each kmt In kms
-                Dim kms1 = (From x As ServiceWorkOrderStatus In LeadStatus Where x.ServiceWorkOrderStatusNo = kmt.ServiceWorkOrderStatusNo Select x.ServiceWorkOrderStatusName).FirstOrDefault
+            For Each orderComment In orderComments
+                Dim statusName = (From x As ServiceWorkOrderStatus In LeadStatus Where x.ServiceWorkOrderStatusNo = orderComment.ServiceWorkOrderStatusNo Select x.ServiceWorkOrderStatusName).FirstOrDefault
 
                 ' Comments whose status number matches no status are not shown.
-                If kms1 IsNot Nothing Then
+                If statusName IsNot Nothing Then
                     Dim rowIdx = KomentarVDataGridView4.Rows.Add()
                     Dim Row = KomentarVDataGridView4.Rows(rowIdx)
-                    Row.Cells(KomentarColumn.Index).Value = kmt.Remarks
-                    Row.Cells(StatusColumn.Index).Value = kms1
-                    Row.Cells(CreatedByColumn.Index).Value = kmt.CreatedBy
-                    Row.Cells(CreatedOnColumn.Index).Value = kmt.CreatedOn
+                    Row.Cells(KomentarColumn.Index).Value = orderComment.Remarks
+                    Row.Cells(StatusColumn.Index).Value = statusName
+                    Row.Cells(CreatedByColumn.Index).Value = orderComment.CreatedBy
+                    Row.Cells(CreatedOnColumn.Index).Value = orderComment.CreatedOn
                 End If
             Next
 

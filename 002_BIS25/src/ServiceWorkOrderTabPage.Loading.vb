@@ -202,38 +202,38 @@ Partial Public Class ServiceWorkOrderTabPage
                 Continue For
             End If
             ' Any status number not listed below keeps this False and gets no tab.
-            Dim ha As Boolean = False
+            Dim hasAccess As Boolean = False
             If stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.baru Then
-                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderNew, Query.ObjectTypes.ModuleItem)
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderNew, Query.ObjectTypes.ModuleItem)
             ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Process Then
-                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderproses, Query.ObjectTypes.ModuleItem)
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderproses, Query.ObjectTypes.ModuleItem)
             ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.WaitingCUstomerInformation Then
-                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderwaitingCustomerInformation, Query.ObjectTypes.ModuleItem)
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderwaitingCustomerInformation, Query.ObjectTypes.ModuleItem)
             ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.OnProgress Then
-                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderOnProgress, Query.ObjectTypes.ModuleItem)
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderOnProgress, Query.ObjectTypes.ModuleItem)
             ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Finish Then
                 ' Status 6 is shown if either module is present. Both checks always run because Or
                 ' does not short-circuit.
                 If SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderFinish, Query.ObjectTypes.ModuleItem) Or SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderCancel, Query.ObjectTypes.ModuleItem) Then
-                    ha = True
+                    hasAccess = True
                 Else
-                    ha = False
+                    hasAccess = False
                 End If
             ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Reject Then
-                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderReject, Query.ObjectTypes.ModuleItem)
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderReject, Query.ObjectTypes.ModuleItem)
             ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Calling Then
-                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderCalling, Query.ObjectTypes.ModuleItem)
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderCalling, Query.ObjectTypes.ModuleItem)
             ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Called Then
-                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderCalled, Query.ObjectTypes.ModuleItem)
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderCalled, Query.ObjectTypes.ModuleItem)
             ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Wasted Then
-                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderWasted, Query.ObjectTypes.ModuleItem)
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderWasted, Query.ObjectTypes.ModuleItem)
             ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Preparing Then
-                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderPreparing, Query.ObjectTypes.ModuleItem)
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderPreparing, Query.ObjectTypes.ModuleItem)
             ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Indent Then
-                ha = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderIndent, Query.ObjectTypes.ModuleItem)
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderIndent, Query.ObjectTypes.ModuleItem)
             End If
 
-            If ha = False Then
+            If hasAccess = False Then
                 Continue For
             End If
 

@@ -373,10 +373,10 @@ Partial Public Class ServiceWorkOrderTabPage
                         Dim spr As Technician = SQL.SelectObject(Of Technician)(DbColumns.TechnicianNo, sof.TechnicianNo, "")
                         If spr IsNot Nothing Then
                             Dim vdt As Integer = VDataGridView1.Rows.Add()
-                            Dim vommk As DataGridViewRow = VDataGridView1.Rows(vdt)
-                            vommk.Cells(TechnicianNoColumn.Index).Value = spr.TechnicianNo
-                            vommk.Cells(TechnicianIDColumn.Index).Value = spr.TechnicianID
-                            vommk.Cells(TechnicianNameColumn.Index).Value = spr.TechnicianName
+                            Dim technicianRow As DataGridViewRow = VDataGridView1.Rows(vdt)
+                            technicianRow.Cells(TechnicianNoColumn.Index).Value = spr.TechnicianNo
+                            technicianRow.Cells(TechnicianIDColumn.Index).Value = spr.TechnicianID
+                            technicianRow.Cells(TechnicianNameColumn.Index).Value = spr.TechnicianName
 
                         End If
                     Next

@@ -482,17 +482,17 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                         .DataSource = Nothing
                         .Value = Nothing
                         .ReadOnly = True
-                        Dim uiuij As New List(Of ProductUnit)
-                        Dim kjk As New ProductUnit
-                        kjk.ProductNo = product.ProductNo
+                        Dim placeholderUnits As New List(Of ProductUnit)
+                        Dim placeholderUnit As New ProductUnit
+                        placeholderUnit.ProductNo = product.ProductNo
                         ' The one placeholder unit is three spaces with a conversion of 1, so the
                         ' cell has an item to bind to while it stays read-only.
-                        kjk.UnitName = Space(3)
-                        kjk.ConvertionValue = ConvertionValue
-                        uiuij.Add(kjk)
+                        placeholderUnit.UnitName = Space(3)
+                        placeholderUnit.ConvertionValue = ConvertionValue
+                        placeholderUnits.Add(placeholderUnit)
                         .ValueMember = DbColumns.UnitName
                         .DisplayMember = DbColumns.UnitName
-                        .DataSource = uiuij
+                        .DataSource = placeholderUnits
                         PriceAfterConverion = (product.SalesPrice) / defaultconvvalue
                     End With
 

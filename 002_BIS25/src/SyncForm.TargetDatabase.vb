@@ -142,11 +142,11 @@ Partial Public Class SyncForm
                     Dim aa = New List(Of String)
                     For i = 0 To Me.ChkCombo.Items.Count - 1
 
-                        Dim ibo = Me.ChkCombo.Items(i)
-                        Dim xx = Me.CheckedString.Where(Function(ij) ij = ibo.ToString).Select(Function(ik) ik.ToString).ToList
+                        Dim comboItem = Me.ChkCombo.Items(i)
+                        Dim xx = Me.CheckedString.Where(Function(ij) ij = comboItem.ToString).Select(Function(ik) ik.ToString).ToList
                         If xx IsNot Nothing AndAlso xx.Count > 0 Then
                             Me.ChkCombo.SetItemChecked(i, True)
-                            aa.Add(ibo.ToString)
+                            aa.Add(comboItem.ToString)
                         End If
 
                     Next
@@ -244,12 +244,12 @@ Partial Public Class SyncForm
             Me.ListDatabaseName.Clear()
             Dim refusedIndices As New List(Of Integer)
             For i As Integer = 0 To Me.ChkCombo.CheckedItems.Count - 1
-                Dim lol = Me.ChkCombo.CheckedItems.Item(i)
+                Dim checkedDatabase = Me.ChkCombo.CheckedItems.Item(i)
                 Dim lous = Me.ChkCombo.CheckedIndices(i)
 
                 CS = ConsStr
                 CS = CS.Replace("@datasource", Me.ServerNameVTextbox.Text.Trim())
-                CS = CS.Replace("@dbname", lol.ToString)
+                CS = CS.Replace("@dbname", checkedDatabase.ToString)
 
 
                 If Me.LocalRadioButton.Checked Then
@@ -275,11 +275,11 @@ Partial Public Class SyncForm
                 ' Copying into the current working database is refused. The server must match
                 ' exactly, while the database name is compared without regard to case. Such a
                 ' database never reaches ListDatabaseName.
-                If GlobalModule.CurrentServer = Me.ServerNameVTextbox.Text AndAlso GlobalModule.CurrentDatabase.ToUpper = lol.ToString.ToUpper Then
+                If GlobalModule.CurrentServer = Me.ServerNameVTextbox.Text AndAlso GlobalModule.CurrentDatabase.ToUpper = checkedDatabase.ToString.ToUpper Then
                     refusedIndices.Add(lous)
-                    Call MessageBox.ShowDefaultDataSyncFailed(lol.ToString)
+                    Call MessageBox.ShowDefaultDataSyncFailed(checkedDatabase.ToString)
                 Else
-                    Me.ListDatabaseName.Add(lol.ToString)
+                    Me.ListDatabaseName.Add(checkedDatabase.ToString)
                 End If
 
             Next

@@ -257,15 +257,14 @@ Public Class WarehouseTransferForm
         Dim productdet As List(Of ProductDetail) = all.OfType(Of ProductDetail).ToList
         For Each sd In ParentWOD
             Dim Parent As DataGridViewRow = LoadDetail(sd, dtcomb, snlist, vouclist, productlist, productdet, productunit)
-            Dim wdsd As List(Of WarehouseTransferDetail) = (From k In WOD
+            Dim childDetails As List(Of WarehouseTransferDetail) = (From k In WOD
                                                             Where k.ParentWarehouseTransferDetailNo IsNot Nothing AndAlso k.ParentWarehouseTransferDetailNo = sd.WarehouseTransferDetailNo
                                                             Select k).ToList
             ' The parent's bundle definition lets SetReadonly attach each child's ProductDetail
             ' for later rescaling.
             Dim pd As List(Of ProductDetail) = (From d In productdet
                                                 Where d.ProductNo = sd.ProductNo).ToList
-            For Each h In wdsd
-                Dim sdsd As WarehouseTransferDetail = h
+            For Each h In childDetails
                 Dim sdrow As DataGridViewRow = LoadDetail(h, dtcomb, snlist, vouclist, productlist, productdet, productunit)
                 SetReadonly(sdrow, Parent, pd)
             Next
@@ -378,13 +377,12 @@ Public Class WarehouseTransferForm
             Dim productdet As List(Of ProductDetail) = allpro.OfType(Of ProductDetail).ToList
             For Each sd In ParentWOD
                 Dim Parent As DataGridViewRow = LoadDetail(sd, dtcomb, snlist, vouclist, productlist, productdet, productunit)
-                Dim wdsd As List(Of WarehouseTransferDetail) = (From k In WOD
+                Dim childDetails As List(Of WarehouseTransferDetail) = (From k In WOD
                                                                 Where k.ParentWarehouseTransferDetailNo IsNot Nothing AndAlso k.ParentWarehouseTransferDetailNo = sd.WarehouseTransferDetailNo
                                                                 Select k).ToList
                 Dim pd As List(Of ProductDetail) = (From d In productdet
                                                     Where d.ProductNo = sd.ProductNo).ToList
-                For Each h In wdsd
-                    Dim sdsd As WarehouseTransferDetail = h
+                For Each h In childDetails
                     Dim sdrow As DataGridViewRow = LoadDetail(h, dtcomb, snlist, vouclist, productlist, productdet, productunit)
                     SetReadonly(sdrow, Parent, pd)
                 Next
