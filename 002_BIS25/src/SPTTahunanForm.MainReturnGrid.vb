@@ -492,7 +492,7 @@ Partial Public Class SPTTahunanForm
                                 Select p
 
 
-            Dim iii As Integer = 1
+            Dim recordPosition As Integer = 1
             ' When no record matches, the detail grid stays empty.
             Dim pertama = YangDitampilkan.FirstOrDefault
             If pertama IsNot Nothing Then
@@ -504,10 +504,10 @@ Partial Public Class SPTTahunanForm
                 ' earlier batches stay in datanya, and Jumlah on the last record is the size of
                 ' the newest batch. Records up to position Count - Jumlah are skipped. For
                 ' example, saving 3 rows and later 2 rows leaves 5 matching records with a last
-                ' Jumlah of 2, so iiii is 3 and only records 4 and 5 are shown.
-                Dim iiii = Jumlah - barisTerakhir
+                ' Jumlah of 2, so skippedCount is 3 and only records 4 and 5 are shown.
+                Dim skippedCount = Jumlah - barisTerakhir
                 For Each p As Spt1771Inherit In YangDitampilkan
-                    If iii > iiii Then
+                    If recordPosition > skippedCount Then
                         Dim row As Integer = Me.DataGridView1771Ke2.Rows.Add()
                         With Me.DataGridView1771Ke2.Rows.Item(row)
                             .Cells(DikurangiDitambahColumnDataGridView1771Ke2.Index).Value = p.DitambahDikurang
@@ -515,7 +515,7 @@ Partial Public Class SPTTahunanForm
                             .Cells(DikaliTarifPPhColumnDataGridView1771Ke2.Index).Value = p.DikaliTarifPs17
                         End With
                     End If
-                    iii += 1
+                    recordPosition += 1
                 Next
 
             End If

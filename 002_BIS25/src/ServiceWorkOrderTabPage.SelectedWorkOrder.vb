@@ -340,11 +340,11 @@ Partial Public Class ServiceWorkOrderTabPage
                         ' exist in the status table. Otherwise it is skipped.
                         If beforarray.Count > 0 And endarray.Count > 0 Then
                             Dim rowindex As Integer = RemarksVDataGridView.Rows.Add()
-                            Dim colff As DataGridViewRow = RemarksVDataGridView.Rows(rowindex)
-                            colff.Cells(FromStatusColumn.Index).Value = beforarray(0)
-                            colff.Cells(ToStatusColumn.Index).Value = endarray(0)
-                            colff.Cells(ConfirmationRemarksColumn.Index).Value = cft.Remarks
-                            colff.Cells(RemakeCreateon.Index).Value = cft.CreatedOn
+                            Dim remarkRow As DataGridViewRow = RemarksVDataGridView.Rows(rowindex)
+                            remarkRow.Cells(FromStatusColumn.Index).Value = beforarray(0)
+                            remarkRow.Cells(ToStatusColumn.Index).Value = endarray(0)
+                            remarkRow.Cells(ConfirmationRemarksColumn.Index).Value = cft.Remarks
+                            remarkRow.Cells(RemakeCreateon.Index).Value = cft.CreatedOn
                         End If
                     Next
                 End If
@@ -358,11 +358,11 @@ Partial Public Class ServiceWorkOrderTabPage
                 If calllist.Count > 0 Then
                     For Each cft As ServiceWorkOrderCalling In calllist
                         Dim callrowid As Integer = VDataGridView2.Rows.Add()
-                        Dim colff As DataGridViewRow = VDataGridView2.Rows(callrowid)
-                        colff.Cells(CallDateColumn.Index).Value = cft.CreatedOn
-                        colff.Cells(TitleColumn.Index).Value = cft.Title
-                        colff.Cells(ResponseColumn.Index).Value = cft.Responses
-                        colff.Cells(CallingbyColumn.Index).Value = cft.CallingBy
+                        Dim callRow As DataGridViewRow = VDataGridView2.Rows(callrowid)
+                        callRow.Cells(CallDateColumn.Index).Value = cft.CreatedOn
+                        callRow.Cells(TitleColumn.Index).Value = cft.Title
+                        callRow.Cells(ResponseColumn.Index).Value = cft.Responses
+                        callRow.Cells(CallingbyColumn.Index).Value = cft.CallingBy
                     Next
                 End If
 

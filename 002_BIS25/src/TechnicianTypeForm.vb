@@ -143,10 +143,10 @@ Public Class TechnicianTypeForm
                 Obj.TechnicianTypeNo = _EditedObject.TechnicianTypeNo
                 ' The record is read again so fields not shown on this form keep their stored
                 ' values. The clone is edited so _EditedObject stays as read.
-                Dim tob As TechnicianType = SQL.SelectObject(Of TechnicianType)(DbColumns.TechnicianTypeNo, _EditedObject.TechnicianTypeNo, "")
-                If tob IsNot Nothing Then
-                    _EditedObject = tob
-                    Obj = IxroRel.Objects.Reflection.Clone(tob)
+                Dim storedType As TechnicianType = SQL.SelectObject(Of TechnicianType)(DbColumns.TechnicianTypeNo, _EditedObject.TechnicianTypeNo, "")
+                If storedType IsNot Nothing Then
+                    _EditedObject = storedType
+                    Obj = IxroRel.Objects.Reflection.Clone(storedType)
                 Else
                     ' The record no longer exists. Agreeing switches to Add, so it is saved as a
                     ' new record with the number already copied above.

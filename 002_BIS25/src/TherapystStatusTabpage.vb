@@ -160,11 +160,11 @@ Public Class TherapystStatusTabpage
                     If GridView1.GetFocusedRow IsNot Nothing Then enumerable.Add(GridView1.GetFocusedRow)
                 End If
             Else
-                Dim itempkltaru() As Integer
-                itempkltaru = GridView1.GetSelectedRows
-                For i = 0 To itempkltaru.Length - 1
-                    If GridView1.IsGroupRow(itempkltaru(i)) Then Continue For
-                    enumerable.Add(GridView1.GetRow(itempkltaru(i)))
+                Dim selectedRowHandles() As Integer
+                selectedRowHandles = GridView1.GetSelectedRows
+                For i = 0 To selectedRowHandles.Length - 1
+                    If GridView1.IsGroupRow(selectedRowHandles(i)) Then Continue For
+                    enumerable.Add(GridView1.GetRow(selectedRowHandles(i)))
                 Next
             End If
 

@@ -58,10 +58,10 @@ Public Class TicketResponForm
             For Each item In obj
                 PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & item.CreatedOn.ToString & "<br/>"
                 PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText = PreviousHtmlRichTextbox.HtmlRichEditControl.HtmlText & item.CreatedBy & " >>" & item.TicketMessage & "<br/>"
-                Dim ideduppr As Long = item.TicketReplyNo
+                Dim replyNo As Long = item.TicketReplyNo
                 ' The TicketNo of a file row holds a reply number as text, converted with CInt to
                 ' match it against TicketReplyNo.
-                Files2 = (From s2 As ZENTAVIO.TicketResponseFile In Files Where CInt(s2.TicketNo) = ideduppr Select s2).ToList
+                Files2 = (From s2 As ZENTAVIO.TicketResponseFile In Files Where CInt(s2.TicketNo) = replyNo Select s2).ToList
                 If Files2 IsNot Nothing AndAlso Files2.Count > 0 Then
                     Dim fkstr As String = item.TicketReplyNo & " - " & item.CreatedOn.ToString
                     Dim Listgroup As New ListViewGroup(fkstr, HorizontalAlignment.Left)

@@ -329,13 +329,13 @@ Public Class WarehouseTransferForm
             End If
             Dim WOSN = Allobj.OfType(Of WarehouseTransferSN).ToList
 
-            Dim pall As String = ""
+            Dim productNos As String = ""
             If Not WOD Is Nothing AndAlso WOD.Count > 0 Then
                 Dim lll = (From L In WOD
                            Select EscapeSqlText(L.ProductNo))
                 ' Values are joined with "','" and the format adds the outer quotes; for example A
                 ' and B give IN ('A','B').
-                pall = String.Join("','", lll.ToArray)
+                productNos = String.Join("','", lll.ToArray)
 
             End If
             Dim snall As String = ""
@@ -344,9 +344,9 @@ Public Class WarehouseTransferForm
                            Select EscapeSqlText(L.ProductSerialNumberNo))
                 snall = String.Join("','", lll.ToArray)
             End If
-            Dim str1 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.Product, DbColumns.ProductNo, pall)
-            Dim str2 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.ProductUnit, DbColumns.ProductNo, pall)
-            Dim str3 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.ProductDetail, DbColumns.ProductNo, pall)
+            Dim str1 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.Product, DbColumns.ProductNo, productNos)
+            Dim str2 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.ProductUnit, DbColumns.ProductNo, productNos)
+            Dim str3 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.ProductDetail, DbColumns.ProductNo, productNos)
             Dim str4 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.ProductSerialNumber, DbColumns.ProductSerialNumberNo, snall)
             Dim allpro As List(Of Object) = SQL.SelectTable(Of Product, ProductUnit, ProductDetail, ProductSerialNumber)(str1 & str2 & str3 & str4)
             Dim snpro As List(Of ProductSerialNumber) = allpro.OfType(Of ProductSerialNumber).ToList
