@@ -39,9 +39,9 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
     ''' </summary>
     Private Sub ProsesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ProsesToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
                 If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Process, remark, Nothing, True) Then
                     RefreshTab()
                 End If
@@ -54,9 +54,9 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
     Private Sub RejectToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles RejectToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remarkincome As String = rk.RemarksMultiTypeTextBox.Text
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remarkincome As String = remarksDialog.RemarksMultiTypeTextBox.Text
                 Dim remarkoutcome As String = ""
                 If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Reject, remarkincome, Nothing, True) Then
                     RefreshTab()
@@ -68,9 +68,9 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
     Private Sub WaitingCustomerConfirmationToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles WaitingCustomerConfirmationToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
                 If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.WaitingCUstomerInformation, remark, Nothing, True) Then
                     RefreshTab()
                 End If
@@ -103,10 +103,10 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             If notenoughstockConfirmation() = False Then
                 Exit Sub
             End If
-            Dim rk As New RemarksForm
+            Dim remarksDialog As New RemarksForm
 
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
                 If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.OnProgress, remark, Nothing, True) Then
                     RefreshTab()
                 End If
@@ -120,9 +120,9 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             If notenoughstockConfirmation() = False Then
                 Exit Sub
             End If
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remarkincome As String = rk.RemarksMultiTypeTextBox.Text
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remarkincome As String = remarksDialog.RemarksMultiTypeTextBox.Text
                 Dim remarkoutcome As String = ""
                 If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Finish, remarkincome, Nothing, True) Then
                     RefreshTab()
@@ -217,15 +217,15 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             sf.Dispose()
             ' By this point the invoice link is already saved. Cancelling this remark dialog
             ' leaves the sales info in place but the status unchanged.
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim ra As List(Of ServiceWorkOrderReminder) = reminderset(AccHis)
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
                 If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Calling, remark, ra, True) Then
                     RefreshTab()
                 End If
             End If
-            rk.Dispose()
+            remarksDialog.Dispose()
         End If
     End Sub
 
@@ -234,9 +234,9 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             ' Sales info is cleared before the remark is asked for. Cancelling the remark keeps it
             ' cleared and leaves the status unchanged.
             SQL.updateSWOSalesinfo(AccHis, Nothing)
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
                 If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Calling, remark, Nothing, True) Then
                     RefreshTab()
                 End If
@@ -247,9 +247,9 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
     Private Sub CalledToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CalledToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
                 If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Called, remark, Nothing, True) Then
                     RefreshTab()
                 End If
@@ -288,9 +288,9 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
     Private Sub CancelToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CancelToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
                 If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Cancel, remark, Nothing, True) Then
                     RefreshTab()
                 End If
@@ -301,9 +301,9 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
     Private Sub WastedToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles WastedToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
                 If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Wasted, remark, Nothing, True) Then
                     RefreshTab()
                 End If

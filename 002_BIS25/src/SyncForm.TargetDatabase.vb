@@ -139,19 +139,19 @@ Partial Public Class SyncForm
             If ChkCombo.Items.Count > 0 Then
                 If Me.CheckedString IsNot Nothing AndAlso Me.CheckedString.Count > 0 Then
 
-                    Dim aa = New List(Of String)
+                    Dim listedNames = New List(Of String)
                     For i = 0 To Me.ChkCombo.Items.Count - 1
 
                         Dim comboItem = Me.ChkCombo.Items(i)
-                        Dim xx = Me.CheckedString.Where(Function(ij) ij = comboItem.ToString).Select(Function(ik) ik.ToString).ToList
-                        If xx IsNot Nothing AndAlso xx.Count > 0 Then
+                        Dim matches = Me.CheckedString.Where(Function(ij) ij = comboItem.ToString).Select(Function(ik) ik.ToString).ToList
+                        If matches IsNot Nothing AndAlso matches.Count > 0 Then
                             Me.ChkCombo.SetItemChecked(i, True)
-                            aa.Add(comboItem.ToString)
+                            listedNames.Add(comboItem.ToString)
                         End If
 
                     Next
                     Me.CheckedString.Clear()
-                    Me.CheckedString.AddRange(aa)
+                    Me.CheckedString.AddRange(listedNames)
 
                 End If
 

@@ -419,21 +419,21 @@ Public Class TicketResponForm
                 Else
                     For Each d In lists
                         Dim TD As New TicketDepartmentTo
-                        Dim jj As TicketDepartment = Nothing
+                        Dim department As TicketDepartment = Nothing
 
                         ' A grid row may be a DataRowView, a DataRow or a typed object, depending
                         ' on what SelectTable bound; each is converted to the entity type.
                         If TypeOf d Is DataRowView Then
-                            jj = DataRowToObject(Of TicketDepartment)(CType(d, DataRowView).Row)
+                            department = DataRowToObject(Of TicketDepartment)(CType(d, DataRowView).Row)
                         ElseIf TypeOf d Is DataRow Then
-                            jj = DataRowToObject(Of TicketDepartment)(d)
+                            department = DataRowToObject(Of TicketDepartment)(d)
                         Else
-                            jj = d
+                            department = d
                         End If
                         ' Recipient and sender rows are keyed by the ticket number, unlike the
                         ' file rows above.
                         TD.TicketNo = u.TicketNo
-                        TD.ToTicketDepartmentNo = jj.TicketDepartmentNo
+                        TD.ToTicketDepartmentNo = department.TicketDepartmentNo
                         ListDepartmentTo.Add(TD)
                     Next
                 End If
@@ -450,17 +450,17 @@ Public Class TicketResponForm
                 Else
                     For Each d In lists
                         Dim TD As New TicketTo
-                        Dim jj As User = Nothing
+                        Dim recipient As User = Nothing
 
                         If TypeOf d Is DataRowView Then
-                            jj = DataRowToObject(Of User)(CType(d, DataRowView).Row)
+                            recipient = DataRowToObject(Of User)(CType(d, DataRowView).Row)
                         ElseIf TypeOf d Is DataRow Then
-                            jj = DataRowToObject(Of User)(d)
+                            recipient = DataRowToObject(Of User)(d)
                         Else
-                            jj = d
+                            recipient = d
                         End If
                         TD.TicketNo = u.TicketNo
-                        TD.ToUsername = jj.UserName
+                        TD.ToUsername = recipient.UserName
                         ListUsersTo.Add(TD)
                     Next
                 End If
@@ -479,17 +479,17 @@ Public Class TicketResponForm
                 Else
                     For Each d In lists2
                         Dim TD As New TicketTo
-                        Dim jj As User = Nothing
+                        Dim recipient As User = Nothing
 
                         If TypeOf d Is DataRowView Then
-                            jj = DataRowToObject(Of User)(CType(d, DataRowView).Row)
+                            recipient = DataRowToObject(Of User)(CType(d, DataRowView).Row)
                         ElseIf TypeOf d Is DataRow Then
-                            jj = DataRowToObject(Of User)(d)
+                            recipient = DataRowToObject(Of User)(d)
                         Else
-                            jj = d
+                            recipient = d
                         End If
                         TD.TicketNo = u.TicketNo
-                        TD.ToUsername = jj.UserName
+                        TD.ToUsername = recipient.UserName
                         ListUsersTo.Add(TD)
                     Next
                 End If
@@ -505,17 +505,17 @@ Public Class TicketResponForm
                 Else
                     For Each d In lists
                         Dim TD As New TicketDepartmentTo
-                        Dim jj As TicketDepartment = Nothing
+                        Dim department As TicketDepartment = Nothing
 
                         If TypeOf d Is DataRowView Then
-                            jj = DataRowToObject(Of TicketDepartment)(CType(d, DataRowView).Row)
+                            department = DataRowToObject(Of TicketDepartment)(CType(d, DataRowView).Row)
                         ElseIf TypeOf d Is DataRow Then
-                            jj = DataRowToObject(Of TicketDepartment)(d)
+                            department = DataRowToObject(Of TicketDepartment)(d)
                         Else
-                            jj = d
+                            department = d
                         End If
                         TD.TicketNo = u.TicketNo
-                        TD.ToTicketDepartmentNo = jj.TicketDepartmentNo
+                        TD.ToTicketDepartmentNo = department.TicketDepartmentNo
                         ListDepartmentTo.Add(TD)
                     Next
                 End If
@@ -545,17 +545,17 @@ Public Class TicketResponForm
                 Else
                     For Each d In lists
                         Dim TD As New TicketFromDepartment
-                        Dim jj As TicketDepartment = Nothing
+                        Dim department As TicketDepartment = Nothing
 
                         If TypeOf d Is DataRowView Then
-                            jj = DataRowToObject(Of TicketDepartment)(CType(d, DataRowView).Row)
+                            department = DataRowToObject(Of TicketDepartment)(CType(d, DataRowView).Row)
                         ElseIf TypeOf d Is DataRow Then
-                            jj = DataRowToObject(Of TicketDepartment)(d)
+                            department = DataRowToObject(Of TicketDepartment)(d)
                         Else
-                            jj = d
+                            department = d
                         End If
                         TD.TicketNo = u.TicketNo
-                        TD.FromTicketDepartmentNo = jj.TicketDepartmentNo
+                        TD.FromTicketDepartmentNo = department.TicketDepartmentNo
                         ListDepartmentFrom.Add(TD)
                     Next
                 End If
@@ -571,17 +571,17 @@ Public Class TicketResponForm
                 Else
                     For Each d In lists
                         Dim TD As New TicketFromUser
-                        Dim jj As User = Nothing
+                        Dim senderUser As User = Nothing
 
                         If TypeOf d Is DataRowView Then
-                            jj = DataRowToObject(Of User)(CType(d, DataRowView).Row)
+                            senderUser = DataRowToObject(Of User)(CType(d, DataRowView).Row)
                         ElseIf TypeOf d Is DataRow Then
-                            jj = DataRowToObject(Of User)(d)
+                            senderUser = DataRowToObject(Of User)(d)
                         Else
-                            jj = d
+                            senderUser = d
                         End If
                         TD.TicketNo = u.TicketNo
-                        TD.FromUsername = jj.UserName
+                        TD.FromUsername = senderUser.UserName
                         ListUsersFrom.Add(TD)
                     Next
                 End If
@@ -599,17 +599,17 @@ Public Class TicketResponForm
                 Else
                     For Each d In lists
                         Dim TD As New TicketFromDepartment
-                        Dim jj As TicketDepartment = Nothing
+                        Dim department As TicketDepartment = Nothing
 
                         If TypeOf d Is DataRowView Then
-                            jj = DataRowToObject(Of TicketDepartment)(CType(d, DataRowView).Row)
+                            department = DataRowToObject(Of TicketDepartment)(CType(d, DataRowView).Row)
                         ElseIf TypeOf d Is DataRow Then
-                            jj = DataRowToObject(Of TicketDepartment)(d)
+                            department = DataRowToObject(Of TicketDepartment)(d)
                         Else
-                            jj = d
+                            department = d
                         End If
                         TD.TicketNo = u.TicketNo
-                        TD.FromTicketDepartmentNo = jj.TicketDepartmentNo
+                        TD.FromTicketDepartmentNo = department.TicketDepartmentNo
                         ListDepartmentFrom.Add(TD)
                     Next
                 End If
@@ -627,17 +627,17 @@ Public Class TicketResponForm
                 Else
                     For Each d In lists2
                         Dim TD As New TicketFromUser
-                        Dim jj As User = Nothing
+                        Dim senderUser As User = Nothing
 
                         If TypeOf d Is DataRowView Then
-                            jj = DataRowToObject(Of User)(CType(d, DataRowView).Row)
+                            senderUser = DataRowToObject(Of User)(CType(d, DataRowView).Row)
                         ElseIf TypeOf d Is DataRow Then
-                            jj = DataRowToObject(Of User)(d)
+                            senderUser = DataRowToObject(Of User)(d)
                         Else
-                            jj = d
+                            senderUser = d
                         End If
                         TD.TicketNo = u.TicketNo
-                        TD.FromUsername = jj.UserName
+                        TD.FromUsername = senderUser.UserName
                         ListUsersFrom.Add(TD)
                     Next
                 End If
