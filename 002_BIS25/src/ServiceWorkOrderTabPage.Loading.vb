@@ -290,7 +290,7 @@ Partial Public Class ServiceWorkOrderTabPage
 
             panelfilter1.Controls.Add(gridcon)
             MainForm.ApplyListViewSetting(fastdatalistview1)
-            colfsdt.Add(gridcon)
+            statusGrids.Add(gridcon)
             colgridview.Add(fastdatalistview1)
 
             AddColumn(fastdatalistview1)
@@ -468,7 +468,7 @@ Partial Public Class ServiceWorkOrderTabPage
         If XtraTabControl2.SelectedTabPage IsNot Nothing Then
             ' Finds the grid whose name equals the selected tab's name. ToList(0) throws if no
             ' grid matches, but every tab built in Load has a grid with the same name.
-            gridcon = colfsdt.Where(Function(f) f.Name = XtraTabControl2.SelectedTabPage.Name).Select(Function(f) f).ToList(0)
+            gridcon = statusGrids.Where(Function(f) f.Name = XtraTabControl2.SelectedTabPage.Name).Select(Function(f) f).ToList(0)
             MainForm.QuickFilter(fastdatalistview1, FilterMultiTypeTextBox.Text)
             SetInfo()
         End If
@@ -502,7 +502,7 @@ Partial Public Class ServiceWorkOrderTabPage
     ''' </summary>
     Sub RefreshTab()
         If XtraTabControl2.SelectedTabPage IsNot Nothing Then
-            gridcon = colfsdt.Where(Function(f) f.Name = XtraTabControl2.SelectedTabPage.Name).Select(Function(f) f).ToList(0)
+            gridcon = statusGrids.Where(Function(f) f.Name = XtraTabControl2.SelectedTabPage.Name).Select(Function(f) f).ToList(0)
             RefreshData()
         End If
     End Sub

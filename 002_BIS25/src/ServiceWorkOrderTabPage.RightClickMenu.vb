@@ -20,7 +20,7 @@ Partial Public Class ServiceWorkOrderTabPage
             Dim selectedTabName = XtraTabControl2.SelectedTabPage.Name
             ' ToList(0) throws if no grid has the tab's name, so every status tab needs a grid
             ' with a matching Name.
-            gridcon = colfsdt.Where(Function(p As GridControl) p.Name = selectedTabName).Select(Function(p As GridControl) p).ToList(0)
+            gridcon = statusGrids.Where(Function(p As GridControl) p.Name = selectedTabName).Select(Function(p As GridControl) p).ToList(0)
             ' This view also serves SaveLayout and Print, so those need at least one right-click
             ' first.
             fastdatalistview1 = colgridview.Where(Function(p As GridView) p.Name = selectedTabName).Select(Function(p As GridView) p).ToList(0)

@@ -40,7 +40,7 @@ Partial Public Class ServiceWorkOrderTabPage
             selectedwo = New ServiceWorkOrder
             ' Takes the first grid setting whose Name matches the list view. Indexing (0) throws
             ' if no entry matches.
-            gridcon = colfsdt.Where(Function(c) c.Name = fastdatalistview1.Name).Select(Function(q) q).ToList()(0)
+            gridcon = statusGrids.Where(Function(c) c.Name = fastdatalistview1.Name).Select(Function(q) q).ToList()(0)
             ' The focused row can be a DataRow, a DataRowView or already a ServiceWorkOrder. With
             ' no focused row, selectedwo ends up Nothing and ClearField runs at the end.
             Dim selobj = fastdatalistview1.GetFocusedRow

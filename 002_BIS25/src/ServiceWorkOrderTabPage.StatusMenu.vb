@@ -4,7 +4,7 @@ Imports ZENTAVIO.AlriVio
 Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.XtraForm : Implements TabPageInterface
 
     Dim IsStockAvailable As Boolean = False
-    Dim colfsdt As New List(Of DevExpress.XtraGrid.GridControl)
+    Dim statusGrids As New List(Of DevExpress.XtraGrid.GridControl)
     Dim gridcon As New DevExpress.XtraGrid.GridControl
     Dim fastdatalistview1 As New DevExpress.XtraGrid.Views.Grid.GridView
     Dim colgridview As New List(Of DevExpress.XtraGrid.Views.Grid.GridView)

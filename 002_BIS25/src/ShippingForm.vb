@@ -59,7 +59,7 @@ Public Class ShippingForm
 #End Region
 
     Dim _SelectedShipping As New List(Of String)
-    Private aa As Decimal
+    Private remainingQty As Decimal
 
 #Region "Form Event"
 
@@ -803,7 +803,7 @@ Public Class ShippingForm
                         ' Qty defaults to what is still outstanding, for example 10 ordered and 4
                         ' shipped gives 6.
                         dr.Cells(QtyColumn.Index).Value = Item.Qty - Item.QtyShipped
-                        aa = Item.Qty - Item.QtyShipped
+                        remainingQty = Item.Qty - Item.QtyShipped
                         ' The unit is set after UpdateRow for the same reason as in LoadData.
                         dr.Cells(UnitColumn.Index).Value = Item.UnitName.Trim
                         Dim allSN As List(Of ProductSerialNumberInherit) = SQL.SelectSerialNumberBySIDetailNo(Item.SalesDetailNo)

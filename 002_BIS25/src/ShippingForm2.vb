@@ -19,7 +19,7 @@ Public Class ShippingForm2
     Public Shadows Property EditedObject As Shippings2
     Dim DefaultShippingInvoice As InvoiceTemplate = Nothing
     Private AllRowSN As New List(Of ProductSerialNumberInherit)
-    Private aa As Decimal
+    Private remainingQty As Decimal
     Private _SelectedShipping As New List(Of String)
     Private SplitExpand As Boolean = False
 
@@ -611,7 +611,7 @@ Public Class ShippingForm2
                         ' The row is prefilled with what is left to ship, so 10 ordered with 4
                         ' already shipped gives 6.
                         DR.Cells(QtyColumn.Index).Value = s.Qty - s.QtyShipped
-                        aa = s.Qty - s.QtyShipped
+                        remainingQty = s.Qty - s.QtyShipped
                         Dim UnitCombo = DirectCast(DR.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
                         Dim Source1 = CType(UnitCombo.DataSource, List(Of ProductUnit))
                         If Not Source1 Is Nothing Then
