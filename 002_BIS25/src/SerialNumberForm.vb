@@ -234,16 +234,16 @@ Public Class SerialNumberForm
         End If
         'Cek Kontrol Serial
 
-        Dim lstx As List(Of ProductSerialNumberInherit) = (From p In _AllSN
+        Dim serialsNotInGrid As List(Of ProductSerialNumberInherit) = (From p In _AllSN
                                                            Where Not (_TempSN.Select(Of String)(Function(r) r.ProductSerialNumberID)).Contains(p.ProductSerialNumberID)
                                                            Select p).ToList()
 
 
-        Dim lsty As IEnumerable(Of ProductSerialNumberInherit) = From p In _TempSN
+        Dim matchesInGrid As IEnumerable(Of ProductSerialNumberInherit) = From p In _TempSN
                                                                  Where p.ProductSerialNumberID.ToUpper = SerialNoMultiTypeTextBox.Text.Trim.ToUpper
                                                                  Select p
 
-        Dim liz As IEnumerable(Of ProductSerialNumberInherit) = From p In lstx
+        Dim matchesOutsideGrid As IEnumerable(Of ProductSerialNumberInherit) = From p In serialsNotInGrid
                                                                 Where p.ProductSerialNumberID.ToUpper = SerialNoMultiTypeTextBox.Text.Trim.ToUpper
                                                                 Select p
 
@@ -262,7 +262,7 @@ Public Class SerialNumberForm
                 If Product.ProductControlTypeNo = EnumProductControlType.SNControl Then
 
                     If (Not _IsIn AndAlso psn.Qty = 0) Then
-                        If lsty.Count > 0 Then
+                        If matchesInGrid.Count > 0 Then
                             MessageBox.ShowSNAddWarning()
                             SerialNoMultiTypeTextBox.Focus()
                             Exit Sub
@@ -274,7 +274,7 @@ Public Class SerialNumberForm
 
                 ' A serial already in this grid is rejected whatever its control type or
                 ' direction. The match ignores case and surrounding spaces.
-                If lsty.Count > 0 Then
+                If matchesInGrid.Count > 0 Then
                     MessageBox.ShowSNAddWarning()
                     SerialNoMultiTypeTextBox.Focus()
                 Else
@@ -297,7 +297,7 @@ Public Class SerialNumberForm
                         End If
 
                         ShowInfo(psn)
-                        If lsty.Count > 0 Or liz.Count > 0 Then
+                        If matchesInGrid.Count > 0 Or matchesOutsideGrid.Count > 0 Then
                             psn.DetailNo = DetailNo
                             ' The stored stock quantity is overwritten with this line's quantity
                             ' of 1 before the object joins _TempSN.
@@ -335,9 +335,9 @@ Public Class SerialNumberForm
                 End If
             End If
         Else
-            ' When the serial is not in the database, lsty and liz together cover this grid and
-            ' every line of the document, so a duplicate is still rejected.
-            If lsty.Count > 0 Or liz.Count > 0 Then
+            ' When the serial is not in the database, matchesInGrid and matchesOutsideGrid together
+            ' cover this grid and every line of the document, so a duplicate is still rejected.
+            If matchesInGrid.Count > 0 Or matchesOutsideGrid.Count > 0 Then
                 MessageBox.ShowSNAddWarning()
                 SerialNoMultiTypeTextBox.Clear()
                 SerialNoMultiTypeTextBox.Focus()
@@ -499,13 +499,13 @@ Public Class SerialNumberForm
                 End If
             End If
         End If
-        Dim lsty As IEnumerable(Of ProductSerialNumberInherit) = From p In _TempSN
+        Dim matches As IEnumerable(Of ProductSerialNumberInherit) = From p In _TempSN
                                                                  Where p.ProductSerialNumberID = PSN.ProductSerialNumberID
                                                                  Select p
 
         ' Only the first exact-ID match is removed, and the match is case-sensitive.
-        If lsty.Count > 0 Then
-            Dim psn1 As ProductSerialNumberInherit = lsty.ToList(0)
+        If matches.Count > 0 Then
+            Dim psn1 As ProductSerialNumberInherit = matches.ToList(0)
             _TempSN.Remove(psn1)
         End If
         Return True
