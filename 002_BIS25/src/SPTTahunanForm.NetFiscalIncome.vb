@@ -218,30 +218,30 @@ Partial Public Class SPTTahunanForm
         End If
 
         If datanya.OfType(Of ZENTAVIO.SPT1771I) IsNot Nothing Then
-            Dim obu = datanya.OfType(Of ZENTAVIO.SPT1771I).Where(Function(c) c.No = If(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(e.RowIndex).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value Is Nothing, "", DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(e.RowIndex).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString) & e.RowIndex.ToString).Select(Function(c) c)
-            Dim gg = obu.Select(Function(g) g).FirstOrDefault
+            Dim savedEntries = datanya.OfType(Of ZENTAVIO.SPT1771I).Where(Function(c) c.No = If(DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(e.RowIndex).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value Is Nothing, "", DataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Rows(e.RowIndex).Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString) & e.RowIndex.ToString).Select(Function(c) c)
+            Dim firstEntry = savedEntries.Select(Function(g) g).FirstOrDefault
 
-            If gg IsNot Nothing Then
+            If firstEntry IsNot Nothing Then
                 ' Saves append rather than replace, so the last entry for the key holds the
                 ' current settings.
-                Dim last = obu.Last
+                Dim last = savedEntries.Last
                 AtauBarisIniDiisiDngnNilaiCheckBox1771i.Checked = last.AtauBarisDiIsiNilai
                 AtauBaris1771IMultiTypeTextBox.Text = last.AtauBarisDiIsiNilaiValue.ToString
                 TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text = last.TotalNilaiBarisDikali.ToString
 
                 ' Stored codes 1 and 2 map to combo indexes 0 and 1. Any other code leaves the
                 ' selection unchanged. Simpan1771I applies the reverse mapping.
-                If last.KondisiNilai = 1 Then
+                If last.KondisiNilai = EnumKondisiSelisihFiskal.Besar0 Then
                     KondisiNilaiComboBox1771i.SelectedIndex = 0
-                ElseIf last.KondisiNilai = 2 Then
+                ElseIf last.KondisiNilai = EnumKondisiSelisihFiskal.Kecil0 Then
                     KondisiNilaiComboBox1771i.SelectedIndex = 1
                 End If
 
                 ' Depreciation difference codes 3 and 4 map to combo indexes 0 and 1, the reverse
                 ' of Simpan1771I.
-                If last.SelisihPenyusutan = 3 Then
+                If last.SelisihPenyusutan = EnumKondisiSelisihFiskal.Penyusutan Then
                     SelisihPenyusulanAmortisasiFiskalComboBox1771i.SelectedIndex = 0
-                ElseIf last.SelisihPenyusutan = 4 Then
+                ElseIf last.SelisihPenyusutan = EnumKondisiSelisihFiskal.Amortisasi Then
                     SelisihPenyusulanAmortisasiFiskalComboBox1771i.SelectedIndex = 1
                 End If
 
@@ -285,15 +285,15 @@ Partial Public Class SPTTahunanForm
             ' Combo indexes 0 and 1 are stored as codes 1 and 2. With no selection, the property
             ' keeps its default.
             If KondisiNilaiComboBox1771i.SelectedIndex = 0 Then
-                .KondisiNilai = 1
+                .KondisiNilai = EnumKondisiSelisihFiskal.Besar0
             ElseIf KondisiNilaiComboBox1771i.SelectedIndex = 1 Then
-                .KondisiNilai = 2
+                .KondisiNilai = EnumKondisiSelisihFiskal.Kecil0
             End If
 
             If SelisihPenyusulanAmortisasiFiskalComboBox1771i.SelectedIndex = 0 Then
-                .SelisihPenyusutan = 3
+                .SelisihPenyusutan = EnumKondisiSelisihFiskal.Penyusutan
             ElseIf SelisihPenyusulanAmortisasiFiskalComboBox1771i.SelectedIndex = 1 Then
-                .SelisihPenyusutan = 4
+                .SelisihPenyusutan = EnumKondisiSelisihFiskal.Amortisasi
             End If
 
             .AtauBarisDiIsiNilai = AtauBarisIniDiisiDngnNilaiCheckBox1771i.Checked
