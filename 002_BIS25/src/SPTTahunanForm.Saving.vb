@@ -125,13 +125,13 @@ Partial Public Class SPTTahunanForm
                 ' Opinion codes run from 3 to 6. As with PembukuanType, the value is left
                 ' unchanged when none of the four options is checked.
                 If OpiniWajarTanpaPengecualianRadioButton.Checked Then
-                    .OpiniAkuntan = 3
+                    .OpiniAkuntan = EnumSPTTahunanPemeriksa.WajarTanpaPengecualian
                 ElseIf OpiniWajarDngnPengecualianRadioButton.Checked Then
-                    .OpiniAkuntan = 4
+                    .OpiniAkuntan = EnumSPTTahunanPemeriksa.WajarDngnPengecualian
                 ElseIf OpiniTdakWajarRadioButton.Checked Then
-                    .OpiniAkuntan = 5
+                    .OpiniAkuntan = EnumSPTTahunanPemeriksa.OpiniTdakWajar
                 ElseIf OpiniTdakAdaOpiniRadioButton.Checked Then
-                    .OpiniAkuntan = 6
+                    .OpiniAkuntan = EnumSPTTahunanPemeriksa.TidakAdaOpini
                 End If
 
                 .UndangUndangNo = UndangUndangNoMultiTypeTextBox.Text
