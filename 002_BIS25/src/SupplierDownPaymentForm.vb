@@ -617,7 +617,7 @@ Public Class SupplierDownPaymentForm
     Private Sub Print(ByVal IsPreview As Boolean, Optional ByVal SupplierDP As String = Nothing, Optional ByVal InvoiceFileName As String = Nothing)
         Dim listofcomission As New List(Of PrintSupplierDPInvoice)
         Dim OtherModules As OtherModuleItemTypes
-        OtherModules = 86
+        OtherModules = OtherModuleItemTypes.TidakBolehRePrint
         Dim SuppIDNoString As String = ""
         ' A loaded record's number overrides the number passed in.
         If SupplierDP IsNot Nothing Then

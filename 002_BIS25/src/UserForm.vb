@@ -422,15 +422,15 @@ Public Class UserForm
             SourceDataMultiColumnComboBox.Clear()
             SourceDataMultiColumnComboBox.DataSource = Nothing
             If Not IsFormLoad Then
-                If CByte(SourceMultiColumnComboBox.SelectedValue) = 1 Then
+                If CByte(SourceMultiColumnComboBox.SelectedValue) = EnumUserSourceNo.Pelanggan Then
                     BindCustomerToComboBox(SourceDataMultiColumnComboBox, "")
-                ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = 3 Then
+                ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = EnumUserSourceNo.Salesman Then
                     BindSalesmanToComboBox(SourceDataMultiColumnComboBox, Nothing)
-                ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = 4 Then
+                ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = EnumUserSourceNo.Kolektor Then
                     BindCollectorToComboBox(SourceDataMultiColumnComboBox)
-                ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = 2 Then
+                ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = EnumUserSourceNo.Supplier Then
                     BindSupplierToComboBox(SourceDataMultiColumnComboBox, "")
-                ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = 5 Then
+                ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = EnumUserSourceNo.Teknisi Then
                     BindTechnicianToComboBox(SourceDataMultiColumnComboBox)
                 End If
             End If
@@ -446,7 +446,7 @@ Public Class UserForm
             Exit Sub
         End If
         Dim SelectBrowse As New BrowseForm
-        If CByte(SourceMultiColumnComboBox.SelectedValue) = 1 Then
+        If CByte(SourceMultiColumnComboBox.SelectedValue) = EnumUserSourceNo.Pelanggan Then
             SelectBrowse.BrowseType = BrowseForm.BrowseTypes.Customer
             If SelectBrowse.ShowDialog = Windows.Forms.DialogResult.OK Then
                 If Not SelectBrowse.SelectedObject Is Nothing Then
@@ -454,7 +454,7 @@ Public Class UserForm
                     SourceDataMultiColumnComboBox.SelectedValue = CType(SelectBrowse.SelectedObject, Customer).CustomerNo
                 End If
             End If
-        ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = 3 Then
+        ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = EnumUserSourceNo.Salesman Then
             SelectBrowse.BrowseType = BrowseForm.BrowseTypes.Salesman
 
 
@@ -464,7 +464,7 @@ Public Class UserForm
                     SourceDataMultiColumnComboBox.SelectedValue = CType(SelectBrowse.SelectedObject, Salesman).SalesmanNo
                 End If
             End If
-        ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = 4 Then
+        ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = EnumUserSourceNo.Kolektor Then
             SelectBrowse.BrowseType = BrowseForm.BrowseTypes.Collector
             If SelectBrowse.ShowDialog = Windows.Forms.DialogResult.OK Then
                 If Not SelectBrowse.SelectedObject Is Nothing Then
@@ -472,7 +472,7 @@ Public Class UserForm
                     SourceDataMultiColumnComboBox.SelectedValue = CType(SelectBrowse.SelectedObject, Collector).CollectorNo
                 End If
             End If
-        ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = 2 Then
+        ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = EnumUserSourceNo.Supplier Then
             SelectBrowse.BrowseType = BrowseForm.BrowseTypes.Supplier
             If SelectBrowse.ShowDialog = Windows.Forms.DialogResult.OK Then
                 If Not SelectBrowse.SelectedObject Is Nothing Then
@@ -481,7 +481,7 @@ Public Class UserForm
                 End If
             End If
 
-        ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = 5 Then
+        ElseIf CByte(SourceMultiColumnComboBox.SelectedValue) = EnumUserSourceNo.Teknisi Then
             SelectBrowse.BrowseType = BrowseForm.BrowseTypes.Technician
             If SelectBrowse.ShowDialog = Windows.Forms.DialogResult.OK Then
                 If Not SelectBrowse.SelectedObject Is Nothing Then

@@ -638,7 +638,7 @@ Public Class VoucherForm
             ' This branch runs only when a kind is chosen and its value is 2. Kind 2 must have a
             ' discount and every other kind must have an amount. For example, kind 2 with a blank
             ' discount stops here, and kind 1 with a blank amount stops in the Else branch.
-            If Not (VoucherKindMultiColumnComboBox.SelectedValue Is Nothing OrElse CInt(VoucherKindMultiColumnComboBox.SelectedValue) <> 2) Then
+            If Not (VoucherKindMultiColumnComboBox.SelectedValue Is Nothing OrElse CInt(VoucherKindMultiColumnComboBox.SelectedValue) <> EnumVoucherKind.Persentase) Then
                 If DiscountMultiTypeTextBox.Text.Trim = "" Then
                     MessageBox.ShowDiscountEmptyWarning()
                     DiscountMultiTypeTextBox.Focus()
