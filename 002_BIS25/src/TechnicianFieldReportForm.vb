@@ -146,7 +146,7 @@ Public Class TechnicianFieldReportForm
     Private Sub LoadData(ByVal obj As TechnicianFieldReport)
         ' Permission is applied before the Nothing check, so the buttons follow it even when no
         ' record is loaded.
-        SaveButton.Enabled = SQL.CanUpdate(103, ObjectTypes.Form)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.ServiceWorkOrder, ObjectTypes.Form)
         NextButton.Enabled = SaveButton.Enabled
         If obj Is Nothing Then Exit Sub
 
@@ -266,7 +266,7 @@ Public Class TechnicianFieldReportForm
         SetbuttonBackColor()
         SetFormIcon(Me)
         ' The report date can only be changed by users who have module 97.
-        TechnicianFieldReportDateTimePicker.Enabled = SQL.HasOtherModule(97, ObjectTypes.Form)
+        TechnicianFieldReportDateTimePicker.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowGantiTanggalServiceWorkOrder, ObjectTypes.Form)
         ' The combo boxes are bound before LoadData so its SelectedValue assignments can find
         ' their items.
         Binding.BindCustomerToComboBox(CustomerMultiColumnComboBox, If(_EditedObject Is Nothing, "", _EditedObject.CustomerNo))
