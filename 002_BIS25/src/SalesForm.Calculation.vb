@@ -50,7 +50,7 @@ Partial Public Class SalesForm
                 Dim oProd As Product = .Cells(ProductIDColumn.Index).Tag
                 ' Method 2 multiplies by weight. A blank weight makes the subtotal 0 rather than
                 ' falling back to qty × price.
-                If oProd.SalesCalculationMethodNo = 2 Then
+                If oProd.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceWeight Then
                     If Not (.Cells(WeightColumn.Index).Value Is Nothing OrElse _
                             (Not IsNothing(.Cells(WeightColumn.Index).Value) AndAlso .Cells(WeightColumn.Index).Value.ToString = "")) Then
 
@@ -58,7 +58,7 @@ Partial Public Class SalesForm
                     Else
                         tSubTotal = 0
                     End If
-                ElseIf oProd.SalesCalculationMethodNo = 3 Then ' Subtotal = Area * Qty * Price
+                ElseIf oProd.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimension Then ' Subtotal = Area * Qty * Price
                     ' Method 3 multiplies by length, width and the height cell, which is held in
                     ' Area. Any blank dimension stays 0, so the subtotal becomes 0. For example, 2
                     ' × 50 × 3 × 2 × 1 gives 600.
@@ -83,7 +83,7 @@ Partial Public Class SalesForm
 
                     tSubTotal = tSubTotal * tmpLength * tmpWidth * Area
 
-                ElseIf oProd.SalesCalculationMethodNo = 4 Then
+                ElseIf oProd.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimensionWeight Then
                     ' Method 4 multiplies by weight and all three dimensions. A blank weight or a
                     ' blank dimension gives a subtotal of 0.
                     Dim tmpWeight As Decimal = 0
@@ -125,7 +125,7 @@ Partial Public Class SalesForm
             If oCustomer IsNot Nothing AndAlso IsTaxableCheckBox.Checked Then
                 ' Type 1 applies the form-wide rate to every taxable row. Type 2 uses the Tax
                 ' object kept in the tax cell's Tag, and a row without one gets 0.
-                If oCustomer.TaxCalcTypeNo = 1 Then
+                If oCustomer.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then
                     'Single Tax
                     Dim tTaxRate As Decimal = 0
                     If TaxMultiTypeTextBox.Text.Trim <> "" Then
@@ -137,7 +137,7 @@ Partial Public Class SalesForm
                     Else
                         .Cells(TaxValueColumn.Index).Value = 0
                     End If
-                ElseIf oCustomer.TaxCalcTypeNo = 2 Then
+                ElseIf oCustomer.TaxCalcTypeNo = EnumTaxCalcType.ByItem Then
                     'Multi Tax
                     Dim TaxRate As Decimal = 0
                     If .Cells(TaxValueColumn.Index).Tag IsNot Nothing Then
@@ -194,9 +194,9 @@ Partial Public Class SalesForm
                 ' of 100 is taxed on 900, so 10% gives 90.
                 tTaxValueTmp2 = tmpSubTotal - BISGlobalFunction.GetDiscountValue(DiscountMultiTypeTextBox, tmpSubTotal)
                 If CType(dg.Cells(IsTaxableColumn.Index).Value, Boolean) AndAlso dCustomer IsNot Nothing Then
-                    If dCustomer.TaxCalcTypeNo = 1 Then  ' Single Tax
+                    If dCustomer.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then  ' Single Tax
                         tTaxValueTmp = (tTaxValueTmp2 * TaxRate / 100)
-                    ElseIf dCustomer.TaxCalcTypeNo = 2 Then ' Multi Tax
+                    ElseIf dCustomer.TaxCalcTypeNo = EnumTaxCalcType.ByItem Then ' Multi Tax
                         Dim dProdTax As Tax = Nothing
                         If dg.Cells(TaxValueColumn.Index).Tag IsNot Nothing Then
                             dProdTax = dg.Cells(TaxValueColumn.Index).Tag

@@ -60,12 +60,12 @@ Partial Public Class SalesOrderForm
         ' Control types 2 and 3 keep serial numbers as a list matched on product, order and detail
         ' number, and also collect them in AllRowSN. Type 6 keeps them as a DataTable.
         If p Is Nothing Then Return row
-        If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+        If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then
             Dim tmp As List(Of ProductSerialNumberInherit) = (From sn In SNList Where sn.ProductNo = sd.ProductNo And sn.RefNo = sd.SalesOrderNo And sn.DetailNo = sd.SalesOrderDetailNo Select sn).ToList
 
             row.Cells(SerialNumberColumn.Index).Tag = tmp
             If tmp IsNot Nothing Then AllRowSN.AddRange(tmp)
-        ElseIf p.ProductControlTypeNo = 6 Then
+        ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
             ' CopyToDataTable throws on an empty row array, so the tag is set only when this
             ' detail has at least one matching row.
             Dim dr() As DataRow = dtcomb.Select(DbColumns.SalesOrderDetailNo & "='" & sd.SalesOrderDetailNo & "'")
@@ -80,16 +80,16 @@ Partial Public Class SalesOrderForm
 
         SetFormIcon(Me)
         Dim objs As List(Of Object) = SQL.SelectTable(Of Customer, Currency, Term, ShippingType, Shipment, Salesman, Warehouse)()
-        ValidateCheckBox.Visible = SQL.HasOtherModule(15)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidateSalesOrder)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
 
         Dim IsView As Boolean = True
-        If SQL.HasOtherModule(45) Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview) Then
             IsView = False
         End If
         ' Printing stays on unless module 45 is held, or the edited order has been validated while
         ' module 125 is not held.
-        If EditedObject Is Nothing OrElse SQL.HasOtherModule(125) OrElse Not _EditedObject.HasValidate Then
+        If EditedObject Is Nothing OrElse SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi) OrElse Not _EditedObject.HasValidate Then
         Else
             IsView = False
         End If
@@ -98,7 +98,7 @@ Partial Public Class SalesOrderForm
         PrintToolStripMenuItem.Enabled = IsView
         
 
-        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(57)
+        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockSalesOrderDate)
         Binding.BindCustomerToComboBox(CustomerMultiColumnComboBox, objs.OfType(Of Customer).ToList)
         Binding.BindCurrencyToComboBox(CurrencyMultiColumnComboBox, objs.OfType(Of Currency).ToList)
         Binding.BindTermsToComboBox(TermsMultiColumnComboBox, objs.OfType(Of Term).ToList)
@@ -109,7 +109,7 @@ Partial Public Class SalesOrderForm
         ' Only a new order defaults to the user's branch. An existing order keeps its own branch.
         If _State = StatusForm.Add Then BranchMultiColumnComboBox.SelectedValue = SQL.LoginUser.BranchNo
 
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(135)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInSalesOrder)
 
 
         
@@ -261,13 +261,13 @@ Partial Public Class SalesOrderForm
             Dim p As Product = row.Cells(ProductIDColumn.Index).Tag
             ' Method 2 multiplies by weight. An empty weight makes the subtotal 0, e.g. 180 at
             ' weight 1.5 gives 270.
-            If p.SalesCalculationMethodNo = 2 Then
+            If p.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceWeight Then
                 If row.Cells(WeightColumn.Index).Value IsNot Nothing AndAlso row.Cells(WeightColumn.Index).Value.ToString <> "" Then
                     subt = subt * row.Cells(WeightColumn.Index).Value
                 Else
                     subt = 0
                 End If
-            ElseIf p.SalesCalculationMethodNo = 3 Then
+            ElseIf p.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimension Then
                 Dim l As Decimal = 0
                 Dim w As Decimal = 0
                 Dim h As Decimal = 0
@@ -281,7 +281,7 @@ Partial Public Class SalesOrderForm
                     h = row.Cells(HeightColumn.Index).Value
                 End If
                 subt = subt * l * w * h
-            ElseIf p.SalesCalculationMethodNo = 4 Then
+            ElseIf p.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimensionWeight Then
                 Dim l As Decimal = 0
                 Dim w As Decimal = 0
                 Dim h As Decimal = 0

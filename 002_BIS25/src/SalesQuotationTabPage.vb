@@ -29,9 +29,9 @@ Public Class SalesQuotationTabPage
             ' Only FilterCustomerMethodNo 2 or 3 restricts customers. Any other value leaves the
             ' list unrestricted by customer.
             Dim filter As String = ""
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 filter = " where " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 filter = " where " & SQL.CustomerTypeIn
             End If
 
@@ -46,7 +46,7 @@ Public Class SalesQuotationTabPage
             ' or date filter, the string is only this clause. Newest quote dates come first.
             filter = filter + " " + "ORDER BY" + " " + BISFramework.QuoteDate + " desc"
 
-            GridControl1.DataSource = SQL.SelectInherit(32, filter, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SalesQuotationInherit, filter, False)
 
             ' Reapply the search text on each reload because the grid has just received a new data
             ' source.

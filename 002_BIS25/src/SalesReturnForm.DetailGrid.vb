@@ -34,15 +34,15 @@ Partial Public Class SalesReturnForm
 
             ' Types 1, 3 and 6 take a warehouse. Any other type has the warehouse locked and the
             ' quantity forced to 1.
-            If CType(product.ProductTypeNo = 1 Or product.ProductTypeNo = 6 Or product.ProductTypeNo = 3, Boolean) Then
+            If product.ProductTypeNo = EnumProductType.Inventory Or product.ProductTypeNo = EnumProductType.Group Or product.ProductTypeNo = EnumProductType.Service Then
                 ' Control type 1 locks the quantity cell.
-                If product.ProductControlTypeNo = 1 Then
+                If product.ProductControlTypeNo = EnumProductControlType.NoControl Then
                     row.Cells(QtyColumn.Index).ReadOnly = True
                 Else
                     row.Cells(QtyColumn.Index).ReadOnly = False
                 End If
                 row.Cells(WarehouseColumn.Index).ReadOnly = False
-                If CType(product.ProductTypeNo = 6, Boolean) Then
+                If product.ProductTypeNo = EnumProductType.Group Then
                     row.Cells(ProductIDColumn.Index).ReadOnly = True
                 End If
             Else
@@ -51,7 +51,7 @@ Partial Public Class SalesReturnForm
                 row.Cells(QtyColumn.Index).Value = 1
             End If
             ' Type 6 always locks the product ID, whichever branch ran above.
-            If CType(product.ProductTypeNo = 6, Boolean) Then
+            If product.ProductTypeNo = EnumProductType.Group Then
                 row.Cells(ProductIDColumn.Index).ReadOnly = True
             End If
             row.Cells(ProductNoColumn.Index).Value = product.ProductNo
@@ -117,7 +117,7 @@ Partial Public Class SalesReturnForm
                 cellunit.DisplayMember = DbColumns.UnitName
                 cellunit.DataSource = units2
             End If
-            If CType(product.ProductTypeNo = 6, Boolean) Then
+            If product.ProductTypeNo = EnumProductType.Group Then
                 If AddDetail = True Then
                     Dim details As List(Of ProductDetail) = Nothing
                     If productdet IsNot Nothing Then
@@ -340,7 +340,7 @@ Partial Public Class SalesReturnForm
             With CType(row.Cells(ProductIDColumn.Index).Tag, Product)
                 ' Method 2 multiplies by weight, so 270 at weight 2 gives 540. A blank weight
                 ' makes the subtotal 0 rather than leaving it unscaled.
-                If .SalesCalculationMethodNo = 2 Then
+                If .SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceWeight Then
                     If row.Cells(WeightColumn.Index).Value IsNot Nothing AndAlso _
                                                     row.Cells(WeightColumn.Index).Value.ToString <> "" Then
                         subtotal *= CDec(row.Cells(WeightColumn.Index).Value)
@@ -349,7 +349,7 @@ Partial Public Class SalesReturnForm
                     End If
                 ' Method 3 multiplies by length, width and height. Any blank dimension stays 0 and
                 ' zeroes the subtotal.
-                ElseIf .SalesCalculationMethodNo = 3 Then
+                ElseIf .SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimension Then
                     Dim L, W, H As Decimal
                     L = 0 : W = 0 : H = 0
                     If row.Cells(LengthColumn.Index).Value IsNot Nothing AndAlso _
@@ -368,7 +368,7 @@ Partial Public Class SalesReturnForm
 
                 ' Method 4 applies both the weight and the dimension factors. A blank weight or
                 ' any blank dimension gives 0.
-                ElseIf .SalesCalculationMethodNo = 4 Then
+                ElseIf .SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimensionWeight Then
                     Dim L, W, H As Decimal
                     L = 0 : W = 0 : H = 0
                     If row.Cells(LengthColumn.Index).Value IsNot Nothing AndAlso _

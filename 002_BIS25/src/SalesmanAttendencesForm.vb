@@ -133,7 +133,7 @@ Public Class SalesmanAttendencesForm
         Dim i As Integer
 
         ' Permission 98 decides whether this record can be saved. Next follows the same rule.
-        If SQL.CanUpdate(98, Query.ObjectTypes.Form) Then
+        If SQL.CanUpdate(ModuleItemTypes.SalesmanAttendence, Query.ObjectTypes.Form) Then
             SaveButton.Enabled = True
         Else
             SaveButton.Enabled = False
@@ -626,8 +626,8 @@ Public Class SalesmanAttendencesForm
 
         ' Permission 97 covers creating prospective customers. Without that module the add button
         ' is always off.
-        If SQL.HasModule(97, Query.ObjectTypes.Form) Then
-            AddCustomerButton.Enabled = SQL.CanInsert(97, Query.ObjectTypes.Form)
+        If SQL.HasModule(ModuleItemTypes.ProspectiveCustomer, Query.ObjectTypes.Form) Then
+            AddCustomerButton.Enabled = SQL.CanInsert(ModuleItemTypes.ProspectiveCustomer, Query.ObjectTypes.Form)
         Else
             AddCustomerButton.Enabled = False
         End If
@@ -637,7 +637,7 @@ Public Class SalesmanAttendencesForm
         ' Logins with UserSourceNo 3 and a UserRefNo are fixed to that salesman, and the customer
         ' list is bound with UserRefNo. If UserRefNo is Nothing, the customer list is not bound
         ' here at all.
-        If SQL.LoginUser.UserSourceNo = 3 Then
+        If SQL.LoginUser.UserSourceNo = EnumUserSourceNo.Salesman Then
             If SQL.LoginUser.UserRefNo IsNot Nothing Then
                 SalesmanMultiColumnComboBox.SelectedValue = SQL.LoginUser.UserRefNo
                 SalesmanMultiColumnComboBox.Enabled = False
@@ -682,7 +682,7 @@ Public Class SalesmanAttendencesForm
             ' Only response state 3 enables the reject fields. Other states disable them but keep
             ' their text, and Save writes both reject fields whether or not they are enabled. With
             ' no selection, the enabled state is left as it is.
-            If CType(ResponNoMultiColumnComboBox.SelectedValue, Byte) = 3 Then
+            If CType(ResponNoMultiColumnComboBox.SelectedValue, Byte) = EnumResponState.Reject Then
                 RejectReasonNoMultiColumnComboBox.Enabled = True
                 RejectRemarksMultiTypeTextBox.Enabled = True
             Else

@@ -43,7 +43,7 @@ Public Class SalesmanAttendencesTabPage
 
         ' With UserSourceNo 3 and a UserRefNo present, rows are limited to that SalesmanNo. If
         ' UserRefNo is Nothing, no salesman restriction is applied.
-        If GlobalModule.SQL.LoginUser.UserSourceNo = 3 Then
+        If GlobalModule.SQL.LoginUser.UserSourceNo = EnumUserSourceNo.Salesman Then
             If GlobalModule.SQL.LoginUser.UserRefNo IsNot Nothing Then
                 ' Single quotes are doubled so the value stays inside one SQL string literal.
                 New_Filter = " Where " & DbTable.SalesmanAttendences & "." & DbColumns.SalesmanNo & "='" & GlobalModule.SQL.LoginUser.UserRefNo.Replace("'", "''") & "'"
@@ -66,7 +66,7 @@ Public Class SalesmanAttendencesTabPage
 
         ' Replacing the data source drops the grid filter, so QuickFilter reapplies the current
         ' search text.
-        GridControl1.DataSource = GlobalModule.SQL.SelectInherit(187, New_Filter, False)
+        GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.SalesmanAttendanceInherit, New_Filter, False)
         QuickFilter()
 
         If Not IsInitializing Then GlobalModule.SetStatusReady()

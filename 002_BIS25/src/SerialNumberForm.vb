@@ -138,7 +138,7 @@ Public Class SerialNumberForm
         QtyColumn.DefaultCellStyle.Format = DecimalFormat
         ' Control type 3 starts with an expiry date and lets Qty be edited per serial. Other types
         ' fix Qty, and the date picker starts unchecked.
-        If Product.ProductControlTypeNo = 3 Then
+        If Product.ProductControlTypeNo = EnumProductControlType.ExpControl Then
             ExpDateTimePicker.Checked = True
             QtyColumn.ReadOnly = False
         Else
@@ -205,7 +205,7 @@ Public Class SerialNumberForm
             If PSN.ProductSerialNumberID.Trim <> "" Then
 
                 'LABEL INFO
-                Dim dt As DataTable = SQL.SelectInherit(102, " WHERE " & DbTable.ProductSerialNumber & "." & DbColumns.ProductSerialNumberNo & "='" & Replace(PSN.ProductSerialNumberNo, "'", "''") & "'", False)
+                Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseSNView, " WHERE " & DbTable.ProductSerialNumber & "." & DbColumns.ProductSerialNumberNo & "='" & Replace(PSN.ProductSerialNumberNo, "'", "''") & "'", False)
                 If Not dt Is Nothing Then
                     If dt.Rows.Count > 0 Then
                         Dim info As String = " SN INFO " & PSN.ProductSerialNumberID & vbNewLine
@@ -234,16 +234,16 @@ Public Class SerialNumberForm
         End If
         'Cek Kontrol Serial
 
-        Dim lstx As List(Of ProductSerialNumberInherit) = (From p In _AllSN
+        Dim serialsNotInGrid As List(Of ProductSerialNumberInherit) = (From p In _AllSN
                                                            Where Not (_TempSN.Select(Of String)(Function(r) r.ProductSerialNumberID)).Contains(p.ProductSerialNumberID)
                                                            Select p).ToList()
 
 
-        Dim lsty As IEnumerable(Of ProductSerialNumberInherit) = From p In _TempSN
+        Dim matchesInGrid As IEnumerable(Of ProductSerialNumberInherit) = From p In _TempSN
                                                                  Where p.ProductSerialNumberID.ToUpper = SerialNoMultiTypeTextBox.Text.Trim.ToUpper
                                                                  Select p
 
-        Dim liz As IEnumerable(Of ProductSerialNumberInherit) = From p In lstx
+        Dim matchesOutsideGrid As IEnumerable(Of ProductSerialNumberInherit) = From p In serialsNotInGrid
                                                                 Where p.ProductSerialNumberID.ToUpper = SerialNoMultiTypeTextBox.Text.Trim.ToUpper
                                                                 Select p
 
@@ -259,10 +259,10 @@ Public Class SerialNumberForm
                 SerialNoMultiTypeTextBox.Focus()
             Else
 
-                If Product.ProductControlTypeNo = 2 Then
+                If Product.ProductControlTypeNo = EnumProductControlType.SNControl Then
 
                     If (Not _IsIn AndAlso psn.Qty = 0) Then
-                        If lsty.Count > 0 Then
+                        If matchesInGrid.Count > 0 Then
                             MessageBox.ShowSNAddWarning()
                             SerialNoMultiTypeTextBox.Focus()
                             Exit Sub
@@ -274,7 +274,7 @@ Public Class SerialNumberForm
 
                 ' A serial already in this grid is rejected whatever its control type or
                 ' direction. The match ignores case and surrounding spaces.
-                If lsty.Count > 0 Then
+                If matchesInGrid.Count > 0 Then
                     MessageBox.ShowSNAddWarning()
                     SerialNoMultiTypeTextBox.Focus()
                 Else
@@ -286,7 +286,7 @@ Public Class SerialNumberForm
                         MessageBox.ShowSNAddWarning()
                         SerialNoMultiTypeTextBox.Focus()
                     Else
-                        If Product.ProductControlTypeNo = 2 Then
+                        If Product.ProductControlTypeNo = EnumProductControlType.SNControl Then
                             ' For control type 2 on an outgoing line, a stored quantity of 0 means
                             ' nothing is left to issue.
                             If (Not _IsIn AndAlso psn.Qty = 0) Then
@@ -297,7 +297,7 @@ Public Class SerialNumberForm
                         End If
 
                         ShowInfo(psn)
-                        If lsty.Count > 0 Or liz.Count > 0 Then
+                        If matchesInGrid.Count > 0 Or matchesOutsideGrid.Count > 0 Then
                             psn.DetailNo = DetailNo
                             ' The stored stock quantity is overwritten with this line's quantity
                             ' of 1 before the object joins _TempSN.
@@ -311,7 +311,7 @@ Public Class SerialNumberForm
                             SerialNoMultiTypeTextBox.Focus()
                             SumQty()
                         Else
-                            If Product.ProductControlTypeNo = 2 Then
+                            If Product.ProductControlTypeNo = EnumProductControlType.SNControl Then
                                 ' For control type 2 on an incoming line, a serial whose stored
                                 ' quantity is above 0 is already in stock and cannot be received
                                 ' again.
@@ -335,9 +335,9 @@ Public Class SerialNumberForm
                 End If
             End If
         Else
-            ' When the serial is not in the database, lsty and liz together cover this grid and
-            ' every line of the document, so a duplicate is still rejected.
-            If lsty.Count > 0 Or liz.Count > 0 Then
+            ' When the serial is not in the database, matchesInGrid and matchesOutsideGrid together
+            ' cover this grid and every line of the document, so a duplicate is still rejected.
+            If matchesInGrid.Count > 0 Or matchesOutsideGrid.Count > 0 Then
                 MessageBox.ShowSNAddWarning()
                 SerialNoMultiTypeTextBox.Clear()
                 SerialNoMultiTypeTextBox.Focus()
@@ -351,7 +351,7 @@ Public Class SerialNumberForm
                 Else
                     ' An outgoing line may create an unknown serial only for product type 3.
                     ' Otherwise the serial must already exist.
-                    If Product.ProductTypeNo = 3 Then
+                    If Product.ProductTypeNo = EnumProductType.Service Then
                         CreateSN(SerialNoMultiTypeTextBox.Text.Trim)
                         SerialNoMultiTypeTextBox.Clear()
                         SerialNoMultiTypeTextBox.Focus()
@@ -412,7 +412,7 @@ Public Class SerialNumberForm
     ''' 0.5 show 4 in DecimalFormat.
     ''' </summary>
     Private Sub SumQty()
-        If Product.ProductControlTypeNo = 2 Then
+        If Product.ProductControlTypeNo = EnumProductControlType.SNControl Then
             QtyLabel.Text = "Qty: " & VDataGridView1.Rows.Count
         Else
             If Not _TempSN Is Nothing Then
@@ -499,13 +499,13 @@ Public Class SerialNumberForm
                 End If
             End If
         End If
-        Dim lsty As IEnumerable(Of ProductSerialNumberInherit) = From p In _TempSN
+        Dim matches As IEnumerable(Of ProductSerialNumberInherit) = From p In _TempSN
                                                                  Where p.ProductSerialNumberID = PSN.ProductSerialNumberID
                                                                  Select p
 
         ' Only the first exact-ID match is removed, and the match is case-sensitive.
-        If lsty.Count > 0 Then
-            Dim psn1 As ProductSerialNumberInherit = lsty.ToList(0)
+        If matches.Count > 0 Then
+            Dim psn1 As ProductSerialNumberInherit = matches.ToList(0)
             _TempSN.Remove(psn1)
         End If
         Return True

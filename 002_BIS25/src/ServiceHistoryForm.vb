@@ -80,7 +80,7 @@ Public Class ServiceHistoryForm
         If oProduct IsNot Nothing Then
             Dim Row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
             ' Qty can only be edited when ProductControlTypeNo is 1.
-            If oProduct.ProductControlTypeNo <> 1 Then
+            If oProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 Row.Cells(QtyColumn.Index).ReadOnly = True
             Else
                 Row.Cells(QtyColumn.Index).ReadOnly = False
@@ -234,7 +234,7 @@ Public Class ServiceHistoryForm
 
             Dim RServiceStatus As ServiceStatus = ServiceStatusComboBox.SelectedItem
             ' Only status 4 requires the replacement product and both warehouses.
-            If RServiceStatus.ServiceStatusNo = 4 Then       'Ganti Produk
+            If RServiceStatus.ServiceStatusNo = Query.ServiceStatus.Diganti Then       'Ganti Produk
                 If ProductMultiColumnComboBox.SelectedValue Is Nothing Then
                     ShowProductNameWarning()
                     ProductMultiColumnComboBox.Focus()
@@ -474,7 +474,7 @@ Public Class ServiceHistoryForm
             Dim oProduct As Product = ProductMultiColumnComboBox.SelectedItem
             ' The serial number can be entered only when the product's ProductControlTypeNo is not
             ' 1.
-            If oProduct.ProductControlTypeNo <> 1 Then
+            If oProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 SerialNumberTextBox.Enabled = True
             Else
                 SerialNumberTextBox.Enabled = False
@@ -495,7 +495,7 @@ Public Class ServiceHistoryForm
         ' When the selection becomes Nothing, the group keeps its current enabled state.
         If Not ServiceStatusComboBox.SelectedValue Is Nothing Then
             Dim Statuscombo As ServiceStatus = ServiceStatusComboBox.SelectedItem
-            If Statuscombo.ServiceStatusNo <> 4 Then
+            If Statuscombo.ServiceStatusNo <> Query.ServiceStatus.Diganti Then
                 GroupBox1.Enabled = False
 
             Else
@@ -510,7 +510,7 @@ Public Class ServiceHistoryForm
             Dim oProduct As Product = ProductMultiColumnComboBox.SelectedItem
             ' Same rule as after browsing for a product: the serial number is enabled unless
             ' ProductControlTypeNo is 1.
-            If oProduct.ProductControlTypeNo <> 1 Then
+            If oProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 SerialNumberTextBox.Enabled = True
             Else
                 SerialNumberTextBox.Enabled = False
@@ -525,7 +525,7 @@ Public Class ServiceHistoryForm
     Private Sub LoadData(obj As ServiceHistory)
         ' The Save and Next buttons follow the update right. This runs before the null check, so
         ' the rights apply even when there is nothing to load.
-        SaveButton.Enabled = SQL.CanUpdate(57, Query.ObjectTypes.Form)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.ServiceHistory, Query.ObjectTypes.Form)
         NextButton.Enabled = SaveButton.Enabled
 
         If obj Is Nothing Then Exit Sub

@@ -26,9 +26,9 @@ Public Class ServiceTabPage
 
             ' Method 2 limits rows by customer and method 3 by customer type. Any other value adds
             ' no customer restriction, and PutAndOrWhere then receives an empty string.
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 where = " where " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 where = " where " & SQL.CustomerTypeIn
             End If
 
@@ -39,7 +39,7 @@ Public Class ServiceTabPage
             End If
             where &= " ORDER BY " & DbColumns.ServiceDate & " desc"
 
-            GridControl1.DataSource = SQL.SelectInherit(45, where, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ServiceInherit, where, False)
 
             ' The data source was just replaced, so the current search text is applied again to
             ' keep the grid filtered.

@@ -17,7 +17,7 @@ Partial Public Class ServiceWorkOrderForm
             Dim Product As ZENTAVIO.Product = CType(ItemVDataGridView.Rows(e.RowIndex).Cells(Me.ProductIDColumn.Index).Tag, ZENTAVIO.Product)
             If IsNothing(Product) = False Then
 
-                If Product.ProductControlTypeNo = 6 Then
+                If Product.ProductControlTypeNo = EnumProductControlType.Combination Then
                     ' Paket Product Form
                     Dim PaketProductEditForm As New CombinationForms
                     PaketProductEditForm.Product = Product
@@ -42,7 +42,7 @@ Partial Public Class ServiceWorkOrderForm
                     ' disposed here whether or not it returned OK.
                     PaketProductEditForm.Dispose()
 
-                ElseIf Product.ProductControlTypeNo = 2 Or Product.ProductControlTypeNo = 3 Then
+                ElseIf Product.ProductControlTypeNo = EnumProductControlType.SNControl Or Product.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                     ' Serial Number Form
                     Dim SerialNumberForm As New SerialNumberForm
                     SerialNumberForm.Product = Product
@@ -78,7 +78,7 @@ Partial Public Class ServiceWorkOrderForm
                         CalculateTotal()
                     End If
                     SerialNumberForm.Dispose()
-                ElseIf Product.ProductControlTypeNo = 5 Then
+                ElseIf Product.ProductControlTypeNo = EnumProductControlType.Voucher Then
                     Dim InputVoucherForm As New InputVoucherForm
 
                     InputVoucherForm.Product = Product
@@ -189,15 +189,15 @@ Partial Public Class ServiceWorkOrderForm
                 CurrentRow.Cells(Me.SWODetailTotalPrintColumn.Index).Value = 0
             End If
 
-            If Product.ProductTypeNo = 1 Or Product.ProductTypeNo = 6 Or Product.ProductTypeNo = 3 Then
-                If Not Product.ProductControlTypeNo = 1 Then
+            If Product.ProductTypeNo = EnumProductType.Inventory Or Product.ProductTypeNo = EnumProductType.Group Or Product.ProductTypeNo = EnumProductType.Service Then
+                If Not Product.ProductControlTypeNo = EnumProductControlType.NoControl Then
                     CurrentRow.Cells(Me.QtyColumn.Index).ReadOnly = True
                 Else
                     CurrentRow.Cells(Me.QtyColumn.Index).ReadOnly = False
                 End If
                 CurrentRow.Cells(Me.WareHouseColumn.Index).ReadOnly = False
 
-                If Product.ProductTypeNo = 6 Then
+                If Product.ProductTypeNo = EnumProductType.Group Then
                     CurrentRow.Cells(Me.ProductIDColumn.Index).ReadOnly = True
                 End If
             Else
@@ -224,7 +224,7 @@ Partial Public Class ServiceWorkOrderForm
 
             ' The default discount is written only when DiscountTypeNo is 1. Otherwise the
             ' discount cell keeps whatever it held before.
-            If Product.DiscountTypeNo = 1 Then
+            If Product.DiscountTypeNo = EnumDiscountType.Percent Then
                 CurrentRow.Cells(Me.SWODetailDiscountColumn.Index).Value = Product.DefaultSalesDiscount
             End If
             Dim Price As Decimal = 0
@@ -358,13 +358,13 @@ Partial Public Class ServiceWorkOrderForm
         SubtotalValue = Quantity * (Price - DiscountValue)
         If CurrentRow.Cells(Me.ProductIDColumn.Index).Tag IsNot Nothing Then
             Dim dProduct As ZENTAVIO.Product = CType(CurrentRow.Cells(Me.ProductIDColumn.Index).Tag, ZENTAVIO.Product)
-            If dProduct.SalesCalculationMethodNo = 2 Then
+            If dProduct.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceWeight Then
                 'weight
                 If dProduct.Weight IsNot Nothing Then
                     ' A missing weight leaves the subtotal unscaled.
                     SubtotalValue = SubtotalValue * dProduct.Weight.Value
                 End If
-            ElseIf dProduct.SalesCalculationMethodNo = 3 Then
+            ElseIf dProduct.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimension Then
                 ' Any missing dimension counts as 0, which makes the subtotal 0.
                 Dim l As Decimal = 0
                 Dim w As Decimal = 0
@@ -381,7 +381,7 @@ Partial Public Class ServiceWorkOrderForm
                 ' For example, a subtotal of 50 with length 2, width 3 and height 1 gives 50 * 2 *
                 ' 3 * 1 = 300.
                 SubtotalValue = SubtotalValue * l * w * h
-            ElseIf dProduct.SalesCalculationMethodNo = 4 Then
+            ElseIf dProduct.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseQtyPriceDimensionWeight Then
                 Dim l As Decimal = 0
                 Dim w As Decimal = 0
                 Dim h As Decimal = 0

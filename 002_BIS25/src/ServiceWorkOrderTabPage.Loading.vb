@@ -185,8 +185,8 @@ Partial Public Class ServiceWorkOrderTabPage
         SubtotalColumn.DefaultCellStyle.Format = DecimalFormat
 
         ' These menu items are enabled only when the user may insert on the given module items.
-        GenerateFakturToolStripMenuItem.Enabled = SQL.CanInsert(33, Query.ObjectTypes.ModuleItem)
-        BuatPerubahanSNToolStripMenuItem.Enabled = SQL.CanInsert(110, Query.ObjectTypes.ModuleItem)
+        GenerateFakturToolStripMenuItem.Enabled = SQL.CanInsert(ModuleItemTypes.FakturJual, Query.ObjectTypes.ModuleItem)
+        BuatPerubahanSNToolStripMenuItem.Enabled = SQL.CanInsert(ModuleItemTypes.ChangeSN, Query.ObjectTypes.ModuleItem)
 
         GrandtotalValueLabel.Text = "0"
         DetailTotalValueLabel.Text = "0"
@@ -198,42 +198,42 @@ Partial Public Class ServiceWorkOrderTabPage
         For Each stat As ZENTAVIO.ServiceWorkOrderStatus In statuss
 
             ' Status 7 never gets a tab, whatever the user's access.
-            If stat.ServiceWorkOrderStatusNo = 7 Then
+            If stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Cancel Then
                 Continue For
             End If
             ' Any status number not listed below keeps this False and gets no tab.
-            Dim ha As Boolean = False
-            If stat.ServiceWorkOrderStatusNo = 1 Then
-                ha = SQL.HasOtherModule(98, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 2 Then
-                ha = SQL.HasOtherModule(99, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 3 Then
-                ha = SQL.HasOtherModule(100, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 4 Then
-                ha = SQL.HasOtherModule(102, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 6 Then
+            Dim hasAccess As Boolean = False
+            If stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.baru Then
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderNew, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Process Then
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderproses, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.WaitingCUstomerInformation Then
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderwaitingCustomerInformation, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.OnProgress Then
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderOnProgress, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Finish Then
                 ' Status 6 is shown if either module is present. Both checks always run because Or
                 ' does not short-circuit.
-                If SQL.HasOtherModule(103, Query.ObjectTypes.ModuleItem) Or SQL.HasOtherModule(105, Query.ObjectTypes.ModuleItem) Then
-                    ha = True
+                If SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderFinish, Query.ObjectTypes.ModuleItem) Or SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderCancel, Query.ObjectTypes.ModuleItem) Then
+                    hasAccess = True
                 Else
-                    ha = False
+                    hasAccess = False
                 End If
-            ElseIf stat.ServiceWorkOrderStatusNo = 5 Then
-                ha = SQL.HasOtherModule(101, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 8 Then
-                ha = SQL.HasOtherModule(104, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 9 Then
-                ha = SQL.HasOtherModule(106, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 10 Then
-                ha = SQL.HasOtherModule(107, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 11 Then
-                ha = SQL.HasOtherModule(108, Query.ObjectTypes.ModuleItem)
-            ElseIf stat.ServiceWorkOrderStatusNo = 12 Then
-                ha = SQL.HasOtherModule(109, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Reject Then
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderReject, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Calling Then
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderCalling, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Called Then
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderCalled, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Wasted Then
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderWasted, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Preparing Then
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderPreparing, Query.ObjectTypes.ModuleItem)
+            ElseIf stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Indent Then
+                hasAccess = SQL.HasOtherModule(OtherModuleItemTypes.AllowServiceWorkOrderIndent, Query.ObjectTypes.ModuleItem)
             End If
 
-            If ha = False Then
+            If hasAccess = False Then
                 Continue For
             End If
 
@@ -265,7 +265,7 @@ Partial Public Class ServiceWorkOrderTabPage
             ' must stay in the same format. CByte throws OverflowException for status numbers
             ' outside 0 to 255.
             taba.Name = CByte(stat.ServiceWorkOrderStatusNo).ToString
-            If stat.ServiceWorkOrderStatusNo = 6 Then
+            If stat.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Finish Then
                 taba.Text = "Finish / Cancel"
                 ' Adding Panel2 here moves it out of its current parent, so it appears only on the
                 ' status 6 tab.
@@ -290,7 +290,7 @@ Partial Public Class ServiceWorkOrderTabPage
 
             panelfilter1.Controls.Add(gridcon)
             MainForm.ApplyListViewSetting(fastdatalistview1)
-            colfsdt.Add(gridcon)
+            statusGrids.Add(gridcon)
             colgridview.Add(fastdatalistview1)
 
             AddColumn(fastdatalistview1)
@@ -327,7 +327,7 @@ Partial Public Class ServiceWorkOrderTabPage
         If XtraTabControl2.SelectedTabPage IsNot Nothing Then
             ' Status 1 hides the right-hand detail panel. Every other status shows it.
             Select Case XtraTabControl2.SelectedTabPage.Name
-                Case CByte(1).ToString
+                Case CByte(EnumServiceWorkOrderStatus.baru).ToString
                     SplitContainer1.Panel2.Visible = False
                 Case Else
                     SplitContainer1.Panel2.Visible = True
@@ -336,7 +336,7 @@ Partial Public Class ServiceWorkOrderTabPage
             ' Only statuses 2 and 4 make the detail grids editable and enable saving. The Else
             ' branch here sets read-only for status 4 as well, and the next block switches it
             ' back, so the status 4 block must stay after this one.
-            If XtraTabControl2.SelectedTabPage.Name = CByte(2).ToString Then
+            If XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.Process).ToString Then
                 VDataGridView3.ReadOnly = False
                 ItemVDataGridView.ReadOnly = False
                 SaveButton.Enabled = True
@@ -347,7 +347,7 @@ Partial Public Class ServiceWorkOrderTabPage
             End If
 
             ' Status 4 also shows the availability box and the split button.
-            If XtraTabControl2.SelectedTabPage.Name = CByte(4).ToString Then
+            If XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.OnProgress).ToString Then
                 VDataGridView3.ReadOnly = False
                 ItemVDataGridView.ReadOnly = False
                 AvailabilityinfoTextBox.Visible = True
@@ -360,12 +360,12 @@ Partial Public Class ServiceWorkOrderTabPage
 
             ' Status 3 shows the availability box again after the block above hid it, so this
             ' check must come after that block.
-            If XtraTabControl2.SelectedTabPage.Name = CByte(3).ToString Then
+            If XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.WaitingCUstomerInformation).ToString Then
                 AvailabilityinfoTextBox.Visible = True
             End If
 
             ' Calls can be inserted only on the status 8 tab.
-            If XtraTabControl2.SelectedTabPage.Name = CByte(8).ToString Then
+            If XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.Calling).ToString Then
                 InsertCallButton.Enabled = True
             Else
                 InsertCallButton.Enabled = False
@@ -373,11 +373,11 @@ Partial Public Class ServiceWorkOrderTabPage
 
             ' Prices, discounts, subtotals and totals are shown only for statuses 2, 3, 6, 7 and
             ' 8. They are hidden on every other tab.
-            If XtraTabControl2.SelectedTabPage.Name = CByte(3).ToString _
-                Or XtraTabControl2.SelectedTabPage.Name = CByte(7).ToString _
-                Or XtraTabControl2.SelectedTabPage.Name = CByte(8).ToString _
-                Or XtraTabControl2.SelectedTabPage.Name = CByte(6).ToString _
-                Or XtraTabControl2.SelectedTabPage.Name = CByte(2).ToString _
+            If XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.WaitingCUstomerInformation).ToString _
+                Or XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.Cancel).ToString _
+                Or XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.Calling).ToString _
+                Or XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.Finish).ToString _
+                Or XtraTabControl2.SelectedTabPage.Name = CByte(EnumServiceWorkOrderStatus.Process).ToString _
                 Then
 
                 VDataGridView3.Columns(SOWProductDetailPrice.Index).Visible = True
@@ -468,7 +468,7 @@ Partial Public Class ServiceWorkOrderTabPage
         If XtraTabControl2.SelectedTabPage IsNot Nothing Then
             ' Finds the grid whose name equals the selected tab's name. ToList(0) throws if no
             ' grid matches, but every tab built in Load has a grid with the same name.
-            gridcon = colfsdt.Where(Function(f) f.Name = XtraTabControl2.SelectedTabPage.Name).Select(Function(f) f).ToList(0)
+            gridcon = statusGrids.Where(Function(f) f.Name = XtraTabControl2.SelectedTabPage.Name).Select(Function(f) f).ToList(0)
             MainForm.QuickFilter(fastdatalistview1, FilterMultiTypeTextBox.Text)
             SetInfo()
         End If
@@ -502,7 +502,7 @@ Partial Public Class ServiceWorkOrderTabPage
     ''' </summary>
     Sub RefreshTab()
         If XtraTabControl2.SelectedTabPage IsNot Nothing Then
-            gridcon = colfsdt.Where(Function(f) f.Name = XtraTabControl2.SelectedTabPage.Name).Select(Function(f) f).ToList(0)
+            gridcon = statusGrids.Where(Function(f) f.Name = XtraTabControl2.SelectedTabPage.Name).Select(Function(f) f).ToList(0)
             RefreshData()
         End If
     End Sub

@@ -25,7 +25,7 @@ Partial Class ServiceWorkOrderTabPage
             Dim p As ZENTAVIO.Product = CType(ItemVDataGridView.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag, ZENTAVIO.Product)
 
             If p IsNot Nothing Then
-                If p.ProductControlTypeNo = 6 Then
+                If p.ProductControlTypeNo = EnumProductControlType.Combination Then
 
                     Dim f As New CombinationForms
                     f.Product = p
@@ -48,7 +48,7 @@ Partial Class ServiceWorkOrderTabPage
 
                     f.Dispose()
 
-                ElseIf p.ProductControlTypeNo = 2 Or p.ProductControlTypeNo = 3 Then
+                ElseIf p.ProductControlTypeNo = EnumProductControlType.SNControl Or p.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                     Dim sf As New SerialNumberForm
                     sf.Product = p
                     sf.IsIn = False
@@ -89,7 +89,7 @@ Partial Class ServiceWorkOrderTabPage
 
                     sf.Dispose()
 
-                ElseIf p.ProductControlTypeNo = 5 Then
+                ElseIf p.ProductControlTypeNo = EnumProductControlType.Voucher Then
                     Dim sf As New InputVoucherForm
                     sf.AllRowSN = AllRowVoucher
                     sf.Product = p
@@ -487,7 +487,7 @@ Partial Class ServiceWorkOrderTabPage
 
                 Dim rf = r.RemarksMultiTypeTextBox.Text
                 ' The tab refreshes only when the status update succeeds.
-                If SQL.updateSWOStatus(AccHis, 12, rf, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Indent, rf, Nothing, True) Then
                     RefreshTab()
                 End If
 
@@ -505,7 +505,7 @@ Partial Class ServiceWorkOrderTabPage
             If r.ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 Dim rf = r.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 11, rf, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Preparing, rf, Nothing, True) Then
                     RefreshTab()
                 End If
 

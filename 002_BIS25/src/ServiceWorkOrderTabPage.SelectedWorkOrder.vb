@@ -40,7 +40,7 @@ Partial Public Class ServiceWorkOrderTabPage
             selectedwo = New ServiceWorkOrder
             ' Takes the first grid setting whose Name matches the list view. Indexing (0) throws
             ' if no entry matches.
-            gridcon = colfsdt.Where(Function(c) c.Name = fastdatalistview1.Name).Select(Function(q) q).ToList()(0)
+            gridcon = statusGrids.Where(Function(c) c.Name = fastdatalistview1.Name).Select(Function(q) q).ToList()(0)
             ' The focused row can be a DataRow, a DataRowView or already a ServiceWorkOrder. With
             ' no focused row, selectedwo ends up Nothing and ClearField runs at the end.
             Dim selobj = fastdatalistview1.GetFocusedRow
@@ -153,7 +153,7 @@ Partial Public Class ServiceWorkOrderTabPage
                             ' appends one line, and any line keeps IsStockAvailable False, because
                             ' it is only set True when the text is empty.
                             If tipe = "4" Or tipe = "3" Then
-                                If pro.ProductTypeNo <> 3 Then
+                                If pro.ProductTypeNo <> EnumProductType.Service Then
                                     If pro.Qty < det.TotalQty Then
 
                                         AvailabilityinfoTextBox.Text = AvailabilityinfoTextBox.Text & pro.ProductName & " Not Enough Stock" & vbNewLine
@@ -175,7 +175,7 @@ Partial Public Class ServiceWorkOrderTabPage
                 ' Loaded once for the whole order and filtered per item in memory below. Single
                 ' quotes in the number are doubled so the value stays inside the SQL string
                 ' literal.
-                Dim detJT As DataTable = SQL.SelectInherit(233, " WHERE " & DbTable.ServiceWorkOrderItemCombination & "." & DbColumns.ServiceWorkOrderNo & " = '" & Replace(selectedwo.ServiceWorkOrderNo, "'", "''") & "'", False)
+                Dim detJT As DataTable = SQL.SelectInherit(EnumSelectInheritType.ServiceWorkOrderItemCombinationView, " WHERE " & DbTable.ServiceWorkOrderItemCombination & "." & DbColumns.ServiceWorkOrderNo & " = '" & Replace(selectedwo.ServiceWorkOrderNo, "'", "''") & "'", False)
 
                 ' All serial-number links of the order are loaded once and matched to each item by
                 ' its detail number.
@@ -236,7 +236,7 @@ Partial Public Class ServiceWorkOrderTabPage
                             ' The Tag type depends on the control type. For 3 or 2 it is always a
                             ' List(Of ProductSerialNumberInherit), possibly empty. For 6 it is a
                             ' DataTable, and the Tag stays unset when no rows match.
-                            If pro.ProductControlTypeNo = 3 Or pro.ProductControlTypeNo = 2 Then
+                            If pro.ProductControlTypeNo = EnumProductControlType.ExpControl Or pro.ProductControlTypeNo = EnumProductControlType.SNControl Then
                                 Dim itemsns As List(Of ServiceWorkOrderItemSN) = (From lj In alljoblist
                                                                                   Where lj.ServiceWorkOrderItemDetailNo = it.ServiceWorkOrderItemDetailNo
                                                                                   Select lj).ToList
@@ -259,7 +259,7 @@ Partial Public Class ServiceWorkOrderTabPage
                                     AllRowSN.AddRange(snlist)
                                 End If
 
-                            ElseIf pro.ProductControlTypeNo = 6 Then
+                            ElseIf pro.ProductControlTypeNo = EnumProductControlType.Combination Then
                                 ' Quotes are doubled here too, because DataTable.Select uses the
                                 ' same quoted-string syntax.
                                 Dim diitemsvc As DataRow() = detJT.Select(DbColumns.ServiceWorkOrderItemDetailNo & "='" & Replace(it.ServiceWorkOrderItemDetailNo, "'", "''") & "'")
@@ -290,7 +290,7 @@ Partial Public Class ServiceWorkOrderTabPage
                             ' Here the skip condition is ProductControlTypeNo 3, not
                             ' ProductTypeNo. No line is written when stock covers TotalQty.
                             If tipe = "4" Or tipe = "3" Then
-                                If pro.ProductControlTypeNo <> 3 Then
+                                If pro.ProductControlTypeNo <> EnumProductControlType.ExpControl Then
                                     If pro.Qty < it.TotalQty Then
                                         AvailabilityinfoTextBox.Text = AvailabilityinfoTextBox.Text & pro.ProductName & " Not Enough Stock" & vbNewLine
                                     End If
@@ -340,11 +340,11 @@ Partial Public Class ServiceWorkOrderTabPage
                         ' exist in the status table. Otherwise it is skipped.
                         If beforarray.Count > 0 And endarray.Count > 0 Then
                             Dim rowindex As Integer = RemarksVDataGridView.Rows.Add()
-                            Dim colff As DataGridViewRow = RemarksVDataGridView.Rows(rowindex)
-                            colff.Cells(FromStatusColumn.Index).Value = beforarray(0)
-                            colff.Cells(ToStatusColumn.Index).Value = endarray(0)
-                            colff.Cells(ConfirmationRemarksColumn.Index).Value = cft.Remarks
-                            colff.Cells(RemakeCreateon.Index).Value = cft.CreatedOn
+                            Dim remarkRow As DataGridViewRow = RemarksVDataGridView.Rows(rowindex)
+                            remarkRow.Cells(FromStatusColumn.Index).Value = beforarray(0)
+                            remarkRow.Cells(ToStatusColumn.Index).Value = endarray(0)
+                            remarkRow.Cells(ConfirmationRemarksColumn.Index).Value = cft.Remarks
+                            remarkRow.Cells(RemakeCreateon.Index).Value = cft.CreatedOn
                         End If
                     Next
                 End If
@@ -358,11 +358,11 @@ Partial Public Class ServiceWorkOrderTabPage
                 If calllist.Count > 0 Then
                     For Each cft As ServiceWorkOrderCalling In calllist
                         Dim callrowid As Integer = VDataGridView2.Rows.Add()
-                        Dim colff As DataGridViewRow = VDataGridView2.Rows(callrowid)
-                        colff.Cells(CallDateColumn.Index).Value = cft.CreatedOn
-                        colff.Cells(TitleColumn.Index).Value = cft.Title
-                        colff.Cells(ResponseColumn.Index).Value = cft.Responses
-                        colff.Cells(CallingbyColumn.Index).Value = cft.CallingBy
+                        Dim callRow As DataGridViewRow = VDataGridView2.Rows(callrowid)
+                        callRow.Cells(CallDateColumn.Index).Value = cft.CreatedOn
+                        callRow.Cells(TitleColumn.Index).Value = cft.Title
+                        callRow.Cells(ResponseColumn.Index).Value = cft.Responses
+                        callRow.Cells(CallingbyColumn.Index).Value = cft.CallingBy
                     Next
                 End If
 
@@ -373,10 +373,10 @@ Partial Public Class ServiceWorkOrderTabPage
                         Dim spr As Technician = SQL.SelectObject(Of Technician)(DbColumns.TechnicianNo, sof.TechnicianNo, "")
                         If spr IsNot Nothing Then
                             Dim vdt As Integer = VDataGridView1.Rows.Add()
-                            Dim vommk As DataGridViewRow = VDataGridView1.Rows(vdt)
-                            vommk.Cells(TechnicianNoColumn.Index).Value = spr.TechnicianNo
-                            vommk.Cells(TechnicianIDColumn.Index).Value = spr.TechnicianID
-                            vommk.Cells(TechnicianNameColumn.Index).Value = spr.TechnicianName
+                            Dim technicianRow As DataGridViewRow = VDataGridView1.Rows(vdt)
+                            technicianRow.Cells(TechnicianNoColumn.Index).Value = spr.TechnicianNo
+                            technicianRow.Cells(TechnicianIDColumn.Index).Value = spr.TechnicianID
+                            technicianRow.Cells(TechnicianNameColumn.Index).Value = spr.TechnicianName
 
                         End If
                     Next

@@ -4,7 +4,7 @@ Imports ZENTAVIO.AlriVio
 Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.XtraForm : Implements TabPageInterface
 
     Dim IsStockAvailable As Boolean = False
-    Dim colfsdt As New List(Of DevExpress.XtraGrid.GridControl)
+    Dim statusGrids As New List(Of DevExpress.XtraGrid.GridControl)
     Dim gridcon As New DevExpress.XtraGrid.GridControl
     Dim fastdatalistview1 As New DevExpress.XtraGrid.Views.Grid.GridView
     Dim colgridview As New List(Of DevExpress.XtraGrid.Views.Grid.GridView)
@@ -39,10 +39,10 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
     ''' </summary>
     Private Sub ProsesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ProsesToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 2, remark, Nothing, True) Then
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Process, remark, Nothing, True) Then
                     RefreshTab()
                 End If
 
@@ -54,11 +54,11 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
     Private Sub RejectToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles RejectToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remarkincome As String = rk.RemarksMultiTypeTextBox.Text
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remarkincome As String = remarksDialog.RemarksMultiTypeTextBox.Text
                 Dim remarkoutcome As String = ""
-                If SQL.updateSWOStatus(AccHis, 5, remarkincome, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Reject, remarkincome, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -68,10 +68,10 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
     Private Sub WaitingCustomerConfirmationToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles WaitingCustomerConfirmationToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 3, remark, Nothing, True) Then
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.WaitingCUstomerInformation, remark, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -103,11 +103,11 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             If notenoughstockConfirmation() = False Then
                 Exit Sub
             End If
-            Dim rk As New RemarksForm
+            Dim remarksDialog As New RemarksForm
 
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 4, remark, Nothing, True) Then
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.OnProgress, remark, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -120,11 +120,11 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             If notenoughstockConfirmation() = False Then
                 Exit Sub
             End If
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remarkincome As String = rk.RemarksMultiTypeTextBox.Text
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remarkincome As String = remarksDialog.RemarksMultiTypeTextBox.Text
                 Dim remarkoutcome As String = ""
-                If SQL.updateSWOStatus(AccHis, 6, remarkincome, Nothing, True) Then
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Finish, remarkincome, Nothing, True) Then
                     RefreshTab()
                 End If
 
@@ -180,7 +180,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             End If
             ' An order at status 7, the value the Cancel menu writes, is billed for its service
             ' rows only. Part rows are added to the invoice for every other status.
-            If Not AccHis.ServiceWorkOrderStatusNo = 7 Then
+            If Not AccHis.ServiceWorkOrderStatusNo = EnumServiceWorkOrderStatus.Cancel Then
                 If Not listitem Is Nothing AndAlso listitem.Count > 0 Then
                     salesdetailitems.AddRange((From x In listitem
                                                Select New SalesDetail With {.Total = x.Total,
@@ -217,15 +217,15 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             sf.Dispose()
             ' By this point the invoice link is already saved. Cancelling this remark dialog
             ' leaves the sales info in place but the status unchanged.
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim ra As List(Of ServiceWorkOrderReminder) = reminderset(AccHis)
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 8, remark, ra, True) Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Calling, remark, ra, True) Then
                     RefreshTab()
                 End If
             End If
-            rk.Dispose()
+            remarksDialog.Dispose()
         End If
     End Sub
 
@@ -234,10 +234,10 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
             ' Sales info is cleared before the remark is asked for. Cancelling the remark keeps it
             ' cleared and leaves the status unchanged.
             SQL.updateSWOSalesinfo(AccHis, Nothing)
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 8, remark, Nothing, True) Then
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Calling, remark, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -247,10 +247,10 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
     Private Sub CalledToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CalledToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 9, remark, Nothing, True) Then
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Called, remark, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -288,10 +288,10 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
     Private Sub CancelToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CancelToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 7, remark, Nothing, True) Then
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Cancel, remark, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -301,10 +301,10 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
     Private Sub WastedToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles WastedToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
-            Dim rk As New RemarksForm
-            If rk.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim remark As String = rk.RemarksMultiTypeTextBox.Text
-                If SQL.updateSWOStatus(AccHis, 10, remark, Nothing, True) Then
+            Dim remarksDialog As New RemarksForm
+            If remarksDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim remark As String = remarksDialog.RemarksMultiTypeTextBox.Text
+                If SQL.updateSWOStatus(AccHis, EnumServiceWorkOrderStatus.Wasted, remark, Nothing, True) Then
                     RefreshTab()
                 End If
             End If
@@ -390,8 +390,8 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                 ' ProductControlTypeNo is 1, and the warehouse stays editable. Type 6 also locks
                 ' the product ID cell. All other types get an editable quantity, a locked
                 ' warehouse and a quantity of 1.
-                If product.ProductTypeNo = 1 Or product.ProductTypeNo = 6 Or product.ProductTypeNo = 3 Then
-                    If Not product.ProductControlTypeNo = 1 Then
+                If product.ProductTypeNo = EnumProductType.Inventory Or product.ProductTypeNo = EnumProductType.Group Or product.ProductTypeNo = EnumProductType.Service Then
+                    If Not product.ProductControlTypeNo = EnumProductControlType.NoControl Then
                         .Cells(QtyColumn.Index).ReadOnly = True
                     Else
                         .Cells(QtyColumn.Index).ReadOnly = False
@@ -399,7 +399,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                     End If
 
                     .Cells(WareHouseColumn.Index).ReadOnly = False
-                    If product.ProductTypeNo = 6 Then
+                    If product.ProductTypeNo = EnumProductType.Group Then
                         .Cells(ProductIDColumn.Index).ReadOnly = True
                     End If
                 Else
@@ -428,7 +428,7 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
 
                 ' The product's default sales discount is filled in only when DiscountTypeNo is 1.
                 ' Otherwise the discount cell keeps its old value.
-                If product.DiscountTypeNo = 1 Then
+                If product.DiscountTypeNo = EnumDiscountType.Percent Then
                     .Cells(SWODetailDiscountColumn.Index).Value = product.DefaultSalesDiscount
                 End If
 
@@ -482,17 +482,17 @@ Partial Public Class ServiceWorkOrderTabPage : Inherits DevExpress.XtraEditors.X
                         .DataSource = Nothing
                         .Value = Nothing
                         .ReadOnly = True
-                        Dim uiuij As New List(Of ProductUnit)
-                        Dim kjk As New ProductUnit
-                        kjk.ProductNo = product.ProductNo
+                        Dim placeholderUnits As New List(Of ProductUnit)
+                        Dim placeholderUnit As New ProductUnit
+                        placeholderUnit.ProductNo = product.ProductNo
                         ' The one placeholder unit is three spaces with a conversion of 1, so the
                         ' cell has an item to bind to while it stays read-only.
-                        kjk.UnitName = Space(3)
-                        kjk.ConvertionValue = ConvertionValue
-                        uiuij.Add(kjk)
+                        placeholderUnit.UnitName = Space(3)
+                        placeholderUnit.ConvertionValue = ConvertionValue
+                        placeholderUnits.Add(placeholderUnit)
                         .ValueMember = DbColumns.UnitName
                         .DisplayMember = DbColumns.UnitName
-                        .DataSource = uiuij
+                        .DataSource = placeholderUnits
                         PriceAfterConverion = (product.SalesPrice) / defaultconvvalue
                     End With
 

@@ -116,7 +116,7 @@ Public Class ServicesForm
 
         ' Permissions are applied before the Nothing check, so the buttons are set even when there
         ' is no record.
-        SaveButton.Enabled = SQL.CanUpdate(55, Query.ObjectTypes.User)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Services, Query.ObjectTypes.User)
         NextButton.Enabled = SaveButton.Enabled
 
         If obj Is Nothing Then Exit Sub
@@ -261,7 +261,7 @@ Public Class ServicesForm
             If _State = StatusForm.Add Then
                 temp.CreatedBy = SQL.LoginUser.UserName
                 temp.CreatedOn = Now
-                temp.ServiceStatusNo = 1
+                temp.ServiceStatusNo = Query.ServiceStatus.Diterima
             End If
             temp.UpdateBy = SQL.LoginUser.UserName
             temp.UpdateOn = Now
@@ -376,7 +376,7 @@ Public Class ServicesForm
             Dim adjproduct As Product = CType(Me.ProductComboBox.SelectedItem, Product)
             ' Serial entry is turned on only when the product's control type is not 1. It is set
             ' only through this button; choosing a product in the combo box leaves it as it was.
-            If adjproduct.ProductControlTypeNo <> 1 Then
+            If adjproduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 Me.SerialNumberTextBox.Enabled = True
             Else
                 Me.SerialNumberTextBox.Enabled = False

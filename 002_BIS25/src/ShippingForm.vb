@@ -59,7 +59,7 @@ Public Class ShippingForm
 #End Region
 
     Dim _SelectedShipping As New List(Of String)
-    Private aa As Decimal
+    Private remainingQty As Decimal
 
 #Region "Form Event"
 
@@ -91,7 +91,7 @@ Public Class ShippingForm
         SetbuttonBackColor()
 
         SetFormIcon(Me)
-        ShippingDateTimePicker.Enabled = Not SQL.HasOtherModule(55, ObjectTypes.Form)
+        ShippingDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockShippingDate, ObjectTypes.Form)
 
         Binding.BindCustomerToComboBox(CustomerMultiColumnComboBox, If(_EditedObject Is Nothing, "", _EditedObject.CustomerNo))
         Binding.BindShippingTypeToComboBox(ShippingTypeNoMultiColumnComboBox)
@@ -135,7 +135,7 @@ Public Class ShippingForm
 
     Private Sub LoadData(obj As Shipping)
 
-        If SQL.CanUpdate(56, ObjectTypes.Form) Then
+        If SQL.CanUpdate(ModuleItemTypes.Shipping, ObjectTypes.Form) Then
             SaveButton.Enabled = True
         Else
             SaveButton.Enabled = False
@@ -469,7 +469,7 @@ Public Class ShippingForm
                 If dr.Cells(Me.SerialNumberColumn.Index).Tag IsNot Nothing Then
                     Dim RowAllSerialNumbers As List(Of ProductSerialNumberInherit) = CType(dr.Cells(Me.SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList()
                     ' Products of control type 2 or 3 must carry at least one serial number.
-                    If ProductNo.ProductControlTypeNo = 2 Or ProductNo.ProductControlTypeNo = 3 Then
+                    If ProductNo.ProductControlTypeNo = EnumProductControlType.SNControl Or ProductNo.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                         If dr.Cells(Me.SerialNumberColumn.Index).Tag Is Nothing Then
                             ShowSNCantNullWarning()
                             Exit Sub
@@ -553,7 +553,7 @@ Public Class ShippingForm
             Dim dr As DataGridViewRow = VDataGridView1.Rows(RowIdx)
 
             ' Only control type 1 allows typing Qty. Other types take Qty from the serial dialog.
-            If Item.ProductControlTypeNo <> 1 Then
+            If Item.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 dr.Cells(Me.QtyColumn.Index).ReadOnly = True
             Else
                 dr.Cells(Me.QtyColumn.Index).ReadOnly = False
@@ -673,7 +673,7 @@ Public Class ShippingForm
         If e.ColumnIndex = SerialNumberColumn.Index Then
             Dim dataProduct As Product = CType(VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag, Product)
             If dataProduct IsNot Nothing Then
-                If dataProduct.ProductControlTypeNo <> 1 Then
+                If dataProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     Dim frm As New SerialNumberForm
                     frm.Product = dataProduct
                     frm.IsIn = False
@@ -803,7 +803,7 @@ Public Class ShippingForm
                         ' Qty defaults to what is still outstanding, for example 10 ordered and 4
                         ' shipped gives 6.
                         dr.Cells(QtyColumn.Index).Value = Item.Qty - Item.QtyShipped
-                        aa = Item.Qty - Item.QtyShipped
+                        remainingQty = Item.Qty - Item.QtyShipped
                         ' The unit is set after UpdateRow for the same reason as in LoadData.
                         dr.Cells(UnitColumn.Index).Value = Item.UnitName.Trim
                         Dim allSN As List(Of ProductSerialNumberInherit) = SQL.SelectSerialNumberBySIDetailNo(Item.SalesDetailNo)

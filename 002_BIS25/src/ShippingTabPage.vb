@@ -37,9 +37,9 @@ Public Class ShippingTabPage
             Dim strWhere As String = ""
             ' Filter method 2 limits rows to the user's customers and 3 to the user's customer
             ' types. Any other value adds no customer condition.
-            If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+            If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 strWhere = " where " & SQL.CustomerIn
-            ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 strWhere = " where " & SQL.CustomerTypeIn
             End If
             If DateCheckBox.Checked Then
@@ -51,7 +51,7 @@ Public Class ShippingTabPage
             ' ORDER BY must stay the last thing appended, after every condition. With no role or
             ' date filter, the string is only the ORDER BY part.
             strWhere = strWhere & " ORDER BY " & DbColumns.ShippingDate & " desc"
-            Me.GridControl1.DataSource = SQL.SelectInherit(50, strWhere, False)
+            Me.GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ShippingInherit, strWhere, False)
             ' Rebinding drops the view's filter state, so the search text is applied again to the
             ' new data.
             QuickFilter()

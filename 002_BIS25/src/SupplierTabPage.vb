@@ -22,13 +22,13 @@ Public Class SupplierTabPage
                 SetStatusLoading()
             End If
             Dim join = ""
-            If SQL.LoginRole.FilterSupplierMethodNo = 2 Then
+            If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 join = " where " & SQL.SupplierIn
-            ElseIf SQL.LoginRole.FilterSupplierMethodNo = 3 Then
+            ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 join = " where " + DbTable.SupplierTypes + "." + SQL.SupplierTypeIn
             End If
 
-            GridControl1.DataSource = SQL.SelectInherit(2, join, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SupplierInherit, join, False)
             QuickFilter()
             If Not IsInitializing Then
                 SetStatusReady()

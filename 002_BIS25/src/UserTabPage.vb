@@ -26,7 +26,7 @@ Public Class UserTabPage
             ' it is Nothing or blank, no WHERE clause is sent.
             If Not SQL.FilterAllowedRoleIN Is Nothing AndAlso SQL.FilterAllowedRoleIN.Trim <> "" Then whereClause += " Where " & SQL.FilterAllowedRoleIN
 
-            GridControl1.DataSource = SQL.SelectInherit(5, whereClause, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.UserInherit, whereClause, False)
             ' The search text is applied again after the data source is replaced, and SetInfo then
             ' counts the filtered rows of the new data.
             QuickFilter()
@@ -96,8 +96,8 @@ Public Class UserTabPage
         ' The Delete button is hidden only on an explicit Deny. Any other AuthorizeType value
         ' leaves it visible.
         If SQL.CanDelete(thisModule, ObjectTypes.User) = AuthorizeType.Deny Then DeleteToolStripButton.Visible = False
-        ResendPasswordToolStripMenuItem.Visible = SQL.HasOtherModule(130, ObjectTypes.User)
-        ResendPasswordSMSToolStripMenuItem.Visible = SQL.HasOtherModule(131, ObjectTypes.User)
+        ResendPasswordToolStripMenuItem.Visible = SQL.HasOtherModule(OtherModuleItemTypes.ResendPassword, ObjectTypes.User)
+        ResendPasswordSMSToolStripMenuItem.Visible = SQL.HasOtherModule(OtherModuleItemTypes.ResendPasswordSMS, ObjectTypes.User)
         NewToolStripButton.Visible = SQL.CanInsert(thisModule, ObjectTypes.User)
         EditToolStripButton.Visible = SQL.CanUpdate(thisModule, ObjectTypes.User)
 

@@ -522,13 +522,13 @@ Public Class VoucherForm
         ' value shows all products. Suspended and parent products are always left out. The product
         ' combo was bound with the unfiltered list, so it can offer products the grid hides.
         Select Case GlobalModule.SQL.LoginRole.FilterProductMethodNo
-            Case 2
+            Case EnumFilterMethods.FilterByDetails
                 ListToShow = (From p As Product In ProductList _
                             Where p.IsSuspended = False AndAlso p.TotalChild = 0 _
                             AndAlso GlobalModule.SQL.LoginRoleProduct.Select(Function(q As RoleProduct) q.ProductNo).Contains(p.ProductNo) _
                             Select p).ToList()
 
-            Case 3
+            Case EnumFilterMethods.FilterByCategory
                 ListToShow = (From p As Product In ProductList _
                             Where p.IsSuspended = False AndAlso p.TotalChild = 0 _
                             AndAlso (p.CategoryNo.HasValue AndAlso GlobalModule.SQL.LoginRoleCategory.Select(Function(q As RoleCategory) q.CategoryNo).Contains(p.CategoryNo.Value)) _
@@ -638,7 +638,7 @@ Public Class VoucherForm
             ' This branch runs only when a kind is chosen and its value is 2. Kind 2 must have a
             ' discount and every other kind must have an amount. For example, kind 2 with a blank
             ' discount stops here, and kind 1 with a blank amount stops in the Else branch.
-            If Not (VoucherKindMultiColumnComboBox.SelectedValue Is Nothing OrElse CInt(VoucherKindMultiColumnComboBox.SelectedValue) <> 2) Then
+            If Not (VoucherKindMultiColumnComboBox.SelectedValue Is Nothing OrElse CInt(VoucherKindMultiColumnComboBox.SelectedValue) <> EnumVoucherKind.Persentase) Then
                 If DiscountMultiTypeTextBox.Text.Trim = "" Then
                     MessageBox.ShowDiscountEmptyWarning()
                     DiscountMultiTypeTextBox.Focus()
@@ -770,7 +770,7 @@ Public Class VoucherForm
             If Not VoucherKindMultiColumnComboBox.SelectedValue Is Nothing Then
                 VoucherObj.VoucherKindNo = VoucherKindMultiColumnComboBox.SelectedValue
             Else
-                VoucherObj.VoucherKindNo = 1
+                VoucherObj.VoucherKindNo = EnumVoucherKind.Nilai
             End If
 
 

@@ -139,7 +139,7 @@ Public Class WarehouseTransferForm
                 ' The item detail column is renamed so LoadDetail can filter combinations by
                 ' WarehouseTransferDetailNo, the same column name used when loading a saved
                 ' transfer.
-                Dim dtcomb As DataTable = SQL.SelectInherit(233, " WHERE " & DbTable.ServiceWorkOrderItemCombination & "." & DbColumns.ServiceWorkOrderNo & "='" & EscapeSqlText(_SWO.ServiceWorkOrderNo) & "'", False)
+                Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.ServiceWorkOrderItemCombinationView, " WHERE " & DbTable.ServiceWorkOrderItemCombination & "." & DbColumns.ServiceWorkOrderNo & "='" & EscapeSqlText(_SWO.ServiceWorkOrderNo) & "'", False)
                 dtcomb.Columns(DbColumns.ServiceWorkOrderItemDetailNo).ColumnName = DbColumns.WarehouseTransferDetailNo
                 For Each obj In SWOItem
                     If Not obj.WarehouseTransferDetailNo Is Nothing AndAlso obj.WarehouseTransferDetailNo.Trim <> "" Then
@@ -187,7 +187,7 @@ Public Class WarehouseTransferForm
         ' Control types 2 and 3 keep their serial numbers in the SN cell's Tag as a list, and type
         ' 6 keeps its combinations there as a DataTable. ConvertRowToObject and the SN button read
         ' the Tag in these same shapes.
-        If obj.ProductControlTypeNo = 3 Or obj.ProductControlTypeNo = 2 Then
+        If obj.ProductControlTypeNo = EnumProductControlType.ExpControl Or obj.ProductControlTypeNo = EnumProductControlType.SNControl Then
             Dim snl As List(Of ProductSerialNumberInherit) = Nothing
             If Not SWOItem Is Nothing AndAlso SWOItem.Count > 0 Then
                 ' When the form was opened with service work order items, serial numbers are read
@@ -204,9 +204,9 @@ Public Class WarehouseTransferForm
                 ' serial number dialog.
                 AllRowSN.AddRange(snl)
             End If
-        ElseIf obj.ProductControlTypeNo = 5 Then
+        ElseIf obj.ProductControlTypeNo = EnumProductControlType.Voucher Then
 
-        ElseIf obj.ProductControlTypeNo = 6 Then
+        ElseIf obj.ProductControlTypeNo = EnumProductControlType.Combination Then
             Dim dr As DataRow() = dtcomb.Select(DbColumns.WarehouseTransferDetailNo & "='" & sd.WarehouseTransferDetailNo & "'")
             If dr.Length > 0 Then
                 ' CopyToDataTable gives the row its own table, so changes made in the combination
@@ -219,7 +219,7 @@ Public Class WarehouseTransferForm
     End Function
     Private Sub LoadData(ByVal obj As WarehouseTransfer)
         ' Save and Next follow SQL.CanUpdate, so a user without that right can only look.
-        SaveButton.Enabled = SQL.CanUpdate(27, ObjectTypes.Branch)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Mutasi, ObjectTypes.Branch)
         NextButton.Enabled = SaveButton.Enabled
 
         InfoLabel.Visible = True
@@ -249,7 +249,7 @@ Public Class WarehouseTransferForm
         Dim ParentWOD As List(Of WarehouseTransferDetail) = (From p In WOD
                                                              Where p.ParentWarehouseTransferDetailNo Is Nothing
                                                              Select p).ToList
-        Dim dtcomb As DataTable = SQL.SelectInherit(225, " WHERE " & DbTable.WarehouseTransferDetailCombination & "." & DbColumns.WarehouseTransferNo & "='" & transferNo & "'", False)
+        Dim dtcomb As DataTable = SQL.SelectInherit(EnumSelectInheritType.WarehouseTransferDetailCombinationView, " WHERE " & DbTable.WarehouseTransferDetailCombination & "." & DbColumns.WarehouseTransferNo & "='" & transferNo & "'", False)
         Dim snlist As List(Of ProductSerialNumberInherit) = SQL.SelectSerialNumberByWarehouseTransferNo(obj.WarehouseTransferNo)
         Dim vouclist As List(Of VoucherInherit) = Nothing
         Dim productlist As List(Of Product) = all.OfType(Of Product).ToList
@@ -257,15 +257,14 @@ Public Class WarehouseTransferForm
         Dim productdet As List(Of ProductDetail) = all.OfType(Of ProductDetail).ToList
         For Each sd In ParentWOD
             Dim Parent As DataGridViewRow = LoadDetail(sd, dtcomb, snlist, vouclist, productlist, productdet, productunit)
-            Dim wdsd As List(Of WarehouseTransferDetail) = (From k In WOD
+            Dim childDetails As List(Of WarehouseTransferDetail) = (From k In WOD
                                                             Where k.ParentWarehouseTransferDetailNo IsNot Nothing AndAlso k.ParentWarehouseTransferDetailNo = sd.WarehouseTransferDetailNo
                                                             Select k).ToList
             ' The parent's bundle definition lets SetReadonly attach each child's ProductDetail
             ' for later rescaling.
             Dim pd As List(Of ProductDetail) = (From d In productdet
                                                 Where d.ProductNo = sd.ProductNo).ToList
-            For Each h In wdsd
-                Dim sdsd As WarehouseTransferDetail = h
+            For Each h In childDetails
                 Dim sdrow As DataGridViewRow = LoadDetail(h, dtcomb, snlist, vouclist, productlist, productdet, productunit)
                 SetReadonly(sdrow, Parent, pd)
             Next
@@ -313,7 +312,7 @@ Public Class WarehouseTransferForm
                 ' (4,9). They are used only to look up display names, and a missing name leaves
                 ' the column DBNull.
                 sb = String.Join(",", lll.ToArray)
-                Dim dtc As DataTable = SQL.SelectInherit(213, " Where " & DbColumns.CombinationNo & " IN (" & sb & ")", False)
+                Dim dtc As DataTable = SQL.SelectInherit(EnumSelectInheritType.ProductCombinationView, " Where " & DbColumns.CombinationNo & " IN (" & sb & ")", False)
                 For Each detcom In WODC
                     Dim dr As DataRow = dtcomb.NewRow
                     dr(DbColumns.WarehouseTransferDetailNo) = detcom.WarehouseTransferDetailNo
@@ -330,13 +329,13 @@ Public Class WarehouseTransferForm
             End If
             Dim WOSN = Allobj.OfType(Of WarehouseTransferSN).ToList
 
-            Dim pall As String = ""
+            Dim productNos As String = ""
             If Not WOD Is Nothing AndAlso WOD.Count > 0 Then
                 Dim lll = (From L In WOD
                            Select EscapeSqlText(L.ProductNo))
                 ' Values are joined with "','" and the format adds the outer quotes; for example A
                 ' and B give IN ('A','B').
-                pall = String.Join("','", lll.ToArray)
+                productNos = String.Join("','", lll.ToArray)
 
             End If
             Dim snall As String = ""
@@ -345,9 +344,9 @@ Public Class WarehouseTransferForm
                            Select EscapeSqlText(L.ProductSerialNumberNo))
                 snall = String.Join("','", lll.ToArray)
             End If
-            Dim str1 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.Product, DbColumns.ProductNo, pall)
-            Dim str2 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.ProductUnit, DbColumns.ProductNo, pall)
-            Dim str3 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.ProductDetail, DbColumns.ProductNo, pall)
+            Dim str1 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.Product, DbColumns.ProductNo, productNos)
+            Dim str2 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.ProductUnit, DbColumns.ProductNo, productNos)
+            Dim str3 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.ProductDetail, DbColumns.ProductNo, productNos)
             Dim str4 As String = String.Format("Select * from {0} Where {1} IN ('{2}'); ", DbTable.ProductSerialNumber, DbColumns.ProductSerialNumberNo, snall)
             Dim allpro As List(Of Object) = SQL.SelectTable(Of Product, ProductUnit, ProductDetail, ProductSerialNumber)(str1 & str2 & str3 & str4)
             Dim snpro As List(Of ProductSerialNumber) = allpro.OfType(Of ProductSerialNumber).ToList
@@ -378,13 +377,12 @@ Public Class WarehouseTransferForm
             Dim productdet As List(Of ProductDetail) = allpro.OfType(Of ProductDetail).ToList
             For Each sd In ParentWOD
                 Dim Parent As DataGridViewRow = LoadDetail(sd, dtcomb, snlist, vouclist, productlist, productdet, productunit)
-                Dim wdsd As List(Of WarehouseTransferDetail) = (From k In WOD
+                Dim childDetails As List(Of WarehouseTransferDetail) = (From k In WOD
                                                                 Where k.ParentWarehouseTransferDetailNo IsNot Nothing AndAlso k.ParentWarehouseTransferDetailNo = sd.WarehouseTransferDetailNo
                                                                 Select k).ToList
                 Dim pd As List(Of ProductDetail) = (From d In productdet
                                                     Where d.ProductNo = sd.ProductNo).ToList
-                For Each h In wdsd
-                    Dim sdsd As WarehouseTransferDetail = h
+                For Each h In childDetails
                     Dim sdrow As DataGridViewRow = LoadDetail(h, dtcomb, snlist, vouclist, productlist, productdet, productunit)
                     SetReadonly(sdrow, Parent, pd)
                 Next
@@ -495,7 +493,7 @@ Public Class WarehouseTransferForm
 
             Dim tproduct As Product = CType(row.Cells(ProductIDColumn.Index).Tag, Product)
             If Not row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
-                If tproduct.ProductControlTypeNo = 6 Then
+                If tproduct.ProductControlTypeNo = EnumProductControlType.Combination Then
                     If row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                         MessageBox.ShowCombinationCantNullWarning()
                         Return False
@@ -508,7 +506,7 @@ Public Class WarehouseTransferForm
                                       .Qty = IIf(IsDBNull(obj(DbColumns.Qty)), 0, obj(DbColumns.Qty))
                                         }
                     AllComb.AddRange(objh)
-                ElseIf tproduct.ProductControlTypeNo <> 1 Then
+                ElseIf tproduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     Dim rowsn As List(Of ProductSerialNumberInherit) = CType(row.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList
                     If row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                         MessageBox.ShowSNCantNullWarning()
@@ -764,13 +762,13 @@ Public Class WarehouseTransferForm
         If Not p Is Nothing Then
             Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
 
-            If p.ProductControlTypeNo <> 1 Then
+            If p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 row.Cells(QtyColumn.Index).ReadOnly = True
             Else
                 row.Cells(QtyColumn.Index).ReadOnly = False
             End If
 
-            If p.ProductTypeNo = 6 Then
+            If p.ProductTypeNo = EnumProductType.Group Then
                 row.Cells(ProductIDColumn.Index).ReadOnly = True
             End If
 
@@ -824,7 +822,7 @@ Public Class WarehouseTransferForm
                 cellunit2.DataSource = u2
             End If
 
-            If p.ProductTypeNo = 6 Then
+            If p.ProductTypeNo = EnumProductType.Group Then
                 If AddDetail Then
                     Dim q As List(Of ProductDetail) = Nothing
                     If productgrouplist Is Nothing Then
@@ -1020,7 +1018,7 @@ Public Class WarehouseTransferForm
         If e.ColumnIndex = SerialNumberColumn.Index Then
             Dim p As Product = CType(VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag, Product)
             If Not p Is Nothing Then
-                If p.ProductControlTypeNo = 6 Then
+                If p.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim frm As New CombinationForms
                     frm.Product = p
                     If Not VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag Is Nothing Then
@@ -1034,7 +1032,7 @@ Public Class WarehouseTransferForm
                         VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = frm.Total
                     End If
                     frm.Dispose()
-                ElseIf p.ProductControlTypeNo <> 1 Then
+                ElseIf p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     Dim frm As New SerialNumberForm
                     frm.Product = p
                     frm.IsIn = False
