@@ -424,7 +424,7 @@ Partial Public Class SalesOrderForm
             Return
         End If
 
-        ' Inventory, group and bundle lines take a warehouse and, unless serial, voucher or
+        ' Inventory, service and group lines take a warehouse and, unless serial, voucher or
         ' combination dialogs give the quantity, a typed one; any other line is one of its kind.
         If p.ProductTypeNo = EnumProductType.Inventory Or p.ProductTypeNo = EnumProductType.Service Or p.ProductTypeNo = EnumProductType.Group Then
             row.Cells(QtyColumn.Index).ReadOnly = p.ProductControlTypeNo <> EnumProductControlType.NoControl
