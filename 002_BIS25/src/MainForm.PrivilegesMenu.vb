@@ -150,10 +150,7 @@ Partial Public Class MainForm
         DataTipeTeknisiToolStripMenuItem.Visible = IsEnabled
 
 
-        ' CInt turns the enum member into its Integer value and the assignment converts it
-        ' straight back. ModuleID therefore ends up equal to ModuleItemTypes.Teknisi, the same as
-        ' without CInt. Every CInt(...) block below works the same way.
-        ModuleID = CInt(ModuleItemTypes.Teknisi)
+        ModuleID = ModuleItemTypes.Teknisi
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         TeknisiToolStripMenuItem.Enabled = IsEnabled
         TeknisiToolStripMenuItem.Visible = IsEnabled
@@ -164,7 +161,7 @@ Partial Public Class MainForm
         DataTeknisiToolStripMenuItem.Enabled = IsEnabled
         DataTeknisiToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.SalesmanAttendance)
+        ModuleID = ModuleItemTypes.SalesmanAttendance
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         SalesmanAttendanceToolStripMenuItem.Enabled = IsEnabled
         SalesmanAttendanceToolStripMenuItem.Visible = IsEnabled
@@ -175,11 +172,7 @@ Partial Public Class MainForm
         DataSalesmanAttendenceToolStripMenuItem.Enabled = IsEnabled
         DataSalesmanAttendenceToolStripMenuItem.Visible = IsEnabled
 
-        ' ModuleID is typed ModuleItemTypes, yet a plain number is assigned to it here and in
-        ' several blocks below. That implicit Integer-to-enum conversion compiles only with Option
-        ' Strict Off, so switching Option Strict On breaks these lines unless each number is cast
-        ' to the enum.
-        ModuleID = 99
+        ModuleID = ModuleItemTypes.RejectReason
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         RejectReasonToolStripMenuItem.Enabled = IsEnabled
         RejectReasonToolStripMenuItem.Visible = IsEnabled
@@ -190,7 +183,7 @@ Partial Public Class MainForm
         DataRejectReasonToolStripMenuItem.Enabled = IsEnabled
         DataRejectReasonToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Users)
+        ModuleID = ModuleItemTypes.Users
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         UsersToolStripMenuItem.Enabled = IsEnabled
         UsersToolStripMenuItem.Visible = IsEnabled
@@ -201,7 +194,7 @@ Partial Public Class MainForm
         UserListToolStripMenuItem.Enabled = IsEnabled
         UserListToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.RmaList)
+        ModuleID = ModuleItemTypes.RmaList
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         RmaActionToolStripMenuItem.Enabled = IsEnabled
         RmaActionToolStripMenuItem.Visible = IsEnabled
@@ -658,7 +651,7 @@ Partial Public Class MainForm
         DataJenisAssetToolStripMenuItem.Enabled = IsEnabled
         DataJenisAssetToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.News)
+        ModuleID = ModuleItemTypes.News
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         NewsToolStripMenuItem.Enabled = IsEnabled
         NewsToolStripMenuItem.Visible = IsEnabled
@@ -748,7 +741,7 @@ Partial Public Class MainForm
         DataPermintaanToolStripMenuItem.Enabled = IsEnabled
         DataPermintaanToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Promo)
+        ModuleID = ModuleItemTypes.Promo
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         PromoToolStripMenuItem.Enabled = IsEnabled
         PromoToolStripMenuItem.Visible = IsEnabled
@@ -759,7 +752,7 @@ Partial Public Class MainForm
         DataPromoToolStripMenuItem.Enabled = IsEnabled
         DataPromoToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Room)
+        ModuleID = ModuleItemTypes.Room
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         RoomToolStripMenuItem.Enabled = IsEnabled
         RoomToolStripMenuItem.Visible = IsEnabled
@@ -770,7 +763,7 @@ Partial Public Class MainForm
         DataRoomToolStripMenuItem.Enabled = IsEnabled
         DataRoomToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Therapyst)
+        ModuleID = ModuleItemTypes.Therapyst
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         TherapystsToolStripMenuItem.Enabled = IsEnabled
         TherapystsToolStripMenuItem.Visible = IsEnabled
@@ -792,7 +785,7 @@ Partial Public Class MainForm
         DataLokerToolStripMenuItem.Enabled = IsEnabled
         DataLokerToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = 49
+        ModuleID = ModuleItemTypes.Area
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         AreaToolStripMenuItem.Enabled = IsEnabled
         AreaToolStripMenuItem.Visible = IsEnabled
@@ -803,7 +796,7 @@ Partial Public Class MainForm
         DataAreaToolStripMenuItem.Enabled = IsEnabled
         DataAreaToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Table)
+        ModuleID = ModuleItemTypes.Table
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         TableToolStripMenuItem.Enabled = IsEnabled
         TableToolStripMenuItem.Visible = IsEnabled
@@ -825,7 +818,7 @@ Partial Public Class MainForm
         ' For this entry HasModule and CanView are both applied to the same item. The CanView
         ' result, assigned second, is the one that holds. The three blocks after this one follow
         ' the same order.
-        ModuleID = 83
+        ModuleID = ModuleItemTypes.LockerStatus
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         DataStatusLokerToolStripMenuItem.Enabled = IsEnabled
         DataStatusLokerToolStripMenuItem.Visible = IsEnabled
@@ -834,7 +827,7 @@ Partial Public Class MainForm
         DataStatusLokerToolStripMenuItem.Visible = IsEnabled
 
 
-        ModuleID = 82
+        ModuleID = ModuleItemTypes.RoomStatus
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         DataStatusRoomToolStripMenuItem.Enabled = IsEnabled
         DataStatusRoomToolStripMenuItem.Visible = IsEnabled
@@ -842,7 +835,7 @@ Partial Public Class MainForm
         DataStatusRoomToolStripMenuItem.Enabled = IsEnabled
         DataStatusRoomToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = 84
+        ModuleID = ModuleItemTypes.TherapystStatus
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         DataStatusTherapystToolStripMenuItem.Enabled = IsEnabled
         DataStatusTherapystToolStripMenuItem.Visible = IsEnabled
@@ -850,7 +843,7 @@ Partial Public Class MainForm
         DataStatusTherapystToolStripMenuItem.Enabled = IsEnabled
         DataStatusTherapystToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = 85
+        ModuleID = ModuleItemTypes.TableStatus
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         DataStatusTableToolStripMenuItem.Enabled = IsEnabled
         DataStatusTableToolStripMenuItem.Visible = IsEnabled
@@ -859,21 +852,20 @@ Partial Public Class MainForm
         DataStatusTableToolStripMenuItem.Visible = IsEnabled
 
         ' Other-module rights are single switches outside the insert/view scheme. Each one is
-        ' checked with HasOtherModule alone and drives one entry. The numbers assigned here to the
-        ' enum-typed variable also depend on Option Strict Off.
+        ' checked with HasOtherModule alone and drives one entry.
         Dim OtherModuleID As OtherModuleItemTypes
 
-        OtherModuleID = 1
+        OtherModuleID = OtherModuleItemTypes.Rekonsiliasi
         IsEnabled = SQL.HasOtherModule(OtherModuleID, ObjectTypes.User)
         RekonsiliasiToolStripMenuItem.Enabled = IsEnabled
         RekonsiliasiToolStripMenuItem.Visible = IsEnabled
 
-        OtherModuleID = 2
+        OtherModuleID = OtherModuleItemTypes.BukuBank
         IsEnabled = SQL.HasOtherModule(OtherModuleID, ObjectTypes.User)
         BukuBankToolStripMenuItem.Enabled = IsEnabled
         BukuBankToolStripMenuItem.Visible = IsEnabled
 
-        OtherModuleID = 128
+        OtherModuleID = OtherModuleItemTypes.Dashboard
         IsEnabled = SQL.HasOtherModule(OtherModuleID, ObjectTypes.User)
         DashboardToolStripMenuItem.Enabled = IsEnabled
         DashboardToolStripMenuItem.Visible = IsEnabled
@@ -883,7 +875,7 @@ Partial Public Class MainForm
         CheckInToolStripMenuItem.Enabled = IsEnabled
         CheckInToolStripMenuItem.Visible = IsEnabled
 
-        OtherModuleID = 4
+        OtherModuleID = OtherModuleItemTypes.TutupPeriode
         IsEnabled = SQL.HasOtherModule(OtherModuleID, ObjectTypes.User)
         ' Visible of TutupPeriodeToolStripMenuItem is assigned again further down from the
         ' TutupBuku right. That later value is what the menu shows, while Enabled keeps the value
@@ -892,39 +884,39 @@ Partial Public Class MainForm
         TutupPeriodeToolStripMenuItem.Visible = IsEnabled
 
 
-        OtherModuleID = 5
+        OtherModuleID = OtherModuleItemTypes.EksportPos
         IsEnabled = SQL.HasOtherModule(OtherModuleID, ObjectTypes.User)
         EksportPOSToolStripMenuItem.Enabled = IsEnabled
         EksportPOSToolStripMenuItem.Visible = IsEnabled
 
-        OtherModuleID = 81
+        OtherModuleID = OtherModuleItemTypes.ImportPOS
         IsEnabled = SQL.HasOtherModule(OtherModuleID, ObjectTypes.User)
         ImportPOSToolStripMenuItem.Enabled = IsEnabled
         ImportPOSToolStripMenuItem.Visible = IsEnabled
 
-        OtherModuleID = 87
+        OtherModuleID = OtherModuleItemTypes.BolehKirimSMSulangTahun
         IsEnabled = SQL.HasOtherModule(OtherModuleID, ObjectTypes.User)
         KirimSMSUlangTahunToolStripMenuItem.Enabled = IsEnabled
         KirimSMSUlangTahunToolStripMenuItem.Visible = IsEnabled
 
-        OtherModuleID = 88
+        OtherModuleID = OtherModuleItemTypes.BolehKirimSMSSalesDueDateTelahJatuhTempo
         IsEnabled = SQL.HasOtherModule(OtherModuleID, ObjectTypes.User)
         KirimSMSDueDateToolStripMenuItem.Enabled = IsEnabled
         KirimSMSDueDateToolStripMenuItem.Visible = IsEnabled
 
 
-        OtherModuleID = 89
+        OtherModuleID = OtherModuleItemTypes.BolehKirimSMSMemberAkanExpired
         IsEnabled = SQL.HasOtherModule(OtherModuleID, ObjectTypes.User)
         KirimSMSMemberYangAkanExpiredToolStripMenuItem.Enabled = IsEnabled
         KirimSMSMemberYangAkanExpiredToolStripMenuItem.Visible = IsEnabled
 
-        OtherModuleID = 3
+        OtherModuleID = OtherModuleItemTypes.Reminder
         IsEnabled = SQL.HasOtherModule(OtherModuleID, ObjectTypes.User)
         ReminderToolStripMenuItem.Enabled = IsEnabled
         ReminderToolStripMenuItem.Visible = IsEnabled
 
 
-        ModuleID = 90
+        ModuleID = ModuleItemTypes.JadwalUndian
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         JadwalUndianToolStripMenuItem.Enabled = IsEnabled
         JadwalUndianToolStripMenuItem.Visible = IsEnabled
@@ -935,7 +927,7 @@ Partial Public Class MainForm
         DaftarJadwalUndianToolStripMenuItem1.Enabled = IsEnabled
         DaftarJadwalUndianToolStripMenuItem1.Visible = IsEnabled
 
-        ModuleID = 91
+        ModuleID = ModuleItemTypes.Hadiah
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         HadiahToolStripMenuItem.Enabled = IsEnabled
         HadiahToolStripMenuItem.Visible = IsEnabled
@@ -947,7 +939,7 @@ Partial Public Class MainForm
         DataHadiahToolStripMenuItem.Enabled = IsEnabled
         DataHadiahToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.BarangKeluar)
+        ModuleID = ModuleItemTypes.BarangKeluar
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         ShippingToolStripMenuItem.Enabled = IsEnabled
         ShippingToolStripMenuItem.Visible = IsEnabled
@@ -958,7 +950,7 @@ Partial Public Class MainForm
         DataShippingToolStripMenuItem.Enabled = IsEnabled
         DataShippingToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.BarangMasuk)
+        ModuleID = ModuleItemTypes.BarangMasuk
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         TerimaBarangToolStripMenuItem.Enabled = IsEnabled
         TerimaBarangToolStripMenuItem.Visible = IsEnabled
@@ -981,7 +973,7 @@ Partial Public Class MainForm
         DataRegionToolStripMenuItem.Visible = IsEnabled
 
 
-        ModuleID = CInt(ModuleItemTypes.Merk)
+        ModuleID = ModuleItemTypes.Merk
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         BrandToolStripMenuItem.Enabled = IsEnabled
         BrandToolStripMenuItem.Visible = IsEnabled
@@ -992,7 +984,7 @@ Partial Public Class MainForm
         DataBrandToolStripMenuItem.Enabled = IsEnabled
         DataBrandToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = 52
+        ModuleID = ModuleItemTypes.PaymentMethode
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         ToolStripMenuItem1.Enabled = IsEnabled
         ToolStripMenuItem1.Visible = IsEnabled
@@ -1004,7 +996,7 @@ Partial Public Class MainForm
         DataMethodeToolStripMenuItem.Visible = IsEnabled
 
         ' This module's parent and list entries are driven, but no insert entry is checked for it.
-        ModuleID = 61
+        ModuleID = ModuleItemTypes.POSSales
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         ToolStripMenuItem2.Enabled = IsEnabled
         ToolStripMenuItem2.Visible = IsEnabled
@@ -1012,7 +1004,7 @@ Partial Public Class MainForm
         DataPOSPenjualanToolStripMenuItem.Enabled = IsEnabled
         DataPOSPenjualanToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Team)
+        ModuleID = ModuleItemTypes.Team
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         TeamToolStripMenuItem.Enabled = IsEnabled
         TeamToolStripMenuItem.Visible = IsEnabled
@@ -1023,7 +1015,7 @@ Partial Public Class MainForm
         DataTeamToolStripMenuItem.Enabled = IsEnabled
         DataTeamToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Contact)
+        ModuleID = ModuleItemTypes.Contact
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         KontakToolStripMenuItem.Enabled = IsEnabled
         KontakToolStripMenuItem.Visible = IsEnabled
@@ -1034,7 +1026,7 @@ Partial Public Class MainForm
         DaftarKontakToolStripMenuItem.Enabled = IsEnabled
         DaftarKontakToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.ContactGroup)
+        ModuleID = ModuleItemTypes.ContactGroup
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         GroupToolStripMenuItem.Enabled = IsEnabled
         GroupToolStripMenuItem.Visible = IsEnabled
@@ -1045,7 +1037,7 @@ Partial Public Class MainForm
         DaftarGroupToolStripMenuItem.Enabled = IsEnabled
         DaftarGroupToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = 49
+        ModuleID = ModuleItemTypes.Area
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         AreaToolStripMenuItem.Enabled = IsEnabled
         AreaToolStripMenuItem.Visible = IsEnabled
@@ -1058,14 +1050,14 @@ Partial Public Class MainForm
 
         ' Both SMS sending entries share the one HasModule check. This module has no separate
         ' insert or list right handled here.
-        ModuleID = CInt(ModuleItemTypes.SMS)
+        ModuleID = ModuleItemTypes.SMS
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         KirimSMSToolStripMenuItem.Enabled = IsEnabled
         KirimSMSToolStripMenuItem.Visible = IsEnabled
         KirimSMSNotepadToolStripMenuItem.Enabled = IsEnabled
         KirimSMSNotepadToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Template)
+        ModuleID = ModuleItemTypes.Template
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         TemplateToolStripMenuItem.Enabled = IsEnabled
         TemplateToolStripMenuItem.Visible = IsEnabled
@@ -1078,7 +1070,7 @@ Partial Public Class MainForm
         DaftarTemplateToolStripMenuItem.Enabled = IsEnabled
         DaftarTemplateToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Voucher)
+        ModuleID = ModuleItemTypes.Voucher
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         PenjualanVoucherToolStripMenuItem.Enabled = IsEnabled
         PenjualanVoucherToolStripMenuItem.Visible = IsEnabled
@@ -1089,7 +1081,7 @@ Partial Public Class MainForm
         DataPenjualanVoucherToolStripMenuItem.Enabled = IsEnabled
         DataPenjualanVoucherToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = 60
+        ModuleID = ModuleItemTypes.Production
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         ProduksiToolStripMenuItem.Enabled = IsEnabled
         ProduksiToolStripMenuItem.Visible = IsEnabled
@@ -1100,7 +1092,7 @@ Partial Public Class MainForm
         DataProduksiToolStripMenuItem.Enabled = IsEnabled
         DataProduksiToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Point)
+        ModuleID = ModuleItemTypes.Point
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         PointToolStripMenuItem.Enabled = IsEnabled
         PointToolStripMenuItem.Visible = IsEnabled
@@ -1113,7 +1105,7 @@ Partial Public Class MainForm
 
         ' The JenisTransaksi rights drive the TipePemakain entries. Renaming either side means
         ' updating this mapping by hand.
-        ModuleID = CInt(ModuleItemTypes.JenisTransaksi)
+        ModuleID = ModuleItemTypes.JenisTransaksi
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         JenisTransaksiToolStripMenuItem.Enabled = IsEnabled
         JenisTransaksiToolStripMenuItem.Visible = IsEnabled
@@ -1125,7 +1117,7 @@ Partial Public Class MainForm
         DataTipePemakainToolStripMenuItem.Visible = IsEnabled
 
 
-        ModuleID = 55
+        ModuleID = ModuleItemTypes.Services
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         ServiceToolStripMenuItem.Enabled = IsEnabled
         ServiceToolStripMenuItem.Visible = IsEnabled
@@ -1136,7 +1128,7 @@ Partial Public Class MainForm
         DataServisToolStripMenuItem.Enabled = IsEnabled
         DataServisToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.RmaList)
+        ModuleID = ModuleItemTypes.RmaList
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         RmaActionToolStripMenuItem.Enabled = IsEnabled
         RmaActionToolStripMenuItem.Visible = IsEnabled
@@ -1149,7 +1141,7 @@ Partial Public Class MainForm
 
         ' The entry named TambahConvertionCostToolStripMenuItem follows the view right here, and
         ' ConvertionCostBaruToolStripMenuItem follows the insert right.
-        ModuleID = CInt(ModuleItemTypes.ConvertionCost)
+        ModuleID = ModuleItemTypes.ConvertionCost
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         ConvertionCostToolStripMenuItem.Enabled = IsEnabled
         ConvertionCostToolStripMenuItem.Visible = IsEnabled
@@ -1160,7 +1152,7 @@ Partial Public Class MainForm
         TambahConvertionCostToolStripMenuItem.Enabled = IsEnabled
         TambahConvertionCostToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.BillOfMaterial)
+        ModuleID = ModuleItemTypes.BillOfMaterial
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         BillOfMaterialToolStripMenuItem.Enabled = IsEnabled
         BillOfMaterialToolStripMenuItem.Visible = IsEnabled
@@ -1171,7 +1163,7 @@ Partial Public Class MainForm
         DataBillOfMaterialToolStripMenuItem.Enabled = IsEnabled
         DataBillOfMaterialToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.WorkOrder)
+        ModuleID = ModuleItemTypes.WorkOrder
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         WorkOrderToolStripMenuItem.Enabled = IsEnabled
         WorkOrderToolStripMenuItem.Visible = IsEnabled
@@ -1182,7 +1174,7 @@ Partial Public Class MainForm
         DataWorkOrderToolStripMenuItem.Enabled = IsEnabled
         DataWorkOrderToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.MaterialRelease)
+        ModuleID = ModuleItemTypes.MaterialRelease
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         MaterialReleaseToolStripMenuItem.Enabled = IsEnabled
         MaterialReleaseToolStripMenuItem.Visible = IsEnabled
@@ -1193,7 +1185,7 @@ Partial Public Class MainForm
         DataMaterialReleaseToolStripMenuItem.Enabled = IsEnabled
         DataMaterialReleaseToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.MaterialResult)
+        ModuleID = ModuleItemTypes.MaterialResult
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         MaterialResultToolStripMenuItem.Enabled = IsEnabled
         MaterialResultToolStripMenuItem.Visible = IsEnabled
@@ -1204,7 +1196,7 @@ Partial Public Class MainForm
         DataMaterialResultToolStripMenuItem.Enabled = IsEnabled
         DataMaterialResultToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Production)
+        ModuleID = ModuleItemTypes.Production
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         ProductionToolStripMenuItem.Enabled = IsEnabled
         ProductionToolStripMenuItem.Visible = IsEnabled
@@ -1215,7 +1207,7 @@ Partial Public Class MainForm
         DataProductionDepartmentToolStripMenuItem.Enabled = IsEnabled
         DataProductionDepartmentToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Negara)
+        ModuleID = ModuleItemTypes.Negara
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         NegaraToolStripMenuItem.Enabled = IsEnabled
         NegaraToolStripMenuItem.Visible = IsEnabled
@@ -1226,7 +1218,7 @@ Partial Public Class MainForm
         DataNegaraToolStripMenuItem.Enabled = IsEnabled
         DataNegaraToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Provinsi)
+        ModuleID = ModuleItemTypes.Provinsi
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         ProvinsiToolStripMenuItem.Enabled = IsEnabled
         ProvinsiToolStripMenuItem.Visible = IsEnabled
@@ -1237,7 +1229,7 @@ Partial Public Class MainForm
         DataProvinsiToolStripMenuItem.Enabled = IsEnabled
         DataProvinsiToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Kota)
+        ModuleID = ModuleItemTypes.Kota
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         KotaToolStripMenuItem.Enabled = IsEnabled
         KotaToolStripMenuItem.Visible = IsEnabled
@@ -1248,7 +1240,7 @@ Partial Public Class MainForm
         DataKotaToolStripMenuItem.Enabled = IsEnabled
         DataKotaToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Cabang)
+        ModuleID = ModuleItemTypes.Cabang
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         CabangToolStripMenuItem1.Enabled = IsEnabled
         CabangToolStripMenuItem1.Visible = IsEnabled
@@ -1259,7 +1251,7 @@ Partial Public Class MainForm
         DataCabangToolStripMenuItem.Enabled = IsEnabled
         DataCabangToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.InformasiPesanan)
+        ModuleID = ModuleItemTypes.InformasiPesanan
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         InfoPesananToolStripMenuItem.Enabled = IsEnabled
         InfoPesananToolStripMenuItem.Visible = IsEnabled
@@ -1272,7 +1264,7 @@ Partial Public Class MainForm
 
         ' The Pesanan module drives the entries with the suffix 1, and the Reservasi block below
         ' drives the unsuffixed ones. The similar names must not be swapped when editing.
-        ModuleID = CInt(ModuleItemTypes.Pesanan)
+        ModuleID = ModuleItemTypes.Pesanan
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         ReservasiToolStripMenuItem1.Enabled = IsEnabled
         ReservasiToolStripMenuItem1.Visible = IsEnabled
@@ -1283,7 +1275,7 @@ Partial Public Class MainForm
         DataReservasiToolStripMenuItem1.Enabled = IsEnabled
         DataReservasiToolStripMenuItem1.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Reservasi)
+        ModuleID = ModuleItemTypes.Reservasi
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         ReservasiToolStripMenuItem.Enabled = IsEnabled
         ReservasiToolStripMenuItem.Visible = IsEnabled
@@ -1295,7 +1287,7 @@ Partial Public Class MainForm
         DataReservasiToolStripMenuItem.Visible = IsEnabled
 
 
-        ModuleID = CInt(ModuleItemTypes.Anggaran)
+        ModuleID = ModuleItemTypes.Anggaran
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         BudgetingToolStripMenuItem.Enabled = IsEnabled
         BudgetingToolStripMenuItem.Visible = IsEnabled
@@ -1307,7 +1299,7 @@ Partial Public Class MainForm
         DataAnggaranToolStripMenuItem.Visible = IsEnabled
 
 
-        ModuleID = CInt(ModuleItemTypes.KategoriTicket)
+        ModuleID = ModuleItemTypes.KategoriTicket
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         KategoriTiketToolStripMenuItem.Enabled = IsEnabled
         KategoriTiketToolStripMenuItem.Visible = IsEnabled
@@ -1318,7 +1310,7 @@ Partial Public Class MainForm
         DataKategoritiketToolStripMenuItem1.Enabled = IsEnabled
         DataKategoritiketToolStripMenuItem1.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Ticket)
+        ModuleID = ModuleItemTypes.Ticket
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         TicketToolStripMenuItem.Enabled = IsEnabled
         TicketToolStripMenuItem.Visible = IsEnabled
@@ -1329,7 +1321,7 @@ Partial Public Class MainForm
         DataTiketToolStripMenuItem.Enabled = IsEnabled
         DataTiketToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.Ticket_Department)
+        ModuleID = ModuleItemTypes.Ticket_Department
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         TiketDepartmentToolStripMenuItem.Enabled = IsEnabled
         TiketDepartmentToolStripMenuItem.Visible = IsEnabled
@@ -1340,7 +1332,7 @@ Partial Public Class MainForm
         DataTiketDepartmentToolStripMenuItem.Enabled = IsEnabled
         DataTiketDepartmentToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.KategoriVoucher)
+        ModuleID = ModuleItemTypes.KategoriVoucher
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         VoucherToolStripMenuItem2.Enabled = IsEnabled
         VoucherToolStripMenuItem2.Visible = IsEnabled
@@ -1351,7 +1343,7 @@ Partial Public Class MainForm
         DataVoucherToolStripMenuItem1.Enabled = IsEnabled
         DataVoucherToolStripMenuItem1.Visible = IsEnabled
 
-        ModuleID = CInt(ModuleItemTypes.TipeVoucher)
+        ModuleID = ModuleItemTypes.TipeVoucher
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         TipeVoucherToolStripMenuItem1.Enabled = IsEnabled
         TipeVoucherToolStripMenuItem1.Visible = IsEnabled
@@ -1372,7 +1364,7 @@ Partial Public Class MainForm
         End If
         ' No HasModule check is made for this module; only its insert and list entries are driven.
         ' It sits after the Servis parent test, which does not read these two entries.
-        ModuleID = CInt(ModuleItemTypes.WorkOrderService)
+        ModuleID = ModuleItemTypes.WorkOrderService
         IsEnabled = SQL.CanInsert(ModuleID, ObjectTypes.User)
         ServisWorkOrderBaruToolStripMenuItem.Enabled = IsEnabled
         ServisWorkOrderBaruToolStripMenuItem.Visible = IsEnabled
@@ -1381,12 +1373,12 @@ Partial Public Class MainForm
         DataServisWOrkOrderToolStripMenuItem.Visible = IsEnabled
 
         ' Only the module-level right is checked for this single entry.
-        ModuleID = 66
+        ModuleID = ModuleItemTypes.SMS
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         DaftarSMSToolStripMenuItem.Enabled = IsEnabled
         DaftarSMSToolStripMenuItem.Visible = IsEnabled
 
-        ModuleID = 105
+        ModuleID = ModuleItemTypes.JobType
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         TipeJobToolStripMenuItem.Enabled = IsEnabled
         TipeJobToolStripMenuItem.Visible = IsEnabled
@@ -1399,7 +1391,7 @@ Partial Public Class MainForm
 
         ' The list entry for this module is AdvanceReportToolStripMenuItem1. The unnumbered
         ' AdvanceReportToolStripMenuItem is the parent.
-        ModuleID = CInt(ModuleItemTypes.AdvanceReport)
+        ModuleID = ModuleItemTypes.AdvanceReport
         IsEnabled = SQL.HasModule(ModuleID, ObjectTypes.User)
         AdvanceReportToolStripMenuItem.Enabled = IsEnabled
         AdvanceReportToolStripMenuItem.Visible = IsEnabled
