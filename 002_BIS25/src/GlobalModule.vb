@@ -446,7 +446,7 @@ Module GlobalModule
     End Sub
     Public Sub SetRowVisibility(pro As Product, row As DataGridViewRow)
         If Not MySettings.ShowProductDetail Then
-            If pro.ProductControlTypeNo = 2 Or pro.ProductControlTypeNo = 3 Then
+            If pro.ProductControlTypeNo = EnumProductControlType.SNControl Or pro.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                 row.Visible = True
             Else
                 row.Visible = False

@@ -289,12 +289,12 @@ XYZ:
                         If Not objproduct Is Nothing Then
                             ' Control types 2 and 3 take serial numbers and type 5 takes vouchers.
                             ' Details of other types, or whose product is not found, get neither.
-                            If objproduct.ProductControlTypeNo = 3 Or objproduct.ProductControlTypeNo = 2 Then
+                            If objproduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or objproduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
                                 Dim psn = SQL.SelectSerialNumberBySIDetailNo(objdetail.PurchaseDetailNo)
                                 If Not psn Is Nothing Then
                                     serialnumbers.AddRange(psn)
                                 End If
-                            ElseIf objproduct.ProductControlTypeNo = 5 Then
+                            ElseIf objproduct.ProductControlTypeNo = EnumProductControlType.Voucher Then
                                 Dim siVouchers = SQL.SelectVoucherBySIDetailNo(objdetail.PurchaseDetailNo)
                                 If Not siVouchers Is Nothing Then
                                     vouchers.AddRange(siVouchers)

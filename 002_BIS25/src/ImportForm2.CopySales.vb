@@ -65,12 +65,12 @@ Partial Public Class ImportForm2
                         If sProduct IsNot Nothing Then
                             ' Only control types 3 and 2 bring serial numbers, and only type 5
                             ' brings vouchers. Any other type copies the detail line alone.
-                            If sProduct.ProductControlTypeNo = 3 Or sProduct.ProductControlTypeNo = 2 Then
+                            If sProduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or sProduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
                                 Dim SerialNumber = GlobalModule.SQL.SelectSerialNumberBySIDetailNo(iSalesDetail.SalesDetailNo)
                                 If SerialNumber IsNot Nothing Then
                                     SalesSerialNumberList.AddRange(SerialNumber)
                                 End If
-                            ElseIf sProduct.ProductControlTypeNo = 5 Then
+                            ElseIf sProduct.ProductControlTypeNo = EnumProductControlType.Voucher Then
 
                                 Dim oVouchers = GlobalModule.SQL.SelectVoucherBySIDetailNo(iSalesDetail.SalesDetailNo)
                                 If oVouchers IsNot Nothing Then

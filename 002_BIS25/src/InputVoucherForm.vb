@@ -341,7 +341,7 @@ Public Class InputVoucherForm
     Private Sub SumQty()
         ' For ProductControlTypeNo 5 the grid row count is shown. Otherwise the count of _TempSN
         ' is shown.
-        If Me.Product.ProductControlTypeNo = 5 Then
+        If Me.Product.ProductControlTypeNo = EnumProductControlType.Voucher Then
             Me.QtyLabel.Text = "Qty: " & Me.VDataGridView1.Rows.Count
         Else
             If Not Me._TempSN Is Nothing Then

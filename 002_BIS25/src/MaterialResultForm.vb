@@ -120,7 +120,7 @@ Public Class MaterialResultForm
 
             ' Only control type 1 lets the quantity be typed. For other types the quantity comes
             ' from the serial-number or combination dialog, which writes the total into QtyColumn.
-            If ResultProduct.ProductControlTypeNo <> 1 Then
+            If ResultProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 RowResult.Cells(QtyColumn.Index).ReadOnly = True
             Else
                 RowResult.Cells(QtyColumn.Index).ReadOnly = False
@@ -387,7 +387,7 @@ Public Class MaterialResultForm
                                 ' cell holds a Tag. A row whose dialog was never confirmed is
                                 ' saved without them.
                                 If .Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
-                                    If ProductSelected.ProductControlTypeNo = 6 Then 'IF Combinatin
+                                    If ProductSelected.ProductControlTypeNo = EnumProductControlType.Combination Then 'IF Combinatin
                                         If .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                                             MessageBox.ShowCombinationCantNullWarning()
                                             Exit Sub
@@ -400,7 +400,7 @@ Public Class MaterialResultForm
                                         .Qty = IIf(IsDBNull(P.Item(DbColumns.Qty)), 0, P.Item(DbColumns.Qty))
                                     }
                                         DBListCombination.AddRange(Q)
-                                    ElseIf ProductSelected.ProductControlTypeNo <> 1 Then
+                                    ElseIf ProductSelected.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                                         Dim Source As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = CType(.Cells(SerialNumberColumn.Index).Tag, List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit)).ToList()
                                         If .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                                             MessageBox.ShowSNCantNullWarning()
@@ -584,7 +584,7 @@ Public Class MaterialResultForm
         If e.ColumnIndex = SerialNumberColumn.Index Then
             Dim ResultProduct As ZENTAVIO.Product = VDataGridView1.Rows.Item(e.RowIndex).Cells(ProductIDColumn.Index).Tag
             If ResultProduct IsNot Nothing Then
-                If ResultProduct.ProductControlTypeNo = 6 Then '6 is Combination
+                If ResultProduct.ProductControlTypeNo = EnumProductControlType.Combination Then '6 is Combination
                     Dim Combination As New CombinationForms
                     Combination.Product = ResultProduct
                     If VDataGridView1.Rows.Item(e.RowIndex).Cells(SerialNumberColumn.Index).Tag IsNot Nothing Then
@@ -599,7 +599,7 @@ Public Class MaterialResultForm
                         VDataGridView1.Rows.Item(e.RowIndex).Cells(QtyColumn.Index).Value = Combination.Total
                     End If
                     Combination.Dispose()
-                ElseIf ResultProduct.ProductControlTypeNo <> 1 Then
+                ElseIf ResultProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     Dim SerialNumber As New SerialNumberForm
                     SerialNumber.Product = ResultProduct
                     SerialNumber.IsIn = True

@@ -152,14 +152,14 @@ Partial Public Class POSSalesForm
             ' The serial cell's Tag differs by control type. Types 2 and 3 get a List(Of
             ' ProductSerialNumberInherit), type 6 gets a DataTable, and other types get nothing.
             ' Code that reads the Tag must check its type.
-            If objProduct.ProductControlTypeNo = 3 Or objProduct.ProductControlTypeNo = 2 Then
+            If objProduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or objProduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
                 Dim allSerialItem As List(Of ProductSerialNumberInherit) = (From v In allSerial Where v.ProductNo = detail.ProductNo _
                                        AndAlso v.DetailNo = detail.SalesDetailNo Select v).ToList
                 gridRow.Cells(SerialNumberColumn.Index).Tag = allSerialItem
                 ' AllRowSN must already be created before LoadData runs. The list from ToList is
                 ' never Nothing, but it may be empty.
                 If allSerialItem IsNot Nothing Then AllRowSN.AddRange(allSerialItem)
-            ElseIf objProduct.ProductControlTypeNo = 6 Then
+            ElseIf objProduct.ProductControlTypeNo = EnumProductControlType.Combination Then
                 Dim findRow As DataRow() = allSerialQty.Select(DbColumns.SalesDetailNo & "='" & detail.SalesDetailNo & "'")
                 ' CopyToDataTable throws on an empty array, so the Tag is set only when rows were
                 ' found.

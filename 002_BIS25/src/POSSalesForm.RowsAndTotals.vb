@@ -276,7 +276,7 @@ Partial Public Class POSSalesForm
 
             ' Quantity can only be typed for products with ProductControlTypeNo 1. Every other
             ' type gets a read-only quantity cell.
-            If gud.ProductControlTypeNo <> 1 Then
+            If gud.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 Row.Cells(QtyColumn.Index).ReadOnly = True
             Else
                 Row.Cells(QtyColumn.Index).ReadOnly = False

@@ -133,7 +133,7 @@ Partial Public Class ProductDetailForm
         If CategoryIDMultiColumnComboBox.SelectedValue IsNot Nothing Then o.CategoryNo = CategoryIDMultiColumnComboBox.SelectedValue Else o.CategoryNo = Nothing
         o.MinimumQty = 0
         o.IsSuspended = IsSuspendCheckBox.Checked
-        o.ProductControlTypeNo = 1
+        o.ProductControlTypeNo = EnumProductControlType.NoControl
         o.Duration = Nothing
         o.DefaultSalesDiscount = ""
 

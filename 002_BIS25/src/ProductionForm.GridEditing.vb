@@ -186,7 +186,7 @@ Partial Public Class ProductionForm
 		If Pdt IsNot Nothing Then
 			With CType(VDataGridView1.Rows(RowIdx), DataGridViewRow)
 				' Quantity is editable only for ProductControlTypeNo 1; every other type locks it.
-				If Pdt.ProductControlTypeNo <> 1 Then
+				If Pdt.ProductControlTypeNo <> EnumProductControlType.NoControl Then
 					.Cells(QtyColumn.Index).ReadOnly = True
 				Else
 					.Cells(QtyColumn.Index).ReadOnly = False
@@ -279,7 +279,7 @@ Partial Public Class ProductionForm
         End If
         If Pdt IsNot Nothing Then
             With CType(VDataGridView3.Rows(RowIdx), DataGridViewRow)
-                If Pdt.ProductControlTypeNo <> 1 Then
+                If Pdt.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     .Cells(QtyColumn1.Index).ReadOnly = True
                 Else
                     .Cells(QtyColumn1.Index).ReadOnly = False

@@ -15,7 +15,7 @@ Partial Public Class ProductionForm
             If Not Product Is Nothing Then
                 ' The serial cell Tag holds a DataTable for control type 6 and a serial list for
                 ' other types. Each dialog is only handed a Tag of its own kind.
-                If Product.ProductControlTypeNo = 6 Then
+                If Product.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim CombinationForm As New CombinationForms
                     CombinationForm.Product = Product
                     If Not Me.VDataGridView1.Rows(e.RowIndex).Cells(Me.SerialNumberColumn.Index).Tag Is Nothing Then
@@ -34,7 +34,7 @@ Partial Public Class ProductionForm
                     CombinationForm.Dispose()
                 Else
                     ' Control type 1 opens no dialog, so the cell keeps its Tag and quantity.
-                    If Product.ProductControlTypeNo <> 1 Then
+                    If Product.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                         Dim SerialNumberForm As New SerialNumberForm
                         SerialNumberForm.Product = Product
                         ' VDataGridView1 rows are opened as outgoing and VDataGridView3 rows as
@@ -82,7 +82,7 @@ Partial Public Class ProductionForm
             If Not Product Is Nothing Then
                 ' The serial cell Tag holds a DataTable for control type 6 and a serial list for
                 ' other types. Each dialog is only handed a Tag of its own kind.
-                If Product.ProductControlTypeNo = 6 Then
+                If Product.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim CombinationForm As New CombinationForms
                     CombinationForm.Product = Product
                     If Not Me.VDataGridView3.Rows(e.RowIndex).Cells(Me.SerialNumberColumn1.Index).Tag Is Nothing Then
@@ -97,7 +97,7 @@ Partial Public Class ProductionForm
                     CombinationForm.Dispose()
                 Else
                     ' Control type 1 opens no dialog, so the cell keeps its Tag and quantity.
-                    If Product.ProductControlTypeNo <> 1 Then
+                    If Product.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                         Dim SerialNumberForm As New SerialNumberForm
                         SerialNumberForm.Product = Product
                         SerialNumberForm.IsIn = True

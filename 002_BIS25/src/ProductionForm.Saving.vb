@@ -219,7 +219,7 @@ Partial Public Class ProductionForm
                 ' the Tag is a DataTable of component sets. For any type other than 1 and 6 it is
                 ' a list of serial numbers. Type 1 stores no serial data.
                 If Not _row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
-                    If _Product.ProductControlTypeNo = 6 Then
+                    If _Product.ProductControlTypeNo = EnumProductControlType.Combination Then
                         If _row.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                             MessageBox.ShowCombinationCantNullWarning()
                             Exit Sub
@@ -237,7 +237,7 @@ Partial Public Class ProductionForm
                                     .Qty = CDec(r.Item(DbColumns.Qty))
                         }
                         _lstProductionDetailComb.AddRange(q)
-                    ElseIf _Product.ProductControlTypeNo <> 1 Then
+                    ElseIf _Product.ProductControlTypeNo <> EnumProductControlType.NoControl Then
 
                         ' Copies the list from the Tag. The query below creates new serial objects
                         ' stamped with this run and this detail, so the objects held by the cell
@@ -435,7 +435,7 @@ Partial Public Class ProductionForm
 
                 If Not _row.Cells(SerialNumberColumn1.Index).Tag Is Nothing Then
 
-                    If _Product.ProductControlTypeNo = 6 Then
+                    If _Product.ProductControlTypeNo = EnumProductControlType.Combination Then
                         If _row.Cells(SerialNumberColumn1.Index).Tag Is Nothing Then
                             MessageBox.ShowCombinationCantNullWarning()
                             Exit Sub
@@ -451,7 +451,7 @@ Partial Public Class ProductionForm
                                     .Qty = CDec(r.Item(DbColumns.Qty))
                         }
                         _lstProductionResultComb.AddRange(q)
-                    ElseIf _Product.ProductControlTypeNo <> 1 Then
+                    ElseIf _Product.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                         Dim _lstPSC = CType(_row.Cells(SerialNumberColumn1.Index).Tag, List(Of ProductSerialNumberInherit)).ToList()
 
                         If _row.Cells(SerialNumberColumn1.Index).Tag Is Nothing Then

@@ -65,13 +65,13 @@ Partial Public Class PurchaseForm
                     ' Control types 2 and 3 take their serials from the loaded serial list for
                     ' this detail line. Type 6 takes its rows from the DataTable instead. Any
                     ' other type leaves the serial cell Tag empty.
-                    If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+                    If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then
                         Dim lpoSN = (From c In lPurchaseOrderSN Where c.DetailNo = POD.PurchaseOrderDetailNo Select c).ToList
                         r.Cells(SerialNumberColumn.Index).Tag = lpoSN
                         If lpoSN IsNot Nothing Then
                             AllRowSN.AddRange(lpoSN)
                         End If
-                    ElseIf p.ProductControlTypeNo = 6 Then
+                    ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
                         Dim rowdt = dtpo.Select(DbColumns.PurchaseOrderDetailNo & "='" & POD.PurchaseOrderDetailNo & "'")
                         ' CopyToDataTable throws when given no rows, so the table is built only
                         ' when a matching row exists.
@@ -156,14 +156,14 @@ Partial Public Class PurchaseForm
                         r.Cells(IDColumn.Index).Tag = RI
                     Else
                     End If
-                    If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+                    If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then
                         Dim lpoSN = (From c In lPurchaseSN Where c.DetailNo = POD.ReceiptDetailNo Select c).ToList
                         r.Cells(SerialNumberColumn.Index).Tag = lpoSN
                         If lpoSN IsNot Nothing Then
                             AllRowSN.AddRange(lpoSN)
                         End If
 
-                    ElseIf p.ProductControlTypeNo = 6 Then
+                    ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
                         Dim rowdt = dtrow.Select(DbColumns.ReceiptDetailNo & "='" & POD.ReceiptDetailNo & "'")
                         If rowdt.Length > 0 Then
                             Dim dt = rowdt.CopyToDataTable

@@ -9,7 +9,7 @@ Partial Public Class PurchaseForm
         If e.ColumnIndex = SerialNumberColumn.Index Then
             Dim p As Product = CType(VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag, Product)
             If Not p Is Nothing Then
-                If p.ProductControlTypeNo = 6 Then
+                If p.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim CombinationForms As New CombinationForms
                     CombinationForms.Product = p
                     If Not VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag Is Nothing Then
@@ -24,7 +24,7 @@ Partial Public Class PurchaseForm
                         CalculateTotal()
                     End If
                     CombinationForms.Dispose()
-                ElseIf p.ProductControlTypeNo = 2 Or p.ProductControlTypeNo = 3 Then
+                ElseIf p.ProductControlTypeNo = EnumProductControlType.SNControl Or p.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                     Dim SerialNumberForm As New SerialNumberForm
                     SerialNumberForm.Product = p
                     SerialNumberForm.IsIn = True
@@ -55,7 +55,7 @@ Partial Public Class PurchaseForm
                         CalculateTotal()
                     End If
                     SerialNumberForm.Dispose()
-                ElseIf p.ProductControlTypeNo = 5 Then
+                ElseIf p.ProductControlTypeNo = EnumProductControlType.Voucher Then
                     Dim InputVoucherForm As New InputVoucherForm
                     InputVoucherForm.AllRowSN = Me.AllRowVoucher
                     InputVoucherForm.Product = p

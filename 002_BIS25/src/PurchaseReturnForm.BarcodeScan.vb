@@ -80,7 +80,7 @@ Partial Public Class PurchaseReturnForm
                             R.Cells(Me.IDColumn.Index).Tag = receivedHeader
                         End If
 
-                        If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+                        If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then
                             ' Serials are matched by ProductNo only, so two lines of the same
                             ' product in one receipt both get that product's full serial list.
                             Dim RowSN As List(Of ProductSerialNumberInherit) = (From d As ProductSerialNumberInherit In SN Where d.ProductNo = item.ProductNo Select d).ToList
@@ -95,7 +95,7 @@ Partial Public Class PurchaseReturnForm
                             ' scanned type 2 serial against it to reject one already listed.
                             If RowSN IsNot Nothing Then AllRowSN.AddRange(RowSN)
 
-                        ElseIf p.ProductControlTypeNo = 6 Then
+                        ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
                             Dim tb As DataRow() = Tbl.Select(ZENTAVIO.AlriVio.DbColumns.ReceiptDetailNo & "='" & item.ReceiptDetailNo & "'")
                             ' CopyToDataTable throws when given no rows, so the Tag is set only
                             ' when the filter found a match.
@@ -276,7 +276,7 @@ Partial Public Class PurchaseReturnForm
                 ' Only type 2 rejects a serial already in AllRowSN. Type 3 adds a new row for the
                 ' same serial each time it is scanned. Other control types add nothing and the box
                 ' is just cleared.
-                If rProd.ProductControlTypeNo = 2 Then
+                If rProd.ProductControlTypeNo = EnumProductControlType.SNControl Then
                     Dim ListSN As IEnumerable(Of ProductSerialNumberInherit) = (From d As ProductSerialNumberInherit In AllRowSN Where d.ProductSerialNumberID = productSerialIMEI.ProductSerialNumberID Select d)
                     If ListSN.Count = 0 Then
                         Dim rSN As New ProductSerialNumberInherit
@@ -306,7 +306,7 @@ Partial Public Class PurchaseReturnForm
                     End If
 
 
-                ElseIf rProd.ProductControlTypeNo = 3 Then
+                ElseIf rProd.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                     Dim rSN As New ProductSerialNumberInherit
                     rSN.ExpiredDate = productSerialIMEI.ExpiredDate
                     rSN.ProductNo = productSerialIMEI.ProductNo

@@ -196,7 +196,7 @@ Partial Public Class PurchaseReturnForm
                 ' The Tag of the serial number cell holds a DataTable for combination products
                 ' (type 6) and a list of serial numbers for types 2 and 3. The type checks below
                 ' depend on this split.
-                If prd.ProductControlTypeNo = 6 Then
+                If prd.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim frmCombination As New CombinationForms
                     frmCombination.Product = prd
 
@@ -215,7 +215,7 @@ Partial Public Class PurchaseReturnForm
                         Me.CalculateTotal()
                     End If
                     frmCombination.Dispose()
-                ElseIf prd.ProductControlTypeNo = 3 Or prd.ProductControlTypeNo = 2 Then
+                ElseIf prd.ProductControlTypeNo = EnumProductControlType.ExpControl Or prd.ProductControlTypeNo = EnumProductControlType.SNControl Then
                     Dim frmSN As New SerialNumberForm
                     frmSN.Product = prd
                     frmSN.IsIn = False
@@ -338,7 +338,7 @@ Partial Public Class PurchaseReturnForm
 
                     dr.Cells(UnitColumn.Index).Value = prcd.UnitName
 
-                    If prd.ProductControlTypeNo = 3 Or prd.ProductControlTypeNo = 2 Then
+                    If prd.ProductControlTypeNo = EnumProductControlType.ExpControl Or prd.ProductControlTypeNo = EnumProductControlType.SNControl Then
                         Dim listSNReceipt As List(Of ProductSerialNumberInherit) = (From bt As ProductSerialNumberInherit In ListSN
                                                                                     Where bt.DetailNo = prcd.PurchaseDetailNo
                                                                                     Select bt).ToList
@@ -351,7 +351,7 @@ Partial Public Class PurchaseReturnForm
                         If listSNReceipt IsNot Nothing Then
                             AllRowSN.AddRange(listSNReceipt)
                         End If
-                    ElseIf prd.ProductControlTypeNo = 6 Then
+                    ElseIf prd.ProductControlTypeNo = EnumProductControlType.Combination Then
                         ' CopyToDataTable throws on an empty row set, so the Tag is only set when
                         ' matches exist.
                         Dim combin() As DataRow = dtCombination.Select(DbColumns.PurchaseDetailNo & "='" & prcd.PurchaseDetailNo & "'")

@@ -280,7 +280,7 @@ Partial Public Class PurchaseReturnForm
                                     Select New ZENTAVIO.AlriVio.ProductSerialNumberInherit With {.ProductNo = r.ProductNo, .ProductSerialNumberNo = r.ProductSerialNumberNo, .ProductSerialNumberID = r.ProductSerialNumberID, .ExpiredDate = r.ExpiredDate, .Qty = r.Qty, .RefNo = item.PurchaseReturnNo, .DetailNo = itemdet.PurchaseReturnDetailNo}
                             serial.AddRange(q.ToList)
 
-                        ElseIf p.ProductControlTypeNo = 5 Then
+                        ElseIf p.ProductControlTypeNo = EnumProductControlType.Voucher Then
                             MessageBox.ProductVoucherNotSupported()
                             Exit Sub
 
@@ -373,7 +373,7 @@ Partial Public Class PurchaseReturnForm
             ' warehouse can be chosen. Other types get a fixed quantity of 1 and a locked
             ' warehouse.
             If p.ProductTypeNo = EnumProductType.Inventory Or p.ProductTypeNo = EnumProductType.Group Or p.ProductTypeNo = EnumProductType.Service Then
-                If p.ProductControlTypeNo <> 1 Then
+                If p.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     row.Cells(QtyColumn.Index).ReadOnly = True
                 Else
                     row.Cells(QtyColumn.Index).ReadOnly = False

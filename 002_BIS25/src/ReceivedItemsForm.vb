@@ -463,7 +463,7 @@ Public Class ReceivedItemsForm
                 ' For types 1 and 3, Qty can only be typed when the control type is 1. For other
                 ' control types, Qty is filled from the serial number or combination dialog in
                 ' CellContentClick.
-                If Prod.ProductControlTypeNo = 1 Then
+                If Prod.ProductControlTypeNo = EnumProductControlType.NoControl Then
                     row.Cells(QtyColumn.Index).ReadOnly = False
                 Else
                     row.Cells(QtyColumn.Index).ReadOnly = True
@@ -781,7 +781,7 @@ Public Class ReceivedItemsForm
             If Prod IsNot Nothing Then
                 ' For combinations, Qty becomes the dialog's Total. For serial-number control
                 ' types 2 and 3, Qty becomes the sum of the serials' Qty.
-                If Prod.ProductControlTypeNo = 6 Then
+                If Prod.ProductControlTypeNo = EnumProductControlType.Combination Then
                     ' Combination 
 
                     Dim ComForm As New CombinationForms
@@ -797,7 +797,7 @@ Public Class ReceivedItemsForm
                         VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = ComForm.Total
                     End If
                     ComForm.Dispose()
-                ElseIf Prod.ProductControlTypeNo = 3 Or Prod.ProductControlTypeNo = 2 Then
+                ElseIf Prod.ProductControlTypeNo = EnumProductControlType.ExpControl Or Prod.ProductControlTypeNo = EnumProductControlType.SNControl Then
                     ' Serial Number
                     Dim SNForm As New SerialNumberForm
                     SNForm.Product = Prod
@@ -979,7 +979,7 @@ Public Class ReceivedItemsForm
                     row.Cells(UnitColumn.Index).Value = dr.UnitName
 
 
-                    If Prod.ProductControlTypeNo = 3 Or Prod.ProductControlTypeNo = 2 Then
+                    If Prod.ProductControlTypeNo = EnumProductControlType.ExpControl Or Prod.ProductControlTypeNo = EnumProductControlType.SNControl Then
                         Dim dar = (From p In lstsn
                                 Where p.DetailNo = dr.PurchaseOrderDetailNo Select p).ToList
 
@@ -992,7 +992,7 @@ Public Class ReceivedItemsForm
                         End If
 
 
-                    ElseIf Prod.ProductControlTypeNo = 6 Then
+                    ElseIf Prod.ProductControlTypeNo = EnumProductControlType.Combination Then
                         ' CopyToDataTable throws when there are no rows, so it is only called when
                         ' the filter finds at least one.
                         Dim rowdetcom = tbs.Select(DbColumns.PurchaseOrderDetailNo & "='" & dr.PurchaseOrderDetailNo & "'")

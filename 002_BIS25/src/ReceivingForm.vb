@@ -454,7 +454,7 @@ Public Class ReceivingForm
                         'Get SN
                         Dim SN As List(Of ProductSerialNumberInherit) = CType(rid.Cells(SerialNumberColumn.Index).Tag, List(Of ProductSerialNumberInherit)).ToList
                         'if MustUsedSerialNumber
-                        If (prd.ProductControlTypeNo = 2) Or (prd.ProductControlTypeNo = 3) Then
+                        If (prd.ProductControlTypeNo = EnumProductControlType.SNControl) Or (prd.ProductControlTypeNo = EnumProductControlType.ExpControl) Then
                             If rid.Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                                 ShowSNCantNullWarning()
                                 Exit Sub

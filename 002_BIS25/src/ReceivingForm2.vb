@@ -244,7 +244,7 @@ Public Class ReceivingForm2
             myRow.Cells(SalesDetailNoColumn.Index).Value = detail.PurchaseDetailNo
             myRow.Cells(WarehouseColumn.Index).Value = detail.WarehouseNo
             myRow.Cells(QtyColumn.Index).Value = detail.Qty
-            If rowproduct.ProductControlTypeNo = 3 Or rowproduct.ProductControlTypeNo = 2 Then
+            If rowproduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or rowproduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
                 Dim rowserialnumber As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = (From q In allserialnumber
                                                                                    Where q.DetailNo = detail.ReceivingDetailNo
                                                                                    Select q).ToList
@@ -257,7 +257,7 @@ Public Class ReceivingForm2
                     ' rows already hold.
                     AllRowSN.AddRange(rowserialnumber)
                 End If
-            ElseIf rowproduct.ProductControlTypeNo = 6 Then
+            ElseIf rowproduct.ProductControlTypeNo = EnumProductControlType.Combination Then
                 Dim combinationrow() As DataRow = fulltable.Select(ZENTAVIO.AlriVio.DbColumns.ReceivingDetailNo & "='" & detail.ReceivingDetailNo & "'")
                 ' CopyToDataTable throws on an empty array, hence the Length check.
                 If combinationrow.Length > 0 Then myRow.Cells(SerialNumberColumn.Index).Tag = combinationrow.CopyToDataTable
@@ -367,7 +367,7 @@ Public Class ReceivingForm2
                 myRow.Cells(SalesDetailNoColumn.Index).Value = detail.PurchaseDetailNo
                 myRow.Cells(WarehouseColumn.Index).Value = detail.WarehouseNo
                 myRow.Cells(QtyColumn.Index).Value = detail.Qty
-                If rowproduct.ProductControlTypeNo = 3 Or rowproduct.ProductControlTypeNo = 2 Then
+                If rowproduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or rowproduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
                     Dim rowserialnumber As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = (From s In allsalesserialnumberinherit
                                                   Where s.DetailNo = detail.ReceivingDetailNo
                                                   Select s).ToList
@@ -376,7 +376,7 @@ Public Class ReceivingForm2
                         myRow.Cells(WarehouseColumn.Index).ReadOnly = True
                         AllRowSN.AddRange(rowserialnumber)
                     End If
-                ElseIf rowproduct.ProductControlTypeNo = 6 Then
+                ElseIf rowproduct.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim combinationrow() As DataRow = fulltable.Select(ZENTAVIO.AlriVio.DbColumns.ReceivingDetailNo & "='" & detail.ReceivingDetailNo & "'")
                     If combinationrow.Length > 0 Then myRow.Cells(SerialNumberColumn.Index).Tag = combinationrow.CopyToDataTable
                     combinationrow = Nothing
@@ -603,7 +603,7 @@ Public Class ReceivingForm2
                 Dim rowproduct As Product = .Cells(ProductIDColumn.Index).Tag
 
                 If Not .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
-                    If rowproduct.ProductControlTypeNo = 6 Then 'combination
+                    If rowproduct.ProductControlTypeNo = EnumProductControlType.Combination Then 'combination
                         If .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                             MessageBox.ShowCombinationCantNullWarning()
                             Exit Sub
@@ -612,7 +612,7 @@ Public Class ReceivingForm2
                         Dim query = From p As System.Data.DataRow In combinationdt.AsEnumerable()
                                     Select New ZENTAVIO.ReceivingDetailCombination With {.ReceivingDetailNo = rowdetail.ReceivingDetailNo, .ReceivingNo = rowdetail.ReceivingNo, .CombinationNo = p.Item(DbColumns.CombinationNo), .Qty = p.Item(DbColumns.Qty)}
                         combinations.AddRange(query)
-                    ElseIf rowproduct.ProductControlTypeNo = 2 Or rowproduct.ProductControlTypeNo = 3 Then
+                    ElseIf rowproduct.ProductControlTypeNo = EnumProductControlType.SNControl Or rowproduct.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                         ' ToList builds a new list, so the projection below reads a copy rather
                         ' than the list held in the cell Tag.
                         Dim allsaleserialnumber As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = CType(.Cells(SerialNumberColumn.Index).Tag, List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit)).ToList
@@ -707,7 +707,7 @@ Public Class ReceivingForm2
             Dim myRow As DataGridViewRow = VDataGridView1.Rows(RowIdx)
             ' Only control type 1 takes a typed Qty. Other types get Qty from the serial or
             ' combination dialog.
-            If selectedproduct.ProductControlTypeNo <> 1 Then
+            If selectedproduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 myRow.Cells(QtyColumn.Index).ReadOnly = True
             Else
                 myRow.Cells(QtyColumn.Index).ReadOnly = False
@@ -835,7 +835,7 @@ Public Class ReceivingForm2
             If rowproduct IsNot Nothing Then
                 ' Control type 6 edits combinations in a DataTable kept in the button cell's Tag.
                 ' Any other non-1 type edits a serial list there.
-                If rowproduct.ProductControlTypeNo = 6 Then
+                If rowproduct.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim fcombination As CombinationForms = New CombinationForms
                     fcombination.Product = rowproduct
                     If Not VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag Is Nothing Then
@@ -849,7 +849,7 @@ Public Class ReceivingForm2
                         VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = fcombination.Total
                     End If
                     fcombination.Dispose()
-                ElseIf rowproduct.ProductControlTypeNo <> 1 Then
+                ElseIf rowproduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     Dim snform As SerialNumberForm
                     snform = New SerialNumberForm
                     snform.Product = rowproduct
@@ -977,7 +977,7 @@ Public Class ReceivingForm2
                     myRow.Cells(WarehouseColumn.Index).Value = hd.WarehouseNo
                     myRow.Cells(QtyColumn.Index).Value = hd.Qty - hd.QtyReceived
                     myRow.Cells(UnitColumn.Index).Value = hd.UnitName.Trim
-                    If rowproduct.ProductControlTypeNo = 3 Or rowproduct.ProductControlTypeNo = 2 Then
+                    If rowproduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or rowproduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
                         Dim query = (From q In allserialnumber
                                      Where q.DetailNo = hd.PurchaseDetailNo
                                      Select q).ToList
@@ -985,7 +985,7 @@ Public Class ReceivingForm2
                         If Not query Is Nothing Then
                             AllRowSN.AddRange(query)
                         End If
-                    ElseIf rowproduct.ProductControlTypeNo = 6 Then
+                    ElseIf rowproduct.ProductControlTypeNo = EnumProductControlType.Combination Then
                         Dim combinationrow() As DataRow = fulltable.Select(ZENTAVIO.AlriVio.DbColumns.PurchaseDetailNo & "='" & hd.PurchaseDetailNo & "'")
                         If combinationrow.Length > 0 Then myRow.Cells(SerialNumberColumn.Index).Tag = combinationrow.CopyToDataTable
                         combinationrow = Nothing
