@@ -286,7 +286,7 @@ Public Class InputVoucherForm
                     Me.SerialNoMultiTypeTextBox.Focus()
                     Me.SumQty()
                 Else
-                    If Me.Product.ProductTypeNo = 3 Then
+                    If Me.Product.ProductTypeNo = EnumProductType.Service Then
                         Me.CreateSN(Me.SerialNoMultiTypeTextBox.Text.Trim)
 
                         Me.SerialNoMultiTypeTextBox.Clear()

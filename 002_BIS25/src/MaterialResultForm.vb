@@ -95,7 +95,7 @@ Public Class MaterialResultForm
             If ResultProduct IsNot Nothing Then
                 ' Combination products cannot be picked by ID or browse. The row is cleared
                 ' instead. The Get Material path does not apply this filter.
-                If ResultProduct.ProductTypeNo = 6 Then  '6 is Combination
+                If ResultProduct.ProductTypeNo = EnumProductType.Group Then
                     ResultProduct = Nothing
                 End If
             End If

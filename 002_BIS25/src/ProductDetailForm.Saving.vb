@@ -121,7 +121,7 @@ Partial Public Class ProductDetailForm
         o.UpdateBy = SQL.LoginUser.UserName
         o.UpdateOn = Now()
         ' These fixed values are written on every save and replace whatever the record held.
-        o.ProductTypeNo = 6
+        o.ProductTypeNo = EnumProductType.Group
         o.SalesCalculationMethodNo = 1
         o.PurchasePriceTypeNo = 1
         o.SalesPriceTypeNo = 1

@@ -1119,7 +1119,7 @@ Public Class ProductTabPage
                 ProductHis = CType(focused, ZENTAVIO.Product)
             End If
             If ProductHis IsNot Nothing Then
-                If ProductHis.ProductTypeNo = 1 Then
+                If ProductHis.ProductTypeNo = EnumProductType.Inventory Then
                     GudangToolStripMenuItem.Visible = True
                     NoSerialToolStripMenuItem.Visible = True
                     HistoryBelumDikirimToolStripMenuItem.Visible = True
@@ -1128,7 +1128,7 @@ Public Class ProductTabPage
                     HistoryBeliToolStripMenuItem.Visible = True
                     DaftarStokKombinasiToolStripMenuItem.Visible = True
                     ContextMenuStrip1.Show(GridControl1, e.Location)
-                ElseIf ProductHis.ProductTypeNo = 3 Then
+                ElseIf ProductHis.ProductTypeNo = EnumProductType.Service Then
                     GudangToolStripMenuItem.Visible = False
                     NoSerialToolStripMenuItem.Visible = False
                     HistoryBelumDikirimToolStripMenuItem.Visible = False
@@ -1137,7 +1137,7 @@ Public Class ProductTabPage
                     HistoryBeliToolStripMenuItem.Visible = False
                     DaftarStokKombinasiToolStripMenuItem.Visible = False
                     ContextMenuStrip1.Show(GridControl1, e.Location)
-                ElseIf ProductHis.ProductTypeNo = 2 Then
+                ElseIf ProductHis.ProductTypeNo = EnumProductType.NonInventory Then
                     GudangToolStripMenuItem.Visible = False
                     NoSerialToolStripMenuItem.Visible = False
                     HistoryBelumDikirimToolStripMenuItem.Visible = False
@@ -1174,7 +1174,7 @@ Public Class ProductTabPage
                 Else
                     e.Appearance.Font = CellFont(e.Appearance.Font, System.Drawing.FontStyle.Regular)
                 End If
-                If obj.ProductTypeNo = 1 Then
+                If obj.ProductTypeNo = EnumProductType.Inventory Then
                     ' The comparison includes equality. Qty 5 with MinimumQty 5 is highlighted
                     ' with MySettings.Color, and other product types keep the default background.
                     If obj.Qty <= obj.MinimumQty Then

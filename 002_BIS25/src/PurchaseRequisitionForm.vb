@@ -778,7 +778,7 @@ Public Class PurchaseRequisitionForm
             Else
                 If IsTextButtonClicked = False Then
                     Dim prod = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper(), "")
-                    If prod Is Nothing OrElse prod.ProductTypeNo <> 3 Then
+                    If prod Is Nothing OrElse prod.ProductTypeNo <> EnumProductType.Service Then
                         VDataGridView1.NotifyCurrentCellDirty(True)
                         UpdateRow(e.RowIndex, prod, Nothing, Nothing, Nothing)
                         VDataGridView1.NotifyCurrentCellDirty(False)

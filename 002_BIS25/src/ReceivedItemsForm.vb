@@ -453,13 +453,13 @@ Public Class ReceivedItemsForm
         If Prod IsNot Nothing Then
             ' Type 6 products are treated as if nothing was selected, and the row is cleared.
             ' Because of this, only types 1 and 3 reach the type checks below.
-            If Prod.ProductTypeNo = 6 Then Prod = Nothing
+            If Prod.ProductTypeNo = EnumProductType.Group Then Prod = Nothing
         End If
         If Prod IsNot Nothing Then
 
             Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
 
-            If Prod.ProductTypeNo = 1 Or Prod.ProductTypeNo = 6 Or Prod.ProductTypeNo = 3 Then
+            If Prod.ProductTypeNo = EnumProductType.Inventory Or Prod.ProductTypeNo = EnumProductType.Group Or Prod.ProductTypeNo = EnumProductType.Service Then
                 ' For types 1 and 3, Qty can only be typed when the control type is 1. For other
                 ' control types, Qty is filled from the serial number or combination dialog in
                 ' CellContentClick.
@@ -469,7 +469,7 @@ Public Class ReceivedItemsForm
                     row.Cells(QtyColumn.Index).ReadOnly = True
                 End If
                 row.Cells(WarehouseColumn.Index).ReadOnly = False
-                If Prod.ProductTypeNo = 6 Then
+                If Prod.ProductTypeNo = EnumProductType.Group Then
                     row.Cells(ProductIDColumn.Index).ReadOnly = True
 
                 End If

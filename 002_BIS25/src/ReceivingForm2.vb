@@ -700,7 +700,7 @@ Public Class ReceivingForm2
         ElseIf TypeOf (obj) Is Product Then
             selectedproduct = obj
         End If
-        If selectedproduct IsNot Nothing AndAlso selectedproduct.ProductTypeNo = 6 Then
+        If selectedproduct IsNot Nothing AndAlso selectedproduct.ProductTypeNo = EnumProductType.Group Then
             selectedproduct = Nothing
         End If
         If selectedproduct IsNot Nothing Then
