@@ -47,9 +47,9 @@ Public Class ProductSalesHistoryTabPage
 
         ' Method 2 limits rows by SQL.CustomerIn and method 3 by SQL.CustomerTypeIn. Any other
         ' value adds no customer restriction.
-        If SQL.LoginRole.FilterCustomerMethodNo = 2 Then
+        If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
             WhereClause &= " and " & SQL.CustomerIn
-        ElseIf SQL.LoginRole.FilterCustomerMethodNo = 3 Then
+        ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
             WhereClause &= " and " & SQL.CustomerTypeIn
         End If
 

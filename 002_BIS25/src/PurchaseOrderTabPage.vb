@@ -16,9 +16,9 @@ Public Class PurchaseOrderTabPage : Implements TabPageInterface
         ' Method 2 restricts rows by supplier and method 3 by supplier type. Any other value adds
         ' no supplier filter, so PutAndOrWhere receives either an empty string or one starting
         ' with " where ".
-        If GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = 2 Then
+        If GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
             Filter = " where " & GlobalModule.SQL.SupplierIn
-        ElseIf GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = 3 Then
+        ElseIf GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
             Filter = " where " & GlobalModule.SQL.SupplierTypeIn
         End If
         If Me.DateCheckBox.Checked Then

@@ -46,9 +46,9 @@ Public Class PurchaseTabPage
         ' 3; otherwise it starts empty. Every later condition goes through PutAndOrWhere in both
         ' cases.
         Dim Criteria As String = ""
-        If SQL.LoginRole.FilterSupplierMethodNo = 2 Then
+        If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
             Criteria = " where " + SQL.SupplierIn
-        ElseIf sql.LoginRole.FilterSupplierMethodNo = 3 Then
+        ElseIf sql.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
             Criteria = " where " + sql.SupplierTypeIn
         End If
 

@@ -32,9 +32,9 @@ Public Class ReceivingTabPage
         Dim FilterBy As String = ""
         ' Method 2 limits rows by supplier and method 3 by supplier type. Any other value adds no
         ' supplier condition.
-        If SQL.LoginRole.FilterSupplierMethodNo = 2 Then
+        If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
             FilterBy = " where " & SQL.SupplierIn
-        ElseIf SQL.LoginRole.FilterSupplierMethodNo = 3 Then
+        ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
             FilterBy = " where " & SQL.SupplierTypeIn
         End If
 

@@ -113,7 +113,7 @@ Public Class ReportTabPage
             Where = " WHERE " & BISFramework.DbTable.ReportCategory & "." & BISFramework.DbColumns.ReportCategoryNo & "=" _
                 & row.ReportCategoryNo
 
-            If SQL.LoginRole.FilterReportMethodNo = 1 Then
+            If SQL.LoginRole.FilterReportMethodNo = EnumFilterReportMethods.NoFilter Then
                 Dim data1 As DataTable = SQL.SelectInherit(EnumSelectInheritType.ReportInherit, Where, False)
                 Dim data2 As DataTable = SQL.SelectInherit(EnumSelectInheritType.CustomReportInherit, Where, False)
                 ' DataTable.Merge adds the custom reports to the standard ones. Rows are matched
@@ -125,7 +125,7 @@ Public Class ReportTabPage
 
                 Dim data4 As DataTable = Nothing
                 Dim data5 As DataTable = Nothing
-                If SQL.LoginRole.FilterReportMethodNo = 2 Then
+                If SQL.LoginRole.FilterReportMethodNo = EnumFilterReportMethods.FilterByDetails Then
                     ' For method 2 the role's report filter replaces the category condition. The
                     ' category restriction then comes only from the RowFilter applied below.
                     Where = " WHERE " & SQL.ReportIn
@@ -142,10 +142,10 @@ Public Class ReportTabPage
                     End If
 
                 Else
-                    If SQL.LoginRole.FilterReportMethodNo = 3 Then
+                    If SQL.LoginRole.FilterReportMethodNo = EnumFilterReportMethods.FilterByCategory Then
                         data4 = SQL.SelectInherit(EnumSelectInheritType.ReportInherit, Where, False)
 
-                    ElseIf SQL.LoginRole.FilterReportMethodNo = 4 Then
+                    ElseIf SQL.LoginRole.FilterReportMethodNo = EnumFilterReportMethods.Both Then
                         Where &= " OR " & SQL.ReportIn
                         ' For method 4 the Where already holds the category condition and ReportIn
                         ' is joined with OR. The query can therefore return reports from other

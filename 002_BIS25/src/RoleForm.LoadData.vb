@@ -52,7 +52,7 @@ Partial Public Class RoleForm
         VDataGridView13.DataSource = GlobalModule.SQL.CreateRoleAccountAuthorizationUpdate(_EditedObject.RoleNo)
         ' When FilterReportMethodNo is 1, both report grids get the full lists, not tied to this
         ' role. Any other value loads the lists saved for this role.
-        If _EditedObject.FilterReportMethodNo = 1 Then
+        If _EditedObject.FilterReportMethodNo = EnumFilterReportMethods.NoFilter Then
             VDataGridView2.DataSource = GlobalModule.SQL.CreateRoleReport()
             VDataGridView14.DataSource = GlobalModule.SQL.CreateRoleReportCategory()
         Else
@@ -67,39 +67,39 @@ Partial Public Class RoleForm
         ' 3, only the supplier type grid below is role-specific. With any other value, both grids
         ' get the full lists. The customer and product blocks follow the same 2/3 rule, with
         ' product categories in place of types.
-        If _EditedObject.FilterSupplierMethodNo = 2 Then
+        If _EditedObject.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
             Dim roleSupplierList = GlobalModule.SQL.CreateRoleSupplierUpdate(_EditedObject.RoleNo)
             VDataGridView4.DataSource = roleSupplierList.ToList
         Else
             VDataGridView4.DataSource = GlobalModule.SQL.CreateRoleSupplier()
         End If
-        If _EditedObject.FilterSupplierMethodNo = 3 Then
+        If _EditedObject.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
             Dim roleSupplierTypeList = GlobalModule.SQL.CreateRoleSupplierTypeUpdate(_EditedObject.RoleNo)
             VDataGridView8.DataSource = roleSupplierTypeList.ToList
         Else
             VDataGridView8.DataSource = GlobalModule.SQL.CreateRoleSupplierType()
 
         End If
-        If _EditedObject.FilterCustomerMethodNo = 2 Then
+        If _EditedObject.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
 
             Dim roleCustomerList = GlobalModule.SQL.CreateRoleCustomerUpdate(_EditedObject.RoleNo)
             VDataGridView5.DataSource = roleCustomerList.ToList
         Else
             VDataGridView5.DataSource = GlobalModule.SQL.CreateRoleCustomer()
         End If
-        If _EditedObject.FilterCustomerMethodNo = 3 Then
+        If _EditedObject.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
             Dim roleCustomerTypeList = GlobalModule.SQL.CreateRoleCustomerTypeUpdate(_EditedObject.RoleNo)
             VDataGridView9.DataSource = roleCustomerTypeList.ToList
         Else
             VDataGridView9.DataSource = GlobalModule.SQL.CreateRoleCustomerType()
         End If
-        If _EditedObject.FilterProductMethodNo = 2 Then
+        If _EditedObject.FilterProductMethodNo = EnumFilterMethods.FilterByDetails Then
             Dim roleProductList = GlobalModule.SQL.CreateRoleProductUpdate(_EditedObject.RoleNo)
             VDataGridView7.DataSource = roleProductList.ToList
         Else
             VDataGridView7.DataSource = GlobalModule.SQL.CreateRoleProduct()
         End If
-        If _EditedObject.FilterProductMethodNo = 3 Then
+        If _EditedObject.FilterProductMethodNo = EnumFilterMethods.FilterByCategory Then
             Dim roleProductCategoryList = GlobalModule.SQL.CreateRoleProductCategoryUpdate(_EditedObject.RoleNo)
             VDataGridView6.DataSource = roleProductCategoryList.ToList
         Else
@@ -118,7 +118,7 @@ Partial Public Class RoleForm
 
         ' FilterAccountMethodNo 1 shows the full account and account type lists. Every other value
         ' loads both lists saved for this role.
-        If _EditedObject.FilterAccountMethodNo = 1 Then
+        If _EditedObject.FilterAccountMethodNo = EnumFilterAccountMethods.NoFilter Then
             VDataGridView11.DataSource = GlobalModule.SQL.CreateRoleAccount()
             VDataGridView16.DataSource = GlobalModule.SQL.CreateRoleAccountType()
         Else

@@ -71,7 +71,7 @@ Partial Public Class RoleForm
             VDataGridView13.DataSource = SQL.CreateRoleAccountAuthorizationUpdate(ObjHisRole.RoleNo, ListRoleAccountAuthorization)
             ' A report filter method of 1 loads the report and category grids with no saved
             ' selections. Any other value loads the saved rows into both grids.
-            If ObjHisRole.FilterReportMethodNo = 1 Then
+            If ObjHisRole.FilterReportMethodNo = EnumFilterReportMethods.NoFilter Then
                 VDataGridView2.DataSource = SQL.CreateRoleReport()
                 VDataGridView14.DataSource = SQL.CreateRoleReportCategory()
             Else
@@ -83,13 +83,13 @@ Partial Public Class RoleForm
             ' Supplier access uses two grids. Method 2 loads the saved suppliers and method 3
             ' loads the saved supplier types. The grid not chosen gets the list with no saved
             ' rows, so at most one of them shows saved selections.
-            If ObjHisRole.FilterSupplierMethodNo = 2 Then
+            If ObjHisRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Dim listRoleSupplier As List(Of RoleSupplierInherit) = SQL.CreateRoleSupplierUpdate(ObjHisRole.RoleNo, ListSupplier)
                 VDataGridView4.DataSource = listRoleSupplier.ToList
             Else
                 VDataGridView4.DataSource = SQL.CreateRoleSupplier()
             End If
-            If ObjHisRole.FilterSupplierMethodNo = 3 Then
+            If ObjHisRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Dim listRoleSupplierType As List(Of RoleSupplierTypeInherit) = SQL.CreateRoleSupplierTypeUpdate(ObjHisRole.RoleNo, ListSupplierType)
                 VDataGridView8.DataSource = listRoleSupplierType.ToList
             Else
@@ -97,13 +97,13 @@ Partial Public Class RoleForm
             End If
             ' Customers follow the same rule as suppliers: method 2 uses the customer grid and
             ' method 3 uses the customer type grid.
-            If ObjHisRole.FilterCustomerMethodNo = 2 Then
+            If ObjHisRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Dim listRoleCustomer As List(Of RoleCustomerInherit) = SQL.CreateRoleCustomerUpdate(ObjHisRole.RoleNo, ListCustomer)
                 VDataGridView5.DataSource = listRoleCustomer.ToList
             Else
                 VDataGridView5.DataSource = SQL.CreateRoleCustomer()
             End If
-            If ObjHisRole.FilterCustomerMethodNo = 3 Then
+            If ObjHisRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Dim listRoleCustomerType As List(Of RoleCustomerTypeInherit) = SQL.CreateRoleCustomerTypeUpdate(ObjHisRole.RoleNo, ListCustomerType)
                 VDataGridView9.DataSource = listRoleCustomerType.ToList
             Else
@@ -111,13 +111,13 @@ Partial Public Class RoleForm
             End If
             ' Products follow the same rule: method 2 uses the product grid and method 3 uses the
             ' category grid.
-            If ObjHisRole.FilterProductMethodNo = 2 Then
+            If ObjHisRole.FilterProductMethodNo = EnumFilterMethods.FilterByDetails Then
                 Dim listRoleProduct As List(Of RoleProductInherit) = SQL.CreateRoleProductUpdate(ObjHisRole.RoleNo, ListProduct)
                 VDataGridView7.DataSource = listRoleProduct.ToList
             Else
                 VDataGridView7.DataSource = SQL.CreateRoleProduct()
             End If
-            If ObjHisRole.FilterProductMethodNo = 3 Then
+            If ObjHisRole.FilterProductMethodNo = EnumFilterMethods.FilterByCategory Then
                 Dim ListRoleProductCategory As List(Of RoleProductCategoryInherit) = SQL.CreateRoleProductCategoryUpdate(ObjHisRole.RoleNo, ListCategory)
                 VDataGridView6.DataSource = ListRoleProductCategory.ToList
             Else
@@ -134,7 +134,7 @@ Partial Public Class RoleForm
             End If
             ' An account filter method of 1 loads the account and account type grids without saved
             ' rows. Any other value loads the saved rows into both.
-            If ObjHisRole.FilterAccountMethodNo = 1 Then
+            If ObjHisRole.FilterAccountMethodNo = EnumFilterAccountMethods.NoFilter Then
                 VDataGridView11.DataSource = SQL.CreateRoleAccount()
                 VDataGridView16.DataSource = SQL.CreateRoleAccountType
             Else
