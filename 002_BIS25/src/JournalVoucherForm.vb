@@ -174,7 +174,7 @@ Public Class JournalVoucherForm
     Private Sub AddPriviewFileName()
         Dim AllInvoiceTemplate As List(Of InvoiceTemplate) = SQL.AllInvoiceTemplate
         If AllInvoiceTemplate IsNot Nothing AndAlso AllInvoiceTemplate.Count > 0 Then
-            Dim _List As List(Of InvoiceTemplate) = (From p In AllInvoiceTemplate Where p.InvoiceTemplateTypeNo = 24 Select p).ToList
+            Dim _List As List(Of InvoiceTemplate) = (From p In AllInvoiceTemplate Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Journal Select p).ToList
             If _List IsNot Nothing AndAlso _List.Count > 0 Then
                 ' The template flagged IsDefault wins. Without one, the first type-24 template
                 ' becomes the default, so DefaultJournalInvoice is Nothing only when no such

@@ -291,7 +291,7 @@ Public Class OtherDepositForm
     Private Sub AddPriviewFileName()
         Dim InvoiceTemplates As List(Of InvoiceTemplate) = SQL.AllInvoiceTemplate
         If InvoiceTemplates IsNot Nothing AndAlso InvoiceTemplates.Count > 0 Then
-            Dim It2 As List(Of InvoiceTemplate) = (From p In InvoiceTemplates Where p.InvoiceTemplateTypeNo = 22 Select p).ToList
+            Dim It2 As List(Of InvoiceTemplate) = (From p In InvoiceTemplates Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.OtherDeposit Select p).ToList
             If It2 IsNot Nothing AndAlso It2.Count > 0 Then
                 DefaultOtherDepositInvoice = (From p In It2 Where p.IsDefault Select p).FirstOrDefault
                 If DefaultOtherDepositInvoice Is Nothing Then DefaultOtherDepositInvoice = It2(0)

@@ -308,7 +308,7 @@ Public Class PurchaseRequisitionForm
         If SaleInvoice IsNot Nothing AndAlso SaleInvoice.Count > 0 Then
             DefaultInvoice =
                 (From p As InvoiceTemplate In SaleInvoice
-                 Where p.InvoiceTemplateTypeNo = 16
+                 Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.PurchaseRequisition
                  Select p).ToList
             If DefaultInvoice IsNot Nothing AndAlso DefaultInvoice.Count > 0 Then
                 DefaultPRInvoice =

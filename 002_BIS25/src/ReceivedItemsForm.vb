@@ -195,7 +195,7 @@ Public Class ReceivedItemsForm
         Dim InvTemplate = SQL.AllInvoiceTemplate
         If InvTemplate IsNot Nothing AndAlso InvTemplate.Count > 0 Then
             Dim lstInvTemplate = (From p In InvTemplate
-                                  Where p.InvoiceTemplateTypeNo = 18
+                                  Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ReceivedItem
                              Select p).ToList
             If lstInvTemplate IsNot Nothing AndAlso lstInvTemplate.Count > 0 Then
 

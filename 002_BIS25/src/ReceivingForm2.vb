@@ -141,7 +141,7 @@ Public Class ReceivingForm2
             ' Only templates of type 19 are offered. The one marked IsDefault is used, otherwise
             ' the first.
             Dim rblinvoice As List(Of InvoiceTemplate) = (From p In allinvoice
-                                                                       Where p.InvoiceTemplateTypeNo = 19
+                                                                       Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Receiving
                                                                        Select p).ToList
             If rblinvoice IsNot Nothing AndAlso rblinvoice.Count > 0 Then
                 DefaultReceivingInvoice = (From p In rblinvoice
