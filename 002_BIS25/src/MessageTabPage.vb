@@ -68,7 +68,7 @@ Public Class MessageTabPage
         Me.MessagesTreeView.AllowDrop = True
         ' Each node is matched to a folder by FolderNo 1 to 6. If a number is missing from Fol,
         ' that node keeps its default text and gets no image.
-        Dim Inbox = From p In Fol Where p.FolderNo = 1 Select p
+        Dim Inbox = From p In Fol Where p.FolderNo = EnumFolder.Inbox Select p
         If Inbox.Count > 0 Then
             ' When several folders share a FolderNo, only the first match is used.
             Dim Inb = Inbox.ToList(0)
@@ -80,7 +80,7 @@ Public Class MessageTabPage
             InboxTreeNode.ImageIndex = Inb.FolderNo
             InboxTreeNode.SelectedImageIndex = Inb.FolderNo
         End If
-        Inbox = From p In Fol Where p.FolderNo = 2 Select p
+        Inbox = From p In Fol Where p.FolderNo = EnumFolder.Folders Select p
         If Inbox.Count > 0 Then
             Dim Inb = Inbox.ToList(0)
             FoldersTreeNode.Name = Inb.FolderNo.ToString
@@ -91,7 +91,7 @@ Public Class MessageTabPage
             ' Only the Folders node carries its BIS.Folder object in Tag.
             FoldersTreeNode.Tag = Inb
         End If
-        Inbox = From p In Fol Where p.FolderNo = 3 Select p
+        Inbox = From p In Fol Where p.FolderNo = EnumFolder.Template Select p
         If Inbox.Count > 0 Then
             Dim Inb = Inbox.ToList(0)
             TemplatesTreeNode.Name = Inb.FolderNo.ToString
@@ -100,7 +100,7 @@ Public Class MessageTabPage
             TemplatesTreeNode.ImageIndex = Inb.FolderNo
             TemplatesTreeNode.SelectedImageIndex = Inb.FolderNo
         End If
-        Inbox = From p In Fol Where p.FolderNo = 4 Select p
+        Inbox = From p In Fol Where p.FolderNo = EnumFolder.Draft Select p
         If Inbox.Count > 0 Then
             Dim Inb = Inbox.ToList(0)
             DraftsTreeNode.Name = Inb.FolderNo.ToString
@@ -109,7 +109,7 @@ Public Class MessageTabPage
             DraftsTreeNode.ImageIndex = Inb.FolderNo
             DraftsTreeNode.SelectedImageIndex = Inb.FolderNo
         End If
-        Inbox = From p In Fol Where p.FolderNo = 5 Select p
+        Inbox = From p In Fol Where p.FolderNo = EnumFolder.SentItems Select p
         If Inbox.Count > 0 Then
             Dim Inb = Inbox.ToList(0)
             SentItemTreeNode.Name = Inb.FolderNo.ToString
@@ -118,7 +118,7 @@ Public Class MessageTabPage
             SentItemTreeNode.ImageIndex = Inb.FolderNo
             SentItemTreeNode.SelectedImageIndex = Inb.FolderNo
         End If
-        Inbox = From p In Fol Where p.FolderNo = 6 Select p
+        Inbox = From p In Fol Where p.FolderNo = EnumFolder.Reports Select p
         If Inbox.Count > 0 Then
             Dim Inb = Inbox.ToList(0)
             ReportTreeNode.Name = Inb.FolderNo.ToString
