@@ -145,7 +145,7 @@ Public Class NewsForm
             ' Cnt counts only ticked rows, so detail numbers run 1..n whatever the grid position.
             Dim Cnt As Integer = 0 ' Jika dataabse sudah diisi data tidak bisa pake counter row karena value yang bisa disimpan akan salah kalau ada data yang di hapus
             If InfoData.IsAllUser = False Then
-                If InfoData.NewsSourceTypeNo = 1 Then  'user
+                If InfoData.NewsSourceTypeNo = EnumNewSourceType.User Then  'user
                     For Each row As DataGridViewRow In VDataGridView2.Rows
                         With row
                             If CBool(.Cells(PilihColumn.Index).Value) Then
@@ -160,7 +160,7 @@ Public Class NewsForm
                             End If
                         End With
                     Next row
-                ElseIf InfoData.NewsSourceTypeNo = 2 Then  'Source
+                ElseIf InfoData.NewsSourceTypeNo = EnumNewSourceType.UserSource Then  'Source
                     For Each row As DataGridViewRow In SourceVDataGridView.Rows
                         With row
                             If .IsNewRow Then Continue For
@@ -259,9 +259,9 @@ Public Class NewsForm
             ' True when the item is not for all users; detail rows are loaded only then.
             Dim vIsAllUser = Not _EditedObject.IsAllUser
             If vIsAllUser Then
-                If _EditedObject.NewsSourceTypeNo = 1 Then
+                If _EditedObject.NewsSourceTypeNo = EnumNewSourceType.User Then
                     ListDetail = SQL.SelectTable(Of NewsDetail)(DbColumns.NewsNo & "=" & _EditedObject.NewsNo, -1, "")
-                ElseIf _EditedObject.NewsSourceTypeNo = 2 Then
+                ElseIf _EditedObject.NewsSourceTypeNo = EnumNewSourceType.UserSource Then
                     ListSourceDetail = SQL.SelectTable(Of NewsSourceDetail)(DbColumns.NewsNo & "=" & _EditedObject.NewsNo, -1, "")
                 End If
             End If

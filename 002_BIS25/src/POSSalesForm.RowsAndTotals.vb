@@ -179,7 +179,7 @@ Partial Public Class POSSalesForm
                         mTax = 0
                     ElseIf Supplier.TaxCalcTypeNo = 1 Then
                         mTax = (After * TaxPercent) / 100
-                    ElseIf Supplier.TaxCalcTypeNo = 2 Then
+                    ElseIf Supplier.TaxCalcTypeNo = EnumTaxCalcType.ByItem Then
                         Dim objTax As Tax = Nothing
                         If Row.Cells(TaxValueColumn.Index).Tag IsNot Nothing Then
                             objTax = Row.Cells(TaxValueColumn.Index).Tag
