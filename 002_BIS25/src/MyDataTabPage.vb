@@ -407,7 +407,7 @@ Public Class MyDataTabPage
         If AccHis IsNot Nothing Then
             ' Tickets with status 3, the value the work-order filter also excludes, get no prompt
             ' and are not closed again.
-            If AccHis.TicketStatusNo <> 3 Then
+            If AccHis.TicketStatusNo <> EnumTicketStatus.Closed Then
                 If MsgBox("Apakah Anda Mau Melakuakan Close Pada Ticket Ini?", vbYesNo, MessageboxTitle) = MsgBoxResult.No Then Exit Sub
 
                 Dim IsSuccess As Boolean = False

@@ -387,10 +387,10 @@ Public Class PaymentMethodeForm
             If _state = StatusForm.Edit Then
                 ' Methods numbered 1, 2 and 3 are flagged IsSystem on edit; 2 and 3 are also
                 ' forced to IsDiscount whatever the checkbox says.
-                If _EditedObject.PaymentMethodNo = 1 Then
+                If _EditedObject.PaymentMethodNo = EnumPaymentMethod.Cash Then
                     NewObj.IsSystem = True
                 End If
-                If _EditedObject.PaymentMethodNo = 3 Or _EditedObject.PaymentMethodNo = 2 Then
+                If _EditedObject.PaymentMethodNo = EnumPaymentMethod.Poin Or _EditedObject.PaymentMethodNo = EnumPaymentMethod.Voucher Then
                     NewObj.IsSystem = True
                     NewObj.IsDiscount = True
                 End If
