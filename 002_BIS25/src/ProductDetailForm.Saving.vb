@@ -122,11 +122,11 @@ Partial Public Class ProductDetailForm
         o.UpdateOn = Now()
         ' These fixed values are written on every save and replace whatever the record held.
         o.ProductTypeNo = EnumProductType.Group
-        o.SalesCalculationMethodNo = 1
-        o.PurchasePriceTypeNo = 1
-        o.SalesPriceTypeNo = 1
-        o.DiscountTypeNo = 1
-        o.POSOrderStatusNo = 1
+        o.SalesCalculationMethodNo = EnumSalesCalculationMethods.UseDefault
+        o.PurchasePriceTypeNo = EnumPriceType.FixPrice
+        o.SalesPriceTypeNo = EnumPriceType.FixPrice
+        o.DiscountTypeNo = EnumDiscountType.Percent
+        o.POSOrderStatusNo = EnumPOSOrderStatus.Selesai
         If SalesAccountMultiColumnComboBox.SelectedValue IsNot Nothing Then o.SalesAccountNo = SalesAccountMultiColumnComboBox.SelectedValue.ToString Else o.SalesAccountNo = Nothing
         If SalesReturnAccountMultiColumnComboBox.SelectedValue IsNot Nothing Then o.SalesReturnAccountNo = SalesReturnAccountMultiColumnComboBox.SelectedValue.ToString Else o.SalesReturnAccountNo = Nothing
         If SalesDiscountAccountMultiColumnComboBox.SelectedValue IsNot Nothing Then o.SalesItemDiscountAccountNo = SalesDiscountAccountMultiColumnComboBox.SelectedValue.ToString Else o.SalesItemDiscountAccountNo = Nothing
