@@ -161,11 +161,11 @@ Partial Public Class ImportForm
                 ColumnDefinition.DefinitionColumnName = Data(i).ColumnName
                 ' ColumnDataType 2 is numeric, 1 is text and 3 is date. Any other code leaves
                 ' DataType at whatever a new ColumnDefinition starts with.
-                If Data(i).ColumnDataType = 2 Then 'Numeric
+                If Data(i).ColumnDataType = Query.ColumnDataType.Numeric Then 'Numeric
                     ColumnDefinition.DataType = ColumnDefinition.DataTypes.DecimalDataType
-                ElseIf Data(i).ColumnDataType = 1 Then 'Teks
+                ElseIf Data(i).ColumnDataType = Query.ColumnDataType.Varchar Then 'Teks
                     ColumnDefinition.DataType = ColumnDefinition.DataTypes.StringDataType
-                ElseIf Data(i).ColumnDataType = 3 Then 'Date
+                ElseIf Data(i).ColumnDataType = Query.ColumnDataType.Dates Then 'Date
                     ColumnDefinition.DataType = ColumnDefinition.DataTypes.DateDataType
                     ' The date default is taken when Load runs, so pressing Retrieve later
                     ' refreshes it to that moment.
@@ -176,7 +176,7 @@ Partial Public Class ImportForm
                 ' array of the choices. This replaces any date default set just above. With
                 ' Delimiter "|", " A|B " trims to "A|B" and splits into {"A", "B"}. Only the outer
                 ' string is trimmed, so spaces around each choice remain.
-                If Data(i).InputTypeNo = 2 Then
+                If Data(i).InputTypeNo = EnumInputType.ComboBox Then
                     If Not (Data(i).ComboValues Is Nothing OrElse Data(i).ComboValues.Trim() = "") Then
                         Dim CBValue() As String
                         ' A limit of -1 returns every part; CompareMethod.Text matches the
