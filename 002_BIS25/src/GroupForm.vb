@@ -89,7 +89,7 @@ Public Class GroupForm
         ' only when the user has update rights.
         If _state = StatusForm.Edit Then
 
-            SaveButton.Enabled = SQL.CanUpdate(64, CType(1, ZENTAVIO.AlriVio.Query.ObjectTypes))
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Group, ZENTAVIO.AlriVio.Query.ObjectTypes.DefaultSystem)
             NextButton.Enabled = SaveButton.Enabled
             GroupNameMultiTypeTextBox.Text = _EditedObject.GroupName
 

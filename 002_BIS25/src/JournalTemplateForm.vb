@@ -171,7 +171,7 @@ Public Class JournalTemplateForm
     End Sub
 
     Private Sub LoadData(ByVal Obj As JournalTemplate)
-        Me.SaveButton.Enabled = SQL.CanUpdate(111, ObjectTypes.JournalTemplate)
+        Me.SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.JournalTemplate, ObjectTypes.JournalTemplate)
         Me.NextButton.Enabled = Me.SaveButton.Enabled
         Me.TemplateNameMultiTypeTextBox.Text = Obj.JournalTemplateName
 

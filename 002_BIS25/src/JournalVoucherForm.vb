@@ -112,8 +112,8 @@ Public Class JournalVoucherForm
         SetFormIcon(Me)
         ' The date is locked when HasOtherModule returns True for 70. The Print entry follows the
         ' Preview entry's enabled state.
-        TransferDateTimePicker.Enabled = Not (SQL.HasOtherModule(70, Query.ObjectTypes.Form))
-        PreviewToolStripMenuItem.Enabled = Not (SQL.HasOtherModule(45, Query.ObjectTypes.Form))
+        TransferDateTimePicker.Enabled = Not (SQL.HasOtherModule(OtherModuleItemTypes.LockJournalDate, Query.ObjectTypes.Form))
+        PreviewToolStripMenuItem.Enabled = Not (SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, Query.ObjectTypes.Form))
 
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         TotalCreditMultiTypeTextBox.Text = "0"
@@ -137,7 +137,7 @@ Public Class JournalVoucherForm
         If _State = StatusForm.Add Then
             BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
         End If
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(132, Query.ObjectTypes.Form)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInJurnal, Query.ObjectTypes.Form)
 
         If _State = StatusForm.Edit Then
             ' Edit mode reloads the voucher from the database by JournalVoucherNo. If it is not

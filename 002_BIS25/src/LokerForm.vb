@@ -72,7 +72,7 @@ Public Class LokerForm
     End Sub
 
     Public Sub LoadData()
-        SaveButton.Enabled = SQL.CanUpdate(86, Query.ObjectTypes.Form)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Locker, Query.ObjectTypes.Form)
         ' Next follows the Save permission.
         NextButton.Enabled = SaveButton.Enabled
         Me.CategoryNameMultiTypeTextBox.Text = _EditedObject.LokerName

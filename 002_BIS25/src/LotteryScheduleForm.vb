@@ -88,7 +88,7 @@ Public Class LotteryScheduleForm
     Private Sub LoadData(ByVal obj As LotterySchedule)
         ' Both buttons follow the update right, so an Edit without that right shows the data but
         ' cannot save it.
-        Me.SaveButton.Enabled = SQL.CanUpdate(90, ObjectTypes.Master)
+        Me.SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.JadwalUndian, ObjectTypes.Master)
         Me.NextButton.Enabled = Me.SaveButton.Enabled
         ' With no object the pickers keep their defaults; only the button rights are applied.
         If obj Is Nothing Then Exit Sub

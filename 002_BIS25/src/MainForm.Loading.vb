@@ -70,7 +70,7 @@ Partial Public Class MainForm
             End If
         Catch ex As Exception
         End Try
-        CopyGridview = SQL.HasOtherModule(117, ObjectTypes.Menu)
+        CopyGridview = SQL.HasOtherModule(OtherModuleItemTypes.AllowCopyGridview, ObjectTypes.Menu)
 
         InfoToolStripStatusLabel.Text = ""
         WarningToolStripStatusLabel.Text = ""

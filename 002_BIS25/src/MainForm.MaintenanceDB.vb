@@ -46,8 +46,8 @@ Partial Class MainForm
     End Sub
 
     Private Sub JinggaPOSToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles JinggaPOSToolStripMenuItem.Click
-        ' Both POS imports are gated on the same module id, 81.
-        If SQL.HasOtherModule(81) = False Then
+        ' Both POS imports are gated on the same other-module right, ImportPOS.
+        If SQL.HasOtherModule(OtherModuleItemTypes.ImportPOS) = False Then
             ShowNoAccess()
             Exit Sub
         End If
@@ -60,7 +60,7 @@ Partial Class MainForm
     End Sub
 
     Private Sub RaptorPosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RaptorPosToolStripMenuItem.Click
-        If SQL.HasOtherModule(81) = False Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.ImportPOS) = False Then
             ShowNoAccess()
             Exit Sub
         End If

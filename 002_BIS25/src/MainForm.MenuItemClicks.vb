@@ -23,7 +23,7 @@ Partial Public Class MainForm
     Private Sub TutupPeriodeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TutupPeriodeToolStripMenuItem.Click
         ' Permission check comes before the dialog is built, so users without access never see the
         ' period-closing form.
-        If SQL.HasOtherModule(4, Query.ObjectTypes.Other) = False Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.TutupPeriode, Query.ObjectTypes.Other) = False Then
             MessageBox.ShowNoAccess()
         Else
             Dim frm As New ClosePeriodForm
@@ -284,7 +284,7 @@ Partial Public Class MainForm
     ''' shown.
     ''' </summary>
     Private Sub ImportPOSToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EksportPOSToolStripMenuItem.Click
-        If SQL.HasOtherModule(5, Query.ObjectTypes.Other) = False Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.EksportPos, Query.ObjectTypes.Other) = False Then
             MessageBox.ShowNoAccess()
         Else
             Dim frm As New RecentForm

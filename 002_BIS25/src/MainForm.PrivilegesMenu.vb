@@ -1425,10 +1425,10 @@ Partial Public Class MainForm
         ' This copies the Enabled value set on the line above from the Konsolidasi right, so the
         ' two lines must stay in this order.
         KonsolidasiStokToolStripMenuItem.Visible = KonsolidasiStokToolStripMenuItem.Enabled
-        ServiseWorkOrderProsesToolStripMenuItem.Visible = SQL.HasOtherModule(122, ObjectTypes.User)
+        ServiseWorkOrderProsesToolStripMenuItem.Visible = SQL.HasOtherModule(OtherModuleItemTypes.MenuServisWorkOrderProses, ObjectTypes.User)
 
-        JadwalSalesPriceToolStripMenuItem.Visible = SQL.HasOtherModule(126, ObjectTypes.User)
-        JadwalPurchasePriceToolStripMenuItem.Visible = SQL.HasOtherModule(127, ObjectTypes.User)
+        JadwalSalesPriceToolStripMenuItem.Visible = SQL.HasOtherModule(OtherModuleItemTypes.MenuSalesPriceSchedule, ObjectTypes.User)
+        JadwalPurchasePriceToolStripMenuItem.Visible = SQL.HasOtherModule(OtherModuleItemTypes.MenuPurchasePriceSchedule, ObjectTypes.User)
 
         'Membuat parent menu menjadi invisible apabila tidak ada submenu yang bisa dibuka
         HistoryPointToolStripMenuItem.Visible = HasAvailableDropDownItems(HistoryPointToolStripMenuItem)

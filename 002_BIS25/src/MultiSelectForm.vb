@@ -125,7 +125,7 @@ Public Class MultiSelectForm
             Dim Where As String = " WHERE " & DbTable.PurchaseOrder & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "' AND " & DbColumns.POStatusNo & " IN (" & POStatus.Approved.ToString & "," & POStatus.PartialReceived.ToString & ")"
             ' The Hasvalidate=1 condition is added only when this module check passes. Every
             ' condition is joined with AND, so where it is appended does not change the result.
-            If SQL.HasOtherModule(38, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidatePO, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             ' The role's supplier filter adds a list restriction or a type restriction. Any other
             ' method adds nothing.
             If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
@@ -137,7 +137,7 @@ Public Class MultiSelectForm
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.PI Then
             Dim Where As String = " WHERE " & DbTable.Purchase & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "'"
-            If SQL.HasOtherModule(39, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidatePurchase, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.SupplierIn
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
@@ -170,7 +170,7 @@ Public Class MultiSelectForm
         ElseIf _Types = BrowseTypes.SO Then
             ' Only SOs in the Approved or PartialReceived status are offered.
             Dim Where As String = " WHERE " & DbTable.SalesOrder & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "' AND " & DbColumns.SOStatusNo & " IN (" & SOStatus.Approved.ToString & "," & SOStatus.PartialReceived.ToString & ")"
-            If SQL.HasOtherModule(41, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateSO, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
@@ -187,12 +187,12 @@ Public Class MultiSelectForm
                 Where += " AND " & SQL.SupplierTypeIn
             End If
 
-            If SQL.HasOtherModule(43, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateRI, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             Dim ds As DataTable = SQL.SelectInherit(16, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SI Then
             Dim Where As String = " WHERE " & DbTable.Sales & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "'"
-            If SQL.HasOtherModule(42, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateSales, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
@@ -224,7 +224,7 @@ Public Class MultiSelectForm
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.DeliveryOrder Then
             Dim Where As String = " WHERE " & DbTable.DeliveryOrder & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "' AND " & DbColumns.IsClosed & "=0"
-            If SQL.HasOtherModule(44, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateDO, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
@@ -256,7 +256,7 @@ Public Class MultiSelectForm
             ' Requisitions are not tied to WhereNo or to the role's supplier filter; only status
             ' and the module check apply.
             Dim Where As String = " WHERE " & DbColumns.RequisitionStatusNo & " IN (" & RequisitionStatus.Approved & "," & RequisitionStatus.POCreated & ")"
-            If SQL.HasOtherModule(37, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidatePQ, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
 
             Dim ds As DataTable = SQL.SelectInherit(151, Where, False)
             GridControl1.DataSource = ds
@@ -268,7 +268,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            If SQL.HasOtherModule(40, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateSQ, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             Dim ds As DataTable = SQL.SelectInherit(32, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.TrfOut Then
@@ -285,7 +285,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            If SQL.HasOtherModule(42, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateSales, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             Dim ds As DataTable = SQL.SelectInherit(8, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.Purchase Then
@@ -296,7 +296,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
-            If SQL.HasOtherModule(39, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidatePurchase, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             Dim ds As DataTable = SQL.SelectInherit(7, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.WorkOrderMaterial Then
@@ -313,7 +313,7 @@ Public Class MultiSelectForm
             ' This branch is like SO but without the customer condition, so every approved or
             ' partially received SO passes, subject to the role filter.
             Dim Where As String = " WHERE " & DbColumns.SOStatusNo & " IN (" & SOStatus.Approved.ToString & "," & SOStatus.PartialReceived.ToString & ") "
-            If SQL.HasOtherModule(41, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateSO, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then

@@ -318,7 +318,7 @@ Public Class NewsForm
         Next
         If _state = StatusForm.Edit Then
             ' NextButton follows SaveButton, so both depend on the same update right.
-            SaveButton.Enabled = SQL.CanUpdate(11, Query.ObjectTypes.Menu)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.News, Query.ObjectTypes.Menu)
             NextButton.Enabled = SaveButton.Enabled
             InfoHtmlRichTextbox.HtmlRichEditControl.HtmlText = _EditedObject.NewsInfo
             FromDateTimePicker.Value = _EditedObject.FromDate

@@ -239,11 +239,11 @@ Public Class OtherDepositForm
         End If
         ' Module 146 enables branch selection, while modules 62 and 45 disable the date picker and
         ' preview/print.
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(146, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInOtherDeposit, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
 
 
-        PaymentDateTimePicker.Enabled = Not SQL.HasOtherModule(62, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
-        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(45, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
+        PaymentDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockOtherDepositDate, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
+        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         VDataGridView1.Rows.Clear()
 

@@ -107,7 +107,7 @@ Public Class PaymentMethodeForm
         If (_state = StatusForm.Edit) Then
             ' In Edit, saving depends on the user's update right for this menu entry. Add leaves
             ' the buttons enabled.
-            SaveButton.Enabled = GlobalModule.SQL.CanUpdate(52, Query.ObjectTypes.Menu)
+            SaveButton.Enabled = GlobalModule.SQL.CanUpdate(ModuleItemTypes.PaymentMethode, Query.ObjectTypes.Menu)
             NextButton.Enabled = SaveButton.Enabled
             MethodeNameMultiTypeTextBox.Text = _EditedObject.PaymentMethodName
             FeeTextBox.Text = _EditedObject.Fee.ToString(MySettings.CurrencyFormat)

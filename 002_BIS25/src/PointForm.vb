@@ -122,7 +122,7 @@ Public Class PointForm
 
         ' Edit mode requires EditedObject to be set before the form loads.
         If _state = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(54, ObjectTypes.Form)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.HistoryPoint, ObjectTypes.Form)
             NextButton.Enabled = SaveButton.Enabled
 
             HistoryPointDateDateTimePicker.Value = _EditedObject.HistoryPointDate

@@ -107,7 +107,7 @@ Public Class PrizeForm
     Private Sub LoadData(obj As Prize)
         ' Permission is applied before the null check, so the Save and Next buttons are set even
         ' when there is no object to show.
-        SaveButton.Enabled = SQL.CanUpdate(91, BISFramework.Query.ObjectTypes.Prize)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Hadiah, BISFramework.Query.ObjectTypes.Prize)
         NextButton.Enabled = SaveButton.Enabled
         If obj Is Nothing Then Exit Sub
         PrizeNameMultiTypeTextBox.Text = obj.PrizeName

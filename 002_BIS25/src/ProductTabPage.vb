@@ -250,7 +250,7 @@ Public Class ProductTabPage
         ' When this module check fails, the purchase history menu is hidden. Five cost and price
         ' columns are also removed after the layout is restored, so a saved layout cannot bring
         ' them back.
-        If Not GlobalModule.SQL.HasOtherModule(129) Then
+        If Not GlobalModule.SQL.HasOtherModule(OtherModuleItemTypes.TampilkanModalPadaProduk) Then
             HistoryBeliToolStripMenuItem.Visible = False
             _IsHideModal = True
             GridView1.Columns.Remove(GridView1.Columns.ColumnByFieldName(DbColumns.LastPurchasePrice))

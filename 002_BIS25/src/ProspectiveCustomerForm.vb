@@ -121,7 +121,7 @@ Public Class ProspectiveCustomerForm
     Private Sub LoadData(ByVal obj As ZENTAVIO.ProspectiveCustomer)
         ' Save and Next follow the update right on menu item 97. This runs before the null check,
         ' so the buttons are set even when obj is Nothing.
-        SaveButton.Enabled = SQL.CanUpdate(97, ZENTAVIO.AlriVio.Query.ObjectTypes.MenuItem)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.ProspectiveCustomer, ZENTAVIO.AlriVio.Query.ObjectTypes.MenuItem)
         NextButton.Enabled = SaveButton.Enabled
 
         If obj Is Nothing Then
@@ -211,14 +211,14 @@ Public Class ProspectiveCustomerForm
 
         ' The add buttons need both the module and the insert right. A locked salesman login
         ' disables the salesman button again further down.
-        If SQL.HasModule(5, ZENTAVIO.AlriVio.Query.ObjectTypes.MenuItem) Then
-            AddSalesmanButton.Enabled = SQL.CanInsert(5, ZENTAVIO.AlriVio.Query.ObjectTypes.MenuItem)
+        If SQL.HasModule(ModuleItemTypes.Salesman, ZENTAVIO.AlriVio.Query.ObjectTypes.MenuItem) Then
+            AddSalesmanButton.Enabled = SQL.CanInsert(ModuleItemTypes.Salesman, ZENTAVIO.AlriVio.Query.ObjectTypes.MenuItem)
         Else
             AddSalesmanButton.Enabled = False
         End If
 
-        If SQL.HasModule(58, ZENTAVIO.AlriVio.Query.ObjectTypes.MenuItem) Then
-            AddRegionButton.Enabled = SQL.CanInsert(58, ZENTAVIO.AlriVio.Query.ObjectTypes.MenuItem)
+        If SQL.HasModule(ModuleItemTypes.Region, ZENTAVIO.AlriVio.Query.ObjectTypes.MenuItem) Then
+            AddRegionButton.Enabled = SQL.CanInsert(ModuleItemTypes.Region, ZENTAVIO.AlriVio.Query.ObjectTypes.MenuItem)
         Else
             AddRegionButton.Enabled = False
         End If

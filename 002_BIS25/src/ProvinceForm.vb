@@ -61,7 +61,7 @@ Public Class ProvinceForm
         ' the record is read again from the database so the form shows the stored values.
         If _state = StatusForm.Edit Then
             ' Both Save and Next depend on the update right, so a user without it can only view.
-            SaveButton.Enabled = SQL.CanUpdate(78, ZENTAVIO.AlriVio.Query.ObjectTypes.InputData)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Provinsi, ZENTAVIO.AlriVio.Query.ObjectTypes.InputData)
             NextButton.Enabled = SaveButton.Enabled AndAlso Not IsDialog
             Dim oLoaded As ZENTAVIO.Province = SQL.SelectObject(Of ZENTAVIO.Province)(ZENTAVIO.AlriVio.DbColumns.ProvinceNo, _EditedObject.ProvinceNo, "")
             If oLoaded IsNot Nothing Then _EditedObject = oLoaded

@@ -149,15 +149,15 @@ Partial Public Class PurchaseForm
         ' from this one list.
         Dim objectList = SQL.SelectTable(Of Supplier, Currency, Term, ShippingType, Shipment, Salesman, Account, Warehouse)("")
 
-        ValidateCheckBox.Visible = SQL.HasOtherModule(12, ObjectTypes.Module)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidatePurchase, ObjectTypes.Module)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
 
         Dim IsDescriptionEditable As Boolean = True
-        If SQL.HasOtherModule(45, ObjectTypes.Module) Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ObjectTypes.Module) Then
             IsDescriptionEditable = False
         End If
         If EditedObject IsNot Nothing Then
-            If Not SQL.HasOtherModule(125, ObjectTypes.Module) Then
+            If Not SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi, ObjectTypes.Module) Then
                 ' A validated purchase cannot be previewed or printed unless module 125 is
                 ' present. Module 45 blocks this for every purchase.
                 If _EditedObject.HasValidate Then IsDescriptionEditable = False
@@ -165,7 +165,7 @@ Partial Public Class PurchaseForm
         End If
         PreviewToolStripMenuItem.Enabled = IsDescriptionEditable
         PrintToolStripMenuItem.Enabled = IsDescriptionEditable
-        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(54, ObjectTypes.Module)
+        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPurchaseDate, ObjectTypes.Module)
 
         ' In new mode the preselected supplier number is empty.
         Binding.BindSupplierToComboBox(SupplierMultiColumnComboBox, objectList.OfType(Of Supplier)().ToList, If(_EditedObject IsNot Nothing, _EditedObject.SupplierNo, ""))
@@ -185,7 +185,7 @@ Partial Public Class PurchaseForm
             ' the stored branch.
             BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
         End If
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(142, ObjectTypes.Module)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInPurchase, ObjectTypes.Module)
 
         ' Display and value members are set before DataSource, so the column binds with them
         ' already in place.

@@ -118,26 +118,26 @@ Partial Public Class PurchaseReturnForm
         If _State = StatusForm.Add Then
             BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
         End If
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(143, Query.ObjectTypes.OtherModule)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInPurchaseReturn, Query.ObjectTypes.OtherModule)
 
-        ValidateCheckBox.Visible = SQL.HasOtherModule(13, Query.ObjectTypes.OtherModule)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidatePurchaseReturn, Query.ObjectTypes.OtherModule)
         ' The check box is enabled exactly when it is visible.
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
 
         Dim CanAdd As Boolean = True
-        If SQL.HasOtherModule(45, Query.ObjectTypes.OtherModule) Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, Query.ObjectTypes.OtherModule) Then
             CanAdd = False
         End If
 
         ' Preview and print are also disabled when editing a validated return, unless module 125
         ' is present.
-        If EditedObject IsNot Nothing AndAlso Not SQL.HasOtherModule(125, Query.ObjectTypes.OtherModule) AndAlso _EditedObject.HasValidate Then
+        If EditedObject IsNot Nothing AndAlso Not SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi, Query.ObjectTypes.OtherModule) AndAlso _EditedObject.HasValidate Then
             CanAdd = False
         End If
         PreviewToolStripMenuItem.Enabled = CanAdd
         PrintToolStripMenuItem.Enabled = CanAdd
 
-        TransferDateTimePicker.Enabled = Not SQL.HasOtherModule(52, Query.ObjectTypes.OtherModule)
+        TransferDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPurchaseReturnDate, Query.ObjectTypes.OtherModule)
         ' DisplayMember and ValueMember are set before DataSource, so the list binds with these
         ' members from the start.
         WarehouseColumn.DisplayMember = DbColumns.WarehouseName

@@ -107,7 +107,7 @@ Public Class ReceivedItemsForm
         Binding.BindSupplierToComboBox(SupplierMultiColumnComboBox, If(EditedObject Is Nothing = True, "", EditedObject.SupplierNo))
 
         ' Module 50 locks the receipt date.
-        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(50, ObjectTypes.Other)
+        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockReceivedItemDate, ObjectTypes.Other)
 
 
         Dim lstShipType As List(Of Object) = Nothing
@@ -115,19 +115,19 @@ Public Class ReceivedItemsForm
         ' type with OfType further down.
         lstShipType = SQL.SelectTable(Of ShippingType, Shipment, Warehouse)("")
 
-        ValidateCheckBox.Visible = SQL.HasOtherModule(11, ObjectTypes.Other)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidateRI, ObjectTypes.Other)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
         Dim EnablePrintOption As Boolean
         ' Module 45 turns printing off in every case. Otherwise an existing, validated receipt
         ' cannot be printed unless module 125 is present.
         EnablePrintOption = True
-        If SQL.HasOtherModule(45, ObjectTypes.Other) Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ObjectTypes.Other) Then
             EnablePrintOption = False
         Else
 
         End If
         If EditedObject Is Nothing Then
-        ElseIf SQL.HasOtherModule(125, ObjectTypes.Other) Then
+        ElseIf SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi, ObjectTypes.Other) Then
             'OK
         ElseIf Not EditedObject.HasValidate Then
             'Jika belum validate maka bisa diprint
@@ -143,7 +143,7 @@ Public Class ReceivedItemsForm
         ' The user's own branch is only preset for a new receipt. Module 141 is needed to change
         ' it.
         If Status = ReceivedItemsForm.StatusForm.Add Then BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(141, ObjectTypes.Other)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInReceivedItem, ObjectTypes.Other)
         QtyInvoicedColumn.ValueType = GetType(System.Decimal)
         QtyInvoicedColumn.DefaultCellStyle.Format = DecimalFormat
         QtyReturnColumn.ValueType = GetType(System.Decimal)
@@ -257,9 +257,9 @@ Public Class ReceivedItemsForm
         End If
         If Not isPreview Then
 
-            ' With module 86, a receipt that has been printed before cannot be printed again. A
+            ' With TidakBolehRePrint, a receipt printed before cannot be printed again. A
             ' receipt not yet saved under this number is not blocked.
-            If SQL.HasOtherModule(86, ObjectTypes.Other) Then
+            If SQL.HasOtherModule(OtherModuleItemTypes.TidakBolehRePrint, ObjectTypes.Other) Then
                 Dim RITemp As ReceivedItem
 
                 RITemp = SQL.SelectObject(Of ReceivedItem)(DbColumns.ReceiptNo, ReportNo, "")

@@ -91,10 +91,10 @@ Public Class ReceivingForm2
         SetbuttonBackColor()
         SetFormIcon(Me)
 
-        ValidateCheckBox.Visible = SQL.HasOtherModule(22, ObjectTypes.Form)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidateReceiving, ObjectTypes.Form)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
-        ShippingDateTimePicker.Enabled = Not SQL.HasOtherModule(56, ObjectTypes.Form)
-        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(45, ObjectTypes.Form)
+        ShippingDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockReceivingDate, ObjectTypes.Form)
+        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ObjectTypes.Form)
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         ' One query loads shipping types, shipments and warehouses, which are then split by type.
         Dim alllist As List(Of Object) = SQL.SelectTable(Of ShippingType, Shipment, Warehouse)("")
@@ -181,14 +181,14 @@ Public Class ReceivingForm2
             Exit Sub
         End If
 
-        ' Save is enabled only with update rights on form 69. A validated receiving stays editable
-        ' just for its validator (compared ignoring case) or for users with module 36.
-        If SQL.CanUpdate(69, ObjectTypes.Form) Then
+        ' Save is enabled only with update rights on Receiving. A validated receiving stays editable
+        ' just for its validator (compared ignoring case) or for users with AllowEditValidateReceiving.
+        If SQL.CanUpdate(ModuleItemTypes.Receiving, ObjectTypes.Form) Then
             If obj.HasValidate Then
                 If obj.ValidateBy.ToUpper = SQL.LoginUser.UserName.ToUpper Then
                     SaveButton.Enabled = True
                 Else
-                    If SQL.HasOtherModule(36, ObjectTypes.Form) Then
+                    If SQL.HasOtherModule(OtherModuleItemTypes.AllowEditValidateReceiving, ObjectTypes.Form) Then
                         SaveButton.Enabled = True
                     Else
                         SaveButton.Enabled = False

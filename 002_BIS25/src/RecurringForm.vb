@@ -142,7 +142,7 @@ Public Class RecurringForm
     Private Sub LoadObject(ByVal obj As ZENTAVIO.Recurring)
 
         ' Privilege
-        SaveButton.Enabled = SQL.CanUpdate(43, ObjectTypes.MasterData)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Recurring, ObjectTypes.MasterData)
         NextButton.Enabled = SaveButton.Enabled
 
         If obj Is Nothing Then Return

@@ -60,7 +60,7 @@ Public Class RegionForm
         Me.Dispose()
     End Sub
     Private Sub LoadObject(obj As ZENTAVIO.Region)
-        SaveButton.Enabled = SQL.CanUpdate(58, Query.ObjectTypes.Form)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Region, Query.ObjectTypes.Form)
         NextButton.Enabled = SaveButton.Enabled
 
         If obj Is Nothing Then Exit Sub

@@ -78,7 +78,7 @@ Public Class RejectReasonForm
         ' check.
         If _state = StatusForm.Edit Then
             ''save
-            SaveButton.Enabled = SQL.CanUpdate(99, Query.ObjectTypes.Master)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.RejectReason, Query.ObjectTypes.Master)
             ''next
             NextButton.Enabled = SaveButton.Enabled
 

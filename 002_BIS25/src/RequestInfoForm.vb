@@ -91,7 +91,7 @@ Public Class RequestInfoForm
         SetFormIcon(Me)
 
         If _state = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(81, Query.ObjectTypes.Master)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.POSRequestInfo, Query.ObjectTypes.Master)
             NextButton.Enabled = SaveButton.Enabled
             RequestInfoNameMultiTypeTextBox.Text = _EditedObject.POSRequestName
         ElseIf _state = StatusForm.View Then

@@ -273,7 +273,7 @@ Partial Public Class RoleForm
         Else
             ' In Edit mode Save is enabled only when SQL.CanUpdate allows it. The form still loads
             ' and shows the role either way.
-            SaveButton.Enabled = SQL.CanUpdate(20, ObjectTypes.Form)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Roles, ObjectTypes.Form)
 
             Me.Text = "Role [Edit]"
 

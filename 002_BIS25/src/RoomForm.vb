@@ -72,7 +72,7 @@ Public Class RoomForm
     End Sub
     Public Sub LoadData()
         ' Next saves as well, so it follows the same permission as Save.
-        SaveButton.Enabled = SQL.CanUpdate(47, BISFramework.Query.ObjectTypes.Table)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.Rooms, BISFramework.Query.ObjectTypes.Table)
         NextButton.Enabled = SaveButton.Enabled
         CategoryNameMultiTypeTextBox.Text = _EditedObject.RoomName
         If Not _EditedObject.ProductNo Is Nothing Then

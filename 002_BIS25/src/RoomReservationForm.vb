@@ -35,9 +35,9 @@ Public Class RoomReservationForm
 
     Sub LoadData(ByVal Edited As RoomReservation)
 
-        ' Save is enabled only when SQL.CanUpdate(88) allows it. View mode disables it again in
+        ' Save is enabled only with the RoomReservation update right. View mode disables it again in
         ' Kitchen_Load.
-        SaveButton.Enabled = SQL.CanUpdate(88)
+        SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.RoomReservation)
         ' A reservation without a customer leaves the combo unselected.
         If (_EditedObject.CustomerNo Is Nothing) = False Then
             CustomerMemberMultiColumnComboBox.SelectedValue = _EditedObject.CustomerNo

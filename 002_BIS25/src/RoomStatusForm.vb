@@ -93,7 +93,7 @@ Public Class RoomStatusForm
         SetbuttonBackColor()
         Dim Allobj As List(Of Object)
         If _State = StatusForm.Edit Then
-            SaveButton.Enabled = SQL.CanUpdate(82, ObjectTypes.Master)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.RoomStatus, ObjectTypes.Master)
             NextButton.Enabled = SaveButton.Enabled
             DepartmentNameMultiTypeTextBox.Text = _EditedObject.RoomStatusName
             ColorLabel.BackColor = Color.FromArgb(_EditedObject.Red, _EditedObject.Green, _EditedObject.Blue)
