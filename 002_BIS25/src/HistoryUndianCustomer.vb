@@ -101,7 +101,7 @@ Public Class HistoryUndianCustomer
             End If
 
             Param = Param & " ORDER BY " & DbColumns.ExpiredDate & " ASC"
-            Dim dt As DataTable = SQL.SelectInherit(171, Param, False)
+            Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.LotteryInherit, Param, False)
 
             GridControl1.DataSource = dt
 

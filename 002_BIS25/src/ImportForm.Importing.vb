@@ -877,7 +877,7 @@ Partial Public Class ImportForm
                     Dim tblAdjustment As List(Of Adjustment) = SQL.SelectTable(Of Adjustment)(Nothing)
                     Dim tblProduct As List(Of Product) = SQL.SelectTable(Of Product)(Nothing)
                     Dim tblWarehouse As List(Of Warehouse) = SQL.SelectTable(Of Warehouse)(Nothing)
-                    Dim dtProductCombination As DataTable = SQL.SelectInherit(213, "", False)
+                    Dim dtProductCombination As DataTable = SQL.SelectInherit(EnumSelectInheritType.ProductCombinationView, "", False)
                     Try
 
                         ' Sorting by adjustment ID puts the rows of one adjustment next to each

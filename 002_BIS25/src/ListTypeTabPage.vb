@@ -200,27 +200,27 @@ Public Class ListTypeTabPage
             ' same holds for the customer type filter below.
             Where = " WHERE " & DbTable.Supplier & "." & DbColumns.SupplierTypeNo & "=" & _SupplierType.SupplierTypeNo
             Where = Where & " ORDER BY " & DbColumns.SupplierName & " ASC"
-            SupplierDataTable = SQL.SelectInherit(2, Where, False)
+            SupplierDataTable = SQL.SelectInherit(EnumSelectInheritType.SupplierInherit, Where, False)
             GridControl1.DataSource = SupplierDataTable
         End If
         ' ProspectiveCustomer and Salesman both query the same source, 187. They differ only in
         ' whether the attendance rows are filtered by prospective customer or by salesman.
         If _Types = ListType.ProspectiveCustomer Then
             Where = " WHERE " & DbTable.SalesmanAttendences & "." & DbColumns.ProspectiveCustomerNo & " = " & prospectivecustomer.ProspectiveCustomerNo
-            ProspectCusDataTable = SQL.SelectInherit(187, Where, False)
+            ProspectCusDataTable = SQL.SelectInherit(EnumSelectInheritType.SalesmanAttendanceInherit, Where, False)
             GridControl1.DataSource = ProspectCusDataTable
         End If
         If _Types = ListType.Salesman Then
             ' The salesman number is compared as a quoted string. Single quotes are doubled so a
             ' value containing one stays inside the literal.
             Where = " WHERE " & DbTable.SalesmanAttendences & "." & DbColumns.SalesmanNo & " = '" & Replace(salesman.SalesmanNo, "'", "''") & "' "
-            SalesmanDataTable = SQL.SelectInherit(187, Where, False)
+            SalesmanDataTable = SQL.SelectInherit(EnumSelectInheritType.SalesmanAttendanceInherit, Where, False)
             GridControl1.DataSource = SalesmanDataTable
         End If
         If _Types = ListType.ListTypeCustomer Then
             Where = " WHERE " & DbTable.Customer & "." & DbColumns.CustomerTypeNo & "=" & _CustomerType.CustomerTypeNo
             Where = Where & " ORDER BY " & DbColumns.CustomerName & " ASC"
-            CustomerDataTable = SQL.SelectInherit(1, Where, False)
+            CustomerDataTable = SQL.SelectInherit(EnumSelectInheritType.CustomerInherit, Where, False)
             GridControl1.DataSource = CustomerDataTable
         End If
         If _Types = ListType.Category Then
@@ -237,7 +237,7 @@ Public Class ListTypeTabPage
                 End If
                 Exit Sub
             End If
-            Dim cdt As DataTable = SQL.SelectInherit(181, WhereCategory, False)
+            Dim cdt As DataTable = SQL.SelectInherit(EnumSelectInheritType.CategoryView, WhereCategory, False)
             If catObj.TotalChild > 0 Then
                 ' Only reached when the category has children. This widens the match to every
                 ' category whose node text starts with this category's node, so the category and
@@ -245,7 +245,7 @@ Public Class ListTypeTabPage
                 ' also matches "/1/3/2/". Single quotes in the node text are doubled so it stays
                 ' inside the string literal.
                 WhereCategory = " where " & DbTable.Category & "." & DbColumns.Node & ".ToString() like '" & Replace(cdt.Rows(0).Item(DbColumns.Node).ToString, "'", "''") & "%' "
-                cdt = SQL.SelectInherit(181, WhereCategory, False)
+                cdt = SQL.SelectInherit(EnumSelectInheritType.CategoryView, WhereCategory, False)
             End If
             Dim categoryNoInQuery As String = ""
             Dim listcategoryNo = From ccc In cdt
@@ -286,18 +286,18 @@ Public Class ListTypeTabPage
             GridControl1.DataSource = SQL.SelectDOHistory(_DO)
         End If
         If _Types = ListType.SupplierPaymentHistory Then
-            GridControl1.DataSource = SQL.SelectInherit(43, " WHERE " & DbTable.Purchase & "." & DbColumns.PurchaseNo & "='" & Replace(_Purchase.PurchaseNo, "'", "''") & "'", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SupplierPaymentDetailInehrit, " WHERE " & DbTable.Purchase & "." & DbColumns.PurchaseNo & "='" & Replace(_Purchase.PurchaseNo, "'", "''") & "'", False)
         End If
         If _Types = ListType.CustomerPaymentHistory Then
-            GridControl1.DataSource = SQL.SelectInherit(44, " WHERE " & DbTable.Sales & "." & DbColumns.SalesNo & "='" & Replace(_Sales.SalesNo, "'", "''") & "'", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.CustomerPaymentDetailInehrit, " WHERE " & DbTable.Sales & "." & DbColumns.SalesNo & "='" & Replace(_Sales.SalesNo, "'", "''") & "'", False)
         End If
         ' Return history reuses the Purchase and Sales properties that payment history uses. Here
         ' it filters on the return detail tables instead of the invoice tables.
         If _Types = ListType.PurchaseReturnHistory Then
-            GridControl1.DataSource = SQL.SelectInherit(48, " WHERE " & DbTable.PurchaseReturnDetail & "." & DbColumns.PurchaseNo & "='" & Replace(_Purchase.PurchaseNo, "'", "''") & "'", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.PurchaseReturnDetailInherit, " WHERE " & DbTable.PurchaseReturnDetail & "." & DbColumns.PurchaseNo & "='" & Replace(_Purchase.PurchaseNo, "'", "''") & "'", False)
         End If
         If _Types = ListType.SalesReturnHistory Then
-            GridControl1.DataSource = SQL.SelectInherit(46, " WHERE " & DbTable.SalesReturnDetail & "." & DbColumns.SalesNo & "='" & Replace(_Sales.SalesNo, "'", "''") & "'", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.SalesReturnDetailInherit, " WHERE " & DbTable.SalesReturnDetail & "." & DbColumns.SalesNo & "='" & Replace(_Sales.SalesNo, "'", "''") & "'", False)
         End If
 
         ' Rebinding drops the view's filter state, so the current quick-filter text is reapplied

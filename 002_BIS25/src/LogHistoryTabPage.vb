@@ -89,7 +89,7 @@ Public Class LogHistoryTabPage
                 Where = Where & " AND CAST(" & DbColumns.LogTime & " AS DATE) >='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' AND CAST(" & DbColumns.LogTime & " AS DATE) <='" & ToDateTimePicker.Value.ToString("yyyy-MM-dd") & "'"
             End If
 
-            DataTable = SQL.SelectInherit(141, Where, False)
+            DataTable = SQL.SelectInherit(EnumSelectInheritType.UserLogView, Where, False)
 
             ' The table is bound first and then refreshed, so the view shows the new rows. This
             ' applies even when the new table is the same object as before.

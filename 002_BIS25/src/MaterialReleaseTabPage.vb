@@ -43,7 +43,7 @@ Public Class MaterialReleaseTabPage
         ' The ORDER BY is appended even when the date filter is off, so the string passed on is
         ' never empty. With no filter it is only the ordering clause.
         where = where & " ORDER BY " & DbColumns.ReleaseDate & " desc"
-        GridControl1.DataSource = SQL.SelectInherit(117, where, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.MaterialReleaseView, where, False)
         ' The search text is reapplied to the new data source, and this also refreshes the count.
         QuickFilter()
         If Not Me.IsInitializing Then SetStatusReady()

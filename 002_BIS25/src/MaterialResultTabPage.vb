@@ -49,7 +49,7 @@ Public Class MaterialResultTabPage
 
         ' QuickFilter runs after every reload so the search text is reapplied to the new rows and
         ' the count is refreshed.
-        GridControl1.DataSource = SQL.SelectInherit(121, whereclause, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.MaterialResultView, whereclause, False)
         QuickFilter()
 
         If Me.IsInitializing = False Then

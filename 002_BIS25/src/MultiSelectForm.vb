@@ -133,7 +133,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(15, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseOrderInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.PI Then
             Dim Where As String = " WHERE " & DbTable.Purchase & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "'"
@@ -143,7 +143,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(7, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.PurchaseInReceiving Then
             ' Unlike the Purchase branch, this one also requires IsUpdateQtyReceived=0 and never
@@ -154,7 +154,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(7, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.PurchaseInReceiving2 Then
             ' There is no supplier condition here, so rows from every supplier are listed and only
@@ -165,7 +165,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(7, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SO Then
             ' Only SOs in the Approved or PartialReceived status are offered.
@@ -177,7 +177,7 @@ Public Class MultiSelectForm
                 Where += " AND " & SQL.CustomerTypeIn
             End If
 
-            Dim ds As DataTable = SQL.SelectInherit(19, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesOrderInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.ReceivedItems Then
             Dim Where As String = " WHERE " & DbTable.ReceivedItem & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "' AND " & DbColumns.IsClosed & "=0"
@@ -188,7 +188,7 @@ Public Class MultiSelectForm
             End If
 
             If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateRI, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            Dim ds As DataTable = SQL.SelectInherit(16, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.ReceivedItemInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SI Then
             Dim Where As String = " WHERE " & DbTable.Sales & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "'"
@@ -198,7 +198,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(8, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SalesInShipping Then
             ' This is the shipping counterpart of PurchaseInReceiving: not fully shipped,
@@ -209,7 +209,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(8, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SalesInShipping2 Then
             ' There is no customer condition, so only the role filter limits which customers
@@ -220,7 +220,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(8, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.DeliveryOrder Then
             Dim Where As String = " WHERE " & DbTable.DeliveryOrder & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "' AND " & DbColumns.IsClosed & "=0"
@@ -230,7 +230,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(20, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.DeliveryOrderInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.PurchaseDP Then
             ' A down payment is listed only while some amount is left (DPLeft>0) and its cheque is
@@ -241,7 +241,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(17, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SupplierDownPaymentInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SalesDP Then
             Dim Where As String = " WHERE " & DbTable.CustomerDownPayment & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "' AND " & DbColumns.DPLeft & ">0 AND " & DbColumns.IsChequeVoid & "=0"
@@ -250,7 +250,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(18, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.CustomerDownPaymentInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.PQ Then
             ' Requisitions are not tied to WhereNo or to the role's supplier filter; only status
@@ -258,7 +258,7 @@ Public Class MultiSelectForm
             Dim Where As String = " WHERE " & DbColumns.RequisitionStatusNo & " IN (" & RequisitionStatus.Approved & "," & RequisitionStatus.POCreated & ")"
             If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidatePQ, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
 
-            Dim ds As DataTable = SQL.SelectInherit(151, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseRequisitionView, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SQ Then
             Dim Where As String = " WHERE " & DbTable.SalesQuotation & "." & DbColumns.QuoteStatusNo & " IN(" & SalesQuotationstatus.Approved & "," & SalesQuotationstatus.SOCreated & ") AND " & DbTable.SalesQuotation & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "'"
@@ -269,12 +269,12 @@ Public Class MultiSelectForm
                 Where += " AND " & SQL.CustomerTypeIn
             End If
             If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateSQ, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            Dim ds As DataTable = SQL.SelectInherit(32, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesQuotationInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.TrfOut Then
             ' Transfers ignore WhereNo and every role filter; only closed ones are excluded.
             Dim Where As String = " WHERE " & DbTable.ItemTransferOut & "." & DbColumns.IsClosed & "=0"
-            Dim ds As DataTable = SQL.SelectInherit(35, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.ItemTransferOutInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.Sales Then
             ' The Sales branch excludes fully shipped rows but, unlike SalesInShipping, does not
@@ -286,7 +286,7 @@ Public Class MultiSelectForm
                 Where += " AND " & SQL.CustomerTypeIn
             End If
             If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateSales, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            Dim ds As DataTable = SQL.SelectInherit(8, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.Purchase Then
             Dim Where As String = " WHERE " & DbTable.Purchase & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "' AND " & DbColumns.IsFullReceived & "=0"
@@ -297,17 +297,17 @@ Public Class MultiSelectForm
                 Where += " AND " & SQL.SupplierTypeIn
             End If
             If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidatePurchase, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            Dim ds As DataTable = SQL.SelectInherit(7, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.WorkOrderMaterial Then
             ' Here WhereNo is matched against the work order number, and rows whose work order
             ' detail is closed are dropped.
             Dim Where As String = " WHERE " & DbTable.WorkOrderDetail & "." & DbColumns.IsClosed & "=0 AND " & DbTable.WorkOrderMaterial & "." & DbColumns.WorkOrderNo & "='" & safeWhereNo & "'"
-            Dim ds As DataTable = SQL.SelectInherit(115, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.WorkOrderMaterialView, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.WorkOrderDetail Then
             Dim Where As String = " WHERE " & DbTable.WorkOrderDetail & "." & DbColumns.IsClosed & "=0 AND " & DbTable.WorkOrderDetail & "." & DbColumns.WorkOrderNo & "='" & safeWhereNo & "'"
-            Dim ds As DataTable = SQL.SelectInherit(118, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.WorkOrderDetailView, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SONoIndent Then
             ' This branch is like SO but without the customer condition, so every approved or
@@ -320,7 +320,7 @@ Public Class MultiSelectForm
                 Where += " AND " & SQL.CustomerTypeIn
             End If
 
-            Dim ds As DataTable = SQL.SelectInherit(19, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesOrderInherit, Where, False)
             GridControl1.DataSource = ds
         End If
 

@@ -159,7 +159,7 @@ Public Class MyDataTabPage
         ' Unread first (IsRead ascending), then priority, newest date, then ticket number.
         Dim QueryFilter As String = " where " + DbTable.Ticket + "." + DbColumns.TicketNo + " IN ('" + strTicketNo + "') ORDER BY " + DbColumns.Isread + "," + DbColumns.PriorityNo + "," + DbColumns.TicketDate + " DESC," + DbTable.Ticket + "." + DbColumns.TicketNo
 
-        Dim dt As DataTable = SQL.SelectInherit(180, QueryFilter, False)
+        Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.TicketInherit, QueryFilter, False)
 
         ' Rows with IsProcess above zero and status 1, 2 or 4 are relabelled as on process in this
         ' in-memory table only; nothing here writes the change back. This must run before the

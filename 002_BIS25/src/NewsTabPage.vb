@@ -22,7 +22,7 @@ Public Class NewsTabPage : Implements TabPageInterface
             End If
             ' Each refresh replaces the whole data source, so any local filter has to be applied
             ' again afterwards.
-            GridControl1.DataSource = SQL.SelectInherit(260, "", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.News, "", False)
             QuickFilter()
             If Not IsInitializing Then
                 SetStatusReady()

@@ -118,7 +118,7 @@ Partial Public Class POSSalesForm
         Dim allSerial As List(Of ProductSerialNumberInherit) = allObjectItems.OfType(Of ProductSerialNumberInherit).ToList
         ' These rows are used only for products of control type 6. They are matched to detail
         ' lines by SalesDetailNo.
-        Dim allSerialQty As DataTable = SQL.SelectInherit(235, " WHERE " & DbTable.POSCombinations & "." & DbColumns.SalesNo & "='" & CStr(obj.SalesNo) & "'", False)
+        Dim allSerialQty As DataTable = SQL.SelectInherit(EnumSelectInheritType.POSCombinationView, " WHERE " & DbTable.POSCombinations & "." & DbColumns.SalesNo & "='" & CStr(obj.SalesNo) & "'", False)
         Dim allUnit As List(Of ProductUnit) = allObjectItems.OfType(Of ProductUnit)().ToList
         Dim allProduct As List(Of Product) = allObjectItems.OfType(Of Product)().ToList
 

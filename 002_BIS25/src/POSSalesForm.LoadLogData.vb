@@ -149,7 +149,7 @@ Partial Public Class POSSalesForm
                     ' give "4,7,9". This block runs only when there is at least one combination,
                     ' so the list is never empty.
                     CombinationNo = String.Join(",", arrCombinationNo.ToArray)
-                    Dim dtmaster = SQL.SelectInherit(213, " Where " & DbColumns.CombinationNo & " IN (" & CombinationNo & ")", False)
+                    Dim dtmaster = SQL.SelectInherit(EnumSelectInheritType.ProductCombinationView, " Where " & DbColumns.CombinationNo & " IN (" & CombinationNo & ")", False)
                     For Each ds In AllCombination
                         Dim dr = DataCombination.NewRow
                         dr(DbColumns.SalesDetailNo) = ds.SalesDetailNo

@@ -14,7 +14,7 @@ Public Class PrizeTabPage
             If Not IsInitializing Then SetStatusLoading()
             ' Assigning DataSource replaces the whole list, so QuickFilter runs next to reapply
             ' the current search text to the new rows.
-            GridControl1.DataSource = SQL.SelectInherit(175, "", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.PrizeInherit, "", False)
             QuickFilter()
             If Not IsInitializing Then SetStatusReady()
         End If

@@ -97,7 +97,7 @@ Public Class ProductPurchaseHistoryTabPage
                 ' Newest purchases come first.
                 stb = stb & " ORDER BY " & DbColumns.PurchaseDate & " DESC"
 
-                Dim dt As DataTable = SQL.SelectInherit(39, stb, False)
+                Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseDetailInherit, stb, False)
                 GridControl1.DataSource = dt
             ElseIf _Type = BrowseTypes.UserLog Then
                 If Not _IsAll Then
@@ -115,7 +115,7 @@ Public Class ProductPurchaseHistoryTabPage
                         stdtl &= " AND CAST(" & DbColumns.LogTime & " AS DATE) >='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' AND CAST(" & DbColumns.LogTime & " AS DATE) <='" & ToDateTimePicker.Value.ToString("yyyy-MM-dd") & "'"
                     End If
 
-                    Dim dt As DataTable = SQL.SelectInherit(141, stdtl, False)
+                    Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.UserLogView, stdtl, False)
                     GridControl1.DataSource = dt
                 Else
                     ' IsAll lists every user's log. Nothing precedes the date clause, so it must
@@ -127,7 +127,7 @@ Public Class ProductPurchaseHistoryTabPage
                         stdtl &= " Where CAST(" & DbColumns.LogTime & " AS DATE) >='" & FromDateTimePicker.Value.ToString("yyyy-MM-dd") & "' AND CAST(" & DbColumns.LogTime & " AS DATE) <='" & ToDateTimePicker.Value.ToString("yyyy-MM-dd") & "'"
                     End If
 
-                    Dim dt As DataTable = SQL.SelectInherit(141, stdtl, False)
+                    Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.UserLogView, stdtl, False)
                     GridControl1.DataSource = dt
                 End If
             End If

@@ -111,7 +111,7 @@ Public Class ProductSerialNumberTabPage
             If Not IsInitializing Then GlobalModule.SetStatusLoading()
             ' The data source is replaced as a whole. QuickFilter runs right after so the current
             ' search text still applies to the new rows.
-            Me.GridControl1.DataSource = GlobalModule.SQL.SelectInherit(24, "", False)
+            Me.GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.ProductSerialNumberInherit, "", False)
             QuickFilter()
             If Not IsInitializing Then GlobalModule.SetStatusReady()
         End If

@@ -28,7 +28,7 @@ Public Class ProspectiveCustomerTabPage
                     filter &= " Where " & DbTable.ProspectiveCustomer & "." & DbColumns.SalesmanNo & "='" & SQL.LoginUser.UserRefNo.Replace("'", "''") & "'"
                 End If
             End If
-            GridControl1.DataSource = SQL.SelectInherit(186, filter, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ProspectiveCustomerInherit, filter, False)
 
             ' Reapplies the current search text to the new rows and updates the count.
             QuickFilter()

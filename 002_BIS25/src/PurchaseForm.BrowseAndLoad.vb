@@ -33,7 +33,7 @@ Partial Public Class PurchaseForm
 
                 ' Apostrophes in the order number are doubled, so the number stays a literal
                 ' inside the quoted WHERE text.
-                Dim dtpo = SQL.SelectInherit(215, " WHERE " & DbTable.PurchaseOrderDetailCombination & "." & DbColumns.PurchaseOrderNo & "='" & PONo.Replace("'", "''") & "'", False)
+                Dim dtpo = SQL.SelectInherit(EnumSelectInheritType.PurchaseOrderDetailCombinationView, " WHERE " & DbTable.PurchaseOrderDetailCombination & "." & DbColumns.PurchaseOrderNo & "='" & PONo.Replace("'", "''") & "'", False)
                 Dim lPurchaseOrderSN = (From c In l.OfType(Of ProductSerialNumberInherit)() Select c).ToList
 
                 Dim lp = (From c In l.OfType(Of Product)() Select c).ToList
@@ -118,7 +118,7 @@ Partial Public Class PurchaseForm
                 ' returned.
                 lrid = (From c In lrid Where c.TotalQty - c.QtyInvoice - c.QtyReturn > 0 Select c).ToList()
 
-                Dim dtrow = SQL.SelectInherit(216, " WHERE " & DbTable.ReceivedItemDetailCombination & "." & DbColumns.ReceiptNo & "='" & RINo.Replace("'", "''") & "'", False)
+                Dim dtrow = SQL.SelectInherit(EnumSelectInheritType.ReceivedItemDetailCombinationView, " WHERE " & DbTable.ReceivedItemDetailCombination & "." & DbColumns.ReceiptNo & "='" & RINo.Replace("'", "''") & "'", False)
                 Dim lDetaiP = (From c In l.OfType(Of PurchaseSN)() Select c).ToList()
                 Dim lPurchaseSN = (From c In l.OfType(Of ProductSerialNumberInherit)() Select c).ToList()
                 ' Serials are narrowed to this receipt before being matched per detail line below.

@@ -30,7 +30,7 @@ Public Class PurchaseOrderTabPage : Implements TabPageInterface
         ' ORDER BY must stay the last part of the string, after any where clause built above, so
         ' that PutAndOrWhere never appends a condition after it. Newest orders come first.
         Filter = Filter & " ORDER BY " & DbColumns.OrderDate & " desc"
-        GridControl1.DataSource = GlobalModule.SQL.SelectInherit(15, Filter, False)
+        GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.PurchaseOrderInherit, Filter, False)
 
         ' The search text is applied again to the new data, and SetInfo updates the count.
         QuickFilter()

@@ -37,7 +37,7 @@ Public Class PurchaseRequisitionTabPage
             ' The sort is appended after the optional date condition, so it is present whether or
             ' not the range is applied. Newest requisitions come first.
             q &= " ORDER BY " & DbColumns.RequisitionDate & " desc"
-            GridControl1.DataSource = SQL.SelectInherit(151, q, False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.PurchaseRequisitionView, q, False)
             ' A new data source drops the view's filtered rows, so the current search text is
             ' applied again to keep the grid matching the search box.
             QuickFilter()

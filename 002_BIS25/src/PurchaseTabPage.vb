@@ -71,7 +71,7 @@ Public Class PurchaseTabPage
         ' is in place.
         Criteria &= " ORDER BY " & Dbcolumns.PurchaseDate & " desc"
 
-        GridControl1.DataSource = SQL.SelectInherit(7, Criteria, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, Criteria, False)
 
         ' The search text is applied again to the newly loaded data, and this also updates the row
         ' count in the status bar.

@@ -31,7 +31,7 @@ Public Class ReceivedItemTabPage : Implements TabPageInterface
             ' ORDER BY has to be the last clause, so any later condition must be added before this
             ' line. Newest receipts come first.
             Criteria = Criteria & " ORDER BY " & DbColumns.ReceivedDate & " desc"
-            GridControl1.DataSource = GlobalModule.SQL.SelectInherit(16, Criteria, False)
+            GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.ReceivedItemInherit, Criteria, False)
             ' The new data source arrives unfiltered, so the search text is applied again and the
             ' count in the status bar is updated.
             QuickFilter()

@@ -218,7 +218,7 @@ Public Class ReceivingForm2
         VDataGridView1.Rows.Clear()
         Dim alldetail As List(Of ZENTAVIO.ReceivingDetails2) = allobj.OfType(Of ZENTAVIO.ReceivingDetails2).ToList
         ' The combination rows of the whole receiving are read once and split per detail at 870.
-        Dim fulltable As DataTable = SQL.SelectInherit(219, " WHERE " & ZENTAVIO.AlriVio.DbTable.ReceivingDetailCombination & "." & ZENTAVIO.AlriVio.DbColumns.ReceivingNo & "='" & Replace(obj.ReceivingNo, "'", "''") & "'", False)
+        Dim fulltable As DataTable = SQL.SelectInherit(EnumSelectInheritType.ReceivingDetailCombinationView, " WHERE " & ZENTAVIO.AlriVio.DbTable.ReceivingDetailCombination & "." & ZENTAVIO.AlriVio.DbColumns.ReceivingNo & "='" & Replace(obj.ReceivingNo, "'", "''") & "'", False)
         Dim allserialnumber As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = allobj.OfType(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit).ToList
         Dim allproduct As List(Of ZENTAVIO.Product) = allobj.OfType(Of ZENTAVIO.Product).ToList
         Dim allproductunit As List(Of ZENTAVIO.ProductUnit) = allobj.OfType(Of ZENTAVIO.ProductUnit).ToList
@@ -235,7 +235,7 @@ Public Class ReceivingForm2
             UpdateRow(rowIdx, rowproduct, allproduct, allproductdetail, allproductunit)
             myRow.Cells(UnitColumn.Index).Value = detail.UnitName.Trim
             myRow.Cells(SalesNoColumn.Index).Value = detail.PurchaseNo
-            Dim allpurchase As DataTable = SQL.SelectInherit(7, " WHERE " & ZENTAVIO.AlriVio.DbColumns.PurchaseNo & " = '" & Replace(detail.PurchaseNo, "'", "''") & "'", False)
+            Dim allpurchase As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, " WHERE " & ZENTAVIO.AlriVio.DbColumns.PurchaseNo & " = '" & Replace(detail.PurchaseNo, "'", "''") & "'", False)
             If allpurchase IsNot Nothing AndAlso allpurchase.Rows.Count > 0 Then
                 myRow.Cells(PurchaseIDColumn.Index).Value = allpurchase.Rows(0)(ZENTAVIO.AlriVio.DbColumns.PurchaseID)
                 myRow.Cells(SupplierNoColumn.Index).Value = allpurchase.Rows(0)(ZENTAVIO.AlriVio.DbColumns.SupplierNo)
@@ -302,7 +302,7 @@ Public Class ReceivingForm2
                 ' Combination numbers are numeric and joined without quotes, for example "5,9"
                 ' gives IN (5,9).
                 allcombinationid = String.Join(",", allcombinationq.ToArray)
-                Dim tblcombination As DataTable = SQL.SelectInherit(213, " Where " & DbColumns.CombinationNo & " IN (" & allcombinationid & ")", False)
+                Dim tblcombination As DataTable = SQL.SelectInherit(EnumSelectInheritType.ProductCombinationView, " Where " & DbColumns.CombinationNo & " IN (" & allcombinationid & ")", False)
                 For Each row As ZENTAVIO.ReceivingDetailCombination In allcombination
                     Dim combinationdr As DataRow = fulltable.NewRow
                     combinationdr(DbColumns.ReceivingDetailNo) = row.ReceivingDetailNo
@@ -358,7 +358,7 @@ Public Class ReceivingForm2
                 UpdateRow(rowIdx, rowproduct, allproductobj, alldetailobj, allproductunitobj)
                 myRow.Cells(UnitColumn.Index).Value = detail.UnitName.Trim
                 myRow.Cells(SalesNoColumn.Index).Value = detail.PurchaseNo
-                Dim allpurchase As DataTable = SQL.SelectInherit(7, " WHERE " & ZENTAVIO.AlriVio.DbColumns.PurchaseNo & " = '" & Replace(detail.PurchaseNo, "'", "''") & "'", False)
+                Dim allpurchase As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, " WHERE " & ZENTAVIO.AlriVio.DbColumns.PurchaseNo & " = '" & Replace(detail.PurchaseNo, "'", "''") & "'", False)
                 If allpurchase IsNot Nothing AndAlso allpurchase.Rows.Count > 0 Then
                     myRow.Cells(PurchaseIDColumn.Index).Value = allpurchase.Rows(0)(ZENTAVIO.AlriVio.DbColumns.PurchaseID)
                     myRow.Cells(SupplierNoColumn.Index).Value = allpurchase.Rows(0)(ZENTAVIO.AlriVio.DbColumns.SupplierNo)
@@ -953,7 +953,7 @@ Public Class ReceivingForm2
                 Dim allserialnumber As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = allobj.OfType(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit).ToList
                 ' Combination rows for the whole purchase are read once and split per purchase
                 ' detail at 1503.
-                Dim fulltable As DataTable = SQL.SelectInherit(217, " WHERE " & ZENTAVIO.AlriVio.DbTable.PurchaseDetailCombination & "." & ZENTAVIO.AlriVio.DbColumns.PurchaseNo & " = '" & Replace(sales, "'", "''") & "'", False)
+                Dim fulltable As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseDetailCombinationView, " WHERE " & ZENTAVIO.AlriVio.DbTable.PurchaseDetailCombination & "." & ZENTAVIO.AlriVio.DbColumns.PurchaseNo & " = '" & Replace(sales, "'", "''") & "'", False)
                 Dim allproduct As List(Of ZENTAVIO.Product) = allobj.OfType(Of ZENTAVIO.Product).ToList
                 Dim alldetailproduct As List(Of ZENTAVIO.ProductDetail) = allobj.OfType(Of ZENTAVIO.ProductDetail).ToList
                 Dim allproductunit As List(Of ZENTAVIO.ProductUnit) = allobj.OfType(Of ZENTAVIO.ProductUnit).ToList

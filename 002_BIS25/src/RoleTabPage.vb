@@ -32,7 +32,7 @@ Public Class RoleTabPage : Implements TabPageInterface
             If GlobalModule.SQL.FilterAllowedRoleIN IsNot Nothing AndAlso GlobalModule.SQL.FilterAllowedRoleIN.Trim <> "" Then
                 filter = " Where " & GlobalModule.SQL.FilterAllowedRoleIN
             End If
-            GridControl1.DataSource = GlobalModule.SQL.SelectInherit(239, filter, False)
+            GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.RoleView, filter, False)
             ' The search text is applied again because replacing the data source drops the
             ' filtered view.
             QuickFilter()

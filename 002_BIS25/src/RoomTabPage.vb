@@ -33,7 +33,7 @@ Public Class RoomTabPage
             End If
             ' This replaces the whole data source, so the search text has to be reapplied
             ' afterwards.
-            GridControl1.DataSource = SQL.SelectInherit(166, "", False)
+            GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.RoomInherit, "", False)
             QuickFilter()
             If IsInitializing = False Then
                 SetStatusReady()
