@@ -150,14 +150,14 @@ Partial Public Class RoleForm
 
         ' Role settings are looked up by number. 1 is the over-plafon type, stored 1-based, so a
         ' saved "2" selects combo index 1. With no saved row, the first entry is selected.
-        Dim setting = GlobalModule.SQL.GetRoleOtherSettingValue(1, _EditedObject.RoleNo)
+        Dim setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.OverPlafonTypeNo, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             OverPlafonTypeMultiColumnComboBox.SelectedIndex = CInt(setting.SettingValue) - 1
         Else
             OverPlafonTypeMultiColumnComboBox.SelectedIndex = 0
         End If
 
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(2, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.MaxPlafonAuthentication, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             ' Setting 2 is the maximal authorisation plafon. When it is missing, the box is left
             ' empty rather than set to "0" as the authority limits below are.
@@ -168,7 +168,7 @@ Partial Public Class RoleForm
 
         ' Settings 3 to 9 hold approval limits, with SettingValue as the minimum and SettingValue2
         ' as the maximum. A missing row shows both as "0". A missing maximum alone also shows "0".
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(3, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthorityPO, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             ' CDec throws if a stored value is not numeric. That stops the rest of this method, so
             ' later limits and the allowed-role grid stay unloaded.
@@ -183,7 +183,7 @@ Partial Public Class RoleForm
             AuthorityPOMaxMultiTypeTextBox.Text = "0"
         End If
 
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(4, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthorityPurchase, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             AuthorityPurchaseMinMultiTypeTextBox.Text = CDec(setting.SettingValue).ToString(GlobalModule.DecimalFormat)
             If setting.SettingValue2 IsNot Nothing Then
@@ -196,7 +196,7 @@ Partial Public Class RoleForm
             AuthorityPurchaseMaxMultiTypeTextBox.Text = "0"
         End If
 
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(5, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthorityPurchaseReturn, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             AuthorityPurchaseReturnMinMultiTypeTextBox.Text = CDec(setting.SettingValue).ToString(GlobalModule.DecimalFormat)
             If setting.SettingValue2 IsNot Nothing Then
@@ -211,7 +211,7 @@ Partial Public Class RoleForm
 
         ' The sales keys do not run in screen order: 8 is sales, 7 sales order, 6 sales quotation
         ' and 9 sales return. Match each block by its number, not by its position.
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(8, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthoritySales, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             AuthoritySalesMinMultiTypeTextBox.Text = CDec(setting.SettingValue).ToString(GlobalModule.DecimalFormat)
             If setting.SettingValue2 IsNot Nothing Then
@@ -224,7 +224,7 @@ Partial Public Class RoleForm
             AuthoritySalesMaxMultiTypeTextBox.Text = "0"
         End If
 
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(7, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthoritySalesOrder, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             AuthoritySalesOrderMinMultiTypeTextBox.Text = CDec(setting.SettingValue).ToString(GlobalModule.DecimalFormat)
             If setting.SettingValue2 IsNot Nothing Then
@@ -237,7 +237,7 @@ Partial Public Class RoleForm
             AuthoritySalesOrderMaxMultiTypeTextBox.Text = "0"
         End If
 
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(6, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthoritySalesQuotation, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             AuthoritySalesQuotationMinMultiTypeTextBox.Text = CDec(setting.SettingValue).ToString(GlobalModule.DecimalFormat)
             If setting.SettingValue2 IsNot Nothing Then
@@ -250,7 +250,7 @@ Partial Public Class RoleForm
             AuthoritySalesQuotationMaxMultiTypeTextBox.Text = "0"
         End If
 
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(9, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthoritySalesReturn, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             AuthoritySalesReturnMinMultiTypeTextBox.Text = CDec(setting.SettingValue).ToString(GlobalModule.DecimalFormat)
             If setting.SettingValue2 IsNot Nothing Then

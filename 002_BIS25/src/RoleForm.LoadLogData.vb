@@ -158,7 +158,7 @@ Partial Public Class RoleForm
             ' Role other-settings are read by number, separately from the snapshot. Setting 1 is
             ' the over-limit type, setting 2 is the maximum limit authorisation, and settings 3 to
             ' 9 are min/max approval pairs.
-            Dim ObjHisRoleOtherSetting1 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(1, ObjHisRole.RoleNo)
+            Dim ObjHisRoleOtherSetting1 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.OverPlafonTypeNo, ObjHisRole.RoleNo)
             If Not ObjHisRoleOtherSetting1 Is Nothing Then
                 ' The stored value counts from 1 but SelectedIndex counts from 0. For example, a
                 ' stored "1" selects the first item and "3" selects the third. A missing setting
@@ -167,7 +167,7 @@ Partial Public Class RoleForm
             Else
                 OverPlafonTypeMultiColumnComboBox.SelectedIndex = 0
             End If
-            Dim ObjHisRoleOtherSetting2 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(2, ObjHisRole.RoleNo)
+            Dim ObjHisRoleOtherSetting2 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.MaxPlafonAuthentication, ObjHisRole.RoleNo)
             If Not ObjHisRoleOtherSetting2 Is Nothing Then
                 ' CDec throws if the stored value is not numeric. A missing setting leaves the box
                 ' empty instead of "0".
@@ -177,7 +177,7 @@ Partial Public Class RoleForm
             End If
             ' For settings 3 to 9, SettingValue holds the minimum and SettingValue2 holds the
             ' maximum. A missing maximum shows "0", and a missing setting shows "0" in both boxes.
-            Dim ObjHisRoleOtherSetting3 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(3, ObjHisRole.RoleNo)
+            Dim ObjHisRoleOtherSetting3 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthorityPO, ObjHisRole.RoleNo)
             If Not ObjHisRoleOtherSetting3 Is Nothing Then
                 AuthorityPOMinMultiTypeTextBox.Text = CDec(ObjHisRoleOtherSetting3.SettingValue).ToString(DecimalFormat)
                 If Not ObjHisRoleOtherSetting3.SettingValue2 Is Nothing Then
@@ -189,7 +189,7 @@ Partial Public Class RoleForm
                 AuthorityPOMinMultiTypeTextBox.Text = "0"
                 AuthorityPOMaxMultiTypeTextBox.Text = "0"
             End If
-            Dim ObjHisRoleOtherSetting4 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(4, ObjHisRole.RoleNo)
+            Dim ObjHisRoleOtherSetting4 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthorityPurchase, ObjHisRole.RoleNo)
             If Not ObjHisRoleOtherSetting4 Is Nothing Then
                 AuthorityPurchaseMinMultiTypeTextBox.Text = CDec(ObjHisRoleOtherSetting4.SettingValue).ToString(DecimalFormat)
                 If Not ObjHisRoleOtherSetting4.SettingValue2 Is Nothing Then
@@ -201,7 +201,7 @@ Partial Public Class RoleForm
                 AuthorityPurchaseMinMultiTypeTextBox.Text = "0"
                 AuthorityPurchaseMaxMultiTypeTextBox.Text = "0"
             End If
-            Dim ObjHisRoleOtherSetting5 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(5, ObjHisRole.RoleNo)
+            Dim ObjHisRoleOtherSetting5 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthorityPurchaseReturn, ObjHisRole.RoleNo)
             If Not ObjHisRoleOtherSetting5 Is Nothing Then
                 AuthorityPurchaseReturnMinMultiTypeTextBox.Text = CDec(ObjHisRoleOtherSetting5.SettingValue).ToString(DecimalFormat)
                 If Not ObjHisRoleOtherSetting5.SettingValue2 Is Nothing Then
@@ -216,7 +216,7 @@ Partial Public Class RoleForm
             ' These are read in the order 8, 7, 6. Each reads its own setting and fills its own
             ' boxes, so the order does not change the result. The mapping is: 8 is sales, 7 is
             ' sales order, 6 is sales quotation.
-            Dim ObjHisRoleOtherSetting8 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(8, ObjHisRole.RoleNo)
+            Dim ObjHisRoleOtherSetting8 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthoritySales, ObjHisRole.RoleNo)
             If Not ObjHisRoleOtherSetting8 Is Nothing Then
                 AuthoritySalesMinMultiTypeTextBox.Text = CDec(ObjHisRoleOtherSetting8.SettingValue).ToString(DecimalFormat)
                 If Not ObjHisRoleOtherSetting8.SettingValue2 Is Nothing Then
@@ -228,7 +228,7 @@ Partial Public Class RoleForm
                 AuthoritySalesMinMultiTypeTextBox.Text = "0"
                 AuthoritySalesMaxMultiTypeTextBox.Text = "0"
             End If
-            Dim ObjHisRoleOtherSetting7 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(7, ObjHisRole.RoleNo)
+            Dim ObjHisRoleOtherSetting7 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthoritySalesOrder, ObjHisRole.RoleNo)
             If Not ObjHisRoleOtherSetting7 Is Nothing Then
                 AuthoritySalesOrderMinMultiTypeTextBox.Text = CDec(ObjHisRoleOtherSetting7.SettingValue).ToString(DecimalFormat)
                 If Not ObjHisRoleOtherSetting7.SettingValue2 Is Nothing Then
@@ -240,7 +240,7 @@ Partial Public Class RoleForm
                 AuthoritySalesOrderMinMultiTypeTextBox.Text = "0"
                 AuthoritySalesOrderMaxMultiTypeTextBox.Text = "0"
             End If
-            Dim ObjHisRoleOtherSetting6 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(6, ObjHisRole.RoleNo)
+            Dim ObjHisRoleOtherSetting6 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthoritySalesQuotation, ObjHisRole.RoleNo)
             If Not ObjHisRoleOtherSetting6 Is Nothing Then
                 AuthoritySalesQuotationMinMultiTypeTextBox.Text = CDec(ObjHisRoleOtherSetting6.SettingValue).ToString(DecimalFormat)
                 If Not ObjHisRoleOtherSetting6.SettingValue2 Is Nothing Then
@@ -252,7 +252,7 @@ Partial Public Class RoleForm
                 AuthoritySalesQuotationMinMultiTypeTextBox.Text = "0"
                 AuthoritySalesQuotationMaxMultiTypeTextBox.Text = "0"
             End If
-            Dim ObjHisRoleOtherSetting9 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(9, ObjHisRole.RoleNo)
+            Dim ObjHisRoleOtherSetting9 As RoleOtherSetting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthoritySalesReturn, ObjHisRole.RoleNo)
             If Not ObjHisRoleOtherSetting9 Is Nothing Then
                 AuthoritySalesReturnMinMultiTypeTextBox.Text = CDec(ObjHisRoleOtherSetting9.SettingValue).ToString(DecimalFormat)
                 If Not ObjHisRoleOtherSetting9.SettingValue2 Is Nothing Then
