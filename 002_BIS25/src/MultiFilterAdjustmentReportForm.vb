@@ -259,7 +259,7 @@ Public Class MultiFilterAdjustmentReportForm
         ' start.
         ChkCombo.VCheckedListBox1.DisplayMember = ZENTAVIO.AlriVio.DbColumns.AccountName
         ChkCombo.VCheckedListBox1.ValueMember = ZENTAVIO.AlriVio.DbColumns.AccountNo
-        ChkCombo.VCheckedListBox1.DataSource = SQL.ReplaceAccountInForBinding(17)
+        ChkCombo.VCheckedListBox1.DataSource = SQL.ReplaceAccountInForBinding(EnumAccountType.AllWithNoParent)
         ' The popups exist only after Load, and SelectButton_Click depends on popup being set.
         popup = New BIS25.PopupControl.Popup(ChkCombo)
         popup2 = New BIS25.PopupControl.Popup(ChkCombo2)
