@@ -10,9 +10,6 @@ Imports DevExpress.XtraEditors
 Public Class JournalTemplateForm
 #Region "Attributes"
 
-    ''' <summary>
-    ''' Keep this member order, because Load compares _State against the ordinals 1 and 2.
-    ''' </summary>
     Public Enum StatusForm
         Add
         Edit
@@ -96,16 +93,14 @@ Public Class JournalTemplateForm
         SetbuttonBackColor()
         SetFormIcon(Me)
 
-        ' The numbers compare against the StatusForm ordinals: 1 is Edit and 2 is View. Reordering
-        ' the enum changes which branch runs.
-        If _State = 1 Then
+        If _State = StatusForm.Edit Then
             If Not _EditedObject Is Nothing Then
                 _EditedObject = SQL.SelectObject(Of JournalTemplate)(DbColumns.JournalTemplateNo, _EditedObject.JournalTemplateNo, "")
                 If Not _EditedObject Is Nothing Then
                     LoadData(_EditedObject)
                 End If
             End If
-        ElseIf _State = 2 Then
+        ElseIf _State = StatusForm.View Then
 
             If Not _EditedUserLog Is Nothing Then
                 Dim newObjectList As List(Of Object)
