@@ -39,9 +39,9 @@ Public Class PurchaseReturnTabPage
         ' Only methods 2 and 3 restrict suppliers. Any other value leaves the clause empty, so
         ' every supplier's returns are listed.
         Select Case SQL.LoginRole.FilterSupplierMethodNo
-            Case 2 'By Supplier
+            Case EnumFilterMethods.FilterByDetails 'By Supplier
                 where = " where " + SQL.SupplierIn
-            Case 3 'By Supplier Type
+            Case EnumFilterMethods.FilterByCategory 'By Supplier Type
                 where = " where " + SQL.SupplierTypeIn
         End Select
 
