@@ -26,431 +26,431 @@ Partial Public Class MainForm
         ' entry is a separate object.
         Dim m As [Module]
         m = New [Module]
-        m.ModuleNo = 1
+        m.ModuleNo = ModuleItemTypes.Akun
         m.ModuleName = "Akun"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 2
+        m.ModuleNo = ModuleItemTypes.CostCenter
         m.ModuleName = "Cost Center"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 3
+        m.ModuleNo = ModuleItemTypes.Pelanggan
         m.ModuleName = "Pelanggan"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 4
+        m.ModuleNo = ModuleItemTypes.Supplier
         m.ModuleName = "Supplier"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 5
+        m.ModuleNo = ModuleItemTypes.Salesman
         m.ModuleName = "Salesman"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 6
+        m.ModuleNo = ModuleItemTypes.Kolektor
         m.ModuleName = "Kolektor"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 7
+        m.ModuleNo = ModuleItemTypes.Persediaan
         m.ModuleName = "Persediaan"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 8
+        m.ModuleNo = ModuleItemTypes.NonPersediaan
         m.ModuleName = "Non Persediaan"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 9
+        m.ModuleNo = ModuleItemTypes.Jasa
         m.ModuleName = "Jasa"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 10
+        m.ModuleNo = ModuleItemTypes.ProductGroup
         m.ModuleName = "Product Group"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 11
+        m.ModuleNo = ModuleItemTypes.News
         m.ModuleName = "News"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 12
+        m.ModuleNo = ModuleItemTypes.Gudang
         m.ModuleName = "Gudang"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 13
+        m.ModuleNo = ModuleItemTypes.Kategori
         m.ModuleName = "Kategori"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 14
+        m.ModuleNo = ModuleItemTypes.Pengiriman
         m.ModuleName = "Pengiriman"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 15
+        m.ModuleNo = ModuleItemTypes.TipePelanggan
         m.ModuleName = "Tipe Pelanggan"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 16
+        m.ModuleNo = ModuleItemTypes.TipeSupplier
         m.ModuleName = "Tipe Supplier"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 17
+        m.ModuleNo = ModuleItemTypes.SyaratPembayaran
         m.ModuleName = "Syarat Pembayaran"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 18
+        m.ModuleNo = ModuleItemTypes.Pajak
         m.ModuleName = "Pajak"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 19
+        m.ModuleNo = ModuleItemTypes.MataUang
         m.ModuleName = "Mata Uang"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 20
+        m.ModuleNo = ModuleItemTypes.Roles
         m.ModuleName = "Roles"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 21
+        m.ModuleNo = ModuleItemTypes.Asset
         m.ModuleName = "Asset"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 22
+        m.ModuleNo = ModuleItemTypes.PembayaranLainnya
         m.ModuleName = "Pembayaran Lainnya"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 23
+        m.ModuleNo = ModuleItemTypes.PenerimaanLainnya
         m.ModuleName = "Penerimaan Lainnya"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 24
+        m.ModuleNo = ModuleItemTypes.JurnalUmum
         m.ModuleName = "Jurnal Umum"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 25
+        m.ModuleNo = ModuleItemTypes.BarangMasuk
         m.ModuleName = "Barang Masuk"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 26
+        m.ModuleNo = ModuleItemTypes.BarangKeluar
         m.ModuleName = "Barang Keluar"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 27
+        m.ModuleNo = ModuleItemTypes.Mutasi
         m.ModuleName = "Mutasi"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 28
+        m.ModuleNo = ModuleItemTypes.Penyesuaian
         m.ModuleName = "Penyesuaian"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 29
+        m.ModuleNo = ModuleItemTypes.DPPenjualan
         m.ModuleName = "DP Penjualan"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 30
+        m.ModuleNo = ModuleItemTypes.SalesQuotation
         m.ModuleName = "Sales Quotation"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 31
+        m.ModuleNo = ModuleItemTypes.SO
         m.ModuleName = "SO"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 32
+        m.ModuleNo = ModuleItemTypes.DOPenjualan
         m.ModuleName = "DO Penjualan"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 33
+        m.ModuleNo = ModuleItemTypes.FakturJual
         m.ModuleName = "Faktur Jual"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 34
+        m.ModuleNo = ModuleItemTypes.ReturJual
         m.ModuleName = "Retur Jual"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 35
+        m.ModuleNo = ModuleItemTypes.Pelunasan
         m.ModuleName = "Pelunasan"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 36
+        m.ModuleNo = ModuleItemTypes.DPPembelian
         m.ModuleName = "DP Pembelian"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 37
+        m.ModuleNo = ModuleItemTypes.PermintaanPembelian
         m.ModuleName = "Permintaan Pembelian"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 38
+        m.ModuleNo = ModuleItemTypes.POBarang
         m.ModuleName = "PO Barang"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 39
+        m.ModuleNo = ModuleItemTypes.PenerimaanBarang
         m.ModuleName = "Penerimaan Barang"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 40
+        m.ModuleNo = ModuleItemTypes.FakturBeli
         m.ModuleName = "Faktur Beli"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 41
+        m.ModuleNo = ModuleItemTypes.ReturBeli
         m.ModuleName = "Retur Beli"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 42
+        m.ModuleNo = ModuleItemTypes.Pembayaran
         m.ModuleName = "Pembayaran"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 43
+        m.ModuleNo = ModuleItemTypes.Recurring
         m.ModuleName = "Recurring"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 44
+        m.ModuleNo = ModuleItemTypes.Users
         m.ModuleName = "Users"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 45
+        m.ModuleNo = ModuleItemTypes.JenisAsset
         m.ModuleName = "Jenis Asset"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 46
+        m.ModuleNo = ModuleItemTypes.Promo
         m.ModuleName = "Promo"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 47
+        m.ModuleNo = ModuleItemTypes.Rooms
         m.ModuleName = "Rooms"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 48
+        m.ModuleNo = ModuleItemTypes.Therapist
         m.ModuleName = "Therapist"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 49
+        m.ModuleNo = ModuleItemTypes.Area
         m.ModuleName = "Area"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 50
+        m.ModuleNo = ModuleItemTypes.Table
         m.ModuleName = "Table"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 51
+        m.ModuleNo = ModuleItemTypes.SN
         m.ModuleName = "SN"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 52
+        m.ModuleNo = ModuleItemTypes.PaymentMethode
         m.ModuleName = "Payment Methode"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 53
+        m.ModuleNo = ModuleItemTypes.Voucher
         m.ModuleName = "Voucher"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 54
+        m.ModuleNo = ModuleItemTypes.HistoryPoint
         m.ModuleName = "History Point"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 55
+        m.ModuleNo = ModuleItemTypes.Services
         m.ModuleName = "Services"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 56
+        m.ModuleNo = ModuleItemTypes.Shipping
         m.ModuleName = "Shipping"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 57
+        m.ModuleNo = ModuleItemTypes.ServiceHistory
         m.ModuleName = "Service History"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 58
+        m.ModuleNo = ModuleItemTypes.Region
         m.ModuleName = "Region"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 59
+        m.ModuleNo = ModuleItemTypes.Brand
         m.ModuleName = "Brand"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 60
+        m.ModuleNo = ModuleItemTypes.Production
         m.ModuleName = "Production"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 61
+        m.ModuleNo = ModuleItemTypes.POSSales
         m.ModuleName = "POSSales"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 62
+        m.ModuleNo = ModuleItemTypes.JenisTransaksiPoin
         m.ModuleName = "Jenis TransaksiPoin"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 63
+        m.ModuleNo = ModuleItemTypes.SalesTeam
         m.ModuleName = "Sales Team"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 64
+        m.ModuleNo = ModuleItemTypes.Group
         m.ModuleName = "Group"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 65
+        m.ModuleNo = ModuleItemTypes.Contact
         m.ModuleName = "Contact"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 66
+        m.ModuleNo = ModuleItemTypes.SMS
         m.ModuleName = "SMS"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 67
+        m.ModuleNo = ModuleItemTypes.Template
         m.ModuleName = "Template"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 68
+        m.ModuleNo = ModuleItemTypes.SalesVoucher
         m.ModuleName = "Sales Voucher"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 69
+        m.ModuleNo = ModuleItemTypes.Receiving
         m.ModuleName = "Receiving"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 70
+        m.ModuleNo = ModuleItemTypes.ProductionDepartment
         m.ModuleName = "Production Department"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 71
+        m.ModuleNo = ModuleItemTypes.WorkOrder
         m.ModuleName = "Work Order"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 72
+        m.ModuleNo = ModuleItemTypes.BillOfMaterial
         m.ModuleName = "Bill of Material"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 73
+        m.ModuleNo = ModuleItemTypes.MaterialResult
         m.ModuleName = "Material Result"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 74
+        m.ModuleNo = ModuleItemTypes.MaterialRelease
         m.ModuleName = "Material Release"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 75
+        m.ModuleNo = ModuleItemTypes.ConvertionCost
         m.ModuleName = "Convertion Cost"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 76
+        m.ModuleNo = ModuleItemTypes.Cabang
         m.ModuleName = "Cabang"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 77
+        m.ModuleNo = ModuleItemTypes.Kota
         m.ModuleName = "Kota"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 78
+        m.ModuleNo = ModuleItemTypes.Provinsi
         m.ModuleName = "Provinsi"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 79
+        m.ModuleNo = ModuleItemTypes.Negara
         m.ModuleName = "Negara"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 80
+        m.ModuleNo = ModuleItemTypes.AccountBudget
         m.ModuleName = "Account Budget"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 81
+        m.ModuleNo = ModuleItemTypes.POSRequestInfo
         m.ModuleName = "POS Request Info"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 82
+        m.ModuleNo = ModuleItemTypes.RoomStatus
         m.ModuleName = "Room Status"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 83
+        m.ModuleNo = ModuleItemTypes.LockerStatus
         m.ModuleName = "Locker Status"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 84
+        m.ModuleNo = ModuleItemTypes.TherapystStatus
         m.ModuleName = "Therapyst Status"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 85
+        m.ModuleNo = ModuleItemTypes.TableStatus
         m.ModuleName = "Table Status"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 86
+        m.ModuleNo = ModuleItemTypes.Locker
         m.ModuleName = "Locker"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 87
+        m.ModuleNo = ModuleItemTypes.TableReservation
         m.ModuleName = "Table Reservation"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 88
+        m.ModuleNo = ModuleItemTypes.RoomReservation
         m.ModuleName = "Room Reservation"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 89
+        m.ModuleNo = ModuleItemTypes.Feedback
         m.ModuleName = "Feedback"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 90
+        m.ModuleNo = ModuleItemTypes.JadwalUndian
         m.ModuleName = "Jadwal Undian"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 91
+        m.ModuleNo = ModuleItemTypes.Hadiah
         m.ModuleName = "Hadiah"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 92
+        m.ModuleNo = ModuleItemTypes.AntrianDepartment
         m.ModuleName = "Antrian Department"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 93
+        m.ModuleNo = ModuleItemTypes.Ticket
         m.ModuleName = "Ticket"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 94
+        m.ModuleNo = ModuleItemTypes.TicketCategory
         m.ModuleName = "Ticket Category"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 95
+        m.ModuleNo = ModuleItemTypes.TicketDepartment
         m.ModuleName = "Ticket Department"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 96
+        m.ModuleNo = ModuleItemTypes.VoucherType
         m.ModuleName = "Voucher Type"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 97
+        m.ModuleNo = ModuleItemTypes.ProspectiveCustomer
         m.ModuleName = "Prospective Customer"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 98
+        m.ModuleNo = ModuleItemTypes.SalesmanAttendence
         m.ModuleName = "Salesman Attendence"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 99
+        m.ModuleNo = ModuleItemTypes.RejectReason
         m.ModuleName = "Reject Reason"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 100
+        m.ModuleNo = ModuleItemTypes.Antrian
         m.ModuleName = "Antrian"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 101
+        m.ModuleNo = ModuleItemTypes.TechnicianType
         m.ModuleName = "Jenis Teknisi"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 102
+        m.ModuleNo = ModuleItemTypes.Technician
         m.ModuleName = "Teknisi"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 103
+        m.ModuleNo = ModuleItemTypes.ServiceWorkOrder
         m.ModuleName = "Service Work Order"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 104
+        m.ModuleNo = ModuleItemTypes.POI
         m.ModuleName = "POI"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 105
+        m.ModuleNo = ModuleItemTypes.JobType
         m.ModuleName = "Tipe Job"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 106
+        m.ModuleNo = ModuleItemTypes.TechnicianFieldReport
         m.ModuleName = "Technician Field Report"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 107
+        m.ModuleNo = ModuleItemTypes.Attribute
         m.ModuleName = "Attribute"
         AllModules.Add(m)
         m = New [Module]

@@ -20,96 +20,96 @@ Partial Public Class MainForm
         ' Numbers are set by hand, run 1 to 172 without repeats (158, 166, 167 and 171 left out), and
         ' rise in the order of the Add calls. Adding a new entry at the end with 173 keeps that
         ' pattern. Inserting one in the middle means renumbering everything after it.
-        newData.OtherModuleNo = 1
+        newData.OtherModuleNo = OtherModuleItemTypes.Rekonsiliasi
         newData.OtherModuleName = "Rekonsiliasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 2
+        newData.OtherModuleNo = OtherModuleItemTypes.BukuBank
         newData.OtherModuleName = "Buku Bank"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 3
+        newData.OtherModuleNo = OtherModuleItemTypes.Reminder
         newData.OtherModuleName = "Reminder"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 4
+        newData.OtherModuleNo = OtherModuleItemTypes.TutupPeriode
         newData.OtherModuleName = "Tutuo Periode"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 5
+        newData.OtherModuleNo = OtherModuleItemTypes.EksportPos
         newData.OtherModuleName = "Eksport POS"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 6
+        newData.OtherModuleNo = OtherModuleItemTypes.POSScreen
         newData.OtherModuleName = "POS Supermarket"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 7
+        newData.OtherModuleNo = OtherModuleItemTypes.CheckInOut
         newData.OtherModuleName = "Check In Out"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 8
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidateAdjusment
         newData.OtherModuleName = "Validate Adjustment"
         AllOtherModule.Add(newData)
 
         ' The "Validate" entries are 8 to 18 here, plus 21 and 22 further down. They do not form
         ' one contiguous range.
         newData = New OtherModule
-        newData.OtherModuleNo = 9
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidatePurchaseRequisition
         newData.OtherModuleName = "Validate Purchase Requisition"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 10
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidatePurchaseOrder
         newData.OtherModuleName = "Validate PO"
         AllOtherModule.Add(newData)
 
         ' Names are not unique: 9, 11 and 13 carry identical text. Only OtherModuleNo tells them
         ' apart, and a lookup by name cannot.
         newData = New OtherModule
-        newData.OtherModuleNo = 11
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidateRI
         newData.OtherModuleName = "Validate Purchase Requisition"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 12
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidatePurchase
         newData.OtherModuleName = "Validate Purchase"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 13
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidatePurchaseReturn
         newData.OtherModuleName = "Validate Purchase Requisition"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 14
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidateSalesQuotation
         newData.OtherModuleName = "Validate Sales Quotation"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 15
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidateSalesOrder
         newData.OtherModuleName = "Validate Sales Order"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 16
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidateDO
         newData.OtherModuleName = "Validate DO"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 17
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidateSales
         newData.OtherModuleName = "Validate Sales"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 18
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidateSalesReturn
         newData.OtherModuleName = "Validate Sales Return"
         AllOtherModule.Add(newData)
 
@@ -117,93 +117,93 @@ Partial Public Class MainForm
         ' check meant to cover all of them has to list these numbers rather than test a single
         ' range.
         newData = New OtherModule
-        newData.OtherModuleNo = 19
+        newData.OtherModuleNo = OtherModuleItemTypes.LockSalesDate
         newData.OtherModuleName = "Kunci Tanggal Faktur Jual"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 20
+        newData.OtherModuleNo = OtherModuleItemTypes.LockCustomerPaymentDate
         newData.OtherModuleName = "Kunci Tanggal Pelunasan"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 21
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidateShipping
         newData.OtherModuleName = "Validate Shipping"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 22
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowValidateReceiving
         newData.OtherModuleName = "Calidate Receiving"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 23
+        newData.OtherModuleNo = OtherModuleItemTypes.IzinkanSinkron
         newData.OtherModuleName = "Izinkan Sinkron"
         AllOtherModule.Add(newData)
 
         ' 24 to 36 are one contiguous run of "Boleh Ubah ... Yang Sudah DiValidasi" entries.
         newData = New OtherModule
-        newData.OtherModuleNo = 24
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidateAdjusment
         newData.OtherModuleName = "Boleh Ubah Adjustment Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 25
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidatePR
         newData.OtherModuleName = "Boleh Ubah Permintaan Pembelian Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 26
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidatePO
         newData.OtherModuleName = "Boleh Ubah PO Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 27
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidateRI
         newData.OtherModuleName = "Boleh Ubah RI Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 28
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidatePurchase
         newData.OtherModuleName = "Boleh Ubah Pembelian Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 29
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidatePurchaseReturn
         newData.OtherModuleName = "Boleh Ubah Retur Beli Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 30
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidateSQ
         newData.OtherModuleName = "Boleh Ubah Penawaran Penjualan Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 31
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidateSO
         newData.OtherModuleName = "Boleh Ubah Sales Order Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 32
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidateDO
         newData.OtherModuleName = "Boleh Ubah DO Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 33
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidateSales
         newData.OtherModuleName = "Boleh Ubah Penjualan Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 34
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidateSalesReturn
         newData.OtherModuleName = "Boleh Ubah Retur Jual Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 35
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidateShipping
         newData.OtherModuleName = "Boleh Ubah Shipping Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 36
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowEditValidateReceiving
         newData.OtherModuleName = "Boleh Ubah Receiving Yang Sudah DiValidasi"
         AllOtherModule.Add(newData)
 
@@ -211,305 +211,305 @@ Partial Public Class MainForm
         ' entries (DO is 16 there but 44 here, after Sales), so no fixed offset maps one group
         ' onto the other.
         newData = New OtherModule
-        newData.OtherModuleNo = 37
+        newData.OtherModuleNo = OtherModuleItemTypes.BrowsevalidatePQ
         newData.OtherModuleName = "Browse Validate Purchase Requistion"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 38
+        newData.OtherModuleNo = OtherModuleItemTypes.BrowsevalidatePO
         newData.OtherModuleName = "Browse Validate Purchase Order"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 39
+        newData.OtherModuleNo = OtherModuleItemTypes.BrowsevalidatePurchase
         newData.OtherModuleName = "Browse Validate Purchase"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 40
+        newData.OtherModuleNo = OtherModuleItemTypes.BrowsevalidateSQ
         newData.OtherModuleName = "Browse Validate Sales Quotation"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 41
+        newData.OtherModuleNo = OtherModuleItemTypes.BrowsevalidateSO
         newData.OtherModuleName = "Browse Validate SO"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 42
+        newData.OtherModuleNo = OtherModuleItemTypes.BrowsevalidateSales
         newData.OtherModuleName = "Browse Validate Sales"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 43
+        newData.OtherModuleNo = OtherModuleItemTypes.BrowsevalidateRI
         newData.OtherModuleName = "Browse Validate RI"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 44
+        newData.OtherModuleNo = OtherModuleItemTypes.BrowsevalidateDO
         newData.OtherModuleName = "Browse Validate DO"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 45
+        newData.OtherModuleNo = OtherModuleItemTypes.LockPreview
         newData.OtherModuleName = "Kunci Preview"
         AllOtherModule.Add(newData)
 
         ' This run of "Kunci Tanggal" entries continues unbroken from 46 to 62.
         newData = New OtherModule
-        newData.OtherModuleNo = 46
+        newData.OtherModuleNo = OtherModuleItemTypes.LockDPCustomerDate
         newData.OtherModuleName = "Kunci Tanggal DP Pelanggan"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 47
+        newData.OtherModuleNo = OtherModuleItemTypes.LockDPSupplierDate
         newData.OtherModuleName = "Kunci Tanggal DP Supplier"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 48
+        newData.OtherModuleNo = OtherModuleItemTypes.LockSalesQuotationDate
         newData.OtherModuleName = "Kunci Tanggal Penawaran Penjualan"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 49
+        newData.OtherModuleNo = OtherModuleItemTypes.LockPurchaseRequisitionDate
         newData.OtherModuleName = "Kunci Tanggal Permintaan Pembelian"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 50
+        newData.OtherModuleNo = OtherModuleItemTypes.LockReceivedItemDate
         newData.OtherModuleName = "Kunci Tanggal Penerimaan Barang"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 51
+        newData.OtherModuleNo = OtherModuleItemTypes.LockDeliveryOrderDate
         newData.OtherModuleName = "Kunci Tanggal DO"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 52
+        newData.OtherModuleNo = OtherModuleItemTypes.LockPurchaseReturnDate
         newData.OtherModuleName = "Kunci Tanggal Retur Pembelian"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 53
+        newData.OtherModuleNo = OtherModuleItemTypes.LockPurchaseOrderDate
         newData.OtherModuleName = "Kunci Tanggal Order Pembelian"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 54
+        newData.OtherModuleNo = OtherModuleItemTypes.LockPurchaseDate
         newData.OtherModuleName = "Kunci Tanggal Pembelian"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 55
+        newData.OtherModuleNo = OtherModuleItemTypes.LockShippingDate
         newData.OtherModuleName = "Kunci Tanggal Pengiriman"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 56
+        newData.OtherModuleNo = OtherModuleItemTypes.LockReceivingDate
         newData.OtherModuleName = "Kunci Tanggal Peneriamaan"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 57
+        newData.OtherModuleNo = OtherModuleItemTypes.LockSalesOrderDate
         newData.OtherModuleName = "Kunci Tanggal Order Penjualan"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 58
+        newData.OtherModuleNo = OtherModuleItemTypes.LockSalesReturnDate
         newData.OtherModuleName = "Kunci Tanggal Retur Penjualan"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 59
+        newData.OtherModuleNo = OtherModuleItemTypes.LockSupplierPaymentDate
         newData.OtherModuleName = "Kunci Tanggal Pembayaran"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 60
+        newData.OtherModuleNo = OtherModuleItemTypes.LockAdjustmentdate
         newData.OtherModuleName = "Kunci Tanggal Penyesuaian Barang"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 61
+        newData.OtherModuleNo = OtherModuleItemTypes.LockOtherPaymentDate
         newData.OtherModuleName = "Kunci Tanggal Pembayaran Lainnya"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 62
+        newData.OtherModuleNo = OtherModuleItemTypes.LockOtherDepositDate
         newData.OtherModuleName = "Kunci Tanggal Penerimaan Lainnya"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 63
+        newData.OtherModuleNo = OtherModuleItemTypes.HideSalesCOGSInfoLabel
         newData.OtherModuleName = "Sembunyikan Info Modal Di Faktur Jual"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 64
+        newData.OtherModuleNo = OtherModuleItemTypes.PembayaranCash
         newData.OtherModuleName = "Pembayaran Cash"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 65
+        newData.OtherModuleNo = OtherModuleItemTypes.PelunasanCash
         newData.OtherModuleName = "Pelunasan Cash"
         AllOtherModule.Add(newData)
 
         ' 66 to 68 continue the "Kunci Tanggal" entries after 63 to 65 interrupt them. 69 breaks
         ' the run again before 70 to 73.
         newData = New OtherModule
-        newData.OtherModuleNo = 66
+        newData.OtherModuleNo = OtherModuleItemTypes.LockMaterialReleaseDate
         newData.OtherModuleName = "Kunci Tanggal Material Release"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 67
+        newData.OtherModuleNo = OtherModuleItemTypes.LockMaterialResultDate
         newData.OtherModuleName = "Kunci Tanggal Material Result"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 68
+        newData.OtherModuleNo = OtherModuleItemTypes.LockWODate
         newData.OtherModuleName = "Kunci Tanggal Work Order"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 69
+        newData.OtherModuleNo = OtherModuleItemTypes.Konsolidasi
         newData.OtherModuleName = "Konsolidasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 70
+        newData.OtherModuleNo = OtherModuleItemTypes.LockJournalDate
         newData.OtherModuleName = "Kunci Tanggal Jurnal"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 71
+        newData.OtherModuleNo = OtherModuleItemTypes.LockItemTrfInDate
         newData.OtherModuleName = "Kunci Tanggal Mutasi Barang Masuk"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 72
+        newData.OtherModuleNo = OtherModuleItemTypes.LockItemTrfOutDate
         newData.OtherModuleName = "Kunci Tanggal Mutasi Barang Keluar"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 73
+        newData.OtherModuleNo = OtherModuleItemTypes.LockProductionDate
         newData.OtherModuleName = "Kunci Tanggal Produksi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 74
+        newData.OtherModuleNo = OtherModuleItemTypes.Membership
         newData.OtherModuleName = "Membership"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 75
+        newData.OtherModuleNo = OtherModuleItemTypes.SettingMembership
         newData.OtherModuleName = "Pengaturan Membership"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 76
+        newData.OtherModuleNo = OtherModuleItemTypes.POSCafe
         newData.OtherModuleName = "POS Cafe"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 77
+        newData.OtherModuleNo = OtherModuleItemTypes.KitchenModul
         newData.OtherModuleName = "Kitchen Modul"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 78
+        newData.OtherModuleNo = OtherModuleItemTypes.EditPOSRetail
         newData.OtherModuleName = "Edit POS Retail"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 79
+        newData.OtherModuleNo = OtherModuleItemTypes.PlafonAuthorize
         newData.OtherModuleName = "Otorisasi Plafon"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 80
+        newData.OtherModuleNo = OtherModuleItemTypes.SetOnCleanRoomkeAvailable
         newData.OtherModuleName = "Set On Clean Room To Available"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 81
+        newData.OtherModuleNo = OtherModuleItemTypes.ImportPOS
         newData.OtherModuleName = "Import POS"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 82
+        newData.OtherModuleNo = OtherModuleItemTypes.SetVoidPOSSales
         newData.OtherModuleName = "Set Void POS Sales"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 83
+        newData.OtherModuleNo = OtherModuleItemTypes.UpdateAllCustomerByCustomerType
         newData.OtherModuleName = "Set Price Level dan Diskon Pelanggan via Tipe Pelanggan"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 84
+        newData.OtherModuleNo = OtherModuleItemTypes.BolehRespon
         newData.OtherModuleName = "Boleh Respon"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 85
+        newData.OtherModuleNo = OtherModuleItemTypes.BolehClose
         newData.OtherModuleName = "Boleh Close"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 86
+        newData.OtherModuleNo = OtherModuleItemTypes.TidakBolehRePrint
         newData.OtherModuleName = "Tidak Boleh Re-Print"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 87
+        newData.OtherModuleNo = OtherModuleItemTypes.BolehKirimSMSulangTahun
         newData.OtherModuleName = "Boleh Kirim SMS Ulang Tahon"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 88
+        newData.OtherModuleNo = OtherModuleItemTypes.BolehKirimSMSSalesDueDateTelahJatuhTempo
         newData.OtherModuleName = "Boleh Kirim SMS Sales Due Date"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 89
+        newData.OtherModuleNo = OtherModuleItemTypes.BolehKirimSMSMemberAkanExpired
         newData.OtherModuleName = "Boleh Kirim SMS Member Akan Expired"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 90
+        newData.OtherModuleNo = OtherModuleItemTypes.TampilkanUserPadaSalesman
         newData.OtherModuleName = "Tampilkan User Pada Salesman"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 91
+        newData.OtherModuleNo = OtherModuleItemTypes.TampilkanUserPadaCollector
         newData.OtherModuleName = "Tampilkan User Pada Kolektor"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 92
+        newData.OtherModuleNo = OtherModuleItemTypes.TampilkanUserPadaCustomer
         newData.OtherModuleName = "Tampilkan User Pada Customer"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 93
+        newData.OtherModuleNo = OtherModuleItemTypes.BolehSetSalesmanDefaultRole
         newData.OtherModuleName = "Boleh Set Salesman Default Role"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 94
+        newData.OtherModuleNo = OtherModuleItemTypes.BolehSetCollectorDefaultRole
         newData.OtherModuleName = "Boleh Set Kolektor Default Role"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 95
+        newData.OtherModuleNo = OtherModuleItemTypes.BolehSetCustomerDefaultRole
         newData.OtherModuleName = "Boleh Set Customer Default Role"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 96
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowGantiTanggalTicket
         newData.OtherModuleName = "Allow Ganti Tanggal Ticket"
         AllOtherModule.Add(newData)
 
@@ -517,132 +517,132 @@ Partial Public Class MainForm
         ' as with 9, 11 and 13, only the number separates them. 122 also names Service Work Order
         ' but sits apart at the end of the list, not inside this run.
         newData = New OtherModule
-        newData.OtherModuleNo = 97
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowGantiTanggalServiceWorkOrder
         newData.OtherModuleName = "Allow Ganti Tanggal Service Work Order"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 98
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderNew
         newData.OtherModuleName = "Allow Service Work Order New"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 99
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderproses
         newData.OtherModuleName = "Allow Service Work Order New"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 100
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderwaitingCustomerInformation
         newData.OtherModuleName = "Allow Service Work Order Waiting Customer Information"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 101
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderReject
         newData.OtherModuleName = "Allow Service Work Order Reject"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 102
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderOnProgress
         newData.OtherModuleName = "Allow Service Work Order OnProgress"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 103
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderFinish
         newData.OtherModuleName = "Allow Service Work Order Finish"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 104
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderCalling
         newData.OtherModuleName = "Allow Service Work Order Calling"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 105
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderCancel
         newData.OtherModuleName = "Allow Service Work Order Cancel"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 106
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderCalled
         newData.OtherModuleName = "Allow Service Work Order Called"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 107
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderWasted
         newData.OtherModuleName = "Allow Service Work Order Wasted"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 108
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderPreparing
         newData.OtherModuleName = "Allow Service Work Order Preparing"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 109
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderIndent
         newData.OtherModuleName = "Allow Service Work Order Indent"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 110
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowServiceWorkOrderStatusSetting
         newData.OtherModuleName = "Allow Service Work Order Status Setting"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 111
+        newData.OtherModuleNo = OtherModuleItemTypes.ViewUserAttendances
         newData.OtherModuleName = "View User Attendances"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 112
+        newData.OtherModuleNo = OtherModuleItemTypes.ViewUserAttendanceImages
         newData.OtherModuleName = "View User Attendances Image"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 113
+        newData.OtherModuleNo = OtherModuleItemTypes.MyTicket
         newData.OtherModuleName = "My Ticket"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 114
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowCancelIndent
         newData.OtherModuleName = "Allow Cancel Indent"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 115
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowCloseSO
         newData.OtherModuleName = "Allow Close SO"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 116
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowClosePO
         newData.OtherModuleName = "Allow Close PO"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 117
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowCopyGridview
         newData.OtherModuleName = "Allow Copy GridView"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 118
+        newData.OtherModuleNo = OtherModuleItemTypes.SNInformation
         newData.OtherModuleName = "SN Information"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 119
+        newData.OtherModuleNo = OtherModuleItemTypes.DisableSetupKolomCustomer
         newData.OtherModuleName = "Disable Setup Kolom Customer"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 120
+        newData.OtherModuleNo = OtherModuleItemTypes.DisableSetupKolomProduct
         newData.OtherModuleName = "Disable Setup Kolom Product"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 121
+        newData.OtherModuleNo = OtherModuleItemTypes.DisableSetupKolomSupplier
         newData.OtherModuleName = "Disable Setup Kolom Supplier"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 122
+        newData.OtherModuleNo = OtherModuleItemTypes.MenuServisWorkOrderProses
         newData.OtherModuleName = "Menu Service Work Order Proses"
         AllOtherModule.Add(newData)
 
