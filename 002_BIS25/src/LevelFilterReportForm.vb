@@ -52,8 +52,7 @@ Public Class LevelFilterReportForm
 
     End Sub
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
-        Dim result As String = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
-        Return result
+        Return ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
     End Function
     Public Sub EditReport()
         Dim Report As New DevExpress.XtraReports.UI.XtraReport

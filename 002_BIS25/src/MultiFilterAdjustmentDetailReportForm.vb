@@ -69,8 +69,7 @@ Public Class MultiFilterAdjustmentDetailReportForm
     End Sub
 
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
-        Dim FileName As String = MySettings.ReportFolder & "\" & DefaultFileName
-        Return FileName
+        Return MySettings.ReportFolder & "\" & DefaultFileName
     End Function
 
     ''' <summary>

@@ -50,8 +50,7 @@ Public Class MultiFilterAdjustmentReportForm
     End Sub
 
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
-        Dim Value As String = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
-        Return Value
+        Return ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
     End Function
 
     ''' <summary>

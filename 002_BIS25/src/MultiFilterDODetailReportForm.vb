@@ -68,8 +68,7 @@ Public Class MultiFilterDODetailReportForm
 
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
 
-        Dim ReportPath As String = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
-        Return ReportPath
+        Return ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
     End Function
 
     ''' <summary>

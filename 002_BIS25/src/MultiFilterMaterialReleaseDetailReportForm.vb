@@ -49,8 +49,7 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
         BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
-        Dim FileName As String = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
-        Return FileName
+        Return ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
     End Function
     ''' <summary>
     ''' Builds the path inside CustomReportFolder from _FileName, adding ".repx" when absent. For

@@ -40,8 +40,7 @@ Public Class MultiFilterMaterialResultReportForm
         BeginInvoke(New MethodInvoker(AddressOf Dispose))
     End Sub
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
-        Dim FileName As String = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
-        Return FileName
+        Return ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
     End Function
     ''' <summary>
     ''' Builds the custom layout path. "Layout1" becomes CustomReportFolder\Layout1.repx, and

@@ -169,8 +169,7 @@ Public Class MyAppConfig
             Dim Font As System.Drawing.Font = CType(obj, System.Drawing.Font)
             ' Flags are converted through Byte, where True becomes 255, so a bold Tahoma 8.25
             ' becomes "Tahoma,8.25,255,0,0,0".
-            Dim FontString As String = Font.Name & "," & Font.Size.ToString & "," & CType((Font.Bold), Byte).ToString & "," & CType((Font.Italic), Byte).ToString & "," & CType((Font.Underline), Byte).ToString & "," & CType((Font.Strikeout), Byte).ToString
-            Return FontString
+            Return Font.Name & "," & Font.Size.ToString & "," & CType((Font.Bold), Byte).ToString & "," & CType((Font.Italic), Byte).ToString & "," & CType((Font.Underline), Byte).ToString & "," & CType((Font.Strikeout), Byte).ToString
         ElseIf TypeOf obj Is Boolean Then
             ' True is stored as "255" and False as "0". Both convert back to Boolean on load.
             Return CType(obj, Byte).ToString
