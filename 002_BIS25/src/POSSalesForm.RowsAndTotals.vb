@@ -308,15 +308,15 @@ Partial Public Class POSSalesForm
                     gud2 = SQL.SelectProductUnitByProductNo(gud.ProductNo)
                 End If
 
-                Dim zgud As New ProductUnit
-                zgud.ConvertionValue = 1
-                zgud.ProductNo = gud.ProductNo
+                Dim baseUnit As New ProductUnit
+                baseUnit.ConvertionValue = 1
+                baseUnit.ProductNo = gud.ProductNo
 
-                zgud.UnitName = gud.Unit
+                baseUnit.UnitName = gud.Unit
 
                 ' The product's own unit goes first with a conversion value of 1, ahead of the
                 ' stored units.
-                gud2.Insert(0, zgud)
+                gud2.Insert(0, baseUnit)
 
                 UnitCell = CType(Row.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
                 UnitCell.DisplayMember = DbColumns.UnitName
@@ -333,13 +333,13 @@ Partial Public Class POSSalesForm
                 UnitCell.ReadOnly = True
 
                 Dim gud2 As New List(Of ProductUnit)
-                Dim zgud As New ProductUnit
-                zgud.ProductNo = gud.ProductNo
+                Dim blankUnit As New ProductUnit
+                blankUnit.ProductNo = gud.ProductNo
                 ' With no unit, a single three-space entry is bound so the combo cell still has a
                 ' list. The cell itself stays empty and read-only.
-                zgud.UnitName = Space(3)
-                zgud.ConvertionValue = 1
-                gud2.Add(zgud)
+                blankUnit.UnitName = Space(3)
+                blankUnit.ConvertionValue = 1
+                gud2.Add(blankUnit)
 
                 UnitCell.ValueMember = DbColumns.UnitName
                 UnitCell.DisplayMember = DbColumns.UnitName
@@ -404,9 +404,9 @@ Partial Public Class POSSalesForm
 
         ElseIf e.ColumnIndex = SerialNumberColumn.Index Then
 
-            Dim gud As Product
+            Dim rowProduct As Product
             If TypeOf VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag Is Product Then
-                gud = VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag
+                rowProduct = VDataGridView1.Rows(e.RowIndex).Cells(ProductIDColumn.Index).Tag
             Else
                 MessageBox.ShowSelectItemsWarning()
             End If
@@ -451,62 +451,62 @@ Partial Public Class POSSalesForm
 
         If ListSN Is Nothing Then Exit Sub
 
-        For Each gud In ListSN
-            Dim gud2 As ProductSerialNumber = gud
+        For Each rowSerial In ListSN
+            Dim serialNumber As ProductSerialNumber = rowSerial
             ' In Add state the row's serials are dropped from AllRowSN without checking other
             ' tables.
             If _State = StatusForm.Add Then
-                AllRowSN.Remove(gud)
+                AllRowSN.Remove(rowSerial)
             Else
                 ' When not adding, each serial with a number is counted in the transfer,
                 ' adjustment, delivery order, purchase return, sales and sales return SN tables.
                 ' Any hit cancels the delete with a warning. Serials with an empty number are
                 ' neither checked nor removed from AllRowSN.
-                If Not gud2.ProductSerialNumberNo Is Nothing AndAlso gud2.ProductSerialNumberNo.Trim <> "" Then
+                If Not serialNumber.ProductSerialNumberNo Is Nothing AndAlso serialNumber.ProductSerialNumberNo.Trim <> "" Then
 
-                    Dim count As Double = SQL.SelectRecord("COUNT", DbTable.WarehouseTransferSN, "*", DbColumns.ProductSerialNumberNo, gud2.ProductSerialNumberNo)
+                    Dim count As Double = SQL.SelectRecord("COUNT", DbTable.WarehouseTransferSN, "*", DbColumns.ProductSerialNumberNo, serialNumber.ProductSerialNumberNo)
                     If count > 0 Then
                         MessageBox.ShowSNInheritWarning()
                         e.Cancel = True
                         Exit Sub
                     End If
 
-                    count = SQL.SelectRecord("COUNT", DbTable.AdjustmentSN, "*", DbColumns.ProductSerialNumberNo, gud2.ProductSerialNumberNo)
+                    count = SQL.SelectRecord("COUNT", DbTable.AdjustmentSN, "*", DbColumns.ProductSerialNumberNo, serialNumber.ProductSerialNumberNo)
                     If count > 0 Then
                         MessageBox.ShowSNInheritWarning()
                         e.Cancel = True
                         Exit Sub
                     End If
 
-                    count = SQL.SelectRecord("COUNT", DbTable.DeliveryOrderSN, "*", DbColumns.ProductSerialNumberNo, gud2.ProductSerialNumberNo)
+                    count = SQL.SelectRecord("COUNT", DbTable.DeliveryOrderSN, "*", DbColumns.ProductSerialNumberNo, serialNumber.ProductSerialNumberNo)
                     If count > 0 Then
                         MessageBox.ShowSNInheritWarning()
                         e.Cancel = True
                         Exit Sub
                     End If
 
-                    count = SQL.SelectRecord("COUNT", DbTable.PurchaseReturnSN, "*", DbColumns.ProductSerialNumberNo, gud2.ProductSerialNumberNo)
+                    count = SQL.SelectRecord("COUNT", DbTable.PurchaseReturnSN, "*", DbColumns.ProductSerialNumberNo, serialNumber.ProductSerialNumberNo)
                     If count > 0 Then
                         MessageBox.ShowSNInheritWarning()
                         e.Cancel = True
                         Exit Sub
                     End If
 
-                    count = SQL.SelectRecord("COUNT", DbTable.SalesSN, "*", DbColumns.ProductSerialNumberNo, gud2.ProductSerialNumberNo)
+                    count = SQL.SelectRecord("COUNT", DbTable.SalesSN, "*", DbColumns.ProductSerialNumberNo, serialNumber.ProductSerialNumberNo)
                     If count > 0 Then
                         MessageBox.ShowSNInheritWarning()
                         e.Cancel = True
                         Exit Sub
                     End If
 
-                    count = SQL.SelectRecord("COUNT", DbTable.SalesReturnSN, "*", DbColumns.ProductSerialNumberNo, gud2.ProductSerialNumberNo)
+                    count = SQL.SelectRecord("COUNT", DbTable.SalesReturnSN, "*", DbColumns.ProductSerialNumberNo, serialNumber.ProductSerialNumberNo)
                     If count > 0 Then
                         MessageBox.ShowSNInheritWarning()
                         e.Cancel = True
                         Exit Sub
                     End If
                     ' A serial leaves AllRowSN only after all six counts are zero.
-                    AllRowSN.Remove(gud)
+                    AllRowSN.Remove(rowSerial)
                 End If
             End If
 
@@ -522,9 +522,9 @@ Partial Public Class POSSalesForm
 
             ' A typed product ID is upper-cased before the lookup. If no product matches,
             ' UpdateRow receives Nothing and clears the row.
-            Dim gud As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper)
+            Dim typedProduct As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper)
             VDataGridView1.NotifyCurrentCellDirty(True)
-            UpdateRow(e.RowIndex, gud, Nothing)
+            UpdateRow(e.RowIndex, typedProduct, Nothing)
             VDataGridView1.NotifyCurrentCellDirty(False)
 
         ElseIf e.ColumnIndex = QtyColumn.Index Or e.ColumnIndex = PriceColumn.Index Or e.ColumnIndex = DiscountColumn.Index Or e.ColumnIndex = IsTaxableColumn.Index Or e.ColumnIndex = DiscountValueColumn.Index Then
@@ -540,12 +540,12 @@ Partial Public Class POSSalesForm
 
     Private Sub SupplierMultiColumnComboBox_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SupplierMultiColumnComboBox.SelectedValueChanged
         If SupplierMultiColumnComboBox.SelectedValue IsNot Nothing Then
-            Dim gud As Customer = SupplierMultiColumnComboBox.SelectedItem
+            Dim selectedCustomer As Customer = SupplierMultiColumnComboBox.SelectedItem
             ' A customer without a TaxNo clears both tax fields even when taxable is unchecked. A
             ' TaxNo with no matching Tax record sets the rate to "0".
-            If gud.TaxNo IsNot Nothing Then
+            If selectedCustomer.TaxNo IsNot Nothing Then
                 If IsTaxableCheckBox.Checked Then
-                    Dim objTax As Tax = SQL.SelectObject(Of Tax)(DbColumns.TaxNo, gud.TaxNo)
+                    Dim objTax As Tax = SQL.SelectObject(Of Tax)(DbColumns.TaxNo, selectedCustomer.TaxNo)
                     If Not objTax Is Nothing Then
                         TaxMultiTypeTextBox.Text = objTax.TaxValue.ToString(DecimalFormat)
                     Else
