@@ -82,18 +82,18 @@ Public Class ItemTransferOutForm
             Case StatusForm.Edit
                 ' The transfer is reloaded from the database by its number. If it is not found,
                 ' the grid stays empty and EditedObject keeps the instance that was passed in.
-                Dim QITO As ItemTransferOut = SQL.SelectObject(Of ItemTransferOut)(DbColumns.ItemTransferOutNo, _EditedObject.ItemTransferOutNo, "")
-                If QITO IsNot Nothing Then
-                    _EditedObject = QITO
-                    LoadData(QITO)
+                Dim storedTransfer As ItemTransferOut = SQL.SelectObject(Of ItemTransferOut)(DbColumns.ItemTransferOutNo, _EditedObject.ItemTransferOutNo, "")
+                If storedTransfer IsNot Nothing Then
+                    _EditedObject = storedTransfer
+                    LoadData(storedTransfer)
                 End If
             Case StatusForm.View
                 If _EditedUserLog IsNot Nothing Then
                     If Not _EditedUserLog.OldObject Is Nothing Then
                         ' View mode shows the logged snapshot of the old object, not the current
                         ' database row, and turns off all saving.
-                        Dim QITO As List(Of Object) = SQL.DeSerializeXMLToObjectFromSQL(_EditedUserLog.OldObject.ToString, ListType)
-                        LoadLogData(QITO)
+                        Dim loggedObjects As List(Of Object) = SQL.DeSerializeXMLToObjectFromSQL(_EditedUserLog.OldObject.ToString, ListType)
+                        LoadLogData(loggedObjects)
                     End If
                 End If
                 SaveButton.Enabled = False
@@ -263,11 +263,11 @@ Public Class ItemTransferOutForm
                         .ParentItemTransferOutDetailNo = Pr.ElementAtOrDefault(0).Cells(DetailNoColumn.Index).Value.ToString
                     End If
                 End If
-                Dim EugUnit As DataGridViewComboBoxCell = row.Cells(UnitColumn.Index)
-                If EugUnit.Value Is Nothing Then
+                Dim unitCell As DataGridViewComboBoxCell = row.Cells(UnitColumn.Index)
+                If unitCell.Value Is Nothing Then
                     .UnitName = ""
                 Else
-                    .UnitName = EugUnit.Value.ToString
+                    .UnitName = unitCell.Value.ToString
                 End If
 
                 Dim rowProduct As Product = row.Cells(ProductIDColumn.Index).Tag
@@ -300,7 +300,7 @@ Public Class ItemTransferOutForm
                         End If
                         ' Serials are copied with DetailNo set to the new detail number. A blank
                         ' RefNo is filled with this transfer's number.
-                        Dim snz = (From p In rowlis Select New ProductSerialNumberInherit With {
+                        Dim transferSerials = (From p In rowlis Select New ProductSerialNumberInherit With {
                                    .DetailNo = RowTODetail.ItemTransferOutDetailNo,
                                    .ExpiredDate = p.ExpiredDate,
                                    .ProductNo = p.ProductNo,
@@ -309,7 +309,7 @@ Public Class ItemTransferOutForm
                                    .Qty = p.Qty,
                                    .RefNo = If(p.RefNo IsNot Nothing AndAlso p.RefNo.Trim <> "", p.RefNo, NewTO.ItemTransferOutNo)
                                })
-                        AllSN.AddRange(snz.ToList)
+                        AllSN.AddRange(transferSerials.ToList)
                     End If
                 End If
             End With
@@ -376,35 +376,35 @@ Public Class ItemTransferOutForm
                 ' The base unit is put at index 0 with conversion value 1, ahead of the extra
                 ' units read for the product. The cell binds and stores by UnitName.
                 If myproduct.Unit.Trim <> "" Then
-                    Dim lskr = SQL.SelectProductUnitByProductNo(myproduct.ProductNo, "")
+                    Dim units = SQL.SelectProductUnitByProductNo(myproduct.ProductNo, "")
                     Dim u As New ProductUnit
                     u.ConvertionValue = 1
                     u.ProductNo = myproduct.ProductNo
                     u.UnitName = myproduct.Unit
 
-                    lskr.Insert(0, u)
+                    units.Insert(0, u)
 
-                    Dim EugUnit As DataGridViewComboBoxCell = .Cells(UnitColumn.Index)
-                    EugUnit.DisplayMember = DbColumns.UnitName
-                    EugUnit.ValueMember = DbColumns.UnitName
-                    EugUnit.DataSource = lskr
-                    EugUnit.Value = myproduct.Unit
+                    Dim unitCell As DataGridViewComboBoxCell = .Cells(UnitColumn.Index)
+                    unitCell.DisplayMember = DbColumns.UnitName
+                    unitCell.ValueMember = DbColumns.UnitName
+                    unitCell.DataSource = units
+                    unitCell.Value = myproduct.Unit
 
                 Else
-                    Dim EugUnit As DataGridViewComboBoxCell = .Cells(UnitColumn.Index)
-                    EugUnit.Value = Nothing
-                    EugUnit.ReadOnly = True
-                    Dim usks As New List(Of ProductUnit)
-                    Dim np As New ProductUnit
-                    np.ProductNo = myproduct.ProductNo
+                    Dim unitCell As DataGridViewComboBoxCell = .Cells(UnitColumn.Index)
+                    unitCell.Value = Nothing
+                    unitCell.ReadOnly = True
+                    Dim units As New List(Of ProductUnit)
+                    Dim placeholderUnit As New ProductUnit
+                    placeholderUnit.ProductNo = myproduct.ProductNo
                     ' With no base unit, the only choice is a three-space placeholder and the cell
                     ' is locked.
-                    np.UnitName = Space(3)
-                    np.ConvertionValue = 1
-                    usks.Add(np)
-                    EugUnit.ValueMember = DbColumns.UnitName
-                    EugUnit.DisplayMember = DbColumns.UnitName
-                    EugUnit.DataSource = usks
+                    placeholderUnit.UnitName = Space(3)
+                    placeholderUnit.ConvertionValue = 1
+                    units.Add(placeholderUnit)
+                    unitCell.ValueMember = DbColumns.UnitName
+                    unitCell.DisplayMember = DbColumns.UnitName
+                    unitCell.DataSource = units
                 End If
                 If myproduct.ProductTypeNo = EnumProductType.Paket Then
                     If AddDetail Then
@@ -441,13 +441,13 @@ Public Class ItemTransferOutForm
                 .Cells(ParentColumn.Index).Value = Nothing
                 .Cells(ProductDetailColumn.Index).Value = Nothing
                 .Cells(ProductIDColumn.Index).Style.Alignment = DataGridViewContentAlignment.NotSet
-                Dim EugUnit As DataGridViewComboBoxCell = .Cells(UnitColumn.Index)
-                EugUnit.Value = Nothing
-                EugUnit = .Cells(UnitColumn.Index)
-                EugUnit.DisplayMember = vbNullString
-                EugUnit.ValueMember = vbNullString
-                EugUnit.DataSource = Nothing
-                EugUnit.Value = Nothing
+                Dim unitCell As DataGridViewComboBoxCell = .Cells(UnitColumn.Index)
+                unitCell.Value = Nothing
+                unitCell = .Cells(UnitColumn.Index)
+                unitCell.DisplayMember = vbNullString
+                unitCell.ValueMember = vbNullString
+                unitCell.DataSource = Nothing
+                unitCell.Value = Nothing
 
             End With
         End If
@@ -597,13 +597,13 @@ Public Class ItemTransferOutForm
                         End If
                     End If
 
-                    ' snz starts as every serial already taken on the form, minus the ones this
+                    ' takenSerials starts as every serial already taken on the form, minus the ones this
                     ' row held. On OK, this row's new selection is added back, so AllRowSN keeps
                     ' each row's current serials exactly once.
-                    Dim snz As List(Of ProductSerialNumberInherit) = AllRowSN.ToList
+                    Dim takenSerials As List(Of ProductSerialNumberInherit) = AllRowSN.ToList
                     If SNF.RowSN IsNot Nothing Then
                         'decrease AllRowSN
-                        snz = (From p In snz Where Not SNF.RowSN.Select(Function(q) q.ProductSerialNumberID).Contains(p.ProductSerialNumberID) Select p).ToList
+                        takenSerials = (From p In takenSerials Where Not SNF.RowSN.Select(Function(q) q.ProductSerialNumberID).Contains(p.ProductSerialNumberID) Select p).ToList
                     End If
                     ' The dialog gets the full list, including this row's own serials, so it can
                     ' tell which serials other rows have already used.
@@ -614,8 +614,8 @@ Public Class ItemTransferOutForm
                         ' The row quantity becomes the sum of the chosen serials' Qty.
                         VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = SNF.RowSN.Sum(Function(x) x.Qty)
 
-                        snz.AddRange(SNF.RowSN)
-                        AllRowSN = snz
+                        takenSerials.AddRange(SNF.RowSN)
+                        AllRowSN = takenSerials
                     End If
                     SNF.Dispose()
                 End If
@@ -931,24 +931,24 @@ Public Class ItemTransferOutForm
                             rowz.Cells(QtyColumn.Index).Value = valueitem(2)
                             If valueitem.Length > 3 Then
 
-                                Dim EugUnit As DataGridViewComboBoxCell = rowz.Cells(UnitColumn.Index)
-                                Dim lskr As List(Of ProductUnit) = EugUnit.DataSource
+                                Dim unitCell As DataGridViewComboBoxCell = rowz.Cells(UnitColumn.Index)
+                                Dim units As List(Of ProductUnit) = unitCell.DataSource
                                 ' The unit is matched case-insensitively. An unknown unit is added
                                 ' at the top of the list with conversion value 1.
-                                Dim lsob = (From n As ProductUnit In lskr Where n.UnitName.ToUpper = valueitem(3).ToUpper)
-                                If lsob.Count = 0 Then
+                                Dim matchingUnits = (From n As ProductUnit In units Where n.UnitName.ToUpper = valueitem(3).ToUpper)
+                                If matchingUnits.Count = 0 Then
                                     Dim u As New ProductUnit
                                     u.ProductNo = prodcket.ProductNo
                                     u.UnitName = valueitem(3)
                                     u.ConvertionValue = 1
 
-                                    lskr.Insert(0, u)
+                                    units.Insert(0, u)
 
-                                    EugUnit.Value = u.UnitName
-                                    EugUnit.DataSource = lskr
+                                    unitCell.Value = u.UnitName
+                                    unitCell.DataSource = units
                                 Else
-                                    EugUnit.Value = lsob(0).UnitName
-                                    EugUnit.DataSource = lskr
+                                    unitCell.Value = matchingUnits(0).UnitName
+                                    unitCell.DataSource = units
                                 End If
                             End If
                         End If
