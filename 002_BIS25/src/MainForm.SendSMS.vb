@@ -305,27 +305,27 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        Dim gmd As New AddDateForm
-        gmd.AddDayMultiTypeTextBox.Enabled = False
-        If gmd.ShowDialog = Windows.Forms.DialogResult.OK Then
+        Dim periodForm As New AddDateForm
+        periodForm.AddDayMultiTypeTextBox.Enabled = False
+        If periodForm.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim nowdate As DateTime = GlobalModule.Now().Date
             Dim whereQuery As String = ""
             ' "Will expire" with a day count selects RecurringDate after today and up to today
             ' plus N. For N = 7, that is days 1 to 7 ahead, excluding today. With a date range,
             ' the bounds are after Dari and up to Sampai. With neither option, the filter is
             ' empty, so every sales row is used.
-            If gmd.YangAkanExpired.Checked = True Then
+            If periodForm.YangAkanExpired.Checked = True Then
 
-                If gmd.HariCheckBox.Checked = True Then
+                If periodForm.HariCheckBox.Checked = True Then
                     ' The day count must hold an integer; CInt throws on any other text.
-                    Dim newdate As DateTime = nowdate.Date.AddDays(CInt(gmd.AddDayMultiTypeTextBox.Text))
+                    Dim newdate As DateTime = nowdate.Date.AddDays(CInt(periodForm.AddDayMultiTypeTextBox.Text))
                     ' The dates are inserted as text in the current culture's format, so the
                     ' database must read that format.
                     whereQuery = " where " & DbTable.Sales & "." & DbColumns.RecurringDate & " <= '" & newdate & "'" _
                     & " AND " & DbTable.Sales & "." & DbColumns.RecurringDate & " > '" & nowdate & " ' "
-                ElseIf gmd.TglCheckBox.Checked = True Then
-                    whereQuery = " where " & DbTable.Sales & "." & DbColumns.RecurringDate & " <= '" & gmd.SampaiDateTimePicker.Value.Date & "'" _
-                    & " AND " & DbTable.Sales & "." & DbColumns.RecurringDate & " > '" & gmd.DariDateTimePicker.Value.Date & " ' "
+                ElseIf periodForm.TglCheckBox.Checked = True Then
+                    whereQuery = " where " & DbTable.Sales & "." & DbColumns.RecurringDate & " <= '" & periodForm.SampaiDateTimePicker.Value.Date & "'" _
+                    & " AND " & DbTable.Sales & "." & DbColumns.RecurringDate & " > '" & periodForm.DariDateTimePicker.Value.Date & " ' "
                 Else
                     'Dari semua tanggal
                     whereQuery = ""
@@ -334,14 +334,14 @@ Partial Public Class MainForm
                 ' "Already expired" with N days selects today minus N up to today, both ends
                 ' included. If neither radio button is checked, whereQuery stays empty and all
                 ' sales rows are selected.
-                If gmd.YangSudahexpiredRadioButton.Checked = True Then
-                    If gmd.HariCheckBox.Checked = True Then
-                        Dim newdate As DateTime = nowdate.Date.AddDays(-CInt(gmd.AddDayMultiTypeTextBox.Text))
+                If periodForm.YangSudahexpiredRadioButton.Checked = True Then
+                    If periodForm.HariCheckBox.Checked = True Then
+                        Dim newdate As DateTime = nowdate.Date.AddDays(-CInt(periodForm.AddDayMultiTypeTextBox.Text))
                         whereQuery = " where " & DbTable.Sales & "." & DbColumns.RecurringDate & " >= '" & newdate & "'" _
                     & " AND " & DbTable.Sales & "." & DbColumns.RecurringDate & " <= '" & nowdate & " ' "
-                    ElseIf gmd.TglCheckBox.Checked = True Then
-                        whereQuery = " where " & DbTable.Sales & "." & DbColumns.RecurringDate & " <= '" & gmd.SampaiDateTimePicker.Value.Date & "'" _
-                    & " AND " & DbTable.Sales & "." & DbColumns.RecurringDate & " > '" & gmd.DariDateTimePicker.Value.Date & " ' "
+                    ElseIf periodForm.TglCheckBox.Checked = True Then
+                        whereQuery = " where " & DbTable.Sales & "." & DbColumns.RecurringDate & " <= '" & periodForm.SampaiDateTimePicker.Value.Date & "'" _
+                    & " AND " & DbTable.Sales & "." & DbColumns.RecurringDate & " > '" & periodForm.DariDateTimePicker.Value.Date & " ' "
                     Else
                         whereQuery = ""
                     End If
@@ -402,7 +402,7 @@ Partial Public Class MainForm
                 MsgBox(kodeBarang, MsgBoxStyle.Critical)
             End If
         End If
-        gmd.Dispose()
+        periodForm.Dispose()
     End Sub
 
     ''' <summary>
@@ -417,36 +417,36 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        Dim gmd As New AddDateForm
-        gmd.AddDayMultiTypeTextBox.Enabled = False
-        If gmd.ShowDialog = Windows.Forms.DialogResult.OK Then
+        Dim periodForm As New AddDateForm
+        periodForm.AddDayMultiTypeTextBox.Enabled = False
+        If periodForm.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim nowdate As DateTime = GlobalModule.Now().Date
             Dim whereQuery As String = ""
             ' "Will be due" uses the same windows as the expiry reminder, but on DueDate: after
             ' today and up to today plus N, or after Dari and up to Sampai.
-            If gmd.YangAkanExpired.Checked = True Then
+            If periodForm.YangAkanExpired.Checked = True Then
 
-                If gmd.HariCheckBox.Checked = True Then
-                    Dim newdate As DateTime = nowdate.Date.AddDays(CInt(gmd.AddDayMultiTypeTextBox.Text))
+                If periodForm.HariCheckBox.Checked = True Then
+                    Dim newdate As DateTime = nowdate.Date.AddDays(CInt(periodForm.AddDayMultiTypeTextBox.Text))
                     whereQuery = " where " & DbTable.Sales & "." & DbColumns.MustPay & " > 0 AND " & DbTable.Sales & "." & DbColumns.DueDate & " <= '" & newdate & "'" _
                     & " AND " & DbTable.Sales & "." & DbColumns.DueDate & " > '" & nowdate & " ' "
-                ElseIf gmd.TglCheckBox.Checked = True Then
-                    whereQuery = " where " & DbTable.Sales & "." & DbColumns.MustPay & " > 0 AND " & DbTable.Sales & "." & DbColumns.DueDate & " <= '" & gmd.SampaiDateTimePicker.Value.Date & "'" _
-                    & " AND " & DbTable.Sales & "." & DbColumns.DueDate & " > '" & gmd.DariDateTimePicker.Value.Date & " ' "
+                ElseIf periodForm.TglCheckBox.Checked = True Then
+                    whereQuery = " where " & DbTable.Sales & "." & DbColumns.MustPay & " > 0 AND " & DbTable.Sales & "." & DbColumns.DueDate & " <= '" & periodForm.SampaiDateTimePicker.Value.Date & "'" _
+                    & " AND " & DbTable.Sales & "." & DbColumns.DueDate & " > '" & periodForm.DariDateTimePicker.Value.Date & " ' "
                 Else
                     whereQuery = " where " & DbTable.Sales & "." & DbColumns.MustPay & " > 0 "
                 End If
             Else
                 ' Here the date range is checked before the day count, and these bounds keep the
                 ' pickers' time of day instead of using only the date.
-                If gmd.TglCheckBox.Checked = True Then
-                    whereQuery = " where " & DbTable.Sales & "." & DbColumns.MustPay & " > 0 AND " & DbTable.Sales & "." & DbColumns.DueDate & " <= '" & gmd.SampaiDateTimePicker.Value & "'" _
-                    & " AND " & DbTable.Sales & "." & DbColumns.DueDate & " > '" & gmd.DariDateTimePicker.Value & " ' "
+                If periodForm.TglCheckBox.Checked = True Then
+                    whereQuery = " where " & DbTable.Sales & "." & DbColumns.MustPay & " > 0 AND " & DbTable.Sales & "." & DbColumns.DueDate & " <= '" & periodForm.SampaiDateTimePicker.Value & "'" _
+                    & " AND " & DbTable.Sales & "." & DbColumns.DueDate & " > '" & periodForm.DariDateTimePicker.Value & " ' "
                 Else
-                    If gmd.HariCheckBox.Checked = True Then
+                    If periodForm.HariCheckBox.Checked = True Then
                         ' Past-due with N days selects DueDate from today minus N up to today,
                         ' both ends included.
-                        Dim newdate As DateTime = nowdate.Date.AddDays(-CInt(gmd.AddDayMultiTypeTextBox.Text))
+                        Dim newdate As DateTime = nowdate.Date.AddDays(-CInt(periodForm.AddDayMultiTypeTextBox.Text))
                         whereQuery = " where " & DbTable.Sales & "." & DbColumns.MustPay & " > 0 AND " & DbTable.Sales & "." & DbColumns.DueDate & " >= '" & newdate & "'" _
                     & " AND " & DbTable.Sales & "." & DbColumns.DueDate & " <= '" & nowdate & " ' "
                     Else
@@ -504,7 +504,7 @@ Partial Public Class MainForm
                 MsgBox(kodeBarang, MsgBoxStyle.Critical)
             End If
         End If
-        gmd.Dispose()
+        periodForm.Dispose()
     End Sub
 
     Private Sub ProspectiveCustomerBaruToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ProspectiveCustomerBaruToolStripMenuItem.Click

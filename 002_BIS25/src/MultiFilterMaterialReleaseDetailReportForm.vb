@@ -328,15 +328,15 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
                 ' converted to an entity. Entries whose number is not in the loaded list are
                 ' skipped, and matching is by number, not by reference.
                 For Each o As Object In tmplist
-                    Dim got As ZENTAVIO.MaterialRelease = Nothing
+                    Dim chosenRelease As ZENTAVIO.MaterialRelease = Nothing
                     If TypeOf (o) Is ZENTAVIO.MaterialRelease Then
-                        got = o
+                        chosenRelease = o
                     ElseIf TypeOf (o) Is DataRowView Then
-                        got = SQL.ConvertToObject(Of ZENTAVIO.MaterialRelease)(CType(o, DataRowView).Row)
+                        chosenRelease = SQL.ConvertToObject(Of ZENTAVIO.MaterialRelease)(CType(o, DataRowView).Row)
                     ElseIf TypeOf (o) Is DataRow Then
-                        got = SQL.ConvertToObject(Of ZENTAVIO.MaterialRelease)(CType(o, DataRow))
+                        chosenRelease = SQL.ConvertToObject(Of ZENTAVIO.MaterialRelease)(CType(o, DataRow))
                     End If
-                    Dim q = From p In tmpAllObjects Where p.MaterialReleaseNo = got.MaterialReleaseNo Select p
+                    Dim q = From p In tmpAllObjects Where p.MaterialReleaseNo = chosenRelease.MaterialReleaseNo Select p
                     If q.Count > 0 Then ChkCombo.VCheckedListBox1.SetItemCheckedByValue(q.ToList(0).MaterialReleaseNo, CheckState.Checked)
                 Next
             End If
@@ -382,15 +382,15 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
                 Next
 
                 For Each o As Object In tmplist
-                    Dim got As ZENTAVIO.Product = Nothing
+                    Dim chosenProduct As ZENTAVIO.Product = Nothing
                     If TypeOf (o) Is ZENTAVIO.Product Then
-                        got = o
+                        chosenProduct = o
                     ElseIf TypeOf (o) Is DataRowView Then
-                        got = SQL.ConvertToObject(Of ZENTAVIO.Product)(CType(o, DataRowView).Row)
+                        chosenProduct = SQL.ConvertToObject(Of ZENTAVIO.Product)(CType(o, DataRowView).Row)
                     ElseIf TypeOf (o) Is DataRow Then
-                        got = SQL.ConvertToObject(Of ZENTAVIO.Product)(CType(o, DataRow))
+                        chosenProduct = SQL.ConvertToObject(Of ZENTAVIO.Product)(CType(o, DataRow))
                     End If
-                    Dim q = From p In tmpAllObjects Where p.ProductNo = got.ProductNo Select p
+                    Dim q = From p In tmpAllObjects Where p.ProductNo = chosenProduct.ProductNo Select p
                     If q.Count > 0 Then ChkCombo2.VCheckedListBox1.SetItemCheckedByValue(q.ToList(0).ProductNo, CheckState.Checked)
                 Next
 
@@ -414,15 +414,15 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
                 Next
 
                 For Each o As Object In tmplist
-                    Dim got As ZENTAVIO.WorkOrder = Nothing
+                    Dim chosenWorkOrder As ZENTAVIO.WorkOrder = Nothing
                     If TypeOf (o) Is ZENTAVIO.WorkOrder Then
-                        got = o
+                        chosenWorkOrder = o
                     ElseIf TypeOf (o) Is DataRowView Then
-                        got = SQL.ConvertToObject(Of ZENTAVIO.WorkOrder)(CType(o, DataRowView).Row)
+                        chosenWorkOrder = SQL.ConvertToObject(Of ZENTAVIO.WorkOrder)(CType(o, DataRowView).Row)
                     ElseIf TypeOf (o) Is DataRow Then
-                        got = SQL.ConvertToObject(Of ZENTAVIO.WorkOrder)(CType(o, DataRow))
+                        chosenWorkOrder = SQL.ConvertToObject(Of ZENTAVIO.WorkOrder)(CType(o, DataRow))
                     End If
-                    Dim q = From p In tmpAllObjects Where p.WorkOrderNo = got.WorkOrderNo Select p
+                    Dim q = From p In tmpAllObjects Where p.WorkOrderNo = chosenWorkOrder.WorkOrderNo Select p
                     If q.Count > 0 Then ChkCombo3.VCheckedListBox1.SetItemCheckedByValue(q.ToList(0).WorkOrderNo, CheckState.Checked)
                 Next
 

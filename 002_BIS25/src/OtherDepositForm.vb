@@ -226,7 +226,7 @@ Public Class OtherDepositForm
     End Sub
 
     Private Sub OtherPaymentDetail_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim ojb As OtherDeposit
+        Dim storedDeposit As OtherDeposit
         If Not IsInitializing Then SetStatusLoading()
         SetFormIcon(Me)
         SetbuttonBackColor()
@@ -257,10 +257,10 @@ Public Class OtherDepositForm
             ' Edit mode reloads the record by OtherDepositNo, so EditedObject must carry that
             ' number before the form loads. If no record is found, the passed object stays and no
             ' fields are filled.
-            ojb = SQL.SelectObject(Of OtherDeposit)(DbColumns.OtherDepositNo, EditedObject.OtherDepositNo, "")
-            If Not ojb Is Nothing Then
-                EditedObject = ojb
-                LoadObject(ojb)
+            storedDeposit = SQL.SelectObject(Of OtherDeposit)(DbColumns.OtherDepositNo, EditedObject.OtherDepositNo, "")
+            If Not storedDeposit Is Nothing Then
+                EditedObject = storedDeposit
+                LoadObject(storedDeposit)
             End If
         ElseIf _State = StatusForm.View Then
             ' The logged old object is shown read-only. EditedObject is cleared so that Print keys

@@ -559,31 +559,31 @@ Public Class ReceivingForm
             ' The unit list puts the product's base unit first with ConvertionValue 1, followed by
             ' its stored units. The base unit is also selected as the initial value.
             If pr.Unit.Trim <> "" Then
-                Dim les As List(Of ProductUnit) = SQL.SelectProductUnitByProductNo(pr.ProductNo, "")
+                Dim units As List(Of ProductUnit) = SQL.SelectProductUnitByProductNo(pr.ProductNo, "")
                 Dim pru As New ProductUnit
                 pru.ConvertionValue = 1
                 pru.ProductNo = pr.ProductNo
                 pru.UnitName = pr.Unit
-                les.Insert(0, pru)
+                units.Insert(0, pru)
                 Dim cell As DataGridViewComboBoxCell = row.Cells(UnitColumn.Index)
                 cell.DisplayMember = DbColumns.UnitName
                 cell.ValueMember = DbColumns.UnitName
-                cell.DataSource = les
+                cell.DataSource = units
                 cell.Value = pr.Unit
             Else
                 ' With no base unit the cell is locked to a single blank entry, so the saved
                 ' UnitName is "".
                 Dim cell As DataGridViewComboBoxCell = row.Cells(UnitColumn.Index)
                 cell.ReadOnly = True
-                Dim les As New List(Of ProductUnit)
+                Dim units As New List(Of ProductUnit)
                 Dim pru As New ProductUnit
                 pru.ProductNo = pr.ProductNo
                 pru.UnitName = ""
                 pru.ConvertionValue = 1
-                les.Add(pru)
+                units.Add(pru)
                 cell.ValueMember = DbColumns.UnitName
                 cell.DisplayMember = DbColumns.UnitName
-                cell.DataSource = les
+                cell.DataSource = units
             End If
             Return
         End If
