@@ -434,210 +434,210 @@ Public Class ListTypeTabPage
             ' The history lists build their columns by hand, and VisibleIndex sets their
             ' left-to-right order. Each column's Name equals its FieldName, so it can later be
             ' looked up by field name.
-            Dim aa As New DevExpress.XtraGrid.Columns.GridColumn
-            aa.VisibleIndex = 1
-            aa.Caption = "Tanggal"
-            aa.FieldName = DbColumns.RefDate
-            aa.Name = DbColumns.RefDate
-            grid.Columns.Add(aa)
-            Dim cc As New DevExpress.XtraGrid.Columns.GridColumn
-            cc.VisibleIndex = 2
-            cc.Caption = "Ref"
-            cc.FieldName = DbColumns.RefID
-            cc.Name = DbColumns.RefID
-            grid.Columns.Add(cc)
-            Dim cp As New DevExpress.XtraGrid.Columns.GridColumn
-            cp.VisibleIndex = 3
-            cp.Caption = "No Produk"
-            cp.FieldName = DbColumns.ProductID
-            cp.Name = DbColumns.ProductID
-            grid.Columns.Add(cp)
-            Dim ct As New DevExpress.XtraGrid.Columns.GridColumn
-            ct.VisibleIndex = 4
-            ct.Caption = "Nama Produk"
-            ct.FieldName = DbColumns.ProductName
-            ct.Name = DbColumns.ProductName
-            grid.Columns.Add(ct)
-            Dim ab As New DevExpress.XtraGrid.Columns.GridColumn
-            ab.VisibleIndex = 5
-            ab.Caption = "Qty"
-            ab.FieldName = DbColumns.TotalQty
-            ab.Name = DbColumns.TotalQty
-            grid.Columns.Add(ab)
+            Dim refDateColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            refDateColumn.VisibleIndex = 1
+            refDateColumn.Caption = "Tanggal"
+            refDateColumn.FieldName = DbColumns.RefDate
+            refDateColumn.Name = DbColumns.RefDate
+            grid.Columns.Add(refDateColumn)
+            Dim refIDColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            refIDColumn.VisibleIndex = 2
+            refIDColumn.Caption = "Ref"
+            refIDColumn.FieldName = DbColumns.RefID
+            refIDColumn.Name = DbColumns.RefID
+            grid.Columns.Add(refIDColumn)
+            Dim productIDColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            productIDColumn.VisibleIndex = 3
+            productIDColumn.Caption = "No Produk"
+            productIDColumn.FieldName = DbColumns.ProductID
+            productIDColumn.Name = DbColumns.ProductID
+            grid.Columns.Add(productIDColumn)
+            Dim productNameColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            productNameColumn.VisibleIndex = 4
+            productNameColumn.Caption = "Nama Produk"
+            productNameColumn.FieldName = DbColumns.ProductName
+            productNameColumn.Name = DbColumns.ProductName
+            grid.Columns.Add(productNameColumn)
+            Dim totalQtyColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            totalQtyColumn.VisibleIndex = 5
+            totalQtyColumn.Caption = "Qty"
+            totalQtyColumn.FieldName = DbColumns.TotalQty
+            totalQtyColumn.Name = DbColumns.TotalQty
+            grid.Columns.Add(totalQtyColumn)
             ' These formats are applied again in RenameColumn, which runs after AddColumn in Load.
             grid.Columns(DbColumns.RefDate).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
             grid.Columns(DbColumns.RefDate).DisplayFormat.FormatString = MySettings.DateFormat
             grid.Columns(DbColumns.TotalQty).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
             grid.Columns(DbColumns.TotalQty).DisplayFormat.FormatString = MySettings.CurrencyFormat
         ElseIf _Types = ListType.SalesReturnHistory Then
-            Dim aa As New DevExpress.XtraGrid.Columns.GridColumn
-            aa.VisibleIndex = 1
-            aa.Caption = "Tanggal"
-            aa.FieldName = DbColumns.SalesReturnDate
-            aa.Name = DbColumns.SalesReturnDate
-            grid.Columns.Add(aa)
+            Dim salesReturnDateColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            salesReturnDateColumn.VisibleIndex = 1
+            salesReturnDateColumn.Caption = "Tanggal"
+            salesReturnDateColumn.FieldName = DbColumns.SalesReturnDate
+            salesReturnDateColumn.Name = DbColumns.SalesReturnDate
+            grid.Columns.Add(salesReturnDateColumn)
             Dim cc As New DevExpress.XtraGrid.Columns.GridColumn
             cc.VisibleIndex = 2
             cc.Caption = "No Retur"
             cc.FieldName = DbColumns.SalesReturnID
             cc.Name = DbColumns.SalesReturnID
             grid.Columns.Add(cc)
-            Dim cp As New DevExpress.XtraGrid.Columns.GridColumn
-            cp.VisibleIndex = 3
-            cp.Caption = "Total"
-            cp.FieldName = DbColumns.Total
-            cp.Name = DbColumns.Total
-            grid.Columns.Add(cp)
+            Dim totalColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            totalColumn.VisibleIndex = 3
+            totalColumn.Caption = "Total"
+            totalColumn.FieldName = DbColumns.Total
+            totalColumn.Name = DbColumns.Total
+            grid.Columns.Add(totalColumn)
         ElseIf _Types = ListType.PurchaseReturnHistory Then
-            Dim aa As New DevExpress.XtraGrid.Columns.GridColumn
-            aa.VisibleIndex = 1
-            aa.Caption = "Tanggal"
-            aa.FieldName = DbColumns.PurchaseReturnDate
-            aa.Name = DbColumns.PurchaseReturnDate
-            grid.Columns.Add(aa)
-            Dim cc As New DevExpress.XtraGrid.Columns.GridColumn
-            cc.VisibleIndex = 2
-            cc.Caption = "No Retur"
-            cc.FieldName = DbColumns.PurchaseReturnID
-            cc.Name = DbColumns.PurchaseReturnID
-            grid.Columns.Add(cc)
-            Dim cp As New DevExpress.XtraGrid.Columns.GridColumn
-            cp.VisibleIndex = 3
-            cp.Caption = "Total"
-            cp.FieldName = DbColumns.Total
-            cp.Name = DbColumns.Total
-            grid.Columns.Add(cp)
+            Dim purchaseReturnDateColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            purchaseReturnDateColumn.VisibleIndex = 1
+            purchaseReturnDateColumn.Caption = "Tanggal"
+            purchaseReturnDateColumn.FieldName = DbColumns.PurchaseReturnDate
+            purchaseReturnDateColumn.Name = DbColumns.PurchaseReturnDate
+            grid.Columns.Add(purchaseReturnDateColumn)
+            Dim purchaseReturnIDColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            purchaseReturnIDColumn.VisibleIndex = 2
+            purchaseReturnIDColumn.Caption = "No Retur"
+            purchaseReturnIDColumn.FieldName = DbColumns.PurchaseReturnID
+            purchaseReturnIDColumn.Name = DbColumns.PurchaseReturnID
+            grid.Columns.Add(purchaseReturnIDColumn)
+            Dim totalColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            totalColumn.VisibleIndex = 3
+            totalColumn.Caption = "Total"
+            totalColumn.FieldName = DbColumns.Total
+            totalColumn.Name = DbColumns.Total
+            grid.Columns.Add(totalColumn)
         ElseIf _Types = ListType.CustomerPaymentHistory Then
-            Dim aa As New DevExpress.XtraGrid.Columns.GridColumn
-            aa.VisibleIndex = 1
-            aa.Caption = "Tanggal"
-            aa.FieldName = DbColumns.CustomerPaymentDate
-            aa.Name = DbColumns.CustomerPaymentDate
-            grid.Columns.Add(aa)
-            Dim cc As New DevExpress.XtraGrid.Columns.GridColumn
-            cc.VisibleIndex = 2
-            cc.Caption = "No Pelunasan"
-            cc.FieldName = DbColumns.CustomerPaymentID
-            cc.Name = DbColumns.CustomerPaymentID
-            grid.Columns.Add(cc)
-            Dim cp As New DevExpress.XtraGrid.Columns.GridColumn
-            cp.VisibleIndex = 3
-            cp.Caption = "Total"
-            cp.FieldName = DbColumns.Amount
-            cp.Name = DbColumns.Amount
-            grid.Columns.Add(cp)
-            Dim cpp As New DevExpress.XtraGrid.Columns.GridColumn
-            cpp.VisibleIndex = 4
-            cpp.Caption = "Jlh Disc"
-            cpp.FieldName = DbColumns.TermDiscountValue
-            cpp.Name = DbColumns.TermDiscountValue
-            grid.Columns.Add(cpp)
+            Dim customerPaymentDateColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            customerPaymentDateColumn.VisibleIndex = 1
+            customerPaymentDateColumn.Caption = "Tanggal"
+            customerPaymentDateColumn.FieldName = DbColumns.CustomerPaymentDate
+            customerPaymentDateColumn.Name = DbColumns.CustomerPaymentDate
+            grid.Columns.Add(customerPaymentDateColumn)
+            Dim customerPaymentIDColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            customerPaymentIDColumn.VisibleIndex = 2
+            customerPaymentIDColumn.Caption = "No Pelunasan"
+            customerPaymentIDColumn.FieldName = DbColumns.CustomerPaymentID
+            customerPaymentIDColumn.Name = DbColumns.CustomerPaymentID
+            grid.Columns.Add(customerPaymentIDColumn)
+            Dim amountColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            amountColumn.VisibleIndex = 3
+            amountColumn.Caption = "Total"
+            amountColumn.FieldName = DbColumns.Amount
+            amountColumn.Name = DbColumns.Amount
+            grid.Columns.Add(amountColumn)
+            Dim termDiscountValueColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            termDiscountValueColumn.VisibleIndex = 4
+            termDiscountValueColumn.Caption = "Jlh Disc"
+            termDiscountValueColumn.FieldName = DbColumns.TermDiscountValue
+            termDiscountValueColumn.Name = DbColumns.TermDiscountValue
+            grid.Columns.Add(termDiscountValueColumn)
         ElseIf _Types = ListType.SupplierPaymentHistory Then
-            Dim aa As New DevExpress.XtraGrid.Columns.GridColumn
-            aa.VisibleIndex = 1
-            aa.Caption = "Tanggal"
-            aa.FieldName = DbColumns.SupplierPaymentDate
-            aa.Name = DbColumns.SupplierPaymentDate
-            grid.Columns.Add(aa)
-            Dim cc As New DevExpress.XtraGrid.Columns.GridColumn
-            cc.VisibleIndex = 2
-            cc.Caption = "No Pelunasan"
-            cc.FieldName = DbColumns.SupplierPaymentID
-            cc.Name = DbColumns.SupplierPaymentID
-            grid.Columns.Add(cc)
-            Dim cp As New DevExpress.XtraGrid.Columns.GridColumn
-            cp.VisibleIndex = 3
-            cp.Caption = "Total"
-            cp.FieldName = DbColumns.Amount
-            cp.Name = DbColumns.Amount
-            grid.Columns.Add(cp)
-            Dim cpp As New DevExpress.XtraGrid.Columns.GridColumn
-            cpp.VisibleIndex = 4
-            cpp.Caption = "Jlh Disc"
-            cpp.FieldName = DbColumns.TermDiscountValue
-            cpp.Name = DbColumns.TermDiscountValue
-            grid.Columns.Add(cpp)
+            Dim supplierPaymentDateColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            supplierPaymentDateColumn.VisibleIndex = 1
+            supplierPaymentDateColumn.Caption = "Tanggal"
+            supplierPaymentDateColumn.FieldName = DbColumns.SupplierPaymentDate
+            supplierPaymentDateColumn.Name = DbColumns.SupplierPaymentDate
+            grid.Columns.Add(supplierPaymentDateColumn)
+            Dim supplierPaymentIDColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            supplierPaymentIDColumn.VisibleIndex = 2
+            supplierPaymentIDColumn.Caption = "No Pelunasan"
+            supplierPaymentIDColumn.FieldName = DbColumns.SupplierPaymentID
+            supplierPaymentIDColumn.Name = DbColumns.SupplierPaymentID
+            grid.Columns.Add(supplierPaymentIDColumn)
+            Dim amountColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            amountColumn.VisibleIndex = 3
+            amountColumn.Caption = "Total"
+            amountColumn.FieldName = DbColumns.Amount
+            amountColumn.Name = DbColumns.Amount
+            grid.Columns.Add(amountColumn)
+            Dim termDiscountValueColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            termDiscountValueColumn.VisibleIndex = 4
+            termDiscountValueColumn.Caption = "Jlh Disc"
+            termDiscountValueColumn.FieldName = DbColumns.TermDiscountValue
+            termDiscountValueColumn.Name = DbColumns.TermDiscountValue
+            grid.Columns.Add(termDiscountValueColumn)
         ElseIf _Types = ListType.ProspectiveCustomer Then
-            Dim aa As New DevExpress.XtraGrid.Columns.GridColumn
-            aa.VisibleIndex = 1
-            aa.Caption = "Salesman"
-            aa.FieldName = DbColumns.SalesmanName
-            aa.Name = DbColumns.SalesmanName
-            grid.Columns.Add(aa)
-            Dim cc As New DevExpress.XtraGrid.Columns.GridColumn
-            cc.VisibleIndex = 2
-            cc.Caption = "Nama Pelanggan"
-            cc.FieldName = DbColumns.ProspectiveCustomerName
-            cc.Name = DbColumns.ProspectiveCustomerName
-            grid.Columns.Add(cc)
-            Dim cp As New DevExpress.XtraGrid.Columns.GridColumn
-            cp.VisibleIndex = 3
-            cp.Caption = "Nama Perusahaan"
-            cp.FieldName = DbColumns.CompanyName
-            cp.Name = DbColumns.CompanyName
-            grid.Columns.Add(cp)
-            Dim cpp As New DevExpress.XtraGrid.Columns.GridColumn
-            cpp.VisibleIndex = 4
-            cpp.Caption = "Tanggal Berkunjung"
-            cpp.FieldName = DbColumns.StartVisitDate
-            cpp.Name = DbColumns.StartVisitDate
-            grid.Columns.Add(cpp)
-            Dim cpr As New DevExpress.XtraGrid.Columns.GridColumn
-            cpr.VisibleIndex = 5
-            cpr.Caption = "Tanggal Akhir Berkunjung"
-            cpr.FieldName = DbColumns.EndVisitDate
-            cpr.Name = DbColumns.EndVisitDate
-            grid.Columns.Add(cpr)
-            Dim copa As New DevExpress.XtraGrid.Columns.GridColumn
-            copa.VisibleIndex = 6
-            copa.Caption = "Respon Status"
-            copa.FieldName = DbColumns.ReasonStateName
-            copa.Name = DbColumns.ReasonStateName
-            grid.Columns.Add(copa)
-            Dim cps As New DevExpress.XtraGrid.Columns.GridColumn
-            cps.VisibleIndex = 7
-            cps.Caption = "Respon"
-            cps.FieldName = DbColumns.Responses
-            cps.Name = DbColumns.Responses
-            grid.Columns.Add(cps)
-            Dim cpv As New DevExpress.XtraGrid.Columns.GridColumn
-            cpv.VisibleIndex = 8
-            cpv.Caption = "Barang Yang Ditawarkan"
-            cpv.FieldName = DbColumns.OfferedProduct
-            cpv.Name = DbColumns.OfferedProduct
-            grid.Columns.Add(cpv)
+            Dim salesmanNameColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            salesmanNameColumn.VisibleIndex = 1
+            salesmanNameColumn.Caption = "Salesman"
+            salesmanNameColumn.FieldName = DbColumns.SalesmanName
+            salesmanNameColumn.Name = DbColumns.SalesmanName
+            grid.Columns.Add(salesmanNameColumn)
+            Dim prospectiveCustomerNameColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            prospectiveCustomerNameColumn.VisibleIndex = 2
+            prospectiveCustomerNameColumn.Caption = "Nama Pelanggan"
+            prospectiveCustomerNameColumn.FieldName = DbColumns.ProspectiveCustomerName
+            prospectiveCustomerNameColumn.Name = DbColumns.ProspectiveCustomerName
+            grid.Columns.Add(prospectiveCustomerNameColumn)
+            Dim companyNameColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            companyNameColumn.VisibleIndex = 3
+            companyNameColumn.Caption = "Nama Perusahaan"
+            companyNameColumn.FieldName = DbColumns.CompanyName
+            companyNameColumn.Name = DbColumns.CompanyName
+            grid.Columns.Add(companyNameColumn)
+            Dim startVisitDateColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            startVisitDateColumn.VisibleIndex = 4
+            startVisitDateColumn.Caption = "Tanggal Berkunjung"
+            startVisitDateColumn.FieldName = DbColumns.StartVisitDate
+            startVisitDateColumn.Name = DbColumns.StartVisitDate
+            grid.Columns.Add(startVisitDateColumn)
+            Dim endVisitDateColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            endVisitDateColumn.VisibleIndex = 5
+            endVisitDateColumn.Caption = "Tanggal Akhir Berkunjung"
+            endVisitDateColumn.FieldName = DbColumns.EndVisitDate
+            endVisitDateColumn.Name = DbColumns.EndVisitDate
+            grid.Columns.Add(endVisitDateColumn)
+            Dim reasonStateNameColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            reasonStateNameColumn.VisibleIndex = 6
+            reasonStateNameColumn.Caption = "Respon Status"
+            reasonStateNameColumn.FieldName = DbColumns.ReasonStateName
+            reasonStateNameColumn.Name = DbColumns.ReasonStateName
+            grid.Columns.Add(reasonStateNameColumn)
+            Dim responsesColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            responsesColumn.VisibleIndex = 7
+            responsesColumn.Caption = "Respon"
+            responsesColumn.FieldName = DbColumns.Responses
+            responsesColumn.Name = DbColumns.Responses
+            grid.Columns.Add(responsesColumn)
+            Dim offeredProductColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            offeredProductColumn.VisibleIndex = 8
+            offeredProductColumn.Caption = "Barang Yang Ditawarkan"
+            offeredProductColumn.FieldName = DbColumns.OfferedProduct
+            offeredProductColumn.Name = DbColumns.OfferedProduct
+            grid.Columns.Add(offeredProductColumn)
         ElseIf _Types = ListType.Salesman Then
-            Dim cc As New DevExpress.XtraGrid.Columns.GridColumn
-            cc.VisibleIndex = 2
-            cc.Caption = "Nama Pelanggan"
-            cc.FieldName = DbColumns.ProspectiveCustomerName
-            cc.Name = DbColumns.ProspectiveCustomerName
-            grid.Columns.Add(cc)
+            Dim prospectiveCustomerNameColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            prospectiveCustomerNameColumn.VisibleIndex = 2
+            prospectiveCustomerNameColumn.Caption = "Nama Pelanggan"
+            prospectiveCustomerNameColumn.FieldName = DbColumns.ProspectiveCustomerName
+            prospectiveCustomerNameColumn.Name = DbColumns.ProspectiveCustomerName
+            grid.Columns.Add(prospectiveCustomerNameColumn)
 
-            Dim cpp As New DevExpress.XtraGrid.Columns.GridColumn
-            cpp.VisibleIndex = 4
-            cpp.Caption = "Tanggal Berkunjung"
-            cpp.FieldName = DbColumns.StartVisitDate
-            cpp.Name = DbColumns.StartVisitDate
-            grid.Columns.Add(cpp)
-            Dim cpr As New DevExpress.XtraGrid.Columns.GridColumn
-            cpr.VisibleIndex = 5
-            cpr.Caption = "Tanggal Akhir Berkunjung"
-            cpr.FieldName = DbColumns.EndVisitDate
-            cpr.Name = DbColumns.EndVisitDate
-            grid.Columns.Add(cpr)
-            Dim copa As New DevExpress.XtraGrid.Columns.GridColumn
-            copa.VisibleIndex = 6
-            copa.Caption = "Respon Status"
-            copa.FieldName = DbColumns.ReasonStateName
-            copa.Name = DbColumns.ReasonStateName
-            grid.Columns.Add(copa)
-            Dim cpv As New DevExpress.XtraGrid.Columns.GridColumn
-            cpv.VisibleIndex = 8
-            cpv.Caption = "Barang Yang Ditawarkan"
-            cpv.FieldName = DbColumns.OfferedProduct
-            cpv.Name = DbColumns.OfferedProduct
-            grid.Columns.Add(cpv)
+            Dim startVisitDateColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            startVisitDateColumn.VisibleIndex = 4
+            startVisitDateColumn.Caption = "Tanggal Berkunjung"
+            startVisitDateColumn.FieldName = DbColumns.StartVisitDate
+            startVisitDateColumn.Name = DbColumns.StartVisitDate
+            grid.Columns.Add(startVisitDateColumn)
+            Dim endVisitDateColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            endVisitDateColumn.VisibleIndex = 5
+            endVisitDateColumn.Caption = "Tanggal Akhir Berkunjung"
+            endVisitDateColumn.FieldName = DbColumns.EndVisitDate
+            endVisitDateColumn.Name = DbColumns.EndVisitDate
+            grid.Columns.Add(endVisitDateColumn)
+            Dim reasonStateNameColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            reasonStateNameColumn.VisibleIndex = 6
+            reasonStateNameColumn.Caption = "Respon Status"
+            reasonStateNameColumn.FieldName = DbColumns.ReasonStateName
+            reasonStateNameColumn.Name = DbColumns.ReasonStateName
+            grid.Columns.Add(reasonStateNameColumn)
+            Dim offeredProductColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            offeredProductColumn.VisibleIndex = 8
+            offeredProductColumn.Caption = "Barang Yang Ditawarkan"
+            offeredProductColumn.FieldName = DbColumns.OfferedProduct
+            offeredProductColumn.Name = DbColumns.OfferedProduct
+            grid.Columns.Add(offeredProductColumn)
 
             grid.Columns(DbColumns.StartVisitDate).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
             grid.Columns(DbColumns.StartVisitDate).DisplayFormat.FormatString = MySettings.LongDateFormat
@@ -662,9 +662,9 @@ Public Class ListTypeTabPage
     End Sub
     Public Function CreateDXMenuItemFormat(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItemFormat
         ' The column travels in the menu item's Tag, and FormatColumn reads it back from there.
-        Dim aa As New DevExpress.Utils.Menu.DXMenuItem(Caption, AddressOf FormatColumn)
-        aa.Tag = Column
-        Return aa
+        Dim menuItem As New DevExpress.Utils.Menu.DXMenuItem(Caption, AddressOf FormatColumn)
+        menuItem.Tag = Column
+        Return menuItem
     End Function
     Public Sub FormatColumn(ByVal sender As System.Object, ByVal e As System.EventArgs) Implements TabPageInterface.FormatColumn
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
@@ -699,14 +699,14 @@ Public Class ListTypeTabPage
         End If
     End Sub
     Public Function CreateDXMenuItemRemoveField(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItemRemoveField
-        Dim aa As New DevExpress.Utils.Menu.DXMenuItem(Caption, AddressOf RemoveField)
-        aa.Tag = Column
-        Return aa
+        Dim menuItem As New DevExpress.Utils.Menu.DXMenuItem(Caption, AddressOf RemoveField)
+        menuItem.Tag = Column
+        Return menuItem
     End Function
     Public Function CreateDXMenuItemAddColumn(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItemAddColumn
-        Dim cc As New DevExpress.Utils.Menu.DXMenuItem(Caption, AddressOf Me.AddUnboundColumn)
-        cc.Tag = Column
-        Return cc
+        Dim menuItem As New DevExpress.Utils.Menu.DXMenuItem(Caption, AddressOf Me.AddUnboundColumn)
+        menuItem.Tag = Column
+        Return menuItem
     End Function
     Public Sub AddUnboundColumn(ByVal sender As System.Object, ByVal e As System.EventArgs) Implements TabPageInterface.AddUnboundColumn
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
