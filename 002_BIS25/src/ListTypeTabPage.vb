@@ -668,8 +668,8 @@ Public Class ListTypeTabPage
     End Function
     Public Sub FormatColumn(ByVal sender As System.Object, ByVal e As System.EventArgs) Implements TabPageInterface.FormatColumn
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
-            Dim b As DevExpress.Utils.Menu.DXMenuItem = sender
-            Dim Column As DevExpress.XtraGrid.Columns.GridColumn = b.Tag
+            Dim clickedItem As DevExpress.Utils.Menu.DXMenuItem = sender
+            Dim Column As DevExpress.XtraGrid.Columns.GridColumn = clickedItem.Tag
             Dim frm As String = FormatColumnResult(Column)
             Dim formatTypeUsed As DevExpress.Utils.FormatType = DevExpress.Utils.FormatType.None
             ' Date columns get DateTime formatting, and Integer, Decimal and Byte columns get
@@ -710,8 +710,8 @@ Public Class ListTypeTabPage
     End Function
     Public Sub AddUnboundColumn(ByVal sender As System.Object, ByVal e As System.EventArgs) Implements TabPageInterface.AddUnboundColumn
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
-            Dim b As DevExpress.Utils.Menu.DXMenuItem = sender
-            Dim Column As DevExpress.XtraGrid.Columns.GridColumn = b.Tag
+            Dim clickedItem As DevExpress.Utils.Menu.DXMenuItem = sender
+            Dim Column As DevExpress.XtraGrid.Columns.GridColumn = clickedItem.Tag
             BISGlobalFunction.AddUnboundColumn(Column)
         End If
     End Sub

@@ -313,24 +313,24 @@ Public Class NewsTabPage : Implements TabPageInterface
     ''' </summary>
     Private Sub freezeLeft(ByVal sender As Object, ByVal e As System.EventArgs)
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
-            Dim d As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
-            Dim c As GridColumn = CType(d.Tag, GridColumn)
+            Dim clickedItem As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
+            Dim c As GridColumn = CType(clickedItem.Tag, GridColumn)
             SetFreezeLeft(GridView1, c)
         End If
     End Sub
 
     Private Sub unFreeze(ByVal sender As Object, ByVal e As System.EventArgs)
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
-            Dim d As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
-            Dim c As GridColumn = CType(d.Tag, GridColumn)
+            Dim clickedItem As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
+            Dim c As GridColumn = CType(clickedItem.Tag, GridColumn)
             BISGlobalFunction.UnFreeze(GridView1, c)
         End If
     End Sub
 
     Private Sub freezeRight(ByVal sender As Object, ByVal e As System.EventArgs)
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
-            Dim d As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
-            Dim c As GridColumn = CType(d.Tag, GridColumn)
+            Dim clickedItem As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
+            Dim c As GridColumn = CType(clickedItem.Tag, GridColumn)
             SetFreezeRight(GridView1, c)
         End If
     End Sub
@@ -357,25 +357,25 @@ Public Class NewsTabPage : Implements TabPageInterface
     ''' </summary>
     Public Sub GridViewPopupMenuShowing(ByVal sender As Object, ByVal e As PopupMenuShowingEventArgs) Implements TabPageInterface.GridViewPopupMenuShowing
         If e.MenuType = GridMenuType.Column Then
-            Dim a As GridViewColumnMenu = CType(e.Menu, GridViewColumnMenu)
-            If a.Column IsNot Nothing Then
-                If a.Column.ColumnType Is GetType(Date) Or a.Column.ColumnType Is GetType(Integer) Or a.Column.ColumnType Is GetType(Decimal) Or a.Column.ColumnType Is GetType(Byte) Then
-                    a.Items.Add(CreateDXMenuItemFormat(DxItemMenuFormatName, a.Column))
+            Dim columnMenu As GridViewColumnMenu = CType(e.Menu, GridViewColumnMenu)
+            If columnMenu.Column IsNot Nothing Then
+                If columnMenu.Column.ColumnType Is GetType(Date) Or columnMenu.Column.ColumnType Is GetType(Integer) Or columnMenu.Column.ColumnType Is GetType(Decimal) Or columnMenu.Column.ColumnType Is GetType(Byte) Then
+                    columnMenu.Items.Add(CreateDXMenuItemFormat(DxItemMenuFormatName, columnMenu.Column))
                 End If
 
-                a.Items.Add(CreateDXMenuItem(DxItemMenuRenameName, a.Column))
+                columnMenu.Items.Add(CreateDXMenuItem(DxItemMenuRenameName, columnMenu.Column))
 
                 Dim mnu = New DXMenuItem("Change Column Type", AddressOf ChangeColumnTypeHeader)
-                mnu.Tag = a.Column
-                a.Items.Add(mnu)
+                mnu.Tag = columnMenu.Column
+                columnMenu.Items.Add(mnu)
 
                 ' A column fixed left or right is offered only Unfreeze. An unfixed column is
                 ' offered both freeze sides.
-                If a.Column.Fixed = DevExpress.XtraGrid.Columns.FixedStyle.Left Or a.Column.Fixed = DevExpress.XtraGrid.Columns.FixedStyle.Right Then
-                    a.Items.Add(CreateDXMenuItem(unFreezeCaption, a.Column))
+                If columnMenu.Column.Fixed = DevExpress.XtraGrid.Columns.FixedStyle.Left Or columnMenu.Column.Fixed = DevExpress.XtraGrid.Columns.FixedStyle.Right Then
+                    columnMenu.Items.Add(CreateDXMenuItem(unFreezeCaption, columnMenu.Column))
                 Else
-                    a.Items.Add(CreateDXMenuItem(freezeLeftCaption, a.Column))
-                    a.Items.Add(CreateDXMenuItem(freezeRightCaption, a.Column))
+                    columnMenu.Items.Add(CreateDXMenuItem(freezeLeftCaption, columnMenu.Column))
+                    columnMenu.Items.Add(CreateDXMenuItem(freezeRightCaption, columnMenu.Column))
                 End If
             End If
         End If
@@ -391,8 +391,8 @@ Public Class NewsTabPage : Implements TabPageInterface
 
     Private Sub RemoveUnboundColumn(ByVal sender As Object, ByVal e As System.EventArgs) Implements TabPageInterface.RemoveUnboundColumn
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
-            Dim d As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
-            Dim c As GridColumn = CType(d.Tag, GridColumn)
+            Dim clickedItem As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
+            Dim c As GridColumn = CType(clickedItem.Tag, GridColumn)
 
             If c IsNot Nothing Then
                 GridView1.Columns.Remove(c)
@@ -414,8 +414,8 @@ Public Class NewsTabPage : Implements TabPageInterface
 
     Public Sub AddUnboundColumn(ByVal sender As Object, ByVal e As System.EventArgs) Implements TabPageInterface.AddUnboundColumn
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
-            Dim d As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
-            Dim c As GridColumn = CType(d.Tag, GridColumn)
+            Dim clickedItem As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
+            Dim c As GridColumn = CType(clickedItem.Tag, GridColumn)
             BISGlobalFunction.AddUnboundColumn(c)
         End If
     End Sub
@@ -426,8 +426,8 @@ Public Class NewsTabPage : Implements TabPageInterface
     ''' </summary>
     Public Sub FormatColumn(ByVal sender As Object, ByVal e As System.EventArgs) Implements TabPageInterface.FormatColumn
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
-            Dim d As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
-            Dim c As GridColumn = CType(d.Tag, GridColumn)
+            Dim clickedItem As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
+            Dim c As GridColumn = CType(clickedItem.Tag, GridColumn)
             Dim Result As String = FormatColumnResult(c)
 
             Dim effform As DevExpress.Utils.FormatType = DevExpress.Utils.FormatType.None
@@ -468,8 +468,8 @@ Public Class NewsTabPage : Implements TabPageInterface
 
     Public Sub RenameHeader(ByVal sender As Object, ByVal e As System.EventArgs) Implements TabPageInterface.RenameHeader
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
-            Dim d As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
-            Dim c As GridColumn = CType(d.Tag, GridColumn)
+            Dim clickedItem As DevExpress.Utils.Menu.DXMenuItem = CType(sender, DevExpress.Utils.Menu.DXMenuItem)
+            Dim c As GridColumn = CType(clickedItem.Tag, GridColumn)
             Dim Result As String = RenameColumnResult(c)
 
             ' A blank or whitespace-only answer leaves the caption unchanged.

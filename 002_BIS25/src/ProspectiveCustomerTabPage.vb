@@ -271,23 +271,23 @@ Public Class ProspectiveCustomerTabPage
     End Sub
 
     Public Function CreateDXMenuItem(Caption As String, Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItem
-        Dim a As DXMenuItem = Nothing
+        Dim menuItem As DXMenuItem = Nothing
         Select Case Caption
             Case GlobalModule.freezeLeftCaption
-                a = New DXMenuItem(Caption, AddressOf freezeLeft)
+                menuItem = New DXMenuItem(Caption, AddressOf freezeLeft)
             Case GlobalModule.freezeRightCaption
-                a = New DXMenuItem(Caption, AddressOf freezeRight)
+                menuItem = New DXMenuItem(Caption, AddressOf freezeRight)
             Case GlobalModule.unFreezeCaption
-                a = New DXMenuItem(Caption, AddressOf unFreeze)
+                menuItem = New DXMenuItem(Caption, AddressOf unFreeze)
             Case Else
                 ' Any caption other than the three freeze captions gets the rename handler.
-                a = New DXMenuItem(Caption, AddressOf RenameHeader)
+                menuItem = New DXMenuItem(Caption, AddressOf RenameHeader)
         End Select
 
         ' The shared handlers read the target column back from Tag.
-        a.Tag = Column
+        menuItem.Tag = Column
 
-        Return a
+        Return menuItem
     End Function
     Private Sub freezeLeft(sender As Object, e As EventArgs)
         If TypeOf sender Is DXMenuItem Then
@@ -323,9 +323,9 @@ Public Class ProspectiveCustomerTabPage
     Public Sub DefaultHideColumn(grid As DevExpress.XtraGrid.Views.Grid.GridView) Implements TabPageInterface.DefaultHideColumn
     End Sub
     Public Function CreateDXMenuItemFormat(Caption As String, Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItemFormat
-        Dim a As DXMenuItem = New DXMenuItem(Caption, AddressOf FormatColumn)
-        a.Tag = Column
-        Return a
+        Dim menuItem As DXMenuItem = New DXMenuItem(Caption, AddressOf FormatColumn)
+        menuItem.Tag = Column
+        Return menuItem
     End Function
     Public Sub GridViewPopupMenuShowing(sender As Object, e As DevExpress.XtraGrid.Views.Grid.PopupMenuShowingEventArgs) Implements TabPageInterface.GridViewPopupMenuShowing
         If e.MenuType = DevExpress.XtraGrid.Views.Grid.GridMenuType.Column Then
@@ -333,16 +333,16 @@ Public Class ProspectiveCustomerTabPage
             If MenuColumn.Column IsNot Nothing Then
                 MenuColumn.Items.Add(CreateDXMenuItem(DxItemMenuRenameName, MenuColumn.Column))
 
-                Dim a As New DXMenuItem("Change Column Type", AddressOf ChangeColumnTypeHeader)
-                a.Tag = MenuColumn.Column
-                MenuColumn.Items.Add(a)
+                Dim menuItem As New DXMenuItem("Change Column Type", AddressOf ChangeColumnTypeHeader)
+                menuItem.Tag = MenuColumn.Column
+                MenuColumn.Items.Add(menuItem)
 
                 MenuColumn.Items.Add(CreateDXMenuItemAddColumn(DXItmeAddColumnName, MenuColumn.Column))
                 ' Only columns built from an unbound expression can be removed.
                 If IsFieldUnboundExpression(MenuColumn.Column) Then
                     MenuColumn.Items.Add(CreateDXMenuItemRemoveField(DXItemRemoveUnboundColumnName, MenuColumn.Column))
                 End If
-                ' Keep this type list in step with FormatColumn, which maps DateTime to a date
+                ' Keep this type list in step with FormatColumn, which maps DateTime to menuItem date
                 ' format and Integer, Decimal and Byte to numeric. Any other type would get
                 ' FormatType.None.
                 If MenuColumn.Column.ColumnType = GetType(DateTime) Or MenuColumn.Column.ColumnType = GetType(Integer) Or

@@ -381,8 +381,8 @@ Public Class PurchaseRequisitionTabPage
 
     Private Sub RemoveUnboundColumn(sender As Object, e As EventArgs) Implements TabPageInterface.RemoveUnboundColumn
         If TypeOf sender Is DXMenuItem Then
-            Dim c As DXMenuItem = DirectCast(sender, DXMenuItem)
-            Dim col As GridColumn = DirectCast(c.Tag, GridColumn)
+            Dim clickedItem As DXMenuItem = DirectCast(sender, DXMenuItem)
+            Dim col As GridColumn = DirectCast(clickedItem.Tag, GridColumn)
             If col IsNot Nothing Then
                 GridView1.Columns.Remove(col)
             End If

@@ -285,19 +285,19 @@ Public Class ReceivingTabPage2
     ''' three freeze captions maps to RenameHeader.
     ''' </summary>
     Public Function CreateDXMenuItem(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItem
-        Dim d As DevExpress.Utils.Menu.DXMenuItem = Nothing
+        Dim menuItem As DevExpress.Utils.Menu.DXMenuItem = Nothing
         Select Case Caption
             Case freezeLeftCaption
-                d = New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf freezeLeft))
+                menuItem = New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf freezeLeft))
             Case freezeRightCaption
-                d = New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf freezeRight))
+                menuItem = New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf freezeRight))
             Case unFreezeCaption
-                d = New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf unFreezeColumn))
+                menuItem = New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf unFreezeColumn))
             Case Else
-                d = New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf RenameHeader))
+                menuItem = New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf RenameHeader))
         End Select
-        d.Tag = Column
-        Return d
+        menuItem.Tag = Column
+        Return menuItem
     End Function
     Private Sub freezeLeft(sender As Object, e As EventArgs)
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
@@ -330,9 +330,9 @@ Public Class ReceivingTabPage2
 
     End Sub
     Public Function CreateDXMenuItemFormat(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItemFormat
-        Dim d As New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf FormatColumn))
-        d.Tag = Column
-        Return d
+        Dim menuItem As New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf FormatColumn))
+        menuItem.Tag = Column
+        Return menuItem
     End Function
 
     ''' <summary>
@@ -343,9 +343,9 @@ Public Class ReceivingTabPage2
             Dim column As DevExpress.XtraGrid.Menu.GridViewColumnMenu = CType(e.Menu, DevExpress.XtraGrid.Menu.GridViewColumnMenu)
             If column.Column IsNot Nothing Then
                 column.Items.Add(CreateDXMenuItem(DxItemMenuRenameName, column.Column))
-                Dim d As New DevExpress.Utils.Menu.DXMenuItem("Change Column Type", New EventHandler(AddressOf ChangeColumnTypeHeader))
-                d.Tag = column.Column
-                column.Items.Add(d)
+                Dim menuItem As New DevExpress.Utils.Menu.DXMenuItem("Change Column Type", New EventHandler(AddressOf ChangeColumnTypeHeader))
+                menuItem.Tag = column.Column
+                column.Items.Add(menuItem)
                 column.Items.Add(CreateDXMenuItemAddColumn(DXItmeAddColumnName, column.Column))
                 ' Only columns built from an unbound expression can be removed.
                 If IsFieldUnboundExpression(column.Column) Then
@@ -386,14 +386,14 @@ Public Class ReceivingTabPage2
     End Sub
 
     Public Function CreateDXMenuItemRemoveField(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItemRemoveField
-        Dim d As New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf RemoveField))
-        d.Tag = Column
-        Return d
+        Dim menuItem As New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf RemoveField))
+        menuItem.Tag = Column
+        Return menuItem
     End Function
     Public Function CreateDXMenuItemAddColumn(ByVal Caption As String, ByVal Column As DevExpress.XtraGrid.Columns.GridColumn) As DevExpress.Utils.Menu.DXMenuItem Implements TabPageInterface.CreateDXMenuItemAddColumn
-        Dim d As New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf AddUnboundColumn))
-        d.Tag = Column
-        Return d
+        Dim menuItem As New DevExpress.Utils.Menu.DXMenuItem(Caption, New EventHandler(AddressOf AddUnboundColumn))
+        menuItem.Tag = Column
+        Return menuItem
     End Function
     Public Sub AddUnboundColumn(ByVal sender As Object, ByVal e As EventArgs) Implements TabPageInterface.AddUnboundColumn
         If TypeOf sender Is DevExpress.Utils.Menu.DXMenuItem Then
