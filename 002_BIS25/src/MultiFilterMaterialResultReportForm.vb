@@ -220,8 +220,8 @@ Public Class MultiFilterMaterialResultReportForm
         ElseIf Not TypeOf ChkCombo.VCheckedListBox1.DataSource Is IList Then
 
         Else
-            Dim vta As IList = ChkCombo.VCheckedListBox1.DataSource
-            For i As Integer = 0 To vta.Count - 1
+            Dim listedItems As IList = ChkCombo.VCheckedListBox1.DataSource
+            For i As Integer = 0 To listedItems.Count - 1
                 If CheckAllCheckBox.Checked Then
                     ChkCombo.VCheckedListBox1.SetItemChecked(i, CheckState.Checked)
                 Else
@@ -286,26 +286,26 @@ Public Class MultiFilterMaterialResultReportForm
         frm.BrowseType = BrowseForm2.BrowseTypes.MaterialResult
 
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim vta As IList(Of ZENTAVIO.MaterialResult) = ChkCombo.VCheckedListBox1.DataSource
-            Dim row As IList = frm.CheckedObjects
-            For i As Integer = 0 To vta.Count - 1
+            Dim listedItems As IList(Of ZENTAVIO.MaterialResult) = ChkCombo.VCheckedListBox1.DataSource
+            Dim checkedObjects As IList = frm.CheckedObjects
+            For i As Integer = 0 To listedItems.Count - 1
                 ChkCombo.VCheckedListBox1.SetItemChecked(i, CheckState.Unchecked)
             Next
-            For Each obj In row
+            For Each obj In checkedObjects
 
-                Dim zpl As ZENTAVIO.MaterialResult = Nothing
+                Dim chosenResult As ZENTAVIO.MaterialResult = Nothing
                 If TypeOf obj Is ZENTAVIO.MaterialResult Then
-                    zpl = obj
+                    chosenResult = obj
                 ElseIf TypeOf obj Is DataRowView Then
-                    zpl = SQL.ConvertToObject(Of ZENTAVIO.MaterialResult)(DirectCast(obj, DataRowView).Row)
+                    chosenResult = SQL.ConvertToObject(Of ZENTAVIO.MaterialResult)(DirectCast(obj, DataRowView).Row)
                 ElseIf TypeOf obj Is DataRow Then
-                    zpl = SQL.ConvertToObject(Of ZENTAVIO.MaterialResult)(DirectCast(obj, DataRow))
+                    chosenResult = SQL.ConvertToObject(Of ZENTAVIO.MaterialResult)(DirectCast(obj, DataRow))
 
                 End If
 
                 ' Matching is by MaterialResultNo. If the bound list holds duplicates, only the
                 ' first match is used to check by value.
-                Dim d = From p In vta Where p.MaterialResultNo = zpl.MaterialResultNo
+                Dim d = From p In listedItems Where p.MaterialResultNo = chosenResult.MaterialResultNo
                 If d.Count > 0 Then
                     ChkCombo.VCheckedListBox1.SetItemCheckedByValue(d.ToList()(0).MaterialResultNo, CheckState.Checked)
                 End If
@@ -342,24 +342,24 @@ Public Class MultiFilterMaterialResultReportForm
         frm.BrowseType = BrowseForm2.BrowseTypes.Products
 
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim vta As IList(Of ZENTAVIO.Product) = ChkCombo2.VCheckedListBox1.DataSource
-            Dim row As IList = frm.CheckedObjects
-            For i As Integer = 0 To vta.Count - 1
+            Dim listedItems As IList(Of ZENTAVIO.Product) = ChkCombo2.VCheckedListBox1.DataSource
+            Dim checkedObjects As IList = frm.CheckedObjects
+            For i As Integer = 0 To listedItems.Count - 1
                 ChkCombo2.VCheckedListBox1.SetItemChecked(i, CheckState.Unchecked)
             Next
-            For Each obj In row
+            For Each obj In checkedObjects
 
-                Dim zpl As ZENTAVIO.Product = Nothing
+                Dim chosenProduct As ZENTAVIO.Product = Nothing
                 If TypeOf obj Is ZENTAVIO.Product Then
-                    zpl = obj
+                    chosenProduct = obj
                 ElseIf TypeOf obj Is DataRowView Then
-                    zpl = SQL.ConvertToObject(Of ZENTAVIO.Product)(DirectCast(obj, DataRowView).Row)
+                    chosenProduct = SQL.ConvertToObject(Of ZENTAVIO.Product)(DirectCast(obj, DataRowView).Row)
                 ElseIf TypeOf obj Is DataRow Then
-                    zpl = SQL.ConvertToObject(Of ZENTAVIO.Product)(DirectCast(obj, DataRow))
+                    chosenProduct = SQL.ConvertToObject(Of ZENTAVIO.Product)(DirectCast(obj, DataRow))
 
                 End If
 
-                Dim d = From p In vta Where p.ProductNo = zpl.ProductNo
+                Dim d = From p In listedItems Where p.ProductNo = chosenProduct.ProductNo
                 If d.Count > 0 Then
                     ChkCombo2.VCheckedListBox1.SetItemCheckedByValue(d.ToList()(0).ProductNo, CheckState.Checked)
                 End If
@@ -376,24 +376,24 @@ Public Class MultiFilterMaterialResultReportForm
         frm.BrowseType = BrowseForm2.BrowseTypes.WorkOrder
 
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim vta As IList(Of ZENTAVIO.WorkOrder) = ChkCombo2.VCheckedListBox1.DataSource
-            Dim row As IList = frm.CheckedObjects
-            For i As Integer = 0 To vta.Count - 1
+            Dim listedItems As IList(Of ZENTAVIO.WorkOrder) = ChkCombo2.VCheckedListBox1.DataSource
+            Dim checkedObjects As IList = frm.CheckedObjects
+            For i As Integer = 0 To listedItems.Count - 1
                 ChkCombo2.VCheckedListBox1.SetItemChecked(i, CheckState.Unchecked)
             Next
-            For Each obj In row
+            For Each obj In checkedObjects
 
-                Dim zpl As ZENTAVIO.WorkOrder = Nothing
+                Dim chosenWorkOrder As ZENTAVIO.WorkOrder = Nothing
                 If TypeOf obj Is ZENTAVIO.WorkOrder Then
-                    zpl = obj
+                    chosenWorkOrder = obj
                 ElseIf TypeOf obj Is DataRowView Then
-                    zpl = SQL.ConvertToObject(Of ZENTAVIO.WorkOrder)(DirectCast(obj, DataRowView).Row)
+                    chosenWorkOrder = SQL.ConvertToObject(Of ZENTAVIO.WorkOrder)(DirectCast(obj, DataRowView).Row)
                 ElseIf TypeOf obj Is DataRow Then
-                    zpl = SQL.ConvertToObject(Of ZENTAVIO.WorkOrder)(DirectCast(obj, DataRow))
+                    chosenWorkOrder = SQL.ConvertToObject(Of ZENTAVIO.WorkOrder)(DirectCast(obj, DataRow))
 
                 End If
 
-                Dim d = From p In vta Where p.WorkOrderNo = zpl.WorkOrderNo
+                Dim d = From p In listedItems Where p.WorkOrderNo = chosenWorkOrder.WorkOrderNo
                 If d.Count > 0 Then
                     ChkCombo2.VCheckedListBox1.SetItemCheckedByValue(d.ToList()(0).WorkOrderNo, CheckState.Checked)
                 End If
