@@ -187,15 +187,15 @@ Public Class MessageTabPage
             ' condition, so only IsQueue=0 applies to them. AddColumn branches on the same nodes,
             ' so change both together.
             If MessagesTreeView.SelectedNode Is InboxTreeNode Then
-                where &= " AND " & DbTable.Messages & "." & DbColumns.MessageTypeNo & "=" & CType(1, Byte)
+                where &= " AND " & DbTable.Messages & "." & DbColumns.MessageTypeNo & "=" & EnumMessageTypes.Incoming
             ElseIf MessagesTreeView.SelectedNode Is SentItemTreeNode Then
-                where &= " AND " & DbTable.Messages & "." & DbColumns.MessageTypeNo & "=" & CType(3, Byte)
+                where &= " AND " & DbTable.Messages & "." & DbColumns.MessageTypeNo & "=" & EnumMessageTypes.Sent
             ElseIf MessagesTreeView.SelectedNode Is MessagesTreeNode Then
-                where &= " AND (" & DbTable.Messages & "." & DbColumns.MessageTypeNo & "=" & CType(1, Byte) & " OR " & DbTable.Messages & "." & DbColumns.MessageTypeNo & "=" & CType(3, Byte) & ")"
+                where &= " AND (" & DbTable.Messages & "." & DbColumns.MessageTypeNo & "=" & EnumMessageTypes.Incoming & " OR " & DbTable.Messages & "." & DbColumns.MessageTypeNo & "=" & EnumMessageTypes.Sent & ")"
             ElseIf MessagesTreeView.SelectedNode Is DraftsTreeNode Then
             ElseIf MessagesTreeView.SelectedNode Is ReportTreeNode Then
             Else
-                where &= " AND (" & DbTable.Messages & "." & DbColumns.MessageTypeNo & "=" & CType(1, Byte) & " OR " & DbTable.Messages & "." & DbColumns.MessageTypeNo & "=" & CType(3, Byte) & ")"
+                where &= " AND (" & DbTable.Messages & "." & DbColumns.MessageTypeNo & "=" & EnumMessageTypes.Incoming & " OR " & DbTable.Messages & "." & DbColumns.MessageTypeNo & "=" & EnumMessageTypes.Sent & ")"
             End If
 
 
