@@ -300,8 +300,8 @@ Public Class ReminderTabPage
             End If
 
             If (Reminder IsNot Nothing) Then
-                ' Only rows with No = 5 get a menu. A right-click on other rows does nothing.
-                If Reminder.No = 5 Then
+                ' Only recurring-invoice reminders get a menu. A right-click on other rows does nothing.
+                If Reminder.No = EnumReminderTypes.RecurringInvoice Then
                     ' Penj is overwritten even when no sale matches RefNo and RefID. A failed
                     ' lookup therefore clears the previous sale and no menu is shown.
                     Penj = SQL.SelectTable(Of ZENTAVIO.Sales)(DbColumns.SalesNo, DbColumns.SalesID, Reminder.RefNo, Reminder.RefID, "")
