@@ -528,15 +528,15 @@ Public Class HistoryServiceWorkOrderTabPage
             menuitem = sender
             col = menuitem.Tag
             format = FormatColumnResult(col)
-            colFormatType = 0
+            colFormatType = DevExpress.Utils.FormatType.None
 
-            ' DevExpress FormatType 2 is DateTime and 1 is Numeric. Date columns get DateTime and
+            ' Date columns get DateTime and
             ' Integer, Decimal or Byte columns get Numeric. Every other type, including Double and
             ' Long, stays None, so numeric format strings do not apply to them.
             If col.ColumnType Is GetType(Date) Then
-                colFormatType = 2
+                colFormatType = DevExpress.Utils.FormatType.DateTime
             ElseIf col.ColumnType Is GetType(Integer) Or col.ColumnType Is GetType(Decimal) Or col.ColumnType Is GetType(Byte) Then
-                colFormatType = 1
+                colFormatType = DevExpress.Utils.FormatType.Numeric
             End If
 
             col.DisplayFormat.FormatType = colFormatType

@@ -648,7 +648,7 @@ Partial Public Class ItemHistoryAVGTabPage
             Dim FormatString As String = FormatColumnResult(Column)
             ' Only DateTime, Int32, Decimal and Byte columns get a matching format type. Any other
             ' column type keeps the value 0 while still receiving the format string.
-            Dim ftype As FormatType = 0
+            Dim ftype As FormatType = FormatType.None
             If Column.ColumnType Is GetType(DateTime) Then
                 ftype = FormatType.DateTime
             ElseIf Column.ColumnType Is GetType(Int32) Or Column.ColumnType Is GetType(Decimal) Or Column.ColumnType Is GetType(Byte) Then

@@ -511,7 +511,7 @@ Public Class MyDataTabPage
             clm = CType(ObjMenu.Tag, GridColumn)
             Dim result As String = BISGlobalFunction.FormatColumnResult(clm)
 
-            Dim formatTypenya As DevExpress.Utils.FormatType = 0
+            Dim formatTypenya As DevExpress.Utils.FormatType = DevExpress.Utils.FormatType.None
             ' Only Date, Integer, Decimal and Byte columns get a format type; other types, such as
             ' Long or Double, keep the default set above.
             If clm.ColumnType Is GetType(Date) Then

@@ -451,7 +451,7 @@ Public Class OtherDepositTabPage
             _Column = CType(_menu.Tag, GridColumn)
             Dim s As String = FormatColumnResult(_Column)
 
-            Dim _formattype As FormatType = 0
+            Dim _formattype As FormatType = FormatType.None
             ' Date columns get DateTime, while Int32, Decimal and Byte columns get Numeric. These
             ' are the same types for which the Format item is offered.
             If _Column.ColumnType = GetType(Date) Then _formattype = FormatType.DateTime Else If _Column.ColumnType = GetType(Int32) Or _Column.ColumnType = GetType(Decimal) Or _Column.ColumnType = GetType(Byte) Then _formattype = FormatType.Numeric

@@ -465,21 +465,21 @@ Public Class ProductionTabPage : Implements TabPageInterface
         If grid.Columns(ZENTAVIO.AlriVio.DbColumns.ProductionDate) IsNot Nothing Then
             ' A FormatType of 0 means no format has been set. Only such columns receive the
             ' default date or currency format, and columns missing from the data are skipped.
-            If grid.Columns(ZENTAVIO.AlriVio.DbColumns.ProductionDate).DisplayFormat.FormatType = 0 Then
+            If grid.Columns(ZENTAVIO.AlriVio.DbColumns.ProductionDate).DisplayFormat.FormatType = DevExpress.Utils.FormatType.None Then
                 grid.Columns(ZENTAVIO.AlriVio.DbColumns.ProductionDate).DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
                 grid.Columns(ZENTAVIO.AlriVio.DbColumns.ProductionDate).DisplayFormat.FormatString = ZENTAVIO.AlriVio.MySettings.DateFormat
             End If
         End If
 
         If grid.Columns(ZENTAVIO.AlriVio.DbColumns.TotalExpense) IsNot Nothing Then
-            If grid.Columns(ZENTAVIO.AlriVio.DbColumns.TotalExpense).DisplayFormat.FormatType = 0 Then
+            If grid.Columns(ZENTAVIO.AlriVio.DbColumns.TotalExpense).DisplayFormat.FormatType = DevExpress.Utils.FormatType.None Then
                 grid.Columns(ZENTAVIO.AlriVio.DbColumns.TotalExpense).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
                 grid.Columns(ZENTAVIO.AlriVio.DbColumns.TotalExpense).DisplayFormat.FormatString = ZENTAVIO.AlriVio.MySettings.CurrencyFormat
             End If
         End If
 
         If grid.Columns(ZENTAVIO.AlriVio.DbColumns.TotalProduction) IsNot Nothing Then
-            If grid.Columns(ZENTAVIO.AlriVio.DbColumns.TotalProduction).DisplayFormat.FormatType = 0 Then
+            If grid.Columns(ZENTAVIO.AlriVio.DbColumns.TotalProduction).DisplayFormat.FormatType = DevExpress.Utils.FormatType.None Then
                 grid.Columns(ZENTAVIO.AlriVio.DbColumns.TotalProduction).DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
                 grid.Columns(ZENTAVIO.AlriVio.DbColumns.TotalProduction).DisplayFormat.FormatString = ZENTAVIO.AlriVio.MySettings.CurrencyFormat
             End If

@@ -430,7 +430,7 @@ Public Class ProvinceTabPage
             Dim FormatResult As String = BISGlobalFunction.FormatColumnResult(column)
             ' Stays 0 for a type outside the offered ones; the menu only offers this item for
             ' DateTime, Integer, Decimal and Byte.
-            Dim FormatType As DevExpress.Utils.FormatType = 0
+            Dim FormatType As DevExpress.Utils.FormatType = DevExpress.Utils.FormatType.None
             If column.ColumnType Is GetType(DateTime) Then
                 FormatType = DevExpress.Utils.FormatType.DateTime
             ElseIf column.ColumnType Is GetType(Integer) Or column.ColumnType Is GetType(Decimal) Or column.ColumnType Is GetType(Byte) Then

@@ -415,7 +415,7 @@ Public Class QueryTabPage
             Dim gridItem As DXMenuItem = CType(sender, DXMenuItem)
             Dim Column As DevExpress.XtraGrid.Columns.GridColumn = gridItem.Tag
             Dim formatS As String = FormatColumnResult(Column)
-            Dim formatType As DevExpress.Utils.FormatType = 0
+            Dim formatType As DevExpress.Utils.FormatType = DevExpress.Utils.FormatType.None
 
             If Column.ColumnType = GetType(DateTime) Then
                 formatType = DevExpress.Utils.FormatType.DateTime
