@@ -77,7 +77,7 @@ Module GlobalModule
 #End Region
 
 #Region "Database Setting"
-    Public DBtype As Byte = 1
+    Public DBtype As Byte = VDBtype.Standard
     ' PointForm compares DBtype with this; Standard is 1, the type DBtype starts at and the one the program runs as.
     Public Enum VDBtype As Byte
         Standard = 1
