@@ -98,9 +98,9 @@ Partial Public Class MainForm
         ' The ShippingMenu setting chooses between the two shipping screens. Any value other than
         ' 1 or 2 makes the menu do nothing, and CByte throws if the stored text is not a number
         ' from 0 to 255.
-        If CByte(SQL.GetSetting(Query.EnumSettings.ShippingMenu)) = 1 Then
+        If CByte(SQL.GetSetting(Query.EnumSettings.ShippingMenu)) = ShippingModel.Model1 Then
             CreateNewShipping()
-        ElseIf CByte(SQL.GetSetting(Query.EnumSettings.ShippingMenu)) = 2 Then
+        ElseIf CByte(SQL.GetSetting(Query.EnumSettings.ShippingMenu)) = ShippingModel.Model2 Then
             CreateNewShipping2()
         End If
     End Sub
@@ -108,9 +108,9 @@ Partial Public Class MainForm
     Private Sub DataShippingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataShippingToolStripMenuItem.Click
         ' Must stay in step with ShippingBaruToolStripMenuItem_Click so the list screen matches
         ' the entry screen for the same setting value.
-        If CByte(SQL.GetSetting(Query.EnumSettings.ShippingMenu)) = 1 Then
+        If CByte(SQL.GetSetting(Query.EnumSettings.ShippingMenu)) = ShippingModel.Model1 Then
             DataShipping()
-        ElseIf CByte(SQL.GetSetting(Query.EnumSettings.ShippingMenu)) = 2 Then
+        ElseIf CByte(SQL.GetSetting(Query.EnumSettings.ShippingMenu)) = ShippingModel.Model2 Then
             DataShipping2()
         End If
     End Sub
@@ -267,11 +267,11 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub DataNonPersediaanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataNonPersediaanToolStripMenuItem.Click
-        DataProduct(2)
+        DataProduct(EnumProductType.NonInventory)
     End Sub
 
     Private Sub DataJasaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataJasaToolStripMenuItem.Click
-        DataProduct(3)
+        DataProduct(EnumProductType.Service)
     End Sub
 
     Private Sub MainForm_LocationChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.LocationChanged
@@ -456,9 +456,9 @@ Partial Public Class MainForm
         ' The ReceiviningMenu setting chooses between the two receiving screens, following the
         ' same rules as the shipping menu: values other than 1 or 2 do nothing, and non-numeric
         ' text makes CByte throw.
-        If CByte(SQL.GetSetting(Query.EnumSettings.ReceiviningMenu)) = 1 Then
+        If CByte(SQL.GetSetting(Query.EnumSettings.ReceiviningMenu)) = ReceivingModel.Model1 Then
             CreateNewReceiving()
-        ElseIf CByte(SQL.GetSetting(Query.EnumSettings.ReceiviningMenu)) = 2 Then
+        ElseIf CByte(SQL.GetSetting(Query.EnumSettings.ReceiviningMenu)) = ReceivingModel.Model2 Then
             CreateNewReceiving2()
         End If
     End Sub
@@ -466,9 +466,9 @@ Partial Public Class MainForm
     Private Sub DataBarangMasukToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataBarangMasukToolStripMenuItem.Click
         ' Must stay in step with TerimaBarangBaruToolStripMenuItem_Click so the list matches the
         ' entry screen.
-        If CByte(SQL.GetSetting(Query.EnumSettings.ReceiviningMenu)) = 1 Then
+        If CByte(SQL.GetSetting(Query.EnumSettings.ReceiviningMenu)) = ReceivingModel.Model1 Then
             DataReceiving()
-        ElseIf CByte(SQL.GetSetting(Query.EnumSettings.ReceiviningMenu)) = 2 Then
+        ElseIf CByte(SQL.GetSetting(Query.EnumSettings.ReceiviningMenu)) = ReceivingModel.Model2 Then
             DataReceiving2()
         End If
     End Sub
