@@ -588,7 +588,7 @@ Public Class JournalVoucherForm
 
     End Sub
    
-    Private Sub AdjustmentNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles JournalVoucherNoMultiTypeTextBox.LostFocus
+    Private Sub JournalVoucherNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles JournalVoucherNoMultiTypeTextBox.LostFocus
         FindData()
     End Sub
 #End Region

@@ -541,7 +541,7 @@ Partial Public Class ProductForm
 
 #End Region
 
-    Private Sub GroupBox6_Enter(sender As Object, e As EventArgs) Handles KombinasiGroupBox.Enter
+    Private Sub KombinasiGroupBox_Enter(sender As Object, e As EventArgs) Handles KombinasiGroupBox.Enter
 
     End Sub
 

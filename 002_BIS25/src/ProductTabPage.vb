@@ -262,7 +262,7 @@ Public Class ProductTabPage
             _IsHideModal = False
         End If
     End Sub
-    Private Sub ToolStripCheckBox1_CheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectAllCheckBox.CheckChanged
+    Private Sub SelectAllCheckBox_CheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectAllCheckBox.CheckChanged
         SelectAll()
     End Sub
 

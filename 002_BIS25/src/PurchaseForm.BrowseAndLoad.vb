@@ -211,13 +211,13 @@ Partial Public Class PurchaseForm
 
         End If
     End Sub
-    Private Sub AdjustmentNoMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PurchaseNoMultiTypeTextBox.KeyPress
+    Private Sub PurchaseNoMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PurchaseNoMultiTypeTextBox.KeyPress
         If e.KeyChar = ChrW(13) Then
             FindData()
         End If
     End Sub
 
-    Private Sub AdjustmentNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles PurchaseNoMultiTypeTextBox.LostFocus
+    Private Sub PurchaseNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles PurchaseNoMultiTypeTextBox.LostFocus
         FindData()
 
     End Sub
@@ -283,7 +283,7 @@ Partial Public Class PurchaseForm
         ' The sum is shown in DecimalFormat.
         DPMultiTypeTextBox.Text = Amount.ToString(DecimalFormat)
     End Sub
-    Private Sub FreightMultiTypeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TotalExpenseMultiTypeTextBox.TextChanged
+    Private Sub TotalExpenseMultiTypeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TotalExpenseMultiTypeTextBox.TextChanged
         ' Any change to the total expense text recalculates the invoice totals.
         CalculateTotal()
     End Sub

@@ -721,11 +721,11 @@ Public Class ReceivingForm
         End If
     End Sub
 
-    Private Sub TransferNoMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ShippingNoMultiTypeTextBox.KeyPress
+    Private Sub ShippingNoMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ShippingNoMultiTypeTextBox.KeyPress
         If e.KeyChar = Chr(Keys.Enter) Then FindData()
     End Sub
 
-    Private Sub TransferNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingNoMultiTypeTextBox.LostFocus
+    Private Sub ShippingNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingNoMultiTypeTextBox.LostFocus
         FindData()
     End Sub
 

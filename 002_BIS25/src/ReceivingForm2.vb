@@ -915,14 +915,14 @@ Public Class ReceivingForm2
     End Sub
 
 #Region "Header"
-    Private Sub TransferNoMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles ShippingNoMultiTypeTextBox.KeyPress
+    Private Sub ShippingNoMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles ShippingNoMultiTypeTextBox.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Then
             FindData()
         End If
 
     End Sub
 
-    Private Sub TransferNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingNoMultiTypeTextBox.LostFocus
+    Private Sub ShippingNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingNoMultiTypeTextBox.LostFocus
         FindData()
     End Sub
 #End Region

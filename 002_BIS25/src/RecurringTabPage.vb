@@ -268,7 +268,7 @@ Public Class RecurringTabPage
         CreateNew()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles HistoryToolStripMenuItem.Click
+    Private Sub HistoryToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HistoryToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
             DataRecurringHistory(AccHis)
         End If

@@ -521,7 +521,7 @@ Partial Public Class RoleForm
 
     End Sub
 
-    Private Sub CheckBox16_CheckedChanged(sender As Object, e As EventArgs) Handles CheckAllBranchCheckBox.CheckedChanged
+    Private Sub CheckAllBranchCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles CheckAllBranchCheckBox.CheckedChanged
         For i = 0 To BranchVDataGridView.Rows.Count - 1
             BranchVDataGridView.Rows(i).Cells(PilihBranchDataGridViewCheckBoxColumn.Index).Value = CheckAllBranchCheckBox.Checked
         Next

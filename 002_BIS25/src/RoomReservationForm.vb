@@ -137,7 +137,7 @@ Public Class RoomReservationForm
         End If
     End Sub
 
-    Private Sub BatalButton_Click(sender As Object, e As EventArgs) Handles CloseButton.Click
+    Private Sub CloseButton_Click(sender As Object, e As EventArgs) Handles CloseButton.Click
         Me.Close()
     End Sub
 
@@ -254,7 +254,7 @@ Public Class RoomReservationForm
         End If
     End Sub
 
-    Private Sub OKButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
+    Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
         save()
     End Sub
 
