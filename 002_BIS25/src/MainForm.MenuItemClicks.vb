@@ -283,7 +283,7 @@ Partial Public Class MainForm
     ''' two date pickers. The Boolean result from EksportPOSWithSP alone decides which message is
     ''' shown.
     ''' </summary>
-    Private Sub ImportPOSToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EksportPOSToolStripMenuItem.Click
+    Private Sub EksportPOSToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EksportPOSToolStripMenuItem.Click
         If SQL.HasOtherModule(OtherModuleItemTypes.EksportPos, Query.ObjectTypes.Other) = False Then
             MessageBox.ShowNoAccess()
         Else
@@ -649,7 +649,7 @@ Partial Public Class MainForm
         CreateNewTableReservation()
     End Sub
 
-    Private Sub DataReservasi1ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataReservasiToolStripMenuItem1.Click
+    Private Sub DataReservasiToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataReservasiToolStripMenuItem1.Click
         DataTableReservation()
     End Sub
 

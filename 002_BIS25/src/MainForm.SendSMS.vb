@@ -53,7 +53,7 @@ Partial Public Class MainForm
         Return Uri.TryCreate(url.Trim(), UriKind.Absolute, target) AndAlso (target.Scheme = Uri.UriSchemeHttp OrElse target.Scheme = Uri.UriSchemeHttps)
     End Function
 
-    Private Sub TestToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TunjukanNotifikasiToolStripMenuItem.Click
+    Private Sub TunjukanNotifikasiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TunjukanNotifikasiToolStripMenuItem.Click
         ShowNotifier("BUAT WEBSITE SEKARANG JUGA", "MENYEDIAKAN JASA PEMBUATAN WEBSITE ECOMMERCE, COMPANY PROFILE, DEAL, JOB BOARD, DLL", "http://www.vendor.example")
     End Sub
 
@@ -173,11 +173,11 @@ Partial Public Class MainForm
 
 #Region "BISInherit2021"
 
-    Private Sub KategoriBaruToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles KategoriTiketBaruToolStripMenuItem1.Click
+    Private Sub KategoriTiketBaruToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles KategoriTiketBaruToolStripMenuItem1.Click
         CreateNewTicketCategory()
     End Sub
 
-    Private Sub DataKategoriToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DataKategoritiketToolStripMenuItem1.Click
+    Private Sub DataKategoritiketToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DataKategoritiketToolStripMenuItem1.Click
         DataTicketCategory()
     End Sub
 
@@ -515,11 +515,11 @@ Partial Public Class MainForm
         DataProspectiveCustomer()
     End Sub
 
-    Private Sub SalesmanProspectiveBaruToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SalesmanAttendenceBaruToolStripMenuItem.Click
+    Private Sub SalesmanAttendenceBaruToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SalesmanAttendenceBaruToolStripMenuItem.Click
         CreateNewSalesmanAttendence()
     End Sub
 
-    Private Sub DataSalesmanProspectiveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DataSalesmanAttendenceToolStripMenuItem.Click
+    Private Sub DataSalesmanAttendenceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DataSalesmanAttendenceToolStripMenuItem.Click
         DataSalesmanAttendence()
     End Sub
 

@@ -148,7 +148,7 @@ Public Class MaterialReleaseTabPage
         End If
     End Sub
 
-    Private Sub ToolStripCheckBox1_CheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectAllCheckbox.CheckChanged
+    Private Sub SelectAllCheckbox_CheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectAllCheckbox.CheckChanged
         SelectAll()
     End Sub
 
@@ -281,7 +281,7 @@ Public Class MaterialReleaseTabPage
         Save()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HistoryToolStripMenuItem.Click
+    Private Sub HistoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HistoryToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
             DataMaterialReleaseHistory(AccHis)
         End If

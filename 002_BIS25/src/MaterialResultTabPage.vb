@@ -144,7 +144,7 @@ Public Class MaterialResultTabPage
         End If
     End Sub
 
-    Private Sub ToolStripCheckBox1_CheckChanged(sender As Object, e As EventArgs) Handles SelectAllCheckbox.CheckChanged
+    Private Sub SelectAllCheckbox_CheckChanged(sender As Object, e As EventArgs) Handles SelectAllCheckbox.CheckChanged
         SelectAll()
     End Sub
 
@@ -263,7 +263,7 @@ Public Class MaterialResultTabPage
     ''' <summary>
     ''' Does nothing until a row has been right-clicked.
     ''' </summary>
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles HistoryToolStripMenuItem.Click
+    Private Sub HistoryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HistoryToolStripMenuItem.Click
         If Not AccHis Is Nothing Then
             DataMaterialResultHistory(AccHis)
         End If

@@ -450,14 +450,14 @@ Public Class MultiFilterAdjustmentDetailReportForm
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectButton2.Click
+    Private Sub SelectButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectButton2.Click
         popup2.Show(SelectButton2)
     End Sub
 
 #End Region
 
 
-    Private Sub SaveReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveReportToolStripButton.Click
+    Private Sub SaveReportToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveReportToolStripButton.Click
         PrintOrPreview(False, False, True)
     End Sub
 

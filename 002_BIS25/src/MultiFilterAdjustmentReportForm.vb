@@ -349,7 +349,7 @@ Public Class MultiFilterAdjustmentReportForm
         End If
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles FilterCheckBox.CheckedChanged
+    Private Sub FilterCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles FilterCheckBox.CheckedChanged
         ' IsPositiveCheckBox only counts while FilterCheckBox is checked.
         IsPositiveCheckBox.Enabled = FilterCheckBox.Checked
     End Sub

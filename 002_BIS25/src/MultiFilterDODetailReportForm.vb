@@ -434,7 +434,7 @@ Public Class MultiFilterDODetailReportForm
 
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductIDTextBox.TextChanged
+    Private Sub ProductIDTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductIDTextBox.TextChanged
 
     End Sub
 

@@ -362,7 +362,7 @@ Public Class MultiFilterMaterialReleaseDetailReportForm
 
     End Sub
 
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles ProductIDTextBox.TextChanged
+    Private Sub ProductIDTextBox_TextChanged(sender As Object, e As EventArgs) Handles ProductIDTextBox.TextChanged
 
     End Sub
 

@@ -445,7 +445,7 @@ Public Class MultiFilterRIDetailReportForm
 
     End Sub
 
-    Private Sub SelectButton3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectButton2.Click
+    Private Sub SelectButton2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectButton2.Click
         popup3.Show(SelectButton2)
     End Sub
 End Class

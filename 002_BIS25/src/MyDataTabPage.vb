@@ -443,7 +443,7 @@ Public Class MyDataTabPage
         If MySettings.PressEnterToSearch = True AndAlso e.KeyChar = ChrW(Keys.Enter) Then Filter()
     End Sub
 
-    Private Sub TicketIDMultiTypeTextBox_KeyUp(sender As Object, e As KeyEventArgs) Handles FilterMultiTypeTextBox.KeyUp
+    Private Sub FilterMultiTypeTextBox_KeyUp(sender As Object, e As KeyEventArgs) Handles FilterMultiTypeTextBox.KeyUp
         If e.KeyCode = Keys.Delete Then DeleteObject(True)
     End Sub
 

@@ -95,7 +95,7 @@ Public Class PaymentMethodeTabPage
         setDefaultGridview(GridView1)
     End Sub
 
-    Private Sub ToolStripCheckBox1_CheckChanged(sender As Object, e As EventArgs) Handles SelectAllCheckbox.CheckChanged
+    Private Sub SelectAllCheckbox_CheckChanged(sender As Object, e As EventArgs) Handles SelectAllCheckbox.CheckChanged
         SelectAll()
     End Sub
 

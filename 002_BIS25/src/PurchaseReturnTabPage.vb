@@ -248,7 +248,7 @@ Public Class PurchaseReturnTabPage
         Save()
     End Sub
 
-    Private Sub ColumnVisiilityToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ColumnVisibilityToolStripButton.Click
+    Private Sub ColumnVisibilityToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ColumnVisibilityToolStripButton.Click
     End Sub
 
     Private Sub PrintToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripButton.Click

@@ -60,7 +60,7 @@ Public Class RenameForm
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
-    Private Sub CancelButton_Click(sender As Object, e As EventArgs) Handles CancelsButton.Click
+    Private Sub CancelsButton_Click(sender As Object, e As EventArgs) Handles CancelsButton.Click
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         ' Close also covers a form shown without ShowDialog, where setting DialogResult alone does
         ' not close it.
