@@ -245,10 +245,10 @@ Public Class PointForm
             NewObj.HistoryPointNo = _EditedObject.HistoryPointNo
 
             'Check apakah point ini sudah dihapus oleh user lain
-            Dim ck As HistoryPoint = SQL.SelectObject(Of HistoryPoint)(DbColumns.HistoryPointNo, _EditedObject.HistoryPointNo, "")
+            Dim storedPoint As HistoryPoint = SQL.SelectObject(Of HistoryPoint)(DbColumns.HistoryPointNo, _EditedObject.HistoryPointNo, "")
             ' When the row is gone, the user can save again as a new record. NewObj keeps the old
             ' HistoryPointNo from above, because no new number is generated on this path.
-            If ck Is Nothing Then   'Jika sudah dihapus maka DataProvider akan mengembalikan nothing
+            If storedPoint Is Nothing Then   'Jika sudah dihapus maka DataProvider akan mengembalikan nothing
                 Dim msg As MsgBoxResult = MessageBox.ShowReSave
                 If msg = MsgBoxResult.Yes Then
                     Status = StatusForm.Add
@@ -259,8 +259,8 @@ Public Class PointForm
                 ' Clone keeps _EditedObject as the row currently in the database, because NewObj
                 ' now is that same object and is changed below. The delete further down must get
                 ' the unchanged copy.
-                _EditedObject = Reflection.Clone(ck)
-                NewObj = ck
+                _EditedObject = Reflection.Clone(storedPoint)
+                NewObj = storedPoint
             End If
         End If
 

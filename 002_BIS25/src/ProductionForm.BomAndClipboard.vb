@@ -50,7 +50,7 @@ Partial Public Class ProductionForm
                                 o.DisplayMember = DbColumns.UnitName
                                 o.DataSource = piList
                             ElseIf item.UnitName.Trim <> "" Then
-                                Dim ck = SQL.SelectProductUnitByProductNo(item.ProductNo, "")
+                                Dim productUnits = SQL.SelectProductUnitByProductNo(item.ProductNo, "")
                                 Dim pi As New ProductUnit
                                 pi.ConvertionValue = 1
                                 pi.ProductNo = item.ProductNo
@@ -59,14 +59,14 @@ Partial Public Class ProductionForm
                                 ' in the list even when the product's stored units lack it; the
                                 ' cell value set below must match a UnitName in this list for the
                                 ' grid to show it.
-                                ck.Insert(0, pi)
+                                productUnits.Insert(0, pi)
                                 Dim o = DirectCast(row.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
                                 ' The data source is cleared before the members change, so the new
                                 ' members are not checked against the previous list.
                                 o.DataSource = Nothing
                                 o.DisplayMember = DbColumns.UnitName
                                 o.ValueMember = DbColumns.UnitName
-                                o.DataSource = ck
+                                o.DataSource = productUnits
                                 o.Value = item.UnitName
                             End If
                             row.Cells(WarehouseColumn.Index).Value = item.WarehouseNo
