@@ -62,11 +62,11 @@ Partial Public Class ImportForm2
 
             ' Doubling quotes keeps each number inside its SQL literal. For example, AB'1 and C2
             ' become AB''1 and C2, and the filter becomes IN ('AB''1','C2').
-            Dim SAET = SourceData.Select(Function(c) Replace(c.CustomerDownPaymentNo, "'", "''"))
-            Dim SA As String = String.Join("','", SAET.ToArray)
+            Dim escapedNumbers = SourceData.Select(Function(c) Replace(c.CustomerDownPaymentNo, "'", "''"))
+            Dim numberList As String = String.Join("','", escapedNumbers.ToArray)
             ' Full rows come from the current company database (SQL), not from the selected
             ' objects, so the saved data matches what is stored in the source.
-            Dim SrcData As List(Of CustomerDownPayment) = SQL.SelectTable(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo + " IN ('" + SA + "')")
+            Dim SrcData As List(Of CustomerDownPayment) = SQL.SelectTable(Of CustomerDownPayment)(DbColumns.CustomerDownPaymentNo + " IN ('" + numberList + "')")
             For Each c As CustomerDownPayment In SourceData
                 If c Is Nothing Then Continue For
                 SetStatusLoading()
@@ -341,9 +341,9 @@ Partial Public Class ImportForm2
             Sql2.LoginRoleOtherSetting = SQL.LoginRoleOtherSetting
 
 
-            Dim SAET = SourceData.Select(Function(c) Replace(c.SupplierDownPaymentNo, "'", "''"))
-            Dim SA As String = String.Join("','", SAET.ToArray)
-            Dim ISrcData As List(Of SupplierDownPayment) = SQL.SelectTable(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo + " IN ('" + SA + "')")
+            Dim escapedNumbers = SourceData.Select(Function(c) Replace(c.SupplierDownPaymentNo, "'", "''"))
+            Dim numberList As String = String.Join("','", escapedNumbers.ToArray)
+            Dim ISrcData As List(Of SupplierDownPayment) = SQL.SelectTable(Of SupplierDownPayment)(DbColumns.SupplierDownPaymentNo + " IN ('" + numberList + "')")
 
             ' Loops over the rows found in the source, not over the selection, so a selected
             ' number with no source row is skipped without a message.

@@ -114,24 +114,24 @@ Partial Public Class ImportForm2
                         Dim listcombination As List(Of ReceivingDetailCombination) = (From p In receivingDetailCombination Where p.ReceivingDetailNo.ToString = joinresultdtl Select p).ToList
                         If listReceivingSN IsNot Nothing AndAlso listReceivingSN.Count > 0 Then
                             For Each sn As ReceivingSN In listReceivingSN
-                                Dim snamp As New ProductSerialNumberInherit
-                                Dim psnob = From p In serialnumberList
+                                Dim copiedSerial As New ProductSerialNumberInherit
+                                Dim masterSerials = From p In serialnumberList
                                             Where p.ProductSerialNumberNo = sn.ProductSerialNumberNo
                                             Select p
                                 ' A serial number that has no master row is dropped without a
                                 ' message. When several rows match, the first one's ID is used.
-                                If psnob IsNot Nothing AndAlso psnob.Count > 0 Then
-                                    snamp.ProductSerialNumberID = psnob(0).ProductSerialNumberID
+                                If masterSerials IsNot Nothing AndAlso masterSerials.Count > 0 Then
+                                    copiedSerial.ProductSerialNumberID = masterSerials(0).ProductSerialNumberID
                                 Else
                                     Continue For
                                 End If
                                 ' The copy points at the header number and the detail's own
                                 ' number, not at the rebuilt key.
-                                snamp.RefNo = receivingnotamp.ReceivingNo
-                                snamp.DetailNo = dtl.ReceivingDetailNo
-                                snamp.ProductSerialNumberNo = sn.ProductSerialNumberNo
-                                snamp.Qty = sn.Qty
-                                listsn.Add(snamp)
+                                copiedSerial.RefNo = receivingnotamp.ReceivingNo
+                                copiedSerial.DetailNo = dtl.ReceivingDetailNo
+                                copiedSerial.ProductSerialNumberNo = sn.ProductSerialNumberNo
+                                copiedSerial.Qty = sn.Qty
+                                listsn.Add(copiedSerial)
                             Next
                         End If
                         If listcombination IsNot Nothing AndAlso listcombination.Count > 0 Then
@@ -278,22 +278,22 @@ Partial Public Class ImportForm2
                         Dim listcombination As List(Of PurchaseReturnDetailCombination) = (From p In preturnDetailCombination Where p.PurchaseReturnDetailNo.ToString = joinresultdtl Select p).ToList
                         If listPurchaseReturnSN IsNot Nothing AndAlso listPurchaseReturnSN.Count > 0 Then
                             For Each sn As PurchaseReturnSN In listPurchaseReturnSN
-                                Dim snamp As New ProductSerialNumberInherit
-                                Dim psnob = From p In serialnumberList
+                                Dim copiedSerial As New ProductSerialNumberInherit
+                                Dim masterSerials = From p In serialnumberList
                                             Where p.ProductSerialNumberNo = sn.ProductSerialNumberNo
                                             Select p
                                 ' A serial number that has no master row is dropped without a
                                 ' message.
-                                If psnob IsNot Nothing AndAlso psnob.Count > 0 Then
-                                    snamp.ProductSerialNumberID = psnob(0).ProductSerialNumberID
+                                If masterSerials IsNot Nothing AndAlso masterSerials.Count > 0 Then
+                                    copiedSerial.ProductSerialNumberID = masterSerials(0).ProductSerialNumberID
                                 Else
                                     Continue For
                                 End If
-                                snamp.RefNo = preturnnotamp.PurchaseReturnNo
-                                snamp.DetailNo = dtl.PurchaseReturnDetailNo
-                                snamp.ProductSerialNumberNo = sn.ProductSerialNumberNo
-                                snamp.Qty = sn.Qty
-                                listsn.Add(snamp)
+                                copiedSerial.RefNo = preturnnotamp.PurchaseReturnNo
+                                copiedSerial.DetailNo = dtl.PurchaseReturnDetailNo
+                                copiedSerial.ProductSerialNumberNo = sn.ProductSerialNumberNo
+                                copiedSerial.Qty = sn.Qty
+                                listsn.Add(copiedSerial)
                             Next
                         End If
                         If listcombination IsNot Nothing AndAlso listcombination.Count > 0 Then
