@@ -25,7 +25,6 @@ Partial Public Class POSSalesForm
         ' In Visual Basic "/" always gives a Double, so a setting of 80 becomes an opacity of 0.8
         ' instead of being cut to 0 by integer division.
         Me.Opacity = MySettings.Transparancy / 100
-        Dim uaa As Color
 
     End Sub
     Public Property Status() As StatusForm

@@ -35,7 +35,6 @@ Partial Public Class ProductDetailForm
         ' Form opacity runs from 0.0 to 1.0, while the setting is stored as a percentage. For
         ' example, a setting of 80 gives an opacity of 0.8.
         Me.Opacity = ZENTAVIO.AlriVio.MySettings.Transparancy / 100
-        Dim clr As Color
     End Sub
 
     ''' <summary>
