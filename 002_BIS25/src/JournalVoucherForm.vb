@@ -110,8 +110,8 @@ Public Class JournalVoucherForm
         If Not IsInitializing Then SetStatusLoading()
         SetbuttonBackColor()
         SetFormIcon(Me)
-        ' The date is locked when HasOtherModule returns True for 70. The Print entry follows the
-        ' Preview entry's enabled state.
+        ' The date is locked when HasOtherModule returns True for LockJournalDate. The Print entry
+        ' follows the Preview entry's enabled state.
         TransferDateTimePicker.Enabled = Not (SQL.HasOtherModule(OtherModuleItemTypes.LockJournalDate, Query.ObjectTypes.Form))
         PreviewToolStripMenuItem.Enabled = Not (SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, Query.ObjectTypes.Form))
 
@@ -176,7 +176,7 @@ Public Class JournalVoucherForm
         If AllInvoiceTemplate IsNot Nothing AndAlso AllInvoiceTemplate.Count > 0 Then
             Dim _List As List(Of InvoiceTemplate) = (From p In AllInvoiceTemplate Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Journal Select p).ToList
             If _List IsNot Nothing AndAlso _List.Count > 0 Then
-                ' The template flagged IsDefault wins. Without one, the first type-24 template
+                ' The template flagged IsDefault wins. Without one, the first Journal template
                 ' becomes the default, so DefaultJournalInvoice is Nothing only when no such
                 ' template exists.
                 DefaultJournalInvoice = (From p In _List Where p.IsDefault Select p).FirstOrDefault

@@ -237,8 +237,8 @@ Public Class OtherDepositForm
             ' to select.
             BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
         End If
-        ' Module 146 enables branch selection, while modules 62 and 45 disable the date picker and
-        ' preview/print.
+        ' AllowChangeBranchInOtherDeposit enables branch selection, while LockOtherDepositDate and
+        ' LockPreview disable the date picker and preview/print.
         BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInOtherDeposit, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
 
 
@@ -284,7 +284,7 @@ Public Class OtherDepositForm
         If Not IsInitializing Then SetStatusReady()
     End Sub
     ''' <summary>
-    ''' Only templates of type 22 are used. The default is the template marked IsDefault, or the
+    ''' Only OtherDeposit templates are used. The default is the template marked IsDefault, or the
     ''' first one if none is marked. A submenu listing every template is built only when there is
     ''' more than one. Each item's Name holds the template file name.
     ''' </summary>

@@ -158,8 +158,8 @@ Partial Public Class PurchaseForm
         End If
         If EditedObject IsNot Nothing Then
             If Not SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi, ObjectTypes.Module) Then
-                ' A validated purchase cannot be previewed or printed unless module 125 is
-                ' present. Module 45 blocks this for every purchase.
+                ' A validated purchase cannot be previewed or printed without
+                ' BolehPreviewPrintDataYangSudahValidasi. LockPreview blocks this for every purchase.
                 If _EditedObject.HasValidate Then IsDescriptionEditable = False
             End If
         End If

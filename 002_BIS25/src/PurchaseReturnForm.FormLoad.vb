@@ -129,8 +129,8 @@ Partial Public Class PurchaseReturnForm
             CanAdd = False
         End If
 
-        ' Preview and print are also disabled when editing a validated return, unless module 125
-        ' is present.
+        ' Preview and print are also disabled when editing a validated return, unless
+        ' BolehPreviewPrintDataYangSudahValidasi is present.
         If EditedObject IsNot Nothing AndAlso Not SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi, Query.ObjectTypes.OtherModule) AndAlso _EditedObject.HasValidate Then
             CanAdd = False
         End If

@@ -106,7 +106,7 @@ Public Class ReceivedItemsForm
         ' An empty supplier number is passed when there is no receipt being edited.
         Binding.BindSupplierToComboBox(SupplierMultiColumnComboBox, If(EditedObject Is Nothing = True, "", EditedObject.SupplierNo))
 
-        ' Module 50 locks the receipt date.
+        ' LockReceivedItemDate locks the receipt date.
         PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockReceivedItemDate, ObjectTypes.Other)
 
 
@@ -118,8 +118,8 @@ Public Class ReceivedItemsForm
         ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidateRI, ObjectTypes.Other)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
         Dim EnablePrintOption As Boolean
-        ' Module 45 turns printing off in every case. Otherwise an existing, validated receipt
-        ' cannot be printed unless module 125 is present.
+        ' LockPreview turns printing off in every case. Otherwise an existing, validated receipt
+        ' cannot be printed unless BolehPreviewPrintDataYangSudahValidasi is present.
         EnablePrintOption = True
         If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ObjectTypes.Other) Then
             EnablePrintOption = False
@@ -140,8 +140,8 @@ Public Class ReceivedItemsForm
         Binding.BindShippingTypeToComboBox(FOBMultiColumnComboBox, lstShipType.OfType(Of ShippingType).ToList)
         Binding.BindShipmentToComboBox(ShipViaMultiColumnComboBox, lstShipType.OfType(Of Shipment).ToList)
         Binding.BindBranchToComboBox(BranchMultiColumnComboBox, Nothing)
-        ' The user's own branch is only preset for a new receipt. Module 141 is needed to change
-        ' it.
+        ' The user's own branch is only preset for a new receipt. AllowChangeBranchInReceivedItem
+        ' is needed to change it.
         If Status = ReceivedItemsForm.StatusForm.Add Then BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
         BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInReceivedItem, ObjectTypes.Other)
         QtyInvoicedColumn.ValueType = GetType(System.Decimal)

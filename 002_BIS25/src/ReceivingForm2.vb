@@ -138,7 +138,7 @@ Public Class ReceivingForm2
     Private Sub AddPriviewFileName()
         Dim allinvoice As List(Of InvoiceTemplate) = SQL.AllInvoiceTemplate
         If allinvoice IsNot Nothing AndAlso allinvoice.Count > 0 Then
-            ' Only templates of type 19 are offered. The one marked IsDefault is used, otherwise
+            ' Only Receiving templates are offered. The one marked IsDefault is used, otherwise
             ' the first.
             Dim rblinvoice As List(Of InvoiceTemplate) = (From p In allinvoice
                                                                        Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Receiving
