@@ -666,16 +666,16 @@ Public Class HistoryServiceWorkOrderTabPage
                         If row.IsNull(DbColumns.SourceNo) Then Exit Sub
                         If row.IsNull(DbColumns.RefNo) Then Exit Sub
 
-                        ' SourceNo is compared as a number parsed from its text. Value 26 opens a
-                        ' response for the row's TicketNo, and 30 opens the work order named by
+                        ' SourceNo is compared as a number parsed from its text. TicketRespon opens a
+                        ' response for the row's TicketNo, and ServiceWorkOrder opens the work order named by
                         ' RefNo. Any other value does nothing.
-                        If CDbl(row(DbColumns.SourceNo).ToString) = 26 Then
+                        If CDbl(row(DbColumns.SourceNo).ToString) = EnumSource.TicketRespon Then
                             Dim tick As ZENTAVIO.Ticket = SQL.SelectObject(Of ZENTAVIO.Ticket)(DbColumns.TicketNo, row(DbColumns.TicketNo), "")
                             CreateNewTicketRespon(tick)
-                        ElseIf CDbl(row(DbColumns.SourceNo).ToString) = 30 Then
+                        ElseIf CDbl(row(DbColumns.SourceNo).ToString) = EnumSource.ServiceWorkOrder Then
                             Dim obj2 As ZENTAVIO.ServiceWorkOrder = SQL.SelectObject(Of ZENTAVIO.ServiceWorkOrder)(DbColumns.ServiceWorkOrderNo, row(DbColumns.RefNo), "")
                             EditServiceWorkOrder(obj2)
-                        ElseIf CDbl(row(DbColumns.SourceNo).ToString) = 31 Then
+                        ElseIf CDbl(row(DbColumns.SourceNo).ToString) = EnumSource.TechnicianFieldReport Then
                         End If
                     End If
                 End If

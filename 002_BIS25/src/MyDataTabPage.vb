@@ -161,13 +161,13 @@ Public Class MyDataTabPage
 
         Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.TicketInherit, QueryFilter, False)
 
-        ' Rows with IsProcess above zero and status 1, 2 or 4 are relabelled as on process in this
+        ' Rows with IsProcess above zero and status Open, Replied or Respon are relabelled as on process in this
         ' in-memory table only; nothing here writes the change back. This must run before the
         ' status filter below, so these rows match the OnProcess choice and drop out of the Open
         ' Dan Reply set.
         For Each row As DataRow In dt.Rows
             If row(DbColumns.IsProcess) IsNot Nothing AndAlso row(DbColumns.IsProcess) IsNot DBNull.Value AndAlso CInt(row(DbColumns.IsProcess)) > 0 Then
-                If CInt(row(DbColumns.TicketStatusNo)) = 1 Or CInt(row(DbColumns.TicketStatusNo)) = 2 Or CInt(row(DbColumns.TicketStatusNo)) = 4 Then
+                If CInt(row(DbColumns.TicketStatusNo)) = EnumTicketStatus.Open Or CInt(row(DbColumns.TicketStatusNo)) = EnumTicketStatus.Replied Or CInt(row(DbColumns.TicketStatusNo)) = EnumTicketStatus.Respon Then
                     row(DbColumns.TicketStatusNo) = EnumTicketStatus.OnProses
                     row(DbColumns.TicketStatusName) = " On Proses"
                 End If

@@ -388,14 +388,14 @@ Public Class NewsForm
     End Sub
 
     ''' <summary>
-    ''' Value 1 shows the user grid, and any other non-empty value shows the source grid. Save reads
+    ''' User (1) shows the user grid, and any other non-empty value shows the source grid. Save reads
     ''' user rows for 1 and source rows for 2.
     ''' </summary>
     Private Sub NewSourceTypeMultiColumnComboBox_SelectedValueChanged(sender As Object, e As EventArgs) Handles NewSourceTypeMultiColumnComboBox.SelectedValueChanged
         UserGroupBox.Visible = False
         SourceGroupBox.Visible = False
         If NewSourceTypeMultiColumnComboBox.SelectedValue IsNot Nothing Then
-            If CByte(NewSourceTypeMultiColumnComboBox.SelectedValue) = 1 Then
+            If CByte(NewSourceTypeMultiColumnComboBox.SelectedValue) = EnumNewSourceType.User Then
                 UserGroupBox.Visible = True
             Else
                 SourceGroupBox.Visible = True
