@@ -342,7 +342,7 @@ Public Class ProspectiveCustomerTabPage
                 If IsFieldUnboundExpression(MenuColumn.Column) Then
                     MenuColumn.Items.Add(CreateDXMenuItemRemoveField(DXItemRemoveUnboundColumnName, MenuColumn.Column))
                 End If
-                ' Keep this type list in step with FormatColumn, which maps DateTime to menuItem date
+                ' Keep this type list in step with FormatColumn, which maps DateTime to a date
                 ' format and Integer, Decimal and Byte to numeric. Any other type would get
                 ' FormatType.None.
                 If MenuColumn.Column.ColumnType = GetType(DateTime) Or MenuColumn.Column.ColumnType = GetType(Integer) Or
