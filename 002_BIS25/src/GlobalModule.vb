@@ -77,7 +77,7 @@ Module GlobalModule
 #End Region
 
 #Region "Database Setting"
-    Public DBtype As Byte = 1
+    Public DBtype As Byte = VDBtype.Standard
     ' PointForm compares DBtype with this; Standard is 1, the type DBtype starts at and the one the program runs as.
     Public Enum VDBtype As Byte
         Standard = 1
@@ -446,7 +446,7 @@ Module GlobalModule
     End Sub
     Public Sub SetRowVisibility(pro As Product, row As DataGridViewRow)
         If Not MySettings.ShowProductDetail Then
-            If pro.ProductControlTypeNo = 2 Or pro.ProductControlTypeNo = 3 Then
+            If pro.ProductControlTypeNo = EnumProductControlType.SNControl Or pro.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                 row.Visible = True
             Else
                 row.Visible = False

@@ -110,10 +110,10 @@ Public Class JournalVoucherForm
         If Not IsInitializing Then SetStatusLoading()
         SetbuttonBackColor()
         SetFormIcon(Me)
-        ' The date is locked when HasOtherModule returns True for 70. The Print entry follows the
-        ' Preview entry's enabled state.
-        TransferDateTimePicker.Enabled = Not (SQL.HasOtherModule(70, Query.ObjectTypes.Form))
-        PreviewToolStripMenuItem.Enabled = Not (SQL.HasOtherModule(45, Query.ObjectTypes.Form))
+        ' The date is locked when HasOtherModule returns True for LockJournalDate. The Print entry
+        ' follows the Preview entry's enabled state.
+        TransferDateTimePicker.Enabled = Not (SQL.HasOtherModule(OtherModuleItemTypes.LockJournalDate, Query.ObjectTypes.Form))
+        PreviewToolStripMenuItem.Enabled = Not (SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, Query.ObjectTypes.Form))
 
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         TotalCreditMultiTypeTextBox.Text = "0"
@@ -137,7 +137,7 @@ Public Class JournalVoucherForm
         If _State = StatusForm.Add Then
             BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
         End If
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(132, Query.ObjectTypes.Form)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInJurnal, Query.ObjectTypes.Form)
 
         If _State = StatusForm.Edit Then
             ' Edit mode reloads the voucher from the database by JournalVoucherNo. If it is not
@@ -174,9 +174,9 @@ Public Class JournalVoucherForm
     Private Sub AddPriviewFileName()
         Dim AllInvoiceTemplate As List(Of InvoiceTemplate) = SQL.AllInvoiceTemplate
         If AllInvoiceTemplate IsNot Nothing AndAlso AllInvoiceTemplate.Count > 0 Then
-            Dim _List As List(Of InvoiceTemplate) = (From p In AllInvoiceTemplate Where p.InvoiceTemplateTypeNo = 24 Select p).ToList
+            Dim _List As List(Of InvoiceTemplate) = (From p In AllInvoiceTemplate Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Journal Select p).ToList
             If _List IsNot Nothing AndAlso _List.Count > 0 Then
-                ' The template flagged IsDefault wins. Without one, the first type-24 template
+                ' The template flagged IsDefault wins. Without one, the first Journal template
                 ' becomes the default, so DefaultJournalInvoice is Nothing only when no such
                 ' template exists.
                 DefaultJournalInvoice = (From p In _List Where p.IsDefault Select p).FirstOrDefault
@@ -588,7 +588,7 @@ Public Class JournalVoucherForm
 
     End Sub
    
-    Private Sub AdjustmentNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles JournalVoucherNoMultiTypeTextBox.LostFocus
+    Private Sub JournalVoucherNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles JournalVoucherNoMultiTypeTextBox.LostFocus
         FindData()
     End Sub
 #End Region

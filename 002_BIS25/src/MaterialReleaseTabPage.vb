@@ -43,7 +43,7 @@ Public Class MaterialReleaseTabPage
         ' The ORDER BY is appended even when the date filter is off, so the string passed on is
         ' never empty. With no filter it is only the ordering clause.
         where = where & " ORDER BY " & DbColumns.ReleaseDate & " desc"
-        GridControl1.DataSource = SQL.SelectInherit(117, where, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.MaterialReleaseView, where, False)
         ' The search text is reapplied to the new data source, and this also refreshes the count.
         QuickFilter()
         If Not Me.IsInitializing Then SetStatusReady()
@@ -148,7 +148,7 @@ Public Class MaterialReleaseTabPage
         End If
     End Sub
 
-    Private Sub ToolStripCheckBox1_CheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectAllCheckbox.CheckChanged
+    Private Sub SelectAllCheckbox_CheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectAllCheckbox.CheckChanged
         SelectAll()
     End Sub
 
@@ -281,7 +281,7 @@ Public Class MaterialReleaseTabPage
         Save()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HistoryToolStripMenuItem.Click
+    Private Sub HistoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HistoryToolStripMenuItem.Click
         If AccHis IsNot Nothing Then
             DataMaterialReleaseHistory(AccHis)
         End If

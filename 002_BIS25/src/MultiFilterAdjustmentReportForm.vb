@@ -50,8 +50,7 @@ Public Class MultiFilterAdjustmentReportForm
     End Sub
 
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
-        Dim Value As String = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
-        Return Value
+        Return ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
     End Function
 
     ''' <summary>
@@ -259,7 +258,7 @@ Public Class MultiFilterAdjustmentReportForm
         ' start.
         ChkCombo.VCheckedListBox1.DisplayMember = ZENTAVIO.AlriVio.DbColumns.AccountName
         ChkCombo.VCheckedListBox1.ValueMember = ZENTAVIO.AlriVio.DbColumns.AccountNo
-        ChkCombo.VCheckedListBox1.DataSource = SQL.ReplaceAccountInForBinding(17)
+        ChkCombo.VCheckedListBox1.DataSource = SQL.ReplaceAccountInForBinding(EnumAccountType.AllWithNoParent)
         ' The popups exist only after Load, and SelectButton_Click depends on popup being set.
         popup = New BIS25.PopupControl.Popup(ChkCombo)
         popup2 = New BIS25.PopupControl.Popup(ChkCombo2)
@@ -350,7 +349,7 @@ Public Class MultiFilterAdjustmentReportForm
         End If
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles FilterCheckBox.CheckedChanged
+    Private Sub FilterCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles FilterCheckBox.CheckedChanged
         ' IsPositiveCheckBox only counts while FilterCheckBox is checked.
         IsPositiveCheckBox.Enabled = FilterCheckBox.Checked
     End Sub

@@ -68,8 +68,7 @@ Public Class MultiFilterDODetailReportForm
 
     Private Function ReportFileName(ByVal DefaultFileName As String) As String
 
-        Dim ReportPath As String = ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
-        Return ReportPath
+        Return ZENTAVIO.AlriVio.MySettings.ReportFolder & "\" & DefaultFileName
     End Function
 
     ''' <summary>
@@ -435,7 +434,7 @@ Public Class MultiFilterDODetailReportForm
 
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductIDTextBox.TextChanged
+    Private Sub ProductIDTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductIDTextBox.TextChanged
 
     End Sub
 

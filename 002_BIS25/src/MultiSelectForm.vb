@@ -125,7 +125,7 @@ Public Class MultiSelectForm
             Dim Where As String = " WHERE " & DbTable.PurchaseOrder & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "' AND " & DbColumns.POStatusNo & " IN (" & POStatus.Approved.ToString & "," & POStatus.PartialReceived.ToString & ")"
             ' The Hasvalidate=1 condition is added only when this module check passes. Every
             ' condition is joined with AND, so where it is appended does not change the result.
-            If SQL.HasOtherModule(38, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidatePO, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             ' The role's supplier filter adds a list restriction or a type restriction. Any other
             ' method adds nothing.
             If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
@@ -133,17 +133,17 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(15, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseOrderInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.PI Then
             Dim Where As String = " WHERE " & DbTable.Purchase & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "'"
-            If SQL.HasOtherModule(39, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidatePurchase, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.SupplierIn
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(7, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.PurchaseInReceiving Then
             ' Unlike the Purchase branch, this one also requires IsUpdateQtyReceived=0 and never
@@ -154,7 +154,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(7, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.PurchaseInReceiving2 Then
             ' There is no supplier condition here, so rows from every supplier are listed and only
@@ -165,19 +165,19 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(7, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SO Then
             ' Only SOs in the Approved or PartialReceived status are offered.
             Dim Where As String = " WHERE " & DbTable.SalesOrder & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "' AND " & DbColumns.SOStatusNo & " IN (" & SOStatus.Approved.ToString & "," & SOStatus.PartialReceived.ToString & ")"
-            If SQL.HasOtherModule(41, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateSO, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
 
-            Dim ds As DataTable = SQL.SelectInherit(19, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesOrderInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.ReceivedItems Then
             Dim Where As String = " WHERE " & DbTable.ReceivedItem & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "' AND " & DbColumns.IsClosed & "=0"
@@ -187,18 +187,18 @@ Public Class MultiSelectForm
                 Where += " AND " & SQL.SupplierTypeIn
             End If
 
-            If SQL.HasOtherModule(43, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            Dim ds As DataTable = SQL.SelectInherit(16, Where, False)
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateRI, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.ReceivedItemInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SI Then
             Dim Where As String = " WHERE " & DbTable.Sales & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "'"
-            If SQL.HasOtherModule(42, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateSales, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(8, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SalesInShipping Then
             ' This is the shipping counterpart of PurchaseInReceiving: not fully shipped,
@@ -209,7 +209,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(8, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SalesInShipping2 Then
             ' There is no customer condition, so only the role filter limits which customers
@@ -220,17 +220,17 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(8, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.DeliveryOrder Then
             Dim Where As String = " WHERE " & DbTable.DeliveryOrder & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "' AND " & DbColumns.IsClosed & "=0"
-            If SQL.HasOtherModule(44, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateDO, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(20, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.DeliveryOrderInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.PurchaseDP Then
             ' A down payment is listed only while some amount is left (DPLeft>0) and its cheque is
@@ -241,7 +241,7 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(17, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SupplierDownPaymentInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SalesDP Then
             Dim Where As String = " WHERE " & DbTable.CustomerDownPayment & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "' AND " & DbColumns.DPLeft & ">0 AND " & DbColumns.IsChequeVoid & "=0"
@@ -250,15 +250,15 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            Dim ds As DataTable = SQL.SelectInherit(18, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.CustomerDownPaymentInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.PQ Then
             ' Requisitions are not tied to WhereNo or to the role's supplier filter; only status
             ' and the module check apply.
             Dim Where As String = " WHERE " & DbColumns.RequisitionStatusNo & " IN (" & RequisitionStatus.Approved & "," & RequisitionStatus.POCreated & ")"
-            If SQL.HasOtherModule(37, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidatePQ, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
 
-            Dim ds As DataTable = SQL.SelectInherit(151, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseRequisitionView, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SQ Then
             Dim Where As String = " WHERE " & DbTable.SalesQuotation & "." & DbColumns.QuoteStatusNo & " IN(" & SalesQuotationstatus.Approved & "," & SalesQuotationstatus.SOCreated & ") AND " & DbTable.SalesQuotation & "." & DbColumns.CustomerNo & "='" & safeWhereNo & "'"
@@ -268,13 +268,13 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            If SQL.HasOtherModule(40, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            Dim ds As DataTable = SQL.SelectInherit(32, Where, False)
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateSQ, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesQuotationInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.TrfOut Then
             ' Transfers ignore WhereNo and every role filter; only closed ones are excluded.
             Dim Where As String = " WHERE " & DbTable.ItemTransferOut & "." & DbColumns.IsClosed & "=0"
-            Dim ds As DataTable = SQL.SelectInherit(35, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.ItemTransferOutInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.Sales Then
             ' The Sales branch excludes fully shipped rows but, unlike SalesInShipping, does not
@@ -285,8 +285,8 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
-            If SQL.HasOtherModule(42, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            Dim ds As DataTable = SQL.SelectInherit(8, Where, False)
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateSales, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.Purchase Then
             Dim Where As String = " WHERE " & DbTable.Purchase & "." & DbColumns.SupplierNo & "='" & safeWhereNo & "' AND " & DbColumns.IsFullReceived & "=0"
@@ -296,31 +296,31 @@ Public Class MultiSelectForm
             ElseIf SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.SupplierTypeIn
             End If
-            If SQL.HasOtherModule(39, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
-            Dim ds As DataTable = SQL.SelectInherit(7, Where, False)
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidatePurchase, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.WorkOrderMaterial Then
             ' Here WhereNo is matched against the work order number, and rows whose work order
             ' detail is closed are dropped.
             Dim Where As String = " WHERE " & DbTable.WorkOrderDetail & "." & DbColumns.IsClosed & "=0 AND " & DbTable.WorkOrderMaterial & "." & DbColumns.WorkOrderNo & "='" & safeWhereNo & "'"
-            Dim ds As DataTable = SQL.SelectInherit(115, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.WorkOrderMaterialView, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.WorkOrderDetail Then
             Dim Where As String = " WHERE " & DbTable.WorkOrderDetail & "." & DbColumns.IsClosed & "=0 AND " & DbTable.WorkOrderDetail & "." & DbColumns.WorkOrderNo & "='" & safeWhereNo & "'"
-            Dim ds As DataTable = SQL.SelectInherit(118, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.WorkOrderDetailView, Where, False)
             GridControl1.DataSource = ds
         ElseIf _Types = BrowseTypes.SONoIndent Then
             ' This branch is like SO but without the customer condition, so every approved or
             ' partially received SO passes, subject to the role filter.
             Dim Where As String = " WHERE " & DbColumns.SOStatusNo & " IN (" & SOStatus.Approved.ToString & "," & SOStatus.PartialReceived.ToString & ") "
-            If SQL.HasOtherModule(41, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
+            If SQL.HasOtherModule(OtherModuleItemTypes.BrowsevalidateSO, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then Where += " AND " & DbColumns.Hasvalidate & "=1"
             If SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
                 Where += " AND " & SQL.CustomerIn
             ElseIf SQL.LoginRole.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
                 Where += " AND " & SQL.CustomerTypeIn
             End If
 
-            Dim ds As DataTable = SQL.SelectInherit(19, Where, False)
+            Dim ds As DataTable = SQL.SelectInherit(EnumSelectInheritType.SalesOrderInherit, Where, False)
             GridControl1.DataSource = ds
         End If
 

@@ -159,15 +159,15 @@ Public Class MyDataTabPage
         ' Unread first (IsRead ascending), then priority, newest date, then ticket number.
         Dim QueryFilter As String = " where " + DbTable.Ticket + "." + DbColumns.TicketNo + " IN ('" + strTicketNo + "') ORDER BY " + DbColumns.Isread + "," + DbColumns.PriorityNo + "," + DbColumns.TicketDate + " DESC," + DbTable.Ticket + "." + DbColumns.TicketNo
 
-        Dim dt As DataTable = SQL.SelectInherit(180, QueryFilter, False)
+        Dim dt As DataTable = SQL.SelectInherit(EnumSelectInheritType.TicketInherit, QueryFilter, False)
 
-        ' Rows with IsProcess above zero and status 1, 2 or 4 are relabelled as on process in this
+        ' Rows with IsProcess above zero and status Open, Replied or Respon are relabelled as on process in this
         ' in-memory table only; nothing here writes the change back. This must run before the
         ' status filter below, so these rows match the OnProcess choice and drop out of the Open
         ' Dan Reply set.
         For Each row As DataRow In dt.Rows
             If row(DbColumns.IsProcess) IsNot Nothing AndAlso row(DbColumns.IsProcess) IsNot DBNull.Value AndAlso CInt(row(DbColumns.IsProcess)) > 0 Then
-                If CInt(row(DbColumns.TicketStatusNo)) = 1 Or CInt(row(DbColumns.TicketStatusNo)) = 2 Or CInt(row(DbColumns.TicketStatusNo)) = 4 Then
+                If CInt(row(DbColumns.TicketStatusNo)) = EnumTicketStatus.Open Or CInt(row(DbColumns.TicketStatusNo)) = EnumTicketStatus.Replied Or CInt(row(DbColumns.TicketStatusNo)) = EnumTicketStatus.Respon Then
                     row(DbColumns.TicketStatusNo) = EnumTicketStatus.OnProses
                     row(DbColumns.TicketStatusName) = " On Proses"
                 End If
@@ -407,7 +407,7 @@ Public Class MyDataTabPage
         If AccHis IsNot Nothing Then
             ' Tickets with status 3, the value the work-order filter also excludes, get no prompt
             ' and are not closed again.
-            If AccHis.TicketStatusNo <> 3 Then
+            If AccHis.TicketStatusNo <> EnumTicketStatus.Closed Then
                 If MsgBox("Apakah Anda Mau Melakuakan Close Pada Ticket Ini?", vbYesNo, MessageboxTitle) = MsgBoxResult.No Then Exit Sub
 
                 Dim IsSuccess As Boolean = False
@@ -443,7 +443,7 @@ Public Class MyDataTabPage
         If MySettings.PressEnterToSearch = True AndAlso e.KeyChar = ChrW(Keys.Enter) Then Filter()
     End Sub
 
-    Private Sub TicketIDMultiTypeTextBox_KeyUp(sender As Object, e As KeyEventArgs) Handles FilterMultiTypeTextBox.KeyUp
+    Private Sub FilterMultiTypeTextBox_KeyUp(sender As Object, e As KeyEventArgs) Handles FilterMultiTypeTextBox.KeyUp
         If e.KeyCode = Keys.Delete Then DeleteObject(True)
     End Sub
 
@@ -511,7 +511,7 @@ Public Class MyDataTabPage
             clm = CType(ObjMenu.Tag, GridColumn)
             Dim result As String = BISGlobalFunction.FormatColumnResult(clm)
 
-            Dim formatTypenya As DevExpress.Utils.FormatType = 0
+            Dim formatTypenya As DevExpress.Utils.FormatType = DevExpress.Utils.FormatType.None
             ' Only Date, Integer, Decimal and Byte columns get a format type; other types, such as
             ' Long or Double, keep the default set above.
             If clm.ColumnType Is GetType(Date) Then

@@ -145,7 +145,7 @@ Public Class NewsForm
             ' Cnt counts only ticked rows, so detail numbers run 1..n whatever the grid position.
             Dim Cnt As Integer = 0 ' Jika dataabse sudah diisi data tidak bisa pake counter row karena value yang bisa disimpan akan salah kalau ada data yang di hapus
             If InfoData.IsAllUser = False Then
-                If InfoData.NewsSourceTypeNo = 1 Then  'user
+                If InfoData.NewsSourceTypeNo = EnumNewSourceType.User Then  'user
                     For Each row As DataGridViewRow In VDataGridView2.Rows
                         With row
                             If CBool(.Cells(PilihColumn.Index).Value) Then
@@ -160,7 +160,7 @@ Public Class NewsForm
                             End If
                         End With
                     Next row
-                ElseIf InfoData.NewsSourceTypeNo = 2 Then  'Source
+                ElseIf InfoData.NewsSourceTypeNo = EnumNewSourceType.UserSource Then  'Source
                     For Each row As DataGridViewRow In SourceVDataGridView.Rows
                         With row
                             If .IsNewRow Then Continue For
@@ -259,9 +259,9 @@ Public Class NewsForm
             ' True when the item is not for all users; detail rows are loaded only then.
             Dim vIsAllUser = Not _EditedObject.IsAllUser
             If vIsAllUser Then
-                If _EditedObject.NewsSourceTypeNo = 1 Then
+                If _EditedObject.NewsSourceTypeNo = EnumNewSourceType.User Then
                     ListDetail = SQL.SelectTable(Of NewsDetail)(DbColumns.NewsNo & "=" & _EditedObject.NewsNo, -1, "")
-                ElseIf _EditedObject.NewsSourceTypeNo = 2 Then
+                ElseIf _EditedObject.NewsSourceTypeNo = EnumNewSourceType.UserSource Then
                     ListSourceDetail = SQL.SelectTable(Of NewsSourceDetail)(DbColumns.NewsNo & "=" & _EditedObject.NewsNo, -1, "")
                 End If
             End If
@@ -318,7 +318,7 @@ Public Class NewsForm
         Next
         If _state = StatusForm.Edit Then
             ' NextButton follows SaveButton, so both depend on the same update right.
-            SaveButton.Enabled = SQL.CanUpdate(11, Query.ObjectTypes.Menu)
+            SaveButton.Enabled = SQL.CanUpdate(ModuleItemTypes.News, Query.ObjectTypes.Menu)
             NextButton.Enabled = SaveButton.Enabled
             InfoHtmlRichTextbox.HtmlRichEditControl.HtmlText = _EditedObject.NewsInfo
             FromDateTimePicker.Value = _EditedObject.FromDate
@@ -388,14 +388,14 @@ Public Class NewsForm
     End Sub
 
     ''' <summary>
-    ''' Value 1 shows the user grid, and any other non-empty value shows the source grid. Save reads
+    ''' User (1) shows the user grid, and any other non-empty value shows the source grid. Save reads
     ''' user rows for 1 and source rows for 2.
     ''' </summary>
     Private Sub NewSourceTypeMultiColumnComboBox_SelectedValueChanged(sender As Object, e As EventArgs) Handles NewSourceTypeMultiColumnComboBox.SelectedValueChanged
         UserGroupBox.Visible = False
         SourceGroupBox.Visible = False
         If NewSourceTypeMultiColumnComboBox.SelectedValue IsNot Nothing Then
-            If CByte(NewSourceTypeMultiColumnComboBox.SelectedValue) = 1 Then
+            If CByte(NewSourceTypeMultiColumnComboBox.SelectedValue) = EnumNewSourceType.User Then
                 UserGroupBox.Visible = True
             Else
                 SourceGroupBox.Visible = True

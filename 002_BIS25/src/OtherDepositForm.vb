@@ -226,7 +226,7 @@ Public Class OtherDepositForm
     End Sub
 
     Private Sub OtherPaymentDetail_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim ojb As OtherDeposit
+        Dim storedDeposit As OtherDeposit
         If Not IsInitializing Then SetStatusLoading()
         SetFormIcon(Me)
         SetbuttonBackColor()
@@ -237,13 +237,13 @@ Public Class OtherDepositForm
             ' to select.
             BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
         End If
-        ' Module 146 enables branch selection, while modules 62 and 45 disable the date picker and
-        ' preview/print.
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(146, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
+        ' AllowChangeBranchInOtherDeposit enables branch selection, while LockOtherDepositDate and
+        ' LockPreview disable the date picker and preview/print.
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInOtherDeposit, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
 
 
-        PaymentDateTimePicker.Enabled = Not SQL.HasOtherModule(62, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
-        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(45, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
+        PaymentDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockOtherDepositDate, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
+        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ZENTAVIO.AlriVio.Query.ObjectTypes.Other)
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         VDataGridView1.Rows.Clear()
 
@@ -257,10 +257,10 @@ Public Class OtherDepositForm
             ' Edit mode reloads the record by OtherDepositNo, so EditedObject must carry that
             ' number before the form loads. If no record is found, the passed object stays and no
             ' fields are filled.
-            ojb = SQL.SelectObject(Of OtherDeposit)(DbColumns.OtherDepositNo, EditedObject.OtherDepositNo, "")
-            If Not ojb Is Nothing Then
-                EditedObject = ojb
-                LoadObject(ojb)
+            storedDeposit = SQL.SelectObject(Of OtherDeposit)(DbColumns.OtherDepositNo, EditedObject.OtherDepositNo, "")
+            If Not storedDeposit Is Nothing Then
+                EditedObject = storedDeposit
+                LoadObject(storedDeposit)
             End If
         ElseIf _State = StatusForm.View Then
             ' The logged old object is shown read-only. EditedObject is cleared so that Print keys
@@ -284,14 +284,14 @@ Public Class OtherDepositForm
         If Not IsInitializing Then SetStatusReady()
     End Sub
     ''' <summary>
-    ''' Only templates of type 22 are used. The default is the template marked IsDefault, or the
+    ''' Only OtherDeposit templates are used. The default is the template marked IsDefault, or the
     ''' first one if none is marked. A submenu listing every template is built only when there is
     ''' more than one. Each item's Name holds the template file name.
     ''' </summary>
     Private Sub AddPriviewFileName()
         Dim InvoiceTemplates As List(Of InvoiceTemplate) = SQL.AllInvoiceTemplate
         If InvoiceTemplates IsNot Nothing AndAlso InvoiceTemplates.Count > 0 Then
-            Dim It2 As List(Of InvoiceTemplate) = (From p In InvoiceTemplates Where p.InvoiceTemplateTypeNo = 22 Select p).ToList
+            Dim It2 As List(Of InvoiceTemplate) = (From p In InvoiceTemplates Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.OtherDeposit Select p).ToList
             If It2 IsNot Nothing AndAlso It2.Count > 0 Then
                 DefaultOtherDepositInvoice = (From p In It2 Where p.IsDefault Select p).FirstOrDefault
                 If DefaultOtherDepositInvoice Is Nothing Then DefaultOtherDepositInvoice = It2(0)

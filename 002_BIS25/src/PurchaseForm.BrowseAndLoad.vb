@@ -33,7 +33,7 @@ Partial Public Class PurchaseForm
 
                 ' Apostrophes in the order number are doubled, so the number stays a literal
                 ' inside the quoted WHERE text.
-                Dim dtpo = SQL.SelectInherit(215, " WHERE " & DbTable.PurchaseOrderDetailCombination & "." & DbColumns.PurchaseOrderNo & "='" & PONo.Replace("'", "''") & "'", False)
+                Dim dtpo = SQL.SelectInherit(EnumSelectInheritType.PurchaseOrderDetailCombinationView, " WHERE " & DbTable.PurchaseOrderDetailCombination & "." & DbColumns.PurchaseOrderNo & "='" & PONo.Replace("'", "''") & "'", False)
                 Dim lPurchaseOrderSN = (From c In l.OfType(Of ProductSerialNumberInherit)() Select c).ToList
 
                 Dim lp = (From c In l.OfType(Of Product)() Select c).ToList
@@ -65,13 +65,13 @@ Partial Public Class PurchaseForm
                     ' Control types 2 and 3 take their serials from the loaded serial list for
                     ' this detail line. Type 6 takes its rows from the DataTable instead. Any
                     ' other type leaves the serial cell Tag empty.
-                    If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+                    If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then
                         Dim lpoSN = (From c In lPurchaseOrderSN Where c.DetailNo = POD.PurchaseOrderDetailNo Select c).ToList
                         r.Cells(SerialNumberColumn.Index).Tag = lpoSN
                         If lpoSN IsNot Nothing Then
                             AllRowSN.AddRange(lpoSN)
                         End If
-                    ElseIf p.ProductControlTypeNo = 6 Then
+                    ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
                         Dim rowdt = dtpo.Select(DbColumns.PurchaseOrderDetailNo & "='" & POD.PurchaseOrderDetailNo & "'")
                         ' CopyToDataTable throws when given no rows, so the table is built only
                         ' when a matching row exists.
@@ -118,7 +118,7 @@ Partial Public Class PurchaseForm
                 ' returned.
                 lrid = (From c In lrid Where c.TotalQty - c.QtyInvoice - c.QtyReturn > 0 Select c).ToList()
 
-                Dim dtrow = SQL.SelectInherit(216, " WHERE " & DbTable.ReceivedItemDetailCombination & "." & DbColumns.ReceiptNo & "='" & RINo.Replace("'", "''") & "'", False)
+                Dim dtrow = SQL.SelectInherit(EnumSelectInheritType.ReceivedItemDetailCombinationView, " WHERE " & DbTable.ReceivedItemDetailCombination & "." & DbColumns.ReceiptNo & "='" & RINo.Replace("'", "''") & "'", False)
                 Dim lDetaiP = (From c In l.OfType(Of PurchaseSN)() Select c).ToList()
                 Dim lPurchaseSN = (From c In l.OfType(Of ProductSerialNumberInherit)() Select c).ToList()
                 ' Serials are narrowed to this receipt before being matched per detail line below.
@@ -156,14 +156,14 @@ Partial Public Class PurchaseForm
                         r.Cells(IDColumn.Index).Tag = RI
                     Else
                     End If
-                    If p.ProductControlTypeNo = 3 Or p.ProductControlTypeNo = 2 Then
+                    If p.ProductControlTypeNo = EnumProductControlType.ExpControl Or p.ProductControlTypeNo = EnumProductControlType.SNControl Then
                         Dim lpoSN = (From c In lPurchaseSN Where c.DetailNo = POD.ReceiptDetailNo Select c).ToList
                         r.Cells(SerialNumberColumn.Index).Tag = lpoSN
                         If lpoSN IsNot Nothing Then
                             AllRowSN.AddRange(lpoSN)
                         End If
 
-                    ElseIf p.ProductControlTypeNo = 6 Then
+                    ElseIf p.ProductControlTypeNo = EnumProductControlType.Combination Then
                         Dim rowdt = dtrow.Select(DbColumns.ReceiptDetailNo & "='" & POD.ReceiptDetailNo & "'")
                         If rowdt.Length > 0 Then
                             Dim dt = rowdt.CopyToDataTable
@@ -211,13 +211,13 @@ Partial Public Class PurchaseForm
 
         End If
     End Sub
-    Private Sub AdjustmentNoMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PurchaseNoMultiTypeTextBox.KeyPress
+    Private Sub PurchaseNoMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PurchaseNoMultiTypeTextBox.KeyPress
         If e.KeyChar = ChrW(13) Then
             FindData()
         End If
     End Sub
 
-    Private Sub AdjustmentNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles PurchaseNoMultiTypeTextBox.LostFocus
+    Private Sub PurchaseNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles PurchaseNoMultiTypeTextBox.LostFocus
         FindData()
 
     End Sub
@@ -283,7 +283,7 @@ Partial Public Class PurchaseForm
         ' The sum is shown in DecimalFormat.
         DPMultiTypeTextBox.Text = Amount.ToString(DecimalFormat)
     End Sub
-    Private Sub FreightMultiTypeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TotalExpenseMultiTypeTextBox.TextChanged
+    Private Sub TotalExpenseMultiTypeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TotalExpenseMultiTypeTextBox.TextChanged
         ' Any change to the total expense text recalculates the invoice totals.
         CalculateTotal()
     End Sub

@@ -16,9 +16,9 @@ Public Class PurchaseOrderTabPage : Implements TabPageInterface
         ' Method 2 restricts rows by supplier and method 3 by supplier type. Any other value adds
         ' no supplier filter, so PutAndOrWhere receives either an empty string or one starting
         ' with " where ".
-        If GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = 2 Then
+        If GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
             Filter = " where " & GlobalModule.SQL.SupplierIn
-        ElseIf GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = 3 Then
+        ElseIf GlobalModule.SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
             Filter = " where " & GlobalModule.SQL.SupplierTypeIn
         End If
         If Me.DateCheckBox.Checked Then
@@ -30,7 +30,7 @@ Public Class PurchaseOrderTabPage : Implements TabPageInterface
         ' ORDER BY must stay the last part of the string, after any where clause built above, so
         ' that PutAndOrWhere never appends a condition after it. Newest orders come first.
         Filter = Filter & " ORDER BY " & DbColumns.OrderDate & " desc"
-        GridControl1.DataSource = GlobalModule.SQL.SelectInherit(15, Filter, False)
+        GridControl1.DataSource = GlobalModule.SQL.SelectInherit(EnumSelectInheritType.PurchaseOrderInherit, Filter, False)
 
         ' The search text is applied again to the new data, and SetInfo updates the count.
         QuickFilter()

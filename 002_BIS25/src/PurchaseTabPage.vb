@@ -46,9 +46,9 @@ Public Class PurchaseTabPage
         ' 3; otherwise it starts empty. Every later condition goes through PutAndOrWhere in both
         ' cases.
         Dim Criteria As String = ""
-        If SQL.LoginRole.FilterSupplierMethodNo = 2 Then
+        If SQL.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
             Criteria = " where " + SQL.SupplierIn
-        ElseIf sql.LoginRole.FilterSupplierMethodNo = 3 Then
+        ElseIf sql.LoginRole.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
             Criteria = " where " + sql.SupplierTypeIn
         End If
 
@@ -71,7 +71,7 @@ Public Class PurchaseTabPage
         ' is in place.
         Criteria &= " ORDER BY " & Dbcolumns.PurchaseDate & " desc"
 
-        GridControl1.DataSource = SQL.SelectInherit(7, Criteria, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, Criteria, False)
 
         ' The search text is applied again to the newly loaded data, and this also updates the row
         ' count in the status bar.

@@ -106,8 +106,8 @@ Public Class ReceivedItemsForm
         ' An empty supplier number is passed when there is no receipt being edited.
         Binding.BindSupplierToComboBox(SupplierMultiColumnComboBox, If(EditedObject Is Nothing = True, "", EditedObject.SupplierNo))
 
-        ' Module 50 locks the receipt date.
-        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(50, ObjectTypes.Other)
+        ' LockReceivedItemDate locks the receipt date.
+        PurchaseDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockReceivedItemDate, ObjectTypes.Other)
 
 
         Dim lstShipType As List(Of Object) = Nothing
@@ -115,19 +115,19 @@ Public Class ReceivedItemsForm
         ' type with OfType further down.
         lstShipType = SQL.SelectTable(Of ShippingType, Shipment, Warehouse)("")
 
-        ValidateCheckBox.Visible = SQL.HasOtherModule(11, ObjectTypes.Other)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidateRI, ObjectTypes.Other)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
         Dim EnablePrintOption As Boolean
-        ' Module 45 turns printing off in every case. Otherwise an existing, validated receipt
-        ' cannot be printed unless module 125 is present.
+        ' LockPreview turns printing off in every case. Otherwise an existing, validated receipt
+        ' cannot be printed unless BolehPreviewPrintDataYangSudahValidasi is present.
         EnablePrintOption = True
-        If SQL.HasOtherModule(45, ObjectTypes.Other) Then
+        If SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ObjectTypes.Other) Then
             EnablePrintOption = False
         Else
 
         End If
         If EditedObject Is Nothing Then
-        ElseIf SQL.HasOtherModule(125, ObjectTypes.Other) Then
+        ElseIf SQL.HasOtherModule(OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi, ObjectTypes.Other) Then
             'OK
         ElseIf Not EditedObject.HasValidate Then
             'Jika belum validate maka bisa diprint
@@ -140,10 +140,10 @@ Public Class ReceivedItemsForm
         Binding.BindShippingTypeToComboBox(FOBMultiColumnComboBox, lstShipType.OfType(Of ShippingType).ToList)
         Binding.BindShipmentToComboBox(ShipViaMultiColumnComboBox, lstShipType.OfType(Of Shipment).ToList)
         Binding.BindBranchToComboBox(BranchMultiColumnComboBox, Nothing)
-        ' The user's own branch is only preset for a new receipt. Module 141 is needed to change
-        ' it.
+        ' The user's own branch is only preset for a new receipt. AllowChangeBranchInReceivedItem
+        ' is needed to change it.
         If Status = ReceivedItemsForm.StatusForm.Add Then BranchMultiColumnComboBox.SelectedValue = CInt(SQL.LoginUser.BranchNo)
-        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(141, ObjectTypes.Other)
+        BranchMultiColumnComboBox.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.AllowChangeBranchInReceivedItem, ObjectTypes.Other)
         QtyInvoicedColumn.ValueType = GetType(System.Decimal)
         QtyInvoicedColumn.DefaultCellStyle.Format = DecimalFormat
         QtyReturnColumn.ValueType = GetType(System.Decimal)
@@ -195,7 +195,7 @@ Public Class ReceivedItemsForm
         Dim InvTemplate = SQL.AllInvoiceTemplate
         If InvTemplate IsNot Nothing AndAlso InvTemplate.Count > 0 Then
             Dim lstInvTemplate = (From p In InvTemplate
-                                  Where p.InvoiceTemplateTypeNo = 18
+                                  Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.ReceivedItem
                              Select p).ToList
             If lstInvTemplate IsNot Nothing AndAlso lstInvTemplate.Count > 0 Then
 
@@ -257,9 +257,9 @@ Public Class ReceivedItemsForm
         End If
         If Not isPreview Then
 
-            ' With module 86, a receipt that has been printed before cannot be printed again. A
+            ' With TidakBolehRePrint, a receipt printed before cannot be printed again. A
             ' receipt not yet saved under this number is not blocked.
-            If SQL.HasOtherModule(86, ObjectTypes.Other) Then
+            If SQL.HasOtherModule(OtherModuleItemTypes.TidakBolehRePrint, ObjectTypes.Other) Then
                 Dim RITemp As ReceivedItem
 
                 RITemp = SQL.SelectObject(Of ReceivedItem)(DbColumns.ReceiptNo, ReportNo, "")
@@ -453,23 +453,23 @@ Public Class ReceivedItemsForm
         If Prod IsNot Nothing Then
             ' Type 6 products are treated as if nothing was selected, and the row is cleared.
             ' Because of this, only types 1 and 3 reach the type checks below.
-            If Prod.ProductTypeNo = 6 Then Prod = Nothing
+            If Prod.ProductTypeNo = EnumProductType.Group Then Prod = Nothing
         End If
         If Prod IsNot Nothing Then
 
             Dim row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
 
-            If Prod.ProductTypeNo = 1 Or Prod.ProductTypeNo = 6 Or Prod.ProductTypeNo = 3 Then
+            If Prod.ProductTypeNo = EnumProductType.Inventory Or Prod.ProductTypeNo = EnumProductType.Group Or Prod.ProductTypeNo = EnumProductType.Service Then
                 ' For types 1 and 3, Qty can only be typed when the control type is 1. For other
                 ' control types, Qty is filled from the serial number or combination dialog in
                 ' CellContentClick.
-                If Prod.ProductControlTypeNo = 1 Then
+                If Prod.ProductControlTypeNo = EnumProductControlType.NoControl Then
                     row.Cells(QtyColumn.Index).ReadOnly = False
                 Else
                     row.Cells(QtyColumn.Index).ReadOnly = True
                 End If
                 row.Cells(WarehouseColumn.Index).ReadOnly = False
-                If Prod.ProductTypeNo = 6 Then
+                If Prod.ProductTypeNo = EnumProductType.Group Then
                     row.Cells(ProductIDColumn.Index).ReadOnly = True
 
                 End If
@@ -781,7 +781,7 @@ Public Class ReceivedItemsForm
             If Prod IsNot Nothing Then
                 ' For combinations, Qty becomes the dialog's Total. For serial-number control
                 ' types 2 and 3, Qty becomes the sum of the serials' Qty.
-                If Prod.ProductControlTypeNo = 6 Then
+                If Prod.ProductControlTypeNo = EnumProductControlType.Combination Then
                     ' Combination 
 
                     Dim ComForm As New CombinationForms
@@ -797,7 +797,7 @@ Public Class ReceivedItemsForm
                         VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = ComForm.Total
                     End If
                     ComForm.Dispose()
-                ElseIf Prod.ProductControlTypeNo = 3 Or Prod.ProductControlTypeNo = 2 Then
+                ElseIf Prod.ProductControlTypeNo = EnumProductControlType.ExpControl Or Prod.ProductControlTypeNo = EnumProductControlType.SNControl Then
                     ' Serial Number
                     Dim SNForm As New SerialNumberForm
                     SNForm.Product = Prod
@@ -979,7 +979,7 @@ Public Class ReceivedItemsForm
                     row.Cells(UnitColumn.Index).Value = dr.UnitName
 
 
-                    If Prod.ProductControlTypeNo = 3 Or Prod.ProductControlTypeNo = 2 Then
+                    If Prod.ProductControlTypeNo = EnumProductControlType.ExpControl Or Prod.ProductControlTypeNo = EnumProductControlType.SNControl Then
                         Dim dar = (From p In lstsn
                                 Where p.DetailNo = dr.PurchaseOrderDetailNo Select p).ToList
 
@@ -992,7 +992,7 @@ Public Class ReceivedItemsForm
                         End If
 
 
-                    ElseIf Prod.ProductControlTypeNo = 6 Then
+                    ElseIf Prod.ProductControlTypeNo = EnumProductControlType.Combination Then
                         ' CopyToDataTable throws when there are no rows, so it is only called when
                         ' the filter finds at least one.
                         Dim rowdetcom = tbs.Select(DbColumns.PurchaseOrderDetailNo & "='" & dr.PurchaseOrderDetailNo & "'")

@@ -91,10 +91,10 @@ Public Class ReceivingForm2
         SetbuttonBackColor()
         SetFormIcon(Me)
 
-        ValidateCheckBox.Visible = SQL.HasOtherModule(22, ObjectTypes.Form)
+        ValidateCheckBox.Visible = SQL.HasOtherModule(OtherModuleItemTypes.AllowValidateReceiving, ObjectTypes.Form)
         ValidateCheckBox.Enabled = ValidateCheckBox.Visible
-        ShippingDateTimePicker.Enabled = Not SQL.HasOtherModule(56, ObjectTypes.Form)
-        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(45, ObjectTypes.Form)
+        ShippingDateTimePicker.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockReceivingDate, ObjectTypes.Form)
+        PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, ObjectTypes.Form)
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         ' One query loads shipping types, shipments and warehouses, which are then split by type.
         Dim alllist As List(Of Object) = SQL.SelectTable(Of ShippingType, Shipment, Warehouse)("")
@@ -138,10 +138,10 @@ Public Class ReceivingForm2
     Private Sub AddPriviewFileName()
         Dim allinvoice As List(Of InvoiceTemplate) = SQL.AllInvoiceTemplate
         If allinvoice IsNot Nothing AndAlso allinvoice.Count > 0 Then
-            ' Only templates of type 19 are offered. The one marked IsDefault is used, otherwise
+            ' Only Receiving templates are offered. The one marked IsDefault is used, otherwise
             ' the first.
             Dim rblinvoice As List(Of InvoiceTemplate) = (From p In allinvoice
-                                                                       Where p.InvoiceTemplateTypeNo = 19
+                                                                       Where p.InvoiceTemplateTypeNo = EnumInvoiceTemplateType.Receiving
                                                                        Select p).ToList
             If rblinvoice IsNot Nothing AndAlso rblinvoice.Count > 0 Then
                 DefaultReceivingInvoice = (From p In rblinvoice
@@ -181,14 +181,14 @@ Public Class ReceivingForm2
             Exit Sub
         End If
 
-        ' Save is enabled only with update rights on form 69. A validated receiving stays editable
-        ' just for its validator (compared ignoring case) or for users with module 36.
-        If SQL.CanUpdate(69, ObjectTypes.Form) Then
+        ' Save is enabled only with update rights on Receiving. A validated receiving stays editable
+        ' just for its validator (compared ignoring case) or for users with AllowEditValidateReceiving.
+        If SQL.CanUpdate(ModuleItemTypes.Receiving, ObjectTypes.Form) Then
             If obj.HasValidate Then
                 If obj.ValidateBy.ToUpper = SQL.LoginUser.UserName.ToUpper Then
                     SaveButton.Enabled = True
                 Else
-                    If SQL.HasOtherModule(36, ObjectTypes.Form) Then
+                    If SQL.HasOtherModule(OtherModuleItemTypes.AllowEditValidateReceiving, ObjectTypes.Form) Then
                         SaveButton.Enabled = True
                     Else
                         SaveButton.Enabled = False
@@ -218,7 +218,7 @@ Public Class ReceivingForm2
         VDataGridView1.Rows.Clear()
         Dim alldetail As List(Of ZENTAVIO.ReceivingDetails2) = allobj.OfType(Of ZENTAVIO.ReceivingDetails2).ToList
         ' The combination rows of the whole receiving are read once and split per detail at 870.
-        Dim fulltable As DataTable = SQL.SelectInherit(219, " WHERE " & ZENTAVIO.AlriVio.DbTable.ReceivingDetailCombination & "." & ZENTAVIO.AlriVio.DbColumns.ReceivingNo & "='" & Replace(obj.ReceivingNo, "'", "''") & "'", False)
+        Dim fulltable As DataTable = SQL.SelectInherit(EnumSelectInheritType.ReceivingDetailCombinationView, " WHERE " & ZENTAVIO.AlriVio.DbTable.ReceivingDetailCombination & "." & ZENTAVIO.AlriVio.DbColumns.ReceivingNo & "='" & Replace(obj.ReceivingNo, "'", "''") & "'", False)
         Dim allserialnumber As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = allobj.OfType(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit).ToList
         Dim allproduct As List(Of ZENTAVIO.Product) = allobj.OfType(Of ZENTAVIO.Product).ToList
         Dim allproductunit As List(Of ZENTAVIO.ProductUnit) = allobj.OfType(Of ZENTAVIO.ProductUnit).ToList
@@ -235,7 +235,7 @@ Public Class ReceivingForm2
             UpdateRow(rowIdx, rowproduct, allproduct, allproductdetail, allproductunit)
             myRow.Cells(UnitColumn.Index).Value = detail.UnitName.Trim
             myRow.Cells(SalesNoColumn.Index).Value = detail.PurchaseNo
-            Dim allpurchase As DataTable = SQL.SelectInherit(7, " WHERE " & ZENTAVIO.AlriVio.DbColumns.PurchaseNo & " = '" & Replace(detail.PurchaseNo, "'", "''") & "'", False)
+            Dim allpurchase As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, " WHERE " & ZENTAVIO.AlriVio.DbColumns.PurchaseNo & " = '" & Replace(detail.PurchaseNo, "'", "''") & "'", False)
             If allpurchase IsNot Nothing AndAlso allpurchase.Rows.Count > 0 Then
                 myRow.Cells(PurchaseIDColumn.Index).Value = allpurchase.Rows(0)(ZENTAVIO.AlriVio.DbColumns.PurchaseID)
                 myRow.Cells(SupplierNoColumn.Index).Value = allpurchase.Rows(0)(ZENTAVIO.AlriVio.DbColumns.SupplierNo)
@@ -244,7 +244,7 @@ Public Class ReceivingForm2
             myRow.Cells(SalesDetailNoColumn.Index).Value = detail.PurchaseDetailNo
             myRow.Cells(WarehouseColumn.Index).Value = detail.WarehouseNo
             myRow.Cells(QtyColumn.Index).Value = detail.Qty
-            If rowproduct.ProductControlTypeNo = 3 Or rowproduct.ProductControlTypeNo = 2 Then
+            If rowproduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or rowproduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
                 Dim rowserialnumber As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = (From q In allserialnumber
                                                                                    Where q.DetailNo = detail.ReceivingDetailNo
                                                                                    Select q).ToList
@@ -257,7 +257,7 @@ Public Class ReceivingForm2
                     ' rows already hold.
                     AllRowSN.AddRange(rowserialnumber)
                 End If
-            ElseIf rowproduct.ProductControlTypeNo = 6 Then
+            ElseIf rowproduct.ProductControlTypeNo = EnumProductControlType.Combination Then
                 Dim combinationrow() As DataRow = fulltable.Select(ZENTAVIO.AlriVio.DbColumns.ReceivingDetailNo & "='" & detail.ReceivingDetailNo & "'")
                 ' CopyToDataTable throws on an empty array, hence the Length check.
                 If combinationrow.Length > 0 Then myRow.Cells(SerialNumberColumn.Index).Tag = combinationrow.CopyToDataTable
@@ -302,7 +302,7 @@ Public Class ReceivingForm2
                 ' Combination numbers are numeric and joined without quotes, for example "5,9"
                 ' gives IN (5,9).
                 allcombinationid = String.Join(",", allcombinationq.ToArray)
-                Dim tblcombination As DataTable = SQL.SelectInherit(213, " Where " & DbColumns.CombinationNo & " IN (" & allcombinationid & ")", False)
+                Dim tblcombination As DataTable = SQL.SelectInherit(EnumSelectInheritType.ProductCombinationView, " Where " & DbColumns.CombinationNo & " IN (" & allcombinationid & ")", False)
                 For Each row As ZENTAVIO.ReceivingDetailCombination In allcombination
                     Dim combinationdr As DataRow = fulltable.NewRow
                     combinationdr(DbColumns.ReceivingDetailNo) = row.ReceivingDetailNo
@@ -358,7 +358,7 @@ Public Class ReceivingForm2
                 UpdateRow(rowIdx, rowproduct, allproductobj, alldetailobj, allproductunitobj)
                 myRow.Cells(UnitColumn.Index).Value = detail.UnitName.Trim
                 myRow.Cells(SalesNoColumn.Index).Value = detail.PurchaseNo
-                Dim allpurchase As DataTable = SQL.SelectInherit(7, " WHERE " & ZENTAVIO.AlriVio.DbColumns.PurchaseNo & " = '" & Replace(detail.PurchaseNo, "'", "''") & "'", False)
+                Dim allpurchase As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseInherit, " WHERE " & ZENTAVIO.AlriVio.DbColumns.PurchaseNo & " = '" & Replace(detail.PurchaseNo, "'", "''") & "'", False)
                 If allpurchase IsNot Nothing AndAlso allpurchase.Rows.Count > 0 Then
                     myRow.Cells(PurchaseIDColumn.Index).Value = allpurchase.Rows(0)(ZENTAVIO.AlriVio.DbColumns.PurchaseID)
                     myRow.Cells(SupplierNoColumn.Index).Value = allpurchase.Rows(0)(ZENTAVIO.AlriVio.DbColumns.SupplierNo)
@@ -367,7 +367,7 @@ Public Class ReceivingForm2
                 myRow.Cells(SalesDetailNoColumn.Index).Value = detail.PurchaseDetailNo
                 myRow.Cells(WarehouseColumn.Index).Value = detail.WarehouseNo
                 myRow.Cells(QtyColumn.Index).Value = detail.Qty
-                If rowproduct.ProductControlTypeNo = 3 Or rowproduct.ProductControlTypeNo = 2 Then
+                If rowproduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or rowproduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
                     Dim rowserialnumber As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = (From s In allsalesserialnumberinherit
                                                   Where s.DetailNo = detail.ReceivingDetailNo
                                                   Select s).ToList
@@ -376,7 +376,7 @@ Public Class ReceivingForm2
                         myRow.Cells(WarehouseColumn.Index).ReadOnly = True
                         AllRowSN.AddRange(rowserialnumber)
                     End If
-                ElseIf rowproduct.ProductControlTypeNo = 6 Then
+                ElseIf rowproduct.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim combinationrow() As DataRow = fulltable.Select(ZENTAVIO.AlriVio.DbColumns.ReceivingDetailNo & "='" & detail.ReceivingDetailNo & "'")
                     If combinationrow.Length > 0 Then myRow.Cells(SerialNumberColumn.Index).Tag = combinationrow.CopyToDataTable
                     combinationrow = Nothing
@@ -603,7 +603,7 @@ Public Class ReceivingForm2
                 Dim rowproduct As Product = .Cells(ProductIDColumn.Index).Tag
 
                 If Not .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
-                    If rowproduct.ProductControlTypeNo = 6 Then 'combination
+                    If rowproduct.ProductControlTypeNo = EnumProductControlType.Combination Then 'combination
                         If .Cells(SerialNumberColumn.Index).Tag Is Nothing Then
                             MessageBox.ShowCombinationCantNullWarning()
                             Exit Sub
@@ -612,7 +612,7 @@ Public Class ReceivingForm2
                         Dim query = From p As System.Data.DataRow In combinationdt.AsEnumerable()
                                     Select New ZENTAVIO.ReceivingDetailCombination With {.ReceivingDetailNo = rowdetail.ReceivingDetailNo, .ReceivingNo = rowdetail.ReceivingNo, .CombinationNo = p.Item(DbColumns.CombinationNo), .Qty = p.Item(DbColumns.Qty)}
                         combinations.AddRange(query)
-                    ElseIf rowproduct.ProductControlTypeNo = 2 Or rowproduct.ProductControlTypeNo = 3 Then
+                    ElseIf rowproduct.ProductControlTypeNo = EnumProductControlType.SNControl Or rowproduct.ProductControlTypeNo = EnumProductControlType.ExpControl Then
                         ' ToList builds a new list, so the projection below reads a copy rather
                         ' than the list held in the cell Tag.
                         Dim allsaleserialnumber As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = CType(.Cells(SerialNumberColumn.Index).Tag, List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit)).ToList
@@ -700,14 +700,14 @@ Public Class ReceivingForm2
         ElseIf TypeOf (obj) Is Product Then
             selectedproduct = obj
         End If
-        If selectedproduct IsNot Nothing AndAlso selectedproduct.ProductTypeNo = 6 Then
+        If selectedproduct IsNot Nothing AndAlso selectedproduct.ProductTypeNo = EnumProductType.Group Then
             selectedproduct = Nothing
         End If
         If selectedproduct IsNot Nothing Then
             Dim myRow As DataGridViewRow = VDataGridView1.Rows(RowIdx)
             ' Only control type 1 takes a typed Qty. Other types get Qty from the serial or
             ' combination dialog.
-            If selectedproduct.ProductControlTypeNo <> 1 Then
+            If selectedproduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 myRow.Cells(QtyColumn.Index).ReadOnly = True
             Else
                 myRow.Cells(QtyColumn.Index).ReadOnly = False
@@ -835,7 +835,7 @@ Public Class ReceivingForm2
             If rowproduct IsNot Nothing Then
                 ' Control type 6 edits combinations in a DataTable kept in the button cell's Tag.
                 ' Any other non-1 type edits a serial list there.
-                If rowproduct.ProductControlTypeNo = 6 Then
+                If rowproduct.ProductControlTypeNo = EnumProductControlType.Combination Then
                     Dim fcombination As CombinationForms = New CombinationForms
                     fcombination.Product = rowproduct
                     If Not VDataGridView1.Rows(e.RowIndex).Cells(SerialNumberColumn.Index).Tag Is Nothing Then
@@ -849,7 +849,7 @@ Public Class ReceivingForm2
                         VDataGridView1.Rows(e.RowIndex).Cells(QtyColumn.Index).Value = fcombination.Total
                     End If
                     fcombination.Dispose()
-                ElseIf rowproduct.ProductControlTypeNo <> 1 Then
+                ElseIf rowproduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                     Dim snform As SerialNumberForm
                     snform = New SerialNumberForm
                     snform.Product = rowproduct
@@ -915,14 +915,14 @@ Public Class ReceivingForm2
     End Sub
 
 #Region "Header"
-    Private Sub TransferNoMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles ShippingNoMultiTypeTextBox.KeyPress
+    Private Sub ShippingNoMultiTypeTextBox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles ShippingNoMultiTypeTextBox.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Then
             FindData()
         End If
 
     End Sub
 
-    Private Sub TransferNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingNoMultiTypeTextBox.LostFocus
+    Private Sub ShippingNoMultiTypeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShippingNoMultiTypeTextBox.LostFocus
         FindData()
     End Sub
 #End Region
@@ -953,7 +953,7 @@ Public Class ReceivingForm2
                 Dim allserialnumber As List(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit) = allobj.OfType(Of ZENTAVIO.AlriVio.ProductSerialNumberInherit).ToList
                 ' Combination rows for the whole purchase are read once and split per purchase
                 ' detail at 1503.
-                Dim fulltable As DataTable = SQL.SelectInherit(217, " WHERE " & ZENTAVIO.AlriVio.DbTable.PurchaseDetailCombination & "." & ZENTAVIO.AlriVio.DbColumns.PurchaseNo & " = '" & Replace(sales, "'", "''") & "'", False)
+                Dim fulltable As DataTable = SQL.SelectInherit(EnumSelectInheritType.PurchaseDetailCombinationView, " WHERE " & ZENTAVIO.AlriVio.DbTable.PurchaseDetailCombination & "." & ZENTAVIO.AlriVio.DbColumns.PurchaseNo & " = '" & Replace(sales, "'", "''") & "'", False)
                 Dim allproduct As List(Of ZENTAVIO.Product) = allobj.OfType(Of ZENTAVIO.Product).ToList
                 Dim alldetailproduct As List(Of ZENTAVIO.ProductDetail) = allobj.OfType(Of ZENTAVIO.ProductDetail).ToList
                 Dim allproductunit As List(Of ZENTAVIO.ProductUnit) = allobj.OfType(Of ZENTAVIO.ProductUnit).ToList
@@ -977,7 +977,7 @@ Public Class ReceivingForm2
                     myRow.Cells(WarehouseColumn.Index).Value = hd.WarehouseNo
                     myRow.Cells(QtyColumn.Index).Value = hd.Qty - hd.QtyReceived
                     myRow.Cells(UnitColumn.Index).Value = hd.UnitName.Trim
-                    If rowproduct.ProductControlTypeNo = 3 Or rowproduct.ProductControlTypeNo = 2 Then
+                    If rowproduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or rowproduct.ProductControlTypeNo = EnumProductControlType.SNControl Then
                         Dim query = (From q In allserialnumber
                                      Where q.DetailNo = hd.PurchaseDetailNo
                                      Select q).ToList
@@ -985,7 +985,7 @@ Public Class ReceivingForm2
                         If Not query Is Nothing Then
                             AllRowSN.AddRange(query)
                         End If
-                    ElseIf rowproduct.ProductControlTypeNo = 6 Then
+                    ElseIf rowproduct.ProductControlTypeNo = EnumProductControlType.Combination Then
                         Dim combinationrow() As DataRow = fulltable.Select(ZENTAVIO.AlriVio.DbColumns.PurchaseDetailNo & "='" & hd.PurchaseDetailNo & "'")
                         If combinationrow.Length > 0 Then myRow.Cells(SerialNumberColumn.Index).Tag = combinationrow.CopyToDataTable
                         combinationrow = Nothing

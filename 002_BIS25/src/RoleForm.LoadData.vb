@@ -52,7 +52,7 @@ Partial Public Class RoleForm
         VDataGridView13.DataSource = GlobalModule.SQL.CreateRoleAccountAuthorizationUpdate(_EditedObject.RoleNo)
         ' When FilterReportMethodNo is 1, both report grids get the full lists, not tied to this
         ' role. Any other value loads the lists saved for this role.
-        If _EditedObject.FilterReportMethodNo = 1 Then
+        If _EditedObject.FilterReportMethodNo = EnumFilterReportMethods.NoFilter Then
             VDataGridView2.DataSource = GlobalModule.SQL.CreateRoleReport()
             VDataGridView14.DataSource = GlobalModule.SQL.CreateRoleReportCategory()
         Else
@@ -67,39 +67,39 @@ Partial Public Class RoleForm
         ' 3, only the supplier type grid below is role-specific. With any other value, both grids
         ' get the full lists. The customer and product blocks follow the same 2/3 rule, with
         ' product categories in place of types.
-        If _EditedObject.FilterSupplierMethodNo = 2 Then
+        If _EditedObject.FilterSupplierMethodNo = EnumFilterMethods.FilterByDetails Then
             Dim roleSupplierList = GlobalModule.SQL.CreateRoleSupplierUpdate(_EditedObject.RoleNo)
             VDataGridView4.DataSource = roleSupplierList.ToList
         Else
             VDataGridView4.DataSource = GlobalModule.SQL.CreateRoleSupplier()
         End If
-        If _EditedObject.FilterSupplierMethodNo = 3 Then
+        If _EditedObject.FilterSupplierMethodNo = EnumFilterMethods.FilterByCategory Then
             Dim roleSupplierTypeList = GlobalModule.SQL.CreateRoleSupplierTypeUpdate(_EditedObject.RoleNo)
             VDataGridView8.DataSource = roleSupplierTypeList.ToList
         Else
             VDataGridView8.DataSource = GlobalModule.SQL.CreateRoleSupplierType()
 
         End If
-        If _EditedObject.FilterCustomerMethodNo = 2 Then
+        If _EditedObject.FilterCustomerMethodNo = EnumFilterMethods.FilterByDetails Then
 
             Dim roleCustomerList = GlobalModule.SQL.CreateRoleCustomerUpdate(_EditedObject.RoleNo)
             VDataGridView5.DataSource = roleCustomerList.ToList
         Else
             VDataGridView5.DataSource = GlobalModule.SQL.CreateRoleCustomer()
         End If
-        If _EditedObject.FilterCustomerMethodNo = 3 Then
+        If _EditedObject.FilterCustomerMethodNo = EnumFilterMethods.FilterByCategory Then
             Dim roleCustomerTypeList = GlobalModule.SQL.CreateRoleCustomerTypeUpdate(_EditedObject.RoleNo)
             VDataGridView9.DataSource = roleCustomerTypeList.ToList
         Else
             VDataGridView9.DataSource = GlobalModule.SQL.CreateRoleCustomerType()
         End If
-        If _EditedObject.FilterProductMethodNo = 2 Then
+        If _EditedObject.FilterProductMethodNo = EnumFilterMethods.FilterByDetails Then
             Dim roleProductList = GlobalModule.SQL.CreateRoleProductUpdate(_EditedObject.RoleNo)
             VDataGridView7.DataSource = roleProductList.ToList
         Else
             VDataGridView7.DataSource = GlobalModule.SQL.CreateRoleProduct()
         End If
-        If _EditedObject.FilterProductMethodNo = 3 Then
+        If _EditedObject.FilterProductMethodNo = EnumFilterMethods.FilterByCategory Then
             Dim roleProductCategoryList = GlobalModule.SQL.CreateRoleProductCategoryUpdate(_EditedObject.RoleNo)
             VDataGridView6.DataSource = roleProductCategoryList.ToList
         Else
@@ -118,7 +118,7 @@ Partial Public Class RoleForm
 
         ' FilterAccountMethodNo 1 shows the full account and account type lists. Every other value
         ' loads both lists saved for this role.
-        If _EditedObject.FilterAccountMethodNo = 1 Then
+        If _EditedObject.FilterAccountMethodNo = EnumFilterAccountMethods.NoFilter Then
             VDataGridView11.DataSource = GlobalModule.SQL.CreateRoleAccount()
             VDataGridView16.DataSource = GlobalModule.SQL.CreateRoleAccountType()
         Else
@@ -150,14 +150,14 @@ Partial Public Class RoleForm
 
         ' Role settings are looked up by number. 1 is the over-plafon type, stored 1-based, so a
         ' saved "2" selects combo index 1. With no saved row, the first entry is selected.
-        Dim setting = GlobalModule.SQL.GetRoleOtherSettingValue(1, _EditedObject.RoleNo)
+        Dim setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.OverPlafonTypeNo, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             OverPlafonTypeMultiColumnComboBox.SelectedIndex = CInt(setting.SettingValue) - 1
         Else
             OverPlafonTypeMultiColumnComboBox.SelectedIndex = 0
         End If
 
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(2, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.MaxPlafonAuthentication, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             ' Setting 2 is the maximal authorisation plafon. When it is missing, the box is left
             ' empty rather than set to "0" as the authority limits below are.
@@ -168,7 +168,7 @@ Partial Public Class RoleForm
 
         ' Settings 3 to 9 hold approval limits, with SettingValue as the minimum and SettingValue2
         ' as the maximum. A missing row shows both as "0". A missing maximum alone also shows "0".
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(3, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthorityPO, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             ' CDec throws if a stored value is not numeric. That stops the rest of this method, so
             ' later limits and the allowed-role grid stay unloaded.
@@ -183,7 +183,7 @@ Partial Public Class RoleForm
             AuthorityPOMaxMultiTypeTextBox.Text = "0"
         End If
 
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(4, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthorityPurchase, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             AuthorityPurchaseMinMultiTypeTextBox.Text = CDec(setting.SettingValue).ToString(GlobalModule.DecimalFormat)
             If setting.SettingValue2 IsNot Nothing Then
@@ -196,7 +196,7 @@ Partial Public Class RoleForm
             AuthorityPurchaseMaxMultiTypeTextBox.Text = "0"
         End If
 
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(5, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthorityPurchaseReturn, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             AuthorityPurchaseReturnMinMultiTypeTextBox.Text = CDec(setting.SettingValue).ToString(GlobalModule.DecimalFormat)
             If setting.SettingValue2 IsNot Nothing Then
@@ -211,7 +211,7 @@ Partial Public Class RoleForm
 
         ' The sales keys do not run in screen order: 8 is sales, 7 sales order, 6 sales quotation
         ' and 9 sales return. Match each block by its number, not by its position.
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(8, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthoritySales, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             AuthoritySalesMinMultiTypeTextBox.Text = CDec(setting.SettingValue).ToString(GlobalModule.DecimalFormat)
             If setting.SettingValue2 IsNot Nothing Then
@@ -224,7 +224,7 @@ Partial Public Class RoleForm
             AuthoritySalesMaxMultiTypeTextBox.Text = "0"
         End If
 
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(7, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthoritySalesOrder, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             AuthoritySalesOrderMinMultiTypeTextBox.Text = CDec(setting.SettingValue).ToString(GlobalModule.DecimalFormat)
             If setting.SettingValue2 IsNot Nothing Then
@@ -237,7 +237,7 @@ Partial Public Class RoleForm
             AuthoritySalesOrderMaxMultiTypeTextBox.Text = "0"
         End If
 
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(6, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthoritySalesQuotation, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             AuthoritySalesQuotationMinMultiTypeTextBox.Text = CDec(setting.SettingValue).ToString(GlobalModule.DecimalFormat)
             If setting.SettingValue2 IsNot Nothing Then
@@ -250,7 +250,7 @@ Partial Public Class RoleForm
             AuthoritySalesQuotationMaxMultiTypeTextBox.Text = "0"
         End If
 
-        setting = GlobalModule.SQL.GetRoleOtherSettingValue(9, _EditedObject.RoleNo)
+        setting = GlobalModule.SQL.GetRoleOtherSettingValue(EnumOtherSetting.AuthoritySalesReturn, _EditedObject.RoleNo)
         If setting IsNot Nothing Then
             AuthoritySalesReturnMinMultiTypeTextBox.Text = CDec(setting.SettingValue).ToString(GlobalModule.DecimalFormat)
             If setting.SettingValue2 IsNot Nothing Then
