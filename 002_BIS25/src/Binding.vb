@@ -639,7 +639,7 @@ Public Class Binding
             InventoryPartTypeList.Add(EnumInvenoryPartType.WIPMaterial)
             ' InventoryPartTypeNo can be Nothing, so it is checked before Contains; such products
             ' never pass the BOM filter.
-            Productlist = (From p In Productlist Where Not p.InventoryPartTypeNo Is Nothing AndAlso (From d As Byte In InventoryPartTypeList Select d).Contains(p.InventoryPartTypeNo) AndAlso p.ProductTypeNo = 1 Select p).ToList
+            Productlist = (From p In Productlist Where Not p.InventoryPartTypeNo Is Nothing AndAlso (From d As Byte In InventoryPartTypeList Select d).Contains(p.InventoryPartTypeNo) AndAlso p.ProductTypeNo = EnumProductType.Inventory Select p).ToList
         End If
 
         ' Under the category filter, products with no CategoryNo are dropped. Other filter methods

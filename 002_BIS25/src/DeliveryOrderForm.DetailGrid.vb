@@ -504,7 +504,7 @@ Partial Public Class DeliveryOrderForm
         row.Cells(WarehouseColumn.Index).Value = det.WarehouseNo
         row.Cells(UnitColumn.Index).Value = det.UnitName
 
-        If Prod IsNot Nothing AndAlso (Prod.ProductControlTypeNo = 3 Or Prod.ProductControlTypeNo = 2) Then
+        If Prod IsNot Nothing AndAlso (Prod.ProductControlTypeNo = EnumProductControlType.ExpControl Or Prod.ProductControlTypeNo = EnumProductControlType.SNControl) Then
 
             Dim SNRow = SQL.SelectSerialNumberBySODetailNo(det.SalesOrderDetailNo)
             row.Cells(SerialNumberColumn.Index).Tag = SNRow
@@ -513,7 +513,7 @@ Partial Public Class DeliveryOrderForm
                 ' taken.
                 AllRowSN.AddRange(SNRow)
             End If
-        ElseIf Prod IsNot Nothing AndAlso Prod.ProductControlTypeNo = 6 Then
+        ElseIf Prod IsNot Nothing AndAlso Prod.ProductControlTypeNo = EnumProductControlType.Combination Then
             Dim drc = dtcomb.Select(DbColumns.SalesOrderDetailNo & "='" & det.SalesOrderDetailNo & "'")
             ' CopyToDataTable throws on an empty set, so a Tag is only set when matching rows
             ' exist.

@@ -754,7 +754,7 @@ Public Class ReceivedItemsForm
                     Dim Prod As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
                     ' Type 3 products cannot be entered by typing their ID; the row is removed
                     ' instead.
-                    If Prod Is Nothing OrElse Not Prod.ProductTypeNo = 3 Then
+                    If Prod Is Nothing OrElse Not Prod.ProductTypeNo = EnumProductType.Service Then
                         VDataGridView1.NotifyCurrentCellDirty(True)
                         UpdateRow(e.RowIndex, Prod, Nothing, Nothing)
 

@@ -99,7 +99,7 @@ Partial Public Class SalesOrderForm
                         Dim p As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
                         ' Products with ProductTypeNo 3 are not accepted by typed ID. The value is
                         ' cleared and the row is removed.
-                        If p Is Nothing OrElse p.ProductTypeNo <> 3 Then
+                        If p Is Nothing OrElse p.ProductTypeNo <> EnumProductType.Service Then
                             VDataGridView1.NotifyCurrentCellDirty(True)
                             UpdateRow(e.RowIndex, p, Nothing, Nothing, Nothing, True)
                             VDataGridView1.NotifyCurrentCellDirty(False)

@@ -17,7 +17,7 @@ Partial Public Class SalesQuotationForm
 
             If Not IsTextButtonClicked Then
                 Dim p As Product = SQL.SelectObject(Of Product)(DbColumns.ProductID, VDataGridView1.CurrentRow.Cells(e.ColumnIndex).Value.ToString.ToUpper, "")
-                If p Is Nothing OrElse p.ProductTypeNo <> 3 Then
+                If p Is Nothing OrElse p.ProductTypeNo <> EnumProductType.Service Then
                     VDataGridView1.NotifyCurrentCellDirty(True)
                     UpdateRow(e.RowIndex, p, Nothing, Nothing, Nothing)
                     VDataGridView1.NotifyCurrentCellDirty(False)

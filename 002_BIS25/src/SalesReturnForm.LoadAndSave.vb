@@ -180,7 +180,7 @@ Partial Public Class SalesReturnForm
         row.Tag = sd
 
         'serial number
-        If Not SelectedProduct Is Nothing AndAlso (SelectedProduct.ProductControlTypeNo = 3 Or SelectedProduct.ProductControlTypeNo = 2) Then
+        If Not SelectedProduct Is Nothing AndAlso (SelectedProduct.ProductControlTypeNo = EnumProductControlType.ExpControl Or SelectedProduct.ProductControlTypeNo = EnumProductControlType.SNControl) Then
             ' Serial numbers belong to this line when their DetailNo equals the line's detail
             ' number. The filtered list goes into the serial number cell's Tag.
             Dim snl = (From x As ZENTAVIO.AlriVio.ProductSerialNumberInherit In snlist Where x.DetailNo = sd.SalesReturnDetailNo Select x).ToList
@@ -192,7 +192,7 @@ Partial Public Class SalesReturnForm
                 AllRowSN.AddRange(snl)
             End If
 
-        ElseIf Not SelectedProduct Is Nothing AndAlso SelectedProduct.ProductControlTypeNo = 6 Then
+        ElseIf Not SelectedProduct Is Nothing AndAlso SelectedProduct.ProductControlTypeNo = EnumProductControlType.Combination Then
             ' Matches combination rows for this detail by exact SalesReturnDetailNo. The number is
             ' placed inside single quotes in the filter expression.
             Dim drs() As DataRow = dtcomb.Select(DbColumns.SalesReturnDetailNo & "='" & sd.SalesReturnDetailNo & "'")
