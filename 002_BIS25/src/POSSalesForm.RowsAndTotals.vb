@@ -177,7 +177,7 @@ Partial Public Class POSSalesForm
                     ' Any other value adds no tax.
                     If Supplier Is Nothing Then
                         mTax = 0
-                    ElseIf Supplier.TaxCalcTypeNo = 1 Then
+                    ElseIf Supplier.TaxCalcTypeNo = EnumTaxCalcType.ByMaster Then
                         mTax = (After * TaxPercent) / 100
                     ElseIf Supplier.TaxCalcTypeNo = EnumTaxCalcType.ByItem Then
                         Dim objTax As Tax = Nothing

@@ -431,8 +431,8 @@ Partial Public Class SPTTahunanForm
             With sptTemp
                 .No = If(row.Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value IsNot Nothing, row.Cells(NoColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString, "")
                 .Uraian = row.Cells(UraianColumnDataGridViewPERHITUNGANPENGHASILANNETOFISKAL.Index).Value.ToString
-                .KondisiNilai = If(KondisiNilaiComboBox1771i.SelectedIndex = 0, 1, 2)
-                .SelisihPenyusutan = If(SelisihPenyusulanAmortisasiFiskalComboBox1771i.SelectedIndex = 0, 3, 4)
+                .KondisiNilai = If(KondisiNilaiComboBox1771i.SelectedIndex = 0, EnumKondisiSelisihFiskal.Besar0, EnumKondisiSelisihFiskal.Kecil0)
+                .SelisihPenyusutan = If(SelisihPenyusulanAmortisasiFiskalComboBox1771i.SelectedIndex = 0, EnumKondisiSelisihFiskal.Penyusutan, EnumKondisiSelisihFiskal.Amortisasi)
                 .AtauBarisDiIsiNilai = AtauBarisIniDiisiDngnNilaiCheckBox1771i.Checked
                 .AtauBarisDiIsiNilaiValue = If(AtauBaris1771IMultiTypeTextBox.Text <> "", CDec(AtauBaris1771IMultiTypeTextBox.Text), 0)
                 .TotalNilaiBarisDikali = If(TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text <> "", CDec(TotalNilaiBarisDikaliDngnMultiTypeTextBox1771i.Text), 1)

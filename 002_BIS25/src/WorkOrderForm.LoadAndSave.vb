@@ -100,7 +100,7 @@ Partial Public Class WorkOrderForm
             WorkOrder.StartDate = StartDateTimePicker.Value.Date
             WorkOrder.ExpectedDate = ExpectedDateTimePicker.Value.Date
             ' A new order waits; an edited one keeps the status its releases and results gave it.
-            If _State = StatusForm.Add Then WorkOrder.WorkOrderStatusNo = 1
+            If _State = StatusForm.Add Then WorkOrder.WorkOrderStatusNo = WOStatus.WaitingList
             If PersonInChargeMultiTypeTextBox.Text.Trim <> "" Then
                 WorkOrder.PersonInCharge = PersonInChargeMultiTypeTextBox.Text
 
