@@ -454,79 +454,79 @@ Partial Public Class MainForm
         m.ModuleName = "Attribute"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 108
+        m.ModuleNo = ModuleItemTypes.Printer
         m.ModuleName = "Printer"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 109
+        m.ModuleNo = ModuleItemTypes.AdvanceReport
         m.ModuleName = "Advance Report"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 110
+        m.ModuleNo = ModuleItemTypes.ChangeSN
         m.ModuleName = "Change SN"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 111
+        m.ModuleNo = ModuleItemTypes.JournalTemplate
         m.ModuleName = "Journal Template"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 112
+        m.ModuleNo = ModuleItemTypes.EFaktur
         m.ModuleName = "EFaktur"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 113
+        m.ModuleNo = ModuleItemTypes.SPTTahunan
         m.ModuleName = "SPT Tahunan"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 118
+        m.ModuleNo = ModuleItemTypes.CustomReportNo
         m.ModuleName = "Custom Report No"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 120
+        m.ModuleNo = ModuleItemTypes.f01_Travel
         m.ModuleName = "Travel"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 121
+        m.ModuleNo = ModuleItemTypes.f03_ServiceReport
         m.ModuleName = "Service Report"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 125
+        m.ModuleNo = ModuleItemTypes.Log
         m.ModuleName = "Log"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 126
+        m.ModuleNo = ModuleItemTypes.Message
         m.ModuleName = "Message"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 127
+        m.ModuleNo = ModuleItemTypes.MessageTabPage
         m.ModuleName = "Message Tab Page"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 128
+        m.ModuleNo = ModuleItemTypes.POSAtm
         m.ModuleName = "POS Atm"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 131
+        m.ModuleNo = ModuleItemTypes.PurchasePriceSchedule
         m.ModuleName = "Purchase Price Schedule"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 133
+        m.ModuleNo = ModuleItemTypes.Query
         m.ModuleName = "Query"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 134
+        m.ModuleNo = ModuleItemTypes.ReceivingItem
         m.ModuleName = "Receiving Item"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 135
+        m.ModuleNo = ModuleItemTypes.ReportNo
         m.ModuleName = "Report No"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 136
+        m.ModuleNo = ModuleItemTypes.RmaList
         m.ModuleName = "Rma List"
         AllModules.Add(m)
         m = New [Module]
-        m.ModuleNo = 139
+        m.ModuleNo = ModuleItemTypes.TechnicianGroup
         m.ModuleName = "Technician Group"
         AllModules.Add(m)
     End Sub

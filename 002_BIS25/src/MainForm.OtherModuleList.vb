@@ -647,233 +647,233 @@ Partial Public Class MainForm
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 123
+        newData.OtherModuleNo = OtherModuleItemTypes.IzinkanBatal
         newData.OtherModuleName = "Izinkan Batal"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 124
+        newData.OtherModuleNo = OtherModuleItemTypes.BolehBayarPOSCafe
         newData.OtherModuleName = "Boleh Bayar POS Cafe"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 125
+        newData.OtherModuleNo = OtherModuleItemTypes.BolehPreviewPrintDataYangSudahValidasi
         newData.OtherModuleName = "Boleh Preview Print Data Yang Sudah Validasi"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 126
+        newData.OtherModuleNo = OtherModuleItemTypes.MenuSalesPriceSchedule
         newData.OtherModuleName = "Menu Sales Price Schedule"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 127
+        newData.OtherModuleNo = OtherModuleItemTypes.MenuPurchasePriceSchedule
         newData.OtherModuleName = "Menu Purchase Price Schedule"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 128
+        newData.OtherModuleNo = OtherModuleItemTypes.Dashboard
         newData.OtherModuleName = "Dashboard"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 129
+        newData.OtherModuleNo = OtherModuleItemTypes.TampilkanModalPadaProduk
         newData.OtherModuleName = "Tampilkan Modal Pada Produk"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 130
+        newData.OtherModuleNo = OtherModuleItemTypes.ResendPassword
         newData.OtherModuleName = "Resend Password"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 131
+        newData.OtherModuleNo = OtherModuleItemTypes.ResendPasswordSMS
         newData.OtherModuleName = "Resend Password SMS"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 132
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInJurnal
         newData.OtherModuleName = "Allow Change Branch In Jurnal"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 133
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInBudget
         newData.OtherModuleName = "Allow Change Branch In Budget"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 134
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInAdjustment
         newData.OtherModuleName = "Allow Change Branch In Adjustment"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 135
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInSalesOrder
         newData.OtherModuleName = "Allow Change Branch In Sales Order"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 136
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInDeliveryOrder
         newData.OtherModuleName = "Allow Change Branch In Delivery Order"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 137
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInSales
         newData.OtherModuleName = "Allow Change Branch In Sales"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 138
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBrancInSalesReturn
         newData.OtherModuleName = "Allow Change Branch In Sales Return"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 139
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInCustomerPayment
         newData.OtherModuleName = "Allow Change Branch In Customer Payment"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 140
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInPurchaseOrder
         newData.OtherModuleName = "Allow Change Branch In Purchase Order"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 141
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInReceivedItem
         newData.OtherModuleName = "Allow Change Branch In Received Item"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 142
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInPurchase
         newData.OtherModuleName = "Allow Change Branch In Purchase"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 143
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInPurchaseReturn
         newData.OtherModuleName = "Allow Change Branch In Purchase Return"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 144
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInSupplierPayment
         newData.OtherModuleName = "Allow Change Branch In Supplier Payment"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 145
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInOtherPayment
         newData.OtherModuleName = "Allow Change Branch In Other Payment"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 146
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInOtherDeposit
         newData.OtherModuleName = "Allow Change Branch In Other Deposit"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 147
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInWorkOrder
         newData.OtherModuleName = "Allow Change Branch In Work Order"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 148
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInFixedAsset
         newData.OtherModuleName = "Allow Change Branch In Fixed Asset"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 149
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInProduction
         newData.OtherModuleName = "Allow Change Branch In Production"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 150
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInMaterialRelease
         newData.OtherModuleName = "Allow Change Branch In Material Release"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 151
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInMaterialResult
         newData.OtherModuleName = "Allow Change Branch In Material Result"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 152
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInItemTransferIn
         newData.OtherModuleName = "Allow Change Branch In Item Transfer In"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 153
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInItemTransferOut
         newData.OtherModuleName = "Allow Change Branch In Item Transfer Out"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 154
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInSupplierDownPayment
         newData.OtherModuleName = "Allow Change Branch In Supplier Down Payment"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 155
+        newData.OtherModuleNo = OtherModuleItemTypes.AllowChangeBranchInCustomerDownPayment
         newData.OtherModuleName = "Allow Change Branch In Customer Down Payment"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 156
+        newData.OtherModuleNo = OtherModuleItemTypes.allowPrinteditValidatedObjectNotByUser
         newData.OtherModuleName = "Allow Print Edit Validated Object Not By User"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 157
+        newData.OtherModuleNo = OtherModuleItemTypes.ChangeCustomerDP
         newData.OtherModuleName = "Change Customer DP"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 159
+        newData.OtherModuleNo = OtherModuleItemTypes.CustomerItems
         newData.OtherModuleName = "Customer Items"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 160
+        newData.OtherModuleNo = OtherModuleItemTypes.EditSalesReturn
         newData.OtherModuleName = "Edit Sales Return"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 161
+        newData.OtherModuleNo = OtherModuleItemTypes.Expired
         newData.OtherModuleName = "Expired"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 162
+        newData.OtherModuleNo = OtherModuleItemTypes.FastForm
         newData.OtherModuleName = "Fast Form"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 163
+        newData.OtherModuleNo = OtherModuleItemTypes.ForcedTransaction
         newData.OtherModuleName = "Forced Transaction"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 164
+        newData.OtherModuleNo = OtherModuleItemTypes.FormNonCabang
         newData.OtherModuleName = "Form Non Cabang"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 165
+        newData.OtherModuleNo = OtherModuleItemTypes.InvoiceFormSavePrintOnly
         newData.OtherModuleName = "Invoice Form Save Print Only"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 168
+        newData.OtherModuleNo = OtherModuleItemTypes.SalesOrderTracking
         newData.OtherModuleName = "Sales Order Tracking"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 169
+        newData.OtherModuleNo = OtherModuleItemTypes.ServiceWorkOrderItemOut
         newData.OtherModuleName = "Service Work Order Item Out"
         AllOtherModule.Add(newData)
 
         newData = New OtherModule
-        newData.OtherModuleNo = 170
+        newData.OtherModuleNo = OtherModuleItemTypes.TabelRekeningBankBeginBalance
         newData.OtherModuleName = "Tabel Rekening Bank Begin Balance"
         AllOtherModule.Add(newData)
 
         ' 172 is currently the highest number, so the next entry added takes 173.
         newData = New OtherModule
-        newData.OtherModuleNo = 172
+        newData.OtherModuleNo = OtherModuleItemTypes.ProductCombination
         newData.OtherModuleName = "Product Combination"
         AllOtherModule.Add(newData)
     End Sub
