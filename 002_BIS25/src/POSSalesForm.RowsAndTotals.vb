@@ -257,74 +257,74 @@ Partial Public Class POSSalesForm
 
 
     Private Sub UpdateRow(ByVal RowIdx As Integer, ByVal obj As Object, ByVal ProductUnitList As List(Of ProductUnit))
-        Dim gud As Product = Nothing
+        Dim objProduct As Product = Nothing
 
         ' Accepts a DataRow, DataRowView or Product. Anything else, including Nothing, reaches the
         ' Else branch and clears the row's product cells.
         If TypeOf obj Is DataRow Then
-            gud = SQL.ConvertToObject(Of Product)(obj)
+            objProduct = SQL.ConvertToObject(Of Product)(obj)
         ElseIf TypeOf obj Is DataRowView Then
-            gud = SQL.ConvertToObject(Of Product)(CType(obj, DataRowView).Row)
+            objProduct = SQL.ConvertToObject(Of Product)(CType(obj, DataRowView).Row)
         ElseIf TypeOf obj Is Product Then
-            gud = obj
+            objProduct = obj
         End If
 
-        If Not gud Is Nothing Then
+        If Not objProduct Is Nothing Then
             Dim objTax As Tax
             Dim Row As DataGridViewRow = VDataGridView1.Rows(RowIdx)
             Dim UnitCell As DataGridViewComboBoxCell
 
             ' Quantity can only be typed for products with ProductControlTypeNo 1. Every other
             ' type gets a read-only quantity cell.
-            If gud.ProductControlTypeNo <> EnumProductControlType.NoControl Then
+            If objProduct.ProductControlTypeNo <> EnumProductControlType.NoControl Then
                 Row.Cells(QtyColumn.Index).ReadOnly = True
             Else
                 Row.Cells(QtyColumn.Index).ReadOnly = False
             End If
 
-            Row.Cells(ProductNoColumn.Index).Value = gud.ProductNo
-            Row.Cells(ProductIDColumn.Index).Value = gud.ProductID
+            Row.Cells(ProductNoColumn.Index).Value = objProduct.ProductNo
+            Row.Cells(ProductIDColumn.Index).Value = objProduct.ProductID
             ' The Product is kept in this Tag. The serial-number button checks the Tag to know a
             ' product has been chosen for the row.
-            Row.Cells(ProductIDColumn.Index).Tag = gud
-            Row.Cells(ProductNameColumn.Index).Value = gud.ProductName
-            Row.Cells(WarehouseColumn.Index).Value = gud.WarehouseNo
+            Row.Cells(ProductIDColumn.Index).Tag = objProduct
+            Row.Cells(ProductNameColumn.Index).Value = objProduct.ProductName
+            Row.Cells(WarehouseColumn.Index).Value = objProduct.WarehouseNo
 
-            If gud.TaxNo IsNot Nothing Then
-                objTax = SQL.SelectObject(Of Tax)(DbColumns.TaxNo, gud.TaxNo)
+            If objProduct.TaxNo IsNot Nothing Then
+                objTax = SQL.SelectObject(Of Tax)(DbColumns.TaxNo, objProduct.TaxNo)
                 If Not objTax Is Nothing Then
                     Row.Cells(TaxValueColumn.Index).Tag = objTax
                 End If
             End If
 
-            If gud.Unit.Trim <> "" Then
-                Dim gud2 As List(Of ProductUnit)
+            If objProduct.Unit.Trim <> "" Then
+                Dim unitList As List(Of ProductUnit)
 
                 If ProductUnitList IsNot Nothing Then
                     ' A preloaded unit list is filtered in memory. Passing Nothing makes a
                     ' database call for this product's units.
-                    gud2 = (From x In ProductUnitList Where x.ProductNo = gud.ProductNo Select x).ToList
+                    unitList = (From x In ProductUnitList Where x.ProductNo = objProduct.ProductNo Select x).ToList
                 Else
-                    gud2 = SQL.SelectProductUnitByProductNo(gud.ProductNo)
+                    unitList = SQL.SelectProductUnitByProductNo(objProduct.ProductNo)
                 End If
 
                 Dim baseUnit As New ProductUnit
                 baseUnit.ConvertionValue = 1
-                baseUnit.ProductNo = gud.ProductNo
+                baseUnit.ProductNo = objProduct.ProductNo
 
-                baseUnit.UnitName = gud.Unit
+                baseUnit.UnitName = objProduct.Unit
 
                 ' The product's own unit goes first with a conversion value of 1, ahead of the
                 ' stored units.
-                gud2.Insert(0, baseUnit)
+                unitList.Insert(0, baseUnit)
 
                 UnitCell = CType(Row.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
                 UnitCell.DisplayMember = DbColumns.UnitName
                 UnitCell.ValueMember = DbColumns.UnitName
-                UnitCell.DataSource = gud2
+                UnitCell.DataSource = unitList
                 ' ValueMember is UnitName; a default unit missing from the list falls back to the
                 ' product's own unit.
-                Dim UnitValue As String = ShownUnit(gud, gud2)
+                Dim UnitValue As String = ShownUnit(objProduct, unitList)
                 UnitCell.Value = UnitValue
             Else
                 UnitCell = CType(Row.Cells(UnitColumn.Index), DataGridViewComboBoxCell)
@@ -332,18 +332,18 @@ Partial Public Class POSSalesForm
                 UnitCell.Value = Nothing
                 UnitCell.ReadOnly = True
 
-                Dim gud2 As New List(Of ProductUnit)
+                Dim unitList As New List(Of ProductUnit)
                 Dim blankUnit As New ProductUnit
-                blankUnit.ProductNo = gud.ProductNo
+                blankUnit.ProductNo = objProduct.ProductNo
                 ' With no unit, a single three-space entry is bound so the combo cell still has a
                 ' list. The cell itself stays empty and read-only.
                 blankUnit.UnitName = Space(3)
                 blankUnit.ConvertionValue = 1
-                gud2.Add(blankUnit)
+                unitList.Add(blankUnit)
 
                 UnitCell.ValueMember = DbColumns.UnitName
                 UnitCell.DisplayMember = DbColumns.UnitName
-                UnitCell.DataSource = gud2
+                UnitCell.DataSource = unitList
             End If
         Else
             Dim Row As DataGridViewRow = VDataGridView1.Rows(RowIdx)

@@ -102,19 +102,19 @@ Partial Public Class ProductionForm
                         o.DisplayMember = DbColumns.UnitName
                         o.DataSource = piList
                     ElseIf pri.Unit.Trim <> "" Then
-                        Dim ck = SQL.SelectProductUnitByProductNo(pri.ProductNo, "")
+                        Dim unitList = SQL.SelectProductUnitByProductNo(pri.ProductNo, "")
                         Dim piD As New ProductUnit
                         piD.ConvertionValue = 1
                         piD.ProductNo = pri.ProductNo
                         piD.UnitName = pri.Unit
-                        ck.Insert(0, piD)
+                        unitList.Insert(0, piD)
                         Dim o = DirectCast(rowd.Cells(UnitColumn1.Index), DataGridViewComboBoxCell)
                         o.DataSource = Nothing
                         o.DisplayMember = DbColumns.UnitName
                         o.ValueMember = DbColumns.UnitName
-                        o.DataSource = ck
+                        o.DataSource = unitList
                         ' A default unit missing from the list falls back to the product's own unit.
-                        Dim UnitValue As String = ShownUnit(pri, ck)
+                        Dim UnitValue As String = ShownUnit(pri, unitList)
                         o.Value = UnitValue
                     End If
                     ' The finished product takes the entered quantity unscaled; only component
