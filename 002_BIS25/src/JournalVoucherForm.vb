@@ -748,12 +748,11 @@ Public Class JournalVoucherForm
             Browse.Filter = "Image Files (*.jpg, *.png, *.jpeg)|*.jpg;*.png;*.jpeg|All Files (*.*)|*.*"
             Browse.Multiselect = True
             If Browse.ShowDialog() = DialogResult.OK Then
-                For Each s As String In Browse.FileNames
-                    Dim a As String = s
+                For Each imagePath As String In Browse.FileNames
                     ' A file that fails to load is skipped, and the remaining files are still
                     ' added.
                     Try
-                        Dim fi As New FileInfo(a)
+                        Dim fi As New FileInfo(imagePath)
                         If fi.DirectoryName <> MySettings.ImageFolder Then
                         Else
 
@@ -761,12 +760,12 @@ Public Class JournalVoucherForm
                         If IsImage(fi) Then
                             ' The full path serves as both the ImageList key and the item's image
                             ' key, and the Tag holds it for opening on double-click.
-                            ImageList1.Images.Add(a, LoadImageCopy(a))
-                            Dim item As ListViewItem = ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), a)
-                            item.Tag = a
+                            ImageList1.Images.Add(imagePath, LoadImageCopy(imagePath))
+                            Dim item As ListViewItem = ListView1.Items.Add(fi.Name.Replace(fi.Extension, ""), imagePath)
+                            item.Tag = imagePath
                         Else
-                            Dim item As ListViewItem = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(fi.Name), a)
-                            item.Tag = a
+                            Dim item As ListViewItem = ListView1.Items.Add(IO.Path.GetFileNameWithoutExtension(fi.Name), imagePath)
+                            item.Tag = imagePath
                         End If
 
                     Catch ex As Exception
