@@ -476,12 +476,12 @@ Public Class ListTypeTabPage
             salesReturnDateColumn.FieldName = DbColumns.SalesReturnDate
             salesReturnDateColumn.Name = DbColumns.SalesReturnDate
             grid.Columns.Add(salesReturnDateColumn)
-            Dim cc As New DevExpress.XtraGrid.Columns.GridColumn
-            cc.VisibleIndex = 2
-            cc.Caption = "No Retur"
-            cc.FieldName = DbColumns.SalesReturnID
-            cc.Name = DbColumns.SalesReturnID
-            grid.Columns.Add(cc)
+            Dim salesReturnIDColumn As New DevExpress.XtraGrid.Columns.GridColumn
+            salesReturnIDColumn.VisibleIndex = 2
+            salesReturnIDColumn.Caption = "No Retur"
+            salesReturnIDColumn.FieldName = DbColumns.SalesReturnID
+            salesReturnIDColumn.Name = DbColumns.SalesReturnID
+            grid.Columns.Add(salesReturnIDColumn)
             Dim totalColumn As New DevExpress.XtraGrid.Columns.GridColumn
             totalColumn.VisibleIndex = 3
             totalColumn.Caption = "Total"

@@ -243,11 +243,11 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        Dim gmd As New DateForm
+        Dim FormDate As New DateForm
         ' A date must be picked here, so the checkbox is forced on and locked.
-        gmd.DateCheckBox.Checked = True
-        gmd.DateCheckBox.Enabled = False
-        If gmd.ShowDialog = Windows.Forms.DialogResult.OK Then
+        FormDate.DateCheckBox.Checked = True
+        FormDate.DateCheckBox.Enabled = False
+        If FormDate.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim custList As List(Of Customer) = SQL.SelectTable(Of Customer)()
             If custList Is Nothing Then
                 Exit Sub
@@ -255,7 +255,7 @@ Partial Public Class MainForm
 
             ' Only month and day are compared, so the birth year is ignored. A birthday with month
             ' 03 and day 15 matches a picked date with month 03 and day 15 in any year.
-            custList = custList.Where(Function(x As Customer) gmd.DateTimePicker.Value.ToString("MM") = CDate(x.BirthDate).ToString("MM") AndAlso gmd.DateTimePicker.Value.ToString("dd") = CDate(x.BirthDate).ToString("dd")).Select(Function(x)
+            custList = custList.Where(Function(x As Customer) FormDate.DateTimePicker.Value.ToString("MM") = CDate(x.BirthDate).ToString("MM") AndAlso FormDate.DateTimePicker.Value.ToString("dd") = CDate(x.BirthDate).ToString("dd")).Select(Function(x)
                                                                                                                                                                                                                                                                                          Return x
                                                                                                                                                                                                                                                                                      End Function).ToList
 
@@ -294,7 +294,7 @@ Partial Public Class MainForm
             End If
 
         End If
-        gmd.Dispose()
+        FormDate.Dispose()
     End Sub
 
     Private Sub KirimSMSMemberYangAkanExpiredToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles KirimSMSMemberYangAkanExpiredToolStripMenuItem.Click

@@ -415,8 +415,8 @@ Public Class MultiFilterMaterialResultReportForm
         ElseIf Not TypeOf ChkCombo2.VCheckedListBox1.DataSource Is IList Then
 
         Else
-            Dim vta As IList = ChkCombo2.VCheckedListBox1.DataSource
-            For i As Integer = 0 To vta.Count - 1
+            Dim listedItems As IList = ChkCombo2.VCheckedListBox1.DataSource
+            For i As Integer = 0 To listedItems.Count - 1
                 If CheckBox2.Checked Then
                     ChkCombo2.VCheckedListBox1.SetItemChecked(i, CheckState.Checked)
                 Else

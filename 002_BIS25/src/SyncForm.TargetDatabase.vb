@@ -245,7 +245,7 @@ Partial Public Class SyncForm
             Dim refusedIndices As New List(Of Integer)
             For i As Integer = 0 To Me.ChkCombo.CheckedItems.Count - 1
                 Dim checkedDatabase = Me.ChkCombo.CheckedItems.Item(i)
-                Dim lous = Me.ChkCombo.CheckedIndices(i)
+                Dim checkedIndex = Me.ChkCombo.CheckedIndices(i)
 
                 CS = ConsStr
                 CS = CS.Replace("@datasource", Me.ServerNameVTextbox.Text.Trim())
@@ -276,7 +276,7 @@ Partial Public Class SyncForm
                 ' exactly, while the database name is compared without regard to case. Such a
                 ' database never reaches ListDatabaseName.
                 If GlobalModule.CurrentServer = Me.ServerNameVTextbox.Text AndAlso GlobalModule.CurrentDatabase.ToUpper = checkedDatabase.ToString.ToUpper Then
-                    refusedIndices.Add(lous)
+                    refusedIndices.Add(checkedIndex)
                     Call MessageBox.ShowDefaultDataSyncFailed(checkedDatabase.ToString)
                 Else
                     Me.ListDatabaseName.Add(checkedDatabase.ToString)
