@@ -20,7 +20,7 @@ Public Class ProductTabPage
 
 #Region "Property"
     ''' <summary>
-    ''' RowcellRightClick and RowStyle compare ProductTypeNo with the literals 1, 2 and 3 rather
+    ''' RowcellRightClick and RowStyle compare ProductTypeNo with EnumProductType's members rather
     ''' than this enum. Renumbering these values does not carry over there.
     ''' </summary>
     Public Enum ProductTypes
