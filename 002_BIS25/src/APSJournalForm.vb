@@ -124,8 +124,8 @@ Public Class APSJournalForm
         SetFormIcon(Me)
         SetButtonBackColor()
         Dim AllAccount As List(Of Account) = SQL.SelectTable(Of Account)(Nothing)
-        Binding.BindAccountToComboBox(CreditAccountMultiColumnComboBox, AllAccount, 17)
-        Binding.BindAccountToComboBox(DebitAccountMultiColumnComboBox, AllAccount, 17)
+        Binding.BindAccountToComboBox(CreditAccountMultiColumnComboBox, AllAccount, EnumAccountType.AllWithNoParent)
+        Binding.BindAccountToComboBox(DebitAccountMultiColumnComboBox, AllAccount, EnumAccountType.AllWithNoParent)
 
         ' Default period runs from the 25th to the 26th about a month later. If the server date is
         ' 10 March, Day is 10 February (not past the 25th), so the range is 25 February to 26

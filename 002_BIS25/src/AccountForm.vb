@@ -136,7 +136,7 @@ Public Class AccountForm
     SetCurrencyFormat()
     BalanceMultiTypeTextBox.Text = "0"
     BindAccountTypeToComboBox(AccountTypeIDMultiColumnComboBox)
-    BindAccountToComboBox(SubAccountMultiColumnComboBox, 0)
+    BindAccountToComboBox(SubAccountMultiColumnComboBox, EnumAccountType.All)
     AccountTypeIDMultiColumnComboBox.SelectedIndex = 0
     ' Edit reloads the account by AccountNo, so the form shows the stored values rather than the
     ' object passed in. If none is found, the fields stay at their defaults.
@@ -168,7 +168,7 @@ Public Class AccountForm
   Private Sub ClearField()
     SubAccountMultiColumnComboBox.DataSource = Nothing
     ' Rebinding the parent list makes a just-saved account available as a parent.
-    BindAccountToComboBox(SubAccountMultiColumnComboBox, 0)
+    BindAccountToComboBox(SubAccountMultiColumnComboBox, EnumAccountType.All)
     BalanceMultiTypeTextBox.Text = "0"
     AccountTypeIDMultiColumnComboBox.Text = ""
     SubAccountMultiColumnComboBox.Text = ""

@@ -120,8 +120,8 @@ Public Class CustomerDownPaymentForm
         Dim ListObject As List(Of Object) = SQL.SelectTable(Of Account, Customer, Currency)("")
         ' The filter values 1 and 17 must match the ones used when rebinding after a browse
         ' (BrowseBankAccountButton_Click and BrowseDPAccountButton_Click).
-        BindAccountToComboBox(BankAccountNoMultiColumnComboBox, ListObject.OfType(Of Account).ToList, 1)
-        BindAccountToComboBox(DPAccountMultiColumnComboBox, ListObject.OfType(Of Account).ToList, 17)
+        BindAccountToComboBox(BankAccountNoMultiColumnComboBox, ListObject.OfType(Of Account).ToList, EnumAccountType.KasBank)
+        BindAccountToComboBox(DPAccountMultiColumnComboBox, ListObject.OfType(Of Account).ToList, EnumAccountType.AllWithNoParent)
         BindCustomerToComboBox(SupplierMultiColumnComboBox, ListObject.OfType(Of Customer).ToList, "")
         BindCurrencyToComboBox(CurrencyMultiColumnComboBox, ListObject.OfType(Of Currency).ToList)
         ' The branch list must be bound before SelectedValue is set below.
@@ -334,7 +334,7 @@ Public Class CustomerDownPaymentForm
         fro.BrowseType = BrowseForm.BrowseTypes.CashBank
         If fro.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            RebindingAccountToComboBox(fro.SelectedObject, BankAccountNoMultiColumnComboBox, 1)
+            RebindingAccountToComboBox(fro.SelectedObject, BankAccountNoMultiColumnComboBox, EnumAccountType.KasBank)
             BankAccountNoMultiColumnComboBox.SelectedValue = CType(fro.SelectedObject, Account).AccountNo
         End If
         fro.Dispose()
@@ -344,7 +344,7 @@ Public Class CustomerDownPaymentForm
         Dim fro As New BrowseForm
         fro.BrowseType = BrowseForm.BrowseTypes.AccountWithNoParent
         If fro.ShowDialog = Windows.Forms.DialogResult.OK Then
-            RebindingAccountToComboBox(fro.SelectedObject, DPAccountMultiColumnComboBox, 17)
+            RebindingAccountToComboBox(fro.SelectedObject, DPAccountMultiColumnComboBox, EnumAccountType.AllWithNoParent)
             DPAccountMultiColumnComboBox.SelectedValue = CType(fro.SelectedObject, Account).AccountNo
         End If
         fro.Dispose()

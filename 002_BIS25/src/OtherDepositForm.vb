@@ -161,7 +161,7 @@ Public Class OtherDepositForm
         frm.BrowseType = BrowseForm.BrowseTypes.CashBank
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim acc As Account = DirectCast(frm.SelectedObject, Account)
-            Binding.RebindingAccountToComboBox(acc, BankAccountNoMultiColumnComboBox, 1)
+            Binding.RebindingAccountToComboBox(acc, BankAccountNoMultiColumnComboBox, EnumAccountType.KasBank)
             BankAccountNoMultiColumnComboBox.SelectedValue = acc.AccountNo
         End If
         frm.Dispose()
@@ -230,7 +230,7 @@ Public Class OtherDepositForm
         If Not IsInitializing Then SetStatusLoading()
         SetFormIcon(Me)
         SetbuttonBackColor()
-        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, 1)
+        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, EnumAccountType.KasBank)
         Binding.BindBranchToComboBox(BranchMultiColumnComboBox, Nothing)
         If _State = StatusForm.Add Then
             ' The branch combo must be bound before this line, otherwise SelectedValue has no item

@@ -22,7 +22,7 @@ Public Class PaidForm
         End If
         SetbuttonBackColor()
         SetFormIcon(Me)
-        Binding.BindAccountToComboBox(APAccountMultiColumnComboBox, 1)
+        Binding.BindAccountToComboBox(APAccountMultiColumnComboBox, EnumAccountType.KasBank)
 
         ' Replaces the designer's format with the app-wide decimal format.
         CategoryNameMultiTypeTextBox.FormatString = DecimalFormat

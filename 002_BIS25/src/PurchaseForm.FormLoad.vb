@@ -174,10 +174,10 @@ Partial Public Class PurchaseForm
         Binding.BindShippingTypeToComboBox(FOBMultiColumnComboBox, objectList.OfType(Of ShippingType)().ToList)
         Binding.BindShipmentToComboBox(ShipViaMultiColumnComboBox, objectList.OfType(Of Shipment)().ToList)
 
-        Binding.BindAccountToComboBox(APAccountMultiColumnComboBox, objectList.OfType(Of Account)().ToList, 8)
-        Binding.BindAccountToComboBox(OtherAccountNoMultiColumnComboBox, objectList.OfType(Of Account)().ToList, 17)
-        Binding.BindAccountToComboBox(RealizeAccountMultiColumnComboBox, objectList.OfType(Of Account)().ToList, 17)
-        Binding.BindAccountToComboBox(FreightMultiColumnComboBox, objectList.OfType(Of Account)().ToList, 17)
+        Binding.BindAccountToComboBox(APAccountMultiColumnComboBox, objectList.OfType(Of Account)().ToList, EnumAccountType.AkunHutang)
+        Binding.BindAccountToComboBox(OtherAccountNoMultiColumnComboBox, objectList.OfType(Of Account)().ToList, EnumAccountType.AllWithNoParent)
+        Binding.BindAccountToComboBox(RealizeAccountMultiColumnComboBox, objectList.OfType(Of Account)().ToList, EnumAccountType.AllWithNoParent)
+        Binding.BindAccountToComboBox(FreightMultiColumnComboBox, objectList.OfType(Of Account)().ToList, EnumAccountType.AllWithNoParent)
 
         Binding.BindBranchToComboBox(BranchMultiColumnComboBox, Nothing)
         If (_State = StatusForm.Add) Then

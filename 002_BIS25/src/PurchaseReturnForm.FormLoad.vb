@@ -108,7 +108,7 @@ Partial Public Class PurchaseReturnForm
         ' In edit, the supplier of the edited return is preselected; otherwise an empty key is
         ' passed.
         BindSupplierToComboBox(SupplierMultiColumnComboBox, AllObj.OfType(Of Supplier).ToList, If(_EditedObject IsNot Nothing, _EditedObject.SupplierNo, ""))
-        BindAccountToComboBox(APAccountMultiColumnComboBox, AllObj.OfType(Of Account).ToList, 17)
+        BindAccountToComboBox(APAccountMultiColumnComboBox, AllObj.OfType(Of Account).ToList, EnumAccountType.AllWithNoParent)
 
 
         BindBranchToComboBox(BranchMultiColumnComboBox, Nothing)

@@ -202,7 +202,7 @@ Public Class ReconciledForm
         GlobalModule.SetFormIcon(Me)
 
 
-        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, 1)
+        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, EnumAccountType.KasBank)
 
         TotalReconcilMultiTypeTextBox.Text = "0"
 

@@ -59,8 +59,8 @@ Public Class RecurringForm
         SetFormIcon(Me)
 
 
-        Binding.BindAccountToComboBox(DepreciationAccountNoMultiColumnComboBox, 17)
-        Binding.BindAccountToComboBox(AccumulateAccountMultiColumnComboBox, 17)
+        Binding.BindAccountToComboBox(DepreciationAccountNoMultiColumnComboBox, EnumAccountType.AllWithNoParent)
+        Binding.BindAccountToComboBox(AccumulateAccountMultiColumnComboBox, EnumAccountType.AllWithNoParent)
 
         AmountColumn.ValueType = GetType(Decimal)
         AmountColumn.DefaultCellStyle.Format = DecimalFormat

@@ -57,11 +57,11 @@ Partial Public Class SalesForm
         BindShippingTypeToComboBox(FOBMultiColumnComboBox, ListData.OfType(Of ZENTAVIO.ShippingType).ToList())
         BindShipmentToComboBox(ShipViaMultiColumnComboBox, ListData.OfType(Of ZENTAVIO.Shipment).ToList())
         BindSalesmanToComboBox(SalesmanMultiColumnComboBox, ListData.OfType(Of ZENTAVIO.Salesman).ToList())
-        BindAccountToComboBox(ARAccountMultiColumnComboBox, ListData.OfType(Of ZENTAVIO.Account).ToList(), 2)
-        BindAccountToComboBox(SalesDiscountMultiColumnComboBox, ListData.OfType(Of ZENTAVIO.Account).ToList(), 0)
+        BindAccountToComboBox(ARAccountMultiColumnComboBox, ListData.OfType(Of ZENTAVIO.Account).ToList(), EnumAccountType.AkunPiutang)
+        BindAccountToComboBox(SalesDiscountMultiColumnComboBox, ListData.OfType(Of ZENTAVIO.Account).ToList(), EnumAccountType.All)
         ' Realize and freight accounts use the same account filter.
-        BindAccountToComboBox(RealizeAccountMultiColumnComboBox, ListData.OfType(Of ZENTAVIO.Account).ToList(), 17)
-        BindAccountToComboBox(FreightMultiColumnComboBox, ListData.OfType(Of ZENTAVIO.Account).ToList(), 17)
+        BindAccountToComboBox(RealizeAccountMultiColumnComboBox, ListData.OfType(Of ZENTAVIO.Account).ToList(), EnumAccountType.AllWithNoParent)
+        BindAccountToComboBox(FreightMultiColumnComboBox, ListData.OfType(Of ZENTAVIO.Account).ToList(), EnumAccountType.AllWithNoParent)
         BindBranchToComboBox(BranchMultiColumnComboBox, Nothing)
 
         ' Only new invoices default to the login user's branch; edits keep the loaded branch.

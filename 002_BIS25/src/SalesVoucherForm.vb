@@ -507,8 +507,8 @@ Public Class SalesVoucherForm
         PreviewToolStripMenuItem.Enabled = Not SQL.HasOtherModule(OtherModuleItemTypes.LockPreview, Query.ObjectTypes.DefaultSystem)
         PrintToolStripMenuItem.Enabled = PreviewToolStripMenuItem.Enabled
         BindCustomerToComboBox(CustomerMultiColumnComboBox, "")
-        BindAccountToComboBox(SalesAccountMultiColumnComboBox, 17)
-        BindAccountToComboBox(BankAccountMultiColumnComboBox, 1)
+        BindAccountToComboBox(SalesAccountMultiColumnComboBox, EnumAccountType.AllWithNoParent)
+        BindAccountToComboBox(BankAccountMultiColumnComboBox, EnumAccountType.KasBank)
         AmountColumn.ValueType = GetType(Decimal)
         AmountColumn.DefaultCellStyle.Format = DecimalFormat
         PriceColumn.ValueType = GetType(Decimal)

@@ -122,7 +122,7 @@ Partial Public Class SettingForm
         Binding.BindAccountToComboBox(PaymentMultiColumnComboBox, listAccount.ToList)
         ' The AR account combo receives every account, including titles and other CashBank
         ' positions, instead of the filtered subset.
-        Binding.BindAccountToComboBox(ARAccountMultiColumnComboBox, listObjects.OfType(Of Account).ToList, 2)
+        Binding.BindAccountToComboBox(ARAccountMultiColumnComboBox, listObjects.OfType(Of Account).ToList, EnumAccountType.AkunPiutang)
         Binding.BindAccountToComboBox(FineAccountMultiColumnComboBox, listAccount.ToList)
         Binding.BindAccountToComboBox(FineDiscountAccountMultiColumnComboBox, listAccount.ToList)
         Binding.BindAccountToComboBox(PurchaseAccountMultiColumnComboBox, listAccount.ToList)

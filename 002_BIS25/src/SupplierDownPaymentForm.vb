@@ -236,7 +236,7 @@ Public Class SupplierDownPaymentForm
         Browse.BrowseType = BrowseForm.BrowseTypes.CashBank
         If Browse.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim b As Account = CType(Browse.SelectedObject, Account)
-            Binding.RebindingAccountToComboBox(b, BankAccountNoMultiColumnComboBox, 1)
+            Binding.RebindingAccountToComboBox(b, BankAccountNoMultiColumnComboBox, EnumAccountType.KasBank)
             BankAccountNoMultiColumnComboBox.SelectedValue = b.AccountNo
         End If
         Browse.Dispose()
@@ -247,7 +247,7 @@ Public Class SupplierDownPaymentForm
         Browse.BrowseType = BrowseForm.BrowseTypes.AccountWithNoParent
         If Browse.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim b As Account = CType(Browse.SelectedObject, Account)
-            Binding.RebindingAccountToComboBox(b, DPAccountMultiColumnComboBox, 17)
+            Binding.RebindingAccountToComboBox(b, DPAccountMultiColumnComboBox, EnumAccountType.AllWithNoParent)
             DPAccountMultiColumnComboBox.SelectedValue = b.AccountNo
         End If
         Browse.Dispose()
@@ -535,8 +535,8 @@ Public Class SupplierDownPaymentForm
         Dim AccountObj As List(Of Object) = SQL.SelectTable(Of Account, Currency, Supplier)("")
         ' The same filter arguments, 1 and 17, are passed when the Browse handlers rebind these
         ' combos.
-        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, AccountObj.OfType(Of Account).ToList, 1)
-        Binding.BindAccountToComboBox(DPAccountMultiColumnComboBox, AccountObj.OfType(Of Account).ToList, 17)
+        Binding.BindAccountToComboBox(BankAccountNoMultiColumnComboBox, AccountObj.OfType(Of Account).ToList, EnumAccountType.KasBank)
+        Binding.BindAccountToComboBox(DPAccountMultiColumnComboBox, AccountObj.OfType(Of Account).ToList, EnumAccountType.AllWithNoParent)
 
         Binding.BindSupplierToComboBox(SupplierMultiColumnComboBox, AccountObj.OfType(Of Supplier).ToList, "")
         Binding.BindCurrencyToComboBox(CurrencyMultiColumnComboBox, AccountObj.OfType(Of Currency).ToList)

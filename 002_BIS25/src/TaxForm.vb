@@ -259,8 +259,8 @@ Public Class TaxForm
         ' Start at 0; Edit and View overwrite this value below.
         TaxValueMultiTypeTextBox.Text = "0"
 
-        Binding.BindAccountToComboBox(SalesTaxAccountMultiColumnComboBox, 17)
-        Binding.BindAccountToComboBox(PurchaseTaxAccountMultiColumnComboBox, 17)
+        Binding.BindAccountToComboBox(SalesTaxAccountMultiColumnComboBox, EnumAccountType.AllWithNoParent)
+        Binding.BindAccountToComboBox(PurchaseTaxAccountMultiColumnComboBox, EnumAccountType.AllWithNoParent)
 
         If _State = StatusForm.Edit Then
             ' Save and Next share the same update permission.
