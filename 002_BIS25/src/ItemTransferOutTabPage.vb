@@ -31,7 +31,7 @@ Public Class ItemTransferOutTabPage
         ' Newest transfers come first.
         whereString &= " ORDER BY " & ZENTAVIO.AlriVio.DbColumns.ItemTransferDate & " desc"
 
-        GridControl1.DataSource = SQL.SelectInherit(35, whereString, False)
+        GridControl1.DataSource = SQL.SelectInherit(EnumSelectInheritType.ItemTransferOutInherit, whereString, False)
         ' Runs after rebinding so the current search text applies to the new rows and the count is
         ' recomputed.
         QuickFilter()

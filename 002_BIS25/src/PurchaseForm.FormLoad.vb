@@ -255,7 +255,7 @@ Partial Public Class PurchaseForm
             PurchaseNoMultiTypeTextBox.Text = SQL.GenerateID(DbTable.Purchase, DbColumns.PurchaseID, StrPurchaseNo)
         End If
 
-        PaidButton.Enabled = SQL.HasOtherModule(64, ObjectTypes.Module) AndAlso _State <> StatusForm.View
+        PaidButton.Enabled = SQL.HasOtherModule(OtherModuleItemTypes.PembayaranCash, ObjectTypes.Module) AndAlso _State <> StatusForm.View
 
 
         AddPriviewFileName()
