@@ -604,8 +604,8 @@ Partial Public Class DeliveryOrderForm
         If _State = StatusForm.Add Then
             result = SQL.SaveDOWithSP(NewDO, details, AllSN, AllComb, oldxml, True)
         Else
-            SQL.DeleteDOWithSP(_EditedObject, oldxml, False)
-            result = SQL.SaveDOWithSP(NewDO, details, AllSN, AllComb, oldxml, False)
+            result = SQL.DeleteDOWithSP(_EditedObject, oldxml, False) AndAlso
+                     SQL.SaveDOWithSP(NewDO, details, AllSN, AllComb, oldxml, False)
         End If
 
         If Not result Then

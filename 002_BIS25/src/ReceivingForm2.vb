@@ -652,8 +652,8 @@ Public Class ReceivingForm2
             ' _EditedObject is deleted first, then obj is saved under the same ReceivingNo. The
             ' allexecute element goes from the delete call into the save call, and the last
             ' argument is False here but True on the Add path.
-            SQL.DeleteReceiving2WithSP(allselect, allexecute, False)
-            IsSuccessfullySaving = SQL.SaveReceiving2WithSP(obj, details, serialnumberlist, combinations, allexecute, False)
+            IsSuccessfullySaving = SQL.DeleteReceiving2WithSP(allselect, allexecute, False) AndAlso
+                                   SQL.SaveReceiving2WithSP(obj, details, serialnumberlist, combinations, allexecute, False)
         End If
 
         If IsSuccessfullySaving Then
