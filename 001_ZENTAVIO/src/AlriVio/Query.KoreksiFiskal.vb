@@ -85,10 +85,11 @@ Namespace AlriVio
 
             Dim SPTAktivaTetap As List(Of SPTAktivaTetap) = SelectTable(Of SPTAktivaTetap)(DbColumns.SPTNo, SptNo, "")
 
-            ' Left join with no filter keeps every asset. An asset matched by 2 saved rows yields
-            ' 2 entries, and an unmatched asset yields 1.
+            ' Left join, then keeps only assets with no saved row, once each. For example, 5 assets
+            ' with 3 already saved under SptNo yield 2 entries.
             ListAktivaTetap = akun.
                               GroupJoin(SPTAktivaTetap, Function(y) y.FixedAssetNo, Function(o) o.FixedAssetNo, Function(x, y) New With {Key .ft = x, Key .list = y}).
+                              Where(Function(xy) Not xy.list.Any()).
                               SelectMany(Function(xy) xy.list.DefaultIfEmpty, Function(x, y) New AktivaTetapInherit With {
                                    .FixedAssetNo = x.ft.FixedAssetNo,
                                    .FixedAssetName = x.ft.FixedAssetName
