@@ -72,4 +72,26 @@ Public Class ListDeletesTests
         Dim Order As New WorkOrder With {.WorkOrderNo = "WO1"}
         TakesBackAndKeepsItOnlyWhenItDeletes({Release, Order, Journal("MR1")}, Function(SQL) SQL.DeleteMaterialReleaseWithSP(New List(Of MaterialRelease) From {Release}, Nothing, Nothing, Nothing, Nothing, True), "MultiDeleteMaterialRelease", Reversed)
     End Sub
+
+    ''' <summary>Job type list: a role that may not delete job types deletes none, its procedure never run; one that may has
+    ''' it run.</summary>
+    <Fact>
+    Public Sub JobTypesAreDeletedOnlyByARoleThatMayDeleteThem()
+        Dim Patches As New Harmony("BIS25Tests.ListDeletes")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "ExecuteNonQuery"), New HarmonyMethod(GetType(ListDeletesTests), NameOf(Deletes)))
+            Count = 1
+            For Each Allowed In {AlriVio.Query.AuthorizeType.Forbidden, AlriVio.Query.AuthorizeType.Allow}
+                Dim Written = DocumentSavesTests.Run({}, Function(SQL)
+                                                             SQL.LoginUser = New User With {.UserName = "clerk"}
+                                                             SQL.AllModule = New List(Of [Module]) From {New [Module] With {.ModuleNo = AlriVio.Query.ModuleItemTypes.JobType}}
+                                                             SQL.LoginRoleModule = New List(Of RoleModule) From {New RoleModule With {.ModuleNo = AlriVio.Query.ModuleItemTypes.JobType, .IsDeleteAllowed = Allowed}}
+                                                             Return SQL.DeleteJobTypeWithSP(New List(Of JobType) From {New JobType With {.JobTypeNo = 1}}, Nothing, True) = (Allowed = AlriVio.Query.AuthorizeType.Allow)
+                                                         End Function)
+                Assert.Equal(Allowed = AlriVio.Query.AuthorizeType.Allow, Written.Contains("MultiDeleteJobTypeWithSP"))
+            Next
+        Finally
+            Patches.UnpatchAll("BIS25Tests.ListDeletes")
+        End Try
+    End Sub
 End Class

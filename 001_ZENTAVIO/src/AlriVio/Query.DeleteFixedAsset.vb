@@ -300,6 +300,10 @@ Partial Public Class Query
 
     Public Function DeleteJobTypeWithSP(Data As List(Of JobType), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
         Try
+            Dim CheckDeleteAuth As User = Nothing
+            If IsCommit Then
+                If Not CheckDeleteAuthorization(ModuleItemTypes.JobType, CheckDeleteAuth) Then Return False
+            End If
             BeginTransaction()
             Dim ListNo As String = ""
             ' Join Id
