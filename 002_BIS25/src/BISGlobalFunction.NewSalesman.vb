@@ -271,51 +271,59 @@ Partial Public Class BISGlobalFunction
     ''' </summary>
     Shared Sub CreateNewServiceWorkOrder(Optional Ticket As ZENTAVIO.Ticket = Nothing)
         GlobalModule.SetStatusLoading()
-
-        ' The search is by form type only, so any idle new-entry work order form qualifies for
-        ' reuse whatever ticket it already holds.
-        Dim ListOpen = From form In My.Application.OpenForms.OfType(Of ServiceWorkOrderForm)()
-            Where form.Status = ServiceWorkOrderForm.StatusForm.Add AndAlso Not form.IsInitializing
-            Select form
-
-        If ListOpen.Count > 0 Then
-            If ZENTAVIO.AlriVio.MySettings.AllowShowMultipleNewForm Then
-                Dim newFrm As New ServiceWorkOrderForm
-                newFrm.Status = ServiceWorkOrderForm.StatusForm.Add
-                If Ticket IsNot Nothing Then
-                    newFrm.SelectedTicket = Ticket
-                End If
-                ShowForm(newFrm, Nothing)
-                SelectForm(newFrm)
-            Else
-                Dim subFrm = ListOpen.ToList(0)
-                Dim GetGroup = From tab In My.Forms.MainForm.TabControl1.TabPages.Cast(Of Object)()
-                        Where DirectCast(DirectCast(tab, DevExpress.XtraTabbedMdi.XtraMdiTabPage).MdiChild, Object) Is subFrm
-                        Select tab
-
-                If GetGroup.Count > 0 Then
-                    My.Forms.MainForm.TabControl1.SelectForm(subFrm)
-                    SelectForm(subFrm)
-                Else
-                    ' The ticket is applied only to a newly created form or to a reused form shown
-                    ' outside the tabs. A reused form already in a tab keeps its current ticket.
-                    If Ticket IsNot Nothing Then
-                        subFrm.SelectedTicket = Ticket
-                    End If
-                    subFrm.Show()
-                    subFrm.Select()
-                End If
-            End If
+        Dim iType As ZENTAVIO.AlriVio.Query.ModuleItemTypes = ZENTAVIO.AlriVio.Query.ModuleItemTypes.ServiceWorkOrder 'Service Work Order
+        If Not GlobalModule.SQL.HasModule(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
+            GlobalModule.SetStatusReady()
+            MessageBox.ShowNoAccess()
+        ElseIf Not GlobalModule.SQL.CanInsert(iType, ZENTAVIO.AlriVio.Query.ObjectTypes.Form) Then
+            GlobalModule.SetStatusReady()
+            MessageBox.ShowNoAccess()
         Else
-            Dim subFrm As New ServiceWorkOrderForm
-            subFrm.Status = ServiceWorkOrderForm.StatusForm.Add
-            If Ticket IsNot Nothing Then
-                subFrm.SelectedTicket = Ticket
+            ' The search is by form type only, so any idle new-entry work order form qualifies for
+            ' reuse whatever ticket it already holds.
+            Dim ListOpen = From form In My.Application.OpenForms.OfType(Of ServiceWorkOrderForm)()
+                Where form.Status = ServiceWorkOrderForm.StatusForm.Add AndAlso Not form.IsInitializing
+                Select form
+
+            If ListOpen.Count > 0 Then
+                If ZENTAVIO.AlriVio.MySettings.AllowShowMultipleNewForm Then
+                    Dim newFrm As New ServiceWorkOrderForm
+                    newFrm.Status = ServiceWorkOrderForm.StatusForm.Add
+                    If Ticket IsNot Nothing Then
+                        newFrm.SelectedTicket = Ticket
+                    End If
+                    ShowForm(newFrm, Nothing)
+                    SelectForm(newFrm)
+                Else
+                    Dim subFrm = ListOpen.ToList(0)
+                    Dim GetGroup = From tab In My.Forms.MainForm.TabControl1.TabPages.Cast(Of Object)()
+                            Where DirectCast(DirectCast(tab, DevExpress.XtraTabbedMdi.XtraMdiTabPage).MdiChild, Object) Is subFrm
+                            Select tab
+
+                    If GetGroup.Count > 0 Then
+                        My.Forms.MainForm.TabControl1.SelectForm(subFrm)
+                        SelectForm(subFrm)
+                    Else
+                        ' The ticket is applied only to a newly created form or to a reused form shown
+                        ' outside the tabs. A reused form already in a tab keeps its current ticket.
+                        If Ticket IsNot Nothing Then
+                            subFrm.SelectedTicket = Ticket
+                        End If
+                        subFrm.Show()
+                        subFrm.Select()
+                    End If
+                End If
+            Else
+                Dim subFrm As New ServiceWorkOrderForm
+                subFrm.Status = ServiceWorkOrderForm.StatusForm.Add
+                If Ticket IsNot Nothing Then
+                    subFrm.SelectedTicket = Ticket
+                End If
+                ShowForm(subFrm, Nothing)
+                SelectForm(subFrm)
             End If
-            ShowForm(subFrm, Nothing)
-            SelectForm(subFrm)
+            GlobalModule.SetStatusReady()
         End If
-        GlobalModule.SetStatusReady()
     End Sub
 
     ''' <summary>

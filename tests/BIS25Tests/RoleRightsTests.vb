@@ -111,6 +111,25 @@ Public Class RoleRightsTests
         Assert.Equal({"ConsolidateTabPage"}, Shown)
     End Sub
 
+    ''' <summary>Service work order job: New Service Work Order opens the form for a role given the Service Work Order module,
+    ''' and tells a role without it that it has no access.</summary>
+    <Fact>
+    Public Sub NewServiceWorkOrderOpensOnlyForARoleGivenItsModule()
+        Dim Patches As New Harmony("BIS25Tests.RoleRights")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(BIS25.MessageBox), "ShowNoAccess"), New HarmonyMethod(GetType(RoleRightsTests), NameOf(NoAccess)))
+            Patches.Patch(AccessTools.Method(GetType(BIS25.BISGlobalFunction), "ShowForm"), New HarmonyMethod(GetType(RoleRightsTests), NameOf(ShowForm)))
+            For Each Granted In {New Modules() {}, New Modules() {Modules.ServiceWorkOrder}}
+                Role(Granted, {})
+                Shown = New List(Of String)
+                BIS25.BISGlobalFunction.CreateNewServiceWorkOrder(Nothing)
+                Assert.Equal({If(Granted.Length = 0, "no access", "ServiceWorkOrderForm")}, Shown)
+            Next
+        Finally
+            Patches.UnpatchAll("BIS25Tests.RoleRights")
+        End Try
+    End Sub
+
     ''' <summary>Default role job: a role holding Boleh Set Salesman / Collector / Customer Default Role (and no module) finds
     ''' Set As Salesman / Kolektor / Customer Default Role on the role list.</summary>
     <Fact>
