@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Runtime.Serialization
 Imports System.Runtime.Serialization.Formatters.Binary
 
 Module GlobalModule
@@ -27,6 +28,7 @@ Module GlobalModule
             Dim binaryFormatter As New BinaryFormatter()
 
             binaryFormatter.AssemblyFormat = System.Runtime.Serialization.Formatters.FormatterAssemblyStyle.Simple
+            binaryFormatter.Binder = New MessageBinder()
             Using memoryStream As New MemoryStream(obj)
                 memoryStream.Position = 0
 
@@ -43,6 +45,24 @@ Module GlobalModule
         Return Nothing
 
     End Function
+
+    ''' <summary>
+    ''' The types that the client and the server put in a message: the Message with its key, the text, image, group or key
+    ''' it carries, and the buddies (with the contract's contact list) and groups it lists. Any other type named in the bytes is
+    ''' refused before an object of it is made.
+    ''' </summary>
+    Private Class MessageBinder
+        Inherits SerializationBinder
+
+        Private Shared ReadOnly MessageTypes As Type() = {GetType(Message), GetType(Message.EnumKey), GetType(Buddy), GetType(Group), GetType(List(Of Buddy)), GetType(List(Of Group)), GetType(ArrayList)}
+
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            For Each MessageType As Type In MessageTypes
+                If MessageType.FullName = typeName Then Return MessageType
+            Next
+            Throw New SerializationException("A message cannot carry " & typeName)
+        End Function
+    End Class
 
 
 End Module

@@ -7,7 +7,7 @@ Imports Xunit
 ''' <summary>The server's receive filter: how it cuts the frames ("#", length, message) out of what it reads.</summary>
 Public Class FilterTests
 
-    Private Shared Function Frame(text As String) As Byte()
+    Private Shared Function Frame(text As Object) As Byte()
         Dim body As New MemoryStream()
         Call New BinaryFormatter().Serialize(body, New Message With {.MessageText = text, .Key = Message.EnumKey.BroadCast})
         Return {CByte(AscW("#"c))}.Concat(BitConverter.GetBytes(CInt(body.Length))).Concat(body.ToArray()).ToArray()
@@ -54,6 +54,27 @@ Public Class FilterTests
         Assert.Null(filter.Filter(empty, 0, empty.Length, True, rest))
         Assert.Equal(empty.Length - 5, rest)
         Assert.Equal("after", filter.Filter(empty, 5, rest, True, rest).Message.MessageText)
+    End Sub
+
+    ''' <summary>A message carries text, an image, a group or a key, and the buddies and groups the server lists: a frame whose
+    ''' message holds an object of another type is read as no request (the error it shows is closed here).</summary>
+    <Fact>
+    Public Sub ReadsNoFrameWhoseMessageHoldsAnotherType()
+        Dim filter As New ReceiverFilterInherit(), rest As Integer
+        Dim other = Frame(New Version(1, 2))
+        Dim shown As New List(Of String)
+        Using closer As New Windows.Forms.Timer With {.Interval = 100}
+            AddHandler closer.Tick, Sub()
+                                        For Each dialog In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(f) f.Modal).ToList()
+                                            shown.Add(dialog.Text)
+                                            dialog.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            Assert.Null(filter.Filter(other, 0, other.Length, True, rest))
+        End Using
+        Assert.Equal(0, rest)
+        Assert.Equal(1, shown.Count)
     End Sub
 
 End Class
