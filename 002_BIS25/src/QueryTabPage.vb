@@ -5,6 +5,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 Imports ZENTAVIO.AlriVio.Query
 Imports DevExpress.Utils.Menu
 Imports System.Text.RegularExpressions
+Imports Microsoft.SqlServer.TransactSql.ScriptDom
 
 Public Class QueryTabPage
     Implements TabPageInterface
@@ -39,6 +40,20 @@ Public Class QueryTabPage
             End If
 
             If InStr(QueryMultiTypeTextBox.Text, "select", CompareMethod.Text) <= 0 Then
+                If Not IsInitializing Then SetStatusReady()
+                Return
+            End If
+
+            ' Only a read runs: the text, parsed as T-SQL, must hold SELECT statements alone, none of them making a table (INTO).
+            Dim ParseErrors As IList(Of ParseError) = Nothing
+            Dim Script As TSqlScript = CType(New TSql160Parser(True).Parse(New IO.StringReader(QueryMultiTypeTextBox.Text), ParseErrors), TSqlScript)
+            Dim IsReadOnly As Boolean = (ParseErrors.Count = 0)
+            For Each Batch As TSqlBatch In Script.Batches
+                For Each Statement As TSqlStatement In Batch.Statements
+                    If Not TypeOf Statement Is SelectStatement OrElse CType(Statement, SelectStatement).Into IsNot Nothing Then IsReadOnly = False
+                Next
+            Next
+            If Not IsReadOnly Then
                 If Not IsInitializing Then SetStatusReady()
                 Return
             End If

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Xml.Linq
+Imports HarmonyLib
 Imports Microsoft.SqlServer.TransactSql.ScriptDom
 Imports Xunit
 
@@ -26,5 +27,37 @@ Public Class QueryTabCatalogueTests
         QueryNames.Parse(listed.Element("QueryText").Value, New List(Of String)).Accept(q)
         Dim reportType = q.Fragments.OfType(Of SelectScalarExpression).Single(Function(s) s.ColumnName IsNot Nothing AndAlso s.ColumnName.Value = "ReportType")
         Assert.Equal(CInt(ZENTAVIO.AlriVio.Query.ModuleItemTypes.Query), CInt(CType(reportType.Expression, IntegerLiteral).Value))
+    End Sub
+
+    Private Shared Sent As List(Of String)
+
+    ''' <summary>SQLFramework.Fill: the query the tab sends, answered with no rows (no SQL Server runs here).</summary>
+    Private Shared Function Filled(cmdText As String, ByRef __result As DataTable) As Boolean
+        Sent.Add(cmdText)
+        __result = New DataTable
+        Return False
+    End Function
+
+    ''' <summary>The query tab runs reads alone: a SELECT reaches the database, and a SELECT typed with another statement
+    ''' that names no INSERT, UPDATE or DELETE does not.</summary>
+    <Fact>
+    Public Sub TheQueryTabSendsOnlySelectStatements()
+        Dim Patches As New Harmony("BIS25ScriptsTests.QueryTab")
+        Sent = New List(Of String)
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Fill", {GetType(CommandType), GetType(String), GetType(Common.DbParameter()), GetType(Boolean)}),
+                          New HarmonyMethod(GetType(QueryTabCatalogueTests), NameOf(Filled)))
+            Using Tab As New BIS25.QueryTabPage
+                Dim Part = Function(Name As String) CType(AccessTools.Property(Tab.GetType, Name).GetValue(Tab), Windows.Forms.Control)
+                Assert.NotEqual(IntPtr.Zero, Part("GridControl1").Handle)
+                Part("QueryMultiTypeTextBox").Text = "SELECT AccountNo FROM Accounts TRUNCATE TABLE Accounts"
+                Tab.RefreshData()
+                Part("QueryMultiTypeTextBox").Text = "SELECT AccountNo FROM Accounts"
+                Tab.RefreshData()
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25ScriptsTests.QueryTab")
+        End Try
+        Assert.Equal({"SELECT AccountNo FROM Accounts"}, Sent)
     End Sub
 End Class
