@@ -171,13 +171,13 @@ Module GlobalModule
     Public Connector As String = " - "
     Public Const MasterKey As String = "MASTER_KEY_PLACEHOLDER"
     Public BISDocument As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\BIS"
-    Public UpdatePath As String = "http://updates.example/bis/bis.xml"
+    Public UpdatePath As String = "https://updates.example/bis/bis.xml"
     Public ConnectionString As String = ""
     Public ReadOnly DatabaseVersion As String = "1.0.0"
     Public ExceptionTable As New List(Of String)
     Public DomainName As String = "www.vendor.example"
     Public LongUrl As String = "http://www.vendor.example/"
-    Public SubDomainName As String = "http://www.vendor.example/@@@/"
+    Public SubDomainName As String = "https://www.vendor.example/@@@/"
     Public UpDateList As New List(Of UpdateFiles)
     Public ListUpdateVersion As New List(Of String)
     Public WithEvents wb As New WebClient
