@@ -120,6 +120,44 @@ Public Class DocumentSavesTests
         Assert.Equal(0D, Before(Of SalesOrderDetail)(Run(OrderLine(5).Append(Line).ToArray, Function(SQL) Not SQL.DeleteDOWithSP(New List(Of DeliveryOrder) From {Delivery}, Nothing, False)), "MultiDeleteDOWithSP").QtyShipped)
     End Sub
 
+    ''' <summary>The delivery order screen's save of an edit of a delivery that another user validated: the delete of the
+    ''' stored delivery is refused, so the save writes no line, and tells the user why and that it failed.</summary>
+    <Fact>
+    Public Sub DeliveryValidatedByAnotherUserIsNotSavedOverFromItsScreen()
+        Dim Stored As New DeliveryOrder With {.DeliveryOrderNo = "DO1", .DeliveryOrderID = "DO-1", .CustomerNo = "C1", .HasValidate = True, .ValidateBy = "spv"}
+        Dim Product As New Product With {.ProductNo = "P1", .ProductID = "P-1", .Unit = "PCS", .ProductTypeNo = 1}
+        Dim Shown As List(Of String) = Nothing
+        Dim SQL = ProductEditTests.ProgramSQL()
+        Dim User = SQL.LoginUser
+        SQL.LoginUser = New User With {.UserName = "admin"}
+        SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML
+        Try
+            Dim Written = Run({Stored, Product}, Function(Unused)
+                                                     Using f As New BIS25.DeliveryOrderForm With {.Status = BIS25.DeliveryOrderForm.StatusForm.Edit, .EditedObject = Stored}
+                                                         Dim Customer = Part(Of ComboBox)(f, "SupplierMultiColumnComboBox")
+                                                         Customer.ValueMember = "CustomerNo"
+                                                         Customer.DataSource = New List(Of Customer) From {New Customer With {.CustomerNo = "C1", .CustomerName = "Umum"}}
+                                                         f.CreateControl()
+                                                         Customer.SelectedIndex = 0
+                                                         Part(Of Control)(f, "PurchaseNoMultiTypeTextBox").Text = "DO-1"
+                                                         Dim Grid = Part(Of DataGridView)(f, "VDataGridView1")
+                                                         Dim Row = Grid.Rows(Grid.Rows.Add())
+                                                         Row.Cells("ProductNoColumn").Value = "P1"
+                                                         Row.Cells("ProductIDColumn").Tag = Product
+                                                         Row.Cells("QtyColumn").Value = 5D
+                                                         Row.Cells("WarehouseColumn").Value = "W1"
+                                                         Shown = POSSalesFormTests.Messages(f, "Save", False, False)
+                                                     End Using
+                                                     Return True
+                                                 End Function)
+            Assert.Empty(Written.OfType(Of DeliveryOrderDetail))
+        Finally
+            SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.SQLServer
+            SQL.LoginUser = User
+        End Try
+        Assert.Equal({"Data sudah divalidasi", "Data gagal disimpan"}, Shown)
+    End Sub
+
     ''' <summary>An invoice ships its lines taken from sales order lines there, as a delivery does, and its deletes take that back.</summary>
     <Fact>
     Public Sub InvoiceShipsItsOrderLinesAndItsDeletesTakeThemBack()
