@@ -939,9 +939,8 @@ Partial Class AdvanceReportForm
                 Case EnumBISQueries.StandardAndActualCostReport
                     dt = SQL.CreateStandardAndActualCostReport(FromDate, Todate, Condition)
                 Case EnumBISQueries.VarianceProductionReport
-                    ' VarianceProductionReport has a role case in the first Select, but Condition
-                    ' is not passed here, so that role filter has no effect on this report.
-                    dt = SQL.CreateVarianceProductionReport(FromDate, Todate)
+                    ' The role filter from the first Select limits both periods to the role's products.
+                    dt = SQL.CreateVarianceProductionReport(FromDate, Todate, Condition)
                 Case EnumBISQueries.VariantProductionbyWO
                     dt = SQL.CreateVariantProductionbyWO(FromDate, Todate, Condition)
                 Case EnumBISQueries.WIPInventorybyWorkOrder

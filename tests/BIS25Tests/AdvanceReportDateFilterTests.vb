@@ -150,6 +150,15 @@ Public Class AdvanceReportDateFilterTests
         If Restricted <> "" Then Assert.Contains(Restricted & ".", Condition)
     End Sub
 
+    ''' <summary>For a user whose role limits products, the variance of production report keeps the role's product filter
+    ''' in both its periods, the current one and the previous one.</summary>
+    <Fact>
+    Public Sub VarianceReportKeepsTheRoleProductFilterInBothPeriods()
+        Dim Limited As New ZENTAVIO.Role With {.FilterSalesMethodNo = 1, .FilterCustomerMethodNo = 1, .FilterProductMethodNo = 2, .FilterSupplierMethodNo = 1, .FilterAccountMethodNo = 1}
+        Dim Sent = Statements(Query.EnumSelectInheritType.VarianceofProduction, Limited).Single
+        Assert.Equal(2, Regex.Matches(Sent, "Products\.ProductNo = ''").Count)
+    End Sub
+
     ''' <summary>The listing of price schedules in effect over a range keeps a schedule that runs from before the range to after it.</summary>
     <Fact>
     Public Sub EffectiveListingKeepsAScheduleSpanningTheRange()

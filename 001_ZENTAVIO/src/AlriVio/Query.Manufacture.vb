@@ -258,13 +258,15 @@ Partial Public Class Query
         Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.ProductionDepartmentInherit, where2, Nothing)
         Return Fill(CommandType.Text, sql, Nothing, True)
     End Function
-    Public Function CreateVarianceProductionReport(FromDate As Date?, ToDate As Date?) As DataTable
+    Public Function CreateVarianceProductionReport(FromDate As Date?, ToDate As Date?, Optional Where As String = "") As DataTable
         Dim wheretgl1 As String = ""
         Dim wheretgl2 As String = ""
         Dim whereprod As String
         ' Posted work orders are always excluded from the variance report. CByte turns the enum
-        ' into the number the status column stores.
-        whereprod = DbTable.WorkOrder & "." & DbColumns.WorkOrderStatusNo & " <> " & CByte(WOStatus.Posted).ToString
+        ' into the number the status column stores. The caller's Where text (the role filter, with
+        ' its own WHERE keyword) fills @whererole in the current period and is joined to this
+        ' clause in @whereprod, so both periods keep only the products the role may see.
+        whereprod = PutAndOrWhere(Where, DbTable.WorkOrder & "." & DbColumns.WorkOrderStatusNo & " <> " & CByte(WOStatus.Posted).ToString)
 
         If FromDate.HasValue = True Then
             wheretgl1 = " where cast(" & DbColumns.StartDate & " as date)>='" & FromDate.Value.ToString(MySettings.InternationalDateFormat) & "' AND '" & ToDate.Value.ToString(MySettings.InternationalDateFormat) & "'>= cast(" & DbColumns.StartDate & " as date) "
@@ -274,7 +276,7 @@ Partial Public Class Query
         End If
 
         Dim sql As String = CrossJoinCompanyProfile(EnumSelectInheritType.VarianceofProduction, "", Nothing)
-        sql = sql.Replace("@wheredate1", wheretgl1).Replace("@wheredate2", wheretgl2).Replace("@whereprod", whereprod)
+        sql = sql.Replace("@wheredate1", wheretgl1).Replace("@wheredate2", wheretgl2).Replace("@whererole", Where).Replace("@whereprod", whereprod)
         Return Fill(CommandType.Text, sql, Nothing, True)
     End Function
 
