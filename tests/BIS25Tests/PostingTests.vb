@@ -273,6 +273,43 @@ Public Class PostingTests
         Assert.Equal(3, Tickets.Select(Function(T) T.LotteryID).Distinct.Count)
     End Sub
 
+    ''' <summary>SQLFramework.SelectRecord(Type, TableName, ColumnTo, WhereColumn, WhereValue) asked for a count: the rows of the
+    ''' table that hold WhereValue in WhereColumn.</summary>
+    Private Shared Function Counted(TableName As String, WhereColumn As String, WhereValue As Object, ByRef __result As Double) As Boolean
+        __result = Matching("FROM " & TableName & " WHERE " & WhereColumn & "=@Value", Function(Name) WhereValue).Count
+        Return False
+    End Function
+
+    ''' <summary>SQLFramework.AddDeleteTransactionObject: the row leaves the list.</summary>
+    Private Shared Function Delete(Obj As Object, ByRef __result As Integer) As Boolean
+        Rows.Remove(Obj)
+        __result = 1
+        Return False
+    End Function
+
+    ''' <summary>Lottery job: deleting ticket 7 (POSQuery.DeleteLottery, committed) deletes it unless it has won.</summary>
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub LotteryTicketIsDeletedUnlessItWon(Won As Boolean)
+        Dim Ticket As New Lottery With {.LotteryNo = 7}
+        Dim Fixtures As New List(Of Object) From {Ticket}
+        If Won Then Fixtures.Add(New LotteryWinner With {.LotteryWinnerNo = 1, .LotteryNo = 7})
+        Dim Framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+        Dim Patches As New Harmony("BIS25Tests.LotteryDelete")
+        Try
+            Patches.Patch(AccessTools.Method(Framework, "SelectRecord", {GetType(String), GetType(String), GetType(String), GetType(String), GetType(Object)}), New HarmonyMethod(GetType(PostingTests), NameOf(Counted)))
+            Patches.Patch(AccessTools.Method(Framework, "AddDeleteTransactionObject"), New HarmonyMethod(GetType(PostingTests), NameOf(Delete)))
+            Post(Fixtures.ToArray, Function(Unused)
+                                       Dim SQL As New POSFramework.POSQuery With {.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML, .LoginUser = New User With {.UserName = "admin"}}
+                                       Return SQL.DeleteLottery(Ticket, Nothing, True) <> Won
+                                   End Function, "")
+        Finally
+            Patches.UnpatchAll("BIS25Tests.LotteryDelete")
+        End Try
+        Assert.Equal(Won, Rows.Contains(Ticket))
+    End Sub
+
     ''' <summary>SqlProvider's IProvider.Execute, to which a BisDataContext's LINQ queries, and SQLFramework.SelectTable(Of T)(Where)
     ''' its table, hand their expression: the expression run over the rows, each table it reads standing for the rows of its type.</summary>
     Friend Shared Function Linq(query As Expressions.Expression, ByRef __result As IExecuteResult) As Boolean

@@ -118,7 +118,7 @@ Partial Public Class POSQuery
     Public Function DeleteLottery(ByVal EditedLottery As Lottery, ByRef OldObject As XElement, ByVal IsCommit As Boolean) As Boolean
         If IsCommit Then
             Dim count As Double = 0
-            count = SelectRecord("Count", DbTable.Lottery, DbColumns.LotteryNo, DbColumns.LotteryNo, EditedLottery.LotteryNo)
+            count = SelectRecord("Count", DbTable.LotteryWinner, DbColumns.LotteryNo, DbColumns.LotteryNo, EditedLottery.LotteryNo)
             If count > 0 Then
                 Return False
             End If
