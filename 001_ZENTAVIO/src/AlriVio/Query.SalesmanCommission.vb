@@ -189,11 +189,9 @@ Partial Public Class Query
             End If
 
             ' The registered function is a delegate to iai, so iai.ProductCategoryNo must be set
-            ' for the current row before the formula is evaluated. Registration happens only once,
-            ' on the first row.
-            If Not Me.CalcEngine.Functions.ContainsKey(FormulaFunctionName.ItemParentCategoryIn.Replace("()", "")) Then
-                Me.CalcEngine.RegisterFunction(FormulaFunctionName.ItemParentCategoryIn.Replace("()", ""), 0, 10, AddressOf iai.ItemParentCategoryIn)
-            End If
+            ' for the current row before the formula is evaluated. It is registered on this row's
+            ' engine, which evaluates the formula.
+            engine.RegisterFunction(FormulaFunctionName.ItemParentCategoryIn.Replace("()", ""), 0, 10, AddressOf iai.ItemParentCategoryIn)
 
             ' Uses the profit of the first COGS row for this sales number. If there is none,
             ' LabaRugiPerFaktur is left unreplaced in the formula.
