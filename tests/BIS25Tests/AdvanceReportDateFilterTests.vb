@@ -89,6 +89,23 @@ Public Class AdvanceReportDateFilterTests
         Return Sent
     End Function
 
+    ''' <summary>The unbalanced accounts (Query.SelectUnbalanceAccount) asked for from a start date with no end date are
+    ''' asked for as with no dates, not limited to a period, rather than failing.</summary>
+    <Fact>
+    Public Sub UnbalancedAccountsWithoutAnEndDateAreNotLimitedToAPeriod()
+        Sent = New List(Of String)
+        Dim Patches As New Harmony("BIS25Tests.UnbalancedAccounts")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Fill"), New HarmonyMethod(GetType(AdvanceReportDateFilterTests), NameOf(Filled)))
+            Dim SQL As New Query(AppDomain.CurrentDomain.BaseDirectory)
+            SQL.SelectUnbalanceAccount(#1/1/2026#, Nothing)
+            SQL.SelectUnbalanceAccount(Nothing, Nothing)
+        Finally
+            Patches.UnpatchAll("BIS25Tests.UnbalancedAccounts")
+        End Try
+        Assert.Equal(Sent(1), Sent(0))
+    End Sub
+
     Private Shared ReadOnly AllData As New ZENTAVIO.Role With {.FilterSalesMethodNo = 1, .FilterCustomerMethodNo = 1, .FilterProductMethodNo = 1, .FilterSupplierMethodNo = 1, .FilterAccountMethodNo = 1}
 
     ''' <summary>A profit and loss query the report offers asks for a date range, and is built by its builder for it.</summary>

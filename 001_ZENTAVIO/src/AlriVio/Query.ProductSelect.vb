@@ -88,9 +88,9 @@ Partial Public Class Query
 
     Public Function SelectUnbalanceAccount(FromDate As Date?, ToDate As Date?) As DataTable
         Dim Condition As String = ""
-        If FromDate IsNot Nothing Then
-            ' Both dates are inclusive and written as yyyy-MM-dd literals. ToDate must have a
-            ' value whenever FromDate does.
+        If FromDate IsNot Nothing AndAlso ToDate IsNot Nothing Then
+            ' Both dates are inclusive and written as yyyy-MM-dd literals. Without both dates
+            ' the list is not limited to a period.
             Condition += " WHERE " & DbColumns.RefDate & ">='" + FromDate.Value.ToString("yyyy-MM-dd") + "' AND " & DbColumns.RefDate & "<='" + ToDate.Value.ToString("yyyy-MM-dd") & "'"
         End If
         ' HAVING goes after "Group By" and keeps only groups whose debit total differs from their
