@@ -30,7 +30,7 @@ Namespace AlriVio
             CreateGroup(6, 1, "Biaya Operasional", StartDate, EndDate, 0, result, False, "")
             GetAccountAnggaran(6, 2, StartDate, EndDate, EnumAccountType.Beban, result, TotalDebet, consolidation, True, True)
             CreateGroup(7, 1, "Total Biaya Operasional", StartDate, EndDate, TotalDebet, result, True, "")
-            TotalKredit -= TotalDebet
+            TotalKredit += TotalDebet
             TotalDebet = 0
 
             CreateGroup(8, 1, "Pendapatan Operasional", StartDate, EndDate, TotalKredit, result, True, "")
