@@ -25,17 +25,16 @@ Partial Public Class Query
     End Function
 
     ''' <summary>
-    ''' Unlike the other lists, this one starts from the role's own category rows, so a category
-    ''' with no row for the role never appears. IsChecked is 1 when the row's category is found in
-    ''' ListReportCategories.
+    ''' Like the other lists, every report category is listed, checked when the role has a row for
+    ''' it; a role row whose category no longer exists is not listed.
     ''' </summary>
     Public Function ListRoleReportCategory() As List(Of RoleReportCategoryInherit)
-        Return (From roc In ListRoleReportCategory(False) Group Join rc In ListReportCategories On roc.ReportCategoryNo Equals _
-                    rc.ReportCategoryNo Into roca = Group From rc In roca.DefaultIfEmpty
-                    Order By If(rc Is Nothing, Nothing, rc.ReportCategoryName)
-                    Select New RoleReportCategoryInherit With {.ReportCategoryNo = roc.ReportCategoryNo, _
-                    .ReportCategoryName = If(rc Is Nothing, Nothing, rc.ReportCategoryName), .RoleNo = roc.RoleNo, _
-                    .IsChecked = If(rc Is Nothing, 0, 1)}).ToList()
+        Return (From rc In ListReportCategories Group Join roc In ListRoleReportCategory(False) On rc.ReportCategoryNo Equals _
+                    roc.ReportCategoryNo Into roca = Group From roc In roca.DefaultIfEmpty
+                    Order By rc.ReportCategoryName
+                    Select New RoleReportCategoryInherit With {.ReportCategoryNo = rc.ReportCategoryNo, _
+                    .ReportCategoryName = rc.ReportCategoryName, .RoleNo = If(roc Is Nothing, Nothing, roc.RoleNo), _
+                    .IsChecked = If(roc Is Nothing, 0, 1)}).ToList()
     End Function
 
     ''' <summary>
