@@ -182,23 +182,15 @@ Public Class SPTTahunanSaveTests
         Return False
     End Function
 
-    ''' <summary>DataContext.ExecuteMethodCall, which SelectTable hands its query to: the return's one saved asset row, F1.</summary>
-    Private Shared Function SavedAsset(ByRef __result As System.Data.Linq.IExecuteResult) As Boolean
-        __result = New PostingTests.Result(New List(Of ZENTAVIO.SPTAktivaTetap) From {New ZENTAVIO.SPTAktivaTetap With {.SPTNo = "S", .FixedAssetNo = "F1"}})
-        Return False
-    End Function
-
+    ''' <summary>An edited return whose asset F1 is saved (PostingTests' stand-ins hold the saved row) lists F2 alone.</summary>
     <Fact>
     Public Sub EditedReturnListsOnlyTheAssetsItHasNotSaved()
-        Dim SQL As New ZENTAVIO.AlriVio.Query() With {.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.SQLServer}
-        Dim Patches As New HarmonyLib.Harmony("BIS25Tests.SPTTahunanEdit")
-        Dim Listed As List(Of ZENTAVIO.AktivaTetapInherit)
-        Try
-            Patches.Patch(HarmonyLib.AccessTools.Method(GetType(System.Data.Linq.DataContext), "ExecuteMethodCall"), New HarmonyLib.HarmonyMethod(GetType(SPTTahunanSaveTests), NameOf(SavedAsset)))
-            Listed = SQL.EditAktivaTetap(New List(Of ZENTAVIO.FixedAsset) From {New ZENTAVIO.FixedAsset With {.FixedAssetNo = "F1"}, New ZENTAVIO.FixedAsset With {.FixedAssetNo = "F2"}}, "S")
-        Finally
-            Patches.UnpatchAll("BIS25Tests.SPTTahunanEdit")
-        End Try
+        Dim Listed As List(Of ZENTAVIO.AktivaTetapInherit) = Nothing
+        PostingTests.Post({New ZENTAVIO.SPTAktivaTetap With {.SPTNo = "S", .FixedAssetNo = "F1"}},
+                          Function(SQL)
+                              Listed = SQL.EditAktivaTetap(New List(Of ZENTAVIO.FixedAsset) From {New ZENTAVIO.FixedAsset With {.FixedAssetNo = "F1"}, New ZENTAVIO.FixedAsset With {.FixedAssetNo = "F2"}}, "S")
+                              Return True
+                          End Function, "")
         Assert.Equal({"F2"}, Listed.Select(Function(A) A.FixedAssetNo))
     End Sub
 
