@@ -152,13 +152,13 @@ Partial Public Class CustomQuery
         subtotal = 0D
         CreateGroup(12, 2, "Aktiva Tetap", StartDate, EndDate, 0D, PrintList)
         CreateGroup(13, 3, "Nilai History", StartDate, EndDate, 0D, PrintList)
-        GetAccount(13, 4, StartDate, EndDate, Query.EnumAccountType.AktivaTetap, PrintList, value, all, False, False)
+        GetAccount(13, 4, StartDate, EndDate, Query.EnumAccountType.AktivaTetap, PrintList, value, all, False, Isproduction)
         CreateGroup(14, 3, "Jumlah Nilai History", StartDate, EndDate, value, PrintList, True)
         Total += value
         subtotal += value
         value = 0D
         CreateGroup(14, 3, "Akumulasi Penyusutan", StartDate, EndDate, 0D, PrintList)
-        GetAccount(14, 4, StartDate, EndDate, Query.EnumAccountType.AkumulasiPenyusutanAktivaTetap, PrintList, value, all, Isproduction, False)
+        GetAccount(14, 4, StartDate, EndDate, Query.EnumAccountType.AkumulasiPenyusutanAktivaTetap, PrintList, value, all, False, Isproduction)
         CreateGroup(15, 3, "Jumlah Akumulasi Penyusutan", StartDate, EndDate, value, PrintList, True)
         Total += value
         subtotal += value

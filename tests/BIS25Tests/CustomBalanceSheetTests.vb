@@ -17,6 +17,31 @@ Public Class CustomBalanceSheetTests
         Return False
     End Function
 
+    Private Shared Sections As List(Of String)
+
+    ''' <summary>CustomQuery.GetAccount: the period and account set it is asked for, noted, with no balance.</summary>
+    Private Shared Function Section(AccountType As ZENTAVIO.AlriVio.Query.EnumAccountType, LabaRugi As Boolean, IsProduction As Boolean) As Boolean
+        Sections.Add(CInt(AccountType) & ": " & LabaRugi & " " & IsProduction)
+        Return False
+    End Function
+
+    ''' <summary>The production sheet reads each section's closing balance (not the period's movements) from the production
+    ''' accounts, the fixed assets and their accumulated depreciation too.</summary>
+    <Fact>
+    Public Sub ProductionSheetReadsTheProductionAccountsBalances()
+        Sections = New List(Of String)
+        Dim Patches As New Harmony("BIS25Tests.CustomBalanceSheet")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(BIS25.CustomQuery), "GetAccount"), New HarmonyMethod(GetType(CustomBalanceSheetTests), NameOf(Section)))
+            Patches.Patch(AccessTools.Method(GetType(ZENTAVIO.AlriVio.Query), "CountLabaRugi"), New HarmonyMethod(GetType(CustomBalanceSheetTests), NameOf(NoProfit)))
+            Dim SQL As New BIS25.CustomQuery(IO.Path.GetDirectoryName(GetType(BIS25.CustomQuery).Assembly.Location)) With {.TheCompanyProfile = New ZENTAVIO.CompanyProfile}
+            SQL.CreateNeracaSaldoV2(#1/1/2026#, #1/31/2026#, True, True)
+        Finally
+            Patches.UnpatchAll("BIS25Tests.CustomBalanceSheet")
+        End Try
+        Assert.All(Sections, Sub(s) Assert.EndsWith(": False True", s))
+    End Sub
+
     ''' <summary>Total assets are the current, fixed and other assets' totals together.</summary>
     <Fact>
     Public Sub TotalAssetsHoldTheOtherAssets()
