@@ -164,8 +164,13 @@ Public Class LevelFilterReportForm
         If IsPreview Then frmResult = f
 
         ' FormClosing disposes this form, so the caller must read FormResult after ShowDialog
-        ' returns. The ReportForm in f is not disposed here.
+        ' returns. The ReportForm in f is not disposed here. Print runs here and sets Yes, so the
+        ' caller does not show the form.
         Me.DialogResult = Windows.Forms.DialogResult.OK
+        If IsPrint Then
+            f.PrintReport()
+            Me.DialogResult = Windows.Forms.DialogResult.Yes
+        End If
         Me.Close()
     End Sub
 

@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports HarmonyLib
 Imports Xunit
 Imports ReportTypes = ZENTAVIO.AlriVio.Query.ReportTypes
 
@@ -81,6 +82,47 @@ Public Class ReportPickListTests
             GetType(BIS25.FilterReportForm).GetMethod("DynamicReport", Flags).Invoke(f, New Object() {Report, False})
         End Using
         Assert.Equal({"AccountName" & vbTab & "Total", "Kas" & vbTab & "100"}, Report.ToText().Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries))
+    End Sub
+
+    Private Shared Prints As Integer
+
+    ''' <summary>ReportForm.PrintReport: counted, no printer here.</summary>
+    Private Shared Function Printed() As Boolean
+        Prints += 1
+        Return False
+    End Function
+
+    ''' <summary>The level-filtered report (cost against selling price) picked with Print: the report it builds is printed,
+    ''' and the dialog ends with Yes, as the other filter forms' Print does, so the Report tab shows no window for it.</summary>
+    <Fact>
+    Public Sub LevelReportPrintsWhenPrintIsPicked()
+        Dim Folder = ZENTAVIO.AlriVio.MySettings.CustomReportFolder
+        ZENTAVIO.AlriVio.MySettings.CustomReportFolder = IO.Path.GetTempPath.TrimEnd("/"c)
+        Dim Layout = ZENTAVIO.AlriVio.MySettings.CustomReportFolder & "\ModalTerhadapHargaJual.repx"
+        IO.File.WriteAllText(Layout, "<XtraReport/>")
+        Prints = 0
+        Dim Shown As New List(Of String), Result As DialogResult
+        Dim Patches As New Harmony("BIS25Tests.ReportPickList")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(BIS25.ReportForm), "PrintReport"), New HarmonyMethod(GetType(ReportPickListTests), NameOf(Printed)))
+            Using f As New BIS25.LevelFilterReportForm With {.ReportType = ReportTypes.ModalTerhadapHargaJual, .FileName = "ModalTerhadapHargaJual"}
+                QueriesSent(Sub() Shown.AddRange(Opened(f)), False)
+                Dim Picks = Part(Of IxroRel.Control.vCheckedListBox)(Part(Of BIS25.CheckedListBoxUserControl)(f, "ChkCombo"), "VCheckedListBox1")
+                Picks.DataSource = New List(Of ZENTAVIO.Product) From {New ZENTAVIO.Product With {.ProductNo = "P-1", .ProductName = "Kopi"}}
+                Part(Of Button)(f, "SelectButton").PerformClick()
+                Application.DoEvents()
+                Part(Of CheckBox)(f, "CheckAllCheckBox").Checked = True
+                QueriesSent(Sub() Shown.AddRange(POSSalesFormTests.Messages(Part(Of ToolStripMenuItem)(f, "PrintToolStripMenuItem"), "PerformClick")))
+                Result = f.DialogResult
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.ReportPickList")
+            IO.File.Delete(Layout)
+            ZENTAVIO.AlriVio.MySettings.CustomReportFolder = Folder
+        End Try
+        Assert.Empty(Shown)
+        Assert.Equal(1, Prints)
+        Assert.Equal(DialogResult.Yes, Result)
     End Sub
 
     ''' <summary>The sales report by other columns, opened by its catalogue number, gets the form that sets its filters:
