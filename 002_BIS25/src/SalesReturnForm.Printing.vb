@@ -124,7 +124,7 @@ NextItem:
         Dim CoAccount = SQL.SelectTable(Of Customer, Account, Warehouse)("")
         Binding.BindCustomerToComboBox(SupplierMultiColumnComboBox, CoAccount.OfType(Of Customer)().ToList(), If(_EditedObject IsNot Nothing, _EditedObject.CustomerNo, ""))
         Binding.BindAccountToComboBox(APAccountMultiColumnComboBox, CoAccount.OfType(Of Account).ToList(), EnumAccountType.AkunHutang)
-        Binding.BindAccountToComboBox(SalesDiscountMultiColumnComboBox, CoAccount.OfType(Of Account).ToList(), EnumAccountType.AkunHutang)
+        Binding.BindAccountToComboBox(SalesDiscountMultiColumnComboBox, CoAccount.OfType(Of Account).ToList(), EnumAccountType.All)
         Binding.BindBranchToComboBox(BranchMultiColumnComboBox, Nothing)
 
         ' Only new returns default to the login user's branch. Changing the branch requires

@@ -437,4 +437,29 @@ Public Class PostingTests
             SQL.COGSMethode = Method
         End Try
     End Sub
+
+    ''' <summary>Opening the sales return form (its Load, whose multiple select of customers, accounts and warehouses reads
+    ''' Stored): its sales discount list offers the sales discount account, as the invoice's does, so a return's discount posts
+    ''' to it, not only the payable accounts.</summary>
+    <Fact>
+    Public Sub SalesReturnOffersTheSalesDiscountAccount()
+        ProductEditTests.ProgramSQL()
+        Rows = New List(Of Object)
+        Dim Stored As New List(Of Object) From {New Account With {.AccountNo = "Discount", .AccountTypeNo = AlriVio.Query.EnumAccountType.Pendapatan},
+                                                New Account With {.AccountNo = "Payable", .AccountTypeNo = AlriVio.Query.EnumAccountType.AkunHutang}}
+        Dim Patches As New Harmony("BIS25Tests.SalesReturnLoad")
+        Try
+            SyncTests.Reading(Patches, Stored)
+            Patches.Patch(AccessTools.Method(AccessTools.TypeByName("System.Data.Linq.SqlClient.SqlProvider"), "System.Data.Linq.Provider.IProvider.Execute"), New HarmonyMethod(GetType(PostingTests), NameOf(Linq)))
+            ' The item detail columns the Load shows are kept in the settings file, which is not written here.
+            Patches.Patch(AccessTools.Method(GetType(BIS25.MyAppConfig), "SaveSettings"), New HarmonyMethod(GetType(PostingTests), NameOf(NoRow)))
+            Using f As New BIS25.SalesReturnForm With {.Status = BIS25.SalesReturnForm.StatusForm.Edit}
+                f.GetType.GetMethod("WarehouseTransferForm_Load", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f, EventArgs.Empty})
+                Dim Discount = CType(f.GetType.GetProperty("SalesDiscountMultiColumnComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), IxroRel.Control.MultiColumnComboBox)
+                Assert.Contains("Discount", CType(Discount.DataSource, List(Of Account)).Select(Function(A) A.AccountNo))
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.SalesReturnLoad")
+        End Try
+    End Sub
 End Class
