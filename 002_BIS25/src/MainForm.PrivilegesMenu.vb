@@ -431,8 +431,8 @@ Partial Public Class MainForm
         MataUangToolStripMenuItem.Enabled = IsEnabled
         MataUangToolStripMenuItem.Visible = IsEnabled
         IsEnabled = SQL.CanInsert(ModuleID, ObjectTypes.User)
-        MataUangToolStripMenuItem.Enabled = IsEnabled
-        MataUangToolStripMenuItem.Visible = IsEnabled
+        MataUangBaruToolStripMenuItem.Enabled = IsEnabled
+        MataUangBaruToolStripMenuItem.Visible = IsEnabled
         IsEnabled = SQL.CanView(ModuleID, ObjectTypes.User)
         DataMataUangToolStripMenuItem.Enabled = IsEnabled
         DataMataUangToolStripMenuItem.Visible = IsEnabled
@@ -442,8 +442,8 @@ Partial Public Class MainForm
         PembayaranLainnyaToolStripMenuItem.Enabled = IsEnabled
         PembayaranLainnyaToolStripMenuItem.Visible = IsEnabled
         IsEnabled = SQL.CanInsert(ModuleID, ObjectTypes.User)
-        PembayaranLainnyaToolStripMenuItem.Enabled = IsEnabled
-        PembayaranLainnyaToolStripMenuItem.Visible = IsEnabled
+        PembayaranBaruToolStripMenuItem.Enabled = IsEnabled
+        PembayaranBaruToolStripMenuItem.Visible = IsEnabled
         IsEnabled = SQL.CanView(ModuleID, ObjectTypes.User)
         DataPembayaranLainnyaToolStripMenuItem.Enabled = IsEnabled
         DataPembayaranLainnyaToolStripMenuItem.Visible = IsEnabled

@@ -67,4 +67,31 @@ Public Class MenuModulesTests
             SQL.LoginRoleOtherModule = OthersHeld
         End Try
     End Sub
+    ''' <summary>The currency and other payment menus: a role given the module and its list, not its insert right, sees the
+    ''' parent menu and the list entry, and not the New entry.</summary>
+    <Fact>
+    Public Sub AParentMenuFollowsItsModuleAndItsNewEntryTheInsertRight()
+        Dim Forms = GetType(BIS25.MainForm).Assembly.GetType("BIS25.My.MyProject").GetProperty("Forms", Flags).GetValue(Nothing)
+        Dim Main = CType(Forms.GetType.GetProperty("MainForm", Flags).GetValue(Forms), BIS25.MainForm)
+        Dim SQL = CType(GetType(BIS25.MainForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), AlriVio.Query)
+        Dim Item = Function(Name As String) CType(GetType(BIS25.MainForm).GetProperty(Name, Flags).GetValue(Main), ToolStripItem)
+        Dim Menus = {(AlriVio.Query.ModuleItemTypes.Currency, {"MataUangToolStripMenuItem", "MataUangBaruToolStripMenuItem", "DataMataUangToolStripMenuItem"}),
+            (AlriVio.Query.ModuleItemTypes.CashPayment, {"PembayaranLainnyaToolStripMenuItem", "PembayaranBaruToolStripMenuItem", "DataPembayaranLainnyaToolStripMenuItem"})}
+        Dim Licensed = SQL.AllModule, Held = SQL.LoginRoleModule, Others = SQL.AllOtherModule, OthersHeld = SQL.LoginRoleOtherModule
+        SQL.AllOtherModule = New List(Of OtherModule)
+        SQL.LoginRoleOtherModule = New List(Of RoleOtherModule)
+        Try
+            For Each Menu In Menus
+                SQL.AllModule = New List(Of ZENTAVIO.Module) From {New ZENTAVIO.Module With {.ModuleNo = Menu.Item1}}
+                SQL.LoginRoleModule = New List(Of RoleModule) From {New RoleModule With {.ModuleNo = Menu.Item1, .IsViewAllowed = True}}
+                Main.SetPrivilegesMenu()
+                Assert.Equal({True, False, True}, Menu.Item2.Select(Function(Name) Item(Name).Enabled))
+            Next
+        Finally
+            SQL.AllModule = Licensed
+            SQL.LoginRoleModule = Held
+            SQL.AllOtherModule = Others
+            SQL.LoginRoleOtherModule = OthersHeld
+        End Try
+    End Sub
 End Class
