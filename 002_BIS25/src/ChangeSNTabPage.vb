@@ -489,7 +489,7 @@ Partial Public Class ChangeSNTabPage
     End Sub
     Public ReadOnly Property thisModule As ModuleItemTypes Implements TabPageInterface.thisModule
         Get
-            Return ModuleItemTypes.Quarter
+            Return ModuleItemTypes.ChangeSN
         End Get
     End Property
     ''' <summary>

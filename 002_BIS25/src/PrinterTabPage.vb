@@ -565,7 +565,7 @@ Public Class PrinterTabPage
 
     ReadOnly Property thisModule() As ModuleItemTypes Implements TabPageInterface.thisModule
         Get
-            Return ModuleItemTypes.Bank
+            Return ModuleItemTypes.Printer
         End Get
     End Property
 
