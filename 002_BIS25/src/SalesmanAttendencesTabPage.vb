@@ -111,6 +111,10 @@ Public Class SalesmanAttendencesTabPage
         If MySettings.PressEnterToSearch AndAlso e.KeyChar = ControlChars.Cr Then Filter()
     End Sub
 
+    Private Sub FilterMultiTypeTextBox_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FilterMultiTypeTextBox.KeyUp
+        If e.KeyCode = Keys.Delete Then DeleteObject(True)
+    End Sub
+
     Private Sub FilterMultiTypeTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FilterMultiTypeTextBox.TextChanged
         If Not MySettings.PressEnterToSearch Then Filter()
     End Sub

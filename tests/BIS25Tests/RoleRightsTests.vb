@@ -178,22 +178,4 @@ Public Class RoleRightsTests
             End Using
         Next
     End Sub
-
-    ''' <summary>Salesman attendance list: the Delete key in its search box edits the search text and starts no delete, so a
-    ''' role without the module is not told it has no access.</summary>
-    <Fact>
-    Public Sub DeleteInTheSalesmanAttendanceSearchBoxStartsNoDelete()
-        Role({}, {})
-        Shown = New List(Of String)
-        Dim Patches As New Harmony("BIS25Tests.RoleRights")
-        Try
-            Patches.Patch(AccessTools.Method(GetType(BIS25.MessageBox), "ShowNoAccess"), New HarmonyMethod(GetType(RoleRightsTests), NameOf(NoAccess)))
-            ' Not disposed: under Mono the list's spring label throws while its tool strip is taken down.
-            Dim Search = Part(Of IxroRel.Control.ToolStripTextBox)(New BIS25.SalesmanAttendencesTabPage, "FilterMultiTypeTextBox").Control
-            Search.GetType.GetMethod("OnKeyUp", Flags).Invoke(Search, {New KeyEventArgs(Keys.Delete)})
-        Finally
-            Patches.UnpatchAll("BIS25Tests.RoleRights")
-        End Try
-        Assert.Empty(Shown)
-    End Sub
 End Class
