@@ -230,10 +230,10 @@ Public Class InputVoucherForm
                 .Where(Function(p) p.VoucherID.ToUpper = Me.SerialNoMultiTypeTextBox.Text.Trim.ToUpper) _
                 .Select(Function(p) p)
 
-            ' Only a duplicate inside this dialog blocks an existing voucher. If it appears only
-            ' in tempAll, the database object is still added.
+            ' An existing voucher already in this dialog or taken by another detail row in
+            ' AllSN is refused, as a new ID is below.
             If exist.Count > 0 Or existAll.Count > 0 Then
-                If exist.Count > 0 Then
+                If exist.Count > 0 Or existAll.Count > 0 Then
                     MessageBox.ShowSNAddWarning()
                     Me.SerialNoMultiTypeTextBox.Clear()
                     Me.SerialNoMultiTypeTextBox.Focus()
