@@ -293,8 +293,8 @@ Public Class AccountForm
         ' than an insert.
         ' DeleteAccount, SaveAccount's mirror, takes the balance and the child off the old parents
         ' and keeps the account's journal; SaveAccount puts them on the new ones.
-        SQL.DeleteAccount(_EditedObject, xmlLog, False)
-        issuccess = SQL.SaveAccount(obj, xmlLog, False)
+        issuccess = SQL.DeleteAccount(_EditedObject, xmlLog, False) AndAlso
+                    SQL.SaveAccount(obj, xmlLog, False)
       End If
       If issuccess Then
         If Isnext Then

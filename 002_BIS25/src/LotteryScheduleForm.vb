@@ -202,9 +202,8 @@ Public Class LotteryScheduleForm
                 ' with logXml handed from the delete to the save.
                 Dim logXml As XElement = Nothing
                 d.Add(_EditedObject)
-                SQL.DeleteLotteryScheduleWithSP(d, logXml, False)
-
-                success = SQL.SaveLotterySchedule(ls, logXml, False)
+                success = SQL.DeleteLotteryScheduleWithSP(d, logXml, False) AndAlso
+                          SQL.SaveLotterySchedule(ls, logXml, False)
             End If
 
             If success = True Then

@@ -150,8 +150,8 @@ Public Class ProvinceForm
                 alObject.Add(_EditedObject)
                 ' An edit removes the stored row and then saves obj again, passing oXml to
                 ' SaveProvince.
-                SQL.DeleteProvinceWithSP(alObject, oXml, False)
-                isSaveSuccess = SQL.SaveProvince(obj, oXml, False)
+                isSaveSuccess = SQL.DeleteProvinceWithSP(alObject, oXml, False) AndAlso
+                                SQL.SaveProvince(obj, oXml, False)
             End If
             If isSaveSuccess Then
                 If IsNext Then

@@ -181,8 +181,8 @@ Public Class RoomStatusForm
             objs.Add(obj)
             ' The edit path replaces the row rather than updating it: the old record is deleted
             ' first, then saved again with the same xe handed to both calls.
-            SQL.DeleteRoomStatusWithSP(objs, xe, False)
-            result = SQL.SaveRoomStatus(obj, xe, False)
+            result = SQL.DeleteRoomStatusWithSP(objs, xe, False) AndAlso
+                     SQL.SaveRoomStatus(obj, xe, False)
         End If
         If result Then
             If IsNext Then

@@ -288,8 +288,8 @@ Public Class ServicesForm
                 ' passed to both calls.
                 Dim oldobject As XElement = Nothing
                 list.Add(_EditedObject)
-                SQL.DeleteServiceWithSP(list, oldobject, False)
-                ret = SQL.SaveService(temp, oldobject, False)
+                ret = SQL.DeleteServiceWithSP(list, oldobject, False) AndAlso
+                      SQL.SaveService(temp, oldobject, False)
 
             End If
             If ret Then

@@ -167,8 +167,8 @@ Public Class TechnicianTypeForm
             Else
                 Dim ErrMessageDel As XElement = Nothing
                 listdeldoc.Add(_EditedObject)
-                SQL.DeleteTechnicianTypeWithSP(listdeldoc, ErrMessageDel, False)
-                IsOK = SQL.SaveTechnicianType(Obj, ErrMessageDel, False)
+                IsOK = SQL.DeleteTechnicianTypeWithSP(listdeldoc, ErrMessageDel, False) AndAlso
+                       SQL.SaveTechnicianType(Obj, ErrMessageDel, False)
             End If
             If IsOK Then
                 If IsNext Then
