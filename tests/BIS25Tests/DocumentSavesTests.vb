@@ -222,4 +222,95 @@ Public Class DocumentSavesTests
             End Function)
         Assert.Equal("Shipping No SH-1 tidak bisa disimpan karena stok sudah 0", Refused)
     End Sub
+
+    ''' <summary>SQLFramework.ExecuteNonQuery: the database fails a procedure, as the delete of an edited record's stored row
+    ''' runs one first (GETOldObjectXMLSP or its MultiDelete...WithSP).</summary>
+    Private Shared Sub Deadlocked(cmdType As CommandType)
+        If cmdType = CommandType.StoredProcedure Then Throw New InvalidOperationException("Transaction was deadlocked")
+    End Sub
+
+    ''' <summary>Editor's save of its edit of Stored, whose delete the database fails and rolls back: the save then runs in no
+    ''' transaction, so it must write nothing of Stored's type, and tell the user that it failed.</summary>
+    Private Shared Sub EditIsNotSavedWhenItsDeleteFails(Editor As Form, Stored As Object)
+        Dim Shown As List(Of String) = Nothing
+        Dim SQL = ProductEditTests.ProgramSQL()
+        Dim User = SQL.LoginUser
+        SQL.LoginUser = New User With {.UserName = "admin"}
+        SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML
+        Dim Patches As New Harmony("BIS25Tests.DocumentSaves.Deadlock")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "ExecuteNonQuery"), New HarmonyMethod(GetType(DocumentSavesTests), NameOf(Deadlocked)))
+            Dim Written = Run({Stored}, Function(Unused)
+                                            Shown = POSSalesFormTests.Messages(Editor, "Save", False)
+                                            Return True
+                                        End Function)
+            Assert.Empty(Written.Where(Function(Row) Row.GetType Is Stored.GetType))
+        Finally
+            Patches.UnpatchAll("BIS25Tests.DocumentSaves.Deadlock")
+            Editor.Dispose()
+            SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.SQLServer
+            SQL.LoginUser = User
+        End Try
+        Assert.Equal("Data gagal disimpan", Shown.Last)
+    End Sub
+
+    ''' <summary>An account edited on its screen, whose stored row the database fails to delete.</summary>
+    <Fact>
+    Public Sub EditedAccountIsNotSavedWhenItsDeleteFails()
+        Dim Stored As New Account With {.AccountNo = "A1", .AccountID = "1-1100", .AccountName = "Kas", .AccountTypeNo = 1}
+        Dim f As New BIS25.AccountForm With {.Status = BIS25.AccountForm.StatusForm.Edit, .EditedObject = Stored}
+        Choose(f, "AccountTypeIDMultiColumnComboBox", "AccountTypeNo", New AccountType With {.AccountTypeNo = 1})
+        Part(Of Control)(f, "AccountNoMultiTypeTextBox").Text = "1-1100"
+        Part(Of Control)(f, "AccountNameMultiTypeTextBox").Text = "Kas Besar"
+        EditIsNotSavedWhenItsDeleteFails(f, Stored)
+    End Sub
+
+    ''' <summary>A lottery schedule edited on its screen, whose stored row the database fails to delete.</summary>
+    <Fact>
+    Public Sub EditedLotteryScheduleIsNotSavedWhenItsDeleteFails()
+        Dim Stored As New LotterySchedule With {.No = 1, .FromDate = #1/1/2026#, .ToDate = #1/31/2026#}
+        Dim f As New BIS25.LotteryScheduleForm With {.Status = BIS25.LotteryScheduleForm.StatusForm.Edit, .EditedObject = Stored}
+        ' Its date pickers give their text once shown.
+        f.Show()
+        EditIsNotSavedWhenItsDeleteFails(f, Stored)
+    End Sub
+
+    ''' <summary>A province edited on its screen, whose stored row the database fails to delete.</summary>
+    <Fact>
+    Public Sub EditedProvinceIsNotSavedWhenItsDeleteFails()
+        Dim Stored As New Province With {.ProvinceNo = 1, .ProvinceName = "Jawa Barat"}
+        Dim f As New BIS25.ProvinceForm With {.Status = BIS25.ProvinceForm.StatusForm.Edit, .EditedObject = Stored}
+        Part(Of Control)(f, "CategoryNameMultiTypeTextBox").Text = "Jawa Tengah"
+        EditIsNotSavedWhenItsDeleteFails(f, Stored)
+    End Sub
+
+    ''' <summary>A room status edited on its screen, whose stored row the database fails to delete.</summary>
+    <Fact>
+    Public Sub EditedRoomStatusIsNotSavedWhenItsDeleteFails()
+        Dim Stored As New RoomStatus With {.RoomStatusNo = 1, .RoomStatusName = "Kosong"}
+        Dim f As New BIS25.RoomStatusForm With {.Status = BIS25.RoomStatusForm.StatusForm.Edit, .EditedObject = Stored}
+        Part(Of Control)(f, "DepartmentNameMultiTypeTextBox").Text = "Terisi"
+        EditIsNotSavedWhenItsDeleteFails(f, Stored)
+    End Sub
+
+    ''' <summary>A service edited on its screen, whose stored row the database fails to delete.</summary>
+    <Fact>
+    Public Sub EditedServiceIsNotSavedWhenItsDeleteFails()
+        Dim Stored As New Service With {.ServiceNo = "SV1", .ServiceID = "SV-1", .CustomerNo = "C1", .ProductNo = "P1", .Problem = "Mati"}
+        Dim f As New BIS25.ServicesForm With {.Status = BIS25.ServicesForm.StatusForm.Edit, .EditedObject = Stored}
+        Part(Of Control)(f, "IdServiceTextBox").Text = "SV-1"
+        Choose(f, "CustomerMultiColumnComboBox", "CustomerNo", New Customer With {.CustomerNo = "C1"})
+        Part(Of Control)(f, "ProblemTextBox").Text = "Mati total"
+        Choose(f, "ProductComboBox", "ProductNo", New Product With {.ProductNo = "P1"})
+        EditIsNotSavedWhenItsDeleteFails(f, Stored)
+    End Sub
+
+    ''' <summary>A technician type edited on its screen, whose stored row the database fails to delete.</summary>
+    <Fact>
+    Public Sub EditedTechnicianTypeIsNotSavedWhenItsDeleteFails()
+        Dim Stored As New TechnicianType With {.TechnicianTypeNo = 1, .TechnicianTypeName = "Mekanik"}
+        Dim f As New BIS25.TechnicianTypeForm With {.Status = BIS25.TechnicianTypeForm.StatusForm.Edit, .EditedObject = Stored}
+        Part(Of Control)(f, "TechnicianTypeNameMultiTypeTextBox").Text = "Elektrik"
+        EditIsNotSavedWhenItsDeleteFails(f, Stored)
+    End Sub
 End Class
