@@ -625,7 +625,7 @@ Partial Public Class AccountHistoryTabPage
                             EditFixedAssetForm(SQL.SelectObject(Of ZENTAVIO.FixedAsset)(DbColumns.FixedAssetNo, d.RefNo, ""))
                             Exit Select
                         Case EnumSource.CustomerDownPayment
-                            EditSupplierDownPaymentForm(SQL.SelectObject(Of ZENTAVIO.CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, d.RefNo, ""))
+                            EditCustomerDownPaymentForm(SQL.SelectObject(Of ZENTAVIO.CustomerDownPayment)(DbColumns.CustomerDownPaymentNo, d.RefNo, ""))
                             Exit Select
                         ' Debit and credit adjustments open the same adjustment form.
                         Case EnumSource.AdjustmentDebit, EnumSource.AdjustmentCredit

@@ -1,9 +1,14 @@
+Imports System.Reflection
+Imports HarmonyLib
 Imports Xunit
 
 ''' <summary>The edit helpers of BISGlobalFunction.EditServices find an open editor's page in the main tab strip by each
 ''' page's UcName (the Name of the form it hosts): a docked editor's page comes forward, and a hidden editor of its own
-''' window, which no page hosts, is shown while the strip's selection stays.</summary>
+''' window, which no page hosts, is shown while the strip's selection stays. A list that opens a record brings forward that
+''' record's own editor.</summary>
 Public Class EditorTabPageTests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
     <Fact>
     Public Sub EditHelpersFindTheDockedEditorByItsPageUcName()
         Dim Strip = EditFromListTests.MainTabStrip()
@@ -25,6 +30,44 @@ Public Class EditorTabPageTests
         Finally
             EditedCurrency.Close()
             EditedRole.Close()
+        End Try
+    End Sub
+
+    ''' <summary>SQLFramework.Fill, which SelectObject reads: the stored customer down payment CDP1.</summary>
+    Private Shared Function StoredDownPayment(ByRef __result As DataTable) As Boolean
+        __result = New DataTable
+        __result.Columns.Add("CustomerDownPaymentNo")
+        __result.Rows.Add("CDP1")
+        Return False
+    End Function
+
+    ''' <summary>A double click on an account history row of a customer down payment brings forward that down payment's
+    ''' docked editor.</summary>
+    <Fact>
+    Public Sub AccountHistoryOpensACustomerDownPaymentInItsOwnEditor()
+        Dim Strip = EditFromListTests.MainTabStrip()
+        Dim History = EditFromListTests.Designed(Of BIS25.AccountHistoryTabPage)()
+        Dim Edited = EditFromListTests.Designed(Of BIS25.CustomerDownPaymentForm)()
+        Dim Other = EditFromListTests.Designed(Of BIS25.CurrencyForm)()
+        Edited.Status = BIS25.CustomerDownPaymentForm.StatusForm.Edit
+        Edited.EditedObject = New ZENTAVIO.CustomerDownPayment With {.CustomerDownPaymentNo = "CDP1"}
+        CType(GetType(BIS25.AccountHistoryTabPage).GetProperty("GridControl1", Flags).GetValue(History), DevExpress.XtraGrid.GridControl).DataSource =
+            New List(Of ZENTAVIO.AccountHistory) From {New ZENTAVIO.AccountHistory With {.SourceNo = ZENTAVIO.AlriVio.Query.EnumSource.CustomerDownPayment, .RefNo = "CDP1"}}
+        Dim Patches As New Harmony("BIS25Tests.AccountHistoryEdit")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Fill"), New HarmonyMethod(GetType(EditorTabPageTests), NameOf(StoredDownPayment)))
+            Strip.TabPages.Add(Edited)
+            Strip.TabPages.Add(Other)
+            History.RowCellDoubleClick(New DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs(MouseButtons.Left, 2, 0, 0, 0, 0, Nothing))
+            Assert.Same(Edited, Strip.SelectedTabPage.Form)
+        Finally
+            Patches.UnpatchAll("BIS25Tests.AccountHistoryEdit")
+            For Each Shown As Form In {Edited, Other}
+                Strip.SelectForm(Shown)
+                Strip.TabPages.Remove(Strip.SelectedTabPage)
+                Shown.Close()
+            Next
+            History.Dispose()
         End Try
     End Sub
 End Class
