@@ -260,10 +260,10 @@ Partial Public Class BISGlobalFunction
     Public Shared Sub DataProductByWarehouse(product As Product)
         GlobalModule.SetStatusLoading()
 
-        ' Type is neither checked nor reset, so a reused page for the same product keeps its
-        ' current Type, Kombinasi included.
+        ' As in DataProductKombinasiByWarehouse, a page for the same product is reused only if it
+        ' is already Normal, so a Kombinasi page of that product gets a Normal page beside it.
         Dim AllCurrentInstances = From t In My.Application.OpenForms.OfType(Of WarehouseItemTabPage)()
-                                  Where TypeOf (t.Product) IsNot Product OrElse TypeOf (t.Product) Is Product AndAlso CType(t.Product, Product).ProductNo = product.ProductNo
+                                  Where TypeOf (t.Product) IsNot Product OrElse TypeOf (t.Product) Is Product AndAlso CType(t.Product, Product).ProductNo = product.ProductNo AndAlso t.Type = WarehouseItemTabPage.EnumType.Normal
 
         If AllCurrentInstances.Count > 0 Then
             Dim F = AllCurrentInstances.ToList(0)

@@ -4,8 +4,8 @@ Imports Xunit
 
 ''' <summary>The edit helpers of BISGlobalFunction.EditServices find an open editor's page in the main tab strip by each
 ''' page's UcName (the Name of the form it hosts): a docked editor's page comes forward, and a hidden editor of its own
-''' window, which no page hosts, is shown while the strip's selection stays. A list that opens a record brings forward that
-''' record's own editor.</summary>
+''' window, which no page hosts, is shown while the strip's selection stays. Lists that open a record's page bring forward
+''' that record's own page of the right kind.</summary>
 Public Class EditorTabPageTests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
@@ -68,6 +68,32 @@ Public Class EditorTabPageTests
                 Shown.Close()
             Next
             History.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>Asking for a product's plain stock by warehouse while its combination stock page is open brings forward its
+    ''' plain page, not the combination one.</summary>
+    <Fact>
+    Public Sub PlainStockByWarehouseIsNotShownOnTheCombinationPage()
+        Dim Strip = EditFromListTests.MainTabStrip()
+        Dim Screw As New ZENTAVIO.Product With {.ProductNo = "P1", .ProductName = "Screw"}
+        Dim Combination = EditFromListTests.Designed(Of BIS25.WarehouseItemTabPage)()
+        Dim Plain = EditFromListTests.Designed(Of BIS25.WarehouseItemTabPage)()
+        Combination.Product = Screw
+        Combination.Type = BIS25.WarehouseItemTabPage.EnumType.Kombinasi
+        Plain.Product = Screw
+        Plain.Type = BIS25.WarehouseItemTabPage.EnumType.Normal
+        Try
+            Strip.TabPages.Add(Combination)
+            Strip.TabPages.Add(Plain)
+            BIS25.BISGlobalFunction.DataProductByWarehouse(Screw)
+            Assert.Same(Plain, Strip.SelectedTabPage.Form)
+        Finally
+            For Each Shown As Form In {Combination, Plain}
+                Strip.SelectForm(Shown)
+                Strip.TabPages.Remove(Strip.SelectedTabPage)
+                Shown.Close()
+            Next
         End Try
     End Sub
 End Class
