@@ -228,7 +228,7 @@ Partial Public Class ServiceWorkOrderTabPage
 
 
                             If it.WarehouseNo IsNot Nothing Then
-                                row.Cells(SWODetailWarehouseColumn.Index).Value = it.WarehouseNo
+                                row.Cells(WareHouseColumn.Index).Value = it.WarehouseNo
 
                             End If
 
