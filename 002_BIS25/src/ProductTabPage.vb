@@ -592,11 +592,11 @@ Public Class ProductTabPage
 
                         Dim Sumstok As Double = GlobalModule.SQL.SelectRecord("SUM", ZENTAVIO.AlriVio.DbTable.WarehouseItem, ZENTAVIO.AlriVio.DbColumns.Qty, ZENTAVIO.AlriVio.DbColumns.ProductNo, obj.ProductNo)
                         If Not Sumstok = stok Then
-                            ' Only the warehouse item for the literal warehouse key "W0001" is set
-                            ' to the full balance. Items in other warehouses keep their own
-                            ' quantities.
+                            ' The difference is added to the warehouse item for the literal
+                            ' warehouse key "W0001", so the items sum to the balance while items in
+                            ' other warehouses keep their own quantities.
                             Dim objNew As ZENTAVIO.WarehouseItem = GlobalModule.SQL.SelectTable(Of ZENTAVIO.WarehouseItem)(DbColumns.ProductNo, DbColumns.WarehouseNo, obj.ProductNo, "W0001", "")
-                            objNew.Qty = stok
+                            objNew.Qty += stok - CDec(Sumstok)
                             GlobalModule.SQL.Update(objNew)
                         End If
 

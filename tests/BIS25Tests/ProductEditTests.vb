@@ -92,4 +92,77 @@ Public Class ProductEditTests
             Assert.Equal(10D, Box("OpeningBalanceMultiTypeTextBox").TextToDecimal)
         End Using
     End Sub
+
+    Private Shared Items As List(Of WarehouseItem)
+    Private Shared Updated As List(Of Object)
+
+    ''' <summary>SQLFramework.Fill, which SelectObject and SelectTable(two columns) read: the stored row of the table it names.</summary>
+    Private Shared Function StoredRow(cmdText As String, ByRef __result As DataTable) As Boolean
+        __result = New DataTable
+        For Each R In Stored.Where(Function(S) cmdText.Contains("From " & IxroRel.Linq.LinQQueryBuilder.GetTableName(S.GetType) & " "))
+            Dim Columns = R.GetType.GetProperties.Where(Function(P) P.IsDefined(GetType(System.Data.Linq.Mapping.ColumnAttribute), True)).ToArray
+            For Each C In Columns
+                __result.Columns.Add(C.Name, GetType(Object))
+            Next
+            __result.Rows.Add(Columns.Select(Function(C) If(C.GetValue(R), DBNull.Value)).ToArray)
+            Exit For
+        Next
+        Return False
+    End Function
+
+    ''' <summary>SQLFramework.SelectRecord asked for the SUM of the product's warehouse item quantities.</summary>
+    Private Shared Function SummedItems(ByRef __result As Double) As Boolean
+        __result = Items.Sum(Function(I) I.Qty)
+        Return False
+    End Function
+
+    ''' <summary>Query.CreateKartuStokAverageReport: a stock card that ends at 12 left at a cost of 2,500.</summary>
+    Private Shared Function StockCard(ByRef __result As DataTable) As Boolean
+        __result = New DataTable
+        __result.Columns.Add(AlriVio.DbColumns.QtyLeft, GetType(Decimal))
+        __result.Columns.Add(AlriVio.DbColumns.COGS, GetType(Decimal))
+        __result.Rows.Add(12D, 2500D)
+        Return False
+    End Function
+
+    Private Shared Function Written(NewObject As Object, ByRef __result As Integer) As Boolean
+        Updated.Add(NewObject)
+        __result = 1
+        Return False
+    End Function
+
+    Private Shared Function Yes(ByRef __result As MsgBoxResult) As Boolean
+        __result = MsgBoxResult.Yes
+        Return False
+    End Function
+
+    ''' <summary>Balance repair (a right-click on the list's Balance button) of a product whose stock card ends at 12 while
+    ''' its warehouse items hold 4 in W0001 and 6 in W0002: W0001 takes the missing 2, so the items sum to 12.</summary>
+    <Fact>
+    Public Sub BalanceRepairMakesTheWarehouseItemsSumToTheStockCard()
+        ProgramSQL()
+        Dim Product As New Product With {.ProductNo = "PRD-1", .Qty = 12, .TotalValue = 30000}
+        Items = New List(Of WarehouseItem) From {New WarehouseItem With {.ProductNo = "PRD-1", .WarehouseNo = "W0001", .Qty = 4}, New WarehouseItem With {.ProductNo = "PRD-1", .WarehouseNo = "W0002", .Qty = 6}}
+        Stored = New List(Of Object) From {Product, Items(0)}
+        Updated = New List(Of Object)
+        Dim Framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
+        Dim Patches As New Harmony("BIS25Tests.ProductBalance")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(Microsoft.VisualBasic.Interaction), "MsgBox"), New HarmonyMethod(GetType(ProductEditTests), NameOf(Yes)))
+            Patches.Patch(AccessTools.Method(GetType(AlriVio.Query), "CreateKartuStokAverageReport"), New HarmonyMethod(GetType(ProductEditTests), NameOf(StockCard)))
+            Patches.Patch(AccessTools.Method(Framework, "Fill"), New HarmonyMethod(GetType(ProductEditTests), NameOf(StoredRow)))
+            Patches.Patch(AccessTools.Method(Framework, "SelectRecord", {GetType(String), GetType(String), GetType(String), GetType(String), GetType(Object)}), New HarmonyMethod(GetType(ProductEditTests), NameOf(SummedItems)))
+            Patches.Patch(AccessTools.Method(Framework, "Update", {GetType(Object)}), New HarmonyMethod(GetType(ProductEditTests), NameOf(Written)))
+            Using Page As New BIS25.ProductTabPage
+                CType(GetType(BIS25.ProductTabPage).GetProperty("GridControl1", Flags).GetValue(Page), DevExpress.XtraGrid.GridControl).DataSource = New List(Of Product) From {Product}
+                CType(GetType(BIS25.ProductTabPage).GetProperty("GridView1", Flags).GetValue(Page), DevExpress.XtraGrid.Views.Grid.GridView).SelectRow(0)
+                GetType(BIS25.ProductTabPage).GetMethod("BalanceToolStripButton_MouseUp", Flags).Invoke(Page, {Nothing, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)})
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.ProductBalance")
+        End Try
+        Dim Item = Assert.IsType(Of WarehouseItem)(Assert.Single(Updated))
+        Assert.Equal("W0001", Item.WarehouseNo)
+        Assert.Equal(6D, Item.Qty)
+    End Sub
 End Class
