@@ -33,14 +33,6 @@ Public Class EditorTabPageTests
         End Try
     End Sub
 
-    ''' <summary>SQLFramework.Fill, which SelectObject reads: the stored customer down payment CDP1.</summary>
-    Private Shared Function StoredDownPayment(ByRef __result As DataTable) As Boolean
-        __result = New DataTable
-        __result.Columns.Add("CustomerDownPaymentNo")
-        __result.Rows.Add("CDP1")
-        Return False
-    End Function
-
     ''' <summary>A double click on an account history row of a customer down payment brings forward that down payment's
     ''' docked editor.</summary>
     <Fact>
@@ -55,7 +47,8 @@ Public Class EditorTabPageTests
             New List(Of ZENTAVIO.AccountHistory) From {New ZENTAVIO.AccountHistory With {.SourceNo = ZENTAVIO.AlriVio.Query.EnumSource.CustomerDownPayment, .RefNo = "CDP1"}}
         Dim Patches As New Harmony("BIS25Tests.AccountHistoryEdit")
         Try
-            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Fill"), New HarmonyMethod(GetType(EditorTabPageTests), NameOf(StoredDownPayment)))
+            PostingTests.Rows = New List(Of Object) From {New ZENTAVIO.CustomerDownPayment With {.CustomerDownPaymentNo = "CDP1"}}
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Fill"), New HarmonyMethod(GetType(PostingTests), NameOf(PostingTests.Fill)))
             Strip.TabPages.Add(Edited)
             Strip.TabPages.Add(Other)
             History.RowCellDoubleClick(New DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs(MouseButtons.Left, 2, 0, 0, 0, 0, Nothing))

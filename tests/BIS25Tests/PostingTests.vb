@@ -41,7 +41,7 @@ Public Class PostingTests
     End Function
 
     ''' <summary>SQLFramework.Fill, which SelectObject reads: the rows as a table.</summary>
-    Private Shared Function Fill(cmdText As String, commandParameters As Common.DbParameter(), ByRef __result As DataTable) As Boolean
+    Friend Shared Function Fill(cmdText As String, commandParameters As Common.DbParameter(), ByRef __result As DataTable) As Boolean
         __result = New DataTable
         Dim Found = Matching(cmdText, Function(Name) commandParameters.First(Function(P) P.ParameterName = Name).Value)
         If Found.Count = 0 Then Return False

@@ -96,20 +96,6 @@ Public Class ProductEditTests
     Private Shared Items As List(Of WarehouseItem)
     Private Shared Updated As List(Of Object)
 
-    ''' <summary>SQLFramework.Fill, which SelectObject and SelectTable(two columns) read: the stored row of the table it names.</summary>
-    Private Shared Function StoredRow(cmdText As String, ByRef __result As DataTable) As Boolean
-        __result = New DataTable
-        For Each R In Stored.Where(Function(S) cmdText.Contains("From " & IxroRel.Linq.LinQQueryBuilder.GetTableName(S.GetType) & " "))
-            Dim Columns = R.GetType.GetProperties.Where(Function(P) P.IsDefined(GetType(System.Data.Linq.Mapping.ColumnAttribute), True)).ToArray
-            For Each C In Columns
-                __result.Columns.Add(C.Name, GetType(Object))
-            Next
-            __result.Rows.Add(Columns.Select(Function(C) If(C.GetValue(R), DBNull.Value)).ToArray)
-            Exit For
-        Next
-        Return False
-    End Function
-
     ''' <summary>SQLFramework.SelectRecord asked for the SUM of the product's warehouse item quantities.</summary>
     Private Shared Function SummedItems(ByRef __result As Double) As Boolean
         __result = Items.Sum(Function(I) I.Qty)
@@ -143,14 +129,14 @@ Public Class ProductEditTests
         ProgramSQL()
         Dim Product As New Product With {.ProductNo = "PRD-1", .Qty = 12, .TotalValue = 30000}
         Items = New List(Of WarehouseItem) From {New WarehouseItem With {.ProductNo = "PRD-1", .WarehouseNo = "W0001", .Qty = 4}, New WarehouseItem With {.ProductNo = "PRD-1", .WarehouseNo = "W0002", .Qty = 6}}
-        Stored = New List(Of Object) From {Product, Items(0)}
+        PostingTests.Rows = New List(Of Object) From {Product, Items(0), Items(1)}
         Updated = New List(Of Object)
         Dim Framework = GetType(IxroRel.AdoNetOOP.SQLFramework)
         Dim Patches As New Harmony("BIS25Tests.ProductBalance")
         Try
             Patches.Patch(AccessTools.Method(GetType(Microsoft.VisualBasic.Interaction), "MsgBox"), New HarmonyMethod(GetType(ProductEditTests), NameOf(Yes)))
             Patches.Patch(AccessTools.Method(GetType(AlriVio.Query), "CreateKartuStokAverageReport"), New HarmonyMethod(GetType(ProductEditTests), NameOf(StockCard)))
-            Patches.Patch(AccessTools.Method(Framework, "Fill"), New HarmonyMethod(GetType(ProductEditTests), NameOf(StoredRow)))
+            Patches.Patch(AccessTools.Method(Framework, "Fill"), New HarmonyMethod(GetType(PostingTests), NameOf(PostingTests.Fill)))
             Patches.Patch(AccessTools.Method(Framework, "SelectRecord", {GetType(String), GetType(String), GetType(String), GetType(String), GetType(Object)}), New HarmonyMethod(GetType(ProductEditTests), NameOf(SummedItems)))
             Patches.Patch(AccessTools.Method(Framework, "Update", {GetType(Object)}), New HarmonyMethod(GetType(ProductEditTests), NameOf(Written)))
             Using Page As New BIS25.ProductTabPage
