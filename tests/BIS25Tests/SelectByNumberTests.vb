@@ -18,12 +18,6 @@ Public Class SelectByNumberTests
         Return True
     End Function
 
-    ''' <summary>SQLFramework.SelectTable(Of Category, PrintPosType, Printer), which CategoryForm's Load reads its lists from: none.</summary>
-    Private Shared Function NoLists(ByRef __result As List(Of Object)) As Boolean
-        __result = New List(Of Object)
-        Return False
-    End Function
-
     <Fact>
     Public Sub RowsAreAskedForByTheRecordsNumber()
         Dim SQL = CType(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule").GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
@@ -35,8 +29,8 @@ Public Class SelectByNumberTests
         Sent.Clear()
         Try
             Patches.Patch(AccessTools.Method(GetType(DataContext), "ExecuteMethodCall"), New HarmonyMethod(GetType(SelectByNumberTests), NameOf(Keep)) With {.priority = Priority.First})
-            Patches.Patch(GetType(IxroRel.AdoNetOOP.SQLFramework).GetMethods.Single(Function(M) M.Name = "SelectTable" AndAlso M.GetGenericArguments.Length = 3).MakeGenericMethod(GetType(ZENTAVIO.Category), GetType(ZENTAVIO.PrintPosType), GetType(ZENTAVIO.Printer)),
-                          New HarmonyMethod(GetType(SelectByNumberTests), NameOf(NoLists)))
+            ' The lists CategoryForm's Load reads with SelectTable(Of Category, PrintPosType, Printer): none.
+            SyncTests.Reading(Patches, New List(Of Object))
             PostingTests.Post({New ZENTAVIO.Category With {.CategoryNo = 5, .CategoryName = "Spa"}, New ZENTAVIO.Role With {.RoleNo = 5, .FilterReportMethodNo = 2}},
                               Function(Query)
                                   Dim Parent As New ZENTAVIO.Category With {.CategoryNo = 5, .TotalChild = 2}
