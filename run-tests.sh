@@ -18,16 +18,14 @@ SQL
 dotnet build Suite.slnx -c Debug -nologo -v:q
 runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 status=0
-rm -f TestResults*.xml
-# every test project of the solution, tests/NAME/NAME.vbproj, builds tests/NAME/bin/Debug/NAME.dll; each runs on a virtual
-# display of its own, so the windows one leaves open do not slow the window searches of the next
-for n in $(grep -o 'tests/[^/]*/[^/"]*\.vbproj' Suite.slnx | xargs -n1 basename | sed 's/\.vbproj$//'); do
-  xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "tests/$n/bin/Debug/$n.dll" -noshadow -parallel none -xml "TestResults-$n.xml" || status=$?
-done
+rm -f TestResults.xml
+# every test project of the solution, tests/NAME/NAME.vbproj, builds tests/NAME/bin/Debug/NAME.dll
+tests=()
+for n in $(grep -o 'tests/[^/]*/[^/"]*\.vbproj' Suite.slnx | xargs -n1 basename | sed 's/\.vbproj$//'); do tests+=("tests/$n/bin/Debug/$n.dll"); done
+xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "${tests[@]}" -noshadow -parallel none -xml TestResults.xml || status=$?
 python3 - <<'PY'
-import glob
 import xml.etree.ElementTree as ET
-asm = [a for f in glob.glob("TestResults-*.xml") for a in ET.parse(f).getroot().findall("assembly")]
+asm = ET.parse("TestResults.xml").getroot().findall("assembly")
 count = lambda k: sum(int(a.get(k) or 0) for a in asm)
 print(f"{count('passed')} passed, {count('failed')} failed, {count('skipped')} skipped")
 PY
