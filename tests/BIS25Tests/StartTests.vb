@@ -3,8 +3,26 @@ Imports Xunit
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>Starts BIS25.exe as the README does and drives its windows with xdotool.</summary>
+''' <summary>Starts BIS25.exe as the README does and drives its windows with xdotool, on a virtual display of their own: the
+''' keys and clicks sent reach no window of this process, whose later dialogs would read them.</summary>
 Public Class StartTests
+    Implements IDisposable
+
+    Private ReadOnly Display As Process
+    Private ReadOnly SharedDisplay As String = Environment.GetEnvironmentVariable("DISPLAY")
+
+    Public Sub New()
+        Dim info As New ProcessStartInfo("Xvfb", "-displayfd 1 -screen 0 1280x1024x24 -nolisten tcp")
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        Display = Process.Start(info)
+        Environment.SetEnvironmentVariable("DISPLAY", ":" & Display.StandardOutput.ReadLine().Trim())
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("DISPLAY", SharedDisplay)
+        Display.Kill()
+    End Sub
 
     Private Shared Function Window(name As String) As String
         Return Shell("xdotool search --onlyvisible --name '^" & name & "$' 2>/dev/null | head -1").Trim()
