@@ -94,12 +94,10 @@ Partial Public Class eFakturForm
             Dim listproduct = SQL.SelectTable(Of Product)()
             Dim listcustNoai = SQL.SelectTable(Of SalesDetail)(DbColumns.SalesNo & " IN ('" & joinedListDataGrid1aiList & "')", -1, "")
 
-            ' Grid cells are read from row idx, so the n-th exported invoice takes its cell values
-            ' from the n-th grid row. idx only grows when an invoice gets past both Continue For
-            ' checks.
-            Dim idx = 0
+            ' Grid cells are read from the invoice's own grid row, the row at its place in the
+            ' grid's list, so invoices of other months or skipped ones shift nothing.
             For Each dt In listByTanggal
-                Dim row = VDataGridView1.Rows(idx)
+                Dim row = VDataGridView1.Rows(listDataGrid1.IndexOf(dt))
                 ' The customer is looked up by the invoice's CustomerNo. With duplicates the first
                 ' match wins, and with none the whole invoice is skipped, so it gets no FK, LT or
                 ' OF line.
@@ -207,7 +205,6 @@ Partial Public Class eFakturForm
                     sw.Write("" & Delimiter) 'Tarif PPNBM
                     sw.WriteLine()
                 Next
-                idx += 1
             Next
 
 
@@ -335,14 +332,12 @@ err:
             Dim joinedListDataGrid1list = String.Join("','", From c In custno Select Replace(c, "'", "''"))
 
             Dim listsup = SQL.SelectTable(Of Supplier)(DbColumns.SupplierNo & " IN ('" & joinedListDataGrid1list & "')", -1, "")
-            ' As in the sales export, the grid row is picked by a counter that only advances for
-            ' suppliers found in the database, so the n-th written FM line reads the n-th grid
-            ' row.
-            Dim index = 0
+            ' As in the sales export, each FM line reads the purchase's own grid row, the row at
+            ' its place in the grid's list.
             For Each dt In listByTanggal
                 Dim datSup = (From c In listsup Where c.SupplierNo = dt.SupplierNo Select c).FirstOrDefault
                 If datSup Is Nothing Then Continue For
-                Dim row = Me.VDataGridView2.Rows(index)
+                Dim row = Me.VDataGridView2.Rows(listDataGrid2.IndexOf(dt))
                 sw.Write("FM" & Delimiter)
                 sw.Write("1" & Delimiter)
                 sw.Write("0" & Delimiter)
@@ -371,7 +366,6 @@ err:
                 End If
                 sw.Write(dt.TotalInstalment & Delimiter) 'Is Creditable
                 sw.WriteLine()
-                index += 1
             Next
             sw.Close()
             If MessageBox.ShowPreviewCSV = vbYes Then

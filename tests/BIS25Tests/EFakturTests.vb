@@ -61,7 +61,40 @@ Public Class EFakturTests
         Assert.Contains(Lines, Function(L) L.StartsWith("OF;KODE-1;Kursi;100;2;"))
     End Sub
 
-    ''' <summary>A purchase of January whose tax invoice number is not yet saved gets its FM line, the number left empty.</summary>
+    ''' <summary>A sale of January after one of December in the grid gets its FK line from its own row: its name and PPN.</summary>
+    <Fact>
+    Public Sub EachSaleIsWrittenFromItsOwnRow()
+        Dim Patches As New Harmony("BIS25Tests.EFaktur")
+        Dim Csv = Path.GetTempFileName()
+        Try
+            Patches.Patch(AccessTools.Method(GetType(DataContext), "ExecuteMethodCall"), New HarmonyMethod(GetType(EFakturTests), NameOf(Query)))
+            Patches.Patch(AccessTools.Method(AccessTools.TypeByName("System.Data.Linq.SqlClient.SqlProvider"), "System.Data.Linq.Provider.IProvider.Execute"), New HarmonyMethod(GetType(EFakturTests), NameOf(Products)))
+            Using f As New BIS25.eFakturForm
+                Part(Of DataGridViewColumn)(f, "TanggalFakturColumn").DataPropertyName = AlriVio.DbColumns.FakturPajakDate
+                Part(Of DataGridViewColumn)(f, "CustomerNameColumnDatagrid1").DataPropertyName = AlriVio.DbColumns.CustomerName
+                Part(Of DataGridViewColumn)(f, "PPNColumn").DataPropertyName = AlriVio.DbColumns.PPNPajakKeluaran
+                Dim Grid = Part(Of DataGridView)(f, "VDataGridView1")
+                Grid.AutoGenerateColumns = False
+                Grid.DataSource = New List(Of AlriVio.PajakKeluaranInherit) From {
+                    New AlriVio.PajakKeluaranInherit With {.SalesNo = "S0", .CustomerNo = "C1", .CustomerName = "Toko Lama", .FakturPajakDate = #12/5/2025#, .PPNPajakKeluaran = 7},
+                    New AlriVio.PajakKeluaranInherit With {.SalesNo = "S1", .CustomerNo = "C1", .CustomerName = "Toko A", .FakturPajakDate = #1/5/2026#, .PPNPajakKeluaran = 20}}
+                f.CreateControl()
+                Part(Of DateTimePicker)(f, "DariDatetimePicker").Value = #1/5/2026#
+                Part(Of SaveFileDialog)(f, "SaveFileDialog1").FileName = Csv
+                POSSalesFormTests.Messages(f, "EksportPajakKeluaran")
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.EFaktur")
+        End Try
+        Dim Lines = File.ReadAllLines(Csv)
+        File.Delete(Csv)
+        Dim Line = Lines.Single(Function(L) L.StartsWith("FK;0;"))
+        Assert.Contains(";Toko A;", Line)
+        Assert.Contains(";20;", Line)
+    End Sub
+
+    ''' <summary>A purchase of January whose tax invoice number is not yet saved gets its FM line from its own row, after a
+    ''' purchase of December in the grid, the number left empty.</summary>
     <Fact>
     Public Sub EachPurchaseIsWrittenBeforeItsTaxInvoiceNumberIsSaved()
         Dim Patches As New Harmony("BIS25Tests.EFaktur")
@@ -75,7 +108,8 @@ Public Class EFakturTests
                 Part(Of DataGridViewColumn)(f, "PPNColumnDatagrid2").DataPropertyName = AlriVio.DbColumns.PPNPajakMasukan
                 Dim Grid = Part(Of DataGridView)(f, "VDataGridView2")
                 Grid.AutoGenerateColumns = False
-                Grid.DataSource = New List(Of AlriVio.PajakMasukanInherit) From {New AlriVio.PajakMasukanInherit With {.SupplierNo = "V1", .Pemasok = "Toko B", .FakturPajakDate = #1/5/2026#, .PPNPajakMasukan = 10}}
+                Grid.DataSource = New List(Of AlriVio.PajakMasukanInherit) From {New AlriVio.PajakMasukanInherit With {.SupplierNo = "V1", .Pemasok = "Toko Lama", .FakturPajakDate = #12/5/2025#, .PPNPajakMasukan = 7},
+                                                                                  New AlriVio.PajakMasukanInherit With {.SupplierNo = "V1", .Pemasok = "Toko B", .FakturPajakDate = #1/5/2026#, .PPNPajakMasukan = 10}}
                 f.CreateControl()
                 Part(Of DateTimePicker)(f, "DariDatetimePicker").Value = #1/5/2026#
                 Part(Of SaveFileDialog)(f, "SaveFileDialog1").FileName = Csv
