@@ -1184,8 +1184,8 @@ skip:
                     If Not commandParameters Is Nothing Then
                         .Parameters.AddRange(commandParameters)
                     End If
-                    If ClearParam Then i = .ExecuteNonQuery()
-                    .Parameters.Clear()
+                    i = .ExecuteNonQuery()
+                    If ClearParam Then .Parameters.Clear()
                     .CommandType = CommandType.Text
                 End With
             Case DatabaseTypes.Excel
@@ -1219,8 +1219,8 @@ skip:
                     If Not commandParameters Is Nothing Then
                         .Parameters.AddRange(commandParameters)
                     End If
-                    If ClearParam Then objReturn = .ExecuteScalar
-                    .Parameters.Clear()
+                    objReturn = .ExecuteScalar
+                    If ClearParam Then .Parameters.Clear()
                     .CommandType = CommandType.Text
                 End With
             Case DatabaseTypes.Excel
@@ -1254,9 +1254,10 @@ skip:
                     If Not commandParameters Is Nothing Then
                         .Parameters.AddRange(commandParameters)
                     End If
+                    Dim reader As SqlClient.SqlDataReader = .ExecuteReader()
                     If ClearParam Then .Parameters.Clear()
                     .CommandType = CommandType.Text
-                    Return .ExecuteReader()
+                    Return reader
                 End With
             Case DatabaseTypes.Excel
             Case DatabaseTypes.Access
