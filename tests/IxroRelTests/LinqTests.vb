@@ -54,6 +54,30 @@ Public Class LinqTests
         End Property
     End Class
 
+    <Table(Name:="ixro_loose")>
+    Public Class Loose
+        Private _Name As String
+        Private _Qty As Integer
+        <Column(Storage:="_Name", DbType:="VarChar(50)")>
+        Public Property Name As String
+            Get
+                Return _Name
+            End Get
+            Set(value As String)
+                _Name = value
+            End Set
+        End Property
+        <Column(Storage:="_Qty", DbType:="Int")>
+        Public Property Qty As Integer
+            Get
+                Return _Qty
+            End Get
+            Set(value As Integer)
+                _Qty = value
+            End Set
+        End Property
+    End Class
+
     ''' <summary>An in-memory database holding the ixro_linq table, keyed by ID.</summary>
     Private Shared Function NewDataset() As DataSet
         Dim ds As New DataSet("IxroTest")
@@ -126,6 +150,20 @@ Public Class LinqTests
         Assert.Equal(5, LinQDataset.DataRowToObject(Of Part)(other.Rows(0)).Qty)
         other.Rows.Clear()
         Assert.Null(LinQDataset.DataTableToObject(Of Part)(other))
+    End Sub
+
+    <Fact>
+    Public Sub TypeWithoutKeyFindsItsRowsByTheirValues()
+        Dim ds As New DataSet()
+        Dim table = ds.Tables.Add("ixro_loose")
+        table.Columns.Add("Name", GetType(String))
+        table.Columns.Add("Qty", GetType(Integer))
+        table.Rows.Add("O'Ring", 3)
+        table.Rows.Add("Gear", 3)
+        LinQDataset.Dataset = ds
+        LinQDataset.Update(New Loose With {.Name = "O'Ring", .Qty = 3}, New Loose With {.Name = "O'Ring", .Qty = 8})
+        LinQDataset.Delete(New Loose With {.Name = "Gear", .Qty = 3})
+        Assert.Equal({"O'Ring:8"}, table.Rows.Cast(Of DataRow)().Select(Function(r) r("Name") & ":" & r("Qty")).ToArray())
     End Sub
 
     <Fact>

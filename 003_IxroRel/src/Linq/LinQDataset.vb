@@ -111,7 +111,7 @@ Public Class LinQDataset
 
         ' The filter is only used when the type has no primary-key column. The row is then matched
         ' on every non-key column of the old object.
-        Dim str As String = "Where "
+        Dim str As String = ""
         For i As Integer = 0 To props.Length - 1
             Dim p As PropertyInfo = props(i)
 
@@ -134,7 +134,7 @@ Public Class LinQDataset
                         ' Every mapped non-key property must be non-null here, because ToString is
                         ' called on it even when a primary key exists and this filter is never
                         ' used.
-                        str &= columnname + "=" + obval.ToString() + " And "
+                        str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
                     End If
                     Exit For
                 End If
@@ -155,7 +155,7 @@ Public Class LinQDataset
                 Return 0
             End If
         Else
-            str.Remove(str.Length - 4, 4)
+            str = str.Remove(str.Length - 4, 4)
             dra = dt.[Select](str)
         End If
         Dim properties As PropertyInfo() = newtype.GetProperties()
@@ -258,7 +258,7 @@ Public Class LinQDataset
         Dim pkey As New List(Of Object)()
         Dim props As PropertyInfo() = oldtype.GetProperties()
 
-        Dim str As String = "Where "
+        Dim str As String = ""
         For i As Integer = 0 To props.Length - 1
             Dim p As PropertyInfo = props(i)
 
@@ -276,7 +276,7 @@ Public Class LinQDataset
                             pkey.Add(obval)
                         End If
                     Else
-                        str &= columnname + "=" + obval.ToString() + " And "
+                        str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
                     End If
                     Exit For
                 End If
@@ -292,7 +292,7 @@ Public Class LinQDataset
                 Return 0
             End If
         Else
-            str.Remove(str.Length - 4, 4)
+            str = str.Remove(str.Length - 4, 4)
             dra = dt.[Select](str)
         End If
         Dim properties As PropertyInfo() = newtype.GetProperties()
@@ -382,7 +382,7 @@ Public Class LinQDataset
             End If
         Next attr
         Dim pkey As New List(Of Object)()
-        Dim str As String = "Where "
+        Dim str As String = ""
 
         Dim pinfos As PropertyInfo() = Objtype.GetProperties()
 
@@ -403,7 +403,7 @@ Public Class LinQDataset
                             pkey.Add(obval)
                         End If
                     Else
-                        str &= columnname + "=" + obval.ToString() + " And "
+                        str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
 
                     End If
                     Exit For
@@ -429,7 +429,7 @@ Public Class LinQDataset
         Else
             ' Without a key, every row matching all non-key values is deleted, and 1 is returned
             ' even when none matched.
-            str.Remove(str.Length - 4, 4)
+            str = str.Remove(str.Length - 4, 4)
             dra = dt.[Select](str)
             If dra.Length > 0 Then
                 For q As Integer = 0 To dra.Length - 1
@@ -526,7 +526,7 @@ Public Class LinQDataset
                     Dim pkey As New List(Of Object)()
                     Dim props As PropertyInfo() = oldtype.GetProperties()
 
-                    Dim str As String = "Where "
+                    Dim str As String = ""
                     For q As Integer = 0 To props.Length - 1
                         Dim p As PropertyInfo = props(q)
 
@@ -552,7 +552,7 @@ Public Class LinQDataset
                                     End If
 
 
-                                    str &= columnname + "=" + obval.ToString() + " And "
+                                    str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
 
 
                                 End If
@@ -571,7 +571,7 @@ Public Class LinQDataset
                             props = Nothing
                         End If
                     Else
-                        str.Remove(str.Length - 4, 4)
+                        str = str.Remove(str.Length - 4, 4)
                         dra = dt.[Select](str)
                     End If
                     Dim properties As PropertyInfo() = newtype.GetProperties()
@@ -658,7 +658,7 @@ Public Class LinQDataset
                         End If
                     Next attr
                     Dim pkey As New List(Of Object)()
-                    Dim str As String = "Where "
+                    Dim str As String = ""
 
                     Dim pinfos As PropertyInfo() = Objtype.GetProperties()
 
@@ -679,7 +679,7 @@ Public Class LinQDataset
                                         pkey.Add(obval)
                                     End If
                                 Else
-                                    str &= columnname + "=" + obval.ToString() + " And "
+                                    str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
 
                                 End If
                                 Exit For
@@ -702,7 +702,7 @@ Public Class LinQDataset
 
 
                     Else
-                        str.Remove(str.Length - 4, 4)
+                        str = str.Remove(str.Length - 4, 4)
                         dra = DataTable.[Select](str)
                         If dra.Length > 0 Then
                             For q As Integer = 0 To dra.Length - 1
