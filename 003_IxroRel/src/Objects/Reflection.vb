@@ -179,7 +179,7 @@ Public Class Reflection
                 ElseIf TypeOf ValueToSet Is Byte() AndAlso el.PropertyType Is GetType(Image) Then
                     Dim _ms As New IO.MemoryStream(CType(ValueToSet, Byte()))
                     el.SetValue(SelectedObject, Image.FromStream(_ms))
-                    _ms.Dispose()
+                    ' The image reads from its stream for as long as it lives, so the stream stays open.
                     _ms = Nothing
                 Else
                     el.SetValue(SelectedObject, ValueToSet)
