@@ -309,7 +309,7 @@ Partial Public Class Query
                         If dsDPChild.Rows.Count > 0 Then
 
                             If Not IsDBNull(dsDPChild.Compute("SUM(" & DbColumns.DPUsed & ")", DbColumns.SalesmanNo & " <> '" & Salesman.SalesmanNo & "'")) Then
-                                CalcChildTotalDP = dsDPChild.Compute("SUM(" & DbColumns.DPUsed & ")", "")
+                                CalcChildTotalDP = dsDPChild.Compute("SUM(" & DbColumns.DPUsed & ")", DbColumns.SalesmanNo & " <> '" & Salesman.SalesmanNo & "'")
                             End If
 
 
