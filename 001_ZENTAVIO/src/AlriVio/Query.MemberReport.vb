@@ -335,17 +335,22 @@ Partial Public Class Query
     Public Function CreateBirthdayPelangganReport(FromDate As Date?, ToDate As Date?) As DataTable
         'Inisiasi Variable dan Database Objects
         Dim Sqlstr, wherestr, mSQLOrder As String
+        Dim Params As DbParameter() = Nothing
         wherestr = [String].Concat(" WHERE ", DbTable.Customer, ".", DbColumns.BirthDate, " IS NOT NULL")
 
         If FromDate.HasValue Then
-            wherestr = [String].Concat(wherestr, " AND DAY(", DbTable.Customer, ".", DbColumns.BirthDate, ") BETWEEN ", DatePart("d", FromDate.Value), " AND ", DatePart("d", ToDate.Value), "  AND MONTH(", DbTable.Customer, ".", DbColumns.BirthDate, ") BETWEEN ", DatePart("m", FromDate.Value), " AND ", DatePart("m", ToDate.Value))
+            ' Month and day are read together as month * 100 + day (28 January is 128), so 28 January to 5 February keeps
+            ' the birthdays between them; a range over the year's end, 20 December to 5 January, keeps both of its sides.
+            Dim BirthDay As String = [String].Concat("MONTH(", DbTable.Customer, ".", DbColumns.BirthDate, ") * 100 + DAY(", DbTable.Customer, ".", DbColumns.BirthDate, ")")
+            wherestr = [String].Concat(wherestr, " AND (", BirthDay, " BETWEEN @FromDay AND @ToDay OR @FromDay > @ToDay AND (", BirthDay, " >= @FromDay OR ", BirthDay, " <= @ToDay))")
+            Params = {New SqlParameter("@FromDay", DatePart("m", FromDate.Value) * 100 + DatePart("d", FromDate.Value)), New SqlParameter("@ToDay", DatePart("m", ToDate.Value) * 100 + DatePart("d", ToDate.Value))}
         Else
             wherestr = wherestr
         End If
         mSQLOrder = wherestr & " ORDER BY " & DbTable.Customer & "." & DbColumns.BirthDate & ", " & DbTable.Customer & "." & DbColumns.CustomerID
         Sqlstr = GetXMLQuery(EnumSelectInheritType.CustomerInherit)
         Sqlstr = CrossJoinCompanyProfile(Sqlstr, DbColumns.ExpiredDate, 10, mSQLOrder)
-        Return Me.Fill(CommandType.Text, Sqlstr)
+        Return Me.Fill(CommandType.Text, Sqlstr, Params)
     End Function
 
 #End Region
