@@ -9,9 +9,10 @@ Namespace AlriVio
         ''' <summary>
         ''' Deletes the given quotations in one procedure call inside a transaction. Returns True
         ''' only when the procedure reports at least one removed record. When IsCommit is False this
-        ''' is a preview run: no authorization check, no commit, and no success or "nothing deleted"
-        ''' message. Any exception ends in the Catch, and the function then returns the Boolean
-        ''' default, False.
+        ''' is the first step of an edit: no authorization check, no commit (the save that follows
+        ''' commits), and no success or "nothing deleted" message; a delete that removes nothing is
+        ''' rolled back, as the caller goes no further. Any exception ends in the Catch, and the
+        ''' function then returns the Boolean default, False.
         ''' </summary>
         Public Function DeleteSalesQuoatationWithSP(ByVal EditedSalesQuotation As List(Of SalesQuotation), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
             Try
@@ -80,6 +81,8 @@ Namespace AlriVio
                 ' value. It is only reported after committing.
                 If IsCommit Then
                     Me.Commit()
+                ElseIf recordDeleted = 0 Then
+                    Me.RollBack()
                 End If
                 ' VB treats Nothing as equal to "", so a null message raises nothing, and neither
                 ' does one of only spaces.
@@ -174,6 +177,8 @@ Namespace AlriVio
                 ' either; the message is reported afterwards.
                 If IsCommit Then
                     If recordDeleted > 0 Then Me.Commit() Else Me.RollBack()
+                ElseIf recordDeleted = 0 Then
+                    Me.RollBack()
                 End If
                 If message?.Trim <> "" Then
                     OnErrorOccured(Me, New ErrorInfo(1, message, ErrorInfo.ErrorType.Critical))
@@ -259,6 +264,8 @@ Namespace AlriVio
                 ' A list the procedure refuses (it deletes none) takes back no posting either.
                 If IsCommit Then
                     If recordDeleted > 0 Then Me.Commit() Else Me.RollBack()
+                ElseIf recordDeleted = 0 Then
+                    Me.RollBack()
                 End If
                 If message?.Trim <> "" Then
                     OnErrorOccured(Me, New ErrorInfo(1, message, ErrorInfo.ErrorType.Critical))
@@ -342,6 +349,8 @@ Namespace AlriVio
                 ' message is reported afterwards.
                 If IsCommit Then
                     Me.Commit()
+                ElseIf recordDeleted = 0 Then
+                    Me.RollBack()
                 End If
                 If message?.Trim <> "" Then
                     OnErrorOccured(Me, New ErrorInfo(1, message, ErrorInfo.ErrorType.Critical))
@@ -426,6 +435,8 @@ Namespace AlriVio
                 ' message is reported afterwards.
                 If IsCommit Then
                     Me.Commit()
+                ElseIf recordDeleted = 0 Then
+                    Me.RollBack()
                 End If
                 If message?.Trim <> "" Then
                     OnErrorOccured(Me, New ErrorInfo(1, message, ErrorInfo.ErrorType.Critical))
