@@ -102,9 +102,12 @@ Partial Public Class Query
                        Select p).FirstOrDefault
             Dim SuccessCount As Integer = DBParameterValueToInteger(exParam)
 
-            ' A list the procedure refuses (it deletes none) takes back no posting either.
+            ' A list the procedure refuses (it deletes none) takes back no posting either, nor does an
+            ' edit's delete that removes nothing: its caller goes no further.
             If IsCommit Then
                 If SuccessCount > 0 Then Commit() Else RollBack()
+            ElseIf SuccessCount = 0 Then
+                RollBack()
             End If
 
             If Not ErrorText Is Nothing AndAlso ErrorText.Trim <> "" Then OnErrorOccured(Me, New ErrorInfo(1, ErrorText, ErrorInfo.ErrorType.Critical))
@@ -211,9 +214,12 @@ Partial Public Class Query
                        Select p).FirstOrDefault
             Dim SuccessCount As Integer = DBParameterValueToInteger(exParam)
 
-            ' A list the procedure refuses (it deletes none) takes back no posting either.
+            ' A list the procedure refuses (it deletes none) takes back no posting either, nor does an
+            ' edit's delete that removes nothing: its caller goes no further.
             If IsCommit Then
                 If SuccessCount > 0 Then Commit() Else RollBack()
+            ElseIf SuccessCount = 0 Then
+                RollBack()
             End If
 
             If Not ErrorText Is Nothing AndAlso ErrorText.Trim <> "" Then OnErrorOccured(Me, New ErrorInfo(1, ErrorText, ErrorInfo.ErrorType.Critical))
