@@ -7,7 +7,7 @@ Imports Xunit
 ''' <summary>The server's receive filter: how it cuts the frames ("#", length, message) out of what it reads.</summary>
 Public Class FilterTests
 
-    Private Shared Function Frame(text As Object) As Byte()
+    Friend Shared Function Frame(text As Object) As Byte()
         Dim body As New MemoryStream()
         Call New BinaryFormatter().Serialize(body, New Message With {.MessageText = text, .Key = Message.EnumKey.BroadCast})
         Return {CByte(AscW("#"c))}.Concat(BitConverter.GetBytes(CInt(body.Length))).Concat(body.ToArray()).ToArray()

@@ -41,8 +41,8 @@ Public Class ServerTests
     End Function
 
     ''' <summary>A client connected to the test server that keeps every message it receives.</summary>
-    Friend Shared Function Connect(received As List(Of Message)) As Client
-        Dim client As New Client("127.0.0.1", Port)
+    Friend Shared Function Connect(received As List(Of Message), Optional serverPort As Integer = Port) As Client
+        Dim client As New Client("127.0.0.1", serverPort)
         AddHandler client.AfterReceivingMessage, Sub(sender, e)
                                                     Dim m = CType(sender, Client).Message
                                                     If m IsNot Nothing Then SyncLock received : received.Add(m) : End SyncLock
@@ -150,6 +150,24 @@ Public Class ServerTests
         Finally
             server.Kill()
         End Try
+    End Sub
+
+    ''' <summary>A frame that comes in two reads, as a long one does, is joined; what the read did not fill is no part of it.</summary>
+    <Fact>
+    Public Sub ClientJoinsAFrameReadInTwoParts()
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim received As New List(Of Message)
+        Dim client = Connect(received, CType(listener.LocalEndpoint, Net.IPEndPoint).Port)
+        Using server = listener.AcceptTcpClient()
+            Dim frame = FilterTests.Frame("split")
+            server.GetStream().Write(frame, 0, 20)
+            Thread.Sleep(500)
+            server.GetStream().Write(frame, 20, frame.Length - 20)
+            Assert.True(WaitFor(Function() Has(received, Message.EnumKey.BroadCast, Nothing, "split")))
+        End Using
+        client.Disconnect()
+        listener.Stop()
     End Sub
 
 End Class

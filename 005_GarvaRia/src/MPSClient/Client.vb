@@ -473,12 +473,12 @@ Public Class Client
 
                     Dim ns As NetworkStream = Tcp.GetStream
                     Dim readBuffer() As Byte = New Byte(Tcp.ReceiveBufferSize) {}
-                    ns.Read(readBuffer, 0, readBuffer.Length)
-                    Dim rest As Integer = readBuffer.Length
-                    Dim offset As Integer = readBuffer.Length
+                    Dim count As Integer = ns.Read(readBuffer, 0, readBuffer.Length)
+                    Dim rest As Integer = count
+                    Dim offset As Integer = count
                     While rest > 0
 
-                        _Message = Filter(readBuffer, readBuffer.Length - rest, offset, rest)
+                        _Message = Filter(readBuffer, count - rest, offset, rest)
                         offset = rest
                         If _Message Is Nothing Then
                             Exit Sub
