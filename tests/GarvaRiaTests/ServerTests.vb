@@ -152,6 +152,29 @@ Public Class ServerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ClientsSigningInTogetherAreAllListed()
+        Dim server = StartServer(NewFolder())
+        Try
+            Dim clients As New List(Of Client)
+            For I As Integer = 1 To 8
+                clients.Add(Connect(New List(Of Message)))
+            Next
+            Dim signIns As New List(Of Tasks.Task(Of Boolean))
+            For Each client In clients
+                Dim user = "user" & clients.IndexOf(client)
+                signIns.Add(Tasks.Task.Run(Function() client.SignIn(user, "secret")))
+            Next
+            Assert.All(signIns, Sub(signIn) Assert.True(signIn.Result))
+            Assert.True(WaitFor(Function() clients(0).AllBuddy.Count = clients.Count))
+            For Each client In clients
+                client.Disconnect()
+            Next
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
     ''' <summary>A frame that comes in two reads, as a long one does, is joined; what the read did not fill is no part of it.</summary>
     <Fact>
     Public Sub ClientJoinsAFrameReadInTwoParts()

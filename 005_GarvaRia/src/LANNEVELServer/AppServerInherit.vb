@@ -11,6 +11,7 @@ Namespace LANNEVELServer
 Public Class AppServerInherit
     Inherits AppServer(Of AppSessionInherit, StringRequestInherit)
 
+    Private _SyncObject As New Object() '' Each session runs on a thread of its own: the buddy list, the groups and the tables change under this lock
     Private DataListOfBuddy As New List(Of Buddy)
     Private ListOfGroup As List(Of Group)
     Private _UserData As DataTable
@@ -249,171 +250,173 @@ Public Class AppServerInherit
     Private Sub AppServerInherit_NewRequestReceived(session As AppSessionInherit, requestInfo As StringRequestInherit) Handles Me.NewRequestReceived
         If (session Is Nothing) Then Exit Sub
         session.PingCount = 0
-        If (requestInfo.Message.Key = Message.EnumKey.SignIn) Then
-            session.UserName = requestInfo.Message.FromUserName
-            Dim SessionBuddy As New Buddy(session.UserName, session.SessionID)
-            SessionBuddy.DisplayName = session.UserName
-            If (_UserData IsNot Nothing AndAlso _UserData.Rows.Count > 0) Then
-                Dim UserDataDr() As DataRow = _UserData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "'")
-                If (Not UserDataDr Is Nothing AndAlso UserDataDr.Count > 0) Then
-                    Dim Dr As DataRow = UserDataDr(0)
+        SyncLock _SyncObject
+            If (requestInfo.Message.Key = Message.EnumKey.SignIn) Then
+                session.UserName = requestInfo.Message.FromUserName
+                Dim SessionBuddy As New Buddy(session.UserName, session.SessionID)
+                SessionBuddy.DisplayName = session.UserName
+                If (_UserData IsNot Nothing AndAlso _UserData.Rows.Count > 0) Then
+                    Dim UserDataDr() As DataRow = _UserData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "'")
+                    If (Not UserDataDr Is Nothing AndAlso UserDataDr.Count > 0) Then
+                        Dim Dr As DataRow = UserDataDr(0)
 
-                    UpdateBuddy(SessionBuddy, Dr)
+                        UpdateBuddy(SessionBuddy, Dr)
+                    Else
+                        AddUserData(SessionBuddy)
+                    End If
                 Else
                     AddUserData(SessionBuddy)
                 End If
-            Else
-                AddUserData(SessionBuddy)
-            End If
-            DataListOfBuddy.Add(SessionBuddy)
+                DataListOfBuddy.Add(SessionBuddy)
 
-        ElseIf (requestInfo.Message.Key = Message.EnumKey.ReceivePing) Then
-            Console.WriteLine("reply Ping")
-            If (Not session Is Nothing) Then
+            ElseIf (requestInfo.Message.Key = Message.EnumKey.ReceivePing) Then
+                Console.WriteLine("reply Ping")
+                If (Not session Is Nothing) Then
+                    Exit Sub
+                End If
                 Exit Sub
-            End If
-            Exit Sub
 
-        ElseIf (requestInfo.Message.Key = Message.EnumKey.Ping) Then
-            Console.WriteLine("Get Ping")
-            Dim data As Byte() = CreateMessage(requestInfo.Message.MessageText, Message.EnumKey.ReceivePing, session)
+            ElseIf (requestInfo.Message.Key = Message.EnumKey.Ping) Then
+                Console.WriteLine("Get Ping")
+                Dim data As Byte() = CreateMessage(requestInfo.Message.MessageText, Message.EnumKey.ReceivePing, session)
 
-            If (Not session Is Nothing) Then
-                session.Send(data, 0, data.Length)
-                Exit Sub
-            End If
-
-        ElseIf (requestInfo.Message.Key = Message.EnumKey.UpdateStatus) Then
-            If (DataListOfBuddy IsNot Nothing AndAlso DataListOfBuddy.Count > 0) Then
-
-                Dim data = (From p As Buddy In DataListOfBuddy Where p.UserName = session.UserName Select p).FirstOrDefault
-                If (Not data Is Nothing) Then
-                    data.Status = requestInfo.Message.MessageText
-
-                    'Update XML
-                    Dim UserDataDr() As DataRow = _UserData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "'")
-                    If (Not UserDataDr Is Nothing AndAlso UserDataDr.Count > 0) Then
-                        UpdateUserData(data, UserDataDr(0))
-                    End If
-
+                If (Not session Is Nothing) Then
+                    session.Send(data, 0, data.Length)
+                    Exit Sub
                 End If
-            End If
 
-        ElseIf (requestInfo.Message.Key = Message.EnumKey.UpdateCustomStatus) Then
-            If (DataListOfBuddy IsNot Nothing AndAlso DataListOfBuddy.Count > 0) Then
+            ElseIf (requestInfo.Message.Key = Message.EnumKey.UpdateStatus) Then
+                If (DataListOfBuddy IsNot Nothing AndAlso DataListOfBuddy.Count > 0) Then
 
-                Dim data = (From p As Buddy In DataListOfBuddy Where p.UserName = session.UserName Select p).FirstOrDefault
-                If (Not data Is Nothing) Then
+                    Dim data = (From p As Buddy In DataListOfBuddy Where p.UserName = session.UserName Select p).FirstOrDefault
+                    If (Not data Is Nothing) Then
+                        data.Status = requestInfo.Message.MessageText
 
-                    data.CustomStatus = requestInfo.Message.MessageText
-                    'Update XML
-
-                    Dim UserDataDr() As DataRow = _UserData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "'")
-                    If (Not UserDataDr Is Nothing AndAlso UserDataDr.Count > 0) Then
-                        UpdateUserData(data, UserDataDr(0))
-                    End If
-
-                End If
-            End If
-
-        ElseIf (requestInfo.Message.Key = Message.EnumKey.UpdateImage) Then
-            If (DataListOfBuddy IsNot Nothing AndAlso DataListOfBuddy.Count > 0) Then
-
-                Dim data = (From p As Buddy In DataListOfBuddy Where p.UserName = session.UserName Select p).FirstOrDefault
-                If (Not data Is Nothing) Then
-                    data.Image = requestInfo.Message.MessageText
-
-                    'Update XML
-                    Dim UserDataDr() As DataRow = _UserData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "'")
-                    If (Not UserDataDr Is Nothing AndAlso UserDataDr.Count > 0) Then
-                        UpdateUserData(data, UserDataDr(0))
-                    End If
-
-                End If
-            End If
-
-        ElseIf (requestInfo.Message.Key = Message.EnumKey.UpdateDisplayName) Then
-            If (DataListOfBuddy IsNot Nothing AndAlso DataListOfBuddy.Count > 0) Then
-
-                Dim data = (From p As Buddy In DataListOfBuddy Where p.UserName = session.UserName Select p).FirstOrDefault
-                If (Not data Is Nothing) Then
-                    data.DisplayName = requestInfo.Message.MessageText
-
-                    Dim UserDataDr() As DataRow = _UserData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "'")
-                    If (Not UserDataDr Is Nothing AndAlso UserDataDr.Count > 0) Then
-                        UpdateUserData(data, UserDataDr(0))
-                    End If
-
-                End If
-            End If
-        ElseIf (requestInfo.Message.Key = Message.EnumKey.UpdateGroupNo) Then
-            If (ListOfGroup IsNot Nothing AndAlso ListOfGroup.Count > 0) Then
-                Dim data As Group = requestInfo.Message.MessageText
-                Dim ExistingGroup = (From p As Group In ListOfGroup Where p.UserName = session.UserName AndAlso p.FriendUserName IsNot Nothing AndAlso p.FriendUserName = requestInfo.Message.SendTo Select p).FirstOrDefault
-                If (Not ExistingGroup Is Nothing) Then
-                    ExistingGroup.GroupName = data.GroupName
-                    ExistingGroup.GroupNo = data.GroupNo
-                    Dim GroupDataDr() As DataRow = _GroupData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "' AND " & ColumnName.FriendUserName & " ='" & EscapeFilterValue(requestInfo.Message.SendTo) & "'")
-                    If (Not GroupDataDr Is Nothing AndAlso GroupDataDr.Count > 0) Then
-                        UpdateGroupData(ExistingGroup, GroupDataDr(0))
-                    End If
-                Else
-                    Dim NewGroup As New Group(session.UserName)
-                    NewGroup.GroupNo = data.GroupNo
-                    NewGroup.GroupName = data.GroupName
-                    NewGroup.FriendUserName = requestInfo.Message.SendTo
-                    ListOfGroup.Add(NewGroup)
-                    AddUserData(NewGroup)
-
-                End If
-            End If
-
-        ElseIf (requestInfo.Message.Key = Message.EnumKey.UpdateGroupName) Then
-            If (ListOfGroup IsNot Nothing AndAlso ListOfGroup.Count > 0) Then
-                Dim data As Group = requestInfo.Message.MessageText
-                Dim MatchingGroups As List(Of Group) = (From p As Group In ListOfGroup Where p.UserName = session.UserName AndAlso p.GroupNo = data.GroupNo Select p).ToList
-                If (Not MatchingGroups Is Nothing AndAlso MatchingGroups.Count > 0) Then
-                    For I As Integer = 0 To MatchingGroups.Count - 1
-                        Dim SingleGroup As Group = MatchingGroups(I)
-                        SingleGroup.GroupName = data.GroupName
-                        Dim GroupDataDr() As DataRow = _GroupData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "' AND " & ColumnName.FriendUserName & " = '" & EscapeFilterValue(SingleGroup.FriendUserName) & "'")
-                        If (Not GroupDataDr Is Nothing AndAlso GroupDataDr.Count > 0) Then
-                            UpdateGroupData(SingleGroup, GroupDataDr(0))
+                        'Update XML
+                        Dim UserDataDr() As DataRow = _UserData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "'")
+                        If (Not UserDataDr Is Nothing AndAlso UserDataDr.Count > 0) Then
+                            UpdateUserData(data, UserDataDr(0))
                         End If
 
-                    Next
-                End If
-            End If
-        ElseIf (requestInfo.Message.Key = Message.EnumKey.SessionConnected) Then
-            Dim NewGroup As New Group(session.UserName)
-            Dim AllGroups As List(Of Group) = (From p As Group In ListOfGroup Select p).ToList
-            NewGroup.GroupNo = 1
-            If (Not AllGroups Is Nothing AndAlso AllGroups.Count > 0) Then
-                Dim Item As Group = (From x As Group In AllGroups Order By x.GroupNo Descending).FirstOrDefault
-                If (Not Item Is Nothing) Then
-                    NewGroup.GroupNo = Item.GroupNo + 1
-                End If
-            End If
-            NewGroup.GroupName = requestInfo.Message.MessageText
-
-            ListOfGroup.Add(NewGroup)
-            AddUserData(NewGroup)
-        ElseIf (requestInfo.Message.Key = Message.EnumKey.DeleteGroupNo) Then
-            If (ListOfGroup IsNot Nothing AndAlso ListOfGroup.Count > 0) Then
-                Dim data = (From p As Group In ListOfGroup Where p.UserName = session.UserName AndAlso p.FriendUserName = requestInfo.Message.SendTo Select p).FirstOrDefault
-                If (Not data Is Nothing) Then
-                    ListOfGroup.Remove(data)
-
-                    Dim GroupDataDr() As DataRow = _GroupData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "' AND " _
-                                                                      & ColumnName.FriendUserName & " = '" & EscapeFilterValue(requestInfo.Message.SendTo) & "'")
-
-                    If (Not GroupDataDr Is Nothing AndAlso GroupDataDr.Count > 0) Then
-                        RemoveData(_GroupData, GroupDataDr(0))
                     End If
                 End If
-            End If
 
-        End If
+            ElseIf (requestInfo.Message.Key = Message.EnumKey.UpdateCustomStatus) Then
+                If (DataListOfBuddy IsNot Nothing AndAlso DataListOfBuddy.Count > 0) Then
+
+                    Dim data = (From p As Buddy In DataListOfBuddy Where p.UserName = session.UserName Select p).FirstOrDefault
+                    If (Not data Is Nothing) Then
+
+                        data.CustomStatus = requestInfo.Message.MessageText
+                        'Update XML
+
+                        Dim UserDataDr() As DataRow = _UserData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "'")
+                        If (Not UserDataDr Is Nothing AndAlso UserDataDr.Count > 0) Then
+                            UpdateUserData(data, UserDataDr(0))
+                        End If
+
+                    End If
+                End If
+
+            ElseIf (requestInfo.Message.Key = Message.EnumKey.UpdateImage) Then
+                If (DataListOfBuddy IsNot Nothing AndAlso DataListOfBuddy.Count > 0) Then
+
+                    Dim data = (From p As Buddy In DataListOfBuddy Where p.UserName = session.UserName Select p).FirstOrDefault
+                    If (Not data Is Nothing) Then
+                        data.Image = requestInfo.Message.MessageText
+
+                        'Update XML
+                        Dim UserDataDr() As DataRow = _UserData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "'")
+                        If (Not UserDataDr Is Nothing AndAlso UserDataDr.Count > 0) Then
+                            UpdateUserData(data, UserDataDr(0))
+                        End If
+
+                    End If
+                End If
+
+            ElseIf (requestInfo.Message.Key = Message.EnumKey.UpdateDisplayName) Then
+                If (DataListOfBuddy IsNot Nothing AndAlso DataListOfBuddy.Count > 0) Then
+
+                    Dim data = (From p As Buddy In DataListOfBuddy Where p.UserName = session.UserName Select p).FirstOrDefault
+                    If (Not data Is Nothing) Then
+                        data.DisplayName = requestInfo.Message.MessageText
+
+                        Dim UserDataDr() As DataRow = _UserData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "'")
+                        If (Not UserDataDr Is Nothing AndAlso UserDataDr.Count > 0) Then
+                            UpdateUserData(data, UserDataDr(0))
+                        End If
+
+                    End If
+                End If
+            ElseIf (requestInfo.Message.Key = Message.EnumKey.UpdateGroupNo) Then
+                If (ListOfGroup IsNot Nothing AndAlso ListOfGroup.Count > 0) Then
+                    Dim data As Group = requestInfo.Message.MessageText
+                    Dim ExistingGroup = (From p As Group In ListOfGroup Where p.UserName = session.UserName AndAlso p.FriendUserName IsNot Nothing AndAlso p.FriendUserName = requestInfo.Message.SendTo Select p).FirstOrDefault
+                    If (Not ExistingGroup Is Nothing) Then
+                        ExistingGroup.GroupName = data.GroupName
+                        ExistingGroup.GroupNo = data.GroupNo
+                        Dim GroupDataDr() As DataRow = _GroupData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "' AND " & ColumnName.FriendUserName & " ='" & EscapeFilterValue(requestInfo.Message.SendTo) & "'")
+                        If (Not GroupDataDr Is Nothing AndAlso GroupDataDr.Count > 0) Then
+                            UpdateGroupData(ExistingGroup, GroupDataDr(0))
+                        End If
+                    Else
+                        Dim NewGroup As New Group(session.UserName)
+                        NewGroup.GroupNo = data.GroupNo
+                        NewGroup.GroupName = data.GroupName
+                        NewGroup.FriendUserName = requestInfo.Message.SendTo
+                        ListOfGroup.Add(NewGroup)
+                        AddUserData(NewGroup)
+
+                    End If
+                End If
+
+            ElseIf (requestInfo.Message.Key = Message.EnumKey.UpdateGroupName) Then
+                If (ListOfGroup IsNot Nothing AndAlso ListOfGroup.Count > 0) Then
+                    Dim data As Group = requestInfo.Message.MessageText
+                    Dim MatchingGroups As List(Of Group) = (From p As Group In ListOfGroup Where p.UserName = session.UserName AndAlso p.GroupNo = data.GroupNo Select p).ToList
+                    If (Not MatchingGroups Is Nothing AndAlso MatchingGroups.Count > 0) Then
+                        For I As Integer = 0 To MatchingGroups.Count - 1
+                            Dim SingleGroup As Group = MatchingGroups(I)
+                            SingleGroup.GroupName = data.GroupName
+                            Dim GroupDataDr() As DataRow = _GroupData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "' AND " & ColumnName.FriendUserName & " = '" & EscapeFilterValue(SingleGroup.FriendUserName) & "'")
+                            If (Not GroupDataDr Is Nothing AndAlso GroupDataDr.Count > 0) Then
+                                UpdateGroupData(SingleGroup, GroupDataDr(0))
+                            End If
+
+                        Next
+                    End If
+                End If
+            ElseIf (requestInfo.Message.Key = Message.EnumKey.SessionConnected) Then
+                Dim NewGroup As New Group(session.UserName)
+                Dim AllGroups As List(Of Group) = (From p As Group In ListOfGroup Select p).ToList
+                NewGroup.GroupNo = 1
+                If (Not AllGroups Is Nothing AndAlso AllGroups.Count > 0) Then
+                    Dim Item As Group = (From x As Group In AllGroups Order By x.GroupNo Descending).FirstOrDefault
+                    If (Not Item Is Nothing) Then
+                        NewGroup.GroupNo = Item.GroupNo + 1
+                    End If
+                End If
+                NewGroup.GroupName = requestInfo.Message.MessageText
+
+                ListOfGroup.Add(NewGroup)
+                AddUserData(NewGroup)
+            ElseIf (requestInfo.Message.Key = Message.EnumKey.DeleteGroupNo) Then
+                If (ListOfGroup IsNot Nothing AndAlso ListOfGroup.Count > 0) Then
+                    Dim data = (From p As Group In ListOfGroup Where p.UserName = session.UserName AndAlso p.FriendUserName = requestInfo.Message.SendTo Select p).FirstOrDefault
+                    If (Not data Is Nothing) Then
+                        ListOfGroup.Remove(data)
+
+                        Dim GroupDataDr() As DataRow = _GroupData.Select(ColumnName.UserName & " = '" & EscapeFilterValue(session.UserName) & "' AND " _
+                                                                          & ColumnName.FriendUserName & " = '" & EscapeFilterValue(requestInfo.Message.SendTo) & "'")
+
+                        If (Not GroupDataDr Is Nothing AndAlso GroupDataDr.Count > 0) Then
+                            RemoveData(_GroupData, GroupDataDr(0))
+                        End If
+                    End If
+                End If
+
+            End If
+        End SyncLock
 
         Dim data1 As Byte() = CreateMessage(requestInfo.Message)
         If (Not requestInfo.Message Is Nothing) Then
@@ -552,9 +555,11 @@ Public Class AppServerInherit
         If (Not session Is Nothing) Then
             _Message.FromUserName = session.UserName
         End If
-        _Message.ListGroup = ListOfGroup
-        _Message.ConnectedBuddy = DataListOfBuddy
-        Return GlobalModule.ObjectToByte(_Message)
+        SyncLock _SyncObject
+            _Message.ListGroup = ListOfGroup
+            _Message.ConnectedBuddy = DataListOfBuddy
+            Return GlobalModule.ObjectToByte(_Message)
+        End SyncLock
     End Function
 
     Private Function GetAllGroup(dt As DataTable) As List(Of Group)
@@ -576,16 +581,20 @@ Public Class AppServerInherit
     Private Function CreateMessage(Message As Message) As Byte()
         Dim _Message As Message = Message
         _Message.CreatedOn = Now
-        _Message.ListGroup = ListOfGroup
-        _Message.ConnectedBuddy = DataListOfBuddy
-        Return GlobalModule.ObjectToByte(_Message)
+        SyncLock _SyncObject
+            _Message.ListGroup = ListOfGroup
+            _Message.ConnectedBuddy = DataListOfBuddy
+            Return GlobalModule.ObjectToByte(_Message)
+        End SyncLock
     End Function
 
     Private Sub RemoveBuddy(session As AppSessionInherit)
-        Dim ListBuddy As List(Of Buddy) = (From p As Buddy In DataListOfBuddy Where p.SessionID = session.SessionID Select p).ToList()
-        For Each item As Buddy In ListBuddy
-            DataListOfBuddy.Remove(item)
-        Next
+        SyncLock _SyncObject
+            Dim ListBuddy As List(Of Buddy) = (From p As Buddy In DataListOfBuddy Where p.SessionID = session.SessionID Select p).ToList()
+            For Each item As Buddy In ListBuddy
+                DataListOfBuddy.Remove(item)
+            Next
+        End SyncLock
     End Sub
     Private Sub AppServer_SessionDisconnect(Session As AppSessionInherit, ClosedReason As CloseReason) Handles Me.SessionClosed
         Dim Reason As String = SetClosedReasonString(ClosedReason)
