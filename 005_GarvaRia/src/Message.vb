@@ -95,7 +95,7 @@ Public Class Message
         UpdateGroupNo = 14
         UpdateGroupName = 15
         SessionConnected = 16
-        CreateGroup = 16
+        CreateGroup = 32
         DeleteGroupNo = 17
         OneChat = 18
         GroupChat = 19

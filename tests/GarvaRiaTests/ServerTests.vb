@@ -92,6 +92,9 @@ Public Class ServerTests
             alice.CreateGroup("Team")
             Assert.True(WaitFor(Function() alice.MyGroup.Any(Function(g) g.GroupName = "Team" AndAlso g.GroupNo = 1)))
             Assert.Equal("alice", alice.MyBuddy.UserName)
+            ' The others are told of it under its own key, not as a session that connected.
+            Assert.True(WaitFor(Function() Has(toBob, Message.EnumKey.CreateGroup, "alice", "Team")))
+            Assert.False(Has(toBob, Message.EnumKey.SessionConnected, "alice", "Team"))
             ' Renaming the group renames it for the users put in it.
             alice.UpdateGroupNo(New Group("alice") With {.GroupNo = 1, .GroupName = "Team"}, "bob")
             Assert.True(WaitFor(Function() alice.MyGroup.Any(Function(g) g.FriendUserName = "bob")))

@@ -386,7 +386,7 @@ Public Class AppServerInherit
                         Next
                     End If
                 End If
-            ElseIf (requestInfo.Message.Key = Message.EnumKey.SessionConnected) Then
+            ElseIf (requestInfo.Message.Key = Message.EnumKey.CreateGroup) Then
                 Dim NewGroup As New Group(session.UserName)
                 Dim AllGroups As List(Of Group) = (From p As Group In ListOfGroup Select p).ToList
                 NewGroup.GroupNo = 1

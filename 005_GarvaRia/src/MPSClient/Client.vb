@@ -624,7 +624,7 @@ Public Class Client
     End Sub
 
     Public Sub CreateGroup(Name As String)
-        SendData(Name, Message.EnumKey.SessionConnected)
+        SendData(Name, Message.EnumKey.CreateGroup)
     End Sub
 
     Public Sub UpdateStatus(Status As String)
