@@ -41,8 +41,8 @@ Public Class ServerTests
     End Function
 
     ''' <summary>A client connected to the test server that keeps every message it receives.</summary>
-    Friend Shared Function Connect(received As List(Of Message)) As Client
-        Dim client As New Client("127.0.0.1", Port)
+    Friend Shared Function Connect(received As List(Of Message), Optional serverPort As Integer = Port) As Client
+        Dim client As New Client("127.0.0.1", serverPort)
         AddHandler client.AfterReceivingMessage, Sub(sender, e)
                                                     Dim m = CType(sender, Client).Message
                                                     If m IsNot Nothing Then SyncLock received : received.Add(m) : End SyncLock
@@ -92,6 +92,9 @@ Public Class ServerTests
             alice.CreateGroup("Team")
             Assert.True(WaitFor(Function() alice.MyGroup.Any(Function(g) g.GroupName = "Team" AndAlso g.GroupNo = 1)))
             Assert.Equal("alice", alice.MyBuddy.UserName)
+            ' The others are told of it under its own key, not as a session that connected.
+            Assert.True(WaitFor(Function() Has(toBob, Message.EnumKey.CreateGroup, "alice", "Team")))
+            Assert.False(Has(toBob, Message.EnumKey.SessionConnected, "alice", "Team"))
             ' Renaming the group renames it for the users put in it.
             alice.UpdateGroupNo(New Group("alice") With {.GroupNo = 1, .GroupName = "Team"}, "bob")
             Assert.True(WaitFor(Function() alice.MyGroup.Any(Function(g) g.FriendUserName = "bob")))
@@ -150,6 +153,47 @@ Public Class ServerTests
         Finally
             server.Kill()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClientsSigningInTogetherAreAllListed()
+        Dim server = StartServer(NewFolder())
+        Try
+            Dim clients As New List(Of Client)
+            For I As Integer = 1 To 8
+                clients.Add(Connect(New List(Of Message)))
+            Next
+            Dim signIns As New List(Of Tasks.Task(Of Boolean))
+            For Each client In clients
+                Dim user = "user" & clients.IndexOf(client)
+                signIns.Add(Tasks.Task.Run(Function() client.SignIn(user, "secret")))
+            Next
+            Assert.All(signIns, Sub(signIn) Assert.True(signIn.Result))
+            Assert.True(WaitFor(Function() clients(0).AllBuddy.Count = clients.Count))
+            For Each client In clients
+                client.Disconnect()
+            Next
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>A frame that comes in two reads, as a long one does, is joined; what the read did not fill is no part of it.</summary>
+    <Fact>
+    Public Sub ClientJoinsAFrameReadInTwoParts()
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim received As New List(Of Message)
+        Dim client = Connect(received, CType(listener.LocalEndpoint, Net.IPEndPoint).Port)
+        Using server = listener.AcceptTcpClient()
+            Dim frame = FilterTests.Frame("split")
+            server.GetStream().Write(frame, 0, 20)
+            Thread.Sleep(500)
+            server.GetStream().Write(frame, 20, frame.Length - 20)
+            Assert.True(WaitFor(Function() Has(received, Message.EnumKey.BroadCast, Nothing, "split")))
+        End Using
+        client.Disconnect()
+        listener.Stop()
     End Sub
 
 End Class
