@@ -31,4 +31,39 @@ Public Class ReceiptCostTests
         Dim Cost = PostingTests.Rows.OfType(Of COGSAverage).Single(Function(C) C.RefNo = "RI1")
         Assert.Equal("10 in at 50", Cost.QtyIn.ToString("0.##") & " in at " & Cost.TotalIn.ToString("0.##"))
     End Sub
+
+    Private Shared Updated As List(Of String)
+
+    ''' <summary>SQLFramework.AddUpdateQuery (columns set where WhereColumn = WhereValue): its table and row are kept.</summary>
+    Private Shared Function Updating(TableName As String, WhereValue As Object, ByRef __result As Integer) As Boolean
+        Updated.Add(TableName & " " & CStr(WhereValue))
+        __result = 1
+        Return False
+    End Function
+
+    ''' <summary>A receipt of M1 dated before a production that drew 2 of it, the later cost rows run again by Query (not by
+    ''' the procedure): the production's cost row, that of its material line PN1-1, reprices that line only, not its result
+    ''' numbered PN1-1 too (as SaveProductionWithSP numbers the lines and results it is handed without a number).</summary>
+    <Fact>
+    Public Sub ReceiptBeforeAProductionRepricesItsMaterialLineNotAResultOfTheSameNumber()
+        Dim Line As New ReceivedItemDetail With {.ReceiptNo = "RI1", .ProductNo = "M1", .Qty = 10, .UnitName = "", .Price = 5, .CurrencyConvertion = 1, .WarehouseNo = "W1"}
+        Updated = New List(Of String)
+        Dim Patches As New Harmony("BIS25Tests.ReceiptCost")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "ExecuteScalar"), New HarmonyMethod(GetType(ReceiptCostTests), NameOf(NoValue)))
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "AddUpdateQuery", {GetType(String), GetType(String()), GetType(String), GetType(Object), GetType(Object())}),
+                          New HarmonyMethod(GetType(ReceiptCostTests), NameOf(Updating)))
+            PostingTests.Post({New Product With {.ProductNo = "M1", .Unit = "PCS", .ProductTypeNo = 1},
+                               New COGSAverage With {.No = 7, .ProductNo = "M1", .SourceNo = AlriVio.Query.EnumSource.Production, .RefNo = "PN1", .RefDetailNo = "PN1-1", .RefDate = #1/6/2026#, .QtyOut = 2}},
+                              Function(SQL)
+                                  SQL.LoginUser = New User With {.UserName = "admin"}
+                                  SQL.UseStoreProcedureCalcCOGS = False
+                                  Return SQL.SaveReceivedItemWithSP(New ReceivedItem With {.ReceiptNo = "RI1", .ReceiptID = "RI-1", .ReceivedDate = #1/5/2026#},
+                                                                    New List(Of ReceivedItemDetail) From {Line}, Nothing, Nothing, Nothing, Nothing, True)
+                              End Function, "RI1")
+        Finally
+            Patches.UnpatchAll("BIS25Tests.ReceiptCost")
+        End Try
+        Assert.Equal({AlriVio.DbTable.ProductionDetail & " PN1-1"}, Updated)
+    End Sub
 End Class

@@ -174,10 +174,14 @@ Partial Public Class Query
 						'HPP bahan jadi
 						'Harga berdasarkan average perlu ditrack karena akan mempengaruhi komponen biaya bahan jadi
 						If Not _UseStoreProcedure Then
-							AddUpdateQuery(DbTable.ProductionDetail, {DbColumns.COGSPrice},
-								  DbColumns.ProductionDetailNo, .RefDetailNo, {.COGS})
-							AddUpdateQuery(DbTable.ProductionResult, {DbColumns.COGSPrice},
+							' A result's row comes in under its ProductionResultNo, a material's goes out under its ProductionDetailNo.
+							If .QtyIn > 0 Then
+								AddUpdateQuery(DbTable.ProductionResult, {DbColumns.COGSPrice},
 								  DbColumns.ProductionResultNo, .RefDetailNo, {.COGS})
+							Else
+								AddUpdateQuery(DbTable.ProductionDetail, {DbColumns.COGSPrice},
+								  DbColumns.ProductionDetailNo, .RefDetailNo, {.COGS})
+							End If
 
 							Dim lstMr = (From item In MrList
 										Where CInt(item.RefNo) = .RefNo).ToList
