@@ -41,9 +41,10 @@ Public Class ReceiptCostTests
         Return False
     End Function
 
-    ''' <summary>A receipt of M1 dated before a production that drew 2 of it, the later cost rows run again by Query (not by
-    ''' the procedure): the production's cost row, that of its material line PN1-1, reprices that line only, not its result
-    ''' numbered PN1-1 too (as SaveProductionWithSP numbers the lines and results it is handed without a number).</summary>
+    ''' <summary>A receipt of M1 dated before a production that drew 2 and 3 of it, the later cost rows run again by Query
+    ''' (not by the procedure): each of the production's cost rows, those of its material lines PN1-1 and PN1-2, reprices its
+    ''' line only, not its result numbered PN1-1 too (as SaveProductionWithSP numbers the lines and results it is handed
+    ''' without a number), and the second is matched to the production already listed by its number as it is, PN1.</summary>
     <Fact>
     Public Sub ReceiptBeforeAProductionRepricesItsMaterialLineNotAResultOfTheSameNumber()
         Dim Line As New ReceivedItemDetail With {.ReceiptNo = "RI1", .ProductNo = "M1", .Qty = 10, .UnitName = "", .Price = 5, .CurrencyConvertion = 1, .WarehouseNo = "W1"}
@@ -54,7 +55,8 @@ Public Class ReceiptCostTests
             Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "AddUpdateQuery", {GetType(String), GetType(String()), GetType(String), GetType(Object), GetType(Object())}),
                           New HarmonyMethod(GetType(ReceiptCostTests), NameOf(Updating)))
             PostingTests.Post({New Product With {.ProductNo = "M1", .Unit = "PCS", .ProductTypeNo = 1},
-                               New COGSAverage With {.No = 7, .ProductNo = "M1", .SourceNo = AlriVio.Query.EnumSource.Production, .RefNo = "PN1", .RefDetailNo = "PN1-1", .RefDate = #1/6/2026#, .QtyOut = 2}},
+                               New COGSAverage With {.No = 7, .ProductNo = "M1", .SourceNo = AlriVio.Query.EnumSource.Production, .RefNo = "PN1", .RefDetailNo = "PN1-1", .RefDate = #1/6/2026#, .QtyOut = 2},
+                               New COGSAverage With {.No = 8, .ProductNo = "M1", .SourceNo = AlriVio.Query.EnumSource.Production, .RefNo = "PN1", .RefDetailNo = "PN1-2", .RefDate = #1/6/2026#, .OrderNo = 1, .QtyOut = 3}},
                               Function(SQL)
                                   SQL.LoginUser = New User With {.UserName = "admin"}
                                   SQL.UseStoreProcedureCalcCOGS = False
@@ -64,6 +66,6 @@ Public Class ReceiptCostTests
         Finally
             Patches.UnpatchAll("BIS25Tests.ReceiptCost")
         End Try
-        Assert.Equal({AlriVio.DbTable.ProductionDetail & " PN1-1"}, Updated)
+        Assert.Equal({AlriVio.DbTable.ProductionDetail & " PN1-1", AlriVio.DbTable.ProductionDetail & " PN1-2"}, Updated)
     End Sub
 End Class

@@ -124,7 +124,7 @@ Partial Public Class Query
 							AddUpdateQuery(DbTable.PurchaseReturnDetail, {DbColumns.COGSPrice},
 								   DbColumns.PurchaseReturnDetailNo, .RefDetailNo, {.COGS})
 							Dim lstMr = (From item In MrList
-										 Where CInt(item.RefNo) = .RefNo).ToList
+										 Where item.RefNo = .RefNo).ToList
 							If lstMr.Count = 0 Then
 								MrList.Add(New RefProcess With {.RefNo = lstCogs(n).RefNo, .RefObject = lstCogs(n), .SourceNo = lstCogs(n).SourceNo})
 							End If
@@ -135,7 +135,7 @@ Partial Public Class Query
 							AddUpdateQuery(DbTable.SalesDetail, {DbColumns.COGSPrice},
 								  DbColumns.SalesDetailNo, .RefDetailNo, {.COGS})
 							Dim lstMr = (From item In MrList
-										Where CInt(item.RefNo) = .RefNo).ToList
+										Where item.RefNo = .RefNo).ToList
 
 							If lstMr.Count = 0 Then
 								MrList.Add(New RefProcess With {.RefNo = lstCogs(n).RefNo, .RefObject = lstCogs(n), .SourceNo = lstCogs(n).SourceNo})
@@ -148,7 +148,7 @@ Partial Public Class Query
 							AddUpdateQuery(DbTable.SalesReturnDetail, {DbColumns.COGSPrice},
 																				  DbColumns.SalesReturnDetailNo, .RefDetailNo, {.COGS})
 							Dim lstMr = (From item In MrList
-										Where CInt(item.RefNo) = .RefNo).ToList
+										Where item.RefNo = .RefNo).ToList
 
 							If lstMr.Count = 0 Then
 								MrList.Add(New RefProcess With {.RefNo = lstCogs(n).RefNo, .RefObject = lstCogs(n), .SourceNo = lstCogs(n).SourceNo})
@@ -162,7 +162,7 @@ Partial Public Class Query
 							AddUpdateQuery(DbTable.ItemTransferOutDetail, {DbColumns.COGSPrice},
 																				  DbColumns.ItemTransferOutDetailNo, .RefDetailNo, {.COGS})
 							Dim lstMr = (From item In MrList
-										Where CInt(item.RefNo) = .RefNo).ToList
+										Where item.RefNo = .RefNo).ToList
 
 							If lstMr.Count = 0 Then
 								MrList.Add(New RefProcess With {.RefNo = lstCogs(n).RefNo, .RefObject = lstCogs(n), .SourceNo = lstCogs(n).SourceNo})
@@ -184,7 +184,7 @@ Partial Public Class Query
 							End If
 
 							Dim lstMr = (From item In MrList
-										Where CInt(item.RefNo) = .RefNo).ToList
+										Where item.RefNo = .RefNo).ToList
 
 							If lstMr.Count = 0 Then
 								MrList.Add(New RefProcess With {.RefNo = lstCogs(n).RefNo, .RefObject = lstCogs(n), .SourceNo = lstCogs(n).SourceNo})
@@ -200,7 +200,7 @@ Partial Public Class Query
 						End If
 
 						Dim lstMr = (From item In MrList
-									Where item.SourceNo = lstCogs(n).SourceNo AndAlso CInt(item.RefNo) = .RefNo).ToList
+									Where item.SourceNo = lstCogs(n).SourceNo AndAlso item.RefNo = .RefNo).ToList
 
 						If lstMr.Count = 0 Then
 							MrList.Add(New RefProcess With {.RefNo = lstCogs(n).RefNo, .RefObject = lstCogs(n), .SourceNo = lstCogs(n).SourceNo})
@@ -209,7 +209,7 @@ Partial Public Class Query
 					ElseIf .SourceNo = EnumSource.MaterialResult Then
 						Dim mr = SelectObject(Of MaterialResult)(DbColumns.MaterialResultNo, .RefNo, "")
 						Dim lstMr = (From item In MrList
-								Where item.SourceNo = lstCogs(n).SourceNo AndAlso CInt(item.RefNo) = .RefNo).ToList
+								Where item.SourceNo = lstCogs(n).SourceNo AndAlso item.RefNo = .RefNo).ToList
 
 						If lstMr.Count = 0 Then
 							MrList.Add(New RefProcess With {.RefNo = lstCogs(n).RefNo, .RefObject = lstCogs(n), .SourceNo = lstCogs(n).SourceNo})
