@@ -209,9 +209,12 @@ NewDetNo:
                             Dim total As Decimal = 0
                             ' Portion is a percentage of the released total. With 1000 released,
                             ' Portion 30 and 50 already stored, Total is 300. With Portion 60 and
-                            ' 50 stored, the combined 110% is used, giving 1100.
+                            ' 50 stored, the line takes the remaining 50% (none once the stored
+                            ' portions reach 100), giving 500. Its Portion becomes that share too,
+                            ' as posting works the line's Total out again from its Portion.
                             If (.Portion + MaterialResultPortion) > 100 Then
-                                total = ((.Portion + MaterialResultPortion) / 100) * totalReleased
+                                .Portion = Math.Max(100 - MaterialResultPortion, 0)
+                                total = (.Portion / 100) * totalReleased
                             Else
                                 total = (.Portion / 100) * totalReleased
                             End If
