@@ -310,6 +310,42 @@ Public Class PostingTests
         Assert.Equal(Won, Rows.Contains(Ticket))
     End Sub
 
+    ''' <summary>SQLFramework.SelectRecord(Type, TableName, ColumnTo, WhereColumn, WhereValue) asked for a sum: ColumnTo of the
+    ''' table's rows that hold WhereValue in WhereColumn, added.</summary>
+    Private Shared Function Summed(TableName As String, ColumnTo As String, WhereColumn As String, WhereValue As Object, ByRef __result As Double) As Boolean
+        __result = Matching("FROM " & TableName & " WHERE " & WhereColumn & "=@Value", Function(Name) WhereValue).Sum(Function(R) CDbl(R.GetType.GetProperty(ColumnTo).GetValue(R)))
+        Return False
+    End Function
+
+    ''' <summary>SQLFramework.ExecuteScalar: what SQL Server gives an aggregate over no rows (NULL).</summary>
+    Private Shared Function NoScalar(ByRef __result As Object) As Boolean
+        __result = DBNull.Value
+        Return False
+    End Function
+
+    ''' <summary>Material result job: with 1000 released to a work order line and 50% of it already taken by a stored result, a
+    ''' new result line of 60% takes the 50% left, so its journal moves 500 and not 600.</summary>
+    <Fact>
+    Public Sub MaterialResultLineTakesOnlyTheShareLeft()
+        Dim Line As New MaterialResultDetail With {.MaterialResultNo = "RS1", .WorkOrderDetailNo = "WOD1", .ProductNo = "P1", .UnitName = "", .Qty = 1, .Portion = 60, .WarehouseNo = "W1"}
+        Dim Patches As New Harmony("BIS25Tests.MaterialResultShare")
+        Dim Journal As String
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "SelectRecord", {GetType(String), GetType(String), GetType(String), GetType(String), GetType(Object)}), New HarmonyMethod(GetType(PostingTests), NameOf(Summed)))
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "ExecuteScalar"), New HarmonyMethod(GetType(PostingTests), NameOf(NoScalar)))
+            Journal = Post({New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1, .InventoryAccountNo = "Inv"}, New Product With {.ProductNo = "F1", .Unit = "PCS", .ProductTypeNo = 1, .ProductionAccountNo = "Prod"},
+                            New WorkOrderDetail With {.WorkOrderDetailNo = "WOD1", .ProductNo = "F1"}, New MaterialReleaseDetail With {.MaterialReleaseDetailNo = "MR1-1", .WorkOrderDetailNo = "WOD1", .Total = 1000},
+                            New MaterialResultDetail With {.MaterialResultDetailNo = "RS0-1", .WorkOrderDetailNo = "WOD1", .Portion = 50}},
+                           Function(SQL)
+                               SQL.LoginUser = New User With {.UserName = "admin"}
+                               Return SQL.SaveMaterialResultWithSP(New MaterialResult With {.MaterialResultNo = "RS1", .MaterialResultID = "RS-1", .ResultDate = #1/5/2026#}, New List(Of MaterialResultDetail) From {Line}, Nothing, Nothing, Nothing, Nothing, True)
+                           End Function, "RS1")
+        Finally
+            Patches.UnpatchAll("BIS25Tests.MaterialResultShare")
+        End Try
+        Assert.Equal("Inv Dr 500, Prod Cr 500", Journal)
+    End Sub
+
     ''' <summary>SqlProvider's IProvider.Execute, to which a BisDataContext's LINQ queries, and SQLFramework.SelectTable(Of T)(Where)
     ''' its table, hand their expression: the expression run over the rows, each table it reads standing for the rows of its type.</summary>
     Friend Shared Function Linq(query As Expressions.Expression, ByRef __result As IExecuteResult) As Boolean
