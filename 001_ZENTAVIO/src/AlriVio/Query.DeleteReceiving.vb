@@ -75,9 +75,12 @@ Partial Public Class Query
                      Where (p.ParameterName = ParamSuccessCount)
                      Select p).FirstOrDefault
             Dim DeleteCount As Integer = Me.DBParameterValueToInteger(DVParam)
-            ' A list the procedure refuses (it deletes none) takes back no posting either.
+            ' A list the procedure refuses (it deletes none) takes back no posting either, nor does an
+            ' edit's delete that removes nothing: its caller goes no further.
             If IsCommit Then
                 If DeleteCount > 0 Then Me.Commit() Else Me.RollBack()
+            ElseIf DeleteCount = 0 Then
+                Me.RollBack()
             End If
             ' The guard covers both a Nothing and a blank value from the conversion, so only real
             ' text raises a Critical error.
@@ -224,7 +227,12 @@ Partial Public Class Query
                      Where (p.ParameterName = ParamSuccessCount)
                      Select p).FirstOrDefault
             Dim DeleteCount As Integer = Me.DBParameterValueToInteger(DVParam)
-            If IsCommit Then Me.Commit()
+            ' An edit's delete that removes nothing is rolled back: its caller goes no further.
+            If IsCommit Then
+                Me.Commit()
+            ElseIf DeleteCount = 0 Then
+                Me.RollBack()
+            End If
             If ErrMessage IsNot Nothing AndAlso ErrMessage.Trim <> "" Then OnErrorOccured(Me, New ErrorInfo(1, ErrMessage, ErrorInfo.ErrorType.Critical))
 
             If DeleteCount > 0 Then
@@ -313,9 +321,12 @@ Partial Public Class Query
                      Where (p.ParameterName = ParamSuccessCount)
                      Select p).FirstOrDefault
             Dim DeleteCount As Integer = Me.DBParameterValueToInteger(DVParam)
-            ' A list the procedure refuses (it deletes none) takes back no posting either.
+            ' A list the procedure refuses (it deletes none) takes back no posting either, nor does an
+            ' edit's delete that removes nothing: its caller goes no further.
             If IsCommit Then
                 If DeleteCount > 0 Then Me.Commit() Else Me.RollBack()
+            ElseIf DeleteCount = 0 Then
+                Me.RollBack()
             End If
             If ErrMessage IsNot Nothing AndAlso ErrMessage.Trim <> "" Then OnErrorOccured(Me, New ErrorInfo(1, ErrMessage, ErrorInfo.ErrorType.Critical))
 
@@ -392,7 +403,12 @@ Partial Public Class Query
                      Where (p.ParameterName = ParamSuccessCount)
                      Select p).FirstOrDefault
             Dim DeleteCount As Integer = Me.DBParameterValueToInteger(DVParam)
-            If IsCommit Then Me.Commit()
+            ' An edit's delete that removes nothing is rolled back: its caller goes no further.
+            If IsCommit Then
+                Me.Commit()
+            ElseIf DeleteCount = 0 Then
+                Me.RollBack()
+            End If
             If ErrMessage IsNot Nothing AndAlso ErrMessage.Trim <> "" Then OnErrorOccured(Me, New ErrorInfo(1, ErrMessage, ErrorInfo.ErrorType.Critical))
 
             If DeleteCount > 0 Then

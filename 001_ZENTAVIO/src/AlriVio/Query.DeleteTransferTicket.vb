@@ -248,9 +248,12 @@ Partial Public Class Query
             OldObject = DBParameterValueToXElement(dbParam)
             dbParam = (From p In param Where p.ParameterName = ParamSuccessCount Select p).FirstOrDefault
             Dim successCount As Int32 = DBParameterValueToInteger(dbParam)
-            ' A list the procedure refuses (it deletes none) takes back no posting either.
+            ' A list the procedure refuses (it deletes none) takes back no posting either, nor does an
+            ' edit's delete that removes nothing: its caller goes no further.
             If IsCommit Then
                 If successCount > 0 Then Commit() Else RollBack()
+            ElseIf successCount = 0 Then
+                RollBack()
             End If
             If errorText IsNot Nothing AndAlso errorText.Trim <> "" Then
                 OnErrorOccured(Me, New ErrorInfo(MessageGeneratorCode.RH00001, errorText, ErrorInfo.ErrorType.Critical))
