@@ -157,9 +157,8 @@ Public Class TherapystForm
                 ' TherapystNo. The same xmlDel variable is passed to both calls.
                 Dim xmlDel As XElement = Nothing
                 ListObj.Add(obj)
-                SQL.DeleteTherapistWithSP(ListObj, xmlDel, False)
-
-                Success = SQL.SaveTherapist(obj, xmlDel, False)
+                Success = SQL.DeleteTherapistWithSP(ListObj, xmlDel, False) AndAlso
+                          SQL.SaveTherapist(obj, xmlDel, False)
             End If
             If Success Then
                 If IsNext Then

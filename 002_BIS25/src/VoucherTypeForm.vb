@@ -168,8 +168,8 @@ Public Class VoucherTypeForm
             Else
                 ' An update deletes the old row and then saves obj in its place.
                 col.Add(_EditedObject)
-                SQL.DeleteVoucherTypeWithSP(col, Nothing, False)
-                result = SQL.SaveVoucherType(obj, Nothing, False)
+                result = SQL.DeleteVoucherTypeWithSP(col, Nothing, False) AndAlso
+                         SQL.SaveVoucherType(obj, Nothing, False)
             End If
 
             If result Then

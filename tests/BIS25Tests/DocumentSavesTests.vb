@@ -313,4 +313,23 @@ Public Class DocumentSavesTests
         Part(Of Control)(f, "TechnicianTypeNameMultiTypeTextBox").Text = "Elektrik"
         EditIsNotSavedWhenItsDeleteFails(f, Stored)
     End Sub
+
+    ''' <summary>A therapist edited on its screen, whose stored row the database fails to delete.</summary>
+    <Fact>
+    Public Sub EditedTherapistIsNotSavedWhenItsDeleteFails()
+        Dim Stored As New Therapyst With {.TherapystNo = 1, .TherapystName = "Ani", .TherapystStatusNo = 1}
+        Dim f As New BIS25.TherapystForm With {.Status = BIS25.TherapystForm.StatusForm.Edit, .EditedObject = Stored}
+        Part(Of Control)(f, "CategoryNameMultiTypeTextBox").Text = "Ani S"
+        Choose(f, "TherapystStatusMultiColumnComboBox", "TherapystStatusNo", New TherapystStatus With {.TherapystStatusNo = 1})
+        EditIsNotSavedWhenItsDeleteFails(f, Stored)
+    End Sub
+
+    ''' <summary>A voucher type edited on its screen, whose stored row the database fails to delete.</summary>
+    <Fact>
+    Public Sub EditedVoucherTypeIsNotSavedWhenItsDeleteFails()
+        Dim Stored As New VoucherType With {.VoucherTypeNo = 1, .VoucherTypeName = "Diskon"}
+        Dim f As New BIS25.VoucherTypeForm With {.Status = BIS25.VoucherTypeForm.StatusForm.Edit, .EditedObject = Stored}
+        Part(Of Control)(f, "VoucherTypeNameMultiTypeTextBox").Text = "Potongan"
+        EditIsNotSavedWhenItsDeleteFails(f, Stored)
+    End Sub
 End Class
