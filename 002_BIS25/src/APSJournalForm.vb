@@ -172,7 +172,7 @@ Public Class APSJournalForm
         Else
             CS = CS.Replace("@username", MySettings.UserName).Replace("@password", MySettings.Password)
             CS = CS.Replace("@datasource", MySettings.DefaultServerName)
-            CS = CS.Replace("@dbname", GlobalModule.CurrentDatabase)
+            CS = CS.Replace("@dbname", CurrentDB)
         End If
 
         Cursor = Cursors.WaitCursor
