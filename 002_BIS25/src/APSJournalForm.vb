@@ -178,6 +178,7 @@ Public Class APSJournalForm
         Cursor = Cursors.WaitCursor
         SetStatusLoading()
         Dim Query As String
+        Dim Saved As Boolean
         Try
             SQL2.ConnectionString = CS
             SQL2.Open()
@@ -235,7 +236,7 @@ Public Class APSJournalForm
                                               .Rate = 1
                                               })
 
-            GlobalModule.SQL.SaveJournalVoucher(NewJournalVoucher, NewJournalVoucherDetails, Nothing, Nothing, True, True, True)
+            Saved = GlobalModule.SQL.SaveJournalVoucher(NewJournalVoucher, NewJournalVoucherDetails, Nothing, Nothing, True, True, True)
             SQL2.Close()
         Catch ex As Exception
             ' On failure the dialog stays open with cursor and status reset so the user can retry.
@@ -248,7 +249,8 @@ Public Class APSJournalForm
 
         Cursor = Cursors.Default
         GlobalModule.SetStatusReady()
-        ' OK is returned only after the voucher is saved.
+        ' OK is returned only after the voucher is saved; a save that failed has told the user why, and the dialog stays open.
+        If Not Saved Then Exit Sub
         DialogResult = Windows.Forms.DialogResult.OK
         Close()
     End Sub

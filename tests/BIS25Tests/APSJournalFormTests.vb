@@ -13,13 +13,64 @@ Public Class APSJournalFormTests
         Throw New InvalidOperationException("Server tidak ditemukan")
     End Function
 
+    ''' <summary>SQLFramework.Open: the payroll database opened (nothing to reach here).</summary>
+    Private Shared Function Opens() As Boolean
+        Return False
+    End Function
+
+    ''' <summary>SQLFramework.ExecuteReader: the payroll database's total, 100.</summary>
+    Private Shared Function Payroll(ByRef __result As Common.DbDataReader) As Boolean
+        Dim Total As New DataTable
+        Total.Columns.Add("Total", GetType(Decimal))
+        Total.Rows.Add(100D)
+        __result = Total.CreateDataReader
+        Return False
+    End Function
+
+    ''' <summary>A voucher whose save fails (its debit account needs an authorization, which is refused) leaves the dialog
+    ''' open: it does not answer OK, on which the main form reports the journal made.</summary>
+    <Fact>
+    Public Sub RefusedSaveLeavesTheDialogOpen()
+        Dim SQL = CType(GlobalModule.GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
+        Dim User = SQL.LoginUser, Verification = SQL.LoginRoleAccountVerification, Kind = SQL.DatabaseType
+        SQL.LoginUser = New ZENTAVIO.User With {.UserName = "admin"}
+        SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML
+        SQL.LoginRoleAccountVerification = New List(Of ZENTAVIO.RoleAccountVerification) From {New ZENTAVIO.RoleAccountVerification With {.AccountNo = "A2", .Amount = 50}}
+        Dim Refuse As ZENTAVIO.AlriVio.Query.AuthorizeNeededEventHandler = Sub(sender, e) e.Cancel = True
+        AddHandler SQL.AuthorizeNeeded, Refuse
+        Dim Answer As DialogResult
+        Dim Patches As New Harmony("BIS25Tests.APSJournalForm")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "Open"), New HarmonyMethod(GetType(APSJournalFormTests), NameOf(Opens)))
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "ExecuteReader"), New HarmonyMethod(GetType(APSJournalFormTests), NameOf(Payroll)))
+            DocumentSavesTests.Run({}, Function(Unused)
+                                           Using f As New BIS25.APSJournalForm
+                                               f.Show()
+                                               Part(Of ComboBox)(f, "DatabaseComboBox").Text = "Payroll"
+                                               Choose(f, "CreditAccountMultiColumnComboBox", "AccountNo", New ZENTAVIO.Account With {.AccountNo = "A1"})
+                                               Choose(f, "DebitAccountMultiColumnComboBox", "AccountNo", New ZENTAVIO.Account With {.AccountNo = "A2"})
+                                               POSSalesFormTests.Messages(f, "OKButton_Click", Nothing, EventArgs.Empty)
+                                               Answer = f.DialogResult
+                                           End Using
+                                           Return True
+                                       End Function)
+        Finally
+            Patches.UnpatchAll("BIS25Tests.APSJournalForm")
+            RemoveHandler SQL.AuthorizeNeeded, Refuse
+            SQL.LoginRoleAccountVerification = Verification
+            SQL.LoginUser = User
+            SQL.DatabaseType = Kind
+        End Try
+        Assert.NotEqual(DialogResult.OK, Answer)
+    End Sub
+
     ''' <summary>In Default mode (the default server and login) the payroll total is read from the database picked, not
     ''' from the one the program has open.</summary>
     <Fact>
     Public Sub DefaultModeReadsThePayrollOfThePickedDatabase()
         Dim SQL = CType(GlobalModule.GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
         Dim Current = GlobalModule.GetField("CurrentDatabase")
-        Dim Database = Current.GetValue(Nothing)
+        Dim Database = Current.GetValue(Nothing), Kind = SQL.DatabaseType
         Current.SetValue(Nothing, "Main")
         SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML
         Dim Patches As New Harmony("BIS25Tests.APSJournalForm")
@@ -39,7 +90,7 @@ Public Class APSJournalFormTests
                                   End Function, "")
         Finally
             Patches.UnpatchAll("BIS25Tests.APSJournalForm")
-            SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.SQLServer
+            SQL.DatabaseType = Kind
             Current.SetValue(Nothing, Database)
         End Try
         Assert.Contains("Initial Catalog=Payroll ;", Opened)
