@@ -6,7 +6,8 @@ Imports ZENTAVIO
 ''' procedure deletes none.</summary>
 Public Class TransactionFlagTests
     ''' <summary>The edits of the sales quotation, purchase (whose delete takes back the purchase's posting first), customer
-    ''' down payment, receiving, received items, purchase return and supplier payment screens: nothing deleted, the
+    ''' down payment, receiving, received items, purchase return, supplier payment, therapist, voucher type, lottery schedule,
+    ''' province, room status, service and technician type screens: nothing deleted, the
     ''' transaction is rolled back after the procedure, not left open on the program's one connection for a later save to
     ''' commit.</summary>
     <Fact>
@@ -26,5 +27,19 @@ Public Class TransactionFlagTests
         Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeletePurchaseReturnWithSP")))
         Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteSupplierPaymentWithSP(New List(Of SupplierPayment) From {New SupplierPayment With {.SupplierPaymentNo = "SP1"}}, Nothing, False))
         Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteSupplierPaymentWithSP")))
+        Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteTherapistWithSP(New List(Of Therapyst) From {New Therapyst With {.TherapystNo = 1}}, Nothing, False))
+        Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteTherapistWithSP")))
+        Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteVoucherTypeWithSP(New List(Of VoucherType) From {New VoucherType With {.VoucherTypeNo = 1}}, Nothing, False))
+        Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteVoucherTypeWithSP")))
+        Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteLotteryScheduleWithSP(New List(Of LotterySchedule) From {New LotterySchedule With {.No = 1}}, Nothing, False))
+        Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteLotteryScheduleWithSP")))
+        Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteProvinceWithSP(New List(Of Province) From {New Province With {.ProvinceNo = 1}}, Nothing, False))
+        Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteProvinceWithSP")))
+        Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteRoomStatusWithSP(New List(Of RoomStatus) From {New RoomStatus With {.RoomStatusNo = 1}}, Nothing, False))
+        Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteRoomStatusWithSP")))
+        Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteServiceWithSP(New List(Of Service) From {New Service With {.ServiceNo = 1}}, Nothing, False))
+        Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteServiceWithSP")))
+        Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteTechnicianTypeWithSP(New List(Of TechnicianType) From {New TechnicianType With {.TechnicianTypeNo = 1}}, Nothing, False))
+        Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteTechnicianTypeWithSP")))
     End Sub
 End Class

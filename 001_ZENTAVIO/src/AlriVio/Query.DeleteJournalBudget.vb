@@ -285,8 +285,11 @@ Partial Public Class Query : Inherits SQLFramework
             OldObject = DBParameterValueToXElement(prmErrorMessage)
             prmErrorMessage = (From r In params Where r.ParameterName = ParamSuccessCount Select r).FirstOrDefault
             Dim CountParam As Integer = DBParameterValueToInteger(prmErrorMessage)
+            ' An edit's delete that removes nothing is rolled back: the edit goes no further.
             If IsCommit Then
                 Commit()
+            ElseIf CountParam = 0 Then
+                RollBack()
             End If
             If strErrVal IsNot Nothing AndAlso strErrVal.Trim() <> "" Then
                 OnErrorOccured(Me, New ErrorInfo(1, strErrVal, ErrorInfo.ErrorType.Critical))

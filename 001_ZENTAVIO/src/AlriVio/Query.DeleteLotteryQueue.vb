@@ -160,8 +160,13 @@ Partial Public Class Query
             ParamError = (From row In ListParam Where row.ParameterName = ParamSuccessCount Select row).FirstOrDefault
             Dim SuccessRow As Integer = DBParameterValueToInteger(ParamError)
 
-            ' The commit happens only when IsCommit is True and comes before any notice.
-            If IsCommit Then Commit()
+            ' The commit happens only when IsCommit is True and comes before any notice. An edit's delete
+            ' that removes nothing is rolled back: the edit goes no further.
+            If IsCommit Then
+                Commit()
+            ElseIf SuccessRow = 0 Then
+                RollBack()
+            End If
 
             If ErrorMessage IsNot Nothing AndAlso ErrorMessage.Trim <> "" Then
                 OnErrorOccured(Me, New ErrorInfo(1, ErrorMessage, ErrorInfo.ErrorType.Critical))

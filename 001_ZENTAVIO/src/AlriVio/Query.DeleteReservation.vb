@@ -444,7 +444,12 @@ Partial Public Class Query
                                Select MP).FirstOrDefault
             Dim Success As Integer = DBParameterValueToInteger(_Temp)
 
-            If IsCommit Then Commit()
+            ' An edit's delete that removes nothing is rolled back: the edit goes no further.
+            If IsCommit Then
+                Commit()
+            ElseIf Success = 0 Then
+                RollBack()
+            End If
             If ErrorMessage IsNot Nothing AndAlso ErrorMessage.Trim <> "" Then
                 OnErrorOccured(Me, New ErrorInfo(1, ErrorMessage, ErrorInfo.ErrorType.Critical))
             End If

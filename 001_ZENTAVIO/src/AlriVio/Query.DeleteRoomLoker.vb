@@ -345,8 +345,11 @@ Partial Public Class Query
             Dim SuccessCount As Integer = DBParameterValueToInteger(ItemParam)
 
             ' Outputs were read above, so they are available whether or not the commit runs.
+            ' An edit's delete that removes nothing is rolled back: the edit goes no further.
             If IsCommit Then
                 Commit()
+            ElseIf SuccessCount = 0 Then
+                RollBack()
             End If
 
             If Not ErrMsg Is Nothing AndAlso Not ErrMsg.Trim = "" Then
@@ -429,9 +432,12 @@ Partial Public Class Query
                             Select s).FirstOrDefault
             Dim SuccessCount As Integer = DBParameterValueToInteger(ItemParam)
 
-            ' Without IsCommit, this method leaves the transaction uncommitted.
+            ' Without IsCommit, this method leaves the transaction uncommitted for the save that follows, or
+            ' rolls it back when nothing was deleted: the edit then goes no further.
             If IsCommit Then
                 Commit()
+            ElseIf SuccessCount = 0 Then
+                RollBack()
             End If
 
             If Not ErrMsg Is Nothing AndAlso Not ErrMsg.Trim = "" Then

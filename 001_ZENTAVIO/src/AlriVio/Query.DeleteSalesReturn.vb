@@ -363,8 +363,13 @@ Partial Public Class Query
             ResultParam = Params.Where(New Func(Of DbParameter, Boolean)(AddressOf IsServiceSuccessParam)).Select(New Func(Of DbParameter, DbParameter)(AddressOf ServiceSuccessParam)).FirstOrDefault()
             Dim SuccessCount As Integer = DBParameterValueToInteger(ResultParam)
             ' Commit follows the output reads. A non-committing call leaves the transaction open
-            ' here.
-            If IsCommit Then Commit()
+            ' here for the save that follows, unless nothing was deleted: the edit then goes no
+            ' further, so it is rolled back.
+            If IsCommit Then
+                Commit()
+            ElseIf SuccessCount = 0 Then
+                RollBack()
+            End If
             If ErrorText IsNot Nothing AndAlso ErrorText.Trim() <> "" Then OnErrorOccured(Me, New ErrorInfo(1, ErrorText, ErrorInfo.ErrorType.Critical))
             If SuccessCount > 0 Then
                 If IsCommit Then OnErrorOccured(Me, New ErrorInfo(1, CStr(SuccessCount) & _SuccessDeleteMsg, ErrorInfo.ErrorType.Information))

@@ -83,9 +83,12 @@ Partial Public Class Query
             Dim SuccessCount As Integer = DBParameterValueToInteger(Output)
 
             ' All outputs are read before Commit. When IsCommit is False, the transaction is left
-            ' to the caller or to the framework.
+            ' to the caller or to the framework, unless nothing was deleted: the edit then goes no
+            ' further, so it is rolled back.
             If IsCommit Then
                 Commit()
+            ElseIf SuccessCount = 0 Then
+                RollBack()
             End If
 
             ' Error text from the procedure is raised as Critical but does not stop the count
