@@ -160,10 +160,13 @@ Public Class LinqTests
         table.Columns.Add("Qty", GetType(Integer))
         table.Rows.Add("O'Ring", 3)
         table.Rows.Add("Gear", 3)
+        table.Rows.Add(DBNull.Value, 5)
         LinQDataset.Dataset = ds
         LinQDataset.Update(New Loose With {.Name = "O'Ring", .Qty = 3}, New Loose With {.Name = "O'Ring", .Qty = 8})
         LinQDataset.Delete(New Loose With {.Name = "Gear", .Qty = 3})
-        Assert.Equal({"O'Ring:8"}, table.Rows.Cast(Of DataRow)().Select(Function(r) r("Name") & ":" & r("Qty")).ToArray())
+        ' A value of Nothing finds the row whose column is empty.
+        LinQDataset.Update(New Loose With {.Qty = 5}, New Loose With {.Name = "Bolt", .Qty = 5})
+        Assert.Equal({"O'Ring:8", "Bolt:5"}, table.Rows.Cast(Of DataRow)().Select(Function(r) r("Name") & ":" & r("Qty")).ToArray())
     End Sub
 
     <Fact>

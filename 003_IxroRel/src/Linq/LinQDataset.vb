@@ -131,10 +131,9 @@ Public Class LinQDataset
                             pkey.Add(obval)
                         End If
                     Else
-                        ' Every mapped non-key property must be non-null here, because ToString is
-                        ' called on it even when a primary key exists and this filter is never
-                        ' used.
-                        str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
+                        ' A non-key property holding Nothing is matched with IS NULL; the filter is
+                        ' built even when a primary key exists and it is never used.
+                        If obval Is Nothing Then str &= columnname + " IS NULL And " Else str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
                     End If
                     Exit For
                 End If
@@ -276,7 +275,7 @@ Public Class LinQDataset
                             pkey.Add(obval)
                         End If
                     Else
-                        str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
+                        If obval Is Nothing Then str &= columnname + " IS NULL And " Else str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
                     End If
                     Exit For
                 End If
@@ -403,7 +402,7 @@ Public Class LinQDataset
                             pkey.Add(obval)
                         End If
                     Else
-                        str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
+                        If obval Is Nothing Then str &= columnname + " IS NULL And " Else str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
 
                     End If
                     Exit For
@@ -552,7 +551,7 @@ Public Class LinQDataset
                                     End If
 
 
-                                    str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
+                                    If obval Is Nothing Then str &= columnname + " IS NULL And " Else str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
 
 
                                 End If
@@ -679,7 +678,7 @@ Public Class LinQDataset
                                         pkey.Add(obval)
                                     End If
                                 Else
-                                    str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
+                                    If obval Is Nothing Then str &= columnname + " IS NULL And " Else str &= columnname + "='" + obval.ToString().Replace("'", "''") + "' And "
 
                                 End If
                                 Exit For
