@@ -16,7 +16,7 @@ Public Class Client
     Protected PingTimerItem As Timer = Nothing
     Protected PingMiliDetik As Integer = 30000
     Dim SessionID As String '' Session ID ini di dapat dari server pada Message.EnumKey.SessionConnected
-    Const MaxBufferSize As Integer = 15360
+    Const MaxBufferSize As Integer = 522240 '' As large as the server's receive filter takes: each message carries the users with their pictures
     Protected _bufferLastOffset As Integer
     Protected _inputBuffer() As Byte
     Private _SyncObject As New Object()
