@@ -34,7 +34,7 @@ Public Class DocumentSavesTests
     End Sub
 
     ''' <summary>SQLFramework.ExecuteScalar: what SQL Server gives an aggregate over no rows (NULL).</summary>
-    Private Shared Function NoRows(ByRef __result As Object) As Boolean
+    Friend Shared Function NoRows(ByRef __result As Object) As Boolean
         __result = DBNull.Value
         Return False
     End Function

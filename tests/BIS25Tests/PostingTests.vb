@@ -317,12 +317,6 @@ Public Class PostingTests
         Return False
     End Function
 
-    ''' <summary>SQLFramework.ExecuteScalar: what SQL Server gives an aggregate over no rows (NULL).</summary>
-    Private Shared Function NoScalar(ByRef __result As Object) As Boolean
-        __result = DBNull.Value
-        Return False
-    End Function
-
     ''' <summary>Material result job: with 1000 released to a work order line and 50% of it already taken by a stored result, a
     ''' new result line of 60% takes the 50% left, so its journal moves 500 and not 600.</summary>
     <Fact>
@@ -332,7 +326,7 @@ Public Class PostingTests
         Dim Journal As String
         Try
             Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "SelectRecord", {GetType(String), GetType(String), GetType(String), GetType(String), GetType(Object)}), New HarmonyMethod(GetType(PostingTests), NameOf(Summed)))
-            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "ExecuteScalar"), New HarmonyMethod(GetType(PostingTests), NameOf(NoScalar)))
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "ExecuteScalar"), New HarmonyMethod(GetType(DocumentSavesTests), NameOf(DocumentSavesTests.NoRows)))
             Journal = Post({New Product With {.ProductNo = "P1", .Unit = "PCS", .ProductTypeNo = 1, .InventoryAccountNo = "Inv"}, New Product With {.ProductNo = "F1", .Unit = "PCS", .ProductTypeNo = 1, .ProductionAccountNo = "Prod"},
                             New WorkOrderDetail With {.WorkOrderDetailNo = "WOD1", .ProductNo = "F1"}, New MaterialReleaseDetail With {.MaterialReleaseDetailNo = "MR1-1", .WorkOrderDetailNo = "WOD1", .Total = 1000},
                             New MaterialResultDetail With {.MaterialResultDetailNo = "RS0-1", .WorkOrderDetailNo = "WOD1", .Portion = 50}},
