@@ -60,6 +60,15 @@ Public Class ExtensionTests
     End Sub
 
     <Fact>
+    Public Sub FileNodeIsNamedAndKeyedByItsFile()
+        Dim filePath = Path.GetTempFileName()
+        Dim node As New FInfo(New FileInfo(filePath))
+        Assert.Equal(Path.GetFileName(filePath), node.Name)
+        Assert.Equal("System.IO.FileInfo_" & filePath, node.UniqueID)
+        File.Delete(filePath)
+    End Sub
+
+    <Fact>
     Public Sub HashesKeyNodesByUniqueId()
         Dim nodes = {New ST_Node(Of Person)(New Person With {.ID = 1, .Name = "Ann"}),
                      New ST_Node(Of Person)(New Person With {.ID = 2, .Name = "Budi"})}
