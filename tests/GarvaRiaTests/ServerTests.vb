@@ -155,6 +155,39 @@ Public Class ServerTests
         End Try
     End Sub
 
+    ''' <summary>A friend moved to another group keeps it after a restart, nothing else having been saved since.</summary>
+    <Fact>
+    Public Sub RestartedServerKeepsAFriendMovedToAnotherGroup()
+        Dim folder = NewFolder()
+        Dim server = StartServer(folder)
+        Try
+            Dim alice = Connect(New List(Of Message))
+            Assert.True(alice.SignIn("alice", "secret"))
+            alice.CreateGroup("Team")
+            alice.CreateGroup("Crew")
+            Assert.True(WaitFor(Function() alice.MyGroup.Any(Function(g) g.GroupName = "Crew" AndAlso g.GroupNo = 2)))
+            alice.UpdateGroupNo(New Group("alice") With {.GroupNo = 1, .GroupName = "Team"}, "bob")
+            Assert.True(WaitFor(Function() alice.MyGroup.Any(Function(g) g.FriendUserName = "bob")))
+            alice.UpdateGroupNo(New Group("alice") With {.GroupNo = 2, .GroupName = "Crew"}, "bob")
+            Assert.True(WaitFor(Function() alice.MyGroup.Any(Function(g) g.FriendUserName = "bob" AndAlso g.GroupNo = 2)))
+            alice.Disconnect()
+        Finally
+            server.Kill()
+            server.WaitForExit()
+        End Try
+
+        server = StartServer(folder)
+        Try
+            Dim alice = Connect(New List(Of Message))
+            Assert.True(alice.SignIn("alice", "secret"))
+            Dim bob = alice.MyGroup.Single(Function(g) g.FriendUserName = "bob")
+            Assert.Equal({"2", "Crew"}, {CStr(bob.GroupNo), bob.GroupName})
+            alice.Disconnect()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ClientsSigningInTogetherAreAllListed()
         Dim server = StartServer(NewFolder())

@@ -462,6 +462,8 @@ Public Class AppServerInherit
     Private Sub UpdateGroupData(Buddy As Group, ByRef Dr As DataRow)
 
         SetValue(ColumnName.GroupName, Buddy.GroupName, Dr)
+        SetValue(ColumnName.GroupNo, Buddy.GroupNo, Dr)
+        SaveContact()
 
     End Sub
     Private Sub UpdateUserData(Buddy As Buddy, ByRef Dr As DataRow)
