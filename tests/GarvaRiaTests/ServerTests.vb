@@ -229,16 +229,16 @@ Public Class ServerTests
         listener.Stop()
     End Sub
 
-    ''' <summary>Every message from the server carries the signed-in users with their pictures, so one of 40 KB, as a profile
-    ''' picture makes it, reaches the client whole.</summary>
+    ''' <summary>Every message from the server carries the signed-in users with their pictures, so one of 600 KB, as a
+    ''' hundred users with their pictures make it, reaches the client whole.</summary>
     <Fact>
-    Public Sub ClientReadsAMessageAsLargeAsAPicture()
+    Public Sub ClientReadsAMessageAsLargeAsTheUsersPictures()
         Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         listener.Start()
         Dim received As New List(Of Message)
         Dim client = Connect(received, CType(listener.LocalEndpoint, Net.IPEndPoint).Port)
         Using server = listener.AcceptTcpClient()
-            Dim picture As New String("p"c, 40000)
+            Dim picture As New String("p"c, 600000)
             Dim frame = FilterTests.Frame(picture)
             server.GetStream().Write(frame, 0, frame.Length)
             Assert.True(WaitFor(Function() Has(received, Message.EnumKey.BroadCast, Nothing, picture)))

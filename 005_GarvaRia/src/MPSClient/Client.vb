@@ -16,7 +16,7 @@ Public Class Client
     Protected PingTimerItem As Timer = Nothing
     Protected PingMiliDetik As Integer = 30000
     Dim SessionID As String '' Session ID ini di dapat dari server pada Message.EnumKey.SessionConnected
-    Const MaxBufferSize As Integer = 522240 '' As large as the server's receive filter takes: each message carries the users with their pictures
+    Const MaxBufferSize As Integer = 15360
     Protected _bufferLastOffset As Integer
     Protected _inputBuffer() As Byte
     Private _SyncObject As New Object()
@@ -561,6 +561,7 @@ Public Class Client
             _headerByte = Nothing
             Return Nothing
         Else
+            _inputBuffer = New Byte(_Bufferlength) {} '' The whole message, however many users and pictures it carries
             If _Bufferlength < _leftBufferSize + length - GlobalModule.SkipLength Then
                 ''   Masukan Ke _Inputbuffer Langsung Buat Parsing Data
                 Array.Copy(_TotalBuffer, GlobalModule.SkipLength, _inputBuffer, 0, _Bufferlength)
