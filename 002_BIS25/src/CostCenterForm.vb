@@ -217,9 +217,10 @@ Public Class CostCenterForm
                 olds.Add(_EditedObject)
                 ' Editing deletes the stored row and saves the new object under the same number.
                 ' logXml starts as Nothing and is passed from the delete call to the save call, so
-                ' these two calls must stay in this order.
-                SQL.DeleteCostCenterWithSP(olds, logXml, False)
-                saveresult = SQL.SaveCostCenter(newObj, logXml, False)
+                ' these two calls must stay in this order. The save runs only when the delete
+                ' succeeded, in the transaction the delete opened; a failed save rolls both back.
+                saveresult = SQL.DeleteCostCenterWithSP(olds, logXml, False) AndAlso
+                             SQL.SaveCostCenter(newObj, logXml, False)
             End If
             ' The Try covers only the handling of the result, not the SQL calls above.
             Try

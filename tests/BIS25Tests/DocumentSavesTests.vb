@@ -230,8 +230,9 @@ Public Class DocumentSavesTests
     End Sub
 
     ''' <summary>Editor's save of its edit of Stored, whose delete the database fails and rolls back: the save then runs in no
-    ''' transaction, so it must write nothing of Stored's type, and tell the user that it failed.</summary>
-    Private Shared Sub EditIsNotSavedWhenItsDeleteFails(Editor As Form, Stored As Object)
+    ''' transaction, so it must write nothing of Stored's type, and tell the user that it failed. SaveArgs are Save's own
+    ''' (IsNext False where none are given).</summary>
+    Private Shared Sub EditIsNotSavedWhenItsDeleteFails(Editor As Form, Stored As Object, ParamArray SaveArgs As Object())
         Dim Shown As List(Of String) = Nothing
         Dim SQL = ProductEditTests.ProgramSQL()
         Dim User = SQL.LoginUser
@@ -241,7 +242,7 @@ Public Class DocumentSavesTests
         Try
             Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "ExecuteNonQuery"), New HarmonyMethod(GetType(DocumentSavesTests), NameOf(Deadlocked)))
             Dim Written = Run({Stored}, Function(Unused)
-                                            Shown = POSSalesFormTests.Messages(Editor, "Save", False)
+                                            Shown = POSSalesFormTests.Messages(Editor, "Save", If(SaveArgs.Length = 0, {False}, SaveArgs))
                                             Return True
                                         End Function)
             Assert.Empty(Written.Where(Function(Row) Row.GetType Is Stored.GetType))
@@ -322,6 +323,15 @@ Public Class DocumentSavesTests
         Part(Of Control)(f, "CategoryNameMultiTypeTextBox").Text = "Ani S"
         Choose(f, "TherapystStatusMultiColumnComboBox", "TherapystStatusNo", New TherapystStatus With {.TherapystStatusNo = 1})
         EditIsNotSavedWhenItsDeleteFails(f, Stored)
+    End Sub
+
+    ''' <summary>A cost center edited on its screen, whose stored row the database fails to delete.</summary>
+    <Fact>
+    Public Sub EditedCostCenterIsNotSavedWhenItsDeleteFails()
+        Dim Stored As New CostCenter With {.CostCenterNo = 1, .CostCenterName = "Gudang"}
+        Dim f As New BIS25.CostCenterForm With {.Status = BIS25.CostCenterForm.StatusForm.Edit, .EditedObject = Stored}
+        Part(Of Control)(f, "CostCenterNameMultiTypeTextBox").Text = "Gudang Pusat"
+        EditIsNotSavedWhenItsDeleteFails(f, Stored, False, False)
     End Sub
 
     ''' <summary>A voucher type edited on its screen, whose stored row the database fails to delete.</summary>

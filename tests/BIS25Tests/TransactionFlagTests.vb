@@ -7,9 +7,8 @@ Imports ZENTAVIO
 Public Class TransactionFlagTests
     ''' <summary>The edits of the sales quotation, purchase (whose delete takes back the purchase's posting first), customer
     ''' down payment, receiving, received items, purchase return, supplier payment, therapist, voucher type, lottery schedule,
-    ''' province, room status, service and technician type screens: nothing deleted, the
-    ''' transaction is rolled back after the procedure, not left open on the program's one connection for a later save to
-    ''' commit.</summary>
+    ''' province, room status, service, technician type and cost center screens: nothing deleted, the transaction is rolled
+    ''' back after the procedure, not left open on the program's one connection for a later save to commit.</summary>
     <Fact>
     Public Sub EditsDeleteThatDeletesNothingIsRolledBack()
         Dim Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteSalesQuoatationWithSP(New List(Of SalesQuotation) From {New SalesQuotation With {.SalesQuotationNo = "SQ1"}}, Nothing, False))
@@ -41,5 +40,7 @@ Public Class TransactionFlagTests
         Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteServiceWithSP")))
         Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteTechnicianTypeWithSP(New List(Of TechnicianType) From {New TechnicianType With {.TechnicianTypeNo = 1}}, Nothing, False))
         Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteTechnicianTypeWithSP")))
+        Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteCostCenterWithSP(New List(Of CostCenter) From {New CostCenter With {.CostCenterNo = 1}}, Nothing, False))
+        Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteCostCenterWithSP")))
     End Sub
 End Class

@@ -287,8 +287,11 @@ Partial Public Class Query
             OldObject = DBParameterValueToXElement(dbParam)
             dbParam = (From p In SQLQueryParams Where (p.ParameterName = ParamSuccessCount) Select p).FirstOrDefault
             Dim SuccessCount As Integer = DBParameterValueToInteger(dbParam)
+            ' An edit's delete that removes nothing is rolled back: the edit goes no further.
             If IsCommit Then
                 Commit()
+            ElseIf SuccessCount = 0 Then
+                RollBack()
             End If
             If errorText IsNot Nothing AndAlso errorText.Trim <> "" Then
                 OnErrorOccured(Me, New ErrorInfo(1, errorText, ErrorInfo.ErrorType.Critical))
