@@ -320,10 +320,10 @@ Partial Public Class ProductDetailForm
             productList.Add(_EditedObject) 'kita langsung delete. lalu add lagi
 
             ' XFileList starts as Nothing and is passed to both the delete and the save that
-            ' follows.
-            SQL.DeleteProductWithSP(productList, XFileList, False)
-
-            result = SQL.SaveProduct(o, Nothing, photoList, _SalesPrice, POList, languageList, Nothing, productCombinationList, productCombinationDetailList, Nothing, XFileList, False, True, True, Nothing)
+            ' follows. The save runs only when the delete succeeded, in the transaction the
+            ' delete opened; a failed save rolls both back, so the stored product stays.
+            result = SQL.DeleteProductWithSP(productList, XFileList, False) AndAlso
+                     SQL.SaveProduct(o, Nothing, photoList, _SalesPrice, POList, languageList, Nothing, productCombinationList, productCombinationDetailList, Nothing, XFileList, False, True, True, Nothing)
         End If
 
 

@@ -334,6 +334,21 @@ Public Class DocumentSavesTests
         EditIsNotSavedWhenItsDeleteFails(f, Stored, False, False)
     End Sub
 
+    ''' <summary>A product group edited on its screen, whose stored row the database fails to delete.</summary>
+    <Fact>
+    Public Sub EditedProductGroupIsNotSavedWhenItsDeleteFails()
+        Dim Stored As New Product With {.ProductNo = "P1", .ProductID = "G-1", .ProductName = "Paket", .ProductTypeNo = 6}
+        Dim f As New BIS25.ProductDetailForm With {.Status = BIS25.ProductDetailForm.StatusForm.Edit, .EditedObject = Stored}
+        ' The price levels its Load reads for the product: none.
+        f.GetType.GetField("_SalesPrice", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, New List(Of SalesPriceLevel))
+        Part(Of Control)(f, "ProductIDMultiTypeTextBox").Text = "G-1"
+        Part(Of Control)(f, "ProductNameMultiTypeTextBox").Text = "Paket Hemat"
+        Part(Of Control)(f, "SalesPriceMultiTypeTextBox").Text = "100"
+        Part(Of Control)(f, "SalesOrderPriceMultiTypeTextBox").Text = "100"
+        Choose(f, "WarehouseMultiColumnComboBox", "WarehouseNo", New Warehouse With {.WarehouseNo = "W1"})
+        EditIsNotSavedWhenItsDeleteFails(f, Stored)
+    End Sub
+
     ''' <summary>A voucher type edited on its screen, whose stored row the database fails to delete.</summary>
     <Fact>
     Public Sub EditedVoucherTypeIsNotSavedWhenItsDeleteFails()

@@ -23,8 +23,9 @@ Namespace AlriVio
 
         ''' <summary>
         ''' Deletes the given products in one call to the multi-delete procedure. With IsCommit
-        ''' False the call is a preview: no rights check, no Commit and no count message. OldObject
-        ''' receives the procedure's XML output in both modes.
+        ''' False the call is a preview: no rights check, no Commit (a RollBack when it deleted
+        ''' nothing) and no count message. OldObject receives the procedure's XML output in both
+        ''' modes.
         ''' </summary>
         Public Function DeleteProductWithSP(EditedProduct As List(Of Product), ByRef OldObject As XElement, IsCommit As Boolean) As Boolean
             Try
@@ -139,9 +140,12 @@ Namespace AlriVio
                 Dim RowEffected As Integer = DBParameterValueToInteger(dbParam)
 
                 ' Commit is called only on a real run. A preview still returns OldObject and the
-                ' count but never reaches Commit.
+                ' count but never reaches Commit; one that deleted nothing is rolled back, as the
+                ' edit that runs it goes no further.
                 If IsCommit Then
                     Commit()
+                ElseIf RowEffected = 0 Then
+                    RollBack()
                 End If
 
                 ' Error text from the procedure is reported even when rows were deleted, so a
