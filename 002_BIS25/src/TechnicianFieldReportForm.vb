@@ -391,18 +391,20 @@ Public Class TechnicianFieldReportForm
                             ' photo is already there.
                             If ImagePath <> NewNewPath Then
                                 If IO.File.Exists(NewNewPath) Then
-                                    ' No aborts the whole save. Yes keeps FileName, but File.Copy
-                                    ' without overwrite throws when the target exists, and the
-                                    ' empty Catch swallows that, so the record points to the file
-                                    ' already in the folder.
+                                    ' No aborts the whole save. Yes keeps the file already in the
+                                    ' folder and links to it by name.
                                     If MsgBox("'" + fi.Name + "' sudah ada. Lanjutkan?", MsgBoxStyle.YesNo, MessageboxTitle) = MsgBoxResult.No Then Exit Sub
+                                Else
+                                    IO.File.Copy(ImagePath, NewNewPath)
                                 End If
-
-                                IO.File.Copy(ImagePath, NewNewPath)
                             End If
 
 
                         Catch ex As Exception
+                            ' A photo that could not be copied (a missing folder) is shown and
+                            ' ends the save, so no record names a file the folder lacks.
+                            MsgBox(ex.Message)
+                            Exit Sub
                         End Try
                     Else
                         ' Reached when there is no picture or ImagePath no longer exists; a

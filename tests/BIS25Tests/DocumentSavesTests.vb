@@ -357,4 +357,41 @@ Public Class DocumentSavesTests
         Part(Of Control)(f, "VoucherTypeNameMultiTypeTextBox").Text = "Potongan"
         EditIsNotSavedWhenItsDeleteFails(f, Stored)
     End Sub
+
+    ''' <summary>A new field report with a photo that cannot be copied into the image folder, which is missing: the save stops
+    ''' on the copy's error and writes no report naming a photo the folder lacks.</summary>
+    <Fact>
+    Public Sub FieldReportIsNotSavedWhenItsPhotoIsNotCopied()
+        Dim Photo = IO.Path.Combine(IO.Path.GetTempPath, "FieldReportPhoto.png")
+        Using Picture As New Bitmap(2, 2)
+            Picture.Save(Photo)
+        End Using
+        Dim Folder = AlriVio.MySettings.ImageFolder
+        Dim Shown As List(Of String) = Nothing
+        Dim SQL = ProductEditTests.ProgramSQL()
+        Dim User = SQL.LoginUser
+        SQL.LoginUser = New User With {.UserName = "admin"}
+        SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML
+        AlriVio.MySettings.ImageFolder = "/NoSuchFolder/Images"
+        Try
+            Dim Written = Run({}, Function(Unused)
+                                      Using f As New BIS25.TechnicianFieldReportForm With {.Status = BIS25.TechnicianFieldReportForm.StatusForm.Add}
+                                          Choose(f, "CustomerMultiColumnComboBox", "CustomerNo", New Customer With {.CustomerNo = "C1"})
+                                          Choose(f, "TechnicianMultiColumnComboBox", "TechnicianNo", New Technician With {.TechnicianNo = "T1"})
+                                          Part(Of Control)(f, "TitleMultiTypeTextBox").Text = "Servis AC"
+                                          Part(Of Control)(f, "DescriptionMultiTypeTextBox").Text = "Ganti freon"
+                                          Part(Of PictureBox)(f, "PictureBox1").Image = New Bitmap(2, 2)
+                                          f.GetType.GetField("ImagePath", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, Photo)
+                                          Shown = POSSalesFormTests.Messages(f, "Save", False, False)
+                                      End Using
+                                      Return True
+                                  End Function)
+            Assert.Empty(Written.OfType(Of TechnicianFieldReport))
+        Finally
+            AlriVio.MySettings.ImageFolder = Folder
+            SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.SQLServer
+            SQL.LoginUser = User
+        End Try
+        Assert.Single(Shown)
+    End Sub
 End Class
