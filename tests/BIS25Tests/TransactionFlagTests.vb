@@ -7,9 +7,9 @@ Imports ZENTAVIO
 Public Class TransactionFlagTests
     ''' <summary>The edits of the sales quotation, purchase (whose delete takes back the purchase's posting first), customer
     ''' down payment, receiving, received items, purchase return, supplier payment, therapist, voucher type, lottery schedule,
-    ''' province, room status, service, technician type, cost center and product group screens: nothing deleted, the
-    ''' transaction is rolled back after the procedure, not left open on the program's one connection for a later save to
-    ''' commit.</summary>
+    ''' province, room status, service, technician type, cost center, product group and technician field report screens:
+    ''' nothing deleted, the transaction is rolled back after the procedure, not left open on the program's one connection
+    ''' for a later save to commit.</summary>
     <Fact>
     Public Sub EditsDeleteThatDeletesNothingIsRolledBack()
         Dim Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteSalesQuoatationWithSP(New List(Of SalesQuotation) From {New SalesQuotation With {.SalesQuotationNo = "SQ1"}}, Nothing, False))
@@ -45,5 +45,7 @@ Public Class TransactionFlagTests
         Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteCostCenterWithSP")))
         Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteProductWithSP(New List(Of Product) From {New Product With {.ProductNo = "P1"}}, Nothing, False))
         Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteProductWithSP")))
+        Written = DocumentSavesTests.Run({}, Function(SQL) Not SQL.DeleteTechnicianFieldReportWithSP(New List(Of TechnicianFieldReport) From {New TechnicianFieldReport With {.TechnicianFieldReportNo = 1}}, Nothing, False))
+        Assert.Contains(Of Object)("RollBack", Written.Skip(Written.IndexOf("MultiDeleteTechnicianFieldReportWithSP")))
     End Sub
 End Class

@@ -79,8 +79,11 @@ Partial Public Class Query
                                              Select p).FirstOrDefault
 
             Dim SuccessCount As Integer = DBParameterValueToInteger(CountParam)
+            ' An edit's delete that removes nothing is rolled back: the edit goes no further.
             If IsCommit Then
                 Commit()
+            ElseIf SuccessCount = 0 Then
+                RollBack()
             End If
             If ErrorMsg IsNot Nothing AndAlso ErrorMsg.Trim() <> "" Then
                 OnErrorOccured(Me, New ErrorInfo(1, ErrorMsg, ErrorInfo.ErrorType.Critical))
