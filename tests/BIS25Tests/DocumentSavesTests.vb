@@ -230,8 +230,9 @@ Public Class DocumentSavesTests
     End Sub
 
     ''' <summary>Editor's save of its edit of Stored, whose delete the database fails and rolls back: the save then runs in no
-    ''' transaction, so it must write nothing of Stored's type, and tell the user that it failed.</summary>
-    Private Shared Sub EditIsNotSavedWhenItsDeleteFails(Editor As Form, Stored As Object)
+    ''' transaction, so it must write nothing of Stored's type, and tell the user that it failed. SaveArgs are Save's own
+    ''' (IsNext False where none are given).</summary>
+    Private Shared Sub EditIsNotSavedWhenItsDeleteFails(Editor As Form, Stored As Object, ParamArray SaveArgs As Object())
         Dim Shown As List(Of String) = Nothing
         Dim SQL = ProductEditTests.ProgramSQL()
         Dim User = SQL.LoginUser
@@ -241,7 +242,7 @@ Public Class DocumentSavesTests
         Try
             Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "ExecuteNonQuery"), New HarmonyMethod(GetType(DocumentSavesTests), NameOf(Deadlocked)))
             Dim Written = Run({Stored}, Function(Unused)
-                                            Shown = POSSalesFormTests.Messages(Editor, "Save", False)
+                                            Shown = POSSalesFormTests.Messages(Editor, "Save", If(SaveArgs.Length = 0, {False}, SaveArgs))
                                             Return True
                                         End Function)
             Assert.Empty(Written.Where(Function(Row) Row.GetType Is Stored.GetType))
@@ -324,6 +325,30 @@ Public Class DocumentSavesTests
         EditIsNotSavedWhenItsDeleteFails(f, Stored)
     End Sub
 
+    ''' <summary>A cost center edited on its screen, whose stored row the database fails to delete.</summary>
+    <Fact>
+    Public Sub EditedCostCenterIsNotSavedWhenItsDeleteFails()
+        Dim Stored As New CostCenter With {.CostCenterNo = 1, .CostCenterName = "Gudang"}
+        Dim f As New BIS25.CostCenterForm With {.Status = BIS25.CostCenterForm.StatusForm.Edit, .EditedObject = Stored}
+        Part(Of Control)(f, "CostCenterNameMultiTypeTextBox").Text = "Gudang Pusat"
+        EditIsNotSavedWhenItsDeleteFails(f, Stored, False, False)
+    End Sub
+
+    ''' <summary>A product group edited on its screen, whose stored row the database fails to delete.</summary>
+    <Fact>
+    Public Sub EditedProductGroupIsNotSavedWhenItsDeleteFails()
+        Dim Stored As New Product With {.ProductNo = "P1", .ProductID = "G-1", .ProductName = "Paket", .ProductTypeNo = 6}
+        Dim f As New BIS25.ProductDetailForm With {.Status = BIS25.ProductDetailForm.StatusForm.Edit, .EditedObject = Stored}
+        ' The price levels its Load reads for the product: none.
+        f.GetType.GetField("_SalesPrice", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, New List(Of SalesPriceLevel))
+        Part(Of Control)(f, "ProductIDMultiTypeTextBox").Text = "G-1"
+        Part(Of Control)(f, "ProductNameMultiTypeTextBox").Text = "Paket Hemat"
+        Part(Of Control)(f, "SalesPriceMultiTypeTextBox").Text = "100"
+        Part(Of Control)(f, "SalesOrderPriceMultiTypeTextBox").Text = "100"
+        Choose(f, "WarehouseMultiColumnComboBox", "WarehouseNo", New Warehouse With {.WarehouseNo = "W1"})
+        EditIsNotSavedWhenItsDeleteFails(f, Stored)
+    End Sub
+
     ''' <summary>A voucher type edited on its screen, whose stored row the database fails to delete.</summary>
     <Fact>
     Public Sub EditedVoucherTypeIsNotSavedWhenItsDeleteFails()
@@ -331,5 +356,42 @@ Public Class DocumentSavesTests
         Dim f As New BIS25.VoucherTypeForm With {.Status = BIS25.VoucherTypeForm.StatusForm.Edit, .EditedObject = Stored}
         Part(Of Control)(f, "VoucherTypeNameMultiTypeTextBox").Text = "Potongan"
         EditIsNotSavedWhenItsDeleteFails(f, Stored)
+    End Sub
+
+    ''' <summary>A new field report with a photo that cannot be copied into the image folder, which is missing: the save stops
+    ''' on the copy's error and writes no report naming a photo the folder lacks.</summary>
+    <Fact>
+    Public Sub FieldReportIsNotSavedWhenItsPhotoIsNotCopied()
+        Dim Photo = IO.Path.Combine(IO.Path.GetTempPath, "FieldReportPhoto.png")
+        Using Picture As New Bitmap(2, 2)
+            Picture.Save(Photo)
+        End Using
+        Dim Folder = AlriVio.MySettings.ImageFolder
+        Dim Shown As List(Of String) = Nothing
+        Dim SQL = ProductEditTests.ProgramSQL()
+        Dim User = SQL.LoginUser
+        SQL.LoginUser = New User With {.UserName = "admin"}
+        SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.XML
+        AlriVio.MySettings.ImageFolder = "/NoSuchFolder/Images"
+        Try
+            Dim Written = Run({}, Function(Unused)
+                                      Using f As New BIS25.TechnicianFieldReportForm With {.Status = BIS25.TechnicianFieldReportForm.StatusForm.Add}
+                                          Choose(f, "CustomerMultiColumnComboBox", "CustomerNo", New Customer With {.CustomerNo = "C1"})
+                                          Choose(f, "TechnicianMultiColumnComboBox", "TechnicianNo", New Technician With {.TechnicianNo = "T1"})
+                                          Part(Of Control)(f, "TitleMultiTypeTextBox").Text = "Servis AC"
+                                          Part(Of Control)(f, "DescriptionMultiTypeTextBox").Text = "Ganti freon"
+                                          Part(Of PictureBox)(f, "PictureBox1").Image = New Bitmap(2, 2)
+                                          f.GetType.GetField("ImagePath", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, Photo)
+                                          Shown = POSSalesFormTests.Messages(f, "Save", False, False)
+                                      End Using
+                                      Return True
+                                  End Function)
+            Assert.Empty(Written.OfType(Of TechnicianFieldReport))
+        Finally
+            AlriVio.MySettings.ImageFolder = Folder
+            SQL.DatabaseType = IxroRel.AdoNetOOP.SQLFramework.DatabaseTypes.SQLServer
+            SQL.LoginUser = User
+        End Try
+        Assert.Single(Shown)
     End Sub
 End Class
