@@ -39,4 +39,20 @@ Public Class BudgetProfitTests
         Assert.Equal(-50D, Figures("L/R Bersih (Sebelum Pajak)"))
         Assert.Equal(-50D, Figures("L/R Bersih (Setelah Pajak)"))
     End Sub
+
+    ''' <summary>The list that the profit reports' budget columns are matched from keeps its figures: January's budget of 30 for
+    ''' salaries stands in it at -30, as do the operating expenses' total and the profit after tax.</summary>
+    <Fact>
+    Public Sub TheBudgetedListKeepsItsFigures()
+        Dim Report As List(Of AlriVio.PrintAccount) = Nothing
+        PostingTests.Post(New Object() {New Budget With {.BudgetNo = "BG1"}}.Concat(Budgeted("Salaries", AlriVio.Query.EnumAccountType.Beban, 30)).ToArray,
+                          Function(SQL)
+                              SQL.TheCompanyProfile = New CompanyProfile
+                              Report = SQL.CreateLabaRugiAnggaran(#1/1/2026#, #1/31/2026#, False)
+                              Return True
+                          End Function, "")
+        Dim Shown = {"Salaries", "Total Biaya Operasional", "L/R Bersih (Setelah Pajak)"}
+        Assert.Equal({"Salaries -30", "Total Biaya Operasional -30", "L/R Bersih (Setelah Pajak) -30"},
+                     Report.Where(Function(P) Shown.Contains(P.Akun.Trim)).Select(Function(P) P.Akun.Trim & " " & P.Value.ToString("0")).ToArray)
+    End Sub
 End Class

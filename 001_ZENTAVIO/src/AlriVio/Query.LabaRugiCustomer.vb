@@ -73,14 +73,14 @@ Namespace AlriVio
 
             CreateGroup(16, 1, "L/R Bersih (Setelah Pajak)", StartDate, EndDate, TotalKredit, result, True, "")
 
-            Dim QueryResult = (From p In result Where Not String.IsNullOrWhiteSpace(p.NoAkun))
+            Dim QueryResult = (From p In result Where Not String.IsNullOrWhiteSpace(p.NoAkun) AndAlso p.Value = 0)
 
             If QueryResult.Count > 0 Then
                 Do
                     result.Remove(QueryResult.ToList(0))
                 Loop While QueryResult.Count <> 0
             End If
-            Dim ListResult As IEnumerable(Of PrintAccount) = (From p In result Where String.IsNullOrEmpty(p.NoAkun) And p.NoAkun Is Nothing).Select(Function(p) p)
+            Dim ListResult As IEnumerable(Of PrintAccount) = (From p In result Where p.Value = 0 And p.NoAkun Is Nothing).Select(Function(p) p)
 
             Dim i As Integer = 0
             If ListResult.Count > 0 Then
