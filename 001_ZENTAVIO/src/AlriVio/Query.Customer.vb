@@ -183,6 +183,8 @@ Partial Public Class Query
             If Not _AllowMultipNumberSave Then
                 Dim Total As Double
                 Total = SelectRecord("COUNT", DbTable.Contacts & _NOLOCK, "*", DbColumns.PhoneNumber, newCustomer.HP)
+                ' The customer's own contacts holding the number, kept on an edit, are no repeat.
+                Total -= SelectTable(Of Contact)(DbColumns.RefNo & "={0} AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.Customer & " AND " & DbColumns.PhoneNumber & "={1}", New Object() {newCustomer.CustomerNo, newCustomer.HP}).Count
                 If Total > 0 Then
                     'PERLU DILAKUKAN ROLLBACK KARENA TELAH DILAKUKAN EXECUTE COMMAND SQL
                     RollBack()
@@ -264,9 +266,11 @@ Partial Public Class Query
                 AddInsertTransactionObject(user)
             End If
             AddInsertTransactionObject(NewCustomer)
-            ' The returned contact is not checked here, so the save goes on even when no contact
-            ' was written.
-            SaveContactList(NewCustomer)
+            ' No contact comes back for a blank HP, or for a number already held, in which case
+            ' SaveContactList has rolled the transaction back and the save stops.
+            If SaveContactList(NewCustomer) Is Nothing AndAlso Not (NewCustomer.HP Is Nothing OrElse NewCustomer.HP.Trim() = "") Then
+                Return False
+            End If
 
             If NewCustFinger IsNot Nothing AndAlso NewCustFinger.Count > 0 Then
                 For i = 0 To NewCustFinger.Count - 1
