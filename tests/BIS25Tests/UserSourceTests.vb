@@ -55,35 +55,35 @@ Public Class UserSourceTests
         Return False
     End Function
 
-    ''' <summary>SaveCustomer, where numbers may not repeat, on Fixtures, with one detail line: whether it saved, and the details it
-    ''' wrote.</summary>
-    Private Shared Function SavedCustomer(Fixtures As Object(), ByRef Details As Integer) As Boolean
+    ''' <summary>Save, where numbers may not repeat, on Fixtures: whether it saved.</summary>
+    Private Shared Function SavedWithTheNumber(Fixtures As Object(), Save As Func(Of Query, Boolean)) As Boolean
         Dim Saved As Boolean
         Dim Patches As New Harmony("BIS25Tests.UserSource")
         Try
             Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "ExecuteScalar"), New HarmonyMethod(GetType(UserSourceTests), NameOf(NumberTaken)))
             PostingTests.Post(Fixtures, Function(SQL)
                                             GetType(Query).GetField("_AllowMultipNumberSave", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(SQL, False)
-                                            Saved = SQL.SaveCustomer(New ZENTAVIO.Customer With {.CustomerNo = "C1", .HP = "0811"}, Nothing, Nothing,
-                                                                     New List(Of ZENTAVIO.CustomerDetail) From {New ZENTAVIO.CustomerDetail With {.CustomerNo = "C1"}}, Nothing, Nothing, False)
+                                            Saved = Save(SQL)
                                             Return True
                                         End Function, "")
         Finally
             Patches.UnpatchAll("BIS25Tests.UserSource")
         End Try
-        Details = PostingTests.Rows.OfType(Of ZENTAVIO.CustomerDetail).Count
         Return Saved
     End Function
 
     ''' <summary>A customer's mobile number, where numbers may not repeat (the contact the resend reads): a number another
     ''' contact holds stops the save that SaveContactList rolled back, writing none of its details; the customer's own contact
-    ''' keeping its number, as an edit finds it, is no repeat.</summary>
+    ''' keeping its number, as an edit finds it, is no repeat, nor is a prospective customer's.</summary>
     <Fact>
     Public Sub CustomerIsSavedOnlyWithANumberNoOtherContactHolds()
-        Dim Details As Integer
-        Assert.False(SavedCustomer({}, Details))
-        Assert.Equal(0, Details)
-        Assert.True(SavedCustomer({New ZENTAVIO.Contact With {.RefNo = "C1", .ContactSourceNo = Query.EnumContactSource.Customer, .PhoneNumber = "0811", .IsDefault = True}}, Details))
-        Assert.Equal(1, Details)
+        Dim Customer = Function(SQL As Query) SQL.SaveCustomer(New ZENTAVIO.Customer With {.CustomerNo = "C1", .HP = "0811"}, Nothing, Nothing,
+                                                               New List(Of ZENTAVIO.CustomerDetail) From {New ZENTAVIO.CustomerDetail With {.CustomerNo = "C1"}}, Nothing, Nothing, False)
+        Assert.False(SavedWithTheNumber({}, Customer))
+        Assert.Empty(PostingTests.Rows.OfType(Of ZENTAVIO.CustomerDetail))
+        Assert.True(SavedWithTheNumber({New ZENTAVIO.Contact With {.RefNo = "C1", .ContactSourceNo = Query.EnumContactSource.Customer, .PhoneNumber = "0811", .IsDefault = True}}, Customer))
+        Assert.Single(PostingTests.Rows.OfType(Of ZENTAVIO.CustomerDetail))
+        Assert.True(SavedWithTheNumber({New ZENTAVIO.Contact With {.RefNo = "7", .ContactSourceNo = Query.EnumContactSource.ProspectiveCustomer, .PhoneNumber = "0811", .IsDefault = True}},
+                                       Function(SQL) SQL.SaveProspectiveCustomer(New ZENTAVIO.ProspectiveCustomer With {.ProspectiveCustomerNo = 7, .HP = "0811"}, Nothing, False)))
     End Sub
 End Class

@@ -88,8 +88,10 @@ Partial Public Class Query
                 If Not _AllowMultipNumberSave Then
                     Dim Total As Double
                     ' When multiple numbers are not allowed, any existing contact with this phone
-                    ' number blocks the save, whatever record it belongs to.
+                    ' number blocks the save, unless it is one of this prospective customer's own,
+                    ' which an edit keeps.
                     Total = SelectRecord("COUNT", DbTable.Contacts & _NOLOCK, "*", DbColumns.PhoneNumber, NewCustomer.HP)
+                    Total -= SelectTable(Of Contact)(DbColumns.RefNo & "={0} AND " & DbColumns.ContactSourceNo & "=" & EnumContactSource.ProspectiveCustomer & " AND " & DbColumns.PhoneNumber & "={1}", New Object() {CStr(NewCustomer.ProspectiveCustomerNo), NewCustomer.HP}).Count
                     If Total > 0 Then
                         'PERLU DILAKUKAN ROLLBACK KARENA TELAH DILAKUKAN EXECUTE COMMAND SQL
                         RollBack()
