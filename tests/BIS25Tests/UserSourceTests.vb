@@ -48,4 +48,42 @@ Public Class UserSourceTests
         Assert.Contains(Asked, Function(A) A.Contains("From " & IxroRel.Linq.LinQQueryBuilder.GetTableName(Contact) & " ") AndAlso A.EndsWith(" R1"))
         Assert.Equal({"User Tidak Memiliki No HP"}, Errors)
     End Sub
+
+    ''' <summary>SQLFramework.ExecuteScalar: a contact holds the number asked for.</summary>
+    Private Shared Function NumberTaken(cmdText As String, ByRef __result As Object) As Boolean
+        __result = If(cmdText.Contains(" from " & DbTable.Contacts & " "), CObj(1), DBNull.Value)
+        Return False
+    End Function
+
+    ''' <summary>Save, where numbers may not repeat, on Fixtures: whether it saved.</summary>
+    Private Shared Function SavedWithTheNumber(Fixtures As Object(), Save As Func(Of Query, Boolean)) As Boolean
+        Dim Saved As Boolean
+        Dim Patches As New Harmony("BIS25Tests.UserSource")
+        Try
+            Patches.Patch(AccessTools.Method(GetType(IxroRel.AdoNetOOP.SQLFramework), "ExecuteScalar"), New HarmonyMethod(GetType(UserSourceTests), NameOf(NumberTaken)))
+            PostingTests.Post(Fixtures, Function(SQL)
+                                            GetType(Query).GetField("_AllowMultipNumberSave", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(SQL, False)
+                                            Saved = Save(SQL)
+                                            Return True
+                                        End Function, "")
+        Finally
+            Patches.UnpatchAll("BIS25Tests.UserSource")
+        End Try
+        Return Saved
+    End Function
+
+    ''' <summary>A customer's mobile number, where numbers may not repeat (the contact the resend reads): a number another
+    ''' contact holds stops the save that SaveContactList rolled back, writing none of its details; the customer's own contact
+    ''' keeping its number, as an edit finds it, is no repeat, nor is a prospective customer's.</summary>
+    <Fact>
+    Public Sub CustomerIsSavedOnlyWithANumberNoOtherContactHolds()
+        Dim Customer = Function(SQL As Query) SQL.SaveCustomer(New ZENTAVIO.Customer With {.CustomerNo = "C1", .HP = "0811"}, Nothing, Nothing,
+                                                               New List(Of ZENTAVIO.CustomerDetail) From {New ZENTAVIO.CustomerDetail With {.CustomerNo = "C1"}}, Nothing, Nothing, False)
+        Assert.False(SavedWithTheNumber({}, Customer))
+        Assert.Empty(PostingTests.Rows.OfType(Of ZENTAVIO.CustomerDetail))
+        Assert.True(SavedWithTheNumber({New ZENTAVIO.Contact With {.RefNo = "C1", .ContactSourceNo = Query.EnumContactSource.Customer, .PhoneNumber = "0811", .IsDefault = True}}, Customer))
+        Assert.Single(PostingTests.Rows.OfType(Of ZENTAVIO.CustomerDetail))
+        Assert.True(SavedWithTheNumber({New ZENTAVIO.Contact With {.RefNo = "7", .ContactSourceNo = Query.EnumContactSource.ProspectiveCustomer, .PhoneNumber = "0811", .IsDefault = True}},
+                                       Function(SQL) SQL.SaveProspectiveCustomer(New ZENTAVIO.ProspectiveCustomer With {.ProspectiveCustomerNo = 7, .HP = "0811"}, Nothing, False)))
+    End Sub
 End Class
