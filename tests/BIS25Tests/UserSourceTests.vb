@@ -85,5 +85,11 @@ Public Class UserSourceTests
         Assert.Single(PostingTests.Rows.OfType(Of ZENTAVIO.CustomerDetail))
         Assert.True(SavedWithTheNumber({New ZENTAVIO.Contact With {.RefNo = "7", .ContactSourceNo = Query.EnumContactSource.ProspectiveCustomer, .PhoneNumber = "0811", .IsDefault = True}},
                                        Function(SQL) SQL.SaveProspectiveCustomer(New ZENTAVIO.ProspectiveCustomer With {.ProspectiveCustomerNo = 7, .HP = "0811"}, Nothing, False)))
+        ' A ticket and a work order write the customer's number to its contact too.
+        Dim Held = {New ZENTAVIO.Customer With {.CustomerNo = "C1", .HP = "0899"}}
+        Assert.False(SavedWithTheNumber(Held, Function(SQL) SQL.SaveTicket(New ZENTAVIO.Ticket With {.TicketNo = "T1", .TicketID = "T1", .CustomerNo = "C1", .HP = "0811"}, New List(Of ZENTAVIO.TicketFile), Nothing, False)))
+        Assert.Empty(PostingTests.Rows.OfType(Of ZENTAVIO.Ticket))
+        Assert.False(SavedWithTheNumber(Held, Function(SQL) SQL.SaveServiceWorkOrder(New ZENTAVIO.ServiceWorkOrder With {.ServiceWorkOrderNo = "W1", .ServiceWorkOrderID = "W1", .CustomerNo = "C1", .HP = "0811"}, Nothing, Nothing, Nothing, False)))
+        Assert.Empty(PostingTests.Rows.OfType(Of ZENTAVIO.ServiceWorkOrder))
     End Sub
 End Class

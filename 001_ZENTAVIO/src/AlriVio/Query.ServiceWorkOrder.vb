@@ -195,7 +195,10 @@ Partial Public Class Query
                 ' The contact list is deleted and saved again so it matches the address and phone
                 ' values just copied from the work order.
                 DeleteContactList(tmpCut)
-                SaveContactList(tmpCut)
+                ' A number already held rolls the transaction back in SaveContactList: the save stops.
+                If SaveContactList(tmpCut) Is Nothing AndAlso Not (tmpCut.HP Is Nothing OrElse tmpCut.HP.Trim() = "") Then
+                    Return False
+                End If
             End If
 
             ' The serial number must be resolved before the insert below, because

@@ -105,7 +105,10 @@ Namespace AlriVio
                     ' The contact list is deleted and saved again from the updated customer rather
                     ' than merged.
                     DeleteContactList(mCustomer)
-                    SaveContactList(mCustomer)
+                    ' A number already held rolls the transaction back in SaveContactList: the save stops.
+                    If SaveContactList(mCustomer) Is Nothing AndAlso Not (mCustomer.HP Is Nothing OrElse mCustomer.HP.Trim() = "") Then
+                        Return False
+                    End If
                 End If
 
                 ' The stored serial number replaces the ticket's value before the ticket is queued
