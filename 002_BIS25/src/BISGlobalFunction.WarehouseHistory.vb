@@ -26,6 +26,7 @@ Partial Public Class BISGlobalFunction
         If TabPages.Count > 0 Then
             Dim tp As WarehouseItemTabPage = TabPages.ToList()(0)
             tp.Warehouse = WarehouseHis
+            tp.Type = WarehouseItemTabPage.EnumType.Normal
             BIS25.MainForm.TabControl1.SelectForm(tp)
             SelectForm(tp)
             tp.RefreshData()

@@ -89,4 +89,24 @@ Public Class EditorTabPageTests
             Next
         End Try
     End Sub
+
+    ''' <summary>Asking for a warehouse's plain stock while its page was last opened as combination stock reloads that page as
+    ''' plain stock.</summary>
+    <Fact>
+    Public Sub PlainStockOfAWarehouseReloadsItsCombinationPageAsPlain()
+        Dim Strip = EditFromListTests.MainTabStrip()
+        Dim Store As New ZENTAVIO.Warehouse With {.WarehouseNo = "W1", .WarehouseName = "Toko"}
+        Dim Page = EditFromListTests.Designed(Of BIS25.WarehouseItemTabPage)()
+        Page.Warehouse = Store
+        Page.Type = BIS25.WarehouseItemTabPage.EnumType.Kombinasi
+        Try
+            Strip.TabPages.Add(Page)
+            BIS25.BISGlobalFunction.DataWarehouseByProduct(Store)
+            Assert.Equal(BIS25.WarehouseItemTabPage.EnumType.Normal, Page.Type)
+        Finally
+            Strip.SelectForm(Page)
+            Strip.TabPages.Remove(Strip.SelectedTabPage)
+            Page.Close()
+        End Try
+    End Sub
 End Class
