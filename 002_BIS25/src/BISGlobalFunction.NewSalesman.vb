@@ -38,11 +38,10 @@ Partial Public Class BISGlobalFunction
                     ' Only the first match is reused, in OpenForms order. Any other matching forms
                     ' are left as they are.
                     Dim subFrm = ListOpen.ToList(0)
-                    ' Each tab page is cast to XtraMdiTabPage, so every page in TabControl1 must
-                    ' be of that type or this query throws InvalidCastException. The query only
-                    ' checks whether the reused form is hosted as an MDI child in one of the tabs.
+                    ' Each tab page is cast to the main strip's TabPage. The query only checks
+                    ' whether the reused form is hosted in one of the tabs.
                     Dim GetGroup = From tab In My.Forms.MainForm.TabControl1.TabPages.Cast(Of Object)()
-                            Where DirectCast(DirectCast(tab, DevExpress.XtraTabbedMdi.XtraMdiTabPage).MdiChild, Object) Is subFrm
+                            Where DirectCast(DirectCast(tab, TabPage).Form, Object) Is subFrm
                             Select tab
 
                     ' A form hosted in a tab is brought forward through the tab control. A form
@@ -198,7 +197,7 @@ Partial Public Class BISGlobalFunction
                 Else
                     Dim subFrm = ListOpen.ToList(0)
                     Dim GetGroup = From tab In My.Forms.MainForm.TabControl1.TabPages.Cast(Of Object)()
-                            Where DirectCast(DirectCast(tab, DevExpress.XtraTabbedMdi.XtraMdiTabPage).MdiChild, Object) Is subFrm
+                            Where DirectCast(DirectCast(tab, TabPage).Form, Object) Is subFrm
                             Select tab
 
                     If GetGroup.Count > 0 Then
@@ -245,7 +244,7 @@ Partial Public Class BISGlobalFunction
                 Else
                     Dim subFrm = ListOpen.ToList(0)
                     Dim GetGroup = From tab In My.Forms.MainForm.TabControl1.TabPages.Cast(Of Object)()
-                            Where DirectCast(DirectCast(tab, DevExpress.XtraTabbedMdi.XtraMdiTabPage).MdiChild, Object) Is subFrm
+                            Where DirectCast(DirectCast(tab, TabPage).Form, Object) Is subFrm
                             Select tab
 
                     If GetGroup.Count > 0 Then
@@ -297,7 +296,7 @@ Partial Public Class BISGlobalFunction
                 Else
                     Dim subFrm = ListOpen.ToList(0)
                     Dim GetGroup = From tab In My.Forms.MainForm.TabControl1.TabPages.Cast(Of Object)()
-                            Where DirectCast(DirectCast(tab, DevExpress.XtraTabbedMdi.XtraMdiTabPage).MdiChild, Object) Is subFrm
+                            Where DirectCast(DirectCast(tab, TabPage).Form, Object) Is subFrm
                             Select tab
 
                     If GetGroup.Count > 0 Then
@@ -382,7 +381,7 @@ Partial Public Class BISGlobalFunction
                 Else
                     Dim subFrm = ListOpen.ToList(0)
                     Dim GetGroup = From tab In My.Forms.MainForm.TabControl1.TabPages.Cast(Of Object)()
-                            Where DirectCast(DirectCast(tab, DevExpress.XtraTabbedMdi.XtraMdiTabPage).MdiChild, Object) Is subFrm
+                            Where DirectCast(DirectCast(tab, TabPage).Form, Object) Is subFrm
                             Select tab
 
                     If GetGroup.Count > 0 Then
@@ -483,7 +482,7 @@ Partial Public Class BISGlobalFunction
                 Else
                     Dim subFrm = ListOpen.ToList(0)
                     Dim GetGroup = From tab In My.Forms.MainForm.TabControl1.TabPages.Cast(Of Object)()
-                            Where DirectCast(DirectCast(tab, DevExpress.XtraTabbedMdi.XtraMdiTabPage).MdiChild, Object) Is subFrm
+                            Where DirectCast(DirectCast(tab, TabPage).Form, Object) Is subFrm
                             Select tab
 
                     If GetGroup.Count > 0 Then
@@ -529,7 +528,7 @@ Partial Public Class BISGlobalFunction
                 Else
                     Dim subFrm = ListOpen.ToList(0)
                     Dim GetGroup = From tab In My.Forms.MainForm.TabControl1.TabPages.Cast(Of Object)()
-                            Where DirectCast(DirectCast(tab, DevExpress.XtraTabbedMdi.XtraMdiTabPage).MdiChild, Object) Is subFrm
+                            Where DirectCast(DirectCast(tab, TabPage).Form, Object) Is subFrm
                             Select tab
 
                     If GetGroup.Count > 0 Then
