@@ -300,11 +300,14 @@ Partial Public Class BISGlobalFunction
                             Select tab
 
                     If GetGroup.Count > 0 Then
+                        If Ticket IsNot Nothing Then
+                            subFrm.SelectedTicket = Ticket
+                        End If
                         My.Forms.MainForm.TabControl1.SelectForm(subFrm)
                         SelectForm(subFrm)
                     Else
-                        ' The ticket is applied only to a newly created form or to a reused form shown
-                        ' outside the tabs. A reused form already in a tab keeps its current ticket.
+                        ' The ticket is applied to the reused form whether it is in a tab or shown
+                        ' outside the tabs.
                         If Ticket IsNot Nothing Then
                             subFrm.SelectedTicket = Ticket
                         End If
