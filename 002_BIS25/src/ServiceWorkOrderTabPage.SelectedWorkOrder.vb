@@ -328,7 +328,7 @@ Partial Public Class ServiceWorkOrderTabPage
 
                         Dim endarray = (From sts In allstatus
                                         Where sts.ServiceWorkOrderStatusNo = trueendstatus
-                                        Select sts.ServiceWorkOrderStatusNo).ToList
+                                        Select sts.ServiceWorkOrderStatusName).ToList
 
 
                         Dim beforarray = (From sts In allstatus
