@@ -277,7 +277,7 @@ Partial Public Class CustomerPaymentForm
         DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "0"
         Return
       End If
-      Dim QDP = From c In _GlobalDP Where c.CustomerDownPaymentNo.ToString = DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString Select c
+      Dim QDP = From c In _GlobalDP Where c.CustomerDownPaymentNo.ToString = DPVDataGridView.Rows(e.RowIndex).Cells(DPNoColumn.Index).Value.ToString Select c
       If QDP.Count > 0 Then
         Dim tempDP As ZENTAVIO.CustomerDownPayment = QDP.ToList(0)
         tempDP.DPLeft = tempDP.DPLeft + CDec(DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
@@ -347,7 +347,7 @@ Partial Public Class CustomerPaymentForm
         DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "0"
         Return
       End If
-      Dim QDP = From c In _GlobalDP Where c.CustomerDownPaymentNo.ToString = DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString Select c
+      Dim QDP = From c In _GlobalDP Where c.CustomerDownPaymentNo.ToString = DPVDataGridView.Rows(e.RowIndex).Cells(DPNoColumn.Index).Value.ToString Select c
       If QDP.Count > 0 Then
         Dim tempDP As ZENTAVIO.CustomerDownPayment = QDP.ToList(0)
         Dim sisadp As Decimal = tempDP.DPLeft - CDec(DPVDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)

@@ -23,4 +23,23 @@ Public Class CustomerPaymentFormTests
             Assert.Equal(700D, CDec(Row.Cells("PaidAmountColumn").Value))
         End Using
     End Sub
+
+    ''' <summary>A down payment of which 500 is left, taken whole into the payment, then its used amount typed down to 300:
+    ''' the 200 not used stays left on the down payment, found by its number and not by the amount typed.</summary>
+    <Fact>
+    Public Sub EditedDownPaymentUseLeavesTheRestOnTheDownPayment()
+        Using f As New BIS25.CustomerPaymentForm
+            Dim Grid = CType(f.GetType().GetProperty("DPVDataGridView", Flags).GetValue(f), DataGridView)
+            Dim DP As New ZENTAVIO.CustomerDownPayment With {.CustomerDownPaymentNo = "DP-0001", .CustomerDownPaymentID = "DP/1", .TotalDP = 500D, .DPLeft = 500D}
+            CType(f.GetType().GetField("_GlobalDP", Flags).GetValue(f), List(Of ZENTAVIO.CustomerDownPayment)).Add(DP)
+            Dim Row = Grid.Rows(Grid.Rows.Add())
+            f.GetType().GetMethod("UpdateDPRow", Flags).Invoke(f, {Row.Index, DP})
+            DP.DPLeft = 0
+            Dim Used = Grid.Columns("DPUsedColumn").Index
+            GetType(DataGridView).GetMethod("OnCellBeginEdit", Flags).Invoke(Grid, {New DataGridViewCellCancelEventArgs(Used, Row.Index)})
+            Row.Cells(Used).Value = 300D
+            GetType(DataGridView).GetMethod("OnCellEndEdit", Flags).Invoke(Grid, {New DataGridViewCellEventArgs(Used, Row.Index)})
+            Assert.Equal(200D, DP.DPLeft)
+        End Using
+    End Sub
 End Class
