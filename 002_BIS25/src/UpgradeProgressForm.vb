@@ -199,10 +199,11 @@ Public Class UpgradeProgressForm
                                                     ' A NOT NULL column in the new schema that is
                                                     ' missing from the old data gets a filler column.
                                                     ' Strings get "", Integer and Decimal get 0, Byte
-                                                    ' gets 1, Boolean gets False and DateTime gets Now,
-                                                    ' so the bulk copy sends no nulls. New columns that
-                                                    ' allow null are not mapped and are left to the
-                                                    ' server.
+                                                    ' gets 1, Boolean gets False, DateTime gets Now and
+                                                    ' any other value type (Long, Double and the like)
+                                                    ' its zero, so the bulk copy sends no nulls. New
+                                                    ' columns that allow null are not mapped and are
+                                                    ' left to the server.
                                                     If Not SourceDs.Tables(TableName).Columns(k).AllowDBNull Then
                                                         If SourceDs.Tables(TableName).Columns(k).DataType Is GetType(String) Then
                                                             SourceDs.Tables(TableName).Columns(k).DefaultValue = ""
@@ -266,6 +267,16 @@ Public Class UpgradeProgressForm
                                                             Dc.ColumnName = SourceDs.Tables(TableName).Columns(k).ColumnName
                                                             Dc.Caption = Dc.ColumnName
                                                             Dc.DefaultValue = Now
+                                                            Dc.AllowDBNull = False
+                                                            DestDs.Tables(TableName).Columns.Add(Dc)
+                                                        End If
+
+                                                        If DestDs.Tables(TableName).Columns.IndexOf(columnDest) = -1 AndAlso SourceDs.Tables(TableName).Columns(k).DataType.IsValueType Then
+                                                            Dim Dc As New DataColumn
+                                                            Dc.DataType = SourceDs.Tables(TableName).Columns(k).DataType
+                                                            Dc.ColumnName = SourceDs.Tables(TableName).Columns(k).ColumnName
+                                                            Dc.Caption = Dc.ColumnName
+                                                            Dc.DefaultValue = Activator.CreateInstance(Dc.DataType)
                                                             Dc.AllowDBNull = False
                                                             DestDs.Tables(TableName).Columns.Add(Dc)
                                                         End If

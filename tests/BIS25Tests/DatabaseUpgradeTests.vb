@@ -111,12 +111,9 @@ Public Class DatabaseUpgradeTests
         Return String.Join(" | ", From T In Db.Tables.Cast(Of DataTable)() Select T.TableName & ": " & String.Join("; ", From R In T.Rows.Cast(Of DataRow)() Select String.Join(",", R.ItemArray)))
     End Function
 
-    ''' <summary>Upgrade (Database Management) on a server database, logged in as the settings keep the user (encrypted): the
-    ''' temporary database is made, the table and procedure scripts run on it a batch at a time (no empty command), the default
-    ''' rows go into it after them, and it takes the old rows: the user's own (a second user, a role and its rights, a changed
-    ''' setting) in place of the default rows, the POS sales with their numbers, gap and all.</summary>
-    <Fact>
-    Public Sub UpgradeFromDatabaseFormKeepsTheOldRowsWithTheirNumbersAndMakesTheProcedures()
+    ''' <summary>Upgrade (Database Management) on the server databases Databases holds, logged in as the settings keep the user
+    ''' (encrypted), the database dialog answered as the user would (server db01, database Shop, OK): the texts of the dialogs shown.</summary>
+    Private Shared Function Upgrade() As List(Of String)
         Dim GlobalModule = GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.GlobalModule")
         Dim SQL = CType(GlobalModule.GetProperty("SQL").GetValue(Nothing), ZENTAVIO.AlriVio.Query)
         Dim Fields = {"ConnectionString", "DefaultConnectionString", "CPULicense", "SubDomainName"}.Select(Function(N) GlobalModule.GetField(N)).ToList
@@ -127,14 +124,6 @@ Public Class DatabaseUpgradeTests
         Current = "Shop"
         Sent = New List(Of String)
         Opened = New List(Of String)
-        Databases = New Dictionary(Of String, DataSet) From {
-            {"Shop", Database("Users: UserName,Password,RoleNo; admin,changed,1; kasir,secret,2", "Roles: RoleNo,RoleName; 1,Administrator; 2,Kasir",
-                              "RoleModules: RoleNo,ModuleNo,IsViewAllowed; 1,1,True; 2,34,True", "Settings: SettingNo,SettingName,SettingValue; 1,COGSMethod,1",
-                              "POSSales: #SalesNo,CreatedBy; 1,kasir; 3,kasir", "POSSalesDetails: SalesDetailNo,SalesNo; 1,1; 2,3")},
-            {"tmpShop", Database("Users: UserName,Password,RoleNo; admin,NUgFJCesEQE=,1", "Roles: RoleNo,RoleName; 1,Administrator",
-                                 "RoleModules: RoleNo,ModuleNo,IsViewAllowed; 1,1,True", "Settings: SettingNo,SettingName,SettingValue; 1,COGSMethod,3",
-                                 "POSSales: #SalesNo,CreatedBy", "POSSalesDetails: SalesDetailNo,SalesNo")}}
-        Dim Old = Rows(Databases("Shop"))
         Dim Shown As New List(Of String)
         Try
             ' The key PrepareConnection decrypts under; the licence is a server one, and no update folder answers.
@@ -203,6 +192,24 @@ Public Class DatabaseUpgradeTests
             TripleDES.Key = Settings(5)
             TripleDES.IV = Settings(6)
         End Try
+        Return Shown
+    End Function
+
+    ''' <summary>Upgrade (Database Management) on a server database, logged in as the settings keep the user (encrypted): the
+    ''' temporary database is made, the table and procedure scripts run on it a batch at a time (no empty command), the default
+    ''' rows go into it after them, and it takes the old rows: the user's own (a second user, a role and its rights, a changed
+    ''' setting) in place of the default rows, the POS sales with their numbers, gap and all.</summary>
+    <Fact>
+    Public Sub UpgradeFromDatabaseFormKeepsTheOldRowsWithTheirNumbersAndMakesTheProcedures()
+        Databases = New Dictionary(Of String, DataSet) From {
+            {"Shop", Database("Users: UserName,Password,RoleNo; admin,changed,1; kasir,secret,2", "Roles: RoleNo,RoleName; 1,Administrator; 2,Kasir",
+                              "RoleModules: RoleNo,ModuleNo,IsViewAllowed; 1,1,True; 2,34,True", "Settings: SettingNo,SettingName,SettingValue; 1,COGSMethod,1",
+                              "POSSales: #SalesNo,CreatedBy; 1,kasir; 3,kasir", "POSSalesDetails: SalesDetailNo,SalesNo; 1,1; 2,3")},
+            {"tmpShop", Database("Users: UserName,Password,RoleNo; admin,NUgFJCesEQE=,1", "Roles: RoleNo,RoleName; 1,Administrator",
+                                 "RoleModules: RoleNo,ModuleNo,IsViewAllowed; 1,1,True", "Settings: SettingNo,SettingName,SettingValue; 1,COGSMethod,3",
+                                 "POSSales: #SalesNo,CreatedBy", "POSSalesDetails: SalesDetailNo,SalesNo")}}
+        Dim Old = Rows(Databases("Shop"))
+        Dim Shown = Upgrade()
         Assert.Contains("Upgrade database ke versi 1.0.0 selesai", Shown)
         Assert.Equal("Data Source=db01,1433; Initial Catalog=Shop ;uid=upgrader;pwd=secret;", Opened.Last)
         Assert.StartsWith("Shop: DECLARE @FilePath nvarchar(4000) = N'D:\Data\tmpShop';", Sent.First)
@@ -214,5 +221,16 @@ Public Class DatabaseUpgradeTests
         Dim Procedures = CStr(GetType(BIS25.RegistrationForm).Assembly.GetType("BIS25.My.Resources.Resources").GetProperty("CreateSPScript", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing))
         Assert.Equal(Regex.Matches(Procedures, "^CREATE PROCEDURE", RegexOptions.Multiline).Count, Scripts.Where(Function(S) S.StartsWith("tmpShop: CREATE PROCEDURE")).Count)
         Assert.Equal(Old, Rows(Databases("tmpShop")))
+    End Sub
+
+    ''' <summary>A column the new tables add NOT NULL, of a type that gets no filler of its own (a bigint), missing from the old
+    ''' rows: they are copied with its zero and the upgrade ends.</summary>
+    <Fact>
+    Public Sub UpgradeFillsANewNotNullBigintColumnWithZero()
+        Databases = New Dictionary(Of String, DataSet) From {{"Shop", Database("Items: ItemNo,Name; 1,Pen")}, {"tmpShop", Database("Items: ItemNo,Name")}}
+        Databases("tmpShop").Tables("Items").Columns.Add("Stock", GetType(Long)).AllowDBNull = False
+        Dim Shown = Upgrade()
+        Assert.Contains("Upgrade database ke versi 1.0.0 selesai", Shown)
+        Assert.Equal("Items: 1,Pen,0", Rows(Databases("tmpShop")))
     End Sub
 End Class
