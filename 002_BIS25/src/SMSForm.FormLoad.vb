@@ -217,13 +217,15 @@ Partial Public Class SMSForm
                 If _ObjKontak IsNot Nothing AndAlso _ObjKontak.Count > 0 Then
                     Dim i As Integer = 1
                     For Each obj As Supplier In _ObjKontak.OfType(Of Supplier)
-                        ' For suppliers only HP is read, and it is not checked for blanks. HP2 and
-                        ' HP3 are not consulted.
-                        SendToTextBox.Text &= obj.HP
-                        If i < _ObjKontak.Count Then
-                            SendToTextBox.Text &= ";"
+                        ' For suppliers only HP is read, and a blank one is left out. HP2 and HP3
+                        ' are not consulted.
+                        If obj.HP IsNot Nothing AndAlso obj.HP.Trim <> "" Then
+                            If i > 1 Then
+                                SendToTextBox.Text &= ";"
+                            End If
+                            SendToTextBox.Text &= obj.HP
+                            i += 1
                         End If
-                        i += 1
                     Next
                 End If
             ElseIf _Tipe = EnumTipe.Collector Then
@@ -239,11 +241,13 @@ Partial Public Class SMSForm
                     For Each obj As Collector In _ObjKontak.OfType(Of Collector)
                         ' As with suppliers, only HP is read for collectors, with no fallback to
                         ' other numbers.
-                        SendToTextBox.Text &= obj.HP
-                        If i < _ObjKontak.Count Then
-                            SendToTextBox.Text &= ";"
+                        If obj.HP IsNot Nothing AndAlso obj.HP.Trim <> "" Then
+                            If i > 1 Then
+                                SendToTextBox.Text &= ";"
+                            End If
+                            SendToTextBox.Text &= obj.HP
+                            i += 1
                         End If
-                        i += 1
                     Next
                 End If
             ElseIf _Tipe = EnumTipe.Technician Then
@@ -256,11 +260,13 @@ Partial Public Class SMSForm
                 If _ObjKontak IsNot Nothing AndAlso _ObjKontak.Count > 0 Then
                     Dim i As Integer = 1
                     For Each obj As Technician In _ObjKontak.OfType(Of Technician)
-                        SendToTextBox.Text &= obj.HP
-                        If i < _ObjKontak.Count Then
-                            SendToTextBox.Text &= ";"
+                        If obj.HP IsNot Nothing AndAlso obj.HP.Trim <> "" Then
+                            If i > 1 Then
+                                SendToTextBox.Text &= ";"
+                            End If
+                            SendToTextBox.Text &= obj.HP
+                            i += 1
                         End If
-                        i += 1
                     Next
                 End If
             ElseIf _Tipe = EnumTipe.Salesman Then
@@ -274,11 +280,13 @@ Partial Public Class SMSForm
                 If _ObjKontak IsNot Nothing AndAlso _ObjKontak.Count > 0 Then
                     Dim i As Integer = 1
                     For Each obj As Salesman In _ObjKontak.OfType(Of Salesman)
-                        SendToTextBox.Text &= obj.HP
-                        If i < _ObjKontak.Count Then
-                            SendToTextBox.Text &= ";"
+                        If obj.HP IsNot Nothing AndAlso obj.HP.Trim <> "" Then
+                            If i > 1 Then
+                                SendToTextBox.Text &= ";"
+                            End If
+                            SendToTextBox.Text &= obj.HP
+                            i += 1
                         End If
-                        i += 1
                     Next
                 End If
             ElseIf _Tipe = EnumTipe.Sales Then

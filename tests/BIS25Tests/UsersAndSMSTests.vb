@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports HarmonyLib
 Imports Xunit
 
 ''' <summary>Supervisor authorization and SMS from the lists (the key login checks with, the prospect's own placeholders), driven through the forms without a server.</summary>
@@ -43,6 +44,35 @@ Public Class UsersAndSMSTests
             GetType(BIS25.SMSForm).GetMethod("setIsiPesan", Flags).Invoke(f, {"081200000002", New List(Of Object), Nothing})
             Assert.Equal("Halo Budi", GetType(BIS25.SMSForm).GetField("isiPesan", Flags).GetValue(f))
         End Using
+    End Sub
+
+    ''' <summary>SMSForm.CreateComboBox, which fills the contact and group lists from SQL Server: skipped.</summary>
+    Private Shared Function NoLists() As Boolean
+        Return False
+    End Function
+
+    ''' <summary>SMS to the collectors chosen in their list: the To box gets their numbers, one separator between two, and
+    ''' none for a collector whose number is blank.</summary>
+    <Fact>
+    Public Sub SMSToBoxLeavesOutACollectorWithNoNumber()
+        Dim Patches As New Harmony("BIS25Tests.SMSTo")
+        Patches.Patch(AccessTools.Method(GetType(BIS25.SMSForm), "CreateComboBox"), New HarmonyMethod(GetType(UsersAndSMSTests), NameOf(NoLists)))
+        Try
+            ' SMSForm's field initializer reads SQL Server: the form gets its base's constructor and its designer's controls.
+            Dim f = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(BIS25.SMSForm)), BIS25.SMSForm)
+            GetType(DevExpress.XtraEditors.XtraForm).GetConstructor(Type.EmptyTypes).Invoke(f, Nothing)
+            GetType(BIS25.SMSForm).GetMethod("InitializeComponent", Flags).Invoke(f, Nothing)
+            Using f
+                f.IsParameter = True
+                f.Tipe = BIS25.SMSForm.EnumTipe.Collector
+                f.ObjKontak = New List(Of Object) From {New ZENTAVIO.Collector With {.HP = "081100000001"}, New ZENTAVIO.Collector With {.HP = ""},
+                                                        New ZENTAVIO.Collector With {.HP = "081200000002"}}
+                POSSalesFormTests.Messages(f, "ReplayForm_Load", Nothing, EventArgs.Empty)
+                Assert.Equal("081100000001;081200000002", Part(Of Control)(f, "SendToTextBox").Text)
+            End Using
+        Finally
+            Patches.UnpatchAll("BIS25Tests.SMSTo")
+        End Try
     End Sub
 
     ''' <summary>SaveUser with a desktop layout hands SaveUserWithSP, which writes the row of @UserName, the fields of the
