@@ -441,14 +441,10 @@ Partial Public Class CustomerPaymentForm
         Dim discs As List(Of CustomerPaymentDiscount) = Allobj.OfType(Of CustomerPaymentDiscount).ToList
 
         ' The customer's down payments are the pool the DP dialog draws from; what this payment
-        ' used is given back to it, as the dialog does for a row being edited.
+        ' used stays taken off, as stored, and is given back only when its row is edited (the
+        ' DP dialog and the used-amount cell do so).
         _GlobalDP.Clear()
         _GlobalDP.AddRange(CType(SQL, SQLFramework).SelectTable(Of CustomerDownPayment)(DbColumns.CustomerNo & "={0}", New Object() {obj.CustomerNo}))
-        For Each d In dps
-            Dim used As CustomerPaymentDP = d
-            Dim cdp As CustomerDownPayment = _GlobalDP.FirstOrDefault(Function(c) c.CustomerDownPaymentNo = used.CustomerDownPaymentNo)
-            If cdp IsNot Nothing Then cdp.DPLeft += used.DPUsed
-        Next
 
         VDataGridView1.Rows.Clear()
         VDataGridView2.Rows.Clear()
