@@ -561,7 +561,7 @@ Public Class Client
             _headerByte = Nothing
             Return Nothing
         Else
-            _inputBuffer = New Byte(_Bufferlength) {} '' The whole message, however many users and pictures it carries
+            If _inputBuffer.Length <= _Bufferlength Then _inputBuffer = New Byte(_Bufferlength) {} '' Grown for a message larger than the buffer each read starts with (the users' pictures)
             If _Bufferlength < _leftBufferSize + length - GlobalModule.SkipLength Then
                 ''   Masukan Ke _Inputbuffer Langsung Buat Parsing Data
                 Array.Copy(_TotalBuffer, GlobalModule.SkipLength, _inputBuffer, 0, _Bufferlength)
